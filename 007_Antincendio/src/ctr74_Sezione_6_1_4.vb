@@ -1,0 +1,119 @@
+Imports Servizi
+Imports BRALEREX.Archivi.Antincendio
+Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione.TIPO_EI
+Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione
+Imports BRALEREX.Termo.CompilazioneSezione
+Imports Archiviazione
+
+Partial Public Class ctr74_Sezione_6_1_4
+    Inherits ctrCompilazioneBase
+
+    Private chkParetiEsterne As CompilaCheckBox
+    Private WithEvents chkRilevazioneGas As CompilaCheckBox
+    Private WithEvents cmbUbicazione As CompilaCombo
+    Private WithEvents txtSuperficie As CompilaNumero
+    Private derogaParetiEsterne As ctrDeroga
+    Private derogaSuperficie As ctrDeroga
+    Private Sezione As CompilazioneSezione74_3_2_4
+
+    Public Sub New()
+        ' Chiamata richiesta da Progettazione Windows Form.
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub Init_Controllo()
+        MyBase.Init_Controllo()
+
+        chkParetiEsterne = New CompilaCheckBox(False)
+        chkParetiEsterne.Testo = "Locali dotati di aperture di aerazione permanenti realizzate su pareti esterne"
+        derogaParetiEsterne = New ctrDeroga
+
+        Aggiungi(chkParetiEsterne, derogaParetiEsterne)
+
+        chkRilevazioneGas = New CompilaCheckBox
+        chkRilevazioneGas.Testo = "Impianto di rilevazione gas presente"
+
+        Aggiungi(chkRilevazioneGas)
+
+        cmbUbicazione = New CompilaCombo(GetType(TIPO_UBICAZIONE_ESTERNO))
+        cmbUbicazione.Testo = "Ubicazione dei locali"
+
+        Aggiungi(cmbUbicazione)
+
+        txtSuperficie = New CompilaNumero
+        txtSuperficie.Testo = "Superficie complessiva minima delle aperture di aerazione (S)"
+        txtSuperficie.UnitàDiMisura = "mq"
+        txtSuperficie.NumeroDecimali = 4
+        derogaSuperficie = New ctrDeroga
+
+        Aggiungi(txtSuperficie, derogaSuperficie)
+    End Sub
+
+    ''' <summary>
+    ''' Stores the section passed in by the base class. Every later read and write in this panel
+    ''' goes through this field.
+    ''' </summary>
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+        Sezione = SezioneInCompilazione
+    End Sub
+
+    Protected Overrides Sub ReLoad()
+        MyBase.ReLoad()
+
+        ScriviCampiNelControllo()
+
+        ' Binds each exception control to point 6.1.4 under its own item key: "1" for the
+        ' external-wall openings tick and "3" for the surface S.
+        derogaParetiEsterne.New_Load("6.1.4", "1")
+        derogaSuperficie.New_Load("6.1.4", "3")
+    End Sub
+
+    ''' <summary>
+    ''' Copies the on-screen values into the section first, so the base check validates the current
+    ''' input and not the last loaded state.
+    ''' </summary>
+    Public Overrides Function Controlla() As Boolean
+        LeggiCampiDalControllo()
+
+        Return MyBase.Controlla()
+    End Function
+
+    Public Overrides Sub Registra()
+        MyBase.Registra()
+
+    End Sub
+
+    Private Sub LeggiCampiDalControllo()
+        ' A field that fails to convert is skipped and the remaining ones are still copied. That
+        ' property keeps its previous value.
+        On Error Resume Next
+
+        With Sezione
+            .ParetiEsterne = chkParetiEsterne.Checked
+            .RilevazioneGas = chkRilevazioneGas.Checked
+            .Ubicazione = cmbUbicazione.SelectedValue
+            .Superficie = txtSuperficie.Value
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Either the gas-detection tick or the location choice can change whether the surface
+    ''' exception applies, so both are handled here.
+    ''' </summary>
+    Private Sub chkRilevazione_CheckedChanged(sender As Object, e As EventArgs) Handles chkRilevazioneGas.CheckedChanged, cmbUbicazione.SelectedIndexChanged
+        SetDerogaSuperficie()
+    End Sub
+
+    Private Sub txt1_ValueChanged(sender As Object, e As EventArgs) Handles txtSuperficie.ValueChanged
+        SetDerogaSuperficie()
+    End Sub
+
+    ''' <summary>
+    ''' The surface field raises Deroga to show its exception control. Nothing in this panel hides
+    ''' it again.
+    ''' </summary>
+    Private Sub txtSuperficie_Deroga(sender As Object, e As EventArgs) Handles txtSuperficie.Deroga
+        derogaSuperficie.Visible = True
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ctrPIN21_A
+  Inherits LOGICAL_ControlliBase.Controlli.LogicalUserControl
+
+End Class

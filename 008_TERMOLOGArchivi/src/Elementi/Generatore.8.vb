@@ -1,0 +1,164 @@
+Imports System.Xml.Serialization
+Imports RensaTra
+Imports TERMOLOG.Archivi.Database
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi.BaseClass
+
+
+Namespace Elementi
+    ''' <summary>
+    ''' Classe che definisce il Generatore
+    ''' </summary>
+    Partial Public Class Generatore
+        Inherits Base
+        Implements IXmlSerializable, ICloneable
+
+        ''' <summary>
+        ''' Members are numbered by position from 0, so the star count is the value plus one
+        ''' (STELLE_3 = 2). Inserting or reordering members changes the number of every later one.
+        ''' </summary>
+        Public Enum E_CLASSIFICAZIONE_GEN
+            STELLA_1
+            STELLE_2
+            STELLE_3
+            STELLE_4
+        End Enum
+        ''' <summary>
+        ''' With no access modifier, a nested Enum in VB is Public, the same as the enums marked
+        ''' Public.
+        ''' </summary>
+        Enum E_COMBUSTIBILE_GEN
+            METANO
+            GASOLIO
+            GPL
+            OLIOCOMBUSTIBILE
+            ETANO
+            PROPANO
+            BUTANO
+            BIOMASSE_PELLET
+            ENERGIA_ELETTRICA
+            TELERISCALDAMENTO
+            BIOMASSE_LEGNA
+        End Enum
+        Public Enum E_FIAMMA_PILOTA
+            ASSENTE
+            PRESENTE
+        End Enum
+        Public Enum E_FLUIDO
+            ARIA
+            ACQUA
+        End Enum
+        Public Enum E_FUNZIONAMENTO
+            MONOSTADIO
+            MULTISTADIO_MODULANTE
+            GRADINI
+            INVERTER
+        End Enum
+
+        Public Enum E_INSTALLAZIONE_GEN
+            INTERNO
+            ESTERNO
+            CENTRALE
+            INTERNO_ESTERNO
+        End Enum
+        Public Enum E_ISOLAMENTOINVOLUCRO
+            GENERATORE_ALTO_BEN_ISOLATO
+            GENERATORE_BEN_ISOLATO_MANTENUTO
+            GENERATORE_VECCHIO_MEDIO
+            GENERATORE_VECCHIO_SCADENTE
+            GENERATORE_NON_ISOLATO
+        End Enum
+        ''' <summary>
+        ''' The order is the reverse of E_FLUIDO (here ACQUA = 0, ARIA = 1). Converting between the
+        ''' two through their integer value swaps water and air.
+        ''' </summary>
+        Public Enum E_POMPA_POZZOCALDO
+            ACQUA
+            ARIA
+
+        End Enum
+        Enum E_POMPA_POZZOFREDDO
+            Aria_esterna
+            Aria_interna_dipendente_dal_clima
+            Aria_interna_indipendente_dal_clima
+            Terreno_climaticamente_perturbato
+            Terreno_climaticamente_non_perturbato
+            Acqua_di_falda_fiume_mare_o_lago
+            Acqua_di_risulta
+            Liquami_urbani
+        End Enum
+        Public Enum E_POSIZIONE_GEN
+            MURALE
+            BASAMENTO
+        End Enum
+        Enum E_SISTEMA_GENERAZIONE
+            COMBUSTIONE
+            POMPADICALORE
+            TELERISCALDAMENTO
+            BIOMASSA
+            COGENERATORE
+            TERMOCONVETTOREGAS
+            TERMOCONVETTOREELETTRICO
+            BOILER
+            SCALDAACQUAGAS
+            ARIACALDA
+        End Enum
+        Public Enum E_TIPOLOGIA_GEN
+            ''' <summary>
+            ''' TIPOA is set to 0, so TIPOB is 1 and TIPOC is 2.
+            ''' </summary>
+            TIPOA = 0
+            TIPOB
+            TIPOC
+        End Enum
+        Public Enum E_TIPOVENTILATORE
+            NESSUN_VENTILATORE
+            VENTILATORE_GAS
+            VENTILATORE_GASOLIO
+            VENTILATORE_OLIO_COMBUSTIBILE_CON
+            ''' <summary>
+            ''' The explicit 3 gives this member the same value as
+            ''' VENTILATORE_OLIO_COMBUSTIBILE_CON. A stored or compared 3 therefore matches both
+            ''' names and cannot tell them apart.
+            ''' </summary>
+            VENTILATORE_OLIO_COMBUSTIBILE_SENZA = 3
+        End Enum
+
+        Public Enum E_TIPO_APPARECCHIO As Integer
+            GAS
+            BOLLITORE
+        End Enum
+
+        Public Enum E_TIPO_BOLLITORE
+            ELETTRICO
+            CAMERA_APERTA
+            CONDENSAZIONE
+        End Enum
+
+        Enum E_TIPO_MODULAZIONE
+            ARIA_GAS
+            GAS
+        End Enum
+        Enum E_TIPO_POMPA_CALORE
+            COMPRESSIONE
+            ASSORBIMENTO
+        End Enum
+        Enum E_TIPO_PRODUZIONE
+            ISTANTANEA
+            ACCUMULO
+        End Enum
+        Enum E_TIPO_STD_COND
+            STANDARD
+            CONDENSAZIONE
+        End Enum
+        Enum E_UTILIZZO
+            RISCALDAMENTO
+            ACS
+            RISCALDAMENTO_ACS
+            RAFFRESCAMENTO
+            RISCALDAMENTO_RAFFRESCAMENTO
+            RISCALDAMENTO_RAFFRESCAMENTO_ACS
+        End Enum
+    End Class
+
+End Namespace

@@ -1,0 +1,454 @@
+Imports System.ComponentModel
+Imports System.Drawing
+Imports System.Xml.Serialization
+Imports ProtoBuf
+Imports System.IO
+Imports System.Xml
+Imports Newtonsoft.Json
+
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Computi
+
+Namespace ElementiGrafici
+
+    Partial Public Class Struttura
+        Implements ICloneable
+
+        ''' <summary>
+        ''' Writes the element as one S node. Elements equal to their default (0, empty string,
+        ''' False) are left out, so a reader must treat a missing element as that default.
+        ''' </summary>
+        Public Sub WriteXml(writer As XmlWriter)
+            ' Any failing write is skipped and the next statement runs, so one bad value drops
+            ' only its own element and S is still closed at the end.
+            On Error Resume Next
+            writer.WriteStartElement("S")
+            writer.WriteElementString("g", Me.GUID)
+
+            If Me.GUIDIFC <> "" Then writer.WriteElementString("g2", Me.GUIDIFC)
+            writer.WriteElementString("c", Me.Codice)
+            ' The c2x, c2y, c2b and c2a elements appear only together with c2. A reader should not
+            ' expect them when CodiceDb is empty.
+            If Me.CodiceDb <> "" Then
+                writer.WriteElementString("c2", Me.CodiceDb)
+                ' Str always uses a period as the decimal separator, whatever the current culture,
+                ' and puts a leading space before non-negative numbers, which Trim removes. For
+                ' example, Str(2.5) gives " 2.5", which is stored as "2.5".
+                writer.WriteElementString("c2x", Str(Me.CodiceDb_dx).Trim)
+                writer.WriteElementString("c2y", Str(Me.CodiceDb_dy).Trim)
+                If Me.CodiceDb_Bordo Then writer.WriteElementString("c2b", Str(Me.CodiceDb_dy).Trim)
+                ' Left out when the alignment is MiddleCenter, so the reader must default to
+                ' MiddleCenter.
+                If Me.CodiceDb_Allineamento <> ContentAlignment.MiddleCenter Then writer.WriteElementString("c2a", Str(Me.CodiceDb_Allineamento).Trim)
+            End If
+
+
+            writer.WriteElementString("t", Me.Tipo)
+            writer.WriteElementString("s", Me.Spessore)
+            If Me.Tramezzo Then writer.WriteElementString("tr", Me.Tramezzo)
+
+            'Grafica
+            Me.Grafica.WriteXml(writer)
+
+            If Me.idDb <> 0 Then writer.WriteElementString("i", Me.idDb)
+            If Me.idSopra <> "" Then writer.WriteElementString("i1", Me.idSopra)
+            If Me.idSotto <> "" Then writer.WriteElementString("i2", Me.idSotto)
+            If Me.Lunghezza <> 0 Then writer.WriteElementString("l", Me.Lunghezza)
+            If Me.H <> 0 Then writer.WriteElementString("h", Me.H)
+            If Me.Hnetta <> 0 Then writer.WriteElementString("hn", Me.Hnetta)
+
+            writer.WriteElementString("a", Me.Allineamento)
+            If Me.H1 <> 0 Then writer.WriteElementString("H1", Me.H1)
+            If Me.H2 <> 0 Then writer.WriteElementString("H2", Me.H2)
+            If Me.idZona <> 0 Then writer.WriteElementString("z", Me.idZona)
+            If Me.idLocale <> 0 Then writer.WriteElementString("y", Me.idLocale)
+            If Me.NonRiscaldata Then writer.WriteElementString("NonRiscaldata", Me.NonRiscaldata)
+            If Me.GUIDMadre <> "" Then writer.WriteElementString("gm", Me.GUIDMadre)
+            If Me.GUIDLocale <> "" Then writer.WriteElementString("gl", Me.GUIDLocale)
+            If Me.GUIDLocaleUtente <> "" Then writer.WriteElementString("glu", Me.GUIDLocaleUtente)
+            If Me.DistanzadaP1 <> 0 Then writer.WriteElementString("x", Me.DistanzadaP1)
+            If Me.HDaTerra <> 0 Then writer.WriteElementString("hf", Me.HDaTerra)
+            If Me.Testo <> "" Then writer.WriteElementString("te", Me.Testo)
+            If Me.DimensioniAuto Then writer.WriteElementString("au", Me.DimensioniAuto)
+            If Me.Nome <> "" Then writer.WriteElementString("n", Me.Nome)
+            If Me.U <> 0 Then writer.WriteElementString("pU", Me.U)
+            writer.WriteElementString("o", Me.Orientamento)
+            ' Left out when Verso is "Esterno", so a missing v means "Esterno" and not an empty
+            ' string.
+            If Me.Verso <> "Esterno" Then writer.WriteElementString("v", Me.Verso)
+
+            ' Both components are always written, even when zero.
+            writer.WriteElementString("px", Me.VersoreEsterno.X)
+            writer.WriteElementString("py", Me.VersoreEsterno.Y)
+
+            If Me.TabellaDB <> "" Then writer.WriteElementString("q", Me.TabellaDB)
+
+            If Me.AreaStruttureCircostanti <> 0 Then writer.WriteElementString("pAreaStruttureCircostanti", Me.AreaStruttureCircostanti)
+
+            If Me.VolumeLordo <> 0 Then writer.WriteElementString("pVolumeLordo", Me.VolumeLordo)
+            If Me.VolumeNetto <> 0 Then writer.WriteElementString("pVolumeNetto", Me.VolumeNetto)
+            If Me.SuperficieLorda <> 0 Then writer.WriteElementString("pSuperficieLorda", Me.SuperficieLorda)
+            If Me.SuperficieUtile <> 0 Then writer.WriteElementString("pSuperficieUtile", Me.SuperficieUtile)
+            If Me.IDZNR <> 0 Then writer.WriteElementString("IDZNR", Me.IDZNR)
+            If Me.NomeZNR <> "" Then writer.WriteElementString("nz", Me.NomeZNR)
+            If Me.NonSostituibile Then writer.WriteElementString("pNonSostituibile", Me.NonSostituibile)
+            If Me.Magg_Ponte <> 0 Then writer.WriteElementString("ptm", Me.Magg_Ponte)
+            If Me.MaggPercPonte <> 0 Then writer.WriteElementString("pMaggPercPonte", Me.MaggPercPonte)
+            If Me.Btrg <> 0 Then writer.WriteElementString("pBtrg", Me.Btrg)
+            If Me.Amb_Conf_Pav <> 0 Then writer.WriteElementString("pcp", Me.Amb_Conf_Pav)
+            If Me.GUIDStrutturaAssociata <> "" Then writer.WriteElementString("ga", Me.GUIDStrutturaAssociata)
+            If Me.MisuraManuale Then writer.WriteElementString("pMisuraManuale", Me.MisuraManuale)
+            If Me.ValoreManualeUtente <> 0 Then writer.WriteElementString("ay", Me.ValoreManualeUtente)
+            If Me.Malata Then writer.WriteElementString("pMalata", Me.Malata)
+            If Me.GUIDTermoPAD <> "" Then writer.WriteElementString("pGUIDTermopad", Me.GUIDTermoPAD)
+            If Me.Altezza <> 0 Then writer.WriteElementString("ph", Str(Me.Altezza).Trim)
+            If Me.Larghezza <> 0 Then writer.WriteElementString("pl", Str(Me.Larghezza).Trim)
+            If Me.Profondita <> 0 Then writer.WriteElementString("pp", Str(Me.Profondita).Trim)
+            If Me.Rettangolare <> 0 Then writer.WriteElementString("pr", Me.Rettangolare)
+            If Me.Angolo <> 0 Then writer.WriteElementString("pn", Str(Me.Angolo).Trim)
+            If Me.Note <> "" Then writer.WriteElementString("pNote", Me.Note)
+            If Me.AggettiAutomatici Then writer.WriteElementString("aa", Me.AggettiAutomatici)
+            If Me.Gamma <> 0 Then writer.WriteElementString("w", Str(Me.Gamma).Trim)
+            If Me.Beta <> 0 Then writer.WriteElementString("b", Str(Me.Beta).Trim)
+
+            If Me.GammaManuale <> 0 Then writer.WriteElementString("pGammaManuale", Me.GammaManuale)
+            If Me.TipoTetto <> 0 Then writer.WriteElementString("pTipoTetto", Me.TipoTetto)
+            If Me.BetaManuale <> 0 Then writer.WriteElementString("pBetaManuale", Me.BetaManuale)
+
+            If Me.AreaSoppalco <> 0 Then writer.WriteElementString("Asopp", Str(Me.AreaSoppalco).Trim)
+            If Me.AreaMin1p5 <> 0 Then writer.WriteElementString("Amin1p5", Str(Me.AreaMin1p5).Trim)
+
+            If Me.PuntoEsterno.X <> 0 Then writer.WriteElementString("pex", Str(Me.PuntoEsterno.X).Trim)
+            If Me.PuntoEsterno.Y <> 0 Then writer.WriteElementString("pey", Str(Me.PuntoEsterno.Y).Trim)
+            If Me.PuntoMedio.X <> 0 Then writer.WriteElementString("pmx", Str(Me.PuntoMedio.X).Trim)
+            If Me.PuntoMedio.Y <> 0 Then writer.WriteElementString("pmy", Str(Me.PuntoMedio.Y).Trim)
+
+
+            ' Written only when nonzero, independently of finAll below.
+            If Me.Finestra_Allineamento_UserInput <> 0 Then
+                writer.WriteElementString("pd", Str(Me.Finestra_Allineamento_UserInput).Trim)
+            End If
+
+            ' Left out when the mode is USER_INPUT, the member with value 0, so a missing finAll
+            ' means USER_INPUT.
+            If Me.Finestra_Allineamento <> E_TIPO_ALLINEAMENTO_FINESTRA.USER_INPUT Then
+                writer.WriteElementString("finAll", Me.Finestra_Allineamento)
+            End If
+
+            ' Always written, including BARICENTRO (0).
+            writer.WriteElementString("pi", Str(Me.PuntoInserimento).Trim)
+            If Me.AreaFinestra <> 0 Then writer.WriteElementString("af", Str(Me.AreaFinestra).Trim)
+            If Me.FinestraNonRettangolare Then writer.WriteElementString("an", Me.FinestraNonRettangolare)
+
+
+
+            ' Nested writer, with the same depth rule as Grafica above.
+            Me.Proprietà.WriteXml(writer)
+
+            If Me.VersoZNR Then writer.WriteElementString("vz", Me.VersoZNR)
+            If Me.TipoZNR <> 0 Then writer.WriteElementString("tz", Me.TipoZNR)
+            If Me.RadiatoreSx Then writer.WriteElementString("RadiatoreSx", Me.RadiatoreSx)
+            If Me.RadiatoreDx Then writer.WriteElementString("RadiatoreDx", Me.RadiatoreDx)
+
+            ' HSotto and HSotto2 are always written, even when zero.
+            writer.WriteElementString("HSotto", Str(Me.HSotto))
+            writer.WriteElementString("HSotto2", Str(Me.HSotto2))
+            If Me.PercPonte <> 0 Then writer.WriteElementString("ppo", Str(Me.PercPonte))
+            If Me.Tipologia <> "" Then writer.WriteElementString("tl", Me.Tipologia)
+            If Me.TipologiaIFC <> "" Then writer.WriteElementString("TipologiaIFC", Me.TipologiaIFC)
+
+            If H1Netta <> 0 Then writer.WriteElementString("h3", Str(Me.H1Netta).Trim)
+            If H2Netta <> 0 Then writer.WriteElementString("h4", Str(Me.H2Netta).Trim)
+
+            If Me.L_A_Netta <> 0 Then writer.WriteElementString("ll", Str(Me.L_A_Netta).Trim)
+
+            ' Stored as the literal "1" rather than as boolean text.
+            If Me.Sonda Then writer.WriteElementString("sn", "1")
+            ' Skipped only when both coordinates are zero. If just one is nonzero, both are
+            ' written.
+            If Me.Sonda_Pos <> PointF.Empty Then
+                writer.WriteElementString("sn_x", Str(Me.Sonda_Pos.X).Trim)
+                writer.WriteElementString("sn_y", Str(Me.Sonda_Pos.Y).Trim)
+            End If
+            If Me.Escludi Then writer.WriteElementString("xc", "1")
+
+            'dati relativi alla sottospecie
+            If Me.GUIDSI_H <> "" Then writer.WriteElementString("GUIDSI_H", Me.GUIDSI_H)
+            If Me.GUIDSI_C <> "" Then writer.WriteElementString("GUIDSI_C", Me.GUIDSI_C)
+            If Me.GUIDSI_W <> "" Then writer.WriteElementString("GUIDSI_W", Me.GUIDSI_W)
+
+            If PonteSoffitto Then writer.WriteElementString("PonteSoffitto", PonteSoffitto)
+
+            If deltaHSopra <> 0 Then writer.WriteElementString("dhs", Str(Me.deltaHSopra).Trim)
+            If deltaHSotto <> 0 Then writer.WriteElementString("dhu", Str(Me.deltaHSotto).Trim)
+
+            If Rivestimento_Riflettanza <> 0 Then writer.WriteElementString("rf", Str(Me.Rivestimento_Riflettanza).Trim)
+            If Rivestimento_Rugosita <> 0 Then writer.WriteElementString("rg", Str(Me.Rivestimento_Rugosita).Trim)
+            If Rivestimento_Specularita <> 0 Then writer.WriteElementString("rs", Str(Me.Rivestimento_Specularita).Trim)
+
+            writer.WriteElementString("rc", Me.Rivestimento_Colore)
+            If LocaleOccupatoRegolarmente Then writer.WriteElementString("lu", Me.LocaleOccupatoRegolarmente)
+
+            If Me.Rivestimento_Superficie <> 0 Then writer.WriteElementString("rs1", Str(Me.Rivestimento_Superficie).Trim)
+            If Me.Rivestimento_T <> 0 Then writer.WriteElementString("rs2", Str(Me.Rivestimento_T).Trim)
+            If Me.Rivestimento_Avetro <> 0 Then writer.WriteElementString("rs3", Str(Me.Rivestimento_Avetro).Trim)
+            If Me.Rivestimento_epsilon <> 0 Then writer.WriteElementString("rs4", Str(Me.Rivestimento_epsilon).Trim)
+            If Me.Rivestimento_psi <> 0 Then writer.WriteElementString("rs5", Str(Me.Rivestimento_psi).Trim)
+            If Me.FLDm <> 0 Then writer.WriteElementString("rs6", Str(Me.FLDm).Trim)
+            If Me.RAI <> 0 Then writer.WriteElementString("rs7", Str(Me.RAI).Trim)
+            If Me.Rm <> 0 Then writer.WriteElementString("rs8", Str(Me.Rm).Trim)
+            If Me.SchermoOpaca <> 0 Then writer.WriteElementString("rs9", Me.SchermoOpaca)
+            If Me.Yie <> 0 Then writer.WriteElementString("rs10", Str(Me.Yie))
+            If Me.DistanzaSnap <> 0 Then writer.WriteElementString("rs11", Str(Me.DistanzaSnap))
+
+            If idDb13370 <> 0 Then writer.WriteElementString("iddb1", Me.idDb13370)
+            If U13370 <> 0 Then writer.WriteElementString("u1", Str(Me.U13370))
+            If Me.nome13370 <> "" Then writer.WriteElementString("n1", Me.nome13370)
+            If Me.ParametriCopertura <> "" Then writer.WriteElementString("pc", Me.ParametriCopertura)
+            If Me.GUID_Fotovoltaico <> "" Then writer.WriteElementString("gfv", Me.GUID_Fotovoltaico)
+            If Me.GUID_Termico <> "" Then writer.WriteElementString("gth", Me.GUID_Termico)
+            If Me.PercStrutturaAssociata <> "" Then writer.WriteElementString("prc", Me.PercStrutturaAssociata)
+            If Me.indexConsideraOstacolo <> 0 Then writer.WriteElementString("icost", Me.indexConsideraOstacolo)
+            If Me.ConsideraOstacolo <> 0 Then writer.WriteElementString("cost", Me.ConsideraOstacolo)
+
+            If Me.diametroAlbero <> 0 Then writer.WriteElementString("diamA", Str(Me.diametroAlbero))
+            ' Each coordinate is tested on its own, so a centre with X = 0 and Y = 3 writes only
+            ' albY.
+            If Not IsNothing(Me.centroAlbero) AndAlso Me.centroAlbero.X <> 0 Then writer.WriteElementString("albX", Str(Me.centroAlbero.X))
+            If Not IsNothing(Me.centroAlbero) AndAlso Me.centroAlbero.Y <> 0 Then writer.WriteElementString("albY", Str(Me.centroAlbero.Y))
+
+            If Me.modelloAlbero <> "" Then writer.WriteElementString("modAlb", Me.modelloAlbero)
+            ' Left out for NESSUNA (0), so a missing catWizPonti means NESSUNA.
+            If Me.categoriaWizardPonti <> E_CATEGORIA_PONTE_WIZARD.NESSUNA Then writer.WriteElementString("catWizPonti", Me.categoriaWizardPonti)
+
+            ' Always written, whatever its value.
+            writer.WriteElementString("flippa", Me.flippa)
+
+
+            ' Closes S. Every element written above, including the nested writers' output, must
+            ' sit inside it.
+            writer.WriteEndElement()
+        End Sub
+        Public Function Clone() As Object Implements ICloneable.Clone
+            On Error Resume Next
+            Clone = Copia()
+        End Function
+
+        ''' <summary>
+        ''' Deep copy by round-tripping through XML. Only what WriteXml writes and ReadXml reads
+        ''' carries over. Fields left out at their default come back as the defaults of a new
+        ''' Struttura.
+        ''' </summary>
+        Public Function Copia() As Struttura
+            ' Errors are skipped, so a failure while writing or reading still returns a new
+            ' Struttura holding whatever ReadXml managed to fill.
+            On Error Resume Next
+
+            Dim DR As Struttura
+
+            ' Every copy uses the same file name, and the StreamWriter overwrites it each time.
+            Dim nomefile As String = Path.Combine(Programma.Folder_INI, "dup.xml")
+
+            '1 - Scrivo sul file temporaneo
+            Dim XMLFile As New StreamWriter(nomefile)
+            Dim myXmlTextWriter As New XmlTextWriter(XMLFile)
+
+            ' Write out the contents of the file as XML.
+            Me.WriteXml(myXmlTextWriter)
+
+            'Close the writing portion of the stream.
+            myXmlTextWriter.Close()
+
+            ' The file is fully closed before the reader opens it, so the reader sees all the
+            ' written data.
+            XMLFile.Close()
+
+            '2 - Rileggo il file 
+            DR = New Struttura
+
+            ' New Struttura and a reader opened on the file just written.
+            Dim sr As New StreamReader(nomefile)
+            Dim xr1 As New XmlTextReader(sr)
+            ' A new reader starts before the first node, with an empty Name. One Read moves it
+            ' onto S, because no XML declaration was written, and ReadXml expects to start on that
+            ' node.
+            If xr1.Name = "" Then
+                xr1.Read()
+            End If
+            DR.ReadXml(xr1)
+            xr1.Close()
+            sr.Close()
+
+            Return DR
+        End Function
+        Public Overrides Function ToString() As String
+            Return nomeComposto
+        End Function
+
+        ''' <summary>
+        ''' Written as its number under catWizPonti. Renumbering members changes the meaning of
+        ''' values already saved.
+        ''' </summary>
+        Public Enum E_CATEGORIA_PONTE_WIZARD
+            NESSUNA = 0
+            ANGOLO_INTERNO = 1
+            ANGOLO_ESTERNO = 2
+            PARETE_INTERNA = 3
+            PILASTRO = 4
+            SOFFITTO = 5
+            PAVIMENTO = 6
+            SERRAMENTI = 7
+        End Enum
+
+        Public Enum E_TIPO_ALLINEAMENTO
+            E_SINISTRA = 0
+            E_CENTRO = 1
+            E_DESTRA = 2
+        End Enum
+
+        ''' <summary>
+        ''' Stored as its number under finAll, and 0 is never written. Changing what 0 means changes
+        ''' how files without finAll are read.
+        ''' </summary>
+        Public Enum E_TIPO_ALLINEAMENTO_FINESTRA
+            USER_INPUT = 0
+            ESTERNO = 1
+            INTERNO = 2
+            MEZZERIA = 3
+        End Enum
+
+        Public Enum E_PUNTO_INSERIMENTO
+            BARICENTRO = 0
+            ALTO_SINISTRA = 1
+            ALTO_DESTRA = 2
+            BASSO_SINISTRA = 3
+            BASSO_DESTRA = 4
+        End Enum
+
+        Public Enum E_COLORE_INTERNO
+            AcciaioInox = 0
+            AlluminioAnodizzatoLucido = 1
+            AlluminioAnodizzatoOpaco = 2
+            Arancio = 3
+            ArenariaChiara = 4
+            ArenariaScura = 5
+            Avorio = 6
+            AzzurroChiaro = 7
+            Bianco = 8
+            Blu = 9
+            BrunoGiallastro = 10
+            Celeste = 11
+            ClsChairo = 12
+            ClsScuro = 13
+            Controsoffitto = 14
+            Crema = 15
+            Erba = 16
+            Giallo = 17
+            Granito = 18
+            Grigio = 19
+            GrigioChiaro = 20
+            GrigioScuro = 21
+            IntonacoComuneBianco = 22
+            IntonacoComuneChiaro = 23
+            IntonacoComuneMedio = 24
+            IntonacoComuneMoltoChiaro = 25
+            IntonacoComuneScuro = 26
+            LegnoChiaro = 27
+            LegnoScuro = 28
+            Linoleum = 29
+            MAltaChiara = 30
+            MarmoBianco = 31
+            MArroneScuro = 32
+            Mattonelle = 33
+            Mattonichiari = 34
+            MattoniScuri = 35
+            Moquette = 36
+            Nero = 37
+            PavimentotrintaChiara = 38
+            Rosa = 39
+            RossoChiaro = 40
+            RossoScuro = 41
+            VerdeChiaro = 42
+            VerdeScuro = 43
+            VerniceBianca = 44
+            VetroChuiaro = 45
+            VetroColorato = 46
+            VetroRiflettente = 47
+            ValoreUtente = 48
+        End Enum
+
+        ''' <summary>
+        ''' Each Description holds an Italian article and a name separated by "|", for example
+        ''' "Il|Pavimento". Members from E_GENERATORE to ILLUMINAZIONE carry no Description.
+        ''' </summary>
+        Public Enum E_TIPO_OGGETTO_DISPERSIONI
+            <Description("Il|Pavimento")> E_PAVIMENTO = 0
+            <Description("Il|Soffitto")> E_SOFFITTO = 1
+            <Description("La|Parete")> E_PARETE = 2
+            <Description("La|Porta")> E_PORTA = 3
+            <Description("L'|Opaca")> E_OPACA_LINEARE_APERTURA_NON_USATA = 4
+            <Description("Il|Serramento")> E_FINESTRA = 5
+            <Description("Il|Serramento")> E_VELUX = 6
+            <Description("L'|Opaca")> E_APERTURA_OPACA_NON_USATA = 7
+            <Description("Il|Ponte termico verticale")> E_PONTE_TERMICO_VERTICALE = 8
+            <Description("Il|Ponte termico orizzontale")> E_PONTE_TERMICO_ORIZZONTALE = 9
+            <Description("Il|Pavimento su terreno")> E_PAVIMENTOSUTERRENO = 10
+            <Description("La|Zona")> E_ZONA = 11
+            <Description("La|Zona confinante")> E_ZONANON = 12
+            <Description("Il|Locale")> E_LOCALE = 13
+            <Description("L'|Impianto")> E_IMPIANTO_NON_USATA = 14
+            <Description("La|Copertura")> E_COPERTURA = 15
+            <Description("L'|Ostacolo")> E_OSTACOLO = 16
+            <Description("L'|Aggetto verticale")> E_AGGETTO_VERTICALE = 17
+            <Description("L'|Aggetto orizzontale")> E_AGGETTO_ORIZZONTALE = 18
+            <Description("La|Parete vetrata")> E_PARETE_VETRATA = 19
+            <Description("La|Copertura vetrata")> E_OPACA_SUPERFICIALE_COPERTURA_VETRATA = 20
+            <Description("La|Distribuzione orizzontale")> DISTRIBUZIONE_H = 21
+            <Description("La|Distribuzione verticale")> DISTRIBUZIONE_V = 22
+            <Description("Il|Montante")> MONTANTE = 23
+            <Description("Il|Terminale di emissione")> TERMINALE_EMISSIONE = 24
+            <Description("Il|Gruppo di appartenenza")> GRUPPO = 25
+            <Description("Il|Verso di dispersione")> VERSO = 26
+            <Description("L'|Orientamento")> ORIENTAMENTO = 27
+            <Description("La|Struttura")> STRUTTURA = 28
+            <Description("L'|Unità immobiliare")> E_UNITAIMMOBILIARE = 29
+            <Description("La|Tipologia")> TIPOLOGIA = 30
+            <Description("Il|Terminale")> E_TERMINALE_EMISSIONE_H = 31
+            <Description("Il|Sistema di generazione")> E_CENTRALE = 32
+
+            <Description("La|Sonda")> E_SONDE = 33
+            <Description("Gli|Ombreggiamenti")> E_OMBREGGIAMENTI = 34
+            <Description("La|Selezione")> E_SELEZIONE = 35
+            <Description("La|Polilinea")> E_POLILINEA = 36
+
+            ''' <summary>
+            ''' Members without a Description start here.
+            ''' </summary>
+            E_GENERATORE = 37
+            E_TUBO = 38
+            E_COLLETTORE = 39
+            E_TERMINALE = 40
+            E_RACCORDI = 41
+            E_SPEZZA_TUBO = 42
+
+
+            PANNELLO_FOTOVOLTAICO = 43
+            PANNELLO_TERMICO = 44
+            ALBERO = 45
+            PILASTRO = 46
+            PARAPETTO = 47
+            POLIGONOGENERICO = 48
+            CAMPO_GEOTERMICO = 49
+            CAMPO_ALBERATO = 50
+            TETTO_VERDE = 51
+            IMMAGINE = 52
+            CALLOUT = 53
+            COLONNINE = 54
+            ACQUEPIOVANE = 55
+            ILLUMINAZIONE = 56
+            <Description("L'|Aggetto inclinato")> E_AGGETTO_INCLINATO = 57
+        End Enum
+
+    End Class
+
+End Namespace

@@ -1,0 +1,33 @@
+Public Class SingoloElementoImpianto
+
+    ''' <summary>
+    ''' Kinds of system and envelope element. Members carry no explicit values, so inserting one
+    ''' renumbers every later member.
+    ''' </summary>
+    Enum E_TIPO
+        GENERATORE
+        T
+        CURVA
+        RUBINETTO
+        VALVOLA
+        RADIATORE
+        TUBO
+        PANNELLO
+        COLLETTORE
+        OPACA
+        FINESTRA
+        PONTE
+        PRECALCOLATA
+        PAVIMENTO
+        OPACA_PORTA
+        SOFFITTO
+        COPERTURA
+        OPACA_PARETE
+        OSTACOLO
+        AGGETTOH
+        AGGETTOV
+        VENTILCONVETTORE 'T.V.b.4.5.0
+        OPACA_CASSONETTO
+        AGGETTOI
+    End Enum
+End Class

@@ -1,0 +1,540 @@
+Imports System.ComponentModel
+Imports TERMOLOG.Archivi.Servizi
+
+Imports TERMOLOG.Archivi.Servizi.geo
+Imports TERMOLOG.Archivi.Strutture
+Imports TERMOLOG.Archivi.Servizi.txt
+
+Partial Public Class clProgetto
+
+    ''' <summary>
+    ''' Members take values from their order, so Non_Specificato is 0 and is also the value of
+    ''' any field that was never set.
+    ''' </summary>
+    Public Enum E_TIPO_TERRENO
+        ''' <summary>
+        ''' The empty description lets the unset value show as a blank entry in a list.
+        ''' </summary>
+        <Description("")>
+        Non_Specificato
+
+        <Description("Rocce magmatiche, basalto")>
+        Rocce_magmatiche_o_basalto
+        <Description("Rocce magmatiche, diorite")>
+        Rocce_magmatiche_o_diorite
+        <Description("Rocce magmatiche, gabbro")>
+        Rocce_magmatiche_o_gabbro
+        <Description("Rocce magmatiche, granito")>
+        Rocce_magmatiche_o_granito
+        <Description("Rocce magmatiche, riolite")>
+        Rocce_magmatiche_o_riolite
+        <Description("Rocce metamorfiche, gneiss")>
+        Rocce_metamorfiche_o_gneiss
+        <Description("Rocce metamorfiche, marmo")>
+        Rocce_metamorfiche_o_marmo
+        <Description("Rocce metamorfiche, quarzite")>
+        Rocce_metamorfiche_o_quarzite
+        <Description("Rocce metamorfiche, micascisti")>
+        Rocce_metamorfiche_o_micascisti
+        <Description("Rocce metamorfiche, anfibolite")>
+        Rocce_metamorfiche_o_anfibolite
+        <Description("Rocce sedimentarie, arenaria")>
+        Rocce_sedimentarie_o_arenaria
+        <Description("Rocce sedimentarie, calcare")>
+        Rocce_sedimentarie_o_calcare
+        <Description("Rocce sedimentarie, marna")>
+        Rocce_sedimentarie_o_marna
+        <Description("Rocce sedimentarie, argillose/limose")>
+        Rocce_sedimentarie_o_argillose_limose
+        <Description("Materiale non consolidato, argilla o limo secchi")>
+        Materiale_non_consolidato_o_argilla_o_limo_secchi
+        <Description("Materiale non consolidato, argilla o limo umidi")>
+        Materiale_non_consolidato_o_argilla_o_limo_umidi
+        <Description("Materiale non consolidato, argilla o ghiaia secca")>
+        Materiale_non_consolidato_o_ghiaia_secca
+        <Description("Materiale non consolidato, argilla o ghiaia umida")>
+        Materiale_non_consolidato_o_ghiaia_umida
+        <Description("Materiale non consolidato, depositi morenici")>
+        Materiale_non_consolidato_o_depositi_morenici
+        <Description("Materiale non consolidato, sabbia secca")>
+        Materiale_non_consolidato_o_sabbia_secca
+        <Description("Materiale non consolidato, sabbia umida")>
+        Materiale_non_consolidato_o_sabbia_umida
+        <Description("Materiale non consolidato, torba")>
+        Materiale_non_consolidato_o_torba
+    End Enum
+
+    ''' <summary>
+    ''' The values are fixed explicitly and 2 is not used. Keep these numbers when adding
+    ''' members, because code that compares the integers depends on them.
+    ''' </summary>
+    Public Enum E_OGGETTO_ATTESTATO_APE2015
+        EDIFICIO_INTERO = 0
+        UNITA_IMMOBILIARE = 1
+        GRUPPO_UNITA = 3
+    End Enum
+    ''' <summary>
+    ''' Values follow declaration order (E_1_1 = 0 … E_8 = 13). Inserting a member in the middle
+    ''' shifts every later integer value.
+    ''' </summary>
+    Public Enum E_CLASSIFICAZIONE
+        E_1_1
+        E_1_2
+        E_1_3
+        E_2
+        E_3
+        E_4_1
+        E_4_2
+        E_4_3
+        E_5
+        E_6_1
+        E_6_2
+        E_6_3
+        E_7
+        E_8
+    End Enum
+    ''' <summary>
+    ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
+    ''' them.
+    ''' </summary>
+    Public Enum E_VEA_TipoEdificio
+        <Description("Edificio unifamiliare")>
+        Edificio_unifamiliare = 0
+        <Description("Edificio plurifamiliare <= 4 piani")>
+        Edificio_plurifamiliare_minore_uguale_4_piani = 1
+        <Description("Edificio plurifamiliare > 4 piani")>
+        Edificio_plurifamiliare_maggiore_4_piani = 2
+    End Enum
+
+    ''' <summary>
+    ''' Each name starts with the E_CLASSIFICAZIONE code it refines. Only the subdivided classes
+    ''' E_1_1, E_4_2 and E_4_3 appear here.
+    ''' </summary>
+    Public Enum E_SUBCLASSIFICAZIONE
+        <Description("Edifici residenziali")>
+        E_1_1_Edifici_residenziali
+        <Description("Collegi, caserme, case di pena e conventi")>
+        E_1_1_Collegi_caserme_case_di_pena_conventi
+        <Description("Luoghi di culto, mostre e musei")>
+        E_4_2_Luoghi_di_culto_mostre_musei
+        <Description("Biblioteche")>
+        E_4_2_Biblioteche
+        <Description("Ristoranti")>
+        E_4_3_Ristoranti
+        <Description("Bar")>
+        E_4_3_Bar
+        <Description("Sale da ballo e discoteche")>
+        E_4_3_Sale_da_ballo_discoteche
+    End Enum
+
+    Public Enum E_RIPARTIZIONE_IMPIANTO
+        <Description("Ripartizione in funzione dei millesimi")>
+        Ripartizione_millesimi_riscaldamento
+        <Description("Ripartizione in funzione della superficie disperdente")>
+        Ripartizione_superficie_disperdente
+        <Description("Ripartizione in funzione del volume lordo")>
+        Ripartizione_volume_lordo
+        <Description("Ripartizione in funzione di una percentuale imposta")>
+        Ripartizione_percentuale_imposta
+    End Enum
+
+    Public Enum E_Struttura_APE_Legge90
+        <Description("Muratura portante")>
+        Muratura_portante
+        <Description("Misto cemento armato e muratura")>
+        Misto_cemento_armato_e_muratura
+        <Description("Struttura cemento armato pannelli prefabbricati")>
+        Struttura_cemento_armato_pannelli_prefabbricati
+        <Description("Struttura cemento armato vetro")>
+        Struttura_cemento_armato_vetro
+        <Description("Acciaio e vetro")>
+        Acciaio_e_vetro
+        <Description("Acciaio e muratura")>
+        Acciaio_e_muratura
+        <Description("Acciaio e pannelli prefabbricati")>
+        Acciaio_e_pannelli_prefabbricati
+        <Description("Facciata continua")>
+        Facciata_continua
+        <Description("Altro")>
+        Altro
+    End Enum
+
+    Public Enum E_TipoCostruttiva_APE_Legge90
+        <Description("Struttura in muratura portante")>
+        Muratura_portante
+        <Description("Struttura in cemento armato (con chiusure in laterizi)")>
+        Cemento_armato_Laterizi
+        <Description("Struttura in cemento armato (con chiusure continue in vetro)")>
+        Cemento_armato_Vetro
+        <Description("Struttura in cemento armato (con chiusure in pannelli prefabbricati)")>
+        Cemento_armato_Prefabbricati
+        <Description("Struttura in acciaio (con chiusure in muratura)")>
+        Acciaio_Muratura
+        <Description("Struttura in acciaio (con facciate continue in vetro)")>
+        Acciaio_Vetro
+        <Description("Struttura in acciaio (con chiusure in pannelli prefabbricati)")>
+        Acciaio_Prefabbricati
+        <Description("Struttura in legno")>
+        Legno
+        <Description("Struttura prefabbricata in c.a.")>
+        Pannelli_prefabbricati
+        <Description("Struttura mista (c.a. e laterizi)")>
+        Mista_CA_Laterizi
+        <Description("Struttura mista (c.a. e acciaio)")>
+        Mista_CA_Acciaio
+        <Description("Struttura mista (acciaio e muratura)")>
+        Mista_Acciaio_Muratura
+        <Description("Struttura mista (muratura e legno)")>
+        Mista_Muratura_legno
+        <Description("Struttura mista (altro)")>
+        Mista_Altro
+        <Description("Altro")>
+        Altro
+    End Enum
+    Public Enum E_Copertura_APE_Legge90
+        <Description("Piana")>
+        Piana
+        <Description("A falda spiovente singola")>
+        A_falda_spiovente_singola
+        <Description("A doppia falda spiovente singola")>
+        A_doppia_falda_spiovente_singola
+        <Description("Altro")>
+        Altro
+    End Enum
+
+    Public Enum E_TipoEdificio
+        <Description("Edificio isolato (monofamiliare)")>
+        Monofamiliare
+        <Description("Edificio isolato (bifamiliare)")>
+        Bifamiliare
+        <Description("Edificio isolato (plurifamiliare)")>
+        Plurifamiliare
+        <Description("Edificio in linea")>
+        In_linea
+        <Description("Edificio a schiera")>
+        A_schiera
+        <Description("Edificio a corte")>
+        A_corte
+        <Description("Edificio a torre")>
+        A_torre
+        <Description("Edificio a blocco")>
+        A_blocco
+        <Description("Edificio a piastra")>
+        A_piastra
+        <Description("Altro")>
+        Altro
+    End Enum
+
+    Public Enum METODO_DI_CALCOLO
+        Semplificato
+        Analitico_B2
+        Analitico_B3
+    End Enum
+
+    Public Enum E_ALBEDO
+        Neve
+        Superfici_acquose
+        Suolo
+        Strade_sterrate
+        Bosco_di_conifere_inverno
+        Bosco_autunno
+        Asfalto_invecchiato
+        Calcestruzzo_invecchiato
+        Foglie_morte
+        Erba_secca
+        Erba_verde
+        Tetti_o_terrazze
+        Pietrisco
+        Superfici_scure
+        Superfici_chiare
+        Ambiente_circostante_generico
+    End Enum
+
+    Public Enum E_ILL_SISTEMA_ACCENSIONE
+        Centralizzato
+        Per_Unita_Immobiliare
+    End Enum
+
+    ''' <summary>
+    ''' Identifiers cannot start with a digit, hence the underscore. The underlying values are
+    ''' 0, 1 and 2, not 12, 16 and 24.
+    ''' </summary>
+    Public Enum E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO
+        _12
+        _16
+        _24
+    End Enum
+
+    ''' <summary>
+    ''' Values follow declaration order. Later members such as NN_Diagnosi_CONSIP_3 go at the
+    ''' end so that earlier values stay the same.
+    ''' </summary>
+    Public Enum E_INTERVENTI_LEGGE90
+        NN_Nuova_costruzione_o_demolizione_e_ricostruzione
+        NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente
+        NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico
+        NN_Ristrutturazione_importante_di_primo_livello
+        NN_Ristrutturazione_importante_di_secondo_livello
+        NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
+        NN_Riqualificazione_energetica_ristrutturazione_di_impianto
+        NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
+
+        NN_Certificazione_edificio_esistente
+
+        NN_Contabilizzazione
+        NN_Diagnosi
+        NN_Diagnosi_dinamica
+        NN_Diagnosi_CONSIP
+        NN_Diagnosi_CONSIP_2
+
+        NN_Recupero_di_un_edificio_esistente_collegato_a_impianto_termico_esistente
+        NN_Recupero_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico
+
+        NN_Diagnosi_CONSIP_3
+
+    End Enum
+
+    ''' <summary>
+    ''' As with the other implicit enums, new members are appended after Altro so that existing
+    ''' integer values are not shifted.
+    ''' </summary>
+    Public Enum E_MOTIVAZIONE_RILASCIO
+        Nuova_costruzione
+        Ristrutturazione_edilizia
+        Riqualificazione_energetica
+        Passaggio_di_proprieta
+        Locazione
+        Ampliamento_in_deroga
+        Modifica_delle_prestazioni_energetiche
+        Situazione_ante_operam
+        Altro
+
+        Ristrutturazione_importante
+        Superbonus_Ante
+        Superbonus_Post
+    End Enum
+
+    Public Enum E_TIPOLOGIA_CERTIFICAZIONE
+        Ente_OrganismoPubblico
+        TecnicoAbilitato
+        EnergyManager
+        Organismo_Societa
+    End Enum
+
+    ''' <summary>
+    ''' Values are explicit and not contiguous (21–25, then 30). Keep them as they are when
+    ''' adding variants.
+    ''' </summary>
+    Public Enum eDECRETO
+        Legge90_NORMATIVA_NAEVLARIX = 21
+        Legge90_LOMBARDIA = 22
+        Legge90_EMILIA_ROMAGNA = 23
+        legge90_VALLE_AOSTA = 24
+        legge90_PROVINCIA_TRENTO = 25
+        Iso52016 = 30
+    End Enum
+
+    ''' <summary>
+    ''' Maps a description back to a member by exact, case-sensitive comparison with resource
+    ''' strings. Resource lookup follows the current UI culture, so the text must come from the
+    ''' same resource set.
+    ''' </summary>
+    Public Shared Function E_Struttura_APE_Legge90_GetEnumFromDescription(DescriptionConstant As String) As E_Struttura_APE_Legge90
+        ' On Error Resume Next swallows resource lookup failures instead of raising them to
+        ' the caller.
+        On Error Resume Next
+
+        ' A Nothing argument compares equal to an empty string in a Visual Basic Select Case.
+        Select Case DescriptionConstant
+            Case My.Resources.Muratura_portante
+                Return E_Struttura_APE_Legge90.Muratura_portante
+            Case My.Resources.Misto_cemento_armato_e_muratura
+                Return E_Struttura_APE_Legge90.Misto_cemento_armato_e_muratura
+            Case My.Resources.Struttura_cemento_armato_pannelli_prefabbricati
+                Return E_Struttura_APE_Legge90.Struttura_cemento_armato_pannelli_prefabbricati
+            Case My.Resources.Struttura_cemento_armato_vetro
+                Return E_Struttura_APE_Legge90.Struttura_cemento_armato_vetro
+            Case My.Resources.Acciaio_e_vetro
+                Return E_Struttura_APE_Legge90.Acciaio_e_vetro
+            Case My.Resources.Acciaio_e_muratura
+                Return E_Struttura_APE_Legge90.Acciaio_e_muratura
+            Case My.Resources.Acciaio_e_pannelli_prefabbricati
+                Return E_Struttura_APE_Legge90.Acciaio_e_pannelli_prefabbricati
+            Case My.Resources.Facciata_continua
+                Return E_Struttura_APE_Legge90.Facciata_continua
+            Case My.Resources.Altro
+                Return E_Struttura_APE_Legge90.Altro
+            ' With no match the function returns the default value 0, Muratura_portante. An
+            ' unknown or empty description is therefore indistinguishable from a real
+            ' Muratura_portante.
+            Case Else
+                ' lasciare vuoto !!!
+        End Select
+    End Function
+
+
+    ''' <summary>
+    ''' Matches literal texts that repeat the Description attributes of
+    ''' E_TipoCostruttiva_APE_Legge90, plus the resource string for Altro. Change a description
+    ''' in both places or the round trip breaks.
+    ''' </summary>
+    Public Shared Function E_TipoCostruttiva_APE_Legge90_GetEnumFromDescription(DescriptionConstant As String) As E_TipoCostruttiva_APE_Legge90
+        On Error Resume Next
+
+        Select Case DescriptionConstant
+            Case "Struttura in muratura portante"
+                Return E_TipoCostruttiva_APE_Legge90.Muratura_portante
+            Case "Struttura in cemento armato (con chiusure in laterizi)"
+                Return E_TipoCostruttiva_APE_Legge90.Cemento_armato_Laterizi
+            Case "Struttura in cemento armato (con chiusure continue in vetro)"
+                Return E_TipoCostruttiva_APE_Legge90.Cemento_armato_Vetro
+            Case "Struttura in cemento armato (con chiusure in pannelli prefabbricati)"
+                Return E_TipoCostruttiva_APE_Legge90.Cemento_armato_Prefabbricati
+            Case "Struttura in acciaio (con chiusure in muratura)"
+                Return E_TipoCostruttiva_APE_Legge90.Acciaio_Muratura
+            Case "Struttura in acciaio (con facciate continue in vetro)"
+                Return E_TipoCostruttiva_APE_Legge90.Acciaio_Vetro
+            Case "Struttura in acciaio (con chiusure in pannelli prefabbricati)"
+                Return E_TipoCostruttiva_APE_Legge90.Acciaio_Prefabbricati
+            Case "Struttura in legno"
+                Return E_TipoCostruttiva_APE_Legge90.Legno
+            Case "Struttura prefabbricata in c.a."
+                Return E_TipoCostruttiva_APE_Legge90.Pannelli_prefabbricati
+            Case "Struttura mista (c.a. e laterizi)"
+                Return E_TipoCostruttiva_APE_Legge90.Mista_CA_Laterizi
+            Case "Struttura mista (c.a. e acciaio)"
+                Return E_TipoCostruttiva_APE_Legge90.Mista_CA_Acciaio
+            Case "Struttura mista (acciaio e muratura)"
+                Return E_TipoCostruttiva_APE_Legge90.Mista_Acciaio_Muratura
+            Case "Struttura mista (muratura e legno)"
+                Return E_TipoCostruttiva_APE_Legge90.Mista_Muratura_legno
+            Case "Struttura mista (altro)"
+                Return E_TipoCostruttiva_APE_Legge90.Mista_Altro
+            Case My.Resources.Altro
+                Return E_TipoCostruttiva_APE_Legge90.Altro
+            ' With no match the result is 0, Muratura_portante.
+            Case Else
+                ' lasciare vuoto !!!
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Only resource strings are compared here. A text produced by
+    ''' E_Copertura_APE_Legge90_GetDescriptionFromEnum maps back only while the resource values
+    ''' equal the Description attributes.
+    ''' </summary>
+    Public Shared Function E_Copertura_APE_Legge90_GetEnumFromDescription(DescriptionConstant As String) As E_Copertura_APE_Legge90
+        On Error Resume Next
+
+        Select Case DescriptionConstant
+            Case My.Resources.Piana
+                Return E_Copertura_APE_Legge90.Piana
+            Case My.Resources.A_falda_spiovente_singola
+                Return E_Copertura_APE_Legge90.A_falda_spiovente_singola
+            Case My.Resources.A_doppia_falda_spiovente_singo
+                Return E_Copertura_APE_Legge90.A_doppia_falda_spiovente_singola
+            Case My.Resources.Altro
+                Return E_Copertura_APE_Legge90.Altro
+            ' With no match the result is 0, Piana.
+            Case Else
+                ' lasciare vuoto !!!
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' All cases are literals that must match the Description attributes of E_TipoEdificio
+    ''' exactly.
+    ''' </summary>
+    Public Shared Function E_TipoEdificio_GetEnumFromDescription(DescriptionConstant As String) As E_TipoEdificio
+        On Error Resume Next
+
+        Select Case DescriptionConstant
+            Case "Edificio isolato (monofamiliare)"
+                Return E_TipoEdificio.Monofamiliare
+            Case "Edificio isolato (bifamiliare)"
+                Return E_TipoEdificio.Bifamiliare
+            Case "Edificio isolato (plurifamiliare)"
+                Return E_TipoEdificio.Plurifamiliare
+            Case "Edificio in linea"
+                Return E_TipoEdificio.In_linea
+            Case "Edificio a schiera"
+                Return E_TipoEdificio.A_schiera
+            Case "Edificio a corte"
+                Return E_TipoEdificio.A_corte
+            Case "Edificio a torre"
+                Return E_TipoEdificio.A_torre
+            Case "Edificio a blocco"
+                Return E_TipoEdificio.A_blocco
+            Case "Edificio a piastra"
+                Return E_TipoEdificio.A_piastra
+            Case "Altro"
+                Return E_TipoEdificio.Altro
+            ' With no match the result is 0, Monofamiliare.
+            Case Else
+                ' lasciare vuoto !!!
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Reads the DescriptionAttribute by reflection. For example, Acciaio_e_vetro gives
+    ''' "Acciaio e vetro".
+    ''' </summary>
+    Public Shared Function E_Struttura_APE_Legge90_GetDescriptionFromEnum(EnumConstant As E_Struttura_APE_Legge90) As String
+        ' A value outside the enum has no field, and the resulting errors are swallowed rather
+        ' than thrown.
+        On Error Resume Next
+
+        Dim fi As System.Reflection.FieldInfo = EnumConstant.GetType().GetField(EnumConstant.ToString())
+
+        Dim attributes As DescriptionAttribute() = DirectCast(fi.GetCustomAttributes(GetType(DescriptionAttribute), False), DescriptionAttribute())
+
+        ' Every member here carries a Description, so the ToString fallback only applies to
+        ' members added without one.
+        If attributes.Length > 0 Then
+            Return attributes(0).Description
+        Else
+            Return EnumConstant.ToString()
+        End If
+
+    End Function
+
+    ''' <summary>
+    ''' Same reflection lookup as the Struttura version. Keep the three copies in step when
+    ''' changing one.
+    ''' </summary>
+    Public Shared Function E_Copertura_APE_Legge90_GetDescriptionFromEnum(EnumConstant As E_Copertura_APE_Legge90) As String
+        On Error Resume Next
+
+        Dim fi As System.Reflection.FieldInfo = EnumConstant.GetType().GetField(EnumConstant.ToString())
+
+        Dim attributes As DescriptionAttribute() = DirectCast(fi.GetCustomAttributes(GetType(DescriptionAttribute), False), DescriptionAttribute())
+
+        If attributes.Length > 0 Then
+            Return attributes(0).Description
+        Else
+            Return EnumConstant.ToString()
+        End If
+
+    End Function
+
+    ''' <summary>
+    ''' Same reflection lookup. Its output matches the literals in
+    ''' E_TipoCostruttiva_APE_Legge90_GetEnumFromDescription only while both texts agree.
+    ''' </summary>
+    Public Shared Function E_TipoCostruttiva_APE_Legge90_GetDescriptionFromEnum(EnumConstant As E_TipoCostruttiva_APE_Legge90) As String
+        On Error Resume Next
+
+        Dim fi As System.Reflection.FieldInfo = EnumConstant.GetType().GetField(EnumConstant.ToString())
+
+        Dim attributes As DescriptionAttribute() = DirectCast(fi.GetCustomAttributes(GetType(DescriptionAttribute), False), DescriptionAttribute())
+
+        If attributes.Length > 0 Then
+            Return attributes(0).Description
+        Else
+            Return EnumConstant.ToString()
+        End If
+
+    End Function
+
+
+End Class

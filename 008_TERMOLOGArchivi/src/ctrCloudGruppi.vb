@@ -1,0 +1,6 @@
+''' <summary>
+''' Controls come from the designer partial; the tree and name panel start hidden.
+''' </summary>
+Public Class ctrCloudGruppi
+
+End Class

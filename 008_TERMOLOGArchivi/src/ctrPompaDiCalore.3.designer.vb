@@ -1,0 +1,60 @@
+Partial Class ctrPompaDiCalore
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents txtTProgettoSorgenteFredda10 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda9 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda8 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda7 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda6 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda5 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents PanelTProgettoSorgenteFredda As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtWAux As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents gridCd As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents PanelCC As System.Windows.Forms.Panel
+    Friend WithEvents txtCc As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblCcTip As System.Windows.Forms.Label
+    Friend WithEvents lblCc As System.Windows.Forms.Label
+    Friend WithEvents gridCCEndo As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents gridEER As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents PanelD1 As System.Windows.Forms.Panel
+    Friend WithEvents chkD_1_4 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkD_1_3 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblD_1_4 As System.Windows.Forms.Label
+    Friend WithEvents chkD_1_2 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblD_1_3 As System.Windows.Forms.Label
+    Friend WithEvents lblD_1_2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PanelD As System.Windows.Forms.Panel
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents PanelEER As System.Windows.Forms.Panel
+    Friend WithEvents PanelEERtitolo As System.Windows.Forms.Panel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents pctArchivioComb As System.Windows.Forms.PictureBox
+    Friend WithEvents PanelD2 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_D_2_4b As System.Windows.Forms.Label
+    Friend WithEvents chkD_2_5 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkD_2_6 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_2_5 As System.Windows.Forms.Label
+    Friend WithEvents chkD_2_4 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkD_2_3 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_2_4 As System.Windows.Forms.Label
+    Friend WithEvents chkD_2_2 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_2_3 As System.Windows.Forms.Label
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Friend WithEvents lbl_D_2_2 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents PanelD3 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_D_3_3 As System.Windows.Forms.Label
+    Friend WithEvents chk_D_3_4 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_3_4 As System.Windows.Forms.Label
+    Friend WithEvents chk_D_3_3 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_D_3_2 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_3_2 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,71 @@
+Partial Class ctrPompaDiCalore
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents chk_D_3_1 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_3_1b As System.Windows.Forms.Label
+    Friend WithEvents lbl_D_3_1 As System.Windows.Forms.Label
+    Friend WithEvents PanelD4 As System.Windows.Forms.Panel
+
+    Friend WithEvents chk_D_4_5 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_4_3 As System.Windows.Forms.Label
+    Friend WithEvents chk_D_4_4 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_4_4b As System.Windows.Forms.Label
+    Friend WithEvents lbl_D_4_3b As System.Windows.Forms.Label
+    Friend WithEvents chk_D_4_3 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_D_4_2 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_4_2 As System.Windows.Forms.Label
+    Friend WithEvents chk_D_4_1 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lbl_D_4_1b As System.Windows.Forms.Label
+    Friend WithEvents lbl_D_4_1 As System.Windows.Forms.Label
+    Friend WithEvents PanelPnRaffrescamento As System.Windows.Forms.Panel
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents txtPMacchinaFrigo As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents PanelGUE As System.Windows.Forms.Panel
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents txtGUERaff As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents TabControlPotenze As Syncfusion.Windows.Forms.Tools.TabControlAdv
+    Friend WithEvents TabPagePotTermicaUtile As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabPagePotTermicaUtileACS As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabPagePotAusiliari As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents PanelFunzionamentoDown As System.Windows.Forms.Panel
+    Friend WithEvents PanelFunzionamento As System.Windows.Forms.Panel
+    Friend WithEvents labelTIT_D1 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents LabelCorrezione As System.Windows.Forms.Label
+    Friend WithEvents PanelTOL_CutOff As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblCdRaff As System.Windows.Forms.Label
+    Friend WithEvents chkImponiCdRaff As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents CtrGEN_DatiAggiuntiviDocumenti1 As ctrGEN_DatiAggiuntiviDocumenti
+    Public WithEvents cmbTipoCombustibile As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents cmbFunzionamentoPompa As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents ExpandablePanelFunzionamento As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents ExpandablePanelRISC_Potenze As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents ExpandablePanelAltriDettagli As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents ExpandablePanelRAFF As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents cmbD_1_1 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbD_2_1 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbFunzionamentoPompa_RAFF As DevComponents.DotNetBar.Controls.ComboBoxEx
+
+    Friend WithEvents PanelCC_Endo As System.Windows.Forms.Panel
+    Friend WithEvents PanelCC_Cd As System.Windows.Forms.Panel
+    Friend WithEvents PanelTemperatureSorgenteFredda As System.Windows.Forms.Panel
+    Friend WithEvents tipCombustibile As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tblFunzionamento As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tipPercentualeRecuperabile As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipWAux As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipTmin As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipTCutOff As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipSorgenteFredda As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents PanelWAux As System.Windows.Forms.Panel
+    Friend WithEvents PanelCorrezione As System.Windows.Forms.Panel
+    Friend WithEvents PanelRISC_Potenze As System.Windows.Forms.Panel
+    Friend WithEvents TabControlEfficienza As Syncfusion.Windows.Forms.Tools.TabControlAdv
+    Friend WithEvents TabPageCOPGUE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents PanelEfficienzaPotenze As System.Windows.Forms.Panel
+    Friend WithEvents tblEfficienzaPotenze As System.Windows.Forms.TableLayoutPanel
+End Class

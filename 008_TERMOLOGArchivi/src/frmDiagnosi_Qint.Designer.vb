@@ -1,0 +1,100 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmDiagnosi_Qint
+    Inherits RensaTra.LogicalForm
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDiagnosi_Qint))
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.OK_Button = New System.Windows.Forms.Button()
+        Me.Cancel_Button = New System.Windows.Forms.Button()
+        Me.chkPresenza = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.CtrApportiInterni1 = New TERMOLOG.Archivi.ctrApportiInterni()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        resources.ApplyResources(Me.TableLayoutPanel1, "TableLayoutPanel1")
+        Me.TableLayoutPanel1.Controls.Add(Me.OK_Button, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.Cancel_Button, 1, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        '
+        'OK_Button
+        '
+        resources.ApplyResources(Me.OK_Button, "OK_Button")
+        Me.OK_Button.Name = "OK_Button"
+        '
+        'Cancel_Button
+        '
+        resources.ApplyResources(Me.Cancel_Button, "Cancel_Button")
+        Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Cancel_Button.Name = "Cancel_Button"
+        '
+        'chkPresenza
+        '
+        resources.ApplyResources(Me.chkPresenza, "chkPresenza")
+        '
+        '
+        '
+        Me.chkPresenza.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chkPresenza.Name = "chkPresenza"
+        Me.chkPresenza.Style = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
+        '
+        'CtrApportiInterni1
+        '
+        resources.ApplyResources(Me.CtrApportiInterni1, "CtrApportiInterni1")
+        Me.CtrApportiInterni1.BackColor = System.Drawing.Color.White
+        Me.CtrApportiInterni1.Classificazione = Global.TERMOLOG.clProgetto.E_CLASSIFICAZIONE.E_1_1
+        Me.CtrApportiInterni1.HeightNew = 448.0!
+        Me.CtrApportiInterni1.internalGain = Nothing
+        Me.CtrApportiInterni1.Name = "CtrApportiInterni1"
+        Me.CtrApportiInterni1.PermettiReplica = True
+        Me.CtrApportiInterni1.Qint = 0.0R
+        Me.CtrApportiInterni1.Replica = False
+        Me.CtrApportiInterni1.semplice = False
+        '
+        'frmDiagnosi_Qint
+        '
+        Me.AcceptButton = Me.OK_Button
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.CancelButton = Me.Cancel_Button
+        Me.Controls.Add(Me.chkPresenza)
+        Me.Controls.Add(Me.CtrApportiInterni1)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmDiagnosi_Qint"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents CtrApportiInterni1 As TERMOLOG.Archivi.ctrApportiInterni
+    Friend WithEvents chkPresenza As DevComponents.DotNetBar.Controls.CheckBoxX
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Controls, tree columns and menus are all built in InitializeComponent.
+''' </summary>
+Public Class ctrAlberoAccumuli
+
+End Class

@@ -1,0 +1,941 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ctrWizardImpianti_Cogeneratore
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.btnTerm = New ArchiviUI.ctrWizardPulsanteSimbolo()
+        Me.btnScegliGen = New ArchiviUI.ctrWizardPulsanteSimbolo()
+        Me.btnUI = New ArchiviUI.ctrWizardPulsanteSimbolo()
+        Me.ComboItem23 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem27 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem34 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem35 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem36 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem38 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem22 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem24 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem25 = New DevComponents.Editors.ComboItem()
+        Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
+        Me.lblNumTerm = New System.Windows.Forms.Label()
+        Me.txtNumEmettitori = New System.Windows.Forms.NumericUpDown()
+        Me.chkValvole = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.txtNumCaldaie = New System.Windows.Forms.NumericUpDown()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.Label15 = New System.Windows.Forms.Label()
+        Me.txtVolume = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.cmbRipartisci = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.txtRicircolo = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.lblCaldaie = New System.Windows.Forms.Label()
+        Me.cmbInstallazione = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.cmbRicircolo = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.ComboItem21 = New DevComponents.Editors.ComboItem()
+        Me.cmbServizi = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem29 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem31 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem30 = New DevComponents.Editors.ComboItem()
+        Me.cmbGeneratore = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem1 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem2 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem3 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem4 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem5 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem6 = New DevComponents.Editors.ComboItem()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.txtPotenzaPompe = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.ComboItem20 = New DevComponents.Editors.ComboItem()
+        Me.cmbBAtteria = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem11 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem10 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem7 = New DevComponents.Editors.ComboItem()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.cmbUI = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem8 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem9 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem12 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem16 = New DevComponents.Editors.ComboItem()
+        Me.cmbTerminale = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem19 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem18 = New DevComponents.Editors.ComboItem()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.cmbTACEN = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem17 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem26 = New DevComponents.Editors.ComboItem()
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ArchivioToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ModificaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AggiungiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FlowLayoutPanel1.SuspendLayout()
+        CType(Me.txtNumEmettitori, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtNumCaldaie, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ContextMenuStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'btnTerm
+        '
+        Me.btnTerm.BackColor = System.Drawing.Color.White
+        Me.btnTerm.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnTerm.Location = New System.Drawing.Point(533, 146)
+        Me.btnTerm.Margin = New System.Windows.Forms.Padding(0)
+        Me.btnTerm.Name = "btnTerm"
+        Me.btnTerm.Size = New System.Drawing.Size(30, 23)
+        Me.btnTerm.Symbol = ChrW(58836)
+        Me.btnTerm.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(190, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.btnTerm.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        Me.btnTerm.SymbolSize = 0.0!
+        Me.btnTerm.TabIndex = 83
+        Me.ToolTip1.SetToolTip(Me.btnTerm, "Definisci a quali zone sono connessi i terminali")
+        '
+        'btnScegliGen
+        '
+        Me.btnScegliGen.BackColor = System.Drawing.Color.White
+        Me.btnScegliGen.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnScegliGen.Location = New System.Drawing.Point(844, 38)
+        Me.btnScegliGen.Margin = New System.Windows.Forms.Padding(0)
+        Me.btnScegliGen.Name = "btnScegliGen"
+        Me.btnScegliGen.Size = New System.Drawing.Size(30, 29)
+        Me.btnScegliGen.Symbol = ChrW(58836)
+        Me.btnScegliGen.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(190, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.btnScegliGen.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        Me.btnScegliGen.SymbolSize = 0.0!
+        Me.btnScegliGen.TabIndex = 2
+        Me.ToolTip1.SetToolTip(Me.btnScegliGen, "Seleziona il generatore prelevandolo dall'archivio")
+        '
+        'btnUI
+        '
+        Me.btnUI.BackColor = System.Drawing.Color.White
+        Me.btnUI.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnUI.Location = New System.Drawing.Point(844, 111)
+        Me.btnUI.Margin = New System.Windows.Forms.Padding(0)
+        Me.btnUI.Name = "btnUI"
+        Me.btnUI.Size = New System.Drawing.Size(30, 29)
+        Me.btnUI.Symbol = ChrW(58836)
+        Me.btnUI.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(190, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.btnUI.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        Me.btnUI.SymbolSize = 0.0!
+        Me.btnUI.TabIndex = 9
+        Me.ToolTip1.SetToolTip(Me.btnUI, "Decidi a quale unità o zona la centrale è connessa")
+        '
+        'ComboItem23
+        '
+        Me.ComboItem23.Text = "Ventilconvettori e radiatori "
+        '
+        'ComboItem27
+        '
+        Me.ComboItem27.FontSize = 12.0!
+        Me.ComboItem27.Text = "Interno"
+        '
+        'ComboItem34
+        '
+        Me.ComboItem34.FontSize = 12.0!
+        Me.ComboItem34.Text = "Esterno"
+        '
+        'ComboItem35
+        '
+        Me.ComboItem35.Text = "Centrale termica"
+        '
+        'ComboItem36
+        '
+        Me.ComboItem36.FontSize = 12.0!
+        Me.ComboItem36.Text = "No"
+        '
+        'ComboItem38
+        '
+        Me.ComboItem38.FontSize = 12.0!
+        Me.ComboItem38.Text = "Sì"
+        '
+        'ComboItem22
+        '
+        Me.ComboItem22.FontSize = 12.0!
+        Me.ComboItem22.Text = "Pannelli radianti e radiatori "
+        '
+        'ComboItem24
+        '
+        Me.ComboItem24.FontSize = 12.0!
+        Me.ComboItem24.Text = "No"
+        '
+        'ComboItem25
+        '
+        Me.ComboItem25.FontSize = 12.0!
+        Me.ComboItem25.Text = "Sì"
+        '
+        'FlowLayoutPanel1
+        '
+        Me.FlowLayoutPanel1.AutoSize = True
+        Me.FlowLayoutPanel1.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.FlowLayoutPanel1.Controls.Add(Me.lblNumTerm)
+        Me.FlowLayoutPanel1.Controls.Add(Me.txtNumEmettitori)
+        Me.FlowLayoutPanel1.Controls.Add(Me.chkValvole)
+        Me.FlowLayoutPanel1.Location = New System.Drawing.Point(564, 142)
+        Me.FlowLayoutPanel1.Name = "FlowLayoutPanel1"
+        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(374, 31)
+        Me.FlowLayoutPanel1.TabIndex = 11
+        '
+        'lblNumTerm
+        '
+        Me.lblNumTerm.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.lblNumTerm.AutoSize = True
+        Me.lblNumTerm.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.lblNumTerm.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.lblNumTerm.Location = New System.Drawing.Point(3, 6)
+        Me.lblNumTerm.Name = "lblNumTerm"
+        Me.lblNumTerm.Size = New System.Drawing.Size(87, 19)
+        Me.lblNumTerm.TabIndex = 38
+        Me.lblNumTerm.Text = "in numero di"
+        Me.lblNumTerm.Visible = False
+        '
+        'txtNumEmettitori
+        '
+        Me.txtNumEmettitori.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtNumEmettitori.AutoSize = True
+        Me.txtNumEmettitori.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtNumEmettitori.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.txtNumEmettitori.Location = New System.Drawing.Point(96, 3)
+        Me.txtNumEmettitori.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.txtNumEmettitori.Name = "txtNumEmettitori"
+        Me.txtNumEmettitori.Size = New System.Drawing.Size(49, 25)
+        Me.txtNumEmettitori.TabIndex = 0
+        Me.txtNumEmettitori.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtNumEmettitori.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.txtNumEmettitori.Visible = False
+        '
+        'chkValvole
+        '
+        Me.chkValvole.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.chkValvole.AutoSize = True
+        '
+        '
+        '
+        Me.chkValvole.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chkValvole.EnableMarkup = False
+        Me.chkValvole.FocusCuesEnabled = False
+        Me.chkValvole.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.chkValvole.Location = New System.Drawing.Point(151, 3)
+        Me.chkValvole.Name = "chkValvole"
+        Me.chkValvole.Size = New System.Drawing.Size(220, 24)
+        Me.chkValvole.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.chkValvole.TabIndex = 1
+        Me.chkValvole.Text = "con le valvole termostatiche"
+        Me.chkValvole.TextColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        '
+        'txtNumCaldaie
+        '
+        Me.txtNumCaldaie.AutoSize = True
+        Me.txtNumCaldaie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtNumCaldaie.Enabled = False
+        Me.txtNumCaldaie.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.txtNumCaldaie.Location = New System.Drawing.Point(780, 77)
+        Me.txtNumCaldaie.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.txtNumCaldaie.Name = "txtNumCaldaie"
+        Me.txtNumCaldaie.Size = New System.Drawing.Size(50, 25)
+        Me.txtNumCaldaie.TabIndex = 6
+        Me.txtNumCaldaie.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtNumCaldaie.Value = New Decimal(New Integer() {2, 0, 0, 0})
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.Label14.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label14.Location = New System.Drawing.Point(849, 252)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(30, 21)
+        Me.Label14.TabIndex = 82
+        Me.Label14.Text = "m³"
+        '
+        'Label15
+        '
+        Me.Label15.AutoSize = True
+        Me.Label15.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label15.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label15.Location = New System.Drawing.Point(585, 253)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(91, 19)
+        Me.Label15.TabIndex = 81
+        Me.Label15.Text = "Volume lordo"
+        '
+        'txtVolume
+        '
+        Me.txtVolume.AutoSelectAll = True
+        Me.txtVolume.BackColor = System.Drawing.Color.White
+        '
+        '
+        '
+        Me.txtVolume.Border.Class = "TextBoxBorder"
+        Me.txtVolume.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txtVolume.DisabledBackColor = System.Drawing.Color.White
+        Me.txtVolume.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtVolume.ForeColor = System.Drawing.Color.Black
+        Me.txtVolume.Location = New System.Drawing.Point(724, 248)
+        Me.txtVolume.Name = "txtVolume"
+        Me.txtVolume.PreventEnterBeep = True
+        Me.txtVolume.Size = New System.Drawing.Size(116, 29)
+        Me.txtVolume.TabIndex = 17
+        Me.txtVolume.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtVolume.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.txtVolume.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtVolume.WatermarkText = "Volume"
+        '
+        'cmbRipartisci
+        '
+        Me.cmbRipartisci.AutoItemHeight = False
+        Me.cmbRipartisci.DisplayMember = "Text"
+        Me.cmbRipartisci.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbRipartisci.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbRipartisci.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbRipartisci.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbRipartisci.ForeColor = System.Drawing.Color.Black
+        Me.cmbRipartisci.FormattingEnabled = True
+        Me.cmbRipartisci.IntegralHeight = False
+        Me.cmbRipartisci.ItemHeight = 23
+        Me.cmbRipartisci.Items.AddRange(New Object() {Me.ComboItem24, Me.ComboItem25})
+        Me.cmbRipartisci.Location = New System.Drawing.Point(167, 248)
+        Me.cmbRipartisci.Name = "cmbRipartisci"
+        Me.cmbRipartisci.Size = New System.Drawing.Size(360, 29)
+        Me.cmbRipartisci.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbRipartisci.TabIndex = 16
+        Me.cmbRipartisci.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbRipartisci.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbRipartisci.WatermarkText = "Vuoi ripartire la centrale"
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label13.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label13.Location = New System.Drawing.Point(28, 253)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(80, 19)
+        Me.Label13.TabIndex = 80
+        Me.Label13.Text = "Ripartizione"
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.Label11.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label11.Location = New System.Drawing.Point(849, 217)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(25, 21)
+        Me.Label11.TabIndex = 79
+        Me.Label11.Text = "W"
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label12.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label12.Location = New System.Drawing.Point(585, 218)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(117, 19)
+        Me.Label12.TabIndex = 78
+        Me.Label12.Text = "Pompa di ricircolo"
+        '
+        'txtRicircolo
+        '
+        Me.txtRicircolo.AutoSelectAll = True
+        Me.txtRicircolo.BackColor = System.Drawing.Color.White
+        '
+        '
+        '
+        Me.txtRicircolo.Border.Class = "TextBoxBorder"
+        Me.txtRicircolo.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txtRicircolo.DisabledBackColor = System.Drawing.Color.White
+        Me.txtRicircolo.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtRicircolo.ForeColor = System.Drawing.Color.Black
+        Me.txtRicircolo.Location = New System.Drawing.Point(724, 213)
+        Me.txtRicircolo.Name = "txtRicircolo"
+        Me.txtRicircolo.PreventEnterBeep = True
+        Me.txtRicircolo.Size = New System.Drawing.Size(116, 29)
+        Me.txtRicircolo.TabIndex = 15
+        Me.txtRicircolo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtRicircolo.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.txtRicircolo.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtRicircolo.WatermarkText = "Potenza"
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label10.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label10.Location = New System.Drawing.Point(28, 218)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(88, 19)
+        Me.Label10.TabIndex = 77
+        Me.Label10.Text = "Ricircolo ACS"
+        '
+        'lblCaldaie
+        '
+        Me.lblCaldaie.AutoSize = True
+        Me.lblCaldaie.Enabled = False
+        Me.lblCaldaie.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.lblCaldaie.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.lblCaldaie.Location = New System.Drawing.Point(681, 80)
+        Me.lblCaldaie.Name = "lblCaldaie"
+        Me.lblCaldaie.Size = New System.Drawing.Size(87, 19)
+        Me.lblCaldaie.TabIndex = 75
+        Me.lblCaldaie.Text = "in numero di"
+        '
+        'cmbInstallazione
+        '
+        Me.cmbInstallazione.AutoItemHeight = False
+        Me.cmbInstallazione.DisplayMember = "Text"
+        Me.cmbInstallazione.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbInstallazione.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbInstallazione.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbInstallazione.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbInstallazione.ForeColor = System.Drawing.Color.Black
+        Me.cmbInstallazione.FormattingEnabled = True
+        Me.cmbInstallazione.IntegralHeight = False
+        Me.cmbInstallazione.ItemHeight = 23
+        Me.cmbInstallazione.Items.AddRange(New Object() {Me.ComboItem27, Me.ComboItem34, Me.ComboItem35})
+        Me.cmbInstallazione.Location = New System.Drawing.Point(167, 178)
+        Me.cmbInstallazione.Name = "cmbInstallazione"
+        Me.cmbInstallazione.Size = New System.Drawing.Size(360, 29)
+        Me.cmbInstallazione.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbInstallazione.TabIndex = 12
+        Me.cmbInstallazione.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbInstallazione.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbInstallazione.WatermarkText = "Dov'è installata la centrale?"
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label8.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label8.Location = New System.Drawing.Point(28, 148)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(63, 19)
+        Me.Label8.TabIndex = 74
+        Me.Label8.Text = "Terminali"
+        '
+        'cmbRicircolo
+        '
+        Me.cmbRicircolo.AutoItemHeight = False
+        Me.cmbRicircolo.DisplayMember = "Text"
+        Me.cmbRicircolo.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbRicircolo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbRicircolo.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbRicircolo.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbRicircolo.ForeColor = System.Drawing.Color.Black
+        Me.cmbRicircolo.FormattingEnabled = True
+        Me.cmbRicircolo.IntegralHeight = False
+        Me.cmbRicircolo.ItemHeight = 23
+        Me.cmbRicircolo.Items.AddRange(New Object() {Me.ComboItem36, Me.ComboItem38})
+        Me.cmbRicircolo.Location = New System.Drawing.Point(167, 213)
+        Me.cmbRicircolo.Name = "cmbRicircolo"
+        Me.cmbRicircolo.Size = New System.Drawing.Size(360, 29)
+        Me.cmbRicircolo.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbRicircolo.TabIndex = 14
+        Me.cmbRicircolo.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbRicircolo.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbRicircolo.WatermarkText = "C'è il ricircolo dell'ACS?"
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label9.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label9.Location = New System.Drawing.Point(28, 183)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(84, 19)
+        Me.Label9.TabIndex = 76
+        Me.Label9.Text = "Installazione"
+        '
+        'ComboItem21
+        '
+        Me.ComboItem21.FontSize = 12.0!
+        Me.ComboItem21.Text = "Termoconvettori"
+        '
+        'cmbServizi
+        '
+        Me.cmbServizi.AutoItemHeight = False
+        Me.cmbServizi.DisplayMember = "Text"
+        Me.cmbServizi.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbServizi.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbServizi.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbServizi.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbServizi.ForeColor = System.Drawing.Color.Black
+        Me.cmbServizi.FormattingEnabled = True
+        Me.cmbServizi.IntegralHeight = False
+        Me.cmbServizi.ItemHeight = 23
+        Me.cmbServizi.Items.AddRange(New Object() {Me.ComboItem29, Me.ComboItem31, Me.ComboItem30})
+        Me.cmbServizi.Location = New System.Drawing.Point(167, 3)
+        Me.cmbServizi.Name = "cmbServizi"
+        Me.cmbServizi.Size = New System.Drawing.Size(663, 29)
+        Me.cmbServizi.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbServizi.TabIndex = 0
+        Me.cmbServizi.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbServizi.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbServizi.WatermarkText = "Quali servizi sono collegati?"
+        '
+        'ComboItem29
+        '
+        Me.ComboItem29.FontSize = 12.0!
+        Me.ComboItem29.Text = "Riscaldamento"
+        '
+        'ComboItem31
+        '
+        Me.ComboItem31.FontSize = 12.0!
+        Me.ComboItem31.Text = "ACS"
+        '
+        'ComboItem30
+        '
+        Me.ComboItem30.FontSize = 12.0!
+        Me.ComboItem30.Text = "Riscaldamento e ACS"
+        '
+        'cmbGeneratore
+        '
+        Me.cmbGeneratore.AutoItemHeight = False
+        Me.cmbGeneratore.DisplayMember = "Text"
+        Me.cmbGeneratore.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbGeneratore.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbGeneratore.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbGeneratore.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbGeneratore.ForeColor = System.Drawing.Color.Black
+        Me.cmbGeneratore.FormattingEnabled = True
+        Me.cmbGeneratore.IntegralHeight = False
+        Me.cmbGeneratore.ItemHeight = 23
+        Me.cmbGeneratore.Items.AddRange(New Object() {Me.ComboItem1, Me.ComboItem2, Me.ComboItem3, Me.ComboItem4, Me.ComboItem5, Me.ComboItem6})
+        Me.cmbGeneratore.Location = New System.Drawing.Point(167, 38)
+        Me.cmbGeneratore.Name = "cmbGeneratore"
+        Me.cmbGeneratore.Size = New System.Drawing.Size(663, 29)
+        Me.cmbGeneratore.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbGeneratore.TabIndex = 1
+        Me.cmbGeneratore.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbGeneratore.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbGeneratore.WatermarkText = "Seleziona un cogeneratore  dall'archivio"
+        '
+        'ComboItem1
+        '
+        Me.ComboItem1.FontSize = 12.0!
+        Me.ComboItem1.Text = "Riscaldamento"
+        '
+        'ComboItem2
+        '
+        Me.ComboItem2.FontSize = 12.0!
+        Me.ComboItem2.Text = "Riscaldamento e ACS"
+        '
+        'ComboItem3
+        '
+        Me.ComboItem3.FontSize = 12.0!
+        Me.ComboItem3.Text = "ACS"
+        '
+        'ComboItem4
+        '
+        Me.ComboItem4.FontSize = 12.0!
+        Me.ComboItem4.Text = "Raffrescamento"
+        '
+        'ComboItem5
+        '
+        Me.ComboItem5.FontSize = 12.0!
+        Me.ComboItem5.Text = "Riscaldamento, Raffrescamento e ACS"
+        '
+        'ComboItem6
+        '
+        Me.ComboItem6.FontSize = 12.0!
+        Me.ComboItem6.Text = "Riscaldamento e Raffrescamento"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.Label3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label3.Location = New System.Drawing.Point(849, 182)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(25, 21)
+        Me.Label3.TabIndex = 67
+        Me.Label3.Text = "W"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label2.Location = New System.Drawing.Point(28, 8)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(101, 19)
+        Me.Label2.TabIndex = 66
+        Me.Label2.Text = "Servizi collegati"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label1.Location = New System.Drawing.Point(585, 183)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(133, 19)
+        Me.Label1.TabIndex = 65
+        Me.Label1.Text = "Pompe distribuzione"
+        '
+        'txtPotenzaPompe
+        '
+        Me.txtPotenzaPompe.AutoSelectAll = True
+        Me.txtPotenzaPompe.BackColor = System.Drawing.Color.White
+        '
+        '
+        '
+        Me.txtPotenzaPompe.Border.Class = "TextBoxBorder"
+        Me.txtPotenzaPompe.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txtPotenzaPompe.DisabledBackColor = System.Drawing.Color.White
+        Me.txtPotenzaPompe.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtPotenzaPompe.ForeColor = System.Drawing.Color.Black
+        Me.txtPotenzaPompe.Location = New System.Drawing.Point(724, 178)
+        Me.txtPotenzaPompe.Name = "txtPotenzaPompe"
+        Me.txtPotenzaPompe.PreventEnterBeep = True
+        Me.txtPotenzaPompe.Size = New System.Drawing.Size(116, 29)
+        Me.txtPotenzaPompe.TabIndex = 13
+        Me.txtPotenzaPompe.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtPotenzaPompe.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.txtPotenzaPompe.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtPotenzaPompe.WatermarkText = "Potenza"
+        '
+        'ComboItem20
+        '
+        Me.ComboItem20.FontSize = 12.0!
+        Me.ComboItem20.Text = "Ventilconvettori o Fancoil "
+        '
+        'cmbBAtteria
+        '
+        Me.cmbBAtteria.AutoItemHeight = False
+        Me.cmbBAtteria.DisplayMember = "Text"
+        Me.cmbBAtteria.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbBAtteria.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbBAtteria.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbBAtteria.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbBAtteria.ForeColor = System.Drawing.Color.Black
+        Me.cmbBAtteria.FormattingEnabled = True
+        Me.cmbBAtteria.ItemHeight = 23
+        Me.cmbBAtteria.Items.AddRange(New Object() {Me.ComboItem11, Me.ComboItem10, Me.ComboItem7})
+        Me.cmbBAtteria.Location = New System.Drawing.Point(167, 73)
+        Me.cmbBAtteria.Name = "cmbBAtteria"
+        Me.cmbBAtteria.Size = New System.Drawing.Size(360, 29)
+        Me.cmbBAtteria.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbBAtteria.TabIndex = 5
+        Me.cmbBAtteria.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbBAtteria.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbBAtteria.WatermarkText = "Hai più di una caldaia in batteria?"
+        '
+        'ComboItem11
+        '
+        Me.ComboItem11.FontSize = 12.0!
+        Me.ComboItem11.Text = "No"
+        '
+        'ComboItem10
+        '
+        Me.ComboItem10.FontSize = 12.0!
+        Me.ComboItem10.Text = "Sì, in cascata"
+        '
+        'ComboItem7
+        '
+        Me.ComboItem7.Text = "Sì, in parallelo"
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label7.Location = New System.Drawing.Point(28, 113)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(101, 19)
+        Me.Label7.TabIndex = 73
+        Me.Label7.Text = "Configurazione"
+        '
+        'cmbUI
+        '
+        Me.cmbUI.AutoItemHeight = False
+        Me.cmbUI.DisplayMember = "Text"
+        Me.cmbUI.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbUI.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbUI.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbUI.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbUI.ForeColor = System.Drawing.Color.Black
+        Me.cmbUI.FormattingEnabled = True
+        Me.cmbUI.ItemHeight = 23
+        Me.cmbUI.Items.AddRange(New Object() {Me.ComboItem8, Me.ComboItem9, Me.ComboItem12, Me.ComboItem16})
+        Me.cmbUI.Location = New System.Drawing.Point(533, 108)
+        Me.cmbUI.Name = "cmbUI"
+        Me.cmbUI.Size = New System.Drawing.Size(297, 29)
+        Me.cmbUI.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbUI.TabIndex = 8
+        Me.cmbUI.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbUI.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbUI.WatermarkText = "A chi è collegata la centrale?"
+        '
+        'ComboItem8
+        '
+        Me.ComboItem8.FontSize = 12.0!
+        Me.ComboItem8.Text = "Questa centrale serve tutte le unità"
+        '
+        'ComboItem9
+        '
+        Me.ComboItem9.FontSize = 12.0!
+        Me.ComboItem9.Text = "Questa centrale serve una sola unità o zona"
+        '
+        'ComboItem12
+        '
+        Me.ComboItem12.Text = "Questa centrale serve una selezione di unità o zone"
+        '
+        'ComboItem16
+        '
+        Me.ComboItem16.Text = "Questa centrale si ripete identica in più unità termoautonome"
+        '
+        'cmbTerminale
+        '
+        Me.cmbTerminale.AutoItemHeight = False
+        Me.cmbTerminale.DisplayMember = "Text"
+        Me.cmbTerminale.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbTerminale.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbTerminale.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbTerminale.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbTerminale.ForeColor = System.Drawing.Color.Black
+        Me.cmbTerminale.FormattingEnabled = True
+        Me.cmbTerminale.IntegralHeight = False
+        Me.cmbTerminale.ItemHeight = 23
+        Me.cmbTerminale.Items.AddRange(New Object() {Me.ComboItem19, Me.ComboItem18, Me.ComboItem20, Me.ComboItem21, Me.ComboItem22, Me.ComboItem23})
+        Me.cmbTerminale.Location = New System.Drawing.Point(167, 143)
+        Me.cmbTerminale.Name = "cmbTerminale"
+        Me.cmbTerminale.Size = New System.Drawing.Size(360, 29)
+        Me.cmbTerminale.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbTerminale.TabIndex = 10
+        Me.cmbTerminale.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbTerminale.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbTerminale.WatermarkText = "Terminali emettitori"
+        '
+        'ComboItem19
+        '
+        Me.ComboItem19.FontSize = 12.0!
+        Me.ComboItem19.Text = "Radiatori"
+        '
+        'ComboItem18
+        '
+        Me.ComboItem18.FontSize = 12.0!
+        Me.ComboItem18.Text = "Pannelli radianti"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label6.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label6.Location = New System.Drawing.Point(28, 78)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(119, 19)
+        Me.Label6.TabIndex = 72
+        Me.Label6.Text = "Caldaie in batteria"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Segoe UI", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
+        Me.Label5.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label5.Location = New System.Drawing.Point(30, 43)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(78, 19)
+        Me.Label5.TabIndex = 117
+        Me.Label5.Text = "Generatore"
+        '
+        'cmbTACEN
+        '
+        Me.cmbTACEN.AutoItemHeight = False
+        Me.cmbTACEN.DisplayMember = "Text"
+        Me.cmbTACEN.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbTACEN.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbTACEN.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmbTACEN.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbTACEN.ForeColor = System.Drawing.Color.Black
+        Me.cmbTACEN.FormattingEnabled = True
+        Me.cmbTACEN.ItemHeight = 23
+        Me.cmbTACEN.Items.AddRange(New Object() {Me.ComboItem17, Me.ComboItem26})
+        Me.cmbTACEN.Location = New System.Drawing.Point(167, 108)
+        Me.cmbTACEN.Name = "cmbTACEN"
+        Me.cmbTACEN.Size = New System.Drawing.Size(360, 29)
+        Me.cmbTACEN.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
+        Me.cmbTACEN.TabIndex = 7
+        Me.cmbTACEN.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbTACEN.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbTACEN.WatermarkText = "Che tipo di impianto è?"
+        '
+        'ComboItem17
+        '
+        Me.ComboItem17.Text = "Centralizzato"
+        '
+        'ComboItem26
+        '
+        Me.ComboItem26.Text = "Autonomo"
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ArchivioToolStripMenuItem, Me.ModificaToolStripMenuItem, Me.AggiungiToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(134, 76)
+        '
+        'ArchivioToolStripMenuItem
+        '
+        Me.ArchivioToolStripMenuItem.Name = "ArchivioToolStripMenuItem"
+        Me.ArchivioToolStripMenuItem.Size = New System.Drawing.Size(133, 24)
+        Me.ArchivioToolStripMenuItem.Text = "Archivio"
+        '
+        'ModificaToolStripMenuItem
+        '
+        Me.ModificaToolStripMenuItem.Name = "ModificaToolStripMenuItem"
+        Me.ModificaToolStripMenuItem.Size = New System.Drawing.Size(133, 24)
+        Me.ModificaToolStripMenuItem.Text = "Modifica"
+        '
+        'AggiungiToolStripMenuItem
+        '
+        Me.AggiungiToolStripMenuItem.Name = "AggiungiToolStripMenuItem"
+        Me.AggiungiToolStripMenuItem.Size = New System.Drawing.Size(133, 24)
+        Me.AggiungiToolStripMenuItem.Text = "Aggiungi"
+        '
+        'ctrWizardImpianti_Cogeneratore
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.Controls.Add(Me.cmbTACEN)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.FlowLayoutPanel1)
+        Me.Controls.Add(Me.btnTerm)
+        Me.Controls.Add(Me.txtNumCaldaie)
+        Me.Controls.Add(Me.btnScegliGen)
+        Me.Controls.Add(Me.btnUI)
+        Me.Controls.Add(Me.Label14)
+        Me.Controls.Add(Me.Label15)
+        Me.Controls.Add(Me.txtVolume)
+        Me.Controls.Add(Me.cmbRipartisci)
+        Me.Controls.Add(Me.Label13)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.Label12)
+        Me.Controls.Add(Me.txtRicircolo)
+        Me.Controls.Add(Me.Label10)
+        Me.Controls.Add(Me.lblCaldaie)
+        Me.Controls.Add(Me.cmbInstallazione)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.cmbRicircolo)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.cmbServizi)
+        Me.Controls.Add(Me.cmbGeneratore)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.txtPotenzaPompe)
+        Me.Controls.Add(Me.cmbBAtteria)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.cmbUI)
+        Me.Controls.Add(Me.cmbTerminale)
+        Me.Controls.Add(Me.Label6)
+        Me.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        Me.Name = "ctrWizardImpianti_Cogeneratore"
+        Me.Size = New System.Drawing.Size(1033, 620)
+        Me.FlowLayoutPanel1.ResumeLayout(False)
+        Me.FlowLayoutPanel1.PerformLayout()
+        CType(Me.txtNumEmettitori, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtNumCaldaie, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ContextMenuStrip1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents btnTerm As ctrWizardPulsanteSimbolo
+    Friend WithEvents btnScegliGen As ctrWizardPulsanteSimbolo
+    Friend WithEvents btnUI As ctrWizardPulsanteSimbolo
+    Friend WithEvents ComboItem23 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem27 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem34 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem35 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem36 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem38 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem22 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem24 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem25 As DevComponents.Editors.ComboItem
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+    Friend WithEvents lblNumTerm As Label
+    Friend WithEvents txtNumEmettitori As NumericUpDown
+    Friend WithEvents chkValvole As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtNumCaldaie As NumericUpDown
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents txtVolume As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents cmbRipartisci As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label12 As Label
+    Friend WithEvents txtRicircolo As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Label10 As Label
+    Friend WithEvents lblCaldaie As Label
+    Friend WithEvents cmbInstallazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label8 As Label
+    Friend WithEvents cmbRicircolo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label9 As Label
+    Friend WithEvents ComboItem21 As DevComponents.Editors.ComboItem
+    Friend WithEvents cmbServizi As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem29 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem31 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem30 As DevComponents.Editors.ComboItem
+    Friend WithEvents cmbGeneratore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents txtPotenzaPompe As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents ComboItem20 As DevComponents.Editors.ComboItem
+    Friend WithEvents cmbBAtteria As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem11 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Friend WithEvents Label7 As Label
+    Friend WithEvents cmbUI As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem9 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem12 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem16 As DevComponents.Editors.ComboItem
+    Friend WithEvents cmbTerminale As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem19 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem18 As DevComponents.Editors.ComboItem
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents cmbTACEN As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem17 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem26 As DevComponents.Editors.ComboItem
+    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents ArchivioToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ModificaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AggiungiToolStripMenuItem As ToolStripMenuItem
+End Class

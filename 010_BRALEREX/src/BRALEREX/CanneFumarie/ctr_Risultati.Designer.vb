@@ -1,0 +1,43 @@
+Namespace BRALEREX.CanneFumarie
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ctr_Risultati
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'ctr_Risultati
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.BackColor = System.Drawing.Color.White
+        Me.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        Me.Name = "ctr_Risultati"
+        Me.Padding = New System.Windows.Forms.Padding(20, 20, 0, 0)
+        Me.Size = New System.Drawing.Size(798, 381)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class
+End Namespace

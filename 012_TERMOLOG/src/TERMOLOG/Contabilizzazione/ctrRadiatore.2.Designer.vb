@@ -1,0 +1,69 @@
+Namespace TERMOLOG.Contabilizzazione
+Partial Class ctrRadiatore
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmbMetodoCalcolo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents pctTipologia As System.Windows.Forms.PictureBox
+    Friend WithEvents txta As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtb As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtc As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmbPosizioneValvola As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipologiaValvola As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbDiametroTuboValvola As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtLunghezzaTuboValvola As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents cmbMaterialeTuboValvola As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtLunghezzaTuboDetentore As System.Windows.Forms.TextBox
+    Friend WithEvents cmbMaterialeTuboDetentore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDiametroTuboDetentore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipologiaDetentore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbPosizioneDetentore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents ExpandablePanelValvola As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelDetentore As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelRadiatore As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents chkmontante442 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtCoeff442 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents txtQn As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtNumElem As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txtEsp As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents PanelDimensionale As System.Windows.Forms.Panel
+    Friend WithEvents chkmontanteDim As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtCoeffDim As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Panel442 As System.Windows.Forms.Panel
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents txtcDim As RensaTra.Controlli.LogicalTextBox
+End Class
+End Namespace

@@ -1,0 +1,69 @@
+Namespace TERMOLOG.Contabilizzazione
+Partial Class ctrRadiatore
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents txtbDim As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtaDim As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents PanelMetodo As System.Windows.Forms.Panel
+    Friend WithEvents txtCodice As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents PanelBottom As System.Windows.Forms.Panel
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents txtPtot As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtPTuboDetent As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txtPTuboValvola As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtPrad As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipoRadiatoreDim As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents ExpandablePanelRipartitore As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents txtRip_NumeroSerie As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents cmbRip_Lettura As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents cmbRip_Sensori As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtRip_Hmont As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblRip_Hremm As System.Windows.Forms.Label
+    Friend WithEvents lblRip_Distmm As System.Windows.Forms.Label
+    Friend WithEvents lblRip_hmm As System.Windows.Forms.Label
+    Friend WithEvents lblRip_Hmont As System.Windows.Forms.Label
+    Friend WithEvents txtRip_Perc As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblRip_HPerc As System.Windows.Forms.Label
+    Friend WithEvents txtRip_h As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblRip_H As System.Windows.Forms.Label
+    Friend WithEvents txtRip_Dis As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblRip_Dis As System.Windows.Forms.Label
+    Friend WithEvents cmbRip_Installazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents txtRip_Kq As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents txtRip_Kc As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents pctRip_Montaggio As System.Windows.Forms.PictureBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents txtTestina_Altezza As System.Windows.Forms.TextBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents txtTestina_Distanza As System.Windows.Forms.TextBox
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents cmbTestina_Montaggio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkScaldasalviette As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtDeltaT As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents lookupRipartitore As TERMOLOG.Archivi.Lookup.LookupRipartitore
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents btnDetentore_Imposta As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDetentore_Imposta_Condominio As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDetentore_Imposta_Edificio As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDetentore_Imposta_Appartamento As DevComponents.DotNetBar.ButtonItem
+End Class
+End Namespace

@@ -1,0 +1,417 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ctrInvolucro_Parete
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.txtNome = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.btnStruttura = New DevComponents.DotNetBar.ButtonX()
+        Me.cmbIsolante = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.chkCAM = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.chkCambiaColore = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.cmbColore = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.cmbPosIsolante = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.cmbVentilata_Ancoraggio = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.cmbVentilata_Intercapedine = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.cmbVentilata_Rivestimento = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.chkVentilata = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.CtrNoSelezione1 = New SOSTENIBILITA.ctrNoSelezione()
+        Me.cmbVerso = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.ComboItem1 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem2 = New DevComponents.Editors.ComboItem()
+        Me.ComboItem3 = New DevComponents.Editors.ComboItem()
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
+        Me.SuspendLayout()
+        '
+        'txtNome
+        '
+        Me.txtNome.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtNome.AutoSelectAll = True
+        Me.txtNome.BackColor = System.Drawing.Color.White
+        '
+        '
+        '
+        Me.txtNome.Border.Class = "TextBoxBorder"
+        Me.txtNome.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txtNome.DisabledBackColor = System.Drawing.Color.White
+        Me.txtNome.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.txtNome.ForeColor = System.Drawing.Color.Black
+        Me.txtNome.Location = New System.Drawing.Point(19, 21)
+        Me.txtNome.Name = "txtNome"
+        Me.txtNome.PreventEnterBeep = True
+        Me.txtNome.Size = New System.Drawing.Size(326, 29)
+        Me.txtNome.TabIndex = 0
+        Me.txtNome.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.txtNome.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.txtNome.WatermarkText = "Nome della parete"
+        '
+        'btnStruttura
+        '
+        Me.btnStruttura.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btnStruttura.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnStruttura.AutoExpandOnClick = True
+        Me.btnStruttura.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        Me.btnStruttura.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnStruttura.FocusCuesEnabled = False
+        Me.btnStruttura.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.btnStruttura.Location = New System.Drawing.Point(19, 67)
+        Me.btnStruttura.Name = "btnStruttura"
+        Me.btnStruttura.PopupSide = DevComponents.DotNetBar.ePopupSide.Bottom
+        Me.btnStruttura.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(4)
+        Me.btnStruttura.ShowSubItems = False
+        Me.btnStruttura.Size = New System.Drawing.Size(326, 30)
+        Me.btnStruttura.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.btnStruttura.TabIndex = 1
+        Me.btnStruttura.Text = "seleziona una struttura..."
+        '
+        'cmbIsolante
+        '
+        Me.cmbIsolante.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbIsolante.AutoItemHeight = False
+        Me.cmbIsolante.DisplayMember = "Text"
+        Me.cmbIsolante.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbIsolante.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbIsolante.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbIsolante.ForeColor = System.Drawing.Color.Black
+        Me.cmbIsolante.FormattingEnabled = True
+        Me.cmbIsolante.IntegralHeight = False
+        Me.cmbIsolante.ItemHeight = 23
+        Me.cmbIsolante.Location = New System.Drawing.Point(19, 187)
+        Me.cmbIsolante.Name = "cmbIsolante"
+        Me.cmbIsolante.Size = New System.Drawing.Size(323, 29)
+        Me.cmbIsolante.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbIsolante.TabIndex = 3
+        Me.cmbIsolante.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbIsolante.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbIsolante.WatermarkText = "La parete ha un cappotto applicato?"
+        '
+        'chkCAM
+        '
+        Me.chkCAM.AutoSize = True
+        '
+        '
+        '
+        Me.chkCAM.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chkCAM.Enabled = False
+        Me.chkCAM.EnableMarkup = False
+        Me.chkCAM.FocusCuesEnabled = False
+        Me.chkCAM.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.chkCAM.Location = New System.Drawing.Point(19, 279)
+        Me.chkCAM.Name = "chkCAM"
+        Me.chkCAM.Size = New System.Drawing.Size(273, 24)
+        Me.chkCAM.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chkCAM.TabIndex = 5
+        Me.chkCAM.Text = "Il materiale rispetta i requisiti CAM? " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.chkCAM.TextColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        '
+        'chkCambiaColore
+        '
+        Me.chkCambiaColore.AutoSize = True
+        '
+        '
+        '
+        Me.chkCambiaColore.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chkCambiaColore.Enabled = False
+        Me.chkCambiaColore.EnableMarkup = False
+        Me.chkCambiaColore.FocusCuesEnabled = False
+        Me.chkCambiaColore.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.chkCambiaColore.Location = New System.Drawing.Point(19, 316)
+        Me.chkCambiaColore.Name = "chkCambiaColore"
+        Me.chkCambiaColore.Size = New System.Drawing.Size(292, 24)
+        Me.chkCambiaColore.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chkCambiaColore.TabIndex = 6
+        Me.chkCambiaColore.Text = "Cambia il colore della finitura esterna? " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.chkCambiaColore.TextColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        '
+        'cmbColore
+        '
+        Me.cmbColore.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbColore.AutoItemHeight = False
+        Me.cmbColore.DisplayMember = "Text"
+        Me.cmbColore.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbColore.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbColore.Enabled = False
+        Me.cmbColore.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbColore.ForeColor = System.Drawing.Color.Black
+        Me.cmbColore.FormattingEnabled = True
+        Me.cmbColore.IntegralHeight = False
+        Me.cmbColore.ItemHeight = 23
+        Me.cmbColore.Location = New System.Drawing.Point(19, 357)
+        Me.cmbColore.Name = "cmbColore"
+        Me.cmbColore.Size = New System.Drawing.Size(323, 29)
+        Me.cmbColore.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbColore.TabIndex = 7
+        Me.cmbColore.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbColore.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbColore.WatermarkText = "Colore della parete"
+        '
+        'cmbPosIsolante
+        '
+        Me.cmbPosIsolante.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbPosIsolante.AutoItemHeight = False
+        Me.cmbPosIsolante.DisplayMember = "Text"
+        Me.cmbPosIsolante.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbPosIsolante.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbPosIsolante.Enabled = False
+        Me.cmbPosIsolante.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbPosIsolante.ForeColor = System.Drawing.Color.Black
+        Me.cmbPosIsolante.FormattingEnabled = True
+        Me.cmbPosIsolante.IntegralHeight = False
+        Me.cmbPosIsolante.ItemHeight = 23
+        Me.cmbPosIsolante.Location = New System.Drawing.Point(19, 233)
+        Me.cmbPosIsolante.Name = "cmbPosIsolante"
+        Me.cmbPosIsolante.Size = New System.Drawing.Size(323, 29)
+        Me.cmbPosIsolante.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbPosIsolante.TabIndex = 4
+        Me.cmbPosIsolante.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbPosIsolante.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbPosIsolante.WatermarkText = "In quale posizione è l'isolante?"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.Label1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label1.Location = New System.Drawing.Point(16, 167)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(124, 13)
+        Me.Label1.TabIndex = 8
+        Me.Label1.Text = "Isolamento a cappotto"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.Label2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.Label2.Location = New System.Drawing.Point(16, 431)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(88, 13)
+        Me.Label2.TabIndex = 8
+        Me.Label2.Text = "Parete ventilata"
+        '
+        'cmbVentilata_Ancoraggio
+        '
+        Me.cmbVentilata_Ancoraggio.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbVentilata_Ancoraggio.AutoItemHeight = False
+        Me.cmbVentilata_Ancoraggio.DisplayMember = "Text"
+        Me.cmbVentilata_Ancoraggio.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbVentilata_Ancoraggio.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbVentilata_Ancoraggio.Enabled = False
+        Me.cmbVentilata_Ancoraggio.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVentilata_Ancoraggio.ForeColor = System.Drawing.Color.Black
+        Me.cmbVentilata_Ancoraggio.FormattingEnabled = True
+        Me.cmbVentilata_Ancoraggio.IntegralHeight = False
+        Me.cmbVentilata_Ancoraggio.ItemHeight = 23
+        Me.cmbVentilata_Ancoraggio.Location = New System.Drawing.Point(19, 493)
+        Me.cmbVentilata_Ancoraggio.Name = "cmbVentilata_Ancoraggio"
+        Me.cmbVentilata_Ancoraggio.Size = New System.Drawing.Size(323, 29)
+        Me.cmbVentilata_Ancoraggio.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbVentilata_Ancoraggio.TabIndex = 9
+        Me.cmbVentilata_Ancoraggio.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbVentilata_Ancoraggio.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVentilata_Ancoraggio.WatermarkText = "Sistema di ancoraggio della facciata"
+        '
+        'cmbVentilata_Intercapedine
+        '
+        Me.cmbVentilata_Intercapedine.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbVentilata_Intercapedine.AutoItemHeight = False
+        Me.cmbVentilata_Intercapedine.DisplayMember = "Text"
+        Me.cmbVentilata_Intercapedine.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbVentilata_Intercapedine.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbVentilata_Intercapedine.Enabled = False
+        Me.cmbVentilata_Intercapedine.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVentilata_Intercapedine.ForeColor = System.Drawing.Color.Black
+        Me.cmbVentilata_Intercapedine.FormattingEnabled = True
+        Me.cmbVentilata_Intercapedine.IntegralHeight = False
+        Me.cmbVentilata_Intercapedine.ItemHeight = 23
+        Me.cmbVentilata_Intercapedine.Location = New System.Drawing.Point(19, 541)
+        Me.cmbVentilata_Intercapedine.Name = "cmbVentilata_Intercapedine"
+        Me.cmbVentilata_Intercapedine.Size = New System.Drawing.Size(323, 29)
+        Me.cmbVentilata_Intercapedine.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbVentilata_Intercapedine.TabIndex = 10
+        Me.cmbVentilata_Intercapedine.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbVentilata_Intercapedine.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVentilata_Intercapedine.WatermarkText = "Intercapedine"
+        '
+        'cmbVentilata_Rivestimento
+        '
+        Me.cmbVentilata_Rivestimento.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbVentilata_Rivestimento.AutoItemHeight = False
+        Me.cmbVentilata_Rivestimento.DisplayMember = "Text"
+        Me.cmbVentilata_Rivestimento.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbVentilata_Rivestimento.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbVentilata_Rivestimento.Enabled = False
+        Me.cmbVentilata_Rivestimento.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVentilata_Rivestimento.ForeColor = System.Drawing.Color.Black
+        Me.cmbVentilata_Rivestimento.FormattingEnabled = True
+        Me.cmbVentilata_Rivestimento.IntegralHeight = False
+        Me.cmbVentilata_Rivestimento.ItemHeight = 23
+        Me.cmbVentilata_Rivestimento.Location = New System.Drawing.Point(19, 591)
+        Me.cmbVentilata_Rivestimento.Name = "cmbVentilata_Rivestimento"
+        Me.cmbVentilata_Rivestimento.Size = New System.Drawing.Size(323, 29)
+        Me.cmbVentilata_Rivestimento.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbVentilata_Rivestimento.TabIndex = 11
+        Me.cmbVentilata_Rivestimento.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbVentilata_Rivestimento.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVentilata_Rivestimento.WatermarkText = "Rivestimento della facciata"
+        '
+        'chkVentilata
+        '
+        Me.chkVentilata.AutoSize = True
+        '
+        '
+        '
+        Me.chkVentilata.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chkVentilata.EnableMarkup = False
+        Me.chkVentilata.FocusCuesEnabled = False
+        Me.chkVentilata.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.chkVentilata.Location = New System.Drawing.Point(19, 450)
+        Me.chkVentilata.Name = "chkVentilata"
+        Me.chkVentilata.Size = New System.Drawing.Size(165, 24)
+        Me.chkVentilata.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chkVentilata.TabIndex = 8
+        Me.chkVentilata.Text = "La parete è ventilata"
+        Me.chkVentilata.TextColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        '
+        'CtrNoSelezione1
+        '
+        Me.CtrNoSelezione1.BackColor = System.Drawing.Color.SteelBlue
+        Me.CtrNoSelezione1.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        Me.CtrNoSelezione1.Location = New System.Drawing.Point(123, 607)
+        Me.CtrNoSelezione1.Name = "CtrNoSelezione1"
+        Me.CtrNoSelezione1.Size = New System.Drawing.Size(119, 33)
+        Me.CtrNoSelezione1.TabIndex = 4
+        Me.CtrNoSelezione1.Visible = False
+        '
+        'cmbVerso
+        '
+        Me.cmbVerso.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmbVerso.AutoItemHeight = False
+        Me.cmbVerso.DisplayMember = "Text"
+        Me.cmbVerso.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbVerso.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbVerso.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVerso.ForeColor = System.Drawing.Color.Black
+        Me.cmbVerso.FormattingEnabled = True
+        Me.cmbVerso.IntegralHeight = False
+        Me.cmbVerso.ItemHeight = 23
+        Me.cmbVerso.Items.AddRange(New Object() {Me.ComboItem1, Me.ComboItem2, Me.ComboItem3})
+        Me.cmbVerso.Location = New System.Drawing.Point(19, 116)
+        Me.cmbVerso.Name = "cmbVerso"
+        Me.cmbVerso.Size = New System.Drawing.Size(323, 29)
+        Me.cmbVerso.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbVerso.TabIndex = 2
+        Me.cmbVerso.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonFocused
+        Me.cmbVerso.WatermarkFont = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Italic)
+        Me.cmbVerso.WatermarkText = "Dove disperde?"
+        '
+        'ComboItem1
+        '
+        Me.ComboItem1.FontName = "Segoe ui"
+        Me.ComboItem1.FontSize = 12.0!
+        Me.ComboItem1.Text = "Esterno"
+        '
+        'ComboItem2
+        '
+        Me.ComboItem2.FontName = "Segoe ui"
+        Me.ComboItem2.FontSize = 12.0!
+        Me.ComboItem2.Text = "Ambiente non climatizzato"
+        '
+        'ComboItem3
+        '
+        Me.ComboItem3.FontName = "Segoe ui"
+        Me.ComboItem3.FontSize = 12.0!
+        Me.ComboItem3.Text = "Interno"
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.AutoSize = True
+        Me.LinkLabel1.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.LinkLabel1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
+        Me.LinkLabel1.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
+        Me.LinkLabel1.LinkColor = System.Drawing.Color.Black
+        Me.LinkLabel1.Location = New System.Drawing.Point(16, 654)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(123, 19)
+        Me.LinkLabel1.TabIndex = 21
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "Applica a selezione"
+        '
+        'ctrInvolucro_Parete
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.BackColor = System.Drawing.Color.SteelBlue
+        Me.Controls.Add(Me.LinkLabel1)
+        Me.Controls.Add(Me.cmbVerso)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.chkVentilata)
+        Me.Controls.Add(Me.chkCambiaColore)
+        Me.Controls.Add(Me.chkCAM)
+        Me.Controls.Add(Me.cmbVentilata_Rivestimento)
+        Me.Controls.Add(Me.cmbVentilata_Intercapedine)
+        Me.Controls.Add(Me.cmbVentilata_Ancoraggio)
+        Me.Controls.Add(Me.cmbColore)
+        Me.Controls.Add(Me.cmbPosIsolante)
+        Me.Controls.Add(Me.cmbIsolante)
+        Me.Controls.Add(Me.btnStruttura)
+        Me.Controls.Add(Me.CtrNoSelezione1)
+        Me.Controls.Add(Me.txtNome)
+        Me.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        Me.Name = "ctrInvolucro_Parete"
+        Me.Size = New System.Drawing.Size(366, 703)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents CtrNoSelezione1 As SOSTENIBILITA.ctrNoSelezione
+    Friend WithEvents txtNome As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents btnStruttura As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmbIsolante As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkCAM As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkCambiaColore As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbColore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbPosIsolante As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cmbVentilata_Ancoraggio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbVentilata_Intercapedine As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbVentilata_Rivestimento As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkVentilata As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbVerso As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+End Class

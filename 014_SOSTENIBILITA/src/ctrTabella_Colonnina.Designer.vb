@@ -1,0 +1,165 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ctrTabella_Colonnina
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Me.DataGridViewX1 = New DevComponents.DotNetBar.Controls.DataGridViewX
+        Me.PanelCombo = New System.Windows.Forms.Panel
+        Me.cmbElemento = New DevComponents.DotNetBar.Controls.ComboBoxEx
+        Me.PanelElemento = New System.Windows.Forms.Panel
+        Me.PanelInfo = New System.Windows.Forms.Panel
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        CType(Me.DataGridViewX1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.PanelCombo.SuspendLayout()
+        Me.PanelElemento.SuspendLayout()
+        Me.PanelInfo.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'DataGridViewX1
+        '
+        Me.DataGridViewX1.AllowUserToAddRows = False
+        Me.DataGridViewX1.AllowUserToDeleteRows = False
+        Me.DataGridViewX1.AllowUserToResizeColumns = False
+        Me.DataGridViewX1.AllowUserToResizeRows = False
+        Me.DataGridViewX1.BackgroundColor = System.Drawing.Color.White
+        Me.DataGridViewX1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.DataGridViewX1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        DataGridViewCellStyle1.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DataGridViewX1.DefaultCellStyle = DataGridViewCellStyle1
+        Me.DataGridViewX1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.DataGridViewX1.GridColor = System.Drawing.Color.FromArgb(CType(CType(208, Byte), Integer), CType(CType(215, Byte), Integer), CType(CType(229, Byte), Integer))
+        Me.DataGridViewX1.HighlightSelectedColumnHeaders = False
+        Me.DataGridViewX1.Location = New System.Drawing.Point(10, 10)
+        Me.DataGridViewX1.MultiSelect = False
+        Me.DataGridViewX1.Name = "DataGridViewX1"
+        Me.DataGridViewX1.PaintEnhancedSelection = False
+        Me.DataGridViewX1.ReadOnly = True
+        Me.DataGridViewX1.RowTemplate.Height = 20
+        Me.DataGridViewX1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.DataGridViewX1.Size = New System.Drawing.Size(351, 271)
+        Me.DataGridViewX1.TabIndex = 4
+        '
+        'PanelCombo
+        '
+        Me.PanelCombo.AutoSize = True
+        Me.PanelCombo.Controls.Add(Me.cmbElemento)
+        Me.PanelCombo.Dock = System.Windows.Forms.DockStyle.Top
+        Me.PanelCombo.Location = New System.Drawing.Point(0, 0)
+        Me.PanelCombo.Name = "PanelCombo"
+        Me.PanelCombo.Padding = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.PanelCombo.Size = New System.Drawing.Size(371, 29)
+        Me.PanelCombo.TabIndex = 5
+        '
+        'cmbElemento
+        '
+        Me.cmbElemento.DisplayMember = "Text"
+        Me.cmbElemento.Dock = System.Windows.Forms.DockStyle.Top
+        Me.cmbElemento.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbElemento.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.cmbElemento.ForeColor = System.Drawing.Color.Black
+        Me.cmbElemento.FormattingEnabled = True
+        Me.cmbElemento.ItemHeight = 23
+        Me.cmbElemento.Location = New System.Drawing.Point(5, 0)
+        Me.cmbElemento.Name = "cmbElemento"
+        Me.cmbElemento.Size = New System.Drawing.Size(361, 29)
+        Me.cmbElemento.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cmbElemento.TabIndex = 0
+        '
+        'PanelElemento
+        '
+        Me.PanelElemento.AutoSize = True
+        Me.PanelElemento.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.PanelElemento.Controls.Add(Me.DataGridViewX1)
+        Me.PanelElemento.Dock = System.Windows.Forms.DockStyle.Top
+        Me.PanelElemento.Location = New System.Drawing.Point(0, 85)
+        Me.PanelElemento.Name = "PanelElemento"
+        Me.PanelElemento.Padding = New System.Windows.Forms.Padding(10, 10, 10, 5)
+        Me.PanelElemento.Size = New System.Drawing.Size(371, 286)
+        Me.PanelElemento.TabIndex = 6
+        '
+        'PanelInfo
+        '
+        Me.PanelInfo.Controls.Add(Me.Label2)
+        Me.PanelInfo.Controls.Add(Me.Label1)
+        Me.PanelInfo.Dock = System.Windows.Forms.DockStyle.Top
+        Me.PanelInfo.Location = New System.Drawing.Point(0, 29)
+        Me.PanelInfo.Name = "PanelInfo"
+        Me.PanelInfo.Size = New System.Drawing.Size(371, 56)
+        Me.PanelInfo.TabIndex = 12
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Segoe UI", 8.0!, System.Drawing.FontStyle.Italic)
+        Me.Label2.Location = New System.Drawing.Point(8, 31)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(261, 13)
+        Me.Label2.TabIndex = 0
+        Me.Label2.Text = "Energie espresse in kWh, potenza in kW e tempo in ore"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.Label1.Location = New System.Drawing.Point(7, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(264, 19)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "Energia richiesta dalla colonnina di ricarica"
+        '
+        'ctrTabella_Colonnina
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.Controls.Add(Me.PanelElemento)
+        Me.Controls.Add(Me.PanelInfo)
+        Me.Controls.Add(Me.PanelCombo)
+        Me.Font = New System.Drawing.Font("Segoe UI", 8.25!)
+        Me.Name = "ctrTabella_Colonnina"
+        Me.Size = New System.Drawing.Size(371, 423)
+        CType(Me.DataGridViewX1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.PanelCombo.ResumeLayout(False)
+        Me.PanelElemento.ResumeLayout(False)
+        Me.PanelInfo.ResumeLayout(False)
+        Me.PanelInfo.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents DataGridViewX1 As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents PanelCombo As System.Windows.Forms.Panel
+    Friend WithEvents cmbElemento As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PanelElemento As System.Windows.Forms.Panel
+    Friend WithEvents PanelInfo As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+
+End Class

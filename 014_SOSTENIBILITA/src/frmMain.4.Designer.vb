@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits Syncfusion.WinForms.Controls.SfForm
+
+    Friend WithEvents btnPannello_Livelli As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnPannello_Layers As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblComboPannello As System.Windows.Forms.Label
+    Friend WithEvents btnPannello_Chiudi As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnToolbarStampa As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDisegna_Sfondo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PanelDisegno_Comandi As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PanelDisegno_InvolucroExt As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents btnPannello_Calcola As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDisegna_TettoVerde As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnDisegna_PareteVentilata As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDisegna_Centrale_Gas As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_Centrale_Biomassa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_Centrale_PDC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_Centrale_PDC_ACS As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_Centrale_Boiler As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnToolbarSave_Salva As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnToolbarSave_SalvaConNome As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnToolbarDocFoto As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDisegna_Colonnina As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDisegna_Illuminazione As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnToolbarSave_SalvaConNomeEAvvia As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnToolbarSave_SalvaConNomeEConverti As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_ScattaFoto As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnDisegna_Sfondo_DXF As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_Sfondo_IFC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegna_Sfondo_Immagine As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnPannello_Help As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_Modifica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Modifica_Copia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Modifica_Taglia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Modifica_Filo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Modifica_Sostituzione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Sposta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Sposta_Tutto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Sposta_Selezione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Sposta_Ruota As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,39 @@
+Namespace TERMOLOG.Impianti.Lookup
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class LookupRadiatori
+    Inherits RensaTra.Controlli.LogicalLookup
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(LookupRadiatori))
+        Me.SuspendLayout()
+        ' 
+        ' LookupRadiatori
+        ' 
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDown
+        Me.Name = "LookupRadiatori"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,21 @@
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = My.Forms.frmMAIN
+        End Sub
+
+        Protected Overrides Sub OnCreateSplashScreen()
+            Me.SplashScreen = My.Forms.frmSplash
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,139 @@
+Namespace VerificheDiLegge
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ctrAnalisiVerifiche_Inerzia
+    Inherits Termolog.VerificheDiLegge.ctrAnalisiVerifiche_Base
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctrAnalisiVerifiche_Inerzia))
+        Me.tbl = New System.Windows.Forms.TableLayoutPanel()
+        Me.PanelUI = New System.Windows.Forms.Panel()
+        Me.cmbUI = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.lblAnalisi = New DevComponents.DotNetBar.LabelX()
+        Me.lblTestoSoluzione = New DevComponents.DotNetBar.LabelX()
+        Me.lblSoluzione = New DevComponents.DotNetBar.LabelX()
+        Me.lblDescrizione = New DevComponents.DotNetBar.LabelX()
+        Me.lblElenco = New DevComponents.DotNetBar.LabelX()
+        Me.tbl.SuspendLayout()
+        Me.PanelUI.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'tbl
+        '
+        resources.ApplyResources(Me.tbl, "tbl")
+        Me.tbl.Controls.Add(Me.lblElenco, 0, 6)
+        Me.tbl.Controls.Add(Me.PanelUI, 0, 2)
+        Me.tbl.Controls.Add(Me.lblAnalisi, 0, 0)
+        Me.tbl.Controls.Add(Me.lblTestoSoluzione, 0, 7)
+        Me.tbl.Controls.Add(Me.lblSoluzione, 0, 4)
+        Me.tbl.Controls.Add(Me.lblDescrizione, 0, 1)
+        Me.tbl.Name = "tbl"
+        '
+        'PanelUI
+        '
+        resources.ApplyResources(Me.PanelUI, "PanelUI")
+        Me.PanelUI.Controls.Add(Me.cmbUI)
+        Me.PanelUI.Name = "PanelUI"
+        '
+        'cmbUI
+        '
+        Me.cmbUI.DisplayMember = "Text"
+        Me.cmbUI.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cmbUI.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbUI.ForeColor = System.Drawing.Color.Black
+        Me.cmbUI.FormattingEnabled = True
+        resources.ApplyResources(Me.cmbUI, "cmbUI")
+        Me.cmbUI.Name = "cmbUI"
+        Me.cmbUI.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        '
+        'lblAnalisi
+        '
+        Me.lblAnalisi.BackColor = System.Drawing.Color.White
+        Me.lblAnalisi.BackgroundStyle.BackColor = System.Drawing.Color.FromArgb(CType(CType(242, Byte), Integer), CType(CType(133, Byte), Integer), CType(CType(2, Byte), Integer))
+        Me.lblAnalisi.BackgroundStyle.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(242, Byte), Integer), CType(CType(133, Byte), Integer), CType(CType(2, Byte), Integer))
+        Me.lblAnalisi.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        resources.ApplyResources(Me.lblAnalisi, "lblAnalisi")
+        Me.lblAnalisi.ForeColor = System.Drawing.Color.White
+        Me.lblAnalisi.Name = "lblAnalisi"
+        Me.lblAnalisi.TextAlignment = System.Drawing.StringAlignment.Center
+        '
+        'lblTestoSoluzione
+        '
+        resources.ApplyResources(Me.lblTestoSoluzione, "lblTestoSoluzione")
+        Me.lblTestoSoluzione.BackColor = System.Drawing.Color.White
+        Me.lblTestoSoluzione.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.lblTestoSoluzione.Name = "lblTestoSoluzione"
+        Me.lblTestoSoluzione.PaddingLeft = 10
+        Me.lblTestoSoluzione.WordWrap = True
+        '
+        'lblSoluzione
+        '
+        Me.lblSoluzione.BackColor = System.Drawing.Color.White
+        Me.lblSoluzione.BackgroundStyle.BackColor = System.Drawing.Color.FromArgb(CType(CType(122, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(60, Byte), Integer))
+        Me.lblSoluzione.BackgroundStyle.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(122, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(60, Byte), Integer))
+        Me.lblSoluzione.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        resources.ApplyResources(Me.lblSoluzione, "lblSoluzione")
+        Me.lblSoluzione.ForeColor = System.Drawing.Color.White
+        Me.lblSoluzione.Name = "lblSoluzione"
+        Me.lblSoluzione.TextAlignment = System.Drawing.StringAlignment.Center
+        '
+        'lblDescrizione
+        '
+        resources.ApplyResources(Me.lblDescrizione, "lblDescrizione")
+        Me.lblDescrizione.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Diagonal
+        Me.lblDescrizione.Name = "lblDescrizione"
+        Me.lblDescrizione.PaddingLeft = 10
+        Me.lblDescrizione.WordWrap = True
+        '
+        'lblElenco
+        '
+        resources.ApplyResources(Me.lblElenco, "lblElenco")
+        Me.lblElenco.BackColor = System.Drawing.Color.White
+        Me.lblElenco.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.lblElenco.Name = "lblElenco"
+        Me.lblElenco.PaddingLeft = 10
+        Me.lblElenco.WordWrap = True
+        '
+        'ctrAnalisiVerifiche_Inerzia
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.Controls.Add(Me.tbl)
+        Me.Name = "ctrAnalisiVerifiche_Inerzia"
+        Me.tbl.ResumeLayout(False)
+        Me.tbl.PerformLayout()
+        Me.PanelUI.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Private WithEvents tbl As System.Windows.Forms.TableLayoutPanel
+    Private WithEvents PanelUI As Panel
+    Private WithEvents cmbUI As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents lblAnalisi As DevComponents.DotNetBar.LabelX
+    Private WithEvents lblTestoSoluzione As DevComponents.DotNetBar.LabelX
+    Private WithEvents lblSoluzione As DevComponents.DotNetBar.LabelX
+    Private WithEvents lblDescrizione As DevComponents.DotNetBar.LabelX
+    Private WithEvents lblElenco As DevComponents.DotNetBar.LabelX
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Partial Public Class clStampaL10_sf
+
+End Class

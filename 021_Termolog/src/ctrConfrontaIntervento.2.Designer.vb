@@ -1,0 +1,69 @@
+Partial Class ctrConfrontaIntervento
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents PanelStruttura As System.Windows.Forms.Panel
+    Friend WithEvents btnCreazioneRapida As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnLimiteNormativa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnContoTermico As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnTrasmittanzaUtente As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCappotto5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCappotto10 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCappotto15 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCappotto As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFinestraNormativa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFinestraContoTermico As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFinestraUtente As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDuplica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents PanelStruttura_Estensione As Windows.Forms.Panel
+    Friend WithEvents PanelTermicoFoto As Windows.Forms.Panel
+    Friend WithEvents ctrSCENARIO_RISC As ctrGestioneGeneratori
+    Friend WithEvents lblCentraleDaSostituire As System.Windows.Forms.Label
+    Friend WithEvents txtDescrizioneSostituzione As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents PanelInizio As Windows.Forms.Panel
+    Friend WithEvents cmbTipoIntervento As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PanelGeneratore As Windows.Forms.Panel
+    Friend WithEvents PanelSostGen_Centrale_2014 As Windows.Forms.Panel
+    Friend WithEvents PanelValvole As System.Windows.Forms.Panel
+    Friend WithEvents PanelSostPompe_Circolazione As System.Windows.Forms.Panel
+    Friend WithEvents PanelPellicole As System.Windows.Forms.Panel
+    Friend WithEvents PanelSchermature As System.Windows.Forms.Panel
+    Friend WithEvents PanelContabilizzazione As System.Windows.Forms.Panel
+    Friend WithEvents PanelUTA As System.Windows.Forms.Panel
+    Friend WithEvents PanelVentilazioneMeccanica As System.Windows.Forms.Panel
+    Friend WithEvents PanelBACS As System.Windows.Forms.Panel
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ColumnHeader5 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader6 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader3 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader4 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents PanelSimulazione As System.Windows.Forms.Panel
+    Friend WithEvents PanelTop As System.Windows.Forms.Panel
+    Friend WithEvents btnOrdina As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents chkOrdinaNome As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents chkOrdinaU As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelRelamping As Windows.Forms.Panel
+    Friend WithEvents PanelScheduling As Windows.Forms.Panel
+    Friend WithEvents cmbColore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents chkColore As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents ColumnHeader2 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader1 As DevComponents.AdvTree.ColumnHeader
+
+    Friend WithEvents CtrIMPIANTO_Distribuzione_FabbEl1 As ctrIMPIANTO_Distribuzione_FabbEl
+    Friend WithEvents lblSostPompe As System.Windows.Forms.Label
+    Friend WithEvents PanelSchermature_Dati As System.Windows.Forms.Panel
+    Friend WithEvents CtrConfronta_Schermature1 As ctrConfronta_Schermature
+    Friend WithEvents chkTutteFinestre As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PanelUTA_daSostituire As System.Windows.Forms.Panel
+    Friend WithEvents lblUTA_daSostituire As System.Windows.Forms.Label
+    Friend WithEvents CtrIMPIANTO_UTA1 As ctrIMPIANTO_UTA
+    Friend WithEvents lblContabilizzazione As System.Windows.Forms.Label
+    Friend WithEvents lblZRSchedule As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents CtrVentilazione1 As ctrVentilazione
+
+    Friend WithEvents PanelRinforzi As Windows.Forms.Panel
+End Class

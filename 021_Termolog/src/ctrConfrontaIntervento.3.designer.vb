@@ -1,0 +1,55 @@
+Partial Class ctrConfrontaIntervento
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents LinkLabelTravilog As System.Windows.Forms.LinkLabel
+    Friend WithEvents PicBoxTravilog As System.Windows.Forms.PictureBox
+    Friend WithEvents CtrBACS1 As Termolog.ctrBACS
+    Friend WithEvents PanelBACSCosto As System.Windows.Forms.Panel
+    Friend WithEvents PanelBACSTArga As System.Windows.Forms.Panel
+    Friend WithEvents btnBACS_Calcola As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnBACS_Classe As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnBACS_A As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBACS_B As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBACS_C As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBACS_D As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBACS_Normativa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelOpzioni_CalcoloArea As System.Windows.Forms.Panel
+    Friend WithEvents chkCappottoInterno As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents txtVarAreaLocali As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtVarAreaDisperdente As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents chkCalcolaArea As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Private WithEvents PanelSchermature_Estensione As System.Windows.Forms.Panel
+    Friend WithEvents ListViewSerramentiSchermature As System.Windows.Forms.ListView
+    Friend WithEvents chkSchermatureTutte As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents ctrTabellaCommi As Termolog.BonusFiscali.ctrViewTabellaCommi
+    Friend WithEvents PanelSostGen_Accumulo_2014 As System.Windows.Forms.Panel
+    Friend WithEvents chkAccumuloGeneratore As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LinkLabelAccumuloGeneratore As System.Windows.Forms.LinkLabel
+    Friend WithEvents PanelEsposizione As System.Windows.Forms.Panel
+    Friend WithEvents chkEsposizioneNW As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneW As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneSW As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneS As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneSE As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneE As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneNE As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEsposizioneN As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbEstensione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem9 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Friend WithEvents listaEstensione As System.Windows.Forms.CheckedListBox
+    Friend WithEvents CtrConfronta_Costi1 As Termolog.ctrConfronta_Costi
+    Friend WithEvents ExpandablePanelDescrizione As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents PanelColonnine As System.Windows.Forms.Panel
+    Friend WithEvents PanelBarriere As System.Windows.Forms.Panel
+    Friend WithEvents PanelVariante As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PanelIntervento As Panel
+End Class

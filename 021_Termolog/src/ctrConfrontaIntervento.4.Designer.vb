@@ -1,0 +1,59 @@
+Partial Class ctrConfrontaIntervento
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents PanelStatoDiFatto As System.Windows.Forms.Panel
+    Friend WithEvents chkEliminaStruttura As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkPerOrientamento As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkTutteStrutture As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents btnOpzioni As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblSDF As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblIntervento As DevComponents.DotNetBar.LabelX
+    Friend WithEvents tblIntervento As TableLayoutPanel
+
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents tblStatoDiFatto As TableLayoutPanel
+    Friend WithEvents PanelInterventoTop As Panel
+    Friend WithEvents btnDecretoEcobonus As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltra As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnFiltraParete As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraCopertura As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraPorta As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraPavimento As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraTerreno As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraSerramento As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraPonte As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraCassonetto As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltraSoffitto As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents lblProgetto As Label
+    Friend WithEvents btnProgettoSeleziona As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnProgettoApri As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnProgettoNuovo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX10 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX11 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX12 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblProgettoNuovo As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblProgettoSeleziona As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btnFinestraEcobonus As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelZNR As Panel
+    Friend WithEvents lblProgettoRaccolta As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btnProgettoRaccolta As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PanelChiusure As Panel
+    Friend WithEvents PanelChiusure_Dati As Panel
+    Friend WithEvents CtrConfronta_Chiusure1 As ctrConfronta_Chiusure
+    Private WithEvents PanelChiusure_Estensione As Panel
+    Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ListViewSerramentiChiusure As ListView
+    Friend WithEvents chkChiusureTutte As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents TipProgettoAvanzatoRaccolta As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents TipProgettoAvanzatoNuovo As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents TipProgettoAvanzato As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
+End Class

@@ -1,0 +1,57 @@
+Partial Class ctrGEN_Combustione
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents cmbB3_B15 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbF2 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbF3_F6 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbF7 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbSaltoTermicoF7 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblTMediaProva As System.Windows.Forms.Label
+    Friend WithEvents lblTITOLO As System.Windows.Forms.Label
+    Friend WithEvents ExpandablePanelArchivio As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelCaratteristicheGenerali As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelDettagliTecnici As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelPotenzeAusiliari As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelRendimentiCondensazione As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelPotenzaNominale As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelPotenzaIntermedia As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelPotenzaCaricoNullo As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelInstallazione As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelPerdite As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents pctComb As System.Windows.Forms.PictureBox
+    Friend WithEvents Label204 As System.Windows.Forms.Label
+    Friend WithEvents cmbF4 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label205 As System.Windows.Forms.Label
+    Friend WithEvents Label206 As System.Windows.Forms.Label
+    Friend WithEvents Label200 As System.Windows.Forms.Label
+    Friend WithEvents txtTeta_a_gn As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label196 As System.Windows.Forms.Label
+    Public WithEvents Label199 As System.Windows.Forms.Label
+    Friend WithEvents Label201 As System.Windows.Forms.Label
+    Friend WithEvents chkImponi_Teta_a_gn As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CtrGEN_DatiAggiuntiviDocumenti1 As ctrGEN_DatiAggiuntiviDocumenti
+    Friend WithEvents cmbCENED2_FunzionamentoFiamma As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label11 As Label
+    Friend WithEvents btnCircuitoGeneratoreUTA As Button
+    Friend WithEvents btnCircuitoAusiliarioGeneratore_GeneratoreAccumulo As Button
+    Friend WithEvents Label116 As Label
+    Friend WithEvents Label114 As Label
+    Friend WithEvents cmbB2AtmoAriaSoff As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents btnArchivioGeneratori As Button
+    Friend WithEvents cmbMetodoDiCalcolo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label122 As Label
+    Friend WithEvents chk31 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtCENED2_AnnoCostruzione As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents tipCombustibile As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipMetodoDiCalcolo As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents ExpandablePanelB2 As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelProspetto31 As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents FrameSemplificato As TableLayoutPanel
+    Friend WithEvents PanelPnSempW As System.Windows.Forms.Panel
+    Friend WithEvents PanelPnSempEta As System.Windows.Forms.Panel
+    Friend WithEvents PanelPnSempNominale As System.Windows.Forms.Panel
+    Friend WithEvents PanelPnSempMinMax As System.Windows.Forms.Panel
+    Friend WithEvents chkModulante As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PanelInstallazione_Semplificato As TableLayoutPanel
+End Class

@@ -1,0 +1,63 @@
+Partial Class ctrGestioneGeneratori
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ToolStrip_Confronta As System.Windows.Forms.ToolStrip
+    Friend WithEvents butNuovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents butModifica As System.Windows.Forms.ToolStripButton
+    Friend WithEvents butElimina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents btnDuplica As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnDown As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblDescrizione As System.Windows.Forms.Label
+    Friend WithEvents lblPriorità As System.Windows.Forms.Label
+    Friend WithEvents cmbPriorità As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ExpandablePanelServizioSI As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents cmb2014_SIW As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelW1 As System.Windows.Forms.Label
+    Friend WithEvents cmb2014_SIH As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelH As System.Windows.Forms.Label
+    Friend WithEvents cmb2014_Servizio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents ExpandablePanelGeneratori As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents txtNomeCentrale As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmb2014_PrioritaAcs As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblPrioritaAcs As System.Windows.Forms.Label
+    Friend WithEvents cmb2014_SIC As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelC As System.Windows.Forms.Label
+    Friend WithEvents cmbUTA As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkUTA As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PanelFunzionamentoGen As System.Windows.Forms.Panel
+    Friend WithEvents ToolStripSeparatorSF As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnComeSF As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PanelDescrizione As System.Windows.Forms.Panel
+    Friend WithEvents PanelFunzionamento As System.Windows.Forms.Panel
+    Friend WithEvents LabelFunz As System.Windows.Forms.Label
+    Friend WithEvents cmbPrioritàCT As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents AdvTree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents NodeConnector1 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents lblTipoC As System.Windows.Forms.Label
+    Friend WithEvents lblTipoH As System.Windows.Forms.Label
+    Friend WithEvents PanelElencoGeneratori As System.Windows.Forms.Panel
+    Friend WithEvents PanelServizioSI As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents PanelGeneratori As System.Windows.Forms.Panel
+    Friend WithEvents tipGeneratori As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipCollegamentoCentrale As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipGeneratori2 As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents cmbRipartizionePotenze As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkRipartisciImpianto As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblValoreRipartizionePotenze As System.Windows.Forms.Label
+    Friend WithEvents PanelRipartizione As System.Windows.Forms.Panel
+    Friend WithEvents lblUM As System.Windows.Forms.Label
+    Friend WithEvents txtValoreRipartizionePotenze As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents ToolStripSeparatorAccumulo As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents butAccumuloNuovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents butAccumuloModifica As System.Windows.Forms.ToolStripButton
+    Friend WithEvents butAccumuloElimina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ExpandablePanelComputo As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents PanelMite As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class ctrHOME_DatiGenerali
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ChkEdificioInCentroStorico As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEdificioPubblico As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents _Label1_2 As System.Windows.Forms.Label
+    Friend WithEvents pctCopertina As System.Windows.Forms.PictureBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtNCivico As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents txtAnnoCostruzione As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lblIntervento As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents txtIndirizzo As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents txtComune As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents LabelCalcoloZNR As System.Windows.Forms.Label
+    Public WithEvents LabelCalcoloCT As System.Windows.Forms.Label
+    Friend WithEvents PanelNorme2013_2012 As System.Windows.Forms.Panel
+    Friend WithEvents SFD As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents PanelCopertina As System.Windows.Forms.Panel
+    Friend WithEvents PanelRegistra As System.Windows.Forms.Panel
+    Friend WithEvents butANNULLA As System.Windows.Forms.Button
+    Friend WithEvents butREGISTRA As System.Windows.Forms.Button
+    Friend WithEvents LabelFiloFisso As System.Windows.Forms.Label
+    Friend WithEvents DTConcEdil As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents DTDataDIA As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents chkEseguiCalcoloProgetto_C As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEseguiCalcoloProgetto_H As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents StyleManagerAmbient1 As DevComponents.DotNetBar.StyleManagerAmbient
+    Public WithEvents lblCalcoloProgetto As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents chkEdificioEnergiaQuasiZero As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtCoordinateGISLat As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblCoordinateGIS As System.Windows.Forms.Label
+    Friend WithEvents DTVariante As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents lblCopertura_APE_Legge90 As System.Windows.Forms.Label
+    Friend WithEvents txtStruttura_ALTRO_APE_Legge90 As System.Windows.Forms.TextBox
+    Friend WithEvents lblStruttura_APE_Legge90 As System.Windows.Forms.Label
+    Friend WithEvents txtCopertura_ALTRO_APE_Legge90 As System.Windows.Forms.TextBox
+    Friend WithEvents lblCaratteristicheCostruttive_APE_Legge90 As System.Windows.Forms.Label
+    Friend WithEvents txtMotivazioneRilascio_ALTRO As System.Windows.Forms.TextBox
+    Friend WithEvents lblComuneCatastale As System.Windows.Forms.Label
+    Friend WithEvents txtCoordinateGISLon As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents TableLayoutPanelCoordinateGIS As System.Windows.Forms.TableLayoutPanel
+    Private WithEvents cmbIntervento As RensaTra.Controlli.LogicalHighlighted
+    Private WithEvents cmbFiloFisso As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbClassificazione As RensaTra.Controlli.LogicalHighlighted
+End Class

@@ -1,0 +1,57 @@
+Partial Class ctrHOME_DatiGenerali
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents chkS_Automatico As DevComponents.DotNetBar.Controls.CheckBoxX
+    Private WithEvents PanelRicavaGeometria As Panel
+    Private WithEvents PanelGeometria_Zona As Panel
+    Friend WithEvents txtS_Coperture_ZNR As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtS_Pavimento_ZNR As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtS_Parete_ZNR As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label35 As Label
+    Public WithEvents Label34 As Label
+    Friend WithEvents txtS_Coperture_Esterno As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label31 As Label
+    Public WithEvents Label33 As Label
+    Friend WithEvents txtS_Pavimento_Esterno As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label29 As Label
+    Public WithEvents Label30 As Label
+    Friend WithEvents txtS_Parete_Esterno As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblSuperficieTOT As DevComponents.DotNetBar.LabelX
+    Public WithEvents Label36 As Label
+    Friend WithEvents chkPontiAuto As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents ExpandablePanelInterevnto As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelIndirizzo As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelDIA As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandablePanelInterventi As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents TableLayoutPanelNorma As TableLayoutPanel
+    Private WithEvents cmbDecreto As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbLimiti As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents TableLayoutPanelImpostazioni As TableLayoutPanel
+    Public WithEvents lblCalcoloProgettoC As Label
+    Private WithEvents cmbMotivazioneRilascio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtComuneCatastale As TextBox
+    Private WithEvents cmbCopertura_APE_Legge90 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbStruttura_APE_Legge90 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbCostruttiva_APE_Legge90 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbTipoEdificio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PictureBoxUsoPubblico As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents PictureBoxPubblico As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents lblNormativa As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Button1 As Button
+    Public WithEvents Label2 As Label
+    Public WithEvents Label4 As Label
+    Public WithEvents Label5 As Label
+    Friend WithEvents ChkEdificioInZonaCompletamento As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PictureBoxAnaliticoterreno As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents lblNrUI As Label
+    Friend WithEvents txtNrUI As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents PictureBoxInterventoTuttiSerramenti As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents ChkInterventoTuttiSerramenti As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PictureBoxStrumentale As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents ChkEdificioStrumentale As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PictureBoxZonaCompletamento As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents PictureBoxCentroStorico As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents ChkIRPEF As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblSuperBonus As Label
+End Class

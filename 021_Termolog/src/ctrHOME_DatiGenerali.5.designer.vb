@@ -1,0 +1,53 @@
+Partial Class ctrHOME_DatiGenerali
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents chkSuperBonus As DevComponents.DotNetBar.Controls.CheckBoxX
+    Private WithEvents cmbTipoSuperBonus As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents lblTecnico As System.Windows.Forms.Label
+    Friend WithEvents lblDataRilascio As System.Windows.Forms.Label
+    Friend WithEvents DTRilascioCertificato As System.Windows.Forms.DateTimePicker
+    Friend WithEvents LookupCertificatore As TERMOLOG.Archivi.Lookup.ComboAnagrafica
+    Friend WithEvents lblInQualitàDi As System.Windows.Forms.Label
+    Private WithEvents cmbTipoCertificatore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtCAP As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents ExpandablePanelAnteOperam As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents PictureBoxVincolato As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents ChkEdificioVincolato As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PictureBoxNonMetanizzata As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents ChkAreaNonMetanizzata As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PanelLeft As System.Windows.Forms.Panel
+    Friend WithEvents PanelTAB As System.Windows.Forms.Panel
+    Friend WithEvents PanelCheckEdificio As System.Windows.Forms.Panel
+    Friend WithEvents PanelDescrizione As System.Windows.Forms.Panel
+    Friend WithEvents btnEdificio As System.Windows.Forms.Label
+    Friend WithEvents PanelCuscino As System.Windows.Forms.Panel
+    Friend WithEvents btnAllegati As System.Windows.Forms.Label
+    Friend WithEvents btnImpostazioni As System.Windows.Forms.Label
+    Friend WithEvents PanelAllega As System.Windows.Forms.Panel
+    Friend WithEvents PanelNorma As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanelPratica As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents chkAPE As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkDiagnosi As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkMillesimi As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkLegge10 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents btnCoordinateGIS As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnMapsIndirizzo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnMapsCoordinate As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCoordinateArchivio As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnMapsImmagine As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents cmbTipoAutorizzazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents lblTipoAutorizzazione As System.Windows.Forms.Label
+    Friend WithEvents ButtonX2 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonX3 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonX4 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents txtNConcedil As DevComponents.DotNetBar.Controls.TextBoxX
+End Class

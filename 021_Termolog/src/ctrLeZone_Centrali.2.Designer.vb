@@ -1,0 +1,51 @@
+Partial Class ctrLeZone_Centrali
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents SplitContainerMain As System.Windows.Forms.SplitContainer
+    Friend WithEvents AdvTree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents ColumnHeader1 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader2 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ElementStyle5 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents NodeConnector1 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents ElementStyle2 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents ElementStyle3 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents ElementStyle4 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents PanelRight As System.Windows.Forms.Panel
+    Friend WithEvents CtrGestioneGeneratori1 As Termolog.ctrGestioneGeneratori
+    Friend WithEvents Panel_Registra_Annulla As System.Windows.Forms.Panel
+    Friend WithEvents butANNULLA As System.Windows.Forms.Button
+    Friend WithEvents butREGISTRA As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents PanelArchivioGeneratori As System.Windows.Forms.Panel
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents txtCercaGenerale As System.Windows.Forms.TextBox
+    Friend WithEvents chkPreferiti As System.Windows.Forms.CheckBox
+    Friend WithEvents Node1 As DevComponents.AdvTree.Node
+    Friend WithEvents CircularProgress1 As DevComponents.DotNetBar.Controls.CircularProgress
+    Friend WithEvents AdvTree2 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents ColumnHeader7 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader9 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader10 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader11 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader3 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader12 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ElementStyle6 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents NodeConnector2 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle7 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents EliminaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrimaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DopoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmbTipoGeneratore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents NuovoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NuovoGeneratoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ExpandablePanelArchivio As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents btnPreferiti As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnArchivio As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnFiltro As DevComponents.DotNetBar.ButtonX
+End Class

@@ -1,0 +1,55 @@
+Partial Class ctrPompaDiCalore
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents gridPutile As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents PanelCOPGUERisc As System.Windows.Forms.Panel
+    Friend WithEvents gridCopGue As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents txtTMin As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.Panel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtTCutOffmin As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents gridPTU As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents gridAUX As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents lblTCutOffmin As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents txtNome As System.Windows.Forms.TextBox
+    Friend WithEvents lblGradi1 As System.Windows.Forms.Label
+    Friend WithEvents lblTipologia As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents PanelEndotermico As System.Windows.Forms.Panel
+    Friend WithEvents PanelSiEndotermico As System.Windows.Forms.Panel
+    Friend WithEvents lblPercentualeRecuperabile As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtPercentualeRecuperabile As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents chkEndotermico As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblSorgenteFredda As System.Windows.Forms.Label
+    Friend WithEvents txtTProgettoSorgenteFredda4 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda3 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda2 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda1 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda0 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblTProgettoSorgenteFredda11 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda10 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda9 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda8 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda7 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda6 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda5 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda4 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda3 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda2 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda1 As System.Windows.Forms.Label
+    Friend WithEvents lblTProgettoSorgenteFredda0 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents lblGradi2 As System.Windows.Forms.Label
+    Friend WithEvents txtTProgettoSorgenteFredda11 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda10 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda9 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtTProgettoSorgenteFredda8 As RensaTra.Controlli.LogicalTextBox
+End Class

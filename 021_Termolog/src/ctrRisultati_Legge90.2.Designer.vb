@@ -1,0 +1,53 @@
+Partial Class ctrRisultati_Legge90
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents cmbUI_IndiciDiPrestazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents TabRISULTATI_GRIGLIA_CALCOLO As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents CtrIndiciERendimenti1 As ctrIndiciERendimenti
+    Friend WithEvents TabRISULTATI_INVOLUCRO As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents LinkLabel4 As LinkLabel
+    Friend WithEvents LinkLabel3 As LinkLabel
+    Friend WithEvents LinkLabel1 As LinkLabel
+    Friend WithEvents TabRISULTATI_APE_convenevlarix As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents Label35 As Label
+    Friend WithEvents Panel_Vuoto As Panel
+    Friend WithEvents SplitContainer90 As SplitContainer
+    Friend WithEvents Panel_90 As Panel
+    Friend WithEvents Grid90 As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents ToolStrip_Grid90 As ToolStrip
+    Friend WithEvents btnEsporta_Grid90 As ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents btnStampa_Grid90 As ToolStripButton
+    Friend WithEvents PanelErrori_ApriChiudi As Panel
+    Friend WithEvents PanelErrori As Panel
+    Friend WithEvents GridErrori As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents TabRISULTATI_GENERAZIONE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabRISULTATI_Consip As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabRISULTATI_FirmaEnergetica As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents PanelWarning As Panel
+    Friend WithEvents LinkLabel2 As LinkLabel
+    Friend WithEvents Label7 As Label
+    Friend WithEvents StyleManagerAmbient1 As DevComponents.DotNetBar.StyleManagerAmbient
+    Friend WithEvents TabRISULTATI_Condominio As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents ImageList2 As ImageList
+    Friend WithEvents PanelUI_IndiciPrestazione As Panel
+    Friend WithEvents PanelRisultati As Panel
+    Friend WithEvents PanelProgress As Panel
+    Friend WithEvents btnAnnullaCalcolo As Button
+    Friend WithEvents lblTitolo As Label
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents lblStato As Label
+    Friend WithEvents TabControlAdvRISULTATI As Syncfusion.Windows.Forms.Tools.TabControlAdv
+    Friend WithEvents TabRISULTATI_CERTIFICAZIONE_PrincipaliRISULTATI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents panelNuoviRisultati As Panel
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents panelFoglioRisultati As Panel
+    Friend WithEvents panelNavigazioneFoot As Panel
+    Friend WithEvents llAvantiFoot As LinkLabel
+    Friend WithEvents llIndietroFoot As LinkLabel
+    Friend WithEvents lblNumPaginaFoot As DevComponents.DotNetBar.LabelX
+    Friend WithEvents panelNavigazioneHead As Panel
+    Friend WithEvents lblNumPaginaHead As DevComponents.DotNetBar.LabelX
+End Class

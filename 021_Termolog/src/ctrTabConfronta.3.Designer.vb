@@ -1,0 +1,53 @@
+Partial Class ctrTabConfronta
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents StepProgress As global.TERMOLOG.Strumenti.ctrStepProgress
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents TabConfrontaConfronta As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents CtrConfrontaConfronta1 As Termolog.ctrConfrontaConfronta
+    Friend WithEvents TabVAN As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabEcoBonus As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents CtrRisultatiEcoBonus As Termolog.ctrRisultatiEcoBonus
+    Friend WithEvents AdvTree2 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents NodeConnector2 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle2 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnEspandiTutto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnComprimiTutto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEspandiSoloSelezione As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabAPEconvenevlarix As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents CtrRisultati_APE_Convenevlarix1 As Termolog.ctrRisultati_APE_Convenevlarix
+    Friend WithEvents CtrRisultati_RisparmioEP1 As Termolog.ctrRisultati_RisparmioEP
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents BtnMostraNascondiComputo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents TabRisparmioEP As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents CtrRisultati_RisparmioSemplificato1 As Termolog.ctrRisultati_RisparmioSemplificato
+    Friend WithEvents cmbOrdina As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem9 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem11 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem12 As DevComponents.Editors.ComboItem
+    Friend WithEvents btnInverti As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnContraiTutto As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnEspandi_Tutto As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PanelRisparmio_SottoTab As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents PanelSceltaScenario As System.Windows.Forms.Panel
+    Friend WithEvents cmbMostraUnoScenario As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents SymbolBox2 As DevComponents.DotNetBar.Controls.SymbolBox
+    Friend WithEvents SymbolBox1 As DevComponents.DotNetBar.Controls.SymbolBox
+    Friend WithEvents SymbolBox4 As DevComponents.DotNetBar.Controls.SymbolBox
+    Friend WithEvents SymbolBox3 As DevComponents.DotNetBar.Controls.SymbolBox
+End Class

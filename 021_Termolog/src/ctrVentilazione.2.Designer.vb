@@ -1,0 +1,53 @@
+Partial Class ctrVentilazione
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Panel_Diretta_Immissione_Estrazione_10 As System.Windows.Forms.Panel
+    Friend WithEvents cmbZNR_Serra_Diretta As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkFlussoEspulsoAmbienteNon_Diretta As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PictureBoxFreeCooling As System.Windows.Forms.PictureBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Panel_qve_sup_5 As System.Windows.Forms.Panel
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents txtqve_sup As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents PanelTipoSensore As System.Windows.Forms.Panel
+    Friend WithEvents cmbTipoSensore2 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTipoSensore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkFreeCooling As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbTipologiaDiffusore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Panel_qve_ext_6 As System.Windows.Forms.Panel
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents txtqve_ext As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmbFunzionamentoVentilatori As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents PanelPreRISCPreRAFF_9 As System.Windows.Forms.Panel
+    Friend WithEvents PanelTFlussoAria As System.Windows.Forms.Panel
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents txtT_ImmissioneFlussoAriah As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents lblT_ImmissioneFlussoAria As System.Windows.Forms.Label
+    Friend WithEvents chkFlussoAria As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PanelEtahru_eff_7 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox_Etahrueff As System.Windows.Forms.PictureBox
+    Public WithEvents Label58 As System.Windows.Forms.Label
+    Public WithEvents Label59 As System.Windows.Forms.Label
+    Public WithEvents txtEtahru_eff As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents chkPresenteSistemaControlloPortata As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel_qve_night As System.Windows.Forms.Panel
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents txtqve_night As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipologiaVentilazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PanelImpiantoMistoAriaAcqua_3 As System.Windows.Forms.Panel
+    Friend WithEvents cmbDescrizioneImpiantoMisto As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkImpiantoMistoAriaAcqua As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PictureBox_DescrizioneImpiantoMisto As System.Windows.Forms.PictureBox
+    Public WithEvents txtNome As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,62 @@
+Partial Class ctrVentilazione
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents cmbUM As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbUM2 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblqvesupmax As System.Windows.Forms.Label
+    Public WithEvents lblqveextmax As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LogicalTipBox1 As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents LogicalTipBox2 As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents LogicalTipBox3 As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents LogicalTipBox4 As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents pctServizio As System.Windows.Forms.PictureBox
+    Friend WithEvents PanelTop_PortataDirettaMeccanica As System.Windows.Forms.Panel
+    Friend WithEvents cmbTipoVent As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PanelVent_Aux As System.Windows.Forms.Panel
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents txtVentAux As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents chkPresente_PortataDiretta As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LinkLabel_INDIRETTE As System.Windows.Forms.Button
+    Friend WithEvents chkPresenti_PortateIndirette As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents Label49 As System.Windows.Forms.Label
+    Public WithEvents Label70 As System.Windows.Forms.Label
+    Public WithEvents txtA As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents pctImponi As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents PanelImponiPortateAriaIndici As System.Windows.Forms.Panel
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents txtfve_t_k As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Public WithEvents Label27 As System.Windows.Forms.Label
+    Public WithEvents Label28 As System.Windows.Forms.Label
+    Public WithEvents Label29 As System.Windows.Forms.Label
+    Public WithEvents Label30 As System.Windows.Forms.Label
+    Public WithEvents txtIndiceAffollamento As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents txtNBase As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents txtQos As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents txtQop As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents chkImponiPortateAriaIndici As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel_2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_8 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_11 As System.Windows.Forms.Panel
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+
+    Friend WithEvents PanelTop_TipoPortataDiretta As Panel
+    Friend WithEvents PanelTop_FlussiAmbConfinanti As Panel
+    Friend WithEvents PanelTop_PortatePersonalizzate As Panel
+    Friend WithEvents Panel6 As Panel
+    Public WithEvents lblTitolo As Label
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel1 As Panel
+End Class

@@ -1,0 +1,56 @@
+Partial Class ctrZONA_2013
+    Inherits System.Windows.Forms.UserControl
+
+    Public WithEvents Label40 As System.Windows.Forms.Label
+    Public WithEvents txtCapacitaTermica_11300 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents cmbIntonaco_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbIsolamento_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbParetiEsterne_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbPavimenti_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbNPiani_11300 As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents Label39 As System.Windows.Forms.Label
+    Public WithEvents Label38 As System.Windows.Forms.Label
+    Public WithEvents Label37 As System.Windows.Forms.Label
+    Public WithEvents Label36 As System.Windows.Forms.Label
+    Public WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents PanelGeometria_Zona As System.Windows.Forms.Panel
+    Public WithEvents Label103 As System.Windows.Forms.Label
+    Public WithEvents txtHMediaLorda_Zona As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents txtHMediaNetta_Zona As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents Label95 As System.Windows.Forms.Label
+    Public WithEvents Label100 As System.Windows.Forms.Label
+    Public WithEvents txtVNetto_Zona As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents txtSupLorda_Zona As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents Label93 As System.Windows.Forms.Label
+    Public WithEvents txtVLordo_Zona As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents txtSupUtile_Zona As RensaTra.Controlli.LogicalHighlighted
+    Public WithEvents _Label1_24 As System.Windows.Forms.Label
+    Public WithEvents _Label1_8 As System.Windows.Forms.Label
+    Friend WithEvents chkRicavaDimensioniGrafica As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkPresenteRAFFRESCAMENTO As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents lblUmidificazione As System.Windows.Forms.Label
+    Friend WithEvents chkPresenteDeumidificazione As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkPresenteUmidificazione As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents lblPresenteRaffrescamento As System.Windows.Forms.Label
+    Public WithEvents lblPresenteACS As System.Windows.Forms.Label
+    Friend WithEvents ExpandablePanel_ZONA_DatiGenerali As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents cmbUnitaImmobiliare As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbSubClassificazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbClassificazione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents butRisultati As System.Windows.Forms.Button
+    Public WithEvents _Label1_0 As System.Windows.Forms.Label
+    Public WithEvents txtDescrizione_Zona As System.Windows.Forms.TextBox
+    Public WithEvents lblSubClassificazione As System.Windows.Forms.Label
+    Public WithEvents lblClassificazione As System.Windows.Forms.Label
+    Public WithEvents lblUI As System.Windows.Forms.Label
+    Friend WithEvents ExpandablePanel_ZONA_Servizi As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents chkPresenteACS As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents RadioUmDeum_Dettagliato As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents RadioUmDeum_Semplificato As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbUmDeum_TipoAttivita As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents lblUMPortataMassica As System.Windows.Forms.Label
+    Friend WithEvents lblPortataMassica As System.Windows.Forms.Label
+    Friend WithEvents txtPortataMassica As RensaTra.Controlli.LogicalTextBox
+End Class

@@ -1,0 +1,61 @@
+Partial Class ctrZONA_Emissione_2013
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ListViewPortate As DevComponents.DotNetBar.Controls.ListViewEx
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents PanelAusiliariElettrici_Aria_Umidificazione As System.Windows.Forms.Panel
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents txtGH2O As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Public WithEvents txtWind As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Public WithEvents txtWdir As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents PanelTemperature_Idronico As System.Windows.Forms.Panel
+    Friend WithEvents PanelFiEDes As System.Windows.Forms.Panel
+    Private WithEvents cmbDescrizione_Minore4 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbDescrizione_Maggiore4 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbHLocale_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbPortataAria_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents cmbVentilatore_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Private WithEvents ExpandablePanel_H As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents ExpandablePanel_AusiliariElettrici As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents ExpandablePanel_TerminaliEmissione As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents ExpandablePanel_PortateAria As DevComponents.DotNetBar.ExpandablePanel
+    Private WithEvents cmbSerieParallelo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblDeltaTeta_des As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents PanelAux As System.Windows.Forms.Panel
+    Friend WithEvents tipApplicaTutte As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tip11300 As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents tipStrutture As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents lblStrutture As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents lblTerminali As RensaTra.Controlli.LogicalHighlighted
+    Friend WithEvents tipPortateVentilazione As RensaTra.Controlli.LogicalTipBox
+    Friend WithEvents LinkDeseleziona As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkSeleziona As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnCopiaTerminaliDa As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TipTerminali As RensaTra.Controlli.LogicalTipBox
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents PanelNav As System.Windows.Forms.Panel
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents btnNext As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnPrevious As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnCopia_SistemaEmissione As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents btnCopia_Aux As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents btnCopia_Terminali As DevComponents.DotNetBar.ButtonX
+
+End Class

@@ -1,0 +1,101 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ctrcombo_text
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctrcombo_text))
+        Me.lblTitolo = New System.Windows.Forms.Label()
+        Me.lbldescrizione = New System.Windows.Forms.Label()
+        Me.txtbox = New System.Windows.Forms.TextBox()
+        Me.btnarchivio = New System.Windows.Forms.Button()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.combo = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'lblTitolo
+        '
+        resources.ApplyResources(Me.lblTitolo, "lblTitolo")
+        Me.TableLayoutPanel1.SetColumnSpan(Me.lblTitolo, 2)
+        Me.lblTitolo.Name = "lblTitolo"
+        '
+        'lbldescrizione
+        '
+        resources.ApplyResources(Me.lbldescrizione, "lbldescrizione")
+        Me.lbldescrizione.Name = "lbldescrizione"
+        '
+        'txtbox
+        '
+        Me.txtbox.AcceptsTab = True
+        Me.TableLayoutPanel1.SetColumnSpan(Me.txtbox, 2)
+        resources.ApplyResources(Me.txtbox, "txtbox")
+        Me.txtbox.Name = "txtbox"
+        '
+        'btnarchivio
+        '
+        resources.ApplyResources(Me.btnarchivio, "btnarchivio")
+        Me.btnarchivio.FlatAppearance.BorderColor = System.Drawing.Color.Silver
+        Me.btnarchivio.Image = My.Resources.Resources.search_glyph
+        Me.btnarchivio.Name = "btnarchivio"
+        Me.btnarchivio.UseVisualStyleBackColor = True
+        '
+        'TableLayoutPanel1
+        '
+        resources.ApplyResources(Me.TableLayoutPanel1, "TableLayoutPanel1")
+        Me.TableLayoutPanel1.Controls.Add(Me.combo, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.lblTitolo, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.txtbox, 0, 3)
+        Me.TableLayoutPanel1.Controls.Add(Me.btnarchivio, 1, 2)
+        Me.TableLayoutPanel1.Controls.Add(Me.lbldescrizione, 0, 2)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        '
+        'combo
+        '
+        resources.ApplyResources(Me.combo, "combo")
+        Me.TableLayoutPanel1.SetColumnSpan(Me.combo, 2)
+        Me.combo.DisplayMember = "Text"
+        Me.combo.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.combo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.combo.FormattingEnabled = True
+        Me.combo.Name = "combo"
+        Me.combo.Style = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
+        '
+        'ctrcombo_text
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Name = "ctrcombo_text"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.TableLayoutPanel1.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents lblTitolo As Label
+    Friend WithEvents lbldescrizione As Label
+    Friend WithEvents txtbox As TextBox
+    Friend WithEvents btnarchivio As Button
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents combo As DevComponents.DotNetBar.Controls.ComboBoxEx
+End Class

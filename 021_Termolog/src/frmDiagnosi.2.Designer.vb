@@ -1,0 +1,55 @@
+Partial Class frmDiagnosi
+    Inherits DevComponents.DotNetBar.RibbonForm
+
+    Friend WithEvents RibbonControl1 As DevComponents.DotNetBar.RibbonControl
+    Friend WithEvents RibbonPanelHome As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBarHome_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonBarDiagnosi_Esporta As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnDiagnosi_Esporta As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDiagnosi_Stampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarHome_File As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonPanelFirma As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonPanelDiagnosi As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonPanelBollette As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonPanelScenari As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents TAB_Home As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents TAB_Scenari As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents TAB_Bollette As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents TAB_Diagnosi As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents TAB_Firma As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonBarFirma_Strumenti As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnFirma_Esporta As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarFirma_File As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnFirma_Aggiungi As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFirma_Duplica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFirma_Elimina As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarFirma_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnFirma_Stampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarConfronta_Strumenti As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnConfronta_Modifica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_Elimina As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_Duplica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarBollette_Strumenti As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnBollette_Stampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBollette_Esporta As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarBolette_Registra As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnBollette_Aggiungi As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBollette_Modifica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBollette_Duplica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBollette_Elimina As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarConfronta_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonBarConfronta_Calcola As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnConfronta_Calcola As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarBollette_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonPanelZone As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents TAB_Zone As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonBarZone_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonBarZone_Esporta As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents CtrDiagnosi1 As ctrDiagnosi
+    Friend WithEvents CtrZone1 As ctrZone
+    Friend WithEvents CtrConfronta1 As ctrTabConfronta
+    Friend WithEvents btnZone_Esporta As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnZone_Stampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarDiagnosi_Calcolo As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnDiagnosi_Calcola As DevComponents.DotNetBar.ButtonItem
+End Class

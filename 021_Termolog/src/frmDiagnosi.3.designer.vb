@@ -1,0 +1,51 @@
+Partial Class frmDiagnosi
+    Inherits DevComponents.DotNetBar.RibbonForm
+
+    Friend WithEvents RibbonBarDiagnosi_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnBollette_Nuovo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFirma_Nuovo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ItemContainerComboUI As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents LabelItem2 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents cmbEI As DevComponents.DotNetBar.ComboBoxItem
+    Friend WithEvents TextControl1 As TXTextControl.TextControl
+    Friend WithEvents TextControl2 As TXTextControl.TextControl
+    Friend WithEvents btnManuale As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnVideoTutorial As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_Raccolta As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnConfronta_Modifica15459 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnConfronta_Nuovo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_NuovoREN1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_NuovoREN2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_NuovoREN3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_NuovoREN4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_NuovoREN5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_NuovoREN6 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_Nuovo15459 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonBarConfronta_Stampa As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnConfronta_Stampa As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnConfronta_Stampa15459 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnConfronta_Wizard As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents CtrHome As ctrHomeDiagnosi
+    Private WithEvents RibbonBarRelazione_VENT As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnRelazione_VENT_NOimpianto As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonBarRelazione_ILL As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnRelazione_ILL_NOimpianto As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonBarRelazione_ACS As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnRelazione_ACS_NOimpianto As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonBarRelazione_RAFF As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnRelazione_RAFF_NOimpianto As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonBarRelazione_TRA As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnRelazione_TRA_NOimpianto As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_Normalizza As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnConfronta_Esporta As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarZone_Copia As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnZone_CopiaProfilo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnZone_CopiaRicambi As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnZone_CopiaApporti As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnZone_CopiaFabbisogno As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanelStampa As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBarStampa_Last As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonBarStampa_Strumenti As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnStampa_Salva As DevComponents.DotNetBar.ButtonItem
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmDispersioni
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents PanelGriglia As System.Windows.Forms.Panel
+    Friend WithEvents gridDispersioni As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents PanelAttesa As System.Windows.Forms.Panel
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents PanelGriglia_Top As System.Windows.Forms.Panel
+    Friend WithEvents lblTitolo As System.Windows.Forms.Label
+    Friend WithEvents btnAggiorna As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents AdvTreeProgetto As DevComponents.AdvTree.AdvTree
+    Friend WithEvents NodeConnector2 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle2 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents btnApriChiudi As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents SplitContainerFiltro As System.Windows.Forms.SplitContainer
+    Friend WithEvents PanelAbaco As System.Windows.Forms.Panel
+    Friend WithEvents PanelAbaco_Filtro As System.Windows.Forms.Panel
+    Friend WithEvents btnSuperFiltro As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnGruppo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnGruppo_Tutto As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnOrienta_Tutto As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltro_Edificio As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_N As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_S As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_E As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_W As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_NE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_NW As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_SE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_SW As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnOrienta_Nullo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnEspandiTutto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnComprimiTutto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEspandiSoloSelezione As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents PanelMain As System.Windows.Forms.Panel
+    Friend WithEvents PanelTAB2 As System.Windows.Forms.Panel
+    Friend WithEvents PanelTAB1 As System.Windows.Forms.Panel
+    Friend WithEvents btnFiltro_UI As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltro_Zone As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFiltro_Locali As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents grigliaAbaco As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents btnStrutture As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnStrutture_Tutti As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnEsporta As DevComponents.DotNetBar.ButtonX
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' No code of its own; layout and picture come from resources.
+''' </summary>
+Public Class frmFinestraImmagine
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmImportaDispersioniExcel
+    Inherits RensaTra.LogicalForm
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmStampaDiagnosi
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents llAggiungiRilievoImpianto As System.Windows.Forms.LinkLabel
+    Friend WithEvents PictureBoxRilievoImpianto As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDidascaliaRilievoImpianto As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents LabelPctRilievoImpianto As System.Windows.Forms.Label
+    Friend WithEvents clbScenari As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chkCapitolo8 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCapitolo7 As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel7 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel8 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents pagLocalizzazione As DevComponents.DotNetBar.WizardPage
+    Friend WithEvents PanelLocalizzazione As System.Windows.Forms.Panel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents PanelImgEdificio As System.Windows.Forms.Panel
+    Friend WithEvents pctCopertina As System.Windows.Forms.PictureBox
+    Friend WithEvents lblDescrizioneContesto As System.Windows.Forms.Label
+    Friend WithEvents txtDescrizioneContesto As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents LabelPctLocalizzazione As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBoxLocalizzazione As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDidascaliaLocalizzazione As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents llRimuoviLocalizzazione As System.Windows.Forms.LinkLabel
+    Friend WithEvents llAggiungiLocalizzazione As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ListBoxLocalizzazione As System.Windows.Forms.ListBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtLocalizzazioneContestoUrb As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents llCaricaScatti3D As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelPctRilievoEdificio As System.Windows.Forms.Label
+    Friend WithEvents llRimuoviRilievoEdificio As System.Windows.Forms.LinkLabel
+    Friend WithEvents llAggiungiRilievoEdificio As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ListBoxRilievoEdificio As System.Windows.Forms.ListBox
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBoxRilievoEdificio As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDidascaliaRilievoEdificio As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtDescrizioneInvolucro As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents btnElimina_copertina As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnNuova_copertina As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmbScenarioDaRealizzare As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LogicalLabel4 As RensaTra.Controlli.LogicalLabel
+    Friend WithEvents chkRelazioneBreve As CheckBox
+    Friend WithEvents chkSalvaImmagini As CheckBox
+    Friend WithEvents butStile As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents FontDialog1 As FontDialog
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents ExpandablePanelDocumenti As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Panel6 As Panel
+    Friend WithEvents chkAllPontiTermiciInt As CheckBox
+    Friend WithEvents chkAllStruttVersoTerrInt As CheckBox
+End Class

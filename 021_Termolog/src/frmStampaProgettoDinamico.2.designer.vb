@@ -1,0 +1,57 @@
+Partial Class frmStampaProgettoDinamico
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents AdvTree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents NodeConnector1 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents Wizard1 As DevComponents.DotNetBar.Wizard
+    Friend WithEvents pagInfoGenerali As DevComponents.DotNetBar.WizardPage
+    Friend WithEvents PanelDatiGenerali As System.Windows.Forms.Panel
+    Friend WithEvents btnElimina_copertina As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnNuova_copertina As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents PanelImgEdificio As System.Windows.Forms.Panel
+    Friend WithEvents pctCopertina As System.Windows.Forms.PictureBox
+    Friend WithEvents lblDescrizioneContesto As System.Windows.Forms.Label
+    Friend WithEvents txtDescrizioneContesto As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents ButRedattore As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButCommittente As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblDescrizioneDiagnosi As System.Windows.Forms.Label
+    Friend WithEvents txtDescrizioneDiagnosi As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtRedattore As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtCommittente As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents lblRedattore As RensaTra.Controlli.LogicalLabel
+    Friend WithEvents lblCommittente As RensaTra.Controlli.LogicalLabel
+    Friend WithEvents pagLocalizzazione As DevComponents.DotNetBar.WizardPage
+    Friend WithEvents PanelLocalizzazione As System.Windows.Forms.Panel
+    Friend WithEvents LabelPctLocalizzazione As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBoxLocalizzazione As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDidascaliaLocalizzazione As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents llRimuoviLocalizzazione As LinkLabel
+    Friend WithEvents llAggiungiLocalizzazione As LinkLabel
+    Friend WithEvents Label10 As Label
+    Friend WithEvents ListBoxLocalizzazione As ListBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtLocalizzazioneContestoUrb As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents pagInvolucro As DevComponents.DotNetBar.WizardPage
+    Friend WithEvents PanelInvolucro As System.Windows.Forms.Panel
+    Friend WithEvents llCaricaScatti3D As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelPctRilievoEdificio As System.Windows.Forms.Label
+    Friend WithEvents llRimuoviRilievoEdificio As System.Windows.Forms.LinkLabel
+    Friend WithEvents llAggiungiRilievoEdificio As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ListBoxRilievoEdificio As System.Windows.Forms.ListBox
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBoxRilievoEdificio As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDidascaliaRilievoEdificio As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtDescrizioneInvolucro As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents pageImpianto As DevComponents.DotNetBar.WizardPage
+    Friend WithEvents PanelImpianto As System.Windows.Forms.Panel
+    Friend WithEvents LabelPctRilievoImpianto As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxRilievoImpianto As System.Windows.Forms.PictureBox
+    Friend WithEvents txtDidascaliaRilievoImpianto As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents llRimuoviRilievoImpianto As System.Windows.Forms.LinkLabel
+    Friend WithEvents llAggiungiRilievoImpianto As System.Windows.Forms.LinkLabel
+End Class

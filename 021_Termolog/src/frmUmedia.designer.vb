@@ -1,0 +1,289 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmUmedia
+    Inherits RensaTra.LogicalForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmUmedia))
+        Dim GridBaseStyle1 As Syncfusion.Windows.Forms.Grid.GridBaseStyle = New Syncfusion.Windows.Forms.Grid.GridBaseStyle()
+        Dim GridBaseStyle2 As Syncfusion.Windows.Forms.Grid.GridBaseStyle = New Syncfusion.Windows.Forms.Grid.GridBaseStyle()
+        Dim GridBaseStyle3 As Syncfusion.Windows.Forms.Grid.GridBaseStyle = New Syncfusion.Windows.Forms.Grid.GridBaseStyle()
+        Dim GridBaseStyle4 As Syncfusion.Windows.Forms.Grid.GridBaseStyle = New Syncfusion.Windows.Forms.Grid.GridBaseStyle()
+        Dim GridCellInfo1 As Syncfusion.Windows.Forms.Grid.GridCellInfo = New Syncfusion.Windows.Forms.Grid.GridCellInfo()
+        Dim GridCellInfo2 As Syncfusion.Windows.Forms.Grid.GridCellInfo = New Syncfusion.Windows.Forms.Grid.GridCellInfo()
+        Dim GridCellInfo3 As Syncfusion.Windows.Forms.Grid.GridCellInfo = New Syncfusion.Windows.Forms.Grid.GridCellInfo()
+        Me.RibbonBarMain = New DevComponents.DotNetBar.RibbonBar()
+        Me.btnEsportaXLS = New DevComponents.DotNetBar.ButtonItem()
+        Me.btnStampa = New DevComponents.DotNetBar.ButtonItem()
+        Me.btnPrev = New DevComponents.DotNetBar.ButtonItem()
+        Me.btnNext = New DevComponents.DotNetBar.ButtonItem()
+        Me.btnTop = New DevComponents.DotNetBar.ButtonItem()
+        Me.cmbUI = New DevComponents.DotNetBar.ComboBoxItem()
+        Me.cmbTipologia = New DevComponents.DotNetBar.ComboBoxItem()
+        Me.btnEsportaDOC = New DevComponents.DotNetBar.ButtonItem()
+        Me.StepProgress = New TERMOLOG.Strumenti.ctrStepProgress()
+        Me.PanelRisultati = New RensaTra.Controlli.PanelNoScrollOnFocus()
+        Me.GridControlRisultati = New Syncfusion.Windows.Forms.Grid.GridControl()
+        Me.ChartJS = New TERMOLOG.Strumenti.Chart.ctrChartJS()
+        Me.Line1 = New DevComponents.DotNetBar.Controls.Line()
+        Me.SuperTooltip1 = New DevComponents.DotNetBar.SuperTooltip()
+        Me.PanelRisultati.SuspendLayout()
+        CType(Me.GridControlRisultati, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'RibbonBarMain
+        '
+        Me.RibbonBarMain.AutoOverflowEnabled = True
+        Me.RibbonBarMain.BackColor = System.Drawing.Color.White
+        Me.RibbonBarMain.BackgroundMouseOverStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBarMain.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBarMain.ContainerControlProcessDialogKey = True
+        resources.ApplyResources(Me.RibbonBarMain, "RibbonBarMain")
+        Me.RibbonBarMain.DragDropSupport = True
+        Me.RibbonBarMain.ForeColor = System.Drawing.Color.White
+        Me.RibbonBarMain.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnEsportaXLS, Me.btnStampa, Me.btnPrev, Me.btnNext, Me.btnTop, Me.cmbUI, Me.cmbTipologia, Me.btnEsportaDOC})
+        Me.RibbonBarMain.LicenseKey = "F962CEC7-CD8F-4911-A9E9-CAB39962FC1F"
+        Me.RibbonBarMain.Name = "RibbonBarMain"
+        Me.RibbonBarMain.Style = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
+        Me.RibbonBarMain.TitleStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBarMain.TitleStyleMouseOver.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBarMain.TitleVisible = False
+        '
+        'btnEsportaXLS
+        '
+        Me.btnEsportaXLS.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
+        Me.btnEsportaXLS.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
+        Me.btnEsportaXLS.Name = "btnEsportaXLS"
+        resources.ApplyResources(Me.btnEsportaXLS, "btnEsportaXLS")
+        Me.btnEsportaXLS.SubItemsExpandWidth = 14
+        Me.btnEsportaXLS.Symbol = "57697"
+        Me.btnEsportaXLS.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btnEsportaXLS.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        '
+        'btnStampa
+        '
+        Me.btnStampa.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
+        Me.btnStampa.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
+        Me.btnStampa.Name = "btnStampa"
+        resources.ApplyResources(Me.btnStampa, "btnStampa")
+        Me.btnStampa.SubItemsExpandWidth = 14
+        Me.btnStampa.Symbol = "59565"
+        Me.btnStampa.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btnStampa.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        '
+        'btnPrev
+        '
+        Me.btnPrev.BeginGroup = True
+        Me.btnPrev.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
+        Me.btnPrev.Name = "btnPrev"
+        Me.btnPrev.SubItemsExpandWidth = 14
+        Me.btnPrev.Symbol = "58132"
+        Me.btnPrev.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btnPrev.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        resources.ApplyResources(Me.btnPrev, "btnPrev")
+        '
+        'btnNext
+        '
+        Me.btnNext.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
+        Me.btnNext.Name = "btnNext"
+        Me.btnNext.SubItemsExpandWidth = 14
+        Me.btnNext.Symbol = "58828"
+        Me.btnNext.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btnNext.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        resources.ApplyResources(Me.btnNext, "btnNext")
+        '
+        'btnTop
+        '
+        Me.btnTop.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
+        Me.btnTop.Name = "btnTop"
+        Me.btnTop.SubItemsExpandWidth = 14
+        Me.btnTop.Symbol = "57946"
+        Me.btnTop.SymbolColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btnTop.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
+        resources.ApplyResources(Me.btnTop, "btnTop")
+        '
+        'cmbUI
+        '
+        Me.cmbUI.ComboWidth = 300
+        Me.cmbUI.DropDownHeight = 106
+        Me.cmbUI.ItemHeight = 19
+        Me.cmbUI.Name = "cmbUI"
+        Me.cmbUI.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.cmbUI.WatermarkFont = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Italic)
+        resources.ApplyResources(Me.cmbUI, "cmbUI")
+        '
+        'cmbTipologia
+        '
+        Me.cmbTipologia.ComboWidth = 300
+        Me.cmbTipologia.DropDownHeight = 106
+        Me.cmbTipologia.ItemHeight = 19
+        Me.cmbTipologia.Name = "cmbTipologia"
+        Me.cmbTipologia.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.cmbTipologia.WatermarkFont = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Italic)
+        resources.ApplyResources(Me.cmbTipologia, "cmbTipologia")
+        '
+        'btnEsportaDOC
+        '
+        Me.btnEsportaDOC.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
+        Me.btnEsportaDOC.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
+        Me.btnEsportaDOC.Name = "btnEsportaDOC"
+        resources.ApplyResources(Me.btnEsportaDOC, "btnEsportaDOC")
+        Me.btnEsportaDOC.SubItemsExpandWidth = 14
+        Me.btnEsportaDOC.Visible = False
+        '
+        'StepProgress
+        '
+        Me.StepProgress.BackColor = System.Drawing.Color.White
+        Me.StepProgress.CurrentStep = 0
+        resources.ApplyResources(Me.StepProgress, "StepProgress")
+        Me.StepProgress.MaxStep = 2
+        Me.StepProgress.Name = "StepProgress"
+        Me.StepProgress.StepVisibile = True
+        '
+        'PanelRisultati
+        '
+        resources.ApplyResources(Me.PanelRisultati, "PanelRisultati")
+        Me.PanelRisultati.Controls.Add(Me.GridControlRisultati)
+        Me.PanelRisultati.Controls.Add(Me.ChartJS)
+        Me.PanelRisultati.Controls.Add(Me.Line1)
+        Me.PanelRisultati.Name = "PanelRisultati"
+        '
+        'GridControlRisultati
+        '
+        Me.GridControlRisultati.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Vertical
+        Me.GridControlRisultati.AllowDrop = True
+        GridBaseStyle1.Name = "Standard"
+        GridBaseStyle1.StyleInfo.Font.Facename = "Segoe UI"
+        GridBaseStyle1.StyleInfo.Interior = New Syncfusion.Drawing.BrushInfo(System.Drawing.SystemColors.Window)
+        GridBaseStyle2.Name = "Header"
+        GridBaseStyle2.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.None)
+        GridBaseStyle2.StyleInfo.Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.None)
+        GridBaseStyle2.StyleInfo.Borders.Right = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.None)
+        GridBaseStyle2.StyleInfo.Borders.Top = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.None)
+        GridBaseStyle2.StyleInfo.CellType = "Header"
+        GridBaseStyle2.StyleInfo.Font.Bold = True
+        GridBaseStyle2.StyleInfo.Interior = New Syncfusion.Drawing.BrushInfo(System.Drawing.Color.WhiteSmoke)
+        GridBaseStyle2.StyleInfo.VerticalAlignment = Syncfusion.Windows.Forms.Grid.GridVerticalAlignment.Middle
+        GridBaseStyle3.Name = "Row Header"
+        GridBaseStyle3.StyleInfo.BaseStyle = "Header"
+        GridBaseStyle3.StyleInfo.HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+        GridBaseStyle3.StyleInfo.Interior = New Syncfusion.Drawing.BrushInfo(Syncfusion.Drawing.GradientStyle.Horizontal, System.Drawing.Color.FromArgb(CType(CType(203, Byte), Integer), CType(CType(199, Byte), Integer), CType(CType(184, Byte), Integer)), System.Drawing.Color.FromArgb(CType(CType(238, Byte), Integer), CType(CType(234, Byte), Integer), CType(CType(216, Byte), Integer)))
+        GridBaseStyle4.Name = "Column Header"
+        GridBaseStyle4.StyleInfo.BaseStyle = "Header"
+        GridBaseStyle4.StyleInfo.HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Center
+        Me.GridControlRisultati.BaseStylesMap.AddRange(New Syncfusion.Windows.Forms.Grid.GridBaseStyle() {GridBaseStyle1, GridBaseStyle2, GridBaseStyle3, GridBaseStyle4})
+        Me.GridControlRisultati.ColWidthEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridColWidth() {New Syncfusion.Windows.Forms.Grid.GridColWidth(0, 35)})
+        Me.GridControlRisultati.ControllerOptions = CType(((((Syncfusion.Windows.Forms.Grid.GridControllerOptions.ClickCells Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.DragSelectRowOrColumn) _
+            Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ResizeCells) _
+            Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.SelectCells) _
+            Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ExcelLikeSelection), Syncfusion.Windows.Forms.Grid.GridControllerOptions)
+        Me.GridControlRisultati.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid
+        Me.GridControlRisultati.DefaultRowHeight = 18
+        resources.ApplyResources(Me.GridControlRisultati, "GridControlRisultati")
+        Me.GridControlRisultati.EnterKeyBehavior = CType(3, Syncfusion.Windows.Forms.Grid.GridDirectionType)
+        Me.GridControlRisultati.ForeColor = System.Drawing.SystemColors.ControlText
+        GridCellInfo1.Col = -1
+        GridCellInfo1.Row = -1
+        GridCellInfo1.StyleInfo.Font.Bold = False
+        GridCellInfo1.StyleInfo.Font.Facename = "Tahoma"
+        GridCellInfo1.StyleInfo.Font.Italic = False
+        GridCellInfo1.StyleInfo.Font.Size = 6.75!
+        GridCellInfo1.StyleInfo.Font.Strikeout = False
+        GridCellInfo1.StyleInfo.Font.Underline = False
+        GridCellInfo1.StyleInfo.Font.Unit = System.Drawing.GraphicsUnit.Point
+        GridCellInfo2.Col = -1
+        GridCellInfo2.Row = -1
+        GridCellInfo2.StyleInfo.Font.Bold = False
+        GridCellInfo2.StyleInfo.Font.Facename = "Segoe UI"
+        GridCellInfo2.StyleInfo.Font.Italic = False
+        GridCellInfo2.StyleInfo.Font.Size = 6.75!
+        GridCellInfo2.StyleInfo.Font.Strikeout = False
+        GridCellInfo2.StyleInfo.Font.Underline = False
+        GridCellInfo2.StyleInfo.Font.Unit = System.Drawing.GraphicsUnit.Point
+        GridCellInfo3.Col = -1
+        GridCellInfo3.Row = -1
+        GridCellInfo3.StyleInfo.Font.Bold = False
+        GridCellInfo3.StyleInfo.Font.Facename = "Segoe UI"
+        GridCellInfo3.StyleInfo.Font.Italic = False
+        GridCellInfo3.StyleInfo.Font.Size = 6.75!
+        GridCellInfo3.StyleInfo.Font.Strikeout = False
+        GridCellInfo3.StyleInfo.Font.Underline = False
+        GridCellInfo3.StyleInfo.Font.Unit = System.Drawing.GraphicsUnit.Point
+        Me.GridControlRisultati.GridCells.AddRange(New Syncfusion.Windows.Forms.Grid.GridCellInfo() {GridCellInfo1, GridCellInfo2, GridCellInfo3})
+        Me.GridControlRisultati.GridVisualStyles = Syncfusion.Windows.Forms.GridVisualStyles.Office2007Silver
+        Me.GridControlRisultati.Name = "GridControlRisultati"
+        Me.GridControlRisultati.OptimizeInsertRemoveCells = True
+        Me.GridControlRisultati.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
+        Me.GridControlRisultati.SerializeCellsBehavior = CType(0, Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior)
+        Me.GridControlRisultati.ShowCurrentCellBorderBehavior = CType(4, Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder)
+        Me.GridControlRisultati.SmartSizeBox = False
+        Me.GridControlRisultati.ThemeName = "Office2007Silver"
+        Me.GridControlRisultati.ThemesEnabled = True
+        Me.GridControlRisultati.VScrollBehavior = CType(2, Syncfusion.Windows.Forms.Grid.GridScrollbarMode)
+        '
+        'ChartJS
+        '
+        Me.ChartJS.BackColor = System.Drawing.Color.White
+        Me.ChartJS.Bordo = False
+        resources.ApplyResources(Me.ChartJS, "ChartJS")
+        Me.ChartJS.Name = "ChartJS"
+        '
+        'Line1
+        '
+        resources.ApplyResources(Me.Line1, "Line1")
+        Me.Line1.ForeColor = System.Drawing.Color.Silver
+        Me.Line1.Name = "Line1"
+        '
+        'SuperTooltip1
+        '
+        resources.ApplyResources(Me.SuperTooltip1, "SuperTooltip1")
+        '
+        'frmUmedia
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.Controls.Add(Me.PanelRisultati)
+        Me.Controls.Add(Me.StepProgress)
+        Me.Controls.Add(Me.RibbonBarMain)
+        Me.MinimizeBox = False
+        Me.Name = "frmUmedia"
+        Me.PanelRisultati.ResumeLayout(False)
+        CType(Me.GridControlRisultati, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents RibbonBarMain As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnEsportaXLS As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnEsportaDOC As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnStampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents StepProgress As TERMOLOG.Strumenti.ctrStepProgress
+    Friend WithEvents PanelRisultati As RensaTra.Controlli.PanelNoScrollOnFocus
+    Friend WithEvents GridControlRisultati As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents ChartJS As TERMOLOG.Strumenti.Chart.ctrChartJS
+    Friend WithEvents cmbUI As DevComponents.DotNetBar.ComboBoxItem
+    Friend WithEvents cmbTipologia As DevComponents.DotNetBar.ComboBoxItem
+    Friend WithEvents Line1 As DevComponents.DotNetBar.Controls.Line
+    Friend WithEvents btnPrev As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnNext As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnTop As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip
+End Class

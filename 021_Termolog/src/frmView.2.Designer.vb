@@ -1,0 +1,59 @@
+Partial Class frmView
+    Inherits DevComponents.DotNetBar.RibbonForm
+
+    Friend WithEvents BarItem1 As Syncfusion.Windows.Forms.Tools.XPMenus.BarItem
+    Friend WithEvents ParentBarItem1 As Syncfusion.Windows.Forms.Tools.XPMenus.ParentBarItem
+    Friend WithEvents DropDownBarItem1 As Syncfusion.Windows.Forms.Tools.XPMenus.DropDownBarItem
+    Friend WithEvents ComboBoxBarItem1 As Syncfusion.Windows.Forms.Tools.XPMenus.ComboBoxBarItem
+    Friend WithEvents BarItem2 As Syncfusion.Windows.Forms.Tools.XPMenus.BarItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents NuovaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModificaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ELiminaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StampaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblNomeStruttura As System.Windows.Forms.Label
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TabControlCOSA As Syncfusion.Windows.Forms.Tools.TabControlAdv
+    Friend WithEvents TabPARETI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabCOPERTURE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabPAVIMENTI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabPORTE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabFINESTRE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabPONTI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabPRECALCOLATE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents TabVETRI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents PanelBottom As Syncfusion.Windows.Forms.Tools.GradientPanel
+    Friend WithEvents TabCOMBUSTIBILI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents TabMATERIALI As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents PanelElementi As System.Windows.Forms.Panel
+
+    Friend WithEvents AdvTree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents ColumnHeader4 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader5 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader6 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader7 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents Node1 As DevComponents.AdvTree.Node
+    Friend WithEvents NodeConnector1 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents txtCercaGenerale As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents ColumnHeader8 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader9 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader10 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents TabADDUTTANZE As Syncfusion.Windows.Forms.Tools.TabPageAdv
+    Friend WithEvents RibbonControl1 As DevComponents.DotNetBar.RibbonControl
+    Friend WithEvents RibbonPanel1 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBarStrumenti As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents TABAnagrafica As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonBarStampa As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnstampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnNuovo As DevComponents.DotNetBar.ButtonItem
+End Class

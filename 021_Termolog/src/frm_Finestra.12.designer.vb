@@ -1,0 +1,50 @@
+Partial Class frm_Finestra
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents txtTimeShift As System.Windows.Forms.TextBox
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents btnDinamico As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Public WithEvents lblFormaSopraluce As Label
+    Friend WithEvents chkSottoluceOpaco As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkSopraluceOpaco As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbFormaSopraluce As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkSottoluce As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents lblUMAltezzaSottoluce As Label
+    Public WithEvents lblUMAltezzaSopraluce As Label
+    Public WithEvents txtAltezzaSottoluce As TextBox
+    Public WithEvents txtAltezzaSopraluce As TextBox
+    Public WithEvents lblLambdaSottoluce As Label
+    Public WithEvents lblLambdaSopraluce As Label
+    Public WithEvents txtLambdaSottoluce As TextBox
+    Public WithEvents txtLambdaSopraluce As TextBox
+    Friend WithEvents butCercaVetro As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents butNuovoVetro As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonX2 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents CtrFinestraSchermature1 As Termolog.ctrFinestraSchermature
+    Friend WithEvents ExpPanelInfo As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpPanelSopraSotto As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpPanelForma As DevComponents.DotNetBar.ExpandablePanel
+    Public WithEvents lblAltezzaSopraluce As Label
+    Public WithEvents lblUMLambdaSopraluce As Label
+    Public WithEvents lblSpessoreSopraluce As Label
+    Public WithEvents lblUMSpessoreSopraluce As Label
+    Public WithEvents txtSpessoreSopraluce As TextBox
+    Public WithEvents lblUMLambdaSottoluce As Label
+    Public WithEvents txtSpessoreSottoluce As TextBox
+    Public WithEvents lblAltezzaSottoluce As Label
+    Public WithEvents lblUMSpessoreSottoluce As Label
+    Public WithEvents lblSpessoreSottoluce As Label
+    Friend WithEvents ButOvale As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButEllisse As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButCerchio As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButPoligono As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButTriangolo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButTrapezio As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButTrapezioSimm As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButRettangolo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButValoriUtente As DevComponents.DotNetBar.ButtonX
+End Class

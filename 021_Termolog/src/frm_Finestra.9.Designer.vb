@@ -1,0 +1,55 @@
+Partial Class frm_Finestra
+    Inherits RensaTra.LogicalForm
+
+    Public WithEvents _Label1_37 As System.Windows.Forms.Label
+    Public WithEvents txtLunghSupVetrata As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_39 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents _Label1_35 As System.Windows.Forms.Label
+    Friend WithEvents GradientPanel3 As System.Windows.Forms.Panel
+    Friend WithEvents btnColore As System.Windows.Forms.Button
+    Public WithEvents Label68 As System.Windows.Forms.Label
+    Public WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents PanelMain As System.Windows.Forms.Panel
+    Friend WithEvents butStampa As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Friend WithEvents RibbonBar1 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnNuovo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents butElimina As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents butDuplica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents cmdRegistra As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelImmagine As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnNuova_copertina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnModifica_Copertina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEliminaCopertina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkTelaioRinnovabile As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkRiuso As DevComponents.DotNetBar.Controls.CheckBoxX
+    Public WithEvents Label77 As System.Windows.Forms.Label
+    Public WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents txtRoTelaio As System.Windows.Forms.TextBox
+    Public WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents PanelComputo As System.Windows.Forms.Panel
+    Friend WithEvents cmbDisperdeVerso As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbNomeOpaca_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbProprieta_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbMaterialeTelaio_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDistanziatore_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTipo_Telaio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbMaterialeTelaio_Telaio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTipoVetro_Coeff_Trasm_Solare As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbSpessoreIntercapedine As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbEmissivitaRs As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTipoTapparella As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbPermeabilita As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbLimiti As DevComponents.DotNetBar.Controls.ComboBoxEx
+End Class

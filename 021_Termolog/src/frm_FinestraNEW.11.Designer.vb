@@ -1,0 +1,64 @@
+Partial Class frm_FinestraNew
+    Inherits RensaTra.LogicalForm
+
+    Private WithEvents OK_Button As System.Windows.Forms.Button
+    Private WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents cmbTipoGeometria As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents cmbMaterialeTelaio_Telaio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblMaterialeTelaio As System.Windows.Forms.Label
+    Public WithEvents _Label1_27 As System.Windows.Forms.Label
+    Friend WithEvents PanelDrawVetroTelaio As System.Windows.Forms.Panel
+    Friend WithEvents PanelDatiVetroTelaio As System.Windows.Forms.Panel
+    Friend WithEvents btnCopiaSupVetrata As DevComponents.DotNetBar.ButtonX
+    Public WithEvents _Label7_0 As System.Windows.Forms.Label
+    Public WithEvents txtUg As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents cmbNomeOpaca_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents _Label7_1 As System.Windows.Forms.Label
+    Friend WithEvents ButLucchetto2A As DevComponents.DotNetBar.ButtonX
+    Public WithEvents _Label1_33 As System.Windows.Forms.Label
+    Friend WithEvents PctEmissivita As RensaTra.Controlli.LogicalTipBox
+    Public WithEvents txtEpsilon As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonX2 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents butCercaVetro As DevComponents.DotNetBar.ButtonX
+    Public WithEvents lblStruttura As System.Windows.Forms.Label
+    Friend WithEvents butNuovoVetro As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents nudLastreVetro As System.Windows.Forms.NumericUpDown
+    Public WithEvents Label70 As System.Windows.Forms.Label
+    Public WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents cmbRivestimentoVertro As System.Windows.Forms.ComboBox
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents txtUso_hApribile As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtUso_Ore As System.Windows.Forms.NumericUpDown
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents txthci As System.Windows.Forms.TextBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnDinamico As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Panel16 As System.Windows.Forms.Panel
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents txthri As System.Windows.Forms.TextBox
+    Friend WithEvents txthce As System.Windows.Forms.TextBox
+    Friend WithEvents txthre As System.Windows.Forms.TextBox
+    Friend WithEvents ExpandablePanelCoeff As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents ExpandablePanelSchedule_Uso As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents btnImportaDa As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnScheduleElimina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm_FinestraNew
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents ButtonItem10 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem11 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem12 As DevComponents.DotNetBar.ButtonItem
+    Public WithEvents txtTauTrasm As System.Windows.Forms.TextBox
+    Public WithEvents lblCoeffTrasmVetro As System.Windows.Forms.Label
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Public WithEvents Label68 As System.Windows.Forms.Label
+    Public WithEvents txtg_gl_n As System.Windows.Forms.TextBox
+    Friend WithEvents cmbTipoVetro_Coeff_Trasm_Solare As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents _Label7_4 As System.Windows.Forms.Label
+    Friend WithEvents ButLucchetto2B As DevComponents.DotNetBar.ButtonX
+    Public WithEvents _Label1_41 As System.Windows.Forms.Label
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Public WithEvents txtPsi_g As RensaTra.Controlli.LogicalTextBox
+    Public WithEvents lblDistanziatore As System.Windows.Forms.Label
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents cmbProprieta_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbMaterialeTelaio_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDistanziatore_Vetro As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents _Label7_5 As System.Windows.Forms.Label
+    Friend WithEvents ButLucchetto2C As DevComponents.DotNetBar.ButtonX
+    Public WithEvents lblNormaRif As System.Windows.Forms.Label
+    Public WithEvents lblTipoTelaio As System.Windows.Forms.Label
+    Public WithEvents Label52 As System.Windows.Forms.Label
+    Public WithEvents cmbSpessore_Telaio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PanelForme As System.Windows.Forms.Panel
+    Friend WithEvents ButRettangolo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButTrapezioSimm As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButTrapezio As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButTriangolo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButPoligono As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButValoriUtente As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButCerchio As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButArcoTriangolare As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButEllisse As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButOvale As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButArcoSestoRibassato As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButArcoATuttoSesto As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ButArcoSestoAcuto As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmbTelaio_UNI As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents txtUf As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents cmbTipo_Telaio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblSpessoreDistanza10077 As System.Windows.Forms.Label
+    Public WithEvents _Label1_40 As System.Windows.Forms.Label
+    Friend WithEvents PanelBottom As Panel
+    Private WithEvents tblBottoni As TableLayoutPanel
+End Class

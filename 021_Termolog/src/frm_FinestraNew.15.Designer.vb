@@ -1,0 +1,54 @@
+Partial Class frm_FinestraNew
+    Inherits RensaTra.LogicalForm
+
+    Public WithEvents txtSpessSup As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_9 As System.Windows.Forms.Label
+    Public WithEvents Label61 As System.Windows.Forms.Label
+    Public WithEvents txtSpessInf As System.Windows.Forms.TextBox
+    Public WithEvents Label60 As System.Windows.Forms.Label
+    Public WithEvents txtSpessLatSinistro As System.Windows.Forms.TextBox
+    Public WithEvents _Label1_10 As System.Windows.Forms.Label
+    Public WithEvents Label58 As System.Windows.Forms.Label
+    Public WithEvents txtSpessLatDestro As System.Windows.Forms.TextBox
+    Public WithEvents Label59 As System.Windows.Forms.Label
+    Public WithEvents _Label1_18 As System.Windows.Forms.Label
+    Public WithEvents _Label1_21 As System.Windows.Forms.Label
+    Public WithEvents txtSpessDivOrizz As System.Windows.Forms.TextBox
+    Public WithEvents Label65 As System.Windows.Forms.Label
+    Public WithEvents Label72 As System.Windows.Forms.Label
+    Public WithEvents txtSpessDivVert As System.Windows.Forms.TextBox
+    Public WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents cmbNDivVert As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmbNDivOrizz As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PanelDisegnoGeometria_Dimensioni As System.Windows.Forms.Panel
+    Friend WithEvents Line1 As DevComponents.DotNetBar.Controls.Line
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel7 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel8 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel9 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel10 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel11 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel12 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel13 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel14 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel15 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents PanelDrawDispersioni As System.Windows.Forms.Panel
+    Friend WithEvents ExpandablePanelSchedule_Schermature As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents PanelSchedule_Schermature As System.Windows.Forms.Panel
+    Friend WithEvents PanelSchedule_Top As System.Windows.Forms.Panel
+    Friend WithEvents lstSchedule As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnScheduleNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RibbonBar1 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnCondividi As DevComponents.DotNetBar.ButtonItem
+End Class

@@ -1,0 +1,56 @@
+Partial Class frm_FinestraNew
+    Inherits RensaTra.LogicalForm
+
+    Public WithEvents Image1 As System.Windows.Forms.PictureBox
+    Public WithEvents _Label8_1 As System.Windows.Forms.Label
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents pnlSchermature As System.Windows.Forms.Panel
+    Friend WithEvents cmbTrasparenza As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents cmbColore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblColore As System.Windows.Forms.Label
+    Friend WithEvents cmbPosizioneTenda As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblPosizione As System.Windows.Forms.Label
+    Friend WithEvents cmbMaterialeSopra As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents bi90120 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi110150 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi120130 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi120140 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi120150 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi120220 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi140228 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi60120 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi70120 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi70140 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi70220 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi90220 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi110120 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi110220 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents bi140220 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents pnlToppeira As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlCassoPonti As System.Windows.Forms.Panel
+    Friend WithEvents pnlGeometria As System.Windows.Forms.Panel
+    Friend WithEvents pnlVetroScherm As System.Windows.Forms.Panel
+    Friend WithEvents pnlVerifiche As System.Windows.Forms.Panel
+    Friend WithEvents pnlProfiloUso As System.Windows.Forms.Panel
+    Friend WithEvents pnlComputo As System.Windows.Forms.Panel
+    Friend WithEvents pnlOpzioni As System.Windows.Forms.Panel
+    Friend WithEvents PctHelpTipoSerramento As RensaTra.Controlli.LogicalTipBox
+    Public WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem9 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
+    Friend WithEvents chkIndicatiDallUtente_ValoriFinali As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkIndicatiDallUtente_VetroTelaio As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents pnlSeparatoreGeometria As System.Windows.Forms.Panel
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents pnlSeparatoreVetroScherm As System.Windows.Forms.Panel
+    Friend WithEvents pnlSeparatoreCassoPonti As System.Windows.Forms.Panel
+End Class

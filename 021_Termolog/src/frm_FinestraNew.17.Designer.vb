@@ -1,0 +1,55 @@
+Partial Class frm_FinestraNew
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents cmbMaterialeSotto As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblTitoloApporti As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblTitoloVetroTelaio As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbTrasmissione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblTrasmissione As System.Windows.Forms.Label
+    Friend WithEvents cmbPosizioneSchermatura As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTipoTenda As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Public WithEvents lblTipoTenda As System.Windows.Forms.Label
+    Friend WithEvents btnTabGeometria As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents panelTabGeometria As Panel
+    Friend WithEvents btnTabComputo As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnTabProfili As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnTabVerifiche As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnTabCassoPonti As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnTabVetroScherm As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents panelTabComputo As Panel
+    Friend WithEvents panelTabProfili As Panel
+    Friend WithEvents panelTabVerifiche As Panel
+    Friend WithEvents panelTabCassoPonti As Panel
+    Friend WithEvents panelTabVetroScherm As Panel
+    Friend WithEvents Panel6 As Panel
+    Friend WithEvents TableLayoutPanel5 As TableLayoutPanel
+    Friend WithEvents pnlTabSerramento2 As Panel
+    Friend WithEvents pnlTabSerramento1 As Panel
+    Friend WithEvents btnSerramento2 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnSerramento1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LinkLabel16 As LinkLabel
+    Friend WithEvents RadioRicavati As RadioButton
+    Friend WithEvents RadioDichiarati As RadioButton
+    Friend WithEvents Label14 As Label
+    Friend WithEvents PanelDichiarati As Panel
+    Friend WithEvents txtAlfa_e_d As TextBox
+    Friend WithEvents txtRo_e_d As TextBox
+    Friend WithEvents txtTau_e_d As TextBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label34 As Label
+    Friend WithEvents Label56 As Label
+    Friend WithEvents Label87 As Label
+    Friend WithEvents Label91 As Label
+    Friend WithEvents Label111 As Label
+    Friend WithEvents Label119 As Label
+    Friend WithEvents Label120 As Label
+    Friend WithEvents Label122 As Label
+    Friend WithEvents Label123 As Label
+    Friend WithEvents Label124 As Label
+    Friend WithEvents Label125 As Label
+    Friend WithEvents txtAlfa_e_b As TextBox
+    Friend WithEvents Label126 As Label
+    Friend WithEvents Label127 As Label
+End Class

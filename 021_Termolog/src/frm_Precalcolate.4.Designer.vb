@@ -1,0 +1,69 @@
+Partial Class frm_Precalcolate
+    Inherits RensaTra.LogicalForm
+
+
+    Friend WithEvents lblTProgettoSorgenteFredda5 As Label
+    Friend WithEvents lblTProgettoSorgenteFredda4 As Label
+    Friend WithEvents lblTProgettoSorgenteFredda3 As Label
+    Friend WithEvents lblTProgettoSorgenteFredda2 As Label
+    Friend WithEvents lblTProgettoSorgenteFredda1 As Label
+    Friend WithEvents lblTProgettoSorgenteFredda0 As Label
+
+    Friend WithEvents txtU10 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU9 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU8 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU7 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU6 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU4 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU3 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU0 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU1 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents txtU2 As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents PanelMotoreOrario As Panel
+    Friend WithEvents sfondo_KEli5 As Label
+    Friend WithEvents sfondo_KEli4 As Label
+    Friend WithEvents sfondo_KEli3 As Label
+    Friend WithEvents sfondo_KEli2 As Label
+    Friend WithEvents sfondo_KEli1 As Label
+    Friend WithEvents sfondo_Heli4 As Label
+    Friend WithEvents sfondo_Heli3 As Label
+    Friend WithEvents sfondo_Heli2 As Label
+    Friend WithEvents sfondo_Heli1 As Label
+    Friend WithEvents sfondo_hri As Label
+    Friend WithEvents sfondo_hci As Label
+    Friend WithEvents sfondo_hce As Label
+    Friend WithEvents sfondo_hre As Label
+    Friend WithEvents PicSchemaRC As PictureBox
+    Friend WithEvents btnCalcolaRC As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnCalcolaRC_Interna As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCalcolaRC_esterna As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCalcolaRC_distribuita As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCalcolaRC_centrale As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnCalcolaRC_ie As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Label91 As Label
+    Friend WithEvents Label92 As Label
+    Friend WithEvents txtKEli1 As TextBox
+    Friend WithEvents Label83 As Label
+    Friend WithEvents Label84 As Label
+    Friend WithEvents Label85 As Label
+    Friend WithEvents Label86 As Label
+    Friend WithEvents Label87 As Label
+    Friend WithEvents Label88 As Label
+    Friend WithEvents Label89 As Label
+    Friend WithEvents Label90 As Label
+    Friend WithEvents txtKEli2 As TextBox
+    Friend WithEvents txtKEli3 As TextBox
+    Friend WithEvents txtKEli4 As TextBox
+    Friend WithEvents txtKEli5 As TextBox
+    Friend WithEvents Label74 As Label
+    Friend WithEvents Label75 As Label
+    Friend WithEvents Label76 As Label
+    Friend WithEvents Label77 As Label
+    Friend WithEvents Label79 As Label
+    Friend WithEvents Label80 As Label
+    Friend WithEvents Label81 As Label
+    Friend WithEvents Label82 As Label
+    Friend WithEvents txtHeli1 As TextBox
+    Friend WithEvents txtHeli2 As TextBox
+    Friend WithEvents txtHeli3 As TextBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm_Progetta
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents PicTrasmittanza As System.Windows.Forms.PictureBox
+    Friend WithEvents TWElencoMateriali As DevComponents.AdvTree.AdvTree
+    Friend WithEvents TabInfo As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents PreferitoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModificaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AnnullaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RimuoviDaiPreferitiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SuperToolTip1 As Syncfusion.Windows.Forms.Tools.SuperToolTip
+    Friend WithEvents PanelMateriali As System.Windows.Forms.Panel
+    Friend WithEvents PanelMateriali_Cerca As System.Windows.Forms.Panel
+    Friend WithEvents foglio As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents CheckPreferita As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblDisposizione As System.Windows.Forms.Label
+    Friend WithEvents lblTipo As System.Windows.Forms.Label
+    Friend WithEvents lblNome As System.Windows.Forms.Label
+    Friend WithEvents txtNome As System.Windows.Forms.TextBox
+    Friend WithEvents NuovoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents txtArea As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EliminaPacchettoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainerSfasamento As System.Windows.Forms.SplitContainer
+    Friend WithEvents ChartControl1 As Syncfusion.Windows.Forms.Chart.ChartControl
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents foglioSfasamento As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents foglioTabellaT As Syncfusion.Windows.Forms.Grid.GridControl
+    Friend WithEvents floatOrdinaMateriale As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DescrizioneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LambdaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CapacitàToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PicGlaser As System.Windows.Forms.PictureBox
+    Friend WithEvents pctImmagine As System.Windows.Forms.PictureBox
+    Friend WithEvents txtImmagineAlternativa As System.Windows.Forms.TextBox
+    Friend WithEvents lblColore As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkSfasa As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents PanelIgro As System.Windows.Forms.Panel
+    Friend WithEvents PanelVerifica As System.Windows.Forms.Panel
+End Class

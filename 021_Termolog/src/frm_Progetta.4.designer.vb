@@ -1,0 +1,54 @@
+Partial Class frm_Progetta
+    Inherits RensaTra.LogicalForm
+
+    Friend WithEvents btnDuplica As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents butToolElimina As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents butToolPrima As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents butToolDopo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnInverti As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnEqv As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFind As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelImmagine As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnNuova_copertina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnModifica_Copertina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEliminaCopertina As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PanelVetro As System.Windows.Forms.Panel
+    Friend WithEvents lblR As Label
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label40 As Label
+    Friend WithEvents btnCTI As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents cmbColore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDisposizione As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTipo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDisperdeVerso As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbAnno As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbComune As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbLimiti As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbToolMese As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkRiuso As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtCercaMateriali As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents StyleManagerAmbient1 As DevComponents.DotNetBar.StyleManagerAmbient
+    Friend WithEvents cmbNorme As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PanelMuroTrombe As System.Windows.Forms.Panel
+    Friend WithEvents chkMuroTrombe As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents txtVv_sw As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents txtTInt As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Public WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents PanelOrientamento As System.Windows.Forms.Panel
+    Friend WithEvents cmbOrientamento As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Panel_ChkVerifiche As Panel
+    Friend WithEvents chkMuroTrombe_Opaca As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Label48 As Label
+    Public WithEvents Label50 As Label
+    Friend WithEvents Label51 As Label
+    Friend WithEvents txtAc As TextBox
+End Class

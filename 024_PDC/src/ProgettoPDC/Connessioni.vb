@@ -1,0 +1,164 @@
+Namespace ProgettoPDC
+
+    <Serializable>
+    Public Class clWizardImpianti_Connessione
+        Implements System.Xml.Serialization.IXmlSerializable
+        Implements System.ICloneable
+
+        Public guidZona As String
+        Public Connesso As Boolean
+
+        ''' <summary>
+        ''' Leaves guidZona as Nothing and Connesso as False until ReadXml fills them.
+        ''' </summary>
+        Sub New()
+
+        End Sub
+
+        ''' <summary>
+        ''' A connection created for a zone starts as connected.
+        ''' </summary>
+        Sub New(ByVal _zona As String)
+            guidZona = _zona
+            Connesso = True
+        End Sub
+
+        Public Function GetSchema() As System.Xml.Schema.XmlSchema Implements System.Xml.Serialization.IXmlSerializable.GetSchema
+            Return Nothing
+        End Function
+
+        Public Sub ReadXml(reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
+            On Error Resume Next
+            If reader.Name = "C" Then
+                reader.ReadStartElement("C")
+                ' Read by position, g then f, in the order WriteXml writes them. Connesso is
+                ' parsed from the "True" or "False" text.
+                guidZona = reader.ReadElementString
+                Connesso = reader.ReadElementString
+                reader.ReadEndElement()
+            End If
+        End Sub
+
+        Public Sub WriteXml(writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
+            On Error Resume Next
+            writer.WriteStartElement("C")
+            writer.WriteElementString("g", guidZona)
+            ' Connesso is written through implicit conversion as "True" or "False".
+            writer.WriteElementString("f", Connesso)
+            writer.WriteEndElement()
+        End Sub
+
+        ''' <summary>
+        ''' Clono l'oggetto
+        ''' </summary>
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Return Me.MemberwiseClone()
+
+        End Function
+
+
+    End Class
+
+    <Serializable>
+    Public Class clWizardImpianti_Connessioni
+        Inherits List(Of clWizardImpianti_Connessione)
+        Implements System.Xml.Serialization.IXmlSerializable
+        Implements System.ICloneable
+
+        Sub New()
+
+        End Sub
+
+        ''' <summary>
+        ''' Starts with a single connected entry for the given zone.
+        ''' </summary>
+        Sub New(ByVal _guid As String)
+            Add(New clWizardImpianti_Connessione(_guid))
+        End Sub
+
+        ''' <summary>
+        ''' Same rule as for terminals: the first "-" entry matches any zone and wins over exact
+        ''' matches after it.
+        ''' </summary>
+        Public Function TryGetConnessione(guidzona As String, ByRef conness As PDC.ProgettoPDC.clWizardImpianti_Connessione) As Boolean
+            conness = Nothing
+            For i = 0 To Me.Count - 1
+                If Me.Item(i).guidZona = "-" Then
+                    conness = Me(i)
+                    Return True
+                End If
+                If Me.Item(i).guidZona = guidzona Then
+                    conness = Me(i)
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
+
+        ''' <summary>
+        ''' Restituisce false se tutte le connessioni sono disattivate
+        ''' </summary>
+        Public Function TryGetConnessione(lista As List(Of String)) As Boolean
+            On Error Resume Next
+            If Me(0).guidZona = "-" Then
+                Return True
+            End If
+
+            For i = 0 To Me.Count - 1
+                If lista.Contains(Me(i).guidZona) Then Return True
+            Next
+
+            Return False
+
+        End Function
+
+        ''' <summary>
+        ''' Clono l'oggetto
+        ''' </summary>
+        Public Function Clone() As Object Implements ICloneable.Clone
+            ' Nothing entries are kept so that Count and positions match. Each connection is
+            ' copied with MemberwiseClone.
+            Dim retValue As New PDC.ProgettoPDC.clWizardImpianti_Connessioni
+            For Each o As PDC.ProgettoPDC.clWizardImpianti_Connessione In Me
+                If o Is Nothing Then
+                    retValue.Add(Nothing)
+                Else
+                    retValue.Add(CType(o.Clone(), PDC.ProgettoPDC.clWizardImpianti_Connessione))
+                End If
+            Next
+            Return retValue
+
+        End Function
+
+        Public Function GetSchema() As System.Xml.Schema.XmlSchema Implements System.Xml.Serialization.IXmlSerializable.GetSchema
+            Return Nothing
+        End Function
+
+        Public Sub ReadXml(reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
+            On Error Resume Next
+            If reader.Name = "TC" Then
+                ' "n" decides how many "C" elements are read before the closing "TC" tag.
+                Dim ns As Integer = reader.GetAttribute("n")
+                reader.ReadStartElement("TC")
+                For i As Integer = 1 To ns
+                    Dim h As PDC.ProgettoPDC.clWizardImpianti_Connessione = New clWizardImpianti_Connessione
+                    h.ReadXml(reader)
+                    Me.Add(h)
+                Next
+                reader.ReadEndElement()
+            End If
+        End Sub
+
+        Public Sub WriteXml(writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
+            On Error Resume Next
+            writer.WriteStartElement("TC")
+            writer.WriteAttributeString("n", Me.Count.ToString())
+            For Each o As PDC.ProgettoPDC.clWizardImpianti_Connessione In Me
+                o.WriteXml(writer)
+            Next
+            writer.WriteEndElement()
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,3 @@
+Partial Class frmMAIN
+    Inherits RensaTra.LogicalForm
+End Class

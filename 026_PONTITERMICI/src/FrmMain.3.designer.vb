@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits DevComponents.DotNetBar.RibbonForm
+
+    Private WithEvents TABCalcolo As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents TABStampa As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents btnHelp As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnTop_New As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnTop_Apri As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnTop_Salva As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents superTabControl1 As DevComponents.DotNetBar.SuperTabControl
+    Private WithEvents superTabControlPanel1 As DevComponents.DotNetBar.SuperTabControlPanel
+    Private WithEvents panelEx2 As DevComponents.DotNetBar.PanelEx
+    Private WithEvents recentPlacesItemsPanel As DevComponents.DotNetBar.ItemPanel
+    Private WithEvents labelX2 As DevComponents.DotNetBar.LabelX
+    Private WithEvents panelEx1 As DevComponents.DotNetBar.PanelEx
+    Private WithEvents recentDocsItemPane As DevComponents.DotNetBar.ItemPanel
+    Private WithEvents ItemPanel3 As DevComponents.DotNetBar.ItemPanel
+    Private WithEvents btnRecenti_Apri As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnRecenti_Cartella As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnRecenti_Aggiorna As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnRecenti_Elimina As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents labelX1 As DevComponents.DotNetBar.LabelX
+    Private WithEvents superTabItem1 As DevComponents.DotNetBar.SuperTabItem
+    Private WithEvents btnSupertab_Nuovo As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Apri As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Salva As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSupertab_SalvaConNome As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Condividi As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Opzioni As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Esci As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
+    Private WithEvents RibbonBarStampa_Strumenti As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnStampa_Salva As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnStampa_Elimina As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnStampa_Stampa As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents butStampa_Opzioni As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarDisegno_Visualizza As DevComponents.DotNetBar.RibbonBar
+    Private WithEvents btnDisegno_Visualizza As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Visualizza_ColoriReali As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Visualizza_ColoriLambda As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Visualizza_ColoriMu As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Visualizza_ColoriWireFrame As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents SliderItem1 As DevComponents.DotNetBar.SliderItem
+    Private WithEvents btnDisegno_Seleziona As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Seleziona_Uno As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Seleziona_Tutto As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnDisegno_Incolla As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDisegno_Copia_Strati As DevComponents.DotNetBar.ButtonItem
+End Class

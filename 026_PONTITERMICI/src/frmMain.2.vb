@@ -1,0 +1,65 @@
+#Region " Imports "
+
+Imports BRALEREX.Archivi
+Imports BRALEREX.ArchiviUI
+Imports BRALEREX.Strumenti
+Imports Syncfusion.Windows.Forms.Grid
+Imports System.Drawing.Printing
+Imports BRALEREX.ArchiviUI.clLayoutUI
+
+#End Region
+
+Partial Public Class frmMain
+    Inherits DevComponents.DotNetBar.RibbonForm
+
+
+    ''' <summary>
+    ''' These are Private, so other types cannot reach these buttons through the form.
+    ''' </summary>
+    Private WithEvents btnSuperTab_VideoCORSO As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Note As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents btnSuperTab_Licenza As DevComponents.DotNetBar.ButtonItem
+
+#Region " Variabili "
+
+    Private Property pGUIDPerControllo As String
+    Private Property pAvviatoDaProgettistaOCertificatore As Boolean
+
+    ''' <summary>
+    ''' Until it is first set, this holds the enum's zero value, whichever member that is.
+    ''' </summary>
+    Private Property pLastModoCalcolo As ctrCalcolo.E_COSA_VISUALIZZO
+
+    ''' <summary>
+    ''' This defaults to False, so the form behaves as a full version until the flag is set.
+    ''' </summary>
+    Private Property pVersioneDEMO As Boolean
+
+    ''' <summary>
+    ''' This counter starts at 0 and the flag below starts at False.
+    ''' </summary>
+    Private Property pnumProve As Integer
+    Private Property pProvaSb As Boolean
+
+    Private Property pnomefilehelpfast As String
+    Private Property pEsci As Boolean
+    ''' <summary>
+    ''' This is Nothing, not an empty string, until it is assigned.
+    ''' </summary>
+    Private Property _FolderTemp As String
+    Private Property pNomeDB As String
+#End Region
+
+#Region "Proprieta"
+
+    ''' <summary>
+    ''' This auto-property is Nothing until it is assigned, so anything that reads it must cope with
+    ''' no project being loaded.
+    ''' </summary>
+    Public Property ProgettoCorrente As BRALEREX.Archivi.clProgetto
+
+    Private WithEvents ctrStampa1 As BRALEREX.ArchiviUI.ctrStampa
+
+#End Region
+
+End Class

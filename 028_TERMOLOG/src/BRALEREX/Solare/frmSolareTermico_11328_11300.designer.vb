@@ -1,0 +1,73 @@
+Namespace BRALEREX.Solare
+Partial Class frmSolareTermico_11328_11300
+    Inherits DevComponents.DotNetBar.RibbonForm
+
+    Friend WithEvents PanelParametriPannelli As System.Windows.Forms.Panel
+    Friend WithEvents butSelezionaRiflettanza As System.Windows.Forms.Button
+    Friend WithEvents txtRiflettanza As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkCalcolaAreaMinimaNecessaria As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbCollettore As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents D2DF As Bralerex.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents SuperToolTip1 As Syncfusion.Windows.Forms.Tools.SuperToolTip
+    Friend WithEvents cmbACS_Riscaldamento As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageACS As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageRISC As System.Windows.Forms.TabPage
+    Friend WithEvents LinkLabelParametri As System.Windows.Forms.LinkLabel
+    Friend WithEvents TabPageAccumulo As System.Windows.Forms.TabPage
+    Friend WithEvents ChartControl2 As Syncfusion.Windows.Forms.Chart.ChartControl
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents txtTeta_a As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label105 As System.Windows.Forms.Label
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents Label112 As System.Windows.Forms.Label
+    Friend WithEvents Label113 As System.Windows.Forms.Label
+    Friend WithEvents txtLambda_s As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label114 As System.Windows.Forms.Label
+    Friend WithEvents Label115 As System.Windows.Forms.Label
+    Friend WithEvents Label116 As System.Windows.Forms.Label
+    Friend WithEvents Label117 As System.Windows.Forms.Label
+    Friend WithEvents txtds As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents Label119 As System.Windows.Forms.Label
+    Friend WithEvents Label120 As System.Windows.Forms.Label
+    Friend WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents Label122 As System.Windows.Forms.Label
+    Friend WithEvents chkRicavaKboll As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Label123 As System.Windows.Forms.Label
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents txtTeta_s As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents txtKboll As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtVnom As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents cmbConfigurazioneImpianto As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents txtVbu As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipoDiSistema As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents PictureBoxSOLARE As System.Windows.Forms.PictureBox
+    Friend WithEvents LinkLabelBackup As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents txtWaux_sol As RensaTra.Controlli.LogicalTextBox
+    Friend WithEvents butCalcolaWaux_sol As System.Windows.Forms.Button
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents chkCalcoloAutomaticoAccumulo As DevComponents.DotNetBar.Controls.CheckBoxX
+End Class
+End Namespace

@@ -1,0 +1,70 @@
+Namespace TERMOLOG.Solare
+Partial Class ctrDatiProgettoFotovoltaico
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents PanelLeft As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents btnComandiMappa As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnComandiMappa_Indirizzo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnComandiMappa_Coordinate As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnComandiMappa_MapSImmagine As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnComandiMappa_LeggiCoordinate As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents lblCoordinateGIS As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents cmbComune As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtDescrizione As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtCoordinateGISLat As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtCoordinateGISLon As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtIndirizzo As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtProgetto As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip
+    Friend WithEvents ExpandablePanelIndirizzo As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents CtrImmagine1 As TERMOLOG.Archivi.ctrImmagine
+    Friend WithEvents txtCivico As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtCodice As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents ExpandablePanelPersone As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents CtrElementoAnagrafico1 As TERMOLOG.Archivi.ctrElementoAnagrafico
+    Friend WithEvents CtrElementoAnagrafico2 As TERMOLOG.Archivi.ctrElementoAnagrafico
+    Friend WithEvents CtrElementoAnagrafico3 As TERMOLOG.Archivi.ctrElementoAnagrafico
+    Friend WithEvents PanelPadding1 As System.Windows.Forms.Panel
+    Friend WithEvents txtAnnoCostruzione As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents PanelPadding2 As System.Windows.Forms.Panel
+    Friend WithEvents ExpandablePanelIntervento As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents lblRiqualificazione As System.Windows.Forms.Label
+    Friend WithEvents lblNuovoEdificio As System.Windows.Forms.Label
+    Friend WithEvents btnRiqualificazione As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnNuovoEdificio As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipoImipanto As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
+    Friend WithEvents cmbTipoDiEdificio As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblUnita As System.Windows.Forms.Label
+    Friend WithEvents txtNumUnita As System.Windows.Forms.NumericUpDown
+    Friend WithEvents cmbTipoAttività As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblComunita As System.Windows.Forms.Label
+    Friend WithEvents btnComunita As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents chkEdficioCentroStorico As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEdficioPubblico As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbNormativa As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem9 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem10 As DevComponents.Editors.ComboItem
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cmbInterventoPerNorma As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents ComboItem7 As DevComponents.Editors.ComboItem
+    Friend WithEvents ComboItem8 As DevComponents.Editors.ComboItem
+    Friend WithEvents Label8 As Label
+End Class
+End Namespace

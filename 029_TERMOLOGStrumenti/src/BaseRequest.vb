@@ -1,0 +1,3 @@
+Public Class BaseRequest
+    Public Property RequestTime As Date?
+End Class

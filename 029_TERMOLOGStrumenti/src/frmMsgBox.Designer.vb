@@ -1,0 +1,98 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmMsgBox
+    Inherits RensaTra.LogicalForm
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMsgBox))
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.OK_Button = New System.Windows.Forms.Button()
+        Me.Cancel_Button = New System.Windows.Forms.Button()
+        Me.LabelX1 = New DevComponents.DotNetBar.LabelX()
+        Me.chkNonMostrare = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        resources.ApplyResources(Me.TableLayoutPanel1, "TableLayoutPanel1")
+        Me.TableLayoutPanel1.Controls.Add(Me.OK_Button, 1, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.Cancel_Button, 0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        '
+        'OK_Button
+        '
+        resources.ApplyResources(Me.OK_Button, "OK_Button")
+        Me.OK_Button.Name = "OK_Button"
+        '
+        'Cancel_Button
+        '
+        resources.ApplyResources(Me.Cancel_Button, "Cancel_Button")
+        Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Cancel_Button.Name = "Cancel_Button"
+        '
+        'LabelX1
+        '
+        resources.ApplyResources(Me.LabelX1, "LabelX1")
+        '
+        '
+        '
+        Me.LabelX1.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX1.Name = "LabelX1"
+        Me.LabelX1.TextLineAlignment = System.Drawing.StringAlignment.Near
+        Me.LabelX1.WordWrap = True
+        '
+        'chkNonMostrare
+        '
+        resources.ApplyResources(Me.chkNonMostrare, "chkNonMostrare")
+        '
+        '
+        '
+        Me.chkNonMostrare.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chkNonMostrare.Name = "chkNonMostrare"
+        Me.chkNonMostrare.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        '
+        'frmMsgBox
+        '
+        Me.AcceptButton = Me.OK_Button
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.CancelButton = Me.Cancel_Button
+        Me.Controls.Add(Me.chkNonMostrare)
+        Me.Controls.Add(Me.LabelX1)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmMsgBox"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents OK_Button As Button
+    Friend WithEvents Cancel_Button As Button
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chkNonMostrare As DevComponents.DotNetBar.Controls.CheckBoxX
+End Class

@@ -1,0 +1,14 @@
+Namespace Entities
+	''' <summary>
+	''' Exception for poly pattern errors. It carries only an optional message and no inner
+	''' exception.
+	''' </summary>
+	Public Class InvalidPolyPatternException
+		Inherits Exception
+		Public Sub New()
+		End Sub
+		Public Sub New(ByVal piMessage As String)
+			MyBase.New(piMessage)
+		End Sub
+	End Class
+End Namespace
