@@ -1,0 +1,25 @@
+#!/usr/bin/env bash
+# Builds every project of the solution, then runs every test project under tests/ with Mono and xunit's console runner.
+set -u
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+dotnet build Termolog.slnx -c Debug -nologo -v q -m || exit 1
+runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+passed=0; failed=0; skipped=0; status=0
+for proj in tests/*/*.vbproj tests/*/*.csproj; do
+  [ -e "$proj" ] || continue
+  name=$(basename "${proj%.*}")
+  dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"
+  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+  echo "$out"
+  line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
+  if [ -z "$line" ]; then status=1; failed=$((failed+1)); continue; fi
+  t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
+  e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+  f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
+  s=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+  passed=$((passed+t-f-s)); failed=$((failed+f+e)); skipped=$((skipped+s))
+  [ $rc -ne 0 ] && status=1
+done
+echo "$passed passed, $failed failed, $skipped skipped"
+[ $failed -eq 0 ] && exit $status || exit 1

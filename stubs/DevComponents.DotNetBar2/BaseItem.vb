@@ -1,0 +1,25 @@
+' Stand-in for DevComponents.DotNetBar.BaseItem: the item of bars and menus, a component with text, image, sub-items and a Click event.
+Namespace DevComponents.DotNetBar
+    Public Class BaseItem
+        Inherits System.ComponentModel.Component
+
+        Public Property Name As String
+        Public Property Text As String
+        Public Property Tooltip As String
+        Public Property Visible As Boolean = True
+        Public Property Enabled As Boolean = True
+        Public Property GlobalItem As Boolean
+        Public Property Tag As Object
+        Public ReadOnly Property SubItems As New SubItemsCollection()
+
+        Public Event Click As EventHandler
+
+        Public Overridable Sub RaiseClick()
+            OnClick(EventArgs.Empty)
+        End Sub
+
+        Protected Overridable Sub OnClick(e As EventArgs)
+            RaiseEvent Click(Me, e)
+        End Sub
+    End Class
+End Namespace

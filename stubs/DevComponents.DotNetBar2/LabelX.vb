@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.LabelX: a Windows Forms Label.
+Namespace DevComponents.DotNetBar
+    Public Class LabelX
+        Inherits System.Windows.Forms.Label
+    End Class
+End Namespace

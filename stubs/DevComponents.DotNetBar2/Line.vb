@@ -1,0 +1,17 @@
+' Stand-in for DevComponents.DotNetBar.Controls.Line: a control that draws a line in its fore colour.
+Namespace DevComponents.DotNetBar.Controls
+    Public Class Line
+        Inherits System.Windows.Forms.Control
+
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            MyBase.OnPaint(e)
+            Using p As New System.Drawing.Pen(ForeColor)
+                If Width >= Height Then
+                    e.Graphics.DrawLine(p, 0, Height \ 2, Width, Height \ 2)
+                Else
+                    e.Graphics.DrawLine(p, Width \ 2, 0, Width \ 2, Height)
+                End If
+            End Using
+        End Sub
+    End Class
+End Namespace
