@@ -26,7 +26,7 @@ Public Class frmLicenza
         ' fails into its empty Catch and the defaults stay. With licenzaSoft left as "", the
         ' not-found message is shown.
         Dim keySoft As RegistryKey =
-        Registry.CurrentUser.OpenSubKey("Software\Obrerel Soft\SoftActivate_" & prodottoSoft, False)
+        Registry.CurrentUser.OpenSubKey("Software\RalvaLin\SoftActivate_" & prodottoSoft, False)
 
         Try
             ' A missing or unreadable customer code stays 0, which shows the pending-activation

@@ -2,5 +2,7 @@
 Namespace DevComponents.DotNetBar
     Public Class LabelX
         Inherits System.Windows.Forms.Label
+
+        Public ReadOnly Property BackgroundStyle As New ElementStyle()
     End Class
 End Namespace

@@ -2,5 +2,8 @@
 Namespace DevComponents.DotNetBar.Controls
     Public Class TextBoxX
         Inherits System.Windows.Forms.TextBox
+
+        Public ReadOnly Property Border As New DevComponents.DotNetBar.ElementStyle()
+        Public Property PreventEnterBeep As Boolean
     End Class
 End Namespace

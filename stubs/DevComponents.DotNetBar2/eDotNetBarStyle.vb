@@ -1,0 +1,15 @@
+' Stand-in for DevComponents.DotNetBar.eDotNetBarStyle: the drawing style of a DotNetBar control.
+Namespace DevComponents.DotNetBar
+    Public Enum eDotNetBarStyle
+        OfficeXP
+        Office2000
+        VS2005
+        Office2003
+        Office2007
+        Windows7
+        Metro
+        StyleManagerControlled
+        Office2010
+        Office2013
+    End Enum
+End Namespace
