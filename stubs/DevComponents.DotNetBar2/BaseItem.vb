@@ -18,6 +18,10 @@ Namespace DevComponents.DotNetBar
             OnClick(EventArgs.Empty)
         End Sub
 
+        Public Sub RaiseClick(source As eEventSource)
+            RaiseClick()
+        End Sub
+
         Protected Overridable Sub OnClick(e As EventArgs)
             RaiseEvent Click(Me, e)
         End Sub

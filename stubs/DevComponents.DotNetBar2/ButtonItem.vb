@@ -5,6 +5,21 @@ Namespace DevComponents.DotNetBar
 
         Public Property Image As System.Drawing.Image
         Public Property Checked As Boolean
+        Public Property ImageIndex As Integer = -1
+        Public Property ImagePosition As eImagePosition
+        Public Property ImageFixedSize As System.Drawing.Size
+        Public Property ButtonStyle As eButtonStyle
+        Public Property Cursor As System.Windows.Forms.Cursor
+        Public Property SubItemsExpandWidth As Integer
+        Public Property ShowSubItems As Boolean = True
+        Public Property BeginGroup As Boolean
+        Public Property AutoCheckOnClick As Boolean
+
+        ' An item with AutoCheckOnClick toggles Checked on each click.
+        Protected Overrides Sub OnClick(e As EventArgs)
+            If AutoCheckOnClick Then Checked = Not Checked
+            MyBase.OnClick(e)
+        End Sub
 
         Public Sub New()
         End Sub

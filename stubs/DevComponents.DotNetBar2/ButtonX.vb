@@ -2,5 +2,30 @@
 Namespace DevComponents.DotNetBar
     Public Class ButtonX
         Inherits System.Windows.Forms.Button
+
+        Public Property Style As eDotNetBarStyle
+        Public Property ColorTable As eButtonColor
+        Public Property FocusCuesEnabled As Boolean
+        Public Property HotTrackingStyle As eHotTrackingStyle
+        Public Property TextColor As System.Drawing.Color
+        Public Property TextAlignment As eButtonTextAlignment
+        Public Property SymbolSet As eSymbolSet
+        Public Property ImagePosition As eImagePosition
+        Public Property HoverImage As System.Drawing.Image
+        Public Property ShowSubItems As Boolean = True
+        Public Property AutoExpandOnClick As Boolean
+        Public ReadOnly Property SubItems As New SubItemsCollection()
+
+        ' With AutoExpandOnClick, a click drops down the sub-items as a menu; choosing one clicks that item.
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            If Not AutoExpandOnClick OrElse SubItems.Count = 0 Then Return
+            Dim menu As New System.Windows.Forms.ContextMenuStrip()
+            For Each item As BaseItem In SubItems
+                Dim it As BaseItem = item
+                menu.Items.Add(it.Text, Nothing, Sub() it.RaiseClick()).Visible = it.Visible
+            Next
+            menu.Show(Me, 0, Height)
+        End Sub
     End Class
 End Namespace

@@ -2,5 +2,21 @@
 Namespace DevComponents.DotNetBar.Controls
     Public Class TextBoxX
         Inherits System.Windows.Forms.TextBox
+
+        Public Event ButtonCustomClick As EventHandler
+
+        Public ReadOnly Property Border As New ElementStyle
+        Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton(0)
+        Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton(1)
+        Public Property DisabledBackColor As System.Drawing.Color
+        Public Property WatermarkFont As System.Drawing.Font
+        Public Property PreventEnterBeep As Boolean
+
+        ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick.
+        Private Function NewCustomButton(index As Integer) As InputButtonSettings
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20, .Cursor = System.Windows.Forms.Cursors.Default}
+            If index = 0 Then AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
+            Return New InputButtonSettings(Me, b)
+        End Function
     End Class
 End Namespace

@@ -823,7 +823,7 @@ Public Class UcSearchAndEdit
             Case BottoniToolbar.AggiornaMAC
             Case BottoniToolbar.EsportaXML
             Case BottoniToolbar.DatiStudio
-                Me._edit.MostraDatiStudio()
+                Me._edit.MostraDatiStudio(False)
             Case BottoniToolbar.Email
                 Me._edit.InviaMail()
             Case BottoniToolbar.Telefono

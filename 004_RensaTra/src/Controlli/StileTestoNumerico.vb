@@ -1,0 +1,13 @@
+Namespace Controlli
+
+    ''' <summary>
+    ''' Stile di visualizzazione dei numeri: Normale con separatore delle migliaia, Decimale senza,
+    ''' Nessuno senza decimali fissi.
+    ''' </summary>
+    Public Enum StileTestoNumerico
+        Normale
+        Nessuno
+        Decimale
+    End Enum
+
+End Namespace

@@ -1,0 +1,12 @@
+' Stand-in for DevComponents.AdvTree.AdvTreeNodeEventArgs: the node an event is about.
+Namespace DevComponents.AdvTree
+    Public Class AdvTreeNodeEventArgs
+        Inherits System.EventArgs
+
+        Public ReadOnly Property Node As Node
+
+        Public Sub New(n As Node)
+            Node = n
+        End Sub
+    End Class
+End Namespace

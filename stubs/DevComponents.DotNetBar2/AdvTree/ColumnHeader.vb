@@ -1,0 +1,7 @@
+' Stand-in for DevComponents.AdvTree.ColumnHeader: a column of the tree.
+Namespace DevComponents.AdvTree
+    Public Class ColumnHeader
+        Public Property Name As String
+        Public Property Text As String
+    End Class
+End Namespace

@@ -1,0 +1,64 @@
+' Stand-in for DevComponents.AdvTree.Node: a tree node (a Windows Forms TreeNode) with its own child collection and style.
+Namespace DevComponents.AdvTree
+    Public Class Node
+        Inherits System.Windows.Forms.TreeNode
+
+        Private _nodes As NodeCollection
+        Private _style As DotNetBar.ElementStyle
+
+        Public Shadows ReadOnly Property Nodes As NodeCollection
+            Get
+                If _nodes Is Nothing Then _nodes = New NodeCollection(MyBase.Nodes, Me)
+                Return _nodes
+            End Get
+        End Property
+
+        ' Setting the style's font shows the node in that font.
+        Public ReadOnly Property Style As DotNetBar.ElementStyle
+            Get
+                If _style Is Nothing Then _style = New NodeStyle(Me)
+                Return _style
+            End Get
+        End Property
+
+        Public ReadOnly Property TreeControl As AdvTree
+            Get
+                Return TryCast(TreeView, AdvTree)
+            End Get
+        End Property
+
+        Public Property ImageExpandedIndex As Integer
+            Get
+                Return SelectedImageIndex
+            End Get
+            Set(value As Integer)
+                SelectedImageIndex = value
+            End Set
+        End Property
+
+        Public Property Expanded As Boolean
+            Get
+                Return IsExpanded
+            End Get
+            Set(value As Boolean)
+                If value Then Expand() Else Collapse()
+            End Set
+        End Property
+
+        Private Class NodeStyle
+            Inherits DotNetBar.ElementStyle
+            Private ReadOnly _owner As Node
+            Public Sub New(owner As Node)
+                _owner = owner
+            End Sub
+            Public Overrides Property Font As System.Drawing.Font
+                Get
+                    Return _owner.NodeFont
+                End Get
+                Set(value As System.Drawing.Font)
+                    _owner.NodeFont = value
+                End Set
+            End Property
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,48 @@
+' Stand-in for DevComponents.AdvTree.NodeCollection: the child nodes of a tree or of a node.
+Namespace DevComponents.AdvTree
+    Public Class NodeCollection
+        Implements IEnumerable
+
+        Private ReadOnly _inner As System.Windows.Forms.TreeNodeCollection
+
+        Public ReadOnly Property ParentNode As Node
+
+        Public Sub New(inner As System.Windows.Forms.TreeNodeCollection, parent As Node)
+            _inner = inner
+            ParentNode = parent
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _inner.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As Node
+            Get
+                Return DirectCast(_inner(index), Node)
+            End Get
+        End Property
+
+        Public Function Add(n As Node) As Integer
+            Return _inner.Add(n)
+        End Function
+
+        Public Sub AddRange(nodes As Node())
+            _inner.AddRange(nodes)
+        End Sub
+
+        Public Sub Clear()
+            _inner.Clear()
+        End Sub
+
+        ' Nodes whose Name equals the key, on this level or (searchAllChildren) on every level below.
+        Public Function Find(key As String, searchAllChildren As Boolean) As Node()
+            Return _inner.Find(key, searchAllChildren).OfType(Of Node)().ToArray()
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _inner.GetEnumerator()
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,54 @@
+' Stand-in for DevComponents.DotNetBar.Controls.CheckBoxX: a Windows Forms CheckBox that can show an image per state and hide its text.
+Namespace DevComponents.DotNetBar.Controls
+    Public Class CheckBoxX
+        Inherits System.Windows.Forms.CheckBox
+
+        Private _imageChecked As System.Drawing.Image
+        Private _imageUnChecked As System.Drawing.Image
+        Private _text As String
+        Private _textVisible As Boolean = True
+
+        Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public Property Style As eDotNetBarStyle
+
+        Public Property CheckBoxImageChecked As System.Drawing.Image
+            Get
+                Return _imageChecked
+            End Get
+            Set(value As System.Drawing.Image)
+                _imageChecked = value
+                ShowState()
+            End Set
+        End Property
+
+        Public Property CheckBoxImageUnChecked As System.Drawing.Image
+            Get
+                Return _imageUnChecked
+            End Get
+            Set(value As System.Drawing.Image)
+                _imageUnChecked = value
+                ShowState()
+            End Set
+        End Property
+
+        Public Property TextVisible As Boolean
+            Get
+                Return _textVisible
+            End Get
+            Set(value As Boolean)
+                If value = _textVisible Then Return
+                If Not value Then _text = Text : Text = "" Else Text = _text
+                _textVisible = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnCheckedChanged(e As EventArgs)
+            ShowState()
+            MyBase.OnCheckedChanged(e)
+        End Sub
+
+        Private Sub ShowState()
+            Image = If(Checked, _imageChecked, _imageUnChecked)
+        End Sub
+    End Class
+End Namespace

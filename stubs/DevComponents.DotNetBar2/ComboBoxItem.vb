@@ -1,0 +1,41 @@
+' Stand-in for DevComponents.DotNetBar.ComboBoxItem: a bar item hosting a ComboBoxEx.
+Namespace DevComponents.DotNetBar
+    Public Class ComboBoxItem
+        Inherits BaseItem
+
+        Public ReadOnly Property ComboBoxEx As New Controls.ComboBoxEx With {.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList}
+
+        Public Event SelectedIndexChanged As EventHandler
+
+        Public Property ItemHeight As Integer
+        Public Property DropDownHeight As Integer
+
+        Public Property ComboWidth As Integer
+            Get
+                Return ComboBoxEx.Width
+            End Get
+            Set(value As Integer)
+                ComboBoxEx.Width = value
+            End Set
+        End Property
+
+        Public Sub New()
+            AddHandler ComboBoxEx.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(Me, e)
+        End Sub
+
+        Public ReadOnly Property Items As System.Windows.Forms.ComboBox.ObjectCollection
+            Get
+                Return ComboBoxEx.Items
+            End Get
+        End Property
+
+        Public Property SelectedIndex As Integer
+            Get
+                Return ComboBoxEx.SelectedIndex
+            End Get
+            Set(value As Integer)
+                ComboBoxEx.SelectedIndex = value
+            End Set
+        End Property
+    End Class
+End Namespace

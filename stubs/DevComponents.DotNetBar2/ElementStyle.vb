@@ -1,0 +1,22 @@
+' Stand-in for DevComponents.DotNetBar.ElementStyle: the named look (colours, font, border, padding) of a control part.
+Namespace DevComponents.DotNetBar
+    Public Class ElementStyle
+        Inherits System.ComponentModel.Component
+
+        Public Property Name As String
+        Public Property [Class] As String
+        Public Property CornerType As eCornerType
+        Public Property CornerDiameter As Integer
+        Public Property BackColor As System.Drawing.Color
+        Public Property BackColor2 As System.Drawing.Color
+        Public Property TextColor As System.Drawing.Color
+        Public Property TextAlignment As eStyleTextAlignment
+        Public Property TextLineAlignment As eStyleTextAlignment
+        Public Overridable Property Font As System.Drawing.Font
+        Public Property BorderBottom As eStyleBorderType
+        Public Property BorderBottomColor As System.Drawing.Color
+        Public Property BorderBottomWidth As Integer
+        Public Property PaddingBottom As Integer
+        Public Property PaddingTop As Integer
+    End Class
+End Namespace

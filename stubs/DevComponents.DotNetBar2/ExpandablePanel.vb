@@ -1,0 +1,74 @@
+' Stand-in for DevComponents.DotNetBar.ExpandablePanel: a panel with a title bar that collapses it to the title and expands it again.
+Namespace DevComponents.DotNetBar
+    Public Class ExpandablePanel
+        Inherits System.Windows.Forms.Panel
+
+        Private _expanded As Boolean = True
+        Private _expandedHeight As Integer
+        Private _titleHeight As Integer = 26
+
+        Public Event ExpandedChanged As EventHandler(Of ExpandedChangeEventArgs)
+
+        Public ReadOnly Property Style As New ItemStyle
+        Public ReadOnly Property TitleStyle As New ItemStyle
+        Public Property TitleText As String = ""
+        Public Property CanvasColor As System.Drawing.Color
+        Public Property ColorSchemeStyle As eDotNetBarStyle
+        Public Property DisabledBackColor As System.Drawing.Color
+        Public Property ButtonImageCollapse As System.Drawing.Image
+        Public Property ButtonImageExpand As System.Drawing.Image
+        Public Property AnimationTime As Integer
+        Public Property ExpandOnTitleClick As Boolean
+        Public Property HideControlsWhenCollapsed As Boolean
+        Public Property ExpandButtonAlignment As eTitleButtonAlignment
+
+        Public Property TitleHeight As Integer
+            Get
+                Return _titleHeight
+            End Get
+            Set(value As Integer)
+                _titleHeight = value
+                Invalidate()
+            End Set
+        End Property
+
+        Public Property Expanded As Boolean
+            Get
+                Return _expanded
+            End Get
+            Set(value As Boolean)
+                SetExpanded(value, eEventSource.Code)
+            End Set
+        End Property
+
+        Private Sub SetExpanded(value As Boolean, source As eEventSource)
+            If value = _expanded Then Return
+            _expanded = value
+            If value Then
+                Height = _expandedHeight
+            Else
+                _expandedHeight = Height
+                Height = _titleHeight
+            End If
+            RaiseEvent ExpandedChanged(Me, New ExpandedChangeEventArgs(source, value))
+        End Sub
+
+        Public Overrides ReadOnly Property DisplayRectangle As System.Drawing.Rectangle
+            Get
+                Dim r As System.Drawing.Rectangle = MyBase.DisplayRectangle
+                Return New System.Drawing.Rectangle(r.X, r.Y + _titleHeight, r.Width, Math.Max(0, r.Height - _titleHeight))
+            End Get
+        End Property
+
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim title As New System.Drawing.Rectangle(0, 0, Width, _titleHeight)
+            e.Graphics.DrawString(If(_expanded, "▾ ", "▸ ") & TitleText, If(TitleStyle.Font, Font), System.Drawing.SystemBrushes.ControlText, title)
+        End Sub
+
+        Protected Overrides Sub OnMouseClick(e As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            If ExpandOnTitleClick AndAlso e.Y < _titleHeight Then SetExpanded(Not _expanded, eEventSource.Mouse)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,59 @@
+' Stand-in for DevComponents.DotNetBar.Controls.InputButtonSettings: the settings of a button shown inside a TextBoxX, applied to that button.
+Namespace DevComponents.DotNetBar.Controls
+    Public Class InputButtonSettings
+        Private ReadOnly _owner As System.Windows.Forms.Control
+        Private ReadOnly _button As System.Windows.Forms.Button
+        Private _symbol As String
+
+        Friend Sub New(owner As System.Windows.Forms.Control, button As System.Windows.Forms.Button)
+            _owner = owner
+            _button = button
+        End Sub
+
+        Public Property DisplayPosition As Integer
+        Public Property Tooltip As String
+        Public Property SymbolColor As System.Drawing.Color
+        Public Property SymbolSet As eSymbolSet
+
+        Public Property Visible As Boolean
+            Get
+                Return _button.Visible
+            End Get
+            Set(value As Boolean)
+                ' The button joins the box only once shown, so a box without buttons stays a plain text box.
+                If value AndAlso _button.Parent Is Nothing Then _owner.Controls.Add(_button)
+                _button.Visible = value
+            End Set
+        End Property
+
+        Public Property Image As System.Drawing.Image
+            Get
+                Return _button.Image
+            End Get
+            Set(value As System.Drawing.Image)
+                _button.Image = value
+            End Set
+        End Property
+
+        Public Property Text As String
+            Get
+                Return _button.Text
+            End Get
+            Set(value As String)
+                _button.Text = value
+            End Set
+        End Property
+
+        ' The symbol is a code point of the symbol font; the button shows it as that character.
+        Public Property Symbol As String
+            Get
+                Return _symbol
+            End Get
+            Set(value As String)
+                _symbol = value
+                Dim code As Integer
+                If Integer.TryParse(value, code) Then _button.Text = ChrW(code)
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,9 @@
+' Stand-in for DevComponents.DotNetBar.Controls.ListViewEx: a Windows Forms ListView.
+Namespace DevComponents.DotNetBar.Controls
+    Public Class ListViewEx
+        Inherits System.Windows.Forms.ListView
+
+        Public ReadOnly Property Border As New ElementStyle
+        Public Property DisabledBackColor As System.Drawing.Color
+    End Class
+End Namespace

@@ -1,0 +1,62 @@
+' Stand-in for DevComponents.DotNetBar.RibbonBar: a bar that shows its items (buttons, labels, hosted controls) in a row.
+Namespace DevComponents.DotNetBar
+    Public Class RibbonBar
+        Inherits System.Windows.Forms.FlowLayoutPanel
+
+        Public ReadOnly Property Items As New SubItemsCollection()
+        Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public ReadOnly Property BackgroundMouseOverStyle As New ElementStyle
+        Public ReadOnly Property TitleStyle As New ElementStyle
+        Public ReadOnly Property TitleStyleMouseOver As New ElementStyle
+        Public Property Style As eDotNetBarStyle
+        Public Property AutoOverflowEnabled As Boolean
+        Public Property ContainerControlProcessDialogKey As Boolean
+        Public Property DragDropSupport As Boolean
+        Public Property LicenseKey As String
+        Public Property TitleVisible As Boolean = True
+        Public Property VerticalItemAlignment As eVerticalItemsAlignment
+        Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
+        Public Property Images As System.Windows.Forms.ImageList
+
+        Public Sub New()
+            WrapContents = False
+            AddHandler Items.Changed, Sub() ShowItems()
+        End Sub
+
+        ' Builds one control per item: a button for a ButtonItem, a label for a LabelItem, the hosted control of a ControlContainerItem.
+        Private Sub ShowItems()
+            Controls.Clear()
+            For Each i As BaseItem In Items
+                AddItem(i)
+            Next
+        End Sub
+
+        Private Sub AddItem(item As BaseItem)
+            If TypeOf item Is ItemContainer Then
+                For Each s As BaseItem In item.SubItems
+                    AddItem(s)
+                Next
+                Return
+            End If
+            Dim c As System.Windows.Forms.Control
+            If TypeOf item Is ControlContainerItem Then
+                c = DirectCast(item, ControlContainerItem).Control
+                If c Is Nothing Then Return
+            ElseIf TypeOf item Is ComboBoxItem Then
+                c = DirectCast(item, ComboBoxItem).ComboBoxEx
+            ElseIf TypeOf item Is ButtonItem Then
+                Dim bi As ButtonItem = DirectCast(item, ButtonItem)
+                Dim img As System.Drawing.Image = bi.Image
+                If img Is Nothing AndAlso Images IsNot Nothing AndAlso bi.ImageIndex >= 0 AndAlso bi.ImageIndex < Images.Images.Count Then img = Images.Images(bi.ImageIndex)
+                Dim b As New System.Windows.Forms.Button With {.Text = item.Text, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
+                AddHandler b.Click, Sub() item.RaiseClick()
+                c = b
+            Else
+                c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True}
+            End If
+            c.Visible = item.Visible
+            c.Enabled = item.Enabled
+            Controls.Add(c)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,8 @@
+' Stand-in for DevComponents.DotNetBar.Validator.eHighlightColor: the colour of a highlight.
+Namespace DevComponents.DotNetBar.Validator
+    Public Enum eHighlightColor
+        None
+        Green
+        Custom
+    End Enum
+End Namespace

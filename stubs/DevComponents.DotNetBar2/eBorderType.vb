@@ -1,0 +1,8 @@
+' Stand-in for DevComponents.DotNetBar.eBorderType: the kind of a border.
+Namespace DevComponents.DotNetBar
+    Public Enum eBorderType
+        None
+        SingleLine
+        RaisedInner
+    End Enum
+End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for DevComponents.DotNetBar.eColorSchemePart: a part of the colour scheme.
+Namespace DevComponents.DotNetBar
+    Public Enum eColorSchemePart
+        BarBackground
+        BarDockedBorder
+        MetroAppForeground
+        PanelBorder
+        PanelText
+    End Enum
+End Namespace

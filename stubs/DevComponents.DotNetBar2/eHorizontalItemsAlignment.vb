@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eHorizontalItemsAlignment: the horizontal alignment of items.
+Namespace DevComponents.DotNetBar
+    Public Enum eHorizontalItemsAlignment
+        Center
+    End Enum
+End Namespace

@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eHotTrackingStyle: how an item shows the mouse over it.
+Namespace DevComponents.DotNetBar
+    Public Enum eHotTrackingStyle
+        Image
+    End Enum
+End Namespace

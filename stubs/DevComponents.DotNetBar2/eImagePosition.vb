@@ -1,0 +1,8 @@
+' Stand-in for DevComponents.DotNetBar.eImagePosition: where an item's image sits.
+Namespace DevComponents.DotNetBar
+    Public Enum eImagePosition
+        Left
+        Right
+        Top
+    End Enum
+End Namespace

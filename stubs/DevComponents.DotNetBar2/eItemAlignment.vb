@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eItemAlignment: the alignment of an item in its bar.
+Namespace DevComponents.DotNetBar
+    Public Enum eItemAlignment
+        Far
+    End Enum
+End Namespace

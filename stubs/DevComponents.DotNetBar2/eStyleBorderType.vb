@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eStyleBorderType: the line kind of a border side.
+Namespace DevComponents.DotNetBar
+    Public Enum eStyleBorderType
+        Solid
+    End Enum
+End Namespace

@@ -1,0 +1,7 @@
+' Stand-in for DevComponents.DotNetBar.eStyleTextAlignment: the alignment of a style's text.
+Namespace DevComponents.DotNetBar
+    Public Enum eStyleTextAlignment
+        Center
+        Far
+    End Enum
+End Namespace

@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eSymbolSet: the symbol font of a SymbolBox.
+Namespace DevComponents.DotNetBar
+    Public Enum eSymbolSet
+        Material
+    End Enum
+End Namespace

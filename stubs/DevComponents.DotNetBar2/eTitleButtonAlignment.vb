@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eTitleButtonAlignment: where a title's button sits.
+Namespace DevComponents.DotNetBar
+    Public Enum eTitleButtonAlignment
+        Left
+    End Enum
+End Namespace

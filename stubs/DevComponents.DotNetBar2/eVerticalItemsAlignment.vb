@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eVerticalItemsAlignment: the vertical alignment of items.
+Namespace DevComponents.DotNetBar
+    Public Enum eVerticalItemsAlignment
+        Middle
+    End Enum
+End Namespace

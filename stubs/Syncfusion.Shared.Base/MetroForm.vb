@@ -1,0 +1,37 @@
+' Stand-in for Syncfusion.Windows.Forms.MetroForm: a Windows Forms Form; the caption-bar look settings are kept, the caption itself is the window's own.
+Namespace Syncfusion.Windows.Forms
+    Public Class MetroForm
+        Inherits System.Windows.Forms.Form
+
+        Public Property MetroColor As System.Drawing.Color
+        Public Property CaptionBarColor As System.Drawing.Color
+        Public Property CaptionBarHeight As Integer
+        Public Property BorderColor As System.Drawing.Color
+        Public Property BorderThickness As Integer
+        Public Property CaptionFont As System.Drawing.Font
+        Public Property CaptionForeColor As System.Drawing.Color
+        Public Property CaptionAlign As System.Windows.Forms.HorizontalAlignment
+        Public Property CaptionVerticalAlignment As VerticalAlignment
+        Public Property CaptionButtonColor As System.Drawing.Color
+        Public Property CaptionButtonHoverColor As System.Drawing.Color
+        Public Property IconAlign As System.Windows.Forms.HorizontalAlignment
+
+        Public Property ShowMaximizeBox As Boolean
+            Get
+                Return MaximizeBox
+            End Get
+            Set(value As Boolean)
+                MaximizeBox = value
+            End Set
+        End Property
+
+        Public Property ShowMinimizeBox As Boolean
+            Get
+                Return MinimizeBox
+            End Get
+            Set(value As Boolean)
+                MinimizeBox = value
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,104 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.TabControlAdv: a tab control whose pages are its TabPageAdv children; it draws a tab per visible page and shows the selected page.
+Namespace Syncfusion.Windows.Forms.Tools
+    Public Class TabControlAdv
+        Inherits System.Windows.Forms.Control
+        Implements System.ComponentModel.ISupportInitialize
+
+        Private Const TabHeight As Integer = 24
+        Private _selectedIndex As Integer = -1
+
+        Public Event SelectedIndexChanged As EventHandler
+
+        Public Property ActiveTabColor As System.Drawing.Color
+        Public Property ActiveTabForeColor As System.Drawing.Color
+        Public Property AdjustTopGap As Integer
+        Public Property BeforeTouchSize As System.Drawing.Size
+        Public Property BorderStyle As System.Windows.Forms.BorderStyle
+        Public Property BorderWidth As Integer
+        Public Property CloseButtonForeColor As System.Drawing.Color
+        Public Property CloseButtonHoverForeColor As System.Drawing.Color
+        Public Property CloseButtonPressedForeColor As System.Drawing.Color
+        Public Property CloseTabOnMiddleClick As Boolean
+        Public Property FocusOnTabClick As Boolean
+        Public Property InactiveTabColor As System.Drawing.Color
+        Public Property InActiveTabForeColor As System.Drawing.Color
+        Public Property SeparatorColor As System.Drawing.Color
+        Public Property ShowSeparator As Boolean
+        Public Property TabPanelBackColor As System.Drawing.Color
+        Public Property TabStyle As Type
+        Public Property ThemeName As String
+
+        Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
+            Get
+                Return Controls
+            End Get
+        End Property
+
+        Public Property SelectedIndex As Integer
+            Get
+                Return _selectedIndex
+            End Get
+            Set(value As Integer)
+                If value = _selectedIndex Then Return
+                _selectedIndex = value
+                PerformLayout()
+                Invalidate()
+                RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Overrides ReadOnly Property DisplayRectangle As System.Drawing.Rectangle
+            Get
+                Return New System.Drawing.Rectangle(0, TabHeight, Width, Math.Max(0, Height - TabHeight))
+            End Get
+        End Property
+
+        Protected Overrides Sub OnControlAdded(e As System.Windows.Forms.ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            ' The first page becomes the selected one without a SelectedIndexChanged.
+            If _selectedIndex < 0 Then _selectedIndex = 0
+            PerformLayout()
+        End Sub
+
+        Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
+            For i As Integer = 0 To Controls.Count - 1
+                Controls(i).Bounds = DisplayRectangle
+                Controls(i).Visible = (i = _selectedIndex)
+            Next
+        End Sub
+
+        ' The tab strip: one tab per page whose TabVisible is True, in page order.
+        Private Iterator Function Tabs() As IEnumerable(Of KeyValuePair(Of Integer, System.Drawing.Rectangle))
+            Dim x As Integer = 0
+            For i As Integer = 0 To Controls.Count - 1
+                Dim p As TabPageAdv = TryCast(Controls(i), TabPageAdv)
+                If p IsNot Nothing AndAlso Not p.TabVisible Then Continue For
+                Dim w As Integer = System.Windows.Forms.TextRenderer.MeasureText(Controls(i).Text, Font).Width + 16
+                Yield New KeyValuePair(Of Integer, System.Drawing.Rectangle)(i, New System.Drawing.Rectangle(x, 0, w, TabHeight))
+                x += w
+            Next
+        End Function
+
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            MyBase.OnPaint(e)
+            For Each t In Tabs()
+                If t.Key = _selectedIndex Then e.Graphics.FillRectangle(System.Drawing.SystemBrushes.ControlLight, t.Value)
+                e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, t.Value)
+                System.Windows.Forms.TextRenderer.DrawText(e.Graphics, Controls(t.Key).Text, Font, t.Value, ForeColor)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnMouseClick(e As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            For Each t In Tabs()
+                If t.Value.Contains(e.Location) Then SelectedIndex = t.Key
+            Next
+        End Sub
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.TabPageAdv: a page of a TabControlAdv; a page whose TabVisible is False keeps its place but shows no tab.
+Namespace Syncfusion.Windows.Forms.Tools
+    Public Class TabPageAdv
+        Inherits System.Windows.Forms.Panel
+
+        Private _tabVisible As Boolean = True
+
+        Public Property Image As System.Drawing.Image
+        Public Property ImageSize As System.Drawing.Size
+        Public Property ShowCloseButton As Boolean
+        Public Property ThemesEnabled As Boolean
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(text As String)
+            Me.Text = text
+        End Sub
+
+        Public Property TabVisible As Boolean
+            Get
+                Return _tabVisible
+            End Get
+            Set(value As Boolean)
+                _tabVisible = value
+                Parent?.Invalidate()
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,7 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.ToolTipInfo: the header and body text a SuperToolTip shows.
+Namespace Syncfusion.Windows.Forms.Tools
+    Public Class ToolTipInfo
+        Public ReadOnly Property Header As New ToolTipItem
+        Public ReadOnly Property Body As New ToolTipItem
+    End Class
+End Namespace
