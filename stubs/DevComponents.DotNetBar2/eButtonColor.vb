@@ -9,5 +9,6 @@ Namespace DevComponents.DotNetBar
         BlueOrb
         Magenta
         MagentaWithBackground
+        Office2007WithBackground
     End Enum
 End Namespace
