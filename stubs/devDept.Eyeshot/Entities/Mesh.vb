@@ -10,6 +10,8 @@ Namespace devDept.Eyeshot.Entities
             Smooth
             MulticolorPlain
             MulticolorSmooth
+            RichPlain
+            RichSmooth
         End Enum
 
         Public Enum normalAveragingType
@@ -112,6 +114,81 @@ Namespace devDept.Eyeshot.Entities
                                            Return n
                                        End Function).ToArray()
         End Sub
+
+        ' Sphere centred at the origin, slices round the Z axis and stacks from pole to pole.
+        Public Shared Function CreateSphere(radius As Double, slices As Integer, stacks As Integer, nature As natureType) As Mesh
+            Dim v As New List(Of Point3D)
+            For i As Integer = 0 To stacks
+                Dim fi As Double = Math.PI * i / stacks
+                For j As Integer = 0 To slices - 1
+                    Dim th As Double = 2 * Math.PI * j / slices
+                    v.Add(New Point3D(radius * Math.Sin(fi) * Math.Cos(th), radius * Math.Sin(fi) * Math.Sin(th), radius * Math.Cos(fi)))
+                Next
+            Next
+            Dim t As New List(Of IndexTriangle)
+            For i As Integer = 0 To stacks - 1
+                For j As Integer = 0 To slices - 1
+                    Dim a As Integer = i * slices + j, b As Integer = i * slices + (j + 1) Mod slices
+                    Dim c As Integer = a + slices, d As Integer = b + slices
+                    If i > 0 Then t.Add(New IndexTriangle(a, c, b))
+                    If i < stacks - 1 Then t.Add(New IndexTriangle(b, c, d))
+                Next
+            Next
+            Return New Mesh(v, t, nature)
+        End Function
+
+        ' Prism of the outline (closed, planar) moved by (dx, dy, dz): both caps and the side faces.
+        Friend Shared Function Estrudi(outline As IList(Of Point3D), dx As Double, dy As Double, dz As Double, nature As natureType) As Mesh
+            Dim sotto As Mesh = CreatePlanar(outline, nature)
+            If sotto Is Nothing Then Return Nothing
+            Dim n As Integer = sotto.Vertices.Length
+            Dim v As New List(Of Point3D)(sotto.Vertices)
+            v.AddRange(sotto.Vertices.Select(Function(p) New Point3D(p.X + dx, p.Y + dy, p.Z + dz)))
+            Dim t As New List(Of IndexTriangle)
+            Dim verso As Boolean = Vector3D.Dot(sotto.Normals(0), New Vector3D(dx, dy, dz)) > 0
+            For Each tr As IndexTriangle In sotto.Triangles
+                If verso Then
+                    t.Add(New IndexTriangle(tr.V1, tr.V3, tr.V2))
+                    t.Add(New IndexTriangle(tr.V1 + n, tr.V2 + n, tr.V3 + n))
+                Else
+                    t.Add(New IndexTriangle(tr.V1, tr.V2, tr.V3))
+                    t.Add(New IndexTriangle(tr.V1 + n, tr.V3 + n, tr.V2 + n))
+                End If
+            Next
+            For i As Integer = 0 To n - 1
+                Dim j As Integer = (i + 1) Mod n
+                If verso Then
+                    t.Add(New IndexTriangle(i, j, j + n)) : t.Add(New IndexTriangle(i, j + n, i + n))
+                Else
+                    t.Add(New IndexTriangle(i, j + n, j)) : t.Add(New IndexTriangle(i, i + n, j + n))
+                End If
+            Next
+            Return New Mesh(v, t, nature)
+        End Function
+
+        ' The segments where the plane cuts the triangles, one Line each (not joined).
+        Public Function Section(plane As PlaneEquation, Optional extra As Object = Nothing) As ICurve()
+            Dim curve As New List(Of ICurve)
+            For Each tr As IndexTriangle In Triangles
+                Dim p As Point3D() = {Vertices(tr.V1), Vertices(tr.V2), Vertices(tr.V3)}
+                Dim d As Double() = p.Select(Function(q) plane.Distance(q)).ToArray()
+                Dim tagli As New List(Of Point3D)
+                For k As Integer = 0 To 2
+                    Dim k2 As Integer = (k + 1) Mod 3
+                    If (d(k) < 0 AndAlso d(k2) > 0) OrElse (d(k) > 0 AndAlso d(k2) < 0) Then
+                        tagli.Add(p(k) + (p(k2) - p(k)) * (d(k) / (d(k) - d(k2))))
+                    ElseIf d(k) = 0 Then
+                        tagli.Add(p(k))
+                    End If
+                Next
+                If tagli.Count = 2 AndAlso tagli(0).DistanceTo(tagli(1)) > 0 Then curve.Add(New Line(tagli(0), tagli(1)))
+            Next
+            Return curve.ToArray()
+        End Function
+
+        Public Function ConvertToSolid() As Solid
+            Return New Solid(CType(Clone(), Mesh))
+        End Function
 
         Public Overrides Sub Regen(chordalErr As Double)
             MyBase.Regen(chordalErr)

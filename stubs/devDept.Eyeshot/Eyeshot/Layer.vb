@@ -1,0 +1,18 @@
+' Stand-in for devDept.Eyeshot.Layer: a named layer with colour, visibility and line weight.
+Namespace devDept.Eyeshot
+    Public Class Layer
+        Public Property Name As String
+        Public Property Color As Color = Color.Black
+        Public Property Visible As Boolean = True
+        Public Property LineWeight As Single = 1
+
+        Public Sub New(name As String)
+            Me.Name = name
+        End Sub
+
+        Public Sub New(name As String, color As Color)
+            Me.New(name)
+            Me.Color = color
+        End Sub
+    End Class
+End Namespace
