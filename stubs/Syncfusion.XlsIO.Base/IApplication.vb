@@ -1,0 +1,6 @@
+' Stand-in for Syncfusion.XlsIO.IApplication: the spreadsheet application and its open workbooks.
+Namespace Syncfusion.XlsIO
+    Public Interface IApplication
+        ReadOnly Property Workbooks As IWorkbooks
+    End Interface
+End Namespace

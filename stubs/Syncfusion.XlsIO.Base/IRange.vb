@@ -1,0 +1,7 @@
+' Stand-in for Syncfusion.XlsIO.IRange: one cell's text or number.
+Namespace Syncfusion.XlsIO
+    Public Interface IRange
+        Property Text As String
+        Property Number As Double
+    End Interface
+End Namespace

@@ -1,0 +1,8 @@
+' Stand-in for Syncfusion.XlsIO.IWorkbook: a workbook with its sheets, saved back to its file.
+Namespace Syncfusion.XlsIO
+    Public Interface IWorkbook
+        ReadOnly Property Worksheets As IWorksheets
+        Sub Save()
+        Sub Close()
+    End Interface
+End Namespace

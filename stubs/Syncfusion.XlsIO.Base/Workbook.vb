@@ -1,0 +1,28 @@
+' Stand-in for the XlsIO workbook behind Syncfusion.XlsIO.IWorkbook: an NPOI workbook (.xls or .xlsx) and the path it came from.
+Namespace Syncfusion.XlsIO
+    Public Class Workbook
+        Implements IWorkbook
+
+        Friend ReadOnly Book As NPOI.SS.UserModel.IWorkbook
+        Private ReadOnly path As String
+
+        Public Sub New(fileName As String)
+            path = fileName
+            Using ms As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
+                Book = NPOI.SS.UserModel.WorkbookFactory.Create(ms)
+            End Using
+            Worksheets = New WorksheetList(Me)
+        End Sub
+
+        Public ReadOnly Property Worksheets As IWorksheets Implements IWorkbook.Worksheets
+
+        Public Sub Save() Implements IWorkbook.Save
+            Using fs = System.IO.File.Create(path)
+                Book.Write(fs)
+            End Using
+        End Sub
+
+        Public Sub Close() Implements IWorkbook.Close
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,13 @@
+' Stand-in for the XlsIO workbook collection behind Syncfusion.XlsIO.IWorkbooks.
+Namespace Syncfusion.XlsIO
+    Public Class WorkbookList
+        Inherits List(Of IWorkbook)
+        Implements IWorkbooks
+
+        Public Function Open(fileName As String, openType As ExcelOpenType) As IWorkbook Implements IWorkbooks.Open
+            Dim wb As New Workbook(fileName)
+            Add(wb)
+            Return wb
+        End Function
+    End Class
+End Namespace

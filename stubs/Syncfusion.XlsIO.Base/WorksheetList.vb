@@ -1,0 +1,24 @@
+' Stand-in for the XlsIO sheet collection behind Syncfusion.XlsIO.IWorksheets.
+Namespace Syncfusion.XlsIO
+    Public Class WorksheetList
+        Implements IWorksheets
+
+        Private ReadOnly owner As Workbook
+
+        Public Sub New(book As Workbook)
+            owner = book
+        End Sub
+
+        Default Public ReadOnly Property Item(index As Integer) As IWorksheet Implements IWorksheets.Item
+            Get
+                Return New Worksheet(owner, owner.Book.GetSheetAt(index))
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer Implements IWorksheets.Count
+            Get
+                Return owner.Book.NumberOfSheets
+            End Get
+        End Property
+    End Class
+End Namespace
