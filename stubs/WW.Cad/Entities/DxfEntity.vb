@@ -1,0 +1,10 @@
+' Stand-in for WW.Cad.Model.Entities.DxfEntity: the base of every drawing entity: its layer and colour.
+Namespace WW.Cad.Model.Entities
+    Public MustInherit Class DxfEntity
+        Public Property Layer As WW.Cad.Model.Tables.DxfLayer
+        Public Property Color As WW.Cad.Model.EntityColor = WW.Cad.Model.Colors.ByLayer
+
+        ''' <summary>Adds the entity's lines and texts to a drawing being built.</summary>
+        Friend MustOverride Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
+    End Class
+End Namespace

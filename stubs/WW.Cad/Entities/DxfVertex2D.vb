@@ -1,0 +1,14 @@
+' Stand-in for WW.Cad.Model.Entities.DxfVertex2D: a vertex of a 2D polyline, with the bulge to the next one.
+Namespace WW.Cad.Model.Entities
+    Public Class DxfVertex2D
+        Public Property Position As WW.Math.Point2D
+        Public Property Bulge As Double
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(position As WW.Math.Point2D)
+            Me.Position = position
+        End Sub
+    End Class
+End Namespace

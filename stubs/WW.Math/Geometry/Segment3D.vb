@@ -1,0 +1,16 @@
+' Stand-in for WW.Math.Geometry.Segment3D: a straight piece between two points in space.
+Namespace WW.Math.Geometry
+    Public Class Segment3D
+        Public Property Start As WW.Math.Point3D
+        Public Property [End] As WW.Math.Point3D
+
+        Public Sub New(start As WW.Math.Point3D, [end] As WW.Math.Point3D)
+            Me.Start = start
+            Me.End = [end]
+        End Sub
+
+        Public Function GetLength() As Double
+            Return ([End] - Start).GetLength()
+        End Function
+    End Class
+End Namespace
