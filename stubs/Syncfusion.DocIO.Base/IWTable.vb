@@ -1,0 +1,8 @@
+' Stand-in for Syncfusion.DocIO.DLS.IWTable: a table.
+Namespace Syncfusion.DocIO.DLS
+    Public Interface IWTable
+        Inherits IEntity
+        ReadOnly Property Rows As List(Of WTableRow)
+        Function AddRow(isCopyFormat As Boolean, autoPopulateCells As Boolean) As WTableRow
+    End Interface
+End Namespace
