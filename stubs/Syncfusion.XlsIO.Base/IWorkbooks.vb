@@ -1,8 +1,7 @@
-' Stand-in for Syncfusion.XlsIO.IWorkbooks: makes new workbooks.
+' Stand-in for Syncfusion.XlsIO.IWorkbooks: opens workbooks from files or makes new ones.
 Namespace Syncfusion.XlsIO
-    Public Class IWorkbooks
-        Public Function Create(sheets As Integer) As IWorkbook
-            Return New IWorkbook(sheets)
-        End Function
-    End Class
+    Public Interface IWorkbooks
+        Function Open(fileName As String, openType As ExcelOpenType) As IWorkbook
+        Function Create(sheets As Integer) As IWorkbook
+    End Interface
 End Namespace
