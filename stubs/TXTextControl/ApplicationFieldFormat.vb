@@ -1,0 +1,10 @@
+' Stand-in for TXTextControl.ApplicationFieldFormat: which kinds of application fields (MERGEFIELD and form fields) are kept when loading.
+Namespace TXTextControl
+    <Flags> Public Enum ApplicationFieldFormat
+        None = 0
+        MSWord = 1
+        Heiler = 2
+        MSWordTXFormFields = 4
+        All = 7
+    End Enum
+End Namespace

@@ -1,0 +1,6 @@
+' Stand-in for TXTextControl.DisplayColors: the colours around the pages.
+Namespace TXTextControl
+    Public Class DisplayColors
+        Public Property DesktopColor As System.Drawing.Color = System.Drawing.SystemColors.AppWorkspace
+    End Class
+End Namespace

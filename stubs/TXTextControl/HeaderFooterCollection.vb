@@ -1,0 +1,37 @@
+' Stand-in for TXTextControl.HeaderFooterCollection: the headers and footers of a section (or of the document).
+Namespace TXTextControl
+    Public Class HeaderFooterCollection
+        Implements IEnumerable
+
+        Private ReadOnly owner As TextControl
+        Private ReadOnly items As New List(Of HeaderFooter)
+
+        Friend Sub New(tc As TextControl)
+            owner = tc
+        End Sub
+
+        Public Function Count() As Integer
+            Return items.Count
+        End Function
+
+        ''' <summary>Adds the kinds asked that are missing (HeaderAndFooter adds both).</summary>
+        Public Function Add(kind As HeaderFooterType) As Boolean
+            For Each k In {HeaderFooterType.Header, HeaderFooterType.Footer, HeaderFooterType.FirstPageHeader, HeaderFooterType.FirstPageFooter}
+                If (kind And k) = k AndAlso GetItem(k) Is Nothing Then items.Add(New HeaderFooter(owner, k))
+            Next
+            Return True
+        End Function
+
+        Public Function GetItem(kind As HeaderFooterType) As HeaderFooter
+            Return items.FirstOrDefault(Function(h) h.Type = kind)
+        End Function
+
+        Public Sub Remove(kind As HeaderFooterType)
+            items.RemoveAll(Function(h) (kind And h.Type) = h.Type)
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return items.GetEnumerator()
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for TXTextControl.HeaderFooterType: header and footer kinds.
+Namespace TXTextControl
+    <Flags> Public Enum HeaderFooterType
+        Header = 1
+        Footer = 2
+        HeaderAndFooter = 3
+        FirstPageHeader = 4
+        FirstPageFooter = 8
+    End Enum
+End Namespace

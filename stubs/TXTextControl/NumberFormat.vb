@@ -1,0 +1,10 @@
+' Stand-in for TXTextControl.NumberFormat: page number formats.
+Namespace TXTextControl
+    Public Enum NumberFormat
+        ArabicNumbers = 0
+        UppercaseRoman = 1
+        LowercaseRoman = 2
+        CapitalLetters = 3
+        Letters = 4
+    End Enum
+End Namespace

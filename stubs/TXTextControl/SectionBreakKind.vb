@@ -1,0 +1,7 @@
+' Stand-in for TXTextControl.SectionBreakKind: where a new section starts.
+Namespace TXTextControl
+    Public Enum SectionBreakKind
+        BeginAtNewPage = 1
+        BeginAtNewLine = 2
+    End Enum
+End Namespace
