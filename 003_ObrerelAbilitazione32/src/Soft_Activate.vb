@@ -39,7 +39,7 @@ Public Module Soft_Activate
         r.scadenza = Date.ParseExact(p(1), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
         r.versione = CInt(p(2))
         r.trial = (p(3) = "1")
-        r.moduliBin = New Byte() {Convert.ToByte(p(4).Substring(0, 2), 16), Convert.ToByte(p(4).Substring(2, 2), 16)}
+        r.moduliBin = Enumerable.Range(0, p(4).Length \ 2).Select(Function(i) Convert.ToByte(p(4).Substring(i * 2, 2), 16)).ToArray()
         r.scorta = p(5)
         Return r
     End Function

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Dati di una licenza confermata dal server delle licenze: scadenza, versione del pacchetto,
-''' prova (trial), moduli acquistati (un bit per modulo, due byte) e caratteri di scorta (il carattere 10 a "1" = GREEN).
+''' prova (trial), moduli acquistati (un bit per modulo) e caratteri di scorta (il carattere 10 a "1" = GREEN).
 ''' </summary>
 Public Class cl_Record
     Public scadenza As Date

@@ -62,7 +62,7 @@ Public Class ctrTryNBuyContrattoPermanente
         Exit Sub
 
     End Sub
-    Public Sub New_Load(_modulo As Abilitazione32.Abilitazione.E_BUNDLE,
+    Public Sub New_Load(_modulo As Abilitazione.E_BUNDLE,
                         _offerta As clTryNBuyOfferta,
                         acquistato As Boolean,
                         _provaScaduta As Boolean)

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Strumenti
-Namespace Global.BRALEREX.Strumenti
+Namespace Global.TERMOLOG.Strumenti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTryNBuyTooltip
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Strumenti
 Imports System.Threading.Thread
 Imports System.Drawing.Drawing2D
-Namespace Global.BRALEREX.Strumenti
+Namespace Global.TERMOLOG.Strumenti
 Public Class frmTryNBuyTooltip
     Property Testo As String = String.Empty
 

@@ -1,6 +1,6 @@
 Imports TERMOLOG.Strumenti
 Imports System.Threading.Thread
-Namespace Global.BRALEREX.Strumenti
+Namespace Global.TERMOLOG.Strumenti
 Public Class frmUAC
     Private pNomeFilePDF As String = ""
     Private pNomeFileHTML As String = ""
