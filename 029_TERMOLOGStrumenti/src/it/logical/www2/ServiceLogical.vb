@@ -1,0 +1,35 @@
+Imports System.Web.Services
+Imports System.Web.Services.Description
+Imports System.Web.Services.Protocols
+
+Namespace it.logical.www2
+
+''' <summary>
+''' Client SOAP (document/literal, parametri wrapped) del servizio web ServiceLogical: accesso degli utenti registrati
+''' e richieste di richiamo. Indirizzo da My.Settings; i testi viaggiano cifrati con clWS.Crittografa.
+''' </summary>
+<System.ComponentModel.DesignerCategory("code"), WebServiceBinding(Name:="ServiceLogicalSoap", [Namespace]:=ServiceLogical.NS)>
+Public Class ServiceLogical
+    Inherits SoapHttpClientProtocol
+
+    Public Const NS As String = "http://www.vendor.example/ws/"
+
+    Public Sub New()
+        Me.Url = My.MySettings.Default.Termolog_Strumenti_it_logical_www2_ServiceLogical
+    End Sub
+
+    <SoapDocumentMethod(NS & "Esistono_Username_PW_REGISTRATI", RequestNamespace:=NS, ResponseNamespace:=NS, Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
+    Public Function Esistono_Username_PW_REGISTRATI(ByVal email As String, ByVal password As String) As Boolean
+        Dim results() As Object = Me.Invoke("Esistono_Username_PW_REGISTRATI", New Object() {email, password})
+        Return CType(results(0), Boolean)
+    End Function
+
+    <SoapDocumentMethod(NS & "AggiungiRichiama", RequestNamespace:=NS, ResponseNamespace:=NS, Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
+    Public Sub AggiungiRichiama(ByVal email As String, ByVal telefono As String, ByVal tipo As String, ByVal codiceCliente As String, ByVal programma As String, ByRef fingerprint As String)
+        Dim results() As Object = Me.Invoke("AggiungiRichiama", New Object() {email, telefono, tipo, codiceCliente, programma, fingerprint})
+        fingerprint = CType(results(0), String)
+    End Sub
+
+End Class
+
+End Namespace
