@@ -5,6 +5,9 @@
 Public Class ClAbilitazione32
     Public istanzaAbi As ClGestioneAbi32
 
+    ''' <summary>Nessuna attivazione gira in sottofondo: l'attivatore è sempre pronto.</summary>
+    Public ReadOnly Property ActivatorPronto As Boolean = True
+
     Public Sub New(ByVal leggiRegistro As Boolean, ByVal verificaOnline As Boolean)
         istanzaAbi = New ClGestioneAbi32("Termolog", verificaOnline)
         If leggiRegistro Then istanzaAbi.LeggiLicenza()

@@ -43,6 +43,7 @@ Public Class frmLogin
         _TERMOLOG_EPIX13_1
         _TRAVILOG_TITANIUM_8
         _TERMOLOG_EPIX15_1
+        Termolog = _TERMOLOG_EPIX15_1
     End Enum
 
     Private Property programmaSettato As _QualeProgramma = _QualeProgramma._TERMOLOG_EPIX15_1

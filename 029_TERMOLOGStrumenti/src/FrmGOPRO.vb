@@ -56,7 +56,7 @@ Public Class frmGOPRO
         ' Office hours are weekdays from 9:00. For a commercial request the hour may be up to 17,
         ' so Friday 17:30 gets "al più presto" but Saturday does not. Otherwise the hour may be up
         ' to 11.
-        Dim cond As Boolean = (Today.DayOfWeek >= RensaTra.Monday And Today.DayOfWeek <= RensaTra.Friday) And Now.Hour >= 9
+        Dim cond As Boolean = (Today.DayOfWeek >= DayOfWeek.Monday And Today.DayOfWeek <= DayOfWeek.Friday) And Now.Hour >= 9
         If commerciale Then
             cond = cond And Now.Hour <= 17
             s = s & "ti ricontatteremo "

@@ -84,7 +84,7 @@ Public Class GestoreTxtControl
         loadsettings = New LoadSettings
         ' Application fields in the loaded file come in as merge fields. The same setting is used
         ' by every loader below.
-        loadsettings.ApplicationFieldFormat = Strumenti.ApplicationFieldFormat.MergeField
+        loadsettings.ApplicationFieldFormat = ApplicationFieldFormat.MergeField
 
         'seleziono la sezione 0
         If IsNothing(txText.Sections(0)) = False Then
@@ -121,7 +121,7 @@ Public Class GestoreTxtControl
 
         Dim loadsettings As LoadSettings
         loadsettings = New LoadSettings
-        loadsettings.ApplicationFieldFormat = Strumenti.ApplicationFieldFormat.MergeField
+        loadsettings.ApplicationFieldFormat = ApplicationFieldFormat.MergeField
 
         'aggiungo sezione
         txText.Sections.Add(TXTextControl.SectionBreakKind.BeginAtNewPage)
@@ -162,7 +162,7 @@ Public Class GestoreTxtControl
 
         Dim loadsettings As LoadSettings
         loadsettings = New LoadSettings
-        loadsettings.ApplicationFieldFormat = Strumenti.ApplicationFieldFormat.MergeField
+        loadsettings.ApplicationFieldFormat = ApplicationFieldFormat.MergeField
 
 
         If nomeFile.ToLower.EndsWith(".docx") Then
@@ -246,7 +246,7 @@ Public Class GestoreTxtControl
         On Error Resume Next
         Dim loadsettings As LoadSettings
         loadsettings = New LoadSettings
-        loadsettings.ApplicationFieldFormat = Strumenti.ApplicationFieldFormat.MergeField
+        loadsettings.ApplicationFieldFormat = ApplicationFieldFormat.MergeField
 
         If nomeFile.ToLower.EndsWith(".docx") Then
             txText.Load(nomeFile, TXTextControl.StreamType.WordprocessingML, loadsettings)

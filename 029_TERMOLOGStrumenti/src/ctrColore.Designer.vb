@@ -122,6 +122,6 @@ Partial Class ctrColore
     Friend WithEvents cmbSpessore As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents chkRiempimentoSolido As CheckBox
     Friend WithEvents cmbStile As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
 End Class

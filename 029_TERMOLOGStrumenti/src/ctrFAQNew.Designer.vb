@@ -73,5 +73,5 @@ Partial Class ctrFAQNew
     End Sub
     Friend WithEvents lblNum As System.Windows.Forms.Label
     Friend WithEvents linkFAQ As System.Windows.Forms.LinkLabel
-    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 End Class

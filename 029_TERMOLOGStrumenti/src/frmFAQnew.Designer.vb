@@ -1117,7 +1117,7 @@ Partial Class frmFAQnew
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents TableLayoutPanelTERMOLOG As TableLayoutPanel
     Friend WithEvents btnAggiorna As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents LinkLabelNormativa As LinkLabel
     Friend WithEvents LinkLabelTERMOLOG As LinkLabel
     Friend WithEvents Line1 As DevComponents.DotNetBar.Controls.Line

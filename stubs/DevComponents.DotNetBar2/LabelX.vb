@@ -4,6 +4,15 @@ Namespace DevComponents.DotNetBar
         Inherits System.Windows.Forms.Label
 
         Public ReadOnly Property BackgroundStyle As New ElementStyle
+
+        ' Raised on a click on a label whose text holds a markup link (<a href="...">), with that link.
+        Public Event MarkupLinkClick As EventHandler(Of MarkupLinkClickEventArgs)
+
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            Dim m = System.Text.RegularExpressions.Regex.Match(If(Text, ""), "<a(?:\s+href=[""']?([^""'>]*)[""']?)?[^>]*>(.*?)</a>", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            If m.Success Then RaiseEvent MarkupLinkClick(Me, New MarkupLinkClickEventArgs(m.Groups(2).Value, m.Groups(1).Value))
+        End Sub
         Public Property WordWrap As Boolean
 
         Private _textAlignment As System.Drawing.StringAlignment

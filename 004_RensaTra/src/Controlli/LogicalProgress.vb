@@ -85,10 +85,10 @@ Public Class LogicalProgress
                 MyBase.Text = String.Empty
 
             ' Text set by the caller is left unchanged.
-            Case TipoModalitaTesto.Testo
+            Case TipoModalitaTesto.Testo, TipoModalitaTesto.PreDefinito
             'Do nothing
 
-            Case TipoModalitaTesto.Percentuale
+            Case TipoModalitaTesto.Percentuale, TipoModalitaTesto.SoloPercentuale, TipoModalitaTesto.PercentualeBytes
 
                 ' The zero checks avoid dividing by Maximum or Value.
                 If Value = 0 OrElse MyBase.Maximum = 0 Then
@@ -105,6 +105,8 @@ Public Class LogicalProgress
                     Text = String.Concat(((Value * 100) / MyBase.Maximum).ToString("N0"), " %")
 
                 End If
+                ' With bytes, Value and Maximum are the bytes done and to do, shown in KB.
+                If _ModalitaTesto = TipoModalitaTesto.PercentualeBytes Then Text &= String.Format(" ({0:N0} / {1:N0} KB)", Value \ 1024, MyBase.Maximum \ 1024)
 
             ' Estimate is elapsed / Value * (Maximum - Value). For example, 20,000 ms at 25 of 100
             ' gives 800 ms × 75 = 60,000 ms.
@@ -240,6 +242,9 @@ Public Class LogicalProgress
         Testo
         Percentuale
         Tempo
+        SoloPercentuale
+        PercentualeBytes
+        PreDefinito
     End Enum
 End Class
 End Namespace

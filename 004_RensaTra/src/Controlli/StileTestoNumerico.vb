@@ -8,6 +8,7 @@ Namespace Controlli
         Normale
         Nessuno
         Decimale
+        Generale
     End Enum
 
 End Namespace

@@ -11,6 +11,7 @@ Namespace Controlli
         CodiceAlfaNumericoEsteso
         LettereNumeri
         Personalizzato
+        Testo
     End Enum
 
 End Namespace

@@ -176,7 +176,7 @@ Namespace TryNBuy
         ''' This returns the first entry whose ModulType matches. It never returns Nothing: when the
         ''' array is null, empty or has no match, it returns a new empty Modulinformation.
         ''' </summary>
-        Default Public ReadOnly Property GetModulo(ModulType As Modulinformation.EModulType) As Modulinformation
+        Default Public ReadOnly Property Item(ModulType As Modulinformation.EModulType) As Modulinformation
             Get
                 If ModulInformation IsNot Nothing AndAlso ModulInformation.Length > 0 Then
                     For i = 0 To ModulInformation.Length - 1

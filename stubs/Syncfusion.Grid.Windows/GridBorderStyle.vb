@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridBorderStyle: how a cell border is drawn.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridBorderStyle
+        Standard
+        None
+        Solid
+        Dotted
+        Dashed
+    End Enum
+End Namespace

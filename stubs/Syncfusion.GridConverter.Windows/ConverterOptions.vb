@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.GridExcelConverter.ConverterOptions: what of a grid goes to the workbook besides its cells.
+Namespace Syncfusion.GridExcelConverter
+    <Flags>
+    Public Enum ConverterOptions
+        [Default] = 0
+        RowHeaders = 1
+        ColumnHeaders = 2
+        Visible = 4
+    End Enum
+End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.Drawing.BrushInfo: the fill of a cell or panel, kept as its (first) colour.
+Namespace Syncfusion.Drawing
+    Public Class BrushInfo
+        Public ReadOnly Property BackColor As System.Drawing.Color
+
+        Public Sub New(color As System.Drawing.Color)
+            BackColor = color
+        End Sub
+    End Class
+End Namespace
