@@ -43,7 +43,7 @@ Public Class clStrumenti
         myIt.AutoCheckOnClick = autocheck
         myIt.BeginGroup = begingroup
         If Not String.IsNullOrEmpty(tooltip) Then
-            Tooltip.Tooltip_CreaSuper(SuperTooltip, myIt, myIt.Text, tooltip, Nothing)
+            Tooltip_CreaSuper(SuperTooltip, myIt, myIt.Text, tooltip, Nothing)
         End If
         Return myIt
     End Function

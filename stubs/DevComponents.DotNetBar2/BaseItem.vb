@@ -3,6 +3,10 @@ Namespace DevComponents.DotNetBar
     Public Class BaseItem
         Inherits System.ComponentModel.Component
 
+        ' The control that shows the item, and where in it; a bare item is shown by none.
+        Public Property ContainerControl As Object
+        Public Property DisplayRectangle As System.Drawing.Rectangle
+
         Public Property Name As String
         Public Property Text As String
         Public Property Tooltip As String

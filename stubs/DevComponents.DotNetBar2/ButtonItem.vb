@@ -3,6 +3,18 @@ Namespace DevComponents.DotNetBar
     Public Class ButtonItem
         Inherits BaseItem
 
+        Public Property AutoDisposeImages As Boolean
+        Public Property AutoExpandOnClick As Boolean
+        Public Property ColorTable As eButtonColor
+        Public Property ForeColor As System.Drawing.Color
+        Public Property ImagePaddingHorizontal As Integer
+        Public Property ImagePaddingVertical As Integer
+        Public Property PopupAnimation As ePopupAnimation
+        Public Property RibbonWordWrap As Boolean = True
+        Public Property Stretch As Boolean
+        Public Property Style As eDotNetBarStyle
+        Public Property HotTrackingStyle As eHotTrackingStyle
+
         Public Property Image As System.Drawing.Image
         Public Property Checked As Boolean
         Public Property ImageIndex As Integer = -1

@@ -3,6 +3,11 @@ Namespace DevComponents.DotNetBar
     Public Class ButtonX
         Inherits System.Windows.Forms.Button
 
+        Public Property Symbol As String = ""
+        Public Property SymbolColor As System.Drawing.Color
+        Public Property SymbolSize As Single
+        Public Property Tooltip As String = ""
+
         Public Property Style As eDotNetBarStyle
         Public Property ColorTable As eButtonColor
         Public Property FocusCuesEnabled As Boolean

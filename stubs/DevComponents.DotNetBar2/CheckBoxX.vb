@@ -3,6 +3,10 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class CheckBoxX
         Inherits System.Windows.Forms.CheckBox
 
+        Public Property CheckBoxStyle As eCheckBoxStyle
+        Public Property CheckSignSize As System.Drawing.Size
+        Public Property FocusCuesEnabled As Boolean
+
         Private _imageChecked As System.Drawing.Image
         Private _imageUnChecked As System.Drawing.Image
         Private _text As String

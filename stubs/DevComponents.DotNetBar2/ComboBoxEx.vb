@@ -3,6 +3,9 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class ComboBoxEx
         Inherits System.Windows.Forms.ComboBox
 
+        Public Property AutoItemHeight As Boolean
+        Public Property DisableInternalDrawing As Boolean
+
         Public Property Style As eDotNetBarStyle
         Public Property FocusCuesEnabled As Boolean
         Public Property WatermarkEnabled As Boolean

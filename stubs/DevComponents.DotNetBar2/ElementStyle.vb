@@ -3,6 +3,14 @@ Namespace DevComponents.DotNetBar
     Public Class ElementStyle
         Inherits System.ComponentModel.Component
 
+        Public Property Border As eStyleBorderType
+        Public Property BorderRight As eStyleBorderType
+        Public Property BorderRightColor As System.Drawing.Color
+        Public Property BorderRightWidth As Integer
+        Public Property BorderLeft As eStyleBorderType
+        Public Property BorderLeftColor As System.Drawing.Color
+        Public Property BorderLeftWidth As Integer
+
         Public Property Name As String
         Public Property [Class] As String
         Public Property CornerType As eCornerType

@@ -11,6 +11,10 @@ Namespace DevComponents.DotNetBar
 
         Public ReadOnly Property Style As New ItemStyle
         Public ReadOnly Property TitleStyle As New ItemStyle
+        ' The title bar and its expand button, kept for their settings; the title is painted by the panel itself.
+        Public ReadOnly Property TitlePanel As New PanelEx
+        Public ReadOnly Property ExpandButton As New ButtonItem
+        Public Property TextMarkupEnabled As Boolean
         Public Property TitleText As String = ""
         Public Property CanvasColor As System.Drawing.Color
         Public Property ColorSchemeStyle As eDotNetBarStyle

@@ -3,6 +3,8 @@ Namespace DevComponents.DotNetBar
     Public Class ItemContainer
         Inherits BaseItem
 
+        Public Property LayoutOrientation As eOrientation
+
         Public ReadOnly Property BackgroundStyle As New ElementStyle
         Public ReadOnly Property TitleStyle As New ElementStyle
         Public Property TitleVisible As Boolean = True

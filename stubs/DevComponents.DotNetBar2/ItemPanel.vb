@@ -1,6 +1,39 @@
-' Stand-in for DevComponents.DotNetBar.ItemPanel: a panel showing its items.
+' Stand-in for DevComponents.DotNetBar.ItemPanel: a panel that shows its items (buttons as image buttons) in rows.
 Namespace DevComponents.DotNetBar
     Public Class ItemPanel
         Inherits System.Windows.Forms.FlowLayoutPanel
+
+        Public ReadOnly Property Items As New SubItemsCollection()
+        Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public Property ContainerControlProcessDialogKey As Boolean
+        Public Property DragDropSupport As Boolean
+        Public Property ItemSpacing As Integer
+        Public Property LicenseKey As String
+
+        Public Property MultiLine As Boolean
+            Get
+                Return WrapContents
+            End Get
+            Set(value As Boolean)
+                WrapContents = value
+            End Set
+        End Property
+
+        Public Sub New()
+            AutoScroll = True
+            AddHandler Items.Changed, Sub() ShowItems()
+        End Sub
+
+        Private Sub ShowItems()
+            Controls.Clear()
+            For Each i As BaseItem In Items
+                Dim item As BaseItem = i
+                Dim b As New System.Windows.Forms.Button With {.Text = i.Text, .Visible = i.Visible, .Margin = New System.Windows.Forms.Padding(ItemSpacing)}
+                Dim bi = TryCast(i, ButtonItem)
+                If bi IsNot Nothing AndAlso bi.Image IsNot Nothing Then b.Image = bi.Image : b.Size = bi.Image.Size + New System.Drawing.Size(8, 8)
+                AddHandler b.Click, Sub() item.RaiseClick()
+                Controls.Add(b)
+            Next
+        End Sub
     End Class
 End Namespace

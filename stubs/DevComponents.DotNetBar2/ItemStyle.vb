@@ -1,6 +1,10 @@
 ' Stand-in for DevComponents.DotNetBar.ItemStyle: the look of an ExpandablePanel's body or title.
 Namespace DevComponents.DotNetBar
     Public Class ItemStyle
+
+        Public Property BorderWidth As Integer
+        Public Property CornerDiameter As Integer
+        Public Property CornerType As eCornerType
         Public Property Alignment As System.Drawing.StringAlignment
         Public ReadOnly Property BackColor1 As New ColorEx
         Public ReadOnly Property BackColor2 As New ColorEx

@@ -3,6 +3,8 @@ Namespace DevComponents.DotNetBar
     Public Class LabelX
         Inherits System.Windows.Forms.Label
 
+        Public Property TextLineAlignment As System.Drawing.StringAlignment
+
         Public ReadOnly Property BackgroundStyle As New ElementStyle
 
         ' Raised on a click on a label whose text holds a markup link (<a href="...">), with that link.

@@ -3,9 +3,12 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class Line
         Inherits System.Windows.Forms.Control
 
+        Public Property Thickness As Integer = 1
+        Public Property LineAlignment As System.Drawing.StringAlignment = System.Drawing.StringAlignment.Center
+
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
-            Using p As New System.Drawing.Pen(ForeColor)
+            Using p As New System.Drawing.Pen(ForeColor, Thickness)
                 If Width >= Height Then
                     e.Graphics.DrawLine(p, 0, Height \ 2, Width, Height \ 2)
                 Else

@@ -1,6 +1,30 @@
-' Stand-in for DevComponents.DotNetBar.SuperTabControl: a Windows Forms TabControl.
+' Stand-in for DevComponents.DotNetBar.SuperTabControl: a control with a strip of tabs (SuperTabItems and command buttons), each tab showing its panel.
 Namespace DevComponents.DotNetBar
     Public Class SuperTabControl
-        Inherits System.Windows.Forms.TabControl
+        Inherits System.Windows.Forms.Panel
+
+        Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28}
+
+        Public ReadOnly Property Tabs As New SubItemsCollection()
+        Public ReadOnly Property TabStripColor As New SuperTabColorTable()
+
+        Public Sub New()
+            Controls.Add(strip)
+            AddHandler Tabs.Changed, Sub() ShowTabs()
+        End Sub
+
+        ' One button per tab: a SuperTabItem brings its panel to the front, a ButtonItem runs its command.
+        Private Sub ShowTabs()
+            strip.Controls.Clear()
+            For Each i As BaseItem In Tabs
+                Dim item As BaseItem = i
+                Dim b As New System.Windows.Forms.Button With {.Text = i.Text, .AutoSize = True, .Visible = i.Visible}
+                AddHandler b.Click, Sub()
+                                        Dim t = TryCast(item, SuperTabItem)
+                                        If t IsNot Nothing AndAlso t.AttachedControl IsNot Nothing Then t.AttachedControl.BringToFront() Else item.RaiseClick()
+                                    End Sub
+                strip.Controls.Add(b)
+            Next
+        End Sub
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.SuperTooltip: a component that shows a SuperTooltipInfo (header, body, footer) as a tooltip on controls.
+' Stand-in for DevComponents.DotNetBar.SuperTooltip: a component that keeps a SuperTooltipInfo per control or item and shows it (header, body, footer) as a Windows Forms tooltip on controls.
 Namespace DevComponents.DotNetBar
     Public Class SuperTooltip
         Inherits System.ComponentModel.Component
@@ -6,10 +6,17 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly tip As New System.Windows.Forms.ToolTip()
         Private ReadOnly infos As New Dictionary(Of Object, SuperTooltipInfo)
 
+        Public Event BeforeTooltipDisplay As EventHandler(Of SuperTooltipEventArgs)
+
         Public Property DefaultFont As System.Drawing.Font
+        Public Property DefaultTooltipSettings As New SuperTooltipInfo
         Public Property LicenseKey As String
         Public Property MinimumTooltipSize As System.Drawing.Size
-        Public Property DelayTooltipHideDuration As Integer
+        Public Property ShowTooltipImmediately As Boolean
+        Public Property PositionBelowControl As Boolean
+        Public Property CheckOnScreenPosition As Boolean
+        Public Property CheckTooltipPosition As Boolean
+        Public Property AntiAlias As Boolean
 
         Public Sub SetSuperTooltip(owner As Object, info As SuperTooltipInfo)
             infos(owner) = info
@@ -22,5 +29,15 @@ Namespace DevComponents.DotNetBar
             infos.TryGetValue(owner, info)
             Return info
         End Function
+
+        ' Shows the tooltip of a control at once, after BeforeTooltipDisplay may move or cancel it.
+        Public Sub ShowTooltip(owner As Object)
+            Dim info = GetSuperTooltip(owner)
+            Dim c = TryCast(owner, System.Windows.Forms.Control)
+            If info Is Nothing OrElse c Is Nothing Then Return
+            Dim e As New SuperTooltipEventArgs With {.Source = owner, .TooltipInfo = info, .Location = c.PointToScreen(New System.Drawing.Point(0, c.Height))}
+            RaiseEvent BeforeTooltipDisplay(Me, e)
+            If Not e.Cancel Then tip.Show(info.ToString(), c, c.PointToClient(e.Location))
+        End Sub
     End Class
 End Namespace

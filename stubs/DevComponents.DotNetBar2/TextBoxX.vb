@@ -3,6 +3,9 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class TextBoxX
         Inherits System.Windows.Forms.TextBox
 
+        Public Property WatermarkBehavior As eWatermarkBehavior
+        Public Property WatermarkText As String = ""
+
         Public Event ButtonCustomClick As EventHandler
 
         Public ReadOnly Property Border As New ElementStyle

@@ -2,5 +2,9 @@
 Namespace DevComponents.DotNetBar
     Public Enum eBorderSide
         Bottom
+        None
+        Right
+        Left
+        Top
     End Enum
 End Namespace

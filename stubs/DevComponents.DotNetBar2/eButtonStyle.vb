@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eButtonStyle
         ImageAndText
+        TextOnlyAlways
     End Enum
 End Namespace

@@ -6,5 +6,8 @@ Namespace DevComponents.DotNetBar
         MetroAppForeground
         PanelBorder
         PanelText
+        ExpandGradientBackgrounds
+        ItemBorderShadow
+        ItemText
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace DevComponents.DotNetBar
         Square
         Rounded
         Diagonal
+        Rectangular
     End Enum
 End Namespace

@@ -11,5 +11,7 @@ Namespace DevComponents.DotNetBar
         StyleManagerControlled
         Office2010
         Office2013
+        OfficeMobile2014
+        Windows10
     End Enum
 End Namespace

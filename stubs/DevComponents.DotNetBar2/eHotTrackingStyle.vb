@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eHotTrackingStyle
         Image
+        HighlightImage
     End Enum
 End Namespace

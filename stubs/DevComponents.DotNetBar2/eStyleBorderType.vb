@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eStyleBorderType
         Solid
+        None
     End Enum
 End Namespace

@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eTitleButtonAlignment
         Left
+        Right
     End Enum
 End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for DevComponents.DotNetBar.Rendering.SuperTabLinearGradientColorTable: the gradient of a SuperTabControl part.
+Namespace DevComponents.DotNetBar.Rendering
+    Public Class SuperTabLinearGradientColorTable
+        Inherits LinearGradientColorTable
+
+        Public Sub New(start As System.Drawing.Color, [end] As System.Drawing.Color)
+            MyBase.New(start, [end])
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+' Stand-in for DevComponents.DotNetBar.SuperTabItem: a tab of a SuperTabControl, with the panel it shows and its fonts and colours.
+Namespace DevComponents.DotNetBar
+    Public Class SuperTabItem
+        Inherits BaseItem
+
+        Public Property AttachedControl As System.Windows.Forms.Control
+        Public Property TabFont As System.Drawing.Font
+        Public Property SelectedTabFont As System.Drawing.Font
+        Public ReadOnly Property TabColor As New SuperTabItemColorTable()
+    End Class
+End Namespace

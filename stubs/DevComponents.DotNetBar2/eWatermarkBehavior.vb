@@ -1,0 +1,7 @@
+' Stand-in for DevComponents.DotNetBar.eWatermarkBehavior: when a text box hides its watermark.
+Namespace DevComponents.DotNetBar
+    Public Enum eWatermarkBehavior
+        HideOnFocus
+        HideNonEmpty
+    End Enum
+End Namespace
