@@ -6,6 +6,7 @@ Namespace DevComponents.DotNetBar
         ' The control that shows the item, and where in it; a bare item is shown by none.
         Public Property ContainerControl As Object
         Public Property DisplayRectangle As System.Drawing.Rectangle
+        Public Property Size As System.Drawing.Size
 
         Public Property Name As String
         Public Property Text As String

@@ -4,7 +4,6 @@ Namespace DevComponents.DotNetBar
         Inherits BaseItem
 
         Public Property Checked As Boolean
-        Public Property Size As System.Drawing.Size
         Public Property CheckBoxImageChecked As System.Drawing.Image
         Public Property CheckBoxImageUnChecked As System.Drawing.Image
     End Class

@@ -7,6 +7,110 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Event CurrentCellValidated As EventHandler
 
+        Public ReadOnly Property Properties As GridModelProperties
+            Get
+                Return Model.Properties
+            End Get
+        End Property
+        Public ReadOnly Property RowHeights As GridRowColSizeCollection
+            Get
+                Return Model.RowHeights
+            End Get
+        End Property
+        Public ReadOnly Property ColWidths As GridRowColSizeCollection
+            Get
+                Return Model.ColWidths
+            End Get
+        End Property
+        Public ReadOnly Property HideRows As GridRowColHiddenCollection
+            Get
+                Return Model.HideRows
+            End Get
+        End Property
+        Public ReadOnly Property HideCols As GridRowColHiddenCollection
+            Get
+                Return Model.HideCols
+            End Get
+        End Property
+        Public ReadOnly Property CoveredRanges As GridModelCoveredRanges
+            Get
+                Return Model.CoveredRanges
+            End Get
+        End Property
+        Public ReadOnly Property BaseStylesMap As GridBaseStylesMap
+            Get
+                Return Model.BaseStylesMap
+            End Get
+        End Property
+        Public ReadOnly Property CommandStack As GridCommandStack
+            Get
+                Return Model.CommandStack
+            End Get
+        End Property
+        Public ReadOnly Property RowStyles(row As Integer) As GridStyleInfo
+            Get
+                Return Model.RowStyle(row)
+            End Get
+        End Property
+        Public ReadOnly Property ColStyles(col As Integer) As GridStyleInfo
+            Get
+                Return Model.ColStyle(col)
+            End Get
+        End Property
+        Public Shadows ReadOnly Property CurrentCell As GridCurrentCell
+            Get
+                Return Model.CurrentCell
+            End Get
+        End Property
+        Public Shadows ReadOnly Property Rows As New GridRowsInfo
+        Public ReadOnly Property GridCells As IEnumerable(Of GridCellInfo)
+            Get
+                Return Model.GetCells()
+            End Get
+        End Property
+        Public Property ActiveGridView As GridControl
+        Public Property ActivateCurrentCellBehavior As GridCellActivateAction
+        Public Property AllowDragSelectedCols As Boolean
+        Public Property AllowDragSelectedRows As Boolean
+        Public Property AlphaBlendSelectionColor As System.Drawing.Color
+        Public Property ControllerOptions As GridControllerOptions
+        Public Property DefaultGridBorderStyle As GridBorderStyle
+        Public Property EnterKeyBehavior As GridDirectionType
+        Public Property FloatCellsMode As GridFloatCellsMode
+        Public Property GridVisualStyles As GridVisualStyles
+        Public Property HorizontalThumbTrack As Boolean
+        Public Property VerticalThumbTrack As Boolean
+        Public Property ListBoxSelectionMode As System.Windows.Forms.SelectionMode
+        Public Property OptimizeDrawBackground As Boolean
+        Public Property ShowDisabledGridAsGray As Boolean
+        Public Property ThemesEnabled As Boolean
+
+        Public Property ShowColumnHeaders As Boolean
+            Get
+                Return ColumnHeadersVisible
+            End Get
+            Set(value As Boolean)
+                ColumnHeadersVisible = value
+            End Set
+        End Property
+
+        Public Property ShowRowHeaders As Boolean
+            Get
+                Return RowHeadersVisible
+            End Get
+            Set(value As Boolean)
+                RowHeadersVisible = value
+            End Set
+        End Property
+
+        Public Sub ResetColWidthEntries()
+            Model.ColWidths.ResetRange()
+        End Sub
+
+        Public Sub ResetRowHeightEntries()
+            Model.RowHeights.ResetRange()
+        End Sub
+
         Public Sub New()
             VirtualMode = True
             AllowUserToAddRows = False

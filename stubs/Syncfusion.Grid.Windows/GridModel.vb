@@ -7,6 +7,53 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Event Changed As EventHandler
 
+        Public ReadOnly Property Properties As New GridModelProperties
+        Public ReadOnly Property RowHeights As New GridRowColSizeCollection(20)
+        Public ReadOnly Property ColWidths As New GridRowColSizeCollection(64)
+        Public ReadOnly Property HideRows As New GridRowColHiddenCollection
+        Public ReadOnly Property HideCols As New GridRowColHiddenCollection
+        Public ReadOnly Property CoveredRanges As New GridModelCoveredRanges
+        Public ReadOnly Property CommandStack As New GridCommandStack
+        Public ReadOnly Property Options As New GridModelOptions
+        Public ReadOnly Property BaseStylesMap As New GridBaseStylesMap
+        Public ReadOnly Property CurrentCell As New GridCurrentCell
+        Public ReadOnly Property CutPaste As GridCutPaste
+        Private ReadOnly rowStyles As New Dictionary(Of Integer, GridStyleInfo)
+        Private ReadOnly colStyles As New Dictionary(Of Integer, GridStyleInfo)
+
+        Public Sub New()
+            CutPaste = New GridCutPaste(Me)
+        End Sub
+
+        Public Sub ResetCoveredRanges()
+            CoveredRanges.Ranges.Clear()
+        End Sub
+
+        ' Empties the cells of the range (with clearStyle, their look too).
+        Public Sub ClearCells(range As GridRangeInfo, clearStyle As Boolean)
+            For Each k In _cells.Keys.ToList()
+                If range.Contains(CInt(k >> 32), CInt(k And &HFFFFFFFFL)) Then
+                    If clearStyle Then _cells.Remove(k) Else _cells(k).Text = ""
+                End If
+            Next
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+
+        ' The cells set so far, by row and column.
+        Public Function GetCells() As IEnumerable(Of GridCellInfo)
+            Return _cells.Select(Function(kv) New GridCellInfo(CInt(kv.Key >> 32), CInt(kv.Key And &HFFFFFFFFL), kv.Value)).ToList()
+        End Function
+
+        Public Function RowStyle(row As Integer) As GridStyleInfo
+            If Not rowStyles.ContainsKey(row) Then rowStyles(row) = New GridStyleInfo
+            Return rowStyles(row)
+        End Function
+
+        Public Function ColStyle(col As Integer) As GridStyleInfo
+            If Not colStyles.ContainsKey(col) Then colStyles(col) = New GridStyleInfo
+            Return colStyles(col)
+        End Function
+
         Public Property RowCount As Integer
             Get
                 Return _rowCount

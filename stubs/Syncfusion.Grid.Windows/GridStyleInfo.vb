@@ -1,6 +1,28 @@
-' Stand-in for Syncfusion.Windows.Forms.Grid.GridStyleInfo: one cell of a grid, holding its text.
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridStyleInfo: one cell of a grid (or a base, row or column style): its text and look.
 Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridStyleInfo
+        Private _font As GridFontInfo
+
         Public Property Text As String = ""
+        Public Property CellType As String = "TextBox"
+        Public Property CellValueType As Type = GetType(String)
+        Public Property CellAppearance As GridCellAppearance
+        Public Property HorizontalAlignment As GridHorizontalAlignment
+        Public Property VerticalAlignment As GridVerticalAlignment
+        Public Property TextColor As System.Drawing.Color
+        Public Property BackColor As System.Drawing.Color
+        Public Property Interior As Syncfusion.Drawing.BrushInfo
+        Public ReadOnly Property Borders As New GridBordersInfo
+        Public Property Tag As Object
+
+        Public Property Font As GridFontInfo
+            Get
+                If _font Is Nothing Then _font = New GridFontInfo()
+                Return _font
+            End Get
+            Set(value As GridFontInfo)
+                _font = value
+            End Set
+        End Property
     End Class
 End Namespace

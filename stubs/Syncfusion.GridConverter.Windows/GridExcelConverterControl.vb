@@ -1,6 +1,50 @@
-' Stand-in for Syncfusion.GridExcelConverter.GridExcelConverterControl: reads the first sheet of a workbook (through ClosedXML) into a grid model, cell (1,1) being A1.
+' Stand-in for Syncfusion.GridExcelConverter.GridExcelConverterControl: reads the first sheet of a workbook (through ClosedXML) into a grid model, cell (1,1) being A1, and writes a grid model to a sheet (through the XlsIO stand-in).
 Namespace Syncfusion.GridExcelConverter
     Public Class GridExcelConverterControl
+        Public Property ExportStyle As Boolean
+        Public Property ExportBorders As Boolean
+        Public Property ExportImage As Boolean
+        Public Property AutoFitColumns As Boolean
+
+        ' Writes the model to a new workbook file (first sheet).
+        Public Sub GridToExcel(model As Syncfusion.Windows.Forms.Grid.GridModel, fileName As String, options As ConverterOptions)
+            Using engine As New Syncfusion.XlsIO.ExcelEngine()
+                Dim wb = engine.Excel.Workbooks.Create(1)
+                GridToExcel(model, wb.Worksheets(0), options)
+                wb.SaveAs(fileName)
+            End Using
+        End Sub
+
+        ' Writes the cells (with the headers the options ask for) from A1; numbers go as numbers. Hidden rows and columns are skipped with Visible.
+        Public Sub GridToExcel(model As Syncfusion.Windows.Forms.Grid.GridModel, sheet As Syncfusion.XlsIO.IWorksheet, options As ConverterOptions)
+            Dim r0 As Integer = If(options.HasFlag(ConverterOptions.ColumnHeaders), 0, 1)
+            Dim c0 As Integer = If(options.HasFlag(ConverterOptions.RowHeaders), 0, 1)
+            Dim xr As Integer = 0
+            For r As Integer = r0 To model.RowCount
+                If options.HasFlag(ConverterOptions.Visible) AndAlso model.HideRows(r) Then Continue For
+                xr += 1
+                Dim xc As Integer = 0
+                For c As Integer = c0 To model.ColCount
+                    If options.HasFlag(ConverterOptions.Visible) AndAlso model.HideCols(c) Then Continue For
+                    xc += 1
+                    Dim t As String = model(r, c).Text
+                    If t = "" Then Continue For
+                    Dim cell = sheet.Range(ColumnName(xc) & xr)
+                    Dim d As Double
+                    If Double.TryParse(t, d) Then cell.Number = d Else cell.Text = t
+                Next
+            Next
+        End Sub
+
+        Private Shared Function ColumnName(c As Integer) As String
+            Dim s As String = ""
+            While c > 0
+                s = ChrW(65 + (c - 1) Mod 26) & s
+                c = (c - 1) \ 26
+            End While
+            Return s
+        End Function
+
         Public Sub ExcelToGrid(fileName As String, model As Syncfusion.Windows.Forms.Grid.GridModel)
             Using wb As New ClosedXML.Excel.XLWorkbook(fileName)
                 Dim ws = wb.Worksheet(1)

@@ -16,6 +16,17 @@ Namespace Syncfusion.Windows.Forms
         Public Property CaptionButtonHoverColor As System.Drawing.Color
         Public Property IconAlign As System.Windows.Forms.HorizontalAlignment
 
+        ' A form with DropShadow gets the system's drop-shadow class style.
+        Public Property DropShadow As Boolean
+
+        Protected Overrides ReadOnly Property CreateParams As System.Windows.Forms.CreateParams
+            Get
+                Dim cp = MyBase.CreateParams
+                If DropShadow Then cp.ClassStyle = cp.ClassStyle Or &H20000
+                Return cp
+            End Get
+        End Property
+
         Public Property ShowMaximizeBox As Boolean
             Get
                 Return MaximizeBox

@@ -9,6 +9,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property ImageSize As System.Drawing.Size
         Public Property ShowCloseButton As Boolean
         Public Property ThemesEnabled As Boolean
+        Public Property SuperTooltip As ToolTipInfo
 
         Public Sub New()
         End Sub

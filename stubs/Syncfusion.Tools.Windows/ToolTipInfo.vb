@@ -3,5 +3,6 @@ Namespace Syncfusion.Windows.Forms.Tools
     Public Class ToolTipInfo
         Public ReadOnly Property Header As New ToolTipItem
         Public ReadOnly Property Body As New ToolTipItem
+        Public Property BackColor As System.Drawing.Color
     End Class
 End Namespace

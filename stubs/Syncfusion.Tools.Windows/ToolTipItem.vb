@@ -3,5 +3,8 @@ Namespace Syncfusion.Windows.Forms.Tools
     Public Class ToolTipItem
         Public Property Text As String = ""
         Public Property Font As System.Drawing.Font
+        Public Property Image As System.Drawing.Image
+        Public Property ImageAlign As System.Drawing.ContentAlignment
+        Public Property TextImageRelation As ToolTipTextImageRelation
     End Class
 End Namespace

@@ -1,0 +1,17 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridBaseStylesMap: the base styles of a grid by name ("Standard", "Header", "Row Header", "Column Header").
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridBaseStylesMap
+        Inherits System.Collections.ObjectModel.KeyedCollection(Of String, GridBaseStyle)
+
+        Public Sub New()
+            MyBase.New(StringComparer.OrdinalIgnoreCase)
+            For Each n In {"Standard", "Header", "Row Header", "Column Header"}
+                Add(New GridBaseStyle(n))
+            Next
+        End Sub
+
+        Protected Overrides Function GetKeyForItem(item As GridBaseStyle) As String
+            Return item.Name
+        End Function
+    End Class
+End Namespace

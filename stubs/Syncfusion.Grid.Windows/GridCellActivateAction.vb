@@ -1,0 +1,12 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridCellActivateAction: when a cell goes into editing.
+Namespace Syncfusion.Windows.Forms.Grid
+    <Flags>
+    Public Enum GridCellActivateAction
+        None = 0
+        SetCurrent = 1
+        ClickOnCell = 2
+        DblClickOnCell = 4
+        PositionCaret = 8
+        SelectAll = 16
+    End Enum
+End Namespace

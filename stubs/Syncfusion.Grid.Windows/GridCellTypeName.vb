@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridCellTypeName: the names of the cell types.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridCellTypeName
+        Public Const Header As String = "Header"
+        Public Const TextBox As String = "TextBox"
+        Public Const [Static] As String = "Static"
+        Public Const CheckBox As String = "CheckBox"
+        Public Const ComboBox As String = "ComboBox"
+    End Class
+End Namespace

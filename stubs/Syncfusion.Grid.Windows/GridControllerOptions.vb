@@ -1,0 +1,15 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridControllerOptions: what mouse actions the grid handles.
+Namespace Syncfusion.Windows.Forms.Grid
+    <Flags>
+    Public Enum GridControllerOptions
+        None = 0
+        ClickCells = 1
+        ResizeCells = 2
+        SelectCells = 4
+        DragSelectRowOrColumn = 8
+        OleDataSource = 16
+        OleDropTarget = 32
+        ExcelLikeSelection = 64
+        All = 127
+    End Enum
+End Namespace

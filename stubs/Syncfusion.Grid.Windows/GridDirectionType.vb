@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridDirectionType: a direction of the current cell.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridDirectionType
+        None
+        Left
+        Right
+        Up
+        Down
+    End Enum
+End Namespace

@@ -1,0 +1,16 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridModelCoveredRanges: the merged cell ranges of a model.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridModelCoveredRanges
+        Public ReadOnly Property Ranges As New GridRangeInfoList
+
+        Public Sub Add(range As GridRangeInfo)
+            Ranges.Add(range)
+        End Sub
+
+        Public Sub AddRange(ranges As GridRangeInfo())
+            For Each r In ranges
+                If r IsNot Nothing Then Me.Ranges.Add(r)
+            Next
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,15 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridRowColHiddenCollection: which rows or columns are hidden.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridRowColHiddenCollection
+        Private ReadOnly hidden As New HashSet(Of Integer)
+
+        Default Public Property Item(index As Integer) As Boolean
+            Get
+                Return hidden.Contains(index)
+            End Get
+            Set(value As Boolean)
+                If value Then hidden.Add(index) Else hidden.Remove(index)
+            End Set
+        End Property
+    End Class
+End Namespace

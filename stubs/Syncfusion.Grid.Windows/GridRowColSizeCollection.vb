@@ -1,0 +1,37 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridRowColSizeCollection: the heights of the rows or widths of the columns, a default size for those never set.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridRowColSizeCollection
+        Private ReadOnly sizes As New Dictionary(Of Integer, Integer)
+
+        Public Property DefaultSize As Integer
+
+        Public Sub New(defaultSize As Integer)
+            Me.DefaultSize = defaultSize
+        End Sub
+
+        Default Public Property Item(index As Integer) As Integer
+            Get
+                Return GetSize(index)
+            End Get
+            Set(value As Integer)
+                sizes(index) = value
+            End Set
+        End Property
+
+        Public Function GetSize(index As Integer) As Integer
+            Dim s As Integer
+            Return If(sizes.TryGetValue(index, s), s, DefaultSize)
+        End Function
+
+        Public Sub ResetRange()
+            sizes.Clear()
+        End Sub
+
+        ' Rows (or columns) of the range get the height of one text line of the grid font at least.
+        Public Sub ResizeToFit(range As GridRangeInfo, options As GridResizeToFitOptions)
+            For i As Integer = Math.Max(0, range.Top) To Math.Min(range.Bottom, 10000)
+                If sizes.ContainsKey(i) Then sizes(i) = Math.Max(sizes(i), DefaultSize)
+            Next
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,9 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridWrapCellBehavior: where the current cell goes past the end of a row.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridWrapCellBehavior
+        None
+        WrapRow
+        NextControlInForm
+        WrapGrid
+    End Enum
+End Namespace
