@@ -288,6 +288,17 @@ Partial Public Class GestoreSyncfusion
         Next
     End Sub
     ''' <summary>
+    ''' Each field of the paragraph becomes plain text: its last result stays, the field goes.
+    ''' </summary>
+    Private Shared Sub RemoveFieldsFromParagrap(ByVal items As ParagraphItemCollection)
+        For i As Integer = items.Count - 1 To 0 Step -1
+            Dim field As WField = TryCast(items(i), WField)
+            If field Is Nothing Then Continue For
+            items.RemoveAt(i)
+            items.Insert(i, New WTextRange With {.Text = field.Text})
+        Next
+    End Sub
+    ''' <summary>
     ''' Shows or hides a mail-merge group by merging a one-table DataSet named after the group. The
     ''' "nullo" column exists only so the table can hold a row. Errors are skipped by On Error
     ''' Resume Next, so a failed merge leaves doc unchanged without notice.

@@ -6,5 +6,6 @@ Namespace TXTextControl
         Heiler = 2
         MSWordTXFormFields = 4
         All = 7
+        MergeField = MSWord
     End Enum
 End Namespace

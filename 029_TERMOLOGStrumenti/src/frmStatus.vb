@@ -1,0 +1,23 @@
+''' <summary>
+''' The progress window of the long jobs of every part: RensaTra's frmStatusX, prepared with a number of steps.
+''' </summary>
+Public Class frmStatus
+    Inherits RensaTra.frmStatusX
+
+    ''' <summary>Starts again from 0 with the given number of steps and text.</summary>
+    Public Sub Prepara(ByVal passi As Integer, ByVal stato As String)
+        Value = 0
+        Maximum = passi
+        Me.Stato = stato
+    End Sub
+
+    Public Property AnnullaAbilitato As Boolean
+        Get
+            Return AnnullaVisibile
+        End Get
+        Set(value As Boolean)
+            AnnullaVisibile = value
+        End Set
+    End Property
+
+End Class
