@@ -2,7 +2,8 @@
 ' a folder (<cartella>/<pacchetto>.txt, one note a line: versione TAB data yyyy-MM-dd TAB modulo TAB abbonamento 0/1 TAB testo),
 ' counts the statistics and subscription checks it is sent, finds customer codes by e-mail (Anagrafica) and numbers the
 ' offer requests (Protocolli), whose page it serves at <prefix>offerta?n=N. Subscription data (GetCodCliNew) it never gives.
-' Start: mono ServiceAUServer.exe [prefix] [cartella], default http://127.0.0.1:8733/wsautoupdate/ and ./aggiornamenti.
+' Start: mono ServiceAUServer.exe [prefix] [cartella], default http://127.0.0.1:8733/wsautoupdate/ and ./aggiornamenti; on its
+' input the office types "cliente <email> <codice>" to add a customer.
 Imports System.Net
 Imports WebServiceRalvaLin
 
@@ -85,7 +86,7 @@ Public Module ServerServiceAU
                 Anagrafica.TryGetValue(clWS.Decritta(p("stringa")), codice)
                 uscita.Add(New XElement(risultato, codice))
             Case "CreaProtocollo"
-                Protocolli.Add(String.Join(vbLf, From k In {"CodiceCliente", "Pacchetto", "Tipo", "Moduli", "Licenza", "note"} Select k & ": " & p(k)))
+                Protocolli.Add(String.Join(vbLf, From k In {"CodiceCliente", "Pacchetto", "Tipo", "Moduli", "Licenza", "note"} Select k & ": " & If(p.ContainsKey(k), p(k), "")))
                 uscita.Add(New XElement(risultato, Prefisso & "offerta?n=" & Protocolli.Count))
             Case "GetCodCliNew"
                 uscita.Add(New XElement(ns + "Stringa", ""))
@@ -107,6 +108,12 @@ Public Module ServerServiceAU
         If args.Length > 1 Then Cartella = args(1)
         Avvia(prefisso)
         Console.WriteLine("ServiceAU (stand-in) su " & prefisso & ", aggiornamenti da " & IO.Path.GetFullPath(Cartella))
+        Dim riga As String = Console.ReadLine()
+        While riga IsNot Nothing
+            Dim a As String() = riga.Split(" "c)
+            If a.Length = 3 AndAlso a(0) = "cliente" Then SyncLock Protocolli : Anagrafica(a(1)) = CInt(a(2)) : End SyncLock
+            riga = Console.ReadLine()
+        End While
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
 End Module
