@@ -1,6 +1,6 @@
-' Stand-in for Syncfusion.XlsIO.IApplication: the spreadsheet application, holding its workbooks.
+' Stand-in for Syncfusion.XlsIO.IApplication: the spreadsheet application and its open workbooks.
 Namespace Syncfusion.XlsIO
-    Public Class IApplication
-        Public ReadOnly Property Workbooks As New IWorkbooks
-    End Class
+    Public Interface IApplication
+        ReadOnly Property Workbooks As IWorkbooks
+    End Interface
 End Namespace

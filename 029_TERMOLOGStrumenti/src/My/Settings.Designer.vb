@@ -21,7 +21,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/wsautoupdate/ServiceAU.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8733/wsautoupdate/ServiceAU.asmx")>  _
         Public ReadOnly Property Termolog_Strumenti_it_logical_www_ServiceAU() As String
             Get
                 Return CType(Me("Termolog_Strumenti_it_logical_www_ServiceAU"),String)
@@ -31,7 +31,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/ws/ServiceLogical.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8732/ws/ServiceLogical.asmx")>  _
         Public ReadOnly Property Termolog_Strumenti_it_logical_www2_ServiceLogical() As String
             Get
                 Return CType(Me("Termolog_Strumenti_it_logical_www2_ServiceLogical"),String)
@@ -41,7 +41,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/ws_softactivate/activator.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8735/ws_softactivate/activator.asmx")>  _
         Public ReadOnly Property TERMOLOG_Strumenti_it_logical_www3_Activator() As String
             Get
                 Return CType(Me("TERMOLOG_Strumenti_it_logical_www3_Activator"),String)
@@ -51,7 +51,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/wscloud/Servicecloud.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8734/wscloud/Servicecloud.asmx")>  _
         Public ReadOnly Property TERMOLOG_Strumenti_it_logical_www4_Service1() As String
             Get
                 Return CType(Me("TERMOLOG_Strumenti_it_logical_www4_Service1"),String)
@@ -61,7 +61,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/wshaspnew/servicehasp.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8736/wshaspnew/servicehasp.asmx")>  _
         Public ReadOnly Property Termolog_Strumenti_it_logical_www1_Service1() As String
             Get
                 Return CType(Me("Termolog_Strumenti_it_logical_www1_Service1"),String)

@@ -1,0 +1,57 @@
+' Stand-in for the XlsIO sheet behind Syncfusion.XlsIO.IWorksheet, on an NPOI sheet.
+Namespace Syncfusion.XlsIO
+    Public Class Worksheet
+        Implements IWorksheet
+
+        Friend ReadOnly Book As Workbook
+        Friend ReadOnly Sheet As NPOI.SS.UserModel.ISheet
+
+        Public Sub New(owner As Workbook, s As NPOI.SS.UserModel.ISheet)
+            Book = owner
+            Sheet = s
+        End Sub
+
+        Public Property Name As String Implements IWorksheet.Name
+            Get
+                Return Sheet.SheetName
+            End Get
+            Set(value As String)
+                Book.Book.SetSheetName(Book.Book.GetSheetIndex(Sheet), value)
+            End Set
+        End Property
+
+        ' Writes the table from (firstRow, firstColumn), 1-based, column names first when asked; returns the rows written.
+        Public Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer Implements IWorksheet.ImportDataTable
+            Dim r As Integer = firstRow - 1
+            If isFieldNameShown Then
+                For c As Integer = 0 To table.Columns.Count - 1
+                    Dim head As New CellRange(Sheet, r, firstColumn - 1 + c)
+                    head.Text = table.Columns(c).ColumnName
+                Next
+                r += 1
+            End If
+            For Each row As DataRow In table.Rows
+                For c As Integer = 0 To table.Columns.Count - 1
+                    Dim cell As New CellRange(Sheet, r, firstColumn - 1 + c)
+                    If preserveTypes AndAlso IsNumeric(row(c)) AndAlso Not TypeOf row(c) Is String Then cell.Number = CDbl(row(c)) Else cell.Text = row(c).ToString()
+                Next
+                r += 1
+            Next
+            Return table.Rows.Count
+        End Function
+
+        ''' <summary>Address like "C5": letters give the column, digits the row (both 1-based).</summary>
+        Public ReadOnly Property Range(address As String) As IRange Implements IWorksheet.Range
+            Get
+                Dim ref As New NPOI.SS.Util.CellReference(address.Trim().ToUpperInvariant())
+                Return New CellRange(Sheet, ref.Row, ref.Col)
+            End Get
+        End Property
+
+        Public ReadOnly Property Pictures As IPictures Implements IWorksheet.Pictures
+            Get
+                Return New PictureList(Me)
+            End Get
+        End Property
+    End Class
+End Namespace
