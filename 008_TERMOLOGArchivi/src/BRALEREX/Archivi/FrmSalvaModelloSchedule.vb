@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class FrmSalvaModelloSchedule
 
 #Region "Property"

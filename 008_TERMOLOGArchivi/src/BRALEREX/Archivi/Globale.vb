@@ -1,15 +1,15 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Archivi.RetiGas
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Archivi.CanneFumarie
+Imports TERMOLOG.Archivi.RetiGas
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.CanneFumarie
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class Globale
     Public Shared laReteGas As ProgettoReteGas
     Public Shared ilProgettoCanna As ProgettoCannaFumaria
-    Public Shared ilCondo As BRALEREX.Archivi.Contabilizzazione.Condominio
-    Public Shared ilPonte As BRALEREX.Archivi.PontiTermici.PonteTermicoFEM
-    Public Shared iMaterialiDefault As BRALEREX.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
+    Public Shared ilCondo As TERMOLOG.Archivi.Contabilizzazione.Condominio
+    Public Shared ilPonte As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
+    Public Shared iMaterialiDefault As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
 
     Public Shared folderTemp As String = ""
     Public Shared nomeFileCondo As String = ""
@@ -33,7 +33,7 @@ Public Class Globale
         Else
             If nomedb = "" Then
                 ' An empty name means the program's default database.
-                nomedb = BRALEREX.Strumenti.Programma.Nome_db()
+                nomedb = TERMOLOG.Strumenti.Programma.Nome_db()
             End If
             Dim obj As New Opaca
             Call obj.RetrieveFromId(nomedb, id, False)
@@ -55,7 +55,7 @@ Public Class Globale
             leOpache.Remove(id)
         End If
         If nomedb = "" Then
-            nomedb = BRALEREX.Strumenti.Programma.Nome_db()
+            nomedb = TERMOLOG.Strumenti.Programma.Nome_db()
         End If
         Dim obj As New Opaca
         Call obj.RetrieveFromId(nomedb, id, False)

@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
     ''' <summary>
     ''' The Shared functions are fixed lookup tables and read no instance state. Two XML layouts
     ''' exist: the attribute names for XmlSerializer and the element layout of ReadXml and WriteXml.

@@ -2,11 +2,11 @@ Imports TERMOLOG.Archivi
 Imports System
 
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports devDept.Geometry
 Imports devDept.Graphics
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 ''' <summary> Archivio Punto3D </summary>'''
 ''' <remarks>   Dimensione Planimetrica </remarks>
 

@@ -1,9 +1,9 @@
 Imports TERMOLOG.Archivi
 Imports System.IO
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi.Elementi
 Imports TXTextControl
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Module StampaGenerica
     Public Sub SalvaDOC(txText As TextControl, NomeFileFinale As String)
         ' The save format comes from the extension. Unlisted extensions fall to StreamType.All.

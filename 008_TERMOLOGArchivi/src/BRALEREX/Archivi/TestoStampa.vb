@@ -3,7 +3,7 @@ Imports System.Xml
 Imports System.Xml.Schema
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Serializable()> Public Class TestoStampa
     Implements IXmlSerializable
     Implements ICloneable
@@ -23,8 +23,8 @@ Namespace Global.BRALEREX.Archivi
         ' Elements are read in the fixed order WriteXml writes them: Testo, Colore, Font. Changing
         ' the order in only one of the two methods breaks reading.
         Testo = reader.ReadElementString("Testo")
-        Colore = BRALEREX.Strumenti.ControlliStringhe.ConvertiColore(reader.ReadElementString("Colore"))
-        Font = BRALEREX.Strumenti.ControlliStringhe.ConvertiFont(reader.ReadElementString("Font"))
+        Colore = TERMOLOG.Strumenti.ControlliStringhe.ConvertiColore(reader.ReadElementString("Colore"))
+        Font = TERMOLOG.Strumenti.ControlliStringhe.ConvertiFont(reader.ReadElementString("Font"))
         reader.ReadEndElement()
     End Sub
     Public Sub WriteXml(writer As XmlWriter) Implements IXmlSerializable.WriteXml
@@ -34,8 +34,8 @@ Namespace Global.BRALEREX.Archivi
         ' ReadXml opens this wrapper element by the same name.
         writer.WriteStartElement("TestoStampa")
         writer.WriteElementString("Testo", Testo)
-        writer.WriteElementString("Colore", BRALEREX.Strumenti.ControlliStringhe.ConvertToString(Colore))
-        writer.WriteElementString("Font", BRALEREX.Strumenti.ControlliStringhe.ConvertToString(Font))
+        writer.WriteElementString("Colore", TERMOLOG.Strumenti.ControlliStringhe.ConvertToString(Colore))
+        writer.WriteElementString("Font", TERMOLOG.Strumenti.ControlliStringhe.ConvertToString(Font))
         writer.WriteEndElement()
     End Sub
 

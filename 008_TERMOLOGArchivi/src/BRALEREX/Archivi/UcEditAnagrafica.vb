@@ -2,13 +2,13 @@ Imports TERMOLOG.Archivi
 Imports RensaTra.Comuni
 Imports RensaTra.SearchAndEdit
 
-Imports BRALEREX.Archivi.ArchivioGenerale
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.ArchivioGenerale
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Strumenti
 Imports RensaTra
-Imports BRALEREX.Archivi.UIClassiUtili
+Imports TERMOLOG.Archivi.UIClassiUtili
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Partial Public Class UcEditAnagrafica
     Inherits EditControlBase
 
@@ -27,7 +27,7 @@ Partial Public Class UcEditAnagrafica
             'CodiceFiscale valido
             'verfico il comune di nascita:
             Dim catasto As String = codfisc.Substring(11, 4)
-            Dim tabella As New BRALEREX.Archivi.Elementi.Comune
+            Dim tabella As New TERMOLOG.Archivi.Elementi.Comune
             If tabella.RetrieveFromCatCatastale(catasto, Programma.Nome_db, Nothing) Then
                 txtCitta_Nascita.Text = tabella.Nome
                 lookupNascita.TextRicerca = tabella.Nome

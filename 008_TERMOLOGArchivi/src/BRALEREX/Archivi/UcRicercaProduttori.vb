@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.ComponentModel
 Imports System.Windows.Forms
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class UcRicercaProduttori
     Inherits RensaTra.SearchAndEdit.SearchControlList
 
@@ -64,7 +64,7 @@ Public Class UcRicercaProduttori
         col1.Width = 130
         columnsColletion.Add(col1)
 
-        Me.ListRicerca.Font = BRALEREX.Strumenti.Programma.fontNuovo
+        Me.ListRicerca.Font = TERMOLOG.Strumenti.Programma.fontNuovo
 
     End Sub
 
@@ -84,7 +84,7 @@ Public Class UcRicercaProduttori
         Me.ListRicerca.Groups.Clear()
 
         'Carica lista
-        Dim Table As DataTable = BRALEREX.Archivi.ArchivioGenerale.DAProduttore.GetProduttoriRicerca(nomeDb, campoRicerca, ordineIndex = 1)
+        Dim Table As DataTable = TERMOLOG.Archivi.ArchivioGenerale.DAProduttore.GetProduttoriRicerca(nomeDb, campoRicerca, ordineIndex = 1)
 
         Dim li As ListViewItem
         For Each dr As DataRow In Table.Rows
@@ -102,7 +102,7 @@ Public Class UcRicercaProduttori
                 itemsCollection.Add(li)
 
             Catch exc As Exception
-                BRALEREX.Strumenti.LogWriter.Log.WriteException(exc)
+                TERMOLOG.Strumenti.LogWriter.Log.WriteException(exc)
             End Try
         Next
 
@@ -124,7 +124,7 @@ Public Class UcRicercaProduttori
         ' The table is reloaded whenever forza is True, which is the default. Otherwise it is
         ' loaded only on first use.
         If DTLookup Is Nothing OrElse forza Then
-            DTLookup = BRALEREX.Archivi.ArchivioGenerale.DAProduttore.GetProduttoriRicerca(nomeDb, "", False)
+            DTLookup = TERMOLOG.Archivi.ArchivioGenerale.DAProduttore.GetProduttoriRicerca(nomeDb, "", False)
         End If
         Return DTLookup
     End Function
@@ -137,7 +137,7 @@ Public Class UcRicercaProduttori
 
     Protected Overrides Function GetDataRowElementoItem(item As ListViewItem) As System.Data.DataRow
         If (item Is Nothing) Then Return Nothing
-        Return BRALEREX.Archivi.ArchivioGenerale.DAProduttore.GetProduttore(nomeDb, CInt(item.Name))
+        Return TERMOLOG.Archivi.ArchivioGenerale.DAProduttore.GetProduttore(nomeDb, CInt(item.Name))
     End Function
 
     Public Overrides Sub Elimina()
@@ -145,10 +145,10 @@ Public Class UcRicercaProduttori
         Try
             ' The detail panel is cleared only if the delete succeeds. On failure the error is
             ' logged and the details stay on screen.
-            BRALEREX.Archivi.ArchivioGenerale.DAProduttore.Delete(nomeDb, GetIDElementoSelezionato)
+            TERMOLOG.Archivi.ArchivioGenerale.DAProduttore.Delete(nomeDb, GetIDElementoSelezionato)
             SvuotaDettaglio()
         Catch exp As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(exp)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(exp)
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -173,7 +173,7 @@ Public Class UcRicercaProduttori
             SvuotaDettaglio()
         Else
             Try
-                Dim Produttore As New BRALEREX.Archivi.Elementi.Produttore
+                Dim Produttore As New TERMOLOG.Archivi.Elementi.Produttore
                 Produttore.RetrieveFromDb(CInt(item.Name), nomeDb)
                 lblNome.Text = Produttore.RagioneSociale
                 lblTel.Text = String.Format("Tel: {0} - Fax: {1}", Produttore.Telefono, Produttore.Fax)
@@ -190,7 +190,7 @@ Public Class UcRicercaProduttori
                     PictureBox1.Visible = True
                 End If
             Catch ex As Exception
-                BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+                TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
             Finally
                 ' This resets the cursor on both success and failure.
                 Cursor.Current = Cursors.Default
@@ -208,7 +208,7 @@ Public Class UcRicercaProduttori
         'imposta visualizzazione e raggruppamento combo ordine
         Me.AbilitaContextMenu = True
         If Not Me.DesignMode Then
-            nomeDb = BRALEREX.Strumenti.Programma.Nome_db()
+            nomeDb = TERMOLOG.Strumenti.Programma.Nome_db()
             Me.PreferitiVisible = False
             Me.GraficaVisible = False
         End If
@@ -223,7 +223,7 @@ Public Class UcRicercaProduttori
     Private Sub LinkSito_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkSito.LinkClicked
         Dim cn As Boolean = True
         Dim info As String = ""
-        If Not BRALEREX.Strumenti.Programma.ConnessoInternet(cn, info) Then
+        If Not TERMOLOG.Strumenti.Programma.ConnessoInternet(cn, info) Then
         End If
         Try
             If Not String.IsNullOrEmpty(Me.LinkSito.Text) Then
@@ -233,7 +233,7 @@ Public Class UcRicercaProduttori
             End If
 
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -249,7 +249,7 @@ Public Class UcRicercaProduttori
             End If
 
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

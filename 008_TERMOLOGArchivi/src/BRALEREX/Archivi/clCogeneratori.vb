@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
 Imports LOGICAL.Archivio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Serializable()> Public Class clCogeneratori
 
     Inherits clGeneratoreBase_XML

@@ -2,12 +2,12 @@ Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
 Imports System.Xml.Serialization
 Imports System.Xml
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti.LogWriter
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti.LogWriter
 Imports System.Text
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 ''' <summary>
 ''' A fuel record with database, XML and clone support. Text and Nome both expose NomeCombustibile.
 ''' </summary>

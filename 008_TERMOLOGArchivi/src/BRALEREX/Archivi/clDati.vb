@@ -1,7 +1,7 @@
 Option Strict Off
 
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Partial Public Class clDati
 
 #Region "Funzioni"
@@ -258,7 +258,7 @@ Partial Public Class clDati
         ' above. Names with an apostrophe, such as "L'Aquila" or "Reggio nell'Emilia", may come
         ' back altered. Callers comparing against these literals should allow for that. The empty
         ' result for an unknown code also goes through this call.
-        Da_Sigla_A_NomeProvincia = BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Da_Sigla_A_NomeProvincia, False)
+        Da_Sigla_A_NomeProvincia = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Da_Sigla_A_NomeProvincia, False)
 
     End Function
 

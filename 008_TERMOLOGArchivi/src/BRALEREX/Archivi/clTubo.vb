@@ -8,10 +8,10 @@ Imports System.Xml.Serialization
 Imports System.Xml.Schema
 Imports System.Runtime.Serialization.Formatters.Binary
 
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports LOGICAL.Archivio
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Serializable()> Public Class clTubo
     Inherits clClasseBase
     Implements ICloneable
@@ -209,7 +209,7 @@ Namespace Global.BRALEREX.Archivi
         Rugosita = E_RUGOSITA.BASSA
 
         ' Overwrites whatever the Programma column held.
-        Programma = BRALEREX.Strumenti.Programma.NomeProgrammaEnh("")
+        Programma = TERMOLOG.Strumenti.Programma.NomeProgrammaEnh("")
     End Sub
     ''' <summary>
     ''' Copies catalogue data only. idDB, GUID and the flags stay those of this object, so the copy
@@ -482,7 +482,7 @@ Namespace Global.BRALEREX.Archivi
 
         Dim modello As String
 
-        modello = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates(), "Scheda_Tubi.doc")
+        modello = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Scheda_Tubi.doc")
 
         ''usiamo TXtextControl
         Dim txt As New TXTextControl.TextControl()
@@ -508,7 +508,7 @@ Namespace Global.BRALEREX.Archivi
                     Dim fileImmagine As String = Immagine
                     ' A bare file name is looked up in the images folder; anything containing a
                     ' backslash is used as a path.
-                    If Not fileImmagine.Contains("\") Then fileImmagine = Path.Combine(BRALEREX.Strumenti.Programma.Folder_ImmaginiPonti(), fileImmagine)
+                    If Not fileImmagine.Contains("\") Then fileImmagine = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_ImmaginiPonti(), fileImmagine)
                     If File.Exists(fileImmagine) Then
                         txt.Selection.Start = f.Start
                         Dim img As Image = Immagini.CaricaImmagine(fileImmagine)
@@ -545,7 +545,7 @@ Namespace Global.BRALEREX.Archivi
 
         Dim perquando As String
         ' The same file name is used on every call, so each sheet overwrites the previous one.
-        perquando = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Temp2(), "collettore.doc")
+        perquando = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "collettore.doc")
         GestoreTxtControl.SalvaFile(txt, perquando)
 
         StampaGenerica.AggiungiPieDiPagina(txt, False, False, Nothing)

@@ -2,9 +2,9 @@ Imports TERMOLOG.Archivi
 Imports C = BRALEREX.Computi
 Imports System.Xml.Serialization.XmlAttributeAttribute
 Imports System.Xml.Serialization
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 
     ''' <summary>
     ''' Saved XML uses the root element RamCs; renaming it stops existing files from loading.

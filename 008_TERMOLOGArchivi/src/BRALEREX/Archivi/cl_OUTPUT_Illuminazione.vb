@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml.Serialization
 Imports System.Xml
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 ''' <summary>
 ''' Monthly arrays are declared (11), so each holds twelve months at indexes 0 to 11. The short
 ''' o-names apply only to XmlSerializer. ReadXml and WriteXml use the full field names instead, so a

@@ -4,8 +4,8 @@ Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar
 Imports System.Drawing
 Imports DevComponents.AdvTree
-Imports BRALEREX.Strumenti
-Namespace Global.BRALEREX.Archivi
+Imports TERMOLOG.Strumenti
+Namespace Global.TERMOLOG.Archivi
 Public Class ctrAlberoUI
     Public Event BeforeSelection(sender As Object, e As EventArgs)
     Public Event SelezionataZona(sender As Object, e As EventArgs)

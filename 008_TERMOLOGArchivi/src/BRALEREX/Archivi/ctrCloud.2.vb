@@ -1,9 +1,9 @@
 Imports TERMOLOG.Archivi
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi.it.logical.www
+Imports TERMOLOG.Archivi.it.logical.www
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Partial Public Class ctrCloud
     Inherits System.Windows.Forms.UserControl
 
@@ -65,7 +65,7 @@ Partial Public Class ctrCloud
 
         '*** Configura pulsante categorie/percorsi.
         Dim i5 As Integer = 1
-        btnFiltro.Font = BRALEREX.Strumenti.Programma.fontNuovoPiccolo
+        btnFiltro.Font = TERMOLOG.Strumenti.Programma.fontNuovoPiccolo
         btnFiltro.SubItems.Clear()
         b = New ButtonItem()
         b.Text = "Tutti gli elementi"
@@ -109,7 +109,7 @@ Partial Public Class ctrCloud
 
         '*** Configura pulsante autori.
         Dim i6 As Integer = 1
-        btnAutori.Font = BRALEREX.Strumenti.Programma.fontNuovoPiccolo
+        btnAutori.Font = TERMOLOG.Strumenti.Programma.fontNuovoPiccolo
         btnAutori.SubItems.Clear()
         Dim bAutore = New ButtonItem()
         bAutore.Text = "Tutti gli autori"

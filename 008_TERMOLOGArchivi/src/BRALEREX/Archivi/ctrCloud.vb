@@ -4,7 +4,7 @@ Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Controls
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class ctrCloud
     Inherits System.Windows.Forms.UserControl

@@ -1,10 +1,10 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Archivi.Contabilizzazione.Condominio
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.Contabilizzazione.Condominio
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Strumenti
 Imports RensaTra.Controlli
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 
 Public Class ctrCondominio
     Inherits System.Windows.Forms.UserControl

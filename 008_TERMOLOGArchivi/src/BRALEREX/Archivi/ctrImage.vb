@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.IO
 Imports System.Runtime.InteropServices
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class ctrImage
 
     Public Event CambiataImmagine()

@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports System.IO
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class ctrImmagine
 
     Public Event CambiataImmagine()

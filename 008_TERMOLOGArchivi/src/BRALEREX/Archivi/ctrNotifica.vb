@@ -1,10 +1,10 @@
 Imports TERMOLOG.Archivi
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.CostantiColori
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.CostantiColori
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class ctrNotifica
     Public Sub New()
 

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrSchedule
     Inherits System.Windows.Forms.UserControl

@@ -1,10 +1,10 @@
 Imports TERMOLOG.Archivi
 Imports Syncfusion.Drawing
 Imports Syncfusion.Windows.Forms.Grid
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.Griglia
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.Griglia
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 ''' <summary>
 ''' Edits the hourly schedules of one weekday. Rows hold heating and cooling setpoints, ventilation,
 ''' supply air temperature, sensible gains and latent gains. Changes go straight into the

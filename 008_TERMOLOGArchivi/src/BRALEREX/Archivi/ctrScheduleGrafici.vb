@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports System.Collections.Generic
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class ctrScheduleGrafici
     Public Modificato As Boolean
     Public list1 As New List(Of Double)

@@ -3,10 +3,10 @@ Imports System.Runtime.InteropServices
 Imports System.ComponentModel
 Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Drawing
-Imports BRALEREX.Archivi.DIAGNOSI
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.DIAGNOSI
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class ctrSchedulingAnno
     ''' <summary>
     ''' DizioDate key, row then column of a day cell, e.g. "3|5".
@@ -166,7 +166,7 @@ Public Class ctrSchedulingAnno
             Dim chiaveNodo As String = Node.Name 'si fa dare la chiave
             Dim tr As GridRangeInfoList = New GridRangeInfoList()
             gridAnno.Selections.GetSelectedRanges(tr, True)
-            Dim shh As BRALEREX.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(chiaveNodo)
+            Dim shh As TERMOLOG.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(chiaveNodo)
             If shh IsNot Nothing Then
                 shh.Usato = True
                 gridAnno.BeginUpdate()
@@ -277,14 +277,14 @@ Public Class ctrSchedulingAnno
 
             Dim gr As GridRangeInfoList = New GridRangeInfoList()
             gridAnno.Selections.GetSelectedRanges(gr, True)
-            Dim ptSrc As BRALEREX.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
+            Dim ptSrc As TERMOLOG.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
             If ptSrc IsNot Nothing Then
                 primo = True
 
                 gridAnno.BeginUpdate()
 
-                Dim sg As BRALEREX.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
-                Dim s1 As BRALEREX.Archivi.DIAGNOSI.clScheduling
+                Dim sg As TERMOLOG.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
+                Dim s1 As TERMOLOG.Archivi.DIAGNOSI.clScheduling
                 s1 = ptSrc.Clone()
                 s1.GUID = Guid.NewGuid().ToString()
                 s1.GUIDMadre = s1.GUID
@@ -349,16 +349,16 @@ Public Class ctrSchedulingAnno
 
             Dim gr As GridRangeInfoList = New GridRangeInfoList()
             gridAnno.Selections.GetSelectedRanges(gr, True)
-            Dim ptSrc As BRALEREX.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
+            Dim ptSrc As TERMOLOG.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
             If ptSrc IsNot Nothing Then
                 primo = True
 
                 gridAnno.BeginUpdate()
-                Dim sg As BRALEREX.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
+                Dim sg As TERMOLOG.Archivi.DIAGNOSI.clScheduling = Scheduling.Find(guidDaCopiare)
 
                 Dim listaguid As Dictionary(Of String, String) = New Dictionary(Of String, String)()
 
-                Dim s1 As BRALEREX.Archivi.DIAGNOSI.clScheduling
+                Dim s1 As TERMOLOG.Archivi.DIAGNOSI.clScheduling
                 For Each n As GridRangeInfo In gr
                     Dim d11R As Integer = n.Top
                     Dim d11C As Integer = n.Bottom
@@ -441,7 +441,7 @@ Public Class ctrSchedulingAnno
     ''' The object passed in is overwritten and returned, which is why callers pass a Clone. c must
     ''' be 1 or more.
     ''' </summary>
-    Private Function sistemaClone(ByVal schedulingCalcolo As BRALEREX.Archivi.DIAGNOSI.clSchedulingCalcolo, ByVal c As Integer) As BRALEREX.Archivi.DIAGNOSI.clSchedulingCalcolo
+    Private Function sistemaClone(ByVal schedulingCalcolo As TERMOLOG.Archivi.DIAGNOSI.clSchedulingCalcolo, ByVal c As Integer) As TERMOLOG.Archivi.DIAGNOSI.clSchedulingCalcolo
         Dim presentiinquestoGiorno As List(Of clSchedulingPresenza) = New List(Of clSchedulingPresenza)
         Dim cont, iniziog, finiscog As Integer
         cont = 0
@@ -500,7 +500,7 @@ Public Class ctrSchedulingAnno
     ''' <summary>
     ''' Paints one profile over its Dal..Al days when Usato; other days are left as they are.
     ''' </summary>
-    Public Sub RicopiaSchedulingSuCalendario(ByVal sche As BRALEREX.Archivi.DIAGNOSI.clScheduling)
+    Public Sub RicopiaSchedulingSuCalendario(ByVal sche As TERMOLOG.Archivi.DIAGNOSI.clScheduling)
         On Error Resume Next
         gridAnno.BeginUpdate()
         Dim r1, c1 As Integer
@@ -630,7 +630,7 @@ Public Class ctrSchedulingAnno
         'qui ho la lista GUID della pagina con le date
 
         Dim c As String
-        Dim obj As BRALEREX.Archivi.DIAGNOSI.clScheduling
+        Dim obj As TERMOLOG.Archivi.DIAGNOSI.clScheduling
         For i As Integer = 0 To listaguid.Count - 1
             c = listaguid(i)
             obj = Scheduling.Find(c)
@@ -639,7 +639,7 @@ Public Class ctrSchedulingAnno
                 ' A GUID found again in a separate run (A, B, A) gets a clone with a new GUID
                 ' holding that second run's dates; the cells of that run keep the old tag.
                 If obj.Vista Then
-                    Dim obj2 As BRALEREX.Archivi.DIAGNOSI.clScheduling
+                    Dim obj2 As TERMOLOG.Archivi.DIAGNOSI.clScheduling
                     obj2 = obj.Clone()
                     obj2.GUID = Guid.NewGuid().ToString()
                     obj2.Vista = True

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrSchedulingZone
     Inherits System.Windows.Forms.UserControl
@@ -25,9 +25,9 @@ Partial Class ctrSchedulingZone
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.CtrAlberoSerramenti1 = New BRALEREX.Archivi.ctrAlberoSerramenti()
+        Me.CtrAlberoSerramenti1 = New TERMOLOG.Archivi.ctrAlberoSerramenti()
         Me.Line1 = New DevComponents.DotNetBar.Controls.Line()
-        Me.CtrAlberoUI1 = New BRALEREX.Archivi.ctrAlberoUI()
+        Me.CtrAlberoUI1 = New TERMOLOG.Archivi.ctrAlberoUI()
         Me.PanelSwitchAlbero = New System.Windows.Forms.Panel()
         Me.Line2 = New DevComponents.DotNetBar.Controls.Line()
         Me.btnSerramenti = New DevComponents.DotNetBar.ButtonX()
@@ -38,7 +38,7 @@ Partial Class ctrSchedulingZone
         Me.chkLocale = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.PanelTitolo = New System.Windows.Forms.Panel()
         Me.lblSelezione = New DevComponents.DotNetBar.LabelX()
-        Me.CtrScheduleSerramento1 = New BRALEREX.Archivi.ctrScheduleSerramento()
+        Me.CtrScheduleSerramento1 = New TERMOLOG.Archivi.ctrScheduleSerramento()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
         Me.SplitContainer1.Panel2.SuspendLayout()
@@ -247,7 +247,7 @@ Partial Class ctrSchedulingZone
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents CtrAlberoUI1 As BRALEREX.Archivi.ctrAlberoUI
+    Friend WithEvents CtrAlberoUI1 As TERMOLOG.Archivi.ctrAlberoUI
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents Line1 As DevComponents.DotNetBar.Controls.Line
     Friend WithEvents PanelSchedLocale As System.Windows.Forms.Panel
@@ -256,9 +256,9 @@ Partial Class ctrSchedulingZone
     Friend WithEvents btnSerramenti As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnZone As DevComponents.DotNetBar.ButtonX
     Friend WithEvents Line2 As DevComponents.DotNetBar.Controls.Line
-    Friend WithEvents CtrAlberoSerramenti1 As BRALEREX.Archivi.ctrAlberoSerramenti
+    Friend WithEvents CtrAlberoSerramenti1 As TERMOLOG.Archivi.ctrAlberoSerramenti
     Friend WithEvents PanelScheduleZona As System.Windows.Forms.Panel
-    Friend WithEvents CtrScheduleSerramento1 As BRALEREX.Archivi.ctrScheduleSerramento
+    Friend WithEvents CtrScheduleSerramento1 As TERMOLOG.Archivi.ctrScheduleSerramento
     Friend WithEvents PanelTitolo As System.Windows.Forms.Panel
     Friend WithEvents lblSelezione As DevComponents.DotNetBar.LabelX
     Friend WithEvents Line3 As DevComponents.DotNetBar.Controls.Line

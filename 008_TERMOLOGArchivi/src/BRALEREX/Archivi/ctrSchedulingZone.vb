@@ -2,9 +2,9 @@ Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Controls
-Imports BRALEREX.Archivi.Edificio
+Imports TERMOLOG.Archivi.Edificio
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 ''' <summary>
 ''' Settings panel with two modes. In zone mode, a tree of zones and rooms drives the schedule
 ''' editor CtrScheduling1. In window mode, a tree of windows drives CtrScheduleSerramento1. Both
@@ -114,7 +114,7 @@ Public Class ctrSchedulingZone
         On Error Resume Next
 
         Dim locali As New Dictionary(Of String, String)
-        Dim schedulings As List(Of BRALEREX.Archivi.DIAGNOSI.clScheduling)
+        Dim schedulings As List(Of TERMOLOG.Archivi.DIAGNOSI.clScheduling)
         Dim myPulisciSchedulings As New Dictionary(Of Integer, Integer)
 
         ' The project arrays are 1-based. Under On Error Resume Next a duplicate GUID makes only
@@ -134,7 +134,7 @@ Public Class ctrSchedulingZone
             End If
         Next
 
-        schedulings = New List(Of BRALEREX.Archivi.DIAGNOSI.clScheduling)
+        schedulings = New List(Of TERMOLOG.Archivi.DIAGNOSI.clScheduling)
         For i As Integer = 0 To CtrScheduling1.Scheduling.Count - 1
             ' A positive IdSerramento marks a window schedule. Anything else is a zone or room
             ' schedule.
@@ -278,7 +278,7 @@ Public Class ctrSchedulingZone
     Private Sub CtrAlberoUI1_SelezionataZona(sender As Object, e As EventArgs) Handles CtrAlberoUI1.SelezionataZona
         On Error Resume Next
         Dim param As clProprietaProgetto.TIPO_ZONE
-        Dim locale As BRALEREX.Archivi.Edificio.clZonaRiscaldata_11300
+        Dim locale As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300
 
         CtrScheduling1.Visible = True
         ' Clears the editor before refilling it, so no value from the previous selection carries
@@ -342,7 +342,7 @@ Public Class ctrSchedulingZone
         On Error Resume Next
         Dim id As Integer
         Dim param As clProprietaProgetto.TIPO_ZONE
-        Dim locale As BRALEREX.Archivi.Edificio.clLocale_11300
+        Dim locale As TERMOLOG.Archivi.Edificio.clLocale_11300
 
         id = sender.ToString.Split("|")(1)
 
@@ -486,7 +486,7 @@ Public Class ctrSchedulingZone
 
         Dim dbName As String
         dbName = Strumenti.Programma.Nome_dbRelazioneCorrente(ClGlobal.folderTemp)
-        CtrScheduleSerramento1.istanzaFinestra = New BRALEREX.Archivi.Elementi.Finestra(dbName, ClGlobal.prog, ClGlobal.folderTemp)
+        CtrScheduleSerramento1.istanzaFinestra = New TERMOLOG.Archivi.Elementi.Finestra(dbName, ClGlobal.prog, ClGlobal.folderTemp)
         CtrScheduleSerramento1.istanzaFinestra.RetrieveFromId(dbName, idFinestra, Nothing)
 
         ' The window editor receives the same schedule list, so window schedules are purged

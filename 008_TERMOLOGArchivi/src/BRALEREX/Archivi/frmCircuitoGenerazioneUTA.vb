@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports LOGICAL.ArchivioBase.Archivio
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class frmCircuitoGenerazioneUTA
     Inherits RensaTra.LogicalForm
     Public generatore As clGeneratoreBase_XML
@@ -44,7 +44,7 @@ Public Class frmCircuitoGenerazioneUTA
         ' before it runs.
         cmbTipoFunzionamento_GU.SelectedIndex = 0
 
-        ToolStrip1.Renderer = New BRALEREX.Strumenti.MyRendererToolbarPiatta
+        ToolStrip1.Renderer = New TERMOLOG.Strumenti.MyRendererToolbarPiatta
 
         Mostra()
     End Sub
@@ -205,9 +205,9 @@ Public Class frmCircuitoGenerazioneUTA
     Private Sub InizializzaTabellaTubazioni()
         On Error Resume Next
 
-        BRALEREX.Strumenti.Griglia.initGriglia(GridTubazioni, Color.White, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(224, 224, 224)))
-        BRALEREX.Strumenti.Griglia.GrigliaDefaultAlignRight(GridTubazioni)
-        BRALEREX.Strumenti.Griglia.PulisciGriglia(GridTubazioni)
+        TERMOLOG.Strumenti.Griglia.initGriglia(GridTubazioni, Color.White, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(224, 224, 224)))
+        TERMOLOG.Strumenti.Griglia.GrigliaDefaultAlignRight(GridTubazioni)
+        TERMOLOG.Strumenti.Griglia.PulisciGriglia(GridTubazioni)
         GridTubazioni.HScrollBar.Maximum = 1
         GridTubazioni.HScrollBar.InnerScrollBar.Visible = False
         GridTubazioni.HScrollPixel = False

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 ''' <summary>
 ''' Copies usage schedules from one zone, or from one room, to the zones or rooms ticked in the
 ''' list, then saves every schedule to a temporary file.
@@ -19,7 +19,7 @@ Public Class frmMotoreOrario_CopiaSchedule
     ''' <summary>
     ''' Edited in place: clones are added here and target schedules removed here.
     ''' </summary>
-    Property Schedulings As BRALEREX.Archivi.DIAGNOSI.clSchedulings
+    Property Schedulings As TERMOLOG.Archivi.DIAGNOSI.clSchedulings
     ''' <summary>copia profilo d'uso di un locale da una zona ad un'altra</summary>
     Private modalitaLocali As Boolean = False
     ''' <summary>
@@ -34,7 +34,7 @@ Public Class frmMotoreOrario_CopiaSchedule
         modalitaLocali = modLocali
         InitListView()
         initLabels()
-        pctRivalutaVent.SetMsgTip(BRALEREX.Strumenti.Programma.File_Tooltip, "000183_Zone_CopiaSchedule", BRALEREX.Strumenti.Programma.Folder_ImmaginiHelp)
+        pctRivalutaVent.SetMsgTip(TERMOLOG.Strumenti.Programma.File_Tooltip, "000183_Zone_CopiaSchedule", TERMOLOG.Strumenti.Programma.Folder_ImmaginiHelp)
 
         ' Nothing else changes this box, so existing target schedules are always removed before
         ' copying.
@@ -190,7 +190,7 @@ Public Class frmMotoreOrario_CopiaSchedule
             ' Source schedules are read once, before the loop. The list never holds the source
             ' room, so removing a target never removes them.
             Dim _schedulingLocali = Schedulings.FindLocale(GUID_Locale)
-            Dim nuovoScheduling As BRALEREX.Archivi.DIAGNOSI.clScheduling
+            Dim nuovoScheduling As TERMOLOG.Archivi.DIAGNOSI.clScheduling
 
             For Each item As ListViewItem In ListViewZone.CheckedItems
 
@@ -267,7 +267,7 @@ Public Class frmMotoreOrario_CopiaSchedule
 
         Else
             Dim _schedulingZona = Schedulings.FindZona(GUID_Zona)
-            Dim nuovoScheduling As BRALEREX.Archivi.DIAGNOSI.clScheduling
+            Dim nuovoScheduling As TERMOLOG.Archivi.DIAGNOSI.clScheduling
 
             For Each item As ListViewItem In ListViewZone.CheckedItems
 

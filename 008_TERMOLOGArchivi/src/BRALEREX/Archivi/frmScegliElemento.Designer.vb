@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmScegliElemento
     Inherits RensaTra.LogicalForm
@@ -28,7 +28,7 @@ Partial Class frmScegliElemento
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
-        Me.ctrRadiatori1 = New BRALEREX.Archivi.ctrRadiatori()
+        Me.ctrRadiatori1 = New TERMOLOG.Archivi.ctrRadiatori()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -77,7 +77,7 @@ Partial Class frmScegliElemento
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
-    Friend WithEvents ctrRadiatori1 As BRALEREX.Archivi.ctrRadiatori
+    Friend WithEvents ctrRadiatori1 As TERMOLOG.Archivi.ctrRadiatori
 
 End Class
 End Namespace

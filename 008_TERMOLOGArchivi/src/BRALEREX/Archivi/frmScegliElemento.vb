@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports BRALEREX.DBManager
 Imports BRALEREX.EM
 
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class frmScegliElemento
 
     Public ReadOnly Property Elemento As clRadiatore

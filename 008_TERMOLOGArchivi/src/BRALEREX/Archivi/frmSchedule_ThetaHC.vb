@@ -1,6 +1,6 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Strumenti
-Namespace Global.BRALEREX.Archivi
+Imports TERMOLOG.Strumenti
+Namespace Global.TERMOLOG.Archivi
 Public Class frmSchedule_ThetaHC
 
 #Region "Variabili e Oggetti Privati"

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi
+Namespace Global.TERMOLOG.Archivi
 Public Class frmWeb
 
     Public Sub New(url As String)
@@ -15,7 +15,7 @@ Public Class frmWeb
 
     End Sub
 
-    Private ctrWeb As BRALEREX.Archivi.ctrWeb
+    Private ctrWeb As TERMOLOG.Archivi.ctrWeb
 
 End Class
 End Namespace

@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi.AccessoDataBase
+Namespace Global.TERMOLOG.Archivi.AccessoDataBase
 Public Class AccessoDB
     ''''shared
     Public Shared ConnShared As SqlCeConnection

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Schema
 Imports System.Xml.Serialization
-Namespace Global.BRALEREX.Archivi.Allegati
+Namespace Global.TERMOLOG.Archivi.Allegati
 ''' <summary>
 ''' One attachment record. WriteXml and ReadXml handle it by hand as a single Allegato element with
 ''' child elements in a fixed order.

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Xml
 Imports System.Xml.Schema
 Imports System.Xml.Serialization
-Namespace Global.BRALEREX.Archivi.Allegati
+Namespace Global.TERMOLOG.Archivi.Allegati
 Public Class clCollezione_Allegati
     Inherits System.Collections.Generic.List(Of clAllegato)
     Implements ICloneable

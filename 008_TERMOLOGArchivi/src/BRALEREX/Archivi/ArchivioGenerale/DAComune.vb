@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi.ArchivioGenerale
+Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
     ''' <summary>
     ''' Shared data-access helpers for the Comune, Provincia and Regione tables. Each overload
     ''' taking nomeDB creates its own DataAccess for that database. Each overload taking a

@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi.ArchivioGenerale
+Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
 	''' <summary>
 	''' Classe per l'accesso ai dati dei costi
 	''' </summary>

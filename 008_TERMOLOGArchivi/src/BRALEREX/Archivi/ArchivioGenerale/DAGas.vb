@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
 
-Namespace Global.BRALEREX.Archivi.ArchivioGenerale
+Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
 	''' <summary>
 	''' Data access for the Gas table, where each gas belongs to a family.
 	''' </summary>

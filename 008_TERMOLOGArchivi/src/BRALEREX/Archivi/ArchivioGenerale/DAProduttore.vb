@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports System.Text
 
-Namespace Global.BRALEREX.Archivi.ArchivioGenerale
+Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
     ''' <summary>
     ''' Classe che gestisce l'accesso al DB per la gestione dei produttori
     ''' </summary>

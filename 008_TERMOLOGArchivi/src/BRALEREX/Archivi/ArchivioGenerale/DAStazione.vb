@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
 
-Namespace Global.BRALEREX.Archivi.ArchivioGenerale
+Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
 	''' <summary>
 	''' Data access for weather stations and their monthly rows in Stazione_T_Irrad, linked by
 	''' IDStazione.

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi.BonusFiscali
+Namespace Global.TERMOLOG.Archivi.BonusFiscali
   ''' <summary>
   ''' Lookup tables keyed by E_CATEGORIA_MITE. Each property is a separate Select Case, so a new
   ''' category needs a case in each one. Otherwise it falls back to 0, False or an empty string.

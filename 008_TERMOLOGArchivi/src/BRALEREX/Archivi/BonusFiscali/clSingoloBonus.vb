@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports BRALEREX.Computi
 Imports System.ComponentModel
 
-Namespace Global.BRALEREX.Archivi.BonusFiscali
+Namespace Global.TERMOLOG.Archivi.BonusFiscali
 
 
 	''' <summary>

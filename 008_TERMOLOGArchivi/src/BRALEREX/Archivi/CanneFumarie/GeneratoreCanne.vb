@@ -4,7 +4,7 @@ Imports System.Xml.Serialization
 Imports System.IO
 Imports System.ComponentModel
 
-Namespace Global.BRALEREX.Archivi.CanneFumarie
+Namespace Global.TERMOLOG.Archivi.CanneFumarie
 ''' <summary>
 ''' Heating appliance data for flue sizing. It is serialised by hand as a single Generatore element,
 ''' and Clone copies it through that same XML.

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.Certificazione
+Namespace Global.TERMOLOG.Archivi.Certificazione
 ''' <summary>
 ''' One kind of work: its costs, cap and bonus percentage, and the deduction and remainders derived
 ''' from them.

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.Certificazione
+Namespace Global.TERMOLOG.Archivi.Certificazione
 ''' <summary>
 ''' One unit or whole building with one MassimaleIntervento per work type. After construction the
 ''' dictionary holds a key for every TipoInterventoMassimale value.
@@ -74,7 +74,7 @@ Public Class MassimaleUI
         End With
     End Sub
 
-    Public Sub New(edificio As BRALEREX.Archivi.Edificio.Edificio, detrazioni As ValutazioneDetrazioni)
+    Public Sub New(edificio As TERMOLOG.Archivi.Edificio.Edificio, detrazioni As ValutazioneDetrazioni)
         ' Calls the parameterless constructor first so Interventi is filled before the fields are
         ' set.
         Me.New
@@ -95,7 +95,7 @@ Public Class MassimaleUI
         End With
     End Sub
 
-    Public Sub New(UI As BRALEREX.Archivi.Edificio.UnitàImmobiliare)
+    Public Sub New(UI As TERMOLOG.Archivi.Edificio.UnitàImmobiliare)
         Me.New
         With UI
             Me.GUID = .GUID

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.Certificazione
+Namespace Global.TERMOLOG.Archivi.Certificazione
 
 Partial Public Module helperValutazioneMassimali
 

@@ -1,14 +1,14 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Archivi.Impianto
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.Archivi.Utenze
+Imports TERMOLOG.Archivi.Impianto
+Imports TERMOLOG.Archivi.Edificio
+Imports TERMOLOG.Archivi.Utenze
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi.EPBD.VersioneTRE
-Imports BRALEREX.Archivi.EPBD.VersioneDUE
-Imports BRALEREX.Archivi.Certificazione
-Imports BRALEREX.Archivi.EPBD
+Imports TERMOLOG.Archivi.EPBD.VersioneTRE
+Imports TERMOLOG.Archivi.EPBD.VersioneDUE
+Imports TERMOLOG.Archivi.Certificazione
+Imports TERMOLOG.Archivi.EPBD
 
-Namespace Global.BRALEREX.Archivi.Certificazione
+Namespace Global.TERMOLOG.Archivi.Certificazione
 
     Partial Public Module helperValutazioneMassimali
 
@@ -69,7 +69,7 @@ Namespace Global.BRALEREX.Archivi.Certificazione
             ' Works follow their type's position in TIPO_SOSTITUZIONE_Ordinati, and types missing
             ' from it get index -1 and come first. The order decides which generators add to the
             ' shared area total, and the order of the output list.
-            For Each sost In scenario.Sostituzioni.OrderBy(Function(x) Array.IndexOf(BRALEREX.Archivi.Certificazione.Sostituzione.TIPO_SOSTITUZIONE_Ordinati, x.Tipo))
+            For Each sost In scenario.Sostituzioni.OrderBy(Function(x) Array.IndexOf(TERMOLOG.Archivi.Certificazione.Sostituzione.TIPO_SOSTITUZIONE_Ordinati, x.Tipo))
 
                 Dim categoria = ClGlobal.prog.CategorieDecretoMiTE.Find(sost.CostoIntervento.CategoriaMiTE)
 
@@ -80,12 +80,12 @@ Namespace Global.BRALEREX.Archivi.Certificazione
                 m.Costo = sost.CostoIntervento.CostoMiTE
 
                 Select Case sost.Tipo
-                    Case BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
 #Region "ok"
-                        If sost.TipoStruttura <> BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA And sost.TipoStruttura <> BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE And sost.TipoStruttura <> BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO And sost.TipoStruttura <> BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO And sost.TipoStruttura <> BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO Then
+                        If sost.TipoStruttura <> TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA And sost.TipoStruttura <> TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE And sost.TipoStruttura <> TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO And sost.TipoStruttura <> TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO And sost.TipoStruttura <> TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO Then
                             'pavimento verso garage/cantina etc
 
-                            If sost.TipoStruttura <> BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
+                            If sost.TipoStruttura <> TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                                 ' Other structure types, apart from windows, leave the Select with
                                 ' no category requirement and no cap, but they are still added to
                                 ' the list.
@@ -97,33 +97,33 @@ Namespace Global.BRALEREX.Archivi.Certificazione
 
                         ' With no category, or NC, the cap stays unset and the final warning is
                         ' raised instead. The work is still listed.
-                        If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                        If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                             ForzareCategoriaMiTE = True
                         Else
                             m.SpesaMassima = categoria.SpesaSpecifica * sost.Area
                         End If
 #End Region
-                    Case BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE, BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE, TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                         'OK
 #Region "ok"
                         m.CategoriaRichiesta = True
-                        If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                        If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                             ForzareCategoriaMiTE = True
                         Else
                             m.SpesaMassima = categoria.SpesaSpecifica * sost.Area
                         End If
 #End Region
-                    Case BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                         'ok
 #Region "ok"
                         m.CategoriaRichiesta = True
-                        If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                        If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                             ForzareCategoriaMiTE = True
                         Else
                             m.SpesaMassima = categoria.SpesaSpecifica * sost.Area
                         End If
 #End Region
-                    Case BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
 #Region "generatore sia bollitore che sostituzione dei soli corpi scaldanti nel caso di teleriscaldamento deve o meno passare di qua a delta bonus"
                         Dim centrale As cl_CentraleTermica
                         centrale = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
@@ -141,7 +141,7 @@ Namespace Global.BRALEREX.Archivi.Certificazione
 
                             If centrale.Serve_SoloW Then
                                 m.CategoriaRichiesta = True
-                                If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                                If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                                     ForzareCategoriaMiTE = True
                                 Else
                                     ' For hot-water-only centrals the cap is the specific cost
@@ -154,7 +154,7 @@ Namespace Global.BRALEREX.Archivi.Certificazione
                             ' replaces the flat cap above.
                             If centrale.Serve_H Then
                                 m.CategoriaRichiesta = True
-                                If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                                If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                                     ForzareCategoriaMiTE = True
                                 Else
 
@@ -208,12 +208,12 @@ Namespace Global.BRALEREX.Archivi.Certificazione
                         End If
 #End Region
 
-                    Case BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
 #Region "ok"
                         'Il Massimale è Pari al valore della categoria moltiplicato la superficie finale installata:  la superficie finale è data dalla DTR BRALEREX Solare
                         If sost.isSolareTermico AndAlso Not String.IsNullOrEmpty(sost.GUIDSolareTermico) Then
                             m.CategoriaRichiesta = True
-                            If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                            If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                                 ForzareCategoriaMiTE = True
                             Else
                                 Dim solaretermico = ClGlobal.edificio.SolariTermici.Find(sost.GUIDSolareTermico)
@@ -237,11 +237,11 @@ Namespace Global.BRALEREX.Archivi.Certificazione
 
 #End Region
 
-                    Case BRALEREX.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                         'ok
 #Region "ok"
                         m.CategoriaRichiesta = True
-                        If sost.CostoIntervento.CategoriaMiTE = BRALEREX.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
+                        If sost.CostoIntervento.CategoriaMiTE = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.NC Or categoria Is Nothing Then
                             ForzareCategoriaMiTE = True
                         Else
                             'l'impianto di termoregolazione e automazione utilizza la superficie utile Shu dei vani serviti

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.Contabilizzazione
+Namespace Global.TERMOLOG.Archivi.Contabilizzazione
 Partial Public Class Condominio
     Implements System.Xml.Serialization.IXmlSerializable
     Implements ICloneable

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml.Serialization
 Imports System.Xml
 
-Namespace Global.BRALEREX.Archivi.Contabilizzazione
+Namespace Global.TERMOLOG.Archivi.Contabilizzazione
 <Serializable()> _
 <XmlRoot("TerminaleEmissione")> _
 Public Class TerminaleEmissione

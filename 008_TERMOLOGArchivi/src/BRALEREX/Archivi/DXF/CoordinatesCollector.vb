@@ -9,7 +9,7 @@ Imports WW.Math.Geometry
 Imports WW.Cad.Base
 Imports WW.Cad.Util
 
-Namespace Global.BRALEREX.Archivi.DXF
+Namespace Global.TERMOLOG.Archivi.DXF
 ''' <summary>
 ''' Turns each drawing callback into scaled LineaDXF segments and TestoDXF texts. Every coordinate
 ''' and font size is multiplied by p_scala, and _frm's progress bar advances once per text or

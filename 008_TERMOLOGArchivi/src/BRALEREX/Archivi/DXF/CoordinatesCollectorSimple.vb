@@ -5,7 +5,7 @@ Imports WW.Cad.Model
 Imports WW.Math
 Imports WW.Math.Geometry
 
-Namespace Global.BRALEREX.Archivi.DXF
+Namespace Global.TERMOLOG.Archivi.DXF
 
 ''' <summary>
 ''' Only tracks the bounding box of the drawing, in unscaled drawing units. It stores no geometry.

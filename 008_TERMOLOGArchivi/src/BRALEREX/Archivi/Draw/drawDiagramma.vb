@@ -3,9 +3,9 @@ Imports System
 
 Imports System.Data.SqlServerCe
 Imports System.Drawing.Drawing2D
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 
-Namespace Global.BRALEREX.Archivi.Draw
+Namespace Global.TERMOLOG.Archivi.Draw
 Public Class drawDiagramma
 
     Inherits Diagramma

@@ -1,6 +1,6 @@
 Option Explicit On
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.EN_ISO_DIS_52016
+Namespace Global.TERMOLOG.Archivi.EN_ISO_DIS_52016
 
 
     ''' <summary>

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.EN_ISO_DIS_52016
+Namespace Global.TERMOLOG.Archivi.EN_ISO_DIS_52016
 <Serializable>
 Public Class clEN_ISO_DIS_52016_Structure
     Implements IXmlSerializable, ICloneable

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
 
     <Serializable(), XmlRoot("ZR_IUm_Out")> Public Class clZR_OUTPUT_INV_UmDeum
 

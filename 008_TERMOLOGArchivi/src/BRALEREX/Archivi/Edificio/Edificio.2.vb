@@ -1,16 +1,16 @@
 Imports TERMOLOG.Archivi
 Imports System.Xml.Serialization
-Imports BRALEREX.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.ElementiGrafici
 Imports WW.Cad
 Imports WW.Math
 Imports C = WW.Cad.Drawing
 Imports System.Drawing
 Imports System.Collections.Generic
 Imports WW.Math.Geometry
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.CalcoloUni
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.CalcoloUni
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
 
     Partial Public Class Edificio
         Implements IXmlSerializable, ICloneable

@@ -1,13 +1,13 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
   Partial Public Class Edificio
     Implements ICloneable, System.Xml.Serialization.IXmlSerializable
 
-    Public Function CalcolaAggettiVerticali_Sinistri(ByVal stru As BRALEREX.Archivi.ElementiGrafici.Struttura, ByVal nomelogger As String, ByVal livellomuro As Integer) As Boolean
+    Public Function CalcolaAggettiVerticali_Sinistri(ByVal stru As TERMOLOG.Archivi.ElementiGrafici.Struttura, ByVal nomelogger As String, ByVal livellomuro As Integer) As Boolean
       ' A failing statement is skipped and execution goes on with the next one, so fins can still
       ' be written after an error.
       On Error Resume Next
-      Dim mio_aggetto As BRALEREX.Archivi.ElementiGrafici.Aggetto
+      Dim mio_aggetto As TERMOLOG.Archivi.ElementiGrafici.Aggetto
       Dim xp, yp As Single
       Dim puntoMedio As WW.Math.Point3D
       Dim pEstI_1 As WW.Math.Point2D
@@ -24,13 +24,13 @@ Namespace Global.BRALEREX.Archivi.Edificio
       Else
         Return False
       End If
-      mio_aggetto = New BRALEREX.Archivi.ElementiGrafici.Aggetto
+      mio_aggetto = New TERMOLOG.Archivi.ElementiGrafici.Aggetto
       puntoMedio = Me.GetPuntoMedioStruttura(stru, appho1, livellomuro, Nothing)
       ' Walls measure from their outer point, while windows and doors measure from their midpoint.
       pEstI_1 = New WW.Math.Point2D(stru.PuntoEsterno.X, stru.PuntoEsterno.Y)
 
-      If stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
-         stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
+      If stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
+         stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
         pEstI_1 = New WW.Math.Point2D(stru.PuntoMedio.X, stru.PuntoMedio.Y)
       End If
 
@@ -131,8 +131,8 @@ Namespace Global.BRALEREX.Archivi.Edificio
 
             Dim intersecaS As Boolean = False
 
-            If (stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA OrElse
-                stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA) Then
+            If (stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA OrElse
+                stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA) Then
               ' An opening tolerates one crossing, which can be its own wall. Only a second
               ' crossing hides the point.
               Dim cases As Integer = 0
@@ -423,14 +423,14 @@ Namespace Global.BRALEREX.Archivi.Edificio
 
       ' Every automatic vertical fin on either side is dropped before the new ones are added. Fins
       ' with Automatico False are kept.
-      tabella_aggetti.RemoveAll(Function(ele As BRALEREX.Archivi.ElementiGrafici.Aggetto) ele.Automatico AndAlso (ele.tipo_Apporto = BRALEREX.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO OrElse ele.tipo_Apporto = BRALEREX.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO))
+      tabella_aggetti.RemoveAll(Function(ele As TERMOLOG.Archivi.ElementiGrafici.Aggetto) ele.Automatico AndAlso (ele.tipo_Apporto = TERMOLOG.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO OrElse ele.tipo_Apporto = TERMOLOG.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO))
 
       ' A fin is made only if a candidate was found and it lies under 89° from the outward
       ' direction.
       If rapp And Math.Abs(angNext) < 89 Then
 
-        If stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
-           stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
+        If stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
+           stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
           ' The fin width b_3 is the opening length, or for walls the distance between the first
           ' two graphic points.
           mio_aggetto.b_3 = stru.Lunghezza
@@ -441,16 +441,16 @@ Namespace Global.BRALEREX.Archivi.Edificio
           mio_aggetto.b_3 = h1
         End If
 
-        If stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
-           stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
-          mio_aggetto.tipo_Apporto = BRALEREX.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
+        If stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
+           stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
+          mio_aggetto.tipo_Apporto = TERMOLOG.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
           mio_aggetto.descrizione = My.Resources.Resources.Aggetto_verticale_sinistro
           ' d_3 is the depth along the outward direction and c_3 is the side gap from the
           ' element's edge. For appho1 5, angle 30° and b_3 1.2, d_3 is 4.33 and c_3 is 1.9.
           mio_aggetto.d_3 = appho1 * Math.Cos(System.Math.Abs(Math.PI * angNext / 180))
           mio_aggetto.c_3 = appho1 * Math.Sin(System.Math.Abs(Math.PI * angNext / 180)) - mio_aggetto.b_3 / 2
         Else
-          mio_aggetto.tipo_Apporto = BRALEREX.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
+          mio_aggetto.tipo_Apporto = TERMOLOG.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
           mio_aggetto.descrizione = My.Resources.Resources.Aggetto_verticale_sinistro
           mio_aggetto.d_3 = appho1 * Math.Cos(System.Math.Abs(Math.PI * angNext / 180))
           mio_aggetto.c_3 = appho1 * Math.Sin(System.Math.Abs(Math.PI * angNext / 180)) - mio_aggetto.b_3 / 2
@@ -474,11 +474,11 @@ Namespace Global.BRALEREX.Archivi.Edificio
         ' A new instance is needed only if the left fin was already added, so the two list entries
         ' never share one object.
         If rapp Then
-          mio_aggetto = New BRALEREX.Archivi.ElementiGrafici.Aggetto
+          mio_aggetto = New TERMOLOG.Archivi.ElementiGrafici.Aggetto
         End If
 
-        If stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
-           stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
+        If stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
+           stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
           mio_aggetto.b_3 = stru.Lunghezza
         Else
           Dim a1 As Single = CSng(stru.Grafica.Punti(1).X - stru.Grafica.Punti(0).X)
@@ -487,14 +487,14 @@ Namespace Global.BRALEREX.Archivi.Edificio
           mio_aggetto.b_3 = h1
         End If
 
-        If stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
-           stru.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
-          mio_aggetto.tipo_Apporto = BRALEREX.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
+        If stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Or
+           stru.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
+          mio_aggetto.tipo_Apporto = TERMOLOG.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
           mio_aggetto.descrizione = My.Resources.Resources.Aggetto_verticale_destro
           mio_aggetto.d_3 = appho2 * Math.Cos(System.Math.Abs(Math.PI * angPrev / 180))
           mio_aggetto.c_3 = appho2 * Math.Sin(System.Math.Abs(Math.PI * angPrev / 180)) - mio_aggetto.b_3 / 2
         Else
-          mio_aggetto.tipo_Apporto = BRALEREX.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
+          mio_aggetto.tipo_Apporto = TERMOLOG.Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
           mio_aggetto.descrizione = My.Resources.Resources.Aggetto_verticale_destro
           mio_aggetto.d_3 = appho2 * Math.Cos(System.Math.Abs(Math.PI * angPrev / 180))
           mio_aggetto.c_3 = appho2 * Math.Sin(System.Math.Abs(Math.PI * angPrev / 180)) - mio_aggetto.b_3 / 2
@@ -521,7 +521,7 @@ Namespace Global.BRALEREX.Archivi.Edificio
     Public Function GetHLOstruzione(ByVal xbari As Double, ByVal ybari As Double, ByVal zbari As Double, ByVal vx As Double, ByVal vy As Double, ByVal alfa As Double, ByVal Beta As Double, ByVal rotazione As Double, ByRef H As Double, ByRef L As Double) As Boolean
       On Error Resume Next
       Dim i As Integer
-      Dim stru As BRALEREX.Archivi.ElementiGrafici.Struttura
+      Dim stru As TERMOLOG.Archivi.ElementiGrafici.Struttura
       Dim dist As Single
       Dim char1, char2 As Double
       Dim seez As WW.Math.Geometry.Segment2D

@@ -1,13 +1,13 @@
 Imports TERMOLOG.Archivi
 Imports System.Drawing
-Imports BRALEREX.Archivi.DXF
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.DXF
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Strumenti
 Imports RensaTra.Serializzatore
 Imports System.Xml.Serialization
 
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
 
 
     ''' <summary>

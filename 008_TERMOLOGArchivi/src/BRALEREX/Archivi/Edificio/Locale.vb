@@ -1,10 +1,10 @@
 Imports TERMOLOG.Archivi
 Imports System.Drawing
 Imports System.Xml.Serialization
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
 
     ''' <summary>
     ''' rappresenta il locale da termotecnica

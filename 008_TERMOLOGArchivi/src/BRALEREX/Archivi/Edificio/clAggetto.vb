@@ -3,7 +3,7 @@ Imports System.Data.SqlServerCe
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     Public Class clCollezioneAggetti_11300
         Inherits List(Of clAggetto)
 
@@ -396,7 +396,7 @@ Namespace Global.BRALEREX.Archivi.Edificio
             ' A connection that is closed or broken skips the query and returns False.
             If Not connection Is Nothing AndAlso connection.State <> ConnectionState.Closed AndAlso connection.State <> ConnectionState.Broken Then
                 Using command As SqlCeCommand = connection.CreateCommand()
-                    command.CommandText = "SELECT count(*) as conta FROM Aggetti WHERE Descrizione = '" & BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(descrizione, False) & "'"
+                    command.CommandText = "SELECT count(*) as conta FROM Aggetti WHERE Descrizione = '" & TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(descrizione, False) & "'"
                     ' When editing, passing the item's own ID leaves its row out of the count, so
                     ' keeping its current name is not reported as a duplicate. An ID of 0 or less
                     ' leaves no row out.
@@ -432,7 +432,7 @@ Namespace Global.BRALEREX.Archivi.Edificio
             If Not connection Is Nothing AndAlso connection.State <> ConnectionState.Closed AndAlso connection.State <> ConnectionState.Broken Then
 
                 Using command As SqlCeCommand = connection.CreateCommand()
-                    command.CommandText = "SELECT * FROM Aggetti WHERE descrizione = '" & BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(descrizione, False) & "'"
+                    command.CommandText = "SELECT * FROM Aggetti WHERE descrizione = '" & TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(descrizione, False) & "'"
                     Dim rs As SqlCeDataReader = command.ExecuteReader()
                     ' Only the first matching row is loaded. Found stays False when no row
                     ' matches.

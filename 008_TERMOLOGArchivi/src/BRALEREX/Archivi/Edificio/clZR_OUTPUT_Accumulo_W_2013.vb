@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     <Serializable> _
     <XmlRoot(ElementName:="ZR_AW_2013_Out")> _
     Public Class clZR_OUTPUT_Accumulo_W_2013

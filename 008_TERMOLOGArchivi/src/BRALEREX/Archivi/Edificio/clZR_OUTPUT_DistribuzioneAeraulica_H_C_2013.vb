@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     ''' <summary>
     ''' The XML element name used by ReadXml and WriteXml lacks the "_C" of the class name. Both
     ''' methods must keep the same string or saved files stop loading.

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     <Serializable> _
     <XmlRoot(ElementName:="ZR_DA_V_Out")> _
     Public Class clZR_OUTPUT_DistribuzioneAeraulica_V_2013

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     ''' <summary>
     ''' Ten 12-month arrays filled by the caller. The only value derived in this class is the
     ''' default indexer below.

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     ''' <summary>
     ''' Six 12-month arrays filled by the caller. Nothing here computes one array from another, so
     ''' Ql_W_d and Qlrh_W_d are stored as given.

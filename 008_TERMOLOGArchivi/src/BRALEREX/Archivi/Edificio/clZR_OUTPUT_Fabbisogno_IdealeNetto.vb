@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     ''' <summary>
     ''' XmlSerializer uses the short names o1 and o2, while ReadXml and WriteXml use the long
     ''' element names. The two formats do not read each other's output.

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Global.BRALEREX.Archivi.Edificio
+Namespace Global.TERMOLOG.Archivi.Edificio
     ''' <summary>
     ''' XmlSerializer stores the two values as attributes o1 and o2, while WriteXml writes them as
     ''' child elements. The two formats are not interchangeable.

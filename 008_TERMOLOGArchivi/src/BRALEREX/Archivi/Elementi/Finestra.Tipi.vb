@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports System.ComponentModel
 
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 
   Partial Public Class Finestra
     Inherits Base

@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 
 
     Partial Public Class Finestra

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 
   ''' <summary>
   ''' A Finestra loaded by id that can draw itself onto a Graphics surface, with its associated

@@ -2,11 +2,11 @@ Imports TERMOLOG.Archivi
 #Region " Imports "
 
 Imports System.IO
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 #End Region
 
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 
     Public Class Gas
 

@@ -1,16 +1,16 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports LOGICAL.Archivio.Base
 Imports System.IO
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Xml.Serialization
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports System.Xml
 
 Imports System.Data.SqlServerCe
 
 
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 
     Partial Public Class Generatore
         Inherits Base
@@ -287,7 +287,7 @@ Namespace Global.BRALEREX.Archivi.Elementi
 
             ' Saving fills in an empty Autore on the object itself, not only in the output.
             If Me.Autore = "" Then
-                Me.Autore = BRALEREX.Strumenti.Abilitazione.CodiceCliente
+                Me.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceCliente
             End If
 
 

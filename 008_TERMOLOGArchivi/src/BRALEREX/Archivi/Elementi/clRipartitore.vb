@@ -5,10 +5,10 @@ Imports System.Xml
 Imports System.Data.SqlServerCe
 Imports System.Text
 Imports TXTextControl
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 ''' <summary>
 ''' Technical data of one heat cost allocator, kept in the Ripartitori table. GUID identifies the
 ''' record across copies and XML exchange; ID is the local table key.
@@ -460,7 +460,7 @@ Namespace Global.BRALEREX.Archivi.Elementi
     Public Function Stampa() As String
         ' Errors are skipped, so the path is returned even when loading, filling or saving failed.
         On Error Resume Next
-        Dim docFile As String = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Scheda_ripartitore.doc")
+        Dim docFile As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Scheda_ripartitore.doc")
 
         Dim TextControl1 As New TXTextControl.TextControl()
         TextControl1.CreateControl()
@@ -483,7 +483,7 @@ Namespace Global.BRALEREX.Archivi.Elementi
                     ' A name with no backslash is taken as relative to Folder_ImmaginiPonti. When
                     ' the file does not exist, the field stays empty.
                     If Not fileImmagine.Contains("\") Then
-                        fileImmagine = Path.Combine(BRALEREX.Strumenti.Programma.Folder_ImmaginiPonti, fileImmagine)
+                        fileImmagine = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_ImmaginiPonti, fileImmagine)
                     End If
                     If IO.File.Exists(fileImmagine) Then
                         ' The image goes in at the field's start position.
@@ -498,7 +498,7 @@ Namespace Global.BRALEREX.Archivi.Elementi
             End Select
         Next
 
-        Dim strFileTemp As String = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Temp2, "Ripartitore.doc")
+        Dim strFileTemp As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "Ripartitore.doc")
         GestoreTxtControl.SalvaFile(TextControl1, strFileTemp)
 
         Return strFileTemp

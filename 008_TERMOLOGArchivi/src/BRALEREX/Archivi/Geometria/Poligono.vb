@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic
 Imports System.Xml.Serialization
 Imports System.Xml
 Imports System.Xml.Schema
-Namespace Global.BRALEREX.Archivi.Geometria
+Namespace Global.TERMOLOG.Archivi.Geometria
 ''' <summary>
 ''' List of Punto with cached area and perimeter. A closed polygon stores its first point again at
 ''' the end, and Count hides that copy.

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports System.Xml.Serialization
 Imports System.Xml
 Imports System.Xml.Schema
-Namespace Global.BRALEREX.Archivi.Geometria
+Namespace Global.TERMOLOG.Archivi.Geometria
 ''' <summary>
 ''' Point with X, Y and Z, where Z is 0 unless set or read.
 ''' </summary>

@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi
-Namespace Global.BRALEREX.Archivi.PontiTermici
+Namespace Global.TERMOLOG.Archivi.PontiTermici
 
 
     ''' <summary>
@@ -34,7 +34,7 @@ Namespace Global.BRALEREX.Archivi.PontiTermici
 
             If destinationType IsNot GetType(System.String) Then Return MyBase.ConvertTo(context, culture, value, destinationType)
 
-            Dim v As BRALEREX.Archivi.Elementi.Materiale = TryCast(value, BRALEREX.Archivi.Elementi.Materiale)
+            Dim v As TERMOLOG.Archivi.Elementi.Materiale = TryCast(value, TERMOLOG.Archivi.Elementi.Materiale)
 
             ' Nothing or a non-Materiale value shows as empty text instead of throwing.
             If v Is Nothing Then Return String.Empty
@@ -73,7 +73,7 @@ Namespace Global.BRALEREX.Archivi.PontiTermici
 
             If strValue Is Nothing Then Return MyBase.ConvertFrom(context, culture, value)
 
-            Dim material As New BRALEREX.Archivi.Elementi.Materiale
+            Dim material As New TERMOLOG.Archivi.Elementi.Materiale
 
             material.Nome = "prova"
 

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Archivi.PontiTermici.ConvertiHelper
+Imports TERMOLOG.Archivi.PontiTermici.ConvertiHelper
 
-Namespace Global.BRALEREX.Archivi.PontiTermici
+Namespace Global.TERMOLOG.Archivi.PontiTermici
 	Partial Public Class PonteTermicoFEMHelper
 
     ''' <summary>

@@ -2,9 +2,9 @@ Imports TERMOLOG.Archivi
 Imports devDept.Eyeshot
 Imports devDept.Geometry
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 
-Namespace Global.BRALEREX.Archivi.PontiTermici
+Namespace Global.TERMOLOG.Archivi.PontiTermici
 Partial Public Class PonteTermicoFEMHelper
 
     ''' <summary>
@@ -28,18 +28,18 @@ Partial Public Class PonteTermicoFEMHelper
     ''' with y upward. parete, vetro, matTelaio and matTaglio are always dereferenced.
     ''' </summary>
     Public Shared Function Crea_PareteSerramento(lunParete As Double,
-                                                parete As BRALEREX.Archivi.Elementi.Opaca,
-                                                vetro As BRALEREX.Archivi.Elementi.Opaca,
-                                                matTelaio As BRALEREX.Archivi.Elementi.Materiale,
+                                                parete As TERMOLOG.Archivi.Elementi.Opaca,
+                                                vetro As TERMOLOG.Archivi.Elementi.Opaca,
+                                                matTelaio As TERMOLOG.Archivi.Elementi.Materiale,
                                                 LTel As Double, HTel As Double,
                                                 posizioneTelaio As Integer,
-                                                matSoglia As BRALEREX.Archivi.Elementi.Materiale,
-                                                matIsolante As BRALEREX.Archivi.Elementi.Materiale,
-                                                matTaglio As BRALEREX.Archivi.Elementi.Materiale,
+                                                matSoglia As TERMOLOG.Archivi.Elementi.Materiale,
+                                                matIsolante As TERMOLOG.Archivi.Elementi.Materiale,
+                                                matTaglio As TERMOLOG.Archivi.Elementi.Materiale,
                                                 LIsolante As Double,
                                                 tipoSoglia As Integer,
-                                                matSogliaEsterna As BRALEREX.Archivi.Elementi.Materiale,
-                                                matTrave As BRALEREX.Archivi.Elementi.Materiale,
+                                                matSogliaEsterna As TERMOLOG.Archivi.Elementi.Materiale,
+                                                matTrave As TERMOLOG.Archivi.Elementi.Materiale,
                                                 Ltrave As Double, htrave As Double, postrave As Integer,
                                                 Tint As Double,
                                                 Test As Double) As PonteTermicoFEM
@@ -526,7 +526,7 @@ Partial Public Class PonteTermicoFEMHelper
         pSchema.IdStrutturaPrincipale = parete.Id
         pSchema.DirezionePeso = E_DIREZIONE_PESO.Y
 
-        pSchema.Autore = CStr(BRALEREX.Strumenti.Abilitazione.CodiceClienteStrong())
+        pSchema.Autore = CStr(TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong())
         pSchema.DataModifica = Now
         ' CInt rounds half to even. Example: lunParete 1 gives 3, and 1.25 gives 3.75, which
         ' becomes 4.

@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Archivi.Solare
+Imports TERMOLOG.Archivi.Solare
 Imports LOGICAL.ArchivioBase
 
-Namespace Global.BRALEREX.Archivi.Solare
+Namespace Global.TERMOLOG.Archivi.Solare
 
     Partial Public Class clSolare
         Implements System.Xml.Serialization.IXmlSerializable
