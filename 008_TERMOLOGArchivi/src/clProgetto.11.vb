@@ -138,92 +138,8 @@ Partial Public Class clProgetto
         Ripartizione_percentuale_imposta
     End Enum
 
-    Public Enum E_Struttura_APE_Legge90
-        <Description("Muratura portante")>
-        Muratura_portante
-        <Description("Misto cemento armato e muratura")>
-        Misto_cemento_armato_e_muratura
-        <Description("Struttura cemento armato pannelli prefabbricati")>
-        Struttura_cemento_armato_pannelli_prefabbricati
-        <Description("Struttura cemento armato vetro")>
-        Struttura_cemento_armato_vetro
-        <Description("Acciaio e vetro")>
-        Acciaio_e_vetro
-        <Description("Acciaio e muratura")>
-        Acciaio_e_muratura
-        <Description("Acciaio e pannelli prefabbricati")>
-        Acciaio_e_pannelli_prefabbricati
-        <Description("Facciata continua")>
-        Facciata_continua
-        <Description("Altro")>
-        Altro
-    End Enum
 
-    Public Enum E_TipoCostruttiva_APE_Legge90
-        <Description("Struttura in muratura portante")>
-        Muratura_portante
-        <Description("Struttura in cemento armato (con chiusure in laterizi)")>
-        Cemento_armato_Laterizi
-        <Description("Struttura in cemento armato (con chiusure continue in vetro)")>
-        Cemento_armato_Vetro
-        <Description("Struttura in cemento armato (con chiusure in pannelli prefabbricati)")>
-        Cemento_armato_Prefabbricati
-        <Description("Struttura in acciaio (con chiusure in muratura)")>
-        Acciaio_Muratura
-        <Description("Struttura in acciaio (con facciate continue in vetro)")>
-        Acciaio_Vetro
-        <Description("Struttura in acciaio (con chiusure in pannelli prefabbricati)")>
-        Acciaio_Prefabbricati
-        <Description("Struttura in legno")>
-        Legno
-        <Description("Struttura prefabbricata in c.a.")>
-        Pannelli_prefabbricati
-        <Description("Struttura mista (c.a. e laterizi)")>
-        Mista_CA_Laterizi
-        <Description("Struttura mista (c.a. e acciaio)")>
-        Mista_CA_Acciaio
-        <Description("Struttura mista (acciaio e muratura)")>
-        Mista_Acciaio_Muratura
-        <Description("Struttura mista (muratura e legno)")>
-        Mista_Muratura_legno
-        <Description("Struttura mista (altro)")>
-        Mista_Altro
-        <Description("Altro")>
-        Altro
-    End Enum
-    Public Enum E_Copertura_APE_Legge90
-        <Description("Piana")>
-        Piana
-        <Description("A falda spiovente singola")>
-        A_falda_spiovente_singola
-        <Description("A doppia falda spiovente singola")>
-        A_doppia_falda_spiovente_singola
-        <Description("Altro")>
-        Altro
-    End Enum
 
-    Public Enum E_TipoEdificio
-        <Description("Edificio isolato (monofamiliare)")>
-        Monofamiliare
-        <Description("Edificio isolato (bifamiliare)")>
-        Bifamiliare
-        <Description("Edificio isolato (plurifamiliare)")>
-        Plurifamiliare
-        <Description("Edificio in linea")>
-        In_linea
-        <Description("Edificio a schiera")>
-        A_schiera
-        <Description("Edificio a corte")>
-        A_corte
-        <Description("Edificio a torre")>
-        A_torre
-        <Description("Edificio a blocco")>
-        A_blocco
-        <Description("Edificio a piastra")>
-        A_piastra
-        <Description("Altro")>
-        Altro
-    End Enum
 
     Public Enum METODO_DI_CALCOLO
         Semplificato
@@ -231,24 +147,6 @@ Partial Public Class clProgetto
         Analitico_B3
     End Enum
 
-    Public Enum E_ALBEDO
-        Neve
-        Superfici_acquose
-        Suolo
-        Strade_sterrate
-        Bosco_di_conifere_inverno
-        Bosco_autunno
-        Asfalto_invecchiato
-        Calcestruzzo_invecchiato
-        Foglie_morte
-        Erba_secca
-        Erba_verde
-        Tetti_o_terrazze
-        Pietrisco
-        Superfici_scure
-        Superfici_chiare
-        Ambiente_circostante_generico
-    End Enum
 
     Public Enum E_ILL_SISTEMA_ACCENSIONE
         Centralizzato
@@ -298,28 +196,7 @@ Partial Public Class clProgetto
     ''' As with the other implicit enums, new members are appended after Altro so that existing
     ''' integer values are not shifted.
     ''' </summary>
-    Public Enum E_MOTIVAZIONE_RILASCIO
-        Nuova_costruzione
-        Ristrutturazione_edilizia
-        Riqualificazione_energetica
-        Passaggio_di_proprieta
-        Locazione
-        Ampliamento_in_deroga
-        Modifica_delle_prestazioni_energetiche
-        Situazione_ante_operam
-        Altro
 
-        Ristrutturazione_importante
-        Superbonus_Ante
-        Superbonus_Post
-    End Enum
-
-    Public Enum E_TIPOLOGIA_CERTIFICAZIONE
-        Ente_OrganismoPubblico
-        TecnicoAbilitato
-        EnergyManager
-        Organismo_Societa
-    End Enum
 
     ''' <summary>
     ''' Values are explicit and not contiguous (21–25, then 30). Keep them as they are when

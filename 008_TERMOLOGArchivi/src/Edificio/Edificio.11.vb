@@ -11,28 +11,10 @@ Namespace Edificio
     Partial Public Class Edificio
         Implements IXmlSerializable
         Implements ICloneable
-        Public Property listaPavimenti As List(Of Struttura)
-        Public Property listaSoffitti As List(Of Struttura)
-        Public Property listaCoperture As List(Of Struttura)
-        Public Property listaPonti As List(Of Struttura)
-        Public Property listaPannelliTh As List(Of Struttura)
-        Public Property listaPannelliFv As List(Of Struttura)
-        Public Property listaFinestre As List(Of Struttura)
-        Public Property listaPavimentiSuTerreno As List(Of Struttura)
-        Public Property listaPareti As List(Of Struttura)
-        Public Property dizionarioStrutture As Dictionary(Of String, Struttura)
-        Public Property dizionarioFinestre As Dictionary(Of String, List(Of Struttura))
         ''' <summary>
         ''' Maps a struttura GUID to the index of its level in Livelli, valid only until levels
         ''' are inserted or reordered.
         ''' </summary>
-        Public Property dizionarioLivelloStrutture As Dictionary(Of String, Integer)
-        Public Property dizionarioParetiPerLocale As Dictionary(Of String, List(Of Struttura))
-        Public Property listaParetiVetrate As List(Of Struttura)
-        Public Property listaLocaliNon As List(Of Struttura)
-        Public Property listaLocali As List(Of Struttura)
-        Public Property Livelli As Livelli
-        Public Property GUID As String
 
 
         ''' <summary>
