@@ -14,24 +14,10 @@ Imports System.IO
 Partial Public Class ctrCloud
     Inherits System.Windows.Forms.UserControl
 
-    Private pListaElementiPagina() As ElementoCommunity
-    Private pDizionario As Generic.Dictionary(Of String, Integer)
 
-    Private pGruppiCreatiDaMe() As Gruppo
-    Private pGruppiCreatiPerMe() As Gruppo
 
-    Private txtEmail_Text As String
-    Private txtPwd_Text As String
-    Private chkProxy_Checked As String
-    Private txtPorta_Text As String
-    Private txtIndProxy_Text As String
-    Private txtUsrProxy_Text As String
-    Private txtPwdProxy_Text As String
 
-    Private pFiltro As String
-    Private pcartellaProgettiWeb As String
 
-    Private _ws As Service1
 
     ''' <summary>
     ''' Draws a 245 x 186 preview tile for one shared item and saves it in pcartellaProgettiWeb as

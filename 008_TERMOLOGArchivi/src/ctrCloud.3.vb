@@ -18,12 +18,7 @@ Partial Public Class ctrCloud
 
 #Region "Variabili private"
 
-    Private pListaGUID As Generic.List(Of String)
 
-    Private pListaTitoli As Generic.List(Of String)
-    Private pListaAutori As Generic.List(Of String)
-    Private pListanLike As Generic.List(Of Integer)
-    Private pListanUnLike As Generic.List(Of Integer)
 #End Region
 
 #Region "Proprieta"

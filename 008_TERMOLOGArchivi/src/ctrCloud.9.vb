@@ -9,11 +9,6 @@ Partial Public Class ctrCloud
 #Region "persistenza"
 #Region "concrete"
 
-    Private Property pNumElPag As Integer
-    Private Property pNumPag As Integer
-    Private Property pNumMaxPag As Integer
-    Private Property pUserName As String
-    Private Property pPwd As String
 
 #End Region
 

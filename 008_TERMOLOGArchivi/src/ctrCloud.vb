@@ -7,40 +7,6 @@ Imports Jayrock.Json.Conversion
 Partial Public Class ctrCloud
 	Inherits System.Windows.Forms.UserControl
 
-	Friend WithEvents PanelFindOrdina As System.Windows.Forms.Panel
-	Friend WithEvents lblDate As System.Windows.Forms.Label
-	Friend WithEvents WarningBox1 As DevComponents.DotNetBar.Controls.WarningBox
-	Friend WithEvents lblChiavi As System.Windows.Forms.Label
-	Friend WithEvents lblTipologia As System.Windows.Forms.Label
-	Friend WithEvents PanelUtente2 As System.Windows.Forms.Panel
-	Friend WithEvents BackgroundWorker3 As System.ComponentModel.BackgroundWorker
-	Friend WithEvents CircularProgress1 As DevComponents.DotNetBar.Controls.CircularProgress
-	Friend WithEvents pctUtente As System.Windows.Forms.PictureBox
-	Friend WithEvents txtCerca As DevComponents.DotNetBar.Controls.TextBoxX
-	Friend WithEvents btnFiltro As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents PanelTop As System.Windows.Forms.Panel
-	Friend WithEvents ButtonX3 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ButtonX2 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents lblNumElementi As System.Windows.Forms.Label
-	Friend WithEvents ButtonX4 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ColumnHeader1 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents ColumnHeader2 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents ColumnHeader3 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents ColumnHeader4 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents ColumnHeader5 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents PanelGruppi As System.Windows.Forms.Panel
-	Friend WithEvents ButtonX5 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ButtonX8 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ButtonX7 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ButtonX6 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents Panel4 As System.Windows.Forms.Panel
-	Friend WithEvents Panel5 As System.Windows.Forms.Panel
-	Friend WithEvents ButtonX9 As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents ColumnHeader6 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents ColumnHeader8 As DevComponents.AdvTree.ColumnHeader
-	Friend WithEvents btnAutori As DevComponents.DotNetBar.ButtonX
-	Friend WithEvents lblDownload As System.Windows.Forms.Label
 
 	Private Property pPercorsi As String()
 	Private Property pNumElPag As Integer = 1000

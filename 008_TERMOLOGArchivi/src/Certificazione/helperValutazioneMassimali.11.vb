@@ -6,17 +6,11 @@ Namespace Certificazione
 
    Partial Public Module helperValutazioneMassimali
 
-      Public Const Warning_ProgettoSenzaInterventi As String = "Non è possibile mostrare gli interventi perché nel menu Relazione nella sezione «Dettagli e costi degli interventi» non hai specificato quali lavorazioni sono state effettuate e i relativi costi di intervento." & vbNewLine &
-               "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
       ''' <summary>
       ''' {0} says where the cost is entered. {1} is the bulleted list of interventions left at 0€.
       ''' </summary>
-      Public Const Warning_ProgettoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché {0} hai lasciato pari a 0€ il costo di:{1}" & vbNewLine & vbNewLine &
-               "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
-      Public Const Warning_ProgettoSenzaGeneratori As String = "Non è possibile mostrare gli interventi relativi all’impianto perché nel menu Generatori non hai specificato quale generatore è oggetto di intervento." & vbNewLine &
-               "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
       ''' <summary>
       ''' Returns the maximum eligible spending per unit and for the building under

@@ -5,21 +5,11 @@ Namespace Certificazione
 Partial Public Module helperValutazioneMassimali
 #Region "Warning"
 
-    Public Const Warning_ProgettoSenzaInterventi As String = _
-        "Non è possibile mostrare gli interventi perché nel menu Relazione nella sezione «Dettagli e costi degli interventi» non hai specificato quali lavorazioni sono state effettuate e i relativi costi di intervento." & vbNewLine &
-        "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
     ''' <summary>
     ''' {0} must be filled with where the cost is missing and {1} with the list of zero-cost items.
     ''' </summary>
-    Public Const Warning_ProgettoSenzaCosto As String = _
-        "Non è possibile mostrare tutti gli interventi perché {0} hai lasciato pari a 0€ il costo di:{1}" & vbNewLine &
-        vbNewLine &
-        "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
-    Public Const Warning_ProgettoSenzaGeneratori As String = _
-        "Non è possibile mostrare gli interventi relativi all’impianto perché nel menu Generatori non hai specificato quale generatore è oggetto di intervento." & vbNewLine &
-        "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
 #End Region
 

@@ -9,7 +9,6 @@ Namespace Certificazione
         ''' This text is set on the result only when some substitution has a zero cost and
         ''' prog.CostiMiTE is on.
         ''' </summary>
-        Public Const Warning_InterventoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché nel menu Interventi hai lasciato dei costi di intervento pari a 0€." & vbCrLf & "Rivedi il computo d’intervento, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
         Public Function ValutaMassimali_SUPERBONUS(ByVal scenario As Scenario, sostituzioniApplicate As Boolean, _
                                                    infoCompensi As ClassInfoPerc, ByVal collezionezone As Archivi.Edificio.clCollezione_ZoneRiscaldate) As Dictionary(Of TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS, ValutazioneMassimaliSpesa)

@@ -3,9 +3,6 @@ Imports TERMOLOG.Archivi.Edificio
 Namespace Certificazione
 Partial Public Module helperValutazioneMassimali
 
-    Public Const Warning_ProgettoSenzaInterventi As String = "Non è possibile mostrare gli interventi perché nel menu Relazione nella sezione «Dettagli e costi degli interventi» non hai specificato quali lavorazioni sono state effettuate e i relativi costi di intervento." & vbCrLf & "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
-    Public Const Warning_ProgettoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché {0} hai lasciato pari a 0€ il costo di:{1}" & vbCrLf & vbCrLf & "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
-    Public Const Warning_ProgettoSenzaGeneratori As String = "Non è possibile mostrare gli interventi relativi all’impianto perché nel menu Generatori non hai specificato quale generatore è oggetto di intervento." & vbCrLf & "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
 #Region "MiTE"
     ''' <summary>

@@ -5,12 +5,9 @@ Imports TERMOLOG.Archivi.Elementi
 Namespace Certificazione
 Partial Public Module helperValutazioneMassimali
 
-    Public Const Warning_InterventoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché nel menu Interventi hai lasciato dei costi di intervento pari a 0€." + vbNewLine + "Rivedi il computo d’intervento, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
-    Public Const Warning_ProgettoSenzaInterventi As String = "Non è possibile mostrare gli interventi perché nel menu Relazione nella sezione «Dettagli e costi degli interventi» non hai specificato quali lavorazioni sono state effettuate e i relativi costi di intervento." + vbNewLine + "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
     ''' <summary>
     ''' {0} is the menu location and {1} is the list of items with a cost of 0.
     ''' </summary>
-    Public Const Warning_ProgettoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché {0} hai lasciato pari a 0€ il costo di:{1}" + vbNewLine + vbNewLine + "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
     ''' <summary>
     ''' First fills the building-level caps for driving works, then for each unit derives caps as an

@@ -12,8 +12,6 @@ Namespace Certificazione
 
     Partial Public Module helperValutazioneMassimali
 
-        Public Const Warning_ProgettoSenzaInterventi As String = "Non è possibile mostrare gli interventi perché nel menu Relazione nella sezione «Dettagli e costi degli interventi» non hai specificato quali lavorazioni sono state effettuate e i relativi costi di intervento." & vbNewLine & "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
-        Public Const Warning_ProgettoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché {0} hai lasciato pari a 0€ il costo di:{1}" & vbNewLine & vbNewLine & "Completa le informazioni, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
 
 
 #Region "Ecobonus_ParticomuniSopra25"

@@ -10,12 +10,8 @@ Imports Newtonsoft.Json
 
 Namespace PontiTermici
 Partial Public Class PonteTermicoFEMHelper
-    Public Const RsiAscendente = 0.1
 
-    Const _nomeFlussoHTest = "Temperatura esterna: direzione orizzontale del flusso"
 
-    Private Const mille As Double = 1000.0
-    Private Const ventiMetri As Double = 20
 
 #Region "Archetipi"
     Public Shared Function Crea_PareteConPilastro(parete As TERMOLOG.Archivi.Elementi.Opaca,

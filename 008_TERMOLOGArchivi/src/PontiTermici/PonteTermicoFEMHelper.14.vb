@@ -9,7 +9,6 @@ Partial Public Class PonteTermicoFEMHelper
     ''' Angolo_DuePareti also uses this value as a coordinate: the 0.1 thickness of the insulation.
     ''' Changing it moves that geometry.
     ''' </summary>
-    Public Const RsiAscendente As Double = 0.1
 
     ''' <summary>
     ''' Mirrors the model in place across the line through (x1, y1) and (x2, y2). When soloselezione

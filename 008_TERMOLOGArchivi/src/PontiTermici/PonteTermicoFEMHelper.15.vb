@@ -8,7 +8,6 @@ Namespace PontiTermici
         ''' <summary>
         ''' Used below as the interior air temperature of both sample models, 20.
         ''' </summary>
-        Const ventiMetri As Double = 20
 
         ''' <summary>
         ''' Builds a 3 m wide wall of two 0.2 m layers: insulation at y 0..0.2 and masonry at y

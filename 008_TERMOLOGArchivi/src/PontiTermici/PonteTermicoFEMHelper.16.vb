@@ -8,7 +8,6 @@ Namespace PontiTermici
 
     Partial Public Class PonteTermicoFEMHelper
 
-        Public Const RsiAscendente As Double = 0.1
 
 #Region "Generali"
         Public Shared Function Analizza(ponte As PonteTermicoFEM, ByRef errori As List(Of String)) As Boolean

@@ -7,15 +7,7 @@ Imports TERMOLOG.Archivi.Elementi
 Namespace PontiTermici
 
     Partial Public Class PonteTermicoFEMHelper
-        Public Const RsiAscendente As Double = 0.1
-        Public Const RsiDiscendente As Double = 0.17
-        Const _nomeFlussoHTZnr As String = "Temperatura zona non riscaldata: direzione orizzontale del flusso"
-        Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
-        Const _nomeFlussoVTestAsc As String = "Temperatura esterna: direzione ascendente del flusso"
-        Const _nomeFlussoVTestDisc As String = "Temperatura esterna: direzione discendente del flusso"
-        Const _nomeFlussoVTerrenoAsc As String = "Temperatura terreno: direzione ascendente del flusso"
 
-        Const mille As Double = 1000.0
 
 #Region "Creazione Automatica Geometria"
 

@@ -10,13 +10,8 @@ Partial Public Class PonteTermicoFEMHelper
 
 #Region "Costanti"
 
-    Public Const RsiAscendente As Double = 0.1
 
-    Private Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
-    Private Const _nomeFlussoVTest As String = "Temperatura esterna: direzione verticale del flusso"
 
-    Private Const mille As Double = 1000.0
-    Private Const ventiMetri As Double = 20.0
 
 #End Region
 

@@ -7,15 +7,11 @@ Namespace PontiTermici
         ''' Inside surface resistances for upward, horizontal and downward heat flow. RsiAscendente
         ''' is also reused as a 0.1 m length step and as ncale below.
         ''' </summary>
-        Public Const RsiAscendente As Double = 0.1
 
-        Private Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
 
         ''' <summary>
         ''' Thicknesses are stored in millimetres and divided by this value to get metres.
         ''' </summary>
-        Private Const mille As Double = 1000.0
-        Private Const ventiMetri As Double = 20
 
         ''' <summary>
         ''' Builds the wall and slab junction with x = 0 on the outer face, y = 0 at the top of the

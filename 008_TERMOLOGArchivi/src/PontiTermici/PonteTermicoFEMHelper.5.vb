@@ -5,13 +5,10 @@ Namespace PontiTermici
     Partial Public Class PonteTermicoFEMHelper
 
         ' === CONSTANTI FISICHE =================================================================================================
-        Public Const RsiAscendente As Double = 0.1          ' Resistenza superficiale ascendente
 
         ' === NOMI CONDIZIONI AL CONTORNO USATE NEL CODICE ======================================================================
-        Private Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
 
         ' === VALORI DA CONSIDERARE SIGNIFICATIVI ===============================================================================
-        Private Const mille = 1000.0             ' mm/m
 
         ''' <summary>
         ''' Builds the junction in metres with y = 0 at the top of the upper wall and y decreasing

@@ -25,16 +25,12 @@ Partial Public Class PonteTermicoFEMHelper
     ''' <summary>
     ''' Interior surface resistances by heat-flow direction; 0.04 is used as the exterior value.
     ''' </summary>
-    Public Const RsiAscendente As Double = 0.1
-    Private Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
 
 #Region " Ponte nuovo PareteVsTerreno con pavimento "
 
     ''' <summary>
     ''' Layer thicknesses are in millimetres, so 300 gives 0.3 m.
     ''' </summary>
-    Private Const mille As Double = 1000
-    Private Const ventiMetri As Double = 20
 
     'pareteVsEsterno -> se Krivestita da indicare soluzione che monta gherone
     Public Shared Function Crea_PareteConPavimento_Fondazione _

@@ -28,8 +28,6 @@ Namespace PontiTermici
         ''' <summary>
         ''' Divisor from mm to m. Example: 300 mm gives 0.3.
         ''' </summary>
-        Private Const mille As Double = 1000
-        Private Const ventiMetri As Double = 20
 
         ''' <summary>
         ''' Builds a wall section with a frame, glazing and roller-shutter box. Material thicknesses

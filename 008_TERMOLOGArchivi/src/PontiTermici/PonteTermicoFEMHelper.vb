@@ -14,17 +14,12 @@ Namespace PontiTermici
 		''' <summary>
 		''' Surface resistance used for dimension lines. Exterior edges use 0.04 inline.
 		''' </summary>
-		Public Const RsiAscendente As Double = 0.1
 		''' <summary>
 		''' Surface resistance of every interior edge built here.
 		''' </summary>
-		Public Const RsiOrizzontale As Double = 0.13
-
-		Private Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
-		Private Const _nomeFlussoHTint As String = "Temperatura interna: direzione orizzontale del flusso"
 
 
-		Private Const mille = 1000.0
+
 
 
 		''' <summary>

@@ -8,14 +8,10 @@ Namespace PontiTermici
         ''' <summary>
         ''' Inside surface resistances in m²K/W, for upward and for horizontal heat flow.
         ''' </summary>
-        Public Const RsiAscendente As Double = 0.1
 
-        Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso"
         ''' <summary>
         ''' Converts the millimetre thicknesses to metres.
         ''' </summary>
-        Private Const mille As Double = 1000
-        Private Const ventiMetri As Double = 20
 
 
         Public Shared Function Crea_PareteConCopertura(ByVal L As Double,

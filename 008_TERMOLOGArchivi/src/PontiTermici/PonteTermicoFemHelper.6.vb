@@ -8,9 +8,6 @@ Namespace PontiTermici
 
 Partial Public Class PonteTermicoFEMHelper
 
-    Public Const RsiAscendente As Double = 0.1, RsiOrizzontale As Double = 0.13, RsiDiscendente As Double = 0.17
-    Private Const _nomeFlussoHTest As String = "Temperatura esterna: direzione orizzontale del flusso", _nomeFlussoHTint As String = "Temperatura interna: direzione orizzontale del flusso"
-    Private Const mille As Double = 1000.0, ventiMetri As Double = 20.0
 
 
 #Region "Nuova Parete rivolta a terra Solaio appoggiato"

@@ -5,7 +5,6 @@ Partial Public Module helperValutazioneMassimali
     ''' <summary>
     ''' Set as res.Warning when a substitution with zero cost is found during the first pass.
     ''' </summary>
-    Public Const Warning_InterventoSenzaCosto As String = "Non è possibile mostrare tutti gli interventi perché nel menu Interventi hai lasciato dei costi di intervento pari a 0€." + vbCrLf + "Rivedi il computo d’intervento, riesegui il calcolo e poi rilancia le verifiche per aggiornare la sezione Massimali di spesa."
     ''' <summary>
     ''' Builds per-unit spending caps for BONUSCASA. Cost, VAT, other costs and fee of each
     ''' substitution are allocated to every unit, then res.Calcola derives the caps.

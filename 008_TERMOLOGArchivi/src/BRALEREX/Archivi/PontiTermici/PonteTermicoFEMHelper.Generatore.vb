@@ -7,7 +7,6 @@ Namespace Global.TERMOLOG.Archivi.PontiTermici
     ''' <summary>
     ''' Surface resistances in m²K/W, chosen by heat-flow direction.
     ''' </summary>
-    Public Const RsiAscendente As Double = 0.1
     Public Const RSeAscendente As Double = 0.04
     Public Const RSeOrizzontale As Double = 0.04
     Public Const RSeDiscendente As Double = 0.04
@@ -26,8 +25,6 @@ Namespace Global.TERMOLOG.Archivi.PontiTermici
 
     Private Const _nomeFlussoVTerrenoAsc As String = "Temperatura terreno: direzione ascendente del flusso"
 
-    Private Const mille As Double = 1000
-    Private Const ventiMetri As Double = 20
     ''' <summary>
     ''' Used as a multiplier of thickness, not as a length.
     ''' </summary>
