@@ -10,9 +10,7 @@ Partial Public Class clCertificazione_OUTPUT
     Implements ICloneable
 
 
-    Private Property _FolderTemp As String
 
-    Public Property tailored2 As Boolean
     Public Property GUID_Certificazione As String
     Public Property Nome_Certificazione As String
     Public ReadOnly Property InteroEdificio As Boolean

@@ -41,36 +41,9 @@ Partial Public Class clPompaDiCalore
     ''' <summary>
     ''' indica l'exposed area factor espresso per metro quadrato di solaio
     ''' </summary> 
-    Public Enum E_FonteEnergia
-        AriaEsterna
-        AriaInternaDipClima
-        AriaInternaIndipClima
-        AcquaFaldaFiumeMareLago
-        AcquaRisulta
-        Liquamiurbani
-        TerrenoPerturbato
-        TerrenoNonPerturbato
-    End Enum
 
-    Public Enum E_TipoPompa
-        Assorbimento
-        Compressione
-    End Enum
 
-    Public Enum E_FluidoPompa
-        x_aria
-        x_acqua
-    End Enum
 
-    Public Enum E_ScopoPompa
-        Riscaldamento
-        Raffrescamento
-        AcquaSanitaria
-        Combinata
-        ibrida
-        trigenerazione
-
-    End Enum
 
     Public CalcoloSemplificatoCopGue As Boolean = False
     Public ValutazioneAutomaticaSemplificato As Boolean = True

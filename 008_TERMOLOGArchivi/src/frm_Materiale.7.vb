@@ -19,7 +19,6 @@ Partial Public Class frm_Materiale
         e.Handled = Decimali.txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Strumenti.Programma.Sep_Dec)))
     End Sub
 
-    Public Property Categoria() As String
 
     Private Sub cmbcategoria_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbCategoria.SelectedIndexChanged
         On Error Resume Next

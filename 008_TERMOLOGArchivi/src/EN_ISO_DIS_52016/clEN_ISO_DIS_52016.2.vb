@@ -23,11 +23,6 @@ Partial Public Class clEN_ISO_DIS_52016
   Public Property Name As String
   Public Property Description As String
 
-  Public Enum E_COSA_CALCOLO_ORARIO
-    Edificio
-    UI
-    ZR
-  End Enum
 
   Public ReadOnly Property fileName(ByVal cartella As String) As String
     Get

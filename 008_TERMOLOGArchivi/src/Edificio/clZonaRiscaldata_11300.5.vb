@@ -14,7 +14,6 @@ Partial Public Class clZonaRiscaldata_11300
     '***************************
 
 
-    <Xml.Serialization.XmlIgnore()> Private nomeDB As String
 
 #End Region
 

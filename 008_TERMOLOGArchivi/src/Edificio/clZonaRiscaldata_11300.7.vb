@@ -6,8 +6,6 @@ Partial Public Class clZonaRiscaldata_11300
 	''' The field is excluded from XML serialization, so after deserialization it stays Nothing
 	''' until it is set again. The ventilation calculation dereferences it for c2.
 	''' </summary>
-	<System.Xml.Serialization.XmlIgnore()>
-	Protected progettoCorrente As clProgetto
 
 #Region "INPUT - RAMIFICAZIONI o COLLETTORI"
 

@@ -12,8 +12,6 @@ Partial Public Class clZonaRiscaldata_11300
     ''' Kept out of XML serialization, so after loading from XML this field is Nothing until it is
     ''' assigned again.
     ''' </summary>
-    <System.Xml.Serialization.XmlIgnore>
-    Protected progettoCorrente As clProgetto
 
 #Region "INTEGRATA METODO SOTTOSTANTE"
     ''' <summary>

@@ -11,8 +11,6 @@ Namespace Edificio
 #Region " PROPRIETA' "
 
 #Region " PROGETTO "
-        <Xml.Serialization.XmlIgnore>
-        Protected progettoCorrente As TERMOLOG.clProgetto
 
 
 #End Region ' END PROGETTO

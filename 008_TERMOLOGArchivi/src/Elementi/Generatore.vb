@@ -75,18 +75,12 @@ Namespace Elementi
         Private pCombustibile As E_COMBUSTIBILE_GEN
         Private pBruciatore As E_BRUCIATORE
         Private pPnTarga As Double
-        Private pDati100 As GeneratoreDettagli
-        Private pDati30 As GeneratoreDettagli
-        Private pDati0 As GeneratoreDettagli
-        Private pDatiACS As GeneratoreDettagli
         Private pImmagine As String
         Private pNomeDB As String
         Private pDataUltimaModifica As DateTime
         Private pEtaS As Double
 
         Public Property PompaCalore_Tipo As E_TIPO_POMPA_CALORE
-        Public Property PompaCalore As String
-        Public Property Cogeneratore As String
         Public Property Pompa_PozzoCaldo As E_POMPA_POZZOCALDO
         Public Property Pompa_Pozzofreddo As E_POMPA_POZZOFREDDO
 

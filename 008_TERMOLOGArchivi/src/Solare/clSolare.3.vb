@@ -51,10 +51,6 @@ Namespace Solare
 
         Public gestioneProblematiche As New clGestioneProblematicheCalcolo
 
-        Enum eUNI_UTILIZZATA
-            _8477 = 0
-            _11300 = 1
-        End Enum
         Public p_UNI As eUNI_UTILIZZATA = eUNI_UTILIZZATA._8477
 
         Public p_ACS_UNI_TS_11300_2008 As Boolean = False 'UNI TS 11300/2008 per stampa

@@ -10,8 +10,6 @@ Namespace Global.TERMOLOG.Archivi.Elementi
         Implements Xml.Serialization.IXmlSerializable
         Implements ICloneable
 
-        Private _LavoroSuArchivio As Boolean
-        Private _NomeDB As String
 
 
         ''' <summary>

@@ -9,18 +9,15 @@ Partial Public Class PonteTermicoSvizzero
     ''' overwrites it before the lookup, so its content is only meaningful right after a call and
     ''' belongs to whichever method ran last.
     ''' </summary>
-    Public Uy As Double()
     ''' <summary>
     ''' Loss values for the chosen frame material, paired by position with Uy, so its length must
     ''' match Uy. When the material has no row in a detail, the field is left as the previous call
     ''' set it.
     ''' </summary>
-    Public U_riga_1 As Double()
     ''' <summary>
     ''' Text of the standard conditions for the surcharges of the detail last passed to
     ''' _4_Maggiorazioni. There is one line per condition, each ended by vbNewLine.
     ''' </summary>
-    Private pCondStd As String
 
 #Region "5.1 - davanzale in legno"
 

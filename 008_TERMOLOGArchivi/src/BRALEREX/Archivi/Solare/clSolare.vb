@@ -385,7 +385,6 @@ Namespace Global.TERMOLOG.Archivi.Solare
             End Get
         End Property
 
-        Dim p_pathSlrX As String
         ''' <summary>
         ''' Nome del Final pdf
         ''' It's equal to p_DatiProgetto_NomeFileSLR
@@ -459,7 +458,6 @@ Namespace Global.TERMOLOG.Archivi.Solare
         ''' <summary>
         ''' Comune in cui è presente l'abitazione
         ''' </summary>
-        Dim p_Comune As String
         Public Property Comune() As String
             Get
                 Return p_Comune
@@ -678,7 +676,6 @@ Namespace Global.TERMOLOG.Archivi.Solare
         Public Property boolFrazioneAnnua_ACS As Boolean
         Public Property boolFrazioneAnnua_RISC As Boolean
 
-        Dim p_Ostacoli As clOstacoli
         Public Property Ostacoli() As clOstacoli
             Get
                 Return p_Ostacoli
@@ -1160,7 +1157,6 @@ Namespace Global.TERMOLOG.Archivi.Solare
 
         End Function
 
-        Dim p_dblAreaMinimaNecessariaCalcolata_Pannello_DaARCHIVIO As Double
         Public ReadOnly Property AreaMinimaNecessariaCalcolata_Pannello_DaARCHIVIO() As Double
             Get
                 Return p_dblAreaMinimaNecessariaCalcolata_Pannello_DaARCHIVIO
