@@ -9,8 +9,70 @@ Namespace WW.Math.Geometry
             Me.End = [end]
         End Sub
 
+        Public Sub New(x1 As Double, y1 As Double, x2 As Double, y2 As Double)
+            Me.New(New WW.Math.Point2D(x1, y1), New WW.Math.Point2D(x2, y2))
+        End Sub
+
+        Public Function GetDelta() As WW.Math.Vector2D
+            Return [End] - Start
+        End Function
+
         Public Function GetLength() As Double
-            Return New WW.Math.Vector2D([End].X - Start.X, [End].Y - Start.Y).GetLength()
+            Return GetDelta().GetLength()
+        End Function
+
+        ''' <summary>The point of the segment nearest to p.</summary>
+        Public Function GetClosestPoint(p As WW.Math.Point2D) As WW.Math.Point2D
+            Dim d = GetDelta()
+            Dim l2 = WW.Math.Vector2D.DotProduct(d, d)
+            If l2 = 0 Then Return Start
+            Dim t = System.Math.Max(0, System.Math.Min(1, WW.Math.Vector2D.DotProduct(p - Start, d) / l2))
+            Return Start + t * d
+        End Function
+
+        Public Function GetDistance(p As WW.Math.Point2D) As Double
+            Return (p - GetClosestPoint(p)).GetLength()
+        End Function
+
+        Public Shared Function Intersects(a As Segment2D, b As Segment2D) As Boolean
+            Dim pa As Double() = Nothing, pb As Double() = Nothing
+            Return GetIntersectionParameters(a, b, pa, pb)
+        End Function
+
+        ''' <summary>
+        ''' Where a and b meet, as parameters along each (0 at Start, 1 at End): one value when they cross,
+        ''' two (the ends of the shared piece) when they lie on one line and overlap. False when they do not meet.
+        ''' </summary>
+        Public Shared Function GetIntersectionParameters(a As Segment2D, b As Segment2D, ByRef parametersA As Double(), ByRef parametersB As Double()) As Boolean
+            Const eps As Double = 0.000000001
+            Dim da = a.GetDelta(), db = b.GetDelta()
+            Dim w = b.Start - a.Start
+            Dim den = WW.Math.Vector2D.CrossProduct(da, db)
+            Dim la = da.GetLength(), lb = db.GetLength()
+            If System.Math.Abs(den) > eps * la * lb Then
+                Dim ta = WW.Math.Vector2D.CrossProduct(w, db) / den
+                Dim tb = WW.Math.Vector2D.CrossProduct(w, da) / den
+                If ta < -eps OrElse ta > 1 + eps OrElse tb < -eps OrElse tb > 1 + eps Then Return False
+                parametersA = {System.Math.Max(0, System.Math.Min(1, ta))}
+                parametersB = {System.Math.Max(0, System.Math.Min(1, tb))}
+                Return True
+            End If
+            ' Parallel: they meet only when on one line and overlapping.
+            If la = 0 OrElse System.Math.Abs(WW.Math.Vector2D.CrossProduct(w, da)) > eps * la * System.Math.Max(1, w.GetLength()) Then Return False
+            Dim l2 = la * la
+            Dim t0 = WW.Math.Vector2D.DotProduct(b.Start - a.Start, da) / l2
+            Dim t1 = WW.Math.Vector2D.DotProduct(b.End - a.Start, da) / l2
+            Dim lo = System.Math.Max(0, System.Math.Min(t0, t1)), hi = System.Math.Min(1, System.Math.Max(t0, t1))
+            If lo > hi + eps Then Return False
+            Dim toB = Function(t As Double) If(lb = 0, 0, WW.Math.Vector2D.DotProduct(a.Start + t * da - b.Start, db) / (lb * lb))
+            If hi - lo <= eps Then
+                parametersA = {lo}
+                parametersB = {toB(lo)}
+            Else
+                parametersA = {lo, hi}
+                parametersB = {toB(lo), toB(hi)}
+            End If
+            Return True
         End Function
     End Class
 End Namespace
