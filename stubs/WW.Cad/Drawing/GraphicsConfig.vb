@@ -10,6 +10,12 @@ Namespace WW.Cad.Drawing
             End Get
         End Property
 
+        Public Shared ReadOnly Property WhiteBackground As GraphicsConfig
+            Get
+                Return New GraphicsConfig With {.BackColor = System.Drawing.Color.White}
+            End Get
+        End Property
+
         Public Shared ReadOnly Property BlackBackgroundCorrectForBackColor As GraphicsConfig
             Get
                 Return New GraphicsConfig With {.BackColor = System.Drawing.Color.Black, .CorrectColorForBackgroundColor = True}

@@ -4,6 +4,16 @@ Namespace WW.Cad.Model.Entities
         Public Property Layer As WW.Cad.Model.Tables.DxfLayer
         Public Property Color As WW.Cad.Model.EntityColor = WW.Cad.Model.Colors.ByLayer
 
+        ''' <summary>The DXF name of the kind of entity: LINE, LWPOLYLINE, POLYLINE, TEXT, MTEXT, CIRCLE, ...</summary>
+        Public Overridable ReadOnly Property EntityType As String
+            Get
+                Dim n = Me.GetType().Name.ToUpperInvariant()
+                If n.StartsWith("DXF") Then n = n.Substring(3)
+                If n.StartsWith("POLYLINE") Then Return "POLYLINE"
+                Return n
+            End Get
+        End Property
+
         ''' <summary>Adds the entity's lines and texts to a drawing being built.</summary>
         Friend MustOverride Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
     End Class

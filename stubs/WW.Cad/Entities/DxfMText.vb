@@ -7,8 +7,15 @@ Namespace WW.Cad.Model.Entities
         Public Property InsertionPoint As WW.Math.Point3D
         Public Property Height As Double = 1
         Public Property Rotation As Double
-        ''' <summary>1..9: top/middle/bottom rows, each left/center/right.</summary>
-        Public Property AttachmentPoint As Integer = 1
+        Public Property AttachmentPoint As AttachmentPoint = AttachmentPoint.TopLeft
+        Public Property Style As WW.Cad.Model.Tables.DxfTextStyle = New WW.Cad.Model.Tables.DxfTextStyle()
+
+        ''' <summary>The text without formatting codes, its lines joined by line feeds.</summary>
+        Public ReadOnly Property SimplifiedText As String
+            Get
+                Return String.Join(vbLf, GetPlainLines())
+            End Get
+        End Property
 
         ''' <summary>The text without MTEXT codes such as \P (new line) or {\fArial;...}.</summary>
         Public Function GetPlainLines() As String()
@@ -21,7 +28,7 @@ Namespace WW.Cad.Model.Entities
         Friend Overrides Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
             Dim lines = GetPlainLines()
             Dim r = Rotation * System.Math.PI / 180
-            Dim row = (AttachmentPoint - 1) \ 3, col = (AttachmentPoint - 1) Mod 3
+            Dim row = (CInt(AttachmentPoint) - 1) \ 3, col = (CInt(AttachmentPoint) - 1) Mod 3
             Dim total = lines.Length * Height * 1.6
             Dim top = If(row = 0, 0.0, If(row = 1, total / 2, total))
             For i = 0 To lines.Length - 1

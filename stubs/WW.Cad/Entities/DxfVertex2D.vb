@@ -4,6 +4,24 @@ Namespace WW.Cad.Model.Entities
         Public Property Position As WW.Math.Point2D
         Public Property Bulge As Double
 
+        Public Property X As Double
+            Get
+                Return Position.X
+            End Get
+            Set(value As Double)
+                Position = New WW.Math.Point2D(value, Position.Y)
+            End Set
+        End Property
+
+        Public Property Y As Double
+            Get
+                Return Position.Y
+            End Get
+            Set(value As Double)
+                Position = New WW.Math.Point2D(Position.X, value)
+            End Set
+        End Property
+
         Public Sub New()
         End Sub
 

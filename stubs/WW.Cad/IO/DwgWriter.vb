@@ -94,12 +94,32 @@ Namespace WW.Cad.IO
                     If t.VerticalAlignment <> TextVerticalAlignment.Baseline Then G(73, CInt(t.VerticalAlignment))
                 Case TypeOf e Is DxfMText
                     Dim t = CType(e, DxfMText)
-                    Common("MTEXT", e) : P(10, t.InsertionPoint) : G(40, t.Height) : G(71, t.AttachmentPoint) : G(1, t.Text)
+                    Common("MTEXT", e) : P(10, t.InsertionPoint) : G(40, t.Height) : G(71, CInt(t.AttachmentPoint)) : G(1, t.Text)
                     If t.Rotation <> 0 Then G(50, t.Rotation)
                 Case TypeOf e Is DxfInsert
                     Dim i = CType(e, DxfInsert)
                     If i.Block Is Nothing Then Return
                     Common("INSERT", e) : G(2, i.Block.Name) : P(10, i.InsertionPoint) : G(41, i.ScaleFactor.X) : G(42, i.ScaleFactor.Y) : G(43, i.ScaleFactor.Z) : G(50, i.Rotation)
+                Case Else
+                    ' Hatches and dimensions: written as the lines and texts they are drawn with.
+                    Dim c As New WW.Cad.Drawing.DrawingCollector() With {.Owner = e}
+                    e.Collect(c)
+                    For Each pa In c.Paths
+                        If pa.Points.Count = 2 AndAlso Not pa.Closed Then
+                            Common("LINE", e) : P(10, pa.Points(0)) : P(11, pa.Points(1))
+                        Else
+                            Common("POLYLINE", e) : G(66, 1) : P(10, Point3D.Zero) : G(70, 8 Or If(pa.Closed, 1, 0))
+                            For Each q In pa.Points
+                                Common("VERTEX", e) : P(10, q) : G(70, 32)
+                            Next
+                            Common("SEQEND", e)
+                        End If
+                    Next
+                    For Each t In c.Texts
+                        Common("TEXT", e) : P(10, t.Anchor) : G(40, t.Up.GetLength()) : G(1, t.Text)
+                        G(50, System.Math.Atan2(t.Baseline.Y, t.Baseline.X) * 180 / System.Math.PI)
+                        G(72, t.HAlign) : P(11, t.Anchor) : G(73, t.VAlign)
+                    Next
             End Select
         End Sub
 

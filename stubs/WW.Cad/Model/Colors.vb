@@ -13,6 +13,7 @@ Namespace WW.Cad.Model
         Public Shared ReadOnly Blue As EntityColor = EntityColor.CreateFromColorIndex(5)
         Public Shared ReadOnly Magenta As EntityColor = EntityColor.CreateFromColorIndex(6)
         Public Shared ReadOnly White As EntityColor = EntityColor.CreateFromColorIndex(7)
+        Public Shared ReadOnly Gray As EntityColor = EntityColor.CreateFromColorIndex(8)
         Public Shared ReadOnly Black As EntityColor = EntityColor.CreateFromRgb(0, 0, 0)
     End Class
 End Namespace

@@ -6,6 +6,13 @@ Namespace WW.Cad.Model
         Public ReadOnly Property Blocks As New List(Of DxfBlock)
         Public Property Header As New DxfHeader()
         Public Property Version As DxfVersion
+        Public ReadOnly Property TextStyles As New List(Of WW.Cad.Model.Tables.DxfTextStyle)
+        Public ReadOnly Property DimensionStyles As New List(Of WW.Cad.Model.Tables.DxfDimensionStyle)
+
+        ''' <summary>Hands every visible line, outline and text of the model to the context's graphics factory.</summary>
+        Public Sub Draw(context As WW.Cad.Drawing.DrawContext.Wireframe)
+            context.DrawModel(Me)
+        End Sub
 
         Public Sub New()
             Me.New(DxfVersion.Dxf15)

@@ -30,6 +30,10 @@ Namespace WW.Cad.Model
             End Get
         End Property
 
+        Public Function ToSystemDrawingColor() As System.Drawing.Color
+            Return ToColor()
+        End Function
+
         ''' <summary>The screen colour; index 7 is white here (drawings on white show it black).</summary>
         Public Function ToColor() As System.Drawing.Color
             If ColorIndex = -1 Then Return System.Drawing.Color.FromArgb((Rgb >> 16) And 255, (Rgb >> 8) And 255, Rgb And 255)
