@@ -1,6 +1,6 @@
 Imports logical.www
 
-Partial Module Allegati
+Namespace Allegati
     Public Enum EnumAnagrafeFiles
         ''' <summary>
         ''' The values are set explicitly, so each member keeps its number if the list is
@@ -10,4 +10,4 @@ Partial Module Allegati
         MANUTENZIONI = 1
     End Enum
 
-End Module
+End Namespace
