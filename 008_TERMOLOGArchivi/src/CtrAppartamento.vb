@@ -33,7 +33,7 @@ Public Class ctrAppartamento
     ''' <remarks></remarks>
     Private WithEvents dataListener As RensaTra.Controlli.DataChangeListener 'Data change listener
     Private pAppartamento As Appartamento
-    Private pEdificio As Edificio
+    Private pEdificio As Contabilizzazione.Edificio
 
 #End Region
 

@@ -43,7 +43,7 @@ Public Class ElencoStrutturePerDetrazione
     ''' As the default property, an instance indexed by id returns the window, loading it once and
     ''' caching it by id.
     ''' </summary>
-    Private Default ReadOnly Property GetFinestra(id As Integer) As Archivi.Elementi.Finestra
+    Friend Default ReadOnly Property GetFinestra(id As Integer) As Archivi.Elementi.Finestra
         Get
             If Not DictFinestre.ContainsKey(id) Then
                 Dim elemento As New Archivi.Elementi.Finestra()

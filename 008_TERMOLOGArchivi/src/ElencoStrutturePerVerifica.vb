@@ -121,7 +121,7 @@ Public Class ElencoStrutturePerVerifica
     ''' Each element is read from the database once per instance and then served from the
     ''' dictionary. The first access to an id needs cnn open. The cache is never cleared.
     ''' </summary>
-    Default Private ReadOnly Property GetFinestra(ByVal id As Integer) As Finestra
+    Default Friend ReadOnly Property GetFinestra(ByVal id As Integer) As Finestra
         Get
             If Not DictFinestre.ContainsKey(id) Then
                 Dim tmp As New Finestra

@@ -11,13 +11,13 @@ Public Class ctrEdificio
 
     Private pLastControllo As Object
     Public unCondominio As Condominio
-    Private pEdificio As Edificio
+    Private pEdificio As Contabilizzazione.Edificio
     Private WithEvents dataListener As DataChangeListener
-    Public Property Edificio() As Edificio
+    Public Property Edificio() As Contabilizzazione.Edificio
         Get
             Return pEdificio
         End Get
-        Set(ByVal value As Edificio)
+        Set(ByVal value As Contabilizzazione.Edificio)
             pEdificio = value
         End Set
     End Property

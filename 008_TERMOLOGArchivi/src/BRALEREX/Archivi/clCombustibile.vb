@@ -2,7 +2,6 @@ Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
 Imports System.Xml.Serialization
 Imports System.Xml
-Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti.LogWriter
 Imports System.Text
 Imports TERMOLOG.Strumenti

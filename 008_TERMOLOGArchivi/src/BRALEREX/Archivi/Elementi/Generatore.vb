@@ -1,5 +1,4 @@
 Imports TERMOLOG.Archivi
-Imports TERMOLOG.Archivi
 Imports LOGICAL.Archivio.Base
 Imports System.IO
 Imports System.Runtime.Serialization.Formatters.Binary
