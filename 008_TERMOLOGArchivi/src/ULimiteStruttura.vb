@@ -115,7 +115,7 @@ Public Class ULimiteStruttura
 #End Region
 #Region "Legge 90 related"
 
-    Private Function CalcolaULimite_Finestra_Legge90(cosaCalcolo As Strumenti.ClGlobal.E_COSA_CALCOLO)
+    Private Function CalcolaULimite_Finestra_Legge90(cosaCalcolo As ClGlobal.E_COSA_CALCOLO)
         On Error Resume Next
         '--------------
         'FINESTRE
@@ -263,7 +263,7 @@ Public Class ULimiteStruttura
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function CalcolaULimite_Struttura_Legge90(cosaCalcolo As Strumenti.ClGlobal.E_COSA_CALCOLO) As Double
+    Private Function CalcolaULimite_Struttura_Legge90(cosaCalcolo As ClGlobal.E_COSA_CALCOLO) As Double
         On Error Resume Next
 
         ' Partitions get the fixed limit 0.8 before any table lookup. Category, date, zone and

@@ -38,7 +38,7 @@ Imports TERMOLOG.strumenti
     ''' efficiency 1, hot water a storage heater with 0.75. Any other service leaves type and
     ''' efficiency unchanged.
     ''' </summary>
-    Public Sub Configura_Legge192_EdificioSenzaImpianto(singoloServizio As E_SINGOLO_SERVIZIO)
+    Public Sub Configura_Legge192_EdificioSenzaImpianto(singoloServizio As clDati.E_SINGOLO_SERVIZIO)
 
         On Error Resume Next
 

@@ -41,9 +41,9 @@ Namespace BonusFiscali
             Return lista.First
         End If
     End Function
-    Public Function CategoriePerIntervento(ByVal pTipo As Sostituzione.E_TIPO_SOSTITUZIONES,
-                                           ByVal pTipoStruttura As Sostituzione.E_TIPO_STRUTTURAS,
-                                           ByVal pSolare As Sostituzione.E_SOTTOTIPO,
+    Public Function CategoriePerIntervento(ByVal pTipo As Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES,
+                                           ByVal pTipoStruttura As Certificazione.Sostituzione.E_TIPO_STRUTTURAS,
+                                           ByVal pSolare As Certificazione.Sostituzione.E_SOTTOTIPO,
                                            ByVal Servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica,
                                            ByVal soloIntervento As Boolean) As List(Of clCategoriaMiTE)
         ' Returns a new list, possibly empty, so removing entries from it leaves this collection

@@ -303,7 +303,7 @@ Namespace Contabilizzazione
         Public Shadows Sub Add(ByVal item As Edificio)
             MyBase.Add(item)
         End Sub
-        Public Shadows Sub Add(ByVal Nome As String, Citta As Edificio.Città)
+        Public Shadows Sub Add(ByVal Nome As String, Citta As Archivi.Edificio.Città)
             Dim nuovoEdificio As New Edificio
             nuovoEdificio.Nome = Nome
             nuovoEdificio.Città = Citta

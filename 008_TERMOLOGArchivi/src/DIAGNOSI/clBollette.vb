@@ -9,7 +9,7 @@ Imports TERMOLOG.Strumenti
 Imports TERMOLOG.WordProcessor
 Imports TXTextControl
 
-Imports TERMOLOG.Archivi.DIAGNOSI.clCombustibile
+Imports TERMOLOG.Archivi.clCombustibile
 
 Namespace DIAGNOSI
 ''' <summary>

@@ -2,7 +2,7 @@ Imports WW.Cad.Model
 Imports WW.Cad.Model.Entities
 Imports WW.Cad.Model.Tables
 Imports WW.Cad.IO
-Imports CoordinatesCollector
+Imports TERMOLOG.Archivi.DXF.CoordinatesCollector
 Imports WW.Cad.Drawing
 Imports WW.Math
 Imports WW.Math.Geometry

@@ -87,7 +87,7 @@ Public Class clZonaConfinante
     Public Property Uem As Double
     Public Property Pindex As Double
     Public Property B_picco As Double
-    Public Property Classificazione As E_CLASSIFICAZIONE
+    Public Property Classificazione As clProgetto.E_CLASSIFICAZIONE
     Public Property T_risc As Double = 20
     Public Property T_raff As Double = 26
     Public Property boolClassificazioneNonNota As Boolean = False
@@ -249,7 +249,7 @@ Public Class clZonaConfinante
     ''' reordering these cases changes the factor given to saved zones when SettaAmbienteConfinante
     ''' next runs.
     ''' </summary>
-    Public Shared Function Calcola_Btrx_DaIndex_cmbAmbienteEsterno(progettoCorrente As Edificio.clProgetto, index As Integer) As Double
+    Public Shared Function Calcola_Btrx_DaIndex_cmbAmbienteEsterno(progettoCorrente As clProgetto, index As Integer) As Double
         On Error Resume Next
         Dim ris As Double
         Select Case index

@@ -22,7 +22,7 @@ Namespace Elementi
 		''' Copies archive generator IDGeneratore into istanzaGeneratore. Caso picks test case 1, 2
 		''' or 3, and any other value leaves the per-case fields untouched. Tmand is not read here.
 		''' </summary>
-		Shared Sub ImportaDaArchivio_Biomassa(istanzaGeneratore As TERMOLOG.clGeneratore_Biomassa, IDGeneratore As String, metodoCalcolo As clProgetto.METODO_DI_CALCOLO, Tmand As Single, Trit As Single, Optional Caso As Integer = 1)
+		Shared Sub ImportaDaArchivio_Biomassa(istanzaGeneratore As TERMOLOG.Archivi.clGeneratore_Biomassa, IDGeneratore As String, metodoCalcolo As clProgetto.METODO_DI_CALCOLO, Tmand As Single, Trit As Single, Optional Caso As Integer = 1)
 
 
 			' Any failing statement, including the lookup below, is skipped and execution carries

@@ -1941,7 +1941,7 @@ Namespace Elementi
         ''' <summary>
         ''' Name and value are placed into the attribute exactly as given.
         ''' </summary>
-        Private Sub ToXML_Cened20_Argomento(ByRef sb As Text.StringBuilder, nomeArgomento As String, valore As String)
+        Private Sub ToXML_Cened20_Argomento(ByRef sb As System.Text.StringBuilder, nomeArgomento As String, valore As String)
             On Error Resume Next
             sb.AppendLine("<s:argomento nome=""" & nomeArgomento & """ valore=""" & valore & """/>")
         End Sub
