@@ -26,6 +26,48 @@ Namespace DevComponents.DotNetBar
         Public Property ShowSubItems As Boolean = True
         Public Property BeginGroup As Boolean
         Public Property AutoCheckOnClick As Boolean
+        Public Property PopupSide As ePopupSide
+
+        Public Event QueryPopupClose As EventHandler(Of Events.CancelableEventSourceArgs)
+        Public Event PopupClose As EventHandler
+        Private _popup As System.Windows.Forms.ToolStripDropDown
+        Private _closingByCode As Boolean
+
+        ''' <summary>Shows the sub-items as a drop-down at the screen point: hosted controls as they are, other items as menu entries.</summary>
+        Public Sub PopupMenu(screenPoint As System.Drawing.Point)
+            ClosePopup()
+            Dim dd As New System.Windows.Forms.ToolStripDropDown()
+            For Each item As BaseItem In SubItems
+                Dim it As BaseItem = item
+                Dim host = TryCast(it, ControlContainerItem)
+                If host IsNot Nothing AndAlso host.Control IsNot Nothing Then
+                    dd.Items.Add(New System.Windows.Forms.ToolStripControlHost(host.Control))
+                ElseIf it.Visible Then
+                    dd.Items.Add(it.Text, Nothing, Sub() it.RaiseClick())
+                End If
+            Next
+            AddHandler dd.Closing, Sub(s, e)
+                                       Dim a As New Events.CancelableEventSourceArgs(If(_closingByCode, eEventSource.Code, eEventSource.Mouse))
+                                       RaiseEvent QueryPopupClose(Me, a)
+                                       e.Cancel = a.Cancel
+                                   End Sub
+            AddHandler dd.Closed, Sub()
+                                      If _popup Is dd Then _popup = Nothing
+                                      RaiseEvent PopupClose(Me, EventArgs.Empty)
+                                  End Sub
+            _popup = dd
+            dd.Show(screenPoint)
+        End Sub
+
+        Public Sub ClosePopup()
+            If _popup Is Nothing Then Return
+            _closingByCode = True
+            Try
+                _popup.Close()
+            Finally
+                _closingByCode = False
+            End Try
+        End Sub
 
         ' An item with AutoCheckOnClick toggles Checked on each click.
         Protected Overrides Sub OnClick(e As EventArgs)

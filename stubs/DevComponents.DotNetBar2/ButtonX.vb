@@ -20,9 +20,27 @@ Namespace DevComponents.DotNetBar
         Public Property ShowSubItems As Boolean = True
         Public Property AutoExpandOnClick As Boolean
         Public ReadOnly Property SubItems As New SubItemsCollection()
+        Public Property AutoCheckOnClick As Boolean
+        Private _checked As Boolean
+
+        Public Event CheckedChanged As EventHandler
+
+        ''' <summary>A checked button shows pressed (flat, highlighted).</summary>
+        Public Property Checked As Boolean
+            Get
+                Return _checked
+            End Get
+            Set(value As Boolean)
+                If value = _checked Then Return
+                _checked = value
+                FlatStyle = If(value, System.Windows.Forms.FlatStyle.Flat, System.Windows.Forms.FlatStyle.Standard)
+                RaiseEvent CheckedChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
 
         ' With AutoExpandOnClick, a click drops down the sub-items as a menu; choosing one clicks that item.
         Protected Overrides Sub OnClick(e As EventArgs)
+            If AutoCheckOnClick Then Checked = Not Checked
             MyBase.OnClick(e)
             If Not AutoExpandOnClick OrElse SubItems.Count = 0 Then Return
             Dim menu As New System.Windows.Forms.ContextMenuStrip()

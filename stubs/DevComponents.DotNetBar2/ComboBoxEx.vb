@@ -11,5 +11,18 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkEnabled As Boolean
         Public Property UseCustomBackColor As Boolean
         Public Property DropDownColumns As String
+
+        ''' <summary>Raised as the list is about to drop down; cancelling keeps it closed.</summary>
+        Public Event BeforeMultiColumnPopupOpen As System.ComponentModel.CancelEventHandler
+
+        Protected Overrides Sub OnDropDown(e As EventArgs)
+            Dim c As New System.ComponentModel.CancelEventArgs()
+            RaiseEvent BeforeMultiColumnPopupOpen(Me, c)
+            If c.Cancel Then
+                If IsHandleCreated Then BeginInvoke(New Action(Sub() DroppedDown = False))
+                Return
+            End If
+            MyBase.OnDropDown(e)
+        End Sub
     End Class
 End Namespace

@@ -26,5 +26,11 @@ Namespace DevComponents.DotNetBar
         Public Property BorderBottomWidth As Integer
         Public Property PaddingBottom As Integer
         Public Property PaddingTop As Integer
+        Public Property BorderTop As eStyleBorderType
+        Public Property BorderTopColor As System.Drawing.Color
+        Public Property BorderTopWidth As Integer
+        Public Property BorderColor As System.Drawing.Color
+        Public Property BackColorGradientAngle As Integer
+        Public Property TextColorSchemePart As eColorSchemePart
     End Class
 End Namespace

@@ -7,6 +7,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkText As String = ""
 
         Public Event ButtonCustomClick As EventHandler
+        Public Event ButtonCustom2Click As EventHandler
 
         Public ReadOnly Property Border As New ElementStyle
         Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton(0)
@@ -15,10 +16,11 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkFont As System.Drawing.Font
         Public Property PreventEnterBeep As Boolean
 
-        ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick.
+        ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick, the second ButtonCustom2Click.
         Private Function NewCustomButton(index As Integer) As InputButtonSettings
             Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20, .Cursor = System.Windows.Forms.Cursors.Default}
             If index = 0 Then AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
+            If index = 1 Then AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
             Return New InputButtonSettings(Me, b)
         End Function
     End Class

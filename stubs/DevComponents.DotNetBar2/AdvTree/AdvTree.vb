@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.AdvTree.AdvTree: a Windows Forms TreeView holding Node objects, with the AdvTree selection and expand events.
+' Stand-in for DevComponents.AdvTree.AdvTree: a Windows Forms TreeView holding Node objects, with the AdvTree selection, check, mouse, drag and expand events.
 Namespace DevComponents.AdvTree
     Public Class AdvTree
         Inherits System.Windows.Forms.TreeView
@@ -8,6 +8,15 @@ Namespace DevComponents.AdvTree
 
         Public Event BeforeExpand As EventHandler(Of AdvTreeNodeCancelEventArgs)
         Public Event AfterNodeSelect As EventHandler(Of AdvTreeNodeEventArgs)
+        Public Event BeforeNodeSelect As EventHandler(Of AdvTreeNodeCancelEventArgs)
+        Public Event SelectionChanged As EventHandler
+        Public Event NodeClick As EventHandler(Of TreeNodeMouseEventArgs)
+        Public Event NodeDoubleClick As EventHandler(Of TreeNodeMouseEventArgs)
+        Public Event NodeMouseDown As EventHandler(Of TreeNodeMouseEventArgs)
+        Public Event NodeMouseMove As EventHandler(Of TreeNodeMouseEventArgs)
+        Public Event NodeDragFeedback As EventHandler(Of TreeDragFeedbackEventArgs)
+        Public Shadows Event AfterCheck As EventHandler(Of AdvTreeCellEventArgs)
+        Public Event Scroll As System.Windows.Forms.ScrollEventHandler
 
         Public ReadOnly Property Styles As New System.Collections.ObjectModel.Collection(Of DotNetBar.ElementStyle)
         Public ReadOnly Property BackgroundStyle As New DotNetBar.ElementStyle
@@ -62,7 +71,80 @@ Namespace DevComponents.AdvTree
 
         Protected Overrides Sub OnAfterSelect(e As System.Windows.Forms.TreeViewEventArgs)
             MyBase.OnAfterSelect(e)
-            RaiseEvent AfterNodeSelect(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
+            RaiseEvent AfterNodeSelect(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)) With {.Action = ToAction(e.Action)})
+            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnBeforeSelect(e As System.Windows.Forms.TreeViewCancelEventArgs)
+            MyBase.OnBeforeSelect(e)
+            Dim a As New AdvTreeNodeCancelEventArgs(TryCast(e.Node, Node)) With {.Action = ToAction(e.Action)}
+            RaiseEvent BeforeNodeSelect(Me, a)
+            e.Cancel = e.Cancel OrElse a.Cancel
+        End Sub
+
+        Protected Overrides Sub OnAfterCheck(e As System.Windows.Forms.TreeViewEventArgs)
+            MyBase.OnAfterCheck(e)
+            Dim n = TryCast(e.Node, Node)
+            If n IsNot Nothing Then RaiseEvent AfterCheck(Me, New AdvTreeCellEventArgs(ToAction(e.Action), New Cell(n)))
+        End Sub
+
+        Private Shared Function ToAction(a As System.Windows.Forms.TreeViewAction) As eTreeAction
+            Select Case a
+                Case System.Windows.Forms.TreeViewAction.ByKeyboard : Return eTreeAction.Keyboard
+                Case System.Windows.Forms.TreeViewAction.ByMouse : Return eTreeAction.Mouse
+                Case System.Windows.Forms.TreeViewAction.Expand : Return eTreeAction.Expand
+                Case System.Windows.Forms.TreeViewAction.Collapse : Return eTreeAction.Collapse
+                Case Else : Return eTreeAction.Code
+            End Select
+        End Function
+
+        Private Function MouseArgs(e As System.Windows.Forms.MouseEventArgs) As TreeNodeMouseEventArgs
+            Dim n = TryCast(GetNodeAt(e.X, e.Y), Node)
+            Return If(n Is Nothing, Nothing, New TreeNodeMouseEventArgs(n, e.Button, e.Clicks, e.X, e.Y))
+        End Function
+
+        Protected Overrides Sub OnMouseDown(e As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            Dim a = MouseArgs(e)
+            If a IsNot Nothing Then RaiseEvent NodeMouseDown(Me, a)
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(e As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            Dim a = MouseArgs(e)
+            If a IsNot Nothing Then RaiseEvent NodeMouseMove(Me, a)
+        End Sub
+
+        Protected Overrides Sub OnNodeMouseClick(e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+            MyBase.OnNodeMouseClick(e)
+            Dim n = TryCast(e.Node, Node)
+            If n IsNot Nothing Then RaiseEvent NodeClick(Me, New TreeNodeMouseEventArgs(n, e.Button, e.Clicks, e.X, e.Y))
+        End Sub
+
+        Protected Overrides Sub OnNodeMouseDoubleClick(e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+            MyBase.OnNodeMouseDoubleClick(e)
+            Dim n = TryCast(e.Node, Node)
+            If n IsNot Nothing Then RaiseEvent NodeDoubleClick(Me, New TreeNodeMouseEventArgs(n, e.Button, e.Clicks, e.X, e.Y))
+        End Sub
+
+        ''' <summary>A node dragged over the tree asks NodeDragFeedback whether it may be dropped on the node under the mouse.</summary>
+        Protected Overrides Sub OnDragOver(e As System.Windows.Forms.DragEventArgs)
+            MyBase.OnDragOver(e)
+            Dim dragged = TryCast(e.Data.GetData(GetType(Node)), Node)
+            If dragged Is Nothing Then Return
+            Dim p = PointToClient(New System.Drawing.Point(e.X, e.Y))
+            Dim a As New TreeDragFeedbackEventArgs(dragged, TryCast(GetNodeAt(p), Node))
+            RaiseEvent NodeDragFeedback(Me, a)
+            e.Effect = If(a.AllowDrop, System.Windows.Forms.DragDropEffects.Move, System.Windows.Forms.DragDropEffects.None)
+        End Sub
+
+        Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+            MyBase.WndProc(m)
+            ' WM_HSCROLL, WM_VSCROLL, WM_MOUSEWHEEL
+            If m.Msg = &H114 OrElse m.Msg = &H115 OrElse m.Msg = &H20A Then
+                Dim o = If(m.Msg = &H114, System.Windows.Forms.ScrollOrientation.HorizontalScroll, System.Windows.Forms.ScrollOrientation.VerticalScroll)
+                RaiseEvent Scroll(Me, New System.Windows.Forms.ScrollEventArgs(System.Windows.Forms.ScrollEventType.ThumbPosition, 0, 0, o))
+            End If
         End Sub
     End Class
 End Namespace

@@ -4,6 +4,7 @@ Namespace DevComponents.AdvTree
         Inherits System.EventArgs
 
         Public ReadOnly Property Node As Node
+        Public Property Action As eTreeAction
 
         Public Sub New(n As Node)
             Node = n

@@ -36,6 +36,15 @@ Namespace DevComponents.AdvTree
             End Set
         End Property
 
+        Public Property Tooltip As String
+            Get
+                Return ToolTipText
+            End Get
+            Set(value As String)
+                ToolTipText = value
+            End Set
+        End Property
+
         Public Property Expanded As Boolean
             Get
                 Return IsExpanded

@@ -1,0 +1,27 @@
+' Stand-in for DevComponents.DotNetBar.Controls.ComboTree: a drop-down list of tree nodes; SelectedIndex runs over Nodes.
+Namespace DevComponents.DotNetBar.Controls
+    Public Class ComboTree
+        Inherits System.Windows.Forms.ComboBox
+
+        Public ReadOnly Property Nodes As New List(Of DevComponents.AdvTree.Node)
+
+        ''' <summary>Refills the list from Nodes (each shown by its text).</summary>
+        Public Sub RefreshItems()
+            BeginUpdate()
+            Items.Clear()
+            For Each n In Nodes
+                Items.Add(n.Text)
+            Next
+            EndUpdate()
+        End Sub
+
+        Public Property SelectedNode As DevComponents.AdvTree.Node
+            Get
+                Return If(SelectedIndex >= 0 AndAlso SelectedIndex < Nodes.Count, Nodes(SelectedIndex), Nothing)
+            End Get
+            Set(value As DevComponents.AdvTree.Node)
+                SelectedIndex = Nodes.IndexOf(value)
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+' Stand-in for DevComponents.DotNetBar.Controls.WarningBox: a coloured strip showing a message, with an optional close button that hides it.
+Namespace DevComponents.DotNetBar.Controls
+    Public Class WarningBox
+        Inherits System.Windows.Forms.Label
+
+        Private ReadOnly _close As New System.Windows.Forms.Button With {.Text = "x", .Dock = System.Windows.Forms.DockStyle.Right, .Width = 22, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
+
+        Public Property OptionsButtonVisible As Boolean
+
+        Public Event CloseClick As EventHandler
+
+        Public Sub New()
+            BackColor = System.Drawing.Color.LightYellow
+            TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+            AddHandler _close.Click, Sub()
+                                         Visible = False
+                                         RaiseEvent CloseClick(Me, EventArgs.Empty)
+                                     End Sub
+            Controls.Add(_close)
+        End Sub
+
+        Public Property CloseButtonVisible As Boolean
+            Get
+                Return _close.Visible
+            End Get
+            Set(value As Boolean)
+                _close.Visible = value
+            End Set
+        End Property
+    End Class
+End Namespace

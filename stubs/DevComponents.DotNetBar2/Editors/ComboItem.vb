@@ -1,0 +1,21 @@
+' Stand-in for DevComponents.Editors.ComboItem: an entry of a ComboBoxEx; the combo shows its Text.
+Namespace DevComponents.Editors
+    Public Class ComboItem
+        Inherits System.ComponentModel.Component
+
+        Public Property Text As String = ""
+        Public Property Value As Object
+        Public Property Tag As Object
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(text As String)
+            Me.Text = text
+        End Sub
+
+        Public Overrides Function ToString() As String
+            Return Text
+        End Function
+    End Class
+End Namespace

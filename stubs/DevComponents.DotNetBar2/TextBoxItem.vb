@@ -1,0 +1,24 @@
+' Stand-in for DevComponents.DotNetBar.TextBoxItem: a text box item of a bar; its TextBox holds the text.
+Namespace DevComponents.DotNetBar
+    Public Class TextBoxItem
+        Inherits BaseItem
+
+        Public ReadOnly Property TextBox As New Controls.TextBoxX
+        Public Property WatermarkColor As System.Drawing.Color
+
+        Public ReadOnly Property ButtonCustom As Controls.InputButtonSettings
+            Get
+                Return TextBox.ButtonCustom
+            End Get
+        End Property
+
+        Public Property ControlText As String
+            Get
+                Return TextBox.Text
+            End Get
+            Set(value As String)
+                TextBox.Text = value
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,97 @@
+' Stand-in for DevComponents.DotNetBar.Wizard: a header (title, description of the page), the current page, and a footer with
+' Back / Next / Finish / Cancel / Help buttons; Back and Next move through WizardPages, asking WizardPageChanging first.
+Namespace DevComponents.DotNetBar
+    Public Class Wizard
+        Inherits System.Windows.Forms.UserControl
+
+        Private ReadOnly _header As New System.Windows.Forms.Label With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 60, .BackColor = System.Drawing.Color.White}
+        Private ReadOnly _footer As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 40, .FlowDirection = System.Windows.Forms.FlowDirection.RightToLeft}
+        Private ReadOnly _body As New System.Windows.Forms.Panel With {.Dock = System.Windows.Forms.DockStyle.Fill}
+        Private ReadOnly _back As New System.Windows.Forms.Button With {.Text = "< Back"}
+        Private ReadOnly _next As New System.Windows.Forms.Button With {.Text = "Next >"}
+        Private ReadOnly _finish As New System.Windows.Forms.Button With {.Text = "Finish"}
+        Private ReadOnly _cancel As New System.Windows.Forms.Button With {.Text = "Cancel"}
+        Private ReadOnly _help As New System.Windows.Forms.Button With {.Text = "Help"}
+        Private _selected As WizardPage
+
+        Public ReadOnly Property WizardPages As New WizardPageCollection
+        Public ReadOnly Property HeaderStyle As New ElementStyle
+        Public ReadOnly Property FooterStyle As New ElementStyle
+        Public Property HeaderImage As System.Drawing.Image
+        Public Property HeaderImageSize As System.Drawing.Size
+        Public Property HeaderHeight As Integer = 60
+        Public Property HeaderDescriptionIndent As Integer
+        Public Property HeaderDescriptionFont As System.Drawing.Font
+        Public Property HeaderCaptionFont As System.Drawing.Font
+        Public Property FooterHeight As Integer = 40
+        Public Property BackButtonWidth As Integer
+        Public Property NextButtonWidth As Integer
+        Public Property FinishButtonWidth As Integer
+        Public Property FinishButtonTabIndex As Integer
+        Public Property CancelButtonWidth As Integer
+        Public Property HelpButtonWidth As Integer
+        Public Property LicenseKey As String
+
+        Public Event WizardPageChanging As EventHandler(Of WizardCancelPageChangeEventArgs)
+        Public Event WizardPageChanged As EventHandler
+        Public Event FinishButtonClick As System.ComponentModel.CancelEventHandler
+        Public Event CancelButtonClick As System.ComponentModel.CancelEventHandler
+        Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
+
+        Public Sub New()
+            _footer.Controls.AddRange({_help, _cancel, _finish, _next, _back})
+            Controls.Add(_body)
+            Controls.Add(_footer)
+            Controls.Add(_header)
+            AddHandler _back.Click, Sub() Move(-1, eWizardPageChangeSource.BackButton)
+            AddHandler _next.Click, Sub() Move(1, eWizardPageChangeSource.NextButton)
+            AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
+            AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
+            AddHandler _help.Click, Sub() RaiseEvent HelpButtonClick(Me, New System.ComponentModel.CancelEventArgs())
+            AddHandler WizardPages.Changed, Sub()
+                                                         If _selected Is Nothing OrElse Not WizardPages.Contains(_selected) Then SelectedPage = WizardPages.FirstOrDefault()
+                                                         UpdateButtons()
+                                                     End Sub
+        End Sub
+
+        Public Property SelectedPage As WizardPage
+            Get
+                Return _selected
+            End Get
+            Set(value As WizardPage)
+                _body.Controls.Clear()
+                _selected = value
+                If value IsNot Nothing Then
+                    value.Dock = System.Windows.Forms.DockStyle.Fill
+                    _body.Controls.Add(value)
+                    _header.Text = value.PageTitle & If(value.PageDescription <> "", vbCrLf & value.PageDescription, "")
+                End If
+                UpdateButtons()
+            End Set
+        End Property
+
+        Public Sub NavigateNext()
+            Move(1, eWizardPageChangeSource.Code)
+        End Sub
+
+        Public Sub NavigateBack()
+            Move(-1, eWizardPageChangeSource.Code)
+        End Sub
+
+        Private Sub Move(delta As Integer, source As eWizardPageChangeSource)
+            Dim i = WizardPages.IndexOf(_selected) + delta
+            If i < 0 OrElse i >= WizardPages.Count Then Return
+            Dim a As New WizardCancelPageChangeEventArgs(_selected, WizardPages(i), source)
+            RaiseEvent WizardPageChanging(Me, a)
+            If a.Cancel OrElse a.NewPage Is Nothing Then Return
+            SelectedPage = a.NewPage
+            RaiseEvent WizardPageChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Private Sub UpdateButtons()
+            Dim i = WizardPages.IndexOf(_selected)
+            _back.Enabled = i > 0
+            _next.Enabled = i >= 0 AndAlso i < WizardPages.Count - 1
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,13 @@
+' Stand-in for DevComponents.DotNetBar.WizardPage: one page of a Wizard: a panel with its title and description.
+Namespace DevComponents.DotNetBar
+    Public Class WizardPage
+        Inherits System.Windows.Forms.Panel
+
+        Public Property PageTitle As String = ""
+        Public Property PageDescription As String = ""
+        Public Property AntiAlias As Boolean
+        Public ReadOnly Property Style As New ElementStyle
+        Public ReadOnly Property StyleMouseOver As New ElementStyle
+        Public ReadOnly Property StyleMouseDown As New ElementStyle
+    End Class
+End Namespace
