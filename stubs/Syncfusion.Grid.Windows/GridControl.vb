@@ -6,6 +6,20 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public ReadOnly Property Model As New GridModel
 
         Public Event CurrentCellValidated As EventHandler
+        Public Event CurrentCellKeyPress As System.Windows.Forms.KeyPressEventHandler
+        Public Event CurrentCellEditingComplete As EventHandler
+        Public Event CurrentCellActivating As EventHandler(Of GridCurrentCellActivatingEventArgs)
+        Public Event CurrentCellMoving As EventHandler(Of GridCurrentCellMovingEventArgs)
+        Public Event CurrentCellMoved As EventHandler(Of GridCurrentCellMovedEventArgs)
+        Public Event QueryNextCurrentCellPosition As EventHandler(Of GridQueryNextCurrentCellPositionEventArgs)
+        Public Event CurrentCellControlKeyMessage As EventHandler(Of GridCurrentCellControlKeyMessageEventArgs)
+        Public Event CurrentCellCloseDropDown As EventHandler(Of Syncfusion.Windows.Forms.PopupClosedEventArgs)
+        Public Event CheckBoxClick As EventHandler(Of GridCellClickEventArgs)
+        Public Event CellDrawn As EventHandler(Of GridDrawCellEventArgs)
+        Public Event SelectionChanging As EventHandler(Of GridSelectionChangingEventArgs)
+        Public Shadows Event SelectionChanged As EventHandler(Of GridSelectionChangedEventArgs)
+        Public Shadows Event CellClick As EventHandler(Of GridCellClickEventArgs)
+        Public Shadows Event CellDoubleClick As EventHandler(Of GridCellClickEventArgs)
 
         Public ReadOnly Property Properties As GridModelProperties
             Get
@@ -158,6 +172,114 @@ Namespace Syncfusion.Windows.Forms.Grid
         Protected Overrides Sub OnCellValuePushed(e As System.Windows.Forms.DataGridViewCellValueEventArgs)
             Model(e.RowIndex + 1, e.ColumnIndex + 1).Text = If(e.Value Is Nothing, "", e.Value.ToString())
             MyBase.OnCellValuePushed(e)
+        End Sub
+
+        ' Grid events: rows and columns are counted from the headers (0), so a cell of the view is one more each way.
+        Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
+            If columnIndex >= 0 AndAlso rowIndex >= 0 Then
+                Dim q As New GridQueryNextCurrentCellPositionEventArgs(rowIndex + 1, columnIndex + 1)
+                RaiseEvent QueryNextCurrentCellPosition(Me, q)
+                If q.Handled Then
+                    If Not q.Result Then Return False
+                    rowIndex = q.RowIndex - 1 : columnIndex = q.ColIndex - 1
+                End If
+                Dim m As New GridCurrentCellMovingEventArgs(rowIndex + 1, columnIndex + 1)
+                RaiseEvent CurrentCellMoving(Me, m)
+                If m.Cancel Then Return False
+            End If
+            If Not MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick) Then Return False
+            If columnIndex >= 0 AndAlso rowIndex >= 0 Then
+                Model.CurrentCell.MoveTo(rowIndex + 1, columnIndex + 1)
+                RaiseEvent CurrentCellMoved(Me, New GridCurrentCellMovedEventArgs(rowIndex + 1, columnIndex + 1))
+            End If
+            Return True
+        End Function
+
+        Protected Overrides Sub SetSelectedCellCore(columnIndex As Integer, rowIndex As Integer, selected As Boolean)
+            If selected AndAlso columnIndex >= 0 AndAlso rowIndex >= 0 Then
+                Dim a As New GridSelectionChangingEventArgs(GridRangeInfo.Cell(rowIndex + 1, columnIndex + 1), GridSelectionReason.SelectRange)
+                RaiseEvent SelectionChanging(Me, a)
+                If a.Cancel Then Return
+            End If
+            MyBase.SetSelectedCellCore(columnIndex, rowIndex, selected)
+        End Sub
+
+        Protected Overrides Sub OnSelectionChanged(e As EventArgs)
+            MyBase.OnSelectionChanged(e)
+            Dim c = MyBase.CurrentCell
+            Dim r = If(c Is Nothing, GridRangeInfo.Table(), GridRangeInfo.Cell(c.RowIndex + 1, c.ColumnIndex + 1))
+            RaiseEvent SelectionChanged(Me, New GridSelectionChangedEventArgs(r, GridSelectionReason.SelectRange))
+        End Sub
+
+        Protected Overrides Sub OnCellBeginEdit(e As System.Windows.Forms.DataGridViewCellCancelEventArgs)
+            Dim a As New GridCurrentCellActivatingEventArgs(e.RowIndex + 1, e.ColumnIndex + 1)
+            RaiseEvent CurrentCellActivating(Me, a)
+            e.Cancel = e.Cancel OrElse a.Cancel
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnCellEndEdit(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellEndEdit(e)
+            RaiseEvent CurrentCellEditingComplete(Me, EventArgs.Empty)
+        End Sub
+
+        ' Keys typed in the cell's editor reach CurrentCellKeyPress; a combo editor closing its list raises CurrentCellCloseDropDown.
+        Protected Overrides Sub OnEditingControlShowing(e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+            MyBase.OnEditingControlShowing(e)
+            RemoveHandler e.Control.KeyPress, AddressOf EditorKeyPress
+            AddHandler e.Control.KeyPress, AddressOf EditorKeyPress
+            Dim combo = TryCast(e.Control, System.Windows.Forms.ComboBox)
+            If combo IsNot Nothing Then
+                RemoveHandler combo.DropDownClosed, AddressOf EditorDropDownClosed
+                AddHandler combo.DropDownClosed, AddressOf EditorDropDownClosed
+            End If
+        End Sub
+
+        Private Sub EditorKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+            RaiseEvent CurrentCellKeyPress(Me, e)
+        End Sub
+
+        Private Sub EditorDropDownClosed(sender As Object, e As EventArgs)
+            RaiseEvent CurrentCellCloseDropDown(Me, New Syncfusion.Windows.Forms.PopupClosedEventArgs(Syncfusion.Windows.Forms.PopupCloseType.Done))
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As System.Windows.Forms.KeyPressEventArgs)
+            RaiseEvent CurrentCellKeyPress(Me, e)
+            MyBase.OnKeyPress(e)
+        End Sub
+
+        Protected Overrides Function ProcessKeyPreview(ByRef m As System.Windows.Forms.Message) As Boolean
+            If EditingControl IsNot Nothing Then
+                Dim a As New GridCurrentCellControlKeyMessageEventArgs(m)
+                RaiseEvent CurrentCellControlKeyMessage(Me, a)
+                If a.Handled Then Return a.Result
+            End If
+            Return MyBase.ProcessKeyPreview(m)
+        End Function
+
+        Protected Overrides Sub OnCellClick(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellClick(e)
+            RaiseEvent CellClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, e.ColumnIndex + 1, Nothing))
+        End Sub
+
+        Protected Overrides Sub OnCellDoubleClick(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellDoubleClick(e)
+            RaiseEvent CellDoubleClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, e.ColumnIndex + 1, Nothing))
+        End Sub
+
+        Protected Overrides Sub OnCellContentClick(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso String.Equals(Model(e.RowIndex + 1, e.ColumnIndex + 1).CellType, "CheckBox", StringComparison.OrdinalIgnoreCase) Then
+                RaiseEvent CheckBoxClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, e.ColumnIndex + 1, Nothing))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnCellPainting(e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+            MyBase.OnCellPainting(e)
+            If e.Handled Then Return
+            e.Paint(e.ClipBounds, System.Windows.Forms.DataGridViewPaintParts.All)
+            e.Handled = True
+            RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))
         End Sub
 
         Protected Overrides Sub OnCellValidated(e As System.Windows.Forms.DataGridViewCellEventArgs)
