@@ -1,8 +1,8 @@
 Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace Global.BRALEREX.Archivi.Elementi
+Namespace Global.TERMOLOG.Archivi.Elementi
 
 
     Partial Public Class Finestra
@@ -10,8 +10,6 @@ Namespace Global.BRALEREX.Archivi.Elementi
         Implements Xml.Serialization.IXmlSerializable
         Implements ICloneable
 
-        Private _LavoroSuArchivio As Boolean
-        Private _NomeDB As String
 
 
         ''' <summary>
