@@ -5,7 +5,7 @@ Public Class Notifiche
     ''' <summary>
     ''' Notifications whose SonoTarget is false are dropped.
     ''' </summary>
-    Public Sub New(news() As Archivi.it.logical.www.Notifica)
+    Public Sub New(news() As Strumenti.it.logical.www4.Notifica)
         For Each fo In news
             Dim n As New Archivi.Notifica(fo)
             If n.SonoTarget Then

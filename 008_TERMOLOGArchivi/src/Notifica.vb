@@ -80,7 +80,7 @@ Public Class Notifica
         Iscritto = False
     End Sub
 
-    Sub New(n As it.logical.www.Notifica)
+    Sub New(n As Strumenti.it.logical.www4.Notifica)
         ' Defaults come first, so any field that AggiornaDaCloud fails to set keeps its
         ' default.
         Me.New()
@@ -560,7 +560,7 @@ Public Class Notifica
 
 #Region "Funzioni"
 
-    Public Sub AggiornaDaCloud(n As it.logical.www.Notifica)
+    Public Sub AggiornaDaCloud(n As Strumenti.it.logical.www4.Notifica)
         ' Each failing assignment is skipped and the field keeps its previous value. The
         ' remaining fields are still copied.
         On Error Resume Next

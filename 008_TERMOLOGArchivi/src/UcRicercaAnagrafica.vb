@@ -796,7 +796,7 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
     ''' DownalodCompletato is called even when the element type is not ANAGRAFICA or the import
     ''' failed.
     ''' </summary>
-    Private Sub CtrCloud_DownloadElemento(elemento As it.logical.www.ElementoCommunity) Handles CtrCloud.DownloadElemento
+    Private Sub CtrCloud_DownloadElemento(elemento As Strumenti.it.logical.www4.ElementoCommunity) Handles CtrCloud.DownloadElemento
         On Error Resume Next
         Me.Cursor = Cursors.WaitCursor
 

@@ -8,7 +8,7 @@ Imports DevComponents.DotNetBar.Controls
 
 Imports TERMOLOG.Strumenti
 Imports LOGICAL.ControlliBase
-Imports TERMOLOG.Archivi.it.logical.www
+Imports TERMOLOG.Strumenti.it.logical.www4
 Imports System.IO
 
 Partial Public Class ctrCloud

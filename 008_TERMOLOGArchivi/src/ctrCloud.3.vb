@@ -3,7 +3,7 @@ Imports System.IO
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Controls
-Imports TERMOLOG.Archivi.it.logical.www
+Imports TERMOLOG.Strumenti.it.logical.www4
 Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Strumenti.Abilitazione
 

@@ -20,7 +20,7 @@ Partial Public Class ctrCloud
         End If
 
         Dim fElemento As New frmCloud_Elemento(tipo, immagine)
-        Dim Gruppi() As it.logical.www.Gruppo = Nothing
+        Dim Gruppi() As Strumenti.it.logical.www4.Gruppo = Nothing
         ' The combo lists the groups created by the user first, then the groups the user is
         ' subscribed to. The same array is reused for both lists, and there is no duplicate check.
         _ws.Gruppi_GetElencoCreatiDaMe(pUserName, pPwd, Gruppi)
@@ -146,7 +146,7 @@ Partial Public Class ctrCloud
         End If
         Dim GUIDElemento As String = AdvTreeElementi.SelectedNode.Name
 
-        Dim elemento As it.logical.www.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, GUIDElemento, False)
+        Dim elemento As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, GUIDElemento, False)
         If elemento Is Nothing Then
             MsgBox(My.Resources.Errore_durante_la_comunicazion, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
@@ -171,7 +171,7 @@ Partial Public Class ctrCloud
             Exit Sub
         End If
         Dim GUIDElemento As String = AdvTreeElementi.SelectedNode.Name
-        Dim elemento As it.logical.www.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, GUIDElemento, False)
+        Dim elemento As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, GUIDElemento, False)
         If elemento Is Nothing Then
             MsgBox(My.Resources.Errore_durante_la_comunicazion, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
@@ -285,7 +285,7 @@ Partial Public Class ctrCloud
         Dim GUIDElemento As String = AdvTreeElementi.SelectedNode.Name
 
         Dim Messaggio As String = ""
-        Dim elemento As it.logical.www.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, GUIDElemento, False)
+        Dim elemento As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, GUIDElemento, False)
         If elemento Is Nothing Then
             MsgBox(My.Resources.Attenzione_non_riesco_ad_otten, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
             Exit Sub

@@ -129,7 +129,7 @@ Partial Public Class ctrCloud
 
         Dim laGuid As String = AdvTreeElementi.SelectedNode.Name
 
-        Dim el As it.logical.www.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, laGuid, False)
+        Dim el As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, laGuid, False)
         If Not el Is Nothing Then
             _ws.Elementi_LIKE(pUserName, pPwd, laGuid)
             pElemento.nLike += 1
@@ -147,7 +147,7 @@ Partial Public Class ctrCloud
 
         Dim laGuid As String = AdvTreeElementi.SelectedNode.Name
 
-        Dim el As it.logical.www.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, laGuid, False)
+        Dim el As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, laGuid, False)
         If Not el Is Nothing Then
             _ws.Elementi_UNLIKE(pUserName, pPwd, laGuid)
             pElemento.nUnLike -= 1
@@ -162,7 +162,7 @@ Partial Public Class ctrCloud
     ''' </summary>
     Private Sub Utente_ScaricaImmagine()
         On Error Resume Next
-        Dim utente As it.logical.www.Utente = _ws.Utente_Get(pUserName, pPwd)
+        Dim utente As Strumenti.it.logical.www4.Utente = _ws.Utente_Get(pUserName, pPwd)
         pctUtente.Image = My.Resources.accedi
         pctUtente.SizeMode = PictureBoxSizeMode.CenterImage
         If utente.Id > 0 Then
@@ -479,7 +479,7 @@ Partial Public Class ctrCloud
 
         Dim lelistaCreatieMe As New List(Of String)
 
-        Dim arrGruppi() As it.logical.www.Gruppo = Nothing
+        Dim arrGruppi() As Strumenti.it.logical.www4.Gruppo = Nothing
         Dim laGUID As String = ""
         laGUID = _ws.Gruppi_GetElencoCreatiDaMe(pUserName, pPwd, arrGruppi)
         Dim cerca As String = txtCerca.Text.ToLower

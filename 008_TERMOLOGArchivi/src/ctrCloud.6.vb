@@ -3,7 +3,7 @@ Imports System.Linq
 Imports DevComponents.AdvTree
 Imports System.IO
 Imports DevComponents.DotNetBar.Controls
-Imports TERMOLOG.Archivi.it.logical.www
+Imports TERMOLOG.Strumenti.it.logical.www4
 Imports Newtonsoft.Json
 Imports TERMOLOG.Strumenti
 Imports WebServiceRalvaLin
@@ -387,7 +387,7 @@ Partial Public Class ctrCloud
         Strumenti.Abilitazione.Cloud_CaricaInfoLogin(usr, pwd, validita, cosa, ris, risPrincipio, risFine, "")
         If usr = "" Then Exit Sub
         If pwd = "" Then Exit Sub
-        Dim laCloud As New it.logical.www.Service1
+        Dim laCloud As New Strumenti.it.logical.www4.Service1
         SincronizzaElemento_UpLoad(elemento, usr, pwd, laCloud, False)
 
 
@@ -398,7 +398,7 @@ Partial Public Class ctrCloud
     ''' elemento is late-bound, so guid, nome, note, Immagine and datamodifica are resolved at run
     ''' time. sincrono chooses between the blocking call and the Async call.
     ''' </summary>
-    Private Shared Sub SincronizzaElemento_UpLoad(ByVal elemento As Object, ByVal usr As String, ByVal pwd As String, ByVal laCloud As it.logical.www.Service1, ByVal sincrono As Boolean)
+    Private Shared Sub SincronizzaElemento_UpLoad(ByVal elemento As Object, ByVal usr As String, ByVal pwd As String, ByVal laCloud As Strumenti.it.logical.www4.Service1, ByVal sincrono As Boolean)
         Dim xml As String = ElementoCloud.ToXML(elemento)
         Dim Modulo As String
         Dim immagineUfficiale As String
@@ -447,7 +447,7 @@ Partial Public Class ctrCloud
         Dim risPrincipio As String = ""
         Dim risFine As String = ""
 
-        Dim laCloud As it.logical.www.Service1
+        Dim laCloud As Strumenti.it.logical.www4.Service1
         Dim elenco_cloud() As ElementoCommunityLite
         Dim ep As Elementi.clCollezione_PannelliSolari
         Dim nomeDB As String
@@ -463,7 +463,7 @@ Partial Public Class ctrCloud
         Strumenti.Abilitazione.Cloud_CaricaInfoLogin(usr, pwd, validita, cosa, ris, risPrincipio, risFine, "")
         If usr = "" Then Exit Function
         If pwd = "" Then Exit Function
-        laCloud = New it.logical.www.Service1
+        laCloud = New Strumenti.it.logical.www4.Service1
         ' Credentials go through clWS.Crittografa for every call made by this method.
         elenco_cloud = laCloud.Elementi_GetModificati(clWS.Crittografa(usr), clWS.Crittografa(pwd), dataUL, SqlCodeEnum.PANNELLO_SOLARE.ToString, True, True)
 

@@ -35,10 +35,10 @@ Partial Public Class ctrCloud
         ' returned.
         If (_login_user <> "" AndAlso login_password <> "") Then
 
-            Dim ws As New it.logical.www.Service1
+            Dim ws As New Strumenti.it.logical.www4.Service1
 
             'effettuo upload della ultima modifica
-            Dim lista() As it.logical.www.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "PANNELLO_FOTOVOLTAICO", market, True)
+            Dim lista() As Strumenti.it.logical.www4.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "PANNELLO_FOTOVOLTAICO", market, True)
             ' A Nothing list skips all local work. The sync date is still stored with a count of
             ' 0.
             If (Not lista Is Nothing) Then
@@ -58,7 +58,7 @@ Partial Public Class ctrCloud
                 Dim dip As Boolean
                 Dim xml As String
 
-                For Each el As it.logical.www.ElementoCommunityLite In lista
+                For Each el As Strumenti.it.logical.www4.ElementoCommunityLite In lista
                     els = cp.Find(el.GUID)
 
 
@@ -163,9 +163,9 @@ Partial Public Class ctrCloud
                     Conn = clHelperDBSqlCE.getConnection
 
                     ' One call fetches the full elements for every online id queued above.
-                    Dim listaDownload() As it.logical.www.ElementoCommunity = ws.Elementi_GetModificatiFromIDS(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), iDeleteID.ToArray(), False)
+                    Dim listaDownload() As Strumenti.it.logical.www4.ElementoCommunity = ws.Elementi_GetModificatiFromIDS(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), iDeleteID.ToArray(), False)
                     Dim els1 As clPannelloFotovoltaico
-                    For Each el As it.logical.www.ElementoCommunity In listaDownload
+                    For Each el As Strumenti.it.logical.www4.ElementoCommunity In listaDownload
                         els1 = New clPannelloFotovoltaico
                         ElementoCloud.FromXML(el.Elemento, els1)
                         ' Downloaded entries are marked as synced and cloud entries before they
@@ -244,10 +244,10 @@ Partial Public Class ctrCloud
 
         If (_login_user <> "" AndAlso login_password <> "") Then
 
-            Dim ws As New it.logical.www.Service1
+            Dim ws As New Strumenti.it.logical.www4.Service1
 
             'effettuo upload della ultima modifica
-            Dim lista() As it.logical.www.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "COMBUSTIBILE", market, True)
+            Dim lista() As Strumenti.it.logical.www4.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "COMBUSTIBILE", market, True)
             If (Not lista Is Nothing) Then
 
                 LogWriter.Log.WriteMessage($"Start Sync COMBUSTIBILI: {""}", TraceEventType.Information)
@@ -265,7 +265,7 @@ Partial Public Class ctrCloud
                 Dim dip As Boolean
                 Dim xml As String
 
-                For Each el As it.logical.www.ElementoCommunityLite In lista
+                For Each el As Strumenti.it.logical.www4.ElementoCommunityLite In lista
                     comb = cp.Find(el.GUID)
 
 
@@ -349,9 +349,9 @@ Partial Public Class ctrCloud
 
                     Conn = clHelperDBSqlCE.getConnectionWrite
 
-                    Dim listaDownload() As it.logical.www.ElementoCommunity = ws.Elementi_GetModificatiFromIDS(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), iDeleteID.ToArray(), False)
+                    Dim listaDownload() As Strumenti.it.logical.www4.ElementoCommunity = ws.Elementi_GetModificatiFromIDS(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), iDeleteID.ToArray(), False)
                     Dim comb1 As clCombustibile
-                    For Each el As it.logical.www.ElementoCommunity In listaDownload
+                    For Each el As Strumenti.it.logical.www4.ElementoCommunity In listaDownload
                         comb1 = New clCombustibile
                         ElementoCloud.FromXML(el.Elemento, comb1)
                         comb1.Sync = True
@@ -428,10 +428,10 @@ Partial Public Class ctrCloud
 
         If (_login_user <> "" AndAlso login_password <> "") Then
 
-            Dim ws As New it.logical.www.Service1
+            Dim ws As New Strumenti.it.logical.www4.Service1
 
             'effettuo upload della ultima modifica
-            Dim lista() As it.logical.www.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "ANAGRAFICA", market, True)
+            Dim lista() As Strumenti.it.logical.www4.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "ANAGRAFICA", market, True)
             If (Not lista Is Nothing) Then
 
                 LogWriter.Log.WriteMessage($"Start Sync ANAGRAFICHE: {""}", TraceEventType.Information)
@@ -450,7 +450,7 @@ Partial Public Class ctrCloud
                 Dim dip As Boolean
                 Dim xml As String
 
-                For Each el As it.logical.www.ElementoCommunityLite In lista
+                For Each el As Strumenti.it.logical.www4.ElementoCommunityLite In lista
                     els = cp.Find(el.GUID)
 
 
@@ -527,9 +527,9 @@ Partial Public Class ctrCloud
                 If (iDeleteID.Count > 0) Then
 
 
-                    Dim listaDownload() As it.logical.www.ElementoCommunity = ws.Elementi_GetModificatiFromIDS(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), iDeleteID.ToArray(), False)
+                    Dim listaDownload() As Strumenti.it.logical.www4.ElementoCommunity = ws.Elementi_GetModificatiFromIDS(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), iDeleteID.ToArray(), False)
                     Dim comb1 As clAnagrafica
-                    For Each el As it.logical.www.ElementoCommunity In listaDownload
+                    For Each el As Strumenti.it.logical.www4.ElementoCommunity In listaDownload
                         comb1 = New clAnagrafica
                         ElementoCloud.FromXML(el.Elemento, comb1)
                         comb1.Sync = True

@@ -5,7 +5,7 @@ Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar.SuperGrid
 Imports TERMOLOG.Archivi.Cloud
 Imports TERMOLOG.Archivi.Elementi
-Imports TERMOLOG.Archivi.it.logical.www
+Imports TERMOLOG.Strumenti.it.logical.www4
 Imports TERMOLOG.Computi
 Imports TERMOLOG.Strumenti
 Imports WebServiceRalvaLin
@@ -40,10 +40,10 @@ Partial Public Class ctrCloud
         ' the function returns 0 and the last sync date stays as it was.
         If username <> "" AndAlso password <> "" Then
             'creo il web service
-            Dim wsclass As New it.logical.www.Service1
+            Dim wsclass As New Strumenti.it.logical.www4.Service1
 
             'carico gli elementi modificati
-            Dim ElementiRemoto As it.logical.www.ElementoCommunityLite() = wsclass.Elementi_GetModificati(clWS.Crittografa(username), clWS.Crittografa(password), dataUltimaSincronizzazione, "MATERIALE", True, True)
+            Dim ElementiRemoto As Strumenti.it.logical.www4.ElementoCommunityLite() = wsclass.Elementi_GetModificati(clWS.Crittografa(username), clWS.Crittografa(password), dataUltimaSincronizzazione, "MATERIALE", True, True)
 
 
             If ElementiRemoto IsNot Nothing Then
@@ -146,7 +146,7 @@ Partial Public Class ctrCloud
                     ' One connection serves every download and is closed after the loop.
                     clHelperDBSqlCE.ApriConnessione(conn, Strumenti.Programma.Nome_db, True)
 
-                    Dim elementiScaricati As it.logical.www.ElementoCommunity() = wsclass.Elementi_GetModificatiFromIDS(clWS.Crittografa(username), clWS.Crittografa(password), idDaScaricare.ToArray, False)
+                    Dim elementiScaricati As Strumenti.it.logical.www4.ElementoCommunity() = wsclass.Elementi_GetModificatiFromIDS(clWS.Crittografa(username), clWS.Crittografa(password), idDaScaricare.ToArray, False)
 
                     For Each item In elementiScaricati
                         Dim scaricato As New Materiale
@@ -211,10 +211,10 @@ Partial Public Class ctrCloud
 
         If username <> "" AndAlso password <> "" Then
             'creo il web service
-            Dim wsclass As New it.logical.www.Service1
+            Dim wsclass As New Strumenti.it.logical.www4.Service1
 
             'carico gli elementi modificati
-            Dim ElementiRemoto As it.logical.www.ElementoCommunityLite() = wsclass.Elementi_GetModificati(clWS.Crittografa(username), clWS.Crittografa(password), dataUltimaSincronizzazione, "Opaca", True, True)
+            Dim ElementiRemoto As Strumenti.it.logical.www4.ElementoCommunityLite() = wsclass.Elementi_GetModificati(clWS.Crittografa(username), clWS.Crittografa(password), dataUltimaSincronizzazione, "Opaca", True, True)
 
             ' A downloaded opaca whose Id is in this list is written with the third writeOnDB
             ' argument False instead of True.
@@ -298,7 +298,7 @@ Partial Public Class ctrCloud
                     Dim conn As SqlCeConnection
                     clHelperDBSqlCE.ApriConnessione(conn, Strumenti.Programma.Nome_db, True)
 
-                    Dim elementiScaricati As it.logical.www.ElementoCommunity() = wsclass.Elementi_GetModificatiFromIDS(clWS.Crittografa(username), clWS.Crittografa(password), idDaScaricare.ToArray, False)
+                    Dim elementiScaricati As Strumenti.it.logical.www4.ElementoCommunity() = wsclass.Elementi_GetModificatiFromIDS(clWS.Crittografa(username), clWS.Crittografa(password), idDaScaricare.ToArray, False)
 
                     For Each item In elementiScaricati
                         Dim scaricato As New Opaca
@@ -371,9 +371,9 @@ Partial Public Class ctrCloud
 
         If username <> "" AndAlso password <> "" Then
             'creo il web service
-            Dim wsclass As New it.logical.www.Service1
+            Dim wsclass As New Strumenti.it.logical.www4.Service1
             'carico gli elementi modificati
-            Dim ElementiRemoto As it.logical.www.ElementoCommunityLite() = wsclass.Elementi_GetModificati(clWS.Crittografa(username), clWS.Crittografa(password), dataUltimaSincronizzazione, "PONTETERMICO", True, True)
+            Dim ElementiRemoto As Strumenti.it.logical.www4.ElementoCommunityLite() = wsclass.Elementi_GetModificati(clWS.Crittografa(username), clWS.Crittografa(password), dataUltimaSincronizzazione, "PONTETERMICO", True, True)
 
             ' A downloaded thermal bridge whose Id is in this list is written with the second
             ' writeOnDB argument False instead of True.
@@ -460,7 +460,7 @@ Partial Public Class ctrCloud
                     Dim conn As SqlCeConnection
                     clHelperDBSqlCE.ApriConnessione(conn, Strumenti.Programma.Nome_db, True)
 
-                    Dim elementiScaricati As it.logical.www.ElementoCommunity() = wsclass.Elementi_GetModificatiFromIDS(clWS.Crittografa(username), clWS.Crittografa(password), idDaScaricare.ToArray, False)
+                    Dim elementiScaricati As Strumenti.it.logical.www4.ElementoCommunity() = wsclass.Elementi_GetModificatiFromIDS(clWS.Crittografa(username), clWS.Crittografa(password), idDaScaricare.ToArray, False)
 
                     For Each item In elementiScaricati
                         Dim scaricato As New PonteTermico

@@ -42,7 +42,7 @@ Partial Public Class ctrCloud
             ' read from the downloaded XML, not the remote id.
             Dim elenco_da_escludere As New List(Of Integer)({425, 426, 418, 419, 420, 421, 422, 423, 424, 414, 415, 416, 417, 375, 373, 374, 378, 376, 377, 381, 384, 379, 382, 380, 383, 387, 390, 385, 388, 386, 389, 393, 396, 391, 394, 392, 395, 399, 402, 397, 400, 398, 401, 405, 403, 404, 408, 406, 407, 262, 263, 264, 261, 280, 281, 271, 269, 270, 268, 273, 272, 256, 257, 258, 255, 259, 260, 265, 266, 267, 237, 238, 239, 240, 241, 223, 224, 213, 214, 215, 216, 217, 274, 275, 276, 277, 278, 279, 218, 219, 220, 221, 222, 242, 245, 243, 246, 244, 247, 225, 226, 227, 228, 229, 254, 248, 249, 250, 251, 252, 253, 282, 283, 284, 285, 286, 287, 288, 289, 290, 236, 230, 231, 232, 233, 234, 235, 292, 293, 294, 295, 296, 291, 297, 298, 299, 300, 301, 302, 409, 303, 410, 304, 411, 305, 412, 413, 306, 372, 371, 368, 369, 370, 349, 350, 351, 337, 338, 339, 331, 332, 333, 334, 335, 336, 346, 347, 348, 340, 341, 342, 343, 344, 345, 311, 312, 307, 308, 309, 310, 317, 318, 313, 314, 315, 316, 323, 324, 319, 320, 321, 322, 329, 330, 325, 326, 327, 328, 352, 353, 354, 355, 358, 361, 356, 359, 357, 360, 364, 367, 362, 365, 363, 366})
 
-            Dim _ws As it.logical.www.Service1 = New it.logical.www.Service1
+            Dim _ws As Strumenti.it.logical.www4.Service1 = New Strumenti.it.logical.www4.Service1
 
             Dim lista_da_aggiornare_c = _ws.Elementi_GetModificati(WebServiceRalvaLin.clWS.Crittografa(pUserName), WebServiceRalvaLin.clWS.Crittografa(pPassword), pDataUltimaSincronizzazione, "OPACA_PRECALCOLATA", True, True)
 
@@ -70,7 +70,7 @@ Partial Public Class ctrCloud
                 ' is sent with elimina = True. Positive with the GUID missing from
                 ' elenco_guid_locali means the item is local-only and is sent as new. Remote ids
                 ' to download are collected in elenco_guid_da_ignorare.
-                For Each elemento As it.logical.www.ElementoCommunityLite In lista_da_aggiornare_c
+                For Each elemento As Strumenti.it.logical.www4.ElementoCommunityLite In lista_da_aggiornare_c
 
                     Dim el = coll.Find(elemento.GUID)
                     If el IsNot Nothing Then
@@ -138,7 +138,7 @@ Partial Public Class ctrCloud
                     clHelperDBSqlCE.ApriConnessione(objConn, Programma.Nome_db, True)
 
                     Dim lista_da_aggiornare = _ws.Elementi_GetModificatiFromIDS(WebServiceRalvaLin.clWS.Crittografa(pUserName), WebServiceRalvaLin.clWS.Crittografa(pPassword), elenco_guid_da_ignorare.ToArray, False)
-                    For Each elemento As it.logical.www.ElementoCommunity In lista_da_aggiornare
+                    For Each elemento As Strumenti.it.logical.www4.ElementoCommunity In lista_da_aggiornare
 
                         Dim el As New Precalcolata
 
@@ -221,7 +221,7 @@ Partial Public Class ctrCloud
         Abilitazione.Cloud_CaricaInfoLogin(pUserName, pPassword, percorso_originale, servizio, testo_search, tipo, guid_gruppo, "")
 
         If pUserName <> "" AndAlso pPassword <> "" Then
-            Dim _ws As it.logical.www.Service1 = New it.logical.www.Service1
+            Dim _ws As Strumenti.it.logical.www4.Service1 = New Strumenti.it.logical.www4.Service1
 
             Dim lista_da_aggiornare_c = _ws.Elementi_GetModificati(WebServiceRalvaLin.clWS.Crittografa(pUserName), WebServiceRalvaLin.clWS.Crittografa(pPassword), pDataUltimaSincronizzazione, "SERRAMENTO", True, True)
 
@@ -239,7 +239,7 @@ Partial Public Class ctrCloud
 
                 Dim soglia_ovveride As Integer = 1
 
-                For Each elemento As it.logical.www.ElementoCommunityLite In lista_da_aggiornare_c
+                For Each elemento As Strumenti.it.logical.www4.ElementoCommunityLite In lista_da_aggiornare_c
 
                     Dim el = coll.Find(elemento.GUID)
                     If el IsNot Nothing Then
@@ -303,7 +303,7 @@ Partial Public Class ctrCloud
                     clHelperDBSqlCE.ApriConnessione(objConn, Programma.Nome_db, True)
 
                     Dim lista_da_aggiornare = _ws.Elementi_GetModificatiFromIDS(WebServiceRalvaLin.clWS.Crittografa(pUserName), WebServiceRalvaLin.clWS.Crittografa(pPassword), elenco_guid_da_ignorare.ToArray, False)
-                    For Each elemento As it.logical.www.ElementoCommunity In lista_da_aggiornare
+                    For Each elemento As Strumenti.it.logical.www4.ElementoCommunity In lista_da_aggiornare
 
                         Dim el As New Finestra
 
@@ -373,7 +373,7 @@ Partial Public Class ctrCloud
             Exit Sub
         End If
         Dim check As Boolean
-        Dim _ws As it.logical.www.Service1 = New it.logical.www.Service1
+        Dim _ws As Strumenti.it.logical.www4.Service1 = New Strumenti.it.logical.www4.Service1
         check = _ws.Elementi_PossoRicondividere(pUserName, pPwd, guid)
         If _ws.Elementi_EsisteConGUID(pUserName, pPwd, guid) = True Then
             If check = True Then
@@ -414,8 +414,8 @@ Partial Public Class ctrCloud
         If Not Programma.ConnessoInternet(verificaconn, msgConn) Then Return False
 
         Dim frm As New frmCloud_Elemento(tipo, nomeimmagine)
-        Dim _ws As it.logical.www.Service1 = New it.logical.www.Service1
-        Dim gruppi() As Archivi.it.logical.www.Gruppo
+        Dim _ws As Strumenti.it.logical.www4.Service1 = New Strumenti.it.logical.www4.Service1
+        Dim gruppi() As Strumenti.it.logical.www4.Gruppo
 
         _ws.Gruppi_GetElencoCreatiDaMe(pUserName, pPwd, gruppi)
         ' Each group becomes a ListViewItem. The group name goes in Text, which DisplayMember
@@ -472,8 +472,8 @@ Partial Public Class ctrCloud
         If Not Programma.ConnessoInternet(verificaconn, msgConn) Then Exit Sub
 
         Dim frm As New frmCloud_Elemento(tipo, immagine)
-        Dim _ws As it.logical.www.Service1 = New it.logical.www.Service1
-        Dim gruppi() As Archivi.it.logical.www.Gruppo
+        Dim _ws As Strumenti.it.logical.www4.Service1 = New Strumenti.it.logical.www4.Service1
+        Dim gruppi() As Strumenti.it.logical.www4.Gruppo
 
         _ws.Gruppi_GetElencoCreatiDaMe(pUserName, pPwd, gruppi)
         For i As Integer = 0 To gruppi.Length - 1

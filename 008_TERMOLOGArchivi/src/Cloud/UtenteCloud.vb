@@ -1,4 +1,4 @@
-Imports TERMOLOG.Archivi.it.logical
+Imports TERMOLOG.Strumenti.it.logical
 Namespace Cloud
 
     ''' <summary>
@@ -9,8 +9,8 @@ Namespace Cloud
     Public Class UtenteCloud
         Private WSLogical As www2.ServiceLogical
         Private Utente As New www2.cl_utente
-        Private WS As it.logical.www.Service1
-        Private NickUtente As New it.logical.www.Utente
+        Private WS As Strumenti.it.logical.www4.Service1
+        Private NickUtente As New Strumenti.it.logical.www4.Utente
         Private EmailCrypt As String
         Private PasswordCrypt As String
         Public ReadOnly Property Valido() As Boolean
@@ -188,9 +188,9 @@ Namespace Cloud
         ''' </summary>
         Private Sub InitWebService()
             On Error Resume Next
-            If WSLogical Is Nothing Then WSLogical = New it.logical.www2.ServiceLogical
+            If WSLogical Is Nothing Then WSLogical = New Strumenti.it.logical.www2.ServiceLogical
             WSLogical.Proxy = Strumenti.Abilitazione.Cloud_GetProxy
-            If WS Is Nothing Then WS = New it.logical.www.Service1
+            If WS Is Nothing Then WS = New Strumenti.it.logical.www4.Service1
             WS.Proxy = Strumenti.Abilitazione.Cloud_GetProxy
         End Sub
 

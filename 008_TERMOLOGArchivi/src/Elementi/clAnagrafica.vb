@@ -1091,7 +1091,7 @@ Public Class clAnagrafica
     End Sub
 
     'gestisce l'inserimento di elementi dal cloud
-    Public Shared Function Cloud_DownloadElementoSqlCE(ByVal NomeDB As String, ByVal Elemento As it.logical.www.ElementoCommunity) As Boolean
+    Public Shared Function Cloud_DownloadElementoSqlCE(ByVal NomeDB As String, ByVal Elemento As Strumenti.it.logical.www4.ElementoCommunity) As Boolean
         Try
 
 

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
-Imports TERMOLOG.Archivi.it.logical.www
+Imports TERMOLOG.Strumenti.it.logical.www4
 
 Namespace Global.TERMOLOG.Archivi
 Partial Public Class ctrCloud

@@ -119,7 +119,7 @@ Partial Public Class ctrCloud
     ''' <summary>
     ''' Elenco degli elementi analizzati della pagina corrente
     ''' </summary>
-    Private pListaElementiPagina() As it.logical.www.ElementoCommunity
+    Private pListaElementiPagina() As Strumenti.it.logical.www4.ElementoCommunity
     ''' <summary>
     ''' Uses the default comparer, so keys are case-sensitive. Reading a missing key through the
     ''' indexer throws KeyNotFoundException, while TryGetValue or ContainsKey avoid that.
@@ -129,8 +129,8 @@ Partial Public Class ctrCloud
     ''' Both group arrays are Nothing until assigned. Before then, a For Each over them or a read of
     ''' Length throws.
     ''' </summary>
-    Private pGruppiCreatiDaMe() As it.logical.www.Gruppo
-    Private pGruppiCreatiPerMe() As it.logical.www.Gruppo
+    Private pGruppiCreatiDaMe() As Strumenti.it.logical.www4.Gruppo
+    Private pGruppiCreatiPerMe() As Strumenti.it.logical.www4.Gruppo
 
 #Region " PROPRIETA' "
 
@@ -166,12 +166,12 @@ Partial Public Class ctrCloud
     Private pListaAutori As List(Of String)
     Private pListanLike As List(Of Integer)
     Private pListanUnLike As List(Of Integer)
-    Private pElemento As it.logical.www.ElementoCommunity
+    Private pElemento As Strumenti.it.logical.www4.ElementoCommunity
 #End Region
 
 #Region "Proprietà"
 
-    Private _ws As it.logical.www.Service1
+    Private _ws As Strumenti.it.logical.www4.Service1
     ''' <summary>
     ''' Until assigned, this holds Date.MinValue rather than Nothing, so an unset date is not
     ''' detectable with IsNothing.
