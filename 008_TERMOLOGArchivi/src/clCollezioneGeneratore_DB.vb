@@ -14,7 +14,7 @@ Public Class clCollezioneGeneratore_DB
     ''' <summary>
     ''' True if any generator has the category; an empty list gives False.
     ''' </summary>
-    Public Function UsoCategoria(ByVal categoriaGeneratore As LOGICAL.ArchivioBase.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE) As Boolean
+    Public Function UsoCategoria(ByVal categoriaGeneratore As clGeneratoreBase_XML.E_CATEGORIA_GENERATORE) As Boolean
         On Error Resume Next
         For Each gen As clGeneratore_DB In Me
             If gen.Categoria = categoriaGeneratore Then

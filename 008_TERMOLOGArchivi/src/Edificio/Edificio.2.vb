@@ -17,19 +17,19 @@ Namespace Edificio
         ''' calculation.
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_UnitaCalcoloH_2013 As clUnitaDiCalcoloV2.cl_UnitaDiCalcolo_OUTPUT_PerServizio
+        Public Property out_UnitaCalcoloH_2013 As cl_UnitaDiCalcolo_OUTPUT_PerServizio
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_UnitaCalcoloW_2013 As clUnitaDiCalcoloV2.cl_UnitaDiCalcolo_OUTPUT_PerServizio
+        Public Property out_UnitaCalcoloW_2013 As cl_UnitaDiCalcolo_OUTPUT_PerServizio
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_UnitaCalcoloC_2013 As clUnitaDiCalcoloV2.cl_UnitaDiCalcolo_OUTPUT_PerServizio
+        Public Property out_UnitaCalcoloC_2013 As cl_UnitaDiCalcolo_OUTPUT_PerServizio
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_UnitaCalcoloL_2013 As clUnitaDiCalcoloV2.cl_UnitaDiCalcolo_OUTPUT_PerServizio
+        Public Property out_UnitaCalcoloL_2013 As cl_UnitaDiCalcolo_OUTPUT_PerServizio
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_UnitaCalcoloV_2013 As clUnitaDiCalcoloV2.cl_UnitaDiCalcolo_OUTPUT_PerServizio
+        Public Property out_UnitaCalcoloV_2013 As cl_UnitaDiCalcolo_OUTPUT_PerServizio
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_UnitaCalcoloT_2013 As clUnitaDiCalcoloV2.cl_UnitaDiCalcolo_OUTPUT_PerServizio
+        Public Property out_UnitaCalcoloT_2013 As cl_UnitaDiCalcolo_OUTPUT_PerServizio
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property out_Certificazione_2013 As clCertificazione.clCertificazione_OUTPUT
+        Public Property out_Certificazione_2013 As clCertificazione_OUTPUT
 
 
 

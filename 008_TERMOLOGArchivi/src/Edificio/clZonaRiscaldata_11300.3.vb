@@ -499,7 +499,7 @@ Partial Public Class clZonaRiscaldata_11300
     ''' Inserts when Id is 0 or less, otherwise updates the row with that Id. Returns the row Id, or
     ''' 0 when no usable connection is available.
     ''' </summary>
-    Private Function writeOnDB(ByVal connection As SqlCeConnection) As Integer
+    Private Overloads Function writeOnDB(ByVal connection As SqlCeConnection) As Integer
 
         Dim connIsMine = False
 
