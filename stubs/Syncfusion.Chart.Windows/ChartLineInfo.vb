@@ -1,0 +1,16 @@
+' Stands in for Syncfusion.Windows.Forms.Chart.ChartLineInfo: colour, width and dash of a line; makes the pen.
+Imports System.Drawing.Drawing2D
+Namespace Syncfusion.Windows.Forms.Chart
+    Public Class ChartLineInfo
+        Public Property ForeColor As Color = Color.Black
+        Public Property BackColor As Color = Color.White
+        Public Property Width As Single = 1
+        Public Property DashStyle As DashStyle = DashStyle.Solid
+
+        Friend Function MakePen(Optional color As Color = Nothing) As Pen
+            Dim p As New Pen(If(color.IsEmpty, ForeColor, color), Width)
+            p.DashStyle = DashStyle
+            Return p
+        End Function
+    End Class
+End Namespace
