@@ -2,6 +2,8 @@
 ' a folder (<cartella>/<pacchetto>.txt, one note a line: versione TAB data yyyy-MM-dd TAB modulo TAB abbonamento 0/1 TAB testo),
 ' counts the statistics and subscription checks it is sent, finds customer codes by e-mail (Anagrafica) and numbers the
 ' offer requests (Protocolli), whose page it serves at <prefix>offerta?n=N. Subscription data (GetCodCliNew) it never gives.
+' The packages themselves are the files of the folder, served at <prefix>pacchetti/<nome>; the downloader's reports
+' (RegistraAzione, RegistraTempi) are kept in Azioni and Tempi.
 ' Start: mono ServiceAUServer.exe [prefix] [cartella], default http://127.0.0.1:8733/wsautoupdate/ and ./aggiornamenti; on its
 ' input the office types "cliente <email> <codice>" to add a customer.
 Imports System.Net
@@ -14,6 +16,8 @@ Public Module ServerServiceAU
     Public ReadOnly Statistiche As New Dictionary(Of String, Integer)
     Public ReadOnly ControlliAbbonamento As New Dictionary(Of Integer, Integer)
     Public ReadOnly Protocolli As New List(Of String)
+    Public ReadOnly Azioni As New List(Of String)
+    Public ReadOnly Tempi As New List(Of String)
     Private Prefisso As String
     Private ReadOnly SOAP As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
     Private ReadOnly TIPI As XNamespace = "http://www.vendor.example/WsAutoUpdate/"
@@ -37,7 +41,20 @@ Public Module ServerServiceAU
 
     Private Sub Rispondi(ByVal c As HttpListenerContext)
         Dim corpo As XElement
-        If c.Request.HttpMethod <> "POST" Then
+        Dim pacchetto As String = c.Request.Url.AbsolutePath.Substring(New Uri(Prefisso).AbsolutePath.Length)
+        If c.Request.HttpMethod = "GET" AndAlso pacchetto.StartsWith("pacchetti/") Then
+            Dim file As String = IO.Path.Combine(Cartella, IO.Path.GetFileName(Uri.UnescapeDataString(pacchetto)))
+            If IO.File.Exists(file) Then
+                Dim dati As Byte() = IO.File.ReadAllBytes(file)
+                c.Response.ContentType = "application/octet-stream"
+                c.Response.ContentLength64 = dati.Length
+                c.Response.OutputStream.Write(dati, 0, dati.Length)
+            Else
+                c.Response.StatusCode = 404
+            End If
+            c.Response.Close()
+            Exit Sub
+        ElseIf c.Request.HttpMethod <> "POST" Then
             Dim n As Integer
             Integer.TryParse(c.Request.QueryString("n"), n)
             SyncLock Protocolli
@@ -98,6 +115,12 @@ Public Module ServerServiceAU
             Case "ContAb"
                 Dim c As Integer = CInt(p("c"))
                 ControlliAbbonamento(c) = If(ControlliAbbonamento.ContainsKey(c), ControlliAbbonamento(c), 0) + 1
+            Case "RegistraAzione"
+                Azioni.Add(String.Join("|", p("Codice"), p("Esito"), p("Azione"), p("GUID")))
+                uscita.Add(New XElement(risultato, "OK"), New XElement(ns + "GUID", p("GUID")))
+            Case "RegistraTempi"
+                Tempi.Add(String.Join("|", p("GUID"), p("Ttot"), p("MByte"), p("Codice")))
+                uscita.Add(New XElement(risultato))
             Case Else
                 Throw New NotSupportedException(metodo)
         End Select

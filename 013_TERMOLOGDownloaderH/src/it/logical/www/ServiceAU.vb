@@ -87,7 +87,7 @@ Namespace it.logical.www
             MyBase.New
             ' The address goes through the shadowed setter before the credential choice below is
             ' made.
-            Me.Url = "http://www.updates.example/wsautoupdate/serviceau.asmx"
+            Me.Url = My.MySettings.Default.TERMOLOG_DownloaderH_it_logical_www_ServiceAU
             ' With the fixed address above the host is not localhost, so the Else branch runs. The
             ' choice is then marked explicit, and the Url setter never touches
             ' UseDefaultCredentials for this instance. Only a localhost address on port 1024 or
