@@ -11,5 +11,14 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkEnabled As Boolean
         Public Property UseCustomBackColor As Boolean
         Public Property DropDownColumns As String
+        Public Property WatermarkBehavior As eWatermarkBehavior
+        Public Property WatermarkFont As System.Drawing.Font
+
+        ' Owner-drawn like the original: each item is drawn as its text.
+        Protected Overrides Sub OnDrawItem(e As System.Windows.Forms.DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index >= 0 Then System.Windows.Forms.TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, System.Windows.Forms.TextFormatFlags.VerticalCenter)
+            MyBase.OnDrawItem(e)
+        End Sub
     End Class
 End Namespace

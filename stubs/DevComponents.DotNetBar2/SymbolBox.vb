@@ -6,6 +6,15 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property BackgroundStyle As New ElementStyle
         Public Property SymbolSet As eSymbolSet
 
+        Public Property SymbolColor As System.Drawing.Color
+            Get
+                Return ForeColor
+            End Get
+            Set(value As System.Drawing.Color)
+                ForeColor = value
+            End Set
+        End Property
+
         ' The symbol is a code point of the symbol font; it is shown as that character.
         Public Property Symbol As String
             Get
