@@ -116,10 +116,10 @@ Public Module ServerServiceAU
                 Dim c As Integer = CInt(p("c"))
                 ControlliAbbonamento(c) = If(ControlliAbbonamento.ContainsKey(c), ControlliAbbonamento(c), 0) + 1
             Case "RegistraAzione"
-                Azioni.Add(String.Join("|", p("Codice"), p("Esito"), p("Azione"), p("GUID")))
+                Azioni.Add(String.Join(" ", p("Codice"), p("Esito"), p("Azione"), p("GUID")))
                 uscita.Add(New XElement(risultato, "OK"), New XElement(ns + "GUID", p("GUID")))
             Case "RegistraTempi"
-                Tempi.Add(String.Join("|", p("GUID"), p("Ttot"), p("MByte"), p("Codice")))
+                Tempi.Add(String.Join(" ", p("GUID"), p("Ttot"), p("MByte"), p("Codice")))
                 uscita.Add(New XElement(risultato))
             Case Else
                 Throw New NotSupportedException(metodo)
