@@ -1,0 +1,6 @@
+' Stand-in for GeometryGym.Ifc.IfcLayerSetDirectionEnum: the element axis across which layers are built up.
+Namespace GeometryGym.Ifc
+    Public Enum IfcLayerSetDirectionEnum
+        AXIS2
+    End Enum
+End Namespace

@@ -1,0 +1,6 @@
+' Stand-in for GeometryGym.Ifc.IfcSlabTypeEnum: kinds of slab.
+Namespace GeometryGym.Ifc
+    Public Enum IfcSlabTypeEnum
+        NOTDEFINED
+    End Enum
+End Namespace
