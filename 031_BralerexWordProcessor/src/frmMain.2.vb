@@ -186,7 +186,7 @@ Partial Public Class frmMain
     ''' Save the current file
     ''' </summary>
 
-    Public Sub FileSave()
+    Public Sub FileSave() Handles mnuFile_Save.Click
         If _Doc_Pathname <> "" Then
             Try
                 FileHandler1.DocumentStreamType = CType(1024, TXTextControl.StreamType)
@@ -281,7 +281,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Print the currently open RTF file.
     ''' </summary>
-    Public Sub Print()
+    Public Sub Print() Handles mnuFile_Print.Click
         If NonStampare Then
             MsgBox(My.Resources.La_stampa_non_è_attiva_nella_v, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
@@ -292,7 +292,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Bring up the Print Preview dialog.
     ''' </summary>
-    Public Sub PrintPreview()
+    Public Sub PrintPreview() Handles mnuFile_PrintPreview.Click
         ' display a preview of pages
         textControl1.PrintPreview("")
     End Sub
@@ -557,55 +557,55 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub toolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton1.Click
         FileNew()
     End Sub
 
-    Private Sub toolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton2.Click
         FileOpen()
     End Sub
 
-    Private Sub toolStripButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton3.Click
         FileSave()
     End Sub
 
-    Private Sub toolStripButton4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton4.Click
         Print()
     End Sub
 
-    Private Sub toolStripButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton5.Click
         PrintPreview()
     End Sub
 
-    Private Sub toolStripButton6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton6.Click
         Cut()
     End Sub
 
-    Private Sub toolStripButton7_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton7.Click
         Copy()
     End Sub
 
-    Private Sub toolStripButton8_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton8.Click
         Paste()
     End Sub
 
-    Private Sub toolStripButton9_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton9.Click
         textControl1.Clear()
     End Sub
 
-    Private Sub toolStripButton10_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton10.Click
         Undo()
     End Sub
 
-    Private Sub toolStripButton11_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton11.Click
         Redo()
     End Sub
 
-    Private Sub toolStripButton12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton12.Click
         Find()
     End Sub
 
-    Private Sub toolStripButton13_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton13_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton13.Click
         SwitchBetweenHeaderAndFooter()
     End Sub
 
@@ -613,86 +613,86 @@ Partial Public Class frmMain
         RemoveHeaderFooter()
     End Sub
 
-    Private Sub toolStripButton15_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton15.Click
         GoToDefault()
     End Sub
 
-    Private Sub toolStripButton16_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub toolStripButton16_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolStripButton16.Click
         GoToFirstPage()
     End Sub
 
-    Private Sub ContextMenu_Text_Popup(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenu_Text_Popup(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenu_Text.Opening
         ContextMenu_Text_TableProperties.Enabled = Not textControl1.Tables.GetItem(10) Is Nothing
         ContextMenu_Text_Cut.Enabled = textControl1.CanCopy
         ContextMenu_Text_Copy.Enabled = textControl1.CanCopy
         ContextMenu_Text_Paste.Enabled = textControl1.CanPaste
     End Sub
 
-    Private Sub ContextMenu_Images_Popup(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenu_Images_Popup(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenu_Images.Opening
         ContextMenu_Images_Cut.Enabled = textControl1.CanCopy
         ContextMenu_Images_Copy.Enabled = textControl1.CanCopy
         ContextMenu_Images_Paste.Enabled = textControl1.CanPaste
     End Sub
 
-    Private Sub ContextMenu_TextFrames_Popup(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenu_TextFrames_Popup(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenu_TextFrames.Opening
         ContextMenu_TextFrames_Cut.Enabled = textControl1.CanCopy
         ContextMenu_TextFrames_Copy.Enabled = textControl1.CanCopy
         ContextMenu_TextFrames_Paste.Enabled = textControl1.CanPaste
     End Sub
 
-    Private Sub ContextMenu_TextFrames_Cut_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_TextFrames_Cut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_TextFrames_Cut.Click
         Cut()
     End Sub
 
-    Private Sub ContextMenu_TextFrames_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_TextFrames_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_TextFrames_Copy.Click
         Copy()
     End Sub
 
-    Private Sub ContextMenu_TextFrames_Paste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_TextFrames_Paste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_TextFrames_Paste.Click
         Paste()
     End Sub
 
-    Private Sub ContextMenu_TextFrames_FormatTextFrame_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_TextFrames_FormatTextFrame_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_TextFrames_FormatTextFrame.Click
         textControl1.TextFrameAttributesDialog()
     End Sub
 
-    Private Sub ContextMenu_Images_Cut_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Images_Cut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Images_Cut.Click
         Cut()
     End Sub
 
-    Private Sub ContextMenu_Images_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Images_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Images_Copy.Click
         Copy()
     End Sub
 
-    Private Sub ContextMenu_Images_Paste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Images_Paste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Images_Paste.Click
         Paste()
     End Sub
 
-    Private Sub ContextMenu_Images_FormatImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Images_FormatImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Images_FormatImage.Click
         textControl1.ImageAttributesDialog()
     End Sub
 
-    Private Sub ContextMenu_Text_Cut_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Text_Cut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Text_Cut.Click
         Cut()
     End Sub
 
-    Private Sub ContextMenu_Text_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Text_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Text_Copy.Click
         Copy()
     End Sub
 
-    Private Sub ContextMenu_Text_Paste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Text_Paste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Text_Paste.Click
         Paste()
     End Sub
 
-    Private Sub ContextMenu_Text_Character_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Text_Character_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Text_Character.Click
         textControl1.FontDialog()
     End Sub
 
-    Private Sub ContextMenu_Text_Paragraph_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Text_Paragraph_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Text_Paragraph.Click
         textControl1.ParagraphFormatDialog()
     End Sub
 
-    Private Sub ContextMenu_Text_BulletsAndNumbering_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Text_BulletsAndNumbering_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu_Text_BulletsAndNumbering.Click
         textControl1.ListFormatDialog()
     End Sub
 

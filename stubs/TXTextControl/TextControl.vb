@@ -93,7 +93,8 @@ Namespace TXTextControl
             For i = 0 To t.Length
                 If i = t.Length OrElse t(i) = ChrW(12) Then
                     Dim len = If(i = t.Length, i - start, i - start + 1)
-                    If i < t.Length OrElse len > 0 OrElse list.Count = 0 Then list.Add(New Page(list.Count + 1, start + 1, len, SectionAt(start).Number))
+                    ' A page break ends its page; the page after it exists even while empty, as Pages counts it.
+                    list.Add(New Page(list.Count + 1, start + 1, len, SectionAt(start).Number))
                     start = i + 1
                 End If
             Next
