@@ -11,6 +11,12 @@ Public Class frmStatus
         Me.Stato = stato
     End Sub
 
+    Public ReadOnly Property ProgressBar1 As RensaTra.Controlli.LogicalProgress
+        Get
+            Return GetProgressBar()
+        End Get
+    End Property
+
     Public Property AnnullaAbilitato As Boolean
         Get
             Return AnnullaVisibile

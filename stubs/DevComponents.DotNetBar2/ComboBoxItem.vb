@@ -23,6 +23,17 @@ Namespace DevComponents.DotNetBar
             AddHandler ComboBoxEx.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(Me, e)
         End Sub
 
+        ' An entry of a ComboBoxEx list, shown by its text.
+        Public Sub New(name As String, text As String)
+            Me.New()
+            Me.Name = name
+            Me.Text = text
+        End Sub
+
+        Public Overrides Function ToString() As String
+            Return Text
+        End Function
+
         Public ReadOnly Property Items As System.Windows.Forms.ComboBox.ObjectCollection
             Get
                 Return ComboBoxEx.Items

@@ -14,6 +14,8 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property DisabledBackColor As System.Drawing.Color
         Public Property WatermarkFont As System.Drawing.Font
         Public Property PreventEnterBeep As Boolean
+        Public Property WatermarkImage As System.Drawing.Image
+        Public Property AutoSelectAll As Boolean
 
         ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick.
         Private Function NewCustomButton(index As Integer) As InputButtonSettings

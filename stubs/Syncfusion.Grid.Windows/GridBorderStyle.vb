@@ -6,5 +6,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Solid
         Dotted
         Dashed
+        DashDotDot
+        Medium
+        MediumRunDashes
     End Enum
 End Namespace

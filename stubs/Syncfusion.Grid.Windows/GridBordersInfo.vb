@@ -5,5 +5,15 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property Right As GridBorder
         Public Property Top As GridBorder
         Public Property Bottom As GridBorder
+
+        ' All four borders at once.
+        Public Property All As GridBorder
+            Get
+                Return Left
+            End Get
+            Set(value As GridBorder)
+                Left = value : Right = value : Top = value : Bottom = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -6,5 +6,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Const [Static] As String = "Static"
         Public Const CheckBox As String = "CheckBox"
         Public Const ComboBox As String = "ComboBox"
+        Public Const Image As String = "Image"
     End Class
 End Namespace

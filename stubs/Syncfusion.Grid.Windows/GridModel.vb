@@ -74,6 +74,25 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Set
         End Property
 
+        ' Moves the rows from 'first' on by 'shift' (down when positive); the rows moved over are dropped.
+        Friend Sub MoveRows(first As Integer, shift As Integer)
+            Dim moved As New Dictionary(Of Long, GridStyleInfo)
+            For Each kv In _cells
+                Dim r As Integer = CInt(kv.Key >> 32)
+                If r >= first Then
+                    r += shift
+                ElseIf shift < 0 AndAlso r >= first + shift Then
+                    Continue For
+                End If
+                moved(CLng(r) << 32 Or (kv.Key And &HFFFFFFFFL)) = kv.Value
+            Next
+            _cells.Clear()
+            For Each kv In moved
+                _cells(kv.Key) = kv.Value
+            Next
+            RowCount = Math.Max(0, _rowCount + shift)
+        End Sub
+
         ' The cell at (row, col); a cell never set reads as empty and is kept once read.
         Default Public ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get

@@ -6,5 +6,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         ResizeCoveredCells = 1
         IncludeHeaders = 2
         NoShrinkSize = 4
+        NoShrink = 4
     End Enum
 End Namespace

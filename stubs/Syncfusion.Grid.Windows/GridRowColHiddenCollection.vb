@@ -11,5 +11,15 @@ Namespace Syncfusion.Windows.Forms.Grid
                 If value Then hidden.Add(index) Else hidden.Remove(index)
             End Set
         End Property
+
+        Public Sub SetRange(first As Integer, last As Integer, hide As Boolean)
+            For i As Integer = first To last
+                Item(i) = hide
+            Next
+        End Sub
+
+        Public Function GetRange(first As Integer, last As Integer) As Boolean()
+            Return Enumerable.Range(first, last - first + 1).Select(Function(i) Item(i)).ToArray()
+        End Function
     End Class
 End Namespace

@@ -28,6 +28,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         ' Rows (or columns) of the range get the height of one text line of the grid font at least.
+        Public Sub ResizeToFitOptimized(range As GridRangeInfo, options As GridResizeToFitOptions)
+            ResizeToFit(range, options)
+        End Sub
+
         Public Sub ResizeToFit(range As GridRangeInfo, options As GridResizeToFitOptions)
             For i As Integer = Math.Max(0, range.Top) To Math.Min(range.Bottom, 10000)
                 If sizes.ContainsKey(i) Then sizes(i) = Math.Max(sizes(i), DefaultSize)

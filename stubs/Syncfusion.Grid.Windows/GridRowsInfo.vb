@@ -3,5 +3,20 @@ Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridRowsInfo
         Public Property HeaderCount As Integer
         Public Property FrozenCount As Integer
+        Private ReadOnly model As GridModel
+
+        Public Sub New(Optional model As GridModel = Nothing)
+            Me.model = model
+        End Sub
+
+        ' Removes the rows first to last; the rows below move up.
+        Public Sub RemoveRange(first As Integer, last As Integer)
+            model.MoveRows(last + 1, first - last - 1)
+        End Sub
+
+        ' Inserts count empty rows at index; the rows from there move down.
+        Public Sub InsertRange(index As Integer, count As Integer)
+            model.MoveRows(index, count)
+        End Sub
     End Class
 End Namespace

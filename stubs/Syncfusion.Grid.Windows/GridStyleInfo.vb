@@ -14,6 +14,22 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property Interior As Syncfusion.Drawing.BrushInfo
         Public ReadOnly Property Borders As New GridBordersInfo
         Public Property Tag As Object
+        Public Property Control As System.Windows.Forms.Control
+        Public Property ChoiceList As System.Collections.Specialized.StringCollection
+        Public Property ExclusiveChoiceList As Boolean
+        Public Property ImageList As System.Windows.Forms.ImageList
+        Public Property ImageIndex As Integer = -1
+        Public Property ImageSizeMode As GridImageSizeMode
+
+        ' The cell's value: its text.
+        Public Property CellValue As Object
+            Get
+                Return Text
+            End Get
+            Set(value As Object)
+                Text = If(value Is Nothing, "", value.ToString())
+            End Set
+        End Property
 
         Public Property Font As GridFontInfo
             Get

@@ -4,5 +4,6 @@ Namespace Syncfusion.XlsIO
         Implements IApplication
 
         Public ReadOnly Property Workbooks As IWorkbooks = New WorkbookList() Implements IApplication.Workbooks
+        Public Property DefaultVersion As ExcelVersion = ExcelVersion.Excel2013 Implements IApplication.DefaultVersion
     End Class
 End Namespace

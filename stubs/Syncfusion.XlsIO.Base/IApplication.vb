@@ -2,5 +2,6 @@
 Namespace Syncfusion.XlsIO
     Public Interface IApplication
         ReadOnly Property Workbooks As IWorkbooks
+        Property DefaultVersion As ExcelVersion
     End Interface
 End Namespace

@@ -2,6 +2,7 @@
 Namespace Syncfusion.XlsIO
     Public Interface IWorksheet
         ReadOnly Property Range(address As String) As IRange
+        ReadOnly Property Item(row As Integer, column As Integer) As IRange
         ReadOnly Property Pictures As IPictures
         Property Name As String
         Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer

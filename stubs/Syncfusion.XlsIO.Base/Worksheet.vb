@@ -48,6 +48,13 @@ Namespace Syncfusion.XlsIO
             End Get
         End Property
 
+        ' The cell at row and column, both 1-based.
+        Public ReadOnly Property Item(row As Integer, column As Integer) As IRange Implements IWorksheet.Item
+            Get
+                Return New CellRange(Sheet, row - 1, column - 1)
+            End Get
+        End Property
+
         Public ReadOnly Property Pictures As IPictures Implements IWorksheet.Pictures
             Get
                 Return New PictureList(Me)

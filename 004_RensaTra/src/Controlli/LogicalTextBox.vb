@@ -10,7 +10,7 @@ Namespace Controlli
     ''' </summary>
     <ToolboxItem(True)>
     Public Class LogicalTextBox
-        Inherits TextBox
+        Inherits DevComponents.DotNetBar.Controls.TextBoxX
         Implements IRequired
 
 #Region "Constants"

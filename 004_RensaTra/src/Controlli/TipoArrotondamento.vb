@@ -9,6 +9,7 @@ Namespace Controlli
         Eccesso
         Euro
         Matematico
+        FORMATO_AZIENDA
     End Enum
 
 End Namespace

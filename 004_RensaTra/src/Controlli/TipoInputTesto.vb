@@ -12,6 +12,8 @@ Namespace Controlli
         LettereNumeri
         Personalizzato
         Testo
+        FORMATO_AZIENDA
+        NUMERICO_DECIMALI
     End Enum
 
 End Namespace

@@ -9,7 +9,13 @@ Namespace DevComponents.AdvTree
         Public Event BeforeExpand As EventHandler(Of AdvTreeNodeCancelEventArgs)
         Public Event AfterNodeSelect As EventHandler(Of AdvTreeNodeEventArgs)
 
-        Public ReadOnly Property Styles As New System.Collections.ObjectModel.Collection(Of DotNetBar.ElementStyle)
+        Public ReadOnly Property Styles As New DotNetBar.ElementStyleCollection
+        Public Property TileSize As System.Drawing.Size
+        Public Property NodeSpacing As Integer
+        Public Property SelectionBox As Boolean
+        Public Property TileGroupLineColor As System.Drawing.Color
+        Public Property GridColumnLines As Boolean
+        Public Property ColumnsVisible As Boolean
         Public ReadOnly Property BackgroundStyle As New DotNetBar.ElementStyle
         Public ReadOnly Property Columns As New ColumnHeaderCollection
         Public Property ColumnStyleNormal As DotNetBar.ElementStyle

@@ -14,12 +14,48 @@ Namespace DevComponents.AdvTree
         End Property
 
         ' Setting the style's font shows the node in that font.
-        Public ReadOnly Property Style As DotNetBar.ElementStyle
+        Public Sub New()
+        End Sub
+
+        Public Sub New(text As String)
+            MyBase.New(text)
+        End Sub
+
+        ' A named style given to the node shows its font and colours on it.
+        Public Property Style As DotNetBar.ElementStyle
             Get
                 If _style Is Nothing Then _style = New NodeStyle(Me)
                 Return _style
             End Get
+            Set(value As DotNetBar.ElementStyle)
+                _style = value
+                If value Is Nothing Then Return
+                If value.Font IsNot Nothing Then NodeFont = value.Font
+                If Not value.TextColor.IsEmpty Then ForeColor = value.TextColor
+                If Not value.BackColor.IsEmpty Then BackColor = value.BackColor
+            End Set
         End Property
+
+        Public Property StyleSelected As DotNetBar.ElementStyle
+        Public Property Image As System.Drawing.Image
+
+        Public Property Tooltip As String
+            Get
+                Return ToolTipText
+            End Get
+            Set(value As String)
+                ToolTipText = value
+            End Set
+        End Property
+
+        ' The node's cells: the first is the node's own text, the others its columns.
+        Public ReadOnly Property Cells As List(Of Cell)
+            Get
+                If _cells Is Nothing Then _cells = New List(Of Cell) From {New Cell(Text)}
+                Return _cells
+            End Get
+        End Property
+        Private _cells As List(Of Cell)
 
         Public ReadOnly Property TreeControl As AdvTree
             Get

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class ctrSelezionaComputo
     Inherits System.Windows.Forms.UserControl

@@ -1,7 +1,7 @@
 Imports LOGICAL_STR_TeamSystem.CPM.JSON
 Imports LOGICAL_STR_TeamSystem.CPM
 
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 Public Class ctrSelezionaComputo
 
     Public Event okCliccato()

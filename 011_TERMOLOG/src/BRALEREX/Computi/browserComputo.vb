@@ -2,7 +2,7 @@ Imports Syncfusion.Windows.Forms.Grid
 Imports LOGICAL_STR_SolraDex.CPM.Classi
 Imports System.Xml
 
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 Public Class browserComputo
     Inherits UserControl
 

@@ -6,27 +6,11 @@ Imports LOGICAL_STR_TeamSystem.CPM
 Imports LOGICAL_STR_TeamSystem.CPM.JSON
 Imports BRALEREX.Computi.Utility
 
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 
 Partial Public Class ctrCompilaComputo
     Inherits LOGICAL_ControlliBase.Controlli.LogicalUserControl
 
-    Private pNomeProgetto As String
-    Private pNomePreventivo As String
-
-    Private t As CPM.Token
-
-    '08/09/22
-    Dim contaErrori As Integer
-
-    '01/12/22 x recuperare i preventivi
-    Dim pProgetti As ProjectsJSON
-    '07/12/2022
-    Private cntKey As Byte
-
-    '01/02/24 - alla 2023.1.167 ho deciso di rimuovere la possibilità di gestire insieme a MITE2024
-
-    Public noUI As Boolean
 
     ''' <summary>
     ''' Appends three rows: the total without VAT, the VAT, and the total with VAT. The last amount

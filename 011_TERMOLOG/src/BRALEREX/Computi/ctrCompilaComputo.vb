@@ -4,41 +4,10 @@ Imports System.IO
 Imports DevComponents.AdvTree
 Imports Syncfusion.Windows.Forms.Grid
 
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 Partial Public Class ctrCompilaComputo
     Inherits LOGICAL_ControlliBase.Controlli.LogicalUserControl
 
-    Private ctrQTO1 As ctrQTO
-    Private listinoSelezionato As LOGICAL_STR_SolraDex.CPM.Classi.Catalogo
-    Private pFolderTemp As String
-    Private pGuidComputo As String
-
-    Private prodottoDroppato As LOGICAL_STR_SolraDex.CPM.Classi.Prodotto
-
-    Private dictQTO As Collections.Generic.Dictionary(Of String, clQTO.E_QTO)
-
-    Dim itIT As CultureInfo
-
-    Private pRaggruppatori As String
-    Private plistaRagg As List(Of Dictionary(Of String, String))
-
-    Private UnitàDefault As String
-    Private UnitàDefaultDesc As String
-    Private CategoriaDefault As String
-    Private CategoriaDefaultDesc As String
-    Private InterventoDefault As String
-    Private InterventoDefaultDesc As String
-
-    Private miteLimitAmountID As List(Of String)
-    Private miteUnitPrice As List(Of Double)
-    Private miteUM As List(Of String)
-    Private miteDesc As List(Of String)
-    Private miteQtà As List(Of String)
-    Private miteAttivo As Boolean
-
-    Friend WithEvents LabelDescrizione As DevComponents.DotNetBar.LabelX
-    Private WithEvents ctrVociListino1 As LOGICAL_Controlli.STR.ctrVociListino
-    Private WithEvents grigliaComputi As Syncfusion.Windows.Forms.Grid.GridControl
 
     ''' <summary>
     ''' Only the first grouping dictionary is scanned. For example, keys GRUPPOUNITA1 and
@@ -356,7 +325,7 @@ Partial Public Class ctrCompilaComputo
         'rimuovo se la trovo in una delle due
         Dim i As Integer
 
-        For t = 0 To 2
+        For t As Integer = 0 To 2
 
             Dim rowCount As Integer = Me.grigliaComputi.RowCount
             For i = rowCount To 1 Step -1

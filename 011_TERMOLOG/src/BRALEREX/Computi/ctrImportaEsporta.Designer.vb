@@ -1,4 +1,4 @@
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrImportaEsporta
     Inherits System.Windows.Forms.UserControl

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Computi
+Namespace TERMOLOG.Computi
 Public Class ctrImportaEsporta
 
     ''' <summary>

@@ -62,6 +62,8 @@ Partial Public Class ctrCompilaComputo
             Carica(nomeFilePrevious, False)
         End If
 
+        WorkerListini = New System.ComponentModel.BackgroundWorker
+        WorkerListini.RunWorkerAsync(False)
         settaListinoPrecedente()
         PrecaricamentoPerRicerca()
         aggiornaQTO()

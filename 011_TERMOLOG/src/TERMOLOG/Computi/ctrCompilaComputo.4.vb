@@ -371,7 +371,7 @@ Partial Public Class ctrCompilaComputo
             Dim AprireURL As Boolean = False
 
             'IL CUORE!!
-            Using status As New LOGICAL_ControlliBase.Form.LogicalFormStatus(False, False)
+            Using status As New RensaTra.frmStatusX(False, False)
                 status.Maximum = 100
                 status.Value = 0
                 status.Text = "Aggiornamento cloud in corso..."
@@ -420,7 +420,7 @@ Partial Public Class ctrCompilaComputo
                                     logga("Calcolo totale mite")
                                     Dim stato2 = t.EstimateCustomPropertiesSummaryReport(stringaDoc)
 
-                                    Using status2 As New LOGICAL_ControlliBase.Form.LogicalFormStatus(False, False)
+                                    Using status2 As New RensaTra.frmStatusX(False, False)
                                         status2.Maximum = 100
                                         status2.Value = 0
                                         status2.Text = "Aggiornamento cloud in corso..."

@@ -9,6 +9,7 @@ Imports TERMOLOG.Computi
 Namespace TERMOLOG.Computi
 Partial Public Class ctrCompilaComputo
     Inherits LOGICAL_ControlliBase.Controlli.LogicalUserControl
+    Implements ITermoUI
 
 #Region "Strutture e Variabili"
 

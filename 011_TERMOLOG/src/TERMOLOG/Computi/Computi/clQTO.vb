@@ -127,6 +127,7 @@ Namespace TERMOLOG.Computi.Computi
             Utente
             Volume
             Perimetro
+            Nessuno = NonAssegnato
         End Enum
 
 #End Region

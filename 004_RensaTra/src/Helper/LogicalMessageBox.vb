@@ -1,0 +1,14 @@
+Namespace Helper.LogicalMessageBox
+    ''' <summary>
+    ''' The program's standard messages.
+    ''' </summary>
+    Public Class LogicalMessageBox
+        Public Shared Sub Show_Info(ByVal messaggio As String)
+            MessageBox.Show(messaggio, "Informazione", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Sub
+
+        Public Shared Sub Show_Errore(ByVal messaggio As String)
+            MessageBox.Show(messaggio, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.AdvTree.ColumnWidth: the width of a tree column.
+Namespace DevComponents.AdvTree
+    Public Class ColumnWidth
+        Public Property Absolute As Integer
+    End Class
+End Namespace

@@ -1,0 +1,7 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridImageSizeMode: how a cell's image is sized.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridImageSizeMode
+        Normal
+        AutoStretch
+    End Enum
+End Namespace

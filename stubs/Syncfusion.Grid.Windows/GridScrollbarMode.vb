@@ -1,0 +1,6 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridScrollbarMode: when a grid shows its scroll bars.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridScrollbarMode
+        Automatic
+    End Enum
+End Namespace
