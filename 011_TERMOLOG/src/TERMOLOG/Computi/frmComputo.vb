@@ -31,6 +31,8 @@ Public Class frmComputo
         Dim pulsanti As New Panel With {.Dock = DockStyle.Bottom, .Height = 30}
         pulsanti.Controls.AddRange({btnOk, btnAnnulla})
         Controls.AddRange({ctrCompilaComputo1, pulsanti})
+        AcceptButton = btnOk
+        CancelButton = btnAnnulla
         If File.Exists(Path.Combine(folderTemp, "Computo_CIC_Mite.txt")) Then ctrCompilaComputo1.leggiDatiMite(Path.Combine(folderTemp, "Computo_CIC_Mite.txt"))
         If collettivo.Count > 0 Then
             ctrCompilaComputo1.generaComputoCollettivo(collettivo)
