@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 
 
+Namespace Entities
 ''' <summary>
 ''' Mouse event that carries drawing coordinates alongside the control's pixel X and Y.
 ''' </summary>
@@ -53,3 +54,4 @@ Public Class D2DMouseEventArgs : Inherits MouseEventArgs
 #End Region
 
 End Class
+End Namespace

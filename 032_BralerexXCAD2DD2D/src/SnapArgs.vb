@@ -1,3 +1,4 @@
+Namespace Entities
 ''' <summary>
 ''' Event data for snapping: snap steps, grid origin, magnetic zone, paper size and magnetic
 ''' points and lines.
@@ -138,3 +139,4 @@ Public Class SnapArgs : Inherits System.EventArgs
     End Property
 
 End Class
+End Namespace

@@ -14,6 +14,13 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property DisabledBackColor As System.Drawing.Color
         Public Property WatermarkFont As System.Drawing.Font
         Public Property PreventEnterBeep As Boolean
+        ''' <summary>When set, entering the box selects all its text.</summary>
+        Public Property AutoSelectAll As Boolean
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            If AutoSelectAll Then SelectAll()
+        End Sub
 
         ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick.
         Private Function NewCustomButton(index As Integer) As InputButtonSettings

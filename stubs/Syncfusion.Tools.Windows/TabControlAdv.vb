@@ -1,4 +1,4 @@
-' Stand-in for Syncfusion.Windows.Forms.Tools.TabControlAdv: a tab control whose pages are its TabPageAdv children; it draws a tab per visible page and shows the selected page.
+' Stand-in for Syncfusion.Windows.Forms.Tools.TabControlAdv: a tab control whose pages are its TabPageAdv children; it draws a tab per visible page and shows the selected page; tabs may carry a close box (removes the page) and a tooltip.
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class TabControlAdv
         Inherits System.Windows.Forms.Control
@@ -6,6 +6,8 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         Private Const TabHeight As Integer = 24
         Private _selectedIndex As Integer = -1
+        Private ReadOnly tips As New System.Windows.Forms.ToolTip()
+        Private tipPage As Integer = -1
 
         Public Event SelectedIndexChanged As EventHandler
 
@@ -27,6 +29,28 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property TabPanelBackColor As System.Drawing.Color
         Public Property TabStyle As Type
         Public Property ThemeName As String
+        Public Property InactiveCloseButtonForeColor As System.Drawing.Color
+        Public Property ShowCloseButtonForActiveTabOnly As Boolean
+        Public Property ShowToolTips As Boolean
+        Public ReadOnly Property ThemeStyle As New TabControlAdvStyleInfo()
+
+        Public Property ShowTabCloseButton As Boolean
+            Get
+                Return _showClose
+            End Get
+            Set(value As Boolean)
+                _showClose = value
+                Invalidate()
+            End Set
+        End Property
+        Private _showClose As Boolean
+
+        Public ReadOnly Property SelectedTab As TabPageAdv
+            Get
+                If _selectedIndex < 0 OrElse _selectedIndex >= Controls.Count Then Return Nothing
+                Return TryCast(Controls(_selectedIndex), TabPageAdv)
+            End Get
+        End Property
 
         Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
             Get
@@ -53,6 +77,33 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
         End Property
 
+        Protected Overrides Sub OnControlRemoved(e As System.Windows.Forms.ControlEventArgs)
+            If _selectedIndex >= Controls.Count Then _selectedIndex = Controls.Count - 1
+            MyBase.OnControlRemoved(e)
+            PerformLayout()
+            Invalidate()
+        End Sub
+
+        ' The close box of a tab, or an empty rectangle when the tab shows none.
+        Private Function CloseBox(index As Integer, tab As System.Drawing.Rectangle) As System.Drawing.Rectangle
+            Dim p As TabPageAdv = TryCast(Controls(index), TabPageAdv)
+            If Not _showClose OrElse p Is Nothing OrElse Not p.ShowCloseButton OrElse (ShowCloseButtonForActiveTabOnly AndAlso index <> _selectedIndex) Then Return System.Drawing.Rectangle.Empty
+            Return New System.Drawing.Rectangle(tab.Right - 18, tab.Top + (TabHeight - 14) \ 2, 14, 14)
+        End Function
+
+        Protected Overrides Sub OnMouseMove(e As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            If Not ShowToolTips Then Return
+            Dim hit As Integer = -1
+            For Each t In Tabs()
+                If t.Value.Contains(e.Location) Then hit = t.Key
+            Next
+            If hit = tipPage Then Return
+            tipPage = hit
+            Dim p As TabPageAdv = If(hit < 0, Nothing, TryCast(Controls(hit), TabPageAdv))
+            tips.SetToolTip(Me, If(p Is Nothing, Nothing, p.ToolTipText))
+        End Sub
+
         Protected Overrides Sub OnControlAdded(e As System.Windows.Forms.ControlEventArgs)
             MyBase.OnControlAdded(e)
             ' The first page becomes the selected one without a SelectedIndexChanged.
@@ -73,7 +124,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             For i As Integer = 0 To Controls.Count - 1
                 Dim p As TabPageAdv = TryCast(Controls(i), TabPageAdv)
                 If p IsNot Nothing AndAlso Not p.TabVisible Then Continue For
-                Dim w As Integer = System.Windows.Forms.TextRenderer.MeasureText(Controls(i).Text, Font).Width + 16
+                Dim w As Integer = System.Windows.Forms.TextRenderer.MeasureText(Controls(i).Text, Font).Width + 16 + If(_showClose AndAlso p IsNot Nothing AndAlso p.ShowCloseButton, 18, 0)
                 Yield New KeyValuePair(Of Integer, System.Drawing.Rectangle)(i, New System.Drawing.Rectangle(x, 0, w, TabHeight))
                 x += w
             Next
@@ -84,13 +135,19 @@ Namespace Syncfusion.Windows.Forms.Tools
             For Each t In Tabs()
                 If t.Key = _selectedIndex Then e.Graphics.FillRectangle(System.Drawing.SystemBrushes.ControlLight, t.Value)
                 e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, t.Value)
-                System.Windows.Forms.TextRenderer.DrawText(e.Graphics, Controls(t.Key).Text, Font, t.Value, ForeColor)
+                Dim box = CloseBox(t.Key, t.Value)
+                System.Windows.Forms.TextRenderer.DrawText(e.Graphics, Controls(t.Key).Text, Font, New System.Drawing.Rectangle(t.Value.X, t.Value.Y, If(box.IsEmpty, t.Value.Width, box.X - t.Value.X), t.Value.Height), ForeColor)
+                If Not box.IsEmpty Then System.Windows.Forms.TextRenderer.DrawText(e.Graphics, "x", Font, box, If(t.Key = _selectedIndex, CloseButtonForeColor, InactiveCloseButtonForeColor))
             Next
         End Sub
 
         Protected Overrides Sub OnMouseClick(e As System.Windows.Forms.MouseEventArgs)
             MyBase.OnMouseClick(e)
             For Each t In Tabs()
+                If CloseBox(t.Key, t.Value).Contains(e.Location) Then
+                    Controls.RemoveAt(t.Key)
+                    Return
+                End If
                 If t.Value.Contains(e.Location) Then SelectedIndex = t.Key
             Next
         End Sub

@@ -7,7 +7,8 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         Public Property Image As System.Drawing.Image
         Public Property ImageSize As System.Drawing.Size
-        Public Property ShowCloseButton As Boolean
+        Public Property ShowCloseButton As Boolean = True
+        Public Property ToolTipText As String
         Public Property ThemesEnabled As Boolean
         Public Property SuperTooltip As ToolTipInfo
 

@@ -378,8 +378,8 @@ Namespace Designer
                                     mStatus = nmDesigner2DStatus.Normal
                                     GetSelectedShape.RecalculateBound()
                                     mFlagResetCenterSelection = True
-                                    Dim _ds As New D2DMouseEventArgs(e, rbHorizontal.GetRealDimension(e.X - rbHorizontal.StartPoint), rbHorizontal.GetRealDimension(e.Y - rbVertical.StartPoint))
-                                    RaiseEvent eMouseUp(sender, _ds)
+                                    Dim _dsUp As New D2DMouseEventArgs(e, rbHorizontal.GetRealDimension(e.X - rbHorizontal.StartPoint), rbHorizontal.GetRealDimension(e.Y - rbVertical.StartPoint))
+                                    RaiseEvent eMouseUp(sender, _dsUp)
                                     Exit Sub
                                 End If
                                 Dim mSnapArgs As New Entities.SnapArgs

@@ -657,7 +657,7 @@ Partial Public Class Designer2D
             ' runs after all shapes. A single shape is scaled on its own.
             If piAction.Shapes.Count > 1 Then
 
-                Dim myCommonCenterPoint As XYZ = piAction.GetCenterPoint()
+                piAction.GetCenterPoint()
                 piAction.Apply(piAction.IsometricTempShape)
 
             End If

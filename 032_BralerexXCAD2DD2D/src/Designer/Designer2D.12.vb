@@ -368,7 +368,7 @@ Namespace Designer
                     ' When DWG is requested the model is recreated with a different version before
                     ' anything is added, so the header, tables and entities below all go into the
                     ' model that is written.
-                    modello = New DxfModel(DxfVersion.K_Cross)
+                    modello = New DxfModel(CType(K_Cross, DxfVersion))
 
                 End If
                 modello.Header.InsUnits = DrawingUnits.Centimeters
@@ -605,7 +605,7 @@ Namespace Designer
 
                 If IndiceLayer = -1 Then
                     Dim objDxfLayer As New DxfLayer(newName)
-                    objDxfLayer.Color = WW.Cad.Model.Color.CreateFrom(GetColore(NomeLayer))
+                    objDxfLayer.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(GetColore(NomeLayer))
                     objDxfLayer.Enabled = True
                     ' The map value has the form "name|flag": the part before "|" becomes the DXF
                     ' layer name (see GetNomeLayerDXF) and a flag of "0" creates the layer
@@ -675,24 +675,6 @@ Namespace Designer
             ' Each call returns a new Graphics, which the caller must dispose.
             Return picMain.CreateGraphics
         End Function
-
-        Public Property Griglie_x As List(Of Single)
-            Get
-                Return _Griglie_x
-            End Get
-            Set(value As List(Of Single))
-                _Griglie_x = value
-            End Set
-        End Property
-
-        Public Property Griglie_y As List(Of Single)
-            Get
-                Return _Griglie_y
-            End Get
-            Set(value As List(Of Single))
-                _Griglie_y = value
-            End Set
-        End Property
 
         Public Property Griglie_PassoHigh As List(Of Boolean)
             Get

@@ -59,15 +59,6 @@ Partial Public Class Designer2D
     End Sub
 
 
-    Public Property Esci() As Boolean
-        Get
-            Return _Esci
-        End Get
-        Set(ByVal value As Boolean)
-            _Esci = value
-        End Set
-    End Property
-
     ''' <summary>
     ''' Clearing the flag forces the next SalvaWMF call to redraw lines and texts into the buffer.
     ''' </summary>
@@ -391,15 +382,6 @@ Partial Public Class Designer2D
         Return textMth
 
     End Function
-
-    Public Property pNomeFileBMP() As String
-        Get
-            Return _pNomeFileBMP
-        End Get
-        Set(ByVal value As String)
-            _pNomeFileBMP = value
-        End Set
-    End Property
 
     Public Sub LineaCostruzione_Sposta(ByVal x0 As Single, ByVal y0 As Single, ByVal x As Single, ByVal y As Single)
         mMouseXdn = x0

@@ -325,7 +325,6 @@ Namespace Designer
     End Property
 
 
-    Private mCursorePanUp As Cursor
     Public Property CursorePanUp() As Cursor
       Get
         Return Me.mCursorePanUp
@@ -336,7 +335,6 @@ Namespace Designer
     End Property
 
 
-    Private mCursorePanDown As Cursor
     Public Property CursorePanDown() As Cursor
       Get
         Return Me.mCursorePanDown

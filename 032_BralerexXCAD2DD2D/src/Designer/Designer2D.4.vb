@@ -195,13 +195,11 @@ Namespace Designer
         Public Property ElencoDiShapeGhost As New List(Of String)
 
         Private pFontRuler As Font = New Font("Microsoft Sans Serif", 7, FontStyle.Regular, GraphicsUnit.Pixel)
-        Private LastSfondo As String = ""
 
         Public Property ListaLinee As List(Of LineaDXF) = New List(Of LineaDXF)
         Public Property Griglie_x As List(Of Single) = New List(Of Single)
         Public Property Griglie_y As List(Of Single) = New List(Of Single)
         Public Property ListaTesti As List(Of TestoDXF) = New List(Of TestoDXF)
-        Private Esci As Boolean = False
 
         Private mAllowMouseWhell As Boolean = True
 
@@ -225,7 +223,6 @@ Namespace Designer
 
         Private pListaPuntiH As New List(Of Single)
 
-        Private ListaPuntiCollegati2 As List(Of PointF) = New List(Of PointF)
         Private pListaPuntiCollegati As New List(Of PointF)
 
 

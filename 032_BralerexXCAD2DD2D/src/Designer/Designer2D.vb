@@ -48,13 +48,10 @@ Namespace Designer
         Public Event InputTastiera As InputTastieraEventHandler
         Public Event CambiatoAngoloCompass As CambiatoAngoloCompassEventHandler
 
-        Private Property LastSfondo As String
 
 
         'Misura 
         'Misura la distanza tra due punti:
-        Private Property Linea1 As PointF
-        Private Property Linea2 As PointF
 
 
         Private pVisualizzaCompass As Boolean
@@ -88,15 +85,12 @@ Namespace Designer
         Private py3 As Single
         Private py4 As Single
 
-        Private Property ListaPuntiCollegati2 As List(Of PointF)
         Private pListaPuntiCollegatiArea As String
         Private pPuntiColegatiPoligono As Boolean
 
 
         Private pAntiAlias As Boolean
 
-        Private mCursorePanUp As Windows.Forms.Cursor
-        Private mCursorePanDown As Windows.Forms.Cursor
 
         Private mVisualizzaDimensioniRettangoloDiSelezione As Boolean
 
@@ -173,24 +167,11 @@ Namespace Designer
 
         Private mClipPaper As Boolean
 
-        Public Property MostraTestoCopia As Boolean
-        Public Property MostraTestoRuota As Boolean
-        Public Property MostraTestoSpecchia As Boolean
-        Public Property MostraTestoGronda As Boolean
-        Public Property MostraTestoAttaccoParete As Boolean
-        Public Property MostraTestoGrondaSolare As Boolean
 
-        Public Property MostraTestoGeotermia As Boolean
 
-        Public Property MostraTestoVelux As Boolean
 
-        Public Property MostraTestoGuida As Boolean
-        Public Property MostraTestoGENERICO As Boolean
 
-        Public Property MostraTestoSpostaDXF As Boolean
-        Public Property MostraTestoSpostaDXFPrimo As Boolean
 
-        Public Property TestoGenerico As String
 
         Private pMostraDXDYCostruzione As Boolean
 
@@ -223,9 +204,6 @@ Namespace Designer
 
         'Griglia vera
 
-        Public Property griglia_ox As Single
-        Public Property griglia_oy As Single
-        Public Property griglia_angolo As Single
 
         'Origine reale
         Dim pOrigine_X As Single
@@ -245,20 +223,11 @@ Namespace Designer
         Dim pPosizioneMouse_Grigliato_x As Single
         Dim pPosizioneMouse_Grigliato_y As Single
 
-        Public Property PosizioneMousePivot1_X As Single
-        Public Property PosizioneMousePivot1_y As Single
-        Public Property PosizioneMousePivot2_X As Single
-        Public Property PosizioneMousePivot2_y As Single
 
-        Public Property LFinestra As Single
-        Public Property Pivot As Boolean
-        Public Property Pivot_PuntoInserimento As Integer
-        Public Property Pivot_Allinea As Integer
 
 
         Dim pPosizioneMouse_Snappato_Mostra As Boolean
 
-        Public Property GridON As Boolean
         Dim pGridX As Single
         Dim pGridY As Single
 
@@ -266,11 +235,7 @@ Namespace Designer
         Private pGridUtenteY As Single
 
 #Disable Warning CA2227 ' Rendere raccolte delle proprietà sola lettura
-        Public Property TraslaSoloInR As Boolean
 #Enable Warning CA2227 ' Rendere raccolte delle proprietà sola lettura
-        Public Property TraslaSoloInR_Raggio As Boolean
-        Public Property TraslaSoloInX As Boolean
-        Public Property TraslaSoloInY As Boolean
 
         Private mNonSpostareShapes As Boolean
         Private mNonRuotareShapes As Boolean
@@ -461,8 +426,6 @@ Namespace Designer
 #Region "Timer"
 
 
-        Public Property goFAST As Boolean
-        Public Property goSuperFAST As Boolean
 
 
 #End Region
@@ -470,7 +433,6 @@ Namespace Designer
 
 #Region "disegno Font"
 
-        Private ElencoDiShapeGhost As List(Of String)
 
 #End Region
 
@@ -490,16 +452,13 @@ Namespace Designer
         ''' This is a public field, so any caller can replace the list or set it to Nothing. A
         ''' reference stored earlier keeps pointing at the old list.
         ''' </summary>
-        Public ListaLinee As List(Of LineaDXF)
 
         ''' <summary>
         ''' Griglie_x, Griglie_y and Griglie_PassoHigh are separate lists. The declarations do not
         ''' keep their counts equal, so code reading them by a shared index has to rely on whoever
         ''' fills them.
         ''' </summary>
-        Private Property Griglie_x As List(Of Single)
-        Private Property Griglie_y As List(Of Single)
-        Private Property Griglie_PassoHigh As List(Of Boolean)
+        Private _Griglie_PassoHigh As List(Of Boolean)
 
 #End Region
 
@@ -509,7 +468,6 @@ Namespace Designer
         ''' ListaTesti follows the same rule as ListaLinee: being a public field, it can be replaced
         ''' or set to Nothing from outside the control.
         ''' </summary>
-        Public ListaTesti As List(Of TestoDXF)
 
         Public DXFOxZ As Single
         Public DXFOyZ As Single

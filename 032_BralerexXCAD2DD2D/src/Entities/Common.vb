@@ -45,6 +45,8 @@ Public Class Common
         Rotating
         PressingButton
         MovingMagnetic
+        ShouldStart
+        Scaling
     End Enum
 
     Public Enum nmScrollMode As Byte

@@ -26,6 +26,7 @@ Namespace Entities
         ''' assembly.
         ''' </summary>
         Friend MustOverride Function GetRealPoints(ScaleFactor As Single) As PointF() Implements D2DIPrintOnPaper.GetRealPoints
+        Friend MustOverride Sub PrintOnPaper(ByVal SurroundingRectangle As RectangleF, ByVal SurroundingCenteredRectangle As RectangleF, ByVal ScaleFactor As Single, ByRef e As System.Drawing.Printing.PrintPageEventArgs)
 
         Protected Sub New()
 

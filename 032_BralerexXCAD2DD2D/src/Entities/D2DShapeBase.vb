@@ -41,6 +41,15 @@ Namespace Entities
 		Public MustOverride Sub Paint(ByVal e As PaintEventArgs, d As Designer.Designer2D.DelegateGetVirtualDimension) Implements IEntityBase.Paint
 
 
+		''' <summary>
+		''' True when the point lies in the shape's region; shapes with points or handles override it.
+		''' </summary>
+		Public Overridable ReadOnly Property IsMouseMoving(ByVal piGraphics As Graphics, ByVal CoordinateX As Single, ByVal CoordinateY As Single) As Boolean
+			Get
+				Return mRegion IsNot Nothing AndAlso PointInRegion(mRegion, piGraphics, CoordinateX, CoordinateY)
+			End Get
+		End Property
+
 		Public MustOverride Sub ApplyTransformation(piTransformation As BaseTransformation)
 		Public MustOverride Sub RevertTransformation(piTransformation As BaseTransformation)
 

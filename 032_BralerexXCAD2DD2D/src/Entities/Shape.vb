@@ -904,7 +904,7 @@ Namespace Entities
       Dim fillopacity As String = "fill-opacity:{0}"
       Dim transformdef As String = "transform=""rotate({0} {1},{2})"""
       Dim points As String = ""
-      Dim s As New Text.StringBuilder
+      Dim s As New System.Text.StringBuilder
       Dim col As Color
 
       Try

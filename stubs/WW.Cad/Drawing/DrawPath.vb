@@ -3,7 +3,7 @@ Namespace WW.Cad.Drawing
     Friend Class DrawPath
         Public Points As New List(Of WW.Math.Point3D)
         Public Closed As Boolean
-        Public Color As WW.Cad.Model.EntityColor
+        Public Color As WW.Cad.Model.Entities.EntityColor
         Public Owner As WW.Cad.Model.Entities.DxfEntity
     End Class
 End Namespace

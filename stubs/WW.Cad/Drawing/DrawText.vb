@@ -7,7 +7,7 @@ Namespace WW.Cad.Drawing
         Public Up As WW.Math.Vector3D
         Public HAlign As Integer
         Public VAlign As Integer
-        Public Color As WW.Cad.Model.EntityColor
+        Public Color As WW.Cad.Model.Entities.EntityColor
         Public Owner As WW.Cad.Model.Entities.DxfEntity
     End Class
 End Namespace

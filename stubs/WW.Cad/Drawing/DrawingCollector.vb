@@ -8,7 +8,7 @@ Namespace WW.Cad.Drawing
         Public ReadOnly Texts As New List(Of DrawText)
         Public Transform As Matrix4D = Matrix4D.Identity
         Public Owner As WW.Cad.Model.Entities.DxfEntity
-        Public BlockColor As EntityColor = Colors.White
+        Public BlockColor As WW.Cad.Model.Entities.EntityColor = Colors.White
         Public BlockLayer As WW.Cad.Model.Tables.DxfLayer
         Public Depth As Integer
 
@@ -29,7 +29,7 @@ Namespace WW.Cad.Drawing
         End Sub
 
         ''' <summary>The entity's own colour with ByLayer and ByBlock resolved.</summary>
-        Public Function ResolveColor(e As WW.Cad.Model.Entities.DxfEntity) As EntityColor
+        Public Function ResolveColor(e As WW.Cad.Model.Entities.DxfEntity) As WW.Cad.Model.Entities.EntityColor
             Dim col = If(e.Color, Colors.ByLayer)
             If col.IsByBlock Then Return BlockColor
             If col.IsByLayer Then

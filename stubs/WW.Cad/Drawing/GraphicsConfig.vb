@@ -17,7 +17,7 @@ Namespace WW.Cad.Drawing
         End Property
 
         ''' <summary>The colour drawn for an entity colour on this background.</summary>
-        Public Function GetDrawColor(c As WW.Cad.Model.EntityColor) As System.Drawing.Color
+        Public Function GetDrawColor(c As WW.Cad.Model.Entities.EntityColor) As System.Drawing.Color
             Dim col = c.ToColor()
             If CorrectColorForBackgroundColor Then
                 Dim d = System.Math.Abs(CInt(col.R) - BackColor.R) + System.Math.Abs(CInt(col.G) - BackColor.G) + System.Math.Abs(CInt(col.B) - BackColor.B)

@@ -2,7 +2,12 @@
 Namespace WW.Cad.Model.Entities
     Public MustInherit Class DxfEntity
         Public Property Layer As WW.Cad.Model.Tables.DxfLayer
-        Public Property Color As WW.Cad.Model.EntityColor = WW.Cad.Model.Colors.ByLayer
+        Public Property Color As WW.Cad.Model.Entities.EntityColor = WW.Cad.Model.Colors.ByLayer
+        ''' <summary>Nothing draws with the layer's line type.</summary>
+        Public Property LineType As WW.Cad.Model.Tables.DxfLineType
+        Public Property LineTypeScale As Double = 1
+        Public Property LineWeight As Short
+        Public Property Thickness As Double
 
         ''' <summary>Adds the entity's lines and texts to a drawing being built.</summary>
         Friend MustOverride Sub Collect(c As WW.Cad.Drawing.DrawingCollector)

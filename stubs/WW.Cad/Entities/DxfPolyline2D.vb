@@ -1,11 +1,20 @@
 ' Stand-in for WW.Cad.Model.Entities.DxfPolyline2D: a plane polyline (DXF POLYLINE), open or closed, with bulges.
 Namespace WW.Cad.Model.Entities
     Public Class DxfPolyline2D
-        Inherits DxfEntity
+        Inherits DxfPolylineBase
 
         Public ReadOnly Property Vertices As New DxfVertex2DCollection()
         Public Property Closed As Boolean
         Public Property Elevation As Double
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(vertices As IEnumerable(Of DxfVertex2D))
+            For Each v In vertices
+                Me.Vertices.Add(v)
+            Next
+        End Sub
 
         Friend Overrides Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
             c.AddPath(Me, BulgePath(Vertices, Closed, Elevation), Closed)

@@ -10,6 +10,16 @@ Namespace WW.Cad.Model.Entities
         Public Property Rotation As Double
         Public Property HorizontalAlignment As TextHorizontalAlignment
         Public Property VerticalAlignment As TextVerticalAlignment
+        Public Property Style As WW.Cad.Model.Tables.DxfTextStyle
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(text As String, position As WW.Math.Point3D, height As Double)
+            Me.Text = text
+            AlignmentPoint1 = position
+            Me.Height = height
+        End Sub
 
         Friend Overrides Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
             Dim aligned = HorizontalAlignment <> TextHorizontalAlignment.Left OrElse VerticalAlignment <> TextVerticalAlignment.Baseline

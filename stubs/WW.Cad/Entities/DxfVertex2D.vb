@@ -3,12 +3,17 @@ Namespace WW.Cad.Model.Entities
     Public Class DxfVertex2D
         Public Property Position As WW.Math.Point2D
         Public Property Bulge As Double
+        Public Property Layer As WW.Cad.Model.Tables.DxfLayer
 
         Public Sub New()
         End Sub
 
         Public Sub New(position As WW.Math.Point2D)
             Me.Position = position
+        End Sub
+
+        Public Sub New(x As Double, y As Double)
+            Position = New WW.Math.Point2D(x, y)
         End Sub
     End Class
 End Namespace

@@ -6,6 +6,9 @@ Namespace WW.Cad.Model
         Public ReadOnly Property Blocks As New List(Of DxfBlock)
         Public Property Header As New DxfHeader()
         Public Property Version As DxfVersion
+        Public ReadOnly Property LineTypes As New List(Of WW.Cad.Model.Tables.DxfLineType)
+        Public ReadOnly Property TextStyles As New WW.Cad.Model.Tables.DxfTextStyleCollection()
+        Public ReadOnly Property VPorts As New List(Of WW.Cad.Model.Tables.DxfVPort)
 
         Public Sub New()
             Me.New(DxfVersion.Dxf15)
@@ -18,12 +21,12 @@ Namespace WW.Cad.Model
         End Sub
 
         ''' <summary>True when every entity's layer belongs to this model; each fault found is added to messages when it can grow.</summary>
-        Public Function Validate(messages As IList(Of DxfMessage)) As Boolean
+        Public Function Validate(messages As IList(Of WW.Cad.Base.DxfMessage)) As Boolean
             Dim ok = True
             For Each e In Entities
                 If e.Layer IsNot Nothing AndAlso Not Layers.Contains(e.Layer) Then
                     ok = False
-                    If messages IsNot Nothing AndAlso Not messages.IsReadOnly AndAlso Not TypeOf messages Is Array Then messages.Add(New DxfMessage("Layer not in model: " & e.Layer.Name))
+                    If messages IsNot Nothing AndAlso Not messages.IsReadOnly AndAlso Not TypeOf messages Is Array Then messages.Add(New WW.Cad.Base.DxfMessage("Layer not in model: " & e.Layer.Name))
                 End If
             Next
             Return ok

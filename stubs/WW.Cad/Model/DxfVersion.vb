@@ -9,5 +9,7 @@ Namespace WW.Cad.Model
         Dxf21 = 19
         Dxf24 = 22
         Dxf27 = 25
+        AutoCad2000 = Dxf15
+        AutoCad2010 = Dxf24
     End Enum
 End Namespace

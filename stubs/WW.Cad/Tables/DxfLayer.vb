@@ -4,7 +4,8 @@ Namespace WW.Cad.Model.Tables
         Public Property Name As String
         Public Property Frozen As Boolean
         Public Property Enabled As Boolean = True
-        Public Property Color As WW.Cad.Model.EntityColor = WW.Cad.Model.Colors.White
+        Public Property Color As WW.Cad.Model.Entities.EntityColor = WW.Cad.Model.Colors.White
+        Public Property LineType As DxfLineType
         ''' <summary>The model whose layer table holds this layer.</summary>
         Public Property Model As WW.Cad.Model.DxfModel
 

@@ -62,26 +62,26 @@ Public Class DxfPreview
             s.Alignment = StringAlignment.Center
             Err.Clear()
             If nomeFile.ToLower.EndsWith(".ifc") Or nomeFile.ToLower.EndsWith(".json") Then
-                g.DrawImage(My.Resources.ifc_16, 0, (scy / 2) - (My.Resources.ifc_16.Height / 2))
+                g.DrawImage(My.Resources.ifc_16, 0, CSng((scy / 2) - (My.Resources.ifc_16.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 ' The control shrinks to a single icon row, but the bitmap was already made at the
                 ' old height. The icon and name are drawn around scy / 2, so they sit in the
                 ' middle band that CenterImage shows.
                 pct.Height = My.Resources.ifc_16.Height + 10
             ElseIf nomeFile.ToLower.EndsWith(".pdf") Then
-                g.DrawImage(My.Resources.ico_pdf, 0, (scy / 2) - (My.Resources.ico_pdf.Height / 2))
+                g.DrawImage(My.Resources.ico_pdf, 0, CSng((scy / 2) - (My.Resources.ico_pdf.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ico_pdf.Height + 10
             ElseIf nomeFile.ToLower.EndsWith(".xml") Then
-                g.DrawImage(My.Resources.ico_xml, 0, (scy / 2) - (My.Resources.ico_xml.Height / 2))
+                g.DrawImage(My.Resources.ico_xml, 0, CSng((scy / 2) - (My.Resources.ico_xml.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ico_xml.Height + 10
             ElseIf forzaLista AndAlso (nomeFile.ToLower.EndsWith(".dwg") OrElse nomeFile.ToLower.EndsWith(".dxf")) Then
-                g.DrawImage(My.Resources.DWG_MINI, 0, (scy / 2) - (My.Resources.DWG_MINI.Height / 2))
+                g.DrawImage(My.Resources.DWG_MINI, 0, CSng((scy / 2) - (My.Resources.DWG_MINI.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.DWG_MINI.Height + 10
             ElseIf forzaLista AndAlso (nomeFile.ToLower.EndsWith(".jpg") OrElse nomeFile.ToLower.EndsWith(".png") OrElse nomeFile.ToLower.EndsWith(".bmp")) Then
-                g.DrawImage(My.Resources.ico_xml, 0, (scy / 2) - (My.Resources.ico_xml.Height / 2))
+                g.DrawImage(My.Resources.ico_xml, 0, CSng((scy / 2) - (My.Resources.ico_xml.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ico_xml.Height + 10
             Else
@@ -218,23 +218,23 @@ Public Class DxfPreview
             s.Alignment = StringAlignment.Center
             Err.Clear()
             If nomeFile.ToLower.EndsWith(".ifc") Or nomeFile.ToLower.EndsWith(".json") Then
-                g.DrawImage(My.Resources.ifc_16, 0, (scy / 2) - (My.Resources.ifc_16.Height / 2))
+                g.DrawImage(My.Resources.ifc_16, 0, CSng((scy / 2) - (My.Resources.ifc_16.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ifc_16.Height + 10
             ElseIf nomeFile.ToLower.EndsWith(".pdf") Then
-                g.DrawImage(My.Resources.ico_pdf, 0, (scy / 2) - (My.Resources.ico_pdf.Height / 2))
+                g.DrawImage(My.Resources.ico_pdf, 0, CSng((scy / 2) - (My.Resources.ico_pdf.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ico_pdf.Height + 10
             ElseIf nomeFile.ToLower.EndsWith(".xml") Then
-                g.DrawImage(My.Resources.ico_xml, 0, (scy / 2) - (My.Resources.ico_xml.Height / 2))
+                g.DrawImage(My.Resources.ico_xml, 0, CSng((scy / 2) - (My.Resources.ico_xml.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ico_xml.Height + 10
             ElseIf forzaLista AndAlso (nomeFile.ToLower.EndsWith(".dwg") OrElse nomeFile.ToLower.EndsWith(".dxf")) Then
-                g.DrawImage(My.Resources.DWG_MINI, 0, (scy / 2) - (My.Resources.DWG_MINI.Height / 2))
+                g.DrawImage(My.Resources.DWG_MINI, 0, CSng((scy / 2) - (My.Resources.DWG_MINI.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.DWG_MINI.Height + 10
             ElseIf forzaLista AndAlso (nomeFile.ToLower.EndsWith(".jpg") OrElse nomeFile.ToLower.EndsWith(".png") OrElse nomeFile.ToLower.EndsWith(".bmp")) Then
-                g.DrawImage(My.Resources.ico_xml, 0, (scy / 2) - (My.Resources.ico_xml.Height / 2))
+                g.DrawImage(My.Resources.ico_xml, 0, CSng((scy / 2) - (My.Resources.ico_xml.Height / 2)))
                 g.DrawString(IO.Path.GetFileName(nomeFile), TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, 20, scy / 2 - 5)
                 pct.Height = My.Resources.ico_xml.Height + 10
             Else

@@ -1,9 +1,9 @@
 Imports Bralerex.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports WW.Cad.Base
 Imports WW.Math
 
-Namespace Global.Termolog.XCAD2D.D2D.Designer
+Namespace Global.Bralerex.XCAD2D.D2D.Designer
 Partial Public Class Designer2D
     Inherits System.Windows.Forms.UserControl
 
@@ -1663,9 +1663,9 @@ MARTELLA:
                 e.Graphics.TranslateTransform(Misura_xg, Misura_yg)
                 e.Graphics.RotateTransform(Misura_rg)
                 ' ClearType is used only for this label; the hint is restored right after.
-                e.Graphics.TextRenderingHint = Text.TextRenderingHint.ClearTypeGridFit
+                e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 e.Graphics.DrawString(Misura_Testo, New Font("Segoe UI", 12, FontStyle.Bold), New SolidBrush(Color.Black), 0, 0, sf)
-                e.Graphics.TextRenderingHint = Text.TextRenderingHint.SystemDefault
+                e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 e.Graphics.ResetTransform()
                 sf.Dispose()
             End If

@@ -1,5 +1,5 @@
-' Stand-in for WW.Cad.Model.EntityColor: an AutoCAD colour index (ACI), ByLayer/ByBlock, or a true RGB colour.
-Namespace WW.Cad.Model
+' Stand-in for WW.Cad.Model.Entities.EntityColor: an AutoCAD colour index (ACI), ByLayer/ByBlock, or a true RGB colour.
+Namespace WW.Cad.Model.Entities
     Public Class EntityColor
         ''' <summary>0 ByBlock, 1..255 palette, 256 ByLayer; -1 when Rgb holds the colour.</summary>
         Public ReadOnly Property ColorIndex As Short
@@ -16,6 +16,10 @@ Namespace WW.Cad.Model
 
         Public Shared Function CreateFromRgb(r As Byte, g As Byte, b As Byte) As EntityColor
             Return New EntityColor(-1, (CInt(r) << 16) Or (CInt(g) << 8) Or b)
+        End Function
+
+        Public Shared Function CreateFrom(c As System.Drawing.Color) As EntityColor
+            Return CreateFromRgb(c.R, c.G, c.B)
         End Function
 
         Public ReadOnly Property IsByLayer As Boolean

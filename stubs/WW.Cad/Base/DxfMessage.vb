@@ -1,5 +1,5 @@
-' Stand-in for WW.Cad.Model.DxfMessage: a remark found while validating a model.
-Namespace WW.Cad.Model
+' Stand-in for WW.Cad.Base.DxfMessage: a remark found while validating a model.
+Namespace WW.Cad.Base
     Public Class DxfMessage
         Public Property Text As String
 
