@@ -581,14 +581,14 @@ Public Class Common
     ''' </summary>
     Public Shared Sub ReadAttributes(ByVal piNode As XmlNode, ByVal piName As String, ByRef piReturnValue As Boolean, ByVal piInvokeExceptionIfNull As Boolean)
         Try
-            If piNode.Attributes.Item(piName) Is Nothing Then
+            If piNode.Attributes(piName) Is Nothing Then
                 If piInvokeExceptionIfNull Then
                     Throw New Exception("Parameter " & piName & " not found")
                 Else
                     piReturnValue = piReturnValue
                 End If
             Else
-                If piNode.Attributes.Item(piName).Value.ToUpper = Boolean.TrueString.ToUpper Then
+                If piNode.Attributes(piName).Value.ToUpper = Boolean.TrueString.ToUpper Then
                     piReturnValue = True
                 Else
                     piReturnValue = False
@@ -603,14 +603,14 @@ Public Class Common
 
     Public Shared Sub ReadAttributes(ByVal piNode As XmlNode, ByVal piName As String, ByRef piReturnValue As String, ByVal piInvokeExceptionIfNull As Boolean)
         Try
-            If piNode.Attributes.Item(piName) Is Nothing Then
+            If piNode.Attributes(piName) Is Nothing Then
                 If piInvokeExceptionIfNull Then
                     Throw New Exception("Parameter " & piName & " not found")
                 Else
                     piReturnValue = ""
                 End If
             Else
-                piReturnValue = piNode.Attributes.Item(piName).Value
+                piReturnValue = piNode.Attributes(piName).Value
             End If
         Catch ex As Exception
             Throw New Exception("Common.ReadAttributes: " & ex.Message)
@@ -619,7 +619,7 @@ Public Class Common
 
     Public Shared Sub ReadAttributes(ByVal piNode As XmlNode, ByVal piName As String, ByRef piReturnValue As Drawing.Color, ByVal piInvokeExceptionIfNull As Boolean)
         Try
-            If piNode.Attributes.Item(piName) Is Nothing Then
+            If piNode.Attributes(piName) Is Nothing Then
                 If piInvokeExceptionIfNull Then
                     Throw New Exception("Parameter " & piName & " not found")
                 Else
@@ -627,7 +627,7 @@ Public Class Common
                     piReturnValue = Drawing.Color.Black
                 End If
             Else
-                piReturnValue = StringToColor(piNode.Attributes.Item(piName).Value)
+                piReturnValue = StringToColor(piNode.Attributes(piName).Value)
             End If
         Catch ex As Exception
             Throw New Exception("Common.ReadAttributes: " & ex.Message)
@@ -636,7 +636,7 @@ Public Class Common
 
     Public Shared Sub ReadAttributes(ByVal piNode As XmlNode, ByVal piName As String, ByRef piReturnValue As Single, ByVal piInvokeExceptionIfNull As Boolean)
         Try
-            If piNode.Attributes.Item(piName) Is Nothing Then
+            If piNode.Attributes(piName) Is Nothing Then
                 If piInvokeExceptionIfNull Then
                     Throw New Exception("Parameter " & piName & " not found")
                 Else
@@ -645,7 +645,7 @@ Public Class Common
             Else
                 ' CSng parses with the current culture, so the decimal separator in the file has
                 ' to match the machine's settings.
-                piReturnValue = CSng(piNode.Attributes.Item(piName).Value)
+                piReturnValue = CSng(piNode.Attributes(piName).Value)
             End If
         Catch ex As Exception
             Throw New Exception("Common.ReadAttributes: " & ex.Message)
@@ -654,7 +654,7 @@ Public Class Common
 
     Public Shared Sub ReadAttributes(ByVal piNode As XmlNode, ByVal piName As String, ByRef piReturnValue As Integer, ByVal piInvokeExceptionIfNull As Boolean)
         Try
-            If piNode.Attributes.Item(piName) Is Nothing Then
+            If piNode.Attributes(piName) Is Nothing Then
                 If piInvokeExceptionIfNull Then
                     Throw New Exception("Parameter " & piName & " not found")
                 Else
@@ -662,7 +662,7 @@ Public Class Common
                 End If
             Else
                 ' CInt accepts decimal text and rounds half to even, so "2.5" gives 2.
-                piReturnValue = CInt(piNode.Attributes.Item(piName).Value)
+                piReturnValue = CInt(piNode.Attributes(piName).Value)
             End If
         Catch ex As Exception
             Throw New Exception("Common.ReadAttributes: " & ex.Message)
@@ -671,7 +671,7 @@ Public Class Common
 
     Public Shared Sub ReadAttributes(ByVal piNode As XmlNode, ByVal piName As String, ByRef piReturnValue As Byte, ByVal piInvokeExceptionIfNull As Boolean)
         Try
-            If piNode.Attributes.Item(piName) Is Nothing Then
+            If piNode.Attributes(piName) Is Nothing Then
                 If piInvokeExceptionIfNull Then
                     Throw New Exception("Parameter " & piName & " not found")
                 Else
@@ -679,7 +679,7 @@ Public Class Common
                 End If
             Else
                 ' Values outside 0 to 255 throw.
-                piReturnValue = CByte(piNode.Attributes.Item(piName).Value)
+                piReturnValue = CByte(piNode.Attributes(piName).Value)
             End If
         Catch ex As Exception
             Throw New Exception("Common.ReadAttributes: " & ex.Message)
