@@ -15,6 +15,14 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property DisabledBackColor As System.Drawing.Color
         Public Property WatermarkFont As System.Drawing.Font
         Public Property PreventEnterBeep As Boolean
+        Public Property WatermarkImage As System.Drawing.Image
+        ''' <summary>When set, entering the box selects all its text.</summary>
+        Public Property AutoSelectAll As Boolean
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            If AutoSelectAll Then SelectAll()
+        End Sub
 
         ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick, the second ButtonCustom2Click.
         Private Function NewCustomButton(index As Integer) As InputButtonSettings

@@ -18,7 +18,13 @@ Namespace DevComponents.AdvTree
         Public Shadows Event AfterCheck As EventHandler(Of AdvTreeCellEventArgs)
         Public Event Scroll As System.Windows.Forms.ScrollEventHandler
 
-        Public ReadOnly Property Styles As New System.Collections.ObjectModel.Collection(Of DotNetBar.ElementStyle)
+        Public ReadOnly Property Styles As New DotNetBar.ElementStyleCollection
+        Public Property TileSize As System.Drawing.Size
+        Public Property NodeSpacing As Integer
+        Public Property SelectionBox As Boolean
+        Public Property TileGroupLineColor As System.Drawing.Color
+        Public Property GridColumnLines As Boolean
+        Public Property ColumnsVisible As Boolean
         Public ReadOnly Property BackgroundStyle As New DotNetBar.ElementStyle
         Public ReadOnly Property Columns As New ColumnHeaderCollection
         Public Property ColumnStyleNormal As DotNetBar.ElementStyle
@@ -85,7 +91,7 @@ Namespace DevComponents.AdvTree
         Protected Overrides Sub OnAfterCheck(e As System.Windows.Forms.TreeViewEventArgs)
             MyBase.OnAfterCheck(e)
             Dim n = TryCast(e.Node, Node)
-            If n IsNot Nothing Then RaiseEvent AfterCheck(Me, New AdvTreeCellEventArgs(ToAction(e.Action), New Cell(n)))
+            If n IsNot Nothing Then RaiseEvent AfterCheck(Me, New AdvTreeCellEventArgs(ToAction(e.Action), n.Cells(0)))
         End Sub
 
         Private Shared Function ToAction(a As System.Windows.Forms.TreeViewAction) As eTreeAction

@@ -1,13 +1,22 @@
 ' Stand-in for WW.Cad.Model.Entities.DxfPolyline2D: a plane polyline (DXF POLYLINE), open or closed, with bulges.
 Namespace WW.Cad.Model.Entities
     Public Class DxfPolyline2D
-        Inherits DxfEntity
+        Inherits DxfPolylineBase
 
         Public ReadOnly Property Vertices As New DxfVertex2DCollection()
         Public Property Closed As Boolean
         Public Property Elevation As Double
         ''' <summary>The normal of the polyline's plane; (0, 0, -1) when it was drawn seen from below.</summary>
         Public Property ZAxis As WW.Math.Vector3D = WW.Math.Vector3D.ZAxis
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(vertices As IEnumerable(Of DxfVertex2D))
+            For Each v In vertices
+                Me.Vertices.Add(v)
+            Next
+        End Sub
 
         Friend Overrides Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
             c.AddPath(Me, BulgePath(Vertices, Closed, Elevation), Closed)

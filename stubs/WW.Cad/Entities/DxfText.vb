@@ -16,6 +16,10 @@ Namespace WW.Cad.Model.Entities
         End Sub
 
         Public Sub New(text As String, position As WW.Math.Point2D, height As Double)
+            Me.New(text, New WW.Math.Point3D(position.X, position.Y, 0), height)
+        End Sub
+
+        Public Sub New(text As String, position As WW.Math.Point3D, height As Double)
             Me.Text = text
             AlignmentPoint1 = position
             Me.Height = height

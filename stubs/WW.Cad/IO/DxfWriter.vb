@@ -5,6 +5,10 @@ Namespace WW.Cad.IO
         End Sub
 
         Public Shared Sub Write(fileName As String, model As WW.Cad.Model.DxfModel, binary As Boolean)
+            Write(fileName, model)
+        End Sub
+
+        Public Shared Sub Write(fileName As String, model As WW.Cad.Model.DxfModel)
             DwgWriter.Write(fileName, model)
         End Sub
     End Class

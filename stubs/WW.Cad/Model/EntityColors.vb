@@ -4,9 +4,9 @@ Namespace WW.Cad.Model
         Private Sub New()
         End Sub
 
-        Public Shared ReadOnly Black As EntityColor = EntityColor.CreateFromRgb(0, 0, 0)
-        Public Shared ReadOnly Gray As EntityColor = EntityColor.CreateFromRgb(128, 128, 128)
-        Public Shared ReadOnly White As EntityColor = EntityColor.CreateFromRgb(255, 255, 255)
-        Public Shared ReadOnly Red As EntityColor = EntityColor.CreateFromRgb(255, 0, 0)
+        Public Shared ReadOnly Black As Entities.EntityColor = Entities.EntityColor.CreateFromRgb(0, 0, 0)
+        Public Shared ReadOnly Gray As Entities.EntityColor = Entities.EntityColor.CreateFromRgb(128, 128, 128)
+        Public Shared ReadOnly White As Entities.EntityColor = Entities.EntityColor.CreateFromRgb(255, 255, 255)
+        Public Shared ReadOnly Red As Entities.EntityColor = Entities.EntityColor.CreateFromRgb(255, 0, 0)
     End Class
 End Namespace

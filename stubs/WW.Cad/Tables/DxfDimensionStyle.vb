@@ -7,7 +7,7 @@ Namespace WW.Cad.Model.Tables
         Public Property ArrowsTextFit As ArrowsTextFitType = ArrowsTextFitType.BestFit
         Public Property TextAlignment As TextAlignment = TextAlignment.MiddleCenter
         Public Property DecimalPlaces As Short = 4
-        Public Property TextColor As WW.Cad.Model.EntityColor = WW.Cad.Model.Colors.ByBlock
+        Public Property TextColor As WW.Cad.Model.Entities.EntityColor = WW.Cad.Model.Colors.ByBlock
         Public Property TextHeight As Double = 0.18
         Public Property TextStyle As DxfTextStyle
         Public Property TickSize As Double
