@@ -19,6 +19,32 @@ Namespace Syncfusion.Windows.Forms.Chart
         Public ReadOnly Property GridLineType As New ChartLineInfo With {.ForeColor = Color.LightGray}
         Public ReadOnly Property MinorGridLineType As New ChartLineInfo With {.ForeColor = Color.Gainsboro}
         Public Property Range As New MinMaxInfo
+        Public Property TitleColor As Color = Color.Black
+        Public Property TickColor As Color = Color.Gray
+        Public Property LogLabelsDisplayMode As LogLabelsDisplayMode
+        Public Property DesiredIntervals As Integer = 6
+        Public Property TickLabelsDrawingMode As ChartAxisTickLabelDrawingMode = ChartAxisTickLabelDrawingMode.AutomaticMode
+        Public Property IntervalType As ChartDateTimeIntervalType
+        Public Property DateTimeFormat As String = ""
+        Public ReadOnly Property Labels As New List(Of ChartAxisLabel)
+        Public ReadOnly Property StripLines As New List(Of ChartStripLine)
+        Private _rangeType As ChartAxisRangeType
+
+        ''' <summary>Set keeps Range; Auto fits the data again.</summary>
+        Public Property RangeType As ChartAxisRangeType
+            Get
+                Return _rangeType
+            End Get
+            Set(value As ChartAxisRangeType)
+                _rangeType = value
+                If value = ChartAxisRangeType.Auto Then Range.IsSet = False
+            End Set
+        End Property
+
+        Public Sub SetRange(range As MinMaxInfo)
+            Me.Range = New MinMaxInfo(range.Min, range.Max, range.Interval)
+            _rangeType = ChartAxisRangeType.Set
+        End Sub
         Friend IsVertical As Boolean
 
         ''' <summary>A value as the axis measures it: its logarithm on a logarithmic axis.</summary>
@@ -37,7 +63,7 @@ Namespace Syncfusion.Windows.Forms.Chart
             Dim lo = If(ok.Count > 0, ok.Min(), 0.0), hi = If(ok.Count > 0, ok.Max(), 1.0)
             If ValueType <> ChartValueType.Logarithmic Then lo = Math.Min(lo, 0)
             If hi - lo < 0.000000001 Then hi = lo + 1
-            Dim raw = (hi - lo) / 5, mag = Math.Pow(10, Math.Floor(Math.Log10(raw)))
+            Dim raw = (hi - lo) / Math.Max(1, DesiredIntervals - 1), mag = Math.Pow(10, Math.Floor(Math.Log10(raw)))
             Dim stepV = mag * If(raw / mag <= 1, 1, If(raw / mag <= 2, 2, If(raw / mag <= 5, 5, 10)))
             If ValueType = ChartValueType.Logarithmic Then stepV = Math.Max(1, Math.Round(stepV))
             lo = Math.Floor(lo / stepV) * stepV

@@ -1,7 +1,6 @@
 ' Stands in for Syncfusion.Windows.Forms.Chart.ChartSeries: a named list of points with a drawing type and styles.
 Namespace Syncfusion.Windows.Forms.Chart
     Public Class ChartSeries
-        Private ReadOnly pointStyles As New Dictionary(Of Integer, ChartStyleInfo)
         Friend Chart As ChartControl
 
         Public Property Name As String = ""
@@ -23,17 +22,19 @@ Namespace Syncfusion.Windows.Forms.Chart
             Me.Type = type
         End Sub
 
-        ''' <summary>The style of the point at index, made on first use.</summary>
-        Public ReadOnly Property Styles(index As Integer) As ChartStyleInfo
-            Get
-                If Not pointStyles.ContainsKey(index) Then pointStyles(index) = New ChartStyleInfo
-                Return pointStyles(index)
-            End Get
-        End Property
+        Public ReadOnly Property Styles As New ChartStyleInfoIndexer
+        Public ReadOnly Property FancyToolTip As New ChartFancyToolTipInfo
+        Public Property PointsToolTipFormat As String = ""
+        Public Property SeriesToolTipFormat As String = ""
+        Public Property StackingGroup As String = ""
+        Public Property Resolution As Double
+        Public Property EnableStyles As Boolean = True
+        Public Property ExplodedIndex As Integer = -1
+        Public Property Visible As Boolean = True
 
+        ''' <summary>The style a point is drawn with: its own when it has one and styles are on, else the series style.</summary>
         Friend Function PointStyle(index As Integer) As ChartStyleInfo
-            Dim s As ChartStyleInfo = Nothing
-            Return If(pointStyles.TryGetValue(index, s), s, Nothing)
+            Return If(If(EnableStyles, Styles.Find(index), Nothing), Style)
         End Function
 
         Friend Sub Changed()

@@ -1,10 +1,13 @@
-' Stands in for Syncfusion.Windows.Forms.Chart.ChartTitle: the text drawn above the plot.
+' Stands in for Syncfusion.Windows.Forms.Chart.ChartTitle: a text drawn above the plot.
 Namespace Syncfusion.Windows.Forms.Chart
     Public Class ChartTitle
-        Public Property Name As String = ""
-        Public Property Text As String = ""
-        Public Property Visible As Boolean = True
-        Public Property Font As New Font("Tahoma", 10, FontStyle.Bold)
-        Public Property ForeColor As Color = Color.Black
+        Inherits Control
+
+        Public Sub New()
+            Font = New Font("Tahoma", 10, FontStyle.Bold)
+        End Sub
+
+        Public Shadows Property Visible As Boolean = True
+        Public Shadows Property Margin As Integer
     End Class
 End Namespace

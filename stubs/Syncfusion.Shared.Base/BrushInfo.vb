@@ -3,7 +3,14 @@ Namespace Syncfusion.Drawing
     Public Class BrushInfo
         Public ReadOnly Property BackColor As System.Drawing.Color
 
+        Public Sub New()
+        End Sub
+
         Public Sub New(color As System.Drawing.Color)
+            BackColor = color
+        End Sub
+
+        Public Sub New(style As GradientStyle, color As System.Drawing.Color, color2 As System.Drawing.Color)
             BackColor = color
         End Sub
     End Class
