@@ -98,22 +98,22 @@ Public Class CoordinatesCollectorSimple
 
 
     ''' <summary>
-    ''' Declared without Overrides and with a WW.Cad.Model.Color parameter, so this is a separate
+    ''' Declared without Overrides, so this is a separate
     ''' method from the base class path callback. It runs only when called directly.
     ''' </summary>
-    Public Sub CreatePath(ByVal entity As WW.Cad.Model.Entities.DxfEntity, ByVal drawContext As WW.Cad.Drawing.DrawContext.Wireframe, ByVal color As WW.Cad.Model.Color, ByVal forText As Boolean, ByVal polylines As System.Collections.Generic.IList(Of WW.Math.Geometry.Polyline4D), ByVal fill As Boolean)
+    Public Sub CreatePath(ByVal entity As WW.Cad.Model.Entities.DxfEntity, ByVal drawContext As WW.Cad.Drawing.DrawContext.Wireframe, ByVal color As System.Drawing.Color, ByVal forText As Boolean, ByVal polylines As System.Collections.Generic.IList(Of WW.Math.Geometry.Polyline4D), ByVal fill As Boolean)
 
-        Dim colore As WW.Cad.Model.Color
+        Dim colore As System.Drawing.Color
         colore = color
 
         WritePolylines(polylines, fill, colore, entity.Layer.Name)
 
     End Sub
 
-    Public Sub CreatePathAsOne(ByVal entity As WW.Cad.Model.Entities.DxfEntity, ByVal drawContext As WW.Cad.Drawing.DrawContext.Wireframe, ByVal color As WW.Cad.Model.Color, ByVal forText As Boolean, ByVal polylines As System.Collections.Generic.IList(Of WW.Math.Geometry.Polyline4D), ByVal fill As Boolean)
+    Public Sub CreatePathAsOne(ByVal entity As WW.Cad.Model.Entities.DxfEntity, ByVal drawContext As WW.Cad.Drawing.DrawContext.Wireframe, ByVal color As System.Drawing.Color, ByVal forText As Boolean, ByVal polylines As System.Collections.Generic.IList(Of WW.Math.Geometry.Polyline4D), ByVal fill As Boolean)
         'modifica del 05-11-2020
 
-        Dim colore As WW.Cad.Model.Color
+        Dim colore As System.Drawing.Color
         colore = color
 
         ' A text counts only through its alignment point.
@@ -142,7 +142,7 @@ Public Class CoordinatesCollectorSimple
     ''' Every vertex is checked, so a closed polyline needs no extra step because its closing edge
     ''' adds no new point. On Error Resume Next skips any failing statement and keeps collecting.
     ''' </summary>
-    Public Sub WritePolylines(ByVal polylines As IList(Of Polyline4D), ByVal fill As Boolean, ByVal colore As WW.Cad.Model.Color, ByVal layer As String)
+    Public Sub WritePolylines(ByVal polylines As IList(Of Polyline4D), ByVal fill As Boolean, ByVal colore As System.Drawing.Color, ByVal layer As String)
 On Error Resume Next
         Dim j As Integer
         Dim t As Polyline4D
