@@ -10,6 +10,14 @@ Namespace Syncfusion.Windows.Forms.Grid
             Next
         End Sub
 
+        ' A style named as one already there takes its place.
+        Public Sub AddRange(styles As GridBaseStyle())
+            For Each s In styles
+                If Contains(s.Name) Then Remove(s.Name)
+                Add(s)
+            Next
+        End Sub
+
         Protected Overrides Function GetKeyForItem(item As GridBaseStyle) As String
             Return item.Name
         End Function

@@ -9,5 +9,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         DashDotDot
         Medium
         MediumRunDashes
+        Dot
+        Custom
+        FlatTrack
     End Enum
 End Namespace

@@ -8,5 +8,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         DblClickOnCell = 4
         PositionCaret = 8
         SelectAll = 16
+        ClickOnCellText = 32
     End Enum
 End Namespace

@@ -1,9 +1,12 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridCellInfo: one cell of a grid with its position and style.
 Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridCellInfo
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Col As Integer
-        Public ReadOnly Property StyleInfo As GridStyleInfo
+        Public Property Row As Integer
+        Public Property Col As Integer
+        Public Property StyleInfo As New GridStyleInfo
+
+        Public Sub New()
+        End Sub
 
         Public Sub New(row As Integer, col As Integer, style As GridStyleInfo)
             Me.Row = row

@@ -84,13 +84,150 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property VScrollPixel As Boolean
         Public Property NumberedColHeaders As Boolean
         Public Property NumberedRowHeaders As Boolean
+        Public ReadOnly Property Cols As New GridColsInfo(Model)
+        Public ReadOnly Property ColWidthEntries As New GridColWidthCollection(Model.ColWidths)
+        Public ReadOnly Property RowHeightEntries As New GridRowHeightCollection(Model.RowHeights)
+        Public ReadOnly Property CellModels As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        Public Property SerializeCellsBehavior As GridSerializeCellsBehavior
+        Public Property ShowCurrentCellBorderBehavior As GridShowCurrentCellBorder
+        Public Property ResizeRowsBehavior As GridResizeCellsBehavior
+        Public Property AccelerateScrolling As Syncfusion.Windows.Forms.AccelerateScrollingBehavior
+        Public Property ColorStyles As Syncfusion.Windows.Forms.ColorStyles
+        Public Property GridOfficeScrollBars As Syncfusion.Windows.Forms.OfficeScrollBars
+        Public Property Office2016ScrollBarsColorScheme As Syncfusion.Windows.Forms.ScrollBarOffice2016ColorScheme
+        Public Property Office2016ScrollBars As Boolean
+        Public Property SmartSizeBox As Boolean
+        Public Property UseRightToLeftCompatibleTextBox As Boolean
+        Public Property OptimizeInsertRemoveCells As Boolean
+        Public Property AccessibilityEnabled As Boolean
+        Public Property SmoothMouseWheelScrolling As Boolean
+        Public Property ThemeName As String = ""
+        Public Property HScrollIncrement As Integer
+        Private _vScroll As GridScrollbarMode
+        Private _hScroll As GridScrollbarMode
+        Private _allowSelection As GridSelectionFlags = GridSelectionFlags.Any
+
+        ' A bar Disabled is not shown; the others are.
         Public Property VScrollBehavior As GridScrollbarMode
+            Get
+                Return _vScroll
+            End Get
+            Set(value As GridScrollbarMode)
+                _vScroll = value
+                ShowScrollBars()
+            End Set
+        End Property
+
+        Public Property HScrollBehavior As GridScrollbarMode
+            Get
+                Return _hScroll
+            End Get
+            Set(value As GridScrollbarMode)
+                _hScroll = value
+                ShowScrollBars()
+            End Set
+        End Property
+
+        Private Sub ShowScrollBars()
+            Dim v = _vScroll <> GridScrollbarMode.Disabled, h = _hScroll <> GridScrollbarMode.Disabled
+            ScrollBars = If(v AndAlso h, System.Windows.Forms.ScrollBars.Both, If(v, System.Windows.Forms.ScrollBars.Vertical, If(h, System.Windows.Forms.ScrollBars.Horizontal, System.Windows.Forms.ScrollBars.None)))
+        End Sub
+
+        ' With None the user selects nothing; without Multiple (or Any) one cell at a time.
+        Public Property AllowSelection As GridSelectionFlags
+            Get
+                Return _allowSelection
+            End Get
+            Set(value As GridSelectionFlags)
+                _allowSelection = value
+                MultiSelect = value = GridSelectionFlags.Any OrElse (value And GridSelectionFlags.Multiple) <> 0
+                If value = GridSelectionFlags.None Then ClearSelection()
+            End Set
+        End Property
+
+        Public Property DefaultRowHeight As Integer
+            Get
+                Return Model.RowHeights.DefaultSize
+            End Get
+            Set(value As Integer)
+                Model.RowHeights.DefaultSize = value
+                ShowModel()
+            End Set
+        End Property
+
+        Public Property DefaultColWidth As Integer
+            Get
+                Return Model.ColWidths.DefaultSize
+            End Get
+            Set(value As Integer)
+                Model.ColWidths.DefaultSize = value
+                ShowModel()
+            End Set
+        End Property
+
+        Public Property GridLineColor As System.Drawing.Color
+            Get
+                Return Model.Properties.GridLineColor
+            End Get
+            Set(value As System.Drawing.Color)
+                Model.Properties.GridLineColor = value
+                GridColor = value
+            End Set
+        End Property
+
+        Public ReadOnly Property GridBounds As System.Drawing.Rectangle
+            Get
+                Return DisplayRectangle
+            End Get
+        End Property
+
+        Public ReadOnly Property HScrollBar As System.Windows.Forms.ScrollBar
+            Get
+                Return HorizontalScrollBar
+            End Get
+        End Property
+
+        Public Function GetRowHidden(row As Integer) As Boolean
+            Return Model.HideRows(row)
+        End Function
+
+        Public Sub UpdateScrollBars()
+            PerformLayout()
+        End Sub
+
+        ' The cell under a point of the control; False (and -1, -1) off the cells.
+        Public Function PointToRowCol(pt As System.Drawing.Point, ByRef rowIndex As Integer, ByRef colIndex As Integer) As Boolean
+            Dim h = HitTest(pt.X, pt.Y)
+            rowIndex = h.RowIndex + 1 : colIndex = h.ColumnIndex + 1
+            If h.RowIndex < 0 OrElse h.ColumnIndex < 0 Then rowIndex = -1 : colIndex = -1 : Return False
+            Return True
+        End Function
+
+        ' Writes the values of a table (rows by columns, a DataTable or a 2-D array) into the cells of the range.
+        Public Sub PopulateValues(range As GridRangeInfo, data As Object)
+            Dim t = TryCast(data, DataTable)
+            Dim a = TryCast(data, Array)
+            For r As Integer = range.Top To Math.Min(range.Bottom, Model.RowCount)
+                For c As Integer = range.Left To Math.Min(range.Right, Model.ColCount)
+                    Dim i = r - range.Top, j = c - range.Left
+                    If t IsNot Nothing AndAlso i < t.Rows.Count AndAlso j < t.Columns.Count Then
+                        Model(r, c).CellValue = t.Rows(i)(j)
+                    ElseIf a IsNot Nothing AndAlso a.Rank = 2 AndAlso i <= a.GetUpperBound(0) AndAlso j <= a.GetUpperBound(1) Then
+                        Model(r, c).CellValue = a.GetValue(i, j)
+                    End If
+                Next
+            Next
+            ShowModel()
+        End Sub
         Private updating As Integer
 
-        Public Shadows ReadOnly Property VScroll As Boolean
+        Public Shadows Property VScroll As Boolean
             Get
                 Return VerticalScrollBar.Visible
             End Get
+            Set(value As Boolean)
+                VScrollBehavior = If(value, GridScrollbarMode.Automatic, GridScrollbarMode.Disabled)
+            End Set
         End Property
 
         Public Sub SetRowHeight(first As Integer, last As Integer, height As Integer)
@@ -118,11 +255,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             updating -= 1
             If updating = 0 Then ShowModel()
         End Sub
-        Public ReadOnly Property GridCells As IEnumerable(Of GridCellInfo)
-            Get
-                Return Model.GetCells()
-            End Get
-        End Property
+        Public ReadOnly Property GridCells As New GridCellInfoCollection(Model)
         Public Property ActiveGridView As GridControl
         Public Property ActivateCurrentCellBehavior As GridCellActivateAction
         Public Property AllowDragSelectedCols As Boolean
@@ -167,6 +300,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Public Sub New()
+            Model.CurrentCell.Grid = Me
             VirtualMode = True
             AllowUserToAddRows = False
             AddHandler Model.Changed, Sub() ShowModel()

@@ -11,5 +11,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         OleDropTarget = 32
         ExcelLikeSelection = 64
         All = 127
+        DragColumnHeader = 128
     End Enum
 End Namespace

@@ -3,6 +3,40 @@ Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridCurrentCell
         Public Property RowIndex As Integer
         Public Property ColIndex As Integer
+        Friend Property Grid As GridControl
+
+        Public ReadOnly Property Renderer As GridTextBoxCellRenderer
+            Get
+                Return New GridTextBoxCellRenderer(Grid, Me)
+            End Get
+        End Property
+
+        Public ReadOnly Property IsEditing As Boolean
+            Get
+                Return Grid IsNot Nothing AndAlso Grid.IsCurrentCellInEditMode
+            End Get
+        End Property
+
+        Public Sub BeginEdit()
+            If Grid IsNot Nothing Then Grid.BeginEdit(True)
+        End Sub
+
+        Public Function EndEdit() As Boolean
+            Return Grid Is Nothing OrElse Grid.EndEdit()
+        End Function
+
+        Public Function Activate(rowIndex As Integer, colIndex As Integer) As Boolean
+            Return MoveTo(rowIndex, colIndex)
+        End Function
+
+        Public Sub SetPositionNoActivate(rowIndex As Integer, colIndex As Integer)
+            Me.RowIndex = rowIndex
+            Me.ColIndex = colIndex
+        End Sub
+
+        Public Function MoveTo(rowIndex As Integer, colIndex As Integer, options As GridSetCurrentCellOptions) As Boolean
+            Return MoveTo(rowIndex, colIndex)
+        End Function
 
         Public ReadOnly Property RangeInfo As GridRangeInfo
             Get

@@ -6,5 +6,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Right
         Up
         Down
+        Top
+        Bottom
+        Horizontal
     End Enum
 End Namespace

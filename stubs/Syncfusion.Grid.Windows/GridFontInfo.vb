@@ -6,6 +6,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property Bold As Boolean
         Public Property Italic As Boolean
         Public Property Underline As Boolean
+        Public Property Strikeout As Boolean
+        Public Property Unit As System.Drawing.GraphicsUnit = System.Drawing.GraphicsUnit.Point
 
         Public Sub New()
         End Sub
@@ -24,7 +26,8 @@ Namespace Syncfusion.Windows.Forms.Grid
                 If Bold Then st = st Or System.Drawing.FontStyle.Bold
                 If Italic Then st = st Or System.Drawing.FontStyle.Italic
                 If Underline Then st = st Or System.Drawing.FontStyle.Underline
-                Return New System.Drawing.Font(If(Facename, System.Drawing.SystemFonts.DefaultFont.Name), If(Size > 0, Size, 8.25F), st)
+                If Strikeout Then st = st Or System.Drawing.FontStyle.Strikeout
+                Return New System.Drawing.Font(If(Facename, System.Drawing.SystemFonts.DefaultFont.Name), If(Size > 0, Size, 8.25F), st, Unit)
             End Get
         End Property
     End Class

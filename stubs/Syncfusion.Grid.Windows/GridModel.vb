@@ -93,6 +93,29 @@ Namespace Syncfusion.Windows.Forms.Grid
             RowCount = Math.Max(0, _rowCount + shift)
         End Sub
 
+        ' Moves the columns from 'first' on by 'shift' (right when positive); the columns moved over are dropped.
+        Friend Sub MoveCols(first As Integer, shift As Integer)
+            Dim moved As New Dictionary(Of Long, GridStyleInfo)
+            For Each kv In _cells
+                Dim c As Integer = CInt(kv.Key And &HFFFFFFFFL)
+                If c >= first Then
+                    c += shift
+                ElseIf shift < 0 AndAlso c >= first + shift Then
+                    Continue For
+                End If
+                moved((kv.Key >> 32) << 32 Or CUInt(c)) = kv.Value
+            Next
+            _cells.Clear()
+            For Each kv In moved
+                _cells(kv.Key) = kv.Value
+            Next
+            ColCount = Math.Max(0, _colCount + shift)
+        End Sub
+
+        Friend Sub SetCell(row As Integer, col As Integer, style As GridStyleInfo)
+            _cells(CLng(row) << 32 Or CUInt(col)) = style
+        End Sub
+
         ' The cell at (row, col); a cell never set reads as empty and is kept once read.
         Default Public ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get

@@ -3,6 +3,10 @@ Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridModelCoveredRanges
         Public ReadOnly Property Ranges As New GridRangeInfoList
 
+        Public Sub Clear()
+            Ranges.Clear()
+        End Sub
+
         Public Sub Add(range As GridRangeInfo)
             Ranges.Add(range)
         End Sub

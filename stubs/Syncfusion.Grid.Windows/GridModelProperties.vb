@@ -10,5 +10,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property PrintFrame As Boolean = True
         Public Property PrintHorzLines As Boolean = True
         Public Property PrintVertLines As Boolean = True
+        Public Property ForceImmediateRepaint As Boolean = True
+        Public Property MarkColHeader As Boolean = True
+        Public Property MarkRowHeader As Boolean = True
     End Class
 End Namespace

@@ -25,6 +25,15 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return New GridRangeInfo(GridRangeInfoType.Rows, rowIndex, 0, rowIndex, Integer.MaxValue)
         End Function
 
+        Public Shared Function Cols(first As Integer, last As Integer) As GridRangeInfo
+            Return New GridRangeInfo(GridRangeInfoType.Cols, 0, first, Integer.MaxValue, last)
+        End Function
+
+        Public Sub GetFirstCell(ByRef rowIndex As Integer, ByRef colIndex As Integer)
+            rowIndex = Top
+            colIndex = Left
+        End Sub
+
         Public Shared Function Table() As GridRangeInfo
             Return New GridRangeInfo(GridRangeInfoType.Table, 0, 0, Integer.MaxValue, Integer.MaxValue)
         End Function

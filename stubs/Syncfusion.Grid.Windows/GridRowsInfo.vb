@@ -9,6 +9,11 @@ Namespace Syncfusion.Windows.Forms.Grid
             Me.model = model
         End Sub
 
+        ' Rows up to last stay in view while the rest scroll.
+        Public Sub FreezeRange(first As Integer, last As Integer)
+            FrozenCount = last
+        End Sub
+
         ' Removes the rows first to last; the rows below move up.
         Public Sub RemoveRange(first As Integer, last As Integer)
             model.MoveRows(last + 1, first - last - 1)

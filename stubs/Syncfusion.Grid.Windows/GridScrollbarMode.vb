@@ -2,5 +2,8 @@
 Namespace Syncfusion.Windows.Forms.Grid
     Public Enum GridScrollbarMode
         Automatic
+        Disabled
+        Enabled
+        ShowAlways
     End Enum
 End Namespace

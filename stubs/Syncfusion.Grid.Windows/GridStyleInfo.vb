@@ -20,6 +20,21 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property ImageList As System.Windows.Forms.ImageList
         Public Property ImageIndex As Integer = -1
         Public Property ImageSizeMode As GridImageSizeMode
+        Public Property BaseStyle As String = ""
+        Public Property CellTipText As String = ""
+        Public Property Format As String = ""
+        Public ReadOnly Property ValidateValue As New GridCellValidateValueInfo
+        Public ReadOnly Property TextMargins As New GridMarginsInfo
+        Public ReadOnly Property CurrencyEdit As New GridCurrencyEditInfo
+        Public Property AutoSize As Boolean
+        Public Property BackgroundImage As System.Drawing.Image
+        Public Property BackgroundImageMode As GridBackgroundImageMode
+        Public Property WrapText As Boolean = True
+        Public Property DropDownStyle As GridDropDownStyle
+        Public Property ShowButtons As GridShowButtons
+        Public Property CheckBoxOptions As GridCheckBoxCellInfo
+        Public Property StrictValueType As Boolean
+        Public Property Enabled As Boolean = True
 
         ' The cell's value: its text.
         Public Property CellValue As Object

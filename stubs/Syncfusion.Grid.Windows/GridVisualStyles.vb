@@ -1,5 +1,5 @@
-' Stand-in for Syncfusion.Windows.Forms.Grid.GridVisualStyles: the look of the whole grid.
-Namespace Syncfusion.Windows.Forms.Grid
+' Stand-in for Syncfusion.Windows.Forms.GridVisualStyles: the look of the whole grid.
+Namespace Syncfusion.Windows.Forms
     Public Enum GridVisualStyles
         SystemTheme
         Office2007Blue
@@ -8,5 +8,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         Office2016Colorful
         Office2016DarkGray
         Office2016Black
+        Office2007Silver
+        Office2007Black
+        Office2010Blue
+        Office2010Black
+        Office2010Silver
     End Enum
 End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior: how the designer keeps a grid's cells.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridSerializeCellsBehavior
+        None
+        IncludeCurrentCellOnly
+        DoNotSerializeCells
+        SerializeIntoCode
+        SerializeAsRangeStylesIntoCode
+    End Enum
+End Namespace

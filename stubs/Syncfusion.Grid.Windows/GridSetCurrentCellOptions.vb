@@ -1,0 +1,9 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions: how the current cell is moved.
+Namespace Syncfusion.Windows.Forms.Grid
+    <Flags>
+    Public Enum GridSetCurrentCellOptions
+        None = 0
+        SetFocus = 1
+        ScrollInView = 2
+    End Enum
+End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder: how the current cell's border shows.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Enum GridShowCurrentCellBorder
+        None
+        HideAlways
+        ShowAlways
+        WhenGridActive
+        GrayWhenLostFocus
+    End Enum
+End Namespace

@@ -1,0 +1,33 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridTextBoxCellRenderer: the editor of a grid's current cell: its text box and text.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridTextBoxCellRenderer
+        Private ReadOnly grid As GridControl
+        Private ReadOnly cell As GridCurrentCell
+
+        Public Sub New(grid As GridControl, cell As GridCurrentCell)
+            Me.grid = grid
+            Me.cell = cell
+        End Sub
+
+        ' The editing text box; a cell not being edited gets a detached one.
+        Public ReadOnly Property TextBox As System.Windows.Forms.TextBox
+            Get
+                Dim t = If(grid Is Nothing, Nothing, TryCast(grid.EditingControl, System.Windows.Forms.TextBox))
+                Return If(t, New System.Windows.Forms.TextBox With {.Text = ControlText})
+            End Get
+        End Property
+
+        ' The text in the editor while editing, else the cell's text.
+        Public Property ControlText As String
+            Get
+                Dim t = If(grid Is Nothing, Nothing, TryCast(grid.EditingControl, System.Windows.Forms.TextBox))
+                If t IsNot Nothing Then Return t.Text
+                Return If(grid Is Nothing, "", grid.Model(cell.RowIndex, cell.ColIndex).Text)
+            End Get
+            Set(value As String)
+                Dim t = If(grid Is Nothing, Nothing, TryCast(grid.EditingControl, System.Windows.Forms.TextBox))
+                If t IsNot Nothing Then t.Text = value Else If grid IsNot Nothing Then grid.Model(cell.RowIndex, cell.ColIndex).Text = value
+            End Set
+        End Property
+    End Class
+End Namespace

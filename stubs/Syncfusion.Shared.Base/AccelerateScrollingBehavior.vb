@@ -1,0 +1,9 @@
+' Stand-in for Syncfusion.Windows.Forms.AccelerateScrollingBehavior: which scroll bars speed up while held.
+Namespace Syncfusion.Windows.Forms
+    Public Enum AccelerateScrollingBehavior
+        None
+        Vertical
+        Horizontal
+        Both
+    End Enum
+End Namespace
