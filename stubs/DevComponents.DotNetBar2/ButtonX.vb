@@ -26,6 +26,20 @@ Namespace DevComponents.DotNetBar
         Public Event CheckedChanged As EventHandler
 
         ''' <summary>A checked button shows pressed (flat, highlighted).</summary>
+        Public Property FocusOnLeftMouseButtonDown As Boolean = True
+        Private _shape As RoundRectangleShapeDescriptor
+
+        ' The button takes the shape's outline as its region.
+        Public Property Shape As RoundRectangleShapeDescriptor
+            Get
+                Return _shape
+            End Get
+            Set(value As RoundRectangleShapeDescriptor)
+                _shape = value
+                Region = If(value Is Nothing, Nothing, New System.Drawing.Region(value.GetShape(New System.Drawing.Rectangle(0, 0, Width, Height))))
+            End Set
+        End Property
+
         Public Property Checked As Boolean
             Get
                 Return _checked

@@ -35,6 +35,26 @@ Namespace DevComponents.DotNetBar.Controls
             End Set
         End Property
 
+        Public Property CheckValue As Object
+            Get
+                Return If(Checked, CheckValueChecked, CheckValueUnchecked)
+            End Get
+            Set(value As Object)
+                Checked = Object.Equals(value, CheckValueChecked) OrElse (TypeOf value Is String AndAlso String.Equals(CStr(value), CStr(CheckValueChecked), StringComparison.OrdinalIgnoreCase))
+            End Set
+        End Property
+        Public Property CheckValueChecked As Object = "Y"
+        Public Property CheckValueUnchecked As Object = "N"
+
+        Public Property TextColor As System.Drawing.Color
+            Get
+                Return ForeColor
+            End Get
+            Set(value As System.Drawing.Color)
+                ForeColor = value
+            End Set
+        End Property
+
         Public Property TextVisible As Boolean
             Get
                 Return _textVisible

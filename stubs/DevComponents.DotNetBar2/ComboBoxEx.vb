@@ -27,6 +27,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property WatermarkBehavior As eWatermarkBehavior
         Public Property WatermarkFont As System.Drawing.Font
+        Public Property WatermarkText As String = ""
 
         ' Owner-drawn like the original: each item is drawn as its text.
         Protected Overrides Sub OnDrawItem(e As System.Windows.Forms.DrawItemEventArgs)

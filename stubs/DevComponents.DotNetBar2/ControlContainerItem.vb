@@ -6,5 +6,6 @@ Namespace DevComponents.DotNetBar
         Public Property Control As System.Windows.Forms.Control
         Public Property MenuVisibility As eMenuVisibility
         Public Property AllowItemResize As Boolean = True
+        Public Property Stretch As Boolean
     End Class
 End Namespace

@@ -32,5 +32,11 @@ Namespace DevComponents.DotNetBar
         Public Property BorderColor As System.Drawing.Color
         Public Property BackColorGradientAngle As Integer
         Public Property TextColorSchemePart As eColorSchemePart
+        Public Property TextTrimming As eStyleTextTrimming
+        Public Property BorderWidth As Integer
+        Public Property BackgroundImage As System.Drawing.Image
+        Public Property BackgroundImagePosition As eStyleBackgroundImage
+        Public Property MarginTop As Integer
+        Public Property MarginBottom As Integer
     End Class
 End Namespace

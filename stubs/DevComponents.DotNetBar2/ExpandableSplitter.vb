@@ -9,6 +9,10 @@ Namespace DevComponents.DotNetBar
         Public Property Style As eSplitterStyle
         Public Property HotBackColor As System.Drawing.Color
         Public Property HotBackColorSchemePart As eColorSchemePart
+        Public Property HotBackColor2 As System.Drawing.Color
+        Public Property HotBackColor2SchemePart As eColorSchemePart
+        Public Property BackColor2 As System.Drawing.Color
+        Public Property BackColor2SchemePart As eColorSchemePart
         Public Property BackColorSchemePart As eColorSchemePart
         Public Property GripLightColor As System.Drawing.Color
         Public Property GripLightColorSchemePart As eColorSchemePart

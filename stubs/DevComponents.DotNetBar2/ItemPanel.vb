@@ -10,6 +10,33 @@ Namespace DevComponents.DotNetBar
         Public Property ItemSpacing As Integer
         Public Property LicenseKey As String
 
+        Public Property FitButtonsToContainerWidth As Boolean
+        Public Property Style As eDotNetBarStyle
+
+        Public Property LayoutOrientation As eOrientation
+            Get
+                Return If(FlowDirection = System.Windows.Forms.FlowDirection.TopDown, eOrientation.Vertical, eOrientation.Horizontal)
+            End Get
+            Set(value As eOrientation)
+                FlowDirection = If(value = eOrientation.Vertical, System.Windows.Forms.FlowDirection.TopDown, System.Windows.Forms.FlowDirection.LeftToRight)
+                WrapContents = value <> eOrientation.Vertical
+            End Set
+        End Property
+
+        Public ReadOnly Property VScrollBar As System.Windows.Forms.VScrollProperties
+            Get
+                Return VerticalScroll
+            End Get
+        End Property
+
+        Public Sub BeginUpdate()
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndUpdate()
+            ResumeLayout(True)
+        End Sub
+
         Public Property MultiLine As Boolean
             Get
                 Return WrapContents

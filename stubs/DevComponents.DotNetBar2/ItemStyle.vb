@@ -14,5 +14,9 @@ Namespace DevComponents.DotNetBar
         Public Property BorderSide As eBorderSide
         Public Property GradientAngle As Integer
         Public Property Font As System.Drawing.Font
+        Public Property MarginTop As Integer
+        Public Property MarginBottom As Integer
+        Public Property MarginLeft As Integer
+        Public Property MarginRight As Integer
     End Class
 End Namespace

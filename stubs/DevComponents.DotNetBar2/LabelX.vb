@@ -15,6 +15,27 @@ Namespace DevComponents.DotNetBar
             Dim m = System.Text.RegularExpressions.Regex.Match(If(Text, ""), "<a(?:\s+href=[""']?([^""'>]*)[""']?)?[^>]*>(.*?)</a>", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             If m.Success Then RaiseEvent MarkupLinkClick(Me, New MarkupLinkClickEventArgs(m.Groups(2).Value, m.Groups(1).Value))
         End Sub
+        Public Property SingleLineColor As System.Drawing.Color
+        Public Property Style As eDotNetBarStyle
+
+        Public Property FontBold As Boolean
+            Get
+                Return Font.Bold
+            End Get
+            Set(value As Boolean)
+                Font = New System.Drawing.Font(Font, If(value, Font.Style Or System.Drawing.FontStyle.Bold, Font.Style And Not System.Drawing.FontStyle.Bold))
+            End Set
+        End Property
+
+        Public Sub BeginUpdate()
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndUpdate()
+            ResumeLayout()
+            Invalidate()
+        End Sub
+
         Public Property WordWrap As Boolean
 
         Private _textAlignment As System.Drawing.StringAlignment

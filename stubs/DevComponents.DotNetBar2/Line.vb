@@ -4,12 +4,13 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits System.Windows.Forms.Control
 
         Public Property Thickness As Integer = 1
+        Public Property VerticalLine As Boolean
         Public Property LineAlignment As System.Drawing.StringAlignment = System.Drawing.StringAlignment.Center
 
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             Using p As New System.Drawing.Pen(ForeColor, Thickness)
-                If Width >= Height Then
+                If Not VerticalLine Then
                     e.Graphics.DrawLine(p, 0, Height \ 2, Width, Height \ 2)
                 Else
                     e.Graphics.DrawLine(p, Width \ 2, 0, Width \ 2, Height)

@@ -5,5 +5,6 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public ReadOnly Property Border As New ElementStyle
         Public Property DisabledBackColor As System.Drawing.Color
+        Public Property FocusCuesEnabled As Boolean
     End Class
 End Namespace

@@ -24,6 +24,15 @@ Namespace DevComponents.DotNetBar.Controls
             End Set
         End Property
 
+        Public Property ProgressType As eProgressItemType
+            Get
+                Return If(MyBase.Style = System.Windows.Forms.ProgressBarStyle.Marquee, eProgressItemType.Marquee, eProgressItemType.Standard)
+            End Get
+            Set(value As eProgressItemType)
+                MyBase.Style = If(value = eProgressItemType.Marquee, System.Windows.Forms.ProgressBarStyle.Marquee, System.Windows.Forms.ProgressBarStyle.Blocks)
+            End Set
+        End Property
+
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             e.Graphics.Clear(BackColor)
             Dim span As Integer = Maximum - Minimum

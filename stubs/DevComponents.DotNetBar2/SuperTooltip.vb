@@ -17,6 +17,8 @@ Namespace DevComponents.DotNetBar
         Public Property CheckOnScreenPosition As Boolean
         Public Property CheckTooltipPosition As Boolean
         Public Property AntiAlias As Boolean
+        Public Property TooltipDuration As Integer
+        Public Property MaximumWidth As Integer
 
         Public Sub SetSuperTooltip(owner As Object, info As SuperTooltipInfo)
             infos(owner) = info

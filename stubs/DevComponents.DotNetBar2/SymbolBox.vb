@@ -6,6 +6,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property BackgroundStyle As New ElementStyle
         Public Property SymbolSet As eSymbolSet
 
+        Public Property SymbolSize As Single
         Public Property SymbolColor As System.Drawing.Color
             Get
                 Return ForeColor

@@ -18,6 +18,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkImage As System.Drawing.Image
         ''' <summary>When set, entering the box selects all its text.</summary>
         Public Property AutoSelectAll As Boolean
+        Public Property WatermarkEnabled As Boolean = True
 
         Protected Overrides Sub OnEnter(e As EventArgs)
             MyBase.OnEnter(e)

@@ -10,5 +10,7 @@ Namespace DevComponents.DotNetBar
         Magenta
         MagentaWithBackground
         Office2007WithBackground
+        Lime
+        Brown
     End Enum
 End Namespace

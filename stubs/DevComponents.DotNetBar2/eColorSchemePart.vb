@@ -9,5 +9,11 @@ Namespace DevComponents.DotNetBar
         ExpandGradientBackgrounds
         ItemBorderShadow
         ItemText
+        PanelBackground
+        BarBackground2
+        ItemPressedBackground
+        ItemPressedBackground2
+        ItemHotBackground
+        ItemHotBackground2
     End Enum
 End Namespace

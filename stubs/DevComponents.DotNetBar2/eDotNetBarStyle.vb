@@ -13,5 +13,8 @@ Namespace DevComponents.DotNetBar
         Office2013
         OfficeMobile2014
         Windows10
+        VisualStudio2012Light
+        VS2008
+        VS2010
     End Enum
 End Namespace

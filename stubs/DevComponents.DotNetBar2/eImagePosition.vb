@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         Left
         Right
         Top
+        Bottom
     End Enum
 End Namespace

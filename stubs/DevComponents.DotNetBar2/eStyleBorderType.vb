@@ -3,5 +3,6 @@ Namespace DevComponents.DotNetBar
     Public Enum eStyleBorderType
         Solid
         None
+        [Double]
     End Enum
 End Namespace

@@ -7,5 +7,6 @@ Namespace DevComponents.DotNetBar
         Gray
         Blue
         Office2003
+        Lemon
     End Enum
 End Namespace

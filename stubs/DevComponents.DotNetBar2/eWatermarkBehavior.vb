@@ -3,5 +3,8 @@ Namespace DevComponents.DotNetBar
     Public Enum eWatermarkBehavior
         HideOnFocus
         HideNonEmpty
+        HideNonFocus
+        HideNonFocused
+        HideNonMatchingText
     End Enum
 End Namespace

@@ -36,9 +36,67 @@ Namespace DevComponents.AdvTree
         Public Property ExpandButtonType As eExpandButtonType
         Public Property ExpandBackColor As System.Drawing.Color
         Public Property LicenseKey As String
+        Public Property View As eView
+        Public Property MultiSelect As Boolean
+        Public Property ExpandWidth As Integer
+        Public Property ExpandButtonSize As System.Drawing.Size
+        Public Property AllowExternalDrop As Boolean = True
+        Public Property DragDropNodeCopyEnabled As Boolean = True
+        Public Property MultiNodeDragDropAllowed As Boolean = True
+        Public Property PaintDragDropInsertMarker As Boolean = True
+        Public Property SelectionBoxStyle As eSelectionStyle
+        Public Property CellHorizontalSpacing As Integer
+        Public Property AllowUserToResizeColumns As Boolean = True
+        Public Property AllowUserToReorderColumns As Boolean = True
+
+        Public Property DragDropEnabled As Boolean
+            Get
+                Return AllowDrop
+            End Get
+            Set(value As Boolean)
+                AllowDrop = value
+            End Set
+        End Property
+
+        Public Property CellEdit As Boolean
+            Get
+                Return LabelEdit
+            End Get
+            Set(value As Boolean)
+                LabelEdit = value
+            End Set
+        End Property
+
+        ' The tree selects one node at a time: the selected one, if any.
+        Public ReadOnly Property SelectedNodes As List(Of Node)
+            Get
+                Return If(SelectedNode Is Nothing, New List(Of Node), New List(Of Node) From {SelectedNode})
+            End Get
+        End Property
+
+        ' The checked nodes of every level, in tree order.
+        Public ReadOnly Property CheckedNodes As List(Of Node)
+            Get
+                Return AllNodes(_nodes).Where(Function(n) n.Checked).ToList()
+            End Get
+        End Property
+
+        Private Shared Function AllNodes(c As NodeCollection) As IEnumerable(Of Node)
+            Return c.Cast(Of Node)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+        End Function
+
+        ' Searches every level for the first node with the given text.
+        Public Function FindNodeByText(text As String) As Node
+            Return AllNodes(_nodes).FirstOrDefault(Function(n) n.Text = text)
+        End Function
+
+        Public Sub ClearAndDisposeAllNodes()
+            _nodes.Clear()
+        End Sub
 
         Public Sub New()
             _nodes = New NodeCollection(MyBase.Nodes, Nothing)
+            Columns.Tree = Me
         End Sub
 
         Public Shadows ReadOnly Property Nodes As NodeCollection

@@ -5,9 +5,37 @@ Namespace DevComponents.AdvTree
         Public Property StyleNormal As DotNetBar.ElementStyle
         Public Property HostedItem As DotNetBar.BaseItem
         Public Property Checked As Boolean
+        Public Property Tooltip As String
+        Public Property ShowToolTips As Boolean = True
+        Public Property Tag As Object
+        Public Property ImageAlignment As eCellPartAlignment
+        Public ReadOnly Property Images As New CellImages
+        Public Property Parent As Node
+
+        Public Sub New()
+            Me.New("")
+        End Sub
 
         Public Sub New(text As String)
             Me.Text = text
         End Sub
+
+        Public Sub New(text As String, style As DotNetBar.ElementStyle)
+            Me.Text = text
+            StyleNormal = style
+        End Sub
+
+        ' The cell's area in the tree: its node's row, under its column.
+        Public ReadOnly Property Bounds As System.Drawing.Rectangle
+            Get
+                If Parent Is Nothing Then Return System.Drawing.Rectangle.Empty
+                Dim r = Parent.Bounds
+                Dim t = Parent.TreeControl
+                Dim i = Parent.Cells.IndexOf(Me)
+                If t Is Nothing OrElse i >= t.Columns.Count Then Return r
+                Dim h = t.Columns(i).Bounds
+                Return New System.Drawing.Rectangle(h.Left, r.Top, h.Width, r.Height)
+            End Get
+        End Property
     End Class
 End Namespace

@@ -5,5 +5,24 @@ Namespace DevComponents.AdvTree
         Public Property Text As String
         Public Property Width As New ColumnWidth
         Public Property StretchToFill As Boolean
+        Public Property Tooltip As String
+        Public Property CellsBackColor As System.Drawing.Color
+        Public Property ImageAlignment As eColumnImageAlignment
+        Public Property StyleNormal As String = ""
+        Public Property AdvTree As AdvTree
+
+        ' The header's area: right of the columns before it, as wide as its width.
+        Public ReadOnly Property Bounds As System.Drawing.Rectangle
+            Get
+                Dim x = 0
+                If AdvTree IsNot Nothing Then
+                    For Each c In AdvTree.Columns
+                        If c Is Me Then Exit For
+                        x += c.Width.Absolute
+                    Next
+                End If
+                Return New System.Drawing.Rectangle(x, 0, Width.Absolute, If(AdvTree Is Nothing, 20, AdvTree.ItemHeight))
+            End Get
+        End Property
     End Class
 End Namespace

@@ -2,5 +2,6 @@
 Namespace DevComponents.AdvTree
     Public Class ColumnWidth
         Public Property Absolute As Integer
+        Public Property AutoSize As Boolean
     End Class
 End Namespace

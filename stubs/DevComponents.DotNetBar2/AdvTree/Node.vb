@@ -49,13 +49,60 @@ Namespace DevComponents.AdvTree
         End Property
 
         ' The node's cells: the first is the node's own text, the others its columns.
-        Public ReadOnly Property Cells As List(Of Cell)
+        Public ReadOnly Property Cells As CellCollection
             Get
-                If _cells Is Nothing Then _cells = New List(Of Cell) From {New Cell(Text)}
+                If _cells Is Nothing Then
+                    _cells = New CellCollection(Me)
+                    _cells.Add(New Cell(Text))
+                End If
                 Return _cells
             End Get
         End Property
-        Private _cells As List(Of Cell)
+        Private _cells As CellCollection
+        Public Property ImageExpanded As System.Drawing.Image
+        Public Property DragDropEnabled As Boolean = True
+        Public Property FullRowBackground As Boolean
+        Public Property Selectable As Boolean = True
+        Public Property CheckBoxStyle As DotNetBar.eCheckBoxStyle
+        Private _checkBoxVisible As Boolean
+        Private _hiddenFrom As System.Windows.Forms.TreeNodeCollection
+        Private _hiddenAt As Integer
+
+        ' A tree shows check boxes once one of its nodes asks for one.
+        Public Property CheckBoxVisible As Boolean
+            Get
+                Return _checkBoxVisible
+            End Get
+            Set(value As Boolean)
+                _checkBoxVisible = value
+                If value AndAlso TreeView IsNot Nothing Then TreeView.CheckBoxes = True
+            End Set
+        End Property
+
+        ' A hidden node leaves its parent's list and comes back at the same place when shown.
+        Public Property Visible As Boolean
+            Get
+                Return _hiddenFrom Is Nothing
+            End Get
+            Set(value As Boolean)
+                If Not value AndAlso _hiddenFrom Is Nothing AndAlso TreeView IsNot Nothing Then
+                    _hiddenFrom = If(Parent Is Nothing, TreeView.Nodes, Parent.Nodes)
+                    _hiddenAt = Index
+                    Remove()
+                ElseIf value AndAlso _hiddenFrom IsNot Nothing Then
+                    _hiddenFrom.Insert(Math.Min(_hiddenAt, _hiddenFrom.Count), Me)
+                    _hiddenFrom = Nothing
+                End If
+            End Set
+        End Property
+
+        Public Function Copy() As Node
+            Return DirectCast(Clone(), Node)
+        End Function
+
+        Public Overloads Sub Expand(action As eTreeAction)
+            Expand()
+        End Sub
 
         Public ReadOnly Property TreeControl As AdvTree
             Get

@@ -32,6 +32,14 @@ Namespace DevComponents.AdvTree
             _inner.AddRange(nodes)
         End Sub
 
+        Public Sub Remove(n As Node)
+            _inner.Remove(n)
+        End Sub
+
+        Public Sub Insert(index As Integer, n As Node)
+            _inner.Insert(index, n)
+        End Sub
+
         Public Sub Clear()
             _inner.Clear()
         End Sub

@@ -2,5 +2,8 @@
 Namespace DevComponents.AdvTree
     Public Enum eExpandButtonType
         Triangle
+        Rectangle
+        Ellipse
+        Glyph
     End Enum
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.Controls.CircularProgress: a control drawing its progress (Value of 0..100) as a ring; while running it turns.
+' Stand-in for DevComponents.DotNetBar.Controls.CircularProgress: a control drawing its progress (Value of 0..Maximum) as a ring; while running it turns.
 Namespace DevComponents.DotNetBar.Controls
     Public Class CircularProgress
         Inherits System.Windows.Forms.Control
@@ -22,6 +22,8 @@ Namespace DevComponents.DotNetBar.Controls
                                    End Sub
         End Sub
 
+        Public Property Maximum As Integer = 100
+        Public Property FocusCuesEnabled As Boolean
         Public Property AnimationSpeed As Integer
             Get
                 Return timer.Interval
@@ -36,7 +38,7 @@ Namespace DevComponents.DotNetBar.Controls
                 Return _value
             End Get
             Set(value As Integer)
-                _value = Math.Max(0, Math.Min(100, value))
+                _value = Math.Max(0, Math.Min(Maximum, value))
                 Invalidate()
             End Set
         End Property
@@ -61,7 +63,7 @@ Namespace DevComponents.DotNetBar.Controls
                 If _running Then
                     e.Graphics.DrawArc(p, r, angle, 90)
                 ElseIf _value > 0 Then
-                    e.Graphics.DrawArc(p, r, -90, 360 * _value \ 100)
+                    e.Graphics.DrawArc(p, r, -90, 360 * _value \ Math.Max(1, Maximum))
                 End If
             End Using
         End Sub

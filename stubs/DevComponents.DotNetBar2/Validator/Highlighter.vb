@@ -9,6 +9,7 @@ Namespace DevComponents.DotNetBar.Validator
         Public Property CustomHighlightColors As System.Drawing.Color()
         Public Property LicenseKey As String
 
+        Public Property FocusHighlightColor As eHighlightColor
         Public Property ContainerControl As System.Windows.Forms.Control
             Get
                 Return _container

@@ -4,5 +4,8 @@ Namespace DevComponents.DotNetBar.Validator
         None
         Green
         Custom
+        Red
+        Orange
+        Blue
     End Enum
 End Namespace

@@ -1,0 +1,22 @@
+' Stand-in for DevComponents.DotNetBar.RoundRectangleShapeDescriptor: a rounded rectangle outline for a button.
+Namespace DevComponents.DotNetBar
+    Public Class RoundRectangleShapeDescriptor
+        Public Property CornerSize As Integer
+
+        Public Sub New(cornerSize As Integer)
+            Me.CornerSize = cornerSize
+        End Sub
+
+        ' The outline of a rectangle with corners rounded by CornerSize.
+        Public Function GetShape(r As System.Drawing.Rectangle) As System.Drawing.Drawing2D.GraphicsPath
+            Dim p As New System.Drawing.Drawing2D.GraphicsPath
+            Dim d = Math.Max(1, Math.Min(CornerSize * 2, Math.Min(r.Width, r.Height)))
+            p.AddArc(r.Left, r.Top, d, d, 180, 90)
+            p.AddArc(r.Right - d, r.Top, d, d, 270, 90)
+            p.AddArc(r.Right - d, r.Bottom - d, d, d, 0, 90)
+            p.AddArc(r.Left, r.Bottom - d, d, d, 90, 90)
+            p.CloseFigure()
+            Return p
+        End Function
+    End Class
+End Namespace

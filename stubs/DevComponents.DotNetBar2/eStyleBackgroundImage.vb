@@ -1,0 +1,12 @@
+' Stand-in for DevComponents.DotNetBar.eStyleBackgroundImage: where a style's background image sits.
+Namespace DevComponents.DotNetBar
+    Public Enum eStyleBackgroundImage
+        Stretch
+        Center
+        Tile
+        TopLeft
+        TopRight
+        BottomLeft
+        BottomRight
+    End Enum
+End Namespace
