@@ -808,6 +808,8 @@ Namespace Controlli
                     result = Math.Round(valore, _NumberFormatInfo.NumberDecimalDigits)
                 Case Controlli.TipoArrotondamento.Matematico
                     result = ArrotondaMath(valore, _NumberFormatInfo.NumberDecimalDigits)
+                Case Controlli.TipoArrotondamento.Nessuno
+                    result = valore
             End Select
             ' A rounding type not listed above leaves result at its default, so the value becomes
             ' 0.

@@ -707,6 +707,8 @@ Public Class LogicalTextBoxEx
 
             Case TipoArrotondamento.Matematico
                 valoreArrotondato = ArrotondaMath(valore, _NumberFormatInfo.NumberDecimalDigits)
+            Case TipoArrotondamento.Nessuno
+                valoreArrotondato = valore
 
             Case Else
                 valoreArrotondato = 0

@@ -9,6 +9,18 @@ Namespace Controlli
         Nessuno
         Decimale
         Generale
+        ' Names part 008 uses: NumeroStandardItaliano is Normale ("1.234,50"); the two without thousands separator are Decimale.
+        NumeroStandardItaliano = Normale
+        SenzaSeparatoreMigliaia = Decimale
+        Numero_senza_separatore_migliaia = Decimale
+        Valuta = Generale + 1
+        NonCambiare
+        Intero
+        Numerico
+        Numerico_NoNeg
+        Testo
+        Stringa
+        SoloPositivo
     End Enum
 
 End Namespace

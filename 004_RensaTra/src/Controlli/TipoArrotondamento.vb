@@ -10,6 +10,18 @@ Namespace Controlli
         Euro
         Matematico
         FORMATO_AZIENDA
+        ' Names part 008 uses: PerDifetto is Difetto; the four 'no rounding' names keep the value as it is.
+        PerDifetto = Difetto
+        Nessuno = FORMATO_AZIENDA + 1
+        NoArrot = Nessuno
+        SENZA_ARROTONDAMENTO = Nessuno
+        NonArrotondare = Nessuno
+        ArrotondaNella2Decimale
+        ARR_2_DEC = ArrotondaNella2Decimale
+        Standard
+        Stretto
+        ZeroDecimali
+        Decimale
     End Enum
 
 End Namespace

@@ -14,6 +14,22 @@ Namespace Controlli
         Testo
         FORMATO_AZIENDA
         NUMERICO_DECIMALI
+        ' Names part 008 uses: InputTestuale and Testuale are Testo; the others take any text, as AlfaNumerico.
+        InputTestuale = Testo
+        Testuale = Testo
+        Standard = NUMERICO_DECIMALI + 1
+        Tutti
+        Libero
+        Normale
+        TestoLibero
+        Fonetico
+        Codice
+        Maiuscolo
+        TestoNonMultiRiga
+        Freeform
+        Generico
+        TestoMultiriga
+        Intero
     End Enum
 
 End Namespace
