@@ -4,12 +4,40 @@ Namespace Syncfusion.Windows.Forms.Tools
         Inherits System.ComponentModel.Component
 
         Private _window As System.Windows.Forms.Form
+        Private ReadOnly tips As New Dictionary(Of System.Windows.Forms.Control, ToolTipInfo)
+
+        Public Enum FadingType
+            ControlDefault
+            System
+            Disabled
+        End Enum
+
+        Public Enum SuperToolTipStyle
+            [Default]
+            Office2007Style
+            VS2008
+            Office2016Style
+        End Enum
+
+        Public Property ToolTipDuration As Integer
+        Public Property UseFading As FadingType
+        Public Property Style As SuperToolTipStyle
+        Public Property MetroColor As System.Drawing.Color
+
+        ' The control shows the info while the mouse rests on it.
+        Public Sub SetToolTip(control As System.Windows.Forms.Control, info As ToolTipInfo)
+            If Not tips.ContainsKey(control) Then
+                AddHandler control.MouseHover, Sub() If tips.ContainsKey(control) AndAlso tips(control) IsNot Nothing Then Show(tips(control), System.Windows.Forms.Cursor.Position + New System.Drawing.Size(12, 16))
+                AddHandler control.MouseLeave, Sub() Hide()
+            End If
+            tips(control) = info
+        End Sub
 
         Public Sub Show(info As ToolTipInfo, position As System.Drawing.Point)
             Hide()
             _window = New System.Windows.Forms.Form With {.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None, .ShowInTaskbar = False, .TopMost = True,
                 .StartPosition = System.Windows.Forms.FormStartPosition.Manual, .Location = position, .AutoSize = True, .BackColor = System.Drawing.SystemColors.Info}
-            Dim lbl As New System.Windows.Forms.Label With {.AutoSize = True, .Text = (info.Header.Text & vbCrLf & info.Body.Text).Trim()}
+            Dim lbl As New System.Windows.Forms.Label With {.AutoSize = True, .Text = (info.Header.Text & vbCrLf & info.Body.Text & vbCrLf & info.Footer.Text).Trim()}
             _window.Controls.Add(lbl)
             _window.Show()
         End Sub

@@ -17,6 +17,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property BeforeTouchSize As System.Drawing.Size
         Public Property BorderStyle As System.Windows.Forms.BorderStyle
         Public Property BorderWidth As Integer
+        Public Property BorderVisible As Boolean
+        Public Property FixedSingleBorderColor As System.Drawing.Color
         Public Property CloseButtonForeColor As System.Drawing.Color
         Public Property CloseButtonHoverForeColor As System.Drawing.Color
         Public Property CloseButtonPressedForeColor As System.Drawing.Color

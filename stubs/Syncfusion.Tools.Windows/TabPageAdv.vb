@@ -6,6 +6,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private _tabVisible As Boolean = True
 
         Public Property Image As System.Drawing.Image
+        Public Property TabBackColor As System.Drawing.Color
         Public Property ImageSize As System.Drawing.Size
         Public Property ShowCloseButton As Boolean = True
         Public Property ToolTipText As String

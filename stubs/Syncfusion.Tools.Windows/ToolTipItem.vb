@@ -3,6 +3,7 @@ Namespace Syncfusion.Windows.Forms.Tools
     Public Class ToolTipItem
         Public Property Text As String = ""
         Public Property Font As System.Drawing.Font
+        Public Property Size As System.Drawing.Size
         Public Property Image As System.Drawing.Image
         Public Property ImageAlign As System.Drawing.ContentAlignment
         Public Property TextImageRelation As ToolTipTextImageRelation

@@ -7,5 +7,9 @@ Namespace TXTextControl
         MSWordTXFormFields = 4
         All = 7
         MergeField = MSWord
+        MSWordWriter = MSWord
+        UseFieldCodes = 8
+        UnprotectedField = 16
+        UnprocessedDOCFormat = 32
     End Enum
 End Namespace

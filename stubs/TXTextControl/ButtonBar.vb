@@ -4,6 +4,7 @@ Namespace TXTextControl
         Inherits System.Windows.Forms.ToolStrip
 
         Private _tc As TextControl
+        Public Shadows Property BorderStyle As ButtonBarBorderStyle
 
         Public Sub New()
             MyBase.New(New System.Windows.Forms.ToolStripItem() {})

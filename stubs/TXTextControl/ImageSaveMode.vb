@@ -5,5 +5,6 @@ Namespace TXTextControl
         SaveAsData = 1
         SaveAsFileReference = 2
         RenderSpecialFormats = 3
+        RtfWmf = 4
     End Enum
 End Namespace

@@ -5,6 +5,7 @@ Namespace TXTextControl
 
         Private ReadOnly label As New System.Windows.Forms.ToolStripStatusLabel()
         Private _tc As TextControl
+        Public Property BorderStyle As StatusBarBorderStyle
 
         Public Sub New()
             Items.Add(label)

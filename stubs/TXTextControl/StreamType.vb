@@ -11,6 +11,9 @@ Namespace TXTextControl
         XMLFormat = 2048
         CSSFormat = 4096
         InternalFormat = 8192
+        InternalUnicodeFormat = InternalFormat
+        CascadingStyleSheet = CSSFormat
+        OOXMLFormat = WordprocessingML
         All = HTMLFormat Or RichTextFormat Or PlainText Or MSWord Or WordprocessingML Or XMLFormat
     End Enum
 End Namespace

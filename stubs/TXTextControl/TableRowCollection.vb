@@ -7,6 +7,27 @@ Namespace TXTextControl
             table = t
         End Sub
 
+        ' Adds count empty rows before or after the row holding the input position (the last row when it is outside the table).
+        Public Function Add(position As TableAddPosition, count As Integer) As Boolean
+            Dim g = table.Grid()
+            Dim tc = table.Owner
+            Dim row = table.Owner.TextRange(table.Start, tc.SelectionStart - table.Start).Count(Function(c) c = ChrW(10))
+            If tc.SelectionStart < table.Start OrElse tc.SelectionStart > table.Start + table.Length Then row = g.Count - 1
+            If position = TableAddPosition.After Then row += 1
+            Dim p = table.Start
+            For r = 0 To row - 1
+                p += String.Join(vbTab, g(r)).Length + 1
+            Next
+            Dim line = New String(ChrW(9), System.Math.Max(0, g(0).Length - 1))
+            Dim rows = String.Concat(Enumerable.Repeat(line & vbLf, count))
+            If row >= g.Count Then
+                tc.ReplaceRange(p - 1, 0, vbLf & rows.Substring(0, rows.Length - 1), grow:=table)
+            Else
+                tc.ReplaceRange(p, 0, rows, grow:=table)
+            End If
+            Return True
+        End Function
+
         Public ReadOnly Property Count As Integer
             Get
                 Return table.Grid().Count

@@ -44,6 +44,28 @@ Namespace TXTextControl
         Public ReadOnly Property TextChars As TextCharCollection
         Public ReadOnly Property DisplayColors As New DisplayColors()
         Public Property PageMargins As New PageMargins()
+        Public Property ViewMode As ViewMode
+        Public Property UserNames As String()
+
+        ' The caret as a position; setting it moves the caret there with nothing selected.
+        Public Property InputPosition As InputPosition
+            Get
+                Return New InputPosition(SelectionStart)
+            End Get
+            Set(value As InputPosition)
+                MyBase.Select(System.Math.Max(0, System.Math.Min(value.TextPosition, TextLength)), 0)
+                RaiseEvent InputPositionChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Property EditMode As EditMode
+            Get
+                Return If(MyBase.ReadOnly, EditMode.ReadOnly, EditMode.Edit)
+            End Get
+            Set(value As EditMode)
+                MyBase.ReadOnly = value <> EditMode.Edit
+            End Set
+        End Property
         Public Property DocumentTargetMarkers As Boolean
         Public Property ButtonBar As ButtonBar
         Public Property RulerBar As RulerBar

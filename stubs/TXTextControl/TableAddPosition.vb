@@ -1,0 +1,7 @@
+' Stand-in for TXTextControl.TableAddPosition: where new rows go: before or after the row at the input position.
+Namespace TXTextControl
+    Public Enum TableAddPosition
+        Before
+        After
+    End Enum
+End Namespace

@@ -1,0 +1,9 @@
+' Stand-in for TXTextControl.ViewMode: how the document is shown.
+Namespace TXTextControl
+    Public Enum ViewMode
+        Normal
+        PageView
+        SimpleControl
+        FloatingText
+    End Enum
+End Namespace
