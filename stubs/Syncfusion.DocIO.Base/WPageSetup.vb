@@ -2,6 +2,7 @@
 Namespace Syncfusion.DocIO.DLS
     Public Class WPageSetup
         Public Property PageStartingNumber As Integer = 1
+        Public Property Margins As New Paddings()
         Public Property RestartPageNumbering As Boolean
         Public Property PageNumberStyle As PageNumberStyle
         ''' <summary>The rest of the section's page properties as read from a .docx (size, margins), written back unchanged.</summary>

@@ -17,6 +17,12 @@ Namespace Syncfusion.DocIO.DLS
         ''' <summary>The paragraph style's name ("Normal" when none).</summary>
         Public Property StyleName As String = "Normal"
 
+        Public ReadOnly Property OwnerTextBody As WTextBody
+            Get
+                Return TryCast(Owner, WTextBody)
+            End Get
+        End Property
+
         Public Overrides ReadOnly Property EntityType As EntityType
             Get
                 Return EntityType.Paragraph

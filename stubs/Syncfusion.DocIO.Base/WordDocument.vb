@@ -63,6 +63,64 @@ Namespace Syncfusion.DocIO.DLS
             If Sections.Count = 0 Then AddSection()
         End Sub
 
+        ' Txt reads and writes plain paragraphs; the others go through .docx.
+        Public Sub Open(fileName As String, formatType As Syncfusion.DocIO.FormatType)
+            If formatType = Syncfusion.DocIO.FormatType.Txt OrElse (formatType = Syncfusion.DocIO.FormatType.Automatic AndAlso fileName.EndsWith(".txt", StringComparison.OrdinalIgnoreCase)) Then
+                Sections.Clear()
+                Dim s = AddSection()
+                For Each line In System.IO.File.ReadAllLines(fileName)
+                    s.AddParagraph().AppendText(line)
+                Next
+            Else
+                Sections.Clear()
+                Using fs = System.IO.File.OpenRead(fileName)
+                    DocxFormat.Load(Me, fs)
+                End Using
+                If Sections.Count = 0 Then AddSection()
+            End If
+        End Sub
+
+        Public Sub Save(fileName As String, formatType As Syncfusion.DocIO.FormatType)
+            If formatType = Syncfusion.DocIO.FormatType.Txt Then
+                System.IO.File.WriteAllText(fileName, GetText())
+            Else
+                Using fs = System.IO.File.Create(fileName)
+                    DocxFormat.Save(Me, fs)
+                End Using
+            End If
+        End Sub
+
+        ' Replaces every match of given in the text runs of the body paragraphs (tables too); returns how many.
+        Public Function Replace(given As String, replacement As String, caseSensitive As Boolean, wholeWord As Boolean) As Integer
+            Dim pattern = System.Text.RegularExpressions.Regex.Escape(given)
+            If wholeWord Then pattern = "\b" & pattern & "\b"
+            Dim rx As New System.Text.RegularExpressions.Regex(pattern, If(caseSensitive, System.Text.RegularExpressions.RegexOptions.None, System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+            Dim n = 0
+            For Each s In Sections
+                n += ReplaceIn(s.Body, rx, replacement)
+            Next
+            Return n
+        End Function
+
+        Private Shared Function ReplaceIn(body As WTextBody, rx As System.Text.RegularExpressions.Regex, replacement As String) As Integer
+            Dim n = 0
+            For Each e In body.ChildEntities
+                If TypeOf e Is WParagraph Then
+                    For Each t In CType(e, WParagraph).Items.OfType(Of WTextRange)()
+                        n += rx.Matches(t.Text).Count
+                        t.Text = rx.Replace(t.Text, replacement.Replace("$", "$$"))
+                    Next
+                ElseIf TypeOf e Is WTable Then
+                    For Each r In CType(e, WTable).Rows
+                        For Each c In r.Cells
+                            n += ReplaceIn(c, rx, replacement)
+                        Next
+                    Next
+                End If
+            Next
+            Return n
+        End Function
+
         Public Sub Save(fileName As String)
             If System.IO.Path.GetExtension(fileName).ToLowerInvariant() = ".txt" Then
                 System.IO.File.WriteAllText(fileName, GetText())

@@ -2,6 +2,7 @@
 Namespace Syncfusion.XlsIO
     Public Interface IWorkbook
         ReadOnly Property Worksheets As IWorksheets
+        Property ActiveSheetIndex As Integer
         Sub Save()
         Sub SaveAs(fileName As String)
         Sub Close()

@@ -5,6 +5,7 @@ Namespace Syncfusion.XlsIO
         ReadOnly Property Item(row As Integer, column As Integer) As IRange
         ReadOnly Property Pictures As IPictures
         Property Name As String
+        Sub AutofitColumn(column As Integer)
         Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer
     End Interface
 End Namespace

@@ -25,6 +25,17 @@ Namespace Syncfusion.XlsIO
 
         Public ReadOnly Property Worksheets As IWorksheets Implements IWorkbook.Worksheets
 
+        ' The sheet (0-based) shown when the file is opened.
+        Public Property ActiveSheetIndex As Integer Implements IWorkbook.ActiveSheetIndex
+            Get
+                Return Book.ActiveSheetIndex
+            End Get
+            Set(value As Integer)
+                Book.SetActiveSheet(value)
+                Book.SetSelectedTab(value)
+            End Set
+        End Property
+
         Public Sub Save() Implements IWorkbook.Save
             Using fs = System.IO.File.Create(path)
                 Book.Write(fs)

@@ -11,6 +11,11 @@ Namespace Syncfusion.XlsIO
             Sheet = s
         End Sub
 
+        ' Column (1-based) as wide as its widest cell.
+        Public Sub AutofitColumn(column As Integer) Implements IWorksheet.AutofitColumn
+            Sheet.AutoSizeColumn(column - 1)
+        End Sub
+
         Public Property Name As String Implements IWorksheet.Name
             Get
                 Return Sheet.SheetName

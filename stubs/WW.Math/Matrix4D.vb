@@ -27,6 +27,151 @@ Namespace WW.Math
             End Get
         End Property
 
+        ' The elements one by one (row, column).
+        Public Property M00 As Double
+            Get
+                Return M(0, 0)
+            End Get
+            Set(value As Double)
+                M(0, 0) = value
+            End Set
+        End Property
+
+        Public Property M01 As Double
+            Get
+                Return M(0, 1)
+            End Get
+            Set(value As Double)
+                M(0, 1) = value
+            End Set
+        End Property
+
+        Public Property M02 As Double
+            Get
+                Return M(0, 2)
+            End Get
+            Set(value As Double)
+                M(0, 2) = value
+            End Set
+        End Property
+
+        Public Property M03 As Double
+            Get
+                Return M(0, 3)
+            End Get
+            Set(value As Double)
+                M(0, 3) = value
+            End Set
+        End Property
+
+        Public Property M10 As Double
+            Get
+                Return M(1, 0)
+            End Get
+            Set(value As Double)
+                M(1, 0) = value
+            End Set
+        End Property
+
+        Public Property M11 As Double
+            Get
+                Return M(1, 1)
+            End Get
+            Set(value As Double)
+                M(1, 1) = value
+            End Set
+        End Property
+
+        Public Property M12 As Double
+            Get
+                Return M(1, 2)
+            End Get
+            Set(value As Double)
+                M(1, 2) = value
+            End Set
+        End Property
+
+        Public Property M13 As Double
+            Get
+                Return M(1, 3)
+            End Get
+            Set(value As Double)
+                M(1, 3) = value
+            End Set
+        End Property
+
+        Public Property M20 As Double
+            Get
+                Return M(2, 0)
+            End Get
+            Set(value As Double)
+                M(2, 0) = value
+            End Set
+        End Property
+
+        Public Property M21 As Double
+            Get
+                Return M(2, 1)
+            End Get
+            Set(value As Double)
+                M(2, 1) = value
+            End Set
+        End Property
+
+        Public Property M22 As Double
+            Get
+                Return M(2, 2)
+            End Get
+            Set(value As Double)
+                M(2, 2) = value
+            End Set
+        End Property
+
+        Public Property M23 As Double
+            Get
+                Return M(2, 3)
+            End Get
+            Set(value As Double)
+                M(2, 3) = value
+            End Set
+        End Property
+
+        Public Property M30 As Double
+            Get
+                Return M(3, 0)
+            End Get
+            Set(value As Double)
+                M(3, 0) = value
+            End Set
+        End Property
+
+        Public Property M31 As Double
+            Get
+                Return M(3, 1)
+            End Get
+            Set(value As Double)
+                M(3, 1) = value
+            End Set
+        End Property
+
+        Public Property M32 As Double
+            Get
+                Return M(3, 2)
+            End Get
+            Set(value As Double)
+                M(3, 2) = value
+            End Set
+        End Property
+
+        Public Property M33 As Double
+            Get
+                Return M(3, 3)
+            End Get
+            Set(value As Double)
+                M(3, 3) = value
+            End Set
+        End Property
+
         Public Shared Operator *(a As Matrix4D, b As Matrix4D) As Matrix4D
             Dim r(3, 3) As Double
             For i = 0 To 3

@@ -32,6 +32,10 @@ Namespace WW.Math
             Return v
         End Function
 
+        Public Shared Function Add(a As Vector2D, b As Vector2D) As Vector2D
+            Return New Vector2D(a.X + b.X, a.Y + b.Y)
+        End Function
+
         Public Shared Function DotProduct(a As Vector2D, b As Vector2D) As Double
             Return a.X * b.X + a.Y * b.Y
         End Function

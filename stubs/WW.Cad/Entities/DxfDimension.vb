@@ -7,6 +7,8 @@ Namespace WW.Cad.Model.Entities
         Inherits DxfEntity
 
         Public Property DimensionStyle As WW.Cad.Model.Tables.DxfDimensionStyle
+        ''' <summary>A text written in place of the measured value (empty: the measured value).</summary>
+        Public Property Text As String = ""
 
         Protected Sub New(style As WW.Cad.Model.Tables.DxfDimensionStyle)
             DimensionStyle = style
@@ -29,7 +31,7 @@ Namespace WW.Cad.Model.Entities
             If ang > System.Math.PI / 2 + 0.000001 OrElse ang <= -System.Math.PI / 2 + 0.000001 Then ang += System.Math.PI : normal = -normal
             Dim above = st IsNot Nothing AndAlso st.TextAboveDimensionLine
             Dim p = If(above, New Point3D(mid.X + normal.X * h * 0.5, mid.Y + normal.Y * h * 0.5, mid.Z), mid)
-            c.AddText(Me, GetMeasurementText(), p, h, ang * 180 / System.Math.PI, 1, If(above, 1, 2))
+            c.AddText(Me, If(String.IsNullOrEmpty(Text), GetMeasurementText(), Text), p, h, ang * 180 / System.Math.PI, 1, If(above, 1, 2))
         End Sub
 
         ''' <summary>A tick (slash) or a filled-looking arrow at p pointing along direction.</summary>

@@ -2,6 +2,7 @@
 Namespace WW.Cad.Model.Tables
     Public Class DxfDimensionStyle
         Public Property Name As String = "Standard"
+        Public Property TextOutsideExtensions As Boolean
         Public Property LinearUnitFormat As LinearUnitFormat = LinearUnitFormat.Decimal
         Public Property AngularUnit As AngularUnit = AngularUnit.DecimalDegrees
         Public Property ArrowsTextFit As ArrowsTextFitType = ArrowsTextFitType.BestFit

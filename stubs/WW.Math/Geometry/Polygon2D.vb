@@ -72,6 +72,10 @@ Namespace WW.Math.Geometry
         ''' Moves every side outwards by distance (inwards when negative), for a counter-clockwise outline,
         ''' in place; each corner goes to where its two moved sides meet, so the point count is kept.
         ''' </summary>
+        Public Sub Outset(distance As Double)
+            Outset(Me, distance)
+        End Sub
+
         Public Shared Sub Outset(polygon As Polygon2D, distance As Double)
             Dim n = polygon.Count
             If n < 3 Then Return

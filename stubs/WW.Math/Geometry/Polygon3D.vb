@@ -23,6 +23,11 @@ Namespace WW.Math.Geometry
         End Function
 
         ''' <summary>The plane of the outline (unit normal, through its first point); Nothing when it has no area.</summary>
+        ' The outline through the transform, its X and Y kept.
+        Public Function GetProjection2D(m As WW.Math.Matrix4D) As Polygon2D
+            Return New Polygon2D(Me.Select(Function(p) New WW.Math.Point2D(m(0, 0) * p.X + m(0, 1) * p.Y + m(0, 2) * p.Z + m(0, 3), m(1, 0) * p.X + m(1, 1) * p.Y + m(1, 2) * p.Z + m(1, 3))))
+        End Function
+
         Public Function GetPlane() As Plane3D?
             Dim n = GetAreaNormal()
             If Count < 3 OrElse n.GetLength() < 0.000000000001 Then Return Nothing

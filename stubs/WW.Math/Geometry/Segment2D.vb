@@ -17,6 +17,14 @@ Namespace WW.Math.Geometry
             Return [End] - Start
         End Function
 
+        ' How far along the segment's direction (from Start, in length units) the point's foot lies.
+        Public Function GetProjection(p As WW.Math.Point2D) As Double
+            Dim d = GetDelta()
+            Dim l = d.GetLength()
+            If l = 0 Then Return 0
+            Return ((p.X - Start.X) * d.X + (p.Y - Start.Y) * d.Y) / l
+        End Function
+
         Public Function GetLength() As Double
             Return GetDelta().GetLength()
         End Function
