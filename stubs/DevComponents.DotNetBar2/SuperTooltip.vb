@@ -39,7 +39,14 @@ Namespace DevComponents.DotNetBar
             If info Is Nothing OrElse c Is Nothing Then Return
             Dim e As New SuperTooltipEventArgs With {.Source = owner, .TooltipInfo = info, .Location = c.PointToScreen(New System.Drawing.Point(0, c.Height))}
             RaiseEvent BeforeTooltipDisplay(Me, e)
-            If Not e.Cancel Then tip.Show(info.ToString(), c, c.PointToClient(e.Location))
+            If Not e.Cancel Then tip.Show(info.ToString(), c, c.PointToClient(e.Location)) : shownOn = c
+        End Sub
+
+        Private shownOn As System.Windows.Forms.Control
+
+        Public Sub HideTooltip()
+            If shownOn IsNot Nothing Then tip.Hide(shownOn)
+            shownOn = Nothing
         End Sub
     End Class
 End Namespace

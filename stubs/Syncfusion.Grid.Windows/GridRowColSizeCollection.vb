@@ -23,6 +23,16 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return If(sizes.TryGetValue(index, s), s, DefaultSize)
         End Function
 
+        Public Sub SetSize(index As Integer, size As Integer)
+            sizes(index) = size
+        End Sub
+
+        Public Sub SetRange(first As Integer, last As Integer, size As Integer)
+            For i As Integer = first To last
+                sizes(i) = size
+            Next
+        End Sub
+
         Public Sub ResetRange()
             sizes.Clear()
         End Sub
@@ -32,7 +42,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             ResizeToFit(range, options)
         End Sub
 
-        Public Sub ResizeToFit(range As GridRangeInfo, options As GridResizeToFitOptions)
+        Public Sub ResizeToFit(range As GridRangeInfo, Optional options As GridResizeToFitOptions = GridResizeToFitOptions.None)
             For i As Integer = Math.Max(0, range.Top) To Math.Min(range.Bottom, 10000)
                 If sizes.ContainsKey(i) Then sizes(i) = Math.Max(sizes(i), DefaultSize)
             Next
