@@ -102,6 +102,7 @@ Public Class RensaTraTests
     <InlineData(TipoArrotondamento.Euro, 0, 1.495, 2.0)>
     <InlineData(TipoArrotondamento.Matematico, 0, 2.5, 2.0)>
     <InlineData(TipoArrotondamento.Automatico, 2, 0.125, 0.12)>
+    <InlineData(TipoArrotondamento.Nessuno, 2, 1.5, 1.5)>
     Sub LogicalTextBox_regole_di_arrotondamento(tipo As TipoArrotondamento, decimali As Integer, valore As Double, atteso As Double)
         Dim t = TestoNumerico(tipo, decimali)
         t.Value = valore
