@@ -17,6 +17,8 @@ Namespace DevComponents.DotNetBar
         Public Property CheckOnScreenPosition As Boolean
         Public Property CheckTooltipPosition As Boolean
         Public Property AntiAlias As Boolean
+        Public Property TooltipDuration As Integer
+        Public Property MaximumWidth As Integer
 
         Public Sub SetSuperTooltip(owner As Object, info As SuperTooltipInfo)
             infos(owner) = info
@@ -37,7 +39,14 @@ Namespace DevComponents.DotNetBar
             If info Is Nothing OrElse c Is Nothing Then Return
             Dim e As New SuperTooltipEventArgs With {.Source = owner, .TooltipInfo = info, .Location = c.PointToScreen(New System.Drawing.Point(0, c.Height))}
             RaiseEvent BeforeTooltipDisplay(Me, e)
-            If Not e.Cancel Then tip.Show(info.ToString(), c, c.PointToClient(e.Location))
+            If Not e.Cancel Then tip.Show(info.ToString(), c, c.PointToClient(e.Location)) : shownOn = c
+        End Sub
+
+        Private shownOn As System.Windows.Forms.Control
+
+        Public Sub HideTooltip()
+            If shownOn IsNot Nothing Then tip.Hide(shownOn)
+            shownOn = Nothing
         End Sub
     End Class
 End Namespace
