@@ -1,0 +1,62 @@
+Imports System.Drawing.Imaging
+
+''' <summary>
+''' Preview of an opaque structure: the section of its layers drawn by Draw.DrawOpaca. After
+''' New_Load the control draws the structure and then raises disegnoCompletato; scattaAnteprima
+''' saves what it shows as a bitmap.
+''' </summary>
+Public Class ctrPreviewStruttura
+    Inherits UserControl
+
+    Public Event disegnoCompletato()
+
+    ''' <summary>Only used to make an image for printing: no legend arrow, grey fill.</summary>
+    Public Property soloStampa As Boolean
+    Public Property Struttura As Elementi.Opaca
+
+    Private disegno As Draw.DrawOpaca
+    Private daSegnalare As Boolean
+
+    Public Sub New()
+        Me.DoubleBuffered = True
+        Me.BackColor = Color.White
+    End Sub
+
+    Public Sub New_Load(ByVal nomeDB As String)
+        disegno = New Draw.DrawOpaca(Struttura)
+        disegno.Legenda = True
+        disegno.LegendaConLettere = soloStampa
+        disegno.DrawFreccia = Not soloStampa
+        disegno.Colore = Color.Gray
+        disegno.ScalaAgg = 1.0F
+        daSegnalare = True
+        Invalidate()
+    End Sub
+
+    Private Sub Disegna(ByVal g As Graphics, ByVal r As Rectangle)
+        g.Clear(Color.White)
+        If disegno Is Nothing Then Return
+        g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        disegno.Disegna(g, r, 3 / 5, False, True)
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        MyBase.OnPaint(e)
+        Disegna(e.Graphics, ClientRectangle)
+        If daSegnalare Then
+            daSegnalare = False
+            ' Raised after painting ends: handlers may remove and dispose the control.
+            BeginInvoke(New MethodInvoker(Sub() RaiseEvent disegnoCompletato()))
+        End If
+    End Sub
+
+    ''' <summary>Saves the current drawing, at the control's size, as a BMP file.</summary>
+    Public Sub scattaAnteprima(ByVal nomeFile As String)
+        Using bmp As New Bitmap(Math.Max(1, Width), Math.Max(1, Height), PixelFormat.Format24bppRgb)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                Disegna(g, New Rectangle(0, 0, bmp.Width, bmp.Height))
+            End Using
+            bmp.Save(nomeFile, ImageFormat.Bmp)
+        End Using
+    End Sub
+End Class
