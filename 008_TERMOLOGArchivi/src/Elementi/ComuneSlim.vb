@@ -15,13 +15,15 @@ Namespace Elementi
         Public Property CAP As String = ""
         Public Property Nazione As String = ""
 
-        Public Sub RetrieveFromDbSqlCE(idComune As Integer, nomeDB As String)
+        Public Function RetrieveFromDbSqlCE(idComune As Integer, nomeDB As String) As Boolean
             Riempi(DAComune.GetComuneFromID(nomeDB, idComune), nomeDB)
-        End Sub
+            Return ID > 0
+        End Function
 
-        Public Sub RetrieveFromDbSqlCE(nomeComune As String, nomeDB As String)
+        Public Function RetrieveFromDbSqlCE(nomeComune As String, nomeDB As String) As Boolean
             Riempi(DAComune.GetComuneFromNome(nomeDB, nomeComune), nomeDB)
-        End Sub
+            Return ID > 0
+        End Function
 
         Private Sub Riempi(riga As DataRow, nomeDB As String)
             If riga Is Nothing Then Return
