@@ -132,7 +132,9 @@ Public Class Comune
     Public Irradiazione_NE_NO_1994(11) As Double
     Public Irradiazione_N_1994(11) As Double
 
-    ''' <summary>Hourly climate given by a file (EPW) instead of the monthly data.</summary>
+    ''' <summary>Hourly climate given by a file (EPW) instead of the monthly data; not saved with
+    ''' the project (the engine keeps its own climate file).</summary>
+    <Xml.Serialization.XmlIgnore()>
     Public Property DatiClimaticiOrari As EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Climate()
     Public Property DatiClimaticiOrariDaFile As Boolean
 
