@@ -111,7 +111,6 @@ Namespace Elementi
             On Error Resume Next
             Dim conn As SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
             For Each m In Me
-                m.Id = 0
                 m.writeOnDB(nomeDB, False, False, conn)
             Next
             conn.Close()

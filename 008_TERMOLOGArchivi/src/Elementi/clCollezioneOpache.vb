@@ -267,7 +267,7 @@ Namespace Elementi
         ''' Stores the MiTE category and costs of an intervention on a structure, as the
         ''' precalculated and floor collections do.
         ''' </summary>
-        Public Shared Sub SettaCategoriaMiTE(nomeDB As String, id As Integer, costo As clCostoIntervento, Optional cnn As SqlCeConnection = Nothing)
+        Public Shared Sub SettaCategoriaMiTE(nomeDB As String, id As Integer, costo As Certificazione.clCostoIntervento, Optional cnn As SqlCeConnection = Nothing)
             Dim mustClose As Boolean = cnn Is Nothing
             Try
                 If cnn Is Nothing Then cnn = clHelperDBSqlCE.getConnectionWrite(nomeDB)
