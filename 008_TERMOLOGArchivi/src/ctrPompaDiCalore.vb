@@ -54,6 +54,7 @@ Partial Public Class ctrPompaDiCalore
     ''' when nobody listens, without a null check.
     ''' </summary>
     Public Event Energia_Cambiata As Energia_CambiataEventHandler
+    Public Delegate Sub Energia_CambiataEventHandler()
 
     ''' <summary>
     ''' Unlike the designer controls above, this field is Private and not WithEvents, so no Handles
