@@ -19,6 +19,8 @@ Public Class clErrore
         IMPIANTO = 5
         SOLARE_TERMICO = 6
         SOLARE_FOTOVOLTAICO = 7
+        ARCHIVI_SOLARE = 11
+        Nessuna_Trasmissione = 12
         TERMOREGOLAZIONE = 8
         GENERATORE = 9
         CENTRALE = 10

@@ -25,6 +25,7 @@ Public Class clErrori11300
         TUTT_ARIA_SENZA_UTA = 18
         MISTO_ARIA_CENED = 19
         DIRETTO_MULTISPLIT = 20
+        SUGG_SOLARE_10 = 21
 
     End Enum
 

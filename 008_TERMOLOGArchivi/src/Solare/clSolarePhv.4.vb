@@ -291,7 +291,7 @@ Namespace Solare
             If reader.Name = "cmbGradoVentilazione" Then cmbGradoVentilazione = Val(reader.ReadElementString("cmbGradoVentilazione"))
 
             ' A fresh sun object is made even when the file has no Sole element.
-            p_Sole = New Calcoli.Solare.clSole(0)
+            p_Sole = New clSole(0)
             If reader.Name = "Sole" Then p_Sole.ReadXml(reader)
 
 

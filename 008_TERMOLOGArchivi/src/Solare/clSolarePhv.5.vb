@@ -159,7 +159,7 @@ Namespace Solare
                 writer.WriteElementString("CaricoEl_Specifico" & i, Str(p_CaricoEl_Specifico(i)))
                 ''''''''''''
                 writer.WriteStartElement("ListaUtenze" & i)
-                For Each u In Me.get_ListaUtenzeMensile(i + 1)
+                For Each u In Me.ListaUtenzeMensile(i + 1)
                     writer.WriteStartElement("Utenza")
                     writer.WriteElementString("TipoC", u.TipoCarico)
                     writer.WriteElementString("Tipo", u.Tipo)

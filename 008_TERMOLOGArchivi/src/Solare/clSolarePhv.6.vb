@@ -825,7 +825,7 @@ Namespace Solare
             If PotenzaEl_Ausiliari > 0 Then
 
                 For nMese As Integer = 0 To 11
-                    p_EnergiaCaptataConvertita(nMese) = p_EnergiaCaptataConvertita(nMese) - get_WFV_aux_kWh(nMese + 1)
+                    p_EnergiaCaptataConvertita(nMese) = p_EnergiaCaptataConvertita(nMese) - WFV_aux_kWh(nMese + 1)
                     If p_EnergiaCaptataConvertita(nMese) < 0 Then
                         p_EnergiaCaptataConvertita(nMese) = 0
                     End If

@@ -76,7 +76,7 @@ Namespace Solare
             End Get
         End Property
 
-        Public ReadOnly Property NumUnitaCollegateComprese(uis As List(Of String)) As Integer
+        Default Public ReadOnly Property NumUnitaCollegateComprese(uis As List(Of String)) As Integer
             Get
                 Dim ret As Integer = 0
 
