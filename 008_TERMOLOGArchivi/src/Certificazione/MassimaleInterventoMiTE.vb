@@ -22,7 +22,7 @@ Public Class MassimaleInterventoMiTE
             If Me.Categoria = MiTE.E_CATEGORIA_MITE.NC AndAlso Me.CategoriaRichiesta Then
                 Return "Non hai selezionato la categoria MiTE"
             Else
-                Return MiTE.get_NomePerCategoria(Me.Categoria)
+                Return MiTE.NomePerCategoria(Me.Categoria)
             End If
         End Get
     End Property

@@ -78,7 +78,7 @@ Partial Public Class Scenario
                                     .InterventoSuSerramenti = True
 
                                     'questo dovrebbe bastare per assegnare la tipologia corretta
-                                    Dim stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.SERRAMENTI, idStruttura, False)
+                                    Dim stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, idStruttura, False)
 
                                     If stru IsNot Nothing Then
 
@@ -109,14 +109,14 @@ Partial Public Class Scenario
 
                                 If idStruttura <> 0 Then
                                     .InterventoSuStrutture = True
-                                    Dim stru As STRUTTURA_STRUTTURE
+                                    Dim stru As clProprietaProgetto.STRUTTURA_STRUTTURE
                                     ' The sign of the id chooses the table: a positive id is a
                                     ' wall, a negative one is a neutral-facing structure. For
                                     ' example, -7 looks up id 7 among STRUTTURE_VERSO_NEUTRO.
                                     If idStruttura > 0 Then
-                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.PARETI, idStruttura, False)
+                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, idStruttura, False)
                                     Else
-                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURE_VERSO_NEUTRO, Math.Abs(idStruttura), False)
+                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(idStruttura), False)
                                     End If
 
                                     If stru IsNot Nothing Then
@@ -175,7 +175,7 @@ Partial Public Class Scenario
                                 'Non faccio il check perchè il ponte per forza di cose non può essere 0
                                 .InterventoSuStrutture = True
 
-                                Dim stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.PONTI, Sostituzioni(i).IdPrima, False)
+                                Dim stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, Sostituzioni(i).IdPrima, False)
 
                                 If stru IsNot Nothing Then
 
@@ -224,11 +224,11 @@ Partial Public Class Scenario
                                     .CostiPerStrutturaComune(Sostituzioni(i).TipoStruttura).Rimanenza += Rimanenza
                                     .SuperficiePerStrutturaComune(Sostituzioni(i).TipoStruttura) += Sostituzioni(i).Area
 
-                                    Dim stru As STRUTTURA_STRUTTURE
+                                    Dim stru As clProprietaProgetto.STRUTTURA_STRUTTURE
                                     If idStruttura > 0 Then
-                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.PARETI, idStruttura, False)
+                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, idStruttura, False)
                                     Else
-                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURE_VERSO_NEUTRO, Math.Abs(idStruttura), False)
+                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(idStruttura), False)
                                     End If
 
                                     If stru IsNot Nothing Then
@@ -260,11 +260,11 @@ Partial Public Class Scenario
                             Case E_TIPO_STRUTTURAS.E_PORTA
                                 If idStruttura <> 0 Then
                                     .InterventoSuSerramenti = True
-                                    Dim stru As STRUTTURA_STRUTTURE
+                                    Dim stru As clProprietaProgetto.STRUTTURA_STRUTTURE
                                     If idStruttura > 0 Then
-                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.PORTE, idStruttura, False)
+                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, idStruttura, False)
                                     Else
-                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURE_VERSO_NEUTRO, Math.Abs(idStruttura), False)
+                                        stru = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(idStruttura), False)
                                     End If
 
                                     If stru IsNot Nothing Then
@@ -362,7 +362,7 @@ Partial Public Class Scenario
                                         If generatoreXML.Serve_H Then
                                             .InterventoSuGeneratoreH = True
                                         End If
-                                        If generatoreXML.Servizio = CENTRALI_TERMICHE.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
+                                        If generatoreXML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                             .InterventoSuGeneratoreW = True
                                         End If
 

@@ -11,7 +11,7 @@ Namespace Certificazione
         Public Sub AggiornaValutazioneDetrazioniDaAnteOperam(infoCompensi As Compensi.ClassInfoPerc)
             'On Error Resume Next
             InfoInterventiAnteOperam = New clInterventiAnteOperam
-            InfoInterventiAnteOperam.CaricaInterventi(prog, edificio)
+            InfoInterventiAnteOperam.CaricaInterventi(prog, ClGlobal.edificio)
             ' Runs before DatiInput is cleared and refilled below, so it sees
             ' ValutazioneDetrazioni as it stands when this method is entered. It needs
             ' InfoInterventiAnteOperam, so it must follow CaricaInterventi.
@@ -28,23 +28,23 @@ Namespace Certificazione
                     ' type.
                     If prog.InterventiProgetto.IsolamentoOpachePiu25Orizzontali Then
                         .InterventoSuStrutture = True
-                        With .CostiPerStrutturaComune(E_TIPO_STRUTTURAS.E_COPERTURA)
+                        With .CostiPerStrutturaComune(Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA)
                             .CostoMiTE += prog.InterventiProgetto.IsolamentoOpachePiu25Orizzontali_Costo
                             .IVA += prog.InterventiProgetto.IsolamentoOpacheOrizzontali_IVA
                             .AltriCosti += prog.InterventiProgetto.IsolamentoOpacheOrizzontali_NonMite
                             .Rimanenza += prog.InterventiProgetto.IsolamentoOpacheOrizzontali_Rimanenza
                         End With
-                        .SuperficiePerStrutturaComune(E_TIPO_STRUTTURAS.E_COPERTURA) += 1 'con questo esplicitiamo che è disponibile un valore
+                        .SuperficiePerStrutturaComune(Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) += 1 'con questo esplicitiamo che è disponibile un valore
                     End If
                     If prog.InterventiProgetto.IsolamentoOpachePiu25Verticali Then
                         .InterventoSuStrutture = True
-                        With .CostiPerStrutturaComune(E_TIPO_STRUTTURAS.E_PARETE)
+                        With .CostiPerStrutturaComune(Sostituzione.E_TIPO_STRUTTURAS.E_PARETE)
                             .CostoMiTE += prog.InterventiProgetto.IsolamentoOpachePiu25Verticali_Costo
                             .IVA += prog.InterventiProgetto.IsolamentoOpacheVerticali_IVA
                             .AltriCosti += prog.InterventiProgetto.IsolamentoOpacheVerticali_NonMite
                             .Rimanenza += prog.InterventiProgetto.IsolamentoOpacheVerticali_Rimanenza
                         End With
-                        .SuperficiePerStrutturaComune(E_TIPO_STRUTTURAS.E_PARETE) += 1
+                        .SuperficiePerStrutturaComune(Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) += 1
                         ' Only the MiTE cost of vertical structures, here and for the under-25 and
                         ' ZNR walls, goes into the facade total. Roofs never add to it.
                         .CostiFacciata += prog.InterventiProgetto.IsolamentoOpachePiu25Verticali_Costo
@@ -54,66 +54,66 @@ Namespace Certificazione
                 If prog.InterventiProgetto.IsolamentoOpacheMeno25 Then
                     If prog.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali Then
                         .InterventoSuStrutture = True
-                        With .CostiPerStruttura(E_TIPO_STRUTTURAS.E_COPERTURA)
+                        With .CostiPerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA)
                             .CostoMiTE += prog.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali_Costo
                             .IVA += prog.InterventiProgetto.IsolamentoOpacheOrizzontali_IVA
                             .AltriCosti += prog.InterventiProgetto.IsolamentoOpacheOrizzontali_NonMite
                             .Rimanenza += prog.InterventiProgetto.IsolamentoOpacheOrizzontali_Rimanenza
                         End With
-                        .SuperficiePerStruttura(E_TIPO_STRUTTURAS.E_COPERTURA) += 1
+                        .SuperficiePerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) += 1
                     End If
                     If prog.InterventiProgetto.IsolamentoOpacheMeno25Verticali Then
                         .InterventoSuStrutture = True
-                        With .CostiPerStruttura(E_TIPO_STRUTTURAS.E_PARETE)
+                        With .CostiPerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_PARETE)
                             .CostoMiTE += prog.InterventiProgetto.IsolamentoOpacheMeno25Verticali_Costo
                             .IVA += prog.InterventiProgetto.IsolamentoOpacheVerticali_IVA
                             .AltriCosti += prog.InterventiProgetto.IsolamentoOpacheVerticali_NonMite
                             .Rimanenza += prog.InterventiProgetto.IsolamentoOpacheVerticali_Rimanenza
                         End With
-                        .SuperficiePerStruttura(E_TIPO_STRUTTURAS.E_PARETE) += 1
+                        .SuperficiePerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) += 1
                         .CostiFacciata += prog.InterventiProgetto.IsolamentoOpacheMeno25Verticali_Costo
                         .SuperficieFacciata += 1
                     End If
                 End If
                 If prog.InterventiProgetto.IsolamentoCopertureZNR Then
                     .InterventoSuStrutture = True
-                    With .CostiPerStrutturaZNR(E_TIPO_STRUTTURAS.E_COPERTURA)
+                    With .CostiPerStrutturaZNR(Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA)
                         .CostoMiTE += prog.InterventiProgetto.IsolamentoCopertureZNR_Costo
                         .IVA += prog.InterventiProgetto.IsolamentoCopertureZNR_IVA
                         .AltriCosti += prog.InterventiProgetto.IsolamentoCopertureZNR_NonMite
                         .Rimanenza += prog.InterventiProgetto.IsolamentoCopertureZNR_Rimanenza
                     End With
-                    .SuperficiePerStrutturaZNR(E_TIPO_STRUTTURAS.E_COPERTURA) += 1
+                    .SuperficiePerStrutturaZNR(Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) += 1
                 End If
                 If prog.InterventiProgetto.IsolamentoOpacheZNR Then
                     .InterventoSuStrutture = True
-                    With .CostiPerStrutturaZNR(E_TIPO_STRUTTURAS.E_PARETE)
+                    With .CostiPerStrutturaZNR(Sostituzione.E_TIPO_STRUTTURAS.E_PARETE)
                         .CostoMiTE += prog.InterventiProgetto.IsolamentoOpacheZNR_Costo
                         .IVA += prog.InterventiProgetto.IsolamentoOpacheZNR_IVA
                         .AltriCosti += prog.InterventiProgetto.IsolamentoOpacheZNR_NonMite
                         .Rimanenza += prog.InterventiProgetto.IsolamentoOpacheZNR_Rimanenza
                     End With
-                    .SuperficiePerStrutturaZNR(E_TIPO_STRUTTURAS.E_PARETE) += 1
+                    .SuperficiePerStrutturaZNR(Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) += 1
                     .CostiFacciata += prog.InterventiProgetto.IsolamentoOpacheZNR_Costo
                     .SuperficieFacciata += 1
                 End If
 
-                If prog.InterventiProgetto.auh Then
+                If prog.InterventiProgetto.Serramenti Then
                     .InterventoSuSerramenti = True
-                    With .CostiPerStruttura(E_TIPO_STRUTTURAS.E_FINESTRA)
-                        .CostoMiTE += prog.InterventiProgetto.aui
-                        .IVA += prog.InterventiProgetto.auo
-                        .AltriCosti += prog.InterventiProgetto.aut
-                        .Rimanenza += prog.InterventiProgetto.auy
+                    With .CostiPerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA)
+                        .CostoMiTE += prog.InterventiProgetto.Serramenti_Costo
+                        .IVA += prog.InterventiProgetto.Serramenti_IVA
+                        .AltriCosti += prog.InterventiProgetto.Serramenti_NonMite
+                        .Rimanenza += prog.InterventiProgetto.Serramenti_Rimanenza
                     End With
-                    .SuperficiePerStruttura(E_TIPO_STRUTTURAS.E_FINESTRA) += 1
+                    .SuperficiePerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA) += 1
                 End If
                 ' Shutters add to the window costs but do not raise the window surface counter,
                 ' and they also set InterventoSuSerramenti.
                 If prog.InterventiProgetto.SchermatureMobili Then
                     .InterventoSuSerramenti = True
                     .InterventoSuSchermature = True
-                    With .CostiPerStruttura(E_TIPO_STRUTTURAS.E_FINESTRA)
+                    With .CostiPerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA)
                         .CostoMiTE += prog.InterventiProgetto.SchermatureMobili_Costo
                         .IVA += prog.InterventiProgetto.SchermatureMobili_IVA
                         .AltriCosti += prog.InterventiProgetto.SchermatureMobili_NonMite
@@ -127,28 +127,28 @@ Namespace Certificazione
                         ' clCostoValutazione takes the cost, the non-MiTE part, IVA and the
                         ' remainder in that order. The With blocks above use cost, IVA, non-MiTE
                         ' and remainder instead.
-                        .CostiPerGeneratore.Add(New clCostoValutazione(prog.InterventiProgetto.auj,
-                                                                           prog.InterventiProgetto.auu,
-                                                                           prog.InterventiProgetto.aup,
-                                                                           prog.InterventiProgetto.auz))
+                        .CostiPerGeneratore.Add(New clCostoValutazione(prog.InterventiProgetto.TrasformazioneCentralizzato_Costo,
+                                                                           prog.InterventiProgetto.TrasformazioneCentralizzato_NonMite,
+                                                                           prog.InterventiProgetto.TrasformazioneCentralizzato_IVA,
+                                                                           prog.InterventiProgetto.TrasformazioneCentralizzato_Rimanenza))
                     End If
 
                     ' These flags are assigned only when SostituzioneImpianto is on; otherwise
                     ' they keep whatever Clear left.
                     .InterventoSuGeneratoreH = prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento
                     If prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento Then
-                        .CostiPerGeneratore.Add(New clCostoValutazione(prog.InterventiProgetto.auk,
-                                                                           prog.InterventiProgetto.auv,
-                                                                           prog.InterventiProgetto.auq,
-                                                                           prog.InterventiProgetto.ava))
+                        .CostiPerGeneratore.Add(New clCostoValutazione(prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo,
+                                                                           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_NonMite,
+                                                                           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_IVA,
+                                                                           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Rimanenza))
                     End If
 
                     .InterventoSuGeneratoreW = prog.InterventiProgetto.SostituzioneImpiantoACS
                     If prog.InterventiProgetto.SostituzioneImpiantoACS Then
-                        .CostiPerGeneratore.Add(New clCostoValutazione(prog.InterventiProgetto.aul,
-                                                                           prog.InterventiProgetto.auw,
-                                                                           prog.InterventiProgetto.aur,
-                                                                           prog.InterventiProgetto.avb))
+                        .CostiPerGeneratore.Add(New clCostoValutazione(prog.InterventiProgetto.SostituzioneImpiantoACS_Costo,
+                                                                           prog.InterventiProgetto.SostituzioneImpiantoACS_NonMite,
+                                                                           prog.InterventiProgetto.SostituzioneImpiantoACS_IVA,
+                                                                           prog.InterventiProgetto.SostituzioneImpiantoACS_Rimanenza))
                     End If
 
                     .InterventoTermoregolazione = prog.InterventiProgetto.InstallazioneTermoregolazione
@@ -181,7 +181,7 @@ Namespace Certificazione
                                                                       prog.InterventiProgetto.InstallazioneSolareTermico_Rimanenza))
                     ' One active state-of-fact solar thermal system serving heating is enough to
                     ' set the flag, so the loop stops at the first match.
-                    For Each _s In edificio.Get_SolariTermici_Attivi("STATODIFATTO")
+                    For Each _s In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
                         If _s.boolServoH Then
                             .SolareTermicoPerH = True
                             Exit For
@@ -192,7 +192,7 @@ Namespace Certificazione
                 ' Charging points and BACS set no Intervento flag; only their costs, and for
                 ' charging points the count, are passed on.
                 If prog.InterventiProgetto.Colonnine Then
-                    .CostiPerColonnina.Add(New clCostoValutazione(prog.InterventiProgetto.aun,
+                    .CostiPerColonnina.Add(New clCostoValutazione(prog.InterventiProgetto.Colonnine_Costo,
                                                                   prog.InterventiProgetto.Colonnine_NonMite,
                                                                   prog.InterventiProgetto.Colonnine_IVA,
                                                                   prog.InterventiProgetto.Colonnine_Rimanenza))

@@ -242,7 +242,7 @@ Namespace Certificazione
 
                                 ' Only units served by this plant receive a share of its generator
                                 ' cost.
-                                If centrale.Serve_H AndAlso centrale.get_ServeUI(uniImm.GUID, collezionezone) Then
+                                If centrale.Serve_H AndAlso centrale.ServeUI(uniImm.GUID, collezionezone) Then
                                     rapporto = dammiRipartizioneCentrale(centrale, uniImm, collezionezone, ripartizioneSI, False)
                                     For Each generatore In centrale.generatori_XML
 

@@ -45,10 +45,10 @@ Namespace Certificazione
 
             Dim costo_intervento_su_Generatori_mis_invernale = 0.0F
             ' This is the cost per plant. With no plant of this kind it stays 0.
-            If InfoInterventiAnteOperam.NrCentraliH > 0 Then costo_intervento_su_Generatori_mis_invernale = prog.InterventiProgetto.auk / InfoInterventiAnteOperam.NrCentraliH
+            If InfoInterventiAnteOperam.NrCentraliH > 0 Then costo_intervento_su_Generatori_mis_invernale = prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo / InfoInterventiAnteOperam.NrCentraliH
 
             Dim costo_intervento_su_generatori_mis_estivo = 0.0F
-            If InfoInterventiAnteOperam.NrCentraliW > 0 Then costo_intervento_su_generatori_mis_estivo = prog.InterventiProgetto.aul / InfoInterventiAnteOperam.NrCentraliW
+            If InfoInterventiAnteOperam.NrCentraliW > 0 Then costo_intervento_su_generatori_mis_estivo = prog.InterventiProgetto.SostituzioneImpiantoACS_Costo / InfoInterventiAnteOperam.NrCentraliW
 
             Dim costoCompensoGeneratori = 0.0F
             ' The heating fee is split evenly over all heating and hot-water plants. Example: 3000
@@ -124,7 +124,7 @@ Namespace Certificazione
                   If prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento OrElse prog.InterventiProgetto.SostituzioneImpiantoACS Then
                      For Each cclT In ClGlobal.edificio.Get_CentraliTermiche_Attive(prog)
                         ' Only plants that serve this unit can charge it.
-                        If cclT.get_ServeUI(clU.GUID, InfoInterventiAnteOperam.ZR) Then
+                        If cclT.ServeUI(clU.GUID, InfoInterventiAnteOperam.ZR) Then
                            For index As Integer = 0 To cclT.generatori_XML.Count - 1
                               ' A cogeneration generator ends the scan of this plant, so
                               ' generators listed after it are never charged.
@@ -140,11 +140,11 @@ Namespace Certificazione
                                     ' system's surface rather than the building's. Example: 80 m²
                                     ' of a 320 m² system with 12000 per plant gives 3000. BACS has
                                     ' already used the earlier ZR for this unit.
-                                    ZR = superficieUIMassimale / InfoInterventiAnteOperam.get_SupSistemaImpiantistico(cclT.GUID_SI_H)
+                                    ZR = superficieUIMassimale / InfoInterventiAnteOperam.SupSistemaImpiantistico(cclT.GUID_SI_H)
                                     UiV.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo_intervento_su_Generatori_mis_invernale * ZR, 0, 0, 0, costoCompensoGeneratori * ZR)
                                  End If
                                  If prog.InterventiProgetto.SostituzioneImpiantoACS AndAlso cclT.Serve_W AndAlso clU.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, cclT.GUID_SI_W, TipoStato_XML.STATODIFATTO) Then
-                                    ZR = superficieUIMassimale / InfoInterventiAnteOperam.get_SupSistemaImpiantistico(cclT.GUID_SI_W)
+                                    ZR = superficieUIMassimale / InfoInterventiAnteOperam.SupSistemaImpiantistico(cclT.GUID_SI_W)
                                     UiV.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo_intervento_su_generatori_mis_estivo * ZR, 0, 0, 0, costoCompensoGeneratori * ZR)
                                  End If
                                  ' Only the first replaced generator found before any cogeneration
@@ -168,11 +168,11 @@ Namespace Certificazione
                            ' both counts the unit's surface twice.
                            If cSola.boolServoH AndAlso clU.Get_Utilizza_Un_SI_H(InfoInterventiAnteOperam.ZR, cSola.GUID_SI_H, TipoStato_XML.STATODIFATTO) Then
                               superficieServita += superficieUIMassimale
-                              superficieSistemiImpiantistici += InfoInterventiAnteOperam.get_SupSistemaImpiantistico(cSola.GUID_SI_H)
+                              superficieSistemiImpiantistici += InfoInterventiAnteOperam.SupSistemaImpiantistico(cSola.GUID_SI_H)
                            End If
                            If cSola.boolServoW AndAlso clU.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, cSola.GUID_SI_W, TipoStato_XML.STATODIFATTO) Then
                               superficieServita += superficieUIMassimale
-                              superficieSistemiImpiantistici += InfoInterventiAnteOperam.get_SupSistemaImpiantistico(cSola.GUID_SI_W)
+                              superficieSistemiImpiantistici += InfoInterventiAnteOperam.SupSistemaImpiantistico(cSola.GUID_SI_W)
                            End If
                            ' The served-systems surface multiplies and then divides out, so the
                            ' amount is costo_intervento_su_Solare times superficieServita.

@@ -41,19 +41,19 @@ Partial Public Module helperValutazioneMassimali
         ' These are cost per m² over all windows or shading surfaces. A zero surface gives 0
         ' instead of dividing by zero. Example: aui 12000 over 40 m² is 300/m², so 2 m² in a unit
         ' adds 600.
-        Dim CostoSerramentiUnitario As Single = If (SupSerramenti > 0, ClGlobal.prog.InterventiProgetto.aui / SupSerramenti, 0)
+        Dim CostoSerramentiUnitario As Single = If (SupSerramenti > 0, ClGlobal.prog.InterventiProgetto.Serramenti_Costo / SupSerramenti, 0)
         Dim CostoSchermatureUnitario As Single = If (SupSchermature > 0, ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo / SupSchermature, 0)
 
         Dim serramentoEditetoCompensoUnitario As Single
         Dim schermaturaEditetoCompensoUnitario As Single
 
-        If ClGlobal.prog.InterventiProgetto.aui > 0 OrElse
+        If ClGlobal.prog.InterventiProgetto.Serramenti_Costo > 0 OrElse
                 ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
 
             ' The windows compenso is split between windows and shading in proportion to their
             ' costs. Example: compenso 1000, aui 3000 and shading 1000 give 750 and 250. The guard
             ' above means at least one cost is positive.
-            Dim compenso_Serramenti As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.aui / (ClGlobal.prog.InterventiProgetto.aui + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
+            Dim compenso_Serramenti As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.Serramenti_Costo / (ClGlobal.prog.InterventiProgetto.Serramenti_Costo + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
             Dim compenso_Schermature As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso - compenso_Serramenti
 
             If SupSerramenti > 0 Then serramentoEditetoCompensoUnitario = compenso_Serramenti / SupSerramenti
@@ -66,8 +66,8 @@ Partial Public Module helperValutazioneMassimali
 
         ' Each replacement cost is split evenly over the number of centrali of that service. With
         ' no centrali it stays 0.
-        If InfoInterventiAnteOperam.NrCentraliH > 0 Then CostoCentraleRisc_Sup_Unitario = ClGlobal.prog.InterventiProgetto.auk / InfoInterventiAnteOperam.NrCentraliH
-        If InfoInterventiAnteOperam.NrCentraliW > 0 Then CostoCentraleACS_Sup_Unitario = ClGlobal.prog.InterventiProgetto.aul / InfoInterventiAnteOperam.NrCentraliW
+        If InfoInterventiAnteOperam.NrCentraliH > 0 Then CostoCentraleRisc_Sup_Unitario = ClGlobal.prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo / InfoInterventiAnteOperam.NrCentraliH
+        If InfoInterventiAnteOperam.NrCentraliW > 0 Then CostoCentraleACS_Sup_Unitario = ClGlobal.prog.InterventiProgetto.SostituzioneImpiantoACS_Costo / InfoInterventiAnteOperam.NrCentraliW
 
         If InfoInterventiAnteOperam.NrCentraliH > 0 OrElse
                         InfoInterventiAnteOperam.NrCentraliW > 0 Then
@@ -97,13 +97,13 @@ Partial Public Module helperValutazioneMassimali
             Dim Part_superficie_UI As Single = supUI / InfoInterventiAnteOperam.SupEdificio
             Dim supUI_Intervento As Single
             '#Serramenti/Schermarure
-            If        (ClGlobal.prog.InterventiProgetto.auh  OrElse
+            If        (ClGlobal.prog.InterventiProgetto.Serramenti  OrElse
                        ClGlobal.prog.InterventiProgetto.SchermatureMobili) AndAlso
                        (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse
                        InfoInterventiAnteOperam.Porte.Count > 0) Then
 
                 '#Opache
-                If ClGlobal.prog.InterventiProgetto.auh Then
+                If ClGlobal.prog.InterventiProgetto.Serramenti Then
                     For Each porta1 As Archivi.Elementi.Opaca In InfoInterventiAnteOperam.Porte
                         supUI_Intervento = dammiSuperficie (porta1.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, Uim.GUID)
                         ' If the door has no surface as an opaque structure in this unit, its
@@ -131,7 +131,7 @@ Partial Public Module helperValutazioneMassimali
                         If serra1.StrutturaOggettoIntervento OrElse
                            serra1.siTrasm Then
                             '#Serramento
-                            If ClGlobal.prog.InterventiProgetto.auh Then
+                            If ClGlobal.prog.InterventiProgetto.Serramenti Then
                                 Uim_SpesaMassimaliUI.AddCostoIntervento (MassimaleIntervento.TipoInterventoMassimale.Serramenti,
                                                                          CostoSerramentiUnitario * supUI_Intervento,
                                                                          0,
@@ -281,10 +281,10 @@ Partial Public Module helperValutazioneMassimali
         Dim serramentoEditetoCompensoUnitario As Single
         Dim schermaturaEditetoCompensoUnitario As Single
 
-        If ClGlobal.prog.InterventiProgetto.aui > 0 OrElse
+        If ClGlobal.prog.InterventiProgetto.Serramenti_Costo > 0 OrElse
             ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
 
-            Dim compenso_Serramenti As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.aui / (ClGlobal.prog.InterventiProgetto.aui + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
+            Dim compenso_Serramenti As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.Serramenti_Costo / (ClGlobal.prog.InterventiProgetto.Serramenti_Costo + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
             Dim compenso_Schermature As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso - compenso_Serramenti
 
             If SupSerramenti > 0 Then serramentoEditetoCompensoUnitario = compenso_Serramenti / SupSerramenti
@@ -316,14 +316,14 @@ Partial Public Module helperValutazioneMassimali
             Dim supUI_Intervento As Single
 
             '#Serramenti/Schermarure
-            If        (ClGlobal.prog.InterventiProgetto.auh  OrElse
+            If        (ClGlobal.prog.InterventiProgetto.Serramenti  OrElse
                        ClGlobal.prog.InterventiProgetto.SchermatureMobili) AndAlso
                         (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse
                         InfoInterventiAnteOperam.Porte.Count > 0 OrElse
                         InfoInterventiAnteOperam.PortePrecalcolate.Count > 0) Then
 
                 '#Opache
-                If ClGlobal.prog.InterventiProgetto.auh Then
+                If ClGlobal.prog.InterventiProgetto.Serramenti Then
                     For Each porta1 As Archivi.Elementi.Opaca In InfoInterventiAnteOperam.Porte
                         supUI_Intervento = dammiSuperficie (porta1.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, Uim.GUID)
                         If supUI_Intervento = 0 Then supUI_Intervento = dammiSuperficie (porta1.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, InfoInterventiAnteOperam.ZR, Uim.GUID)
@@ -374,7 +374,7 @@ Partial Public Module helperValutazioneMassimali
                         If serra1.StrutturaOggettoIntervento OrElse
                            serra1.siTrasm Then
                             '#Serramento
-                            If ClGlobal.prog.InterventiProgetto.auh Then
+                            If ClGlobal.prog.InterventiProgetto.Serramenti Then
                                 ' The window's non-MiTE cost and IVA are split between window and
                                 ' shading in proportion to their MiTE costs. Example: CostoMiTE
                                 ' 600, CostoSchermaturaMiTE 200, CostoNonMiTE 100, share 0.5 gives

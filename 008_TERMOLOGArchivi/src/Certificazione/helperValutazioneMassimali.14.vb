@@ -120,7 +120,7 @@ Namespace Certificazione
             End If
 
             If SupSerramenti > 0 Then
-                CostoUnitarioSerramenti = clGlobal.prog.InterventiProgetto.SostituzioneSerramenti_Costo / SupSerramenti
+                CostoUnitarioSerramenti = clGlobal.prog.InterventiProgetto.Serramenti_Costo / SupSerramenti
             End If
 
             If SupSerramenti > 0 Then
@@ -208,24 +208,24 @@ Namespace Certificazione
                 Dim IncidenzaRispettoAllaSupTot As Single = SupUI / InfoInterventiAnteOperam.SupEdificio
 
                 If clGlobal.prog.InterventiProgetto.BACS Then
-                    massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.BACS, scenario.ValutazioneDetrazioni.DatiInput.CostoBACS * IncidenzaRispettoAllaSupTot, 0, 0, 0, infoCompensi.ImpiantiMeccanici.BACS.Compenso * IncidenzaRispettoAllaSupTot)
+                    massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.BACS, scenario.ValutazioneDetrazioni.DatiInput.CostoBACS * IncidenzaRispettoAllaSupTot, 0, 0, 0, infoCompensi.ImpiantiMeccanici.BACS.Compenso * IncidenzaRispettoAllaSupTot)
                 End If
 
                 If clGlobal.prog.InterventiProgetto.BarriereArchitettoniche Then
-                    massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Barriere, scenario.ValutazioneDetrazioni.DatiInput.CostoEliminazioneBarriere * IncidenzaRispettoAllaSupTot, 0, 0, 0, infoCompensi.OpereEdilizie.BarriereArchitettoniche.Compenso * IncidenzaRispettoAllaSupTot)
+                    massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, scenario.ValutazioneDetrazioni.DatiInput.CostoEliminazioneBarriere * IncidenzaRispettoAllaSupTot, 0, 0, 0, infoCompensi.OpereEdilizie.BarriereArchitettoniche.Compenso * IncidenzaRispettoAllaSupTot)
                 End If
 
                 If clGlobal.prog.InterventiProgetto.Relamping Then
                     ' Relamping carries no professional fee, so the fee argument is always 0.
-                    massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Illuminazione, clGlobal.prog.InterventiProgetto.Relamping_Costo * IncidenzaRispettoAllaSupTot, 0, 0, 0, 0 * IncidenzaRispettoAllaSupTot)
+                    massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Illuminazione, clGlobal.prog.InterventiProgetto.Relamping_Costo * IncidenzaRispettoAllaSupTot, 0, 0, 0, 0 * IncidenzaRispettoAllaSupTot)
                 End If
 
                 If Str_Involucro_ZNR Then
-                    massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.StruttureZNR, CostoUnitarioInvolucro_ZNR * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioInvolucro_ZNR_Food * IncidenzaRispettoAllaSupTot)
+                    massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.StruttureZNR, CostoUnitarioInvolucro_ZNR * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioInvolucro_ZNR_Food * IncidenzaRispettoAllaSupTot)
                 End If
 
                 If Str_Involucro_Copertura Then
-                    massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.StruttureZNR, CostoUnitarioInvolucro_Copertura * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioInvolucro_Copertura_Food * IncidenzaRispettoAllaSupTot)
+                    massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.StruttureZNR, CostoUnitarioInvolucro_Copertura * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioInvolucro_Copertura_Food * IncidenzaRispettoAllaSupTot)
                 End If
 
                 If clGlobal.prog.InterventiProgetto.IsolamentoOpacheMeno25 OrElse clGlobal.prog.InterventiProgetto.IsolamentoOpachePiu25 Then
@@ -236,51 +236,51 @@ Namespace Certificazione
                             ' sunlit-roof cost per m², using only the part of each element that
                             ' belongs to this unit.
                             Dim sup As Single = dammiSuperficie(elem_copertura.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
 
                         For Each elem_copertura As Elementi.Precalcolata In InfoInterventiAnteOperam.CopertureSoffittiPrecalcolate
                             Dim sup As Single = dammiSuperficie(elem_copertura.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
 
                         For Each elem_pavimento As Elementi.Opaca In InfoInterventiAnteOperam.Pavimenti
                             Dim sup As Single = dammiSuperficie(elem_pavimento.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
 
                         For Each elem_pavimento As Elementi.Precalcolata In InfoInterventiAnteOperam.PavimentiPrecalcolate
                             Dim sup As Single = dammiSuperficie(elem_pavimento.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
 
                         For Each elem_pavimento As Elementi.Pavimento In InfoInterventiAnteOperam.Terra
                             Dim sup As Single = dammiSuperficie(elem_pavimento.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_CoperturaSoleggiata * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
                     End If
 
                     If Str_Involucro_Parete Then
                         For Each elem_parete As Elementi.Opaca In InfoInterventiAnteOperam.Pareti
                             Dim sup As Single = dammiSuperficie(elem_parete.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_Parete * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_Parete * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
 
                         For Each elem_parete As Elementi.Precalcolata In InfoInterventiAnteOperam.ParetiPrecalcolate
                             Dim sup As Single = dammiSuperficie(elem_parete.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, InfoInterventiAnteOperam.ZR, ui.GUID)
-                            If sup > 0 Then massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_Parete * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
+                            If sup > 0 Then massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, CostoUnitarioInvolucro_Parete * sup, 0, 0, 0, CostoUnitarioInvolucro_Food * sup)
                         Next
                     End If
                 End If
 
-                If clGlobal.prog.InterventiProgetto.SostituzioneSerramenti AndAlso (infoInterventiAnteOperam.Serramenti.Count > 0 OrElse infoInterventiAnteOperam.Porte.Count > 0) Then
+                If clGlobal.prog.InterventiProgetto.Serramenti AndAlso (infoInterventiAnteOperam.Serramenti.Count > 0 OrElse infoInterventiAnteOperam.Porte.Count > 0) Then
                     For Each elem_porta As Elementi.Opaca In InfoInterventiAnteOperam.Porte
                         Dim sup = dammiSuperficie(elem_porta.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, ui.GUID)
                         ' A door with no opaque surface in this unit falls back to its opening
                         ' surface.
                         If sup = 0 Then sup = dammiSuperficie(elem_porta.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, InfoInterventiAnteOperam.ZR, ui.GUID)
                         If sup > 0 Then _
-                            massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Serramenti, CostoUnitarioSerramenti * sup,
+                            massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Serramenti, CostoUnitarioSerramenti * sup,
                                                     0, 0, 0, CostoUnitarioSerramenti_Food * sup)
                     Next
 
@@ -290,7 +290,7 @@ Namespace Certificazione
                         ' intervention or have siTrasm set; doors have no such check.
                         If sup > 0 Then _
                             If elem_serramento.StrutturaOggettoIntervento OrElse elem_serramento.siTrasm Then _
-                                massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Serramenti, CostoUnitarioSerramenti * sup,
+                                massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Serramenti, CostoUnitarioSerramenti * sup,
                                                     0, 0, 0, CostoUnitarioSerramenti_Food * sup)
                     Next
 
@@ -319,21 +319,21 @@ Namespace Certificazione
                                         ' share again before using it, so only the generator costs
                                         ' see this per-system value.
                                         IncidenzaRispettoAllaSupTot = SupUI / InfoInterventiAnteOperam.SupSistemaImpiantistico(centrale.GUID_SI_H)
-                                        massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Generatore, CostoUnitarioGenerazione_H * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioGenerazione_Food * IncidenzaRispettoAllaSupTot)
+                                        massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, CostoUnitarioGenerazione_H * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioGenerazione_Food * IncidenzaRispettoAllaSupTot)
                                     End If
                                 End If
 
                                 If clGlobal.prog.InterventiProgetto.SostituzioneImpiantoACS Then
                                     If centrale.Serve_W AndAlso ui.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, centrale.GUID_SI_W, "STATODIFATTO") Then
                                         IncidenzaRispettoAllaSupTot = SupUI / InfoInterventiAnteOperam.SupSistemaImpiantistico(centrale.GUID_SI_W)
-                                        massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Generatore, CostoUnitarioGenerazione_W * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioGenerazione_Food * IncidenzaRispettoAllaSupTot)
+                                        massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, CostoUnitarioGenerazione_W * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioGenerazione_Food * IncidenzaRispettoAllaSupTot)
                                     End If
                                 End If
 
                                 If clGlobal.prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento Then
                                     If centrale.Serve_SoloC AndAlso ui.Get_Utilizza_Un_SI_C(InfoInterventiAnteOperam.ZR, centrale.GUID_SI_C, "STATODIFATTO") Then
                                         IncidenzaRispettoAllaSupTot = SupUI / InfoInterventiAnteOperam.SupSistemaImpiantistico(centrale.GUID_SI_C)
-                                        massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Generatore, CostoUnitarioGenerazione_C * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioGenerazione_Food * IncidenzaRispettoAllaSupTot)
+                                        massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, CostoUnitarioGenerazione_C * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioGenerazione_Food * IncidenzaRispettoAllaSupTot)
                                     End If
                                 End If
 
@@ -372,7 +372,7 @@ Namespace Certificazione
                             ' depending on whether the collector serves this unit's heating, hot
                             ' water or both. Example: 100 €/m² and an 80 m² unit served for both
                             ' gives 100 × 160 = 16,000.
-                            massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.SolareTermico, CostoUnitarioSolare * incidenza * sup / incidenza, 0, 0, 0, 0)
+                            massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.SolareTermico, CostoUnitarioSolare * incidenza * sup / incidenza, 0, 0, 0, 0)
                         End If
                     Next
                 End If
@@ -388,11 +388,11 @@ Namespace Certificazione
 
                         If clGlobal.prog.InterventiProgetto.BatterieAccumulo Then
                             Dim batt As Single = FotovoltaicoServizi(impianto.GUID).Item3
-                            massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Batterie, CostoUnitarioBatterie * batt * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioBatterie_MiTE * batt * IncidenzaRispettoAllaSupTot)
+                            massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Batterie, CostoUnitarioBatterie * batt * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioBatterie_MiTE * batt * IncidenzaRispettoAllaSupTot)
                         End If
                         If clGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico Then
                             Dim fv As Single = FotovoltaicoServizi(impianto.GUID).Item2
-                            massimo.AddCostoIntervento(Massimali.MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico, CostoUnitarioFotovoltaico * fv * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioFotovoltaico_MiTE * fv * IncidenzaRispettoAllaSupTot)
+                            massimo.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico, CostoUnitarioFotovoltaico * fv * IncidenzaRispettoAllaSupTot, 0, 0, 0, CostoUnitarioFotovoltaico_MiTE * fv * IncidenzaRispettoAllaSupTot)
                         End If
                     Next
                 End If

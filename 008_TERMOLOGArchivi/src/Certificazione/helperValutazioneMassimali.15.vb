@@ -17,7 +17,7 @@ Namespace Certificazione
                                                                 infoCompensi As Compensi.ClassInfoPerc) As ValutazioneMassimaliSpesa
             'Calcolo del bonus di un modello che calcola solo i costi degli interventi ammissibili
             On Error Resume Next
-            Dim VM = New ValutazioneMassimaliSpesa(edificio, scenario.ValutazioneDetrazioni)
+            Dim VM = New ValutazioneMassimaliSpesa(ClGlobal.edificio, scenario.ValutazioneDetrazioni)
 
             'Prendo le superifici per l'ultimo calcolo
             'Procedo procedendo singolarmente per tipology costruttiva di componente e singolarmente per proprietario di unità immobiliare
@@ -60,7 +60,7 @@ Namespace Certificazione
             ' example, 2000 / (80 + 20) m² = 20 €/m². Without ZNR or roof work, the two ZNR shares
             ' are 0 and the whole fee is spread here.
             If supPareti > 0 OrElse supOrizz > 0 Then MCK_PareteCoperture = (infoCompensi.OpereEdilizie.CoibentazioneTrainante.Compenso - CostoUnitarioZNRPareti - CostoUnitarioZNRCoperture) / (supPareti + supOrizz)
-            If supSerramenti > 0 Then MCK_AUE = prog.InterventiProgetto.aui / supSerramenti
+            If supSerramenti > 0 Then MCK_AUE = prog.InterventiProgetto.Serramenti_Costo / supSerramenti
             ' Window and door fee per m² of SupSerramenti. It multiplies each unit's own window or
             ' door area further down.
             If supSerramenti > 0 Then MCK_ZNRPareti = infoCompensi.OpereEdilizie.Serramenti.Compenso / supSerramenti
@@ -76,14 +76,14 @@ Namespace Certificazione
             Dim dictRip As New Dictionary(Of String, Tuple(Of Single, Single, Single))
             If (prog.InterventiProgetto.InstallazioneFotovoltaico OrElse prog.InterventiProgetto.BatterieAccumulo) Then
 
-                Dim fvList = edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
+                Dim fvList = ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
                 ' With a single system, the project totals for power and capacity are used. With
                 ' several, each state-of-fact system uses its own computed Pnph and PnpBatt.
                 If fvList.Count = 1 Then
                     'E' solo uno per volta
                     Dim sol = fvList(0)
                     Dim totkWH As Single = 0
-                    For Each ui In edificio.UnitàImmobiliariSuperbonus
+                    For Each ui In ClGlobal.edificio.UnitàImmobiliariSuperbonus
                         ' Only units for which sol(ui.GUID) is true add their weight to the
                         ' divisor.
                         If sol(ui.GUID) Then totkWH += ui(prog)
@@ -95,7 +95,7 @@ Namespace Certificazione
                     'Esiste la possibilita che ne sia stato inserito uno vero e proprio ed una sostituzione 
                     For Each sol In fvList.FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO_FOTOVOLTAICO.DIFATTO)
                         Dim totkWH As Single = 0
-                        For Each ui In edificio.UnitàImmobiliariSuperbonus
+                        For Each ui In ClGlobal.edificio.UnitàImmobiliariSuperbonus
                             If sol(ui.GUID) Then totkWH += ui(prog)
                         Next
                         dictRip.Add(sol.GUID, New Tuple(Of Single, Single, Single)(totkWH, CType(sol.out.Pnph, Single), CType(sol.out.PnpBatt, Single)))
@@ -139,7 +139,7 @@ Namespace Certificazione
 
             'Ripartisco per ogni UI
             Dim CaldaiaAccatastata As Boolean = False
-            For Each ui In edificio.UnitàImmobiliariSuperbonus
+            For Each ui In ClGlobal.edificio.UnitàImmobiliariSuperbonus
 
                 Dim muivm = VM.MassimaliUI(ui.GUID)
                 Dim SupUI As Single = ui(prog)    'Peso per ponderazione
@@ -277,7 +277,7 @@ Namespace Certificazione
                 End If
 
                 ' Doors and windows share the fee rate derived from SupSerramenti.
-                If prog.InterventiProgetto.auh AndAlso (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse InfoInterventiAnteOperam.Porte.Count > 0 OrElse InfoInterventiAnteOperam.PortePrecalcolate.Count > 0) Then
+                If prog.InterventiProgetto.Serramenti AndAlso (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse InfoInterventiAnteOperam.Porte.Count > 0 OrElse InfoInterventiAnteOperam.PortePrecalcolate.Count > 0) Then
                     'Infissi
                     For Each Porta In InfoInterventiAnteOperam.Porte
                         Dim suo = dammiSuperficie(Porta.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, ui.GUID)
@@ -383,7 +383,7 @@ Namespace Certificazione
 
                 If prog.InterventiProgetto.InstallazioneSolareTermico Then
 
-                    For Each sola In edificio.Get_SolariTermici_Attivi("STATODIFATTO").FindAll(Function(x) x.StatoImpianto = cl_SolareTermico.E_STATO_IMPIANTO_SOLARE_TERMICO.DIFATTO)
+                    For Each sola In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO").FindAll(Function(x) x.StatoImpianto = cl_SolareTermico.E_STATO_IMPIANTO_SOLARE_TERMICO.DIFATTO)
                         If sola.ServeUI(ui, InfoInterventiAnteOperam.ZR) Then
                             ' Solar thermal carries no fee. Its share comes from
                             ' dammiRipartizioneSolare rather than from unit area.
@@ -398,7 +398,7 @@ Namespace Certificazione
 
                 If (prog.InterventiProgetto.InstallazioneFotovoltaico OrElse prog.InterventiProgetto.BatterieAccumulo) Then
 
-                    For Each sola As cl_SolareFotovoltaico In edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO_FOTOVOLTAICO.DIFATTO)
+                    For Each sola As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO_FOTOVOLTAICO.DIFATTO)
                         ' The share is the unit weight over the summed weight of the units served
                         ' by this system, for example 60 / 200 = 0.3.
                         pesoGenerale = SupUI / dictRip(sola.GUID).Item1

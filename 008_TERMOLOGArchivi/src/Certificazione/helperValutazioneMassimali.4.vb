@@ -44,13 +44,13 @@ Partial Public Module helperValutazioneMassimali
 
         Dim uc_cost_Ser, uc_cost_Shemr, uc_comp_Ser, uc_comp_Shemr As Single
         If SupSerramentoConIntervento > 0 Then
-            uc_cost_Ser = ClGlobal.prog.InterventiProgetto.aui / SupSerramentoConIntervento
+            uc_cost_Ser = ClGlobal.prog.InterventiProgetto.Serramenti_Costo / SupSerramentoConIntervento
         End If
         If SupSchermaturaConIntervento > 0 Then
             uc_cost_Shemr = ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo / SupSchermaturaConIntervento
         End If
-        If ClGlobal.prog.InterventiProgetto.aui > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
-            Dim comp_Ser As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.aui / (ClGlobal.prog.InterventiProgetto.aui + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
+        If ClGlobal.prog.InterventiProgetto.Serramenti_Costo > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
+            Dim comp_Ser As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.Serramenti_Costo / (ClGlobal.prog.InterventiProgetto.Serramenti_Costo + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
             ' Taken as the remainder so the two shares always add up to the whole Serramenti fee.
             Dim comp_Shemr As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso - comp_Ser
             If SupSerramentoConIntervento > 0 Then
@@ -63,10 +63,10 @@ Partial Public Module helperValutazioneMassimali
 
         Dim uc_cost_Rad, uc_cost_ACSi, uc_comp_Rad_ACSi As Single 'IMPIANTO MECCANICO
         If InfoInterventiAnteOperam.NrCentraliH > 0 Then
-            uc_cost_Rad = ClGlobal.prog.InterventiProgetto.auk / InfoInterventiAnteOperam.NrCentraliH
+            uc_cost_Rad = ClGlobal.prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo / InfoInterventiAnteOperam.NrCentraliH
         End If
         If InfoInterventiAnteOperam.NrCentraliW > 0 Then
-            uc_cost_ACSi = ClGlobal.prog.InterventiProgetto.aul / InfoInterventiAnteOperam.NrCentraliW
+            uc_cost_ACSi = ClGlobal.prog.InterventiProgetto.SostituzioneImpiantoACS_Costo / InfoInterventiAnteOperam.NrCentraliW
         End If
         If InfoInterventiAnteOperam.NrCentraliH > 0 OrElse InfoInterventiAnteOperam.NrCentraliW > 0 Then
             ' The heating fee is shared over the heating and DHW plant counts together. With 2 H
@@ -210,10 +210,10 @@ Partial Public Module helperValutazioneMassimali
                     Next
                 End If
             End If
-            If (ClGlobal.prog.InterventiProgetto.auh OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili) Then
+            If (ClGlobal.prog.InterventiProgetto.Serramenti OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili) Then
                 If InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse InfoInterventiAnteOperam.Porte.Count > 0 Then
                     'Superficie
-                    If ClGlobal.prog.InterventiProgetto.auh Then
+                    If ClGlobal.prog.InterventiProgetto.Serramenti Then
                         For Each Porta As Elementi.Opaca In InfoInterventiAnteOperam.Porte
                             Dim supPortaVetrata As Single = dammiSuperficie(Porta.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, UI.GUID)
                             ' A door with no area as an opaque structure is looked up again as an
@@ -233,7 +233,7 @@ Partial Public Module helperValutazioneMassimali
                             ' or siTrasm is set. Shading applies when siTrasmVetro or siTrasm is
                             ' set. One element can add both.
                             If Serra.StrutturaOggettoIntervento OrElse Serra.siTrasm Then
-                                If ClGlobal.prog.InterventiProgetto.auh Then
+                                If ClGlobal.prog.InterventiProgetto.Serramenti Then
                                     Massimale.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Serramenti, uc_cost_Ser * supSerra, 0, 0, 0, uc_comp_Ser * supSerra)
                                 End If
                             End If

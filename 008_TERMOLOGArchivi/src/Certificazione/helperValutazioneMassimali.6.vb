@@ -36,11 +36,11 @@ Partial Public Module helperValutazioneMassimali
         If SupPareti > 0 OrElse SupOrizzontali > 0 Then infocoibentazione = infoCompensi.OpereEdilizie.CoibentazioneTrainato.Compenso / (SupPareti + SupOrizzontali)
         Dim infoSerrTrasm As Single = 0
         Dim infoSerrSchermature As Single = 0
-        If ClGlobal.prog.InterventiProgetto.aui > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
+        If ClGlobal.prog.InterventiProgetto.Serramenti_Costo > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
             ' The window fee is split by the weight of aui against the mobile-shading cost. For
             ' example, a fee of 6000 with aui 30000 and shading 10000 gives 4500 to transmittance
             ' and 1500 to shading.
-            Dim infoSerramentiTrasm As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.aui / (ClGlobal.prog.InterventiProgetto.aui + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
+            Dim infoSerramentiTrasm As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.Serramenti_Costo / (ClGlobal.prog.InterventiProgetto.Serramenti_Costo + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
             Dim infoSerramentiSchermature As Single = infoCompensi.OpereEdilizie.Serramenti.Compenso - infoSerramentiTrasm
             ' A zero area leaves that rate at 0, so no fee share is charged for it.
             If SupSerramenti > 0 Then infoSerrTrasm = infoSerramentiTrasm / SupSerramenti
@@ -228,13 +228,13 @@ Partial Public Module helperValutazioneMassimali
             End If
             Dim CostoTrasmissibilità As Single = 0
             Dim CostoOriginale As Single = 0
-            If (ClGlobal.prog.InterventiProgetto.auh OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili) Then
+            If (ClGlobal.prog.InterventiProgetto.Serramenti OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili) Then
                 ' Windows and doors are processed only if the ante-operam data holds at least one
                 ' of them.
                 If (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse InfoInterventiAnteOperam.Porte.Count > 0 OrElse InfoInterventiAnteOperam.PortePrecalcolate.Count > 0) Then
                     Dim SupStruttura As Single = 0
 
-                    If ClGlobal.prog.InterventiProgetto.auh Then
+                    If ClGlobal.prog.InterventiProgetto.Serramenti Then
                         For Each op As Elementi.Opaca In InfoInterventiAnteOperam.Porte
                             SupStruttura = dammiSuperficie(op.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, InfoInterventiAnteOperam.ZR, UI.GUID)
                             ' A door not found as a standalone opaque structure is looked up as an
@@ -266,7 +266,7 @@ Partial Public Module helperValutazioneMassimali
                             ' Window replacement is charged only when auh is set, even if the
                             ' window is marked for intervention.
                             If op.StrutturaOggettoIntervento OrElse op.siTrasm Then
-                                If ClGlobal.prog.InterventiProgetto.auh Then
+                                If ClGlobal.prog.InterventiProgetto.Serramenti Then
                                     coStrutture = op.CostoMiTE
                                     coOpaque = 0
                                     dammiCostoMiTE(scenario.ValutazioneMassimaliMiTE, op.GUID, coStrutture, coOpaque)

@@ -153,15 +153,15 @@ Partial Public Module helperValutazioneMassimali
         'serramenti addetti alle barriere architettoniche
         'dal 31/12/2023 i serramenti addetti alle barriere architettoniche non sono previsti
         If prog.DataDIA <= dataLimiteInterventi Then
-            'il costo lo prendo da prog.InterventiProgetto.aui
-            If prog.InterventiProgetto.auh Then
+            'il costo lo prendo da prog.InterventiProgetto.Serramenti_Costo
+            If prog.InterventiProgetto.Serramenti Then
                 'serramenti presenti
-                If prog.InterventiProgetto.aui = 0 Then
+                If prog.InterventiProgetto.Serramenti_Costo = 0 Then
                     ProgettoSenzaCosto = True
                     InterventiSenzaCosto.Add("Sostituzione serramenti")
                 End If
                 With MassimaliSpesa.MassimaliEdificio
-                    .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, prog.InterventiProgetto.aui, prog.InterventiProgetto.auo, 0, 0, infoCompensi.OpereEdilizie.Serramenti.Compenso)
+                    .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, prog.InterventiProgetto.Serramenti_Costo, prog.InterventiProgetto.Serramenti_IVA, 0, 0, infoCompensi.OpereEdilizie.Serramenti.Compenso)
                 End With
             End If
         End If
@@ -227,7 +227,7 @@ Partial Public Module helperValutazioneMassimali
             'dal 31/12/2023 i serramenti addetti alle barriere architettoniche non sono previsti
             If prog.DataDIA <= dataLimiteInterventi Then
                 'serramenti presenti
-                If prog.InterventiProgetto.auh Then
+                If prog.InterventiProgetto.Serramenti Then
                     If InfoInterventiAnteOperam.Serramenti.Count > 0 Then
                         If prog.InterventiProgetto.BarriereArchitettoniche_Costo = 0 Then
                             StrutturaSenzaCosto = True
@@ -529,12 +529,12 @@ Partial Public Module helperValutazioneMassimali
         End If
 
         ' se sono presenti schermature presenti e soprattutto MOBILI allora si fanno le triparizioni dei compensi 
-        If prog.InterventiProgetto.aui > 0 OrElse prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
+        If prog.InterventiProgetto.Serramenti_Costo > 0 OrElse prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
             ' The window fee is split between windows and mobile shading in proportion to aui and
             ' SchermatureMobili_Costo. For example, a fee of 1000 with aui 3000 and shading 1000
             ' gives 750 to windows and the remaining 250 to shading. When both are zero the split
             ' is skipped and both fees stay 0.
-            compensoSerramento = infoCompensi.OpereEdilizie.Serramenti.Compenso * prog.InterventiProgetto.aui / (prog.InterventiProgetto.aui + prog.InterventiProgetto.SchermatureMobili_Costo)
+            compensoSerramento = infoCompensi.OpereEdilizie.Serramenti.Compenso * prog.InterventiProgetto.Serramenti_Costo / (prog.InterventiProgetto.Serramenti_Costo + prog.InterventiProgetto.SchermatureMobili_Costo)
             compensoSchermature = infoCompensi.OpereEdilizie.Serramenti.Compenso - compensoSerramento
         End If
 

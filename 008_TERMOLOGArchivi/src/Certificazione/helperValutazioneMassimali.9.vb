@@ -29,11 +29,11 @@ Namespace Certificazione
 
             Dim Serramenti_CompensoInfissi As Single
             Dim Serramenti_CompensoSchermature As Single
-            If ClGlobal.prog.InterventiProgetto.aui > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
+            If ClGlobal.prog.InterventiProgetto.Serramenti_Costo > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
                 ' Splits the single window fee between windows and shading by cost share. Example:
                 ' fee 1000, window cost 3000, shading cost 1000 gives 750 to windows and 250 to
                 ' shading. When both costs are zero, both shares stay 0.
-                Serramenti_CompensoInfissi = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.aui / (ClGlobal.prog.InterventiProgetto.aui + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
+                Serramenti_CompensoInfissi = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.Serramenti_Costo / (ClGlobal.prog.InterventiProgetto.Serramenti_Costo + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
                 Serramenti_CompensoSchermature = infoCompensi.OpereEdilizie.Serramenti.Compenso - Serramenti_CompensoInfissi
             End If
 
@@ -61,9 +61,9 @@ Namespace Certificazione
                     End If
                 End If
 
-                If ClGlobal.prog.InterventiProgetto.auh Then
+                If ClGlobal.prog.InterventiProgetto.Serramenti Then
                     ' The last argument carries the fee share worked out above.
-                    .AddCostoIntervento(TipoInterventoMassimale.Serramenti, ClGlobal.prog.InterventiProgetto.aui, 0, 0, 0, Serramenti_CompensoInfissi)
+                    .AddCostoIntervento(TipoInterventoMassimale.Serramenti, ClGlobal.prog.InterventiProgetto.Serramenti_Costo, 0, 0, 0, Serramenti_CompensoInfissi)
                     If ClGlobal.prog.InterventiProgetto.SchermatureMobili Then
                         .AddCostoIntervento(TipoInterventoMassimale.Schermature, ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo, 0, 0, 0, Serramenti_CompensoSchermature)
                     End If
@@ -100,8 +100,8 @@ Namespace Certificazione
 
             Dim Serramenti_CompensoInfissi As Single
             Dim Serramenti_CompensoSchermature As Single
-            If ClGlobal.prog.InterventiProgetto.aui > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
-                Serramenti_CompensoInfissi = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.aui / (ClGlobal.prog.InterventiProgetto.aui + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
+            If ClGlobal.prog.InterventiProgetto.Serramenti_Costo > 0 OrElse ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo > 0 Then
+                Serramenti_CompensoInfissi = infoCompensi.OpereEdilizie.Serramenti.Compenso * ClGlobal.prog.InterventiProgetto.Serramenti_Costo / (ClGlobal.prog.InterventiProgetto.Serramenti_Costo + ClGlobal.prog.InterventiProgetto.SchermatureMobili_Costo)
                 Serramenti_CompensoSchermature = infoCompensi.OpereEdilizie.Serramenti.Compenso - Serramenti_CompensoInfissi
             End If
 
@@ -185,10 +185,10 @@ Namespace Certificazione
 
                 ' The window and shading block runs only if the project flag is set and at least
                 ' one window or door list is not empty.
-                If ClGlobal.prog.InterventiProgetto.auh AndAlso
+                If ClGlobal.prog.InterventiProgetto.Serramenti AndAlso
                    (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse InfoInterventiAnteOperam.Porte.Count > 0 OrElse InfoInterventiAnteOperam.PortePrecalcolate.Count > 0) Then
 
-                    If ClGlobal.prog.InterventiProgetto.auh Then
+                    If ClGlobal.prog.InterventiProgetto.Serramenti Then
                         ' As with insulation, the window fee share is assigned once to the
                         ' category.
                         .Interventi(TipoInterventoMassimale.Serramenti).Compenso = Serramenti_CompensoInfissi
@@ -209,7 +209,7 @@ Namespace Certificazione
                         ' conditions here and below are checked independently.
                         If serramentoInfo.StrutturaOggettoIntervento OrElse serramentoInfo.siTrasm Then
 
-                            If ClGlobal.prog.InterventiProgetto.auh Then
+                            If ClGlobal.prog.InterventiProgetto.Serramenti Then
                                 ' The shared non-MiTE cost and the VAT are split between window
                                 ' and shading by their MiTE cost share. Example: window 800,
                                 ' shading 200, shared 100, VAT 50 gives the window 880 with VAT

@@ -282,14 +282,14 @@ Partial Public Module helperValutazioneMassimali
       Next
     End If
 
-    prog.InterventiProgetto.SostituzioneInfissi_Costo = 0
+    prog.InterventiProgetto.Serramenti_Costo = 0
     prog.InterventiProgetto.SchermatureMobili_Costo = 0
     ' The whole window and door block is skipped when there are no windows or doors, even if the
     ' measures are selected.
-    If (prog.InterventiProgetto.SostituzioneInfissi OrElse prog.InterventiProgetto.SchermatureMobili) AndAlso
+    If (prog.InterventiProgetto.Serramenti OrElse prog.InterventiProgetto.SchermatureMobili) AndAlso
        (InfoInterventiAnteOperam.Serramenti.Count > 0 OrElse InfoInterventiAnteOperam.Porte.Count > 0 OrElse InfoInterventiAnteOperam.PortePrecalcolate.Count > 0) Then
 
-      If prog.InterventiProgetto.SostituzioneInfissi Then
+      If prog.InterventiProgetto.Serramenti Then
         For Each s As Opaca In InfoInterventiAnteOperam.Porte
           massimo = New MassimaleInterventoMiTE(s)
           ' Doors have no MiTE category, so their full cost is added with no cap. NonPrevisto also
@@ -297,8 +297,8 @@ Partial Public Module helperValutazioneMassimali
           massimo.Categoria = E_CATEGORIA_MITE.NonPrevisto
           massimo.CategoriaRichiesta = False
           With prog.InterventiProgetto
-            .SostituzioneInfissi_Costo += massimo.Costo
-            .SostituzioneInfissi_IVA += s.IVA
+            .Serramenti_Costo += massimo.Costo
+            .Serramenti_IVA += s.IVA
           End With
           result.MassimaliIntervento.Add(massimo)
         Next
@@ -307,8 +307,8 @@ Partial Public Module helperValutazioneMassimali
           massimo.Categoria = E_CATEGORIA_MITE.NonPrevisto
           massimo.CategoriaRichiesta = False
           With prog.InterventiProgetto
-            .SostituzioneInfissi_Costo += massimo.Costo
-            .SostituzioneInfissi_IVA += s.IVA
+            .Serramenti_Costo += massimo.Costo
+            .Serramenti_IVA += s.IVA
           End With
           result.MassimaliIntervento.Add(massimo)
         Next
@@ -322,7 +322,7 @@ Partial Public Module helperValutazioneMassimali
         ' category.
         If superficie > 0 Then
           If s.StrutturaOggettoIntervento OrElse s.siTrasm Then
-            If prog.InterventiProgetto.SostituzioneInfissi Then
+            If prog.InterventiProgetto.Serramenti Then
               massimo = New MassimaleInterventoMiTE(s)
 
               mitecat = prog.CategorieDecretoMiTE.Find(massimo.Categoria)
@@ -331,17 +331,17 @@ Partial Public Module helperValutazioneMassimali
                 manca_catt_UI = True
               Else
                 massimo.SpesaMassima = mitecat.SpesaSpecifica * superficie
-                prog.InterventiProgetto.SostituzioneInfissi_Costo += massimo.SpesaDetraibile
+                prog.InterventiProgetto.Serramenti_Costo += massimo.SpesaDetraibile
                 If s.Costo + s.CostoSchermaturaMiTE > 0 Then
                   ' IVA and the cost outside the MiTE cap are split between the window and its
                   ' shading in proportion to their costs. With IVA 1000, Costo 8000 and
                   ' CostoSchermaturaMiTE 2000, the window gets 1000 × 8000 / 10000 = 800 and the
                   ' shading gets the other 200 below. The guard avoids dividing by zero, and when
                   ' both costs are zero nothing is added.
-                  prog.InterventiProgetto.SostituzioneInfissi_IVA += s.IVA * s.Costo / (s.Costo + s.CostoSchermaturaMiTE)
-                  prog.InterventiProgetto.SostituzioneInfissi_NonMite += s.CostoNonMiTE * s.Costo / (s.Costo + s.CostoSchermaturaMiTE)
+                  prog.InterventiProgetto.Serramenti_IVA += s.IVA * s.Costo / (s.Costo + s.CostoSchermaturaMiTE)
+                  prog.InterventiProgetto.Serramenti_NonMite += s.CostoNonMiTE * s.Costo / (s.Costo + s.CostoSchermaturaMiTE)
                 End If
-                prog.InterventiProgetto.SostituzioneInfissi_Rimanenza += massimo.Rimanenza
+                prog.InterventiProgetto.Serramenti_Rimanenza += massimo.Rimanenza
               End If
               result.MassimaliIntervento.Add(massimo)
             End If
@@ -391,7 +391,7 @@ Partial Public Module helperValutazioneMassimali
       Next
     End If
 
-    prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_Costo = 0
+    prog.InterventiProgetto.TrasformazioneCentralizzato_Costo = 0
     prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo = 0
     prog.InterventiProgetto.SostituzioneImpiantoACS_Costo = 0
     prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_Costo = 0
@@ -475,29 +475,29 @@ Partial Public Module helperValutazioneMassimali
       ' has filled those totals.
       If prog.InterventiProgetto.TrasformazioneCentralizzato Then
         If Not prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento Then
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_Costo += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo
+          prog.InterventiProgetto.TrasformazioneCentralizzato_Costo += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo
           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Costo = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_IVA += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_IVA
+          prog.InterventiProgetto.TrasformazioneCentralizzato_IVA += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_IVA
           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_IVA = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_NonMite += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_NonMite
+          prog.InterventiProgetto.TrasformazioneCentralizzato_NonMite += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_NonMite
           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_NonMite = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_Rimanenza += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Rimanenza
+          prog.InterventiProgetto.TrasformazioneCentralizzato_Rimanenza += prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Rimanenza
           prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento_Rimanenza = 0
         End If
         If Not prog.InterventiProgetto.SostituzioneImpiantoACS Then
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_Costo += prog.InterventiProgetto.SostituzioneImpiantoACS_Costo
+          prog.InterventiProgetto.TrasformazioneCentralizzato_Costo += prog.InterventiProgetto.SostituzioneImpiantoACS_Costo
           prog.InterventiProgetto.SostituzioneImpiantoACS_Costo = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_IVA += prog.InterventiProgetto.SostituzioneImpiantoACS_IVA
+          prog.InterventiProgetto.TrasformazioneCentralizzato_IVA += prog.InterventiProgetto.SostituzioneImpiantoACS_IVA
           prog.InterventiProgetto.SostituzioneImpiantoACS_IVA = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_NonMite += prog.InterventiProgetto.SostituzioneImpiantoACS_NonMite
+          prog.InterventiProgetto.TrasformazioneCentralizzato_NonMite += prog.InterventiProgetto.SostituzioneImpiantoACS_NonMite
           prog.InterventiProgetto.SostituzioneImpiantoACS_NonMite = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_Rimanenza += prog.InterventiProgetto.SostituzioneImpiantoACS_Rimanenza
+          prog.InterventiProgetto.TrasformazioneCentralizzato_Rimanenza += prog.InterventiProgetto.SostituzioneImpiantoACS_Rimanenza
           prog.InterventiProgetto.SostituzioneImpiantoACS_Rimanenza = 0
         End If
         If Not prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento Then
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_IVA += prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_IVA
+          prog.InterventiProgetto.TrasformazioneCentralizzato_IVA += prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_IVA
           prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_IVA = 0
-          prog.InterventiProgetto.TrasformazioneCentralizzatoTeleriscaldamento_NonMite += prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_Costo
+          prog.InterventiProgetto.TrasformazioneCentralizzato_NonMite += prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_Costo
           prog.InterventiProgetto.SostituzioneImpiantoRaffrescamento_Costo = 0
         End If
       End If

@@ -265,7 +265,7 @@ Namespace Edificio
             Dim tot As Integer
             Dim connection As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(nomedb)
 
-            Dim qry As String = "SELECT IDZona,NElementi FROM Dispersioni where nonsostituibile=0 AND (IDStruttura = " & Math.Abs(idFinestra) & " And tipostru = 2)"
+            Dim qry As String = "SELECT IDZona,NElementi FROM Dispersioni where nonsostituibile=0 AND (IDStruttura = " & System.Math.Abs(idFinestra) & " And tipostru = 2)"
             Using com1 As SqlServerCe.SqlCeCommand = connection.CreateCommand()
                 com1.CommandText = qry
                 Dim rs1 As SqlServerCe.SqlCeDataReader = com1.ExecuteReader()
@@ -1704,7 +1704,7 @@ Namespace Edificio
                 Else
 
                     For Each uI As UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliariSuperbonus
-                        For Each idZ As clProprietaProgetto.TIPO_ZONE In prog.IstanzaProprieta.get_gb_Zone_UI(uI.GUID)
+                        For Each idZ As clProprietaProgetto.TIPO_ZONE In prog.IstanzaProprieta.gb_Zone_UI(uI.GUID)
                             listaIDzSuperBonus.Add(CInt(idZ.id))
                         Next
                     Next
@@ -1819,7 +1819,7 @@ Namespace Edificio
             If progettoCorrente.SuperBonus Then
                 listaIDzSuperBonus = New List(Of Integer)
                 For Each uI As UnitàImmobiliare In Edificio.UnitàImmobiliariSuperbonus
-                    For Each idZ As clProprietaProgetto.TIPO_ZONE In progettoCorrente.IstanzaProprieta.get_gb_Zone_UI(uI.GUID)
+                    For Each idZ As clProprietaProgetto.TIPO_ZONE In progettoCorrente.IstanzaProprieta.gb_Zone_UI(uI.GUID)
                         listaIDzSuperBonus.Add(CInt(idZ.id))
                     Next
                 Next
@@ -2370,7 +2370,7 @@ Namespace Edificio
                             Case 0
                                 agg.tipoAggetto = clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                                 agg.OstruzioneEsterna_Angolo = CType(Rs_Apporti("x_1"), Single)
-                                accumulo_Nord = Math.Max(accumulo_Nord, agg.Angolo)
+                                accumulo_Nord = System.Math.Max(accumulo_Nord, agg.Angolo)
                                 ' With full set, each row replaces the extra suffix, so only the
                                 ' last row's raw values are returned.
                                 If full Then stringa_angoli = String.Format("|{0}|{1}", Rs_Apporti("x_2").ToString, Rs_Apporti("x_3").ToString)
@@ -2379,7 +2379,7 @@ Namespace Edificio
                                 agg.AggettoOrizzontale_a = CType(Rs_Apporti("a_2"), Single)
                                 agg.AggettoOrizzontale_b = CType(Rs_Apporti("b_2"), Single)
                                 agg.AggettoOrizzontale_H = CType(Rs_Apporti("c_2"), Single)
-                                accumulo_AE = Math.Max(accumulo_AE, agg.Angolo)
+                                accumulo_AE = System.Math.Max(accumulo_AE, agg.Angolo)
                                 If full Then stringa_angoli = String.Format("|{0}|{1}|{2}", agg.AggettoOrizzontale_a.ToString, agg.AggettoOrizzontale_b.ToString, agg.AggettoOrizzontale_H.ToString)
                             Case 2
                                 agg.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
@@ -2387,7 +2387,7 @@ Namespace Edificio
                                 agg.AggettoVerticale_B = CType(Rs_Apporti("b_3"), Single)
                                 agg.AggettoVerticale_c = CType(Rs_Apporti("c_3"), Single)
                                 agg.AggettoVerticale_d = CType(Rs_Apporti("d_3"), Single)
-                                accumulo_AV = Math.Max(accumulo_AV, agg.Angolo)
+                                accumulo_AV = System.Math.Max(accumulo_AV, agg.Angolo)
                                 ' The trailing "1" or "2" is what tells tipoaggetto 2 rows from 3
                                 ' rows in the string. Both are stored with the same side type.
                                 If full Then stringa_angoli = String.Format("|{0}|{1}|{2}|{3}", agg.AggettoVerticale_B.ToString, agg.AggettoVerticale_c.ToString, agg.AggettoVerticale_d.ToString, "1")
@@ -2396,7 +2396,7 @@ Namespace Edificio
                                 agg.AggettoVerticale_B = CType(Rs_Apporti("b_3"), Single)
                                 agg.AggettoVerticale_c = CType(Rs_Apporti("c_3"), Single)
                                 agg.AggettoVerticale_d = CType(Rs_Apporti("d_3"), Single)
-                                accumulo_AV = Math.Max(accumulo_AV, agg.Angolo)
+                                accumulo_AV = System.Math.Max(accumulo_AV, agg.Angolo)
                                 If full Then stringa_angoli = String.Format("|{0}|{1}|{2}|{3}", agg.AggettoVerticale_B.ToString, agg.AggettoVerticale_c.ToString, agg.AggettoVerticale_d.ToString, "2")
                         End Select
                         If Not Rs_Apporti("Descrizione") Is DBNull.Value Then
@@ -2481,9 +2481,9 @@ Namespace Edificio
                 sb.Append("'" & Trim(nome))
                 sb.Append("',")
                 ' Str keeps the decimal separator a period in the SQL, whatever the culture.
-                sb.Append((Str(Math.Abs(lunghezza) * numero)))
+                sb.Append((Str(System.Math.Abs(lunghezza) * numero)))
                 sb.Append(",")
-                sb.Append((Str(Math.Abs(lunghezza) * numero)))
+                sb.Append((Str(System.Math.Abs(lunghezza) * numero)))
                 sb.Append(",")
                 sb.Append((Str(lunghezza)))
                 sb.Append(",")
@@ -2986,7 +2986,7 @@ Namespace Edificio
                             Else
                                 ' A row is restored only when it records this same replacement,
                                 ' compared against |idDopo|.
-                                risp = CBool(Rist("IdSostituzione") = Math.Abs(idDopo))
+                                risp = CBool(Rist("IdSostituzione") = System.Math.Abs(idDopo))
                                 If risp Then tmp = tmp & " IdSostituzione=0"
                             End If
                         End If
@@ -3026,7 +3026,7 @@ Namespace Edificio
                                     tmp = tmp & ",Area=" & Str(Rist("oldArea"))
                                 End If
                             End If
-                            tmp = tmp & ",idstruttura=" & Math.Abs(idDopo).ToString
+                            tmp = tmp & ",idstruttura=" & System.Math.Abs(idDopo).ToString
 
                             tmp = tmp & ",tipostru=" & CInt(TipoStru_Sostituzione).ToString
 
@@ -3122,7 +3122,7 @@ Namespace Edificio
             Dim listaIDZone As New List(Of Integer)
             Dim qryZone As String = ""
             ' An empty GUIDUI, or the building's own GUID, means no zone filter.
-            If Not String.IsNullOrEmpty(GUIDUI) AndAlso GUIDUI <> ClGlobal.edificio.GUID Then listaIDZone.AddRange(prog.IstanzaProprieta.get_gb_Zone_UI(GUIDUI).Select(Of Integer)(Function(x) CInt(x.id)))
+            If Not String.IsNullOrEmpty(GUIDUI) AndAlso GUIDUI <> ClGlobal.edificio.GUID Then listaIDZone.AddRange(prog.IstanzaProprieta.gb_Zone_UI(GUIDUI).Select(Of Integer)(Function(x) CInt(x.id)))
 
             Select Case listaIDZone.Count
                 Case 0

@@ -157,14 +157,14 @@ Namespace Edificio
 
                 Case 99
                     Select Case classificazioneZona
-                        Case E_CLASSIFICAZIONE.E_1_1
-                            If subclassificazione = E_SUBCLASSIFICAZIONE.E_1_1_Collegi_caserme_case_di_pena_conventi Then
+                        Case clProgetto.E_CLASSIFICAZIONE.E_1_1
+                            If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Collegi_caserme_case_di_pena_conventi Then
                                 Return 3
                             Else
                                 Return 1
                             End If
 
-                        Case E_CLASSIFICAZIONE.E_1_2 : Return 20
+                        Case clProgetto.E_CLASSIFICAZIONE.E_1_2 : Return 20
                     End Select
 
                 Case Else : Return 1

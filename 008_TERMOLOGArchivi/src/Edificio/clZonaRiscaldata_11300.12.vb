@@ -671,7 +671,7 @@ Namespace Edificio
                     ' The subcategory is read only for E_4_3. Any other E_4_3 subcategory returns
                     ' the default value.
                     Select Case subclassificazione
-                        Case E_SUBCLASSIFICAZIONE.E_4_3_Ristorazione_Bar_sala_riu_musei, E_SUBCLASSIFICAZIONE.E_4_3_Bar_Ristoranti
+                        Case E_SUBCLASSIFICAZIONE.E_4_3_Ristoranti, E_SUBCLASSIFICAZIONE.E_4_3_Bar
 
                             Select Case indexUmDeum_TipoAttivita
                                 Case 0

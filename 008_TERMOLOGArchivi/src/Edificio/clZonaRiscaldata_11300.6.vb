@@ -476,7 +476,7 @@ Namespace Edificio
                 Return collezione
             End If
 
-            collezione.AddRange(From _Ramificazione_H As cl_Ramificazione_H In Me.Ramificazioni_H Where _Ramificazione_H.GUID_SI_H = GUID_SI)
+            collezione.AddRange(From _Ramificazione_H As cl_Ramificazione_H In Me.Ramificazioni_H Where _Ramificazione_H.GUID_SI = GUID_SI)
 
             Return collezione
         End Function
@@ -487,7 +487,7 @@ Namespace Edificio
                 Return collezione
             End If
 
-            collezione.AddRange(From _Ramificazione_H As cl_Ramificazione_H In Me.Ramificazioni_H Where _Ramificazione_H.Stato = _Stato_ And _Ramificazione_H.GUID_SI_H = GUID_SI And _Ramificazione_H.boolAttiva_2013 = True)
+            collezione.AddRange(From _Ramificazione_H As cl_Ramificazione_H In Me.Ramificazioni_H Where _Ramificazione_H.Stato = _Stato_ And _Ramificazione_H.GUID_SI = GUID_SI And _Ramificazione_H.boolAttiva_2013 = True)
 
             Return collezione
         End Function
@@ -527,7 +527,7 @@ Namespace Edificio
                 Return collezione
             End If
 
-            collezione.AddRange(From _Ramificazione_C As cl_Ramificazione_C In Me.Ramificazioni_C Where _Ramificazione_C.GUID_SI_C = GUID_SI)
+            collezione.AddRange(From _Ramificazione_C As cl_Ramificazione_C In Me.Ramificazioni_C Where _Ramificazione_C.GUID_SI = GUID_SI)
 
             Return collezione
         End Function
@@ -543,7 +543,7 @@ Namespace Edificio
                 Return collezione
             End If
 
-            collezione.AddRange(From _Ramificazione_C As cl_Ramificazione_C In Me.Ramificazioni_C Where _Ramificazione_C.Stato = _Stato_ And _Ramificazione_C.GUID_SI_C = GUID_SI And _Ramificazione_C.boolAttiva_2013 = True)
+            collezione.AddRange(From _Ramificazione_C As cl_Ramificazione_C In Me.Ramificazioni_C Where _Ramificazione_C.Stato = _Stato_ And _Ramificazione_C.GUID_SI = GUID_SI And _Ramificazione_C.boolAttiva_2013 = True)
 
             Return collezione
         End Function

@@ -75,7 +75,7 @@ Partial Public Class clZonaRiscaldata_11300
 		' A branch is added only when no STATODIFATTO branch already refers to this GUID. This
 		' lets repeated calls with skipNew = True append without duplicating.
 		If (Not String.IsNullOrEmpty(GUID_SI_H)) AndAlso
-			Me.Get_Ramificazioni_H("STATODIFATTO").Where(Function(Q) Q.GUID_SI_H = GUID_SI_H).Count = 0 _
+			Me.Get_Ramificazioni_H("STATODIFATTO").Where(Function(Q) Q.GUID_SI = GUID_SI_H).Count = 0 _
 		Then
 
 			Dim NewRamo As New cl_Ramificazione_H(GUID_SI_H)
@@ -102,7 +102,7 @@ Partial Public Class clZonaRiscaldata_11300
 		On Error Resume Next
 		If Not skipNew Then Ramificazioni_W = New cl_Collezione_Ramificazioni_W
 		If (Not String.IsNullOrEmpty(GUID_SI_W)) AndAlso
-			Me.Get_Ramificazioni_W("STATODIFATTO").Where(Function(Q) Q.GUID_SI_W = GUID_SI_W).Count = 0 _
+			Me.Get_Ramificazioni_W("STATODIFATTO").Where(Function(Q) Q.GUID_SI = GUID_SI_W).Count = 0 _
 		Then
 			Dim NewRamo As New cl_Ramificazione_W(GUID_SI_W)
 
@@ -119,7 +119,7 @@ Partial Public Class clZonaRiscaldata_11300
 		On Error Resume Next
 		If Not skipNew Then Ramificazioni_C = New cl_Collezione_Ramificazioni_C
 		If (Not String.IsNullOrEmpty(GUID_SI_C)) AndAlso
-			Me.Get_Ramificazioni_C("STATODIFATTO").Where(Function(Q) Q.GUID_SI_C = GUID_SI_C).Count = 0 _
+			Me.Get_Ramificazioni_C("STATODIFATTO").Where(Function(Q) Q.GUID_SI = GUID_SI_C).Count = 0 _
 		Then
 			Dim NewRamo As New cl_Ramificazione_C(GUID_SI_C)
 
@@ -157,7 +157,7 @@ Partial Public Class clZonaRiscaldata_11300
 		On Error Resume Next
 		NomePortata = ""
 		' Controllo portata diretta
-		For Each loc In Me.collLocali
+		For Each loc As clLocale_11300 In Me.collLocali
 			Dim servVent = loc.collVentilazione_Servizi.FindBy_Servizio(QualeServizio)
 
 			If servVent.boolVentilazioneMeccanica Then ' Cerco in tutte le locali con ventilazione meccanica
@@ -192,7 +192,7 @@ Partial Public Class clZonaRiscaldata_11300
 		On Error Resume Next
 		Dim sbReport_ventilazione As New System.Text.StringBuilder
 		sbReport_ventilazione.AppendLine(Me.Ventilazione_2017_Zona)
-		For Each loc In Me.collLocali
+		For Each loc As clLocale_11300 In Me.collLocali
 			sbReport_ventilazione.AppendLine(Me.Ventilazione_2013_PerLocale(loc, Me.progettoCorrente, StoCalcolando_DIAGNOSI, diagnosiConsip, StoCalcolando_LOMBARDIA))
 
 			For Each serv In loc.collVentilazione_Servizi

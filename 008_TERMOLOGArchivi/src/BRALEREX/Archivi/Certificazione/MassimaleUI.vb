@@ -63,7 +63,7 @@ Public Class MassimaleUI
     ''' Amounts are added to the stored ones, not assigned, so passing the same cost twice counts it
     ''' twice.
     ''' </summary>
-    Public Sub AddCostoIntervento(tipo As MassimaleIntervento.TipoInterventoMassimale, Costo As Single, IVA As Single, AltriCosti As Single, RimanenzaMiTE As Single, Compenso As Single)
+    Public Sub AddCostoIntervento(tipo As MassimaleIntervento.TipoInterventoMassimale, Costo As Single, IVA As Single, Optional AltriCosti As Single = 0, Optional RimanenzaMiTE As Single = 0, Optional Compenso As Single = 0)
         On Error Resume Next
         With Me.Interventi(tipo)
             .Costo += Costo

@@ -1,0 +1,6 @@
+' The scenario's survey of the works before intervention, which Scenario.vb (out of the compile) held and Scenario.9.vb fills.
+Namespace Certificazione
+    Partial Public Class Scenario
+        Dim InfoInterventiAnteOperam As clInterventiAnteOperam
+    End Class
+End Namespace
