@@ -443,7 +443,7 @@ Partial Public Class Scenario
                 ' All three conditions must hold. A bridge entry whose Tipo is not E_SOSTITUZIONE,
                 ' or an E_SOSTITUZIONE entry on a different structure type, is never counted as an
                 ' elimination.
-                If Sostituzioni(i).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONE.E_SOSTITUZIONE AndAlso
+                If Sostituzioni(i).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
                     Sostituzioni(i).TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE AndAlso Sostituzioni(i).IdDopo = 0 Then
                     ' The first match is enough, so the order of Sostituzioni does not change the
                     ' result.
@@ -468,7 +468,7 @@ Partial Public Class Scenario
             ' Keep this test the same as the one in HaEliminazionePonti except for the IdDopo
             ' check. Otherwise the two answers stop being exact complements for a given bridge
             ' entry.
-            If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONE.E_SOSTITUZIONE AndAlso
+            If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
                 sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE AndAlso sost.IdDopo <> 0 Then
                 ' The first match returns, so later entries are not inspected.
                 Return True

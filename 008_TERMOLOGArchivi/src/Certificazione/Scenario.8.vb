@@ -154,7 +154,7 @@ Partial Public Class Scenario
                                                             .CostiFacciata += CostoMiTE
                                                             .SuperficieFacciata += Sostituzioni(i).Area
                                                             .SuperficieDisperdenteComune += Sostituzioni(i).Area
-                                                        Case ClGlobal.E_VERSO.VANO_RISCALDATO_CONTROTERRA, ClGlobal.E_VERSO.LOCALE_NON_RISCALDATO_VERSO_ESTERNO
+                                                        Case ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
                                                             .SuperficieDisperdenteComune += Sostituzioni(i).Area
                                                     End Select
                                                 Else
@@ -202,7 +202,7 @@ Partial Public Class Scenario
 
                                                     .CostiFacciata += CostoMiTE
 
-                                                Case ClGlobal.E_VERSO.VANO_RISCALDATO_CONTROTERRA, ClGlobal.E_VERSO.LOCALE_NON_RISCALDATO_VERSO_ESTERNO
+                                                Case ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
 
                                             End Select
                                     End Select
@@ -235,7 +235,7 @@ Partial Public Class Scenario
 
 
                                         Select Case stru.versoEnum
-                                            Case ClGlobal.E_VERSO.ESTERNO, ClGlobal.E_VERSO.VANO_RISCALDATO_CONTROTERRA, ClGlobal.E_VERSO.LOCALE_NON_RISCALDATO_VERSO_ESTERNO
+                                            Case ClGlobal.E_VERSO.ESTERNO, ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
 
                                                 ' The area counts as dispersing only with a single
                                                 ' unit or when Insufflaggio is not rosso. In either

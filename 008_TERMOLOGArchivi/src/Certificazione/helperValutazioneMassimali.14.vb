@@ -166,8 +166,8 @@ Namespace Certificazione
 
                     Dim superficie As Single = 0
                     For Each ui As UnitàImmobiliare In clGlobal.edificio.UnitàImmobiliariSuperbonus
-                        If impianto.Associazioni(ui.GUID) Then
-                            superficie += ui.Superficie(clGlobal.prog)
+                        If impianto.ServeUI(ui.GUID) Then
+                            superficie += ui.SUtile(clGlobal.prog)
                         End If
                     Next
                     ' Item1 is the summed area of the units the plant serves, Item2 the power and
@@ -180,8 +180,8 @@ Namespace Certificazione
 
                         Dim superficie As Single = 0
                         For Each ui As UnitàImmobiliare In clGlobal.edificio.UnitàImmobiliariSuperbonus
-                            If impianto.Associazioni(ui.GUID) Then
-                                superficie += ui.Superficie(clGlobal.prog)
+                            If impianto.ServeUI(ui.GUID) Then
+                                superficie += ui.SUtile(clGlobal.prog)
                             End If
                         Next
                         FotovoltaicoServizi.Add(impianto.GUID, New Global.System.Tuple(Of Single, Single, Single)(superficie, impianto.out.Pnph, impianto.out.PnpBatt))
@@ -203,7 +203,7 @@ Namespace Certificazione
 
             For Each ui As UnitàImmobiliare In clGlobal.edificio.UnitàImmobiliariSuperbonus
                 Dim massimo As MassimaleUI = ValutaMassimaliAnteOperam_BONUSCASA.MassimaliUI(ui.GUID)
-                Dim SupUI As Single = ui.Superficie(clGlobal.prog)
+                Dim SupUI As Single = ui.SUtile(clGlobal.prog)
                 ' Single division means a zero SupEdificio gives infinity or NaN, not an error.
                 Dim IncidenzaRispettoAllaSupTot As Single = SupUI / InfoInterventiAnteOperam.SupEdificio
 

@@ -324,7 +324,7 @@ Namespace Certificazione
 
                     ' Only state-of-fact plants that serve this unit in the ZR zone are
                     ' considered.
-                    Dim lstAttivi = edificio.Get_CentraliTermiche_Attive(prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
+                    Dim lstAttivi = ClGlobal.edificio.Get_CentraliTermiche_Attive(prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
                     For Each cnpg In lstAttivi
                         If cnpg.ServeUI(ui.GUID, InfoInterventiAnteOperam.ZR) Then
                             ' Generators not marked as object of intervention are skipped. The

@@ -214,7 +214,7 @@ Namespace Certificazione
                         'skippo nel caso di centrale termica che sia: solo W e che non sostituisca uno scaldaacqua a PdC
                         If cf.Serve_SoloW AndAlso Not cf.SostituisceScaldaacquaconPDC Then Continue For
                         'skippo nel caso di centrale termica che sia: solo H: va fatto un ragionamento a parte
-                        If cf.Teleriscaldamento AndAlso Not scenario.ValutazioneDetrazioni.DatiInput.InterventoSuGeneratoreTrainante Then Continue For
+                        If cf.Teleriscaldamento(True) AndAlso Not scenario.ValutazioneDetrazioni.DatiInput.InterventoSuGeneratoreTrainante Then Continue For
                         ' This total sums CostoOutput, not areas, so the generator fee rate
                         ' derived from it is a fee per unit of cost.
                         superficieTotale_CosintoGenerale += sost.CostoOutput
@@ -621,7 +621,7 @@ Namespace Certificazione
                                 'skippo nel caso di centrale termica che sia: solo W e che non sostituisca uno scaldaacqua a PdC
                                 If cf.Serve_SoloW AndAlso Not cf.SostituisceScaldaacquaconPDC Then Exit Select
                                 'skippo nel caso di centrale termica che sia: solo H: va fatto un ragionamento a parte
-                                If cf.Teleriscaldamento AndAlso Not scenario.ValutazioneDetrazioni.DatiInput.InterventoSuGeneratoreTrainante Then Exit Select
+                                If cf.Teleriscaldamento(True) AndAlso Not scenario.ValutazioneDetrazioni.DatiInput.InterventoSuGeneratoreTrainante Then Exit Select
 
                                 'la centrale termica serve l'unita immobiliare?
                                 If cf.ServeUI(unitaimmobiliare.GUID, collezionezone) Then

@@ -625,25 +625,25 @@ Namespace Edificio
                     Return True
                 Else
                     'Ascensori
-                    For Each tmpAsce As Archivi.Edificio.Ascensore In edifico.Trasporto_Ascensori
+                    For Each tmpAsce As Archivi.Ascensore In edifico.Trasporto_Ascensori
                         If tmpAsce.Utilizza_La_UI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'MontaCarichi
-                    For Each tmpMonta As Archivi.Edificio.MontaCarico In edifico.Trasporto_MontaCarichi
+                    For Each tmpMonta As Archivi.MontaCarico In edifico.Trasporto_MontaCarichi
                         If tmpMonta.Utilizza_La_UI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'MontaScale
-                    For Each tmpMontaSc As Archivi.Edificio.MontaScala In edifico.Trasporto_MontaScale
+                    For Each tmpMontaSc As Archivi.MontaScala In edifico.Trasporto_MontaScale
                         If tmpMontaSc.Utilizza_La_UI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'ScalaMobile
-                    For Each tmpScaleMobile As Archivi.Edificio.ScalaMobile In edifico.Trasporto_ScaleMobili
+                    For Each tmpScaleMobile As Archivi.ScalaMobile In edifico.Trasporto_ScaleMobili
                         If tmpScaleMobile.Utilizza_La_UI(Me.GUID) Then
                             Return False
                         End If
