@@ -248,7 +248,7 @@ Namespace Edificio
             ctr.Nome = "Sistema di generazione H"
             ' Takes the most recently added H system. If that collection is empty, this line is
             ' skipped and the generator is added unlinked.
-            ctr.GUID_SI_H = SistemiImpiantistici_H(SistemiImpiantistici_H.Count - 1).GUID
+            ctr.GUID_SI_H = SistemiImpiantistici_H.Item(SistemiImpiantistici_H.Count - 1).GUID
             Me.CentraliTermiche.Add(ctr)
             ctr = Nothing
         End Sub

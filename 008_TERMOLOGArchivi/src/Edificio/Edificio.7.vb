@@ -230,7 +230,7 @@ Namespace Edificio
             '20150810: pSistemiImpiantistici (CtrlH)
             writer.WriteStartElement("pSistemiImpiantistici_H")
             For i = 0 To SistemiImpiantistici_H.Count - 1
-                SistemiImpiantistici_H(i).WriteXml(writer)
+                SistemiImpiantistici_H.Item(i).WriteXml(writer)
             Next i
             writer.WriteEndElement()
 

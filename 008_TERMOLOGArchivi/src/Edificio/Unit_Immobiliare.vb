@@ -626,25 +626,25 @@ Namespace Edificio
                 Else
                     'Ascensori
                     For Each tmpAsce As Archivi.Ascensore In edifico.Trasporto_Ascensori
-                        If tmpAsce.Utilizza_La_UI(Me.GUID) Then
+                        If tmpAsce.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'MontaCarichi
                     For Each tmpMonta As Archivi.MontaCarico In edifico.Trasporto_MontaCarichi
-                        If tmpMonta.Utilizza_La_UI(Me.GUID) Then
+                        If tmpMonta.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'MontaScale
                     For Each tmpMontaSc As Archivi.MontaScala In edifico.Trasporto_MontaScale
-                        If tmpMontaSc.Utilizza_La_UI(Me.GUID) Then
+                        If tmpMontaSc.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'ScalaMobile
                     For Each tmpScaleMobile As Archivi.ScalaMobile In edifico.Trasporto_ScaleMobili
-                        If tmpScaleMobile.Utilizza_La_UI(Me.GUID) Then
+                        If tmpScaleMobile.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next

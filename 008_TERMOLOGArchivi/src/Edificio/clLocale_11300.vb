@@ -248,7 +248,7 @@ Public Class clLocale_11300
     Public ReadOnly Property PotenzaTotaleIlluminazioneArtificiale(classificazione As clProgetto.E_CLASSIFICAZIONE) As Single
         Get
             If inpILL Is Nothing Then Return 0
-            Dim Potenza As Double = inpILL.PotenzaTotaleIlluminazioneArtificiale(SUtile, classificazione)
+            Dim Potenza As Double = inpILL.Wn_punto(SUtile, classificazione)
             Return Potenza
         End Get
     End Property
