@@ -625,26 +625,26 @@ Namespace Edificio
                     Return True
                 Else
                     'Ascensori
-                    For Each tmpAsce As Archivi.Edificio.Ascensore In edifico.Trasporto_Ascensori
-                        If tmpAsce.Utilizza_La_UI(Me.GUID) Then
+                    For Each tmpAsce As Archivi.Ascensore In edifico.Trasporto_Ascensori
+                        If tmpAsce.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'MontaCarichi
-                    For Each tmpMonta As Archivi.Edificio.MontaCarico In edifico.Trasporto_MontaCarichi
-                        If tmpMonta.Utilizza_La_UI(Me.GUID) Then
+                    For Each tmpMonta As Archivi.MontaCarico In edifico.Trasporto_MontaCarichi
+                        If tmpMonta.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'MontaScale
-                    For Each tmpMontaSc As Archivi.Edificio.MontaScala In edifico.Trasporto_MontaScale
-                        If tmpMontaSc.Utilizza_La_UI(Me.GUID) Then
+                    For Each tmpMontaSc As Archivi.MontaScala In edifico.Trasporto_MontaScale
+                        If tmpMontaSc.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
                     'ScalaMobile
-                    For Each tmpScaleMobile As Archivi.Edificio.ScalaMobile In edifico.Trasporto_ScaleMobili
-                        If tmpScaleMobile.Utilizza_La_UI(Me.GUID) Then
+                    For Each tmpScaleMobile As Archivi.ScalaMobile In edifico.Trasporto_ScaleMobili
+                        If tmpScaleMobile.ServeUI(Me.GUID) Then
                             Return False
                         End If
                     Next
