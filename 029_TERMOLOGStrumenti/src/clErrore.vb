@@ -22,6 +22,7 @@ Public Class clErrore
         TERMOREGOLAZIONE = 8
         GENERATORE = 9
         CENTRALE = 10
+        ERRORE = 11
     End Enum
 
     Public Property ErroreDiCalcolo As Boolean

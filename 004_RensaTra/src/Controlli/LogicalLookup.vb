@@ -62,6 +62,9 @@ Public Class LogicalLookup
     Public Enum Modalità
         Lista
         Griglia
+        ' names the 008 lookups give to the two modes: a text box with suggestions, a grid drop-down
+        TextBox = Lista
+        Maschera = Griglia
     End Enum
 
 #End Region

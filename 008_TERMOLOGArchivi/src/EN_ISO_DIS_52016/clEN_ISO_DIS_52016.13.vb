@@ -394,9 +394,9 @@ Namespace EN_ISO_DIS_52016
                     ris &= "Intero edificio"
                 Case E_COSA_CALCOLO_ORARIO.UI
                     ris &= "Unità immobiliare "
-                    For i As Integer = 0 To edificio.UnitàImmobiliari.Count - 1
-                        If edificio.UnitàImmobiliari(i).GUID = motore.GUID_UI Then
-                            ris &= edificio.UnitàImmobiliari(i).Nome
+                    For i As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
+                        If ClGlobal.edificio.UnitàImmobiliari(i).GUID = motore.GUID_UI Then
+                            ris &= ClGlobal.edificio.UnitàImmobiliari(i).Nome
                             Exit For
                         End If
                     Next

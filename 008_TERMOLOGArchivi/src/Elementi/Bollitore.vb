@@ -139,7 +139,7 @@ Public Class Bollitore
         ' False instead of raising.
         On Error Resume Next
 
-        Dim row As DataRow = ArchivioGenerale.DABollitori.GetBollitore(Programma.Nome_db, IDBollitore)
+        Dim row As DataRow = ArchivioGenerale.DABollitori.GetBollitore(Strumenti.Programma.Nome_db, IDBollitore)
         Return RecuperaDatiFromRow(row)
 
     End Function
@@ -173,7 +173,7 @@ Public Class Bollitore
     End Function
 
     Public Function WriteOnDB() As Boolean
-        Return WriteOnDB(Programma.Nome_db)
+        Return WriteOnDB(Strumenti.Programma.Nome_db)
     End Function
 
     Public Function WriteOnDB(nomeDB As String) As Boolean

@@ -119,7 +119,7 @@ Namespace Elementi
 
         Public Function RetrieveFromDb(IDCanale As Integer) As Boolean
             On Error Resume Next
-            Dim row As DataRow = ArchivioGenerale.DACanaleFumo.GetCanaleFumo(Programma.Nome_db(), IDCanale)
+            Dim row As DataRow = ArchivioGenerale.DACanaleFumo.GetCanaleFumo(Strumenti.Programma.Nome_db(), IDCanale)
             RetrieveFromDb = RecuperaDatiFromRow(row)
         End Function
 
@@ -162,7 +162,7 @@ Namespace Elementi
         ''' Writes to the program's default database.
         ''' </summary>
         Public Function WriteOnDB() As Boolean
-            Return WriteOnDB(Programma.Nome_db())
+            Return WriteOnDB(Strumenti.Programma.Nome_db())
         End Function
 
         Public Function WriteOnDB(nomeDB As String) As Boolean

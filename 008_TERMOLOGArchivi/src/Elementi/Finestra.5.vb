@@ -409,7 +409,7 @@ Namespace Elementi
             Me.DataModifica = Now
             ' Every new instance gets a fresh GUID, so two elements created with identical data
             ' still have different identities.
-            Me.GUID = Guid.NewGuid.ToString
+            Me.GUID = System.Guid.NewGuid.ToString
 
             Me.Nome = ""
             Me.Codice = ""

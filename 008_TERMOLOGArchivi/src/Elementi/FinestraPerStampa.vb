@@ -122,7 +122,7 @@ Public Class FinestraPerStampa
         ' tab_DatiSerr, tab_AreaPerimetro, tab_VetroTelaio, U_doppio, Intercapedine, Scheda_serr,
         ' StruAssociate and Verifica_trasmittanzaSerr. Column names must match the template's
         ' field names.
-        Dim templateScheda As String = Path.Combine(Programma.Folder_Templates, "Scheda_serramento_SF.doc")
+        Dim templateScheda As String = Path.Combine(Strumenti.Programma.Folder_Templates, "Scheda_serramento_SF.doc")
 
         Dim doc As WordDocument
         doc = New WordDocument
@@ -197,9 +197,9 @@ Public Class FinestraPerStampa
         ' window is written to ff<Id>.bmp in Folder_Immagini, replacing any earlier file, and then
         ' loaded back from disk.
         If Immagine <> "" Then
-            PathFinestraDWG = Path.Combine(Programma.Folder_ArchiviImmagini, Immagine)
+            PathFinestraDWG = Path.Combine(Strumenti.Programma.Folder_ArchiviImmagini, Immagine)
         Else
-            PathFinestraDWG = Path.Combine(Programma.Folder_Immagini, "ff" & Id & ".bmp")
+            PathFinestraDWG = Path.Combine(Strumenti.Programma.Folder_Immagini, "ff" & Id & ".bmp")
 
             Dim immagineFinestra As New Bitmap(300, 250, PixelFormat.Format32bppArgb)
             Dim grafica As Graphics = Graphics.FromImage(immagineFinestra)
@@ -240,7 +240,7 @@ Public Class FinestraPerStampa
         ' disegna.
         If Doppio Then
 
-            PathFinestraDWG = Path.Combine(Programma.Folder_Immagini, "ff_2_" & Id & ".bmp")
+            PathFinestraDWG = Path.Combine(Strumenti.Programma.Folder_Immagini, "ff_2_" & Id & ".bmp")
 
             Dim immagineFinestra As New Bitmap(300, 250, PixelFormat.Format32bppArgb)
             Dim grafica As Graphics = Graphics.FromImage(immagineFinestra)
@@ -732,7 +732,7 @@ Public Class FinestraPerStampa
 
             ' Programma.Nome_db marks the archive database. Archive windows print Comune_Archivio,
             ' and an empty value prints empty. Project windows print the project's Comune.
-            If Me.NomeDB = Programma.Nome_db Then
+            If Me.NomeDB = Strumenti.Programma.Nome_db Then
                 If Comune_Archivio <> "" Then
                     stringaComune = Me.Comune_Archivio
                 Else
@@ -812,8 +812,8 @@ Public Class FinestraPerStampa
         ' is the pattern AllegaTuttiUtilizzati deletes and appends.
         If NomeFileFinale = "" Then
             Dim tempFolder As String
-            If NomeDB = Programma.Nome_db Then
-                tempFolder = Programma.Folder_StampeArchivio
+            If NomeDB = Strumenti.Programma.Nome_db Then
+                tempFolder = Strumenti.Programma.Folder_StampeArchivio
             Else
                 tempFolder = folderTemp
             End If

@@ -18,7 +18,7 @@ Namespace Elementi
         ''' The template path is fixed when the object is built, under the program's template
         ''' folder.
         ''' </summary>
-        Private nomeTemplate As String = Path.Combine(Programma.Folder_Templates(), "Scheda_generatore.doc")
+        Private nomeTemplate As String = Path.Combine(Strumenti.Programma.Folder_Templates(), "Scheda_generatore.doc")
 
 
         Public Sub New(ByVal id As Integer, ByVal nomeDb As String, ByVal _progettoCorrente As clProgetto, ByVal _txText As TXTextControl.TextControl)
@@ -29,7 +29,7 @@ Namespace Elementi
             progettoCorrente = _progettoCorrente
             ' True only when the record comes from the program's own archive database; any other
             ' database is treated as a project, and the footer is built for that project.
-            LavoroSuArchivio = (nomeDb = Programma.Nome_db())
+            LavoroSuArchivio = (nomeDb = Strumenti.Programma.Nome_db())
             txText = _txText
 
         End Sub
@@ -418,7 +418,7 @@ Namespace Elementi
 
                         ' Immagine is stored relative to the image archive folder; a rooted path
                         ' in Immagine makes Path.Combine return it unchanged.
-                        Dim nomePrigine = IO.Path.Combine(Programma.Folder_ArchiviImmagini(), Me.Immagine)
+                        Dim nomePrigine = IO.Path.Combine(Strumenti.Programma.Folder_ArchiviImmagini(), Me.Immagine)
 
                         If (IO.File.Exists(nomePrigine)) Then
 

@@ -215,9 +215,9 @@ Partial Public Class Opaca
         Dim Tempo As Glaser.CondizioniAlContorno
         ' Climate data for the project's municipality is loaded only when a report database name
         ' exists and a project is open. Otherwise the default boundary conditions are used.
-        If Programma.Nome_dbRelazioneCorrente(pfolderTemp) <> "" Then
+        If Strumenti.Programma.Nome_dbRelazioneCorrente(pfolderTemp) <> "" Then
             If Not IsNothing(progettoCorrente) Then
-                Tempo = New Glaser.CondizioniAlContorno(Programma.Nome_db(), progettoCorrente.Comune)
+                Tempo = New Glaser.CondizioniAlContorno(Strumenti.Programma.Nome_db(), progettoCorrente.Comune)
             Else
                 Tempo = New Glaser.CondizioniAlContorno()
             End If

@@ -137,7 +137,7 @@ Namespace Elementi
                 ' This is the only place that sets _LavoroSuArchivio. It is true only when the
                 ' assigned name equals Programma.Nome_db exactly, with case-sensitive string
                 ' equality.
-                _LavoroSuArchivio = p_NomeDb = Programma.Nome_db
+                _LavoroSuArchivio = p_NomeDb = Strumenti.Programma.Nome_db
             End Set
         End Property
 

@@ -34,7 +34,7 @@ Namespace Elementi
         End Property
 
 
-        Private nomeTemplate As String = Path.Combine(Programma.Folder_Templates, "Scheda_ponte_termico.doc")
+        Private nomeTemplate As String = Path.Combine(Strumenti.Programma.Folder_Templates, "Scheda_ponte_termico.doc")
 
 
 
@@ -165,7 +165,7 @@ Namespace Elementi
 
             On Error Resume Next
 
-            Dim PathFileSorgente As String = System.IO.Path.Combine(Programma.Folder_Templates, "Scheda_ponte_termico_sf.doc")
+            Dim PathFileSorgente As String = System.IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Scheda_ponte_termico_sf.doc")
             Dim document As New Syncfusion.DocIO.DLS.WordDocument
             document.Open(PathFileSorgente, Syncfusion.DocIO.FormatType.Doc)
 
@@ -205,9 +205,9 @@ Namespace Elementi
             ' The image is looked for first in the temporary image folder, then in the images
             ' folder. Only the file name of Immagine is used, not its directory.
             If Immagine <> "" Then
-                fileImg = Path.Combine(Programma.FolderTempImg(ClGlobal.folderTemp, ""), Path.GetFileName(Immagine))
+                fileImg = Path.Combine(Strumenti.Programma.FolderTempImg(ClGlobal.folderTemp, ""), Path.GetFileName(Immagine))
                 If Not File.Exists(fileImg) Then
-                    fileImg = System.IO.Path.Combine(Programma.Folder_Immagini, Path.GetFileName(Immagine))
+                    fileImg = System.IO.Path.Combine(Strumenti.Programma.Folder_Immagini, Path.GetFileName(Immagine))
                 End If
 
                 ' A DXF/DWG drawing cannot be merged directly. A preview file is made and its path
@@ -219,7 +219,7 @@ Namespace Elementi
 
             Else
                 'per immagini gricie
-                fileImg = Path.Combine(Programma.Folder_ImmaginiPonti, Codice & ".gif")
+                fileImg = Path.Combine(Strumenti.Programma.Folder_ImmaginiPonti, Codice & ".gif")
             End If
 
             ' When no image file exists, imgPreview stays Nothing and the image field is left
@@ -239,7 +239,7 @@ Namespace Elementi
             If _NomeFileFinale = "" Then
                 Dim fold As String
                 If LavoroSuArchivio Then
-                    fold = Programma.Folder_StampeArchivio
+                    fold = Strumenti.Programma.Folder_StampeArchivio
                 Else
                     fold = foldertemp
                 End If
@@ -323,7 +323,7 @@ Namespace Elementi
             End Select
 
 
-            Dim PathFileSorgente As String = System.IO.Path.Combine(Programma.Folder_Templates, "Scheda_Ponti_Termici_Abaco_sf.doc")
+            Dim PathFileSorgente As String = System.IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Scheda_Ponti_Termici_Abaco_sf.doc")
             Dim document As New Syncfusion.DocIO.DLS.WordDocument
             document.Open(PathFileSorgente, Syncfusion.DocIO.FormatType.Doc)
 
@@ -403,7 +403,7 @@ Namespace Elementi
             If Immagine <> "" Then
                 ' Unlike Stampa, the image here is looked for only in the image archive folder,
                 ' with the full stored relative name.
-                fileImg = Path.Combine(Programma.Folder_ArchiviImmagini, Immagine)
+                fileImg = Path.Combine(Strumenti.Programma.Folder_ArchiviImmagini, Immagine)
 
                 If (fileImg.ToLower.EndsWith(".dxf") Or fileImg.ToLower.EndsWith(".dwg")) Then
                     Dim imgDxf = Strumenti.Immagini.AnteprimaDXFDWG(100, 100, fileImg)
@@ -412,7 +412,7 @@ Namespace Elementi
 
             Else
                 'per immagini gricie
-                fileImg = Path.Combine(Programma.Folder_ImmaginiPonti, Codice & ".gif")
+                fileImg = Path.Combine(Strumenti.Programma.Folder_ImmaginiPonti, Codice & ".gif")
             End If
 
             If System.IO.File.Exists(fileImg) Then
@@ -574,7 +574,7 @@ Namespace Elementi
             If _NomeFileFinale = "" Then
                 Dim fold As String
                 If LavoroSuArchivio Then
-                    fold = Programma.Folder_StampeArchivio
+                    fold = Strumenti.Programma.Folder_StampeArchivio
                 Else
                     fold = foldertemp
                 End If

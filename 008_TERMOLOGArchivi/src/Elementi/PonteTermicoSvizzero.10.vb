@@ -161,31 +161,31 @@ Partial Public Class PonteTermicoSvizzero
         ' value inside its category's range. These ranges must also stay identical to the ones in
         ' GetTipiFromCategorie. A value outside every range returns "".
         Select Case ilponte
-            Case E_TIPO_PONTE_SUISSE._1_1__balcone__lato_dx To E_TIPO_PONTE_SUISSE._1_1__balcone__lato_sx
+            Case E_TIPO_PONTE_SUISSE._1_1_A1 To E_TIPO_PONTE_SUISSE._1_1_Z3
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._1_1)
-            Case E_TIPO_PONTE_SUISSE._1_2_1 To E_TIPO_PONTE_SUISSE._1_2_4
+            Case E_TIPO_PONTE_SUISSE._1_2_A1 To E_TIPO_PONTE_SUISSE._1_2_Z4
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._1_2)
-            Case E_TIPO_PONTE_SUISSE._1_3_1 To E_TIPO_PONTE_SUISSE._1_3_4
+            Case E_TIPO_PONTE_SUISSE._1_3_A1 To E_TIPO_PONTE_SUISSE._1_3_Z2
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._1_3)
-            Case E_TIPO_PONTE_SUISSE._2_1_1 To E_TIPO_PONTE_SUISSE._2_1_3
+            Case E_TIPO_PONTE_SUISSE._2_1_H1 To E_TIPO_PONTE_SUISSE._2_1_I2
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._2_1)
-            Case E_TIPO_PONTE_SUISSE._2_2_1 To E_TIPO_PONTE_SUISSE._2_2_2
+            Case E_TIPO_PONTE_SUISSE._2_2_U1 To E_TIPO_PONTE_SUISSE._2_2_U2
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._2_2)
             Case E_TIPO_PONTE_SUISSE._2_3_I1
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._2_3)
-            Case E_TIPO_PONTE_SUISSE._3_1_1 To E_TIPO_PONTE_SUISSE._3_1_10
+            Case E_TIPO_PONTE_SUISSE._3_1_A1 To E_TIPO_PONTE_SUISSE._3_1_Z4
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._3_1)
-            Case E_TIPO_PONTE_SUISSE._3_2_1 To E_TIPO_PONTE_SUISSE._3_2_8
+            Case E_TIPO_PONTE_SUISSE._3_2_A1 To E_TIPO_PONTE_SUISSE._3_2_Z2
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._3_2)
-            Case E_TIPO_PONTE_SUISSE._3_3_1 To E_TIPO_PONTE_SUISSE._3_3_8
+            Case E_TIPO_PONTE_SUISSE._3_3_A1 To E_TIPO_PONTE_SUISSE._3_3_Z2
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._3_3)
-            Case E_TIPO_PONTE_SUISSE._3_4_1 To E_TIPO_PONTE_SUISSE._3_4_39
+            Case E_TIPO_PONTE_SUISSE._3_4_A1 To E_TIPO_PONTE_SUISSE._3_4_Z11
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._3_4)
-            Case E_TIPO_PONTE_SUISSE._3_5_1 To E_TIPO_PONTE_SUISSE._3_5_5
+            Case E_TIPO_PONTE_SUISSE._3_5_Z1 To E_TIPO_PONTE_SUISSE._3_5_Z5
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._3_5)
-            Case E_TIPO_PONTE_SUISSE._4_1 To E_TIPO_PONTE_SUISSE._4_16
+            Case E_TIPO_PONTE_SUISSE._4_1_A1 To E_TIPO_PONTE_SUISSE._4_2_A2
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._4)
-            Case E_TIPO_PONTE_SUISSE._5_1 To E_TIPO_PONTE_SUISSE._5_8
+            Case E_TIPO_PONTE_SUISSE._5_1_A1 To E_TIPO_PONTE_SUISSE._5_3_Z1
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._5)
             Case E_TIPO_PONTE_SUISSE._6_1_U1 To E_TIPO_PONTE_SUISSE._6_1_U4
                 Return GetEnumDescription(E_CATEGORIA_SUISSE._6)
@@ -232,24 +232,24 @@ Partial Public Class PonteTermicoSvizzero
 
         For Each ponte As E_TIPO_PONTE_SUISSE In suiteValues
             Select Case (ponte)
-                Case E_TIPO_PONTE_SUISSE._1_1__balcone__lato_dx To E_TIPO_PONTE_SUISSE._1_1__balcone__lato_sx
+                Case E_TIPO_PONTE_SUISSE._1_1_A1 To E_TIPO_PONTE_SUISSE._1_1_Z3
                     If categoria = E_CATEGORIA_SUISSE._1_1 Then
                         tipi.Add(ponte)
                     End If
 
-                Case E_TIPO_PONTE_SUISSE._1_2_1 To E_TIPO_PONTE_SUISSE._1_2_4
+                Case E_TIPO_PONTE_SUISSE._1_2_A1 To E_TIPO_PONTE_SUISSE._1_2_Z4
                     If categoria = E_CATEGORIA_SUISSE._1_2 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._1_3_1 To E_TIPO_PONTE_SUISSE._1_3_4
+                Case E_TIPO_PONTE_SUISSE._1_3_A1 To E_TIPO_PONTE_SUISSE._1_3_Z2
                     If categoria = E_CATEGORIA_SUISSE._1_3 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._2_1_1 To E_TIPO_PONTE_SUISSE._2_1_3
+                Case E_TIPO_PONTE_SUISSE._2_1_H1 To E_TIPO_PONTE_SUISSE._2_1_I2
                     If categoria = E_CATEGORIA_SUISSE._2_1 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._2_2_1 To E_TIPO_PONTE_SUISSE._2_2_2
+                Case E_TIPO_PONTE_SUISSE._2_2_U1 To E_TIPO_PONTE_SUISSE._2_2_U2
                     If categoria = E_CATEGORIA_SUISSE._2_2 Then
                         tipi.Add(ponte)
                     End If
@@ -257,31 +257,31 @@ Partial Public Class PonteTermicoSvizzero
                     If categoria = E_CATEGORIA_SUISSE._2_3 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._3_1_1 To E_TIPO_PONTE_SUISSE._3_1_10
+                Case E_TIPO_PONTE_SUISSE._3_1_A1 To E_TIPO_PONTE_SUISSE._3_1_Z4
                     If categoria = E_CATEGORIA_SUISSE._3_1 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._3_2_1 To E_TIPO_PONTE_SUISSE._3_2_8
+                Case E_TIPO_PONTE_SUISSE._3_2_A1 To E_TIPO_PONTE_SUISSE._3_2_Z2
                     If categoria = E_CATEGORIA_SUISSE._3_2 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._3_3_1 To E_TIPO_PONTE_SUISSE._3_3_8
+                Case E_TIPO_PONTE_SUISSE._3_3_A1 To E_TIPO_PONTE_SUISSE._3_3_Z2
                     If categoria = E_CATEGORIA_SUISSE._3_3 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._3_4_1 To E_TIPO_PONTE_SUISSE._3_4_39
+                Case E_TIPO_PONTE_SUISSE._3_4_A1 To E_TIPO_PONTE_SUISSE._3_4_Z11
                     If categoria = E_CATEGORIA_SUISSE._3_4 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._3_5_1 To E_TIPO_PONTE_SUISSE._3_5_5
+                Case E_TIPO_PONTE_SUISSE._3_5_Z1 To E_TIPO_PONTE_SUISSE._3_5_Z5
                     If categoria = E_CATEGORIA_SUISSE._3_5 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._4_1 To E_TIPO_PONTE_SUISSE._4_16
+                Case E_TIPO_PONTE_SUISSE._4_1_A1 To E_TIPO_PONTE_SUISSE._4_2_A2
                     If categoria = E_CATEGORIA_SUISSE._4 Then
                         tipi.Add(ponte)
                     End If
-                Case E_TIPO_PONTE_SUISSE._5_1 To E_TIPO_PONTE_SUISSE._5_8
+                Case E_TIPO_PONTE_SUISSE._5_1_A1 To E_TIPO_PONTE_SUISSE._5_3_Z1
                     If categoria = E_CATEGORIA_SUISSE._5 Then
                         tipi.Add(ponte)
                     End If

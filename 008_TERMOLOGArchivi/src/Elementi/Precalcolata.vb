@@ -1056,14 +1056,14 @@ Namespace Elementi
 			Dim _ULimiteStruttura As New ULimiteStruttura(pFoldertemp)
 
 			'Select Case per l'assegnazione della tipologia di struttura
-			Dim _limiteCatego As Enum_CategoriaStruttura
+			Dim _limiteCatego As ULimiteStruttura.Enum_CategoriaStruttura
 			Select Case Me.Tipo
-				Case E_TIPO_PRECALCOLATA.PARETE : _limiteCatego = Enum_CategoriaStruttura.Opaca_verticale
-				Case E_TIPO_PRECALCOLATA.PAVIMENTO : _limiteCatego = Enum_CategoriaStruttura.Pavimento
-				Case E_TIPO_PRECALCOLATA.COPERTURA : _limiteCatego = Enum_CategoriaStruttura.Copertura
-				Case E_TIPO_PRECALCOLATA.PORTA : _limiteCatego = Enum_CategoriaStruttura.Porta
-				Case E_TIPO_PRECALCOLATA.CASSONETTO : _limiteCatego = Enum_CategoriaStruttura.Cassonetto
-				Case E_TIPO_PRECALCOLATA.SOFFITTO : _limiteCatego = Enum_CategoriaStruttura.Soffitto
+				Case E_TIPO_PRECALCOLATA.PARETE : _limiteCatego = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
+				Case E_TIPO_PRECALCOLATA.PAVIMENTO : _limiteCatego = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
+				Case E_TIPO_PRECALCOLATA.COPERTURA : _limiteCatego = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
+				Case E_TIPO_PRECALCOLATA.PORTA : _limiteCatego = ULimiteStruttura.Enum_CategoriaStruttura.Porta
+				Case E_TIPO_PRECALCOLATA.CASSONETTO : _limiteCatego = ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
+				Case E_TIPO_PRECALCOLATA.SOFFITTO : _limiteCatego = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
 			End Select
 			_ULimiteStruttura.CategoriaStruttura = _limiteCatego
 
@@ -1141,13 +1141,13 @@ Namespace Elementi
 			Dim _ULimiteStruttura As New ULimiteStruttura(pFoldertemp)
 
 			' Select Case per l'assegnazione della tipologia di struttura
-			Dim cat As Enum_CategoriaStruttura
+			Dim cat As ULimiteStruttura.Enum_CategoriaStruttura
 			Select Case Me.Tipo
-				Case E_TIPO_PRECALCOLATA.PARETE : cat = Enum_CategoriaStruttura.Opaca_verticale
-				Case E_TIPO_PRECALCOLATA.PAVIMENTO : cat = Enum_CategoriaStruttura.Pavimento
-				Case E_TIPO_PRECALCOLATA.COPERTURA : cat = Enum_CategoriaStruttura.Copertura
-				Case E_TIPO_PRECALCOLATA.PORTA : cat = Enum_CategoriaStruttura.Porta
-				Case E_TIPO_PRECALCOLATA.CASSONETTO : cat = Enum_CategoriaStruttura.Cassonetto
+				Case E_TIPO_PRECALCOLATA.PARETE : cat = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
+				Case E_TIPO_PRECALCOLATA.PAVIMENTO : cat = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
+				Case E_TIPO_PRECALCOLATA.COPERTURA : cat = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
+				Case E_TIPO_PRECALCOLATA.PORTA : cat = ULimiteStruttura.Enum_CategoriaStruttura.Porta
+				Case E_TIPO_PRECALCOLATA.CASSONETTO : cat = ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
                 Case E_TIPO_PRECALCOLATA.SOFFITTO : cat = Enum_CategoriaStruttura.Soffitto
             End Select
 			_ULimiteStruttura.CategoriaStruttura = cat

@@ -539,7 +539,7 @@ Namespace Elementi
             cmd.CommandText = "SELECT COUNT(*) FROM PontiTermici WHERE FEM=1 AND "
             ' The idponte column is used only when nomeDB is the global database,
             ' ClGlobal.Nome_db. This differs from the file-name test used by the loaders above.
-            If nomeDB.ToLower = ClGlobal.Nome_db.ToLower Then
+            If nomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower Then
                 cmd.CommandText &= "idponte=" & id.ToString
             Else
                 cmd.CommandText &= "id=" & id.ToString
@@ -559,7 +559,7 @@ Namespace Elementi
             Dim f As String
             ' In the main database only the description changes. The FEM file is renamed only in
             ' other databases, where the key column is id.
-            If nomeDB.ToLower = ClGlobal.Nome_db.ToLower Then
+            If nomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower Then
                 Using cmd As System.Data.SqlServerCe.SqlCeCommand = cnn.CreateCommand
                     cmd.CommandText = String.Format("UPDATE PontiTermici SET Descrizione=@nome WHERE idponte={0}", id.ToString)
                     cmd.Parameters.AddWithValue("@nome", If(nome, ""))
@@ -819,7 +819,7 @@ Namespace Elementi
             On Error Resume Next
             Dim cnn As System.Data.SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
 
-            If nomeDB.ToLower = ClGlobal.Nome_db.ToLower Then
+            If nomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower Then
                 Using cmd As System.Data.SqlServerCe.SqlCeCommand = cnn.CreateCommand
                     cmd.CommandText = String.Format("UPDATE PontiTermici SET Codice=@codice WHERE idponte={0}", id.ToString)
                     cmd.Parameters.AddWithValue("@codice", If(codice, ""))
@@ -839,7 +839,7 @@ Namespace Elementi
             Dim elemento As New PonteTermico
             ' Always reads from the global database and returns an element even when the lookup
             ' fails, never Nothing.
-            elemento.RetrieveFromId(ClGlobal.Nome_db, id, False, Nothing)
+            elemento.RetrieveFromId(Strumenti.Programma.Nome_db, id, False, Nothing)
             Return elemento
         End Function
 
@@ -889,7 +889,7 @@ Namespace Elementi
                 End If
 
 
-                If nomeDB.ToLower = ClGlobal.Nome_db.ToLower Then
+                If nomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower Then
                     cmd = "UPDATE PontiTermici SET OggettoIntervento={1}, VerificaDetrazioni={2} WHERE idponte = {0}"
 
                 Else
@@ -1283,7 +1283,7 @@ nextname:
         Public Shared Sub SetPercorso(nomeDB As String, id As Integer, percorso As String)
             On Error Resume Next
             Dim cnn As System.Data.SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
-            If nomeDB.ToLower = ClGlobal.Nome_db.ToLower Then
+            If nomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower Then
                 Using cmd As System.Data.SqlServerCe.SqlCeCommand = cnn.CreateCommand
                     cmd.CommandText = String.Format("UPDATE PontiTermici SET Percorso=@percorso WHERE idponte={0}", id.ToString)
                     cmd.Parameters.AddWithValue("@percorso", If(percorso, ""))
@@ -1302,7 +1302,7 @@ nextname:
         Public Shared Sub SetColore(nomeDB As String, id As Integer, colore As Integer)
             On Error Resume Next
             Dim cnn As System.Data.SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
-            If nomeDB.ToLower = ClGlobal.Nome_db.ToLower Then
+            If nomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower Then
                 Using cmd As System.Data.SqlServerCe.SqlCeCommand = cnn.CreateCommand
                     ' The colour integer is written into the statement as a number. The key column
                     ' follows the main-database rule.

@@ -29,7 +29,7 @@ Partial Public Class PonteTermicoFEMHelper
         '***********************************************************************************************
 
         'Errore su indice stratoSolaio
-        If solaio.Materiali(0).Tipo = Materiale.E_TIPO_MATERIALE.NON_OMOGENEO Then
+        If solaio.Materiali(0).Tipo = Elementi.Materiale.E_TIPO_MATERIALE.NON_OMOGENEO Then
             ' When the first slab layer is non-homogeneous, the layer index from the caller is
             ' moved up by one, so it counts only from the entry after it.
             StratoSolaio += 1
@@ -65,7 +65,7 @@ Partial Public Class PonteTermicoFEMHelper
             dislivelloBalcone = 0.0
         End If
 
-        If solaio.Materiali(0).Tipo = Materiale.E_TIPO_MATERIALE.NON_OMOGENEO Then
+        If solaio.Materiali(0).Tipo = Elementi.Materiale.E_TIPO_MATERIALE.NON_OMOGENEO Then
             ' This applies the same one-step shift to strato as to StratoSolaio, so both indices
             ' follow the same rule.
             strato += 1

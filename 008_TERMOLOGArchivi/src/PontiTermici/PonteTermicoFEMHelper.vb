@@ -81,7 +81,7 @@ Namespace PontiTermici
 			' The loop runs downward, so tin and mat end up holding the non-air layer with the
 			' lowest index. They size the step filler where the walls differ in thickness.
 			For i = parete1.Materiali.Count - 1 To 0 Step -1
-				If parete1.Materiali(i).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera Then
+				If parete1.Materiali(i).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera Then
 					Continue For
 				End If
 				s = parete1.Materiali(i).Spessore / 1000
@@ -117,7 +117,7 @@ Namespace PontiTermici
 
 
 			For i = parete1.Materiali.Count - 1 To 0 Step -1
-				If parete1.Materiali(i).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera Then
+				If parete1.Materiali(i).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera Then
 					Continue For
 				End If
 				P = New PonteTermicoFEM_Poligono
@@ -188,7 +188,7 @@ Namespace PontiTermici
 
 
 			For i = parete2.Materiali.Count - 1 To 0 Step -1
-				If parete2.Materiali(i).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera Then
+				If parete2.Materiali(i).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera Then
 					Continue For
 				End If
 				P = New PonteTermicoFEM_Poligono
@@ -388,17 +388,17 @@ Namespace PontiTermici
 			End If
 
 			For i = Ini To Fin Step Inc
-				If parete1.Materiali(i).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera Then
+				If parete1.Materiali(i).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera Then
 					Continue For
 				End If
 				sA = parete1.Materiali(i).Spessore / 1000
 				' The layer reached last in walk order is left out of the corner block, or the one
 				' before it when that last layer is free air. Its thickness is kept in tin so wall
 				' 2 can cover that column.
-				If (Not interno And (i = Fin Or (i = Fin + 1 And parete1.Materiali(Fin).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera))) Then
+				If (Not interno And (i = Fin Or (i = Fin + 1 And parete1.Materiali(Fin).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera))) Then
 					tin = sA
 					Continue For
-				ElseIf (interno And (i = Fin Or (i = Fin - 1 And parete1.Materiali(Fin).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera))) Then
+				ElseIf (interno And (i = Fin Or (i = Fin - 1 And parete1.Materiali(Fin).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera))) Then
 					tin = sA
 					Continue For
 				Else
@@ -449,7 +449,7 @@ Namespace PontiTermici
 			' corner block, L1 deep from y = −t2.
 			For i = Ini To Fin Step Inc
 
-				If parete1.Materiali(i).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera Then
+				If parete1.Materiali(i).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera Then
 					Continue For
 				End If
 				P = New PonteTermicoFEM_Poligono
@@ -486,7 +486,7 @@ Namespace PontiTermici
 			xR = t1 - tin
 			For i = Ini To Fin Step Inc
 
-				If parete2.Materiali(i).Tipo = ELEMENTI.E_TIPO_MATERIALE.AriaLibera Then
+				If parete2.Materiali(i).Tipo = ELEMENTI.Materiale.E_TIPO_MATERIALE.AriaLibera Then
 					Continue For
 				End If
 

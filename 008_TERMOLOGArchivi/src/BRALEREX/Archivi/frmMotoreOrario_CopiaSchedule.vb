@@ -79,8 +79,8 @@ Public Class frmMotoreOrario_CopiaSchedule
         ListViewZone.Groups.Clear()
 
         'gruppi (uisu)
-        For i As Integer = 0 To (edificio.UnitàImmobiliari.Count - 1)
-            With edificio.UnitàImmobiliari(i)
+        For i As Integer = 0 To (ClGlobal.edificio.UnitàImmobiliari.Count - 1)
+            With ClGlobal.edificio.UnitàImmobiliari(i)
                 ListViewZone.Groups.Add(.GUID, .Nome)
             End With
         Next

@@ -15,13 +15,13 @@ Partial Public Module helperValutazioneMassimali
         ' continues with the next one. A failure on one substitution therefore does not stop the
         ' remaining units or substitutions.
         On Error Resume Next
-        Dim res As New ValutazioneMassimaliSpesa(edificio, scenario.ValutazioneDetrazioni)
+        Dim res As New ValutazioneMassimaliSpesa(ClGlobal.edificio, scenario.ValutazioneDetrazioni)
 
-        Dim superficieEdificioSuperBonus As Double = edificio.Superficie_2013Superbonus
+        Dim superficieEdificioSuperBonus As Double = ClGlobal.edificio.Superficie_2013Superbonus
 
-        Dim ripartizioneSI() As Dictionary(Of String, Single) = dammiRipartizioneSI(True, edificio.UnitàImmobiliariSuperbonus, collezionezone)
+        Dim ripartizioneSI() As Dictionary(Of String, Single) = dammiRipartizioneSI(True, ClGlobal.edificio.UnitàImmobiliariSuperbonus, collezionezone)
 
-        Dim ripartizioneFotovoltaico As Dictionary(Of String, Single) = dammiRipartizioneFotovoltaico(edificio.UnitàImmobiliariSuperbonus)
+        Dim ripartizioneFotovoltaico As Dictionary(Of String, Single) = dammiRipartizioneFotovoltaico(ClGlobal.edificio.UnitàImmobiliariSuperbonus)
 
 
         '--------CALCOLO METRI quadri PER APPATEMENTEO 
@@ -84,7 +84,7 @@ Partial Public Module helperValutazioneMassimali
                     Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
 
 
-                        Dim cc As cl_CentraleTermica = edificio.CentraliTermiche.Find(.GUIDCentraleNuova)
+                        Dim cc As cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(.GUIDCentraleNuova)
                         For Each gen As clGeneratoreBase_XML In cc.generatori_XML
                             ' Exit For counts the substitution cost once, even when several
                             ' generators of the plant qualify.
@@ -98,7 +98,7 @@ Partial Public Module helperValutazioneMassimali
                         If Not String.IsNullOrEmpty(.GUIDSI_H_DaSostituire) Or Not String.IsNullOrEmpty(.GUIDSI_C_DaSostituire) Then costoGenColDaSostPompaCir += .CostoOutput
                     Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                         If .isSolareFotovoltaico AndAlso Not String.IsNullOrEmpty(.GUIDSolareFoto) Then
-                            Dim solareFotoSost As cl_SolareFotovoltaico = edificio.SolariFotovoltaici.Find(.GUIDSolareFoto)
+                            Dim solareFotoSost As cl_SolareFotovoltaico = ClGlobal.edificio.SolariFotovoltaici.Find(.GUIDSolareFoto)
                             ' These sum PnpBatt and Pnph from the PV output, not costs. The
                             ' battery and PV fees below are therefore rates per unit of those
                             ' values.
@@ -157,7 +157,7 @@ Partial Public Module helperValutazioneMassimali
             compensoTotaleBatteria = infoCompensi.ImpiantiElettrici.Accumulo.Compenso / costoGeneratoreColpml
         End If
 
-        For Each uni In edificio.UnitàImmobiliariSuperbonus
+        For Each uni In ClGlobal.edificio.UnitàImmobiliariSuperbonus
 
             Dim massimaleUI As MassimaleUI = res.MassimaliUI(uni.GUID)
 
@@ -312,7 +312,7 @@ Partial Public Module helperValutazioneMassimali
                         End Select
                     Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         'Recupero la centrale
-                        Dim centrale As cl_CentraleTermica = edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
+                        Dim centrale As cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
 
                         ' Cost goes only to units served by the new plant, split by the plant's
                         ' own distribution. It is added once even if several generators qualify.
@@ -361,7 +361,7 @@ Partial Public Module helperValutazioneMassimali
                         ' Solar thermal cost goes only to units the system serves, split by
                         ' dammiRipartizioneSolare, and carries no fee.
                         If sost.isSolareTermico AndAlso Not String.IsNullOrEmpty(sost.GUIDSolareTermico) Then
-                            Dim solareTermicoSost As cl_SolareTermico = edificio.SolariTermici.Find(sost.GUIDSolareTermico)
+                            Dim solareTermicoSost As cl_SolareTermico = ClGlobal.edificio.SolariTermici.Find(sost.GUIDSolareTermico)
                             If solareTermicoSost.ServeUI(uni, collezionezone) Then
                                 rapporto = dammiRipartizioneSolare(solareTermicoSost, uni, collezionezone, ripartizioneSI, False)
                                 massimaleUI.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.SolareTermico, costo * rapporto, iva * rapporto, costoAltri * rapporto, 0, 0)
@@ -373,7 +373,7 @@ Partial Public Module helperValutazioneMassimali
                             ' The PV share is the unit area divided by the value held for this PV
                             ' GUID in ripartizioneFotovoltaico.
                             rapporto = uni.Superficie_2013 / ripartizioneFotovoltaico(sost.GUIDSolareFoto)
-                            Dim solare_fot As cl_SolareFotovoltaico = edificio.SolariFotovoltaici.Find(sost.GUIDSolareFoto)
+                            Dim solare_fot As cl_SolareFotovoltaico = ClGlobal.edificio.SolariFotovoltaici.Find(sost.GUIDSolareFoto)
 
                             ' Batteries and the rest of the PV system are split out of one cost.
                             ' rapportoCosto is the battery share of costo, and it scales VAT and

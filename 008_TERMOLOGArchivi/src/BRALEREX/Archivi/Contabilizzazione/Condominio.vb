@@ -240,9 +240,9 @@ Partial Public Class Condominio
                 ' Qclidels 1000, perc 0.3 and this building's Qclidels 200 give 9000 * 0.3 + 200 =
                 ' 2900.
                 edificio.QclidisIn = (Sh - Qclidels) * perc + edificio.Qclidels
-                edificio.qclidcls = Contabilizzazione.qclidcls * perc
-                edificio.qclisls = Contabilizzazione.qclisls * perc
-                edificio.qclidpls = Contabilizzazione.qclidpls * perc
+                edificio.qclidcls = Contabilizzazione.Contabilizzazione.qclidcls * perc
+                edificio.qclisls = Contabilizzazione.Contabilizzazione.qclisls * perc
+                edificio.qclidpls = Contabilizzazione.Contabilizzazione.qclidpls * perc
                 edificio.Qclidisls = edificio.Qclidils + edificio.Qclidels + edificio.qclidcls + edificio.qclisls + edificio.qclidpls
                 If edificio.ContatoreW.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
                     ' With a departure meter, losses are taken by difference between energy in and
@@ -261,9 +261,9 @@ Partial Public Class Condominio
                     perc = 1
                 End If
                 edificio.QacsdisIn = (Sw - Qacsdels) * perc + edificio.Qacsdels
-                edificio.qacsdcls = Contabilizzazione.qacsdcls * perc
-                edificio.qacssls = Contabilizzazione.qacssls * perc
-                edificio.qacsdpls = Contabilizzazione.qacsdpls * perc
+                edificio.qacsdcls = Contabilizzazione.Contabilizzazione.qacsdcls * perc
+                edificio.qacssls = Contabilizzazione.Contabilizzazione.qacssls * perc
+                edificio.qacsdpls = Contabilizzazione.Contabilizzazione.qacsdpls * perc
                 If edificio.ContatoreW.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
                     edificio.Qacsdisls = edificio.QacsdisIn - edificio.Qacstot
                 Else
@@ -277,9 +277,9 @@ Partial Public Class Condominio
                     perc = 1
                 End If
                 edificio.QcledisIn = (Sc - Qcledels) * perc + edificio.Qcledels
-                edificio.qcledcls = Contabilizzazione.qcledcls * perc
-                edificio.qclesls = Contabilizzazione.qclesls * perc
-                edificio.qcledpls = Contabilizzazione.qcledpls * perc
+                edificio.qcledcls = Contabilizzazione.Contabilizzazione.qcledcls * perc
+                edificio.qclesls = Contabilizzazione.Contabilizzazione.qclesls * perc
+                edificio.qcledpls = Contabilizzazione.Contabilizzazione.qcledpls * perc
                 edificio.Qcledisls = edificio.Qcledils + edificio.Qcledels + edificio.qcledcls + edificio.qclesls + edificio.qcledpls
                 If edificio.ContatoreW.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
                     edificio.Qcledisls = edificio.QcledisIn - edificio.Qcletot
@@ -325,7 +325,7 @@ Partial Public Class Condominio
                     ' Measured losses plus the complex-wide losses, taken as a whole rather than
                     ' scaled by perc, are treated as fully involuntary. Only the remainder takes
                     ' the table factor.
-                    edificio.Qclidisaggls = edificio.Qclidels + Contabilizzazione.qclisls + Contabilizzazione.qclidpls + Contabilizzazione.qclidcls
+                    edificio.Qclidisaggls = edificio.Qclidels + Contabilizzazione.Contabilizzazione.qclisls + Contabilizzazione.Contabilizzazione.qclidpls + Contabilizzazione.Contabilizzazione.qclidcls
                     If edificio.QclidisIn <> 0 Then
                         ' This is a weighted mix of the table factor and 1, weighted by the
                         ' aggregated losses over QclidisIn.
@@ -442,7 +442,7 @@ Partial Public Class Condominio
                     edificio.fHUso = 0
                 End If
                 If edificio.EdificioCadeNelProspetto7 Then
-                    edificio.Qclidisaggls = edificio.Qclidels + Contabilizzazione.qclisls + Contabilizzazione.qclidpls + Contabilizzazione.qclidcls
+                    edificio.Qclidisaggls = edificio.Qclidels + Contabilizzazione.Contabilizzazione.qclisls + Contabilizzazione.Contabilizzazione.qclidpls + Contabilizzazione.Contabilizzazione.qclidcls
                     edificio.fHStarInv = ((edificio.QclidisIn - edificio.Qclidisaggls) * edificio.GetFxInvTab(edificio.prospetto7) + edificio.Qclidisaggls) / edificio.QclidisIn
                 Else
                     edificio.fHStarInv = edificio.Qclidisls / edificio.QclidisIn

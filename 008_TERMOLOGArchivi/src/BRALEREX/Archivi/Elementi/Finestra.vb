@@ -36,7 +36,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
             _NomeDB = _nomeDb_
             ' The case-insensitive name match decides whether this save targets the program's own
             ' archive.
-            _LavoroSuArchivio = (_NomeDB.ToLower = Programma.Nome_db.ToLower)
+            _LavoroSuArchivio = (_NomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower)
 
 
             Dim ris As String = ""

@@ -500,7 +500,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
             Me.Cogeneratore = ""
 
             ' Each new instance gets its own GUID; ReadXml overwrites it with the stored one.
-            Me.GUID = Guid.NewGuid.ToString()
+            Me.GUID = System.Guid.NewGuid.ToString()
             Me.Programma = "EpiX15"
             Me.Protetto = False
             Me.Bloccato = False

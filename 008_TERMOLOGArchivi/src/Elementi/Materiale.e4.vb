@@ -1,0 +1,44 @@
+Namespace Elementi
+
+    Partial Public Class Materiale
+
+        ' Names the callers give to codes of Materiale.Tipo (see isAdduttanza, isIntonaco,
+        ' isIntercapedine, isVetro). The layers a caller skips at the faces of a structure are the
+        ' surface films (Tipo 0), as where the files test Materiali(0).Tipo = 0.
+        Public Enum E_TIPO_MATERIALE
+            E_ADDUTTANZA = 0
+            RESISTENZA = 0
+            ARIA_ADIACENTE = 0
+            NON_OMOGENEO = 0
+            AriaLibera = 0
+            Vuoto_qualsiasi = 0
+            Generico = 0
+            CAMERA_VENTILATA = 0
+            Sottostruttura = 0
+            Intonaco = 1
+            INTERCAPEDINE = 27
+        End Enum
+
+        ''' <summary>Layers of a glazing: films, panes (drawn with their coating) and gas gaps.</summary>
+        Public Enum E_TIPO_P
+            E_ADDUTTANZA = 0
+            E_INTERVENTO_INTERNO = 101
+            E_INTERVENTO_ARIA = 102
+        End Enum
+
+        Public Enum E_TIPO
+            camera_daria = 0
+        End Enum
+
+        Public Enum TipoMateriale
+            IntoncoFresco = 0
+        End Enum
+
+        Public Enum EnumMaterialeTipo
+            Distanziatore = 101
+            aria_intercapedine = 102
+        End Enum
+
+    End Class
+
+End Namespace
