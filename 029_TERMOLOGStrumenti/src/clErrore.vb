@@ -24,7 +24,7 @@ Public Class clErrore
         TERMOREGOLAZIONE = 8
         GENERATORE = 9
         CENTRALE = 10
-        ERRORE = 11
+        ERRORE = 13
     End Enum
 
     Public Property ErroreDiCalcolo As Boolean
