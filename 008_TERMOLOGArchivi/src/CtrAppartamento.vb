@@ -540,7 +540,7 @@ Public Class ctrAppartamento
     ''' </summary>
     Private Sub btnNuovoEdificio_Click(sender As Object, e As EventArgs) Handles btnNuovoEdificio.Click
         On Error Resume Next
-        Dim un = New Edificio
+        Dim un = New Contabilizzazione.Edificio
         un.Nome = unCondominio.Edifici.GetNomeNuovo("")
         unCondominio.Edifici.Add(un)
         unCondominio.RiempiCombo_Edifici(cmbEdificio)

@@ -59,9 +59,9 @@ Public Class ElencoStruttureEAssociazioniPontiTermici
         Strutture_Orizzontali_Opache_Pavimento = New List(Of clElementoStrutturaEAssociazione)
         Strutture_Orizzontali_Opache_Copertura = New List(Of clElementoStrutturaEAssociazione)
         Strutture_vs_Terreno = New List(Of clElementoStrutturaEAssociazione)
-        Strumenti.clHelperDBSqlCE.ApriConnessione(cnn, Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), False)
+        clHelperDBSqlCE.ApriConnessione(cnn, Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), False)
         Tabella_Struttura()
-        Strumenti.clHelperDBSqlCE.ChiudiDB(cnn)
+        clHelperDBSqlCE.ChiudiDB(cnn)
         cnn = Nothing
     End Sub
 

@@ -26,7 +26,7 @@ Public Class MontaCarichi
     Public Function Clone() As Object Implements System.ICloneable.Clone
         On Error Resume Next
         Dim resA As New MontaCarichi
-        For Each it In Me
+        For Each it As MontaCarico In Me
             resA.Add(it.Clone)
         Next
         Return resA

@@ -26,7 +26,7 @@ Public Class MontaScale
     Public Function Clone() As Object Implements System.ICloneable.Clone
         On Error Resume Next
         Dim resA As New MontaScale
-        For Each it In Me
+        For Each it As MontaScala In Me
             resA.Add(it.Clone)
         Next
         Return resA

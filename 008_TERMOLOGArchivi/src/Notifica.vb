@@ -619,13 +619,13 @@ Public Class Notifica
         ' deleted statistics below.
         Select Case Cosa
             Case E_COSA.Focus
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_focus_clicked, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.click_Focus, email)
             Case E_COSA.Webinar
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_webinar_clicked, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.click_Webinar, email)
             Case E_COSA.Seminario
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_eventi_clicked, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.click_Seminario, email)
             Case E_COSA.Videotutorial
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_videotutorial_clicked, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.click_Video, email)
 
             Case Else
         End Select
@@ -635,13 +635,13 @@ Public Class Notifica
         On Error Resume Next
         Select Case Cosa
             Case E_COSA.Focus
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_focus_read, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.letto_Focus, email)
             Case E_COSA.Webinar
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_webinar_read, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.letto_Webinar, email)
             Case E_COSA.Seminario
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_eventi_read, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.letto_Seminario, email)
             Case E_COSA.Videotutorial
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_videotutorial_read, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.letto_Video, email)
 
             Case Else
         End Select
@@ -651,13 +651,13 @@ Public Class Notifica
         On Error Resume Next
         Select Case Cosa
             Case E_COSA.Focus
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_focus_deleted, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.eliminato_Focus, email)
             Case E_COSA.Webinar
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_webinar_deleted, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.eliminato_Webinar, email)
             Case E_COSA.Seminario
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_eventi_deleted, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.eliminato_Seminario, email)
             Case E_COSA.Videotutorial
-                RegistraStatistica(Strumenti.Statistica.E_AVVIO.alert_preview_videotutorial_deleted, email)
+                RegistraStatistica(Strumenti.Statistica.E_AVVIO.eliminato_Video, email)
 
             Case Else
         End Select

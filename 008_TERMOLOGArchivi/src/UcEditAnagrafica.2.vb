@@ -7,7 +7,7 @@ Partial Public Class UcEditAnagrafica
 
     Private WithEvents cmbAlboCertificatori As DevComponents.DotNetBar.Controls.ComboBoxEx
     Public WithEvents lblPercorso As Windows.Forms.Label
-    Public WithEvents ToolTip1 As ToolTip
+    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Public WithEvents lblCitta_Nascita As Label
     Public WithEvents txtCitta_Nascita As DevComponents.DotNetBar.Controls.TextBoxX
     Public WithEvents lblDataNascita As Label

@@ -198,7 +198,7 @@ Partial Public Class UcEditAnagrafica
                         Process.Start(.NomeFileFinale)
                     Else
 
-                        Using wp As New Termolog.WordProcessor.frmMain
+                        Using wp As New Bralerex.WordProcessor.frmMain
                             wp.Nome = .NomeFileFinale
                             wp.ShowDialog()
                         End Using
@@ -352,8 +352,8 @@ Partial Public Class UcEditAnagrafica
     End Sub
 
     Private Sub PopolaStati()
-        Programma.AutoComplete_StatiMondo(txtStato_Abitazione)
-        Programma.AutoComplete_StatiMondo(txtStato_Studio)
+        Strumenti.Programma.AutoComplete_StatiMondo(txtStato_Abitazione)
+        Strumenti.Programma.AutoComplete_StatiMondo(txtStato_Studio)
     End Sub
 
     Private Sub InitCampiControllo()

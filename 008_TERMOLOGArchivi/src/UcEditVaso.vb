@@ -16,7 +16,7 @@ Public Class UcEditVaso
     Public Sub New()
         Me.InitializeComponent()
         If Not MyBase.DesignMode Then
-            nomeDB = Programma.Nome_db
+            nomeDB = Strumenti.Programma.Nome_db
             Me.vaso = New Elementi.VasoEspansione
             '-------------------------------------------------------
             '------ dataListener sui controlli atti all'input

@@ -241,7 +241,7 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
                 If UsaWpSistema_WORD() Then
                     Process.Start(ad.NomeFileFinale)
                 Else
-                    Using f As New Termolog.WordProcessor.frmMain
+                    Using f As New Bralerex.WordProcessor.frmMain
                         f.Nome = ad.NomeFileFinale
                         f.ShowDialog()
                     End Using

@@ -31,7 +31,7 @@ Public Class UcRicercaTubi
 
         If (Not Me.DesignMode) Then
 
-            nomeDb = Programma.Nome_db
+            nomeDb = Strumenti.Programma.Nome_db
 
             'Gestione bottoni toolbar
             MyBase.PreferitiVisible = False
@@ -113,7 +113,7 @@ Public Class UcRicercaTubi
         ' another column's width changes.
         Colonne(0).Width.Absolute = Colonne(0).AdvTree.Width - SystemInformation.VerticalScrollBarWidth - 30 - 360
 
-        TreeRicerca.Font = Programma.fontNuovo
+        TreeRicerca.Font = Strumenti.Programma.fontNuovo
 
     End Sub
 

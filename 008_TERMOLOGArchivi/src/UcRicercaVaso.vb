@@ -56,12 +56,12 @@ Public Class UcRicercaVaso : Inherits SearchControlTree
     Public Overrides Function GetVisibilitaBottoni() As Dictionary(Of UcSearchAndEdit.BottoniToolbar, Boolean)
         ' Add throws if the base dictionary already holds one of these keys.
         GetVisibilitaBottoni = MyBase.GetVisibilitaBottoni()
-        GetVisibilitaBottoni.Add(BottoniToolbar.Modifica, True)
-        GetVisibilitaBottoni.Add(BottoniToolbar.Elimina, True)
-        GetVisibilitaBottoni.Add(BottoniToolbar.Stampa, True)
-        GetVisibilitaBottoni.Add(BottoniToolbar.Apri, True)
-        GetVisibilitaBottoni.Add(BottoniToolbar.Preferiti, True)
-        GetVisibilitaBottoni.Add(BottoniToolbar.DocCollegati, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Modifica, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Elimina, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Stampa, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Apri, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Preferiti, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.DocCollegati, True)
     End Function
 
 #End Region
@@ -247,9 +247,9 @@ Public Class UcRicercaVaso : Inherits SearchControlTree
     ''' Only these three buttons depend on the selection; the others keep their state.
     ''' </summary>
     Private Sub AbilitaBottoni(enable As Boolean)
-        RaiseRichiestaAbilitazioneBottoni(BottoniToolbar.Modifica, enable)
-        RaiseRichiestaAbilitazioneBottoni(BottoniToolbar.Elimina, enable)
-        RaiseRichiestaAbilitazioneBottoni(BottoniToolbar.Apri, enable)
+        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Modifica, enable)
+        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Elimina, enable)
+        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Apri, enable)
     End Sub
 
 #End Region

@@ -585,7 +585,7 @@ Imports TERMOLOG.Archivi.Edificio
         Dim img As New Bitmap(x, y, Drawing.Imaging.PixelFormat.Format24bppRgb)
 
         ' carico l'immagine 
-        img = CaricaImmagine(FileImmagine)
+        img = Strumenti.Immagini.CaricaImmagine(FileImmagine)
 
         x = img.Size.Width
         y = img.Size.Height
@@ -704,7 +704,7 @@ Imports TERMOLOG.Archivi.Edificio
         Dim img As New Bitmap(x, y, Drawing.Imaging.PixelFormat.Format24bppRgb)
 
         ' carico l'immagine 
-        img = CaricaImmagine(FileImmagine)
+        img = Strumenti.Immagini.CaricaImmagine(FileImmagine)
 
         x = img.Size.Width
         y = img.Size.Height
@@ -1334,7 +1334,7 @@ Imports TERMOLOG.Archivi.Edificio
         Dim img As New Bitmap(x, y, Drawing.Imaging.PixelFormat.Format24bppRgb)
 
         'carica il file png da elaborare
-        img = CaricaImmagine(nomeimmagine_input)
+        img = Strumenti.Immagini.CaricaImmagine(nomeimmagine_input)
 
         'LEGGE DAL FILE
         x = img.Size.Width
@@ -1465,7 +1465,7 @@ Imports TERMOLOG.Archivi.Edificio
         Dim img As New Bitmap(x, y, Drawing.Imaging.PixelFormat.Format24bppRgb)
 
         ' carico l'immagine 
-        img = CaricaImmagine(nomeimmagine_input)
+        img = Strumenti.Immagini.CaricaImmagine(nomeimmagine_input)
 
         x = img.Size.Width
         y = img.Size.Height
@@ -1720,7 +1720,7 @@ Imports TERMOLOG.Archivi.Edificio
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 
         ' carico l'immagine 
-        Dim imgtar As System.Drawing.Image = CaricaImmagine(nomefileJPG)
+        Dim imgtar As System.Drawing.Image = Strumenti.Immagini.CaricaImmagine(nomefileJPG)
         g.DrawImage(imgtar, incrementoimg, 0)
 
         ' Covers x from -1 to 160 over the full height, hiding the black background left of
@@ -1809,7 +1809,7 @@ Imports TERMOLOG.Archivi.Edificio
 
         Dim img As New Bitmap(x, y, Drawing.Imaging.PixelFormat.Format24bppRgb)
 
-        img = CaricaImmagine(FileImmagine)
+        img = Strumenti.Immagini.CaricaImmagine(FileImmagine)
         ' If the template cannot be loaded, nothing is drawn or saved.
         If img Is Nothing Then Exit Sub
 

@@ -40,14 +40,14 @@ Public Class clCollezioneGeneratore_DB
         Dim connectionWrite As SqlCeConnection
         Dim dr As SqlCeDataReader
 
-        connectionWrite = LOGICAL.ControlliBase.clHelperDBSqlCE.getConnectionWrite(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
+        connectionWrite = clHelperDBSqlCE.getConnectionWrite(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
 
         'Devo estrarre il GUIDPDCRev da InfoListaGeneratori
         Using cmd As SqlCeCommand = connectionWrite.CreateCommand()
             cmd.CommandText = "SELECT * FROM InfoListaGeneratori WHERE ID=" & ID
             dr = cmd.ExecuteReader()
             If dr.Read Then
-                nomeFileGeneratoreXML = LOGICAL.ArchivioBase.clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
+                nomeFileGeneratoreXML = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
                 gUIDPDCRev = dr.Item("GUIDPDCRev")
                 haGeneratoreRev = dr.Item("boolPDCRev")
             End If
@@ -63,7 +63,7 @@ Public Class clCollezioneGeneratore_DB
                 cmd.Parameters.AddWithValue("@GUIDPDCRev", gUIDPDCRev)
                 dr = cmd.ExecuteReader()
                 If dr.Read Then
-                    nomeFileGeneratoreRevXML = LOGICAL.ArchivioBase.clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
+                    nomeFileGeneratoreRevXML = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
                     IDRev = dr.Item("ID")
                 End If
                 dr.Close()
@@ -98,7 +98,7 @@ Public Class clCollezioneGeneratore_DB
         On Error Resume Next
         Dim connectionWrite As SqlCeConnection
 
-        connectionWrite = LOGICAL.ControlliBase.clHelperDBSqlCE.getConnectionWrite(nomeDB)
+        connectionWrite = clHelperDBSqlCE.getConnectionWrite(nomeDB)
 
         Using cmd As SqlCeCommand = connectionWrite.CreateCommand()
             cmd.CommandText = "DELETE  FROM InfoListaGeneratori WHERE GUID_XML=@GUID_XML"
@@ -121,7 +121,7 @@ Public Class clCollezioneGeneratore_DB
         Dim sSql As String
         Dim nomeFileGeneratoreXML As String
 
-        connectionWrite = LOGICAL.ControlliBase.clHelperDBSqlCE.getConnectionWrite(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
+        connectionWrite = clHelperDBSqlCE.getConnectionWrite(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
 
         'Estraggo l'elenco dei file xml e li cancello
         sSql = ""
@@ -137,7 +137,7 @@ Public Class clCollezioneGeneratore_DB
                 cmd.Parameters.AddWithValue("@GUID_EI", If(GUID_Centrale, ""))
                 dr = cmd.ExecuteReader()
                 Do While dr.Read()
-                    nomeFileGeneratoreXML = LOGICAL.ArchivioBase.clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
+                    nomeFileGeneratoreXML = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
                     If File.Exists(nomeFileGeneratoreXML) Then
                         File.Delete(nomeFileGeneratoreXML)
                     End If
@@ -175,7 +175,7 @@ Public Class clCollezioneGeneratore_DB
         Dim sSql As String
         Dim nomeFileGeneratoreXML As String
 
-        connectionWrite = LOGICAL.ControlliBase.clHelperDBSqlCE.getConnectionWrite(nomeDB)
+        connectionWrite = clHelperDBSqlCE.getConnectionWrite(nomeDB)
 
         'Estraggo l'elenco dei file xml e li cancello
         sSql = ""
@@ -190,7 +190,7 @@ Public Class clCollezioneGeneratore_DB
             cmd.Parameters.AddWithValue("@GUID_EI", If(GUID_EI, ""))
             dr = cmd.ExecuteReader()
             Do While dr.Read()
-                nomeFileGeneratoreXML = LOGICAL.ArchivioBase.clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
+                nomeFileGeneratoreXML = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
                 If File.Exists(nomeFileGeneratoreXML) Then
                     File.Delete(nomeFileGeneratoreXML)
                 End If
@@ -227,7 +227,7 @@ Public Class clCollezioneGeneratore_DB
         Dim closeConnection As Boolean
 
         If connection Is Nothing Then
-            connection = LOGICAL.ControlliBase.clHelperDBSqlCE.getConnection(Strumenti.Programma.Nome_dbRelazioneCorrente(Me.folderTemp))
+            connection = clHelperDBSqlCE.getConnection(Strumenti.Programma.Nome_dbRelazioneCorrente(Me.folderTemp))
             closeConnection = True
         End If
 
@@ -279,7 +279,7 @@ Public Class clCollezioneGeneratore_DB
         Dim closeConnection As Boolean
 
         If connection Is Nothing Then
-            connection = LOGICAL.ControlliBase.clHelperDBSqlCE.getConnection(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
+            connection = clHelperDBSqlCE.getConnection(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
             closeConnection = True
         End If
 

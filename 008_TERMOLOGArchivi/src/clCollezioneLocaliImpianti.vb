@@ -102,7 +102,7 @@ Public Class clCollezioneLocaliImpianti
         Dim formato As String = "Unità immobiliare {0}"
         Dim s As String
         Dim lista As New List(Of String)
-        For Each loc In Me
+        For Each loc As clLocaleImpianti In Me
             If loc.Unita = "" Then Continue For
             lista.Add(loc.Unita)
         Next
@@ -119,7 +119,7 @@ Public Class clCollezioneLocaliImpianti
         Dim formato As String = "Zona {0}"
         Dim s As String
         Dim lista As New List(Of String)
-        For Each loc In Me
+        For Each loc As clLocaleImpianti In Me
             If loc.NomeZona = "" Then Continue For
             lista.Add(loc.NomeZona)
         Next

@@ -49,7 +49,7 @@ End Class
             ' still returned.
             On Error Resume Next
             Dim vt As New Ascensori
-            For Each val In Me
+            For Each val As Ascensore In Me
                 vt.Add(val.Clone)
             Next
             Return vt
@@ -72,7 +72,7 @@ End Class
         Sub WriteXml(ByVal writer As System.Xml.XmlWriter)
             On Error Resume Next
             writer.WriteStartElement("Ascensori")
-            For Each val In Me
+            For Each val As Ascensore In Me
                 val.WriteXml(writer)
             Next
             writer.WriteEndElement()

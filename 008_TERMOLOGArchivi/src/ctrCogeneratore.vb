@@ -515,8 +515,8 @@ Public Class ctrCogeneratore
 
         ' Same separator rewrite as frm_KeyPress, for keys reaching this control.
         If Asc(e.KeyChar.ToString) = 46 Or Asc(e.KeyChar.ToString) = 44 Then
-            If Not e.KeyChar.ToString.Equals(Programma.Sep_Dec) Then
-                e.KeyChar = CChar(Programma.Sep_Dec)
+            If Not e.KeyChar.ToString.Equals(Strumenti.Programma.Sep_Dec) Then
+                e.KeyChar = CChar(Strumenti.Programma.Sep_Dec)
             End If
         End If
         pModificato = True
@@ -527,8 +527,8 @@ Public Class ctrCogeneratore
         ' Both '.' (46) and ',' (44) are rewritten to the first character of Programma.Sep_Dec, so
         ' either key types the same separator.
         If Asc(e.KeyChar.ToString) = 46 Or Asc(e.KeyChar.ToString) = 44 Then
-            If Not e.KeyChar.ToString.Equals(Programma.Sep_Dec) Then
-                e.KeyChar = CChar(Programma.Sep_Dec)
+            If Not e.KeyChar.ToString.Equals(Strumenti.Programma.Sep_Dec) Then
+                e.KeyChar = CChar(Strumenti.Programma.Sep_Dec)
             End If
         End If
         pModificato = True
@@ -543,13 +543,13 @@ Public Class ctrCogeneratore
         pModificato = True
         If (e.KeyChar.Equals(Convert.ToChar(".")) Or e.KeyChar.Equals(Convert.ToChar(","))) Then
 
-            If (Not Asc(e.KeyChar.ToString) = Asc(Trim(Programma.Sep_Dec))) Then
+            If (Not Asc(e.KeyChar.ToString) = Asc(Trim(Strumenti.Programma.Sep_Dec))) Then
                 ' The typed key is suppressed. The separator is appended to the cell text instead
                 ' and the caret moved to the end.
                 e.Handled = True
 
                 Dim gTextBox As Syncfusion.Windows.Forms.Grid.GridTextBoxCellRenderer = CType(sender.CurrentCell.Renderer, Syncfusion.Windows.Forms.Grid.GridTextBoxCellRenderer)
-                gTextBox.ControlText &= Programma.Sep_Dec
+                gTextBox.ControlText &= Strumenti.Programma.Sep_Dec
 
                 gTextBox.TextBox.SelectionStart = gTextBox.TextBox.TextLength
                 gTextBox.TextBox.SelectionLength = 1
@@ -647,7 +647,7 @@ Public Class ctrCogeneratore
     End Sub
 
     Private Sub PictureBoxCombustibili_Click(sender As System.Object, e As System.EventArgs) Handles PictureBoxCombustibili.Click
-        Call Programma.MessaggioInfoCOMBUSTIBILI()
+        Call Strumenti.Programma.MessaggioInfoCOMBUSTIBILI()
     End Sub
 
     Private Sub LinkLabelCircuitoGeneratoreAccumulo_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelCircuitoGeneratoreAccumulo.LinkClicked

@@ -179,10 +179,10 @@ Partial Public Class ctrPompaDiCalore
         ' gridEER is read as (row, column): column 1 is FC, 2 is EER, 3 is T1 and 4 is T2. T1 and
         ' T2 are written only when numeric; otherwise the stored value stays as it was.
         For i As Integer = 1 To gridEER.RowCount
-            istanzaGeneratore.RAFF_FCEER.Item(i - 1) = gridEER(i, 1).CellValue
-            istanzaGeneratore.RAFF_EER.Item(i - 1) = gridEER(i, 2).CellValue
-            If IsNumeric(gridEER(i, 3).Text) Then istanzaGeneratore.RAFF_T1EER.Item(i - 1) = gridEER(i, 3).CellValue
-            If IsNumeric(gridEER(i, 4).Text) Then istanzaGeneratore.RAFF_T2EER.Item(i - 1) = gridEER(i, 4).CellValue
+            istanzaGeneratore.RAFF_FCEER(i - 1) = gridEER(i, 1).CellValue
+            istanzaGeneratore.RAFF_EER(i - 1) = gridEER(i, 2).CellValue
+            If IsNumeric(gridEER(i, 3).Text) Then istanzaGeneratore.RAFF_T1EER(i - 1) = gridEER(i, 3).CellValue
+            If IsNumeric(gridEER(i, 4).Text) Then istanzaGeneratore.RAFF_T2EER(i - 1) = gridEER(i, 4).CellValue
         Next
 
         istanzaGeneratore.PUtileNominale = txtPnominale.TextBox.Value

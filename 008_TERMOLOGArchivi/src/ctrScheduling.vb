@@ -80,7 +80,7 @@ Public Class ctrScheduling
     ''' The dropdown turns green and the cursor becomes a hand while either copy mode is active.
     ''' </summary>
     Private Sub cambiaCursore(v As Boolean)
-        ddBtn_CopiaParziale.BackColor = IIf(v, CostantiColori.VERDE_BRILLANTE, Color.White)
+        ddBtn_CopiaParziale.BackColor = IIf(v, RensaTra.CostantiColori.VERDE_BRILLANTE, Color.White)
 
         If v Then
             Me.Cursor = Cursors.Hand
@@ -801,7 +801,7 @@ Public Class ctrScheduling
 
             ' DayOfWeek counts Sunday as 0, so Sunday is moved to 7 and the value runs 1 to 7 from
             ' Monday to Sunday. A Wednesday gives 3 and a Sunday gives 7.
-            If (giornoSettimana = RensaTra.Sunday) Then
+            If (giornoSettimana = DayOfWeek.Sunday) Then
                 giornoSettimana = 7
             End If
 

@@ -129,7 +129,7 @@ Public Class ctrSelettoreStrutture
 
         ' An empty nomedb falls back to Programma.Nome_db().
         If nomedb = "" Then
-            nomedb = Programma.Nome_db()
+            nomedb = Strumenti.Programma.Nome_db()
         End If
 
         ' Loads from the database only when all three lists are empty. After Reset, the next load
@@ -541,7 +541,7 @@ Public Class ctrSelettoreStrutture
         On Error Resume Next
 
         If nomedb = "" Then
-            nomedb = Programma.Nome_db()
+            nomedb = Strumenti.Programma.Nome_db()
         End If
 
         If listaOpache.Count = 0 AndAlso listaFinestre.Count = 0 AndAlso listaPrecalcolate.Count = 0 Then

@@ -50,9 +50,9 @@ Public Class ctrSelettoreStruttureSemplici
         pStileNum.TextAlignment = DevComponents.DotNetBar.eStyleTextAlignment.Far
         pStileTratto.TextAlignment = DevComponents.DotNetBar.eStyleTextAlignment.Center
 
-        pStileVerso.Font = Strumenti.fontNuovoPiccolo
-        pStileNum.Font = Strumenti.fontNuovoPiccolo
-        pStileTratto.Font = Strumenti.fontNuovoPiccolo
+        pStileVerso.Font = Strumenti.Programma.fontNuovoPiccolo
+        pStileNum.Font = Strumenti.Programma.fontNuovoPiccolo
+        pStileTratto.Font = Strumenti.Programma.fontNuovoPiccolo
 
         ' Overrides the designer's 150; RicalcolaColonne counts this width among the fixed
         ' columns.
@@ -286,10 +286,10 @@ Public Class ctrSelettoreStruttureSemplici
             nf.Tag = listaOpache(i).Id
             nf.Name = String.Format("O|{0}|{1}|{2}", listaOpache(i).Id.ToString, listaOpache(i).GUID, listaOpache(i).Codice)
             nf.Cells.Add(New DevComponents.AdvTree.Cell(listaOpache(i).DisperdeVerso))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaOpache(i).SpessoreNonCalcolato, Strumenti.FormatSpessori)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaOpache(i).SpessoreNonCalcolato, Strumenti.Formattazione.FormatSpessori)))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaOpache(i).U, Strumenti.FormatU)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaOpache(i).U, Strumenti.Formattazione.FormatU)))
             nf.Tooltip = nf.Text
 
             nf.Cells(1).StyleNormal = pStileVerso
@@ -340,10 +340,10 @@ Public Class ctrSelettoreStruttureSemplici
             nf.Tag = listaPrecalcolate(i).Id
             nf.Name = String.Format("X|{0}|{1}|{2}", listaPrecalcolate(i).Id.ToString, listaPrecalcolate(i).GUID, listaPrecalcolate(i).Codice)
             nf.Cells.Add(New DevComponents.AdvTree.Cell(listaPrecalcolate(i).DisperdeVerso))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaPrecalcolate(i).Spessore, Strumenti.FormatSpessori)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaPrecalcolate(i).Spessore, Strumenti.Formattazione.FormatSpessori)))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaPrecalcolate(i).U, Strumenti.FormatU)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaPrecalcolate(i).U, Strumenti.Formattazione.FormatU)))
 
             nf.Cells(1).StyleNormal = pStileVerso
             nf.Cells(2).StyleNormal = pStileNum
@@ -387,9 +387,9 @@ Public Class ctrSelettoreStruttureSemplici
             nf.Name = String.Format("F|{0}|{1}|{2}", listaFinestre(i).Id.ToString, listaFinestre(i).GUID, listaFinestre(i).Codice)
             nf.Cells.Add(New DevComponents.AdvTree.Cell(listaFinestre(i).DisperdeVerso))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaFinestre(i).primoGeometria.Larghezza, Strumenti.FormatU)))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaFinestre(i).primoGeometria.Altezza, Strumenti.FormatU)))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaFinestre(i).U, Strumenti.FormatU)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaFinestre(i).primoGeometria.Larghezza, Strumenti.Formattazione.FormatU)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaFinestre(i).primoGeometria.Altezza, Strumenti.Formattazione.FormatU)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaFinestre(i).U, Strumenti.Formattazione.FormatU)))
 
 
             nf.Cells(1).StyleNormal = pStileVerso
@@ -430,7 +430,7 @@ Public Class ctrSelettoreStruttureSemplici
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
             nf.Cells.Add(New DevComponents.AdvTree.Cell("-"))
-            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaPonti(i).PsiE, Strumenti.FormatU)))
+            nf.Cells.Add(New DevComponents.AdvTree.Cell(Format(listaPonti(i).PsiE, Strumenti.Formattazione.FormatU)))
 
 
             nf.Cells(1).StyleNormal = pStileVerso
@@ -545,7 +545,7 @@ Public Class ctrSelettoreStruttureSemplici
         ' RunWorkerCompleted still calls Aggiorna.
         On Error Resume Next
         If nomedb = "" Then
-            nomedb = Strumenti.Nome_db
+            nomedb = Strumenti.Programma.Nome_db
         End If
         ' Loading happens only while all four lists are empty. A later New_Load rebuilds the tree
         ' from the lists already in memory instead of querying the database again.

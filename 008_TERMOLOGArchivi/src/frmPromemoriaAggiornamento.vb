@@ -23,7 +23,7 @@ Public Class frmPromemoriaAggiornamento
         Me.ShowIcon = True
         Me.Icon = My.Resources.TRM_epix_logo
         Me.ShowInTaskbar = False
-        Me.BackColor = CostantiColori.NERO_INTERFACCIA_CHIARO
+        Me.BackColor = RensaTra.CostantiColori.NERO_INTERFACCIA_CHIARO
         Me.ForeColor = Color.White
         ' Manual placement is required, otherwise the Location set in OnLoad would be overridden
         ' by the default start position.

@@ -32,7 +32,7 @@ Public Class frmPromemoriaEventi
     Me.ShowInTaskbar = False
 
 
-    Me.BackColor = CostantiColori.NERO_INTERFACCIA_CHIARO
+    Me.BackColor = RensaTra.CostantiColori.NERO_INTERFACCIA_CHIARO
     Me.ForeColor = Color.White
     Me.StartPosition = FormStartPosition.Manual
     Me.AcceptButton = Me.btnOK
@@ -53,7 +53,7 @@ Public Class frmPromemoriaEventi
     tbl.AutoSize = True
 
     Init_LabelData(lblGiorno, 28)
-    lblGiorno.ForeColor = CostantiColori.GRIGIO_MEDIO
+    lblGiorno.ForeColor = RensaTra.CostantiColori.GRIGIO_MEDIO
     lblGiorno.FontBold = True
     Init_LabelData(lblMese, 12)
     Init_LabelData(lblOra, 12)

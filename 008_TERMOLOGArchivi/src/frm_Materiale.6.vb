@@ -336,7 +336,7 @@ Partial Class frm_Materiale
             ' Opens the saved file with the application associated with it in Windows.
             System.Diagnostics.Process.Start(sFileDaStampare)
         Else
-            Dim FAm As New Termolog.WordProcessor.frmMain
+            Dim FAm As New Bralerex.WordProcessor.frmMain
             FAm.NonStampare = Programma.IsProva ' per prendersi la responsabilità dello sporco...
             FAm.Nome = sFileDaStampare
             FAm.ShowDialog()

@@ -83,6 +83,13 @@ Public Class Statistica
     TERMOLOG_GREEN = 56
 
     TERMOLOG_PROGETTOPDC = 57
+    ' The modules a project reports itself under (clProgetto.moduloStat).
+    ProgettoPDC = 58
+    GCON_ProgettoConsuntivo = 59
+    DiagnosiPrestazioneEnergeticaSuperBonus = 60
+    GCON_Certificazione = 61
+    DiagnosiIntelligente = 62
+    GCON_Termotecnica = 63
 
   End Enum
 

@@ -3,6 +3,13 @@ Namespace DevComponents.DotNetBar
     Public Class ElementStyle
         Inherits System.ComponentModel.Component
 
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal textColor As System.Drawing.Color)
+            Me.TextColor = textColor
+        End Sub
+
         Public Property Border As eStyleBorderType
         Public Property BorderRight As eStyleBorderType
         Public Property BorderRightColor As System.Drawing.Color

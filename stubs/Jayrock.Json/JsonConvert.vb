@@ -10,5 +10,9 @@ Namespace Jayrock.Json.Conversion
         Public Shared Function Import(Of T)(text As String) As T
             Return Newtonsoft.Json.JsonConvert.DeserializeObject(Of T)(text, Settings)
         End Function
+
+        Public Shared Function Import(type As Type, text As String) As Object
+            Return Newtonsoft.Json.JsonConvert.DeserializeObject(text, type, Settings)
+        End Function
     End Class
 End Namespace

@@ -6,6 +6,9 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private _window As System.Windows.Forms.Form
         Private ReadOnly tips As New Dictionary(Of System.Windows.Forms.Control, ToolTipInfo)
 
+        Public Sub New(Optional ByVal owner As System.Windows.Forms.Control = Nothing)
+        End Sub
+
         Public Enum FadingType
             ControlDefault
             System

@@ -9,6 +9,11 @@ Namespace WW.Math
             Me.Y = y
         End Sub
 
+        Public Sub New(p As Point2D)
+            Me.X = p.X
+            Me.Y = p.Y
+        End Sub
+
         Public Shared ReadOnly Zero As New Point2D(0, 0)
 
         Public Shared Function Add(p As Point2D, v As Vector2D) As Point2D

@@ -40,6 +40,48 @@ Public Class UcSearchAndEdit
         DatiStudio
         Email
         Telefono
+        ' Names the other search controls ask for; they have no button here, so they are ignored.
+        Aggiungi
+        AnteprimaApriVe
+        AnteprimaStampaVe
+        azioni_in_sequenza
+        btCancella
+        btCopyNav
+        btMailNav
+        btModifica
+        btNuovo
+        btPrint
+        btStampaAnteprima
+        Cancella
+        Chiama
+        Clona
+        Cloud
+        cmdCopia
+        cmdDettaglio
+        cmdElimina
+        cmdModifica
+        cmdNuovo
+        cmdStampa
+        Dettaglio
+        EliminaPreferito
+        filtro
+        Galleria
+        InviaMail
+        MENU_AZIONI
+        MENU_STAMPA
+        MostraDatiStudio
+        pdf
+        preferiti
+        Qr
+        segnaSistemazione
+        Seleziona
+        Separatore
+        TASTO_DETTAGLIO
+        TASTO_ELIMINA
+        TASTO_MODIFICA
+        TASTO_NUOVO
+        Apri
+        DocCollegati
     End Enum
 
     ''' <summary>

@@ -1,6 +1,13 @@
 ' Stand-in for DevComponents.AdvTree.ColumnHeader: a column of the tree.
 Namespace DevComponents.AdvTree
     Public Class ColumnHeader
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal text As String)
+            Me.Text = text
+        End Sub
+
         Public Property Name As String
         Public Property Text As String
         Public Property Width As New ColumnWidth

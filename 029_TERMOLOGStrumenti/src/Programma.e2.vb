@@ -1,0 +1,14 @@
+Partial Public Class Programma
+    Public Class clGeneratore
+        ''' <summary>
+        ''' The new generator of an improvement scenario, in the order of frmScenario's choices.
+        ''' </summary>
+        Public Enum E_SCELTA_TIPO_GENERATORE
+            Caldaia
+            PdC
+            PdC_Geotermica
+            TeleriscaldamentoZonale
+            CaldaiaABiomasse
+        End Enum
+    End Class
+End Class

@@ -1,0 +1,8 @@
+' Stand-in for Syncfusion.GridHelperClasses.RegisterCellModel: registers an extra cell type in a grid's cell models under its name.
+Namespace Syncfusion.GridHelperClasses
+    Public NotInheritable Class RegisterCellModel
+        Public Shared Sub GridCellType(ByVal grid As Syncfusion.Windows.Forms.Grid.GridControl, ByVal tipo As CustomCellTypes)
+            If Not grid.CellModels.ContainsKey(tipo.ToString) Then grid.CellModels.Add(tipo.ToString, tipo)
+        End Sub
+    End Class
+End Namespace
