@@ -40,12 +40,12 @@ Public Class UcRicercaBatterieAccumulo
         Dim Visibilita As Dictionary(Of BottoniToolbar, Boolean) = MyBase.GetVisibilitaBottoni
 
         'N.B. Se inseriamo una voce che non è gestita dal designer la devo aggiungere (vedere Nuovo)
-        Visibilita.Add(UcSearchAndEdit.BottoniToolbar.Modifica, True)
-        Visibilita.Add(UcSearchAndEdit.BottoniToolbar.Dettaglio, True)
-        Visibilita.Add(UcSearchAndEdit.BottoniToolbar.Nuovo, True)
-        Visibilita.Add(UcSearchAndEdit.BottoniToolbar.Elimina, True)
-        Visibilita.Add(UcSearchAndEdit.BottoniToolbar.AnteprimaApriVe, True)
-        Visibilita.Add(UcSearchAndEdit.BottoniToolbar.AnteprimaStampaVe, True)
+        Visibilita.Add(BottoniToolbar.Modifica, True)
+        Visibilita.Add(BottoniToolbar.Dettaglio, True)
+        Visibilita.Add(BottoniToolbar.Nuovo, True)
+        Visibilita.Add(BottoniToolbar.Elimina, True)
+        Visibilita.Add(BottoniToolbar.AnteprimaApriVe, True)
+        Visibilita.Add(BottoniToolbar.AnteprimaStampaVe, True)
 
         Return Visibilita
 
@@ -224,9 +224,9 @@ Public Class UcRicercaBatterieAccumulo
 
     Private Sub AbilitaBottoni(enable As Boolean)
         'Abilita bottoni che comunicano con la finestra di base per poter modificare o visualizzare una batteria
-        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Modifica, enable)
-        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Dettaglio, enable)
-        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Elimina, enable)
+        RaiseRichiestaAbilitazioneBottoni(BottoniToolbar.Modifica, enable)
+        RaiseRichiestaAbilitazioneBottoni(BottoniToolbar.Dettaglio, enable)
+        RaiseRichiestaAbilitazioneBottoni(BottoniToolbar.Elimina, enable)
 
     End Sub
 
