@@ -10,7 +10,7 @@ Public Class MassimaleInterventoMiTE
     Public Property Categoria As MiTE.E_CATEGORIA_MITE
     ReadOnly Property InterventoMiTE As Boolean
         Get
-            Return (Me.Categoria <> MiTE.E_CATEGORIA_MITE.NC AndAlso Me.Categoria <> MiTE.E_CATEGORIA_MITE.None)
+            Return (Me.Categoria <> MiTE.E_CATEGORIA_MITE.NC AndAlso Me.Categoria <> MiTE.E_CATEGORIA_MITE.NonPrevisto)
         End Get
     End Property
     Public Property CategoriaRichiesta As Boolean
@@ -47,9 +47,9 @@ Public Class MassimaleInterventoMiTE
         Me.GUID = op.GUID
         Me.Intervento = String.Format("{0}: {1} {2}", My.Resources.Intervento_sulle_strutture_opa, op.Tipo, op.Nome)
         Me.Costo = op.CostoMiTE
-        ' CategoriaRichiesta is True only when Tipo is COPERTURA, NONE, PAVIMENTO or SOFFITTO. The
-        ' set differs from the Opaca one: NONE is included and there is no PARETE.
-        Me.CategoriaRichiesta = (Not (op.Tipo <> Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA AndAlso op.Tipo <> Elementi.Precalcolata.E_TIPO_PRECALCOLATA.NONE AndAlso op.Tipo <> Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO)) OrElse (op.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO)
+        ' CategoriaRichiesta is True only when Tipo is COPERTURA, PARETE, PAVIMENTO or SOFFITTO, as
+        ' for Opaca (the Precalcolata types have no NONE; PARETE is the Opaca twin's member).
+        Me.CategoriaRichiesta = (Not (op.Tipo <> Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA AndAlso op.Tipo <> Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE AndAlso op.Tipo <> Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO)) OrElse (op.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO)
     End Sub
     Public Sub New(ByVal op As TERMOLOG.Archivi.Elementi.Pavimento)
         MyClass.New()

@@ -747,7 +747,7 @@ Namespace Certificazione
                 ' The return value of EsisteElemento is ignored. A zero id is what means "not
                 ' found" here.
                 If id = 0 Then
-                    STRUTTURACalcolo = Precalcolata.Crea(nomestrutturamigliorata, Struttura.spessore, ULimite, Struttura.C, Struttura.Yie, tipoTermolog, Strumenti.Programma.Get_PercorsoStruttureConfronta.ToString)
+                    STRUTTURACalcolo = Precalcolata.Crea(nomestrutturamigliorata, Struttura.spessore, ULimite, Struttura.C, Struttura.Yie, tipoTermolog, Strumenti.Programma.Get_PercorsoStruttureConfronta.ToString, True)
 
                     ' H and L are copied and the record written again only when at least one
                     ' dimension is nonzero.

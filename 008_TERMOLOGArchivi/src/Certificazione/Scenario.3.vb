@@ -701,7 +701,7 @@ Partial Public Class Scenario
             ' Legge90_STATO_DI_FATTO. _Diagnosi and _Normalizza must match the values used when
             ' the output was written, or a different file name is looked up and the result is
             ' False.
-            Dim NomeXML As String = Certificazione.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, GUID_Certificazione, False, False, True, _Diagnosi, GUID, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, _Normalizza)
+            Dim NomeXML As String = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, GUID_Certificazione, False, False, True, _Diagnosi, GUID, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, _Normalizza)
             ' File.Exists returns False rather than throwing for an empty or malformed path and
             ' for a missing folder, so every failure of that kind reads as "not calculated".
             Return File.Exists(NomeXML)

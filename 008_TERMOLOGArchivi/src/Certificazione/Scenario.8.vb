@@ -135,7 +135,7 @@ Partial Public Class Scenario
                                                 ' With a single unit, every remaining wall is
                                                 ' shared. With more units, a wall whose Insufflaggio
                                                 ' is rosso goes to the private part instead.
-                                                If .NrUI = 1 OrElse stru.Insufflaggio <> STRUTTURA_STRUTTURE.E_INSUFFLAGGIO.rosso Then
+                                                If .NrUI = 1 OrElse stru.Insufflaggio <> 2 Then
 
                                                     ' non serve che chi non interessa al lavoro sia messo da parte
 
@@ -241,7 +241,7 @@ Partial Public Class Scenario
                                                 ' unit or when Insufflaggio is not rosso. In either
                                                 ' case the costs were already added to the shared
                                                 ' part above.
-                                                If .NrUI = 1 OrElse stru.Insufflaggio <> STRUTTURA_STRUTTURE.E_INSUFFLAGGIO.rosso Then
+                                                If .NrUI = 1 OrElse stru.Insufflaggio <> 2 Then
                                                     'non lo aggiungo ai costi comuni
 
                                                     .SuperficieDisperdenteComune += Sostituzioni(i).Area
@@ -333,7 +333,7 @@ Partial Public Class Scenario
                         ' The generator list is loaded on demand, because the loop further down
                         ' iterates generatori_XML to set the heating and hot-water flags.
                         If gen.generatori_XML Is Nothing Then
-                            gen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                            gen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
                         End If
 
                         ' A cooling-only plant goes to the cooling list and sets neither the

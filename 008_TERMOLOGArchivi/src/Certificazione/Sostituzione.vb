@@ -66,6 +66,7 @@ Public Class Sostituzione
         E_ELIMINAZIONE_BARRIERE
         E_STRUTTURA_ZNR
         E_CHIUSURE
+        NESSUNO = 20
     End Enum
 
     ''' <summary>

@@ -135,7 +135,7 @@ Namespace Certificazione
                                  ' generator is found. The missing-generator warning is shown only
                                  ' while it stays False.
                                  boolProgettoSenzaGeneratori = True
-                                 If prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento AndAlso cclT.Serve_H AndAlso clU.Get_Utilizza_Un_SI_H(InfoInterventiAnteOperam.ZR, cclT.GUID_SI_H, TipoStato_XML.STATODIFATTO) Then
+                                 If prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento AndAlso cclT.Serve_H AndAlso clU.Get_Utilizza_Un_SI_H(InfoInterventiAnteOperam.ZR, cclT.GUID_SI_H, "STATODIFATTO") Then
                                     ' ZR is overwritten with the unit's share of this heating
                                     ' system's surface rather than the building's. Example: 80 m²
                                     ' of a 320 m² system with 12000 per plant gives 3000. BACS has
@@ -143,7 +143,7 @@ Namespace Certificazione
                                     ZR = superficieUIMassimale / InfoInterventiAnteOperam.SupSistemaImpiantistico(cclT.GUID_SI_H)
                                     UiV.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo_intervento_su_Generatori_mis_invernale * ZR, 0, 0, 0, costoCompensoGeneratori * ZR)
                                  End If
-                                 If prog.InterventiProgetto.SostituzioneImpiantoACS AndAlso cclT.Serve_W AndAlso clU.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, cclT.GUID_SI_W, TipoStato_XML.STATODIFATTO) Then
+                                 If prog.InterventiProgetto.SostituzioneImpiantoACS AndAlso cclT.Serve_W AndAlso clU.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, cclT.GUID_SI_W, "STATODIFATTO") Then
                                     ZR = superficieUIMassimale / InfoInterventiAnteOperam.SupSistemaImpiantistico(cclT.GUID_SI_W)
                                     UiV.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo_intervento_su_generatori_mis_estivo * ZR, 0, 0, 0, costoCompensoGeneratori * ZR)
                                  End If
@@ -159,18 +159,18 @@ Namespace Certificazione
                End If
 
                If prog.InterventiProgetto.InstallazioneSolareTermico Then
-                  For Each cSola In ClGlobal.edificio.Get_SolariTermici_Attivi(TipoStato_XML.STATODIFATTO)
+                  For Each cSola In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
                      If cSola.StatoImpianto = 0 Then
                         If cSola.ServeUI(clU, InfoInterventiAnteOperam.ZR) Then
                            Dim superficieServita As Single = 0
                            Dim superficieSistemiImpiantistici As Single = 0
                            ' Heating and hot water are added separately, so a collector serving
                            ' both counts the unit's surface twice.
-                           If cSola.boolServoH AndAlso clU.Get_Utilizza_Un_SI_H(InfoInterventiAnteOperam.ZR, cSola.GUID_SI_H, TipoStato_XML.STATODIFATTO) Then
+                           If cSola.boolServoH AndAlso clU.Get_Utilizza_Un_SI_H(InfoInterventiAnteOperam.ZR, cSola.GUID_SI_H, "STATODIFATTO") Then
                               superficieServita += superficieUIMassimale
                               superficieSistemiImpiantistici += InfoInterventiAnteOperam.SupSistemaImpiantistico(cSola.GUID_SI_H)
                            End If
-                           If cSola.boolServoW AndAlso clU.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, cSola.GUID_SI_W, TipoStato_XML.STATODIFATTO) Then
+                           If cSola.boolServoW AndAlso clU.Get_Utilizza_Un_SI_W(InfoInterventiAnteOperam.ZR, cSola.GUID_SI_W, "STATODIFATTO") Then
                               superficieServita += superficieUIMassimale
                               superficieSistemiImpiantistici += InfoInterventiAnteOperam.SupSistemaImpiantistico(cSola.GUID_SI_W)
                            End If

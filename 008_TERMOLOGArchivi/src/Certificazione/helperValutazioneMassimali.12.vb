@@ -268,7 +268,7 @@ Partial Public Module helperValutazioneMassimali
             If ClGlobal.prog.InterventiProgetto.InstallazioneSolareTermico Then
                 ' The ATTIVO state is checked again on each returned system before it is used.
                 For Each solareTermico In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
-                    If solareTermico.StatoImpianto = clImpianto.E_IMP_STATO.ATTIVO Then
+                    If solareTermico.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then
                         If solareTermico.ServeUI(unitaImm, InfoInterventiAnteOperam.ZR) Then
 
                             ' dammiRipartizioneSolare returns the unit's share as a factor, which

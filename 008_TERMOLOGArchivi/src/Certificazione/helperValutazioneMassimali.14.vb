@@ -176,7 +176,7 @@ Namespace Certificazione
                     FotovoltaicoServizi.Add(impianto.GUID, New Global.System.Tuple(Of Single, Single, Single)(superficie, clGlobal.prog.InterventiProgetto.PotenzaFotovoltaico, clGlobal.prog.InterventiProgetto.CapacitàBatterie))
                 Else
                     For Each impianto As cl_SolareFotovoltaico In elencoImpiantiSolariFotovoltaici_attivi
-                        If impianto.StatoImpianto <> Costanti.E_STATOCOSTRUZIONE.STATODIFATTO Then Continue For
+                        If impianto.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
 
                         Dim superficie As Single = 0
                         For Each ui As UnitàImmobiliare In clGlobal.edificio.UnitàImmobiliariSuperbonus
@@ -353,7 +353,7 @@ Namespace Certificazione
                 If clGlobal.prog.InterventiProgetto.InstallazioneSolareTermico Then
 
                     For Each solare As cl_SolareTermico In clGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
-                        If solare.StatoImpianto <> Costanti.E_STATOCOSTRUZIONE.STATODIFATTO Then Continue For
+                        If solare.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
 
                         If solare.ServeUI(ui, InfoInterventiAnteOperam.ZR) Then
                             Dim sup As Single = 0
@@ -379,7 +379,7 @@ Namespace Certificazione
 
                 If (clGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico OrElse clGlobal.prog.InterventiProgetto.BatterieAccumulo) Then
                     For Each impianto As cl_SolareFotovoltaico In clGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
-                        If impianto.StatoImpianto <> Costanti.E_STATOCOSTRUZIONE.STATODIFATTO Then Continue For
+                        If impianto.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
 
                         ' The unit's share is its Superficie_2013 divided by the area served by
                         ' this plant. A GUID missing from FotovoltaicoServizi raises an error,

@@ -93,7 +93,7 @@ Namespace Certificazione
                     dictRip.Add(sol.GUID, New Tuple(Of Single, Single, Single)(totkWH, prog.InterventiProgetto.PotenzaFotovoltaico, prog.InterventiProgetto.CapacitàBatterie))
                 Else
                     'Esiste la possibilita che ne sia stato inserito uno vero e proprio ed una sostituzione 
-                    For Each sol In fvList.FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO_FOTOVOLTAICO.DIFATTO)
+                    For Each sol In fvList.FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo)
                         Dim totkWH As Single = 0
                         For Each ui In ClGlobal.edificio.UnitàImmobiliariSuperbonus
                             If sol(ui.GUID) Then totkWH += ui(prog)
@@ -383,7 +383,7 @@ Namespace Certificazione
 
                 If prog.InterventiProgetto.InstallazioneSolareTermico Then
 
-                    For Each sola In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO").FindAll(Function(x) x.StatoImpianto = cl_SolareTermico.E_STATO_IMPIANTO_SOLARE_TERMICO.DIFATTO)
+                    For Each sola In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO").FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo)
                         If sola.ServeUI(ui, InfoInterventiAnteOperam.ZR) Then
                             ' Solar thermal carries no fee. Its share comes from
                             ' dammiRipartizioneSolare rather than from unit area.
@@ -398,7 +398,7 @@ Namespace Certificazione
 
                 If (prog.InterventiProgetto.InstallazioneFotovoltaico OrElse prog.InterventiProgetto.BatterieAccumulo) Then
 
-                    For Each sola As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO_FOTOVOLTAICO.DIFATTO)
+                    For Each sola As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).FindAll(Function(x) x.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo)
                         ' The share is the unit weight over the summed weight of the units served
                         ' by this system, for example 60 / 200 = 0.3.
                         pesoGenerale = SupUI / dictRip(sola.GUID).Item1

@@ -103,7 +103,7 @@ Partial Public Module helperValutazioneMassimali
                 dic_Potenze_FtoBatt_SupPerUI.Add(impFotov.GUID, New Tuple(Of Single, Single, Single)(SupPerFoto, ClGlobal.prog.InterventiProgetto.PotenzaFotovoltaico, ClGlobal.prog.InterventiProgetto.CapacitàBatterie))
             Else
                 For Each impFotov As cl_SolareFotovoltaico In colImpFotov
-                    If impFotov.StatoImpianto <> enumStatoImpianto.STATODIFATTO Then Continue For
+                    If impFotov.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                     Dim SupPerFoto As Single = 0
                     For Each UI As Edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliariSuperbonus
                         If impFotov(UI.GUID) Then
@@ -280,7 +280,7 @@ Partial Public Module helperValutazioneMassimali
             'Impianto Elettrico
             If ClGlobal.prog.InterventiProgetto.InstallazioneSolareTermico Then
                 For Each ImpSolTh As cl_SolareTermico In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
-                    If ImpSolTh.StatoImpianto <> enumStatoImpianto.STATODIFATTO Then Continue For
+                    If ImpSolTh.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                     'Verifica servizio
                     If ImpSolTh.ServeUI(UI, InfoInterventiAnteOperam.ZR) Then
                         Dim costo As Single = 0
@@ -302,7 +302,7 @@ Partial Public Module helperValutazioneMassimali
             End If
             If ClGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico OrElse ClGlobal.prog.InterventiProgetto.BatterieAccumulo Then
                 For Each ImpSolarFoto As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
-                    If ImpSolarFoto.StatoImpianto <> enumStatoImpianto.STATODIFATTO Then Continue For
+                    If ImpSolarFoto.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                     'Verifica servizio
                     If ImpSolarFoto.ServeSoloUI(UI.GUID) Then
                         ' This list holds plant GUIDs, not unit GUIDs. It records plants that
@@ -337,7 +337,7 @@ Partial Public Module helperValutazioneMassimali
             ' complete then. Every other active plant is charged once to the building totals, not
             ' to any unit.
             For Each ImpSolarFoto As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
-                If ImpSolarFoto.StatoImpianto <> enumStatoImpianto.STATODIFATTO Then Continue For
+                If ImpSolarFoto.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                 'Verifica servizio
                 If Not ListUIcheHanno_Fotovoltaico_Superbonus.Contains(ImpSolarFoto.GUID) Then
                     If ClGlobal.prog.InterventiProgetto.BatterieAccumulo Then

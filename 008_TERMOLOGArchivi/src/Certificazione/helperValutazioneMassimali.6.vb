@@ -75,7 +75,7 @@ Partial Public Module helperValutazioneMassimali
                 dictFotoCapacità.Add(sfa.GUID, New Tuple(Of Single, Single, Single)(EnergiaAreaEffettiva, ClGlobal.prog.InterventiProgetto.PotenzaFotovoltaico, ClGlobal.prog.InterventiProgetto.CapacitàBatterie))
             Else
                 For Each sfa As cl_SolareFotovoltaico In col_sf
-                    If sfa.StatoImpianto <> TipoStato2.IN_Uso Then Continue For
+                    If sfa.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                     Dim EnergiaAreaEffettiva As Single = 0
                     For i As Integer = 0 To ClGlobal.edificio.UnitàImmobiliariSuperbonus.Count - 1
                         If sfa(ClGlobal.edificio.UnitàImmobiliariSuperbonus(i).GUID) Then
@@ -335,7 +335,7 @@ Partial Public Module helperValutazioneMassimali
             End If
             If ClGlobal.prog.InterventiProgetto.InstallazioneSolareTermico Then
                 For Each sl As cl_SolareTermico In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
-                    If sl.StatoImpianto <> TipoStato2.IN_Uso Then Continue For
+                    If sl.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                     If sl.ServeUI(UI, InfoInterventiAnteOperam.ZR) Then
                         ' The solar thermal share comes from dammiRipartizioneSolare. No fee share
                         ' is charged here; the last argument is 0.
@@ -349,7 +349,7 @@ Partial Public Module helperValutazioneMassimali
             End If
             If ClGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico OrElse ClGlobal.prog.InterventiProgetto.BatterieAccumulo Then
                 For Each sfa As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
-                    If sfa.StatoImpianto <> TipoStato2.IN_Uso Then Continue For
+                    If sfa.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                     If sfa.ServeSoloUI(UI.GUID) Then
                         ' Recording the GUID keeps the building-level pass below from adding this
                         ' system a second time. Each in-use system ends up either under one unit
@@ -383,7 +383,7 @@ Partial Public Module helperValutazioneMassimali
         Next
         If ClGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico OrElse ClGlobal.prog.InterventiProgetto.BatterieAccumulo Then
             For Each sfa As cl_SolareFotovoltaico In ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
-                If sfa.StatoImpianto <> TipoStato2.IN_Uso Then Continue For
+                If sfa.StatoImpianto <> cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo Then Continue For
                 ' Systems that did not serve a single unit are charged to the building as a whole,
                 ' with the same per-kWh, per-kWp and VAT proration used for units.
                 If Not UUID_considerati.Contains(sfa.GUID) Then

@@ -216,7 +216,7 @@ Partial Public Module helperValutazioneMassimali
         Dim warningInterventoSenzaCosto As Boolean = False
 
         For Each Sost As Sostituzione In scenario.Sostituzioni
-            If Sost.Tipo <> Dati_Calcolo.E_CAMPO_ELEMENTO.CAMPO_ELEMENTO_STRUTTURA Then Continue For
+            If Sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then Continue For
             'recupero info trainante
             'Trainante - Struttura
             Dim rifS As Integer = If(sostituzioniApplicate, Sost.IdDopo, Sost.IdPrima)
@@ -261,7 +261,7 @@ Partial Public Module helperValutazioneMassimali
                     Dim CostoAltri As Single = Sost.CostoIntervento.CostoAltri
                     Dim IVA As Single = Sost.CostoIntervento.IVA
                     Dim rapportoPerC As Single = 0
-                    If Sost.Tipo <> Dati_Calcolo.E_CAMPO_ELEMENTO.CAMPO_ELEMENTO_STRUTTURA Then Continue For
+                    If Sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then Continue For
                     Dim rifS As Integer = If(sostituzioniApplicate, Sost.IdDopo, Sost.IdPrima)
                     If rifS = 0 Then Continue For
                     Select Case Sost.TipoStruttura
@@ -282,13 +282,13 @@ Partial Public Module helperValutazioneMassimali
 
                                 If Sost.Area > 0 Then
                                     rapportoPerC = supSostituita / Sost.Area
-                                    .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE, Costo * rapportoPerC, IVA * rapportoPerC, CostoAltri * rapportoPerC, 0, 0)
+                                    .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, Costo * rapportoPerC, IVA * rapportoPerC, CostoAltri * rapportoPerC, 0, 0)
                                 End If
 
 
                                 ' The fee follows the unit's own area times the per-m² rate,
                                 ' whether or not a cost was added above.
-                                .Interventi(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE).Compenso += compensoMQtrainante * supSostituita
+                                .Interventi(MassimaleIntervento.TipoInterventoMassimale.Strutture).Compenso += compensoMQtrainante * supSostituita
 
                             End If
                         Case Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
@@ -301,11 +301,11 @@ Partial Public Module helperValutazioneMassimali
                                 If supSostituita > Sost.Area Then supSostituita = Sost.Area
                                 If Sost.Area > 0 Then
                                     rapportoPerC = supSostituita / Sost.Area
-                                    .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE, Costo * rapportoPerC, IVA * rapportoPerC, CostoAltri * rapportoPerC, 0, 0)
+                                    .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, Costo * rapportoPerC, IVA * rapportoPerC, CostoAltri * rapportoPerC, 0, 0)
                                 End If
 
 
-                                .Interventi(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE).Compenso += compensoMQtrainante * supSostituita
+                                .Interventi(MassimaleIntervento.TipoInterventoMassimale.Strutture).Compenso += compensoMQtrainante * supSostituita
 
                             End If
                     End Select
@@ -404,7 +404,7 @@ Partial Public Module helperValutazioneMassimali
                         If supInterventiPareteTrainante > 0 Then
                             ' The cost per m² times the unit's wall area fills the cost argument.
                             ' The fee per m² times the same area goes in the last argument.
-                            .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE, compensoMQtrainante * supInterventiPareteTrainante, 0, 0, 0, compensoMQextraTrainante * supInterventiPareteTrainante)
+                            .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, compensoMQtrainante * supInterventiPareteTrainante, 0, 0, 0, compensoMQextraTrainante * supInterventiPareteTrainante)
                         End If
 
                     Next
@@ -416,7 +416,7 @@ Partial Public Module helperValutazioneMassimali
                         End If
                         Dim SupTrainanteParete As Single = dammiSuperficie(Parete.Id, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, InfoInterventiAnteOperam.ZR, uui.GUID)
                         If SupTrainanteParete > 0 Then
-                            .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE, compensoMQtrainante * SupTrainanteParete, 0, 0, 0, compensoMQextraTrainante * SupTrainanteParete)
+                            .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, compensoMQtrainante * SupTrainanteParete, 0, 0, 0, compensoMQextraTrainante * SupTrainanteParete)
                         End If
 
                     Next
@@ -429,7 +429,7 @@ Partial Public Module helperValutazioneMassimali
                 If TrainanteCoibentazioneZNR Then
                     ' qua non ripartisco per il rapporto SupInterventoTrainante/Sup.Disp.Edificio perchè il compenso è visualizzato anche nei casi in cui il computo del generatore è a riscontro,
                     'quindi questa non è una robina su cui si decide di presentare o meno un intervento
-                    .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE_ZNR, costoZNR_OrizzontaleVerticale * rapportoS,
+                    .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.StruttureZNR, costoZNR_OrizzontaleVerticale * rapportoS,
                                 0, 0, 0, compensoMQtrainanteZNR * rapportoS)
                 End If
 
@@ -515,7 +515,7 @@ Partial Public Module helperValutazioneMassimali
                             ' example, 30 of 120 m² gives 0.25, so a cost of 8000 becomes 2000.
                             rapporto = supInterventiPareteTrainante / InfoInterventiAnteOperam(Parete.Id)
                             Dim Costo As Single = Parete.CostoMiTE + Parete.CostoNonMiTE
-                            .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE, Costo * rapporto, Parete.IVA * rapporto, 0, 0, compensoMQtrainante * supInterventiPareteTrainante)
+                            .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, Costo * rapporto, Parete.IVA * rapporto, 0, 0, compensoMQtrainante * supInterventiPareteTrainante)
                         End If
 
                     Next
@@ -530,7 +530,7 @@ Partial Public Module helperValutazioneMassimali
                             ' Precalculated walls take their total area from Uso_Precal instead.
                             rapporto = SupTrainanteParete / InfoInterventiAnteOperam.Uso_Precal(Parete.Id)
                             Dim Costo As Single = Parete.CostoMiTE + Parete.CostoNonMiTE
-                            .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE, Costo * rapporto, Parete.IVA * rapporto, 0, 0, compensoMQtrainante * SupTrainanteParete)
+                            .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Strutture, Costo * rapporto, Parete.IVA * rapporto, 0, 0, compensoMQtrainante * SupTrainanteParete)
                         End If
                     Next
 
@@ -544,7 +544,7 @@ Partial Public Module helperValutazioneMassimali
 
                     ' qua non ripartisco per il rapporto SupInterventoTrainante/Sup.Disp.Edificio perchè il compenso è visualizzato anche nei casi in cui il computo del generatore è a riscontro,
                     'quindi questa non è una robina su cui si decide di presentare o meno un intervento
-                    .AddCostoIntervento(BonusFacciate.E_TIPO_MASSIMALE.COIBENTAZIONE_ZNR, costoZNR_OrizzontaleVerticale * rapporto,
+                    .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.StruttureZNR, costoZNR_OrizzontaleVerticale * rapporto,
                                 ClGlobal.prog.InterventiProgetto.IsolamentoOpacheZNR_IVA * rapporto, 0, 0, compensoMQtrainanteZNR * rapporto)
                 End If
 

@@ -356,7 +356,7 @@ Partial Public Module helperValutazioneMassimali
               ' stands.
               Select Case s.CategoriaMiTE
                 Case E_CATEGORIA_MITE.Schermatura,
-                   E_CATEGORIA_MITE.T520, E_CATEGORIA_MITE.T530
+                   E_CATEGORIA_MITE.Serramento_Schermatura, E_CATEGORIA_MITE.Serramento_Chiusura_Schermatura
                   massimo.Categoria = E_CATEGORIA_MITE.Schermatura
                 Case Else
                   If s.StrutturaOggettoIntervento OrElse s.siTrasm Then
@@ -508,7 +508,7 @@ Partial Public Module helperValutazioneMassimali
       For Each solare As cl_SolareTermico In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
         ' Only solar plants that are in operation are counted.
         Select Case solare.StatoImpianto
-          Case Impianto.E_StatoImpianto.InFunzione
+          Case cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo
           Case Else
             Continue For
         End Select

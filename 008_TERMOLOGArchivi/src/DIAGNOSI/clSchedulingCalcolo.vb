@@ -36,6 +36,8 @@ Public Class clSchedulingCalcolo
         <ComponentModel.Description("Motorizzata con controllo automatico")> MotorizzataAuto
         <ComponentModel.Description("Combinata illuminazione/schermature/HVAC")> Combinata
         <ComponentModel.Description("Soglia personalizzata")> Utente
+        <ComponentModel.Description("Automatico (metodo A1/A2, 400/300 W/m², 1 h)")> Automatico_methodA1A2_400_300_1h = 6
+        <ComponentModel.Description("Automatico (metodo C, 200 W/m², 2 h)")> Automatico_methodC_200_2h = 7
     End Enum
 
     ''' Nuova gestione (gennaio 2022)

@@ -132,7 +132,7 @@ Namespace Edificio
                 ' becomes stale when a level is inserted below, until creaListe runs again.
                 Livelli(i).Strutture.ForEach(
                     Sub(p As Struttura)
-                        p.Livello = i
+                        p.IdLivello = i
                     End Sub)
             Next
         End Sub

@@ -31,14 +31,14 @@ Namespace Edificio
             ' The divisor is 2 when the level's ceiling treatment is set, so only half the ceiling
             ' thickness counts. Otherwise the whole thickness does. phv below applies the same
             ' rule to the floor slab.
-            If Livelli(piano).SofDove > Livelli.E_TRATTAMENTO_SOGGETTI.NUlla Then
+            If Livelli(piano).SofDove > Livello.E_DOVE_DISPERDO.ZNR Then
                 pH1 = 2
 
             Else
                 pH1 = 1
             End If
 
-            If Livelli(piano).PavDove > Livelli.E_TRATTAMENTO_SOGGETTI.NUlla Then
+            If Livelli(piano).PavDove > Livello.E_DOVE_DISPERDO.ZNR Then
                 phv = 2
             Else
                 phv = 1

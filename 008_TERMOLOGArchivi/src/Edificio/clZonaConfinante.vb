@@ -106,7 +106,7 @@ Public Class clZonaConfinante
     Public ReadOnly Property PotenzaTotaleIlluminazioneArtificiale As Single
         Get
             If inpILL Is Nothing Then Return 0
-            Dim d As Double = inpILL.IntensitaTotaleIlluminazioneScalare(SupUtile, Classificazione)
+            Dim d As Double = inpILL.Wn_punto(SupUtile, Classificazione)
             Return CSng(d)
         End Get
     End Property

@@ -605,7 +605,7 @@ Namespace Edificio
             ' mechanical ventilation alone does not.
             Select Case PortataMeccanica.cmbTipologiaVentilazione
                 Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione,
-                    clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Impianto_climatizzazione
+                    clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_ibrida_meccanica_naturale
                     PortataMeccanica.outVENT.qvekmn_Picco = (locale.outINV_VENT_2013.qve0_segnato + locale.outINV_VENT_2013.q_primo_ve_x) * (1 - PortataMeccanica.outVENT.betaK) + ((PortataMeccanica.outVENT.qve_f * PortataMeccanica.outVENT.bve_K_Picco * PortataMeccanica.outVENT.fc_ve + PortataMeccanica.outVENT.qve_x) * PortataMeccanica.outVENT.betaK)
 
 

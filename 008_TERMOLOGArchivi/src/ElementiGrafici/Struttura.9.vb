@@ -447,6 +447,10 @@ Namespace ElementiGrafici
             ACQUEPIOVANE = 55
             ILLUMINAZIONE = 56
             <Description("L'|Aggetto inclinato")> E_AGGETTO_INCLINATO = 57
+            E_VANO = 58
+            E_PENDENZA_FALDA = 59
+            E_STRUTTURA_DUMMY = 60
+            E_FABBRICATO = 61
         End Enum
 
     End Class
