@@ -1342,7 +1342,7 @@ Public Class ElencoStrutturePerVerifica
     Private Sub Verifica_Serramenti()
         On Error Resume Next
 
-        If md_VerificheDiLegge.get_RICHIEDE_VERIFICA_Legge90_Serramenti(CosaVerifico) = False Then Exit Sub
+        If md_VerificheDiLegge.RICHIEDE_VERIFICA_Legge90_Serramenti(CosaVerifico) = False Then Exit Sub
         Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE
         Dim ULimiteStruttura As ULimiteStruttura
         Dim elemento_U As clElementoVerifica_U

@@ -268,7 +268,7 @@ Partial Public Class UcEditAnagrafica
 
         ' Energy certifiers get three roles and every other subject two. A stored Ruolo index
         ' therefore only matches the list built for its subject.
-        If cmbSoggetto.SelectedIndex = Elementi.clAnagrafica.E_TIPO_SOGGETTO.certEnergetico Then
+        If cmbSoggetto.SelectedIndex = Elementi.clAnagrafica.E_TIPO_SOGGETTO.Certificatore Then
             cmbRuolo.Items.Add(My.Resources.TecnicoSyn)
             cmbRuolo.Items.Add(My.Resources.Organismo_Societa)
             cmbRuolo.Items.Add(My.Resources.Enteorganismopubblico)
