@@ -63,7 +63,7 @@ Partial Class frmDiagnosi_Qint
         '
         resources.ApplyResources(Me.CtrApportiInterni1, "CtrApportiInterni1")
         Me.CtrApportiInterni1.BackColor = System.Drawing.Color.White
-        Me.CtrApportiInterni1.Classificazione = Global.TERMOLOG.clProgetto.E_CLASSIFICAZIONE.E_1_1
+        Me.CtrApportiInterni1.Classificazione = Global.TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
         Me.CtrApportiInterni1.HeightNew = 448.0!
         Me.CtrApportiInterni1.internalGain = Nothing
         Me.CtrApportiInterni1.Name = "CtrApportiInterni1"
