@@ -181,12 +181,12 @@ Public Class SfondoDXFImpianti
                 iFontBold = CBool(reader.ReadElementString("FontBold"))
                 iFontItalic = CBool(reader.ReadElementString("FontItalic"))
                 iFontUnderline = CBool(reader.ReadElementString("FontUnderline"))
-                Dim lStile As FontStyle = FontStyle.Regular
+                Dim lStile As System.Drawing.FontStyle = System.Drawing.FontStyle.Regular
                 ' Bold is assigned rather than combined because the style starts as Regular, which
                 ' has no flags.
-                If iFontBold = True Then lStile = FontStyle.Bold
-                If iFontItalic = True Then lStile = lStile Or FontStyle.Italic
-                If iFontUnderline = True Then lStile = lStile Or FontStyle.Underline
+                If iFontBold = True Then lStile = System.Drawing.FontStyle.Bold
+                If iFontItalic = True Then lStile = lStile Or System.Drawing.FontStyle.Italic
+                If iFontUnderline = True Then lStile = lStile Or System.Drawing.FontStyle.Underline
                 iTesto.Font = New Font(iFontName, iFontSize, lStile)
                 iTesto.AllineaH = CType(CInt(reader.ReadElementString("AllineaH")), StringAlignment)
                 iTesto.AllineaV = CType(CInt(reader.ReadElementString("AllineaV")), StringAlignment)

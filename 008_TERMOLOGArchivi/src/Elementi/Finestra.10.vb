@@ -336,7 +336,7 @@ Namespace Elementi
 
         Public Shared Function getNomeImmagine(ByVal id As Integer) As String
             ' Example: id 42 gives fin-42.bmp inside the images folder.
-            Dim path As String = IO.Path.Combine(Programma.Folder_Immagini(), String.Format("fin-{0}.bmp", id.ToString))
+            Dim path As String = IO.Path.Combine(Strumenti.Programma.Folder_Immagini(), String.Format("fin-{0}.bmp", id.ToString))
             Return path
         End Function
 

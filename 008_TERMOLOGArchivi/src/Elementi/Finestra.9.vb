@@ -353,7 +353,7 @@ Partial Public Class Finestra
             If rsF.IsClosed = False Then
                 If progettoCorrente IsNot Nothing Then
                     Dim s As E_ASSOCIAZIONE
-                    Dim st As TERMOLOG.Archivi.Elementi.clProprietaProgetto.STRUTTURA_STRUTTURE
+                    Dim st As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
                     Do While rsF.Read
                         ' The linked structure is looked up in the current project by type and id.
                         st = progettoCorrente.IstanzaProprieta.RecuperaStruttura(rsF("tipostruttura"), rsF("IDstruttura"), False)

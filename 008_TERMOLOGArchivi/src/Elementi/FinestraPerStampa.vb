@@ -88,7 +88,7 @@ Public Class FinestraPerStampa
                     ' Each sheet is built with StoStampandoAllegati set, which makes the check
                     ' columns depend on richiestaVerifica. No scenario is passed, so no
                     ' substitution applies.
-                    Dim stampaFin As New FinestraPerStampa(CInt(progettoCorrente.IstanzaProprieta.gb_Strutture(i).id), Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, True, folderTemp)
+                    Dim stampaFin As New FinestraPerStampa(CInt(progettoCorrente.IstanzaProprieta.gb_Strutture(i).id), Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, True, folderTemp)
 
                     stampaFin.stampa(Nothing)
 
@@ -597,24 +597,24 @@ Public Class FinestraPerStampa
             Dim cerca As Boolean = False
             Dim cercaPontiCass As Boolean = False
             For indice As Integer = 0 To scenario.Sostituzioni.Count - 1
-                If scenario.Sostituzioni(indice).Tipo = E_TIPO_SOSTITUZIONE.Struttura Then
+                If scenario.Sostituzioni(indice).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                     If scenario.Sostituzioni(indice).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                         cerca = True
                     End If
                 End If
-                If scenario.Sostituzioni(indice).Tipo = E_TIPO_SOSTITUZIONE.Struttura Then
+                If scenario.Sostituzioni(indice).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                     If scenario.Sostituzioni(indice).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
                         cercaPontiCass = True
                         sostituzioniPonteTermico.Add(CInt(scenario.Sostituzioni(indice).IdPrima), CInt(scenario.Sostituzioni(indice).IdDopo))
                     End If
                 End If
-                If scenario.Sostituzioni(indice).Tipo = E_TIPO_SOSTITUZIONE.Struttura Then
+                If scenario.Sostituzioni(indice).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                     If scenario.Sostituzioni(indice).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO Then
                         cercaPontiCass = True
                         sostituzioniCassonetto.Add(CInt(scenario.Sostituzioni(indice).IdPrima), CInt(scenario.Sostituzioni(indice).IdDopo))
                     End If
                 End If
-                If scenario.Sostituzioni(indice).Tipo = E_TIPO_SOSTITUZIONE.Struttura Then
+                If scenario.Sostituzioni(indice).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                     If scenario.Sostituzioni(indice).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PARETE Then
                         cercaPontiCass = True
                         sostituzioniParete.Add(CInt(scenario.Sostituzioni(indice).IdPrima), CInt(scenario.Sostituzioni(indice).IdDopo))
@@ -640,12 +640,12 @@ Public Class FinestraPerStampa
 
                 'con lo scenario l'id è sostituito dal descrittore
                 Select Case assoc.Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTETERMICO
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         tipoStruttura = "Ponte termico"
                         If sostituzioniPonteTermico.ContainsKey(assoc.IDStruttura) Then
                             ' The structure found under the mapped id replaces the description, U
                             ' and id on assoc before its row is written.
-                            Dim strutturaOriginale As clProprietaProgetto.STRUTTURA_STRUTTURE = Me.progettoCorrente.IstanzaProprieta.GetStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.PONTETERMICO, sostituzioniPonteTermico(assoc.IDStruttura), False)
+                            Dim strutturaOriginale As clProprietaProgetto.STRUTTURA_STRUTTURE = Me.progettoCorrente.IstanzaProprieta.GetStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, sostituzioniPonteTermico(assoc.IDStruttura), False)
                             assoc.Descrizione = strutturaOriginale.Nome
                             assoc.U = strutturaOriginale.U
                             assoc.IDStruttura = CInt(strutturaOriginale.id)
@@ -675,7 +675,7 @@ Public Class FinestraPerStampa
 
                 dbDataSet.Tables("StruAssociate").Rows.Add(
                     assoc.Descrizione & " (" & tipoStruttura & ")",
-                    IIf(assoc.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTETERMICO, Format(assoc.Lunghezza, "#,##0.0"), Format(assoc.Lunghezza * assoc.Altezza, "#,##0.0")),
+                    IIf(assoc.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, Format(assoc.Lunghezza, "#,##0.0"), Format(assoc.Lunghezza * assoc.Altezza, "#,##0.0")),
                     Format(assoc.U, "#,##0.000"))
             Next
         Else

@@ -460,7 +460,7 @@ Namespace Elementi
             ' Errors while reading or copying are skipped under On Error Resume Next. A failed
             ' lookup does not stop the import, and the remaining assignments still run from this
             ' object's current values.
-            objDittaArchivio.RetrieveFromId(Programma.Nome_db(), IDGeneratore)
+            objDittaArchivio.RetrieveFromId(Strumenti.Programma.Nome_db(), IDGeneratore)
             With objDittaArchivio
                 istanzaGeneratore.NomeGeneratore = .Marca & " " & .Nome
                 istanzaGeneratore.Marca = .Marca
@@ -534,7 +534,7 @@ Namespace Elementi
 
             On Error Resume Next
             Dim objDittaArchivio As New Generatore
-            objDittaArchivio.RetrieveFromId(Programma.Nome_db(), IDGeneratore)
+            objDittaArchivio.RetrieveFromId(Strumenti.Programma.Nome_db(), IDGeneratore)
             With objDittaArchivio
                 istanzaGeneratore.NomeGeneratore = .Marca & " " & .Nome
                 istanzaGeneratore.Marca = .Marca
@@ -654,7 +654,7 @@ Namespace Elementi
 
             On Error Resume Next
             Dim objDittaArchivio As New Generatore
-            objDittaArchivio.RetrieveFromId(Programma.Nome_db(), IDGeneratore)
+            objDittaArchivio.RetrieveFromId(Strumenti.Programma.Nome_db(), IDGeneratore)
             With objDittaArchivio
                 istanzaGeneratore.NomeGeneratore = .Marca & " " & .Nome
                 istanzaGeneratore.Marca = .Marca
@@ -679,7 +679,7 @@ Namespace Elementi
 
             On Error Resume Next
             Dim objDittaArchivio As New Generatore
-            objDittaArchivio.RetrieveFromId(Programma.Nome_db(), IDGeneratore)
+            objDittaArchivio.RetrieveFromId(Strumenti.Programma.Nome_db(), IDGeneratore)
             With objDittaArchivio
                 istanzaGeneratore.NomeGeneratore = .Marca & " " & .Nome
                 istanzaGeneratore.Marca = .Marca

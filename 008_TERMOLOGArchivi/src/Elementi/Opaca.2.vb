@@ -44,7 +44,7 @@ Namespace Elementi
             Dim mat As Materiale
             'setta resistenze inter
             mat = New Materiale
-            mat.RetrieveFromName(Programma.Nome_db, "Adduttanza interna (flusso orizzontale)", "", Nothing)
+            mat.RetrieveFromName(Strumenti.Programma.Nome_db, "Adduttanza interna (flusso orizzontale)", "", Nothing)
             opa.Materiali.Add(mat)
             ' Zero or negative thicknesses fall back to 4 mm panes and 12 mm gaps.
             If slastra <= 0 Then slastra = 4
@@ -57,7 +57,7 @@ Namespace Elementi
                     ' A single pane keeps its emissivities as loaded, and bassoemissivo has no
                     ' effect.
                     mat = New Materiale
-                    mat.RetrieveFromId(Programma.Nome_db, 1998, True)
+                    mat.RetrieveFromId(Strumenti.Programma.Nome_db, 1998, True)
                     mat.Spessore = slastra
                     opa.Materiali.Add(mat)
                 Case 2, 3
@@ -66,7 +66,7 @@ Namespace Elementi
                     For i = 1 To lastre - 1
                         'aggiunge lastra
                         mat = New Materiale
-                        mat.RetrieveFromId(Programma.Nome_db, 1998, True)
+                        mat.RetrieveFromId(Strumenti.Programma.Nome_db, 1998, True)
                         mat.Spessore = slastra
                         mat.EpsilonEsterno = 0.89
                         mat.EpsilonInterno = 0.89
@@ -94,14 +94,14 @@ Namespace Elementi
                                 vetro = 1997
                         End Select
                         mat = New Materiale
-                        mat.RetrieveFromId(Programma.Nome_db, vetro, True)
+                        mat.RetrieveFromId(Strumenti.Programma.Nome_db, vetro, True)
                         mat.Spessore = sinter
                         opa.Materiali.Add(mat)
                     Next i
 
                     'aggiunge lastra
                     mat = New Materiale
-                    mat.RetrieveFromId(Programma.Nome_db, 1998, True)
+                    mat.RetrieveFromId(Strumenti.Programma.Nome_db, 1998, True)
                     mat.Spessore = slastra
                     mat.EpsilonEsterno = 0.89
                     mat.EpsilonInterno = 0.89
@@ -115,7 +115,7 @@ Namespace Elementi
 
             'setta resistenze est
             mat = New Materiale
-            mat.RetrieveFromName(Programma.Nome_db, "Adduttanza esterna (flusso orizzontale)", "", Nothing)
+            mat.RetrieveFromName(Strumenti.Programma.Nome_db, "Adduttanza esterna (flusso orizzontale)", "", Nothing)
             opa.Materiali.Add(mat)
             '
             opa.Vetro673 = True
@@ -615,7 +615,7 @@ salta:
             Return getNomeImmagine(MyBase.Id)
         End Function
         Public Shared Function getNomeImmagine(id As Integer) As String
-            Return IO.Path.Combine(Programma.Folder_Immagini, String.Format("opaca-{0}.bmp", id.ToString))
+            Return IO.Path.Combine(Strumenti.Programma.Folder_Immagini, String.Format("opaca-{0}.bmp", id.ToString))
         End Function
 
         Public Property DisperdeVerso As String
@@ -749,7 +749,7 @@ salta:
             If strati.Count = 0 Then Return -1
             If strati.Count = 1 Then Return 0
 
-            For id = strati.Count - 1 To 0 Step -1
+            For id As Integer = strati.Count - 1 To 0 Step -1
 
                 If strati.Item(id).isAdduttanzaIntonaco Then
                     'skippiamo
@@ -773,7 +773,7 @@ salta:
             If strati.Count = 0 Then Return -1
             If strati.Count = 1 Then Return 1
 
-            For id = 0 To strati.Count - 1
+            For id As Integer = 0 To strati.Count - 1
                 If strati.Item(id).isAdduttanzaIntonaco Then
                     'skippiamo
                 Else
@@ -836,15 +836,15 @@ salta:
 
             Else
 
-                Dim d As DateTime = VariabiliGlobali.progettoCorrente.DataDIA
+                Dim d As DateTime = Me.progettoCorrente.DataDIA
 
                 ' Certification-only projects without SuperBonus use the fixed date in place of
                 ' DataDIA.
-                If VariabiliGlobali.progettoCorrente.SoloCERTIFICAZIONE AndAlso Not VariabiliGlobali.progettoCorrente.SuperBonus Then
+                If Me.progettoCorrente.SoloCERTIFICAZIONE AndAlso Not Me.progettoCorrente.SuperBonus Then
                     d = New DateTime(2021, 1, 1)
                 End If
 
-                ulim.E_UnaStruttura_Relazione(VariabiliGlobali.progettoCorrente, d, "")
+                ulim.E_UnaStruttura_Relazione(Me.progettoCorrente, d, "")
 
             End If
 

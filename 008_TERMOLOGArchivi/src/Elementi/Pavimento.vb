@@ -619,7 +619,7 @@ Namespace Elementi
         ''' </summary>
         Public Sub registraCampi(nuovo As Boolean, connection As SqlCeConnection, Optional cercaGUID As Boolean = False)
             On Error Resume Next
-            Dim sqltext As New Text.StringBuilder
+            Dim sqltext As New System.Text.StringBuilder
             If nuovo Then
                 sqltext.Append("INSERT INTO [Pavimenti] (")
                 sqltext.Append("Descrizione,")
@@ -835,7 +835,7 @@ Namespace Elementi
         ''' </summary>
         Public Shared Sub RetroCompatibilita(rs As SqlCeDataReader, connection As SqlCeConnection)
             On Error Resume Next
-            Dim sqltext As New Text.StringBuilder
+            Dim sqltext As New System.Text.StringBuilder
 
             Select Case rs("Tipo")
                 Case E_TIPO_PAVI.PAVIMENTO_APPOGGIATO_SU_TERRENO_CONTROTERRA
@@ -1086,7 +1086,7 @@ Namespace Elementi
             cnn = clHelperDBSqlCE.getConnectionWrite(_nomeDb)
             Dim cmd As SqlCeCommand = cnn.CreateCommand
             Try
-                Dim sql_select As New Text.StringBuilder
+                Dim sql_select As New System.Text.StringBuilder
 
                 If CercaConGUID Then
                     ' A blank GUID always leads to an insert under a new GUID.
@@ -1795,7 +1795,7 @@ Namespace Elementi
         Public Sub ToXML_Cened20(nomefilexmlIN As String, listaOpache As Dictionary(Of String, String))
             Dim kiParete_Sovrastante As Double, kiParete_Affiancati As Double
             On Error Resume Next
-            Dim sb As New Text.StringBuilder
+            Dim sb As New System.Text.StringBuilder
             sb.AppendLine("<?xml version=""1.0"" encoding=""UTF-8""?>")
             sb.AppendLine("<s:servizio xmlns:s=""http://www.cened.it/cenedplus2/servizi"" nome=""Terreno"">")
             sb.AppendLine("<s:input>")

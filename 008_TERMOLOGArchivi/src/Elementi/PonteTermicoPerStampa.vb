@@ -95,7 +95,7 @@ Namespace Elementi
                     If progettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                         '--------------------------------------------
                         Dim id As Integer = CInt(progettoCorrente.IstanzaProprieta.gb_Strutture(i).id)
-                        Dim ponte As New PonteTermicoPerStampa(id, Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, folderTemp)
+                        Dim ponte As New PonteTermicoPerStampa(id, Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, folderTemp)
 
                         If ponte.FEM Then
                             'non mettere nessuna informazione su file elementi (json) perchè il ponteFEM successivamente va a recuperare i dati di una form
@@ -191,7 +191,7 @@ Namespace Elementi
             ds.Tables("Scheda_struttura").Columns.Add("psie", GetType(String))
             ds.Tables("Scheda_struttura").Columns.Add("psii", GetType(String))
 
-            ds.Tables("Scheda_struttura").Columns.Add("ImmagineStruttPonte", GetType(Image))
+            ds.Tables("Scheda_struttura").Columns.Add("ImmagineStruttPonte", GetType(System.Drawing.Image))
 
             nestedGroupContainer.Clear()
 
@@ -201,7 +201,7 @@ Namespace Elementi
             nestedGroupContainer.Add(nestedTableEntry)
 
             Dim fileImg As String
-            Dim imgPreview As Image
+            Dim imgPreview As System.Drawing.Image
             ' The image is looked for first in the temporary image folder, then in the images
             ' folder. Only the file name of Immagine is used, not its directory.
             If Immagine <> "" Then
@@ -390,7 +390,7 @@ Namespace Elementi
             ds.Tables("Scheda_struttura").Columns.Add("rse", GetType(String))
             ds.Tables("Scheda_struttura").Columns.Add("psie", GetType(String))
             ds.Tables("Scheda_struttura").Columns.Add("psii", GetType(String))
-            ds.Tables("Scheda_struttura").Columns.Add("ImmagineStruttPonte", GetType(Image))
+            ds.Tables("Scheda_struttura").Columns.Add("ImmagineStruttPonte", GetType(System.Drawing.Image))
 
             nestedGroupContainer.Clear()
 
@@ -399,7 +399,7 @@ Namespace Elementi
             nestedGroupContainer.Add(nestedTableEntry)
 
             Dim fileImg As String
-            Dim imgPreview As Image
+            Dim imgPreview As System.Drawing.Image
             If Immagine <> "" Then
                 ' Unlike Stampa, the image here is looked for only in the image archive folder,
                 ' with the full stored relative name.

@@ -1148,7 +1148,7 @@ Namespace Elementi
 				Case E_TIPO_PRECALCOLATA.COPERTURA : cat = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
 				Case E_TIPO_PRECALCOLATA.PORTA : cat = ULimiteStruttura.Enum_CategoriaStruttura.Porta
 				Case E_TIPO_PRECALCOLATA.CASSONETTO : cat = ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
-                Case E_TIPO_PRECALCOLATA.SOFFITTO : cat = Enum_CategoriaStruttura.Soffitto
+                Case E_TIPO_PRECALCOLATA.SOFFITTO : cat = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
             End Select
 			_ULimiteStruttura.CategoriaStruttura = cat
 

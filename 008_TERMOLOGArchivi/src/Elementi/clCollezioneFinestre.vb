@@ -788,13 +788,13 @@ Namespace Elementi
         End Function
 
         Public Shared Sub SetColore(nomeDB As String, id As Integer, colore As Integer)
-            Archivi.clCollezioneGenerica.SetColore(nomeDB, id, colore, Archivi.clCollezioneGenerica.E_TIPO.FINESTRA)
+            clCollezioneGenerica.SetColore(nomeDB, id, colore, clCollezioneGenerica.E_TIPO.FINESTRA)
         End Sub
         Public Shared Sub SetCodice(nomeDB As String, id As Integer, codice As String)
-            Archivi.clCollezioneGenerica.SetCodice(nomeDB, id, codice, Archivi.clCollezioneGenerica.E_TIPO.FINESTRA)
+            clCollezioneGenerica.SetCodice(nomeDB, id, codice, clCollezioneGenerica.E_TIPO.FINESTRA)
         End Sub
         Public Shared Sub SetNome(nomeDB As String, id As Integer, nome As String)
-            Archivi.clCollezioneGenerica.SetNome(nomeDB, id, nome, Archivi.clCollezioneGenerica.E_TIPO.FINESTRA)
+            clCollezioneGenerica.SetNome(nomeDB, id, nome, clCollezioneGenerica.E_TIPO.FINESTRA)
         End Sub
 
 

@@ -90,7 +90,11 @@ Namespace Elementi
             If SoloPreferite Then sql &= " AND preferita=1"
             sql &= " ORDER BY " & Ordinamento(ordina)
             CaricaStrutture(_nomeDb, sql, TrovaTesto)
-            If tipo <> ETIPOSTRUTTURA.ALL Then Me.RemoveAll(Function(o) (tipo And o.TipoOpaca) = 0)
+            If tipo <> ETIPOSTRUTTURA.ALL Then
+                For i As Integer = Me.Count - 1 To 0 Step -1
+                    If (tipo And Me(i).TipoOpaca) = 0 Then Me.RemoveAt(i)
+                Next
+            End If
         End Sub
 
         ''' <summary>
@@ -251,7 +255,7 @@ Namespace Elementi
             End If
             Using cmd As SqlCeCommand = connection.CreateCommand
                 cmd.CommandText = "SELECT idStruttura FROM Struttura WHERE descrizione=@descrizione"
-                cmd.Parameters.AddWithValue("@descrizione", ControlliStringhe.controlloStringaDaRegistrare(descrizione, False) & "")
+                cmd.Parameters.AddWithValue("@descrizione", Strumenti.ControlliStringhe.controlloStringaDaRegistrare(descrizione, False) & "")
                 Dim reader As SqlCeDataReader = cmd.ExecuteReader
                 If reader.Read Then
                     esiste = True
@@ -281,7 +285,7 @@ Namespace Elementi
                     cmd.ExecuteNonQuery()
                 End Using
             Catch ex As Exception
-                LogWriter.Log.WriteException(ex)
+                Strumenti.LogWriter.Log.WriteException(ex)
             Finally
                 If mustClose AndAlso cnn IsNot Nothing Then cnn.Close()
             End Try

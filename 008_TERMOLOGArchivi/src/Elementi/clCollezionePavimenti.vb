@@ -188,7 +188,7 @@ Public Class clCollezionePavimenti
 		On Error Resume Next
 		Dim cn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
 		Dim cmdupdate As SqlServerCe.SqlCeCommand = cn.CreateCommand
-		For Each it In idCodDesc
+		For Each it As Tuple(Of Integer, String, String, String) In idCodDesc
 			cmdupdate.CommandText = "UPDATE Pavimenti SET codice=@codice,descrizione=@descrizione,percorso=@percorso WHERE idpavimento=@id"
 			cmdupdate.Parameters.Clear()
 			cmdupdate.Parameters.AddWithValue("@codice", If(it.Item2, ""))

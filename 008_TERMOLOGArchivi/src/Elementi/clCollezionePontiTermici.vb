@@ -605,14 +605,14 @@ Namespace Elementi
                                 End If
                                 IO.Directory.CreateDirectory(dirDeco)
 
-                                Zip.Decomprimi(dirDeco, ".zip", f2, False, False, Nothing)
+                                Strumenti.Zip.Decomprimi(dirDeco, ".zip", f2, False, False, Nothing)
                                 Dim fpnt As String = IO.Path.Combine(dirDeco, "pontefem.xml")
 
                                 Dim ponte As New PontiTermici.PonteTermicoFEM
                                 ponte.Carica(fpnt)
                                 ponte.Nome = nome
                                 ponte.Salva(fpnt)
-                                Zip.Comprimi(dirDeco, "*.*", f2, True, "", Nothing, False)
+                                Strumenti.Zip.Comprimi(dirDeco, "*.*", f2, True, "", Nothing, False)
                                 If IO.Directory.Exists(dirDeco) Then
                                     IO.Directory.Delete(dirDeco, True)
                                 End If
