@@ -88,7 +88,7 @@ Public Class FormSearchAndEdit
     ''' <param name="Search">Control di ricerca</param>
     ''' <param name="Edit">Control di modifica</param>
     ''' <param name="Simple">Se vero, non visualizza la search (stile vecchio).</param>
-    Public Sub New(ByVal Titolo As String, ByVal Search As SearchControlBase, ByVal Edit As EditControlBase, ByVal Simple As Boolean)
+    Public Sub New(ByVal Titolo As String, ByVal Search As SearchControlBase, ByVal Edit As EditControlBase, Optional ByVal Simple As Boolean = False)
         Me.New()
         If Me.DesignMode Then Exit Sub
         Me.Text = Titolo

@@ -339,6 +339,7 @@ Namespace Contabilizzazione
             VOLUME
             <Description("Percentuale")>
             PERCENTUALE
+            FORZATURA
         End Enum
 
 

@@ -130,7 +130,7 @@ Public Class ValvolaDetentore
         ' GetValues returns members in value order, so each item's index equals the integer value
         ' of its enum member.
         For Each num In [Enum].GetValues(GetType(E_POSIZIONE_VALVOLADETENTORE))
-            combo.Items.Add(TERMOLOG.Globale.GetEnumDescription(num))
+            combo.Items.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(num))
         Next
         combo.EndUpdate()
     End Sub
@@ -141,7 +141,7 @@ Public Class ValvolaDetentore
         combo.BeginUpdate()
         combo.Items.Clear()
         For Each num In [Enum].GetValues(GetType(E_TIPOLOGIA_VALVOLADETENTORE))
-            combo.Items.Add(TERMOLOG.Globale.GetEnumDescription(num))
+            combo.Items.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(num))
         Next
         combo.EndUpdate()
     End Sub
@@ -152,7 +152,7 @@ Public Class ValvolaDetentore
         combo.BeginUpdate()
         combo.Items.Clear()
         For Each num In [Enum].GetValues(GetType(E_MATERIALE_TUBO))
-            combo.Items.Add(TERMOLOG.Globale.GetEnumDescription(num))
+            combo.Items.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(num))
         Next
         combo.EndUpdate()
     End Sub

@@ -76,10 +76,10 @@ Namespace EN_ISO_DIS_52016
                     ' The week number follows the first-four-day rule with weeks starting on
                     ' Monday. It uses the current culture's calendar, so it can change with the
                     ' culture the program runs under.
-                    lA(lA.Count - 1).week = Calendario.GetWeekOfYear(data, CalendarWeekRule.FirstFourDayWeek, RensaTra.Monday)
+                    lA(lA.Count - 1).week = Calendario.GetWeekOfYear(data, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
                     ' DayOfWeek has Sunday = 0. Remapping Sunday to 7 gives the numbering Monday =
                     ' 1 to Sunday = 7.
-                    If (data.DayOfWeek = RensaTra.Sunday) Then
+                    If (data.DayOfWeek = DayOfWeek.Sunday) Then
                         lA(lA.Count - 1).day = 7
                     Else
                         lA(lA.Count - 1).day = data.DayOfWeek

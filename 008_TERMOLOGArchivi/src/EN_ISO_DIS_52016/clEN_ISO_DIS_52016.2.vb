@@ -436,7 +436,7 @@ Partial Public Class clEN_ISO_DIS_52016
         Me.schedule(k).month = tmp.Month
         ' DayOfWeek gives Sunday as 0. It is mapped to 7, so Monday to Sunday run 1 to 7 and days
         ' 6 and 7 form the weekend.
-        If tmp.DayOfWeek = RensaTra.Sunday Then
+        If tmp.DayOfWeek = DayOfWeek.Sunday Then
           Me.schedule(k).day = 7
         Else
           Me.schedule(k).day = tmp.DayOfWeek

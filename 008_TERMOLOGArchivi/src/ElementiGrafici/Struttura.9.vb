@@ -447,6 +447,8 @@ Namespace ElementiGrafici
             ACQUEPIOVANE = 55
             ILLUMINAZIONE = 56
             <Description("L'|Aggetto inclinato")> E_AGGETTO_INCLINATO = 57
+            E_TERRAZZA = 58
+            E_MANSARDA = 59
         End Enum
 
     End Class

@@ -404,7 +404,7 @@ Partial Public Class PonteTermicoFEMHelper
         ponteArchivio.PsII = ponteFEM.CalcoloPSI.PsiI
         ponteArchivio.DisperdeVerso = "Esterno"
 
-        ponteArchivio.Autore = CodiceClienteStrong()
+        ponteArchivio.Autore = Strumenti.Abilitazione.CodiceClienteStrong()
         ponteArchivio.Programma = NomeProgrammaEnh("")
         ponteArchivio.RicavatoDa = "Analisi FEM"
         ponteArchivio.FEM = True
@@ -437,7 +437,7 @@ Partial Public Class PonteTermicoFEMHelper
 
         ' A fresh GUID-named folder holds only pontefem.xml, so zipping "*.*" packs just the
         ' model. The folder is deleted afterwards.
-        Dim folder As String = Guid.NewGuid.ToString
+        Dim folder As String = System.Guid.NewGuid.ToString
         Dim _folderScambioRipristino As String = IO.Path.Combine(folderTemp, folder)
         If IO.Directory.Exists(_folderScambioRipristino) = False Then IO.Directory.CreateDirectory(_folderScambioRipristino)
         ponteFEM.Salva(IO.Path.Combine(_folderScambioRipristino, "pontefem.xml"))
@@ -680,7 +680,7 @@ Partial Public Class PonteTermicoFEMHelper
         pntx.Nome = "Angolo sporgente"
         pntx.IdStrutturaPrincipale = parete.Id
         pntx.DirezionePeso = E_DIREZIONE_PESO.Z
-        pntx.Autore = CodiceClienteStrong()
+        pntx.Autore = Strumenti.Abilitazione.CodiceClienteStrong()
         pntx.DataModifica = Now
 
         ' For L_mensola = 1.72 the grid is CInt(5.16) = 5 on each side.

@@ -17,6 +17,16 @@ Namespace WW.Math.Geometry
             Return line.Origin + t * line.Direction
         End Function
 
+        ''' <summary>Where the segment crosses the plane; Nothing when parallel or when the crossing is beyond its ends.</summary>
+        Public Function GetIntersection(segment As Segment3D) As WW.Math.Point3D?
+            Dim d = segment.End - segment.Start
+            Dim den = WW.Math.Vector3D.DotProduct(Normal, d)
+            If System.Math.Abs(den) < 0.000000000001 Then Return Nothing
+            Dim t = WW.Math.Vector3D.DotProduct(Normal, Point - segment.Start) / den
+            If t < 0 OrElse t > 1 Then Return Nothing
+            Return segment.Start + t * d
+        End Function
+
         ''' <summary>Signed distance of p from the plane, in units of the normal's length.</summary>
         Public Function GetDistance(p As WW.Math.Point3D) As Double
             Dim l = Normal.GetLength()
