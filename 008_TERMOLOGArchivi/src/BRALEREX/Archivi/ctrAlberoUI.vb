@@ -141,7 +141,7 @@ Public Class ctrAlberoUI
                 If .RAFFassente = False AndAlso ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then impianto += "{0}C"
                 If ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 = False Then impianto &= IIf(.VentilazioneZona = True, "{0}V*", "{0}V")
 
-                Dim DetTRA As Boolean = .IsDet(ClGlobal.prog)
+                Dim DetTRA As Boolean = .E_Residenziale(ClGlobal.prog)
                 ' Lighting is shown only when IsDet returns False.
                 If DetTRA = False Then
                     If ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 = False Then impianto &= IIf(.illuminazioneZona = True, "{0}L*", "{0}L")
@@ -201,7 +201,7 @@ Public Class ctrAlberoUI
                 End If
 
                 If mostraLocali Then
-                    For loc = 1 To .numLoc
+                    For loc As Integer = 1 To .numLoc
                         Dim objl As Node
                         objl = New Node
                         objl.Text = .Locali_Nomi(loc)

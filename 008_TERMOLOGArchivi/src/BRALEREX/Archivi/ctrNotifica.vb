@@ -23,7 +23,7 @@ Public Class ctrNotifica
     Public Event Iscriviti(key As String)
     Public Event Partecipa(key As String)
 
-    Private SuperTooltip As New ToolTip
+    Private SuperTooltip As New System.Windows.Forms.ToolTip
 
     Private pNotifica As Notifica
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _

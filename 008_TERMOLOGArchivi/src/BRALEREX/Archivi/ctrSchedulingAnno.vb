@@ -1070,7 +1070,7 @@ Public Class ctrSchedulingAnno
 
                         ' The bottom border weight shows the profile's value for that weekday;
                         ' values not listed leave the border as it was.
-                        Select Case Scheduling(i).Item(DataAttuale.DayOfWeek)
+                        Select Case Scheduling(i).Categoria(DataAttuale.DayOfWeek)
                             Case System.DayOfWeek.Tuesday
                                 gridAnno(r1, c1).Borders.Bottom = bordo3
                             Case System.DayOfWeek.Wednesday

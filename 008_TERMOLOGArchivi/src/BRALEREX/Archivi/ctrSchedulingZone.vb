@@ -213,10 +213,10 @@ Public Class ctrSchedulingZone
         ' For example, 1000 W over 200 m2 of useful area gives 5 W/m2, and 5 W/m2 gives back 1000
         ' W.
         Select Case loc.inEN_ISO_DIS_52016.UMIGains
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt
                 loc.inEN_ISO_DIS_52016.FreeFloatingIGains_w = CtrScheduling1.FreeFloatingIGains
                 loc.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 = loc.inEN_ISO_DIS_52016.FreeFloatingIGains_w / loc.SUtile
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W_m2
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.WattMq
                 loc.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 = CtrScheduling1.FreeFloatingIGains
                 loc.inEN_ISO_DIS_52016.FreeFloatingIGains_w = loc.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 * loc.SUtile
         End Select
@@ -256,10 +256,10 @@ Public Class ctrSchedulingZone
 
         zona.inEN_ISO_DIS_52016.UMIGains = CtrScheduling1.UMIGains
         Select Case zona.inEN_ISO_DIS_52016.UMIGains
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt
                 zona.inEN_ISO_DIS_52016.FreeFloatingIGains_w = CtrScheduling1.FreeFloatingIGains
                 zona.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 = zona.inEN_ISO_DIS_52016.FreeFloatingIGains_w / zona.SupUtile
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W_m2
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.WattMq
                 zona.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 = CtrScheduling1.FreeFloatingIGains
                 zona.inEN_ISO_DIS_52016.FreeFloatingIGains_w = zona.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 * zona.SupUtile
         End Select
@@ -291,7 +291,7 @@ Public Class ctrSchedulingZone
         CtrScheduling1.GUIDZONA = sender.ToString
 
         CtrScheduling1.GUIDLOCALE = ""
-        param = prog.IstanzaProprieta.item(sender.ToString)
+        param = prog.IstanzaProprieta.Zona(sender.ToString)
         CtrScheduling1.SUtileZona = param.SUtile
         CtrScheduling1.VolumeNettoZona = param.VNetto
 
@@ -320,9 +320,9 @@ Public Class ctrSchedulingZone
         End Select
         CtrScheduling1.UMIGains = locale.inEN_ISO_DIS_52016.UMIGains
         Select Case locale.inEN_ISO_DIS_52016.UMIGains
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt
                 CtrScheduling1.FreeFloatingIGains = locale.inEN_ISO_DIS_52016.FreeFloatingIGains_w
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W_m2
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.WattMq
                 CtrScheduling1.FreeFloatingIGains = locale.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2
         End Select
         CtrScheduling1.FreeFloatingMoisture = locale.inEN_ISO_DIS_52016.FreeFloatingMoisture
@@ -356,7 +356,7 @@ Public Class ctrSchedulingZone
         ' If no room in the zone matches the id, GUIDLOCALE stays empty and the room's area and
         ' volume are not set.
         CtrScheduling1.GUIDLOCALE = ""
-        param = prog.IstanzaProprieta.item(sender.ToString.Split("|")(0))
+        param = prog.IstanzaProprieta.Zona(sender.ToString.Split("|")(0))
 
         For i As Integer = 1 To param.numLoc
             If param.idLocale(i) = id Then
@@ -396,9 +396,9 @@ Public Class ctrSchedulingZone
         End Select
         CtrScheduling1.UMIGains = locale.inEN_ISO_DIS_52016.UMIGains
         Select Case locale.inEN_ISO_DIS_52016.UMIGains
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt
                 CtrScheduling1.FreeFloatingIGains = locale.inEN_ISO_DIS_52016.FreeFloatingIGains_w
-            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W_m2
+            Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.WattMq
                 CtrScheduling1.FreeFloatingIGains = locale.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2
         End Select
         CtrScheduling1.FreeFloatingMoisture = locale.inEN_ISO_DIS_52016.FreeFloatingMoisture
