@@ -160,7 +160,7 @@ Public Class MassimaleUI
         writer.WriteAttributeString("nrPert", Str(Me.NrPertinenze))
 
         ' Only types with Costo above zero are saved; the others reload as cleared entries.
-        For Each int In Me.Interventi.Values
+        For Each int As MassimaleIntervento In Me.Interventi.Values
             If int.Costo > 0 Then
                 writer.WriteStartElement("i")
                 int.WriteXml(writer)
@@ -190,7 +190,7 @@ Public Class MassimaleUI
     ''' Resets every entry but keeps the keys and the identifying fields.
     ''' </summary>
     Public Sub Clear()
-        For Each int In Me.Interventi.Values
+        For Each int As MassimaleIntervento In Me.Interventi.Values
             int.Clear()
         Next
     End Sub

@@ -274,7 +274,7 @@ Partial Public Module helperValutazioneMassimali
 
         Dim dictSup As New Dictionary(Of String, Single)
 
-        For Each FV In ClGlobal.edificio.SolariFotovoltaici
+        For Each FV As cl_SolareFotovoltaico In ClGlobal.edificio.SolariFotovoltaici
             Dim sup As Single = 0
 
             For Each ui In UnitàImmobiliari

@@ -129,7 +129,7 @@ Namespace Global.TERMOLOG.Archivi.Certificazione
                         centrale = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
                         If centrale IsNot Nothing Then
 
-                            If centrale.Teleriscaldamento Then
+                            If centrale.Teleriscaldamento(False) Then
                                 If scenario.ValutazioneDetrazioni.DatiInput.InterventoSuGeneratoreTrainante = False Then
                                     'se il generatore è quello finale ed è soggetto allemso intervento gestisco la cosa con D/A in caso contrario con B1 
 
@@ -161,7 +161,7 @@ Namespace Global.TERMOLOG.Archivi.Certificazione
                                     If centrale.generatori_XML Is Nothing Then
                                         ' Generators are loaded only on first use, so the power
                                         ' sum below has data to read.
-                                        centrale.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                                        centrale.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                                     End If
                                     Dim pn As Double = 0
                                     ' When pdcmod is true, only the two heat pump categories count
