@@ -278,7 +278,7 @@ Partial Public Module helperValutazioneMassimali
             Dim sup As Single = 0
 
             For Each ui In UnitàImmobiliari
-                If FV.GetEsiste(ui.GUID) Then
+                If FV.ServeUI(ui.GUID) Then
                     sup += ui.Superficie_2013
                 End If
             Next
