@@ -274,11 +274,11 @@ Partial Public Module helperValutazioneMassimali
 
         Dim dictSup As New Dictionary(Of String, Single)
 
-        For Each FV In ClGlobal.edificio.SolariFotovoltaici
+        For Each FV As cl_SolareFotovoltaico In ClGlobal.edificio.SolariFotovoltaici
             Dim sup As Single = 0
 
             For Each ui In UnitàImmobiliari
-                If FV.GetEsiste(ui.GUID) Then
+                If FV.ServeUI(ui.GUID) Then
                     sup += ui.Superficie_2013
                 End If
             Next
