@@ -451,6 +451,8 @@ Namespace ElementiGrafici
             E_PENDENZA_FALDA = 59
             E_STRUTTURA_DUMMY = 60
             E_FABBRICATO = 61
+            E_TERRAZZA = 62
+            E_MANSARDA = 63
         End Enum
 
     End Class
