@@ -6,7 +6,7 @@ Namespace Chart
 ''' Shows a chart page written by ChartHelper (NomeFile, an .html file) in a browser control, and
 ''' exports its picture (NomePNG, beside the page) to a workbook.
 ''' </summary>
-Public Class ctrChartJS
+Partial Public Class ctrChartJS
     Inherits UserControl
 
     Private ReadOnly browser As New WebView2 With {.Dock = DockStyle.Fill}

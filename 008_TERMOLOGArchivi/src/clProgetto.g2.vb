@@ -1,0 +1,3 @@
+Partial Public Class clProgetto
+    Private _GUID As String
+End Class

@@ -1,0 +1,31 @@
+Imports System.IO
+
+Namespace Chart
+Partial Public Class ctrChartJS
+
+    ''' <summary>Whether the control draws a frame; the designers set it.</summary>
+    Public Property Bordo As Boolean
+        Get
+            Return BorderStyle <> BorderStyle.None
+        End Get
+        Set(value As Boolean)
+            BorderStyle = If(value, BorderStyle.FixedSingle, BorderStyle.None)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Writes a line chart page with one series per key of valori over the labels etichette; NomeFile gets a temporary
+    ''' page when empty. Call CaricaGrafico afterwards to show it.
+    ''' </summary>
+    Public Sub SetGrafico_PompeDiCalore(titolo As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), mostraValori As Boolean)
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = Path.Combine(Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim categorie As String = String.Join(", ", etichette.Select(Function(e) "'" & e.Replace("'", "\'") & "'"))
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In valori
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', data: [" & String.Join(", ", kv.Value.Select(Function(v) Str(v))) & "] }, ")
+        Next
+        ChartHelper.GeneraChart_Line(NomeFile, Width, Height, titolo, "", "", categorie, sb.ToString(), "null", mostraValori)
+    End Sub
+
+End Class
+End Namespace
