@@ -146,10 +146,10 @@ Partial Public Class ctrPompaDiCalore
             Call RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtAef, 1000, 1, 0)
             Call cmbFunzionamentoPompa.Items.Clear()
             ' The combo is cleared first so repeated calls do not duplicate the enum entries.
-            Call FillComboWithEnum(cmbFunzionamentoPompa, clPompaDiCalore.E_TipoFunzionamento.OnOff)
+            Call Globale.FillComboWithEnum(cmbFunzionamentoPompa, clPompaDiCalore.E_TipoFunzionamento.OnOff)
             cmbFunzionamentoPompa.SelectedIndex = 0
             Call cmbTipoTerreno.Items.Clear()
-            Call FillComboWithEnum(cmbTipoTerreno, clProgetto.E_TIPO_TERRENO.Non_Specificato)
+            Call Globale.FillComboWithEnum(cmbTipoTerreno, clProgetto.E_TIPO_TERRENO.Non_Specificato)
             ' Non_Specificato is used to fill the list and then dropped, so the user can never
             ' pick it here.
             cmbTipoTerreno.Items.Remove(GetEnumDescription(clProgetto.E_TIPO_TERRENO.Non_Specificato))

@@ -182,7 +182,7 @@ Public Class ctrScheduleSerramento
 
         ' The combo is filled only on the first load, so repeated loads do not duplicate its
         ' items.
-        If cmbSchedule_ControlloSchermature.Items.Count = 0 Then FillComboWithEnum(cmbSchedule_ControlloSchermature, clSchedulingCalcolo.E_TIPO_CONTROLLO.Orario)
+        If cmbSchedule_ControlloSchermature.Items.Count = 0 Then Globale.FillComboWithEnum(cmbSchedule_ControlloSchermature, clSchedulingCalcolo.E_TIPO_CONTROLLO.Orario)
 
         Schedule_MostraTutti()
         Modificato = False
@@ -285,8 +285,8 @@ Public Class ctrScheduleSerramento
 
         gridSchedule.BeginUpdate()
 
-        initGriglia(gridSchedule, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
-        PulisciGriglia(gridSchedule)
+        Griglia.initGriglia(gridSchedule, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
+        Griglia.PulisciGriglia(gridSchedule)
         gridSchedule(1, 0).Text = "Schermature"
         gridSchedule(2, 0).Text = "Chiusure oscuranti"
         gridSchedule.ColCount = 24

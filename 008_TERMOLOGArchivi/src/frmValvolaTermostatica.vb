@@ -444,7 +444,7 @@ Public Class frmValvolaTermostatica
     ''' </summary>
     Private Sub initGrid()
         On Error Resume Next
-        Call initGriglia(gridKv, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        Call Griglia.initGriglia(gridKv, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
         With gridKv
             .Properties.RowHeaders = False
             ' The first column header is chosen when initGrid runs. Toggling chkPreregolazione
