@@ -8,7 +8,7 @@ Imports TERMOLOG.Strumenti
 ''' Fuel list filled from the Combustibili table or from XML, with lookups by Id, GUID, name and
 ''' category.
 ''' </summary>
-Public Class clCollezioneCombustibili
+Partial Public Class clCollezioneCombustibili
     Inherits List(Of clCombustibile)
     Implements IXmlSerializable
 

@@ -56,7 +56,7 @@ Public Class frmDiagnosi_TempImm
         Me.Close()
     End Sub
     Private Sub txtHum_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTImm.KeyPress
-        e.Handled = txtNumbersWithDecimalAndNegative(e.KeyChar, txtTImm.Text, Trim(Programma.Sep_Dec))
+        e.Handled = TERMOLOG.Strumenti.Decimali.txtNumbersWithDecimalAndNegative(e.KeyChar, txtTImm.Text, Trim(Programma.Sep_Dec))
     End Sub
 
     Private Sub InitForm()

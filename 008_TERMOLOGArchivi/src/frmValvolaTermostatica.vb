@@ -106,7 +106,7 @@ Public Class frmValvolaTermostatica
     End Sub
 
     Private Sub KeyPress_NumericTextBox_NEGATIVE(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMaxDeltaP.KeyPress, txtKv.KeyPress
-        e.Handled = txtNumbersWithDecimalOnly(e.KeyChar, DirectCast(sender, TextBox).Text, Trim(Programma.Sep_Dec)) 'INVOKE THE FUNCTION FROM THE MODULE
+        e.Handled = TERMOLOG.Strumenti.Decimali.txtNumbersWithDecimalOnly(e.KeyChar, DirectCast(sender, TextBox).Text, Trim(Programma.Sep_Dec)) 'INVOKE THE FUNCTION FROM THE MODULE
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -430,7 +430,7 @@ Public Class frmValvolaTermostatica
         x.ID = 0
         x.Modello = s
         x.GUID = Guid.NewGuid.ToString
-        x.Autore = CodiceClienteStrong()
+        x.Autore = Abilitazione.CodiceClienteStrong()
         x.Programma = NomeProgrammaEnh("")
         x.writeOnDB(Nothing, False) 'salva
         ' The form then points to whatever ID the copy holds after the write.

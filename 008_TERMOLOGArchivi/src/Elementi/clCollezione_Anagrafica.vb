@@ -7,7 +7,7 @@ Namespace Elementi
     ''' Typed list of client records; it adds no rules beyond the plain List, and the overloads only
     ''' fix the element type.
     ''' </summary>
-    Public Class clCollezione_Anagrafica
+    Partial Public Class clCollezione_Anagrafica
         Inherits System.Collections.Generic.List(Of clAnagrafica)
 
         Sub New()

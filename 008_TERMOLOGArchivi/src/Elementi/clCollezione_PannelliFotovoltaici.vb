@@ -7,7 +7,7 @@ Namespace Elementi
 ''' <summary>
 ''' collezione di Pannelli Fotovoltaici
 ''' </summary>
-Public Class clCollezione_PannelliFotovoltaici
+Partial Public Class clCollezione_PannelliFotovoltaici
     Inherits List(Of TERMOLOG.Archivi.Elementi.clPannelloFotovoltaico)
     Public Property OrdinaMarcaModello As Boolean
     Public Property OrdinaMarcaSupEsterna As Boolean
