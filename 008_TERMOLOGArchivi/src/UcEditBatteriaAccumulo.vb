@@ -103,7 +103,7 @@ Public Class UcEditBatteriaAccumulo
 
             ReadCampiFromControllo()
 
-            accumulatore.writeOnDB()
+            accumulatore.writeOnDB(Nothing)
 
             ' With no id assigned after writing, -1 is handed to the base save.
             IDElemento = IIf(accumulatore.idDB = 0, -1, accumulatore.idDB)

@@ -350,7 +350,7 @@ Public Class clInterventiAnteOperam
         ' The zones must be loaded before the structure loop, because GetUsoStruttura reads their
         ' dispersions.
         Me.collezionezone = New Edificio.clCollezione_ZoneRiscaldate(prog, prog.folderTemp, False)
-        collezionezone.RetrieveFromDB(cn, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, edificio, String.Empty, True, True, False)
+        collezionezone.RetrieveFromDB(cn, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, edificio, String.Empty, True, True, False)
 
         ' These are ids of unheated zones bordering heated ones. With none, dispersioniNON stays
         ' an empty collection rather than Nothing.

@@ -145,7 +145,7 @@ Public MustInherit Class cl_SistemaImpiantistico
 				' is not sorted. If "riscaldamento ad acqua 1" and "Riscaldamento ad acqua 2"
 				' exist, the result is "riscaldamento ad acqua 3". Empty names are ignored.
 				While i <= Edificio.SistemiImpiantistici_H.Count - 1
-					If Edificio.SistemiImpiantistici_H(i).Nome <> "" AndAlso Edificio.SistemiImpiantistici_H(i).Nome.ToLower = nuovoNome Then
+					If Edificio.SistemiImpiantistici_H.Item(i).Nome <> "" AndAlso Edificio.SistemiImpiantistici_H.Item(i).Nome.ToLower = nuovoNome Then
 						conta += 1
 						nuovoNome = String.Format(model, conta.ToString).ToLower
 						i = 0
@@ -204,7 +204,7 @@ Public MustInherit Class cl_SistemaImpiantistico
 			Case clDati.E_SINGOLO_SERVIZIO.H
 				nuovoCodice = "sih" & conta.ToString
 				While i <= Edificio.SistemiImpiantistici_H.Count - 1
-					If Edificio.SistemiImpiantistici_H(i).Codice <> "" AndAlso Edificio.SistemiImpiantistici_H(i).Codice.ToLower = nuovoCodice Then
+					If Edificio.SistemiImpiantistici_H.Item(i).Codice <> "" AndAlso Edificio.SistemiImpiantistici_H.Item(i).Codice.ToLower = nuovoCodice Then
 						conta += 1
 						nuovoCodice = "sih" & conta.ToString
 						i = 0

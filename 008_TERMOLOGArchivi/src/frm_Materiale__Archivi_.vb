@@ -366,7 +366,7 @@ Partial Public Class frm_Materiale
             Dim ilmateriale As New Materiale
             ' The record is loaded first so fields that Materiale_RegistraCampi does not write
             ' keep their stored values.
-            ilmateriale.RetrieveFromId(pathDBSuCuiLavorare, IDMateriale)
+            ilmateriale.RetrieveFromId(pathDBSuCuiLavorare, IDMateriale, False)
             Materiale_RegistraCampi(ilmateriale)
 
             ' Structures are recalculated only after an edit, since a new material cannot yet be

@@ -181,9 +181,9 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
 
-        Public ReadOnly Property HScrollBar As System.Windows.Forms.ScrollBar
+        Public ReadOnly Property HScrollBar As Syncfusion.Windows.Forms.ScrollBarWrapper
             Get
-                Return HorizontalScrollBar
+                Return New Syncfusion.Windows.Forms.ScrollBarWrapper(HorizontalScrollBar)
             End Get
         End Property
 

@@ -1,0 +1,28 @@
+' Stand-in for Syncfusion.Windows.Forms.ScrollBarWrapper: what GridControl.HScrollBar hands out; its range goes to the grid's own scroll bar, InnerScrollBar.
+Namespace Syncfusion.Windows.Forms
+    Public Class ScrollBarWrapper
+        Public Sub New(inner As System.Windows.Forms.ScrollBar)
+            InnerScrollBar = inner
+        End Sub
+
+        Public ReadOnly Property InnerScrollBar As System.Windows.Forms.ScrollBar
+
+        Public Property Maximum As Integer
+            Get
+                Return InnerScrollBar.Maximum
+            End Get
+            Set(value As Integer)
+                InnerScrollBar.Maximum = value
+            End Set
+        End Property
+
+        Public Property Minimum As Integer
+            Get
+                Return InnerScrollBar.Minimum
+            End Get
+            Set(value As Integer)
+                InnerScrollBar.Minimum = value
+            End Set
+        End Property
+    End Class
+End Namespace
