@@ -682,8 +682,8 @@ continua:
         Dim f As frmStatus
         If ShowProgress Then
             f = New frmStatus
-            f.lblStato.Visible = True
-            f.lblStato.Text = My.Resources.Sto_calcolando
+            f.StatoVisibile = True
+            f.Stato = My.Resources.Sto_calcolando
             If (pImpianto.collOggetti.Count > 0) Then
                 f.ProgressBar1.Maximum = (pImpianto.collOggetti.Count - 1) * 2
             End If

@@ -50,12 +50,12 @@ Imports TERMOLOG.strumenti
         Immagine = ""
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.H
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 NomeGeneratore = "Generatore Riscaldamento"
                 cmbTipoGeneratore = 0  '"Generatore elettrico generico (effetto Joule)"
 
                 EtaGn = 1
-            Case E_SINGOLO_SERVIZIO.W
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 NomeGeneratore = "Generatore ACS"
                 cmbTipoGeneratore = 1  ' "Bollitore elettrico ad accumulo"
 

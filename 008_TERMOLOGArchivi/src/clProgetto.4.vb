@@ -231,7 +231,7 @@ Partial Public Class clProgetto
             ' province. CDbl parses with the current culture, so text that is empty, non-numeric
             ' or written with the other decimal separator throws or reads a different number.
             ' istanzaComune must not be Nothing.
-            Return Comune.IsLatitudineNeiLimiti_Regione(CDbl(CoordinateGISLat), istanzaComune.IDRegione, istanzaComune.Provincia) AndAlso Comune.IsLongitudineNeiLimiti_Regione(CDbl(CoordinateGISLon), istanzaComune.IDRegione, istanzaComune.Provincia)
+            Return Elementi.Comune.IsLatitudineNeiLimiti_Regione(CDbl(CoordinateGISLat), istanzaComune.IDRegione, istanzaComune.Provincia) AndAlso Elementi.Comune.IsLongitudineNeiLimiti_Regione(CDbl(CoordinateGISLon), istanzaComune.IDRegione, istanzaComune.Provincia)
         End Get
     End Property
 
