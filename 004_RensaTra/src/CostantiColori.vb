@@ -3,6 +3,7 @@
 ''' </summary>
 Public Class CostantiColori
     Public Shared ReadOnly Property NERO_CHIARO As Color = Color.FromArgb(25, 25, 25)
+    Public Shared ReadOnly Property NERO_INTERFACCIA_CHIARO As Color = Color.FromArgb(45, 45, 48)
     Public Shared ReadOnly Property GRIGIO_CHIARISSIMO As Color = Color.FromArgb(240, 240, 240)
     Public Shared ReadOnly Property GRIGIO_230 As Color = Color.FromArgb(230, 230, 230)
     Public Shared ReadOnly Property GRIGIO_CHIARO As Color = Color.FromArgb(220, 220, 220)

@@ -26,6 +26,7 @@ Public Class ClGlobal
         Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE = 2
         ORARIO = 4
         Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199 = 5
+        Legge90_EDIFICIO_RIFERIMENTO_Legge90 = 3
     End Enum
 
     Public Enum E_QUANTO_CALCOLO
@@ -48,6 +49,9 @@ Public Class ClGlobal
         DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
         LOCALE_INTERNO_ALLA_ZONA
         SERRA_SOLARE
+        altro
+        NON_DEFINITO
+        trasparente
     End Enum
 
     Public Enum E_SERVIZIO

@@ -909,9 +909,9 @@ Public Class ElencoStrutturePerVerifica
             opaca = Me.GetOpaca(struttura.id)
             strutVerso = struttura.verso
             If strutVerso = "" Then strutVerso = Archivi.ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO)
-            Is_STR_Trasmissa = md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, opaca.siTrasm, CosaVerifico)
-            Is_STR_Sfasa = md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Sfasamento(struttura, opaca.siSfasa, CosaVerifico)
-            Is_STR_Cip = md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Cip(struttura, opaca.siCip, opaca.Insufflaggio)
+            Is_STR_Trasmissa = md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, opaca.siTrasm, CosaVerifico)
+            Is_STR_Sfasa = md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Sfasamento(struttura, opaca.siSfasa, CosaVerifico)
+            Is_STR_Cip = md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Cip(struttura, opaca.siCip, opaca.Insufflaggio)
             If Is_STR_Trasmissa = False AndAlso Is_STR_Sfasa = False AndAlso Is_STR_Cip = False Then Continue For
 
             With struttura
@@ -1181,7 +1181,7 @@ Public Class ElencoStrutturePerVerifica
 
             pavimento = Me.GetStru_Vs_Terreno(struttura.id)
             With struttura
-                If md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, pavimento.siTrasm, CosaVerifico) = False Then Continue For
+                If md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, pavimento.siTrasm, CosaVerifico) = False Then Continue For
                 Me.SettaIstanza_ULimite(ULimiteStruttura, struttura)
                 elemento_U = New clElementoVerifica_U
                 elemento_U.Descrizione = .Nome
@@ -1233,7 +1233,7 @@ Public Class ElencoStrutturePerVerifica
             If strutVerso = "" Then strutVerso = Archivi.ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO)
 
             With struttura
-                If md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, pre.siTrasm, CosaVerifico) = False Then Continue For
+                If md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, pre.siTrasm, CosaVerifico) = False Then Continue For
                 Me.SettaIstanza_ULimite(ULimiteStruttura, struttura)
 
                 elemento_U = New clElementoVerifica_U
@@ -1361,8 +1361,8 @@ Public Class ElencoStrutturePerVerifica
             If struttura.Tipo <> clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then Continue For
             If Me.StrutturaDisperde(struttura) = False Then Continue For
             finestra = Me.GetFinestra(struttura.id)
-            Is_STR_Trasmissa = md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, finestra.siTrasm, CosaVerifico)
-            Is_STR_ggl_sh = md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_ggl_sh(struttura, finestra.siTrasm OrElse finestra.siTrasmVetro)
+            Is_STR_Trasmissa = md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, finestra.siTrasm, CosaVerifico)
+            Is_STR_ggl_sh = md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_ggl_sh(struttura, finestra.siTrasm OrElse finestra.siTrasmVetro)
             If Is_STR_Trasmissa = False AndAlso Is_STR_ggl_sh = False Then Continue For
             ' Comparison scenarios change the window before any value is read. A GUID-keyed entry
             ' wins over the entry keyed by an empty string, which applies to every window without
@@ -1527,7 +1527,7 @@ Public Class ElencoStrutturePerVerifica
                         pav = Me.GetStru_Vs_Terreno(struttura.id)
                         Is_STR_Trasmissa = pav.siTrasm
                 End Select
-                If md_VerificheDiLegge.get_STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, Is_STR_Trasmissa, CosaVerifico) = False Then Continue For
+                If md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, Is_STR_Trasmissa, CosaVerifico) = False Then Continue For
                 Me.SettaIstanza_ULimite(ULimiteStruttura, struttura)
                 ' Internal partitions never enter the averages.
                 If ULimiteStruttura.E_Una_Partizione_Struttura_Legge90() Then Continue For

@@ -412,7 +412,7 @@ Public Class clT
 
         Dim PathStampa As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "T.doc")
         GestoreTxtControl.SalvaFile(TXDocuments, PathStampa)
-        StampaGenerica.AggiungiPieDiPagina(TXDocuments)
+        StampaGenerica.AggiungiPieDiPagina(TXDocuments, False, True)
         Return PathStampa
     End Function
 

@@ -3,6 +3,7 @@ Partial Public Module SistemaCentrale
         Partial Public Class Computo
             Inherits ObjectSintesiEdifico
             Implements IEnumerable
+            Public Property IDComputo As Integer
 
         End Class
 

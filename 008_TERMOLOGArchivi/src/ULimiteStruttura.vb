@@ -48,6 +48,9 @@ Public Class ULimiteStruttura
         Cassonetto
         Soffitto
         Finestra
+        MuroControterra
+        PavimentoControterra
+        PorticatoNonRiscaldato
     End Enum
     Private Property _usatoLimitiPersonalizzati As Boolean = False
     Private Property foldertemp As String = ""
@@ -125,7 +128,7 @@ Public Class ULimiteStruttura
         ' Reference-building calculations always use new-construction limits, whatever the
         ' project's type of work.
         Select Case cosaCalcolo
-            Case Strumenti.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, Strumenti.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 tipoRel = clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione
             Case Else
                 tipoRel = E_TipoRel()
@@ -292,7 +295,7 @@ Public Class ULimiteStruttura
         Dim tipoRel As clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE
         ' This choice feeds the project branches below.
         Select Case cosaCalcolo
-            Case Strumenti.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, Strumenti.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 tipoRel = clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione
             Case Else
                 tipoRel = E_TipoRel()

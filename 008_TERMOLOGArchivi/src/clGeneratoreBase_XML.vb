@@ -79,6 +79,21 @@ Public Class clGeneratoreBase_XML
         MINIEOLICO
 
 
+        GENERATORE_A_BIOMASSA_INTEGRATIVO
+        INDEFINITO
+        GENERATORE_DI_CALORE
+        POMPA_DI_CALORE
+        CALDAIA_A_CONDENSAZIONE
+        PDC_ELETTRICA
+        PDC_A_METANO
+    End Enum
+
+    ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>
+    Public Enum E_UBICAZIONE_GENERATORE
+        INTERNO = 0
+        CENTRALE_TECNOLOGICA = 1
+        ESTERNO = 2
+        DEFINIRE_LOGICA_INSTALLAZIONE = 3
     End Enum
 
     Public Enum E_TIPOLOGIA_GENERAZIONE

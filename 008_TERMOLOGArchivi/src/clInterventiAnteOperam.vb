@@ -408,8 +408,8 @@ Public Class clInterventiAnteOperam
                         lstSerramenti.Add(fin)
                         If fin.StrutturaOggettoIntervento OrElse fin.siTrasm Then
                             ' Doors and opaque openings below add to this same total, and all of
-                            ' them only when the auh intervention is selected.
-                            If prog.InterventiProgetto.auh Then Me.supTotaleSerramenti += supUso
+                            ' them only when the window intervention is selected.
+                            If prog.InterventiProgetto.Serramenti Then Me.supTotaleSerramenti += supUso
                         End If
                         If fin.siTrasmVetro OrElse fin.siTrasm Then
                             ' Skipped only when both boolNessunaSchermaturaMobile and
@@ -448,7 +448,7 @@ Public Class clInterventiAnteOperam
                                 Me.supTotaleOrizzontali += supUso
                             Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                                 lstPorte.Add(op)
-                                If prog.InterventiProgetto.auh Then Me.supTotaleSerramenti += supUso
+                                If prog.InterventiProgetto.Serramenti Then Me.supTotaleSerramenti += supUso
                         End Select
                     End If
                 ' Opaque openings are collected with the doors and priced as serramenti.
@@ -457,7 +457,7 @@ Public Class clInterventiAnteOperam
                     op.RetrieveFromId(String.Empty, str.id, False, cn)
                     If op.StrutturaOggettoIntervento OrElse op.siTrasm Then
                         lstPorte.Add(op)
-                        If prog.InterventiProgetto.auh Then Me.supTotaleSerramenti += supUso
+                        If prog.InterventiProgetto.Serramenti Then Me.supTotaleSerramenti += supUso
                     End If
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     Dim pre As New Elementi.Precalcolata()
@@ -484,7 +484,7 @@ Public Class clInterventiAnteOperam
                                 Me.supTotaleOrizzontali += supUso
                             Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                                 lstPortePrec.Add(pre)
-                                If prog.InterventiProgetto.auh Then Me.supTotaleSerramenti += supUso
+                                If prog.InterventiProgetto.Serramenti Then Me.supTotaleSerramenti += supUso
                         End Select
                     End If
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO

@@ -298,6 +298,11 @@ Partial Public Class clPompaDiCalore
         AcquaFaldaFiumeMareLago = 5
         AcquaRisulta = 6
         Liquamiurbani = 7
+        a_Elettrica = AriaEsterna
+        b_GAS = AriaInternaDipClima
+        Aria = AriaEsterna
+        Acqua = AriaInternaDipClima
+        Terreno = 8
     End Enum
 
     Public Enum E_FonteEnergia_Fluido

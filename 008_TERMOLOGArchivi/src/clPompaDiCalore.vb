@@ -530,7 +530,7 @@ Partial Public Class clPompaDiCalore
     ''' </summary>
     Public Function GetThetaGenIn() As Double
         Select Case TipoMacchina
-            Case E_TipoMacchinaAssorbimento.Personalizzata
+            Case E_TipoMacchinaAssorbimento.Utente
                 Return TGen
         End Select
         Return GetThetaGenIn(TipoMacchina)

@@ -77,6 +77,22 @@ Partial Public Class clProgetto
     ''' Values follow declaration order (E_1_1 = 0 … E_8 = 13). Inserting a member in the middle
     ''' shifts every later integer value.
     ''' </summary>
+    ''' <summary>What lies beyond a structure, in the order ClGlobal.DammiValoreBTRX lists the btr,x factors.</summary>
+    Public Enum E_AMBIENTE_ESTERNO
+        CAVEDIO_SENZA_BASAMENTO
+        CAVEDIO_SU_BASAMENTO
+        VANO_ASCENSORE
+        ESTERNO_PORTE
+        ESTERNO_CASSONETTO
+        ESTERNO_NON_PORTICATO_A
+        ESTERNO_SOFFITTO_PORTICATO
+        LOCALE_INTERNO_Alla_ZONA
+        LOCALE_TERRENO_NON_CONTROTERRA
+        LOCALE_CONFINANTE_RISCALDATO
+        ESTERNO
+        TERRENO
+    End Enum
+
     Public Enum E_CLASSIFICAZIONE
         E_1_1
         E_1_2
@@ -190,6 +206,13 @@ Partial Public Class clProgetto
 
         NN_Diagnosi_CONSIP_3
 
+        ampliamenti_con_nuovo_volume_climatizzato
+        ristrutturazione_importante_di_2_livello
+        riqualificazione_energetica_su_edifici_maggiori_di_1000_mq
+        ristrutturazione_importante_1_livello
+        riqualificazione_energetica
+        ampliamenti_senza_nuovo_volume_climatizzato
+        manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro
     End Enum
 
     ''' <summary>

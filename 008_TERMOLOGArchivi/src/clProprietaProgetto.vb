@@ -363,6 +363,11 @@ Public Class clProprietaProgetto
     ''' XmlSerializer writes enum members by name, so renaming a member breaks saved projects. The
     ''' numeric values are what the DizionarioStrutture and GetStruttura keys are built from.
     ''' </summary>
+    ''' <summary>How a heat pump serves the zones: heating alone or also cooling.</summary>
+    Public Enum E_TIPO_FUNZIONAMENTO
+        SOLO_RISCALDAMENTO
+    End Enum
+
     Public Enum E_TIPO_STRUTTURA
         NC = 0
         <ComponentModel.Description("Apertura")> STRUTTURA_OPACA_APERTURA = 10
@@ -371,6 +376,18 @@ Public Class clProprietaProgetto
         <ComponentModel.Description("Ponte termico")> PONTE = 4
         <ComponentModel.Description("Struttura precalcolata")> STRUTTURA_PRECALCOLATA = 5
         <ComponentModel.Description("Struttura verso terreno")> STRU_VS_TERRENO = 7
+        ELEMENTO_FINESTRA_PERIMETRO_VETRO = 11
+        VUOTO = 12
+        STRUTTURA_OPACA_ESTESA = 13
+        LINEARE = 14
+        PONTEINTERNO = 15
+        DISP_AGG_NUM3_14683_2017 = 16
+        STRUTTURA_VS_TERRENO = 17
+        DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI = 18
+        TRANSMISSION_HEAT_TRANSFER_COEFFICIENT_RESISTANCE = 19
+        ZONA_RISCALDATA = 20
+        ZONA_NON_RISCALDATA = 21
+        SERR_C_A = 22
     End Enum
 
     ''' <summary>

@@ -12,6 +12,7 @@ Public Class cl_CentraleTermica
         C = 3
         HC = 4
         HCW = 5
+        NC = 6
     End Enum
 
     Public Sub New(ByVal _Servizio As E_SERVIZIO_Centrale_Termica)
@@ -478,6 +479,12 @@ Public Class cl_CentraleTermica
         Get
             ' With the current enum values, only C satisfies this.
             Return Serve_C = True And Serve_H = False
+        End Get
+    End Property
+    ''' <summary>True for a plant that heats and cools; with ancheACS also when it makes hot water too.</summary>
+    Public ReadOnly Property Serve_HeC(ancheACS As Boolean) As Boolean
+        Get
+            Return Servizio = E_SERVIZIO_Centrale_Termica.HC OrElse (ancheACS AndAlso Servizio = E_SERVIZIO_Centrale_Termica.HCW)
         End Get
     End Property
     Public ReadOnly Property Serve_H As Boolean

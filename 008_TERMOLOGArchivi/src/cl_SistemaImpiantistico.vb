@@ -123,6 +123,9 @@ Public MustInherit Class cl_SistemaImpiantistico
 		Idronico = 0
 		Aeraulico = 1
 		Diretto = 2
+		Caldaia = 3
+		TeleriscaldamentoRaggiante = 4
+		TeleriscaldamentoConvettivo = 5
 	End Enum
 
 	Public Shared Function CreaNome_Default(Edificio As Edificio.Edificio, singoloServizio As clDati.E_SINGOLO_SERVIZIO, Tipologia As E_TIPOLOGIA_Sistema_Impiantistico) As String

@@ -5,6 +5,11 @@ Imports TERMOLOG.Archivi.Elementi
 
 Partial Public Class ctrCloud
     Inherits System.Windows.Forms.UserControl
+    ''' <summary>Where a page of elements is searched: the user's own or all.</summary>
+    Private Enum CercaIn
+        MIEI
+        TUTTI
+    End Enum
 
 #Region "persistenza"
 #Region "concrete"

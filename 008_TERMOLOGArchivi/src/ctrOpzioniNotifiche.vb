@@ -50,7 +50,7 @@ Public Class ctrOpzioniNotifiche
 
 
         ' chkWebinar's font is set first because the other five checkboxes reuse it.
-        Me.chkWebinar.Font = clFont.FontStandard
+        Me.chkWebinar.Font = clFont.FontStandard(Me.chkWebinar.Font.Size)
         Me.chkSeminari.Font = Me.chkWebinar.Font
         Me.chkTRM.Font = Me.chkWebinar.Font
         Me.chkACU.Font = Me.chkWebinar.Font

@@ -420,7 +420,7 @@ Public Class ctrScheduleSerramento
         ' profile or save.
         pLastSelection = id
 
-        SettaHGriglia(gridSchedule, True, -1)
+        Griglia.SettaHGriglia(gridSchedule, True, -1)
 
     End Sub
     Private Sub Su_Giu2(nrow As Integer, nCol As Integer)
@@ -624,7 +624,7 @@ Public Class ctrScheduleSerramento
                 txtTimeShift.Text = 2
         End Select
 
-        SettaHGriglia(gridSchedule, True, -1)
+        Griglia.SettaHGriglia(gridSchedule, True, -1)
         Modificato = True
 
     End Sub

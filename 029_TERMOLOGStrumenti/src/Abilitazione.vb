@@ -968,6 +968,9 @@ Errore:
         SCHEDULOG = 2
         ACUSTILOG = 3
         COMPULOG = 4
+        CLOUD_UPLOAD = 5
+        ABB_ARCHCLOUD_DOWNLOAD = 6
+        PREMIUM = 7
     End Enum
     Public Shared Function Abbonamento_MatchUtente(Pacchetto As ABBONAMENTO_PACCHETTI) As Boolean
         On Error Resume Next

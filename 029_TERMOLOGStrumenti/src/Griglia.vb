@@ -159,6 +159,20 @@ Public Class Griglia
 
     End Sub
 
+    ''' <summary>
+    ''' Height counterpart of SettaLGriglia: the grid takes the height of its visible rows (row 0
+    ''' only with column headers), up to finoAllaRiga when it is not -1, plus the scrollbar.
+    ''' </summary>
+    Public Shared Sub SettaHGriglia(ByVal griglia As GridControl, Optional ByVal conScrollBar As Boolean = True, Optional ByVal finoAllaRiga As Integer = -1)
+        On Error Resume Next
+        Dim h As Single
+        For ir = 0 To griglia.RowCount
+            If ir = 0 AndAlso Not griglia.Properties.ColHeaders Then Continue For
+            If Not griglia.HideRows(ir) AndAlso (finoAllaRiga = -1 OrElse ir <= finoAllaRiga) Then h += griglia.RowHeights(ir)
+        Next
+        griglia.Height = h + If(conScrollBar, SystemInformation.HorizontalScrollBarHeight, 0)
+    End Sub
+
     Public Shared Sub SettaLGriglia(ByVal griglia As GridControl, Optional ByVal finoAllaColonna As Integer = -1)
         On Error Resume Next
 

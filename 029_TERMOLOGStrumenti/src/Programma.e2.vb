@@ -1,4 +1,8 @@
 Partial Public Class Programma
+    ''' <summary>How a layer's material behaves in the condensation tables.</summary>
+    Public Enum eTipoMateriale
+        isotropo = 0
+    End Enum
     Public Class clGeneratore
         ''' <summary>
         ''' The new generator of an improvement scenario, in the order of frmScenario's choices.

@@ -76,6 +76,8 @@ Public Module ServerServiceLogical
                 Return u IsNot Nothing
             Case "Esistono_Username_PW_REGISTRATI"
                 Return okPw
+            Case "Get_ID_Utente"
+                Return If(okPw, Utenti.Keys.ToList().IndexOf(email) + 1, 0)
             Case "Nuovo_Utente_REGISTRATI"
                 If u IsNot Nothing Then Return False
                 u = New Dictionary(Of String, String) From {{"nospam", "1"}}

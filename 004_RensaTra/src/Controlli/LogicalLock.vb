@@ -24,6 +24,7 @@ Public Class LogicalLock
     Public Enum Modalita
         Lucchetto
         Calcolatrice
+        LucchettoAperto
     End Enum
 #End Region
 
@@ -46,6 +47,9 @@ Public Class LogicalLock
                 Case Modalita.Lucchetto
                     Me.CheckBoxImageChecked = My.Resources.Resources.lock_16
                     Me.CheckBoxImageUnChecked = My.Resources.Resources.unlock_16
+                Case Modalita.LucchettoAperto
+                    Me.CheckBoxImageChecked = My.Resources.Resources.unlock_16
+                    Me.CheckBoxImageUnChecked = My.Resources.Resources.lock_16
                 Case Modalita.Calcolatrice
                     Me.CheckBoxImageChecked = My.Resources.Resources.calcola_si_16
                     Me.CheckBoxImageUnChecked = My.Resources.Resources.calcola_no_16

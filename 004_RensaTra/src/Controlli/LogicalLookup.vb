@@ -65,6 +65,7 @@ Public Class LogicalLookup
         ' names the 008 lookups give to the two modes: a text box with suggestions, a grid drop-down
         TextBox = Lista
         Maschera = Griglia
+        DropDown = Griglia
     End Enum
 
 #End Region

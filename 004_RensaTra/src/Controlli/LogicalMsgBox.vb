@@ -28,6 +28,11 @@ Namespace Controlli
             'rimpicciolisce il Form
             Me.Height = tblMsg.Height + CaptionBarHeight
         End Sub
+        ''' <summary>Style that callers name in place of imponiHLabel: the box has one look, so it sizes its label as by default.</summary>
+        Public Enum MsgBoxStyle
+            Information = 0
+        End Enum
+
         ''' <summary>
         ''' Captions are applied after the label has been sized, so they never affect its height.
         ''' </summary>

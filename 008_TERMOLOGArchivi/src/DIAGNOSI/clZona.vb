@@ -41,6 +41,25 @@ Public Class clZona
         End Set
     End Property
 
+    ''' <summary>
+    ''' Uses of a zone as the profile wizard names them, numbered as the clProgetto.E_CLASSIFICAZIONE
+    ''' class each falls in, since the wizard compares them with the zone's classification.
+    ''' </summary>
+    Public Enum E_CLASSIFICAZIONE
+        Residenziale = clProgetto.E_CLASSIFICAZIONE.E_1_1
+        RuralePerResidenza = clProgetto.E_CLASSIFICAZIONE.E_1_2
+        Sedi_Turistiche = clProgetto.E_CLASSIFICAZIONE.E_1_3
+        Uffici = clProgetto.E_CLASSIFICAZIONE.E_2
+        Uffici_open_space = clProgetto.E_CLASSIFICAZIONE.E_2
+        Ospedaliere = clProgetto.E_CLASSIFICAZIONE.E_3
+        Teatro = clProgetto.E_CLASSIFICAZIONE.E_4_1
+        Sale_Conferenze = clProgetto.E_CLASSIFICAZIONE.E_4_2
+        Palestre_senza_pubblico = clProgetto.E_CLASSIFICAZIONE.E_6_2
+        Sedi_Scolastiche = clProgetto.E_CLASSIFICAZIONE.E_7
+        Laboratorio = clProgetto.E_CLASSIFICAZIONE.E_7
+        Industriale = clProgetto.E_CLASSIFICAZIONE.E_8
+    End Enum
+
     Public Enum E_52016_QUANDO
         day = 1
         night = 2

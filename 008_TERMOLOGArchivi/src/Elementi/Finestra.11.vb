@@ -768,6 +768,10 @@ Namespace Elementi
 
 		<Serializable()>
 		Public Class GEOMETRIA
+			''' <summary>Kinds of opening drawn apart from the shapes of E_TIPO_FINESTRA.</summary>
+			Public Enum E_TIPO
+				PORTAFINESTRA = 13
+			End Enum
 			Public SpessSup As Double
 			Public SpessInf As Double
 			Public SpessLatSinistro As Double

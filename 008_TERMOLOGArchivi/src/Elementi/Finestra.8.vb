@@ -102,7 +102,7 @@ Namespace Elementi
 
                 Select Case associazione.Tipo
 
-                    Case E_TIPO_STRUTTURA.ELEMENTO_FINESTRA_PERIMETRO_VETRO
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.ELEMENTO_FINESTRA_PERIMETRO_VETRO
 
                         ' The geometry is held in centimetres, and association lengths are in
                         ' metres.

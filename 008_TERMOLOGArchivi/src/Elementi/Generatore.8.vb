@@ -158,6 +158,7 @@ Namespace Elementi
             RAFFRESCAMENTO
             RISCALDAMENTO_RAFFRESCAMENTO
             RISCALDAMENTO_RAFFRESCAMENTO_ACS
+            NON_DEFINITO
         End Enum
     End Class
 

@@ -17,6 +17,7 @@ Namespace Elementi
             Sottostruttura = 0
             Intonaco = 1
             INTERCAPEDINE = 27
+            intonacoNONPresente = 204
         End Enum
 
         ''' <summary>Layers of a glazing: films, panes (drawn with their coating) and gas gaps.</summary>
@@ -24,10 +25,18 @@ Namespace Elementi
             E_ADDUTTANZA = 0
             E_INTERVENTO_INTERNO = 101
             E_INTERVENTO_ARIA = 102
+            E_INTERVENTO_STRUTTURALE = 201
+            E_INTERVENTO_ESTERNO = 202
+            E_INTERVENTO_RIVESTIMENTO = 203
         End Enum
 
         Public Enum E_TIPO
             camera_daria = 0
+        End Enum
+
+        ''' <summary>Which property a layer is entered by: films (Tipo 0) by their conductance.</summary>
+        Public Enum Proprieta
+            Lambda = 0
         End Enum
 
         Public Enum TipoMateriale
@@ -40,5 +49,10 @@ Namespace Elementi
         End Enum
 
     End Class
+
+    ''' <summary>Layers that the bridge drawings leave out: surface films (Tipo 0).</summary>
+    Public Enum E_TIPO_ISOLANTE
+        NONDEFINITO = 0
+    End Enum
 
 End Namespace

@@ -31,6 +31,7 @@ Namespace Elementi
             CASSONETTO = 64
             SERRASOLARE = 128
             SOFFITTO = 256
+            PRECALCOLATA = 512
         End Enum
 
         Public Enum E_GAS

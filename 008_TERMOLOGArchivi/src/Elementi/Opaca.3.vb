@@ -855,10 +855,10 @@ Namespace Elementi
             Dim posizione As Integer = -1
 
             For i As Integer = 0 To Materiali.Count - 1
-                If Materiali(i).Tipo = Materiale.E_TIPO_MATERIALE.E_INTERVENTO_INTERNO _
-                OrElse Materiali(i).Tipo = Materiale.E_TIPO_MATERIALE.E_INTERVENTO_STRUTTURALE _
-                OrElse Materiali(i).Tipo = Materiale.E_TIPO_MATERIALE.E_INTERVENTO_ESTERNO _
-                OrElse Materiali(i).Tipo = Materiale.E_TIPO_MATERIALE.E_INTERVENTO_RIVESTIMENTO Then
+                If Materiali(i).Tipo = Materiale.E_TIPO_P.E_INTERVENTO_INTERNO _
+                OrElse Materiali(i).Tipo = Materiale.E_TIPO_P.E_INTERVENTO_STRUTTURALE _
+                OrElse Materiali(i).Tipo = Materiale.E_TIPO_P.E_INTERVENTO_ESTERNO _
+                OrElse Materiali(i).Tipo = Materiale.E_TIPO_P.E_INTERVENTO_RIVESTIMENTO Then
                     ' The strict < means the first of equally thick layers wins. The result is −1
                     ' when none of the four types is present.
                     If Massimo < Materiali(i).Spessore Then posizione = i : Massimo = Materiali(i).Spessore

@@ -269,7 +269,7 @@ Partial Public Class Opaca
         ' With no condensation in any month, columns start at row 3 when the first material is
         ' isotropic, otherwise at row 1.
         If first_row = 0 Then
-            first_row = 1 + IIf(Materiali(0).Tipo = Programma.eTipoMateriale.isotropo, 2, 0)
+            first_row = 1 + IIf(Materiali(0).Tipo = Strumenti.Programma.eTipoMateriale.isotropo, 2, 0)
         End If
 
         Commento_grigliaCondInterstiziale = ""
@@ -283,7 +283,7 @@ Partial Public Class Opaca
         ' When the first material is isotropic, interface letters shift back by one. Chr(64 + n)
         ' gives the n-th capital letter: i = 2 with riordino 0 gives "A/B", and i = 3 with
         ' riordino 1 also gives "A/B".
-        Dim riordino As Integer = IIf(Materiali(0).Tipo = Programma.eTipoMateriale.isotropo, 1, 0)
+        Dim riordino As Integer = IIf(Materiali(0).Tipo = Strumenti.Programma.eTipoMateriale.isotropo, 1, 0)
         For i = first_row To dammiLastRow(_grigliaRiepilogoStruttura)
             _grigliaCondInterstiziale(0, i_col).Text = "Gc [kg/m²]"
             _grigliaCondInterstiziale(0, i_col + 1).Text = "Ma [kg/m²]"

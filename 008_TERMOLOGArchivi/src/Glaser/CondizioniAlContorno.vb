@@ -26,6 +26,15 @@ Public Class CondizioniAlContorno
 
 #End Region
 
+    ''' <summary>Values of TipoCalcolo: 0 is the method of the humidity classes.</summary>
+    Public Enum TipoCalcoloGlaser
+        DLgs_192_2005 = 0
+    End Enum
+    ''' <summary>Values of ClasseEdificio, the humidity class of the building.</summary>
+    Public Enum ClasseEdificioGlaser
+        edificio_residenziale_o_simile = 2
+    End Enum
+
 #Region "Proprietà"
     Public Property idStruttura As Integer
     Public Property Nome As String

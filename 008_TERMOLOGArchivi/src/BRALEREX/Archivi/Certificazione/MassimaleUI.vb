@@ -22,8 +22,8 @@ Public Class MassimaleUI
     End Property
     Public ReadOnly Property Residenziale As Boolean
         Get
-            ' Only classes E_1 and E_1_2 count as residential.
-            Return Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1 OrElse Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_2
+            ' Only classes E_1_1 and E_1_2 count as residential.
+            Return Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1 OrElse Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_2
         End Get
     End Property
     Public Property NrUI As Integer

@@ -19,7 +19,7 @@ Partial Public Module helperValutazioneMassimali
 
         Dim superficieEdificioSuperBonus As Double = ClGlobal.edificio.Superficie_2013Superbonus
 
-        Dim ripartizioneSI() As Dictionary(Of String, Single) = dammiRipartizioneSI(True, ClGlobal.edificio.UnitàImmobiliariSuperbonus, collezionezone)
+        Dim ripartizioneSI As Dictionary(Of String, Single) = dammiRipartizioneSI(ClGlobal.edificio.UnitàImmobiliariSuperbonus, collezionezone)
 
         Dim ripartizioneFotovoltaico As Dictionary(Of String, Single) = dammiRipartizioneFotovoltaico(ClGlobal.edificio.UnitàImmobiliariSuperbonus)
 

@@ -454,7 +454,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
 
         'sarà ridotto rispetto a 100% del m2
-        If Finestre_Associazioni(Z).Sopra = False Or Finestre_Associazioni(Z).Tipo = E_ASSOCIAZIONE.TIPO.VUOTO Then Continue For
+        If Finestre_Associazioni(Z).Sopra = False Or Finestre_Associazioni(Z).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.VUOTO Then Continue For
 
 
         'debite dimensioni con m2  senza X
@@ -481,7 +481,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       For Z As Integer = 0 To Finestre_Associazioni.Count - 1
 
         'sarà ridotto rispetto a 100% del m2
-        If Finestre_Associazioni(Z).Sopra = True Or Finestre_Associazioni(Z).Tipo = E_ASSOCIAZIONE.TIPO.VUOTO Then Continue For
+        If Finestre_Associazioni(Z).Sopra = True Or Finestre_Associazioni(Z).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.VUOTO Then Continue For
 
         'debite dimensioni con m2   X
         st3 = Finestre_Associazioni(Z).Lunghezza * m2 * 100

@@ -24,6 +24,12 @@ Public Class ServiceLogical
         Return CType(results(0), Boolean)
     End Function
 
+    <SoapDocumentMethod(NS & "Get_ID_Utente", RequestNamespace:=NS, ResponseNamespace:=NS, Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
+    Public Function Get_ID_Utente(ByVal email As String, ByVal password As String) As Integer
+        Dim results() As Object = Me.Invoke("Get_ID_Utente", New Object() {email, password})
+        Return CType(results(0), Integer)
+    End Function
+
     <SoapDocumentMethod(NS & "AggiungiRichiama", RequestNamespace:=NS, ResponseNamespace:=NS, Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
     Public Sub AggiungiRichiama(ByVal email As String, ByVal telefono As String, ByVal tipo As String, ByVal codiceCliente As String, ByVal programma As String, ByRef fingerprint As String)
         Dim results() As Object = Me.Invoke("AggiungiRichiama", New Object() {email, telefono, tipo, codiceCliente, programma, fingerprint})

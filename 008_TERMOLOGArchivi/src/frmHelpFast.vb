@@ -1,0 +1,44 @@
+''' <summary>
+''' Short help shown beside the mouse while a command waits for clicks. The text comes in HTML
+''' (line breaks and bold); a file name adds a link to that guide in the help folder.
+''' </summary>
+Public Class frmHelpFast
+    Inherits Form
+
+    Public Enum E_HELP
+        SCHEDULE
+    End Enum
+
+    Private Shared istanza As frmHelpFast
+    Private lblTesto As New Label With {.Dock = DockStyle.Fill, .AutoSize = False}
+    Private WithEvents lnkGuida As New LinkLabel With {.Dock = DockStyle.Bottom, .Text = "Apri la guida"}
+    Private pFile As String
+
+    Public Sub New()
+        FormBorderStyle = FormBorderStyle.SizableToolWindow
+        TopMost = True
+        ShowInTaskbar = False
+        StartPosition = FormStartPosition.Manual
+        Size = New Size(320, 160)
+        Controls.Add(lblTesto)
+        Controls.Add(lnkGuida)
+    End Sub
+
+    Public Property Argomento As E_HELP
+
+    Public Shared Sub GetHelp(ByVal html As String, ByVal argomento As E_HELP, ByVal file As String)
+        If istanza Is Nothing OrElse istanza.IsDisposed Then istanza = New frmHelpFast
+        istanza.Argomento = argomento
+        istanza.Text = argomento.ToString.Replace("_", " ")
+        istanza.lblTesto.Text = System.Text.RegularExpressions.Regex.Replace(html.Replace("<br/>", vbCrLf), "<[^>]+>", "")
+        istanza.pFile = file
+        istanza.lnkGuida.Visible = Not String.IsNullOrEmpty(file)
+        istanza.Location = Cursor.Position + New Size(16, 16)
+        istanza.Show()
+    End Sub
+
+    Private Sub lnkGuida_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkGuida.LinkClicked
+        Process.Start(IO.Path.Combine(Strumenti.Programma.Folder_Help, pFile))
+    End Sub
+
+End Class
