@@ -16,12 +16,12 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.BRALEREX.CanneFumarie.frmMAIN
+            Me.MainForm = Global.TERMOLOG.CanneFumarie.frmMAIN
         End Sub
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.BRALEREX.CanneFumarie.frmSplash
+            Me.SplashScreen = Global.TERMOLOG.CanneFumarie.frmSplash
         End Sub
     End Class
 End Namespace

@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' This fills the flue section of the report from a Word template. The data comes from the first
 ''' generator of Globale.ilProgettoCanna, and the document is saved into the temporary folder for

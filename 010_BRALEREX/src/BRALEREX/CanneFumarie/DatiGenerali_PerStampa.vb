@@ -1,8 +1,8 @@
 Imports TXTextControl
-Imports BRALEREX.Archivi.Globale
-Imports BRALEREX.Archivi.CanneFumarie
+Imports TERMOLOG.Archivi.Globale
+Imports TERMOLOG.Archivi.CanneFumarie
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 
 
 

@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 
     ''' <summary>
     ''' One row of the material table. Entries are built only by clMaterialiProspettoB5B6, which

@@ -1,10 +1,10 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.ArchiviUI
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.ArchiviUI
+Imports TERMOLOG.Strumenti
 Imports TXTextControl
-Imports BRALEREX.ArchiviUI.CtrDatiGeneraliConObj
+Imports TERMOLOG.ArchiviUI.CtrDatiGeneraliConObj
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' Fills the flue report template from a list of calculation results addressed by fixed position.
 ''' Items 0 to 11 are read, so the list must hold at least twelve. The data tables put items 0, 4,

@@ -1,8 +1,8 @@
 Imports System.IO
-Imports BRALEREX.StampaGenerica
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.StampaGenerica
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
     ''' <summary>
     ''' This class fills the coaxial chimney report template from _risultati, reading each case by a
     ''' fixed index, and writes the document into the temporary folder. Entries 0 to 7 feed the
@@ -33,7 +33,7 @@ Namespace BRALEREX.CanneFumarie
         ''' constructor stores it once in _nomeTemplate, which is the value Stampa uses.
         ''' </summary>
         Function nomeTemplate() As String
-            Return Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "CAMINI_RelazioneNeg4.docx")
+            Return Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "CAMINI_RelazioneNeg4.docx")
         End Function
 
         Sub New(ByVal cartellaTEMP As String, ByVal risultati As List(Of cl_calcola_risultati), ByVal datigenerali As ctrDatiGenerali, Optional capitolo As String = "")

@@ -1,10 +1,10 @@
 Imports System.IO
-Imports BRALEREX.Archivi
-Imports BRALEREX.ArchiviUI
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.ArchiviUI
+Imports TERMOLOG.Strumenti
 Imports TXTextControl
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 
 
 ''' <summary>
@@ -39,7 +39,7 @@ Public Class RelazioneCamino_PerStampa
     ''' call.
     ''' </summary>
     Function nomeTemplate() As String
-        Return Path.Combine(Bralerex.Strumenti.Programma.Folder_Templates(), "CAMINI_Relazione.docx")
+        Return Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "CAMINI_Relazione.docx")
     End Function
 
     ''' <summary>

@@ -2,11 +2,11 @@ Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports System.IO
-Imports BRALEREX.Strumenti.GestoreTxtControl
-Imports BRALEREX.ArchiviUI
+Imports TERMOLOG.Strumenti.GestoreTxtControl
+Imports TERMOLOG.ArchiviUI
 Imports System.Web.Util
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Module StampaGenerica
 
     Public Sub ScriviCella_TabelleVariabili(ByVal txText As TXTextControl.TextControl, ByVal tabella As TXTextControl.Table, ByVal x As Integer, ByVal y As Integer, ByVal valore As String)
@@ -74,7 +74,7 @@ Module StampaGenerica
     End Sub
 
     Public Sub SalvaDOC(ByVal txText As TXTextControl.TextControl, ByVal NomeFileFinale As String)
-        BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, NomeFileFinale)
+        TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, NomeFileFinale)
 
     End Sub
 

@@ -1,9 +1,9 @@
 Imports RensaTra.SearchAndEdit
-Imports BRALEREX.Archivi.ArchivioGenerale
-Imports BRALEREX.CanneFumarie
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.ArchivioGenerale
+Imports TERMOLOG.CanneFumarie
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class UcRicercaCanale
     Inherits SearchControlList
     Dim nomeDb As String

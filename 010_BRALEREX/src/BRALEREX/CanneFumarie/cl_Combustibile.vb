@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' These are public fields, not properties. Numeric values stay 0 and nome stays Nothing until
 ''' assigned.

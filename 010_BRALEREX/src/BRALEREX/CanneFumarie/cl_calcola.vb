@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' One instance holds the inputs as properties. Every function writes its intermediates into
 ''' risultati, and some temporarily change instance state, so one instance serves one calculation at

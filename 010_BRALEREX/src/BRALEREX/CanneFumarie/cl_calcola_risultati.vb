@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' Results of one calculation. Every value is a Double that starts at 0, so a value the calculation
 ''' never set reads as 0 and looks the same as a computed zero.

@@ -1,10 +1,10 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Strumenti
 Imports TXTextControl
-Imports BRALEREX.Archivi.Globale
+Imports TERMOLOG.Archivi.Globale
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class copertina_PerStampa
     Private p_Capitolo As String
     Private p_cartellaTEMP As String

@@ -1,11 +1,11 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.CanneFumarie
-Imports BRALEREX.ArchiviUI
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.CanneFumarie
+Imports TERMOLOG.ArchiviUI
 Imports DevComponents.AdvTree
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports System.ComponentModel
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrAlbero
     ''' <summary>
     ''' This is the markup line break used inside node texts, which are built as markup.
@@ -416,7 +416,7 @@ Public Class ctrAlbero
         AdvTree1.EndUpdate()
     End Sub
 
-    Private Function Add_Canale(ByVal nFumo As DevComponents.AdvTree.Node, ByVal Canale As BRALEREX.Archivi.CanneFumarie.Canale, Optional ByVal RispettaSelezione As Boolean = False, Optional ByVal Aria As Boolean = False) As DevComponents.AdvTree.Node
+    Private Function Add_Canale(ByVal nFumo As DevComponents.AdvTree.Node, ByVal Canale As TERMOLOG.Archivi.CanneFumarie.Canale, Optional ByVal RispettaSelezione As Boolean = False, Optional ByVal Aria As Boolean = False) As DevComponents.AdvTree.Node
         On Error Resume Next
         Dim nCanale As New Node
         nCanale.Text = String.Format("{0}{1}", getTesto(Canale.Nome, "12"), cbr)
@@ -455,7 +455,7 @@ Public Class ctrAlbero
         Return nCanale
     End Function
 
-    Private Function Add_Camino(ByVal nFumo As DevComponents.AdvTree.Node, ByVal Camino As BRALEREX.Archivi.CanneFumarie.Camino, Optional ByVal RispettaSelezione As Boolean = False, Optional ByVal Aria As Boolean = False) As DevComponents.AdvTree.Node
+    Private Function Add_Camino(ByVal nFumo As DevComponents.AdvTree.Node, ByVal Camino As TERMOLOG.Archivi.CanneFumarie.Camino, Optional ByVal RispettaSelezione As Boolean = False, Optional ByVal Aria As Boolean = False) As DevComponents.AdvTree.Node
         On Error Resume Next
 
         Dim nCamino As New Node
@@ -488,7 +488,7 @@ Public Class ctrAlbero
         Return nCamino
     End Function
 
-    Private Function Add_Comignolo(ByVal nFumo As DevComponents.AdvTree.Node, ByVal Comignolo As BRALEREX.Archivi.CanneFumarie.Camino, Optional ByVal RispettaSelezione As Boolean = False) As DevComponents.AdvTree.Node
+    Private Function Add_Comignolo(ByVal nFumo As DevComponents.AdvTree.Node, ByVal Comignolo As TERMOLOG.Archivi.CanneFumarie.Camino, Optional ByVal RispettaSelezione As Boolean = False) As DevComponents.AdvTree.Node
         On Error Resume Next
         Dim nCom As New Node
         ' The pot name is not wrapped in getTesto, so it keeps the default font size.
@@ -518,7 +518,7 @@ Public Class ctrAlbero
         Return nCom
     End Function
 
-    Private Function Add_Generatore(ByVal nGeneratori As DevComponents.AdvTree.Node, ByVal Generatore As BRALEREX.Archivi.CanneFumarie.GeneratoreCanne, Optional ByVal RispettaSelezione As Boolean = False) As DevComponents.AdvTree.Node
+    Private Function Add_Generatore(ByVal nGeneratori As DevComponents.AdvTree.Node, ByVal Generatore As TERMOLOG.Archivi.CanneFumarie.GeneratoreCanne, Optional ByVal RispettaSelezione As Boolean = False) As DevComponents.AdvTree.Node
         On Error Resume Next
         Dim nGen As New Node
         ' The name is trimmed, and the 12-size tag also encloses the trailing line break.

@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi.CanneFumarie
+Imports TERMOLOG.Archivi.CanneFumarie
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrCanale
     ''' <summary>
     ''' Set to True by New_Load and cleared at the end of Mostra.
@@ -13,7 +13,7 @@ Public Class ctrCanale
     ''' <summary>
     ''' Must be assigned before New_Load or Registra, because both read it throughout.
     ''' </summary>
-    Public Property Canale() As BRALEREX.Archivi.CanneFumarie.Canale
+    Public Property Canale() As TERMOLOG.Archivi.CanneFumarie.Canale
 
 
     Public Property Modificato As Boolean

@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrDatiGenerali
     Inherits System.Windows.Forms.UserControl
@@ -34,8 +34,8 @@ Partial Class ctrDatiGenerali
         Me.cmbTipoGeneratore = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.cmbTipoDiCalcolo = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.cmbTipoCamino = New DevComponents.DotNetBar.Controls.ComboBoxEx()
-        Me.LookupAnagrafica1 = New BRALEREX.Archivi.Lookup.ComboAnagrafica()
-        Me.txtComune = New BRALEREX.Archivi.Lookup.LookupComune()
+        Me.LookupAnagrafica1 = New TERMOLOG.Archivi.Lookup.ComboAnagrafica()
+        Me.txtComune = New TERMOLOG.Archivi.Lookup.LookupComune()
         Me.StyleManagerAmbient1 = New DevComponents.DotNetBar.StyleManagerAmbient(Me.components)
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
@@ -48,7 +48,7 @@ Partial Class ctrDatiGenerali
         Me.Label7 = New System.Windows.Forms.Label()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.CtrImage1 = New BRALEREX.Archivi.ctrImage()
+        Me.CtrImage1 = New TERMOLOG.Archivi.ctrImage()
         Me.PanelDescrizione.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
@@ -274,20 +274,20 @@ Partial Class ctrDatiGenerali
     Private WithEvents Highlighter1 As DevComponents.DotNetBar.Validator.Highlighter
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents StyleManagerAmbient1 As DevComponents.DotNetBar.StyleManagerAmbient
-    Friend WithEvents CtrImage1 As BRALEREX.Archivi.ctrImage
+    Friend WithEvents CtrImage1 As TERMOLOG.Archivi.ctrImage
     Friend WithEvents txtEdificio As System.Windows.Forms.TextBox
     Friend WithEvents txtIndirizzo_civico As System.Windows.Forms.TextBox
     Friend WithEvents txtIndirizzo As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents txtComune As BRALEREX.Archivi.Lookup.LookupComune
+    Friend WithEvents txtComune As TERMOLOG.Archivi.Lookup.LookupComune
     Friend WithEvents PanelDescrizione As System.Windows.Forms.Panel
     Public WithEvents textControl1 As TXTextControl.TextControl
     Private WithEvents buttonBar1 As TXTextControl.ButtonBar
     Friend WithEvents cmbTipoDiProgetto As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents LookupAnagrafica1 As BRALEREX.Archivi.Lookup.ComboAnagrafica
+    Friend WithEvents LookupAnagrafica1 As TERMOLOG.Archivi.Lookup.ComboAnagrafica
     Friend WithEvents cmbTipoGeneratore As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents cmbTipoDiCalcolo As DevComponents.DotNetBar.Controls.ComboBoxEx

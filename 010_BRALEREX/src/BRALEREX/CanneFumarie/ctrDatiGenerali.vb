@@ -1,12 +1,12 @@
 Imports TXTextControl
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.CanneFumarie
-Imports BRALEREX.Archivi.CanneFumarie.GeneratoreCanne
-Imports BRALEREX.Archivi.CanneFumarie.ProgettoCannaFumaria
-Imports BRALEREX.Archivi.Globale
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.CanneFumarie
+Imports TERMOLOG.Archivi.CanneFumarie.GeneratoreCanne
+Imports TERMOLOG.Archivi.CanneFumarie.ProgettoCannaFumaria
+Imports TERMOLOG.Archivi.Globale
 Imports System.Runtime.InteropServices
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 
 ''' <summary>
 ''' Ctr per la gestione dei dati generali

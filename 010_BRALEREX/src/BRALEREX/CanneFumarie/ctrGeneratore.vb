@@ -1,8 +1,8 @@
 Imports System.Runtime.InteropServices
-Imports BRALEREX.Archivi.CanneFumarie.GeneratoreCanne
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.CanneFumarie.GeneratoreCanne
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrGeneratore
 
 #Region "DICHIARAZIONE VARIABILI"

@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrMaterialiProspettoB5
     Public Event DoubleClickMateriale()
 
@@ -37,7 +37,7 @@ Public Class ctrMaterialiProspettoB5
     Private Sub initForm()
         On Error Resume Next
 
-        Call BRALEREX.Archivi.helper.advTree_SistemaColori14(AdvTree1, False, False, 5)
+        Call TERMOLOG.Archivi.helper.advTree_SistemaColori14(AdvTree1, False, False, 5)
         btnArc_Edit.Visible = False
         btnArc_Elimina.Visible = False
         btnArc_New.Visible = False

@@ -1,11 +1,11 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 
 Public Class ctrPerditeCarico
 
     ''' <summary>
     ''' Must be assigned before Mostra or Registra is called.
     ''' </summary>
-    Property ElencoPerdite As List(Of BRALEREX.Archivi.CanneFumarie.Accidentalita)
+    Property ElencoPerdite As List(Of TERMOLOG.Archivi.CanneFumarie.Accidentalita)
     Public Property Modificato As Boolean
     Public Property Z As Double
 

@@ -1,8 +1,8 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Drawing
 Imports Syncfusion.Windows.Forms.Grid
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' Results panel for the general parameters. It has four data rows, one value column per condition
 ''' A to D, and fixed symbol and unit columns.

@@ -1,7 +1,7 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Drawing
 Imports Syncfusion.Windows.Forms.Grid
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' Results panel for the general pressures. It has three rows, with conditions A to D in columns 3
 ''' to 6.

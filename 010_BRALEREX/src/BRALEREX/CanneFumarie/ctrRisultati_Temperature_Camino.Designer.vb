@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrRisultati_Temperature_Camino
     Inherits System.Windows.Forms.UserControl
@@ -24,7 +24,7 @@ Partial Class ctrRisultati_Temperature_Camino
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.gridMateriali = New Syncfusion.Windows.Forms.Grid.GridControl()
-        Me.CtrTitolo1 = New BRALEREX.CanneFumarie.ctrTitolo()
+        Me.CtrTitolo1 = New TERMOLOG.CanneFumarie.ctrTitolo()
         CType(Me.gridMateriali, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -80,7 +80,7 @@ Partial Class ctrRisultati_Temperature_Camino
 
     End Sub
     Friend WithEvents gridMateriali As Syncfusion.Windows.Forms.Grid.GridControl
-    Friend WithEvents CtrTitolo1 As BRALEREX.CanneFumarie.ctrTitolo
+    Friend WithEvents CtrTitolo1 As TERMOLOG.CanneFumarie.ctrTitolo
 
 End Class
 End Namespace

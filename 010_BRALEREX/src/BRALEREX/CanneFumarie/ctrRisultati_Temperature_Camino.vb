@@ -1,6 +1,6 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Windows.Forms.Grid
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrRisultati_Temperature_Camino
 
     Private Sub initForm()

@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrRisultati_Temperature_Canale
     Inherits System.Windows.Forms.UserControl
@@ -24,7 +24,7 @@ Partial Class ctrRisultati_Temperature_Canale
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.gridMateriali = New Syncfusion.Windows.Forms.Grid.GridControl()
-        Me.CtrTitolo1 = New BRALEREX.CanneFumarie.ctrTitolo()
+        Me.CtrTitolo1 = New TERMOLOG.CanneFumarie.ctrTitolo()
         CType(Me.gridMateriali, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '

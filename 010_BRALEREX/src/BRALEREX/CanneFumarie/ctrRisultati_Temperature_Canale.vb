@@ -1,12 +1,12 @@
 Imports System.Drawing
-Imports BRALEREX.Strumenti.Programma
+Imports TERMOLOG.Strumenti.Programma
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrRisultati_Temperature_Canale
     ''' <summary>
     ''' This must be assigned before New_Load is called. Only indices 0, 2, 4 and 6 are read.
     ''' </summary>
-    Public risultati As List(Of BRALEREX.CanneFumarie.cl_calcola_risultati)
+    Public risultati As List(Of TERMOLOG.CanneFumarie.cl_calcola_risultati)
 
     Private Sub initForm()
         On Error Resume Next

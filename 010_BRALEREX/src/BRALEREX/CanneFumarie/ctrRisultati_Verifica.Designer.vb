@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrRisultati_Verifica
     Inherits System.Windows.Forms.UserControl
@@ -28,7 +28,7 @@ Partial Class ctrRisultati_Verifica
         Dim GridBaseStyle3 As Syncfusion.Windows.Forms.Grid.GridBaseStyle = New Syncfusion.Windows.Forms.Grid.GridBaseStyle()
         Dim GridBaseStyle4 As Syncfusion.Windows.Forms.Grid.GridBaseStyle = New Syncfusion.Windows.Forms.Grid.GridBaseStyle()
         Me.gridMateriali = New Syncfusion.Windows.Forms.Grid.GridControl()
-        Me.CtrTitolo1 = New BRALEREX.CanneFumarie.ctrTitolo()
+        Me.CtrTitolo1 = New TERMOLOG.CanneFumarie.ctrTitolo()
         CType(Me.gridMateriali, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -103,7 +103,7 @@ Partial Class ctrRisultati_Verifica
 
     End Sub
     Friend WithEvents gridMateriali As Syncfusion.Windows.Forms.Grid.GridControl
-    Friend WithEvents CtrTitolo1 As BRALEREX.CanneFumarie.ctrTitolo
+    Friend WithEvents CtrTitolo1 As TERMOLOG.CanneFumarie.ctrTitolo
 
 End Class
 End Namespace

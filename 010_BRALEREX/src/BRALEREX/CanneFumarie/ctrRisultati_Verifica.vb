@@ -1,11 +1,11 @@
 Imports System.Windows.Forms
-Imports BRALEREX.Archivi.Database
-Imports BRALEREX.Strumenti.Programma
+Imports TERMOLOG.Archivi.Database
+Imports TERMOLOG.Strumenti.Programma
 Imports Servizi.manageJSON
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Newtonsoft
 Imports System.Web
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 ''' <summary>
 ''' Shows the pass/fail table for conditions A to D. initForm writes the fixed labels and units, and
 ''' New_Load writes the values and verdicts from risultati.
@@ -31,7 +31,7 @@ Public Class ctrRisultati_Verifica
         '                   GRIGLIA
         '_________________________________________________________________________
         Griglia.initGriglia(Me.gridMateriali, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
-        Me.gridMateriali.Font() = BRALEREX.Strumenti.Programma.fontNuovo12
+        Me.gridMateriali.Font() = TERMOLOG.Strumenti.Programma.fontNuovo12
         Me.gridMateriali.DefaultRowHeight = 26
         Me.gridMateriali.VScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
         Me.Padding = New Padding(0, 0, 0, 20)

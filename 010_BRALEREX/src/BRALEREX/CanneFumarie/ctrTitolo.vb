@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctrTitolo
     ''' <summary>
     ''' Kept only in the label text, so setting it changes the heading at once.

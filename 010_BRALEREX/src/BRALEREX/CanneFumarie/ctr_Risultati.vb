@@ -1,13 +1,13 @@
-Imports BRALEREX.DB
+Imports TERMOLOG.DB
 Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Windows.Forms.Tools
 Imports LG = BRALEREX_WP.CERVICE
-Imports TL = BRALEREX.SERVICE
+Imports TL = TERMOLOG.SERVICE
 Imports BRALEREX_WP.WPDOCS_VERIFICHE_CANNEFUMARIE
-Imports BRALEREX.DBUtility.DBUtility
+Imports TERMOLOG.DBUtility.DBUtility
 
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public Class ctr_Risultati
     Public Sub esporta()
         ' An error in any step doesn't stop the export; execution resumes with the next statement.

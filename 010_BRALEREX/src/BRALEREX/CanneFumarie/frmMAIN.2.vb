@@ -1,10 +1,10 @@
 Imports TXTextControl
 Imports TXTextControl.DocumentServer
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi.Globale
+Imports TERMOLOG.Archivi.Globale
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 
 Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
@@ -30,7 +30,6 @@ Partial Public Class frmMAIN
 
 #Region "Calcola e analizza"
 
-    Private WithEvents btnCalcolo_Esporta As DevComponents.DotNetBar.ButtonItem
 #End Region
     ''' <summary>
     ''' Members take implicit values 0 and 1; reordering them changes those numbers wherever the
@@ -45,14 +44,7 @@ Partial Public Class frmMAIN
 #End Region
 
 #Region "Stampe/relazioni"
-    Private WithEvents RibbonBarStampa_Relazioni As DevComponents.DotNetBar.RibbonBar
-    Private WithEvents btnStampa_RelazioneTecnica As DevComponents.DotNetBar.ButtonItem
 #End Region
-    Private WithEvents btnArchivio_Canali As DevComponents.DotNetBar.ButtonItem
-    Private WithEvents btnSuperTab_VideoCORSO As DevComponents.DotNetBar.ButtonItem
-    Private WithEvents btnSuperTab_Note As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents LabelItem3 As DevComponents.DotNetBar.LabelItem
-    Private WithEvents btnSuperTab_Licenza As DevComponents.DotNetBar.ButtonItem
 #End Region
 
 

@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Partial Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 

@@ -1,40 +1,16 @@
-Imports BRALEREX.Strumenti.Abilitazione
-Imports BRALEREX.Archivi.Globale
-Imports BRALEREX.Strumenti.Stringhe
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Impostazioni
-Imports BRALEREX.Strumenti.Programma
-Imports BRALEREX.Strumenti.Unita_di_misura
+Imports TERMOLOG.Strumenti.Abilitazione
+Imports TERMOLOG.Archivi.Globale
+Imports TERMOLOG.Strumenti.Stringhe
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Impostazioni
+Imports TERMOLOG.Strumenti.Programma
+Imports TERMOLOG.Strumenti.Unita_di_misura
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private lasttab As DevComponents.DotNetBar.RibbonTabItem
-    Private risultati As List(Of cl_calcola_risultati)
-    Private pVersioneDEMO As Boolean
-    Private pnomefilehelpfast As String
-    Private pProvaSb As Boolean
-    Private Const cTxtAttenzione As String = "Attenzione"
-    Private forzaAggiornamento As Boolean
-    Private pModo As E_MODO
-    Private pTabSelezionata As DevComponents.DotNetBar.RibbonTabItem
-
-    Private WithEvents CtrStampa1 As ctrStampa
-    Private WithEvents ctrRisultati1 As ctr_Risultati
-
-    Friend WithEvents SplitContainerMain As System.Windows.Forms.SplitContainer
-    Friend WithEvents PanelDatiGenerali As System.Windows.Forms.Panel
-    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents lblStatus As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents ProgressBar As System.Windows.Forms.ToolStripProgressBar
-    Private WithEvents ApplicationButton1 As DevComponents.DotNetBar.ApplicationButton
-    Private WithEvents TABDatiGenerali As DevComponents.DotNetBar.RibbonTabItem
-    Private WithEvents btnRecenti_Aggiorna As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents CtrAlbero1 As BRALEREX.CanneFumarie.ctrAlbero
-    Friend WithEvents PanelStampa As System.Windows.Forms.Panel
-    Friend WithEvents TABStampa As DevComponents.DotNetBar.RibbonTabItem
 
     ''' <summary>
     ''' Saves by zipping the whole temporary folder into the project file, keeping two earlier
@@ -211,7 +187,7 @@ Partial Public Class frmMAIN
         End If
         ' Without the wizard, or with SaltaWizard, an empty project opens straight away with no
         ' file name.
-        If BRALEREX.Strumenti.Programma.Get_WizardCanneFumarie And SaltaWizard = False Then
+        If TERMOLOG.Strumenti.Programma.Get_WizardCanneFumarie And SaltaWizard = False Then
             ilProgettoCanna = New Archivi.CanneFumarie.ProgettoCannaFumaria
             Dim frmamm As New frmWizard
             frmamm.Owner = Me

@@ -1,6 +1,6 @@
 Imports RensaTra
-Imports BRALEREX.Archivi.Vettori
-Namespace BRALEREX.CanneFumarie
+Imports TERMOLOG.Archivi.Vettori
+Namespace TERMOLOG.CanneFumarie
 Public Class frmOpzioni
   Inherits LogicalForm
 

@@ -1,4 +1,4 @@
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPerdite
     Inherits RensaTra.LogicalForm
@@ -27,7 +27,7 @@ Partial Class frmPerdite
     Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
     Me.OK_Button = New System.Windows.Forms.Button()
     Me.Cancel_Button = New System.Windows.Forms.Button()
-    Me.CtrPerditeCarico1 = New BRALEREX.CanneFumarie.ctrPerditeCarico()
+    Me.CtrPerditeCarico1 = New TERMOLOG.CanneFumarie.ctrPerditeCarico()
     Me.TableLayoutPanel1.SuspendLayout()
     Me.SuspendLayout()
     '
@@ -78,6 +78,6 @@ Partial Class frmPerdite
   Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
   Friend WithEvents OK_Button As System.Windows.Forms.Button
   Friend WithEvents Cancel_Button As System.Windows.Forms.Button
-  Friend WithEvents CtrPerditeCarico1 As BRALEREX.CanneFumarie.ctrPerditeCarico
+  Friend WithEvents CtrPerditeCarico1 As TERMOLOG.CanneFumarie.ctrPerditeCarico
 End Class
 End Namespace

@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.CanneFumarie
+Namespace TERMOLOG.CanneFumarie
 Public NotInheritable Class frmSplash
 
     Public Sub New()

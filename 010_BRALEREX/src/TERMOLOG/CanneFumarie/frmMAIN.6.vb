@@ -7,10 +7,8 @@ Namespace TERMOLOG.CanneFumarie
 Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
     Private Const cTxtAttenzione As String = "Attenzione"
 
-    Public Property FolderTemp As String
 
     Private WithEvents RibbonBarCalcolo_Last As DevComponents.DotNetBar.RibbonBar
 

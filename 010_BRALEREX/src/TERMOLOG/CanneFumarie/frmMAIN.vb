@@ -60,12 +60,6 @@ Partial Public Class frmMAIN
 
     Dim pCreaSelfService As Boolean
 
-    ''' <summary>
-    ''' Nothing until assigned. Adding a key that already exists throws ArgumentException, and
-    ''' reading a missing key through the indexer throws KeyNotFoundException, so check with
-    ''' ContainsKey or TryGetValue.
-    ''' </summary>
-    Property DizioPulsanti As Dictionary(Of String, ButtonItem)
 
     ''' <summary>
     ''' A Windows Forms Timer raises Tick on the UI thread. Handlers may update controls directly,
@@ -104,12 +98,6 @@ Partial Public Class frmMAIN
     ''' </summary>
     Dim pInterrompiAutosaveTemporaneamente As Boolean
     Dim pAutosave As Boolean
-    ''' <summary>
-    ''' Minutes until the next autosave. A Windows Forms Timer interval is an Integer in
-    ''' milliseconds greater than zero, so converting this value needs at least 1 and at most 35791
-    ''' minutes: 35791 × 60000 = 2147460000 still fits, while 35792 overflows Int32.
-    ''' </summary>
-    Property pMinutiPerAutoSave As Integer
     Dim pMinutiPerTicketRapidi As Integer
 
     'Required by the Windows Form Designer
