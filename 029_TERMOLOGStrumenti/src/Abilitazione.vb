@@ -242,6 +242,7 @@ Public Class Abilitazione
         PASSAGGIO_APE_FEM_ENEA
         COMPENSI
 
+        CICLOTERMICO
     End Enum
     Public Shared Function E_BUNDLE_ToString(ByVal cosa As Abilitazione.E_BUNDLE) As String
         Dim ris As String = String.Empty

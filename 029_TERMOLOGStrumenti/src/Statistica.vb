@@ -91,6 +91,7 @@ Public Class Statistica
     DiagnosiIntelligente = 62
     GCON_Termotecnica = 63
 
+    Programma_Canne
   End Enum
 
 

@@ -17,6 +17,7 @@ Public Class frmFAQnew
         legge10_calcolo
         legge10_confronta
         legge10_stampa
+        SELF_SERVICE
     End Enum
 
     Private pCosa As E_COSA_ESPONGO

@@ -12,6 +12,7 @@ Public Class frmFilmato
         PONTIFEM
         FOTOVOLTAICO
         SOLARETERMICO
+        VIDEOCORSO
     End Enum
 
     Private pModulo As E_FILMATO

@@ -21,6 +21,8 @@ Namespace Controlli
         Testo
         Stringa
         SoloPositivo
+        None = Nessuno
+        PositivoConVirgola
     End Enum
 
 End Namespace

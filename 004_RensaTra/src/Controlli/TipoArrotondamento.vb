@@ -22,6 +22,7 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
+        arr0_1
     End Enum
 
 End Namespace

@@ -82,6 +82,8 @@ Public Class UcSearchAndEdit
         TASTO_NUOVO
         Apri
         DocCollegati
+        Annulla
+        Conferma
     End Enum
 
     ''' <summary>

@@ -75,6 +75,9 @@ Public Class Accidentalita
         ''' UTENTE has no table entry, so ValoreZ returns 0 for it.
         ''' </summary>
         <Description("Valore utente")> UTENTE = 55
+        ' members the CanneFumarie program (010) names
+        ACCIDENTALITA_NONE = NON_ASSEGNATO
+        ACCIDENTALITA_PERSONALIZZATA
     End Enum
 
     Private pValore As Double

@@ -19,11 +19,25 @@ Namespace CanneFumarie
          <Description("Camino singolo per un generatore: UNI EN 13384-1")> E_CAMINO_SEMPLICE = 0
          <Description("Canna collettiva per più generatore: UNI EN 13384-2")> E_CAMINO_COLLETTIVO
          <Description("Camino singolo per più generatori con collettore: UNI EN 13384-2")> E_CAMINO_CALDAIE_CASCATA
+         ' members the CanneFumarie program (010) names
+         GENERATORE_SINGOLO
+         GENERATORI_CONDIVISO
+         GENERATORI_DISTINTI
+         PROGETTO_GENERICO
       End Enum
 
       Public Enum E_TIPO_CAMINO
          <Description("A flusso non bilanciato")> NONBILANCIATO = 0
          <Description("A flusso bilanciato")> BILANCIATO
+         ' members the CanneFumarie program (010) names
+         A_PAVIMENTO
+         BARE
+         CAMINETTO
+         Canna_a_tubi_paralleli
+         Non_bilanciato = NONBILANCIATO
+         UNIFICATO
+         singolo_incassato
+         singolo_modulare
       End Enum
       Public Property TipoCamino As E_TIPO_CAMINO
       Public Property TipoGeneratore As GeneratoreCanne.E_TIPO
@@ -31,6 +45,12 @@ Namespace CanneFumarie
       Public Enum E_TIPO_CALCOLO
          <Description("Tiraggio naturale (in depressione)")> DEPRESSIONE = 0
          <Description("Funzionamento in pressione")> PRESSIONE
+         ' members the CanneFumarie program (010) names
+         BY_DEPRESSIONE_IN_CAMINO = DEPRESSIONE
+         CALCOLO_10641_1_v2008
+         CALCOLO_17151_1_2021
+         MULTIPLO
+         Termoingegneria
       End Enum
 
       Public Property TipoDiCalcolo As E_TIPO_CALCOLO

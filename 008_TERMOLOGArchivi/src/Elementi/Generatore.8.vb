@@ -39,6 +39,31 @@ Namespace Elementi
             ENERGIA_ELETTRICA
             TELERISCALDAMENTO
             BIOMASSE_LEGNA
+            ' members the CanneFumarie program (010) names
+            BIOMASSA_COMBUSTIBILE
+            CARBONE_ANTRACITE
+            CARBONE_COKE
+            GASOLIO_GAS_LIQUIDO
+            GASOLIO_RISCALD
+            GAS_LIQUIDO
+            GAS_LIQUIDO_FUMI_SECCHI
+            GAS_METANO
+            GAS_METANO_BIOGAS
+            GAS_NATURALE
+            GAS_NATURALE_FUMI_SECCHI
+            KEROSENE
+            KEROSENE_RISCALD
+            LEGNA
+            OLIO_COMBUSTIBILE
+            Olio_Denso_BTZ
+            Olio_Denso_Metano
+            TERMOCOPPIA
+            altro
+            biomassa
+            busta
+            nd
+            olio
+            pellet
         End Enum
         Public Enum E_FIAMMA_PILOTA
             ASSENTE
@@ -47,12 +72,19 @@ Namespace Elementi
         Public Enum E_FLUIDO
             ARIA
             ACQUA
+            ' members the CanneFumarie program (010) names
+            NESSUNO
+            TUTTI
+            UNDEFINE
         End Enum
         Public Enum E_FUNZIONAMENTO
             MONOSTADIO
             MULTISTADIO_MODULANTE
             GRADINI
             INVERTER
+            ' members the CanneFumarie program (010) names
+            FUNZIONAMENTO_AD_INTERMITTENZA
+            ON_OFF
         End Enum
 
         Public Enum E_INSTALLAZIONE_GEN
@@ -102,6 +134,22 @@ Namespace Elementi
             BOILER
             SCALDAACQUAGAS
             ARIACALDA
+            ' members the CanneFumarie program (010) names
+            ALTRO
+            ALTRO_CENTRALE
+            ARIA_A_TIRAGGIO_FORZATO
+            ARIA_A_TIRAGGIO_NATURALE
+            ARIA_A_VENTILAZIONE_ASSISTITA
+            CALDAIA_COMBINATA
+            CALDAIA_RISCALDAMENTO
+            CALDAIA_RISCALDAMENTO_SPECIFICO
+            COGENERAZIONE
+            GENERATORE_ARIA_CALDA
+            INVOLUCRO_STAGNO
+            POMPA_DI_CALORE
+            SCALDA_ACQUA
+            SOLO_ACQUA_CALDA
+            TERMOCOPPIA
         End Enum
         Public Enum E_TIPOLOGIA_GEN
             ''' <summary>

@@ -91,6 +91,7 @@ Public Class FileRecenti
         Pdc
         PdcSmart
         Antincendio
+        TERMOLOG_CAF = Camini
     End Enum
     ''' <summary>
     ''' Tipo del documento
