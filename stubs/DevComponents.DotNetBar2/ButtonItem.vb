@@ -82,5 +82,14 @@ Namespace DevComponents.DotNetBar
             Me.Name = name
             Me.Text = text
         End Sub
+        Public Property KeyTips As String
+        Public Property ItemAlignment As eItemAlignment
+        Public Property NotificationMarkText As String
+        Public Property NotificationMarkColor As System.Drawing.Color
+        Public Property NotificationMarkSize As Integer
+        Public Property NotificationMarkPosition As eNotificationMarkPosition
+        
+        Public Sub ReleaseFocus()
+        End Sub
     End Class
 End Namespace

@@ -9,5 +9,8 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property TitleStyle As New ElementStyle
         Public Property TitleVisible As Boolean = True
         Public Property ResizeItemsToFit As Boolean = True
+        Public Property MinimumSize As System.Drawing.Size
+        Public Property ItemSpacing As Integer
+        Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
     End Class
 End Namespace

@@ -15,5 +15,12 @@ Namespace DevComponents.DotNetBar
         Public Property SymbolColor As System.Drawing.Color
         Public Property SymbolSet As eSymbolSet
         Public Property SymbolSize As Single
+        Public Property ForeColor As System.Drawing.Color
+        Public Property CanCustomize As Boolean
+        Public Property BorderType As eBorderType
+        Public Property BorderSide As eBorderSide
+        Public Property BeginGroup As Boolean
+        Public Property Stretch As Boolean
+        Public Property PaddingBottom As Integer
     End Class
 End Namespace

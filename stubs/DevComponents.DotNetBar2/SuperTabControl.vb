@@ -6,7 +6,7 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28}
 
         Public ReadOnly Property Tabs As New SubItemsCollection()
-        Public ReadOnly Property TabStripColor As New SuperTabColorTable()
+        Public Property TabStripColor As SuperTabColorTable = New SuperTabColorTable()
 
         Public Sub New()
             Controls.Add(strip)
@@ -26,5 +26,16 @@ Namespace DevComponents.DotNetBar
                 strip.Controls.Add(b)
             Next
         End Sub
+        Public ReadOnly Property ControlBox As New SuperTabStripBox
+        Public ReadOnly Property ItemPadding As New ElementStyle
+        Public Property TabVerticalSpacing As Integer
+        Public Property TabHorizontalSpacing As Integer
+        Public Property TabStyle As eSuperTabStyle
+        Public Property TabAlignment As eTabStripAlignment
+        Public Property SelectedTabIndex As Integer
+        Public Property ReorderTabsEnabled As Boolean
+        Public Property ImageAlignment As ImageAlignment
+        Public Property CloseButtonPosition As eTabCloseButtonPosition
+        Public Property AntiAlias As Boolean
     End Class
 End Namespace

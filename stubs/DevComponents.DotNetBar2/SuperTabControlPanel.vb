@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         Inherits System.Windows.Forms.Panel
 
         Public Property TabItem As SuperTabItem
+        Public Property BackgroundImagePosition As eStyleBackgroundImage
     End Class
 End Namespace

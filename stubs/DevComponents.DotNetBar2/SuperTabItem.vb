@@ -7,5 +7,6 @@ Namespace DevComponents.DotNetBar
         Public Property TabFont As System.Drawing.Font
         Public Property SelectedTabFont As System.Drawing.Font
         Public ReadOnly Property TabColor As New SuperTabItemColorTable()
+        Public Property KeyTips As String
     End Class
 End Namespace

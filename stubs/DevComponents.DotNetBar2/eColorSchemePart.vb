@@ -15,5 +15,8 @@ Namespace DevComponents.DotNetBar
         ItemPressedBackground2
         ItemHotBackground
         ItemHotBackground2
+        ItemPressedBorder
+        MenuText
+        ItemCheckedBackground
     End Enum
 End Namespace

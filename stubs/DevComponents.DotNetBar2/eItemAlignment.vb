@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eItemAlignment
         Far
+        Center
     End Enum
 End Namespace

@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        Etch
     End Enum
 End Namespace

@@ -6,5 +6,7 @@ Namespace TXTextControl
         HeaderAndFooter = 3
         FirstPageHeader = 4
         FirstPageFooter = 8
+        Even = 16
+        FirstPage = 32
     End Enum
 End Namespace

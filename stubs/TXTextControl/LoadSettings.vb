@@ -4,5 +4,6 @@ Namespace TXTextControl
         Public Property ApplicationFieldFormat As ApplicationFieldFormat = ApplicationFieldFormat.All
         ''' <summary>The document's page margins after the load (in 1/100 inch, as PageMargins).</summary>
         Public Property PageMargins As PageMargins
+        Public Property LoadImages As Boolean
     End Class
 End Namespace

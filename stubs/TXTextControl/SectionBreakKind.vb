@@ -3,5 +3,6 @@ Namespace TXTextControl
     Public Enum SectionBreakKind
         BeginAtNewPage = 1
         BeginAtNewLine = 2
+        NextPage = BeginAtNewPage
     End Enum
 End Namespace

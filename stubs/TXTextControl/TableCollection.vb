@@ -48,5 +48,6 @@ Namespace TXTextControl
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return owner.TableList.GetEnumerator()
         End Function
+        Public Property GridLines As Boolean = True
     End Class
 End Namespace

@@ -510,5 +510,6 @@ Namespace TXTextControl
             If _zoom > 0 AndAlso _zoom <> 100 Then MyBase.ZoomFactor = _zoom / 100.0F
         End Sub
 #End Region
+        Public Property TextBackColor As System.Drawing.Color
     End Class
 End Namespace

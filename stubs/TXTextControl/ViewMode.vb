@@ -5,5 +5,6 @@ Namespace TXTextControl
         PageView
         SimpleControl
         FloatingText
+        DraftView
     End Enum
 End Namespace

@@ -222,5 +222,12 @@ Namespace DevComponents.AdvTree
                 RaiseEvent Scroll(Me, New System.Windows.Forms.ScrollEventArgs(System.Windows.Forms.ScrollEventType.ThumbPosition, 0, 0, o))
             End If
         End Sub
+        Public ReadOnly Property VScrollBar As System.Windows.Forms.VScrollBar = New System.Windows.Forms.VScrollBar()
+        
+        Public ReadOnly Property VScrollBarVisible As Boolean
+            Get
+                Return ClientSize.Height < Nodes.Cast(Of System.Windows.Forms.TreeNode).Sum(Function(n) n.Bounds.Height)
+            End Get
+        End Property
     End Class
 End Namespace

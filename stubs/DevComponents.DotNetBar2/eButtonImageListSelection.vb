@@ -1,0 +1,6 @@
+' Stand-in for DevComponents.DotNetBar.eButtonImageListSelection: the image list a button takes its image from.
+Namespace DevComponents.DotNetBar
+    Public Enum eButtonImageListSelection
+        NotSet
+    End Enum
+End Namespace

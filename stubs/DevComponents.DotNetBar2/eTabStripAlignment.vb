@@ -1,0 +1,7 @@
+' Stand-in for DevComponents.DotNetBar.eTabStripAlignment: the side of a tab strip.
+Namespace DevComponents.DotNetBar
+    Public Enum eTabStripAlignment
+        Top
+        Left
+    End Enum
+End Namespace
