@@ -83,6 +83,10 @@ Public Class frmStatusX
         Return lblStato
     End Function
 
+    Public Function GetButtonAnnulla() As System.Windows.Forms.Button
+        Return btnAnnulla
+    End Function
+
     Public Function GetProgressBar() As Controlli.LogicalProgress
         Return ProgressBar1
     End Function

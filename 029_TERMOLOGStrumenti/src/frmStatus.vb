@@ -26,4 +26,22 @@ Public Class frmStatus
         End Set
     End Property
 
+    ' the names the CanneFumarie program (010) gives the status label, the cancel button and Annullato
+    Public Shadows ReadOnly Property lblStato As RensaTra.Controlli.LogicalLabel
+        Get
+            Return GetLabelStato()
+        End Get
+    End Property
+    
+    Public ReadOnly Property butAnnulla As System.Windows.Forms.Button
+        Get
+            Return GetButtonAnnulla()
+        End Get
+    End Property
+    
+    Public ReadOnly Property Fermati As Boolean
+        Get
+            Return Annullato
+        End Get
+    End Property
 End Class

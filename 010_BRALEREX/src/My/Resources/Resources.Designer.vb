@@ -465,5 +465,167 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+        Friend ReadOnly Property FolderOpen_16x16_72() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("FolderOpen_16x16_72", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Folder_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Folder_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property RefreshArrow_Green_16x16_72() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("RefreshArrow_Green_16x16_72", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property account_bar() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("account_bar", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property anagrafica() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("anagrafica", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property bar_apri_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("bar_apri_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property bar_nuovo_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("bar_nuovo_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property bar_salva_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("bar_salva_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property calcola_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("calcola_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property chiudi_ricerca() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("chiudi_ricerca", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property duplica_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("duplica_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property elimina_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("elimina_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property elimina_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("elimina_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property faq_aiuto() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("faq_aiuto", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generatori_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generatori_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generatori_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generatori_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generica_TV() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generica_TV", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generica_TV_2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generica_TV_2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property modifica_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("modifica_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property nuovo_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("nuovo_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property off_2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("off_2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property opzioni_stampa_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("opzioni_stampa_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property salva() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("salva", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property stampa_() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("stampa_", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property stampa_progetto() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("stampa_progetto", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property top_interfaccia_TRM() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("top_interfaccia_TRM", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property xls_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("xls_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
     End Module
 End Namespace
