@@ -35,7 +35,7 @@ Namespace DevComponents.DotNetBar.Controls
             If e.Index >= 0 Then System.Windows.Forms.TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, System.Windows.Forms.TextFormatFlags.VerticalCenter)
             MyBase.OnDrawItem(e)
         End Sub
-        Public Property MultiColumnDisplayControl As System.Windows.Forms.Control
+        Public Property MultiColumnDisplayControl As AdvTree.AdvTree
         Public Property DropDownColumnsHeaders As String
     End Class
 End Namespace

@@ -27,7 +27,7 @@ Namespace DevComponents.DotNetBar
             Next
         End Sub
         Public ReadOnly Property ControlBox As New SuperTabStripBox
-        Public ReadOnly Property ItemPadding As New ElementStyle
+        Public ReadOnly Property ItemPadding As New SuperTabItemPadding
         Public Property TabVerticalSpacing As Integer
         Public Property TabHorizontalSpacing As Integer
         Public Property TabStyle As eSuperTabStyle

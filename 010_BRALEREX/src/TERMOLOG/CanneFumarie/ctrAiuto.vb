@@ -61,7 +61,7 @@ Namespace TERMOLOG.CanneFumarie
             ' No query when offline or when IsProva is set, so the badge keeps its last value.
             If Programma.ConnessoInternet(False, pw) Then
                 If Not Programma.IsProva Then
-                    Dim CDS As New Archivi.it.logical.www.Service1
+                    Dim CDS As New Strumenti.it.logical.www4.Service1
                     Dim pInd As String = ""
                     Dim pusr As String = ""
                     Dim pdom As String = ""

@@ -104,9 +104,9 @@ Public Class ctrResistenzaCanna
 
     Public Sub init_Grid(ByVal griglia As GridControl)
         On Error Resume Next
-        Call Griglia.initGriglia(griglia, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
-        Call Griglia.PulisciGriglia(griglia)
-        Call Griglia.GrigliaDefaultAlignCenter(griglia)
+        Call Strumenti.Griglia.initGriglia(griglia, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        Call Strumenti.Griglia.PulisciGriglia(griglia)
+        Call Strumenti.Griglia.GrigliaDefaultAlignCenter(griglia)
 
         ' Only the first 21 rows get this border here, so rows added later set their own border in
         ' Mostra and AggiungiMateriale.
@@ -142,7 +142,7 @@ Public Class ctrResistenzaCanna
         griglia.NumberedRowHeaders = True
         griglia.RowCount = 0
 
-        Call Griglia.IntestazioneColonne(grigliaMat)
+        Call Strumenti.Griglia.IntestazioneColonne(grigliaMat)
 
 
     End Sub

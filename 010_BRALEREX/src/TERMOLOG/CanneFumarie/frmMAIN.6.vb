@@ -511,7 +511,7 @@ Partial Public Class frmMAIN
         If Programma.ConnessoInternet(_connesso, IPLocaleCliente) Then
             ' In the trial the service is not queried, and the Tag keeps its earlier value.
             If Programma.IsProva Then Exit Sub
-            Dim myService As New Archivi.it.logical.www.Service1
+            Dim myService As New Strumenti.it.logical.www4.Service1
             Dim AttivaProxy As Boolean
             Dim ProxyServer As String = ""
             Dim ProxyPorta As String = ""
