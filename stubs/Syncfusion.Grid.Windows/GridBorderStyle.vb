@@ -12,5 +12,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Dot
         Custom
         FlatTrack
+        Flat
     End Enum
 End Namespace

@@ -55,5 +55,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 _font = value
             End Set
         End Property
+        Public Property Clickable As Boolean = True
+        Public Property FloodCell As Boolean
     End Class
 End Namespace
