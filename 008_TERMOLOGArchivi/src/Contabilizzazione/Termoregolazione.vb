@@ -110,6 +110,7 @@ Public Class Termoregolazione
 
 	Public Sub WriteXml(writer As XmlWriter)
 		On Error Resume Next
+		writer.WriteStartElement("Termoregolazione")
 		writer.WriteElementString("TipoImpianto", CStr(CInt(TipoImpianto)))
 		writer.WriteElementString("DeltaTAriaAcqua", Str(Me.DeltaTAriaAcqua))
 		writer.WriteElementString("DeltaT_Nuova", Str(Me.DeltaT_Nuova))
