@@ -45,6 +45,14 @@ Public Class ArchiviTests
         Assert.Equal(0.2926, p.U, 3)
     End Sub
 
+    <Fact> Sub Trasmittanza_strati_liminari_per_conduttanza_e_lambda_nulla_esclusa()
+        Dim liminare As New Elementi.Materiale With {.Tipo = 0, .Lambda = 4, .Spessore = 300}
+        Dim vuoto As New Elementi.Materiale With {.Tipo = 2, .Lambda = 0, .Spessore = 100}
+        Dim muro As New Elementi.Materiale With {.Tipo = 2, .Lambda = 0.5, .Spessore = 250}
+        Assert.Equal(1 / (0.25 + 0.5), Elementi.Opaca.CalcolaU({liminare, vuoto, muro}.ToList()), 4)
+        Assert.Equal(0.0F, Elementi.Opaca.CalcolaU(New List(Of Elementi.Materiale)))
+    End Sub
+
     <Fact> Sub Progetto_ed_edificio_salvati_e_ricaricati_dalla_cartella()
         Dim d = Cartella()
         Dim p As New clProgetto(d, True)
