@@ -1,4 +1,3 @@
-Imports System.Data.SqlServerCe
 Imports System.IO
 Imports TERMOLOG.Archivi
 Imports Xunit
@@ -11,21 +10,10 @@ Public Class ArchiviTests
         Return d
     End Function
 
-    ''' <summary>The shipped archive, made from its script as the installation makes it.</summary>
+    ''' <summary>A copy of the shipped archive, which the build makes from its script.</summary>
     Private Shared Function ArchivioGenerale() As String
         Dim db = Path.Combine(Cartella(), "archiviogenerale.sdf")
-        Dim cs = "Data Source=" & db
-        Call New SqlCeEngine(cs).CreateDatabase()
-        Using cn As New SqlCeConnection(cs)
-            cn.Open()
-            For Each istruzione In File.ReadAllText("archiviogenerale.sql").Split({";" & vbLf, ";" & vbCrLf}, StringSplitOptions.None)
-                Dim sql = String.Join(vbLf, istruzione.Split(ChrW(10)).Where(Function(r) Not r.TrimStart().StartsWith("--")))
-                If sql.Trim() = "" Then Continue For
-                Using cmd As New SqlCeCommand(sql, cn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db)
         Return db
     End Function
 
