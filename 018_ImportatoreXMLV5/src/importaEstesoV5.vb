@@ -926,7 +926,7 @@ Public Class importaEstesoV5
                 nuovaZona.regolazione.caratteristiche = .regolazione.caratteristiche
 
                 nuovoArrayLocali = New List(Of locale)
-                For Each loc In localiSalvati
+                For Each loc As KeyValuePair(Of String, locale) In localiSalvati
                     ' Rooms are matched to this zone in one of two ways, and the choice depends
                     ' only on the zone, not on the room. If no room points to this zone id through
                     ' its sub-building, the zone takes every room whose id contains the zone
@@ -967,7 +967,7 @@ Public Class importaEstesoV5
                 nuovaZona.regolazione.tipoRegolazione = .regolazione.tipoRegolazione
                 nuovaZona.regolazione.caratteristiche = .regolazione.caratteristiche
                 nuovoArrayLocali = New List(Of locale)
-                For Each loc In localiSalvati
+                For Each loc As KeyValuePair(Of String, locale) In localiSalvati
                     ' Same two-way room matching as for heating zones. A cooling zone never gets
                     ' here with an id already used by a heating zone, because of the duplicate
                     ' check above.
