@@ -107,7 +107,7 @@ Partial Public Class cl_creaIFC
 
             ' The overall class is written as the description text of the enum, not its
             ' numeric value.
-            Dim sPrestazione As String = BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_CLASSE_GetDescriptionFromEnum(outTAILORED.Certificazione_Legge90.Classe)
+            Dim sPrestazione As String = TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_CLASSE_GetDescriptionFromEnum(outTAILORED.Certificazione_Legge90.Classe)
 
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ClasseEnergeticaComplessiva", New IfcText(sPrestazione)))
 
@@ -118,22 +118,22 @@ Partial Public Class cl_creaIFC
 
             Select Case outTAILORED.Certificazione_Legge90.Indicatore_Fabbricato_Inverno
 
-                Case BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.alta
+                Case TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                     sIp = "ALTA"
-                Case BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.bassa
+                Case TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                     sIp = "BASSA"
-                Case BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.media
+                Case TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                     sIp = "MEDIA"
             End Select
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "PrestazioneFabbricatoInvernale", New IfcText(sIp)))
 
             Select Case outTAILORED.Certificazione_Legge90.Indicatore_Fabbricato_Estate
 
-                Case BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.alta
+                Case TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                     sIp = "ALTA"
-                Case BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.bassa
+                Case TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                     sIp = "BASSA"
-                Case BRALEREX.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.media
+                Case TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                     sIp = "MEDIA"
             End Select
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "PrestazioneFabbricatoEstiva", New IfcText(sIp)))
@@ -319,122 +319,122 @@ Partial Public Class cl_creaIFC
             Dim spesa, consumo As Double
             ' Per-service calls below also fill spesa, but only consumo is exported for them.
             ' Cost therefore appears only as the yearly total per fuel.
-            consumiComb.dammiTotale(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, spesa, consumo)
+            consumiComb.dammiTotale(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettrico", New IfcReal(consumo), eta))
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "SpesaAnnuaElettrica", New IfcReal(spesa), euro))
             '-------------------------------------------
             '-------HEATING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettricoH", New IfcReal(consumo), eta))
 
             '-------------------------------------------
             '-------COOLING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettricoC", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------ACS---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettricoW", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------VENTILAZIONE------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettricoV", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------ILLUMINAZIONE-------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettricoL", New IfcReal(consumo), eta))
             '-------------------------------------------
 
             '-------------------------------------------
             '-------TRANSPORT---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.elettricita, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoElettricoT", New IfcReal(consumo), eta))
             '----------------------------------------
             '-------GAS methane---------------------------
             '----------------------------------------
-            consumiComb.dammiTotale(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, spesa, consumo)
+            consumiComb.dammiTotale(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, spesa, consumo)
             ' Methane is written in smc, while electricity and district heating use eta.
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetano", New IfcReal(consumo), esmc))
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "SpesaAnnuaMetano", New IfcReal(spesa), euro))
             '-------------------------------------------
             '-------HEATING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetanoH", New IfcReal(consumo), esmc))
 
             '-------------------------------------------
             '-------COOLING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetanoC", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------ACS---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetanoW", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------VENTILAZIONE------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetanoV", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------ILLUMINAZIONE-------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetanoL", New IfcReal(consumo), esmc))
             '-------------------------------------------
 
             '-------------------------------------------
             '-------TRANSPORT---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.metano, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoMetanoT", New IfcReal(consumo), esmc))
             '-------------------------------------------
 
             '-------------------------------------------
             '----------GPL--------           ----------------------
             '----------------------------------------
-            consumiComb.dammiTotale(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, spesa, consumo)
+            consumiComb.dammiTotale(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, spesa, consumo)
             ' GPL uses the same smc unit as methane.
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPL", New IfcReal(consumo), esmc))
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "SpesaAnnuaGPL", New IfcReal(spesa), euro))
             '-------------------------------------------
             '-------HEATING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPLH", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------COOLING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPLC", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------ACS---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPLW", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------VENTILAZIONE------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPLV", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------ILLUMINAZIONE-------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPLL", New IfcReal(consumo), esmc))
             '-------------------------------------------
 
             '-------------------------------------------
             '-------TRANSPORT---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.gpl, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.gpl, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoGPLT", New IfcReal(consumo), esmc))
             '----------------------------------------
             '----------------------------------------
@@ -446,8 +446,8 @@ Partial Public Class cl_creaIFC
             ' into SpesaBio/consumoBio first because the next call overwrites spesa and
             ' consumo; only then are the two added. Example: pellet 1200 and biomassa 800 give
             ' ConsumoAnnuoBiomassa 2000.
-            consumiComb.dammiTotale(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, SpesaBio, consumoBio)
-            consumiComb.dammiTotale(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, spesa, consumo)
+            consumiComb.dammiTotale(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, SpesaBio, consumoBio)
+            consumiComb.dammiTotale(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, spesa, consumo)
             spesa += SpesaBio
             consumo += consumoBio
 
@@ -457,8 +457,8 @@ Partial Public Class cl_creaIFC
             '-------------------------------------------
             '-------HEATING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING, SpesaBio, consumoBio)
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, SpesaBio, consumoBio)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, spesa, consumo)
             ' This adds the pellet figure from the call two lines above to the biomassa
             ' figure. SpesaBio and consumoBio are refilled by each pellet call before being
             ' added, and the same pattern repeats for every service below.
@@ -470,8 +470,8 @@ Partial Public Class cl_creaIFC
             '-------------------------------------------
             '-------COOLING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING, SpesaBio, consumoBio)
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, SpesaBio, consumoBio)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, spesa, consumo)
             spesa += SpesaBio
             consumo += consumoBio
 
@@ -479,24 +479,24 @@ Partial Public Class cl_creaIFC
             '-------------------------------------------
             '-------ACS---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, SpesaBio, consumoBio)
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, SpesaBio, consumoBio)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, spesa, consumo)
             spesa += SpesaBio
             consumo += consumoBio
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoBiomassaW", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------VENTILAZIONE------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, SpesaBio, consumoBio)
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V, SpesaBio, consumoBio)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V, spesa, consumo)
             spesa += SpesaBio
             consumo += consumoBio
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoBiomassaV", New IfcReal(consumo), esmc))
             '-------------------------------------------
             '-------ILLUMINAZIONE-------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, SpesaBio, consumoBio)
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L, SpesaBio, consumoBio)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L, spesa, consumo)
             spesa += SpesaBio
             consumo += consumoBio
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoBiomassaL", New IfcReal(consumo), esmc))
@@ -507,8 +507,8 @@ Partial Public Class cl_creaIFC
             '-------TRANSPORT---------------------------
             '----------------------------------------
 
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.pellet, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, SpesaBio, consumoBio)
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.biomassa, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T, SpesaBio, consumoBio)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T, spesa, consumo)
             spesa += SpesaBio
             consumo += consumoBio
 
@@ -517,7 +517,7 @@ Partial Public Class cl_creaIFC
             '-------------------------------------------
             '-------TELERISCALDAMENTO----------
             '----------------------------------------
-            consumiComb.dammiTotale(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, spesa, consumo)
+            consumiComb.dammiTotale(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, spesa, consumo)
             ' District heating, like electricity, is written as energy in eta rather than as a
             ' volume.
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamento", New IfcReal(consumo), eta))
@@ -526,39 +526,39 @@ Partial Public Class cl_creaIFC
             '-------------------------------------------
             '-------HEATING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamentoH", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------COOLING---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamentoC", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------ACS---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamentoW", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------VENTILAZIONE------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamentoV", New IfcReal(consumo), eta))
             '-------------------------------------------
             '-------ILLUMINAZIONE-------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamentoL", New IfcReal(consumo), eta))
             '-------------------------------------------
 
             '-------------------------------------------
             '-------TRANSPORT---------------------------
             '----------------------------------------
-            consumiComb.dammiCostoEConsumoCombPerServizio(BRALEREX.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, BRALEREX.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, spesa, consumo)
+            consumiComb.dammiCostoEConsumoCombPerServizio(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T, spesa, consumo)
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoTeleriscaldamentoT", New IfcReal(consumo), eta))
 
             '----------------------------------------
             '-------DOMANDA IDRICA
-            Dim nacque As Double = outTAILORED.Qhw / 3.6 / (1.162 * (40.0 - BRALEREX.Archivi.Edificio.clZonaRiscaldata_11300.tetaO(ProgettoCorrente)))
+            Dim nacque As Double = outTAILORED.Qhw / 3.6 / (1.162 * (40.0 - TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300.tetaO(ProgettoCorrente)))
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "ConsumoAnnuoIdrico", New IfcReal(nacque), elt))
             ' Water cost is always written as 0; no figure is computed for it.
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "SpesaAnnuaIdrica", New IfcReal(0), euro))

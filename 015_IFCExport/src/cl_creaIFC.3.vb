@@ -55,7 +55,7 @@ Partial Public Class cl_creaIFC
     ''' </summary>
     ''' <remarks>non trattiamo pareti inclinate</remarks>
     Public Function CreateWallAB(ByVal host As IfcProduct, ByVal name As String, ByVal puntib As List(Of Point3D), ByVal lunghezza As Double, ByVal spessore As Double, ByVal altezza As Double, ByVal posizione As Point3D, ByVal direzione As Vector3D, ByVal strato As Archivi.Elementi.Opaca, Optional ByVal punti As List(Of Point2D) = Nothing, Optional agreement As Boolean = True,
-                                 Optional Filo As Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.Sinistro) As IfcWall
+                                 Optional Filo As Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_SINISTRA) As IfcWall
         ' The plane is taken from the first three points, so puntib needs at least three points
         ' that are not collinear.
         Dim inclinata = New Plane(puntib(0), puntib(1), puntib(2)) ' verifico che non sia inclinata

@@ -1,6 +1,6 @@
 Imports devDept.Geometry
 Imports GeometryGym.Ifc
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 
 Partial Public Class cl_creaIFC
     ''' <summary>

@@ -2,10 +2,10 @@ Imports devDept.Geometry
 Imports GeometryGym.Ifc
 Imports System.IO
 
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Archivi.Edificio
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.Edificio
 
 Partial Public Class cl_creaIFC
     ''' <summary>
@@ -13,7 +13,7 @@ Partial Public Class cl_creaIFC
     ''' Tipo, then writes the file once. semplice chooses GetVertex over GetVertex4 for wall
     ''' corners.
     ''' </summary>
-    Public Sub creaIFC(lEdificio As BRALEREX.Archivi.Edificio.Edificio, semplice As Boolean)
+    Public Sub creaIFC(lEdificio As TERMOLOG.Archivi.Edificio.Edificio, semplice As Boolean)
         ' With On Error Resume Next, a statement that throws is skipped and execution continues at
         ' the next one. A failed lookup or geometry call therefore never ends the export, and Save
         ' at the end is still reached.
@@ -22,24 +22,24 @@ Partial Public Class cl_creaIFC
 
         ' The three collections are loaded once from NomeDBRelazione. Structures and openings are
         ' then matched to them by idDb inside the loops.
-        Dim collezioneFinestre As New BRALEREX.Archivi.Elementi.clCollezioneFinestre(Path.GetDirectoryName(NomeDBRelazione))
-        collezioneFinestre.RetrieveFromDB(NomeDBRelazione, Nothing, BRALEREX.Archivi.Elementi.clCollezioneFinestre.E_ORDINA.TIPO, "", False, False)
-        Dim collezioneOpache As New BRALEREX.Archivi.Elementi.clCollezioneOpache()
+        Dim collezioneFinestre As New TERMOLOG.Archivi.Elementi.clCollezioneFinestre(Path.GetDirectoryName(NomeDBRelazione))
+        collezioneFinestre.RetrieveFromDB(NomeDBRelazione, Nothing, TERMOLOG.Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Descrizione_asc, "", False, False)
+        Dim collezioneOpache As New TERMOLOG.Archivi.Elementi.clCollezioneOpache()
         collezioneOpache.RetrieveFromDB(NomeDBRelazione, Nothing, False, False)
-        Dim collezionePrecalcolate As New BRALEREX.Archivi.Elementi.clCollezionePrecalcolate()
-        collezionePrecalcolate.RetrieveFromDB(NomeDBRelazione, Nothing, System.IO.Path.GetDirectoryName(NomeDBRelazione), BRALEREX.Archivi.Elementi.clCollezionePrecalcolate.E_ORDINA_PRECAL.TIPOLOGIA, "", False, False)
+        Dim collezionePrecalcolate As New TERMOLOG.Archivi.Elementi.clCollezionePrecalcolate()
+        collezionePrecalcolate.RetrieveFromDB(NomeDBRelazione, Nothing, System.IO.Path.GetDirectoryName(NomeDBRelazione), TERMOLOG.Archivi.Elementi.clCollezionePrecalcolate.E_ORDINA_PRECAL.Descrizione_asc, "", False, False)
 
         Dim LisSottoPrec As Precalcolata
-        Dim LisOpaca As BRALEREX.Archivi.Elementi.Opaca
-        Dim LisFin As BRALEREX.Archivi.Elementi.Finestra
-        Dim lSot2 As BRALEREX.Archivi.Elementi.Opaca
+        Dim LisOpaca As TERMOLOG.Archivi.Elementi.Opaca
+        Dim LisFin As TERMOLOG.Archivi.Elementi.Finestra
+        Dim lSot2 As TERMOLOG.Archivi.Elementi.Opaca
         Dim LisPrec As Precalcolata
         Dim Hs As Single
         Dim Him As Single
         Dim Pos As Single
         Dim Hamin As Single
         Dim Altezza As Single
-        Dim lmatOpaca As BRALEREX.Archivi.Elementi.Materiale
+        Dim lmatOpaca As TERMOLOG.Archivi.Elementi.Materiale
 
         Dim BaseEsterna As New System.Collections.Generic.List(Of Point2D)
         Dim CordLoc As New System.Collections.Generic.List(Of Point3D)
@@ -50,7 +50,7 @@ Partial Public Class cl_creaIFC
         ' Starts at -1 so the increment at the top of the loop gives 0 for the first storey.
         Dim livind As Integer = -1
         Dim mur As GeometryGym.Ifc.IfcWall = Nothing
-        Dim GliStrutCopia As System.Collections.Generic.List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+        Dim GliStrutCopia As System.Collections.Generic.List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
         Dim p1 As Single
         Dim p2 As Single
         Dim hs1 As Single
@@ -64,8 +64,8 @@ Partial Public Class cl_creaIFC
         Dim dy1 As Double
         Dim versoFinestra As Boolean
 
-        Dim infiss As BRALEREX.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = Nothing
-        Dim operazioneCh As BRALEREX.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = Nothing
+        Dim infiss As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = Nothing
+        Dim operazioneCh As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = Nothing
         Dim cod1 As String
         Dim cod2 As String
         Dim Dizionambra As New Dictionary(Of String, IfcSpace)
@@ -83,7 +83,7 @@ Partial Public Class cl_creaIFC
         lDispersioni = lEdificio.Livelli(0).Quota
         'costruzione delle pareti nei diversi piani
 
-        For Each lLivello As BRALEREX.Archivi.Edificio.Livello In lEdificio.Livelli
+        For Each lLivello As TERMOLOG.Archivi.Edificio.Livello In lEdificio.Livelli
             livind += 1
             ' The storey elevation is the floor finish level in millimetres. For example, Quota
             ' 3.0 and hPav 0.1 give 3100.
@@ -92,7 +92,7 @@ Partial Public Class cl_creaIFC
             'alzo il livello perchè la posizione è dello spigolo inf sinistro di base 
             quotel = quotel + (lLivello.hNetta + lLivello.hSof)
             RaiseEvent StepEsportazione("Esportazione livello: " + lLivello.Nome)
-            For Each Contorno As BRALEREX.Archivi.ElementiGrafici.Struttura In lLivello.Strutture
+            For Each Contorno As TERMOLOG.Archivi.ElementiGrafici.Struttura In lLivello.Strutture
                 ' With free elevations every structure starts from its own storey's Quota.
                 ' Otherwise Pos keeps its running value, which starts at 0 and grows by hPav +
                 ' hNetta after each storey.
@@ -101,7 +101,7 @@ Partial Public Class cl_creaIFC
                 End If
                 'providenza di ricerca oggetto da DB
                 Select Case Contorno.Tipo
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pavimento, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TettoPan
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTO, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TettoPan
                         Dim cont As System.Collections.Generic.List(Of Point3D) = New System.Collections.Generic.List(Of Point3D)
                         For i As Integer = 0 To Contorno.Grafica.Punti.Count - 1
                             ' Plan coordinates are converted from metres to millimetres. Z is 0
@@ -114,7 +114,7 @@ Partial Public Class cl_creaIFC
                         ' Floors and flat roof panels are placed at the first storey's Quota,
                         ' whatever storey they belong to, and extruded by Altezza.
                         Dim std As IfcBuildingElementProxy = CreateBuildingElementProxy(level, Contorno.Nome, Contorno.Altezza * 1000, New Point3D(dx1, dy1, lDispersioni * 1000), New Vector3D(0, 0, 1), cont, True, True)
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.soffitto
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_SOFFITTO
                         Dim cont As System.Collections.Generic.List(Of Point3D) = New System.Collections.Generic.List(Of Point3D)
                         For i As Integer = 0 To Contorno.Grafica.Punti.Count - 1
                             cont.Add(New devDept.Geometry.Point3D(Contorno.Grafica.Punti(i).X * 1000, Contorno.Grafica.Punti(i).Y * 1000, 0))
@@ -154,7 +154,7 @@ Partial Public Class cl_creaIFC
                         dy1 = cont(0).Y
                         ' Columns use the same base elevation as floors, the first storey's Quota.
                         Dim col As IfcColumn = CreateIfcColumn(level, Contorno.Nome, Contorno.Altezza * 1000, New Point3D(dx1, dy1, (lDispersioni) * 1000), New Vector3D(0, 0, 1), cont, True, True)
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PiastraRad
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PiastraRad
                         Dim verso As WW.Math.Vector2D = Contorno.VersoreEsterno()
                         Dim ver1 As WW.Math.Vector2D = New WW.Math.Vector2D(-Contorno.Versore_Dy(), Contorno.Versore_Dx())
                         ver1.Normalize()
@@ -173,7 +173,7 @@ Partial Public Class cl_creaIFC
                             End If
 
                         Else
-                            LisSottoPrec = collezionePrecalcolate.Find(Contorno.idDb)
+                            LisSottoPrec = collezionePrecalcolate.Find(CInt(Contorno.idDb))
                             If LisSottoPrec IsNot Nothing Then
                                 prec = New Opaca
                                 prec.Nome = Contorno.Nome
@@ -326,9 +326,9 @@ Partial Public Class cl_creaIFC
                                 problem = CreateOpening(mur, GliStrutCopia(contan).Nome, p2, tickn, hs1, p1, hs2,
                                                         infiss.poligonoesterno, infiss.poligoniinterni, 1000)
                             End If
-                            If GliStrutCopia(contan).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra Then
+                            If GliStrutCopia(contan).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Then
 
-                                LisFin = collezioneFinestre.Find(GliStrutCopia(contan).idDb)
+                                LisFin = collezioneFinestre.Find(CInt(GliStrutCopia(contan).idDb))
                                 ' The frame thickness is the largest of the four sides. It is
                                 ' divided by 100 here and multiplied by 1000 when passed on, so 8
                                 ' becomes 80.
@@ -381,7 +381,7 @@ Partial Public Class cl_creaIFC
                                     UDoor = 1000 * lSot2.Spessore / 1000
                                     nomePorta = lSot2.Nome
                                 Else
-                                    LisPrec = collezionePrecalcolate.Find(GliStrutCopia(contan).idDb)
+                                    LisPrec = collezionePrecalcolate.Find(CInt(GliStrutCopia(contan).idDb))
                                     UDoor = 1000 * LisPrec.Spessore / 1000
                                     nomePorta = LisPrec.Nome
                                 End If
@@ -400,7 +400,7 @@ Partial Public Class cl_creaIFC
                             End If
 
                         Else
-                            LisSottoPrec = collezionePrecalcolate.Find(Contorno.idDb)
+                            LisSottoPrec = collezionePrecalcolate.Find(CInt(Contorno.idDb))
                             If LisSottoPrec IsNot Nothing Then
                                 prec = New Opaca
                                 prec.Nome = Contorno.Nome
@@ -457,7 +457,7 @@ Partial Public Class cl_creaIFC
                             End If
 
                         Else
-                            LisSottoPrec = collezionePrecalcolate.Find(Contorno.idDb)
+                            LisSottoPrec = collezionePrecalcolate.Find(CInt(Contorno.idDb))
                             If LisSottoPrec IsNot Nothing Then
                                 prec = New Opaca
                                 prec.Nome = Contorno.Nome
@@ -542,7 +542,7 @@ Partial Public Class cl_creaIFC
                     Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.tessuto
                         'non c'è da nessuna parte nel join 3 sigle TES.. soletta c'è tutta una casistica per i casi che non non riconosco per il 
                         'caso delle pareti e finestra 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Copertura, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.EstTer, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.EstTerP
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_COPERTURA, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.EstTer, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.EstTerP
                     Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Estivo
                         'Estivo non c'è niente nel join agf_strutture. Vengono mostrate solo le stsolette 
                     Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Invernale

@@ -59,10 +59,10 @@ Partial Public Class cl_creaIFC
         Dim hPav As Single
         ' A known ceiling position counts half the ceiling thickness. An unknown one counts all of
         ' it. Floors follow the same rule.
-        If livello.SofDove > Archivi.Edificio.Livello.IncognitaSS.Sconosciuto Then : hSof = 2
+        If livello.SofDove > Archivi.Edificio.Livello.E_DOVE_DISPERDO.ZNR Then : hSof = 2
         Else : hSof = 1
         End If
-        If livello.PavDove > Archivi.Edificio.Livello.IncognitaSS.Sconosciuto Then : hPav = 2
+        If livello.PavDove > Archivi.Edificio.Livello.E_DOVE_DISPERDO.ZNR Then : hPav = 2
         Else : hPav = 1
         End If
 

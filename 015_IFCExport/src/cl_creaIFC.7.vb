@@ -234,7 +234,7 @@ Partial Public Class cl_creaIFC
                         bollette = pDiagnosi.BolletteTELERISCALDAMENTO
                     Case clCombustibile.E_CATEGORIA.CARBONE
                         bollette = pDiagnosi.BolletteCARBONE
-                    Case clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+                    Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                         bollette = pDiagnosi.BolletteBIOMASSA_liquida_o_gassosa
                     Case clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                         bollette = pDiagnosi.BolletteRIFIUTI_SOLIDI_URBANI
@@ -277,8 +277,8 @@ Partial Public Class cl_creaIFC
             ' one side apply.
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) Or
               (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
-                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.Riscaldamento) / pci
-                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.H) / pci
+                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.H)
 
                 ' Services with neither consumption nor bill value are not added, so lookups for
                 ' them in clConsumiCostiComb return zeros.
@@ -287,57 +287,57 @@ Partial Public Class cl_creaIFC
                     ' while the bills' annual average for the service goes into c, the baseline
                     ' for k.
                     consumiComb.consumi.Add(
-                        New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, consu, consu * costoUnitario, um, costo))
+                        New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.H, consu, consu * costoUnitario, um, costo))
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013) Or
               (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013) Then
-                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.ACS) / pci
-                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.ACS)
+                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.W) / pci
+                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.W)
                 If consu > 0 OrElse costo > 0 Then
-                    consumiComb.consumi.Add(New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.ACS, consu, consu * costoUnitario, um,
+                    consumiComb.consumi.Add(New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.W, consu, consu * costoUnitario, um,
                                                                    costo))
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) Or
               (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013) Then
-                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.Raffrescamento) / pci
-                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.C) / pci
+                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.C)
                 If consu > 0 OrElse costo > 0 Then
                     consumiComb.consumi.Add(
-                        New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, consu, consu * costoUnitario, um, costo))
+                        New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.C, consu, consu * costoUnitario, um, costo))
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013) Or
               (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013) Then
-                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.Ventilazione_Meccanica) / pci
-                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.Ventilazione_Meccanica)
+                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.V) / pci
+                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.V)
                 If consu > 0 OrElse costo > 0 Then
                     consumiComb.consumi.Add(New clConsumoCostoComb(categ,
-                                                                   clDati.E_SINGOLO_SERVIZIO.Ventilazione_Meccanica,
+                                                                   clDati.E_SINGOLO_SERVIZIO.V,
                                                                    consu, consu * costoUnitario, um, costo))
                 End If
             End If
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013) Or
               (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) Then
-                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.Illuminazione) / pci
-                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.Illuminazione)
+                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.L) / pci
+                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.L)
                 If consu > 0 OrElse costo > 0 Then
                     consumiComb.consumi.Add(New clConsumoCostoComb(categ,
-                                                                   clDati.E_SINGOLO_SERVIZIO.Illuminazione,
+                                                                   clDati.E_SINGOLO_SERVIZIO.L,
                                                                    consu, consu * costoUnitario, um, costo))
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013) Or
                (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013) Then
-                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.Trasporto) / pci
-                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                consu = GetQdel_Combustibile(categ, clDati.E_SINGOLO_SERVIZIO.T) / pci
+                costo = bollette.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.T)
                 If consu > 0 OrElse costo > 0 Then
-                    consumiComb.consumi.Add(New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.Trasporto,
+                    consumiComb.consumi.Add(New clConsumoCostoComb(categ, clDati.E_SINGOLO_SERVIZIO.T,
                                                                    consu, consu * costoUnitario, um, costo))
                 End If
             End If
@@ -356,41 +356,41 @@ Partial Public Class cl_creaIFC
             ' tested in getCostiConsumi, or the skip on a non-positive total will disagree with
             ' the per-service entries.
             If Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013 Then _
-                                Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                                Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.H)
 
             If Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013 Then _
-                               Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.ACS)
+                               Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.W)
 
             If Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 Then _
-                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.C)
 
             If Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013 Then _
-                            Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Illuminazione)
+                            Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.L)
 
             If Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013 Then _
-                              Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Ventilazione_Meccanica)
+                              Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.V)
 
             If Not pDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013 Then _
-                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.T)
         Else
 
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 Then _
-                                Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                                Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.H)
 
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then _
-                               Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.ACS)
+                               Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.W)
 
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then _
-                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.C)
 
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 Then _
-                            Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Illuminazione)
+                            Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.L)
 
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then _
-                              Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Ventilazione_Meccanica)
+                              Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.V)
 
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 Then _
-                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                             Qdel += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.T)
         End If
 
         Return Qdel
@@ -416,109 +416,109 @@ Partial Public Class cl_creaIFC
         Select Case cosa
             Case clCombustibile.E_CATEGORIA.GAS_NATURALE
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_GAS_NATURALE_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_GAS_NATURALE_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_GAS_NATURALE_C
                 End Select
             Case clCombustibile.E_CATEGORIA.GASOLIO
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_GASOLIO_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_GASOLIO_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_GASOLIO_C
                 End Select
             Case clCombustibile.E_CATEGORIA.GPL
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_GPL_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_GPL_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_GPL_C
                 End Select
             Case clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_C
                 End Select
             Case clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_C
                 End Select
             ' Only electricity has values for lighting, ventilation and transport. Any other fuel
             ' asked for those services falls through the inner Select and returns 0.
             Case clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_C
-                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                    Case clDati.E_SINGOLO_SERVIZIO.L
                         Qdel = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_L
-                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione_Meccanica
+                    Case clDati.E_SINGOLO_SERVIZIO.V
                         Qdel = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_V
-                    Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+                    Case clDati.E_SINGOLO_SERVIZIO.T
                         Qdel = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_T
                 End Select
             Case clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_TELERISCALDAMENTO_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_TELERISCALDAMENTO_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_TELERISCALDAMENTO_C
                 End Select
             Case clCombustibile.E_CATEGORIA.CARBONE
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_CARBONE_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_CARBONE_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_CARBONE_C
                 End Select
-            Case clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+            Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_C
                 End Select
             Case clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_C
                 End Select
             Case clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Qdel = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_H
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Qdel = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_W
-                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Qdel = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_C
                 End Select
         End Select
@@ -543,7 +543,7 @@ Partial Public Class cl_creaIFC
         ' Only heated zones of the current building are loaded. Units of other buildings
         ' contribute no zones.
         Dim zone As New clCollezione_ZoneRiscaldate(ProgettoCorrente, folderTemp, False)
-        zone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.EDIFICIO, ClGlobal.edificio, "", True, False, False)
+        zone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, False, False)
 
         For Each edi As Contabilizzazione.Edificio In pEdificio.Edifici
             For Each ui As UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari

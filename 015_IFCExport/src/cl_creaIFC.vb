@@ -1,9 +1,9 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.DIAGNOSI
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.DIAGNOSI
 Imports GeometryGym
 Imports GeometryGym.Ifc
 Imports IFC_Export.cl_creaIFC.spaziHVAC
-Imports BRALEREX.Archivi.Edificio
+Imports TERMOLOG.Archivi.Edificio
 Partial Public Class cl_creaIFC
     Public project As IfcProject
     Public model As DatabaseIfc
@@ -16,8 +16,8 @@ Partial Public Class cl_creaIFC
     Private Property NuovoIFC As Boolean
     Public Property FileName As String
     Public Property NomeDBRelazione As String
-    Public Property ProgettoCorrente As BRALEREX.Archivi.clProgetto
-    Public Property pEdificio As BRALEREX.Archivi.Edificio.Edificio
+    Public Property ProgettoCorrente As TERMOLOG.Archivi.clProgetto
+    Public Property pEdificio As TERMOLOG.Archivi.Edificio.Edificio
 
     Public Event StepEsportazione As StepEsportazioneEventHandler
     Public Event MaxEsportazione As MaxEsportazioneEventHandler
@@ -37,7 +37,7 @@ Partial Public Class cl_creaIFC
     End Sub
 
 
-    Sub New(ByVal nomeProgetto As String, ByVal nomeEdificio As String, ByVal prog As BRALEREX.Archivi.clProgetto, ledi As BRALEREX.Archivi.Edificio.Edificio, pFolderTemp As String, pGUID_CERTIFICAZIONE As String, ByVal HprimoT_CER_RIF As Double, ByVal indPrestazione As Double)
+    Sub New(ByVal nomeProgetto As String, ByVal nomeEdificio As String, ByVal prog As TERMOLOG.Archivi.clProgetto, ledi As TERMOLOG.Archivi.Edificio.Edificio, pFolderTemp As String, pGUID_CERTIFICAZIONE As String, ByVal HprimoT_CER_RIF As Double, ByVal indPrestazione As Double)
 
         Try
 

@@ -1,10 +1,10 @@
 Imports devDept.Geometry
 Imports devDept.Eyeshot.Entities
 Imports GeometryGym.Ifc
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports System.Math
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.ElementiGrafici
 
 Partial Public Class cl_creaIFC
 
@@ -198,7 +198,7 @@ Partial Public Class cl_creaIFC
 
     End Function
 
-    Public Function CreateSpace(host As IfcProduct, name As String, punti As List(Of Point3D), altezza As Double, Sutile As Double, Volume As Double, ilLocale As BRALEREX.Archivi.ElementiGrafici.Struttura, c As Double, hstart As Double) As IfcSpace
+    Public Function CreateSpace(host As IfcProduct, name As String, punti As List(Of Point3D), altezza As Double, Sutile As Double, Volume As Double, ilLocale As TERMOLOG.Archivi.ElementiGrafici.Struttura, c As Double, hstart As Double) As IfcSpace
         ' Errors are not raised here: a failing statement is skipped and the function still
         ' returns whatever was built, so a failed step yields partial geometry instead of an
         ' exception.

@@ -3,6 +3,7 @@ Namespace GeometryGym.Ifc
     Public MustInherit Class IfcElement
         Inherits IfcProduct
         Private mMaterial As IfcMaterialLayerSetUsage
+        Public Property ObjectType As String
 
         Protected Sub New(host As IfcProduct, placement As IfcLocalPlacement, representation As IfcProductDefinitionShape)
             MyBase.New(host.Database)
@@ -21,7 +22,7 @@ Namespace GeometryGym.Ifc
         End Function
 
         Friend Overrides Function StepArgs() As String
-            Return [STEP].StepFormat.Args(GlobalId, Nothing, Name, Description, Nothing, ObjectPlacement, Representation, Nothing) & "," & MoreArgs()
+            Return [STEP].StepFormat.Args(GlobalId, Nothing, Name, Description, ObjectType, ObjectPlacement, Representation, Nothing) & "," & MoreArgs()
         End Function
 
         Friend Overrides Function StepRelations() As IEnumerable(Of String)

@@ -2,5 +2,6 @@
 Namespace GeometryGym.Ifc
     Public Enum IfcSlabTypeEnum
         NOTDEFINED
+        ROOF
     End Enum
 End Namespace

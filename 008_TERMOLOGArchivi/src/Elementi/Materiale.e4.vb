@@ -41,6 +41,8 @@ Namespace Elementi
 
         Public Enum TipoMateriale
             IntoncoFresco = 0
+            ' the surface films (Tipo 0, see Proprieta)
+            Indefinito = 0
         End Enum
 
         Public Enum EnumMaterialeTipo

@@ -304,6 +304,8 @@ Namespace ElementiGrafici
             E_SINISTRA = 0
             E_CENTRO = 1
             E_DESTRA = 2
+            AEsterno = 3
+            AInterno = 4
         End Enum
 
         ''' <summary>
@@ -430,6 +432,25 @@ Namespace ElementiGrafici
             E_TERMINALE = 40
             E_RACCORDI = 41
             E_SPEZZA_TUBO = 42
+            ' types the IFC export (015) names, from its drawing
+            TettoPan = 43
+            ParPianoTer = 44
+            Colonna = 45
+            PiastraRad = 46
+            Platea = 47
+            SoffittoTer = 48
+            TettoAtt = 49
+            Tetto = 50
+            Piano = 51
+            Testalinea = 52
+            Punto = 53
+            tessuto = 54
+            EstTer = 55
+            EstTerP = 56
+            Estivo = 57
+            Invernale = 58
+            TraveTer = 59
+            Vespaio = 60
 
 
             PANNELLO_FOTOVOLTAICO = 43

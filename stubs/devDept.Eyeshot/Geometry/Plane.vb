@@ -106,5 +106,12 @@ Namespace devDept.Geometry
         Public Function Clone() As Object Implements ICloneable.Clone
             Return New Plane(Origin, AxisX, AxisY)
         End Function
+
+        ' False when the points it was made from do not span a plane (no normal).
+        Public ReadOnly Property IsValid As Boolean
+            Get
+                Return AxisZ.Length > 0.5
+            End Get
+        End Property
     End Class
 End Namespace

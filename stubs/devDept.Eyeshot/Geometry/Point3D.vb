@@ -81,5 +81,10 @@ Namespace devDept.Geometry
         Public Overrides Function ToString() As String
             Return X & ", " & Y & ", " & Z
         End Function
+
+        ' Eyeshot's Point3D is a Point2D: the plan point, Z left out.
+        Public Shared Widening Operator CType(p As Point3D) As Point2D
+            Return New Point2D(p.X, p.Y)
+        End Operator
     End Class
 End Namespace

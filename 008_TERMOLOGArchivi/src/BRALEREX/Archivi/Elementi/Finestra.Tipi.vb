@@ -233,6 +233,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       E_ARCO_RIBASSATO = 10
       E_ARCO_TRIANGOLARE = 11
       E_VALORI_UTENTE = 12
+      MaggiorRespingenza = 13
     End Enum
 
     Public Enum E_TIPO_MATERIALE_TELAIO
