@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridCurrentCell: the current cell of a grid.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridCurrentCell
+    Partial Public Class GridCurrentCell
         Public Property RowIndex As Integer
         Public Property ColIndex As Integer
         Friend Property Grid As GridControl
@@ -28,6 +28,14 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Function Activate(rowIndex As Integer, colIndex As Integer) As Boolean
             Return MoveTo(rowIndex, colIndex)
         End Function
+
+        Public Function Activate(rowIndex As Integer, colIndex As Integer, options As GridSetCurrentCellOptions) As Boolean
+            Return MoveTo(rowIndex, colIndex)
+        End Function
+
+        Public Sub SetCurrentCellNoActivate(rowIndex As Integer, colIndex As Integer)
+            SetPositionNoActivate(rowIndex, colIndex)
+        End Sub
 
         Public Sub SetPositionNoActivate(rowIndex As Integer, colIndex As Integer)
             Me.RowIndex = rowIndex

@@ -23,5 +23,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Sub InsertRange(index As Integer, count As Integer)
             model.MoveRows(index, count)
         End Sub
+
+        ' Moves the row 'from' to the place 'dest'; the rows between close up.
+        Public Sub MoveRange(from As Integer, dest As Integer)
+            model.MoveRow(from, dest)
+        End Sub
     End Class
 End Namespace

@@ -1,9 +1,8 @@
-' Stand-in for TXTextControl.BinaryStreamType: the binary formats Load and Save know.
+' Stand-in for TXTextControl.BinaryStreamType: the formats a document is saved to and loaded from as bytes (here both hold its RTF).
 Namespace TXTextControl
     Public Enum BinaryStreamType
-        MSWord = StreamType.MSWord
-        AdobePDF = StreamType.AdobePDF
-        WordprocessingML = StreamType.WordprocessingML
-        InternalUnicodeFormat = StreamType.InternalUnicodeFormat
+        InternalFormat
+        InternalUnicodeFormat
+        MSWord
     End Enum
 End Namespace

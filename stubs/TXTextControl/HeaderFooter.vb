@@ -1,6 +1,6 @@
 ' Stand-in for TXTextControl.HeaderFooter: a header or footer: its text (with page number fields), font and alignment.
 Namespace TXTextControl
-    Public Class HeaderFooter
+    Partial Public Class HeaderFooter
         Private ReadOnly owner As TextControl
 
         Friend Sub New(tc As TextControl, kind As HeaderFooterType)

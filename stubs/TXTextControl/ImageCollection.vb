@@ -4,14 +4,20 @@ Namespace TXTextControl
         Implements IEnumerable
 
         Private ReadOnly owner As TextControl
+        ''' <summary>The pictures of a header/footer, which are kept apart from the text's.</summary>
+        Private ReadOnly own As List(Of Image)
 
         Friend Sub New(tc As TextControl)
             owner = tc
         End Sub
 
+        Friend Sub New(hf As HeaderFooter)
+            own = New List(Of Image)
+        End Sub
+
         Public ReadOnly Property Count As Integer
             Get
-                Return owner.ImageList.Count
+                Return If(own, owner.ImageList).Count
             End Get
         End Property
 
@@ -21,8 +27,15 @@ Namespace TXTextControl
             Return True
         End Function
 
+        ''' <summary>Places the picture at the text position, aligned; in a header/footer it is kept with it.</summary>
+        Public Function Add(image As Image, alignment As HorizontalAlignment, textPosition As Integer, insertionMode As ImageInsertionMode) As Boolean
+            If own Is Nothing Then Return Add(image, textPosition)
+            own.Add(image)
+            Return True
+        End Function
+
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return owner.ImageList.GetEnumerator()
+            Return If(own, owner.ImageList).GetEnumerator()
         End Function
     End Class
 End Namespace

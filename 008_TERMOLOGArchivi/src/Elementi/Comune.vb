@@ -109,6 +109,7 @@ Public Class Comune
     Public Property Stazione As Stazione
 
     Public Property Velvento_1994 As Double
+    Public Property ZonaVento_1994 As Integer
     Public Property TMax_Estiva_2013 As Double
     Public Property DeltaTMax_2013 As Double
     Public Property Velvento_2013 As Double
@@ -374,6 +375,7 @@ Public Class Comune
         WMO = Testo(riga, "WMO")
         IDStazione = Num(riga, "IDStazione")
         Velvento_1994 = Num(riga, "VelVento")
+        ZonaVento_1994 = Num(riga, "ZonaVento")
         TMax_Estiva_2013 = Num(riga, "TMax_2013")
         DeltaTMax_2013 = Num(riga, "DeltaTMax_2013")
         Velvento_2013 = Num(riga, "VelVento_2013")

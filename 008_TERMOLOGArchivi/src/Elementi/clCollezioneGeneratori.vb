@@ -14,6 +14,11 @@ Namespace Elementi
             DATA_MODIFICA = 3
         End Enum
 
+        ''' <summary>The first generator with that id, or Nothing.</summary>
+        Public Overloads Function Find(id As Integer) As Generatore
+            Return Me.FirstOrDefault(Function(g) g.Id = id)
+        End Function
+
         Private Sub Carica(nomeDB As String, sql As String, Optional marca As String = "")
             On Error Resume Next
             Me.Clear()
