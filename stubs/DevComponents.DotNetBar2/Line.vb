@@ -5,11 +5,13 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property Thickness As Integer = 1
         Public Property VerticalLine As Boolean
+        Public Property DashStyle As System.Drawing.Drawing2D.DashStyle
         Public Property LineAlignment As System.Drawing.StringAlignment = System.Drawing.StringAlignment.Center
 
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             Using p As New System.Drawing.Pen(ForeColor, Thickness)
+                p.DashStyle = DashStyle
                 If Not VerticalLine Then
                     e.Graphics.DrawLine(p, 0, Height \ 2, Width, Height \ 2)
                 Else

@@ -4,6 +4,7 @@ Namespace DevComponents.DotNetBar
         Inherits BaseItem
 
         Public Property AttachedControl As System.Windows.Forms.Control
+        Public Property Image As System.Drawing.Image
         Public Property TabFont As System.Drawing.Font
         Public Property SelectedTabFont As System.Drawing.Font
         Public ReadOnly Property TabColor As New SuperTabItemColorTable()

@@ -3,5 +3,7 @@ Namespace DevComponents.DotNetBar
     Public Class SuperTabItemStateColorTable
         Public ReadOnly Property Normal As New SuperTabItemTextColor()
         Public ReadOnly Property Selected As New SuperTabItemTextColor()
+        Public ReadOnly Property MouseOver As New SuperTabItemTextColor()
+        Public ReadOnly Property SelectedMouseOver As New SuperTabItemTextColor()
     End Class
 End Namespace

@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eItemAlignment
         Far
+        Near
     End Enum
 End Namespace

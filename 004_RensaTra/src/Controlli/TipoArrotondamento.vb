@@ -22,6 +22,7 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
+        NessunArrotondamento = Nessuno
     End Enum
 
 End Namespace

@@ -30,6 +30,7 @@ Namespace Controlli
         Generico
         TestoMultiriga
         Intero
+        SoloNumeri = Numerico
     End Enum
 
 End Namespace

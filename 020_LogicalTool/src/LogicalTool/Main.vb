@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports DevComponents.DotNetBar
 
 Namespace LogicalTool

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports Syncfusion.DocIO.DLS
 Imports System.IO
 
@@ -16,8 +16,8 @@ Public Class clStampaCamino
     ''' </summary>
     Public Shared Function stampaRelazione() As String
         Try
-            Dim NomeFileTemp As String = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Temp2(), "Relazione camino.doc")
-            Dim NomeFileTemplate As String = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates(), "Relazione camino.doc")
+            Dim NomeFileTemp As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "Relazione camino.doc")
+            Dim NomeFileTemplate As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione camino.doc")
 
             ' Overwrite is True, so the template is never touched and the output of an earlier run
             ' is replaced. If that earlier document is still open and locked, the copy throws and
@@ -150,8 +150,8 @@ Public Class clStampaCamino
     ''' </summary>
     Public Shared Function stampaAsseverazione() As String
         Try
-            Dim NomeFileTemp As String = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Temp2(), "Asseverazione_camino_aperto.doc")
-            Dim NomeFileTemplate As String = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates(), "Asseverazione_camino_aperto.doc")
+            Dim NomeFileTemp As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "Asseverazione_camino_aperto.doc")
+            Dim NomeFileTemplate As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Asseverazione_camino_aperto.doc")
 
             File.Copy(NomeFileTemplate, NomeFileTemp, True)
 

@@ -3,6 +3,10 @@ Namespace DevComponents.DotNetBar.Rendering
     Public Class SuperTabLinearGradientColorTable
         Inherits LinearGradientColorTable
 
+        Public Sub New(color As System.Drawing.Color)
+            MyBase.New(color)
+        End Sub
+
         Public Sub New(start As System.Drawing.Color, [end] As System.Drawing.Color)
             MyBase.New(start, [end])
         End Sub

@@ -1,4 +1,4 @@
-Namespace DralaLor.Camino
+Namespace LogicalTool.Camino
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrPotenzaCamino
     Inherits System.Windows.Forms.UserControl

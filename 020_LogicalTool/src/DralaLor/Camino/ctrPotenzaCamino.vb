@@ -1,9 +1,9 @@
 Imports System.ComponentModel
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Rendering
-Imports BRALEREX
+Imports TERMOLOG
 
-Namespace DralaLor.Camino
+Namespace LogicalTool.Camino
 Public Class ctrPotenzaCamino
 
     Sub New()
@@ -56,7 +56,7 @@ Public Class ctrPotenzaCamino
             .SelectedTabFont = New Font("segoe ui", 13)
             .TabHorizontalSpacing = 10
             .TabVerticalSpacing = 1
-            .ItemPadding = New DevComponents.DotNetBar.Padding(0, 0, 0, 0)
+            .ItemPadding = New Padding(0, 0, 0, 0)
             .FixedTabSize = New Size(150, 30)
             ' The tab control serves only as the left tab strip; page content lives in
             ' PanelControlli.

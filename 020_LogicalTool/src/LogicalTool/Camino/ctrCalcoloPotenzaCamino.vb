@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports DevComponents.DotNetBar
 Imports RensaTra
 
@@ -111,7 +111,7 @@ Public Class ctrCalcoloPotenzaCamino
         If Not String.IsNullOrEmpty(txtComune.Text) Then
             Dim ComuneTrovato As New Comune
 
-            ComuneTrovato.RetrieveFromDbSqlCE(txtComune.Text, BRALEREX.Strumenti.Programma.Nome_db)
+            ComuneTrovato.RetrieveFromDbSqlCE(txtComune.Text, TERMOLOG.Strumenti.Programma.Nome_db)
 
             ' No match leaves the province, CAP, altitude and ComuneCorrente unchanged.
             If ComuneTrovato.ID > 0 Then

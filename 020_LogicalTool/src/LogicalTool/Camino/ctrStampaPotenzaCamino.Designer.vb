@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi.Lookup
+Imports TERMOLOG.Archivi.Lookup
 
 Namespace LogicalTool.Camino
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -29,8 +29,8 @@ Partial Class ctrStampaPotenzaCamino
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctrStampaPotenzaCamino))
         Me.lblTecnico = New DevComponents.DotNetBar.LabelX()
-        Me.cmbTecnico = New BRALEREX.Archivi.Lookup.ComboAnagrafica()
-        Me.cmbProprietario = New BRALEREX.Archivi.Lookup.ComboAnagrafica()
+        Me.cmbTecnico = New TERMOLOG.Archivi.Lookup.ComboAnagrafica()
+        Me.cmbProprietario = New TERMOLOG.Archivi.Lookup.ComboAnagrafica()
         Me.lblProprietario = New DevComponents.DotNetBar.LabelX()
         Me.txtDescrizione = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.btnAsseverazione = New DevComponents.DotNetBar.ButtonX()

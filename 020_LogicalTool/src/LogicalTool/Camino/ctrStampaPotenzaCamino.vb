@@ -17,8 +17,8 @@ Public Class ctrStampaPotenzaCamino
         btnRelazione.Tooltip = "Compila la relazione di calcolo della potenza del camino aperto" & ChrW(&H200B)
         btnAsseverazione.Tooltip = "Compila l'asseverazione di calcolo della potenza del camino" & ChrW(&H200B)
 
-        cmbTecnico.SoggettoSuggerito = BRALEREX.Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.PROGETTISTA
-        cmbProprietario.SoggettoSuggerito = BRALEREX.Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.PROPRIETARIO
+        cmbTecnico.SoggettoSuggerito = TERMOLOG.Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.PROGETTISTA
+        cmbProprietario.SoggettoSuggerito = TERMOLOG.Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.PROPRIETARIO
     End Sub
 
     Public Sub New_Load()

@@ -1,5 +1,5 @@
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 
 Namespace LogicalTool.Camino
 Public Class frmPotenzaCamino

@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Namespace LogicalTool.gAIa
 Public Class ButtonHoCapito
