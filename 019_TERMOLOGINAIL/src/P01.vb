@@ -522,7 +522,7 @@ Public Class P01
     ''' Fills only the plant address. Firms use their office (studio) address and everyone else
     ''' their home (abitazione) address.
     ''' </summary>
-    Public Sub MettiInstallatore(anag As Elementi.clAnagrafica)
+    Public Sub MettiInstallatore(anag As Archivi.Elementi.clAnagrafica)
 
         If anag.Impresa Then
             Me.P01_Imp_via.Text = anag.indirizzo_studio
@@ -543,7 +543,7 @@ Public Class P01
     ''' Firms give their VAT number to the P.IVA/CF box. Private persons give their fiscal code
     ''' (cf). Both give their company name (RagioneSociale) to the firm box.
     ''' </summary>
-    Public Sub MettiRichiedente(anag As Elementi.clAnagrafica)
+    Public Sub MettiRichiedente(anag As Archivi.Elementi.clAnagrafica)
 
         If anag.Impresa Then
             Me.P01_Ric_nome.Text = anag.Nome
@@ -573,7 +573,7 @@ Public Class P01
     ''' Same choice as for the requester: firms use the office address and VAT number, others the
     ''' home address and fiscal code.
     ''' </summary>
-    Public Sub MettiUtente(anag As Elementi.clAnagrafica)
+    Public Sub MettiUtente(anag As Archivi.Elementi.clAnagrafica)
 
         If anag.Impresa Then
             Me.P01_Utente_piva.Text = anag.piva
