@@ -7,7 +7,7 @@ Imports System.IO
 Imports Syncfusion.Pdf.Interactive
 Imports BRALEREX.INAIL
 
-Namespace Global.BRALEREX.INAIL
+Namespace Global.TERMOLOG.INAIL
 Public Class cl_stampa
 
     Public Property demo As Boolean = False

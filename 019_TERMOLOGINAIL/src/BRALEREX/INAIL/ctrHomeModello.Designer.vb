@@ -1,5 +1,5 @@
 Imports TERMOLOG.INAIL
-Namespace Global.BRALEREX.INAIL
+Namespace Global.TERMOLOG.INAIL
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrHomeModello
     Inherits System.Windows.Forms.UserControl
@@ -56,9 +56,9 @@ Partial Class ctrHomeModello
         Me.P03_chk_DL_C = New System.Windows.Forms.CheckBox()
         Me.P03_chk_DL_A = New System.Windows.Forms.CheckBox()
         Me.expCaratteristicheImp = New System.Windows.Forms.Panel()
-        Me.CtrTitolo1 = New BRALEREX.INAIL.ctrTitolo()
+        Me.CtrTitolo1 = New TERMOLOG.INAIL.ctrTitolo()
         Me.expDestinazioneLocaliRisc = New System.Windows.Forms.Panel()
-        Me.CtrTitolo2 = New BRALEREX.INAIL.ctrTitolo()
+        Me.CtrTitolo2 = New TERMOLOG.INAIL.ctrTitolo()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.expCaratteristicheImp.SuspendLayout()
         Me.expDestinazioneLocaliRisc.SuspendLayout()

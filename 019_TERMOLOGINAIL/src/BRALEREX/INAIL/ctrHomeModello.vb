@@ -2,7 +2,7 @@ Imports TERMOLOG.INAIL
 Imports System.Windows.Forms
 Imports System.Drawing
 
-Namespace Global.BRALEREX.INAIL
+Namespace Global.TERMOLOG.INAIL
 ''' <summary>
 ''' This panel edits the plant's general data and the heated-room uses, or prompts the user to add
 ''' generators or circuits, depending on modulo.
