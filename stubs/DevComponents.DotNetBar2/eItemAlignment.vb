@@ -2,6 +2,7 @@
 Namespace DevComponents.DotNetBar
     Public Enum eItemAlignment
         Far
+        Near
         Center
     End Enum
 End Namespace

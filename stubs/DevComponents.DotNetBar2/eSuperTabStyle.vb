@@ -1,7 +1,8 @@
-' Stand-in for DevComponents.DotNetBar.eSuperTabStyle: the look of a SuperTabControl.
+' Stand-in for DevComponents.DotNetBar.eSuperTabStyle: the look of a SuperTabControl's tabs.
 Namespace DevComponents.DotNetBar
     Public Enum eSuperTabStyle
-        Office2007Document
+        Office2007
         Office2010BackstageBlue
+        Office2007Document
     End Enum
 End Namespace

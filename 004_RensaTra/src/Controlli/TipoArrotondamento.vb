@@ -23,6 +23,7 @@ Namespace Controlli
         ZeroDecimali
         Decimale
         arr0_1
+        NessunArrotondamento = Nessuno
     End Enum
 
 End Namespace

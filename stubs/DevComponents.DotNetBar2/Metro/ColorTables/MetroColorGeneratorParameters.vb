@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.Metro.ColorTables.MetroColorGeneratorParameters: the two base colours of a Metro style.
+' Stand-in for DevComponents.DotNetBar.Metro.ColorTables.MetroColorGeneratorParameters: the two colours a Metro colour scheme is made from.
 Namespace DevComponents.DotNetBar.Metro.ColorTables
     Public Structure MetroColorGeneratorParameters
         Public Property CanvasColor As System.Drawing.Color
