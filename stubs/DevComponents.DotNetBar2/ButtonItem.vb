@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ButtonItem: a button of a bar or menu.
 Namespace DevComponents.DotNetBar
-    Public Class ButtonItem
+    Partial Public Class ButtonItem
         Inherits BaseItem
 
         Public Property AutoDisposeImages As Boolean
@@ -81,15 +81,6 @@ Namespace DevComponents.DotNetBar
         Public Sub New(name As String, text As String)
             Me.Name = name
             Me.Text = text
-        End Sub
-        Public Property KeyTips As String
-        Public Property ItemAlignment As eItemAlignment
-        Public Property NotificationMarkText As String
-        Public Property NotificationMarkColor As System.Drawing.Color
-        Public Property NotificationMarkSize As Integer
-        Public Property NotificationMarkPosition As eNotificationMarkPosition
-        
-        Public Sub ReleaseFocus()
         End Sub
     End Class
 End Namespace

@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ItemContainer: an item that groups sub-items in a bar.
 Namespace DevComponents.DotNetBar
-    Public Class ItemContainer
+    Partial Public Class ItemContainer
         Inherits BaseItem
 
         Public Property LayoutOrientation As eOrientation
@@ -9,8 +9,5 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property TitleStyle As New ElementStyle
         Public Property TitleVisible As Boolean = True
         Public Property ResizeItemsToFit As Boolean = True
-        Public Property MinimumSize As System.Drawing.Size
-        Public Property ItemSpacing As Integer
-        Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
     End Class
 End Namespace

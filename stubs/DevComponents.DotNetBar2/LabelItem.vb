@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.LabelItem: a text item of a bar.
 Namespace DevComponents.DotNetBar
-    Public Class LabelItem
+    Partial Public Class LabelItem
         Inherits BaseItem
 
         Public Property ItemAlignment As eItemAlignment
@@ -15,12 +15,5 @@ Namespace DevComponents.DotNetBar
         Public Property SymbolColor As System.Drawing.Color
         Public Property SymbolSet As eSymbolSet
         Public Property SymbolSize As Single
-        Public Property ForeColor As System.Drawing.Color
-        Public Property CanCustomize As Boolean
-        Public Property BorderType As eBorderType
-        Public Property BorderSide As eBorderSide
-        Public Property BeginGroup As Boolean
-        Public Property Stretch As Boolean
-        Public Property PaddingBottom As Integer
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.RibbonForm: the window that hosts a ribbon, a plain Form.
+' Stand-in for DevComponents.DotNetBar.RibbonForm: the window of a program with a ribbon, a Form.
 Namespace DevComponents.DotNetBar
     Public Class RibbonForm
         Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.RibbonLocalization: the texts a ribbon shows for its own commands.
+' Stand-in for DevComponents.DotNetBar.RibbonLocalization: the texts of the ribbon's own commands.
 Namespace DevComponents.DotNetBar
     Public Class RibbonLocalization
         Public Property MaximizeRibbonText As String

@@ -1,22 +1,40 @@
-' Stand-in for DevComponents.DotNetBar.RibbonTabItem: a ribbon tab; checking it shows its panel in the ribbon.
+' Stand-in for DevComponents.DotNetBar.RibbonTabItem: a tab of the ribbon; checking it shows its panel and unchecks the other tabs.
 Namespace DevComponents.DotNetBar
     Public Class RibbonTabItem
-        Inherits BaseItem
+        Inherits ButtonItem
 
-        Public Property Panel As RibbonPanel
-        Public Property Cursor As System.Windows.Forms.Cursor
+        Private _panel As RibbonPanel
         Private _checked As Boolean
 
-        Public Property Checked As Boolean
+        Public Property Panel As RibbonPanel
+            Get
+                Return _panel
+            End Get
+            Set(value As RibbonPanel)
+                _panel = value
+                If _panel IsNot Nothing Then _panel.Visible = _checked
+            End Set
+        End Property
+
+        Public Shadows Property Checked As Boolean
             Get
                 Return _checked
             End Get
             Set(value As Boolean)
                 _checked = value
-                Dim rc = TryCast(ContainerControl, RibbonControl)
-                If value AndAlso rc IsNot Nothing Then rc.SelectedRibbonTabItem = Me
+                MyBase.Checked = value
+                If _panel IsNot Nothing Then
+                    _panel.Visible = value
+                    If value Then _panel.BringToFront()
+                End If
+                Dim ribbon = TryCast(ContainerControl, RibbonControl)
+                If value AndAlso ribbon IsNot Nothing Then ribbon.TabChecked(Me)
             End Set
         End Property
+
+        Public Sub [Select]()
+            Checked = True
+        End Sub
 
         Protected Overrides Sub OnClick(e As EventArgs)
             Checked = True

@@ -16,7 +16,7 @@ Namespace DevComponents.DotNetBar
         Public Property SelectedTabFont As System.Drawing.Font
         Public Property TabHorizontalSpacing As Integer
         Public Property TabVerticalSpacing As Integer
-        Public Property ItemPadding As System.Windows.Forms.Padding
+        Public Property ItemPadding As New SuperTabItemPadding
         Public Property FixedTabSize As System.Drawing.Size
 
         ' The tab whose panel is in front; setting it asks SelectedTabChanging first, which may cancel.

@@ -26,14 +26,6 @@ Namespace DevComponents.DotNetBar
                 strip.Controls.Add(b)
             Next
         End Sub
-        Public ReadOnly Property ControlBox As New SuperTabStripBox
-        Public ReadOnly Property ItemPadding As New SuperTabItemPadding
-        Public Property TabVerticalSpacing As Integer
-        Public Property TabHorizontalSpacing As Integer
-        Public Property TabStyle As eSuperTabStyle
-        Public Property TabAlignment As eTabStripAlignment
-        Public Property SelectedTabIndex As Integer
-        Public Property ReorderTabsEnabled As Boolean
         Public Property ImageAlignment As ImageAlignment
         Public Property CloseButtonPosition As eTabCloseButtonPosition
         Public Property AntiAlias As Boolean

@@ -15,6 +15,11 @@ Namespace DevComponents.DotNetBar
         ItemPressedBackground2
         ItemHotBackground
         ItemHotBackground2
+        CategoryGroupBackground
+        CategoryGroupBackground2
+        CategoryGroupBorder
+        CategoryGroupText
+        ItemPressedText
         ItemPressedBorder
         MenuText
         ItemCheckedBackground

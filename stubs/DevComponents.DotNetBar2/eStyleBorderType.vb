@@ -4,6 +4,7 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        Dash
         Etch
     End Enum
 End Namespace

@@ -24,7 +24,7 @@ Public Module Main
         colorParam.CanvasColor = Color.White
         stileMetro.MetroColorParameters = colorParam
 
-        RibbonControl.ImpostaColori(Nothing)
+        TERMOLOG.Strumenti.RibbonControl.ImpostaColori(Nothing)
         Application.EnableVisualStyles()
 
         ' The first argument must be the tool's integer value, for example 0 for Camino.

@@ -16,8 +16,6 @@ Namespace DevComponents.AdvTree
         Public Event NodeMouseMove As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeDragFeedback As EventHandler(Of TreeDragFeedbackEventArgs)
         Public Shadows Event AfterCheck As EventHandler(Of AdvTreeCellEventArgs)
-        Public Shadows Event AfterExpand As EventHandler(Of AdvTreeNodeEventArgs)
-        Public Shadows Event AfterCollapse As EventHandler(Of AdvTreeNodeEventArgs)
         Public Event Scroll As System.Windows.Forms.ScrollEventHandler
 
         Public ReadOnly Property Styles As New DotNetBar.ElementStyleCollection
@@ -133,16 +131,6 @@ Namespace DevComponents.AdvTree
             Dim a As New AdvTreeNodeCancelEventArgs(TryCast(e.Node, Node))
             RaiseEvent BeforeExpand(Me, a)
             e.Cancel = e.Cancel OrElse a.Cancel
-        End Sub
-
-        Protected Overrides Sub OnAfterExpand(e As System.Windows.Forms.TreeViewEventArgs)
-            MyBase.OnAfterExpand(e)
-            RaiseEvent AfterExpand(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
-        End Sub
-
-        Protected Overrides Sub OnAfterCollapse(e As System.Windows.Forms.TreeViewEventArgs)
-            MyBase.OnAfterCollapse(e)
-            RaiseEvent AfterCollapse(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
         End Sub
 
         Protected Overrides Sub OnAfterSelect(e As System.Windows.Forms.TreeViewEventArgs)
