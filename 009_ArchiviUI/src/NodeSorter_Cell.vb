@@ -59,9 +59,9 @@
         On Error Resume Next
 
         If asc Then
-            Ritorno = BRALEREX.Archivi.Ordinamento.Compare(DirectCast(x, DevComponents.AdvTree.Node), DirectCast(y, DevComponents.AdvTree.Node), nrCella, testo)
+            Ritorno = TERMOLOG.Archivi.Ordinamento.Compare(DirectCast(x, DevComponents.AdvTree.Node), DirectCast(y, DevComponents.AdvTree.Node), nrCella, testo)
         Else
-            Ritorno = BRALEREX.Archivi.Ordinamento.Compare(DirectCast(y, DevComponents.AdvTree.Node), DirectCast(x, DevComponents.AdvTree.Node), nrCella, testo)
+            Ritorno = TERMOLOG.Archivi.Ordinamento.Compare(DirectCast(y, DevComponents.AdvTree.Node), DirectCast(x, DevComponents.AdvTree.Node), nrCella, testo)
         End If
         Return Ritorno
     End Function

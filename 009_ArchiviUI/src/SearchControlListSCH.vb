@@ -82,18 +82,18 @@ Public Class SearchControlListSCH
     ''' <summary>
     '''   Restituisce la collecion della visibilità dei bottoni di toolbar per il presente controllo.
     ''' </summary>
-    Public Overrides Function GetVisibilitaBottoni() As Dictionary(Of SearchAndEdit.BottoniToolbar, Boolean)
+    Public Overrides Function GetVisibilitaBottoni() As Dictionary(Of UcSearchAndEdit.BottoniToolbar, Boolean)
         GetVisibilitaBottoni = MyBase.GetVisibilitaBottoni()
         ' Add throws on a key the base already holds, so subclasses change these values through
         ' Item.
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Modifica, True)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Elimina, True)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Silenzia, False)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Salva, True)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Nuovo, True)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Annulla, True)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.Duplica, True)
-        GetVisibilitaBottoni.Add(SearchAndEdit.BottoniToolbar.GestioneRapida, False)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Modifica, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Elimina, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Silenzia, False)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Salva, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Nuovo, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Annulla, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.Duplica, True)
+        GetVisibilitaBottoni.Add(UcSearchAndEdit.BottoniToolbar.GestioneRapida, False)
     End Function
 
 #End Region

@@ -12,10 +12,10 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
         On Error Resume Next
 
         CtrArchivio_Generatori_Produttore1.Combustibili = helperArchivi.CombustibiliFossili()
-        CtrArchivio_Generatori_Produttore1.ServizioScelto = BRALEREX.Archivi.Elementi.Generatore.E_UTILIZZO.Acs
-        CtrArchivio_Generatori_Produttore1.InstallazioneScelta = BRALEREX.Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.da_esterno
-        CtrArchivio_Generatori_Produttore1.FluidoScelto = BRALEREX.Archivi.Elementi.Generatore.E_FLUIDO.Liquido
-        CtrArchivio_Generatori_Produttore1.FunzionamentoScelto = BRALEREX.Archivi.Elementi.Generatore.E_FUNZIONAMENTO.Statico
+        CtrArchivio_Generatori_Produttore1.ServizioScelto = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Acs
+        CtrArchivio_Generatori_Produttore1.InstallazioneScelta = TERMOLOG.Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.da_esterno
+        CtrArchivio_Generatori_Produttore1.FluidoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.Liquido
+        CtrArchivio_Generatori_Produttore1.FunzionamentoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FUNZIONAMENTO.Statico
         CtrArchivio_Generatori_Produttore1.Descrizione = "Scaldaacqua gas-gasolio"
         Me.txtPotenza.Value = 0.0R
 
@@ -27,13 +27,13 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
         On Error Resume Next
         ' With id zero or less, the fields keep the defaults from initform.
         If Me.id > 0 Then
-            Dim temp As New BRALEREX.Archivi.Elementi.Generatore
-            temp.RetrieveFromId(BRALEREX.Strumenti.Programma.Nome_db, id)
+            Dim temp As New TERMOLOG.Archivi.Elementi.Generatore
+            temp.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
             Me.CtrArchivio_Generatori_Produttore1.Marca = temp.Marca
             Me.CtrArchivio_Generatori_Produttore1.Modello = temp.Modello
             Me.CtrArchivio_Generatori_Produttore1.Descrizione = temp.Descrizione
             Me.CtrArchivio_Generatori_Produttore1.Funzionamento = temp.Funzionamento
-            Me.CtrArchivio_Generatori_Produttore1.Combustibile = BRALEREX.Archivi.Elementi.Generatore.Testo_Combustibile(temp.Combustibile)
+            Me.CtrArchivio_Generatori_Produttore1.Combustibile = TERMOLOG.Archivi.Elementi.Generatore.Testo_Combustibile(temp.Combustibile)
             Me.CtrArchivio_Generatori_Produttore1.Servizi = temp.Utilizzo
             Me.CtrArchivio_Generatori_Produttore1.Installazione = temp.Installazione
             Me.CtrArchivio_Generatori_Produttore1.Preferito = temp.Preferito
@@ -48,20 +48,20 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
     End Sub
     Public Function Registra() As Boolean
         On Error Resume Next
-        Dim temp As New BRALEREX.Archivi.Elementi.Generatore
+        Dim temp As New TERMOLOG.Archivi.Elementi.Generatore
         If (Me.id > 0) Then
-            temp.RetrieveFromId(BRALEREX.Strumenti.Programma.Nome_db, id)
+            temp.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
         End If
 
 
-        temp.SistemaGenerazione = BRALEREX.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.generatore_acs
+        temp.SistemaGenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.generatore_acs
         temp.Marca = Me.CtrArchivio_Generatori_Produttore1.Marca
         temp.Nome = Me.CtrArchivio_Generatori_Produttore1.Modello
 
 
-        temp.Combustibile = BRALEREX.Archivi.Elementi.Generatore.FromTestoToCombustibile(Me.CtrArchivio_Generatori_Produttore1.Combustibile)
+        temp.Combustibile = TERMOLOG.Archivi.Elementi.Generatore.FromTestoToCombustibile(Me.CtrArchivio_Generatori_Produttore1.Combustibile)
 
-        temp.Fluido = BRALEREX.Archivi.Elementi.Generatore.E_FLUIDO.Liquido
+        temp.Fluido = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.Liquido
         temp.Utilizzo = CtrArchivio_Generatori_Produttore1.Servizi
         temp.Installazione = CtrArchivio_Generatori_Produttore1.Installazione
         temp.Descrizione = CtrArchivio_Generatori_Produttore1.Descrizione
@@ -78,14 +78,14 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
         temp.TipoApparecchio = cmbTipo.SelectedIndex
         temp.TipoBollitore = cmbVersione.SelectedIndex
 
-        temp.Autore = BRALEREX.Strumenti.Abilitazione.CodiceClienteStrong
-        temp.Programma = BRALEREX.Strumenti.Programma.NomeProgramma("")
+        temp.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
+        temp.Programma = TERMOLOG.Strumenti.Programma.NomeProgramma("")
         temp.Bloccato = False
         temp.Note = ""
         temp.Protetto = False
         temp.Visibile = True
 
-        temp.WriteOnDB(BRALEREX.Strumenti.Programma.Nome_db, Me.id, False, False)
+        temp.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, Me.id, False, False)
         ' Keeping the id written by WriteOnDB makes later New_Load and Registra calls retrieve
         ' this record first.
         Me.id = temp.Id
@@ -95,8 +95,8 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
     Private Sub txtPotenza_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtPotenza.KeyPress
         ' Both the dot (46) and the comma (44) become the program's decimal separator.
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
-            If Not e.KeyChar.ToString.Equals(BRALEREX.Strumenti.Programma.Sep_Dec) Then
-                e.KeyChar = BRALEREX.Strumenti.Programma.Sep_Dec
+            If Not e.KeyChar.ToString.Equals(TERMOLOG.Strumenti.Programma.Sep_Dec) Then
+                e.KeyChar = TERMOLOG.Strumenti.Programma.Sep_Dec
             End If
         End If
     End Sub

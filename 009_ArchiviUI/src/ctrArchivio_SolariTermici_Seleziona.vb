@@ -1,7 +1,7 @@
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 
 Public Class ctrArchivio_SolariTermici_Seleziona
 

@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar
 Imports Syncfusion.Windows.Forms.Grid
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Public Class ctrWizardImpianti_ArieCalde
     Public Impianto As clWizardImpianti
     Public Event mostraSpot()

@@ -45,7 +45,7 @@ Public Class ctrWizardImpianti_Biomasse
         If CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then
             CtrWizardImpianti_Caldaia1.Registra()
         End If
-        Dim form = New BRALEREX.Strumenti.frmNome()
+        Dim form = New TERMOLOG.Strumenti.frmNome()
         form.SetAutocomplete(New List(Of String) From {"Generatore", "Caldaia", "Centrale"})
         ' With two boilers the default name is "Biomassa 3".
         form.Nome = "Biomassa " & (Impianto.generatori_Biomassa.Count + 1).ToString

@@ -1,8 +1,8 @@
 Imports System.ComponentModel
 Imports DevComponents.DotNetBar.Controls
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Strumenti
 Public Class ctrWizardImpianti_Cogeneratore
 
 

@@ -101,7 +101,7 @@ Public Class ctrWizardImpianti_PDCGeotermiche
         ' survive.
         If CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then CtrWizardImpianti_Caldaia1.Registra()
 
-        Dim frm As New BRALEREX.Strumenti.frmNome
+        Dim frm As New TERMOLOG.Strumenti.frmNome
 
         frm.SetAutocomplete(New List(Of String)({"Generatore", "Pompa di calore", "PDC", "Centrale"}))
 

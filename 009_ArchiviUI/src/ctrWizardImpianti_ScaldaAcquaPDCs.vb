@@ -81,7 +81,7 @@ Public Class ctrWizardImpianti_ScaldaAcquaPDCs
             CtrWizardImpianti_Caldaia1.Registra()
         End If
 
-        Dim nuovoNome As New BRALEREX.Strumenti.frmNome
+        Dim nuovoNome As New TERMOLOG.Strumenti.frmNome
         nuovoNome.SetAutocomplete(New List(Of String) From {"Generatore", "Scaldaacqua"})
         ' Name comes from the count, e.g. with 2 units the new one is "Scalda acqua a PDC 3".
         nuovoNome.Nome = "Scalda acqua a PDC " & (Impianto.generatori_ScaldaAcqua_pdc.Count + 1).ToString

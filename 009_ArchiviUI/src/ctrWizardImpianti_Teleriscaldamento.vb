@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Wizard panel for a district-heating substation. It reads and writes its state in
@@ -29,7 +29,7 @@ Public Class ctrWizardImpianti_Teleriscaldamento
     Private pEsci As Boolean
     Public impianto As clWizardImpianti
     Public generatoreDiCalore As clWizardImpianti_Generatore
-    Private Generatori As BRALEREX.Archivi.Elementi.clCollezioneGeneratori
+    Private Generatori As TERMOLOG.Archivi.Elementi.clCollezioneGeneratori
     Public Sub New()
 
         ' Chiamata richiesta dalla finestra di progettazione Windows Form.
@@ -44,8 +44,8 @@ Public Class ctrWizardImpianti_Teleriscaldamento
             ' the list until the plant type is first selected.
             Me.cmbUI.Items.RemoveAt(Me.cmbUI.Items.Count - 1) 'rimuovi 'se una zona serve...
             EsponiGeneratori()
-            If Not BRALEREX.Archivi.ClGlobal.edificio Is Nothing Then
-                If BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS <> BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
+            If Not TERMOLOG.Archivi.ClGlobal.edificio Is Nothing Then
+                If TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS <> TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
                     Me.cmbServizi.Items.Remove(CInt(qualeGeneratore.Biomassa))
                 End If
             End If
@@ -108,7 +108,7 @@ Public Class ctrWizardImpianti_Teleriscaldamento
 
         If sender Is ArchivioToolStripMenuItem Then
             Dim sel As New frmArchivio_Generatori_Seleziona
-            sel.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = BRALEREX.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Teleriscaldamento
+            sel.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Teleriscaldamento
             sel.CtrArchivio_Generatori_Seleziona1.acqua = True
 
             RaiseEvent mostraSpot()
@@ -371,21 +371,21 @@ Public Class ctrWizardImpianti_Teleriscaldamento
 
         Select Case Me.cmbServizi.SelectedIndex
             Case servizioBase.H
-                esponinumterm = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                esponinumterm = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case servizioBase.C
-                esponinumterm = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                esponinumterm = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
             Case servizioBase.HC 'questa volta sceglie solo acs
                 ' Both services must be centralised in the building. And on two Booleans gives
                 ' True only when both are True.
-                esponinumterm = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                esponinumterm = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
         End Select
         ' Choosing units needs a generator and more than one zone. With a single zone, the first
         ' entry is forced below.
-        cmbUI.Enabled = (Me.cmbGeneratore.SelectedIndex <> -1) AndAlso BRALEREX.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone > 1
-        btnUI.Enabled = (Me.cmbGeneratore.SelectedIndex <> -1) AndAlso BRALEREX.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone > 1
+        cmbUI.Enabled = (Me.cmbGeneratore.SelectedIndex <> -1) AndAlso TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone > 1
+        btnUI.Enabled = (Me.cmbGeneratore.SelectedIndex <> -1) AndAlso TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone > 1
 
         'bug 11726 se non ho le zone multiple la combo è disabilitata
-        If BRALEREX.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone = 1 Then Me.cmbUI.SelectedIndex = 0
+        If TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone = 1 Then Me.cmbUI.SelectedIndex = 0
         ' The connections button is enabled only when MappaUI is positive, that is, when there are
         ' units or zones to pick.
         btnUI.Enabled = cmbUI.Enabled AndAlso clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI) > 0
@@ -396,11 +396,11 @@ Public Class ctrWizardImpianti_Teleriscaldamento
         'ripartizione volume (solo se centralizzato)
         Select Case Me.cmbServizi.SelectedIndex
             Case servizioBase.H
-                esponinumterm = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                esponinumterm = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case servizioBase.C
-                esponinumterm = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                esponinumterm = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
             Case servizioBase.HC 'questa volta sceglie solo acs
-                esponinumterm = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                esponinumterm = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
         End Select
 
         ' Splitting is offered only when the selected services are centralised in the building.
@@ -413,7 +413,7 @@ Public Class ctrWizardImpianti_Teleriscaldamento
         ' The generators are read from the database on each call. They are filtered to water-based
         ' district heating that supplies the currently selected services.
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        clWizardImpianti_Helper.riempiComboGeneratori2(Me.cmbGeneratore, Me.Generatori, BRALEREX.Archivi.Elementi.Generatore.E_FLUIDO.acqua, BRALEREX.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Teleriscaldamento, Me.cmbServizi.SelectedIndex, 0)
+        clWizardImpianti_Helper.riempiComboGeneratori2(Me.cmbGeneratore, Me.Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.acqua, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Teleriscaldamento, Me.cmbServizi.SelectedIndex, 0)
     End Sub
     Public Event mostraSpot()
     Public Event nascondiSpot()

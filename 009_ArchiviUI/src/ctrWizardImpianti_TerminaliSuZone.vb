@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Drawing
 
 Public Class ctrWizardImpianti_TerminaliSuZone
@@ -61,10 +61,10 @@ Public Class ctrWizardImpianti_TerminaliSuZone
 
         griglia.BeginUpdate()
 
-        For Each uiedificio As BRALEREX.Archivi.Edificio.UnitàImmobiliare In BRALEREX.Archivi.ClGlobal.edificio.UnitàImmobiliari
+        For Each uiedificio As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In TERMOLOG.Archivi.ClGlobal.edificio.UnitàImmobiliari
 
-            For i_zona As Integer = 1 To BRALEREX.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone
-                Dim zona = BRALEREX.Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i_zona)
+            For i_zona As Integer = 1 To TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone
+                Dim zona = TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i_zona)
 
                 If zona.GUIDUI_ZR = uiedificio.GUID Then
 

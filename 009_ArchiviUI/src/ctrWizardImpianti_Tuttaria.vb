@@ -1,7 +1,7 @@
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 Imports ArchiviUI.clWizardImpianti
 
 ''' <summary>
@@ -227,11 +227,11 @@ Public Class ctrWizardImpianti_Tuttaria
         ' Both '.' (46) and ',' (44) are rewritten to the program's decimal separator, so either
         ' key types the same character.
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
-            If e.KeyChar.ToString.Equals(BRALEREX.Strumenti.Programma.Sep_Dec()) = False Then e.KeyChar = CType(BRALEREX.Strumenti.Programma.Sep_Dec, Char)
+            If e.KeyChar.ToString.Equals(TERMOLOG.Strumenti.Programma.Sep_Dec()) = False Then e.KeyChar = CType(TERMOLOG.Strumenti.Programma.Sep_Dec, Char)
         End If
 
         ' Handled True discards the key.
-        e.Handled = txtNumbersWithDecimalAndNegative(e.KeyChar, DirectCast(sender, DevComponents.DotNetBar.Controls.TextBoxX).Text, CType(Trim(BRALEREX.Strumenti.Programma.Sep_Dec), Char))
+        e.Handled = txtNumbersWithDecimalAndNegative(e.KeyChar, DirectCast(sender, DevComponents.DotNetBar.Controls.TextBoxX).Text, CType(Trim(TERMOLOG.Strumenti.Programma.Sep_Dec), Char))
 
     End Sub
 

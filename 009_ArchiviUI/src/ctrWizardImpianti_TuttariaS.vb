@@ -78,7 +78,7 @@ Public Class ctrWizardImpianti_TuttariaS
         ' kept when the panel switches.
         If IsNothing(ctrWizardImpianti_Tuttaria1.generatoreDiCalore) = False Then ctrWizardImpianti_Tuttaria1.Registra()
 
-        Dim frmNome As New BRALEREX.Strumenti.frmNome
+        Dim frmNome As New TERMOLOG.Strumenti.frmNome
         ' The default name counts the existing units; with 2 already listed it becomes "Impianto a
         ' tutt'aria 3".
         frmNome.Nome = "Impianto a tutt'aria " & (Me.Impianto.generatori_TuttaAria.Count + 1).ToString

@@ -1,5 +1,5 @@
 Imports System.Resources
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Partial Public Class ctrWizardImpianti_Wizard
     Inherits UserControl

@@ -1016,7 +1016,7 @@ Public Class frmGeneratoriNew
 
     End Sub
 
-    Private Sub CtrCloud1_DownloadElemento(elemento As it.logical.www.ElementoCommunity) Handles CtrCloud1.DownloadElemento
+    Private Sub CtrCloud1_DownloadElemento(elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity) Handles CtrCloud1.DownloadElemento
 
         On Error Resume Next
 
@@ -1121,7 +1121,7 @@ Public Class frmGeneratoriNew
     ''' element was added or overwritten. On Error Resume Next skips any failing statement and
     ''' execution continues.
     ''' </summary>
-    Public Shared Function Cloud_Download_Generatore(nomeDB As String, Elemento As it.logical.www.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+    Public Shared Function Cloud_Download_Generatore(nomeDB As String, Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
 
         On Error Resume Next
 

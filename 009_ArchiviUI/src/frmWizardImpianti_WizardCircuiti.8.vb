@@ -9,7 +9,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
     ''' Because of On Error Resume Next, a statement that raises is skipped and the method carries
     ''' on, so the storage can be added with some fields still unset.
     ''' </summary>
-    Private Shared Function AggiungiAccumulo(gen As clWizardImpianti_Generatore, GUID_CT As String, dizioTemp As Dictionary(Of String, Single), dizioAccumuli As Dictionary(Of String, cl_Accumulo), dizioXMLGen As Dictionary(Of String, String), infoGeneratore As clGeneratore_DB, generatoreXML) As Object
+    Private Shared Function AggiungiAccumulo(gen As clWizardImpianti_Generatore, GUID_CT As String, dizioTemp As Dictionary(Of String, Single), dizioAccumuli As Dictionary(Of String, cl_Accumulo), dizioXMLGen As Dictionary(Of String, String), infoGeneratore As clGeneratore_DB, generatoreXML As Object) As Object
         On Error Resume Next
 
         If gen.idAccumulo > 0 Then
@@ -111,7 +111,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Return generatoreXML
     End Function
 
-    Private Shared Function AggiungiAccumuloC(gen As clWizardImpianti_Generatore, GUID_CT As String, generatoreXML, tipo As cl_Accumulo.E_TIPO) As Object
+    Private Shared Function AggiungiAccumuloC(gen As clWizardImpianti_Generatore, GUID_CT As String, generatoreXML As Object, tipo As cl_Accumulo.E_TIPO) As Object
         On Error Resume Next
 
         If gen.idAccumulo > 0 Then

@@ -16,7 +16,18 @@ Namespace DevComponents.DotNetBar
         Public Property HotTrackingStyle As eHotTrackingStyle
 
         Public Property Image As System.Drawing.Image
+        Public Event CheckedChanged As EventHandler
+        Private _checked As Boolean
         Public Property Checked As Boolean
+            Get
+                Return _checked
+            End Get
+            Set(value As Boolean)
+                If value = _checked Then Return
+                _checked = value
+                RaiseEvent CheckedChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
         Public Property ImageIndex As Integer = -1
         Public Property ImagePosition As eImagePosition
         Public Property ImageFixedSize As System.Drawing.Size

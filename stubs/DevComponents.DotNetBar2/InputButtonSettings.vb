@@ -14,6 +14,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property Tooltip As String
         Public Property SymbolColor As System.Drawing.Color
         Public Property SymbolSet As eSymbolSet
+        Public Property Shortcut As eShortcut
 
         Public Property Visible As Boolean
             Get

@@ -21,6 +21,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Shadows Event CellClick As EventHandler(Of GridCellClickEventArgs)
         Public Shadows Event CellDoubleClick As EventHandler(Of GridCellClickEventArgs)
         Public Event CurrentCellErrorMessage As EventHandler(Of GridCurrentCellErrorMessageEventArgs)
+        Public Event CurrentCellKeyDown As System.Windows.Forms.KeyEventHandler
+        Public Event CellMouseHoverEnter As EventHandler(Of GridCellMouseEventArgs)
+        Public Event CellMouseHoverLeave As EventHandler(Of GridCellMouseEventArgs)
+        Public Event DrawCurrentCellBorder As EventHandler(Of GridDrawCurrentCellBorderEventArgs)
 
         Public ReadOnly Property Properties As GridModelProperties
             Get
@@ -469,7 +473,13 @@ Namespace Syncfusion.Windows.Forms.Grid
         Protected Overrides Sub OnCellPainting(e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             If e.Handled Then Return
-            e.Paint(e.ClipBounds, System.Windows.Forms.DataGridViewPaintParts.All)
+            Dim parts = System.Windows.Forms.DataGridViewPaintParts.All
+            If MyBase.CurrentCell IsNot Nothing AndAlso MyBase.CurrentCell.RowIndex = e.RowIndex AndAlso MyBase.CurrentCell.ColumnIndex = e.ColumnIndex Then
+                Dim b As New GridDrawCurrentCellBorderEventArgs()
+                RaiseEvent DrawCurrentCellBorder(Me, b)
+                If b.Cancel Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.Focus
+            End If
+            e.Paint(e.ClipBounds, parts)
             e.Handled = True
             RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))
         End Sub
@@ -478,6 +488,21 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New GridCurrentCellErrorMessageEventArgs(e.Exception.Message)
             RaiseEvent CurrentCellErrorMessage(Me, a)
             MyBase.OnDataError(displayErrorDialogIfNoHandler AndAlso Not a.Cancel, e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As System.Windows.Forms.KeyEventArgs)
+            If MyBase.CurrentCell IsNot Nothing Then RaiseEvent CurrentCellKeyDown(Me, e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
+        End Sub
+
+        Protected Overrides Sub OnCellMouseEnter(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellMouseEnter(e)
+            RaiseEvent CellMouseHoverEnter(Me, New GridCellMouseEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
+        End Sub
+
+        Protected Overrides Sub OnCellMouseLeave(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellMouseLeave(e)
+            RaiseEvent CellMouseHoverLeave(Me, New GridCellMouseEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
         End Sub
 
         Protected Overrides Sub OnCellValidated(e As System.Windows.Forms.DataGridViewCellEventArgs)

@@ -10,6 +10,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private tipPage As Integer = -1
 
         Public Event SelectedIndexChanged As EventHandler
+        Public Event SelectedIndexChanging As EventHandler(Of SelectedIndexChangingEventArgs)
+        Public Event DrawItem As EventHandler(Of DrawTabEventArgs)
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
@@ -66,6 +68,9 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
             Set(value As Integer)
                 If value = _selectedIndex Then Return
+                Dim a As New SelectedIndexChangingEventArgs(value)
+                RaiseEvent SelectedIndexChanging(Me, a)
+                If a.Cancel Then Return
                 _selectedIndex = value
                 PerformLayout()
                 Invalidate()
@@ -135,6 +140,10 @@ Namespace Syncfusion.Windows.Forms.Tools
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             For Each t In Tabs()
+                If DrawItemEvent IsNot Nothing Then
+                    RaiseEvent DrawItem(Me, New DrawTabEventArgs(e.Graphics, Font, t.Value, t.Key, If(t.Key = _selectedIndex, System.Windows.Forms.DrawItemState.Selected, System.Windows.Forms.DrawItemState.None), Controls(t.Key).Text))
+                    Continue For
+                End If
                 If t.Key = _selectedIndex Then e.Graphics.FillRectangle(System.Drawing.SystemBrushes.ControlLight, t.Value)
                 e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, t.Value)
                 Dim box = CloseBox(t.Key, t.Value)

@@ -14,7 +14,7 @@ Namespace MotoreOrario
         ''' the overall and the day-by-day check. ComuneImportato is already set on OK even when a
         ''' check then fails.
         ''' </summary>
-        Public Function ImportaDatiClimaticiDaEPW(owner As IWin32Window, tailored As Boolean, ByRef ComuneImportato As Comune) As Boolean
+        Public Function ImportaDatiClimaticiDaEPW(owner As IWin32Window, tailored As Boolean, ByRef ComuneImportato As TERMOLOG.Archivi.Elementi.Comune) As Boolean
             On Error Resume Next
 
             Using importaClimatici As New frmMotoreOrario_ImportaDatiClimatici(frmMotoreOrario_ImportaDatiClimatici.E_TIPO_FILE.Epw)

@@ -6,6 +6,8 @@ Namespace DevComponents.Editors
         Public Property Text As String = ""
         Public Property Value As Object
         Public Property Tag As Object
+        Public Property FontSize As Single
+        Public Property ForeColor As System.Drawing.Color
 
         Public Sub New()
         End Sub

@@ -1,0 +1,28 @@
+' Stand-in for DevComponents.Editors.DoubleInput: a text box holding a Double; Value reads/writes the text (DisplayFormat), kept at least MinValue.
+Namespace DevComponents.Editors
+    Public Class DoubleInput
+        Inherits System.Windows.Forms.TextBox
+
+        Public ReadOnly Property BackgroundStyle As New DevComponents.DotNetBar.ElementStyle
+        Public ReadOnly Property ButtonFreeText As New DevComponents.DotNetBar.Controls.InputButtonSettings(Me, New System.Windows.Forms.Button)
+        Public Property DisplayFormat As String = ""
+        Public Property Increment As Double = 1
+        Public Property MinValue As Double = Double.MinValue
+        Public Property AutoSelectAll As Boolean
+        Public Property DisabledBackColor As System.Drawing.Color
+        Public Property WatermarkText As String = ""
+        Public Property WatermarkFont As System.Drawing.Font
+        Public Property WatermarkBehavior As DevComponents.DotNetBar.eWatermarkBehavior
+
+        Public Property Value As Double
+            Get
+                Dim v As Double
+                If Not Double.TryParse(Text, v) Then Return Math.Max(0, MinValue)
+                Return Math.Max(v, MinValue)
+            End Get
+            Set(value As Double)
+                Text = Math.Max(value, MinValue).ToString(DisplayFormat)
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,45 @@
+' Stand-in for LibraryEvidenzia.ctrSpotLight: a layer over the owner's client area that dims it (Opacity, 0-100)
+' below the caption band, but for the spot areas; Chiudi takes it away.
+Namespace LibraryEvidenzia
+    Public Class ctrSpotLight
+        Inherits System.Windows.Forms.Control
+
+        Private ReadOnly _owner As System.Windows.Forms.Control
+        Private _spots As New SpotLights
+
+        Public Property Opacity As Integer = 50
+        Public Property BorderWidth As Single
+        Public Property CaptionHeight As Integer
+
+        Public Sub New(owner As System.Windows.Forms.Control)
+            _owner = owner
+            SetStyle(System.Windows.Forms.ControlStyles.SupportsTransparentBackColor, True)
+            BackColor = System.Drawing.Color.Transparent
+        End Sub
+
+        Public Sub New_Load(spots As SpotLights)
+            _spots = spots
+            Dock = System.Windows.Forms.DockStyle.Fill
+            If Parent Is Nothing Then _owner.Controls.Add(Me)
+            BringToFront()
+            Visible = True
+            Invalidate()
+        End Sub
+
+        Public Sub Chiudi()
+            Visible = False
+            If Parent IsNot Nothing Then Parent.Controls.Remove(Me)
+        End Sub
+
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            Using r As New System.Drawing.Region(New System.Drawing.Rectangle(0, CaptionHeight, Width, Height))
+                For Each s In _spots
+                    r.Exclude(s.AreaSpot)
+                Next
+                Using b As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(Opacity * 255 \ 100, System.Drawing.Color.Black))
+                    e.Graphics.FillRegion(b, r)
+                End Using
+            End Using
+        End Sub
+    End Class
+End Namespace
