@@ -933,17 +933,17 @@ Public Class clWizardImpianti_Helper
         For i = pEdificio.CentraliTermiche.Count - 1 To 0 Step -1
             Dim daCancellare As Boolean = True
             Select Case pEdificio.CentraliTermiche(i).Servizio
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     If escludih Then daCancellare = False
                     ' Only a heating plant that is actually being deleted adds its GuidIbrida, and
                     ' that triggers the full sweep below.
                     If pEdificio.CentraliTermiche(i).GuidIbrida <> "" AndAlso daCancellare Then
                         listacg1.Add(pEdificio.CentraliTermiche(i).GuidIbrida)
                     End If
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     If escludiw Then daCancellare = False
 
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Climatizzazione
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     If escludic Then daCancellare = False
 
                     ' A cooling plant with a GuidIbrida is never deleted in the first pass, even
@@ -954,7 +954,7 @@ Public Class clWizardImpianti_Helper
                         listacg2.Add(pEdificio.CentraliTermiche(i).GUID_SI_C)
                     End If
 
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     If escludih Then daCancellare = False
                     If escludiw Then daCancellare = False
                     If pEdificio.CentraliTermiche(i).GuidIbrida <> "" AndAlso daCancellare Then

@@ -693,7 +693,7 @@ Public Class ctrAlberoGeneratori
                 End If
 
             Case frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
-                Dim f As New frmArchivio_PompaDiCalore(ClGlobal.folderTemp, id, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.nessuno, True, clPompaDiCalore.E_FonteEnergia.Aria)
+                Dim f As New frmArchivio_PompaDiCalore(ClGlobal.folderTemp, id, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NC, True, clPompaDiCalore.E_FonteEnergia.Aria)
 
 
                 If f.ShowDialog() = DialogResult.OK Then
@@ -940,24 +940,24 @@ Public Class ctrAlberoGeneratori
                 ' with no service preset.
                 Select Case True
                     Case TipoGen = e_tipo_newgen.Split Or TipoGen = e_tipo_newgen.VRF
-                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PompaDiCaloreA4Vie
+                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                         tipo = clPompaDiCalore.E_FonteEnergia.Aria
                         esterna = False
                     Case TipoGen = e_tipo_newgen.PDCGeotermica
-                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PompaDiCaloreA4Vie
+                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                         tipo = clPompaDiCalore.E_FonteEnergia.Geotermico
                         esterna = True
                     Case TipoGen = e_tipo_newgen.ScaldaAcquaInPDC
-                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PompaDiCalore
+                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         tipo = clPompaDiCalore.E_FonteEnergia.Aria
                         esterna = True
 
                     Case TipoGen = e_tipo_newgen.MacchinaFrigorifera
-                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PompaDiCaloreA2Vie
+                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         tipo = clPompaDiCalore.E_FonteEnergia.Aria
                         esterna = True
                     Case Else
-                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.nessuno
+                        sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NC
                         tipo = clPompaDiCalore.E_FonteEnergia.Aria
                         esterna = True
                 End Select

@@ -93,7 +93,7 @@ Public Class ctrWizardImpianti_AriaPrimaria
                 End If
             End Using
         Else
-            Using fg As New frmArchivio_PompaDiCalore(ClGlobal.folderTemp, idGen, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, True)
+            Using fg As New frmArchivio_PompaDiCalore(ClGlobal.folderTemp, idGen, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, True)
                 If fg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     EsponiGeneratori()
                     trovaGeneratoreInCombo(fg.idGen, cmbGeneratore)

@@ -159,7 +159,7 @@ Public Class ctrWizardImpianti_Ibrido
         End If
         RaiseEvent mostraSpot()
         ' Always opens as an electric heat pump with generic services.
-        Using frm As New frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Generici, True, Archivi.clPompaDiCalore.E_FonteEnergia.Elettrica)
+        Using frm As New frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, True, Archivi.clPompaDiCalore.E_FonteEnergia.Elettrica)
             If frm.ShowDialog = DialogResult.OK Then
                 EsponiGeneratori()
                 trovaGeneratoreInCombo(frm.idGen, cmbGeneratore)

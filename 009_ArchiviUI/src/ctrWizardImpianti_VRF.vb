@@ -124,7 +124,7 @@ Public Class ctrWizardImpianti_VRF
         RaiseEvent mostraSpot()
 
 
-        Using frm As New frmArchivio_PompaDiCalore(TERMOLOG.Archivi.ClGlobal.folderTemp, idgen, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.VRF_VRV_Modulari_esterne_PompaDiCalore, False, 0)
+        Using frm As New frmArchivio_PompaDiCalore(TERMOLOG.Archivi.ClGlobal.folderTemp, idgen, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, False, 0)
 
             If frm.ShowDialog() = DialogResult.OK Then
                 EsponiGeneratori()

@@ -172,7 +172,7 @@ Public Class frmGeneratoriNew
                 ' A central that serves only heating, with Split heating typology, opened with
                 ' ariaCalda, is limited to gas convectors and hot-air generators. It opens on gas
                 ' convectors.
-                Dim puoAccoppiareSePresenteTA = CBool(centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRiscaldamento AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
+                Dim puoAccoppiareSePresenteTA = CBool(centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
 
                 If puoAccoppiareSePresenteTA AndAlso ariaCalda Then
                     escludiTutti()
@@ -245,7 +245,7 @@ Public Class frmGeneratoriNew
                     If Not IsNothing(centrale) Then
                         ' Only a hot-water-only central adds gas water heaters to the boiler
                         ' choice. Without a central, only boilers are allowed.
-                        If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloACS Then
+                        If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             scaldaAcquaGasolioAmmessa = True
                         End If
                     End If
@@ -260,7 +260,7 @@ Public Class frmGeneratoriNew
                         ' A central serving only domestic hot water allows heat pumps and
                         ' heat-pump water heaters and opens heat pumps. Exit Sub bypasses the
                         ' fluid rules below.
-                        If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloACS Then
+                        If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             PompeDiCaloreAmmessa = True
                             scaldaAcquaPDCAmmessa = True
                             btnNuovaPDC.PerformClick()
@@ -274,11 +274,11 @@ Public Class frmGeneratoriNew
                         SplitAmmessa = True
 
                         If Not IsNothing(centrale) Then
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRiscaldamento AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
                                 'FORZO IL SELETTORE ALL'UNITA' TERMINALE CON TIPOLOGIA VRF
                                 VRFAmmessa = True
                             End If
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRaffrescamento AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
                                 VRFAmmessa = True
                             End If
                         End If
@@ -286,11 +286,11 @@ Public Class frmGeneratoriNew
                     ElseIf pFluido = 0 Then
                         SplitAmmessa = True
                         If Not IsNothing(centrale) Then
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRiscaldamento AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
                                 'FORZO IL SELETTORE ALL'UNITA' TERMINALE CON TIPOLOGIA VRF
                                 VRFAmmessa = True
                             End If
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRaffrescamento AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
                                 VRFAmmessa = True
                             End If
                         End If
@@ -1448,24 +1448,24 @@ Public Class frmGeneratoriNew
 
         Select Case centrale.Servizio
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRiscaldamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 serveH = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 serveW = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 serveH = True
                 serveW = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRaffrescamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 serveC = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoRaffrescamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 serveH = True
                 serveC = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoACSRaffrescamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                 serveH = True
                 serveW = True
                 serveC = True

@@ -160,7 +160,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 				cent.GUID &= "_" & nGeneratore.ToString
 			End If
 			SettaRipartizione(cent, gen.ripartito, gen.volServito)
-			cent.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+			cent.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 			cent.Nome = cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
 			cent.GUID_SI_C = ClGlobal.edificio.SistemiImpiantistici_C(ClGlobal.edificio.SistemiImpiantistici_C.Count - 1).GUID
 			cent.bool31 = False
@@ -182,13 +182,13 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 			nGeneratore += 1
 
 			'Generatore C
-			g = New clPompaDiCalore(clGlobal.folderTemp, guidGen, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento)
+			g = New clPompaDiCalore(clGlobal.folderTemp, guidGen, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
 			' Existing XML is loaded first, then overwritten by the catalogue import.
 			g.CaricaDaXML(b.GUID_XML, guidGen)
 
 			TERMOLOG.Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(g, gen.idArchivio, -1000)
 
-			g.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+			g.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
 			ImpostaTemperatureGeneratore(G, gen.Tf, gen.Tr)
 			ImpostaDatiGeneratore(G, nGeneratore)

@@ -874,27 +874,27 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                             ' not listed change nothing.
                             Select Case integerTipoGeneratore
                                 Case 1
-                                    Dim generatore As New clCogeneratori(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAmbiente)
+                                    Dim generatore As New clCogeneratori(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                     generatore.CaricaDaXML(guidGeneratoreCentrale, GUIDNuovaCentraleTemp)
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
                                 Case 2
-                                    Dim generatore As New clGeneratore_Biomassa(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAmbiente)
+                                    Dim generatore As New clGeneratore_Biomassa(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                     generatore.CaricaDaXML(guidGeneratoreCentrale, GUIDNuovaCentraleTemp)
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
                                 Case 3
-                                    Dim generatore As New clGeneratore_EnergiaElettrica(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAmbiente)
+                                    Dim generatore As New clGeneratore_EnergiaElettrica(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                     generatore.CaricaDaXML(guidGeneratoreCentrale, GUIDNuovaCentraleTemp)
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
                                 Case 4
-                                    Dim generatore As New clGeneratore_Gas_CombustibileFossile(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAmbiente, 2000)
+                                    Dim generatore As New clGeneratore_Gas_CombustibileFossile(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
                                     generatore.CaricaDaXML(guidGeneratoreCentrale, GUIDNuovaCentraleTemp)
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
                                 Case 5
-                                    Dim generatore As New clPompaDiCalore(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAmbiente)
+                                    Dim generatore As New clPompaDiCalore(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                     generatore.CaricaDaXML(guidGeneratoreCentrale, GUIDNuovaCentraleTemp)
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
@@ -919,17 +919,17 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' nor ServeW is set, Servizio and GUIDCentrale keep whatever the accumulator
                     ' already had.
                     If gen.ServeH Then
-                        accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAmbiente
+                        accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         accumulo.GUID_SI_H = solare.GUID_SI_H
                         accumulo.GUIDCentrale = GUIDNuovaCentraleTemp
                     End If
                     If gen.ServeW Then
-                        accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.AcquaCalda_Sanitaria
+                        accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         accumulo.GUID_SI_W = solare.GUID_SI_W
                         accumulo.GUIDCentrale = GUIDNuovaCentraleTemp
                     End If
                     If gen.ServeH AndAlso gen.ServeW Then
-                        accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.EntrambiRiscaldamentoAmbiente_AcquaCalda_Sanitaria
+                        accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     End If
                     ' The accumulator's database id is taken from the generator's idAccumulo. This
                     ' is the same id compared above when deciding whether to reuse an existing

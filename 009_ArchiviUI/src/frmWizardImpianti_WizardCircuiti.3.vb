@@ -433,7 +433,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         SettaRipartizione(C, gen.ripartito, gen.volServito)
 
-        C.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acs
+        C.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
         C.Nome = edificio.CentraliTermiche.getNomeNuovo(gen.Nome, "STATODIFATTO")
         ' Takes the last hot-water system in the list, so the matching hot-water circuit must be

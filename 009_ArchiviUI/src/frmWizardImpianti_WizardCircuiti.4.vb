@@ -49,7 +49,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 ' prospetto31 applies to gas or oil water heaters, or to heating-only plant rooms
                 ' with no centralised DHW and no archive item. When it applies, the method is
                 ' forced back to NAEVLARIX even if Lombardia was chosen above.
-                gen_XML.prospetto31_GeneratoreDiRelazione = gen.Tipo = clWizardImpianti_Generatori.E_GENERATORI.ScaldaAcquaGasGasolio OrElse (Not ClGlobal.edificio.CENTRALIZZATO_ACS And servizio_CT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento And gen.idArchivio <= 0)
+                gen_XML.prospetto31_GeneratoreDiRelazione = gen.Tipo = clWizardImpianti_Generatori.E_GENERATORI.ScaldaAcquaGasGasolio OrElse (Not ClGlobal.edificio.CENTRALIZZATO_ACS And servizio_CT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H And gen.idArchivio <= 0)
                 If gen_XML.prospetto31_GeneratoreDiRelazione Then
                     gen_XML.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.NAEVLARIX
                     ' GUID_CT is read as an index into the CentraliTermiche list, so it must be a
@@ -186,7 +186,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' Services that differ from the plant room's are reset only for a heating
                     ' plant room; otherwise the archive service stays.
                     If servizio_CT <> gen_XML.Servizio Then
-                        If servizio_CT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
+                        If servizio_CT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                             gen_XML.Servizio = servizio_CT
                         End If
                     End If
@@ -230,7 +230,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(gen_XML, gen.idArchivio, -1000)
 
                     If servizio_CT <> gen_XML.Servizio Then
-                        If servizio_CT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
+                        If servizio_CT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                             gen_XML.Servizio = servizio_CT
                         End If
                     End If

@@ -85,9 +85,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             Case clWizardImpianti_Generatore.E_SERVIZI.W
             Case clWizardImpianti_Generatore.E_SERVIZI.HW
             Case clWizardImpianti_Generatore.E_SERVIZI.HCW
-                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_E_RaffrescamentoConSonde
+                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
             Case clWizardImpianti_Generatore.E_SERVIZI.HC
-                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_riscaldamento
+                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
         End Select
         CentraleH.Nome = ClGlobal.edificio.CentraliTermiche.getNomeNuovo(gen.Nome)
         ' Links to the last heating system in the list, so the matching system must be added
@@ -119,7 +119,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         If gen.ServeC Then
             Dim CentraleC As cl_CentraleTermica
             CentraleC = CentraleH.Clone()
-            CentraleC.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_raffrescamento
+            CentraleC.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
             CentraleC.GUID = System.Guid.NewGuid.ToString
             CentraleH.GuidIbrida = CentraleC.GUID
             CentraleC.GuidIbrida = CentraleH.GUID

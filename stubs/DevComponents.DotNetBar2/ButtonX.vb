@@ -11,6 +11,8 @@ Namespace DevComponents.DotNetBar
         Public Property Style As eDotNetBarStyle
         Public Property ColorTable As eButtonColor
         Public Property FocusCuesEnabled As Boolean
+        Public Property ImageFixedSize As System.Drawing.Size
+        Public Property PopupSide As ePopupSide
         Public Property HotTrackingStyle As eHotTrackingStyle
         Public Property TextColor As System.Drawing.Color
         Public Property TextAlignment As eButtonTextAlignment

@@ -6,6 +6,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property CheckBoxStyle As eCheckBoxStyle
         Public Property CheckSignSize As System.Drawing.Size
         Public Property FocusCuesEnabled As Boolean
+        Public Property EnableMarkup As Boolean
 
         Private _imageChecked As System.Drawing.Image
         Private _imageUnChecked As System.Drawing.Image

@@ -4,6 +4,12 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits System.Windows.Forms.ComboBox
 
         Public Property AutoItemHeight As Boolean
+
+        Public ReadOnly Property IsPopupOpen As Boolean
+            Get
+                Return DroppedDown
+            End Get
+        End Property
         Public Property DisableInternalDrawing As Boolean
 
         Public Property Style As eDotNetBarStyle

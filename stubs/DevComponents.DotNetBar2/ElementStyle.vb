@@ -33,6 +33,9 @@ Namespace DevComponents.DotNetBar
         Public Property BorderBottomWidth As Integer
         Public Property PaddingBottom As Integer
         Public Property PaddingTop As Integer
+        Public Property PaddingLeft As Integer
+        Public Property PaddingRight As Integer
+        Public Property Description As String
         Public Property BorderTop As eStyleBorderType
         Public Property BorderTopColor As System.Drawing.Color
         Public Property BorderTopWidth As Integer

@@ -15,6 +15,15 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property TitlePanel As New PanelEx
         Public ReadOnly Property ExpandButton As New ButtonItem
         Public Property TextMarkupEnabled As Boolean
+
+        Public Property ExpandButtonVisible As Boolean
+            Get
+                Return ExpandButton.Visible
+            End Get
+            Set(value As Boolean)
+                ExpandButton.Visible = value
+            End Set
+        End Property
         Public Property TitleText As String = ""
         Public Property CanvasColor As System.Drawing.Color
         Public Property ColorSchemeStyle As eDotNetBarStyle

@@ -79,6 +79,11 @@ Namespace DevComponents.DotNetBar
             Move(1, eWizardPageChangeSource.Code)
         End Sub
 
+        ' As a click on Finish.
+        Public Sub NavigateFinish()
+            _finish.PerformClick()
+        End Sub
+
         Public Sub NavigateBack()
             Move(-1, eWizardPageChangeSource.Code)
         End Sub

@@ -6,6 +6,14 @@ Namespace DevComponents.DotNetBar
         Public Property PageTitle As String = ""
         Public Property PageDescription As String = ""
         Public Property AntiAlias As Boolean
+
+        ' The page the wizard shows.
+        Public ReadOnly Property IsSelected As Boolean
+            Get
+                Dim w = TryCast(Parent?.Parent, Wizard)
+                Return w IsNot Nothing AndAlso w.SelectedPage Is Me
+            End Get
+        End Property
         Public ReadOnly Property Style As New ElementStyle
         Public ReadOnly Property StyleMouseOver As New ElementStyle
         Public ReadOnly Property StyleMouseDown As New ElementStyle

@@ -15,5 +15,7 @@ Namespace DevComponents.DotNetBar
         ItemPressedBackground2
         ItemHotBackground
         ItemHotBackground2
+        PanelBackground2
+        PanelControlText
     End Enum
 End Namespace

@@ -3,5 +3,7 @@ Namespace DevComponents.DotNetBar
     Public Enum eHotTrackingStyle
         Image
         HighlightImage
+        Color
+        Glow
     End Enum
 End Namespace

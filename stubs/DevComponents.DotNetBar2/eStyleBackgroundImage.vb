@@ -8,5 +8,6 @@ Namespace DevComponents.DotNetBar
         TopRight
         BottomLeft
         BottomRight
+        Left
     End Enum
 End Namespace

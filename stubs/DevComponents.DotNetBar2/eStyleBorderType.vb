@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        Etched
     End Enum
 End Namespace

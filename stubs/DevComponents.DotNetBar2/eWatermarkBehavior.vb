@@ -6,5 +6,6 @@ Namespace DevComponents.DotNetBar
         HideNonFocus
         HideNonFocused
         HideNonMatchingText
+        HideNonFocusedOrEnabled
     End Enum
 End Namespace

@@ -12,5 +12,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Dot
         Custom
         FlatTrack
+        Office2007Custom
     End Enum
 End Namespace

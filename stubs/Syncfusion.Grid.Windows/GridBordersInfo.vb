@@ -6,6 +6,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property Top As GridBorder
         Public Property Bottom As GridBorder
 
+        Public Sub ResetBottom()
+            Bottom = Nothing
+        End Sub
+
         ' All four borders at once.
         Public Property All As GridBorder
             Get

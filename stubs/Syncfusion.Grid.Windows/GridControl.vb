@@ -66,11 +66,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Model.CommandStack
             End Get
         End Property
-        Public ReadOnly Property RowStyles(row As Integer) As GridStyleInfo
-            Get
-                Return Model.RowStyle(row)
-            End Get
-        End Property
+        Public ReadOnly Property RowStyles As New GridRowStyles(Model)
         Public ReadOnly Property ColStyles(col As Integer) As GridStyleInfo
             Get
                 Return Model.ColStyle(col)
@@ -245,6 +241,42 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return Model.RowHeights(row)
         End Function
 
+        Public Function GetColHidden(col As Integer) As Boolean
+            Return Model.HideCols(col)
+        End Function
+
+        Public Sub SetRowHidden(first As Integer, last As Integer, hide As Boolean)
+            Model.HideRows.SetRange(first, last, hide)
+            ShowModel()
+        End Sub
+
+        Public Sub SetColWidth(first As Integer, last As Integer, width As Integer)
+            Model.ColWidths.SetRange(first, last, width)
+            ShowModel()
+        End Sub
+
+        ' The first row shown at the top (model numbering, from 1).
+        Public Property TopRowIndex As Integer
+            Get
+                Return Math.Max(0, FirstDisplayedScrollingRowIndex) + 1
+            End Get
+            Set(value As Integer)
+                If value >= 1 AndAlso value <= MyBase.RowCount Then FirstDisplayedScrollingRowIndex = value - 1
+            End Set
+        End Property
+
+        ' The area the cells of a range take: as wide as its shown columns, as high as its shown rows.
+        Public Function RangeInfoToRectangle(range As GridRangeInfo) As System.Drawing.Rectangle
+            Dim w = 0, h = 0
+            For c As Integer = Math.Max(1, range.Left) To Math.Min(range.Right, Model.ColCount)
+                If Not Model.HideCols(c) Then w += Model.ColWidths(c)
+            Next
+            For r As Integer = Math.Max(1, range.Top) To Math.Min(range.Bottom, Model.RowCount)
+                If Not Model.HideRows(r) Then h += Model.RowHeights(r)
+            Next
+            Return New System.Drawing.Rectangle(0, 0, w, h)
+        End Function
+
         Public Sub SetColHidden(first As Integer, last As Integer, hide As Boolean)
             Model.HideCols.SetRange(first, last, hide)
             ShowModel()
@@ -346,6 +378,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             MyBase.RowCount = Model.RowCount
             For r As Integer = 1 To Model.RowCount
                 MyBase.Rows(r - 1).Height = Math.Max(2, Model.RowHeights(r))
+                MyBase.Rows(r - 1).Visible = Not Model.HideRows(r)
             Next
             Dim hosted As New List(Of System.Windows.Forms.Control)
             For Each c As GridCellInfo In Model.GetCells()

@@ -29,6 +29,14 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return MoveTo(rowIndex, colIndex)
         End Function
 
+        Public Function Activate(rowIndex As Integer, colIndex As Integer, options As GridSetCurrentCellOptions) As Boolean
+            Return MoveTo(rowIndex, colIndex)
+        End Function
+
+        Public Sub SetCurrentCellNoActivate(rowIndex As Integer, colIndex As Integer)
+            SetPositionNoActivate(rowIndex, colIndex)
+        End Sub
+
         Public Sub SetPositionNoActivate(rowIndex As Integer, colIndex As Integer)
             Me.RowIndex = rowIndex
             Me.ColIndex = colIndex

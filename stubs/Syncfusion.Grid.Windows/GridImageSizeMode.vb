@@ -3,5 +3,6 @@ Namespace Syncfusion.Windows.Forms.Grid
     Public Enum GridImageSizeMode
         Normal
         AutoStretch
+        CenterAlways
     End Enum
 End Namespace

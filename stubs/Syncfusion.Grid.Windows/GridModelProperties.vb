@@ -13,5 +13,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property ForceImmediateRepaint As Boolean = True
         Public Property MarkColHeader As Boolean = True
         Public Property MarkRowHeader As Boolean = True
+        Public Property DisplayHorzLines As Boolean = True
+        Public Property DisplayVertLines As Boolean = True
     End Class
 End Namespace

@@ -25,6 +25,10 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return New GridRangeInfo(GridRangeInfoType.Rows, rowIndex, 0, rowIndex, Integer.MaxValue)
         End Function
 
+        Public Shared Function Col(colIndex As Integer) As GridRangeInfo
+            Return Cols(colIndex, colIndex)
+        End Function
+
         Public Shared Function Cols(first As Integer, last As Integer) As GridRangeInfo
             Return New GridRangeInfo(GridRangeInfoType.Cols, 0, first, Integer.MaxValue, last)
         End Function

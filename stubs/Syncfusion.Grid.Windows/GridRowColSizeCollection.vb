@@ -23,6 +23,15 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return If(sizes.TryGetValue(index, s), s, DefaultSize)
         End Function
 
+        ' The sizes from first to last together.
+        Public Function GetTotal(first As Integer, last As Integer) As Integer
+            Dim t = 0
+            For i As Integer = first To last
+                t += GetSize(i)
+            Next
+            Return t
+        End Function
+
         Public Sub SetSize(index As Integer, size As Integer)
             sizes(index) = size
         End Sub

@@ -26,6 +26,17 @@ Namespace Syncfusion.Windows.Forms.Grid
             Next
         End Sub
 
+        ' The range becomes (select) or stops being selected.
+        Public Sub SelectRange(range As GridRangeInfo, [select] As Boolean)
+            If [select] Then Add(range) : Return
+            Dim v As System.Windows.Forms.DataGridView = owner
+            For r As Integer = Math.Max(1, range.Top) To Math.Min(range.Bottom, v.RowCount)
+                For c As Integer = Math.Max(1, range.Left) To Math.Min(range.Right, v.ColumnCount)
+                    v.Rows(r - 1).Cells(c - 1).Selected = False
+                Next
+            Next
+        End Sub
+
         ' Fills list with the selected cells, or with the current cell when none is selected and considerCurrentCell.
         Public Function GetSelectedRanges(ByRef list As GridRangeInfoList, considerCurrentCell As Boolean) As Boolean
             list = New GridRangeInfoList

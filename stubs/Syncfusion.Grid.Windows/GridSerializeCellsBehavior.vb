@@ -6,5 +6,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         DoNotSerializeCells
         SerializeIntoCode
         SerializeAsRangeStylesIntoCode
+        Disabled
     End Enum
 End Namespace

@@ -36,6 +36,13 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property InactiveCloseButtonForeColor As System.Drawing.Color
         Public Property ShowCloseButtonForActiveTabOnly As Boolean
         Public Property ShowToolTips As Boolean
+        Public Property ShowSuperToolTips As Boolean
+        Public Property Alignment As System.Windows.Forms.TabAlignment
+        Public Property ItemSize As System.Drawing.Size
+        Public Property Multiline As Boolean
+        Public Property SizeMode As TabSizeMode
+        Public Property TabGap As Integer
+        Public Property TextAlignment As System.Drawing.StringAlignment
         Public ReadOnly Property ThemeStyle As New TabControlAdvStyleInfo()
 
         Public Property ShowTabCloseButton As Boolean
@@ -56,11 +63,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
         End Property
 
-        Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
-            Get
-                Return Controls
-            End Get
-        End Property
+        Public ReadOnly Property TabPages As New TabPageAdvCollection(Me)
 
         Public Property SelectedIndex As Integer
             Get

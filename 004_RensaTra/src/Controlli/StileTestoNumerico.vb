@@ -21,6 +21,10 @@ Namespace Controlli
         Testo
         Stringa
         SoloPositivo
+        ' Names part 009 uses: Reale is Normale, PositivoEuropeo is SoloPositivo, NoNumerico is Testo.
+        Reale = Normale
+        PositivoEuropeo = SoloPositivo
+        NoNumerico = Testo
     End Enum
 
 End Namespace

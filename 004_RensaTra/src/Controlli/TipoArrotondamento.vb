@@ -22,6 +22,11 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
+        ' Names part 009 uses: Intero is ZeroDecimali, NoRound is Nessuno, RoundAwayFromZero is Matematico.
+        Intero = ZeroDecimali
+        NoRound = Nessuno
+        RoundAwayFromZero = Matematico
+        PrimaDecimale = Decimale + 1
     End Enum
 
 End Namespace

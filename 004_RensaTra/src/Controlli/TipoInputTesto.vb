@@ -30,6 +30,10 @@ Namespace Controlli
         Generico
         TestoMultiriga
         Intero
+        ' Names part 009 uses: Decimale is NUMERICO_DECIMALI, SoloTesto is Testo.
+        Decimale = NUMERICO_DECIMALI
+        SoloTesto = Testo
+        ConEccezioni = Intero + 1
     End Enum
 
 End Namespace

@@ -82,6 +82,15 @@ Public Class UcSearchAndEdit
         TASTO_NUOVO
         Apri
         DocCollegati
+        ' Names part 009's search panels use for the same buttons; the last two have no button here.
+        BtnNuovo = Nuovo
+        BtnNuovoElemento = Nuovo
+        BtnEliminaElemento = Elimina
+        BtnEditDettaglio = Modifica
+        BtnStampaElemento = Stampa
+        BtnImportaDatiClimaticiOrari = Importa
+        BtnRefresh = DocCollegati + 1
+        BtnApriSchedaEliminaRicerca
     End Enum
 
     ''' <summary>

@@ -10,6 +10,7 @@ Namespace DevComponents.AdvTree
 
         Public Property Name As String
         Public Property Text As String
+        Public Property Visible As Boolean = True
         Public Property Width As New ColumnWidth
         Public Property StretchToFill As Boolean
         Public Property Tooltip As String

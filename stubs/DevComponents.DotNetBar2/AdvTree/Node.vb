@@ -6,6 +6,12 @@ Namespace DevComponents.AdvTree
         Private _nodes As NodeCollection
         Private _style As DotNetBar.ElementStyle
 
+        Public ReadOnly Property HasChildNodes As Boolean
+            Get
+                Return MyBase.Nodes.Count > 0
+            End Get
+        End Property
+
         Public Shadows ReadOnly Property Nodes As NodeCollection
             Get
                 If _nodes Is Nothing Then _nodes = New NodeCollection(MyBase.Nodes, Me)

@@ -40,6 +40,16 @@ Namespace DevComponents.AdvTree
             _inner.Insert(index, n)
         End Sub
 
+        ' The nodes in the order the comparer gives.
+        Public Sub Sort(comparer As IComparer)
+            Dim a = _inner.Cast(Of Object)().ToArray()
+            Array.Sort(a, comparer)
+            _inner.Clear()
+            For Each n As Node In a
+                _inner.Add(n)
+            Next
+        End Sub
+
         Public Sub Clear()
             _inner.Clear()
         End Sub

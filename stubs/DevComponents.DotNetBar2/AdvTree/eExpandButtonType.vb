@@ -5,5 +5,6 @@ Namespace DevComponents.AdvTree
         Rectangle
         Ellipse
         Glyph
+        CircleCross
     End Enum
 End Namespace
