@@ -48,6 +48,7 @@ Public Class cl_Accumulo
 		Permanente
 		Solo_durante_la_notte
 		Solo_in_caso_di_emergenza
+		NonUsato
 	End Enum
 
 	Public Enum E_UBICAZIONE

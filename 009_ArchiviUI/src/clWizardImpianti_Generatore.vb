@@ -21,6 +21,11 @@ Public Class clWizardImpianti_Generatore
         PDCAria
         CaldaiaAcqua
         CaldaiaAria
+        Camino
+        Termoconvettore
+        RadiatoreElettrico
+        solareTermico
+        solareFotovoltaico
     End Enum
 
     Public Descrizione As String

@@ -480,9 +480,9 @@ Public Class clWizardImpianti_Helper
                 ' Riscaldamento_ACS, Riscaldamento_Raffrescamento or
                 ' Riscaldamento_Acs_Raffrescamento. privato2 does the same for hot water and
                 ' privato3 for cooling.
-                privato1 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Acs_Raffrescamento)
-                privato2 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Acs_Raffrescamento)
-                privato3 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Solo_Raffrescamento) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Acs_Raffrescamento)
+                privato1 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)
+                privato2 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)
+                privato3 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)
 
                 ' The generator must cover every service in the requested code. For example,
                 ' Servizio 2 needs heating and hot water, so only Riscaldamento_ACS or
@@ -842,8 +842,8 @@ Public Class clWizardImpianti_Helper
                 ' backwards so RemoveAt skips nothing. A scenario's substitutions and accessory
                 ' files are removed while it is still in the list.
                 For K = sce.Count - 1 To 0 Step -1
-                    If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.tre_dcambio_impianto_ACS OrElse
-                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.quattro_installaz_impianto_ACS Then
+                    If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
+                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
 
                         '---------------------------------------------------
                         ' PERDITA SINCRONIA DEI GENERATORI
@@ -864,8 +864,8 @@ Public Class clWizardImpianti_Helper
                     sce.Carica(True, "")
 
                     For K = sce.Count - 1 To 0 Step -1
-                        If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.tre_dcambio_impianto_ACS OrElse
-                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.quattro_installaz_impianto_ACS Then
+                        If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
+                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
 
                             '---------------------------------------------------
                             ' PERDITA SINCRONIA DEI GENERATORI

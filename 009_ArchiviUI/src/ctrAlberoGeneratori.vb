@@ -222,31 +222,31 @@ Public Class ctrAlberoGeneratori
 
             Case e_tipo_newgen.CaldaiaABiomassa
                 fluido = 1
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.BIOMASSE
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
 
             Case e_tipo_newgen.btnTermogas_Checked
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTORIGAS
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTOREGAS
 
             Case e_tipo_newgen.btnTermoEl_Checked
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTORIELETTRICI
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTOREELETTRICO
 
             Case e_tipo_newgen.Camino
                 fluido = 0
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.BIOMASSE
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
 
             Case e_tipo_newgen.GeneratoreDiAriaCalda
                 fluido = 0
                 sistemaG = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
 
             Case e_tipo_newgen.Cogeneratore
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORI
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE
 
             Case e_tipo_newgen.Teleriscaldamento
                 em = 0
                 sistemaG = Generatore.E_SISTEMA_GENERAZIONE.TELERISCALDAMENTO
 
             Case e_tipo_newgen.PDCGeotermica
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.PDC
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
             Case e_tipo_newgen.Split
                 ulteriore = True
 
@@ -256,7 +256,7 @@ Public Class ctrAlberoGeneratori
                 ' and VRF units are limited to them.
                 ulter.AddRange({0, 3, 4})
 
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.PDC
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
 
 
             Case e_tipo_newgen.VRF
@@ -266,23 +266,23 @@ Public Class ctrAlberoGeneratori
 
                 ulter.AddRange({0, 3, 4})
 
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.PDC
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
 
             Case e_tipo_newgen.MacchinaFrigorifera
 
                 ulteriore = True
                 ' Usage 3 ("C") only.
                 ulter.Add(3)
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.PDC
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
 
             Case e_tipo_newgen.PDC
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.PDC
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
             Case e_tipo_newgen.ScaldaAcquaInPDC
                 ulteriore = True
                 ' Usage 1 ("W") only.
                 ulter.Add(1)
 
-                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.PDC
+                sistemaG = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
             Case e_tipo_newgen.ScaldaAcquaAGas
                 sistemaG = Generatore.E_SISTEMA_GENERAZIONE.SCALDAACQUAGAS
             Case e_tipo_newgen.Boiler
@@ -290,25 +290,25 @@ Public Class ctrAlberoGeneratori
         End Select
 
         Select Case sistemaG
-            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSE
+            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
 
-            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.COGENERATORI
+            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.COGENERATORI
 
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE
 
-            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.PDC
+            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
 
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.TELERISCALDAMENTO
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
 
-            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTORIGAS
+            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTOREGAS
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.TERMOCONVETTORIGAS
 
-            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTORIELETTRICI
+            Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTOREELETTRICO
                 tipoG = frmGeneratoriNew.E_TIPO_GENERATORE.TERMOCONVETTORIELETTRICI
 
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.BOILER
@@ -334,26 +334,26 @@ Public Class ctrAlberoGeneratori
             If ulteriore AndAlso Not ulter.Contains(g.Utilizzo) Then Continue For
 
             ' These flags form one ElseIf chain, so only the first one that is set is applied.
-            If SoloACS AndAlso (Not (g.Utilizzo = Elementi.Generatore.E_UTILIZZO.CALDAIADIX_ACS OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS) OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_ACS_RISCALDAMENTO_RAFFRESCAMENTO) Then
+            If SoloACS AndAlso (Not (g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS) OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS) Then
                 Continue For
 
             ElseIf SoloRiscaldamento AndAlso
                 Not (g.Utilizzo = Elementi.Generatore.E_UTILIZZO.riscaldamento _
-                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.CALDAIADIX_ACS _
-                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_RISCALDAMENTO_RAFFRESCAMENTO _
-                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_ACS_RISCALDAMENTO_RAFFRESCAMENTO) Then
+                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS _
+                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO _
+                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS) Then
                 Continue For
 
             ElseIf SoloRaffrescamento AndAlso
                 Not (g.Utilizzo = Elementi.Generatore.E_UTILIZZO.raffrescamento _
-                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_RISCALDAMENTO_RAFFRESCAMENTO _
-                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_ACS_RISCALDAMENTO_RAFFRESCAMENTO) Then
+                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO _
+                     OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS) Then
                 Continue For
 
-            ElseIf SoloReversibili AndAlso Not g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_RISCALDAMENTO_RAFFRESCAMENTO AndAlso Not g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_ACS_RISCALDAMENTO_RAFFRESCAMENTO Then
+            ElseIf SoloReversibili AndAlso Not g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO AndAlso Not g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS Then
                 Continue For
 
-            ElseIf RichiediACS AndAlso (Not (g.Utilizzo = Elementi.Generatore.E_UTILIZZO.CALDAIADIX_ACS OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.MISTO_ACS_RISCALDAMENTO_RAFFRESCAMENTO)) Then
+            ElseIf RichiediACS AndAlso (Not (g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.ACS OrElse g.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)) Then
                 Continue For
 
             End If
@@ -381,7 +381,7 @@ Public Class ctrAlberoGeneratori
                         Continue For
                     End If
 
-                Case Elementi.Generatore.E_UTILIZZO.CALDAIADIX_ACS
+                Case Elementi.Generatore.E_UTILIZZO.ACS
                     If Not chkH_Checked AndAlso Not chkW_Checked Then
                         Continue For
                     End If
@@ -390,20 +390,20 @@ Public Class ctrAlberoGeneratori
                     If Not chkC_Checked Then
                         Continue For
                     End If
-                Case Elementi.Generatore.E_UTILIZZO.MISTO_RISCALDAMENTO_RAFFRESCAMENTO
+                Case Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO
 
                     If Not chkH_Checked AndAlso Not chkC_Checked Then
                         Continue For
                     End If
 
-                Case Elementi.Generatore.E_UTILIZZO.MISTO_ACS_RISCALDAMENTO_RAFFRESCAMENTO
+                Case Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS
                     If Not chkH_Checked AndAlso Not chkC_Checked AndAlso Not chkW_Checked Then
                         Continue For
                     End If
 
             End Select
 
-            If g.SistemaGenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.PDC AndAlso
+            If g.SistemaGenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE AndAlso
                 Not unaRoutine Then
                 If False OrElse g.isPdcAssorbimento() AndAlso
                     Not vecchiaRoutine Then
@@ -945,7 +945,7 @@ Public Class ctrAlberoGeneratori
                         esterna = False
                     Case TipoGen = e_tipo_newgen.PDCGeotermica
                         sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
-                        tipo = clPompaDiCalore.E_FonteEnergia.Geotermico
+                        tipo = clPompaDiCalore.E_FonteEnergia.Terreno
                         esterna = True
                     Case TipoGen = e_tipo_newgen.ScaldaAcquaInPDC
                         sg = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W

@@ -410,25 +410,25 @@ Public Class ctrAlberoStrutture
                     Select Case elementiCombustibili(j).Categoria
                         Case Archivi.clCombustibile.E_CATEGORIA.Gas_Naturale
                             i.ImageIndex = 1
-                        Case Archivi.clCombustibile.E_CATEGORIA.GasolioNafta
+                        Case Archivi.clCombustibile.E_CATEGORIA.Gasolio
                             i.ImageIndex = 3
-                        Case Archivi.clCombustibile.E_CATEGORIA.Butano
+                        Case Archivi.clCombustibile.E_CATEGORIA.GPL
                             i.ImageIndex = 5
-                        Case Archivi.clCombustibile.E_CATEGORIA.CarboneCoke
+                        Case Archivi.clCombustibile.E_CATEGORIA.Carbone
                             i.ImageIndex = 6
-                        Case Archivi.clCombustibile.E_CATEGORIA.Elettricita
+                        Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
                             i.ImageIndex = 7
                         Case Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile
                             i.ImageIndex = 9
                         Case Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento
                             i.ImageIndex = 0
-                        Case Archivi.clCombustibile.E_CATEGORIA.Propano
+                        Case Archivi.clCombustibile.E_CATEGORIA.GPL
                             i.ImageIndex = 13
-                        Case Archivi.clCombustibile.E_CATEGORIA.etano
+                        Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
                             i.ImageIndex = 12
                         Case Archivi.clCombustibile.E_CATEGORIA.gpl
                             i.ImageIndex = 11
-                        Case Archivi.clCombustibile.E_CATEGORIA.Biomasse
+                        Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
                             i.ImageIndex = 10
                     End Select
                 Next
@@ -1119,39 +1119,39 @@ Public Class ctrAlberoStrutture
 
             Case QUALE_STRUTTURA.PARETE
                 elementiPrecal = New Archivi.Elementi.clCollezionePrecalcolate
-                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pareti, Nothing)
+                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, Nothing)
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.PARETE, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.PARETE, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
             Case QUALE_STRUTTURA.PAVIMENTO
                 elementiPrecal = New Archivi.Elementi.clCollezionePrecalcolate
-                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimenti, Nothing)
+                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO, Nothing)
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.PAVIMENTO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.PAVIMENTO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
             Case QUALE_STRUTTURA.SOFFITTO
                 elementiPrecal = New Archivi.Elementi.clCollezionePrecalcolate
                 elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Soffitto, Nothing)
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.SOFFITTO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.SOFFITTO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
             Case QUALE_STRUTTURA.COPERTURA
                 elementiPrecal = New Archivi.Elementi.clCollezionePrecalcolate
-                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Coperture, Nothing)
+                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, Nothing)
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.COPERTURA, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.COPERTURA, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
             Case QUALE_STRUTTURA.PORTA
                 elementiPrecal = New Archivi.Elementi.clCollezionePrecalcolate
-                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porte, Nothing)
+                elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA, Nothing)
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.PORTA, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.PORTA, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
             Case QUALE_STRUTTURA.CASSONETTO
                 elementiPrecal = New Archivi.Elementi.clCollezionePrecalcolate
                 elementiPrecal.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto, Nothing)
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
                 ' Cassonetto elements are read with the OGGETTO structure type.
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.OGGETTO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.OGGETTO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
 
             Case QUALE_STRUTTURA.VETRO
                 elementiOpachi = New Archivi.Elementi.clCollezioneOpache
-                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.VETRO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.Nome, "", False)
+                elementiOpachi.RetrieveFromDBFast(Me.nomeDB, Archivi.Elementi.clCollezioneOpache.ETIPOSTRUTTURA.VETRO, Archivi.Elementi.clCollezioneOpache.E_ORDINAOPACHE.PerNOME, "", False)
 
             Case QUALE_STRUTTURA.FINESTRA
                 elementiFinestre = New Archivi.Elementi.clCollezioneFinestre(Me.folderTemp)

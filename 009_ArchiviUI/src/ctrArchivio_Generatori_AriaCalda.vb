@@ -85,39 +85,39 @@ Public Class ctrArchivio_Generatori_AriaCalda
             ogg.RetrieveFromId([Shared].Programma.Nome_db, id)
         End If
 
-        ogg.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.E_SIGE_UNDEFINED
+        ogg.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.ARIACALDA
 
         ogg.Marca = Me.CtrArchivio_Generatori_Produttore1.Marca
         ogg.Nome = Me.CtrArchivio_Generatori_Produttore1.Modello
         ogg.Combustibile = Generatore.FromTestoToCombustibile(Me.CtrArchivio_Generatori_Produttore1.Combustibile)
 
-        ogg.Fluido = Generatore.E_FLUIDO.E_FLU_ACQUA
+        ogg.Fluido = Generatore.E_FLUIDO.ACQUA
         ogg.Utilizzo = Me.CtrArchivio_Generatori_Produttore1.Servizi
         ogg.Installazione = Me.CtrArchivio_Generatori_Produttore1.Installazione
         ogg.Descrizione = Me.CtrArchivio_Generatori_Produttore1.Descrizione
         ogg.Preferito = Me.CtrArchivio_Generatori_Produttore1.Preferito
 
-        ogg.Bruciatore = Generatore.E_BRUCIATORE.E_BR_FORZATO
-        ogg.Classificazione = Generatore.E_CLASSIFICAZIONE_GEN.E_CLA_C
-        ogg.TipoVentilatore = Generatore.E_TIPOVENTILATORE.E_TI2
+        ogg.Bruciatore = Generatore.E_BRUCIATORE.ARIASOFFIATA
+        ogg.Classificazione = Generatore.E_CLASSIFICAZIONE_GEN.STELLA_1
+        ogg.TipoVentilatore = Generatore.E_TIPOVENTILATORE.VENTILATORE_GASOLIO
 
-        ogg.IsolamentoInvolucro = Generatore.E_ISOLAMENTOINVOLUCRO.E_ISO_TRATTATO
+        ogg.IsolamentoInvolucro = Generatore.E_ISOLAMENTOINVOLUCRO.GENERATORE_BEN_ISOLATO_MANTENUTO
         ogg.Funzionamento = Me.CtrArchivio_Generatori_Produttore1.Funzionamento
 
         ' Indexes follow the ComboItem order; 0 and 1 both save as standard, and only 2 saves as
         ' condensing.
         Select Case Me.cmbTipo.SelectedIndex
             Case 0 ' Generatore di aria calda a gas o gasolio funzionamento on-off
-                ogg.Tipologia = Generatore.E_TIPOLOGIA_GEN.E_TPG_ARIACALDA_GAS_GASOLIO
-                ogg.Tipo = Generatore.E_TIPO_STD_COND.E_STD
+                ogg.Tipologia = Generatore.E_TIPOLOGIA_GEN.TIPOB
+                ogg.Tipo = Generatore.E_TIPO_STD_COND.STANDARD
 
             Case 1 ' Generatore di aria calda a gas o gasolio funzionamento bistadio o modulante
-                ogg.Tipologia = Generatore.E_TIPOLOGIA_GEN.E_TPG_ARIACALDA_GAS_GASOLIO
-                ogg.Tipo = Generatore.E_TIPO_STD_COND.E_STD
+                ogg.Tipologia = Generatore.E_TIPOLOGIA_GEN.TIPOB
+                ogg.Tipo = Generatore.E_TIPO_STD_COND.STANDARD
 
             Case 2 ' Generatore di aria calda a gas a condensazione regolazione modulante aria gas
-                ogg.Tipologia = Generatore.E_TIPOLOGIA_GEN.E_TPG_ARIACALDA_GAS_GASOLIO
-                ogg.Tipo = Generatore.E_TIPO_STD_COND.E_COND
+                ogg.Tipologia = Generatore.E_TIPOLOGIA_GEN.TIPOB
+                ogg.Tipo = Generatore.E_TIPO_STD_COND.CONDENSAZIONE
 
         End Select
 

@@ -19,7 +19,7 @@ Public Class ctrArchivio_Generatori_Boiler
         CtrArchivio_Generatori_Produttore1.ServizioScelto = 1
         CtrArchivio_Generatori_Produttore1.InstallazioneScelta = 0
         CtrArchivio_Generatori_Produttore1.FluidoScelto = 1
-        CtrArchivio_Generatori_Produttore1.FunzionamentoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FUNZIONAMENTO.STAGIONALE
+        CtrArchivio_Generatori_Produttore1.FunzionamentoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FUNZIONAMENTO.MONOSTADIO
 
         CtrArchivio_Generatori_Produttore1.Descrizione = "Boiler elettrico"
         txtPotenza.Value = 2.5
@@ -47,12 +47,12 @@ Public Class ctrArchivio_Generatori_Boiler
         ' an id of 0 or less starts a new record.
         If id > 0 Then uGenerat.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
 
-        uGenerat.SistemaGenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BOLLITORE_ELETTRICO
+        uGenerat.SistemaGenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BOILER
         uGenerat.Marca = CtrArchivio_Generatori_Produttore1.Marca
         uGenerat.Nome = CtrArchivio_Generatori_Produttore1.Modello
         uGenerat.Combustibile = TERMOLOG.Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.NONDEFINITO
-        uGenerat.Fluido = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA_CALDA
-        uGenerat.Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.INVERNALE
+        uGenerat.Fluido = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
+        uGenerat.Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO
         uGenerat.Installazione = TERMOLOG.Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.ESTERNO
         uGenerat.Descrizione = CtrArchivio_Generatori_Produttore1.Descrizione
         uGenerat.Funzionamento = CtrArchivio_Generatori_Produttore1.Funzionamento

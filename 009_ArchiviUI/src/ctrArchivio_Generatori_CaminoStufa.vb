@@ -66,7 +66,7 @@ Public Class ctrArchivio_Generatori_CaminoStufa
         ' Loading an existing record first keeps any stored field that is not set below.
         If Me.id > 0 Then myGeneratore.RetrieveFromId(Strumenti.Programma.Nome_db, Me.id)
 
-        myGeneratore.SistemaGenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA_CAMINO_STUFA
+        myGeneratore.SistemaGenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
         ' The combo index is stored as Tipologia and restored by New_Load, so the order of the
         ' five items in the designer is part of the saved data.
         myGeneratore.Tipologia = Me.cmbTipoBiomassa2.SelectedIndex
@@ -76,14 +76,14 @@ Public Class ctrArchivio_Generatori_CaminoStufa
 
         ' An empty fuel text is saved as ALTRO.
         If String.IsNullOrEmpty(Me.CtrArchivio_Generatori_Produttore1.Combustibile) Then
-            myGeneratore.Combustibile = Generatore.E_COMBUSTIBILE_GEN.ALTRO
+            myGeneratore.Combustibile = Generatore.E_COMBUSTIBILE_GEN.BIOMASSE_LEGNA
         Else
             myGeneratore.Combustibile = Generatore.FromTestoToCombustibile(Me.CtrArchivio_Generatori_Produttore1.Combustibile)
         End If
 
-        myGeneratore.Fluido = Generatore.E_FLUIDO.ALTRO
-        myGeneratore.Utilizzo = Generatore.E_UTILIZZO.CONDOMINIALE
-        myGeneratore.Installazione = Generatore.E_INSTALLAZIONE_GEN.ALTRO
+        myGeneratore.Fluido = Generatore.E_FLUIDO.ARIA
+        myGeneratore.Utilizzo = Generatore.E_UTILIZZO.RISCALDAMENTO
+        myGeneratore.Installazione = Generatore.E_INSTALLAZIONE_GEN.INTERNO
 
         myGeneratore.Descrizione = Me.CtrArchivio_Generatori_Produttore1.Descrizione
         myGeneratore.Funzionamento = CtrArchivio_Generatori_Produttore1.Funzionamento

@@ -13,9 +13,9 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
 
         CtrArchivio_Generatori_Produttore1.Combustibili = helperArchivi.CombustibiliFossili()
         CtrArchivio_Generatori_Produttore1.ServizioScelto = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Acs
-        CtrArchivio_Generatori_Produttore1.InstallazioneScelta = TERMOLOG.Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.da_esterno
-        CtrArchivio_Generatori_Produttore1.FluidoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.Liquido
-        CtrArchivio_Generatori_Produttore1.FunzionamentoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FUNZIONAMENTO.Statico
+        CtrArchivio_Generatori_Produttore1.InstallazioneScelta = TERMOLOG.Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.ESTERNO
+        CtrArchivio_Generatori_Produttore1.FluidoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
+        CtrArchivio_Generatori_Produttore1.FunzionamentoScelto = TERMOLOG.Archivi.Elementi.Generatore.E_FUNZIONAMENTO.MONOSTADIO
         CtrArchivio_Generatori_Produttore1.Descrizione = "Scaldaacqua gas-gasolio"
         Me.txtPotenza.Value = 0.0R
 
@@ -54,14 +54,14 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
         End If
 
 
-        temp.SistemaGenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.generatore_acs
+        temp.SistemaGenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.SCALDAACQUAGAS
         temp.Marca = Me.CtrArchivio_Generatori_Produttore1.Marca
         temp.Nome = Me.CtrArchivio_Generatori_Produttore1.Modello
 
 
         temp.Combustibile = TERMOLOG.Archivi.Elementi.Generatore.FromTestoToCombustibile(Me.CtrArchivio_Generatori_Produttore1.Combustibile)
 
-        temp.Fluido = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.Liquido
+        temp.Fluido = TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
         temp.Utilizzo = CtrArchivio_Generatori_Produttore1.Servizi
         temp.Installazione = CtrArchivio_Generatori_Produttore1.Installazione
         temp.Descrizione = CtrArchivio_Generatori_Produttore1.Descrizione

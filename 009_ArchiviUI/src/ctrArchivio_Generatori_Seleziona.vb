@@ -40,7 +40,7 @@ Public Class ctrArchivio_Generatori_Seleziona
         ' A blank search reuses the cached collection, which Enter clears to force a reload.
         If pGeneratori Is Nothing OrElse pGeneratori.Count = 0 OrElse txtCerca.Text <> "" Then
             pGeneratori = New clCollezioneGeneratori
-            pGeneratori.retrieveFromDBFast(TERMOLOG.Strumenti.Programma.Nome_db(), txtCerca.Text, clCollezioneGeneratori.E_SORT.alfabetico, False, False)
+            pGeneratori.retrieveFromDBFast(TERMOLOG.Strumenti.Programma.Nome_db(), txtCerca.Text, clCollezioneGeneratori.E_SORT.MODELLO, False, False)
 
         End If
         Dim bmp As Bitmap = My.Resources.Resources.generica_TV
@@ -77,9 +77,9 @@ Public Class ctrArchivio_Generatori_Seleziona
         Next
         ' For PdC the columns show the fp,ren, fp,nren and kem factors instead of fuel, services,
         ' fluid and power.
-        Dim nascosti As Boolean = (sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.PdC)
+        Dim nascosti As Boolean = (sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE)
         ' Only StA, StF and StI systems get the extra "tipo" column.
-        Dim condensa As Boolean = (sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.StA Or sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.StF Or sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.StI)
+        Dim condensa As Boolean = (sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.ARIACALDA Or sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE Or sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.SCALDAACQUAGAS)
         AdvTree1.BeginUpdate()
         AdvTree1.ClearAndDisposeAllNodes()
 

@@ -48,19 +48,19 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Elettrico
         ' With id above zero the stored record is loaded first, so fields not assigned below keep
         ' their saved values.
         If id > 0 Then objgeneratore.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
-        objgeneratore.SistemaGenerazione = E_SISTEMA_GENERAZIONE.ELETTRICO
+        objgeneratore.SistemaGenerazione = E_SISTEMA_GENERAZIONE.TERMOCONVETTOREELETTRICO
 
         objgeneratore.Marca = CtrArchivio_Generatori_Produttore1.Marca
         objgeneratore.Nome = CtrArchivio_Generatori_Produttore1.Modello
         ' Fuel, fluid, use, installation and operating mode are fixed for this type, whatever the
         ' producer control shows.
         objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.ENERGIA_ELETTRICA
-        objgeneratore.Fluido = E_FLUIDO.ELETRICO
-        objgeneratore.Utilizzo = E_UTILIZZO.PARZIALE
-        objgeneratore.Installazione = E_INSTALLAZIONE_GEN.STANDARD
+        objgeneratore.Fluido = E_FLUIDO.ARIA
+        objgeneratore.Utilizzo = E_UTILIZZO.RISCALDAMENTO
+        objgeneratore.Installazione = E_INSTALLAZIONE_GEN.INTERNO
         objgeneratore.Descrizione = CtrArchivio_Generatori_Produttore1.Descrizione
         objgeneratore.Preferito = CtrArchivio_Generatori_Produttore1.Preferito
-        objgeneratore.Funzionamento = E_FUNZIONAMENTO.ON_OFF
+        objgeneratore.Funzionamento = E_FUNZIONAMENTO.MONOSTADIO
 
         objgeneratore.PotenzaTarga = txtPotenza.Value
         'Introduzione parziali 2022 - sovrascive potenze parziali in 'Alcuni caldaie potrebero avere già dei

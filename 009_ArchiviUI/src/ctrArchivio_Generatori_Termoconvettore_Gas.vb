@@ -49,7 +49,7 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Gas
         ' With id above zero the stored record is loaded first, so fields not assigned below keep
         ' their saved values.
         If id > 0 Then objgeneratore.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
-        objgeneratore.SistemaGenerazione = E_SISTEMA_GENERAZIONE.TERM_GAS
+        objgeneratore.SistemaGenerazione = E_SISTEMA_GENERAZIONE.TERMOCONVETTOREGAS
 
         objgeneratore.Marca = CtrArchivio_Generatori_Produttore1.Marca
         objgeneratore.Nome = CtrArchivio_Generatori_Produttore1.Modello
@@ -61,8 +61,8 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Gas
         End Select
         ' Fluid, use and installation are fixed for this type.
         objgeneratore.Fluido = E_FLUIDO.ARIA
-        objgeneratore.Utilizzo = E_UTILIZZO.PARZIALE
-        objgeneratore.Installazione = E_INSTALLAZIONE_GEN.STANDARD
+        objgeneratore.Utilizzo = E_UTILIZZO.RISCALDAMENTO
+        objgeneratore.Installazione = E_INSTALLAZIONE_GEN.INTERNO
         objgeneratore.Descrizione = CtrArchivio_Generatori_Produttore1.Descrizione
         ' Unlike the electric panel, the operating mode comes from the control here and is loaded
         ' back in New_Load.

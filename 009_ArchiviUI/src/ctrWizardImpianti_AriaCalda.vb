@@ -55,7 +55,7 @@ Public Class ctrWizardImpianti_AriaCalda
         If sender Is Me.btnScegliGen OrElse sender Is Me.ArchivioToolStripMenuItem Then
 
             Dim frmSeleziona As New frmArchivio_Generatori_Seleziona()
-            frmSeleziona.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.scaldante_aria_calda
+            frmSeleziona.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.ARIACALDA
             frmSeleziona.CtrArchivio_Generatori_Seleziona1.aria = True
             RaiseEvent mostraSpot()
             frmSeleziona.ShowDialog()

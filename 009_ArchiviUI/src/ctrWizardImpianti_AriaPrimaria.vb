@@ -138,12 +138,12 @@ Public Class ctrWizardImpianti_AriaPrimaria
             getFluidoESistema(fluido, sist)
             Dim fg As New frmArchivio_Generatori_Seleziona
             Select Case sist
-                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.CASCATA
-                    fg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.CASCATA
+                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
+                    fg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
                     fg.CtrArchivio_Generatori_Seleziona1.acqua = (fluido = Elementi.Generatore.E_FLUIDO.ACQUA)
                     fg.CtrArchivio_Generatori_Seleziona1.aria = (fluido = Elementi.Generatore.E_FLUIDO.ARIA)
-                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.SINGOLO
-                    fg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.SINGOLO
+                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
+                    fg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
                     fg.CtrArchivio_Generatori_Seleziona1.acqua = (fluido = Elementi.Generatore.E_FLUIDO.ACQUA)
                     fg.CtrArchivio_Generatori_Seleziona1.aria = (fluido = Elementi.Generatore.E_FLUIDO.ARIA)
             End Select
@@ -414,15 +414,15 @@ Public Class ctrWizardImpianti_AriaPrimaria
     Private Sub getFluidoESistema(ByRef fluido As Elementi.Generatore.E_FLUIDO, ByRef tipo As Elementi.Generatore.E_SISTEMA_GENERAZIONE)
         fluido = Elementi.Generatore.E_FLUIDO.ACQUA
         If soloPDC Then
-            tipo = Elementi.Generatore.E_SISTEMA_GENERAZIONE.SINGOLO
+            tipo = Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
         Else
-            tipo = Elementi.Generatore.E_SISTEMA_GENERAZIONE.CASCATA
+            tipo = Elementi.Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
         End If
 
         ' Index 0 gives a water cascade, or a single generator when soloPDC is set; index 1 gives
         ' a single water generator.
         If cmbTipoGeneratore.SelectedIndex > 1 Then fluido = Elementi.Generatore.E_FLUIDO.ARIA
-        If cmbTipoGeneratore.SelectedIndex = 1 Or cmbTipoGeneratore.SelectedIndex = 3 Then tipo = Elementi.Generatore.E_SISTEMA_GENERAZIONE.SINGOLO
+        If cmbTipoGeneratore.SelectedIndex = 1 Or cmbTipoGeneratore.SelectedIndex = 3 Then tipo = Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
     End Sub
 
 End Class

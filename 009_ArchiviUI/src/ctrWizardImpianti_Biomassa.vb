@@ -133,7 +133,7 @@ Public Class ctrWizardImpianti_Biomassa
         On Error Resume Next
         If sender Is ArchivioToolStripMenuItem Then
             Dim fmlgen As New frmArchivio_Generatori_Seleziona
-            fmlgen.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.Solare
+            fmlgen.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
             fmlgen.CtrArchivio_Generatori_Seleziona1.acqua = True
 
             RaiseEvent mostraSpot()
@@ -561,7 +561,7 @@ Public Class ctrWizardImpianti_Biomassa
     ''' </summary>
     Private Sub EsponiGeneratori()
         Generatori = leggiGeneratoriDaDB(True)
-        riempiComboGeneratori2(cmbGeneratore, Generatori, E_FLUIDO.acqua, E_SISTEMA_GENERAZIONE.Solare, cmbServizi.SelectedIndex, 0)
+        riempiComboGeneratori2(cmbGeneratore, Generatori, E_FLUIDO.acqua, E_SISTEMA_GENERAZIONE.BIOMASSA, cmbServizi.SelectedIndex, 0)
 
     End Sub
 

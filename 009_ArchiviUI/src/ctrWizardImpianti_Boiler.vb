@@ -236,6 +236,6 @@ Public Class ctrWizardImpianti_Boiler
 
     Private Sub EsponiGeneratori()
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        clWizardImpianti_Helper.riempiComboGeneratori(Me.cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.acqua_fredda_liquido, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.boiler, 99)
+        clWizardImpianti_Helper.riempiComboGeneratori(Me.cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.boiler, 99)
     End Sub
 End Class

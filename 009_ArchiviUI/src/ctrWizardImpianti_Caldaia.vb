@@ -124,7 +124,7 @@ Public Class ctrWizardImpianti_Caldaia
         On Error Resume Next
         If sender Is Me.ArchivioToolStripMenuItem Then
             Dim f As New frmArchivio_Generatori_Seleziona()
-            f.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.Caldaia
+            f.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
             f.CtrArchivio_Generatori_Seleziona1.acqua = True
             RaiseEvent mostraSpot()
             f.ShowDialog()
@@ -576,7 +576,7 @@ Public Class ctrWizardImpianti_Caldaia
     ''' </summary>
     Private Sub EsponiGeneratori()
         Me.Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        clWizardImpianti_Helper.riempiComboGeneratori2(Me.cmbGeneratore, Me.Generatori, Generatore.E_FLUIDO.acqua, Generatore.E_SISTEMA_GENERAZIONE.Caldaia, Me.cmbServizi.SelectedIndex, 0)
+        clWizardImpianti_Helper.riempiComboGeneratori2(Me.cmbGeneratore, Me.Generatori, Generatore.E_FLUIDO.acqua, Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE, Me.cmbServizi.SelectedIndex, 0)
     End Sub
     Private Sub EsponiAccumuli()
         Me.Accumuli = clWizardImpianti_Helper.leggiAccumuliDaDB(True)

@@ -66,7 +66,7 @@ Public Class ctrWizardImpianti_Camino
         Dim frmUITermostato As TERMOLOG.Archivi.frmArchivio_Generatori_Seleziona
         If sender Is ArchivioToolStripMenuItem Then
             frmUITermostato = New TERMOLOG.Archivi.frmArchivio_Generatori_Seleziona()
-            frmUITermostato.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Camino
+            frmUITermostato.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
             frmUITermostato.CtrArchivio_Generatori_Seleziona1.aria = True
             ' Raised around each modal dialog so listeners can show and hide their overlay.
             RaiseEvent mostraSpot()
@@ -230,7 +230,7 @@ Public Class ctrWizardImpianti_Camino
     End Sub
     Private Sub EsponiGeneratori()
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        clWizardImpianti_Helper.riempiComboGeneratori(cmbGeneratore, Generatori, 0, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Camino, 99)
+        clWizardImpianti_Helper.riempiComboGeneratori(cmbGeneratore, Generatori, 0, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA, 99)
     End Sub
 
 End Class

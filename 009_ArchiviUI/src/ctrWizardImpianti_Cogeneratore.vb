@@ -108,7 +108,7 @@ Public Class ctrWizardImpianti_Cogeneratore
 
         If sender Is Me.ArchivioToolStripMenuItem Then
             Dim ag As New frmArchivio_Generatori_Seleziona
-            ag.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.CombinatoCogenerazione
+            ag.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE
             ag.CtrArchivio_Generatori_Seleziona1.acqua = True
             RaiseEvent mostraSpot()
             ag.ShowDialog()
@@ -492,7 +492,7 @@ Public Class ctrWizardImpianti_Cogeneratore
         Me.Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
         clWizardImpianti_Helper.riempiComboGeneratori(Me.cmbGeneratore, Me.Generatori,
                                                       Generatore.E_FLUIDO.Acqua,
-                                                      Generatore.E_SISTEMA_GENERAZIONE.CombinatoCogenerazione, 99)
+                                                      Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE, 99)
 
     End Sub
 

@@ -106,7 +106,7 @@ Public Class ctrWizardImpianti_Ibrido
     ''' </summary>
     Private Sub btnScegliCaldaia_Click2(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Dim frm As New frmArchivio_Generatori_Seleziona
-        frm.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.CALDAIA
+        frm.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
         frm.CtrArchivio_Generatori_Seleziona1.acqua = True
         frm.CtrArchivio_Generatori_Seleziona1.condensazione = True
         frm.ShowDialog()
@@ -159,7 +159,7 @@ Public Class ctrWizardImpianti_Ibrido
         End If
         RaiseEvent mostraSpot()
         ' Always opens as an electric heat pump with generic services.
-        Using frm As New frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, True, Archivi.clPompaDiCalore.E_FonteEnergia.Elettrica)
+        Using frm As New frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, True, Archivi.clPompaDiCalore.E_FonteEnergia.a_Elettrica)
             If frm.ShowDialog = DialogResult.OK Then
                 EsponiGeneratori()
                 trovaGeneratoreInCombo(frm.idGen, cmbGeneratore)
@@ -203,7 +203,7 @@ Public Class ctrWizardImpianti_Ibrido
         If sender Is ArchivioToolStripMenuItem Then
 
             Dim archivioGeneratori As New frmArchivio_Generatori_Seleziona
-            archivioGeneratori.ctrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.GENERATORE
+            archivioGeneratori.ctrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
             ' The archive shows only generators whose hot-side fluid matches the selected heat
             ' pump type.
             If fluidoPozzoCaldo() = Generatore.E_FLUIDO.ACQUA Then
@@ -690,7 +690,7 @@ Public Class ctrWizardImpianti_Ibrido
 
     Private Sub EsponiGeneratori()
         Generatori = leggiGeneratoriDaDB(True)
-        riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo, Generatore.E_SISTEMA_GENERAZIONE.GENERATORE, cmbServizi.SelectedIndex, 0)
+        riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo, Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE, cmbServizi.SelectedIndex, 0)
         Dim tempServizi As Integer
         ' The boiler list uses the heating part of the service. 4 (heating and cooling) becomes 0,
         ' and 5 becomes 2 (heating and ACS).
@@ -701,7 +701,7 @@ Public Class ctrWizardImpianti_Ibrido
         Else
             tempServizi = cmbServizi.SelectedIndex
         End If
-        riempiComboGeneratori2(cmbCaldaia, Generatori, Generatore.E_FLUIDO.ACQUA, Generatore.E_SISTEMA_GENERAZIONE.CALDAIA, tempServizi, 1)
+        riempiComboGeneratori2(cmbCaldaia, Generatori, Generatore.E_FLUIDO.ACQUA, Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE, tempServizi, 1)
     End Sub
 
     Private Function fluidoPozzoCaldo() As Generatore.E_FLUIDO

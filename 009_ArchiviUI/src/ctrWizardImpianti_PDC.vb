@@ -133,7 +133,7 @@ Public Class ctrWizardImpianti_PDC
 
         ' The fourth argument is True for the water type and also when no type is chosen (-1).
         Using formArchivioPDC As New frmArchivio_PompaDiCalore(
-            ClGlobal.folderTemp, idGenDaModificare, cmbServizi.SelectedIndex, cmbTipoGeneratore.SelectedIndex <= 0, clPompaDiCalore.E_FonteEnergia.Elettricità)
+            ClGlobal.folderTemp, idGenDaModificare, cmbServizi.SelectedIndex, cmbTipoGeneratore.SelectedIndex <= 0, clPompaDiCalore.E_FonteEnergia.a_Elettrica)
 
             ' Only on OK is the list reloaded and the saved id selected.
             If formArchivioPDC.ShowDialog = DialogResult.OK Then
@@ -190,7 +190,7 @@ Public Class ctrWizardImpianti_PDC
             Dim FormArchivioSeleziona As New frmArchivio_Generatori_Seleziona
 
             ' Seleziono che voglio leggere le Caldaie Standard
-            FormArchivioSeleziona.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.Caldaia
+            FormArchivioSeleziona.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
 
             ' Seleziono che voglio leggere solo generatori adatti allo scambio di acqua
             ' a seconda del fluido di cui è possibile prelevare il calore in quel momento
@@ -759,7 +759,7 @@ Public Class ctrWizardImpianti_PDC
         'in base al servizio viene consultato cosa viene fornito al vettore
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
         'Riempie il combo con tutti i generatori in archivio scegliendo quali visualizzare (cerca acqua e aria.. acqua, cerca solo aria.. aria, cerca nulla.. solo pdc)
-        clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo(), Generatore.E_SISTEMA_GENERAZIONE.Caldaia, cmbServizi.SelectedIndex, 0)
+        clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo(), Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE, cmbServizi.SelectedIndex, 0)
     End Sub
 
     ''' <summary>

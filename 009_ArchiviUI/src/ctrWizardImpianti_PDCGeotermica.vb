@@ -216,7 +216,7 @@ Public Class ctrWizardImpianti_PDCGeotermica
         RaiseEvent mostraSpot()
         ' The services index is cast straight to E_SERVIZIO_Centrale_Termica, so both lists must
         ' keep the same order. Type index above 0 passes True.
-        Using newfrm As New frmArchivio_PompaDiCalore(TERMOLOG.Archivi.ClGlobal.folderTemp, idCaldaia, CType(cmbServizi.SelectedIndex, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica), IIf(cmbTipoGeneratore.SelectedIndex <= 0, False, True), TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Geotermica)
+        Using newfrm As New frmArchivio_PompaDiCalore(TERMOLOG.Archivi.ClGlobal.folderTemp, idCaldaia, CType(cmbServizi.SelectedIndex, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica), IIf(cmbTipoGeneratore.SelectedIndex <= 0, False, True), TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Terreno)
             If newfrm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
                 clWizardImpianti_Helper.trovaGeneratoreInCombo(newfrm.idGen, cmbGeneratore)

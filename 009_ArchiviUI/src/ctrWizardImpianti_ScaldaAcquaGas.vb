@@ -105,7 +105,7 @@ Public Class ctrWizardImpianti_ScaldaAcquaGas
         If sender Is ArchivioToolStripMenuItem Then
 
             Dim f As New frmArchivio_Generatori_Seleziona
-            f.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.SCALDACQUA
+            f.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.SCALDAACQUAGAS
             f.CtrArchivio_Generatori_Seleziona1.acqua = True
 
             RaiseEvent mostraSpot()
@@ -280,8 +280,8 @@ Public Class ctrWizardImpianti_ScaldaAcquaGas
 
         Call clWizardImpianti_Helper.riempiComboGeneratori(cmbGeneratore,
                                                Generatori,
-                                               Elementi.Generatore.E_FLUIDO.H2O,
-                                               Elementi.Generatore.E_SISTEMA_GENERAZIONE.SCALDACQUA,
+                                               Elementi.Generatore.E_FLUIDO.ACQUA,
+                                               Elementi.Generatore.E_SISTEMA_GENERAZIONE.SCALDAACQUAGAS,
                                                1)
     End Sub
 End Class

@@ -88,7 +88,7 @@ Public Class ctrWizardImpianti_ScaldaAcquaPDC
         End If
 
         RaiseEvent mostraSpot()
-        Using newGen As New frmArchivio_PompaDiCalore(ClGlobal.folderTemp, id, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, True, clPompaDiCalore.E_FonteEnergia.elettrica)
+        Using newGen As New frmArchivio_PompaDiCalore(ClGlobal.folderTemp, id, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, True, clPompaDiCalore.E_FonteEnergia.a_Elettrica)
             If newGen.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 ' The combo is reloaded from the database first; otherwise a newly added generator

@@ -276,7 +276,7 @@ Public Class ctrWizardImpianti_Split
         Generatori = leggiGeneratoriDaDB(True)
 
         'Creazione combo da cui sceglierò il generatore
-        riempiComboGeneratori2(cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.SPLIT, codifica(cmbServizi.SelectedIndex), 0)
+        riempiComboGeneratori2(cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE, codifica(cmbServizi.SelectedIndex), 0)
     End Sub
     Private Function codifica(cosa As Integer) As clWizardImpianti_Generatore.E_SERVIZI
         ' Any other index, including -1 when nothing is selected, falls back to H.

@@ -124,7 +124,7 @@ Public Class ctrWizardImpianti_Termoconvettore
 
         If sender Is ArchivioToolStripMenuItem Then
             Dim prof As New frmArchivio_Generatori_Seleziona
-            prof.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.radianti
+            prof.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTOREGAS
             prof.CtrArchivio_Generatori_Seleziona1.aria = True
             RaiseEvent mostraSpot()
             prof.ShowDialog()
@@ -267,7 +267,7 @@ Public Class ctrWizardImpianti_Termoconvettore
     Private Sub EsponiGeneratori()
 
         Generatori = leggiGeneratoriDaDB(True)
-        riempiComboGeneratori(cmbGeneratore, Generatori, Generatore.E_FLUIDO.Indifferente, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.radianti, 99)
+        riempiComboGeneratori(cmbGeneratore, Generatori, Generatore.E_FLUIDO.ARIA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCONVETTOREGAS, 99)
 
     End Sub
 

@@ -115,7 +115,7 @@ Public Class ctrWizardImpianti_TermoconvettoreElettrico
 
             Dim frmAG As New frmArchivio_Generatori_Seleziona
 
-            frmAG.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = E_SISTEMA_GENERAZIONE.ElettricoV
+            frmAG.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = E_SISTEMA_GENERAZIONE.TERMOCONVETTOREELETTRICO
             frmAG.CtrArchivio_Generatori_Seleziona1.aria = True
 
             RaiseEvent mostraSpot()
@@ -251,6 +251,6 @@ Public Class ctrWizardImpianti_TermoconvettoreElettrico
 
     Private Sub EsponiGeneratori()
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        riempiComboGeneratori(cmbGeneratore, Generatori, 0, E_SISTEMA_GENERAZIONE.ElettricoV, 99)
+        riempiComboGeneratori(cmbGeneratore, Generatori, 0, E_SISTEMA_GENERAZIONE.TERMOCONVETTOREELETTRICO, 99)
     End Sub
 End Class

@@ -179,8 +179,8 @@ Public Class ctrWizardImpianti_Tuttaria
 
             Dim frmSelez As New frmArchivio_Generatori_Seleziona
             Select Case tipo
-                Case Generatore.E_SISTEMA_GENERAZIONE.GENERATORE
-                    frmSelez.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.GENERATORE
+                Case Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
+                    frmSelez.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
                     frmSelez.CtrArchivio_Generatori_Seleziona1.acqua = CBool(fluido = Generatore.E_FLUIDO.acqua)
                     frmSelez.CtrArchivio_Generatori_Seleziona1.aria = CBool(fluido = Generatore.E_FLUIDO.aria)
                 Case Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
@@ -500,7 +500,7 @@ Public Class ctrWizardImpianti_Tuttaria
         If soloPDC Then
             tipo = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
         Else
-            tipo = Generatore.E_SISTEMA_GENERAZIONE.GENERATORE
+            tipo = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
         End If
 
         ' Types 2 and 3 use air; types 1 and 3 are heat pumps.

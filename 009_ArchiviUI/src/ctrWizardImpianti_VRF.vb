@@ -237,6 +237,6 @@ Public Class ctrWizardImpianti_VRF
         ' forms appear at once.
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
 
-        clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ARIA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.ARIA, codifica(cmbServizi.SelectedIndex), 0)
+        clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ARIA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE, codifica(cmbServizi.SelectedIndex), 0)
     End Sub
 End Class

@@ -172,7 +172,7 @@ Public Class frmGeneratoriNew
                 ' A central that serves only heating, with Split heating typology, opened with
                 ' ariaCalda, is limited to gas convectors and hot-air generators. It opens on gas
                 ' convectors.
-                Dim puoAccoppiareSePresenteTA = CBool(centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
+                Dim puoAccoppiareSePresenteTA = CBool(centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
 
                 If puoAccoppiareSePresenteTA AndAlso ariaCalda Then
                     escludiTutti()
@@ -185,7 +185,7 @@ Public Class frmGeneratoriNew
                 End If
 
                 'SE HO IL RISCALDAMENTO VRF DEVO ACCODPPRE OUTIT NON SOLDT
-                If centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Multi_split AndAlso centrale.boolUTA Then
+                If centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto AndAlso centrale.boolUTA Then
                     'FORZO IL SELETTORE ALL'UNITA' TERMINALE ED ABBINO AL SISTEMA VRF 
                     SplitAmmessa = True
                     VRFAmmessa = True
@@ -194,7 +194,7 @@ Public Class frmGeneratoriNew
                     Exit Sub
                 End If
 
-                If centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Multi_split AndAlso centrale.boolUTA Then
+                If centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto AndAlso centrale.boolUTA Then
                     'FORZO IL SELETTORE ALL'UNITA' TERMINALE ED ABBINO AL SISTEMA VRF 
                     SplitAmmessa = True
                     VRFAmmessa = True
@@ -274,11 +274,11 @@ Public Class frmGeneratoriNew
                         SplitAmmessa = True
 
                         If Not IsNothing(centrale) Then
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
                                 'FORZO IL SELETTORE ALL'UNITA' TERMINALE CON TIPOLOGIA VRF
                                 VRFAmmessa = True
                             End If
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
                                 VRFAmmessa = True
                             End If
                         End If
@@ -286,11 +286,11 @@ Public Class frmGeneratoriNew
                     ElseIf pFluido = 0 Then
                         SplitAmmessa = True
                         If Not IsNothing(centrale) Then
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
                                 'FORZO IL SELETTORE ALL'UNITA' TERMINALE CON TIPOLOGIA VRF
                                 VRFAmmessa = True
                             End If
-                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split Then
+                            If centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
                                 VRFAmmessa = True
                             End If
                         End If

@@ -36,9 +36,9 @@ Partial Public Class frmSingoloGeneratore
         ' mapping, so the two must change together. Any other system value leaves the index
         ' unchanged.
         Select Case ele.SistemaGenerazione
-            Case Generatore.E_SISTEMA_GENERAZIONE.STANDARD
+            Case Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
                 cmbSistemaGenerazione.SelectedIndex = CInt(IIf(ele.Tipo = Generatore.E_TIPO_STD_COND.Standard, 0, 1))
-            Case Generatore.E_SISTEMA_GENERAZIONE.CALDAIA_BIOMASSA
+            Case Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
                 cmbSistemaGenerazione.SelectedIndex = CInt(IIf(ele.Tipo = Generatore.E_TIPO_STD_COND.Standard, 2, 3))
         End Select
 
@@ -179,9 +179,9 @@ Partial Public Class frmSingoloGeneratore
 
         Select Case cmbSistemaGenerazione.SelectedIndex
             Case 0, 1
-                ele.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.STANDARD
+                ele.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
             Case Else
-                ele.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.CALDAIA_BIOMASSA
+                ele.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
         End Select
         ' Even indexes (0, 2) mean Standard and odd ones (1, 3) mean Condensazione, matching the
         ' mapping used when loading.

@@ -34,9 +34,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 		On Error Resume Next
 
 		' Codici
-		sist = New TERMOLOG.Archivi.cl_SistemaImpiantistico_C(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.CIRCUITO_DIRETTO_C)
-		sist.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
-		sist.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.CIRCUITO_DIRETTO_C)
+		sist = New TERMOLOG.Archivi.cl_SistemaImpiantistico_C(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
+		sist.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
+		sist.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
 		sist.RipartizioneAutomaticaCENED = gen.ripartito
 		' The GUID is kept because branches refer to the system by GUID after the local reference
 		' is released.
@@ -64,9 +64,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 			m.Ramificazioni_C.Add(New cl_Ramificazione_C(codiceSist))
 			With m.Ramificazioni_C.Item(m.Ramificazioni_C.Count - 1)
 				' Dati di base
-				.Nome = cl_Ramificazione_C.CreaNome_Default(m.Ramificazioni_C.Count, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+				.Nome = cl_Ramificazione_C.CreaNome_Default(m.Ramificazioni_C.Count, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
 				.boolAttiva_2013 = boolFan
-				.cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.TRAVE_FREDDA
+				.cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_soffitto
 				.cmbCategorieTerminali = tipo
 
 				' Temperature
@@ -81,12 +81,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 					For Each l As Edificio.clLocale_11300 In m.collLocali
 						Dim v As TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio
 
-						v = l.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._N12_7_6_8)
+						v = l.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
 						v.boolVentilazioneMeccanica = meccanica
 						If meccanica Then
-							v.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.VMC_Semplice
+							v.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
 							v.PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = 0
-							v.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.CON_LOCALE_CORRISPONDENTE
+							v.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
 							Dim qve As Double = vCons(m, l, v, False, False, clGlobal.prog.IsLombardia)
 
 							' Supply and extract flows are set equal.
@@ -101,12 +101,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 						End If
 
 						If vrv Then
-							v = l.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._N12_7_6_9)
+							v = l.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
 							v.boolVentilazioneMeccanica = meccanica
 							If meccanica Then
-								v.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.VMC_Semplice
+								v.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
 								v.PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = 0
-								v.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.CON_LOCALE_CORRISPONDENTE
+								v.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
 								Dim qve As Double = vCons(m, l, v, False, False, clGlobal.prog.IsLombardia)
 
 								v.PortataDiretta.PortataMeccanica.qve_sup = qve
@@ -182,7 +182,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 			nGeneratore += 1
 
 			'Generatore C
-			g = New clPompaDiCalore(clGlobal.folderTemp, guidGen, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
+			g = New clPompaDiCalore(clGlobal.folderTemp, guidGen, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
 			' Existing XML is loaded first, then overwritten by the catalogue import.
 			g.CaricaDaXML(b.GUID_XML, guidGen)
 
@@ -214,7 +214,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 			' 1000, on every active chilled-beam branch of all zones.
 			For Each m As clZonaRiscaldata_11300 In ZoneRiscaldate
 				For indRam As Integer = 0 To m.Ramificazioni_C.Count - 1
-					If m.Ramificazioni_C(indRam).boolAttiva_2013 AndAlso m.Ramificazioni_C(indRam).cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.TRAVE_FREDDA Then
+					If m.Ramificazioni_C(indRam).boolAttiva_2013 AndAlso m.Ramificazioni_C(indRam).cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_soffitto Then
 						m.Ramificazioni_C(indRam).conoscoDato_Fi_des = True
 						m.Ramificazioni_C(indRam).Fi_des = g.Pn(False, False) * 1000
 					End If
@@ -227,9 +227,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 			If gen.ServeH AndAlso gen.ServeW AndAlso gen.ServeC OrElse gen.ServeH AndAlso Not gen.ServeW AndAlso gen.ServeC OrElse Not gen.ServeH And Not gen.ServeW Then
 				If gen.idAccumulo > 0 Then
 					If Not gen.ServeH And Not gen.ServeW Then
-						AggiungiAccumuloC(gen, guidGen, g, TERMOLOG.Archivi.cl_Accumulo.E_TIPO.FREDDO)
+						AggiungiAccumuloC(gen, guidGen, g, TERMOLOG.Archivi.cl_Accumulo.E_TIPO.Puffer)
 					Else
-						AggiungiAccumuloC(gen, guidGen, g, TERMOLOG.Archivi.cl_Accumulo.E_TIPO.CALDO_E_FREDDO)
+						AggiungiAccumuloC(gen, guidGen, g, TERMOLOG.Archivi.cl_Accumulo.E_TIPO.Puffer)
 					End If
 				End If
 			End If

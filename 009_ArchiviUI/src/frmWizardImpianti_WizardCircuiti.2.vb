@@ -36,7 +36,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' The zones are first read into a temporary collection filtered by building. The loop
         ' below rebuilds ZoneRiscaldate from it, grouped by unit.
         Dim tempZoneRiscaldate = New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        tempZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.FiltroEdificio, ClGlobal.edificio, "", True, False, False)
+        tempZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, False, False)
 
         'Inizializzo le zone riscaldate
         ZoneRiscaldate = New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
@@ -202,9 +202,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     boolProduzioneACS = 0
                     ' VRF/VRV creates direct circuits with both trailing flags True. Split and
                     ' other direct generators below pass False, False.
-                    If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriovvIrraggianti, True, True) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, gen.UTA)
+                    If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, True, True) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, gen.UTA)
                     'Creazione circuito C
-                    If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Tipo2, True, True) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
+                    If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria, True, True) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
 
                 Next
             Next
@@ -236,9 +236,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                         gen.GUID = Guid.NewGuid.ToString()
                         'Creazione circuito H
                         boolProduzioneACS = 0
-                        If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriovvIrraggianti, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, gen.UTA)
+                        If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, gen.UTA)
                         'Creazione circuito C
-                        If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Tipo2, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
+                        If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
                     Next
                 Next
             Next
@@ -438,9 +438,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     If gen.diretto Then
 
                         'Creazione circuito H
-                        If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriovvIrraggianti, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
+                        If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
                         'Creazione circuito C
-                        If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Tipo2, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
+                        If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
 
                     Else
 
@@ -529,7 +529,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' hydronic branch checks it.
                     If gen.diretto Then
                         'Creazione circuito C
-                        If CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Tipo2, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
+                        If CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
                     Else
 
                         'Creazione circuito C
@@ -558,9 +558,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                     If gen.diretto Then
                         'Creazione circuito H
-                        If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriovvIrraggianti, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
+                        If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
                         'Creazione circuito C
-                        If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Tipo2, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
+                        If gen.ServeC AndAlso CreaCircuitoDirettoC(gen, uiC, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria, False, False) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
                     Else
 
                         boolProduzioneACS = CInt(IIf(ClGlobal.edificio.CENTRALIZZATO_ACS AndAlso ClGlobal.prog.IsLombardia AndAlso
@@ -603,7 +603,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     End If
 
                     'Creazione circuito H
-                    If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriovvIrraggianti, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
+                    If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
 
                 Next
             Next
@@ -631,7 +631,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' generator GUID.
                     For indice As Integer = 1 To gen.numTerminali
                         'Creazione circuito H
-                        If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Terminaliautom, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
+                        If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
                     Next
 
                 Next
@@ -659,7 +659,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                     For indice As Integer = 1 To gen.numTerminali
                         'Creazione circuito H
-                        If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Terminaliautom_elettrici, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
+                        If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Riscaldatori_ad_infrarossi_2013, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
                     Next
 
                 Next
@@ -686,7 +686,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                     For indice As Integer = 1 To gen.numTerminali
                         'Creazione circuito H
-                        If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriovvIrraggianti, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
+                        If CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, False)
                     Next
                 Next
             Next
@@ -894,7 +894,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
                                 Case 5
-                                    Dim generatore As New clPompaDiCalore(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+                                    Dim generatore As New clPompaDiCalore(ClGlobal.folderTemp, GUIDNuovaCentraleTemp, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                     generatore.CaricaDaXML(guidGeneratoreCentrale, GUIDNuovaCentraleTemp)
                                     generatore.boolHoAccumulo_2013 = False
                                     generatore.SalvaXML(guidGeneratoreCentrale)
@@ -910,7 +910,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                         accumulo = New cl_Accumulo()
                         ClGlobal.edificio.Accumuli.Add(accumulo)
                     End If
-                    accumulo.Tipo = cl_Accumulo.E_TIPO.Accumulo
+                    accumulo.Tipo = cl_Accumulo.E_TIPO.Centrale
                     ' A new name is generated even for a reused accumulator, which replaces its
                     ' previous name.
                     accumulo.Nome = ClGlobal.edificio.Accumuli.GetNomeNuovo("")
@@ -951,11 +951,11 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' Any installation value not listed leaves Ubicazione_2013 unchanged.
                     Select Case gen.installazione
                         Case E_INSTALLAZIONE.CENTRALE
-                            accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale
+                            accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale_Termica
                         Case E_INSTALLAZIONE.INTERNO
-                            accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Locale_riscaldato
+                            accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                         Case E_INSTALLAZIONE.ESTERNO
-                            accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Locale_non_riscaldato
+                            accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato
                     End Select
                     ' If the central has no entry in dizioTemp, Teta_s is left as it was. For a
                     ' reused accumulator, that is its previous value.

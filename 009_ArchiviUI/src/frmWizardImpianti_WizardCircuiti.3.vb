@@ -24,15 +24,15 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             ' Only the first connection decides. A zone of "-" makes the plant apply to the whole
             ' project.
             If gen.Connessioni(0).guidZona = "-" Then
-                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.progetto
+                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Tutte
             Else
-                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Zona_Individuata
+                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Selezione
             End If
         Else
-            Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Zona_Individuata
+            Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Selezione
         End If
 
-        If Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Zona_Individuata Then
+        If Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Selezione Then
             If _guidUI = "" Then
                 Dim _guidnuova As String
                 For Each connessione As clWizardImpianti_Connessione In gen.Connessioni
@@ -110,9 +110,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         Dim GUIDS As String
 
-        Dim SistemaImp As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Ideale_EN15316_2008)
-        SistemaImp.Codice = cl_SistemaImpiantistico_H.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-        SistemaImp.Nome = cl_SistemaImpiantistico_H.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, SistemaImp.Tipologia)
+        Dim SistemaImp As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        SistemaImp.Codice = cl_SistemaImpiantistico_H.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        SistemaImp.Nome = cl_SistemaImpiantistico_H.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H, SistemaImp.Tipologia)
         SistemaImp.RipartizioneAutomaticaCENED = gen.ripartito
         ' Option 0 means tabular, option 2 means tabular plus detailed. Any other value sets
         ' neither flag.
@@ -184,7 +184,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                 ' A second terminal type gets its own branch, with temperatures read for that
                 ' type.
-                If terminale.T2 <> clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.nessuno Then
+                If terminale.T2 <> clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.assente Then
 
                     zr.Ramificazioni_H.Add(New cl_Ramificazione_H(GUIDS))
 
@@ -212,8 +212,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim SistemaImp As New cl_SistemaImpiantistico_W
 
 
-        SistemaImp.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.acs)
-        SistemaImp.Nome = cl_SistemaImpiantistico_W.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.acs, SistemaImp.Tipologia)
+        SistemaImp.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.W)
+        SistemaImp.Nome = cl_SistemaImpiantistico_W.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.W, SistemaImp.Tipologia)
         SistemaImp.RipartizioneAutomaticaCENED = gen.ripartito
 
         ' Tabular distribution holds only for option 0 without recirculation. Recirculation always
@@ -234,9 +234,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             t = New clTubazione
             t.Lunghezza = 1
             t.Diametro_est = 15
-            t.Servizio_2013 = ClGlobal.E_SERVIZIO.acs
-            t.Tipo = clTubazione.E_TIPO_TUBAZ.interne
-            t.Disposizione_2013 = clTubazione.E_Disposizione_2013.VANo_noninsulated
+            t.Servizio_2013 = ClGlobal.E_SERVIZIO.W
+            t.Tipo = clTubazione.E_TIPO_TUBAZ.Tubazione_isolata_corrente_in_aria_all_interno_dell_edificio
+            t.Disposizione_2013 = clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati
             t.calcoloUAutomatico = True
             t.Uutente = t.CalcolaU
             SistemaImp.Distribuzione.Tubazioni.Add(t)
@@ -269,7 +269,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             ZR.Ramificazioni_W.Add(New cl_Ramificazione_W(GUIDS))
             With ZR.Ramificazioni_W(ZR.Ramificazioni_W.Count - 1)
                 ' The count is taken after the add, so the first branch of a zone is numbered 1.
-                .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_W.Count, clDati.E_SINGOLO_SERVIZIO.acs)
+                .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_W.Count, clDati.E_SINGOLO_SERVIZIO.W)
                 .boolAttiva_2013 = boolAttiva
                 If boolAttiva Then
                     .boolRegolazioneClimatica = gen.ricircolo
@@ -309,9 +309,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 t1.IDZR = ZR.Id
                 t1.GUID_appartenenza = ZR.Id
                 t1.GUID_Ramificazione_2013 = ZR.Ramificazioni_W(ZR.Ramificazioni_W.Count - 1).GUID
-                t1.Servizio_2013 = ClGlobal.E_SERVIZIO.acs
-                t1.Tipo = clTubazione.E_TIPO_TUBAZ.interne
-                t1.Disposizione_2013 = clTubazione.E_Disposizione_2013.VANo_noninsulated
+                t1.Servizio_2013 = ClGlobal.E_SERVIZIO.W
+                t1.Tipo = clTubazione.E_TIPO_TUBAZ.Tubazione_isolata_corrente_in_aria_all_interno_dell_edificio
+                t1.Disposizione_2013 = clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati
                 t1.calcoloUAutomatico = True
                 t1.Uutente = t1.CalcolaU
                 edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t1)

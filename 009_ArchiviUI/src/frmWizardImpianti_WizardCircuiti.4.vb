@@ -110,7 +110,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                 gen_XML.SalvaXML(genDB.GUID_XML)
                 genDB.NomeGeneratore = gen_XML.NomeGeneratore
-                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_O_CF
+                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
 
             Case clWizardImpianti_Generatori.E_GENERATORI.Biomassa 'BIOMASSA
                 Dim gen_XML As New clGeneratore_Biomassa(ClGlobal.folderTemp, GUID_CT, servizio_CT)
@@ -131,7 +131,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 gen_XML = AggiungiAccumulo(gen, GUID_CT, diziotemp, dizioAccumuli, dizioXMLGen, genDB, gen_XML)
 
                 gen_XML.SalvaXML(genDB.GUID_XML)
-                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 genDB.NomeGeneratore = gen_XML.NomeGeneratore
             ' The electric boiler gets no design temperatures and uses a fixed efficiency of 0.75.
             Case clWizardImpianti_Generatori.E_GENERATORI.BoilerElettrico
@@ -148,7 +148,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 ImpostaDatiGeneratore(gen_XML, nGeneratore)
 
                 gen_XML.SalvaXML(genDB.GUID_XML)
-                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTRICA
+                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                 genDB.NomeGeneratore = gen_XML.NomeGeneratore
             Case clWizardImpianti_Generatori.E_GENERATORI.MicroCogenerazione 'COGENERATORI
                 ' The cogenerator is built with the generator's own services, not the plant room
@@ -174,11 +174,11 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 gen_XML.Cogeneratori(0).GUID_appartenenza = GUID_CT
 
                 gen_XML.SalvaXML(genDB.GUID_XML)
-                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MICRO_COGENERATORE
+                genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 genDB.NomeGeneratore = gen_XML.NomeGeneratore
 
             Case clWizardImpianti_Generatori.E_GENERATORI.PDC, clWizardImpianti_Generatori.E_GENERATORI.ScaldaAcquaPDC 'POMPE DI CALORE
-                Dim gen_XML As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE, servizio_CT)
+                Dim gen_XML As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, servizio_CT)
                 gen_XML.CaricaDaXML(genDB.GUID_XML, GUID_CT)
 
                 If gen.idArchivio > 0 Then
@@ -208,23 +208,23 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 'AGGIUNGO ACCUMULO
                 gen_XML = AggiungiAccumulo(gen, GUID_CT, diziotemp, dizioAccumuli, dizioXMLGen, genDB, gen_XML)
                 'aggiorno bool free cooling su pod caldo e su pdc
-                If gen_XML.FluidoPompa = clPompaDiCalore.E_FluidoPompa.Liquido_Liquido AndAlso Not gen_XML.boolHoAccumulo_2013 Then
-                    gen_XML.TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.FREECOOLING_MASSA
+                If gen_XML.FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua AndAlso Not gen_XML.boolHoAccumulo_2013 Then
+                    gen_XML.TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.Con_Accumulo
                 End If
 
                 ' The table is built before SalvaXML so that it is saved with the generator.
                 If gen_XML.CalcoloSemplificatoCopGue Then gen_XML.CreaTabellaCalcoloSemplificato()
                 gen_XML.SalvaXML(genDB.GUID_XML)
                 If gen_XML.PompaElettrica Then
-                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE__ELETTRICHE
+                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Else
-                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE__ASSORBIMENTO
+                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                 End If
 
                 genDB.NomeGeneratore = gen_XML.NomeGeneratore
 
             Case clWizardImpianti_Generatori.E_GENERATORI.Geotermia 'GEOTERMIA
-                Dim gen_XML As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE, servizio_CT)
+                Dim gen_XML As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, servizio_CT)
                 gen_XML.CaricaDaXML(genDB.GUID_XML, GUID_CT)
                 If gen.idArchivio > 0 Then
                     Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(gen_XML, gen.idArchivio, -1000)
@@ -248,16 +248,16 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 gen_XML.TPozzoCaldo_RISC = gen.Tf
                 gen_XML.TPozzoCaldo_ACS = 55
                 ' The geothermal source is fixed, and no storage is added in this branch.
-                gen_XML.FonteEnergia = clPompaDiCalore.E_FonteEnergia.FONTE_GEOTERMICA_ACQUA_PROFONDA
-                gen_XML.TipoTerreno = clProgetto.E_TIPO_TERRENO.GES_acquifero
+                gen_XML.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
+                gen_XML.TipoTerreno = clProgetto.E_TIPO_TERRENO.Materiale_non_consolidato_o_sabbia_umida
                 gen_XML.QuotaInterramento = 1.5
                 gen_XML.ConoscoTemperaturaTerreno = False
 
                 gen_XML.SalvaXML(genDB.GUID_XML)
                 If gen_XML.PompaElettrica Then
-                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE__ELETTRICHE
+                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Else
-                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE__ASSORBIMENTO
+                    genDB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                 End If
                 genDB.NomeGeneratore = gen_XML.NomeGeneratore
 

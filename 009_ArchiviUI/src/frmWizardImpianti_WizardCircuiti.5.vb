@@ -35,7 +35,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         End If
 
         With Ram_H
-            .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+            .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.H)
 
             .boolAttiva_2013 = attivo
             .cmbTipoRegolazione = IIf(termostatiche, cl_Ramificazione_H.E_REGOLAZIONE_Hternario_senzaInverter.Regolazione_con_Termostatizzazione, cl_Ramificazione_H.E_REGOLAZIONE_Hternario_senzaInverter.Regolazione_tutto_o_nulla)
@@ -46,19 +46,19 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
             Select Case TipoRam_IDRO
                 Case clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.radiatore
-                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatore
-                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori__Esponente_1_3
+                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
+                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
                 Case clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.pannello
-                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannello_radiante
-                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_Radianti_Acqua_Calda
+                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
+                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                     .RadioBassaInerzia = False
                 Case clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.fancoil
-                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Fan_coil____Broncorinete
-                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Fancoil_5
+                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
+                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                     .indexCmbVentilatore = 1
                 Case clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.termoconvettore
-                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettore
-                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Fancoil_5
+                    .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
+                    .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
             End Select
 
             .DeltaTeta_des = cl_Ramificazione_H.Calcola_DetaTetaDes(tf, tr, ZR.TempIntRiscaldamento)
@@ -91,14 +91,14 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' below about 0.81 give 0 units and a Fi_des of 0.
                     TE.CoeffMolt = CInt(portatapc / 65)
                     TE.Fi_des = TE.Fi_primo_des * TE.CoeffMolt
-                    TE.Calcola(ClGlobal.E_SERVIZIO.Riscaldamento, 20)  'andrà a controllare anche il coefficiente B
+                    TE.Calcola(ClGlobal.E_SERVIZIO.H, 20)  'andrà a controllare anche il coefficiente B
 
                 Case clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.pannello
                     TE.Esponente_curva = 1.1
                     TE.Potenza_termica_nominale = 80
                     TE.CoeffMolt = ZR.SupUtile
                     TE.Fi_des = TE.Fi_primo_des * TE.CoeffMolt
-                    TE.Calcola(ClGlobal.E_SERVIZIO.Riscaldamento, 20)  'andrà a controllare anche il coefficiente B
+                    TE.Calcola(ClGlobal.E_SERVIZIO.H, 20)  'andrà a controllare anche il coefficiente B
 
                 Case clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.fancoil, clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.termoconvettore
                     TE.Esponente_curva = 1
@@ -109,7 +109,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     portatapc = 40 * ZR.VolumeNetto
                     TE.CoeffMolt = CInt(portatapc / 65)
                     TE.Fi_des = TE.Fi_primo_des * TE.CoeffMolt
-                    TE.Calcola(ClGlobal.E_SERVIZIO.Riscaldamento, 20)  'andrà a controllare anche il coefficiente B
+                    TE.Calcola(ClGlobal.E_SERVIZIO.H, 20)  'andrà a controllare anche il coefficiente B
                     ' Fan power is 12 per unit and is set only for fan coils and convectors.
                     ' Example: numero 3 gives 36.
                     .Wvn = 12 * numero
@@ -144,9 +144,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim Attivo As Boolean = False
         Dim GUID_SI As String = ""
 
-        Dim SiStH As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Circuito_diretto)
-        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Circuito_diretto)
+        Dim SiStH As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
+        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
         SiStH.RipartizioneAutomaticaCENED = gen.ripartito
 
         ' The GUID is kept before the reference is dropped, because the branches link to the
@@ -166,11 +166,11 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             Dim Ram_H As cl_Ramificazione_H = czr.Ramificazioni_H(czr.Ramificazioni_H.Count - 1)
 
             With Ram_H
-                .Nome = cl_Ramificazione.CreaNome_Default(czr.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                .Nome = cl_Ramificazione.CreaNome_Default(czr.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = Attivo
 
                 .enum_Descrizione_Minore4 = tipo
-                .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Circuito_diretto
+                .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
 
                 ' With this flag set, Fi_des is taken as given data rather than derived.
                 .conoscoDato_Fi_des = True
@@ -193,9 +193,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                         'se ho ventilazione meccanica calcolo portata e metto i dati di lavoro a 0
                         If meccanica Then
-                            ventServizio.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Estrazione
+                            ventServizio.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
                             ventServizio.PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = 0
-                            ventServizio.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.FunzionamentoContinuo
+                            ventServizio.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                             ventServizio.PortataDiretta.PortataMeccanica.Eta_hru_eff = 0.85
 
                             Dim portata As Double = vCons(czr, Loc, ventServizio, False, False, prog.IsLombardia)
@@ -213,9 +213,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                             ventServizio = Loc.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                             ventServizio.boolVentilazioneMeccanica = meccanica
                             If meccanica Then
-                                ventServizio.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Estrazione
+                                ventServizio.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
                                 ventServizio.PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = 0
-                                ventServizio.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.FunzionamentoContinuo
+                                ventServizio.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                                 ventServizio.PortataDiretta.PortataMeccanica.Eta_hru_eff = 0.85
 
                                 Dim portata As Double = vCons(czr, Loc, ventServizio, False, False, prog.IsLombardia)
@@ -251,9 +251,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim Sistema As String = Programma.Nome_dbRelazioneCorrente(folderTemp)
         Dim GUID_SI As String = ""
 
-        Dim SiStH As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Distribuzione_aeraulica)
-        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Distribuzione_aeraulica)
+        Dim SiStH As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         SiStH.RipartizioneAutomaticaCENED = gen.ripartito
 
         If Not misto Then
@@ -270,12 +270,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim GUID_SiH As String = ""
         edificio.SistemiImpiantistici_H.Add(SiStH)
 
-        Dim UTA1 As New TERMOLOG.Archivi.cl_UTA(TERMOLOG.Archivi.cl_UTA.E_SERVIZIO_UTA.Riscaldamento)
+        Dim UTA1 As New TERMOLOG.Archivi.cl_UTA(TERMOLOG.Archivi.cl_UTA.E_SERVIZIO_UTA.H)
 
         ' The air handler starts as heating only and becomes climatisation when the generator also
         ' serves cooling.
         If gen.ServeH And gen.ServeC Then
-            UTA1.Servizio = cl_UTA.E_SERVIZIO_UTA.Climatizzazione
+            UTA1.Servizio = cl_UTA.E_SERVIZIO_UTA.C
         End If
 
         UTA1.GUID_SI_H = SiStH.GUID
@@ -293,7 +293,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             UTA1.VentilatoreMandata_AssEle = gen.welutamandata
             UTA1.PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.Acqua
             If gen.ServeC Then
-                UTA1.PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.FreddoAcqua
+                UTA1.PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.ACQUA
             End If
 
             UTA1.boolPrePostRiscaldamento = True
@@ -308,7 +308,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             UTA1.VentilatoreMandata_AssEle = gen.welutamandata
             UTA1.PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.Acqua
             If gen.ServeC Then
-                UTA1.PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.FreddoAcqua
+                UTA1.PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.ACQUA
             End If
             UTA1.boolPrePostRiscaldamento = True
             UTA1.boolPreRaffrescamento = gen.ServeC
@@ -353,10 +353,10 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             Dim numportate As Integer = 0
             Dim RamH As cl_Ramificazione_H = czr.Ramificazioni_H(czr.Ramificazioni_H.Count - 1)
             With RamH
-                .Nome = cl_Ramificazione.CreaNome_Default(czr.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                .Nome = cl_Ramificazione.CreaNome_Default(czr.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = Attivo
-                .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette
-                .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Anemoventilatori
+                .enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico
+                .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                 If Attivo Then
                     guidramh.Add(.GUID)
                     For Each loc As TERMOLOG.Archivi.Edificio.clLocale_11300 In czr.collLocali

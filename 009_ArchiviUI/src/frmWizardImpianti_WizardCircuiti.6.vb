@@ -16,7 +16,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' writeOnDB at the end is reached even if an earlier assignment failed.
         On Error Resume Next
         serv.PortataDiretta.PortataMeccanica.boolImpiantoMistoAriaAcqua = misto
-        serv.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Unidireevlarix
+        serv.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
         serv.PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaDiffusore.nessunoSpecificare
         Dim changed As Boolean
         ' Only 0, 1 and 2 are mapped; any other value leaves the fan mode as it was and changed
@@ -24,16 +24,16 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Select Case ventilazione
 
             Case 0
-                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.adRegolazioneAutomatica
-                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.adRegolazioneAutomatica
+                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
+                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
 
             Case 1
-                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàInvernale
-                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàInvernale
+                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
+                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
 
             Case 2
-                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàEstiva
-                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàEstiva
+                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
+                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
         End Select
 
         Dim VolConsigliato As Double
@@ -185,7 +185,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             ImpostaDatiGeneratore(genNewMarca, nGeneratore)
             ImpostaUbicazione(gen, genNewMarca)
             genNewMarca.SalvaXML(db_gendb.GUID_XML)
-            db_gendb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_FIAMMA_SENZA_POMPA_DI_CALORE
+            db_gendb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
             db_gendb.NomeGeneratore = genNewMarca.NomeGeneratore
             db_gendb.GUIDCentraleTermica = GUID_CT
             db_gendb.Priorita = priorita

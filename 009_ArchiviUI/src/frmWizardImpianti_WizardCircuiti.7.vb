@@ -92,7 +92,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     gen1.Cogeneratori.Item(0).GUID_appartenenza = GUID_CT
                     gen1.SalvaXML(gdb.GUID_XML)
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                     gdb.NomeGeneratore = gen1.NomeGeneratore
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.TERMOCAMINO
@@ -118,7 +118,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ImpostaUbicazione(gen, g1)
                     g1.SalvaXML(gdb.GUID_XML)
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreGas
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     gdb.NomeGeneratore = g1.NomeGeneratore
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.IndeterminatoElettrico
@@ -136,7 +136,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ImpostaDatiGeneratore(gen1, nGeneratore)
                     gen1.SalvaXML(gdb.GUID_XML)
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricoGeneratore
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                     gdb.NomeGeneratore = gen1.NomeGeneratore
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.Caldaia_CondensaTradievlarixAcquaTubi
@@ -175,7 +175,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                     g1.SalvaXML(gdb.GUID_XML)
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreGas
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     gdb.NomeGeneratore = g1.NomeGeneratore
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.Caldaia_CondensaACondensazione
@@ -193,13 +193,13 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ImpostaUbicazione(gen, g1)
                     g1.SalvaXML(gdb.GUID_XML)
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreGas
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     gdb.NomeGeneratore = g1.NomeGeneratore
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.PDCMonoblocco,
                      clWizardImpianti_Generatore.E_TIPO_GENERATORE.HeatLogic
 
-                    Dim gen1 As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaCalore, gen.Servizi)
+                    Dim gen1 As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen.Servizi)
                     gen1.CaricaDaXML(gdb.GUID_XML, GUID_CT)
                     If gen.idArchivio > 0 Then
                         Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(gen1, gen.idArchivio, -1000)
@@ -231,8 +231,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' The hot sink is the plant flow only for water heat pumps without
                     ' storage. This is read after AggiungiAccumulo, which can change
                     ' boolHoAccumulo_2013.
-                    If gen1.FluidoPompa = clPompaDiCalore.E_FluidoPompa.Water AndAlso gen1.boolHoAccumulo_2013 = False Then _
-                    gen1.TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.MandataImpianto
+                    If gen1.FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua AndAlso gen1.boolHoAccumulo_2013 = False Then _
+                    gen1.TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.Senza_Accumulo
                     gen1.TPozzoCaldo_RISC = gen.Tf
                     gen1.TPozzoCaldo_ACS = 55
                     ' The simplified COP table is rebuilt after the temperatures are set and
@@ -246,9 +246,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' A non-electric heat pump is registered under the ChillerReversibile
                     ' category.
                     If gen1.PompaElettrica Then
-                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaCalore
+                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     Else
-                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ChillerReversibile
+                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     End If
 
                     gdb.NomeGeneratore = gen1.NomeGeneratore
@@ -265,7 +265,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     End If
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.PDC_SOLO_C
-                    Dim gen1 As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaCalore, gen.Servizi)
+                    Dim gen1 As New clPompaDiCalore(ClGlobal.folderTemp, GUID_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen.Servizi)
                     gen1.CaricaDaXML(gdb.GUID_XML, GUID_CT)
                     If gen.idArchivio > 0 Then
                         Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(gen1, gen.idArchivio, -1000)
@@ -286,11 +286,11 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' Here the test is the wizard's storage id rather than the generator's
                     ' storage flag.
                     If gen.idAccumulo = 0 Then _
-                    gen1.TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.MandataImpianto
+                    gen1.TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.Senza_Accumulo
                     gen1.TPozzoCaldo_RISC = gen.Tf
                     gen1.TPozzoCaldo_ACS = 55
-                    gen1.FonteEnergia = Archivi.clPompaDiCalore.E_FonteEnergia.ACQUA_TERRA
-                    gen1.TipoTerreno = Archivi.clProgetto.E_TIPO_TERRENO.opzione16
+                    gen1.FonteEnergia = Archivi.clPompaDiCalore.E_FonteEnergia.Terreno
+                    gen1.TipoTerreno = Archivi.clProgetto.E_TIPO_TERRENO.Materiale_non_consolidato_o_argilla_o_limo_umidi
                     gen1.QuotaInterramento = 1.5
                     gen1.ConoscoTemperaturaTerreno = False
                     ' Zero only when gen.Tf was zero; the design flow temperature is used
@@ -305,9 +305,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     gen1.SalvaXML(gdb.GUID_XML)
 
                     If gen1.PompaElettrica Then
-                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaCalore
+                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     Else
-                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ChillerReversibile
+                        gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     End If
 
                     gdb.NomeGeneratore = gen1.NomeGeneratore
@@ -339,9 +339,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                         Case clWizardImpianti_Generatore.E_INSTALLAZIONE.ESTERNO
                             gen1.Ubicazione = Archivi.clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.Esterno
                         Case clWizardImpianti_Generatore.E_INSTALLAZIONE.CENTRALE
-                            gen1.Ubicazione = Archivi.clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.sottotettoTrasparente
+                            gen1.Ubicazione = Archivi.clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.ESTERNO
                         Case clWizardImpianti_Generatore.E_INSTALLAZIONE.INTERNO
-                            gen1.Ubicazione = Archivi.clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.internoRiscaldato
+                            gen1.Ubicazione = Archivi.clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.INTERNO
                     End Select
 
                     ImpostaTemperatureGeneratore(gen1, gen.Tf, gen.Tr)
@@ -395,7 +395,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                                               gen1.TemperaturaRitornoProgetto) / 2
                     gen1.SalvaXML(gdb.GUID_XML)
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreBiomasse
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     gdb.NomeGeneratore = gen1.NomeGeneratore
 
                 Case clWizardImpianti_Generatore.E_TIPO_GENERATORE.Caldaia_CondensaABiomasssa
@@ -420,7 +420,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     gen1.TemperaturaMediaProva = (gen1.TemperaturaMandataProgetto +
                                               gen1.TemperaturaRitornoProgetto) / 2
 
-                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreBiomasse
+                    gdb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     gdb.NomeGeneratore = gen1.NomeGeneratore
 
             End Select

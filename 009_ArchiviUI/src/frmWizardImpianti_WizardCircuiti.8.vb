@@ -36,19 +36,19 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 Case clWizardImpianti_Generatore.E_SERVIZI.HCW
                     accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
             End Select
-            accumulo.Tipo = IIf(gen.idBackup > 0, cl_Accumulo.E_TIPO.Riserva, cl_Accumulo.E_TIPO.Inerziale)
+            accumulo.Tipo = IIf(gen.idBackup > 0, cl_Accumulo.E_TIPO.Compensatore, cl_Accumulo.E_TIPO.Puffer)
             accumulo.Kboll = gen.kboll
             accumulo.VolumeAccumulo = gen.volAccumulo
             accumulo.boolRicavaKboll = 0
             Select Case gen.installazione
                 Case clWizardImpianti_Generatore.E_INSTALLAZIONE.CENTRALE
-                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale
+                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale_Termica
                 Case clWizardImpianti_Generatore.E_INSTALLAZIONE.INTERNO
-                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Interno
+                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                 Case clWizardImpianti_Generatore.E_INSTALLAZIONE.ESTERNO
                     accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Esterno
                 Case Else
-                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale
+                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale_Termica
             End Select
             If dizioTemp.ContainsKey(GUID_CT) Then
                 ' Not binds tighter than And here, so this reads (Not ServeH) And ServeW: a
@@ -132,13 +132,13 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             accumulo.boolRicavaKboll = 0
             Select Case gen.installazione
                 Case clWizardImpianti_Generatore.E_INSTALLAZIONE.CENTRALE
-                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale
+                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale_Termica
                 Case clWizardImpianti_Generatore.E_INSTALLAZIONE.INTERNO
-                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Interno
+                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                 Case clWizardImpianti_Generatore.E_INSTALLAZIONE.ESTERNO
                     accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Esterno
                 Case Else
-                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale
+                    accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Centrale_Termica
             End Select
             ' Cooling storage always uses a fixed 35 and 55 and is not entered in dizioAccumuli or
             ' dizioXMLGen.
@@ -162,7 +162,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         CT.RipartisciImpianto = ripartisci
         ' The split type is always net volume, and the volume is stored even when ripartisci is
         ' False.
-        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartito_Volume_Netto
+        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_volume_lordo
         CT.ValoreRipartizioneImpianto = volume
     End Sub
 
@@ -509,7 +509,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         solareFV.wizard.Collettore_Azimut = gen.Azimuth
         solareFV.wizard.Collettore_Inclinazione = gen.Inclinazione
-        solareFV.wizard.Collettore_Potenza = Solare.clWizardPhv.ETIPOCALCOLOPOTENZA.POTENZAVALORE
+        solareFV.wizard.Collettore_Potenza = Solare.clWizardPhv.ETIPOCALCOLOPOTENZA.Potenza
         solareFV.boolCalcolaAreaMinimaNecessaria = False
         solareFV.wizard.Collettore_Potenza_ValoreUtente = gen.Potenza
 
@@ -536,7 +536,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         solareFV.numPannelli += pann.Numero
 
         ' A storage-type plant gets one storage unit with capacity 1 and count 1.
-        If solareFV.TipoImpianto = Solare.clSolarePhv.E_TIPO_IMPIANTO.Accumulo Then
+        If solareFV.TipoImpianto = Solare.clSolarePhv.E_TIPO_IMPIANTO.Storage Then
             solareFV.ImpiantoAccumulo = New Solare.clImpiantoAccumuloFotovoltaico
             Dim accumuloitem As New Solare.clAccumuloFotovoltaico
             accumuloitem.Capacita = 1

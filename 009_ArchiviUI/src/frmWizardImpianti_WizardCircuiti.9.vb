@@ -62,8 +62,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
     Private Function CreaCircuitoIdronicoC(ByVal gen As clWizardImpianti_Generatore, ByVal tipoDistribuzione As Integer, ByVal ui As Archivi.Edificio.UnitàImmobiliare) As Boolean
         On Error Resume Next
         Dim sist_C As New cl_SistemaImpiantistico_C()
-        sist_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Climatizzazione_Invernale)
-        sist_C.Nome = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Climatizzazione_Invernale, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IDRONICO)
+        sist_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        sist_C.Nome = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IDRONICO)
         sist_C.RipartizioneAutomaticaCENED = gen.ripartito
         ' 0 selects the tabular method and 2 the tabular plus detailed one. Any other value sets
         ' both flags to False and skips the defaults below.
@@ -135,7 +135,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         If termostatiche And Not (TipoRam_IDRO = E_TERMINALE.radiatore) Then termostatiche = False
         With Ram_C
             ' The count already includes this branch, so the name follows its 1-based position.
-            .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count, clDati.E_SINGOLO_SERVIZIO.Climatizzazione_Invernale)
+            .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count, clDati.E_SINGOLO_SERVIZIO.H)
             .boolAttiva_2013 = attivo
 
             Dim TE As New cl_Ramificazione_TerminaleEmissione()
@@ -150,8 +150,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 ' stands.
                 Select Case TipoRam_IDRO
                     Case E_TERMINALE.pannello
-                        Ram_C.cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.PANNELLO_ALTA_TEMPERATURA
-                        Ram_C.cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.TerminaleAGravitaARadianza_ConvettoreNaturale
+                        Ram_C.cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_soffitto
+                        Ram_C.cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore
                         .Esponente_curva = 1.1
                         .Potenza_termica_nominale = 80
 
@@ -162,10 +162,10 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                         ' SupUtile.
                         .CoeffMolt = ZR.SupUtile
                         .Fi_des = .Fi_primo_des * .CoeffMolt
-                        .Calcola(E_SERVIZIO.Climatizzazione_Invernale, 26)
+                        .Calcola(E_SERVIZIO.H, 26)
                     Case E_TERMINALE.fancoil
-                        Ram_C.cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.FAN_COIL
-                        Ram_C.cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.UnitaTrattamentoAria
+                        Ram_C.cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici
+                        Ram_C.cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Unità_canalizzabili
                         .Esponente_curva = 1
                         .boolRicavaB = True
                         .Potenza_termica_nominale = 65
@@ -178,7 +178,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                         .CoeffMolt = ZR.SupUtile
                         .Fi_des = .Fi_primo_des * .CoeffMolt
-                        .Calcola(E_SERVIZIO.Climatizzazione_Invernale, 26)
+                        .Calcola(E_SERVIZIO.H, 26)
 
                         ' Fan power is 12 per terminal, so 5 terminals give 60.
                         Ram_C.PotenzaElettrica = 12 * numero
@@ -200,9 +200,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim Nome_dbRelazione As String = Strumenti.Programma.Nome_dbRelazioneCorrente(ClGlobal.folderTemp)
         Dim guid_SIST_C As String = ""
 
-        Dim sist_C As New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.CLIMA_ARIA)
-        sist_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Climatizzazione_Invernale)
-        sist_C.Nome = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Climatizzazione_Invernale, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.CLIMA_ARIA)
+        Dim sist_C As New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        sist_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        sist_C.Nome = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         sist_C.RipartizioneAutomaticaCENED = gen.ripartito
 
         If Not misto Then
@@ -219,7 +219,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ClGlobal.edificio.SistemiImpiantistici_C.Add(sist_C)
 
 
-        Dim uta As New cl_UTA(cl_UTA.E_SERVIZIO_UTA.Solo_Invernale)
+        Dim uta As New cl_UTA(cl_UTA.E_SERVIZIO_UTA.H)
         Dim esisteUTA As Boolean
         ' When the generator serves both heating and cooling, the last AHU already in the building
         ' is reused and set to service 2. esisteUTA then keeps it from being added a second time
@@ -247,8 +247,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 .boolVentilatoreMandata = True
                 .VentilatoreMandata_PercPotenzaEffettiva = 100
                 .VentilatoreMandata_AssEle = gen.welutamandata
-                .PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.BOSCH_PLUS_TRE
-                If gen.ServeC Then .PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.Batteria_Bosch_Plus_Freddo
+                .PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.ACQUA
+                If gen.ServeC Then .PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.ACQUA
                 .boolPrePostRiscaldamento = True
                 .boolPreRaffrescamento = gen.ServeC
 
@@ -258,8 +258,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 .boolVentilatoreMandata = True
                 .VentilatoreMandata_PercPotenzaEffettiva = 100
                 .VentilatoreMandata_AssEle = gen.welutamandata
-                .PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.BOSCH_PLUS_TRE
-                If gen.ServeC Then .PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.Batteria_Bosch_Plus_Freddo
+                .PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.ACQUA
+                If gen.ServeC Then .PreRaffrescamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RAFF.ACQUA
                 .boolPrePostRiscaldamento = True
                 .boolPreRaffrescamento = gen.ServeC
             End If
@@ -306,10 +306,10 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             contaPortate_s3 = 0 'numero di portate inserite in scacchiera    SISTEMA 3
             Dim ramc = zr.Ramificazioni_C(zr.Ramificazioni_C.Count - 1)
             With ramc
-                .Nome = cl_Ramificazione.CreaNome_Default(zr.Ramificazioni_C.Count, clDati.E_SINGOLO_SERVIZIO.Climatizzazione_Invernale)
+                .Nome = cl_Ramificazione.CreaNome_Default(zr.Ramificazioni_C.Count, clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = presenzaRaffresc
-                .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.BOCCHETTA_FLUSSO_REGOLABILE
-                .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.UnitaTrattamentoAria
+                .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette
+                .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Unità_canalizzabili
 
                 .DeltaTeta_des = cl_Ramificazione_C.Calcola_DetaTetaDes(.Teta_f_des, .Teta_r_des, zr.TempIntRaffrescamento)
 
@@ -319,7 +319,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     GUID_ram_s_3.Add(.GUID)
 
                     For Each loc In zr.collLocali
-                        Dim qve As Archivi.Edificio.clLocale_Ventilazione_Servizio = loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_Invernale)
+                        Dim qve As Archivi.Edificio.clLocale_Ventilazione_Servizio = loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                         If qve.boolVentilazioneMeccanica Then
                             If qve.boolHoPortataDiretta Then
 
@@ -343,7 +343,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             If presenzaRaffresc And contaPortate_s3 = 0 Then 'Assegno la portata a tutti i locali della zona termica (SISTEMA 3)
 
                 For Each loc3 In zr.collLocali
-                    Dim qve = loc3.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_Invernale)
+                    Dim qve = loc3.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     qve.boolVentilazioneMeccanica = True
                     qve.boolHoPortataDiretta = True
                     qve.PortataDiretta = New Archivi.Edificio.clLocale_Ventilazione_PortataDiretta

@@ -27,6 +27,14 @@ Namespace Elementi
         Public Enum ETIPOSTRUTTURA
             ALL = -1
             OPACHE = Opaca.E_TIPO.PARETE Or Opaca.E_TIPO.PORTA Or Opaca.E_TIPO.PAVIMENTO Or Opaca.E_TIPO.COPERTURA Or Opaca.E_TIPO.CASSONETTO Or Opaca.E_TIPO.SOFFITTO
+            ' one kind each, as part 009's structure tree asks (OGGETTO: the roller-shutter boxes)
+            PARETE = Opaca.E_TIPO.PARETE
+            PORTA = Opaca.E_TIPO.PORTA
+            PAVIMENTO = Opaca.E_TIPO.PAVIMENTO
+            COPERTURA = Opaca.E_TIPO.COPERTURA
+            VETRO = Opaca.E_TIPO.VETRO
+            SOFFITTO = Opaca.E_TIPO.SOFFITTO
+            OGGETTO = Opaca.E_TIPO.CASSONETTO
         End Enum
 
         Public Overloads Function Find(GUID As String) As Opaca

@@ -336,7 +336,7 @@ Namespace Comune
 
             CaricaComboRegioni()
             ' Provinces start from Lombardia until a region is selected.
-            CaricaComboProvince(TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE._21___LOMBARDIA)
+            CaricaComboProvince(TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Lombardia)
             CaricaComboZonaGeografica()
 
             CaricaComboCoordinate()

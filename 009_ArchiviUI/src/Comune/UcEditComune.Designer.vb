@@ -1062,7 +1062,7 @@ Partial Class UcEditComune
         '
         Me.CtrDocs1.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.CtrDocs1, "CtrDocs1")
-        Me.CtrDocs1.Elemento = TERMOLOG.Archivi.Elementi.Documenti.E_ELEMENTO.DB_DOCUMENTI
+        Me.CtrDocs1.Elemento = TERMOLOG.Archivi.Elementi.Documenti.E_ELEMENTO.E_COMUNI
         Me.CtrDocs1.IdElemento = 0
         Me.CtrDocs1.Name = "CtrDocs1"
         Me.CtrDocs1.NomeDB = Nothing

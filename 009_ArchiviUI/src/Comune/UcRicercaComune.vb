@@ -381,9 +381,9 @@ Public Class UcRicercaComune
     End Function
 
     Private Sub AbilitaBottoni(ByVal enable As Boolean)
-        MyBase.RaiseRichiestaAbilitazioneBottoni(Archivi.OpzioniArchivio.BottoniToolbar.BtnNuovoElemento, enable)
-        MyBase.RaiseRichiestaAbilitazioneBottoni(Archivi.OpzioniArchivio.BottoniToolbar.BtnEliminaElemento, enable)
-        MyBase.RaiseRichiestaAbilitazioneBottoni(Archivi.OpzioniArchivio.BottoniToolbar.BtnEditDettaglio, enable)
+        MyBase.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.BtnNuovoElemento, enable)
+        MyBase.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.BtnEliminaElemento, enable)
+        MyBase.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.BtnEditDettaglio, enable)
         MyBase.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.BtnStampaElemento, enable)
     End Sub
 

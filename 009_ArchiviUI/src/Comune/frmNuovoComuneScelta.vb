@@ -77,7 +77,7 @@ Public Class frmNuovoComuneScelta
 
             ' Without the licensed module the choice is refused and the dialog stays open.
             If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(
-                    E_MODULI_DALNOTIX.PVGIS, True) Then
+                    E_MODULI_DALNOTIX.MotoreDinamico, True) Then
                 Return False
             End If
 

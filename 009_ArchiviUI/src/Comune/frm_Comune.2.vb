@@ -324,7 +324,7 @@ Partial Public Class frm_Comune
       comune.TimeZone = txtTimezone.Value
       ' Foreign municipalities are always saved with this fixed region and province 111, whatever
       ' the combos show.
-      comune.IDRegione = CInt(Archivi.Elementi.Comune.E_ID_REGIONE.FranciaCorsica)
+      comune.IDRegione = CInt(Archivi.Elementi.Comune.E_ID_REGIONE.NonAssegnata)
       comune.IDProvincia = 111
     End If
 

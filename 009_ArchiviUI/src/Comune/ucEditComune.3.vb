@@ -271,7 +271,7 @@ Namespace Comune
 
             cmbRegione.SelectedValue = -1
             ' The region is cleared, but the province list is filled for REGIONE_MARCHE.
-            CaricaComboProvince(Elementi.Comune.E_ID_REGIONE.REGIONE_MARCHE)
+            CaricaComboProvince(Elementi.Comune.E_ID_REGIONE.Marche)
             cmbProvincia.SelectedValue = -1
             txtIstat.Text = ""
             txtCatCatastale.Text = ""
@@ -307,7 +307,7 @@ Namespace Comune
             cmbStazione.SelectedValue = 1
 
             CtrComune_DatiClimatici1.New_Load(comune)
-            CtrDocs1.Mostra(0, Programma.Nome_db, Elementi.Documenti.E_ELEMENTO.COMUNE)
+            CtrDocs1.Mostra(0, Programma.Nome_db, Elementi.Documenti.E_ELEMENTO.E_COMUNI)
             pctImmagine.Immagine = Nothing
 
             p_DatiClimaticiPresenti_2013 = False
@@ -361,7 +361,7 @@ Namespace Comune
             cmbStazione.SelectedValue = comune.IDStazione
 
             CtrComune_DatiClimatici1.New_Load(comune)
-            CtrDocs1.Mostra(comune.ID, Programma.Nome_db, Elementi.Documenti.E_ELEMENTO.COMUNE)
+            CtrDocs1.Mostra(comune.ID, Programma.Nome_db, Elementi.Documenti.E_ELEMENTO.E_COMUNI)
             pctImmagine.ByteImmagine = comune.Immagine
 
             ' The last-calculation station and zone are remembered only when climatic data was
@@ -395,7 +395,7 @@ Namespace Comune
                 comune.TimeZone = txtTimezone.Value
                 ' Foreign towns always get REGIONE_MARCHE and province 111, because their region
                 ' and province fields are hidden.
-                comune.IDRegione = Elementi.Comune.E_ID_REGIONE.REGIONE_MARCHE
+                comune.IDRegione = Elementi.Comune.E_ID_REGIONE.Marche
                 comune.IDProvincia = 111
             End If
             comune.Istat = txtIstat.Text

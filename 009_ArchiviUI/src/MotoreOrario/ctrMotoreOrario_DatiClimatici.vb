@@ -456,7 +456,7 @@ Public Class ctrMotoreOrario_DatiClimatici
         End If
 
         ' A False from the module check ends the operation.
-        If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.CLIMAT_ORARI, True) Then
+        If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.MotoreDinamico, True) Then
             Return False
         End If
         Return True

@@ -18,7 +18,7 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
     Private pHeader As Boolean
     Private pDatiClimatici As DataTable
     Private FileCSV_DatiClimatici As String
-    Private tipoImport As E_TIPO_IMPORTAZIONE = E_TIPO_IMPORTAZIONE.Irradiazione_Orizzontale
+    Private tipoImport As E_TIPO_IMPORTAZIONE = E_TIPO_IMPORTAZIONE.SoloOrizzontale
     Private tipoFile As E_TIPO_FILE = E_TIPO_FILE.Csv
 
 #End Region
@@ -427,13 +427,13 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
         Select Case tipoImport
 
-            Case E_TIPO_IMPORTAZIONE.Irradiazione_Orizzontale
+            Case E_TIPO_IMPORTAZIONE.SoloOrizzontale
                 ReDim splittedLine(7)
 
-            Case E_TIPO_IMPORTAZIONE.Irradiazione_Diretta_e_diffusa
+            Case E_TIPO_IMPORTAZIONE.DirettaDiffusa
                 ReDim splittedLine(8)
 
-            Case E_TIPO_IMPORTAZIONE.Irradiazione_Nord_Est_Sud_Ovest
+            Case E_TIPO_IMPORTAZIONE.IrradOrientamenti
                 ReDim splittedLine(11)
 
         End Select
@@ -476,16 +476,16 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
             Select Case tipoImport
 
-                Case E_TIPO_IMPORTAZIONE.Irradiazione_Orizzontale
+                Case E_TIPO_IMPORTAZIONE.SoloOrizzontale
 
                     splittedLine(7) = dlr(Me.cmbCol_IrrH.Text)
 
-                Case E_TIPO_IMPORTAZIONE.Irradiazione_Diretta_e_diffusa
+                Case E_TIPO_IMPORTAZIONE.DirettaDiffusa
 
                     splittedLine(7) = dlr(Me.cmbCol_IrrDir.Text)
                     splittedLine(8) = dlr(Me.cmbCol_IrrDiff.Text)
 
-                Case E_TIPO_IMPORTAZIONE.Irradiazione_Nord_Est_Sud_Ovest
+                Case E_TIPO_IMPORTAZIONE.IrradOrientamenti
 
                     ' This type also writes the horizontal column, which is why ControllaCombo
                     ' still requires it when chkIrrad is checked.
@@ -620,9 +620,9 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
                 ' The horizontal combo is disabled only for the direct and diffuse type, which
                 ' does not use it.
-                Me.cmbCol_IrrH.Enabled = tipoImport <> E_TIPO_IMPORTAZIONE.Irradiazione_Diretta_e_diffusa
-                Me.PanelCol_Orientamento.Visible = tipoImport = E_TIPO_IMPORTAZIONE.Irradiazione_Nord_Est_Sud_Ovest
-                Me.PanelCol_DirDiff.Visible = tipoImport = E_TIPO_IMPORTAZIONE.Irradiazione_Diretta_e_diffusa
+                Me.cmbCol_IrrH.Enabled = tipoImport <> E_TIPO_IMPORTAZIONE.DirettaDiffusa
+                Me.PanelCol_Orientamento.Visible = tipoImport = E_TIPO_IMPORTAZIONE.IrradOrientamenti
+                Me.PanelCol_DirDiff.Visible = tipoImport = E_TIPO_IMPORTAZIONE.DirettaDiffusa
 
 
             End If
@@ -665,9 +665,9 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
         ' sets the type.
         Select Case True
 
-            Case Me.chkH.Checked : Me.tipoImport = E_TIPO_IMPORTAZIONE.Irradiazione_Orizzontale
-            Case Me.chkDirDiff.Checked : Me.tipoImport = E_TIPO_IMPORTAZIONE.Irradiazione_Diretta_e_diffusa
-            Case Me.chkIrrad.Checked : Me.tipoImport = E_TIPO_IMPORTAZIONE.Irradiazione_Nord_Est_Sud_Ovest
+            Case Me.chkH.Checked : Me.tipoImport = E_TIPO_IMPORTAZIONE.SoloOrizzontale
+            Case Me.chkDirDiff.Checked : Me.tipoImport = E_TIPO_IMPORTAZIONE.DirettaDiffusa
+            Case Me.chkIrrad.Checked : Me.tipoImport = E_TIPO_IMPORTAZIONE.IrradOrientamenti
 
         End Select
 
