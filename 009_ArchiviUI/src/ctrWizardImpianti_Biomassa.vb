@@ -24,7 +24,7 @@ Public Class ctrWizardImpianti_Biomassa
 
             sistemaServizi(cmbServizi)
             sistemaUI(cmbUI)
-            If edificio IsNot Nothing AndAlso (edificio.centralizzato_ACS Xor edificio.centralizzato_Riscaldamento) Then
+            If ClGlobal.edificio IsNot Nothing AndAlso (ClGlobal.edificio.centralizzato_ACS Xor ClGlobal.edificio.centralizzato_Riscaldamento) Then
                 cmbServizi.Items.Remove(2)
             End If
             sistemaTooltip(ToolTip1, Me)
@@ -523,11 +523,11 @@ Public Class ctrWizardImpianti_Biomassa
         ' Otherwise Registra stores 0.
         Select Case cmbServizi.SelectedIndex
             Case 0
-                v = edificio.centralizzato_Riscaldamento
+                v = ClGlobal.edificio.centralizzato_Riscaldamento
             Case 1
-                v = edificio.centralizzato_ACS
+                v = ClGlobal.edificio.centralizzato_ACS
             Case 2
-                v = edificio.centralizzato_ACS And edificio.centralizzato_Riscaldamento
+                v = ClGlobal.edificio.centralizzato_ACS And ClGlobal.edificio.centralizzato_Riscaldamento
         End Select
         txtPotenzaPompe.Enabled = v
 
@@ -536,18 +536,18 @@ Public Class ctrWizardImpianti_Biomassa
 
         ' Recirculation applies only when the services include hot water (index 1 or 2) and hot
         ' water is centralised.
-        cmbRicircolo.Enabled = cmbServizi.SelectedIndex >= 1 AndAlso edificio.centralizzato_ACS
+        cmbRicircolo.Enabled = cmbServizi.SelectedIndex >= 1 AndAlso ClGlobal.edificio.centralizzato_ACS
         txtRicircolo.Enabled = cmbRicircolo.Enabled AndAlso cmbRicircolo.SelectedIndex > 0
 
         ' This overrides the earlier cmbRipartisci.Enabled assignment. Apportionment follows the
         ' same centralisation rule as pump power, and also needs a generator.
         Select Case cmbServizi.SelectedIndex
             Case 0
-                v = edificio.centralizzato_Riscaldamento
+                v = ClGlobal.edificio.centralizzato_Riscaldamento
             Case 1
-                v = edificio.centralizzato_ACS
+                v = ClGlobal.edificio.centralizzato_ACS
             Case 2
-                v = edificio.centralizzato_Riscaldamento And edificio.centralizzato_ACS
+                v = ClGlobal.edificio.centralizzato_Riscaldamento And ClGlobal.edificio.centralizzato_ACS
         End Select
         v = v And genScelto
         cmbRipartisci.Enabled = v

@@ -37,7 +37,7 @@ Public Class ctrWizardImpianti_Caldaia
             clWizardImpianti_Helper.sistemaUI(cmbUI)
             ' When exactly one of hot water and heating is centralised, the combined service
             ' choice is dropped.
-            If edificio IsNot Nothing AndAlso (edificio.CENTRALIZZATO_ACS Xor edificio.CENTRALIZZATO_Riscaldamento) Then
+            If ClGlobal.edificio IsNot Nothing AndAlso (ClGlobal.edificio.CENTRALIZZATO_ACS Xor ClGlobal.edificio.CENTRALIZZATO_Riscaldamento) Then
                 cmbServizi.Items.Remove(2)
             End If
             clWizardImpianti_Helper.sistemaTooltip(Me.ToolTip1, Me)
@@ -281,7 +281,7 @@ Public Class ctrWizardImpianti_Caldaia
         If impianto.perAPESmart Then
             ' For APE Smart, the plant type follows the building's heating centralisation, not the
             ' saved value. cmbTACEN is then disabled in abilitaDisabilita.
-            Me.cmbTACEN.SelectedIndex = IIf(edificio.CENTRALIZZATO_Riscaldamento, clWizardImpianti.E_TIPO_IMPIANTO.Centralizzato, clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+            Me.cmbTACEN.SelectedIndex = IIf(ClGlobal.edificio.CENTRALIZZATO_Riscaldamento, clWizardImpianti.E_TIPO_IMPIANTO.Centralizzato, clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
         Else
 
             Me.cmbTACEN.SelectedIndex = CInt(generatoreDiCalore.tipoimpianto)
@@ -522,11 +522,11 @@ Public Class ctrWizardImpianti_Caldaia
 
         Select Case Me.cmbServizi.SelectedIndex
             Case 0
-                b = edificio.CENTRALIZZATO_Riscaldamento
+                b = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                b = edificio.CENTRALIZZATO_ACS
+                b = ClGlobal.edificio.CENTRALIZZATO_ACS
             Case 2
-                b = edificio.CENTRALIZZATO_ACS And edificio.CENTRALIZZATO_Riscaldamento
+                b = ClGlobal.edificio.CENTRALIZZATO_ACS And ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
         End Select
 
 
@@ -553,15 +553,15 @@ Public Class ctrWizardImpianti_Caldaia
 
         ' Recirculation applies only to services that include hot water (1 or 2), and only when
         ' the building's hot water is centralised.
-        Me.cmbRicircolo.Enabled = Me.cmbServizi.SelectedIndex >= 1 AndAlso edificio.CENTRALIZZATO_ACS
+        Me.cmbRicircolo.Enabled = Me.cmbServizi.SelectedIndex >= 1 AndAlso ClGlobal.edificio.CENTRALIZZATO_ACS
         Me.txtRicircolo.Enabled = Me.cmbRicircolo.Enabled AndAlso Me.cmbRicircolo.SelectedIndex > 0
         Select Case Me.cmbServizi.SelectedIndex
             Case 0
-                b = edificio.CENTRALIZZATO_Riscaldamento
+                b = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                b = edificio.CENTRALIZZATO_ACS
+                b = ClGlobal.edificio.CENTRALIZZATO_ACS
             Case 2
-                b = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_ACS
+                b = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And ClGlobal.edificio.CENTRALIZZATO_ACS
         End Select
         ' This is the last assignment of cmbRipartisci.Enabled, so it overrides the earlier plain
         ' bGen value.

@@ -152,7 +152,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' The GUID is kept before the reference is dropped, because the branches link to the
         ' system only through this string.
         GUID_SI = SiStH.GUID
-        edificio.SistemiImpiantistici_H.Add(SiStH)
+        ClGlobal.edificio.SistemiImpiantistici_H.Add(SiStH)
         SiStH = Nothing
         For Each czr As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             ' Every zone gets a branch. Only the branches of zones connected to the generator, and
@@ -268,7 +268,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         SiStH.DistribuzioneAeraulica.boolSemplificatoAeraulico = False
 
         Dim GUID_SiH As String = ""
-        edificio.SistemiImpiantistici_H.Add(SiStH)
+        ClGlobal.edificio.SistemiImpiantistici_H.Add(SiStH)
 
         Dim UTA1 As New TERMOLOG.Archivi.cl_UTA(TERMOLOG.Archivi.cl_UTA.E_SERVIZIO_UTA.H)
 
@@ -279,7 +279,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         End If
 
         UTA1.GUID_SI_H = SiStH.GUID
-        UTA1.Nome = cl_UTA.CreaNome_Default(edificio.UTA.Count)
+        UTA1.Nome = cl_UTA.CreaNome_Default(ClGlobal.edificio.UTA.Count)
         If gen.ventilazioneTuttaria = clWizardImpianti_Generatore.E_VENTILAZIONE_TUTTARIA.DOPPIOFLUSSOCON Or gen.ventilazioneTuttaria = clWizardImpianti_Generatore.E_VENTILAZIONE_TUTTARIA.DOPPIOFLUSSOSENZA Then
             'doppio flusso
             UTA1.boolRecuperoCalore = gen.ventilazioneTuttaria = clWizardImpianti_Generatore.E_VENTILAZIONE_TUTTARIA.DOPPIOFLUSSOCON
@@ -320,12 +320,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         If misto Then
             ' Links the most recently added central plant to this air handler. When that plant is
             ' hybrid, the one before it is linked as well.
-            edificio.CentraliTermiche(edificio.CentraliTermiche.Count - 1).boolUTA = True
-            edificio.CentraliTermiche(edificio.CentraliTermiche.Count - 1).GUID_UTA = UTA1.GUID
-            If edificio.CentraliTermiche(edificio.CentraliTermiche.Count - 1).Ibrida Then
-                If edificio.CentraliTermiche.Count > 1 Then
-                    edificio.CentraliTermiche(edificio.CentraliTermiche.Count - 2).boolUTA = True
-                    edificio.CentraliTermiche(edificio.CentraliTermiche.Count - 2).GUID_UTA = UTA1.GUID
+            ClGlobal.edificio.CentraliTermiche(ClGlobal.edificio.CentraliTermiche.Count - 1).boolUTA = True
+            ClGlobal.edificio.CentraliTermiche(ClGlobal.edificio.CentraliTermiche.Count - 1).GUID_UTA = UTA1.GUID
+            If ClGlobal.edificio.CentraliTermiche(ClGlobal.edificio.CentraliTermiche.Count - 1).Ibrida Then
+                If ClGlobal.edificio.CentraliTermiche.Count > 1 Then
+                    ClGlobal.edificio.CentraliTermiche(ClGlobal.edificio.CentraliTermiche.Count - 2).boolUTA = True
+                    ClGlobal.edificio.CentraliTermiche(ClGlobal.edificio.CentraliTermiche.Count - 2).GUID_UTA = UTA1.GUID
                 End If
             End If
         End If
@@ -418,7 +418,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             UTA1.RecuperoCalore_PortataNom = UTA1.VentilatoreMandata_PortataNom
         End If
         If gen.UTA Then
-            edificio.UTA.Add(UTA1)
+            ClGlobal.edificio.UTA.Add(UTA1)
         End If
 
 
