@@ -63,9 +63,9 @@ Public Class ctrWizardImpianti_Camino
 
         On Error Resume Next
 
-        Dim frmUITermostato As TERMOLOG.Archivi.frmArchivio_Generatori_Seleziona
+        Dim frmUITermostato As frmArchivio_Generatori_Seleziona
         If sender Is ArchivioToolStripMenuItem Then
-            frmUITermostato = New TERMOLOG.Archivi.frmArchivio_Generatori_Seleziona()
+            frmUITermostato = New frmArchivio_Generatori_Seleziona()
             frmUITermostato.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA
             frmUITermostato.CtrArchivio_Generatori_Seleziona1.aria = True
             ' Raised around each modal dialog so listeners can show and hide their overlay.
