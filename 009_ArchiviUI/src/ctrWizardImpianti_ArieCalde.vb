@@ -24,7 +24,7 @@ Public Class ctrWizardImpianti_ArieCalde
     Public Function Registra() As Boolean
         ' With no heaters there is nothing to check or save, so this succeeds.
         If Me.CtrWizardImpianti_CarouselGeneratori1.Vuoto Then Return True
-        If Not Me.CtrWizardImpianti_Caldaia1.Controllo Then Return False
+        If Not Me.CtrWizardImpianti_Caldaia1.Controllo(False) Then Return False
         Return Me.CtrWizardImpianti_Caldaia1.Registra
 
     End Function

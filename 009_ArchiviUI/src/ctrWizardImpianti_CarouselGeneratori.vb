@@ -112,7 +112,7 @@ Public Class ctrWizardImpianti_CarouselGeneratori
     ''' Rebuilds every card from the current list. Cards are hidden and deselected first so removed
     ''' items leave no visible or selected card. Items after the fifth get no card.
     ''' </summary>
-    Public Sub New_Load(selezionaUltimo As Boolean, Optional idDaSelezionare As Integer = -1)
+    Public Sub New_Load(Optional selezionaUltimo As Boolean = False, Optional idDaSelezionare As Integer = -1)
         On Error Resume Next
         Modificato = False
         CtrWizardImpianti_IconaGeneratore1.Visible = False

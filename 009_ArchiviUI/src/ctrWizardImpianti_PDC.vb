@@ -253,10 +253,10 @@ Public Class ctrWizardImpianti_PDC
             ' Se il separatore decimale corrisponde al separatore delle migliaia allora impedisco la digitazione di
             ' quel carattere nella casella di testo. In questo modo sono sicuro che quella digitata dall'utente sia
             ' correttamente interpretabile.
-            If e.KeyChar.ToString.Equals(Programma.Sep_Dec) = False Then e.KeyChar = Programma.Sep_Dec
+            If e.KeyChar.ToString.Equals(TERMOLOG.Strumenti.Programma.Sep_Dec) = False Then e.KeyChar = TERMOLOG.Strumenti.Programma.Sep_Dec
         End If
         ' Handled set to True discards the key.
-        e.Handled = Decimali.txtNumbersWithDecimalAndNegative(e.KeyChar, DirectCast(sender, DevComponents.DotNetBar.Controls.TextBoxX).Text, Trim(Programma.Sep_Dec))
+        e.Handled = Decimali.txtNumbersWithDecimalAndNegative(e.KeyChar, DirectCast(sender, DevComponents.DotNetBar.Controls.TextBoxX).Text, Trim(TERMOLOG.Strumenti.Programma.Sep_Dec))
     End Sub
 
     Private Sub cmbGasCombustibileFossile_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmbGeneratore.SelectionChangeCommitted

@@ -233,7 +233,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     ' keeps the GUID of the last terminal. A numTerminali of 0 or less creates
                     ' nothing.
                     For indice As Integer = 1 To gen.numTerminali
-                        gen.GUID = Guid.NewGuid.ToString()
+                        gen.GUID = System.Guid.NewGuid.ToString()
                         'Creazione circuito H
                         boolProduzioneACS = 0
                         If gen.ServeH AndAlso CreaCircuitoDirettoH(gen, uiC, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna, False, False) Then CreaCentraleH_HW(gen, indice_Centrale, uiC, gen.UTA)

@@ -49,7 +49,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             End If
         End If
 
-        edificio.SolariFotovoltaici.Add(Impianto)
+        ClGlobal.edificio.SolariFotovoltaici.Add(Impianto)
 
 
         registraSuFileSolare(Impianto, gen)
@@ -120,7 +120,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         SistemaImp.DistribuzioneIdronica.boolTabellare_piu_Dettagliata_2013 = (tipoDistribuzione = 2)
 
         If SistemaImp.DistribuzioneIdronica.boolTabellareIdronico Then
-            If edificio.CENTRALIZZATO_Riscaldamento Then
+            If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
                 SistemaImp.DistribuzioneIdronica.cmbImpianto = 0
                 SistemaImp.DistribuzioneIdronica.cmbTipoDistribuzione_H = 0
                 ' Buildings from after 1993 get option 0, older ones option 1.
@@ -146,7 +146,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' The GUID is kept before the reference is dropped, because the branches below refer to
         ' the system only by GUID.
         GUIDS = SistemaImp.GUID
-        edificio.SistemiImpiantistici_H.Add(SistemaImp)
+        ClGlobal.edificio.SistemiImpiantistici_H.Add(SistemaImp)
         SistemaImp = Nothing
 
 
@@ -244,7 +244,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         End If
 
         GUIDS = SistemaImp.GUID
-        edificio.SistemiImpiantistici_W.Add(SistemaImp)
+        ClGlobal.edificio.SistemiImpiantistici_W.Add(SistemaImp)
 
         For Each ZR In ZoneRiscaldate
 
@@ -314,7 +314,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 t1.Disposizione_2013 = clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati
                 t1.calcoloUAutomatico = True
                 t1.Uutente = t1.CalcolaU
-                edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t1)
+                ClGlobal.edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t1)
 
             End If
 
@@ -390,19 +390,19 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
             ' The power is scaled in place by the share of volume actually served. With volServito
             ' 1000 and 400 served, a 200 W pump becomes 80 W. A second call would scale it again.
-            edificio.SistemiImpiantistici_H.Find(ct.GUID_SI_H).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
+            ClGlobal.edificio.SistemiImpiantistici_H.Find(ct.GUID_SI_H).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
 
         End If
 
         If ct.Serve_W Then
 
-            edificio.SistemiImpiantistici_W.Find(ct.GUID_SI_W).Waux_d_Ricircolo *= volZoneServite / gen.volServito
+            ClGlobal.edificio.SistemiImpiantistici_W.Find(ct.GUID_SI_W).Waux_d_Ricircolo *= volZoneServite / gen.volServito
 
         End If
 
         If ct.Serve_C Then
 
-            edificio.SistemiImpiantistici_C.Find(ct.GUID_SI_C).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
+            ClGlobal.edificio.SistemiImpiantistici_C.Find(ct.GUID_SI_C).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
 
         End If
 
@@ -435,13 +435,13 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         C.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
-        C.Nome = edificio.CentraliTermiche.getNomeNuovo(gen.Nome, "STATODIFATTO")
+        C.Nome = ClGlobal.edificio.CentraliTermiche.getNomeNuovo(gen.Nome, "STATODIFATTO")
         ' Takes the last hot-water system in the list, so the matching hot-water circuit must be
         ' created just before this plant.
-        C.GUID_SI_W = edificio.SistemiImpiantistici_W(edificio.SistemiImpiantistici_W.Count - 1).GUID
+        C.GUID_SI_W = ClGlobal.edificio.SistemiImpiantistici_W(ClGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
         ' A centralised hot-water service, or a generator taken from the archive, clears bool31.
         ' Otherwise it is set.
-        If edificio.CENTRALIZZATO_ACS Then C.bool31 = False Else C.bool31 = True
+        If ClGlobal.edificio.CENTRALIZZATO_ACS Then C.bool31 = False Else C.bool31 = True
         ' Generators run without priority only when there is more than one and they work in
         ' parallel.
         C.MultiGenerazione_SenzaPrioritaGeneratori = gen.numero > 1 AndAlso gen.funzionamento = clWizardImpianti_Generatore.E_FUNZIONAMENTO.PARALLELO
@@ -452,7 +452,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         Dim Servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica = C.Servizio
 
-        edificio.CentraliTermiche.Add(C)
+        ClGlobal.edificio.CentraliTermiche.Add(C)
         ' Runs after the plant is linked to its hot-water system, because the scaling looks that
         ' system up by GUID_SI_W.
         calcolaRipartizione(gen, C)

@@ -42,6 +42,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property Multiline As Boolean
         Public Property SizeMode As TabSizeMode
         Public Property TabGap As Integer
+        Public Shadows Property Padding As System.Drawing.Point
         Public Property TextAlignment As System.Drawing.StringAlignment
         Public ReadOnly Property ThemeStyle As New TabControlAdvStyleInfo()
 
@@ -56,11 +57,14 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
         Private _showClose As Boolean
 
-        Public ReadOnly Property SelectedTab As TabPageAdv
+        Public Property SelectedTab As TabPageAdv
             Get
                 If _selectedIndex < 0 OrElse _selectedIndex >= Controls.Count Then Return Nothing
                 Return TryCast(Controls(_selectedIndex), TabPageAdv)
             End Get
+            Set(value As TabPageAdv)
+                SelectedIndex = Controls.IndexOf(value)
+            End Set
         End Property
 
         Public ReadOnly Property TabPages As New TabPageAdvCollection(Me)

@@ -21,7 +21,7 @@ Namespace MotoreOrario
 
                 importaClimatici.Tailored = tailored
 
-                If (importaClimatici.ShowDialog(owner) = DialogResult.OK) Then
+                If (importaClimatici.ShowDialog(owner) = System.Windows.Forms.DialogResult.OK) Then
                     ComuneImportato = importaClimatici.ComuneImportato
 
                     Dim s As String = String.Empty
@@ -60,7 +60,7 @@ Namespace MotoreOrario
 
                 importaClimatici.Comune = Comune
 
-                If (importaClimatici.ShowDialog(owner) = DialogResult.OK) Then
+                If (importaClimatici.ShowDialog(owner) = System.Windows.Forms.DialogResult.OK) Then
                     ComuneImportato = importaClimatici.ComuneImportato
 
                     Dim s As String = String.Empty
