@@ -24,7 +24,7 @@ Public Class clStampa74_5
                 Case "5_1"
                     ' Subsection activity is checked on its own. Section 5 can be active while 5.1
                     ' is not.
-                    If Me.clPratica.Archivio.Sezioni.Find_Codice("5.1").Attiva Then
+                    If clPratica.Archivio.Sezioni.Find_Codice("5.1").Attiva Then
                         CType(campo, TXTextControl.TextField).Text = ""
                         ' The field is emptied before the caret is placed at its start, which is
                         ' where the subsection document is added.
@@ -38,7 +38,7 @@ Public Class clStampa74_5
                         CType(campo, TXTextControl.TextField).Text = "Non pertinente"
                     End If
                 Case "5_2"
-                    If Me.clPratica.Archivio.Sezioni.Find_Codice("5.2").Attiva Then
+                    If clPratica.Archivio.Sezioni.Find_Codice("5.2").Attiva Then
                         CType(campo, TXTextControl.TextField).Text = ""
                         txText.Selection.Start = CType(campo, TXTextControl.TextField).Start
                         Dim y As New clStampa74_5_2
@@ -55,7 +55,7 @@ Public Class clStampa74_5
             ' Exceptions are logged and swallowed so the rest of the template still prints. These
             ' include a field that is not a TextField. A field that fails partway keeps whatever
             ' text it had reached.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -75,7 +75,7 @@ Public Class clStampa74_5_1
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
             ' When Item returns False, nothing in the field is changed.
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case campo.Parameters(0).ToLower
                 Case "5_1_1"
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -104,7 +104,7 @@ Public Class clStampa74_5_1
                 Case Else
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -116,7 +116,7 @@ End Class
 Public Class clStampa74_5_1_1
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_1_1
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_1
 
     Public Sub New()
         MyBase.New("5.1.1")
@@ -125,7 +125,7 @@ Public Class clStampa74_5_1_1
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "a".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -135,7 +135,7 @@ Public Class clStampa74_5_1_1
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Public Class clStampa74_5_1_2
     ''' Answers are read through the type used by section 3.1.1. Variables a, c, e and f therefore
     ''' print Luogo, REI, Aperture and Integrative.
     ''' </summary>
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_1_1
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_1_1
 
     Public Sub New()
         MyBase.New("5.1.2")
@@ -157,7 +157,7 @@ Public Class clStampa74_5_1_2
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "a".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -176,7 +176,7 @@ Public Class clStampa74_5_1_2
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -188,7 +188,7 @@ End Class
 Public Class clStampa74_5_1_3
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_1_3
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_3
 
     Public Sub New()
         MyBase.New("5.1.3")
@@ -197,7 +197,7 @@ Public Class clStampa74_5_1_3
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "g".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -206,7 +206,7 @@ Public Class clStampa74_5_1_3
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -223,7 +223,7 @@ Public Class clStampa74_5_1_4
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             ' This match is case-sensitive because Parameters(0) is not lowercased. The template
             ' must use exactly "5_1_4_1" and "5_1_4_2".
             Select Case campo.Parameters(0)
@@ -238,7 +238,7 @@ Public Class clStampa74_5_1_4
                 Case Else
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -257,7 +257,7 @@ Public Class clStampa74_5_2
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case campo.Parameters(0).ToLower
                 Case "5_2_1"
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -292,7 +292,7 @@ Public Class clStampa74_5_2
                 Case Else
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -304,7 +304,7 @@ End Class
 Public Class clStampa74_5_2_1
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_2_1
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_2_1
 
     Public Sub New()
         MyBase.New("5.2.1")
@@ -313,7 +313,7 @@ Public Class clStampa74_5_2_1
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "a".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -322,7 +322,7 @@ Public Class clStampa74_5_2_1
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -334,7 +334,7 @@ End Class
 Public Class clStampa74_5_2_3
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_2_3
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_2_3
 
     Public Sub New()
         MyBase.New("5.2.3")
@@ -344,7 +344,7 @@ Public Class clStampa74_5_2_3
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "a".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -363,7 +363,7 @@ Public Class clStampa74_5_2_3
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -376,7 +376,7 @@ Public Class clStampa74_5_2_4
     ''' Answers are read with the type of section 4.4.4, so variable d prints Ubicazione as in that
     ''' section.
     ''' </summary>
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_4_4_4
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_4_4_4
 
     Public Sub New()
         MyBase.New("5.2.4")
@@ -385,7 +385,7 @@ Public Class clStampa74_5_2_4
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "d".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -394,7 +394,7 @@ Public Class clStampa74_5_2_4
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -409,7 +409,7 @@ Public Class clStampa74_5_2_5
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             ' As in 5.1.4, this match is case-sensitive. Parameters must be written exactly
             ' "5_2_5_1" and "5_2_5_2".
             Select Case campo.Parameters(0)
@@ -424,7 +424,7 @@ Public Class clStampa74_5_2_5
                 Case Else
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

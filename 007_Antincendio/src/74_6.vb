@@ -22,7 +22,7 @@ Public Class clStampa74_6
                 Case "6_1".ToLower
                     ' 6.1 is looked up by code in the archive. Its own Attiva flag decides,
                     ' independently of section 6.
-                    If Me.clPratica.Archivio.Sezioni.Find_Codice("6.1").Attiva Then
+                    If clPratica.Archivio.Sezioni.Find_Codice("6.1").Attiva Then
                         CType(campo, TXTextControl.TextField).Text = ""
                         txText.Selection.Start = CType(campo, TXTextControl.TextField).Start
                         Dim x As New clStampa74_6_1
@@ -38,7 +38,7 @@ Public Class clStampa74_6
             End Select
 
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -93,7 +93,7 @@ Public Class clStampa74_6_1
                 Case Else
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -105,7 +105,7 @@ End Class
 Public Class clStampa74_6_1_3
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_6_1_3
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_6_1_3
 
     Public Sub New()
         MyBase.New("6.1.3")
@@ -114,7 +114,7 @@ Public Class clStampa74_6_1_3
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "b".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -126,7 +126,7 @@ Public Class clStampa74_6_1_3
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 End Class
@@ -138,7 +138,7 @@ Public Class clStampa74_6_1_4
     ''' <summary>
     ''' Answers are read with the type of section 3.2.4, so variable c prints its Ubicazione.
     ''' </summary>
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_2_4
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_2_4
 
     Public Sub New()
         MyBase.New("6.1.4")
@@ -147,7 +147,7 @@ Public Class clStampa74_6_1_4
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "c".ToLower
                     CType(campo, TXTextControl.TextField).Text = ""
@@ -158,7 +158,7 @@ Public Class clStampa74_6_1_4
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

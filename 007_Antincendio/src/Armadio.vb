@@ -25,7 +25,7 @@ Partial Public Class clStampa75_6_5_1
 		Try
 
 			' Fields rejected by Item are left exactly as they are in the template.
-			If (Not Me.Item(campo)) Then Return
+			If (Not Me.CampoDelMioDoc(campo)) Then Return
 
 			' Both sides are lowered, so template field names match regardless of case.
 			Select Case GetVariabileCampo(campo).ToLower()
@@ -63,7 +63,7 @@ Partial Public Class clStampa75_6_5_2
 		Try
 
 			' Fields rejected by Item are left as they are in the template.
-			If (Not Me.Item(campo)) Then Return
+			If (Not Me.CampoDelMioDoc(campo)) Then Return
 
 			Select Case GetVariabileCampo(campo).ToLower()
 				
@@ -103,7 +103,7 @@ Partial Public Class clStampa75_6_5_6
 		Try
 
 			' Fields rejected by Item are left as they are in the template.
-			If (Not Me.Item(campo)) Then Return
+			If (Not Me.CampoDelMioDoc(campo)) Then Return
 
 			Select Case GetVariabileCampo(campo).ToLower()
 				
@@ -143,7 +143,7 @@ Partial Public Class clStampa75_6_5_7
 		Try
 
 			' Fields rejected by Item are left as they are in the template.
-			If (Not Me.Item(campo)) Then Return
+			If (Not Me.CampoDelMioDoc(campo)) Then Return
 
 			Select Case GetVariabileCampo(campo).ToLower()
 				

@@ -38,17 +38,17 @@ Public Class clStampaCaricoIncendio
 				Case "delta1".ToLower
 					' Each delta field is "Sì" only for its own option, so at most one of delta1
 					' and delta2, and at most one of delta3 to delta6, can be "Sì".
-					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIII = CaricoIncendio.CONTROLLO_INCENDIO_III.I)
+					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIII = CaricoIncendio.CONTROLLO_INCENDIO_III.Interna)
 				Case "delta2".ToLower
-					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIII = CaricoIncendio.CONTROLLO_INCENDIO_III.II)
+					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIII = CaricoIncendio.CONTROLLO_INCENDIO_III.InternaEsterna)
 				Case "delta3".ToLower
-					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.I)
+					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.Interna)
 				Case "delta4".ToLower
-					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.II)
+					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.AltroInterna)
 				Case "delta5".ToLower
-					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.III)
+					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.InternaEsterna)
 				Case "delta6".ToLower
-					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.IV)
+					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.ControlloIncendioIV = CaricoIncendio.CONTROLLO_INCENDIO_IV.AltroInternaEsterna)
 				Case "delta7".ToLower
 					CType(campo, TXTextControl.TextField).Text = Me.GetValoreBoolean(Me.CaricoIncendio.GestioneSicurezza)
 				Case "delta8".ToLower

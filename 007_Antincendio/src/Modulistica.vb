@@ -1,7 +1,7 @@
-Imports Bralerex.Archivi
+Imports TERMOLOG.Archivi
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Strumenti
-Imports BRALEREX.STRUMENTI.clStrumenti
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.clStrumenti
 Imports RensaTra.DateTime
 Imports RensaTra.DataBaseUtility
 Imports Syncfusion.Pdf.Parsing

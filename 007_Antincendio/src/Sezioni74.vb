@@ -23,7 +23,7 @@ Public Class clStampa74_7_3_5
         Try
             ' When Item returns False, none of the mapping below runs and nothing more is written
             ' to the field here.
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             ' Both sides are lowercased, so matching ignores case. Calling ToLower on the
@@ -64,7 +64,7 @@ Public Class clStampa74_7_3_6
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             ' Parameters(0) is tested before the variable, so a field carrying "7_3_6_1" never
@@ -220,7 +220,7 @@ Public Class clStampa74_8_1_1
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()
@@ -250,7 +250,7 @@ Public Class clStampa74_8_1_3
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()
@@ -300,7 +300,7 @@ Public Class clStampa74_8_1_5
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()
@@ -334,7 +334,7 @@ Public Class clStampa74_8_1_6
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()

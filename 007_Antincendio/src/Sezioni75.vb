@@ -21,7 +21,7 @@ Public Class clStampa75_6_3
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()
@@ -150,7 +150,7 @@ Public Class clStampa75_6_4_3_2
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()
@@ -195,7 +195,7 @@ Public Class clStampa75_6_4_3_3
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()
@@ -227,7 +227,7 @@ Public Class clStampa75_6_4_3_4
 
     Protected Overrides Sub Stampa(campo As ApplicationField, txText As TextControl)
         Try
-            If Not MyBase.Item(campo) Then
+            If Not MyBase.CampoDelMioDoc(campo) Then
                 Return
             End If
             Dim variabile = GetVariabileCampo(campo).ToLower()

@@ -145,7 +145,7 @@ Imports TERMOLOG.Archivi
     Sub Registra()
         ' Always writes to the same file in the temporary folder, so each save overwrites the
         ' previous one; Carica reads back this exact path.
-        LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.Serialize(Me, System.IO.Path.Combine(ClGlobal.folderTemp, "PIN2_1.xml"))
+        RensaTra.Serializzatore.Serializzatore.Serialize(Me, System.IO.Path.Combine(ClGlobal.folderTemp, "PIN2_1.xml"))
     End Sub
 
     Public Shared Function Carica() As clPIN2_1
@@ -156,7 +156,7 @@ Imports TERMOLOG.Archivi
 
         ' Only this class is read from the file, so renaming or retyping a property can keep
         ' earlier saved files from filling it.
-        Return LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN2_1), fileName)
+        Return RensaTra.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN2_1), fileName)
     End Function
 
 End Class

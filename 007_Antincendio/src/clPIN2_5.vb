@@ -34,8 +34,8 @@ Public Class clPIN2_5
   ''' form.
   ''' </summary>
   Public Sub Registra()
-    Dim percorso As String = System.IO.Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "PIN2_5.xml")
-    LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.Serialize(Me, percorso)
+    Dim percorso As String = System.IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN2_5.xml")
+    RensaTra.Serializzatore.Serializzatore.Serialize(Me, percorso)
   End Sub
 
   ''' <summary>
@@ -43,10 +43,10 @@ Public Class clPIN2_5
   ''' Date.MinValue. The path must stay in step with Registra's.
   ''' </summary>
   Public Shared Function Carica() As clPIN2_5
-    Dim percorso As String = System.IO.Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "PIN2_5.xml")
+    Dim percorso As String = System.IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN2_5.xml")
     If Not System.IO.File.Exists(percorso) Then
       Return New clPIN2_5
     End If
-    Return DirectCast(LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN2_5), percorso), clPIN2_5)
+    Return DirectCast(RensaTra.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN2_5), percorso), clPIN2_5)
   End Function
 End Class

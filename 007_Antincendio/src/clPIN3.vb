@@ -73,8 +73,8 @@ Public Class clPIN3
   End Sub
 
   Public Sub Registra()
-    Dim percorso As String = System.IO.Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "PIN3.xml")
-    LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.Serialize(Me, percorso)
+    Dim percorso As String = System.IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN3.xml")
+    RensaTra.Serializzatore.Serializzatore.Serialize(Me, percorso)
   End Sub
 
   ''' <summary>
@@ -82,10 +82,10 @@ Public Class clPIN3
   ''' yet entered.
   ''' </summary>
   Public Shared Function Carica() As clPIN3
-    Dim percorso As String = System.IO.Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "PIN3.xml")
+    Dim percorso As String = System.IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN3.xml")
     If Not System.IO.File.Exists(percorso) Then
       Return New clPIN3
     End If
-    Return DirectCast(LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN3), percorso), clPIN3)
+    Return DirectCast(RensaTra.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN3), percorso), clPIN3)
   End Function
 End Class

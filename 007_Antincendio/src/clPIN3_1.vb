@@ -71,13 +71,13 @@ Public Class clPIN3_1
     Public Sub Registra()
 
         ' Serializza l'oggetto XmlDoc e salvalo nel file indicato
-        Serializzatore.Serialize(Me, Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "PIN3_1.xml"))
+        Serializzatore.Serialize(Me, Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN3_1.xml"))
 
     End Sub
 
     Public Shared Function Carica() As clPIN3_1
 
-        Dim percorso As String = Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "PIN3_1.xml")
+        Dim percorso As String = Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN3_1.xml")
 
         ' When no file has been saved yet, an empty form is returned instead of an error. Strings
         ' are then Nothing, flags False and dates Date.MinValue.

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports LOGICAL_Strumenti.Utility
 
 <Serializable(), Xml.Serialization.XmlRoot(namespace:="PIN4")>

@@ -1,5 +1,5 @@
 Imports System.Xml.Serialization
-Imports BRALEREX
+Imports TERMOLOG
 Imports LOGICAL_Strumenti.Utility
 
 ''' <summary>

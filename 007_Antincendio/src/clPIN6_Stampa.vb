@@ -17,10 +17,9 @@ Public Class clPIN6_Stampa
     ''' </summary>
     Protected Overrides Sub Stampa(fkv As KeyValuePair(Of String, PdfLoadedField))
         With clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera
-            With fkv.Value
                 ' Inside this With block the leading dot refers to the form field, so .Name is the
                 ' name of the PDF field.
-                Dim fname As String = .Name
+                Dim fname As String = fkv.Value.Name
                 Dim name As String = String.Empty
                 ' Matching ignores case because both the template's field name and each label are
                 ' upper-cased. Apart from case, every label must equal the field name in the
@@ -293,6 +292,5 @@ Public Class clPIN6_Stampa
                 ' new Case.
                 SettaValore(fkv.Value, name)
             End With
-        End With
     End Sub
 End Class

@@ -27,13 +27,13 @@ Imports LOGICAL_Strumenti
     Sub Registra()
         ' Save and load use the same fixed file name in the temp folder, so each save overwrites
         ' the previous one and both paths must change together.
-        Utility.Serializzatore.Serializzatore.Serialize(Me, IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN7.xml"))
+        RensaTra.Serializzatore.Serializzatore.Serialize(Me, IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN7.xml"))
     End Sub
     Shared Function Carica() As clPIN7
         Dim path As String = IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "PIN7.xml")
         ' If no file has been saved yet, a new empty instance is returned, so callers never get
         ' Nothing from this branch.
         If Not IO.File.Exists(path) Then Return New clPIN7
-        Return Utility.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN7), path)
+        Return RensaTra.Serializzatore.Serializzatore.DeSerialize(GetType(clPIN7), path)
     End Function
 End Class

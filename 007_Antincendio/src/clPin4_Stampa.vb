@@ -2,8 +2,8 @@ Imports System.IO
 Imports Syncfusion.Pdf.Parsing
 Imports Syncfusion.Pdf
 Imports Syncfusion.Pdf.Graphics
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 Imports BRALEREX.ArchiviUI
 ''' <summary>
 ''' Fills one of the three PDF templates of the derogation request: the cover (E_TESTA), one
@@ -50,7 +50,7 @@ Public Class clPin4_Stampa
 
         ' The template is read from the fire-safety folder, and the filled copy is written to
         ' the base class temp folder. This leaves the template untouched.
-        MyBase.p_nomeTemplate = Path.Combine(BRALEREX.Strumenti.Programma.Folder_Antincendio, nomeT)
+        MyBase.p_nomeTemplate = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Antincendio, nomeT)
         MyBase.p_nomeFileFinale = Path.Combine(MyBase.p_folderTemp, nomeF)
 
     End Sub

@@ -1,7 +1,7 @@
 Imports System.Xml.Serialization
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Each form is loaded once on first access and kept until Nuovo or Carica discards this instance.
@@ -139,10 +139,10 @@ End Class
 ''' Later reads return the cached object.
 ''' </summary>
 Public Class ArchivioPratica
-		Private _pratica As BRALEREX.Archivi.Antincendio.Pratica
-		Private _sezioni As BRALEREX.Archivi.Antincendio.SezioniCollection
-		Private _deroghe As BRALEREX.Archivi.Antincendio.DerogheCollection
-		Private _caricoIncendio As BRALEREX.Archivi.Antincendio.CaricoIncendio
+		Private _pratica As TERMOLOG.Archivi.Antincendio.Pratica
+		Private _sezioni As TERMOLOG.Archivi.Antincendio.SezioniCollection
+		Private _deroghe As TERMOLOG.Archivi.Antincendio.DerogheCollection
+		Private _caricoIncendio As TERMOLOG.Archivi.Antincendio.CaricoIncendio
 
 
         ''' <summary>
@@ -152,10 +152,10 @@ Public Class ArchivioPratica
 
         End Sub
 
-        Public ReadOnly Property Pratica As BRALEREX.Archivi.Antincendio.Pratica
+        Public ReadOnly Property Pratica As TERMOLOG.Archivi.Antincendio.Pratica
             Get
                 If _pratica Is Nothing Then
-                    _pratica = New BRALEREX.Archivi.Antincendio.Pratica
+                    _pratica = New TERMOLOG.Archivi.Antincendio.Pratica
                     _pratica.SettaConnessione(clArchivioAntincendio.ConnectionRelazione)
                     _pratica.ReadFromDB(True)
                 End If
@@ -163,10 +163,10 @@ Public Class ArchivioPratica
             End Get
         End Property
 
-        Public ReadOnly Property Sezioni As BRALEREX.Archivi.Antincendio.SezioniCollection
+        Public ReadOnly Property Sezioni As TERMOLOG.Archivi.Antincendio.SezioniCollection
             Get
                 If _sezioni Is Nothing Then
-                    _sezioni = New BRALEREX.Archivi.Antincendio.SezioniCollection
+                    _sezioni = New TERMOLOG.Archivi.Antincendio.SezioniCollection
                     _sezioni.SettaConnessione(clArchivioAntincendio.ConnectionRelazione)
                     _sezioni.ReadFromDB()
 
@@ -175,10 +175,10 @@ Public Class ArchivioPratica
                 Return _sezioni
             End Get
         End Property
-		Public ReadOnly Property Deroghe As BRALEREX.Archivi.Antincendio.DerogheCollection
+		Public ReadOnly Property Deroghe As TERMOLOG.Archivi.Antincendio.DerogheCollection
 			Get
 				If _deroghe Is Nothing Then
-					_deroghe = New BRALEREX.Archivi.Antincendio.DerogheCollection
+					_deroghe = New TERMOLOG.Archivi.Antincendio.DerogheCollection
 					_deroghe.SettaConnessione(clArchivioAntincendio.ConnectionRelazione)
 					_deroghe.ReadFromDB()
 
@@ -188,10 +188,10 @@ Public Class ArchivioPratica
 			End Get
 		End Property
 
-		Public ReadOnly Property CaricoIncendio As BRALEREX.Archivi.Antincendio.CaricoIncendio
+		Public ReadOnly Property CaricoIncendio As TERMOLOG.Archivi.Antincendio.CaricoIncendio
 			Get
 				If _caricoIncendio Is Nothing Then
-					_caricoIncendio = New BRALEREX.Archivi.Antincendio.CaricoIncendio
+					_caricoIncendio = New TERMOLOG.Archivi.Antincendio.CaricoIncendio
 					_caricoIncendio.SettaConnessione(clArchivioAntincendio.ConnectionRelazione)
 					_caricoIncendio.ReadFromDB(True)
 
@@ -229,8 +229,8 @@ Public Class clPratica
             Get
                 ' A demo build always counts as demo. Otherwise it is demo when the
                 ' fire-prevention module is not enabled.
-                If BRALEREX.Strumenti.Programma.VersioneDEMO Then Return True
-                Return Not BRALEREX.Strumenti.AbilitazioneCache.Cache.AbilitatoAntincendio(True)
+                If TERMOLOG.Strumenti.Programma.VersioneDEMO Then Return True
+                Return Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoAntincendio(True)
             End Get
         End Property
         ''' <summary>
@@ -239,11 +239,11 @@ Public Class clPratica
         ''' </summary>
         Public Shared Function CheckDemo() As Boolean
             If Not IsDemo Then Return False
-            If BRALEREX.Strumenti.Programma.IsProva Then
+            If TERMOLOG.Strumenti.Programma.IsProva Then
                 LOGICAL_ControlliBase.Helper.LogicalMessageBox.LogicalMessageBox.Show_Info_AttivaProva()
                 Return True
             End If
-            Return Not BRALEREX.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(BRALEREX.Strumenti.Abilitazione.E_MODULI_DALNOTIX.Prevenzione_Incendio, True)
+            Return Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.Antincendio, True)
         End Function
         Public Shared ReadOnly Property Piano As DatiPiano
             Get
@@ -301,7 +301,7 @@ Public Class clPratica
         Public Shared Sub Salva()
 
             Piano.SalvatoUnaVolta = True
-            LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.Serialize(Piano, NomeFileIstanzaPiano)
+            RensaTra.Serializzatore.Serializzatore.Serialize(Piano, NomeFileIstanzaPiano)
             IO_PushFile()
             ' The enum is converted to its numeric string here. It is always DM_25_05_2020,
             ' whatever RegolaTecnica holds.
@@ -314,7 +314,7 @@ Public Class clPratica
 
             ' Reads from the fixed temp file, not from nomefile. nomefile is only used as the
             ' plan's name and for the recent-files entry.
-            istanzaPiano = LOGICAL_Strumenti.Utility.Serializzatore.Serializzatore.DeSerialize(GetType(DatiPiano), NomeFileIstanzaPiano)
+            istanzaPiano = RensaTra.Serializzatore.Serializzatore.DeSerialize(GetType(DatiPiano), NomeFileIstanzaPiano)
 
             ' Dropping the cached records and forms makes them reload from the newly opened
             ' dossier on next access.
@@ -336,18 +336,18 @@ Public Class clPratica
             ' finish.
             On Error Resume Next
 
-            Dim f As New BRALEREX.Strumenti.Archivi.FileRecenti
+            Dim f As New TERMOLOG.Strumenti.Archivi.FileRecenti
 
         f.FilePath = Piano.NomeFile
         If aggiorna Then
             f.DataModifica = Now
-            f.Indirizzo = BRALEREX.Strumenti.Archivi.FileRecenti.GetIndirizzoFormattato(Piano.Comune, Piano.Provincia, Piano.Indirizzo, Piano.NCivico)
-            f.Tipo = BRALEREX.Strumenti.Archivi.FileRecenti.TIPO_FILE.Antincendio
+            f.Indirizzo = TERMOLOG.Strumenti.Archivi.FileRecenti.GetIndirizzoFormattato(Piano.Comune, Piano.Provincia, Piano.Indirizzo, Piano.NCivico)
+            f.Tipo = TERMOLOG.Strumenti.Archivi.FileRecenti.TIPO_FILE.Antincendio
         Else
             f.RecuperaInfoDaFile()
         End If
 
-            BRALEREX.Strumenti.Archivi.ArchivioFileRecenti.Pushfile(f, "")
+            TERMOLOG.Strumenti.Archivi.ArchivioFileRecenti.Pushfile(f, "")
             IO_AggiornaThumb()
         End Sub
 
@@ -356,12 +356,12 @@ Public Class clPratica
             Dim fThumb As String
             ' The thumbnail and its text are named after the file name with extension, so two
             ' plans share them only if their file names match.
-            fThumb = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Thumb(), Piano.NomePiano & ".jpg")
+            fThumb = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Thumb(), Piano.NomePiano & ".jpg")
             ' Reading Archivio.Pratica here loads the record from the database if it is not loaded
             ' yet.
             LOGICAL_Strumenti.Utility.Immagini.Immagini.SalvaImmagine(ctrSelezioneAttivita.ImmagineAttività(Archivio.Pratica.Attivita, False), NomeFileAttività)
-            BRALEREX.Strumenti.Immagini.CreaThumbNail(NomeFileAttività, BRALEREX.Strumenti.Programma.DimensioneThumb(), fThumb, 0)
-            fThumb = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Thumb(), Piano.NomePiano & ".txt")
+            TERMOLOG.Strumenti.Immagini.CreaThumbNail(NomeFileAttività, TERMOLOG.Strumenti.Programma.DimensioneThumb(), fThumb, 0)
+            fThumb = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Thumb(), Piano.NomePiano & ".txt")
             Dim txt As String
             txt = Archivio.Pratica.Descrizione & vbNewLine & Piano.Comune & " - " & Piano.Indirizzo & " " & Piano.NCivico
 
@@ -384,7 +384,7 @@ Public Class clPratica
             _Avvio = False
 
             istanzaPiano = New DatiPiano
-            istanzaPiano.Tipo = BRALEREX.Strumenti.Moduli.Modulo.antincendio
+            istanzaPiano.Tipo = TERMOLOG.Strumenti.Moduli.Modulo.antincendio
             istanzaArchivio = Nothing
             istanzaArchivioPIN = Nothing
             ' The name is only reserved by choice. No file is created until the plan is saved.
@@ -402,12 +402,12 @@ Public Class clPratica
                 ' For example, index 1 gives "Pratica_001.antx". Past 999 the number just widens,
                 ' as in "Pratica_1000.antx".
                 nomeFile = $"Pratica_{Format(index, "000")}{estensione}"
-                res = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Progetti(), nomeFile)
+                res = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Progetti(), nomeFile)
                 If Not IO.File.Exists(res) Then Return res
                 index += 1
             Loop Until index > 10000
             ' Reached only after 10000 names are taken. This name is not checked for existence.
-            Return IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Progetti(), "NoTitolo" & estensione)
+            Return IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Progetti(), "NoTitolo" & estensione)
         End Function
 
     End Class
@@ -415,7 +415,7 @@ Public Class clPratica
     Public Class DatiPiano
 
 
-        Public Property Tipo As BRALEREX.Strumenti.Moduli.Modulo = BRALEREX.Strumenti.Moduli.Modulo.antincendio
+        Public Property Tipo As TERMOLOG.Strumenti.Moduli.Modulo = TERMOLOG.Strumenti.Moduli.Modulo.antincendio
         <XmlIgnore>
         Public Property NomeFile As String = String.Empty
         ReadOnly Property NomePiano As String

@@ -1,5 +1,5 @@
 Imports TXTextControl
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Public Class clStampa74_2
     Inherits clStampa74

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Printer for section 2.1. A field named after a sub-section gets that sub-section's document
@@ -53,7 +53,7 @@ Public Class clStampa74_2_1
         Catch ex As Exception
             ' Errors are logged and swallowed. A field that failed after being emptied stays
             ' empty.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
 
         End Try
     End Sub
@@ -85,7 +85,7 @@ Public Class clStampa74_2_1_1
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
 
     End Sub
@@ -117,7 +117,7 @@ Public Class clStampa74_2_1_2
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
 
         End Try
     End Sub

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Both sub-sections of 2.2 are added by dotted code through AggiungiFileSezione. An inactive
@@ -42,7 +42,7 @@ Public Class clStampa74_2_2
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
 
         End Try
     End Sub

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 Imports LOGICAL_Strumenti.Utility.Enumeratori
 
 ''' <summary>
@@ -80,7 +80,7 @@ Public Class clStampa74_2_3
             End Select
 
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
 
         End Try
     End Sub
@@ -140,7 +140,7 @@ Public Class clStampa74_2_3_1
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -173,7 +173,7 @@ Public Class clStampa74_2_3_2
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -236,7 +236,7 @@ Public Class clStampa74_2_3_3
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -287,7 +287,7 @@ Public Class clStampa74_2_3_3_1
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -337,7 +337,7 @@ Public Class clStampa74_2_3_3_2
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -369,7 +369,7 @@ Public Class clStampa74_2_3_4
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Printer for section 3. If section 3 itself is inactive, every field it is given gets "Non
@@ -65,7 +65,7 @@ Public Class clStampa74_3
                     Exit Sub
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
 
         End Try
     End Sub
@@ -100,7 +100,7 @@ Public Class clStampa74_3_1
 
         Catch ex As Exception
             ' Errors are logged and swallowed. A field emptied before the failure stays empty.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Public Class clStampa74_3_1_1
 
             MyBase.Stampa(campo, txText)
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
 
         End Try
     End Sub

@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Prints section 4.2 by dispatching each template field on its first parameter to a sub-section

@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 
 Public Class clStampa74_4_2_3_1
     Inherits clStampa74

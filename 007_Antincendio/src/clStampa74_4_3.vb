@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Prints section 4.3. Each field named by its first parameter is replaced either by a stored

@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Prints section 4.4. Only 4.4.2 comes from a stored section document; the other fields are filled

@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 ''' <summary>
 ''' Fills field a of 4.4.1 from Luogo; other variables fall to the base printer.
 ''' </summary>

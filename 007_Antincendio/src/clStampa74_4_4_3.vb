@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 ''' <summary>
 ''' Fills fields a, c, e and f of 4.4.3 from the section data, matched without regard to case. Any
 ''' other variable, b and d included, goes to the base printer.

@@ -1,7 +1,7 @@
 Public Class clStampa74_4_4_4
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_4_4_4
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_4_4_4
 
     Public Sub New()
         MyBase.New("4.4.4")
@@ -11,7 +11,7 @@ Public Class clStampa74_4_4_4
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
             ' When Item returns False the field is left exactly as the template has it.
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             Select Case GetVariabileCampo(campo).ToLower
                 Case "d".ToLower
                     ' Cleared first so an unanswered Ubicazione prints an empty field rather than
@@ -22,7 +22,7 @@ Public Class clStampa74_4_4_4
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

@@ -1,7 +1,7 @@
 Public Class clStampa74_4_4_5
     Inherits clStampa74
 
-    Dim Compilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_4_4_5
+    Dim Compilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_4_4_5
 
     Public Sub New()
         MyBase.New("4.4.5")
@@ -10,7 +10,7 @@ Public Class clStampa74_4_4_5
 
     Protected Overrides Sub Stampa(campo As TXTextControl.ApplicationField, txText As TXTextControl.TextControl)
         Try
-            If Not Me.Item(campo) Then Exit Sub
+            If Not Me.CampoDelMioDoc(campo) Then Exit Sub
             ' Only variables a, e and g are filled from the answers here; every other variable
             ' falls back to the base class.
             Select Case GetVariabileCampo(campo).ToLower
@@ -29,7 +29,7 @@ Public Class clStampa74_4_4_5
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

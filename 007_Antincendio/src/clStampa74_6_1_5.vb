@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Prints section 6.1.5. Fields "b" and "d" are filled here, and others go to the base printer.
@@ -34,7 +34,7 @@ Public Class clStampa74_6_1_5
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 End Class

@@ -57,7 +57,7 @@ Public Class clStampa74_7
             End Select
         Catch ex As Exception
             ' Errors are logged and not rethrown, so a failing field stays as far as it got.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

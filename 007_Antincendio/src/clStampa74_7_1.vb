@@ -48,7 +48,7 @@ Public Class clStampa74_7_1
             End Select
         Catch ex As Exception
             ' Errors are logged and swallowed, so the field stays as far as it got.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Prints section 7.1.4. Only field "c" is filled here, and others go to the base printer.
@@ -28,7 +28,7 @@ Public Class clStampa74_7_1_4
                     MyBase.Stampa(campo, txText)
             End Select
         Catch ex As Exception
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 End Class

@@ -54,7 +54,7 @@ Public Class clStampa74_7_2
             End Select
         Catch ex As Exception
             ' Errors are logged and swallowed, so one failing field does not stop the caller.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

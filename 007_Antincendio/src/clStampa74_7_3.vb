@@ -57,7 +57,7 @@ Public Class clStampa74_7_3
         Catch ex As Exception
             ' Errors are logged and not rethrown, so a failing field keeps whatever text it had
             ' reached.
-            BRALEREX.Strumenti.LogWriter.Log.WriteException(ex)
+            TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
         End Try
     End Sub
 

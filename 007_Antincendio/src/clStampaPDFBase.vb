@@ -3,7 +3,7 @@ Imports System.IO.Path
 Imports Syncfusion.Pdf.Parsing
 Imports Syncfusion.Pdf.Interactive
 Imports Syncfusion.Pdf
-Imports BRALEREX
+Imports TERMOLOG
 
 ''' <summary>
 ''' Base for PDF printouts: loads a template from the fire-prevention folder, lets the subclass

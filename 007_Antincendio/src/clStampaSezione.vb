@@ -2,8 +2,8 @@ Imports System.IO.Path
 Imports TXTextControl
 Imports Jayrock.Json
 Imports Jayrock.Json.Conversion
-Imports BRALEREX
-Imports BRALEREX.Strumenti
+Imports TERMOLOG
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Fills a Word section template named from the section code, e.g. code "7.1.2" reads "7_1_2.doc"
@@ -16,7 +16,7 @@ Public Class clStampaSezione
     Protected p_nomeFileFinale As String
     Protected p_attivita As String
     Protected p_codice As String
-    Protected Sezione As Archivi.AntiIncendio.Sezione
+    Protected Sezione As TERMOLOG.Archivi.Antincendio.Sezione
 
     Public ReadOnly Property nomeFileFinale As String
         Get
@@ -71,27 +71,27 @@ Public Class clStampaSezione
         Select Case campo.Parameters(0).ToLower()
             Case "PortataImpiantoClimatizzazione".ToLower()
                 campo.Text = "0.00"
-                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, Archivi.AntiIncendio.CompilazioneSezione74)
+                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74)
                     If .PortataImpianto.HasValue Then campo.Text = .PortataImpianto.Value.ToString("N2")
                 End With
             Case "PortataImpiantoAria".ToLower()
                 campo.Text = "0.00"
-                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, Archivi.AntiIncendio.CompilazioneSezione74)
+                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74)
                     If .PortataGeneratori.HasValue Then campo.Text = .PortataGeneratori.Value.ToString("N2")
                 End With
             Case "PortataImpiantoForni".ToLower()
                 campo.Text = "0.00"
-                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, Archivi.AntiIncendio.CompilazioneSezione74)
+                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74)
                     If .PortataForni.HasValue Then campo.Text = .PortataForni.Value.ToString("N2")
                 End With
             Case "PortataImpiantoCucine".ToLower()
                 campo.Text = "0.00"
-                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, Archivi.AntiIncendio.CompilazioneSezione74)
+                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74)
                     If .PortataCucine.HasValue Then campo.Text = .PortataCucine.Value.ToString("N2")
                 End With
             Case "PortataImpianto".ToLower()
                 campo.Text = "0.00"
-                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, Archivi.AntiIncendio.CompilazioneSezione74)
+                With CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74)
                     campo.Text = .Qtot.ToString("N2")
                 End With
             Case Else
@@ -219,7 +219,7 @@ Public Class clStampaSezione
             Dim nomiFile As New List(Of String)
             Dim clsDeroga As clStampaDeroga
 
-            For Each deroga As Archivi.AntiIncendio.Deroga In clPratica.Archivio.Deroghe.Find_Articolo(codice)
+            For Each deroga As TERMOLOG.Archivi.Antincendio.Deroga In clPratica.Archivio.Deroghe.Find_Articolo(codice)
                 clsDeroga = New clStampaDeroga(deroga)
                 clsDeroga.Stampa()
 
@@ -267,7 +267,7 @@ Public Class clStampaSezione
     Protected Shared ReadOnly Property TabellaVariabili As DataTable
         Get
             If TableVariabili Is Nothing OrElse (CInt(TableVariabili.TableName) <> clPratica.Archivio.Pratica.Attivita) Then
-                TableVariabili = LOGICAL_Strumenti.Utility.Excel.Excel.Excel_toTable(FileExcel, "Stampa", True)
+                TableVariabili = RensaTra.Excel.CSVReader.Excel_toTable(FileExcel, "Stampa", True)
                 TableVariabili.TableName = clPratica.Archivio.Pratica.Attivita
             End If
             Return TableVariabili

@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione74
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione74
 
 ''' <summary>
 ''' This is the gas appliance section of attachment 74. For each appliance group, a tick box enables

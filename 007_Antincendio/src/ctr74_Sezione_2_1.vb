@@ -1,5 +1,5 @@
 Option Explicit On
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Checklist for section 2.1. Three requirements carry a derogation, and two items can be answered
@@ -70,7 +70,7 @@ Public Class ctr74_Sezione_2_1
     ''' The section passed in must be a CompilazioneSezione74_2_1, or this implicit narrowing fails.
     ''' Later reads and writes go straight into this object.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
 
     End Sub

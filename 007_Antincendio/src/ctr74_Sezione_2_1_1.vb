@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Checklist for section 2.1.1. Only the outdoor-construction item carries a derogation, loaded
@@ -30,7 +30,7 @@ Public Class ctr74_Sezione_2_1_1
     ''' <summary>
     ''' The section must be a CompilazioneSezione74_2_1_1, or this implicit narrowing fails.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
 
     End Sub

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 Public Class ctr74_Sezione_2_1_1_1
     Inherits ctrCompilazioneBase
@@ -18,7 +18,7 @@ Public Class ctr74_Sezione_2_1_1_1
         derogaistanzaDaAltro = New ctrDeroga
         Aggiungi(txtDistanzaDaAltro, derogaistanzaDaAltro)
     End Sub
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
 
     End Sub

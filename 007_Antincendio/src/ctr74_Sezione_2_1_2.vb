@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 Public Class ctr74_Sezione_2_1_2
     Inherits ctrCompilazioneBase
@@ -36,7 +36,7 @@ Public Class ctr74_Sezione_2_1_2
         derogaApertureAerazione = New ctrDeroga
         Aggiungi(chkApertureAerazione, derogaApertureAerazione)
     End Sub
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
 
     End Sub

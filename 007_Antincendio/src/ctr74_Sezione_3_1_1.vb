@@ -1,4 +1,4 @@
-Imports BRALEREX
+Imports TERMOLOG
 
 ''' <summary>
 ''' Panel for section 3.1.1. The fire resistance and reaction class fields apply only when the site

@@ -1,4 +1,4 @@
-Imports BRALEREX
+Imports TERMOLOG
 
 ''' <summary>
 ''' Panel for section 3.2.1, the room used only for the heating plant. Only the exclusive-use

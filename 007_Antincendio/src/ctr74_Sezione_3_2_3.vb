@@ -1,4 +1,4 @@
-Imports BRALEREX
+Imports TERMOLOG
 
 Public Class ctr74_Sezione_3_2_3
     Inherits ctrCompilazioneBase

@@ -1,4 +1,4 @@
-Imports BRALEREX
+Imports TERMOLOG
 
 Public Class ctr74_Sezione_3_2_3_1
     Inherits ctrCompilazioneBase

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 Partial Public Class ctr74_Sezione_3_3_3
     Inherits ctrCompilazioneBase

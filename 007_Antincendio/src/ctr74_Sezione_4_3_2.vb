@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 Public Class ctr74_Sezione_4_3_2
     Inherits ctrCompilazioneBase

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctr74_Sezione_4_3_4_1
     '##### SEZIONE 4.3.4.1
@@ -52,12 +52,12 @@ Public Class ctr74_Sezione_4_3_4_1
 
     '##### DATI
     '#########################################################################
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_4_1
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_4_1
     ''' <summary>
     ''' Sezione is narrower than the parameter type, so the conversion happens at run time and fails
     ''' if another section type is passed.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
 
     End Sub
@@ -67,8 +67,8 @@ Public Class ctr74_Sezione_4_3_4_1
 
         ' The flag comes from the practice-wide section 74, not from Sezione, so the ceiling and
         ' floor checks are re-enabled or disabled on every reload.
-        Me.chkFiloSoffitto.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74).DensitàGasInferiore08
-        Me.chkFiloPavimento.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74).DensitàGasInferiore08
+        Me.chkFiloSoffitto.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).DensitàGasInferiore08
+        Me.chkFiloPavimento.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).DensitàGasInferiore08
 
         Me.ScriviCampiNelControllo()
 

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctr74_Sezione_4_3_5
     '##### SEZIONE 4.3.5
@@ -12,7 +12,7 @@ Public Class ctr74_Sezione_4_3_5
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        Me.cmbAccesso = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_5.TIPO_ACCESSO_LOCALE), {7})
+        Me.cmbAccesso = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_5.TIPO_ACCESSO_LOCALE), {7})
         Me.cmbAccesso.Testo = "Accesso"
 
         Me.derogaAccesso = New ctrDeroga
@@ -24,8 +24,8 @@ Public Class ctr74_Sezione_4_3_5
 
     '##### DATI
     '#########################################################################
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_5
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_5
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
     End Sub
 

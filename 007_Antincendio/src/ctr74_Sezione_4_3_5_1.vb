@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctr74_Sezione_4_3_5_1
     '##### SEZIONE 4.3.5.1
@@ -22,7 +22,7 @@ Public Class ctr74_Sezione_4_3_5_1
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        Me.cmbSenso = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74.TIPO_SENSO_APERTURA), {1})
+        Me.cmbSenso = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74.TIPO_SENSO_APERTURA), {1})
         Me.cmbSenso.Testo = "Senso di apertura delle porte"
 
         Me.derogaSenso = New ctrDeroga
@@ -44,7 +44,7 @@ Public Class ctr74_Sezione_4_3_5_1
         Me.derogaLarghezza = New ctrDeroga
         Me.Aggiungi(Me.txtLarghezza, Me.derogaLarghezza)
 
-        Me.cmbEI = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74.TIPO_EI), {0})
+        Me.cmbEI = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74.TIPO_EI), {0})
         Me.cmbEI.Testo = "Resistenza al fuoco"
         Me.cmbEI.Enabled = False
 
@@ -65,13 +65,13 @@ Public Class ctr74_Sezione_4_3_5_1
 
     '##### DATI
     '#########################################################################
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_5_1
-    Private Sezione435 As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_5
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_5_1
+    Private Sezione435 As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_5
     ''' <summary>
     ''' Sezione435 is looked up here and read by ReLoad; if it is Nothing or has no Accesso, ReLoad
     ''' leaves EI and Classe enabled as they were.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
         Me.Sezione435 = clPratica.Archivio.Sezioni.Find_Codice("4.3.5").CompilazioneSezione
     End Sub
@@ -133,7 +133,7 @@ Public Class ctr74_Sezione_4_3_5_1
     ''' </summary>
     Private Sub cmb1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSenso.SelectedIndexChanged
         Dim boh As Boolean
-        boh = (Me.cmbSenso.SelectedValue IsNot Nothing AndAlso Me.cmbSenso.SelectedValue = BRALEREX.Archivi.Antincendio.CompilazioneSezione.TIPO_SENSO_APERTURA.ToEsterno)
+        boh = (Me.cmbSenso.SelectedValue IsNot Nothing AndAlso Me.cmbSenso.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione.TIPO_SENSO_APERTURA.ToEsterno)
 
         If boh Then
             Me.txtAltezza.Enabled = True

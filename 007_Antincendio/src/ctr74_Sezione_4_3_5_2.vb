@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctr74_Sezione_4_3_5_2
     '##### SEZIONE 4.3.5.2
@@ -24,8 +24,8 @@ Public Class ctr74_Sezione_4_3_5_2
 
     '##### DATI
     '#########################################################################
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_5_2
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_5_2
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
     End Sub
 

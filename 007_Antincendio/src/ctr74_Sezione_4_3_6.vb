@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 ''' <summary>
 ''' Section 4.3.6: one check on fire dampers, with waiver item 1.
@@ -27,12 +27,12 @@ Public Class ctr74_Sezione_4_3_6
 
     '##### DATI
     '#########################################################################
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_4_1_2
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_4_1_2
     ''' <summary>
     ''' The data type here is CompilazioneSezione74_4_1_2, while the waiver uses code 4.3.6; the
     ''' run-time conversion fails if a section of another type is passed.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
     End Sub
 

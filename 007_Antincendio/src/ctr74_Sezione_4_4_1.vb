@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 ''' <summary>
 ''' Section 4.4.1: installation place chosen from the TIPO_LUOGO list, with waiver item 1.
@@ -16,7 +16,7 @@ Public Class ctr74_Sezione_4_4_1
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        Me.cmbLuogo = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_4_4_1.TIPO_LUOGO), {0, 1, 2, 3})
+        Me.cmbLuogo = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_4_4_1.TIPO_LUOGO), {0, 1, 2, 3})
         Me.cmbLuogo.Testo = "Luogo di installazione"
 
         Me.derogaLuogo = New ctrDeroga
@@ -28,8 +28,8 @@ Public Class ctr74_Sezione_4_4_1
 
     '##### DATI
     '#########################################################################
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_4_4_1
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_4_4_1
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
 
     End Sub

@@ -22,7 +22,7 @@ Public Class ctr74_Sezione_5_1_3
     ''' <summary>
     ''' Set by SettaSezione. The field copy routines read from it and write to it.
     ''' </summary>
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_1_3
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_3
 #End Region
 
 #Region " Init "
@@ -58,7 +58,7 @@ Public Class ctr74_Sezione_5_1_3
 
         ' The items come from the TIPO_LUOGO_UBICAZIONE enum, so SelectedValue can be stored
         ' straight into Ubicazione.
-        Me.cmbUbicazione = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_1_3.TIPO_LUOGO_UBICAZIONE))
+        Me.cmbUbicazione = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_3.TIPO_LUOGO_UBICAZIONE))
         Me.cmbUbicazione.Testo = "Ubicazione dei locali"
         Me.Aggiungi(Me.cmbUbicazione)
 
@@ -74,7 +74,7 @@ Public Class ctr74_Sezione_5_1_3
     ''' The argument is assigned to a field typed for section 5.1.3, so only a
     ''' CompilazioneSezione74_5_1_3 can be passed in here.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
     End Sub
 

@@ -20,7 +20,7 @@ Public Class ctr74_Sezione_5_1_4_1
 #Region " Dichiarazioni "
     Private derogaDistanza As ctrDeroga
     Private derogaSchermature As ctrDeroga
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_1_4_1
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_4_1
 #End Region
 
 #Region " Init "
@@ -52,7 +52,7 @@ Public Class ctr74_Sezione_5_1_4_1
         Me.Aggiungi(Me.chkSchermature, derogaSchermature)
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
     End Sub
 

@@ -14,7 +14,7 @@ Public Class ctr74_Sezione_5_1_4_2
     Private derogaDistanzaEsterna As ctrDeroga
     Private derogaSchermature As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_1_4_2
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_4_2
 
 
      Protected Overrides Sub Init_Controllo()
@@ -68,7 +68,7 @@ Public Class ctr74_Sezione_5_1_4_2
 
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         ' This is an implicit narrowing. The section passed in must be a
         ' CompilazioneSezione74_5_1_4_2, or the assignment throws InvalidCastException.
         Me.Sezione = SezioneInCompilazione

@@ -3,20 +3,20 @@ Public Class ctr74_Sezione_5_2_1
     Private cmbLuogo As CompilaCombo
     Private derogaLuogo As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_2_1
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_2_1
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
         ' The combo gets the enum type plus the values 0, 1, 2 and 3 of TIPO_LUOGO_INTERNO_N.
-        Me.cmbLuogo = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_2_1.TIPO_LUOGO_INTERNO_N), 0, 1, 2, 3)
+        Me.cmbLuogo = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_2_1.TIPO_LUOGO_INTERNO_N), 0, 1, 2, 3)
         Me.cmbLuogo.Testo = "Luogo di installazione"
         Me.derogaLuogo = New ctrDeroga
         Me.Aggiungi(Me.cmbLuogo, Me.derogaLuogo)
 
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
     End Sub
 

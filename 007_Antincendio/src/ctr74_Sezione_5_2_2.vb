@@ -4,7 +4,7 @@ Public Class ctr74_Sezione_5_2_2
     Private WithEvents txtLunghezza As CompilaNumero
     Private derogaLunghezza As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_5_2_2
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_2_2
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
@@ -21,7 +21,7 @@ Public Class ctr74_Sezione_5_2_2
         Me.Aggiungi(Me.txtLunghezza, Me.derogaLunghezza)
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
      End Sub
 

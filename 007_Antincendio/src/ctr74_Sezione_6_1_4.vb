@@ -1,7 +1,7 @@
 Imports Servizi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione.TIPO_EI
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione.TIPO_EI
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione
 Imports BRALEREX.Termo.CompilazioneSezione
 Imports Archiviazione
 
@@ -53,7 +53,7 @@ Partial Public Class ctr74_Sezione_6_1_4
     ''' Stores the section passed in by the base class. Every later read and write in this panel
     ''' goes through this field.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
     End Sub
 

@@ -1,8 +1,8 @@
 Imports Servizi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione.TIPO_EI
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione74_6_1_5
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione.TIPO_EI
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_6_1_5
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione
 Imports BRALEREX.Termo.CompilazioneSezione
 
 Partial Public Class ctr74_Sezione_6_1_5
@@ -58,7 +58,7 @@ Partial Public Class ctr74_Sezione_6_1_5
         Aggiungi(txtDescrizioneAccesso)
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
     End Sub
 

@@ -1,9 +1,9 @@
 Imports Servizi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione.TIPO_DEP
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione.TIPO_DEP
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione
 Imports BRALEREX.Termo.CompilazioneSezione
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione74_6_1_6
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_6_1_6
 
 Partial Public Class ctr74_Sezione_6_1_6
     Inherits ctrCompilazioneBase
@@ -39,7 +39,7 @@ Partial Public Class ctr74_Sezione_6_1_6
 
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
     End Sub
 

@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
 Imports BRALEREX.ArchiviUI
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Compilation panel for checklist section 7.2.4: ventilation on external walls, gas detection,

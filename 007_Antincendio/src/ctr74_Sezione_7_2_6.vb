@@ -14,7 +14,7 @@ Public Class ctr74_Sezione_7_2_6
     Private derogaAltriAmbienti As ctrDeroga
     Private derogaAperture As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_2_6
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_2_6
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
@@ -26,7 +26,7 @@ Public Class ctr74_Sezione_7_2_6
         chkSpettacolo.Testo = "Comunicazione con locali di pubblico spettacolo"
         Me.Aggiungi(chkSpettacolo)
 
-        cmbAltriAmbienti = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_2_6.TIPO_DISIMPEGNO))
+        cmbAltriAmbienti = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_2_6.TIPO_DISIMPEGNO))
         cmbAltriAmbienti.Testo = "Comunicazione tra cucina e altri ambienti"
         derogaAltriAmbienti = New ctrDeroga()
         Me.Aggiungi(cmbAltriAmbienti, derogaAltriAmbienti)
@@ -51,15 +51,15 @@ Public Class ctr74_Sezione_7_2_6
     ''' DirectCast throws InvalidCastException if the section passed in is not a
     ''' CompilazioneSezione74_7_2_6.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
-        Sezione = DirectCast(SezioneInCompilazione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_2_6)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
+        Sezione = DirectCast(SezioneInCompilazione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_2_6)
     End Sub
 
     Protected Overrides Sub ReLoad()
         MyBase.ReLoad()
         ' The openings box is editable only when the parent CompilazioneSezione74 has
         ' DensitàGasSuperiore08 set. It still drives the openings waiver when disabled.
-        Me.chkAperture.Enabled = DirectCast(clPratica.Archivio.Pratica.CompilazioneSezione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74).DensitàGasSuperiore08
+        Me.chkAperture.Enabled = DirectCast(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).DensitàGasSuperiore08
         Me.ScriviCampiNelControllo()
 
         Me.derogaAltriAmbienti.New_Load("7.2.6", "2.c")

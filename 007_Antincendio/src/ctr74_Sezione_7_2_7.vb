@@ -12,7 +12,7 @@ Public Class ctr74_Sezione_7_2_7
     Private derogaRilevazione As ctrDeroga
     Private derogaDispositivi As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_1_6
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_1_6
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
@@ -32,8 +32,8 @@ Public Class ctr74_Sezione_7_2_7
         Me.Aggiungi(chkDispositivi, derogaDispositivi)
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
-        Sezione = DirectCast(SezioneInCompilazione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_1_6)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
+        Sezione = DirectCast(SezioneInCompilazione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_1_6)
     End Sub
 
     Protected Overrides Sub ReLoad()

@@ -5,7 +5,7 @@ Public Class ctr74_Sezione_7_3_1
     Inherits ctrCompilazioneBase
 
     Private chkApparecchi As CompilaCheckBox
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_3_1
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_3_1
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
@@ -15,8 +15,8 @@ Public Class ctr74_Sezione_7_3_1
         Me.Aggiungi(chkApparecchi)
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
-        Sezione = DirectCast(SezioneInCompilazione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74_7_3_1)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
+        Sezione = DirectCast(SezioneInCompilazione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_7_3_1)
     End Sub
 
     Protected Overrides Sub ReLoad()

@@ -12,7 +12,7 @@ Public Class ctr74_Sezione_7_3_2
     Private derogaQuota As ctrDeroga
     Private derogaLunghezza As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_2
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_2
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
@@ -40,8 +40,8 @@ Public Class ctr74_Sezione_7_3_2
 
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
-        Sezione = DirectCast(SezioneInCompilazione, BRALEREX.Archivi.Antincendio.CompilazioneSezione74_3_3_2)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
+        Sezione = DirectCast(SezioneInCompilazione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_3_3_2)
     End Sub
 
     Protected Overrides Sub ReLoad()

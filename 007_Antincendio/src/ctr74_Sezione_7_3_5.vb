@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 Public Class ctr74_Sezione_7_3_5
     Inherits ctrCompilazioneBase

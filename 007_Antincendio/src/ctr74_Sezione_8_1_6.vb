@@ -16,16 +16,16 @@ Public Class ctr74_Sezione_8_1_6
     Private derogaDistanza As ctrDeroga
     Private derogaDistanzaDeposito As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione74_8_1_6
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_8_1_6
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        listValutazione = New CompilaScelta(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_8_1_6.TIPO_VALUTAZIONE_RISCHIO))
+        listValutazione = New CompilaScelta(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_8_1_6.TIPO_VALUTAZIONE_RISCHIO))
         listValutazione.Testo = "Elementi per la valutazione del rischio dovuto alla presenza delle linee di alimentazione del gas all’interno dell’ambiente"
         Me.Aggiungi(listValutazione)
 
-        listMisure = New CompilaScelta(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione74_8_1_6.TIPO_MISURE_COMPENSATIVE))
+        listMisure = New CompilaScelta(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_8_1_6.TIPO_MISURE_COMPENSATIVE))
         listMisure.Testo = "Misure compensative"
         Me.Aggiungi(listMisure)
 
@@ -49,7 +49,7 @@ Public Class ctr74_Sezione_8_1_6
 
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         ' The narrowing from CompilazioneSezione is implicit; a section of any other type throws
         ' InvalidCastException here.
         Sezione = SezioneInCompilazione

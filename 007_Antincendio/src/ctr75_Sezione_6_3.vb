@@ -20,12 +20,12 @@ Public Class ctr75_Sezione_6_3
     Private cmbClassificazionePertinenze As CompilaCombo
 
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        cmbClassificazioneServizio = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_SERVIZIO))
+        cmbClassificazioneServizio = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_SERVIZIO))
         cmbClassificazioneServizio.Testo = "Classificazione in relazione a tipologia servizio"
         Me.Aggiungi(cmbClassificazioneServizio)
 
@@ -34,7 +34,7 @@ Public Class ctr75_Sezione_6_3
         txtSupLordaPiano.UnitàDiMisura = "mq"
         Me.Aggiungi(txtSupLordaPiano)
 
-        cmbClassificazioneSuperficie = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_SUPERFICIE))
+        cmbClassificazioneSuperficie = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_SUPERFICIE))
         cmbClassificazioneSuperficie.Testo = "Classificazione in relazione a superficie autorimessa o compartimento"
         ' This combo is filled from txtSupLordaPiano in txtSupLordaPiano_ValueChanged.
         cmbClassificazioneSuperficie.Precompilato = True
@@ -47,20 +47,20 @@ Public Class ctr75_Sezione_6_3
         txtQuota.ValoreMinimo = Single.MinValue
         Me.Aggiungi(txtQuota)
 
-        cmbClassificazioneQuote = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE))
+        cmbClassificazioneQuote = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE))
         cmbClassificazioneQuote.Testo = "Classificazione in relazione alle quote massima e minima dei piani"
         Me.Aggiungi(cmbClassificazioneQuote)
 
-        cmbClassificazioneAttivita = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_ATTIVITA))
+        cmbClassificazioneAttivita = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_ATTIVITA))
         cmbClassificazioneAttivita.Testo = "Classificazione aree autorimessa"
         Me.Aggiungi(cmbClassificazioneAttivita)
 
-        cmbClassificazionePertinenze = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_PERTINENZE))
+        cmbClassificazionePertinenze = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_PERTINENZE))
         cmbClassificazionePertinenze.Testo = "Classificazione pertinenze autorimessa"
         Me.Aggiungi(cmbClassificazionePertinenze)
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
     End Sub
 

@@ -33,7 +33,7 @@ Public Class ctr75_Sezione_6_4_2_5
     ''' <summary>
     ''' The concrete section type whose boolean fields map one-to-one to the ten checkboxes.
     ''' </summary>
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_2_5
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_2_5
 
     ''' <summary>
     ''' Each checkbox is added together with its exception control, so the pair is handled as one
@@ -97,7 +97,7 @@ Public Class ctr75_Sezione_6_4_2_5
     ''' The narrowing from CompilazioneSezione is implicit; a section of another type throws
     ''' InvalidCastException here.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
     End Sub
 

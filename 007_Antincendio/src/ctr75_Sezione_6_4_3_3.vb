@@ -8,7 +8,7 @@ Public Class ctr75_Sezione_6_4_3_3
     Dim cmbRbeni As CompilaCombo
 
     '********** PROPRIETA'
-    Dim Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3
+    Dim Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3
 
 #End Region
 
@@ -25,12 +25,12 @@ Public Class ctr75_Sezione_6_4_3_3
         Me.Aggiungi(Me.chkVincolato)
 
         'Rbeni
-        cmbRbeni = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI))
+        cmbRbeni = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI))
         cmbRbeni.Testo = "Rbeni"
         cmbRbeni.Precompilato = True
         Me.Aggiungi(cmbRbeni)
     End Sub
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         ' The section received must be a CompilazioneSezione75_6_4_3_3 at run time, or the
         ' assignment throws.
         Me.Sezione = SezioneInCompilazione
@@ -82,10 +82,10 @@ Public Class ctr75_Sezione_6_4_3_3
             ' The four cases cover every pair of values, so exactly one always applies: both
             ' checked gives Ri3, strategic only Ri2, protected only Ri1, neither Ri0.
             Select Case True
-                Case Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri3 'Ri3
-                Case Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri2 'Ri2
-                Case Not Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri1 'Ri1
-                Case Not Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri0 'Ri0 
+                Case Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri3 'Ri3
+                Case Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri2 'Ri2
+                Case Not Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri1 'Ri1
+                Case Not Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri0 'Ri0 
             End Select
         End If
 

@@ -6,7 +6,7 @@ Public Class ctr75_Sezione_6_4_3_4
     Dim cmbRambiente As CompilaCombo
 
     '********** PROPRIETA'
-    Dim Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_4
+    Dim Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_4
 
 #End Region
 
@@ -17,12 +17,12 @@ Public Class ctr75_Sezione_6_4_3_4
         'Aggiungi tutti i controlli su CmCompilazione
 
         'Rambiente
-        cmbRambiente = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_4_3_4.TIPO_RAMBIENTE))
+        cmbRambiente = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_4.TIPO_RAMBIENTE))
         cmbRambiente.Testo = "Rambiente"
         Me.Aggiungi(cmbRambiente)
 
     End Sub
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         ' The section received must be a CompilazioneSezione75_6_4_3_4 at run time, or the
         ' assignment throws.
         Me.Sezione = SezioneInCompilazione

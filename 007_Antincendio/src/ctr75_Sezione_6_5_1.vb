@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio.CompilazioneSezione
+Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione
 
 Public Class ctr75_Sezione_6_5_1
     Inherits ctrCompilazioneBase
@@ -12,8 +12,8 @@ Public Class ctr75_Sezione_6_5_1
     Dim derogaStrutturePortanti As ctrDeroga
 
     '********** PROPRIETA'
-    Dim Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_5_1
-    Dim Sezione6_3 As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3
+    Dim Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_1
+    Dim Sezione6_3 As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3
 
 #End Region
 
@@ -38,7 +38,7 @@ Public Class ctr75_Sezione_6_5_1
         Me.Aggiungi(Me.chkStrutturePortanti, Me.derogaStrutturePortanti)
 
     End Sub
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Me.Sezione = SezioneInCompilazione
         ' Section V.6.3 of the same dossier is kept here because ReLoad and the performance
         ' handler read its classifications.
@@ -50,7 +50,7 @@ Public Class ctr75_Sezione_6_5_1
         ' The check box is editable only when the V.6.3 service class is
         ' IMS_Impatto_Significativo. The Nothing test comes first, so an unset class leaves it
         ' disabled.
-        Me.chkStrutturePortanti.Enabled = Me.Sezione6_3.ClassificazioneServizio IsNot Nothing AndAlso Me.Sezione6_3.ClassificazioneServizio = BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_SERVIZIO.IMS_Impatto_Significativo
+        Me.chkStrutturePortanti.Enabled = Me.Sezione6_3.ClassificazioneServizio IsNot Nothing AndAlso Me.Sezione6_3.ClassificazioneServizio = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_SERVIZIO.IMS_Impatto_Significativo
 
         'Imposta il contenuto dei controlli
         Me.ScriviCampiNelControllo()
@@ -90,7 +90,7 @@ Public Class ctr75_Sezione_6_5_1
         If Me.cmbPrestazione.SelectedValue Is Nothing OrElse Me.Sezione6_3.ClassificazioneAttivita Is Nothing Then
             Me.derogaPrestazione.Visible = False
         Else
-            Me.derogaPrestazione.Visible = Me.cmbPrestazione.SelectedValue = TIPO_PRESTAZIONE_MATERIALI.Prestazione_2 AndAlso Me.Sezione6_3.ClassificazioneAttivita = BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_ATTIVITA.Attivita_780_1
+            Me.derogaPrestazione.Visible = Me.cmbPrestazione.SelectedValue = TIPO_PRESTAZIONE_MATERIALI.Prestazione_2 AndAlso Me.Sezione6_3.ClassificazioneAttivita = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_ATTIVITA.Attivita_780_1
         End If
     End Sub
 End Class

@@ -1,5 +1,5 @@
 Imports LOGICAL_Archivio.Base
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 
 Public Class ctr75_Sezione_6_5_2
@@ -75,7 +75,7 @@ Public Class ctr75_Sezione_6_5_2
 
 #Region " Procedure e funzioni del controllo "
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
         ' The REI minimum and the default surface both depend on section V.6.3 of the same file.
         Sezione6_3 = clPratica.Archivio.Sezioni.Find_Codice("V.6.3").CompilazioneSezione

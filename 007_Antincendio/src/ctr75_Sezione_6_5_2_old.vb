@@ -1,6 +1,6 @@
 Imports LOGICAL.ArchivioBase
 Imports LOGICAL_Archivio.Base
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Form section for paragraph V.6.5.2. It reads service and height classifications from section
@@ -87,7 +87,7 @@ Public Class ctr75_Sezione_6_5_2_old
     '--------------------------------------------------------------------------------
     '''<summary>sette sezione del controllo</summary>
     ''' <param name="SezioneInCompilazione"></param>
-    Protected Overloads Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overloads Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
         ' Section V.6.3 is fetched once here. ReLoad and SetDerogaRequisitoREI read it later, so
         ' they need this call to have run first.

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 Public Class ctr75_Sezione_6_5_7
     Inherits ctrCompilazioneBase
@@ -23,7 +23,7 @@ Public Class ctr75_Sezione_6_5_7
     Private derogaRealizzazione As ctrDeroga
     Private derogaBoxAuto As ctrDeroga
 
-    Private Sezione As BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_5_7
+    Private Sezione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_7
 
 
 #End Region
@@ -40,9 +40,9 @@ Public Class ctr75_Sezione_6_5_7
         Me.derogaSuperficieAperture = New ctrDeroga
         Me.Aggiungi(Me.txtSuperficieAperture, Me.derogaSuperficieAperture)
 
-        Me.cmbRealizzazione = New CompilaCombo(GetType(BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_5_7.TIPO_REALIZZAZIONE_APERTURE),
-                                               New UInt32() {BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_5_7.TIPO_REALIZZAZIONE_APERTURE.PerEsigenzeSpecifiche,
-                                                          BRALEREX.Archivi.Antincendio.CompilazioneSezione75_6_5_7.TIPO_REALIZZAZIONE_APERTURE.NonDefinito})
+        Me.cmbRealizzazione = New CompilaCombo(GetType(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_7.TIPO_REALIZZAZIONE_APERTURE),
+                                               New UInt32() {TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_7.TIPO_REALIZZAZIONE_APERTURE.PerEsigenzeSpecifiche,
+                                                          TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_7.TIPO_REALIZZAZIONE_APERTURE.NonDefinito})
         Me.cmbRealizzazione.Testo = "Tipo di realizzazione aperture"
         Me.derogaRealizzazione = New ctrDeroga
         Me.Aggiungi(Me.cmbRealizzazione, Me.derogaRealizzazione)
@@ -78,7 +78,7 @@ Public Class ctr75_Sezione_6_5_7
 
     End Sub
 
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         ' The base section is implicitly converted here, so a section of any other type raises an
         ' error.
         Sezione = SezioneInCompilazione

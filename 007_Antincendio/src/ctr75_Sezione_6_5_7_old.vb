@@ -1,6 +1,6 @@
 Imports Allegati
 Imports LOGICAL.ArchivioBase
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 ''' <summary>
 ''' Form section for smoke and heat control. It reads the current inputs together with values from
 ''' sections V.6.3 and V.6.5.2, and decides which waiver panels the user must fill in.
@@ -109,7 +109,7 @@ Public Class ctr75_Sezione_6_5_7_old
     ''' Both lookups must find their section. ReLoad and every waiver check read Sezione6_3 and
     ''' Sezione6_5_2 without a null test.
     ''' </summary>
-    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected Overrides Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         Sezione = SezioneInCompilazione
         Sezione6_3 = clPratica.Archivio.Sezioni.Find_Codice("V.6.3").CompilazioneSezione
         Sezione6_5_2 = clPratica.Archivio.Sezioni.Find_Codice("V.6.5.2").CompilazioneSezione

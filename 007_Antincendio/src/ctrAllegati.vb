@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 Imports System.Windows.Forms
 Imports LOGICAL_ControlliBase
 Imports LOGICAL_ControlliBase.Controlli

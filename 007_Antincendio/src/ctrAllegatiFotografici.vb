@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 Imports LOGICAL_Archivio.Base
 Imports LOGICAL_Strumenti.Renderer
 Imports System.ComponentModel
@@ -324,7 +324,7 @@ Public Class ctrAllegatiFotografici
     ''' Category nodes are keyed as "C_" plus the category name and searched only among top-level
     ''' nodes. Returns Nothing when no such category exists.
     ''' </summary>
-    Private Default ReadOnly Property NodoCategoria(ByVal categoria As String) As Node
+    Friend Default ReadOnly Property NodoCategoria(ByVal categoria As String) As Node
         Get
             If trvAllegati.Nodes.Count > 0 Then
                 Dim n() As Node = trvAllegati.Nodes.Find("C_" + categoria, False)

@@ -19,7 +19,7 @@ Public Class ctrCalcoloCaricoIncendio
 
     <System.ComponentModel.Browsable(False)> _
     <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
-    Public Property Analisi As BRALEREX.Archivi.Antincendio.CaricoIncendio = Nothing
+    Public Property Analisi As TERMOLOG.Archivi.Antincendio.CaricoIncendio = Nothing
 
 #End Region
 
@@ -92,7 +92,7 @@ Public Class ctrCalcoloCaricoIncendio
 
         ' Analisi is created here when the caller did not set one. Every page receives this same
         ' instance, so values saved by one page are visible to the results page.
-        If Analisi Is Nothing Then Analisi = New BRALEREX.Archivi.Antincendio.CaricoIncendio()
+        If Analisi Is Nothing Then Analisi = New TERMOLOG.Archivi.Antincendio.CaricoIncendio()
 
         ' Each page gets CaricoIncendio before its own New_Load, so it loads from this analysis
         ' and not from Nothing.

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 Public Class ctrCaricoIncendioLegno
-    Implements LOGICAL_ControlliBase.Interfacce.IWizardable
+    Implements RensaTra.Wizard.IWizardable
 
 #Region " Inizializzazioni "
 
@@ -20,7 +20,7 @@ Public Class ctrCaricoIncendioLegno
 
     <System.ComponentModel.Browsable(False)> _
     <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
-    Public Property CaricoIncendio As BRALEREX.Archivi.Antincendio.CaricoIncendio = Nothing
+    Public Property CaricoIncendio As TERMOLOG.Archivi.Antincendio.CaricoIncendio = Nothing
 
 #End Region
 
@@ -73,22 +73,22 @@ Public Class ctrCaricoIncendioLegno
 
 #Region " Implementazione interfaccia IWizardable "
 
-    Public ReadOnly Property Descrizione() As String Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Descrizione
+    Public ReadOnly Property Descrizione() As String Implements RensaTra.Wizard.IWizardable.Descrizione
         Get
             Return "Determina l’incremento di carico d’incendio specifico corrispondente alla carbonizzazione delle strutture lignee"
         End Get
     End Property
 
-    Public Property Skip() As Boolean Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Skip
+    Public Property Skip() As Boolean Implements RensaTra.Wizard.IWizardable.Skip
 
 
-    Public ReadOnly Property Titolo() As String Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Titolo
+    Public ReadOnly Property Titolo() As String Implements RensaTra.Wizard.IWizardable.Titolo
         Get
             Return "Contributo al carico di incendio di strutture in legno"
         End Get
     End Property
 
-    Public Sub Init() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Init
+    Public Sub Init() Implements RensaTra.Wizard.IWizardable.Init
 
         chkLegno.Testo = "Operatività antincendio di livello di prestazione IV (Capitolo S.9)"
 
@@ -99,7 +99,7 @@ Public Class ctrCaricoIncendioLegno
         txtSuperficie.Enabled = False
 
         cmbTipo.Testo = "Tipo di legno"
-        cmbTipo.FillCombo(GetType(BRALEREX.Archivi.Antincendio.CaricoIncendio.TIPO_LEGNO))
+        cmbTipo.FillCombo(GetType(TERMOLOG.Archivi.Antincendio.CaricoIncendio.TIPO_LEGNO))
         cmbTipo.Enabled = False
 
         cmbDensità.Testo = "Densità del legno"
@@ -110,7 +110,7 @@ Public Class ctrCaricoIncendioLegno
 
     End Sub
 
-    Public Sub New_Load() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.New_Load
+    Public Sub New_Load() Implements RensaTra.Wizard.IWizardable.New_Load
 
         chkLegno.New_Load()
         txtSuperficie.New_Load()
@@ -122,7 +122,7 @@ Public Class ctrCaricoIncendioLegno
 
     End Sub
 
-    Public Function Registra() As Boolean Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Registra
+    Public Function Registra() As Boolean Implements RensaTra.Wizard.IWizardable.Registra
 
         ' If validation fails, the method returns before LeggiCampiDalControllo, so CaricoIncendio
         ' is left untouched.
@@ -133,7 +133,7 @@ Public Class ctrCaricoIncendioLegno
 
     End Function
 
-    Public Sub Help() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Help
+    Public Sub Help() Implements RensaTra.Wizard.IWizardable.Help
 
     End Sub
 

@@ -5,7 +5,7 @@ Imports LOGICAL_ControlliBase.Classi
 Imports LOGICAL_Strumenti.Utility
 
 Partial Public Class ctrCaricoIncendioMateriali
-    Implements LOGICAL_ControlliBase.Interfacce.IWizardable
+    Implements RensaTra.Wizard.IWizardable
 
 #Region "Property"
 
@@ -22,19 +22,19 @@ Partial Public Class ctrCaricoIncendioMateriali
 
     Private WithEvents GridMateriali As LOGICAL_ControlliBase.Controlli.LogicalGridView
 
-    Public ReadOnly Property Descrizione As String Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Descrizione
+    Public ReadOnly Property Descrizione As String Implements RensaTra.Wizard.IWizardable.Descrizione
         Get
             Return "Determina il valore nominale del carico d’incendio specifico qf"
         End Get
     End Property
 
-    Public ReadOnly Property Titolo As String Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Title
+    Public ReadOnly Property Titolo As String Implements RensaTra.Wizard.IWizardable.Titolo
         Get
             Return "Materiali combustibili presenti all’interno del compartimento"
         End Get
     End Property
 
-    Public Property Skip As Boolean Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Skip
+    Public Property Skip As Boolean Implements RensaTra.Wizard.IWizardable.Skip
 
 #End Region
 
@@ -44,7 +44,7 @@ Partial Public Class ctrCaricoIncendioMateriali
     ''' <summary>
     ''' Init creates GridMateriali, so it must run before New_Load fills the grid.
     ''' </summary>
-    Public Sub Init() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Init
+    Public Sub Init() Implements RensaTra.Wizard.IWizardable.Init
 
         lblTotale.Font = New Font("arial", 14)
         lblTotale.FontBold = True
@@ -97,13 +97,13 @@ Partial Public Class ctrCaricoIncendioMateriali
 
     End Sub
 
-    Public Sub New_Load() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.New_Load
+    Public Sub New_Load() Implements RensaTra.Wizard.IWizardable.New_Load
 
         ScriviCampiNelControllo()
 
     End Sub
 
-    Function Registra() As Boolean Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Registra
+    Function Registra() As Boolean Implements RensaTra.Wizard.IWizardable.Registra
 
 		' If Controlla fails, nothing is written back and the page stays open.
 		If Not Controlla() Then Return False
@@ -113,7 +113,7 @@ Partial Public Class ctrCaricoIncendioMateriali
 
 	End Function
 
-    Public Sub Help() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.ShowHelp
+    Public Sub Help() Implements RensaTra.Wizard.IWizardable.Help
 
     End Sub
 

@@ -5,7 +5,7 @@ Imports LOGICAL_Strumenti
 ''' Wizard page that only shows results. CaricoIncendio must be assigned before New_Load runs,
 ''' because New_Load calls Calcola on it.
 ''' </summary>
-Public Class ctrCaricoIncendioRisultati : Inherits UserControl : Implements LOGICAL_ControlliBase.Interfacce.IWizardable
+Public Class ctrCaricoIncendioRisultati : Inherits UserControl : Implements RensaTra.Wizard.IWizardable
 
     ''' <summary>
     ''' Kept out of the designer and its serialization, so the calculation object is never written
@@ -15,19 +15,19 @@ Public Class ctrCaricoIncendioRisultati : Inherits UserControl : Implements LOGI
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Property CaricoIncendio As TERMOLOG.Archivi.Antincendio.CaricoIncendio = Nothing
 
-    Public ReadOnly Property Descrizione As String Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Descrizione
+    Public ReadOnly Property Descrizione As String Implements RensaTra.Wizard.IWizardable.Descrizione
         Get
             Return "Determina il carico di incendio specifico totale qf,d tot e la classe dell'ambiente"
         End Get
     End Property
 
-    Public ReadOnly Property Titolo As String Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Titolo
+    Public ReadOnly Property Titolo As String Implements RensaTra.Wizard.IWizardable.Titolo
         Get
             Return "Risultati di calcolo"
         End Get
     End Property
 
-    Public Overloads Sub Init() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Init
+    Public Overloads Sub Init() Implements RensaTra.Wizard.IWizardable.Init
         'SETTAGGIO CONTROLLI
         lblIntermedi.Testo = "Dati intermedi"
 
@@ -96,7 +96,7 @@ Public Class ctrCaricoIncendioRisultati : Inherits UserControl : Implements LOGI
 
     End Sub
 
-    Public Sub New_Load() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.New_Load
+    Public Sub New_Load() Implements RensaTra.Wizard.IWizardable.New_Load
 
         ' Recalculates before the fields reload, so every value shown comes from the current
         ' inputs.
@@ -120,19 +120,19 @@ Public Class ctrCaricoIncendioRisultati : Inherits UserControl : Implements LOGI
         ScriviCampiNelControllo()
     End Sub
 
-    Public Property Skip As Boolean Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Skip
+    Public Property Skip As Boolean Implements RensaTra.Wizard.IWizardable.Skip
 
     ''' <summary>
     ''' Always returns True, so this page never stops the wizard from moving on.
     ''' </summary>
-    Public Function Registra() As Boolean Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Registra
+    Public Function Registra() As Boolean Implements RensaTra.Wizard.IWizardable.Registra
 
         Return True
 
     End Function
 
 
-    Public Sub Help() Implements LOGICAL_ControlliBase.Interfacce.IWizardable.Help
+    Public Sub Help() Implements RensaTra.Wizard.IWizardable.Help
 
     End Sub
 

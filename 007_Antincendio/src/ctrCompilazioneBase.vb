@@ -6,7 +6,7 @@ Imports LOGICAL_ControlliBase.Controlli
 Imports Strumenti.ColorsUtility
 Imports LOGICAL_Strumenti
 Imports LOGICAL_Strumenti.Strumenti
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 
 Public MustInherit Class ctrCompilazioneBase
@@ -25,7 +25,7 @@ Public MustInherit Class ctrCompilazioneBase
     ''' Set only by the Sezione overload of New_Load. While it is Nothing, Registra does not write
     ''' it.
     ''' </summary>
-    Private Sezione As BRALEREX.Archivi.Antincendio.Sezione
+    Private Sezione As TERMOLOG.Archivi.Antincendio.Sezione
 
     ''' <summary>
     ''' True as soon as any child control reports changes. An empty table has none.
@@ -79,9 +79,9 @@ Public MustInherit Class ctrCompilazioneBase
         Me.tbl.Padding = New Padding(0, 0, 0, 10)
     End Sub
 
-    Protected MustOverride Sub SettaSezione(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Protected MustOverride Sub SettaSezione(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
 
-    Overloads Sub New_Load(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.Sezione)
+    Overloads Sub New_Load(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.Sezione)
         Me.New_Load(SezioneInCompilazione.CompilazioneSezione)
 
         ' This assignment must stay after the call above, because the other overload clears
@@ -91,7 +91,7 @@ Public MustInherit Class ctrCompilazioneBase
     End Sub
 
 
-    Overloads Sub New_Load(ByRef SezioneInCompilazione As BRALEREX.Archivi.Antincendio.CompilazioneSezione)
+    Overloads Sub New_Load(ByRef SezioneInCompilazione As TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
         ' Sezione stays Nothing when loading from a CompilazioneSezione alone, so Registra then
         ' saves only the child controls.
         Me.Sezione = Nothing

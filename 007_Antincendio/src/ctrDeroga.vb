@@ -5,7 +5,7 @@ Imports LOGICAL_ControlliBase.Controlli
 
 Partial Public Class ctrDeroga
 
-  Private Deroga As BRALEREX.Archivi.Antincendio.Deroga
+  Private Deroga As TERMOLOG.Archivi.Antincendio.Deroga
 
   Protected Overrides Sub Init_Controllo()
     MyBase.Init_Controllo()
@@ -71,7 +71,7 @@ Partial Public Class ctrDeroga
     Deroga = clPratica.Archivio.Deroghe.Find_Articolo(articolo, comma)
     If Deroga Is Nothing Then
       'aggiungi
-      Deroga = New BRALEREX.Archivi.Antincendio.Deroga(articolo, comma)
+      Deroga = New TERMOLOG.Archivi.Antincendio.Deroga(articolo, comma)
     Else
       ' Making the control visible raises OnVisibleChanged, which reloads the fields from Deroga,
       ' so Deroga must already be assigned here.
@@ -150,7 +150,7 @@ Partial Public Class ctrDeroga
   Private Sub ScriviCampiNelControllo()
     ' A failing assignment is skipped and the remaining fields are still written.
     On Error Resume Next
-    Dim obj As BRALEREX.Archivi.Antincendio.Deroga
+    Dim obj As TERMOLOG.Archivi.Antincendio.Deroga
 
     If Deroga Is Nothing Then Exit Sub
     obj = Deroga
@@ -167,7 +167,7 @@ Partial Public Class ctrDeroga
 
   Private Sub LeggiCampiDalControllo()
     On Error Resume Next
-    Dim obj As BRALEREX.Archivi.Antincendio.Deroga
+    Dim obj As TERMOLOG.Archivi.Antincendio.Deroga
 
     If Deroga Is Nothing Then Exit Sub
     obj = Deroga

@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 Imports RensaTra
 Imports LOGICAL_ControlliBase
 Imports LOGICAL_ControlliBase.Controlli
@@ -7,7 +7,7 @@ Imports LOGICAL_Strumenti.Utility.Processi
 
 Partial Public Class ctrFoto
     Inherits LogicalUserControl
-    Public Overloads Shared Function MostraInForm(ByRef allegato As BRALEREX.Archivi.Antincendio.AllegatoFotografico) As System.Windows.Forms.DialogResult
+    Public Overloads Shared Function MostraInForm(ByRef allegato As TERMOLOG.Archivi.Antincendio.AllegatoFotografico) As System.Windows.Forms.DialogResult
         On Error Resume Next
         Using c As New ctrFoto
             ' When shown as a dialog the save button is hidden, and the result is the form's
@@ -39,7 +39,7 @@ Partial Public Class ctrFoto
         End Set
     End Property
 
-    Private Foto As BRALEREX.Archivi.Antincendio.AllegatoFotografico
+    Private Foto As TERMOLOG.Archivi.Antincendio.AllegatoFotografico
 
 #Region "Proprieta esposte"
     <ComponentModel.Browsable(False)> <ComponentModel.DefaultValue(True), ComponentModel.DesignerSerializationVisibility(ComponentModel.DesignerSerializationVisibility.Hidden)> _
@@ -71,7 +71,7 @@ Partial Public Class ctrFoto
     ''' Foto is assigned before the base load, so anything the load triggers already sees this
     ''' attachment.
     ''' </summary>
-    Public Overloads Sub New_Load(ByRef allegato As BRALEREX.Archivi.Antincendio.AllegatoFotografico)
+    Public Overloads Sub New_Load(ByRef allegato As TERMOLOG.Archivi.Antincendio.AllegatoFotografico)
         Foto = allegato
         MyBase.New_Load()
     End Sub
@@ -127,7 +127,7 @@ Partial Public Class ctrFoto
             ' attachments. If there are none, the drop-down stays unbound and the attachment's own
             ' category is not added.
             If Categorie Is Nothing OrElse Categorie.Count = 0 Then
-                Dim qVOfCat = (From c In BRALEREX.Archivi.Antincendio.clArchivioAntincendio.TabelleRelazione.AllegatiFotografici Order By c.Categoria Select c.Categoria).Distinct
+                Dim qVOfCat = (From c In TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.TabelleRelazione.AllegatiFotografici Order By c.Categoria Select c.Categoria).Distinct
                 If (qVOfCat Is Nothing) OrElse (qVOfCat.Count = 0) Then
                     Exit Sub
                 End If

@@ -35,18 +35,18 @@ Public Class ctrModuli
 
         ' The mapping holds only while the TIPO_PIN values, without NonDefinito, run 0, 1, 2... in
         ' the order GetValues returns them.
-        For Each PIN As BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN In System.[Enum].GetValues(GetType(BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN))
-            If PIN = BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.NonDefinito Then Continue For
+        For Each PIN As TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN In System.[Enum].GetValues(GetType(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN))
+            If PIN = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.NonDefinito Then Continue For
 
             Dim titolo As String = [String].Empty
             Dim tooltip As String = [String].Empty
 
-            If PIN = BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
+            If PIN = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
                 titolo = String.Format(format, "Prevenzione incendi", "Attività " & clPratica.Archivio.Pratica.Codice)
                 tooltip = clPratica.Archivio.Pratica.Descrizione
             Else
-                titolo = String.Format(format, BRALEREX.Archivi.Antincendio.Pratica.DescrizionePIN(PIN, True), LOGICAL_Strumenti.Utility.Enumeratori.Enumeratori.GetEnumDescription(PIN))
-                tooltip = BRALEREX.Archivi.Antincendio.Pratica.DescrizionePIN(PIN, False)
+                titolo = String.Format(format, TERMOLOG.Archivi.Antincendio.Pratica.DescrizionePIN(PIN, True), LOGICAL_Strumenti.Utility.Enumeratori.Enumeratori.GetEnumDescription(PIN))
+                tooltip = TERMOLOG.Archivi.Antincendio.Pratica.DescrizionePIN(PIN, False)
             End If
 
             Call Me.AddTabPage(titolo, Nothing)
@@ -168,9 +168,9 @@ Public Class ctrModuli
             Dim scheda = Me.Tab.Tabs(idx)
 
             ' Each page is shown only if the current activity and category require that form.
-            Me.Tab.Tabs(idx).Visible = BRALEREX.Archivi.Antincendio.Pratica.RichiestoPIN(idx - 1, clPratica.Archivio.Pratica.Attivita, clPratica.Archivio.Pratica.Categoria)
+            Me.Tab.Tabs(idx).Visible = TERMOLOG.Archivi.Antincendio.Pratica.RichiestoPIN(idx - 1, clPratica.Archivio.Pratica.Attivita, clPratica.Archivio.Pratica.Categoria)
 
-            If idx - 1 = BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
+            If idx - 1 = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
                 ' The activity code can change between loads, so the title of the dossier tab is
                 ' rebuilt each time.
                 Me.Tab.Tabs(idx).Text = String.Format(format, "Prevenzione incendi", "Attività " & clPratica.Archivio.Pratica.Codice)
@@ -194,35 +194,35 @@ Public Class ctrModuli
         ' Tab index minus one gives the TIPO_PIN value. Any index outside the enum gets an empty
         ' base control.
         Select Case tabPage - 1
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica
                 Return New Antincendio.ctrPratica
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN1
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN1
                 Return New Antincendio.ctrPIN1
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2
                 Return New Antincendio.ctrPIN2
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN21
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN21
                 Return New Antincendio.ctrPIN21
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN22
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN22
                 Return New Antincendio.ctrPIN22
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN23
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN23
                 Return New Antincendio.ctrPIN23
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN24
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN24
                 Return New Antincendio.ctrPIN24
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN25
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN25
                 Return New Antincendio.ctrPIN25
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN3
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN3
                 Return New Antincendio.ctrPIN3
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN31
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN31
                 Return New Antincendio.ctrPIN31
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN4
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN4
                 Return New Antincendio.ctrPIN4
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN5
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN5
                 Return New Antincendio.ctrPIN5
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN6
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN6
                 Return New Antincendio.ctrPIN6
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN7
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN7
                 Return New Antincendio.ctrPIN7
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Stampa
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Stampa
                 Return New Antincendio.ctrStampa
             Case Else
                 Return New LOGICAL_ControlliBase.Controlli.LogicalUserControl
@@ -311,10 +311,10 @@ Public Class ctrModuli
     ''' built from format is used.
     ''' </summary>
     Private Sub SetTabText(ByVal index As Integer, ByVal corto As Boolean)
-        Dim pin As BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN = index - 1
+        Dim pin As TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN = index - 1
         Dim titolo As String = [String].Empty
 
-        If pin = BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
+        If pin = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
             If corto Then
                 titolo = "Prevenzione incendi"
             Else
@@ -322,9 +322,9 @@ Public Class ctrModuli
             End If
         Else
             If corto Then
-                titolo = BRALEREX.Archivi.Antincendio.Pratica.DescrizionePIN(pin, True)
+                titolo = TERMOLOG.Archivi.Antincendio.Pratica.DescrizionePIN(pin, True)
             Else
-                titolo = String.Format(format, BRALEREX.Archivi.Antincendio.Pratica.DescrizionePIN(pin, True), LOGICAL_Strumenti.Utility.Enumeratori.Enumeratori.GetEnumDescription(pin))
+                titolo = String.Format(format, TERMOLOG.Archivi.Antincendio.Pratica.DescrizionePIN(pin, True), LOGICAL_Strumenti.Utility.Enumeratori.Enumeratori.GetEnumDescription(pin))
             End If
         End If
 
@@ -354,7 +354,7 @@ Public Class ctrModuli
                 ' The selected tab stays visible even if the activity does not require it. The
                 ' others follow RichiestoPIN again.
                 If idx <> Me.Tab.SelectedTabIndex Then
-                    .Tabs(idx).Visible = BRALEREX.Archivi.Antincendio.Pratica.RichiestoPIN(idx - 1, clPratica.Archivio.Pratica.Attivita, clPratica.Archivio.Pratica.Categoria)
+                    .Tabs(idx).Visible = TERMOLOG.Archivi.Antincendio.Pratica.RichiestoPIN(idx - 1, clPratica.Archivio.Pratica.Attivita, clPratica.Archivio.Pratica.Categoria)
                 End If
             Next
         End With
@@ -399,10 +399,10 @@ Public Class ctrModuli
     Public Overloads Sub Stampa()
         ' Print goes to the selected page. Pages that are not ctrPINBase and are neither the
         ' dossier nor the print page print nothing.
-        Select Case CType(Me.Tab.SelectedTabIndex - 1, BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN)
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica
+        Select Case CType(Me.Tab.SelectedTabIndex - 1, TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN)
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica
                 CType(Me.SelectedTab.Controllo, Antincendio.ctrPratica).Stampa()
-            Case BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.Stampa
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Stampa
                 CType(Me.SelectedTab.Controllo, Antincendio.ctrStampa).Stampa()
             Case Else
                 If TypeOf Me.SelectedTab.Controllo Is Antincendio.ctrPINBase Then

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio.Pratica
+Imports TERMOLOG.Archivi.Antincendio.Pratica
 
 ''' <summary>
 ''' Panel for the PIN1 design evaluation request. It moves the fields of

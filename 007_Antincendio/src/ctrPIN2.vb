@@ -1,5 +1,5 @@
 Imports RensaTra
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.ArchiviUI
 
 Partial Public Class ctrPIN2
@@ -32,7 +32,7 @@ Partial Public Class ctrPIN2
     ''' notice.
     ''' </summary>
     Public Sub New()
-        MyBase.New(Global.BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2_SCIA)
+        MyBase.New(Global.TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2_SCIA)
 
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 Imports Logical.DatiComuni
 Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 ''' <summary>
 ''' Panel for the PIN 2-3 declaration on products used and door-opening devices. It stacks the
 ''' professional, building and certification sections and copies one clPIN2_3 record into the fields

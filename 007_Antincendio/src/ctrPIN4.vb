@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 
 ''' <summary>
@@ -35,7 +35,7 @@ Public Class ctrPIN4
 
     Public Sub New()
         ' The base receives the PIN4 type before the designer builds the control.
-        MyBase.New(BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN4)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN4)
         'La chiamata è richiesta da Progettazione Windows Form.
         InitializeComponent()
     End Sub

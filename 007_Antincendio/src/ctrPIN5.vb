@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' One request panel built on ctrPINBase. It creates its six sections in Init_Controllo, loads them

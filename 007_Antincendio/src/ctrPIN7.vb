@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
 ''' Page for the PIN7 transfer form. It copies istanzaPIN7 into two child sections on load and
@@ -13,7 +13,7 @@ Public Class ctrPIN7
     Sub New()
 
         ' La chiamata è richiesta da Progettazione Windows Form.
-        MyBase.New(BRALEREX.Archivi.Antincendio.Pratica.TIPO_PIN.PIN7)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN7)
         InitializeComponent()
 
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
@@ -23,7 +23,7 @@ Public Class ctrPIN7
     Private ctrPersoneA1 As ctrPersoneA
     Private ctrPIN7_A1 As ctrPIN7_A
 
-    Private istanzaPIN7 As BRALEREX.Archivi.Antincendio.clPIN7
+    Private istanzaPIN7 As TERMOLOG.Archivi.Antincendio.clPIN7
 
     ''' <summary>
     ''' Both sections dock to the top. In Windows Forms, the control added last is laid out first,

@@ -1,7 +1,7 @@
 Imports LOGICAL_Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 
 Public Class ctrPINBase
 
@@ -81,7 +81,7 @@ Public Class ctrPINBase
     Try
       Me.Cursor = Cursors.WaitCursor
 
-      Using st As New LOGICAL_ControlliBase.Form.LogicalFormStatus(True, False)
+      Using st As New RensaTra.frmStatusX(True, False)
         st.Text = "Stampa " & Pratica.DescrizionePIN(PIN, True)
         st.Maximum = 1
         st.Value = 0

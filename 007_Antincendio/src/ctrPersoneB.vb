@@ -1,6 +1,6 @@
-Imports BRALEREX
+Imports TERMOLOG
 Imports LOGICAL_ControlliBase.Controlli
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Section for the certifying professional. It fills its boxes from the contact archive and writes
@@ -190,13 +190,13 @@ Public Class ctrPersoneB
     Private Sub caricaAnagraficaSottoscritto()
         Dim resPersona As Integer
 
-        Dim anag As BRALEREX.Archivi.Elementi.clAnagrafica = Nothing
+        Dim anag As TERMOLOG.Archivi.Elementi.clAnagrafica = Nothing
         ' The returned value is used as the record ID. -1 means nothing was chosen, and every
         ' field is left as it is.
-        resPersona = BRALEREX.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(anag)
+        resPersona = TERMOLOG.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(anag)
 
         If resPersona <> -1 Then
-            Dim nuovaAnag As New BRALEREX.Archivi.Elementi.clAnagrafica
+            Dim nuovaAnag As New TERMOLOG.Archivi.Elementi.clAnagrafica
             ' The record is read again by ID. The anag argument passed above is not used
             ' afterwards.
             nuovaAnag.RetrieveFromDbSqlce(resPersona, False)
@@ -244,7 +244,7 @@ Public Class ctrPersoneB
     End Sub
 
     Private Sub btnArchivioPersone_Click(sender As Object, e As EventArgs) Handles btnArchivioPersone.Click
-        BRALEREX.Archivi.Anagrafiche.helperPersone.MostraRicercaEModificaAnagrafica(True)
+        TERMOLOG.Archivi.Anagrafiche.helperPersone.MostraRicercaEModificaAnagrafica(True)
         ' The lists are reloaded after the archive call and then assigned to the boxes again. This
         ' way the boxes get the reloaded data even if ricarica builds new collection objects.
         clAutocomplete.getInstance.ricarica()
@@ -258,7 +258,7 @@ Public Class ctrPersoneB
             Dim ID As Integer = clAutocomplete.getInstance.dictCognomi.Item(Progettista_Cognome.Text.ToLower)
             ' This is a linear scan by ID, and it stops at the first match. If no person in
             ' collezionePersone has the ID, nothing changes.
-            For Each p As BRALEREX.Archivi.Elementi.clAnagrafica In clAutocomplete.getInstance.collezionePersone
+            For Each p As TERMOLOG.Archivi.Elementi.clAnagrafica In clAutocomplete.getInstance.collezionePersone
                 If p.ID = ID Then
                     Progettista_Titolo.Text = p.titolo
                     ' Writing Cognome and Nome inside the handler raises both TextChanged handlers
@@ -291,7 +291,7 @@ Public Class ctrPersoneB
         ' handler must be made to the other as well.
         If clAutocomplete.getInstance.dictNomi.ContainsKey(Progettista_Nome.Text.ToLower) Then
             Dim ID As Integer = clAutocomplete.getInstance.dictNomi.Item(Progettista_Nome.Text.ToLower)
-            For Each p As BRALEREX.Archivi.Elementi.clAnagrafica In clAutocomplete.getInstance.collezionePersone
+            For Each p As TERMOLOG.Archivi.Elementi.clAnagrafica In clAutocomplete.getInstance.collezionePersone
                 If p.ID = ID Then
                     Progettista_Titolo.Text = p.titolo
                     Progettista_Cognome.Text = p.Cognome

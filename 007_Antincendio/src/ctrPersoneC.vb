@@ -1,6 +1,6 @@
 Imports LOGICAL_ControlliBase.Controlli
 Imports LOGICAL_Strumenti
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Partial Public Class ctrPersoneC
     Inherits LogicalUserControl
     Protected Overrides Sub Init_Controllo()
@@ -37,7 +37,7 @@ Partial Public Class ctrPersoneC
     Private Sub caricaAnagraficaInstallatore()
         Dim idPersona As Integer
         Dim anagrafica As clAnagrafica = Nothing
-        idPersona = BRALEREX.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(anagrafica)
+        idPersona = TERMOLOG.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(anagrafica)
         ' -1 means no person was chosen; the form stays as it was.
         If idPersona = -1 Then Exit Sub
         Dim anag As New clAnagrafica
@@ -63,7 +63,7 @@ Partial Public Class ctrPersoneC
     Private Sub caricaAnagraficaImpresa()
         Dim idPersona As Integer
         Dim anagrafica As clAnagrafica = Nothing
-        idPersona = BRALEREX.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(anagrafica)
+        idPersona = TERMOLOG.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(anagrafica)
         If idPersona = -1 Then Exit Sub
         Dim anag As New clAnagrafica
         anag.RetrieveFromDbSqlce(idPersona, False)
@@ -99,7 +99,7 @@ Partial Public Class ctrPersoneC
     End Sub
 
     Private Sub btnArchivioPersone_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnArchivioPersone.Click
-        BRALEREX.Archivi.Anagrafiche.helperPersone.MostraRicercaEModificaAnagrafica(True)
+        TERMOLOG.Archivi.Anagrafiche.helperPersone.MostraRicercaEModificaAnagrafica(True)
 
         ' The archive may have been edited, so the lists are reloaded and reassigned; otherwise
         ' new or renamed entries would not be suggested or matched.
@@ -113,7 +113,7 @@ Partial Public Class ctrPersoneC
     End Sub
 
     Private Sub btnArchivioImprese_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnArchivioImprese.Click
-        BRALEREX.Archivi.Anagrafiche.helperPersone.MostraRicercaEModificaAnagrafica(True)
+        TERMOLOG.Archivi.Anagrafiche.helperPersone.MostraRicercaEModificaAnagrafica(True)
 
         clAutocomplete.getInstance.ricarica()
         settaAutocomplete()

@@ -3,13 +3,13 @@ Imports LOGICAL_ControlliBase.Controlli
 
 Imports LOGICAL_Strumenti.Utility
 
-Imports BRALEREX
+Imports TERMOLOG
 
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Archivi.Antincendio
 
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Imports BRALEREX.Archivi.Antincendio.Helper
+Imports TERMOLOG.Archivi.Antincendio.Helper
 
 Public Class ctrPratica
     Inherits LogicalUserControl
@@ -33,7 +33,7 @@ Public Class ctrPratica
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Default ReadOnly Property ctrSezione(ByVal codice As String) As ctrCompilazioneBase
+    Friend Default ReadOnly Property ctrSezione(ByVal codice As String) As ctrCompilazioneBase
         Get
             ' The key joins the activity number and the section code, so the same code under two
             ' activities gets its own control. Example: activity 3, code "2" gives "3|2".
@@ -548,7 +548,7 @@ Public Class ctrPratica
 
             Dim AttachmentList As New List(Of String)
 
-            Using LockForm As New LOGICAL_ControlliBase.Form.LogicalFormStatus(True, False)
+            Using LockForm As New RensaTra.frmStatusX(True, False)
 
                 LockForm.Text = "Stampa relazione tecnica antincendio"
                 ' There is one step per first-level section plus one. Example: 6 such sections

@@ -1,8 +1,8 @@
 #Region " Imports "
 
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
 
 Imports LOGICAL_ControlliBase.Classi
 Imports LOGICAL_ControlliBase.Classi.Grid
@@ -17,7 +17,7 @@ Imports LOGICAL_Strumenti.Utility.Stringhe
 Imports LOGICAL_Strumenti.Utility.Processi
 Imports LOGICAL_Strumenti.Messaggi
 Imports LOGICAL_Archivio.Base
-Imports BRALEREX.Strumenti.LogWriter
+Imports TERMOLOG.Strumenti.LogWriter
 
 #End Region
 

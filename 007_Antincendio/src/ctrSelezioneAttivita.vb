@@ -1,5 +1,5 @@
 Imports LOGICAL_ControlliBase.Controlli
-Imports Archivi = BRALEREX.Archivi.Antincendio
+Imports Archivi = TERMOLOG.Archivi.Antincendio
 Imports DevComponents
 
 Public Class ctrSelezioneAttivita
@@ -26,9 +26,9 @@ Public Class ctrSelezioneAttivita
     Public Shared ReadOnly Property ImmagineAttività(ByVal Attività As Archivi.Pratica.TIPO_ATTIVITA, ByVal selezionata As Boolean) As Bitmap
         Get
             Select Case Attività
-                Case Archivi.Pratica.TIPO_ATTIVITA.CENTRALE_TERMICA
+                Case Archivi.Pratica.TIPO_ATTIVITA.Att_74
                     Return IIf(selezionata, My.Resources.CENTRALE_TERMICA_over, My.Resources.CENTRALE_TERMICA)
-                Case Archivi.Pratica.TIPO_ATTIVITA.AUTORIMESSA
+                Case Archivi.Pratica.TIPO_ATTIVITA.Att_75
                     Return IIf(selezionata, My.Resources.AUTORIMESSA_over, My.Resources.AUTORIMESSA)
                 Case Else
                     Return Nothing
@@ -51,7 +51,7 @@ Public Class ctrSelezioneAttivita
             For Each chk In DictAttività
                 If chk.Value.Checked Then Return chk.Key
             Next
-            Return Archivi.Pratica.TIPO_ATTIVITA.CENTRALE_TERMICA
+            Return Archivi.Pratica.TIPO_ATTIVITA.Att_74
         End Get
     End Property
     ''' <summary>
@@ -115,10 +115,10 @@ Public Class ctrSelezioneAttivita
         ' Places the two images either side of the panel centre with a 40-pixel gap; e.g. width
         ' 594 and image width 100 give x = 177 and 317. Other activity types keep the default
         ' location.
-        With DictAttività(Archivi.Pratica.TIPO_ATTIVITA.CENTRALE_TERMICA)
+        With DictAttività(Archivi.Pratica.TIPO_ATTIVITA.Att_74)
             .Location = New Point(pnlAttività.Width / 2 - .Width - 20, 10)
         End With
-        With DictAttività(Archivi.Pratica.TIPO_ATTIVITA.AUTORIMESSA)
+        With DictAttività(Archivi.Pratica.TIPO_ATTIVITA.Att_75)
             .Location = New Point(pnlAttività.Width / 2 + 20, 10)
         End With
     End Sub
@@ -146,11 +146,11 @@ Public Class ctrSelezioneAttivita
         ' Item order defines the category number passed to SettaAttività, so reordering or
         ' inserting items changes the resulting code.
         Select Case Attività
-            Case Archivi.Pratica.TIPO_ATTIVITA.CENTRALE_TERMICA
+            Case Archivi.Pratica.TIPO_ATTIVITA.Att_74
                 cmbCategoria.Items.Add("Potenzialità superiore a 116 kW (fino a 350 kW)")
                 cmbCategoria.Items.Add("Potenzialità superiore a 350 kW (fino a 700 kW)")
                 cmbCategoria.Items.Add("Potenzialità superiore a 700 kW")
-            Case Archivi.Pratica.TIPO_ATTIVITA.AUTORIMESSA
+            Case Archivi.Pratica.TIPO_ATTIVITA.Att_75
                 cmbCategoria.Items.Add("Autorimesse o parcheggi, con superficie compresa tra 300 mq a 1000 mq")
                 cmbCategoria.Items.Add("Autorimesse o parcheggi, con superficie compresa tra 1000 mq e 3000 mq")
                 cmbCategoria.Items.Add("Ricovero di natanti ed aeromobili, con superficie compresa tra 500 mq e 1000 mq")

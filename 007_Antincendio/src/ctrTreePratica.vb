@@ -1,8 +1,8 @@
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
 Imports LOGICAL_ControlliBase.Controlli
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 
 Public Class ctrTreePratica
     Inherits LogicalTreeView

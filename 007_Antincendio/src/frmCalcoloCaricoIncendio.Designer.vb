@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCalcoloCaricoIncendio
-    Inherits LOGICAL_ControlliBase.Form.LogicalForm
+    Inherits RensaTra.LogicalForm
 
     'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,13 +1,13 @@
 Imports LOGICAL_Strumenti
 
 Public Class frmCalcoloCaricoIncendio
-    Inherits LOGICAL_ControlliBase.Form.LogicalForm
+    Inherits RensaTra.LogicalForm
 
     ''' <summary>
     ''' When an analysis is passed, the wizard starts from it; with Nothing the wizard keeps its own
     ''' initial analysis.
     ''' </summary>
-    Public Sub New(Optional ByRef Analisi As BRALEREX.Archivi.Antincendio.CaricoIncendio = Nothing)
+    Public Sub New(Optional ByRef Analisi As TERMOLOG.Archivi.Antincendio.CaricoIncendio = Nothing)
 
         ' Chiamata richiesta da Progettazione Windows Form
         InitializeComponent()

@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.Controls.CheckBoxX: a Windows Forms CheckBox that can show an image per state and hide its text.
 Namespace DevComponents.DotNetBar.Controls
-    Public Class CheckBoxX
+    Partial Public Class CheckBoxX
         Inherits System.Windows.Forms.CheckBox
 
         Public Property CheckBoxStyle As eCheckBoxStyle

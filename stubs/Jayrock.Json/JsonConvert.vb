@@ -1,6 +1,6 @@
 ' Stand-in for Jayrock.Json.Conversion.JsonConvert: exports objects to JSON text and imports them back, handed on to Newtonsoft.Json (member names from JsonMemberName).
 Namespace Jayrock.Json.Conversion
-    Public NotInheritable Class JsonConvert
+    Partial Public NotInheritable Class JsonConvert
         Private Shared ReadOnly Settings As New Newtonsoft.Json.JsonSerializerSettings With {.ContractResolver = MemberNameResolver.Instance}
 
         Public Shared Function ExportToString(value As Object) As String

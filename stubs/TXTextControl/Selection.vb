@@ -1,6 +1,6 @@
 ' Stand-in for TXTextControl.Selection: the selected text of the control (or the insertion point of a header/footer): position, text, font and loading at the caret.
 Namespace TXTextControl
-    Public Class Selection
+    Partial Public Class Selection
         Private ReadOnly tc As TextControl
         Private ReadOnly hf As HeaderFooter
 

@@ -1,6 +1,6 @@
 ' Stand-in for TXTextControl.TextControl: the word-processing control, a RichTextBox that keeps fields, tables, sections, pictures and headers/footers, and loads/saves RTF, plain text, simple HTML and .docx (a .doc is written as RTF, which Word reads).
 Namespace TXTextControl
-    Public Class TextControl
+    Partial Public Class TextControl
         Inherits System.Windows.Forms.RichTextBox
 
         Friend ReadOnly Fields As New List(Of TextField)

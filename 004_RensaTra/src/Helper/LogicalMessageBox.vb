@@ -2,7 +2,7 @@ Namespace Helper.LogicalMessageBox
     ''' <summary>
     ''' The program's standard messages.
     ''' </summary>
-    Public Class LogicalMessageBox
+    Partial Public Class LogicalMessageBox
         Public Shared Sub Show_Info(ByVal messaggio As String)
             MessageBox.Show(messaggio, "Informazione", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Sub

@@ -1,4 +1,4 @@
-Imports BRALEREX
+Imports TERMOLOG
 
 Namespace LoggerAntincendio
 Public Module LoggerAntincendio
@@ -6,12 +6,12 @@ Public Module LoggerAntincendio
     ''' Unknown activity types and any exception both yield an empty list, so callers cannot tell
     ''' "nothing to print" from a failure.
     ''' </summary>
-    Public Function CompilaAttività(ByVal att As Archivi.Antincendio.Pratica.TIPO_ATTIVITA, Optional ByRef frms As LOGICAL_ControlliBase.Form.LogicalFormStatus = Nothing) As List(Of String)
+    Public Function CompilaAttività(ByVal att As Archivi.Antincendio.Pratica.TIPO_ATTIVITA, Optional ByRef frms As RensaTra.frmStatusX = Nothing) As List(Of String)
         Try
             Select Case att
-                Case Archivi.Antincendio.Pratica.TIPO_ATTIVITA.ATTIVITA_74
+                Case Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74
                     Return CompilaAttività74(frms)
-                Case Archivi.Antincendio.Pratica.TIPO_ATTIVITA.ATTIVITA_75
+                Case Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_75
                     Return CompilaAttività75(frms)
             End Select
             Return New List(Of String)
@@ -26,7 +26,7 @@ Public Module LoggerAntincendio
     ''' clPratica.Archivio.Sezioni, and only level-1 sections are considered. On an exception the
     ''' files made so far are still returned.
     ''' </summary>
-    Public Function CompilaAttività74(Optional ByRef frms As LOGICAL_ControlliBase.Form.LogicalFormStatus = Nothing) As List(Of String)
+    Public Function CompilaAttività74(Optional ByRef frms As RensaTra.frmStatusX = Nothing) As List(Of String)
         Dim listaDoc As New List(Of String)
         Try
             If Not frms Is Nothing Then frms.Avanza(0, "Copertina")
@@ -90,7 +90,7 @@ Public Module LoggerAntincendio
         Return listaDoc
     End Function
 
-    Public Function CompilaAttività75(Optional ByRef frms As LOGICAL_ControlliBase.Form.LogicalFormStatus = Nothing) As List(Of String)
+    Public Function CompilaAttività75(Optional ByRef frms As RensaTra.frmStatusX = Nothing) As List(Of String)
         Dim listaDoc As New List(Of String)
         Try
             If Not frms Is Nothing Then frms.Avanza(0, "Copertina")
@@ -150,31 +150,31 @@ Public Module LoggerAntincendio
     Public Function CompilaPIN(ByVal pin As Archivi.Antincendio.Pratica.TIPO_PIN) As String
         Try
             Select Case pin
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_1_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_1
                     Dim st1 As New clPIN1_Stampa
                     Call st1.Stampa()
                     Return st1.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2
                     Dim st2 As New clPIN2_Stampa
                     Call st2.Stampa()
                     Return st2.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_1_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_1
                     Dim st21 As New clPIN2_1_Stampa
                     Call st21.Stampa()
                     Return st21.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_2_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_2
                     Dim st22 As New clPIN2_2_Stampa
                     Call st22.Stampa()
                     Return st22.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_3_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_3
                     Dim st23 As New clPIN2_3_Stampa
                     Call st23.Stampa()
                     Return st23.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_4_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_4
                     Dim st24 As New clPIN2_4_Stampa
                     Call st24.Stampa()
                     Return st24.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_5_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_5
                     Dim st25 As New clPIN2_5_Stampa
                     Call st25.Stampa()
                     Return st25.nomeFileFinale
@@ -185,29 +185,29 @@ Public Module LoggerAntincendio
                 Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_3_NO_BASSO_RISCHIO_STAMPA
                 Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_5_FOTO_STAMPA
                 Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_5_IDRA_STAMPA
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3
                     Dim st3 As New clPIN3_Stampa
                     Call st3.Stampa()
                     Return st3.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_1_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_1
                     Dim st31 As New clPIN3_1_Stampa
                     Call st31.Stampa()
                     Return st31.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_2_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_2
                     'SI STAMPANO QUELLI SELEZIONATI
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_3_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_3
                     'SI STAMPANO QUELLI SELEZIONATI
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_4_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_4
                     Return CompilaPIN_Deroghe()
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_5_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_5
                     Dim st5 As New clPIN5_Stampa
                     Call st5.Stampa()
                     Return st5.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_6_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_6
                     Dim st6 As New clPIN6_Stampa
                     Call st6.Stampa()
                     Return st6.nomeFileFinale
-                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_7_STAMPA
+                Case Archivi.Antincendio.Pratica.TIPO_PIN.PIN_7
                     Dim st7 As New clPIN7_Stampa
                     Call st7.Stampa()
                     Return st7.nomeFileFinale
