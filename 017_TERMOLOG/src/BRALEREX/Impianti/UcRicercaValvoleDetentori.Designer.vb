@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class UcRicercaValvoleDetentori
     Inherits RensaTra.SearchAndEdit.SearchControlList

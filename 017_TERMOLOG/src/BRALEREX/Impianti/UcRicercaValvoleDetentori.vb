@@ -1,10 +1,10 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports System.Data.SqlServerCe
 Imports BRALEREX.Moduli
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 ''' <summary>
 ''' Search list over the valve and lockshield archive. It lists, filters, groups favourites, deletes
 ''' and returns records, and builds a lookup table shared by all instances.

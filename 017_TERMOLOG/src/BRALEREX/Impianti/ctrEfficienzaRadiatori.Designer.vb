@@ -1,4 +1,4 @@
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrEfficienzaRadiatori
     Inherits System.Windows.Forms.UserControl
@@ -24,7 +24,7 @@ Partial Class ctrEfficienzaRadiatori
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.CtrGraficoRisultati2 = New BRALEREX.Impianti.ctrGraficoRisultati()
+        Me.CtrGraficoRisultati2 = New TERMOLOG.Impianti.ctrGraficoRisultati()
         Me.LabelX1 = New DevComponents.DotNetBar.LabelX()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.cmbRad = New DevComponents.DotNetBar.Controls.ComboBoxEx()
@@ -113,7 +113,7 @@ Partial Class ctrEfficienzaRadiatori
 
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents CtrGraficoRisultati2 As BRALEREX.Impianti.ctrGraficoRisultati
+    Friend WithEvents CtrGraficoRisultati2 As TERMOLOG.Impianti.ctrGraficoRisultati
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents cmbRad As DevComponents.DotNetBar.Controls.ComboBoxEx

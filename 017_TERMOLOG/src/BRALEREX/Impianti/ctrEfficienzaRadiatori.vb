@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
     Public Class ctrEfficienzaRadiatori
 
         Private Sub Mostra()

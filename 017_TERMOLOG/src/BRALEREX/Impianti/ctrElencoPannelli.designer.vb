@@ -1,4 +1,4 @@
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrElencoPannelli
     Inherits System.Windows.Forms.UserControl

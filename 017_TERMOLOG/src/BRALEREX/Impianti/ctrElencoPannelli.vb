@@ -1,9 +1,9 @@
-Imports BRALEREX.Archivi.AccessoDati.Database
-Imports BRALEREX.Strumenti.Programma
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.AccessoDati.Database
+Imports TERMOLOG.Strumenti.Programma
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Public Class ctrElencoPannelli
 
 #Region "Costanti riferite al foglio pannello"

@@ -5,26 +5,19 @@ Imports System.Data.SqlServerCe
 Imports BRALEREX
 Imports System.IO
 Imports Syncfusion
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.Calcoli
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi.clCosto
+Imports TERMOLOG.Archivi.Edificio
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi.clCosto
 Imports Syncfusion.Windows.Forms.Chart
 Imports Syncfusion.Windows.Forms.Grid
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Partial Public Class ctrRisultati
     Inherits System.Windows.Forms.UserControl
 
-    Private DEMO As Boolean
-    Private pImpianto As clImpianto2
-    Private pEdificio As BRALEREX.Archivi.Edificio.Edificio
-    Private pCalcoliImpianto As clCalcoliImpianto
-    Private pNomeFoglio As String
-    Private pFoglio As GridControl
 
-    Friend WithEvents foglioColl As Syncfusion.Windows.Forms.Grid.GridControl
     Friend WithEvents ChartControl1 As Syncfusion.Windows.Forms.Chart.ChartControl
     Friend WithEvents ChartControl2 As Syncfusion.Windows.Forms.Chart.ChartControl
 
@@ -334,7 +327,7 @@ Partial Public Class ctrRisultati
 
             ' The connection codes, losses and flows read below are the results of this call, one
             ' entry per connection.
-            BRALEREX.Archivi.clComputo.scopriLocale(pImpianto, pCalcoliImpianto, arrNumeroCollettore(i), arrLivelloCollettore(i), arrConn, arrConnessCollettore, arrConnessPerditeCollettore, arrConnessPortateCollettore, True, True)
+            TERMOLOG.Archivi.clComputo.scopriLocale(pImpianto, pCalcoliImpianto, arrNumeroCollettore(i), arrLivelloCollettore(i), arrConn, arrConnessCollettore, arrConnessPerditeCollettore, arrConnessPortateCollettore, True, True)
 
             Dim maxPerdita As Single = Single.MinValue
             Dim numMaxPerdita As Integer

@@ -1,10 +1,10 @@
 Imports System.Windows.Forms
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 
 Imports Syncfusion.Windows.Forms.Grid
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Public Class ctrVerificaRadiatori
     ''' <summary>
     ''' Columns start at 1 because column 0 is the row-header column, which initGrid hides.

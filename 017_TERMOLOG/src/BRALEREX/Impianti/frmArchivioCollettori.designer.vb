@@ -1,4 +1,4 @@
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmArchivioCollettori
     Inherits RensaTra.LogicalForm
@@ -30,7 +30,7 @@ Partial Class frmArchivioCollettori
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.txtKv001_mandata = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.txtKv001_ritorno = New DevComponents.DotNetBar.Controls.TextBoxX()
-        Me.CtrGraficoPerditePortate1 = New BRALEREX.Archivi.ctrGraficoPerditePortate()
+        Me.CtrGraficoPerditePortate1 = New TERMOLOG.Archivi.ctrGraficoPerditePortate()
         Me.Checkprf = New System.Windows.Forms.CheckBox()
         Me.Label19 = New System.Windows.Forms.Label()
         Me.Label20 = New System.Windows.Forms.Label()
@@ -75,7 +75,7 @@ Partial Class frmArchivioCollettori
         Me.cmbMetodoDiCalcolo = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.ComboItem1 = New DevComponents.Editors.ComboItem()
         Me.ComboItem2 = New DevComponents.Editors.ComboItem()
-        Me.CtrImage1 = New BRALEREX.Archivi.ctrImage()
+        Me.CtrImage1 = New TERMOLOG.Archivi.ctrImage()
         CType(Me.UpDownDerivazioni, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '

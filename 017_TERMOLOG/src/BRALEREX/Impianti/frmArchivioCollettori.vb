@@ -1,8 +1,8 @@
 Imports DevComponents.DotNetBar
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi.clClasseBase
+Imports TERMOLOG.Archivi.clClasseBase
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Partial Public Class frmArchivioCollettori
     Private istanzaColl As Archivi.clCollettore
 

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmArchivioCurve_T_Rubinetti_Valvole
     Inherits RensaTra.LogicalForm
@@ -59,7 +59,7 @@ Partial Class frmArchivioCurve_T_Rubinetti_Valvole
         Me.txtFiInt = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.Label12 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.CtrImage1 = New BRALEREX.Archivi.ctrImage()
+        Me.CtrImage1 = New TERMOLOG.Archivi.ctrImage()
         Me.SuspendLayout()
         '
         'btnRegistra
@@ -386,7 +386,7 @@ Partial Class frmArchivioCurve_T_Rubinetti_Valvole
     Friend WithEvents cmbMetodoDiCalcolo As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
-    Friend WithEvents CtrImage1 As BRALEREX.Archivi.ctrImage
+    Friend WithEvents CtrImage1 As TERMOLOG.Archivi.ctrImage
     Friend WithEvents txtCapitolato As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents txtProduttore As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents txtModello As DevComponents.DotNetBar.Controls.TextBoxX

@@ -1,7 +1,7 @@
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Public Class frmArchivioCurve_T_Rubinetti_Valvole
     Private istanzaT As clT
     Private istanzaCurva As clCurva

@@ -1,11 +1,11 @@
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 
 
 
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Public Class frmArchivioTubi
 
     REM # ---------------------------------- Member varibles ----------------------------------

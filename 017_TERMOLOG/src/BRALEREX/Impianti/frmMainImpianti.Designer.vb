@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Metro
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmMainImpianti
     Inherits DevComponents.DotNetBar.RibbonForm
@@ -152,7 +152,7 @@ Partial Class frmMainImpianti
     Friend WithEvents MetroTileItemWeb As Metro.MetroTileItem
     Friend WithEvents MetroTileItemCurve As Metro.MetroTileItem
     Friend WithEvents MetroTileItemValvoleDetentori As Metro.MetroTileItem
-    Friend WithEvents btnSuperTab_ImportaDaBRALEREX As ButtonItem
+    Friend WithEvents btnSuperTab_ImportaDaTERMOLOG As ButtonItem
     Friend WithEvents btnSuperTab_Stampa As ButtonItem
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents btnSuperTab_Nuovo As ButtonItem
@@ -285,23 +285,10 @@ Partial Class frmMainImpianti
     Private btnImpianto_AggiornaDaArchivio As DevComponents.DotNetBar.ButtonItem
     Private btnImpianto_Pannello_Regola As DevComponents.DotNetBar.ButtonItem
     Private btnImpianto_Pannello_Infittisci As DevComponents.DotNetBar.ButtonItem
-    Private pItemCont1 As DevComponents.DotNetBar.ItemContainer
-    Private pItemCont2 As DevComponents.DotNetBar.ItemContainer
-    Private pItemCont3 As DevComponents.DotNetBar.ItemContainer
-    Private pItemCont4 As DevComponents.DotNetBar.ItemContainer
-    Private pItemCont5 As DevComponents.DotNetBar.ItemContainer
     Friend WithEvents btnHelp_AttivaHelpFast As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnHelp_DisattivaHelpFast As DevComponents.DotNetBar.ButtonItem
     Private pCreaSelfService As Boolean
-    Friend WithEvents TimerTicketRapidi As Timer
-    Friend WithEvents BackgroundWorker2 As BackgroundWorker
     Friend WithEvents frmAnte As IG.frmAnteprima
     Private pMinutiPerTicketRapidi As Integer
     Private Const cMinutiUpdateTicketRapidi As Integer = 15
-    Private ogg6 As BRALEREX.Archivi.clTubo
-    Private ogg7 As BRALEREX.Archivi.clTubo
-    Private ogg8 As BRALEREX.Archivi.clPannello
-    Private ogg1 As BRALEREX.Archivi.clRadiatore
-    Private ogg2 As BRALEREX.Archivi.clVentilconvettore
 End Class
 End Namespace

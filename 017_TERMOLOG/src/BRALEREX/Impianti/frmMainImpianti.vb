@@ -2,13 +2,13 @@ Imports System.IO
 Imports System.Xml
 
 Imports BRALEREX.Utility
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports BRALEREX.IG
 Imports BRALEREX.GestioneFilePZN
 Imports devDept.Eyeshot.Entities
 Imports devDept.Geometry
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Partial Class frmMainImpianti
 	Inherits DevComponents.DotNetBar.RibbonForm
 
@@ -20,7 +20,7 @@ Partial Class frmMainImpianti
 	''' </summary>
 	Private Sub leggiAnagraficheRelazione(ByRef progettocorrente As Object)
 		'leggo il file xml xml delle anagrafiche
-		Dim anagrafica As New BRALEREX.Archivi.Elementi.clAnagrafica
+		Dim anagrafica As New TERMOLOG.Archivi.Elementi.clAnagrafica
 		Dim tipoutente As String = ""
 		Dim nomeUI As String = ""
 
@@ -36,7 +36,7 @@ Partial Class frmMainImpianti
 			reader.XmlResolver = Nothing
 			reader.MoveToContent()
 			'voglio vedere se ci sono nuove anagrafiche e salvarle sul db
-			Dim listAnagrafiche As New BRALEREX.Archivi.Elementi.clCollezione_Anagrafica
+			Dim listAnagrafiche As New TERMOLOG.Archivi.Elementi.clCollezione_Anagrafica
 			' Loaded once. New records are appended below, so a GUID repeated later in the file is
 			' written only once.
 			Call listAnagrafiche.RetrieveFromDbSqlce(True)
@@ -59,7 +59,7 @@ Partial Class frmMainImpianti
 					Call anagrafica.ReadXml(reader)
 
 					Dim esisteanagrafica As Boolean = False
-					For Each a As BRALEREX.Archivi.Elementi.clAnagrafica In listAnagrafiche
+					For Each a As TERMOLOG.Archivi.Elementi.clAnagrafica In listAnagrafiche
 						' Records are matched only by GUID. A known record is not written again
 						' and keeps the ID read from the file, which the second pass below
 						' replaces.

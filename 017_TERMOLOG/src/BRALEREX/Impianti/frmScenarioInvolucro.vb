@@ -1,8 +1,8 @@
 Imports DevComponents.DotNetBar
 Imports RensaTra
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 ''' <summary>
 ''' Dialog for a renovation scenario. The caller sets zona and qmedio before showing it, and after
 ''' OK reads qmedionuovo and percentuale.

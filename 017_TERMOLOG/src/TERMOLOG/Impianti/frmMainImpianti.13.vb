@@ -10,8 +10,6 @@ Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Dim pCreaSelfService As Boolean
-    Dim pMinutiPerTicketRapidi As Integer
 
 #Region "PULSANTE SELF SERVICE"
 
@@ -560,6 +558,5 @@ Partial Public Class frmMainImpianti
 
     End Sub
 
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
 End Class
 End Namespace

@@ -470,16 +470,6 @@ Partial Public Class frmMainImpianti
 
 #Region "Variabili di classe"
 
-    Private Property FolderTemp As String
-    ''' <summary>
-    ''' Key is the button name given to creaPulsante. Its entries are filled once by
-    ''' Interfaccia_CreaIG.
-    ''' </summary>
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
-    Private btnImpianto_Grid_OnOff As DevComponents.DotNetBar.ButtonItem
-    Private btnImpianto_Grid_Passo As DevComponents.DotNetBar.ButtonItem
-    Private btnImpianto_Grid_Imposta As DevComponents.DotNetBar.ButtonItem
-    Private btnImpianto_Grid_Reset As DevComponents.DotNetBar.ButtonItem
 
 #End Region
 

@@ -31,14 +31,12 @@ Partial Public Class frmMainImpianti
 #End Region
 
 #Region "Variabili globali"
-    Private btnImpianto_Pannello_Semplice As DevComponents.DotNetBar.ButtonItem
 
 
 #End Region
 
 #Region "Controlli form"
 
-    Private Property pNomeImpiantoCorrente As String
 
 
 #End Region

@@ -13,42 +13,6 @@ Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
   Inherits DevComponents.DotNetBar.RibbonForm
 
-  ''' <summary>
-  ''' Each ribbon button is declared WithEvents so that handlers in other parts of this partial
-  ''' class can bind to it with Handles clauses; removing WithEvents breaks those bindings at
-  ''' compile time.
-  ''' </summary>
-  Friend WithEvents btnImpianto_Tubo_Adduzione As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Montante_Collega As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Montante_Proviene As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Emettitore_Radiatore As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Emettitore_Ventilo As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Emettitore_PAnnello As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Altro_T As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Altro_Curva As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Altro_Valvola As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Altro_Rubinetto As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Locale_PuntoInterno As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Locale_PerPunti As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Locale_DXF As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents RibbonBarStampa_Strumenti As DevComponents.DotNetBar.RibbonBar
-  Friend WithEvents RibbonBarRisultati_Strumenti As DevComponents.DotNetBar.RibbonBar
-  Friend WithEvents RibbonBarStampa_Last As DevComponents.DotNetBar.RibbonBar
-  Friend WithEvents RibbonBarStampa_Stampa As DevComponents.DotNetBar.RibbonBar
-  Friend WithEvents RibbonBarRisultati_Last As DevComponents.DotNetBar.RibbonBar
-  Friend WithEvents btnImpianto_Locale_Dispersioni As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnDisegno_Opzioni As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Calcolo_Progetto As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Calcolo_Verifica As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Emettitori As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Calcolo_Scenario As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Calcolo_ProgettaEConsolida As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Calcolo_Opzioni As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents ItemPanelHelp As DevComponents.DotNetBar.ItemPanel
-  Friend WithEvents btnImpianto_Tubo_Normale_Sec As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents btnImpianto_Tubo_Opzioni As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents LabelItem6 As DevComponents.DotNetBar.LabelItem
-  Friend WithEvents LabelItem7 As DevComponents.DotNetBar.LabelItem
 
 #Region "Variabili Private del modulo"
 
@@ -66,7 +30,6 @@ Partial Public Class frmMainImpianti
   Private Property VersioneDEMO As Boolean
 
 
-  Private Property pNomeImpiantoCorrente As String
 
 
   ''' <summary>
@@ -74,29 +37,14 @@ Partial Public Class frmMainImpianti
   ''' </summary>
   Private Property pModificato As Boolean
 
-  ''' <summary>
-  ''' Because these controls are WithEvents, assigning a new instance moves any Handles-bound
-  ''' handlers to it and detaches them from the old one. While a field is Nothing, none of its
-  ''' handlers fire.
-  ''' </summary>
-  Private WithEvents ctrRelazione1 As ctrDatiGenerali
 
-  Private WithEvents ctrRisultatiCalcolo1 As TERMOLOG.Impianti.ctrRisultati
-  Private WithEvents ctrStampe1 As ctrStampa
 
-  Private WithEvents ctrToolbar1 As ctrBarraComandi
 
 #End Region
 
 #Region "Private"
-  ''' <summary>
-  ''' Also declared WithEvents, so the same rule applies: handlers follow whatever instance is
-  ''' currently assigned to the field.
-  ''' </summary>
-  Private WithEvents TABUI As DevComponents.DotNetBar.RibbonTabItem
 
 
-  Private WithEvents btnHelp_AttivaHelpFast As DevComponents.DotNetBar.ButtonItem
 
 #End Region
 
@@ -129,14 +77,10 @@ Partial Public Class frmMainImpianti
 
 #End Region
 
-  Private WithEvents btnSuperTab_VideoCORSO As DevComponents.DotNetBar.ButtonItem
 
 
-  Private WithEvents btnSuperTab_Note As DevComponents.DotNetBar.ButtonItem
-  Friend WithEvents LabelItem9 As DevComponents.DotNetBar.LabelItem
 
 
-  Private WithEvents btnSuperTab_Licenza As DevComponents.DotNetBar.ButtonItem
 
 #Region "Private Methods"
 

@@ -23,8 +23,6 @@ Partial Public Class frmMainImpianti
     Private pItemCont5 As New DevComponents.DotNetBar.ItemContainer
 
     Private Property pNomeImpiantoCorrente As String
-    Private Property ctrRisultatiCalcolo1 As ctrRisultati
-    Private Property ctrStampe1 As ctrStampa
 
     Private WithEvents btnHelp_DisattivaHelpFast As DevComponents.DotNetBar.ButtonItem
 

@@ -9,7 +9,6 @@ Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private Const cMinutiUpdateTicketRapidi As Integer = 15
 
     Private Sub initForm_Metro()
         ' With On Error Resume Next, a failing call or missing resource skips only that statement.

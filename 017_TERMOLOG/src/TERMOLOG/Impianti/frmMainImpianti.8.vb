@@ -9,7 +9,6 @@ Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private btnImpianto_Pannello_Esecutivo As DevComponents.DotNetBar.ButtonItem
 
     ''' <summary>
     ''' Runs a what-if calculation. It swaps in the scenario temperatures, calculates, copies each

@@ -50,9 +50,6 @@ Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private FolderTemp As String
-    Private pNomeImpiantoCorrente As String
-    Private pModificato As Boolean
 
     Private Function Impianto_Apri(Optional ByVal filename As String = "") As Boolean
 

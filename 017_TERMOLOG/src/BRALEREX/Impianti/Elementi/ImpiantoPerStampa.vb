@@ -1,6 +1,6 @@
 Option Explicit On
 Imports RensaTra
-Namespace BRALEREX.Impianti.Elementi
+Namespace TERMOLOG.Impianti.Elementi
     Public Class ImpiantoPerStampa
         ''' <summary>
         ''' Order matters here. Every fragment is written to folderTemp before the main template is
@@ -8,9 +8,9 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Resume Next skips any failing statement, so a failing step leaves its field empty
         ''' instead of stopping the report.
         ''' </summary>
-        Public Sub Stampa(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                          ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                          ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                          ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                          ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                           ByVal nomeTemplate As String,
                           ByVal txText As TXTextControl.TextControl, ByVal folderTemp As String)
 
@@ -66,7 +66,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             Dim ValvoleDetentori_Radiatore, ValvoleDetentori_Radiatore_NonImp As New List(Of Archivi.Gruppo_ValvoleDetentori_Radiatori)
 
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_ValvDet_Radiatori(Impianto, ValvoleDetentori_Radiatore, ValvoleDetentori_Radiatore_NonImp)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_ValvDet_Radiatori(Impianto, ValvoleDetentori_Radiatore, ValvoleDetentori_Radiatore_NonImp)
             ' The same LoadSettings are used for every template in this class. The loop below
             ' reads the template's fields through ApplicationFields.
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -240,7 +240,7 @@ Namespace BRALEREX.Impianti.Elementi
                         ' unchanged when it is an absolute path, and only then are both the same
                         ' file.
                         If System.IO.File.Exists(My.Settings.gb_AnagraficaLogoGrafico) Then
-                            Dim logo As String = System.IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_ArchiviImmagini, My.Settings.gb_AnagraficaLogoGrafico)
+                            Dim logo As String = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_ArchiviImmagini, My.Settings.gb_AnagraficaLogoGrafico)
                             Dim w As Integer
                             Dim MyImageLogo As New TXTextControl.Image(logo, w)
                             MyImageLogo.Sizeable = False
@@ -295,29 +295,29 @@ Namespace BRALEREX.Impianti.Elementi
                                 For Each locale In Impianto.collLocali
                                     r = 1
                                     If locale.GUIDLivello = Livello.GUID Then
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, locale.NomeZona)
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, locale.NomeZona)
                                         ' Each alignment line formats the cell written just before
                                         ' it: text columns are left-aligned and numbers
                                         ' right-aligned.
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, locale.NomeLocale)
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, locale.NomeLocale)
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, Livello.Nome)
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, Livello.Nome)
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                                         ' The format uses the current culture's separators. For
                                         ' example, 12345.6 prints 12,346 in en-US and 12.346 in
                                         ' it-IT.
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, locale.Watt.ToString("#,##0"))
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, locale.Watt.ToString("#,##0"))
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, locale.NRicambiAria.ToString("#,##0.00"))
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, locale.NRicambiAria.ToString("#,##0.00"))
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, locale.TempEsterna.ToString("#,##0.0"))
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, locale.TempEsterna.ToString("#,##0.0"))
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, locale.TempInterna.ToString("#,##0.0"))
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, locale.TempInterna.ToString("#,##0.0"))
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, locale.Area.ToString("#,##0.00"))
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, locale.Area.ToString("#,##0.00"))
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, locale.Volume.ToString("#,##0.00"))
+                                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, locale.Volume.ToString("#,##0.00"))
                                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         k += 1
                                     End If
@@ -419,15 +419,15 @@ Namespace BRALEREX.Impianti.Elementi
                         ' The first generator in collOggetti supplies the value. The counter is
                         ' Int16, so Count must not exceed 32767.
                         For i1 As Int16 = 1 To Impianto.collOggetti.Count
-                            If CType(Impianto.collOggetti(i1 - 1), BRALEREX.Archivi.clClasseBase).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.GENERATORE Then
-                                ap.Text = Format(CType(Impianto.collOggetti(i1 - 1), BRALEREX.Archivi.clClasseBase).istanzaCalcolo.PerditaTot, "#,##0.0")
+                            If CType(Impianto.collOggetti(i1 - 1), TERMOLOG.Archivi.clClasseBase).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.GENERATORE Then
+                                ap.Text = Format(CType(Impianto.collOggetti(i1 - 1), TERMOLOG.Archivi.clClasseBase).istanzaCalcolo.PerditaTot, "#,##0.0")
                                 Exit For
                             End If
                         Next
                     Case "q_pompa".ToUpper
                         For i1 As Int16 = 1 To Impianto.collOggetti.Count
-                            If CType(Impianto.collOggetti(i1 - 1), BRALEREX.Archivi.clClasseBase).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.GENERATORE Then
-                                ap.Text = Format(CType(Impianto.collOggetti(i1 - 1), BRALEREX.Archivi.clClasseBase).istanzaCalcolo.Portata, "#,##0.0")
+                            If CType(Impianto.collOggetti(i1 - 1), TERMOLOG.Archivi.clClasseBase).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.GENERATORE Then
+                                ap.Text = Format(CType(Impianto.collOggetti(i1 - 1), TERMOLOG.Archivi.clClasseBase).istanzaCalcolo.Portata, "#,##0.0")
                                 Exit For
                             End If
                         Next
@@ -488,7 +488,7 @@ Namespace BRALEREX.Impianti.Elementi
 
                             If System.IO.File.Exists(System.IO.Path.Combine(folderTemp, "livello_" & i1.ToString & ".jpg")) Then
                                 Dim nomeFileLivello As String = System.IO.Path.Combine(folderTemp, "livello_" & i1.ToString & ".jpg")
-                                BRALEREX.Strumenti.Immagini.RuotaImmagine(nomeFileLivello)
+                                TERMOLOG.Strumenti.Immagini.RuotaImmagine(nomeFileLivello)
                                 Dim w As Integer
                                 Dim MyImage As New TXTextControl.Image(nomeFileLivello, w)
                                 MyImage.Sizeable = False
@@ -543,13 +543,13 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes generatore.doc from the Relazione_Generatore template, filling its fields from
         ''' the plant's generator. Stampa calls it only when the plant has exactly one generator.
         ''' </summary>
-        Public Sub Stampa_Generatore(ByVal Impianto As BRALEREX.Archivi.clImpianto2, _
-                                     ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto, _
+        Public Sub Stampa_Generatore(ByVal Impianto As TERMOLOG.Archivi.clImpianto2, _
+                                     ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto, _
                                      ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Generatore.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Generatore.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
 
@@ -561,7 +561,7 @@ Namespace BRALEREX.Impianti.Elementi
                 txText.Load(nomeTemplate, TXTextControl.StreamType.MSWord, txLoad)
             End If
 
-            Dim Generatore As BRALEREX.Archivi.clGeneratore
+            Dim Generatore As TERMOLOG.Archivi.clGeneratore
             ' There is no Exit For, so with several generators the last one is used. With none,
             ' Generatore stays Nothing; reading its members raises errors that are skipped, and
             ' those fields stay empty.
@@ -654,7 +654,7 @@ Namespace BRALEREX.Impianti.Elementi
                     Case "Potenza_Pompa".ToUpper
                         ap.Text = Generatore.Potf.ToString("#,##0.000")
                         For i As Int32 = 1 To Impianto.collOggetti.Count
-                            If (Impianto.collOggetti(i - 1)).isGeneratore Then ap.Text = Format(CType(Impianto.collOggetti(i - 1), BRALEREX.Archivi.clGeneratore).Pot, "#,##0.0")
+                            If (Impianto.collOggetti(i - 1)).isGeneratore Then ap.Text = Format(CType(Impianto.collOggetti(i - 1), TERMOLOG.Archivi.clGeneratore).Pot, "#,##0.0")
                         Next
                     Case "Capacità_Boll".ToUpper
                         ap.Text = Impianto.CapacitaAggiuntive.ToString("#,##0.000")
@@ -664,7 +664,7 @@ Namespace BRALEREX.Impianti.Elementi
             End While
 
 
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "generatore.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "generatore.doc"))
 
             txText.Dispose()
 
@@ -677,19 +677,19 @@ Namespace BRALEREX.Impianti.Elementi
         ''' returns before loading the template and no file is written, so the emission field gets
         ''' no radiator table.
         ''' </summary>
-        Public Sub Stampa_ComputoRadiatori(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                           ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                           ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoRadiatori(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                           ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                           ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                            ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim radiators As New List(Of BRALEREX.Archivi.Gruppo_Radiatore)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Radiatori(Impianto, radiators)
+            Dim radiators As New List(Of TERMOLOG.Archivi.Gruppo_Radiatore)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Radiatori(Impianto, radiators)
 
             Dim nelements = radiators.Count
             If nelements = 0 Then Exit Sub
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Emissione.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Emissione.doc")
 
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
@@ -715,31 +715,31 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each radiator In radiators
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, radiator.QuantiElementi.ToString)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, radiator.QuantiElementi.ToString)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, radiator.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, radiator.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, radiator.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, radiator.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, radiator.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, radiator.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, "Radiatore")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, "Radiatore")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, radiator.Qn.ToString("0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, radiator.Qn.ToString("0.0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, radiator.n.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, radiator.n.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, radiator.VolumeAcqua.ToString("0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, radiator.VolumeAcqua.ToString("0.0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     ' Column 9 has no value for radiators and prints "-".
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, "-")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, "-")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
                     k += 1
                 Next
 
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Radiatori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Radiatori.doc"))
             txText.Dispose()
 
         End Sub
@@ -751,19 +751,19 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Same layout as the radiator table, with a tenth column. It writes
         ''' Computo_VentilConvettori.doc, or nothing when there are no groups.
         ''' </summary>
-        Public Sub Stampa_ComputoVentilConvettori(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                                  ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                                  ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoVentilConvettori(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                                  ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                                  ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                                   ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim ventilConv As New List(Of BRALEREX.Archivi.Gruppo_VentilConvettore)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_VentilConvettori(Impianto, ventilConv)
+            Dim ventilConv As New List(Of TERMOLOG.Archivi.Gruppo_VentilConvettore)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_VentilConvettori(Impianto, ventilConv)
 
             Dim nelements = ventilConv.Count
             If nelements = 0 Then Exit Sub
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Emissione_Ventil.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Emissione_Ventil.doc")
 
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
@@ -785,30 +785,30 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each radiator In ventilConv
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, radiator.QuantiElementi.ToString)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, radiator.QuantiElementi.ToString)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, radiator.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, radiator.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, radiator.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, radiator.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, radiator.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, radiator.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, "VentilConvettore")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, "VentilConvettore")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, radiator.Qn.ToString("0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, radiator.Qn.ToString("0.0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, radiator.n.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, radiator.n.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, radiator.VolumeAcqua.ToString("0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, radiator.VolumeAcqua.ToString("0.0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, "-")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, "-")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 10, "-")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 10, "-")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                     k += 1
                 Next
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_VentilConvettori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_VentilConvettori.doc"))
             txText.Dispose()
 
         End Sub
@@ -821,8 +821,8 @@ Namespace BRALEREX.Impianti.Elementi
         ''' order of their GUID strings rather than drawing order. Nothing is written when the plant
         ''' has no radiators.
         ''' </summary>
-        Public Sub Stampa_CalcoloRadiatori(ByVal pImpianto As BRALEREX.Archivi.clImpianto2, ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto, _
-                                           ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio, _
+        Public Sub Stampa_CalcoloRadiatori(ByVal pImpianto As TERMOLOG.Archivi.clImpianto2, ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto, _
+                                           ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio, _
                                            ByVal folderTemp As String)
 
             On Error Resume Next
@@ -863,7 +863,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             If element = 0 Then Exit Sub
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Impianti_Calcolo_Radiatori.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Impianti_Calcolo_Radiatori.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -891,27 +891,27 @@ Namespace BRALEREX.Impianti.Elementi
                     For ik As Int32 = 0 To keyValueRad.Value.Count - 1
                         ' Levels are matched by name against istanzaDisegno.Livello.
                         If keyValueRad.Value(ik).istanzaDisegno.Livello = Edificio.Livelli.Item(i).Nome Then
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, Edificio.Livelli.Item(i).Nome)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, Edificio.Livelli.Item(i).Nome)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, pImpianto.collLocali.Find(keyValueRad.Value(ik).GUID_Locale).NomeLocale)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, pImpianto.collLocali.Find(keyValueRad.Value(ik).GUID_Locale).NomeLocale)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, keyValueRad.Value(ik).codice)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, keyValueRad.Value(ik).codice)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, keyValueRad.Value(ik).numElementi)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, keyValueRad.Value(ik).numElementi)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, keyValueRad.Value(ik).Percentuale)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, keyValueRad.Value(ik).Percentuale)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, keyValueRad.Value(ik).Maggiorazione)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, keyValueRad.Value(ik).Maggiorazione)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, keyValueRad.Value(ik).Watt.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, keyValueRad.Value(ik).Watt.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, keyValueRad.Value(ik).WattGenerati.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, keyValueRad.Value(ik).WattGenerati.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             ' This is the share of required heat that is covered: 100 ×
                             ' WattGenerati / Watt. For example, 1150 / 1000 prints 115.
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, (100 * keyValueRad.Value(ik).WattGenerati / keyValueRad.Value(ik).Watt).ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, (100 * keyValueRad.Value(ik).WattGenerati / keyValueRad.Value(ik).Watt).ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 10, keyValueRad.Value(ik).Larghezza.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 10, keyValueRad.Value(ik).Larghezza.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             k += 1
                         End If
@@ -921,7 +921,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             Next
 
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_Radiatori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_Radiatori.doc"))
             txText.Dispose()
 
         End Sub
@@ -932,8 +932,8 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Same layout and grouping as Stampa_CalcoloRadiatori, for fan coils. It writes
         ''' calcolo_VentilConvettori.doc, or nothing when there are none.
         ''' </summary>
-        Public Sub Stampa_CalcoloVentilConvettori(ByVal pImpianto As BRALEREX.Archivi.clImpianto2, ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto, _
-                                                  ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio, _
+        Public Sub Stampa_CalcoloVentilConvettori(ByVal pImpianto As TERMOLOG.Archivi.clImpianto2, ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto, _
+                                                  ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio, _
                                                   ByVal folderTemp As String)
 
             On Error Resume Next
@@ -962,7 +962,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             If element = 0 Then Exit Sub
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Impianti_Calcolo_VentilConvettori.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Impianti_Calcolo_VentilConvettori.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -991,29 +991,29 @@ Namespace BRALEREX.Impianti.Elementi
 
                     For ik As Int32 = 0 To keyValueRad.Value.Count - 1
                         If keyValueRad.Value(ik).istanzaDisegno.Livello = Edificio.Livelli.Item(i).Nome Then
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, Edificio.Livelli.Item(i).Nome)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, Edificio.Livelli.Item(i).Nome)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, pImpianto.collLocali.Find(keyValueRad.Value(ik).GUID_Locale).NomeLocale)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, pImpianto.collLocali.Find(keyValueRad.Value(ik).GUID_Locale).NomeLocale)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, keyValueRad.Value(ik).codice)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, keyValueRad.Value(ik).codice)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, keyValueRad.Value(ik).numElementi)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, keyValueRad.Value(ik).numElementi)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, keyValueRad.Value(ik).Percentuale)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, keyValueRad.Value(ik).Percentuale)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, keyValueRad.Value(ik).Maggiorazione)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, keyValueRad.Value(ik).Maggiorazione)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, keyValueRad.Value(ik).Watt.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, keyValueRad.Value(ik).Watt.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, keyValueRad.Value(ik).WattGenerati.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, keyValueRad.Value(ik).WattGenerati.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Dim Dummy As Single = (100 * keyValueRad.Value(ik).WattGenerati / keyValueRad.Value(ik).Watt)
                             ' A Watt of 0 makes the quotient infinite, or NaN when WattGenerati is
                             ' also 0. Such results print as 0.
                             If Single.IsNaN(Dummy) OrElse Single.IsInfinity(Dummy) Then Dummy = 0
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, Dummy.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, Dummy.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 10, keyValueRad.Value(ik).Larghezza.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 10, keyValueRad.Value(ik).Larghezza.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             k += 1
 
@@ -1025,7 +1025,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             Next
 
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_VentilConvettori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_VentilConvettori.doc"))
             txText.Dispose()
 
         End Sub
@@ -1036,8 +1036,8 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes calcolo_Pannelli.doc with one row per floor panel, grouped by level and then by
         ''' room GUID in sorted order. Nothing is written when the plant has no panels.
         ''' </summary>
-        Public Sub Stampa_CalcoloPannelli(ByVal pImpianto As BRALEREX.Archivi.clImpianto2, ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto, _
-                                           ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio, _
+        Public Sub Stampa_CalcoloPannelli(ByVal pImpianto As TERMOLOG.Archivi.clImpianto2, ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto, _
+                                           ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio, _
                                            ByVal folderTemp As String)
 
             On Error Resume Next
@@ -1060,7 +1060,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             If element = 0 Then Exit Sub
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Impianti_Calcolo_Pannelli.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Impianti_Calcolo_Pannelli.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -1086,38 +1086,38 @@ Namespace BRALEREX.Impianti.Elementi
                 For Each keyValuePann As KeyValuePair(Of String, List(Of Archivi.clPannello)) In coll_Pannelli
                     For key As Int32 = 0 To keyValuePann.Value.Count - 1
                         If keyValuePann.Value(key).istanzaDisegno.Livello = Edificio.Livelli.Item(kLivello).Nome Then
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 1, Edificio.Livelli.Item(kLivello).Nome)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 1, Edificio.Livelli.Item(kLivello).Nome)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 2, pImpianto.collLocali.Find(keyValuePann.Value(key).GUID_Locale).NomeLocale)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 2, pImpianto.collLocali.Find(keyValuePann.Value(key).GUID_Locale).NomeLocale)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 3, keyValuePann.Value(key).codice)
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 3, keyValuePann.Value(key).codice)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 4, keyValuePann.Value(key).istanzaCalcolo.LunghezzaDiCalcolo.ToString("0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 4, keyValuePann.Value(key).istanzaCalcolo.LunghezzaDiCalcolo.ToString("0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 5, keyValuePann.Value(key).Tp.ToString("0.0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 5, keyValuePann.Value(key).Tp.ToString("0.0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 6, keyValuePann.Value(key).PassoDiCalcolo.ToString("0.0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 6, keyValuePann.Value(key).PassoDiCalcolo.ToString("0.0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 7, keyValuePann.Value(key).Q.ToString("0.0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 7, keyValuePann.Value(key).Q.ToString("0.0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 8, keyValuePann.Value(key).qPannello.ToString("0.0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 8, keyValuePann.Value(key).qPannello.ToString("0.0"))
 
                             ' Coverage in percent. For example, qPannello 85 over Q 100 prints 85.
                             Dim DummyFloat As Single = 100 * CSng(keyValuePann.Value(key).qPannello / keyValuePann.Value(key).Q)
                             ' This alignment still applies to column 8, the last cell written.
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 9, DummyFloat.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 9, DummyFloat.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 10, keyValuePann.Value(key).WattGenerati.ToString("#,##0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 10, keyValuePann.Value(key).WattGenerati.ToString("#,##0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                            BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 11, keyValuePann.Value(key).Wadd.ToString("0.0"))
+                            TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, riga, 11, keyValuePann.Value(key).Wadd.ToString("0.0"))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             riga += 1
                         End If
                     Next
                 Next
             Next
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_Pannelli.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_Pannelli.doc"))
             txText.Dispose()
         End Sub
 #End Region
@@ -1127,19 +1127,19 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes Computo_Pannelli.doc with one row per panel group, or nothing when there are
         ''' none.
         ''' </summary>
-        Public Sub Stampa_ComputoPannelli(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                          ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                          ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoPannelli(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                          ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                          ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                           ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim List_panels As New List(Of BRALEREX.Archivi.Gruppo_Pannello)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Pannelli(Impianto, List_panels)
+            Dim List_panels As New List(Of TERMOLOG.Archivi.Gruppo_Pannello)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Pannelli(Impianto, List_panels)
 
             Dim nelements = List_panels.Count
             If nelements = 0 Then Exit Sub
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Emissione_Pannelli.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Emissione_Pannelli.doc")
 
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
@@ -1163,28 +1163,28 @@ Namespace BRALEREX.Impianti.Elementi
 
                 Dim n = txText.Selection.FormattingStyle
                 For Each panel In List_panels
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, panel.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, panel.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, panel.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, panel.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, panel.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, panel.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, panel.materiale)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, panel.materiale)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, panel.fiint.ToString("0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, panel.fiint.ToString("0.0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, panel.fiest.ToString("0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, panel.fiest.ToString("0.0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, panel.lambda.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, panel.lambda.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, "-")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, "-")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, panel.l.ToString("#,##0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 9, panel.l.ToString("#,##0"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     k += 1
                 Next
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Pannelli.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Pannelli.doc"))
             txText.Dispose()
 
         End Sub
@@ -1195,13 +1195,13 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes Computo_Collettori.doc. Unlike most computo methods it does not return early:
         ''' with no manifold groups the file is still saved, with the template row left as it was.
         ''' </summary>
-        Public Sub Stampa_ComputoCollettori(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                            ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                            ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoCollettori(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                            ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                            ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                             ByVal folderTemp As String)
 
             On Error Resume Next
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Collettore.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Collettore.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -1213,8 +1213,8 @@ Namespace BRALEREX.Impianti.Elementi
 
             Dim tab = txText.Tables.GetItem
 
-            Dim coll_Collettori As New List(Of BRALEREX.Archivi.Gruppo_Collettore)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Collettori(Impianto, coll_Collettori)
+            Dim coll_Collettori As New List(Of TERMOLOG.Archivi.Gruppo_Collettore)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Collettori(Impianto, coll_Collettori)
 
             Dim inp = txText.ApplicationFields.GetItem(0).Start
             txText.InputPosition = New TXTextControl.InputPosition(inp)
@@ -1226,27 +1226,27 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each collettore In coll_Collettori
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, collettore.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, collettore.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, collettore.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, collettore.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, collettore.Descrizione)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, collettore.Descrizione)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, collettore.Materiale)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, collettore.Materiale)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, collettore.Interasse.ToString)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, collettore.Interasse.ToString)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     ' Strips the unit. For example, "20 mm" becomes "20".
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, Replace(collettore.Diametro, "mm", "").Trim)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, Replace(collettore.Diametro, "mm", "").Trim)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, collettore.nporte)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, collettore.nporte)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, "-")
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, "-")
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     k += 1
                 Next
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Collettori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Collettori.doc"))
             txText.Dispose()
 
         End Sub
@@ -1257,14 +1257,14 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes the generator table used for plants with zero or several generators. The file is
         ''' saved even when the list is empty.
         ''' </summary>
-        Public Sub Stampa_ComputoGeneratori(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                            ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                            ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoGeneratori(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                            ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                            ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                             ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Generatori.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Generatori.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -1276,8 +1276,8 @@ Namespace BRALEREX.Impianti.Elementi
 
             Dim tab = txText.Tables.GetItem
 
-            Dim coll_generatori As New List(Of BRALEREX.Archivi.Gruppo_Generatore)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Generatori(Impianto, coll_generatori)
+            Dim coll_generatori As New List(Of TERMOLOG.Archivi.Gruppo_Generatore)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Generatori(Impianto, coll_generatori)
 
             Dim inp = txText.ApplicationFields.GetItem(0).Start
             txText.InputPosition = New TXTextControl.InputPosition(inp)
@@ -1289,22 +1289,22 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each generatore In coll_generatori
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, generatore.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, generatore.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, generatore.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, generatore.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, generatore.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, generatore.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, generatore.Fluido)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, generatore.Fluido)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, generatore.Combustibile)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, generatore.Combustibile)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                     ' "N2" gives two decimals with the current culture's group separators.
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, generatore.Potenza.ToString("N2"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, generatore.Potenza.ToString("N2"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, generatore.Portata.ToString("N2"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, generatore.Portata.ToString("N2"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, generatore.Prevalenza.ToString("N2"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 8, generatore.Prevalenza.ToString("N2"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                     k += 1
@@ -1313,7 +1313,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             ' The name differs only in case from generatore.doc, so on Windows this is the file
             ' the relazione_generatore field loads.
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Generatore.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Generatore.doc"))
             txText.Dispose()
 
         End Sub
@@ -1324,23 +1324,23 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes Computo_Rubinetti.doc from the element groups of the four types below. With no
         ''' groups it returns and no file is written.
         ''' </summary>
-        Public Sub Stampa_ComputoRubinetti(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                           ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                           ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoRubinetti(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                           ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                           ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                            ByVal folderTemp As String)
 
             On Error Resume Next
 
             Dim coll_Dettagli As New List(Of Archivi.Gruppo_Elemento)
             ' The same list is passed to all four calls, and its final count sizes the table.
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.SCARICO_LIQUIDO, coll_Dettagli)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.POMPA, coll_Dettagli)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.SCARICO_ARIA, coll_Dettagli)
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.VASO_ESPANSIONE, coll_Dettagli)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.SCARICO_LIQUIDO, coll_Dettagli)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.POMPA, coll_Dettagli)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.SCARICO_ARIA, coll_Dettagli)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_Elementi(Impianto, Archivi.clClasseBase.E_TIPO_OGGETTO.VASO_ESPANSIONE, coll_Dettagli)
 
             Dim nelements = coll_Dettagli.Count
             If nelements = 0 Then Exit Sub
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Curve_Rubinetti.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Curve_Rubinetti.doc")
 
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
@@ -1362,21 +1362,21 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each radiator In coll_Dettagli
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, radiator.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, radiator.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, radiator.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, radiator.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, radiator.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, radiator.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, radiator.Materiale)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, radiator.Materiale)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, radiator.Diametro)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, radiator.Diametro)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                     k += 1
                 Next
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Rubinetti.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Rubinetti.doc"))
             txText.Dispose()
 
         End Sub
@@ -1388,14 +1388,14 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Edificio.Livelli order, then follow collOggetti order. The file is saved even when there
         ''' are no pipes.
         ''' </summary>
-        Public Sub Stampa_CalcoloTubi(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                      ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                      ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_CalcoloTubi(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                      ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                      ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                       ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Calcolo_Tubazioni.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Calcolo_Tubazioni.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -1426,41 +1426,41 @@ Namespace BRALEREX.Impianti.Elementi
                     If Impianto.collOggetti(k1).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TUBO Then
                         Dim tb As Archivi.clTubo = CType(Impianto.collOggetti(k1), Archivi.clTubo)
                         If tb.istanzaDisegno.Livello <> Edificio.Livelli.Item(i).Nome Then Continue For
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, tb.codice)
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, tb.codice)
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, tb.Materiale)
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, tb.Materiale)
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, tb.FiExt.ToString("N1") & " mm")
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, tb.FiExt.ToString("N1") & " mm")
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, tb.istanzaCalcolo.LunghezzaDiCalcolo.ToString("0.00"))
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, tb.istanzaCalcolo.LunghezzaDiCalcolo.ToString("0.00"))
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, tb.istanzaCalcolo.Portata.ToString("0.0"))
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, tb.istanzaCalcolo.Portata.ToString("0.0"))
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, tb.istanzaCalcolo.Velocita.ToString("0.0"))
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, tb.istanzaCalcolo.Velocita.ToString("0.0"))
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         ' Total pressure drop of the pipe is length × unit loss. For example, 12.5
                         ' × 0.8 prints 10.0.
-                        BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, (tb.istanzaCalcolo.LunghezzaDiCalcolo * tb.istanzaCalcolo.PerditaUnitaria).ToString("0.0"))
+                        TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, (tb.istanzaCalcolo.LunghezzaDiCalcolo * tb.istanzaCalcolo.PerditaUnitaria).ToString("0.0"))
                         txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         k += 1
                     End If
                 Next
             Next
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_tubazioni.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "calcolo_tubazioni.doc"))
             txText.Dispose()
 
         End Sub
 #End Region
 
 #Region "Scrive calcolo dei Collettori"
-        Public Sub Stampa_CalcoloCollettori(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                            ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                            ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_CalcoloCollettori(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                            ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                            ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                             ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Calcolo_Collettori.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Calcolo_Collettori.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -1500,7 +1500,7 @@ Namespace BRALEREX.Impianti.Elementi
                             nomiLCodici.Add(Impianto.collOggetti(k2).codice)
                             nomilivelli.Add(Edificio.Livelli.Item(k3).Nome)
                             indCollet.Add(k2)
-                            BRALEREX.Archivi.clComputo.scopriLocale(Impianto, CalcoliImpianto, indCollet(indCollet.Count - 1), Edificio.Livelli.Item(k3).Nome, nomi, codici, portata, velocita, True, True)
+                            TERMOLOG.Archivi.clComputo.scopriLocale(Impianto, CalcoliImpianto, indCollet(indCollet.Count - 1), Edificio.Livelli.Item(k3).Nome, nomi, codici, portata, velocita, True, True)
                             n += codici.Length
 
                         End If
@@ -1515,39 +1515,39 @@ Namespace BRALEREX.Impianti.Elementi
             For i As Int32 = 0 To nomiLCodici.Count - 1
                 ' This is the second pass. The arrays are fetched again for each manifold right
                 ' before its rows are written, because the first pass kept only the counts.
-                BRALEREX.Archivi.clComputo.scopriLocale(Impianto, CalcoliImpianto, indCollet(i), nomilivelli(i), nomi, codici, portata, velocita, True, True)
+                TERMOLOG.Archivi.clComputo.scopriLocale(Impianto, CalcoliImpianto, indCollet(i), nomilivelli(i), nomi, codici, portata, velocita, True, True)
                 Dim collettore As Archivi.clCollettore = CType(Impianto.collOggetti(indCollet(i)), Archivi.clCollettore)
                 For k2 As Int16 = 0 To codici.Length - 1
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, nomilivelli(i))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, nomilivelli(i))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, collettore.codice)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, collettore.codice)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, codici(k2))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, codici(k2))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, portata(k2).ToString("#,##0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, portata(k2).ToString("#,##0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, velocita(k2).ToString("#,##0.0"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, velocita(k2).ToString("#,##0.0"))
 
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     k += 1
                 Next
             Next
 
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Calcolo_Collettori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Calcolo_Collettori.doc"))
             txText.Dispose()
 
         End Sub
 #End Region
 
 #Region "Scrive Grafici dei collettori in stampa"
-        Public Sub Stampa_GraficiCollettori(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                            ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                            ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_GraficiCollettori(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                            ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                            ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                             ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Grafici_Collettori.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Grafici_Collettori.doc")
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
             Dim txLoad As New TXTextControl.LoadSettings With {.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)}
@@ -1592,7 +1592,7 @@ Namespace BRALEREX.Impianti.Elementi
                             nomiLCodici.Add(Impianto.collOggetti(k2).codice)
                             nomilivelli.Add(Edificio.Livelli.Item(k3).Nome)
                             indCollet.Add(k2)
-                            BRALEREX.Archivi.clComputo.scopriLocale(Impianto, CalcoliImpianto, indCollet(indCollet.Count - 1), Edificio.Livelli.Item(k3).Nome, nomi, codici, portata, velocita, True, True)
+                            TERMOLOG.Archivi.clComputo.scopriLocale(Impianto, CalcoliImpianto, indCollet(indCollet.Count - 1), Edificio.Livelli.Item(k3).Nome, nomi, codici, portata, velocita, True, True)
 
                         End If
                     End If
@@ -1605,7 +1605,7 @@ Namespace BRALEREX.Impianti.Elementi
                 ' Pictures are named by the manifold's index in collOggetti, not by its code. For
                 ' example, the object at index 7 uses collettore_7.jpg.
                 Dim nomeJpg = IO.Path.Combine(folderTemp, "collettore_" & indCollet(i).ToString & ".jpg")
-                BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, "Collettore: " & nomiLCodici(i))
+                TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, "Collettore: " & nomiLCodici(i))
 
                 ' Without a picture, k advances only once. The next title then takes the row meant
                 ' for the picture, and the unused rows stay empty at the end of the table.
@@ -1621,7 +1621,7 @@ Namespace BRALEREX.Impianti.Elementi
                 k += 1
             Next
 
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Grafici_Collettori.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Grafici_Collettori.doc"))
             txText.Dispose()
 
         End Sub
@@ -1633,14 +1633,14 @@ Namespace BRALEREX.Impianti.Elementi
         ''' the second, in one table sized for both. The file is saved even when both lists are
         ''' empty.
         ''' </summary>
-        Public Sub Stampa_ComputoValvole(ByVal Impianto As BRALEREX.Archivi.clImpianto2, _
-                                    ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto, _
-                                    ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio, _
+        Public Sub Stampa_ComputoValvole(ByVal Impianto As TERMOLOG.Archivi.clImpianto2, _
+                                    ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto, _
+                                    ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio, _
                                     ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Valvole_detentori.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Valvole_detentori.doc")
 
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
@@ -1659,7 +1659,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             Dim ValvoleDetentori_Radiatore, ValvoleDetentori_Radiatore_NonImp As New List(Of Archivi.Gruppo_ValvoleDetentori_Radiatori)
 
-            BRALEREX.Archivi.clComputo.Risultati_Gruppi_ValvDet_Radiatori(Impianto, ValvoleDetentori_Radiatore, ValvoleDetentori_Radiatore_NonImp)
+            TERMOLOG.Archivi.clComputo.Risultati_Gruppi_ValvDet_Radiatori(Impianto, ValvoleDetentori_Radiatore, ValvoleDetentori_Radiatore_NonImp)
             Dim nelement As Int32 = ValvoleDetentori_Radiatore.Count + ValvoleDetentori_Radiatore_NonImp.Count
             If nelement > 1 Then tab.Rows.Add(TXTextControl.TableAddPosition.After, nelement - 1)
 
@@ -1667,42 +1667,42 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each element In ValvoleDetentori_Radiatore
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, element.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, element.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, element.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, element.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, element.Nome)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, element.Nome)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, element.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, element.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, element.materiale)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, element.materiale)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, element.kv.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, element.kv.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, element.filettatura)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, element.filettatura)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     k += 1
                 Next
 
                 For Each element In ValvoleDetentori_Radiatore_NonImp
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, element.Produttore)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, element.Produttore)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, element.Modello)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, element.Modello)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, element.Nome)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, element.Nome)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, element.Tipo)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, element.Tipo)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, element.materiale)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 5, element.materiale)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, element.kv.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 6, element.kv.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, element.filettatura)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 7, element.filettatura)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     k += 1
                 Next
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Valvole.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "Computo_Valvole.doc"))
             txText.Dispose()
         End Sub
 #End Region
@@ -1712,14 +1712,14 @@ Namespace BRALEREX.Impianti.Elementi
         ''' Writes computo_tubi.doc with one row per pipe group returned by CalcolaLunghezzaTubi.
         ''' The file is saved even when there are none.
         ''' </summary>
-        Public Sub Stampa_ComputoTubi(ByVal Impianto As BRALEREX.Archivi.clImpianto2,
-                                      ByVal CalcoliImpianto As BRALEREX.Archivi.clCalcoliImpianto,
-                                      ByVal Edificio As BRALEREX.Archivi.Edificio.Edificio,
+        Public Sub Stampa_ComputoTubi(ByVal Impianto As TERMOLOG.Archivi.clImpianto2,
+                                      ByVal CalcoliImpianto As TERMOLOG.Archivi.clCalcoliImpianto,
+                                      ByVal Edificio As TERMOLOG.Archivi.Edificio.Edificio,
                                       ByVal folderTemp As String)
 
             On Error Resume Next
 
-            Dim nomeTemplate As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Templates, "Relazione_Tubi.doc")
+            Dim nomeTemplate As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates, "Relazione_Tubi.doc")
 
             Dim txText As New TXTextControl.TextControl
             txText.CreateControl()
@@ -1733,7 +1733,7 @@ Namespace BRALEREX.Impianti.Elementi
 
             Dim tab = txText.Tables.GetItem
 
-            Dim coll_Tubazioni As New List(Of BRALEREX.Archivi.GruppoTubo)
+            Dim coll_Tubazioni As New List(Of TERMOLOG.Archivi.GruppoTubo)
             Dim lcmax As Integer
             CalcoliImpianto.CalcolaLunghezzaTubi(coll_Tubazioni, lcmax)
 
@@ -1748,18 +1748,18 @@ Namespace BRALEREX.Impianti.Elementi
                 Dim r As Integer = 1
                 Dim k As Integer = 3
                 For Each tube In coll_Tubazioni
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, tube.Materiale)
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 1, tube.Materiale)
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, tube.Lungh.ToString("#,##0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 2, tube.Lungh.ToString("#,##0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, tube.FiInt.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 3, tube.FiInt.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
-                    BRALEREX.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, tube.FiEst.ToString("0.00"))
+                    TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tab, k, 4, tube.FiEst.ToString("0.00"))
                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                     k += 1
                 Next
             End If
-            BRALEREX.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "computo_tubi.doc"))
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(folderTemp, "computo_tubi.doc"))
             txText.Dispose()
         End Sub
 #End Region
