@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridControl: a DataGridView showing the cells of its GridModel (row 0 and column 0 as headers) and writing edits back to it.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridControl
+    Partial Public Class GridControl
         Inherits System.Windows.Forms.DataGridView
 
         Public ReadOnly Property Model As New GridModel

@@ -38,7 +38,7 @@ Public Class ctrElencoPannelli
     ''' pImpianto and pEdificio must both be set before New_Load; MostraPannelli reads them.
     ''' </summary>
     Public pImpianto As clImpianto2
-    Public pEdificio As Edificio.Edificio
+    Public pEdificio As Archivi.Edificio.Edificio
 #End Region
 
 #Region "New, Dispose, Init"

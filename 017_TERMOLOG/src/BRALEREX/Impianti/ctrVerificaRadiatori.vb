@@ -37,14 +37,14 @@ Public Class ctrVerificaRadiatori
     Private DEMO As Boolean
 
     Private pImpianto As clImpianto2
-    Private pEdificio As Edificio.Edificio
+    Private pEdificio As Archivi.Edificio.Edificio
     Private pCalcoliImpianto As clCalcoliImpianto
 
     Private pNomeFoglio As String = ""
     Dim pFoglio As GridControl
 
 
-    Public Sub New_Load(ByVal ImpiantoDaCalcolare As clImpianto2, ByVal LEdificio As Edificio.Edificio, ByVal iCalcoliImpianto As clCalcoliImpianto)
+    Public Sub New_Load(ByVal ImpiantoDaCalcolare As clImpianto2, ByVal LEdificio As Archivi.Edificio.Edificio, ByVal iCalcoliImpianto As clCalcoliImpianto)
         ' Under On Error Resume Next a failing line is skipped and the loop continues. For
         ' example, a room lookup that fails leaves that cell empty.
         On Error Resume Next

@@ -83,7 +83,7 @@ Partial Public Class frmDefaultGrafico
         txtRaggiocattura.Value = Impianto.RaggioCattura * 100
         txtTensione.Value = Impianto.TensioneSpline * 100.0
 
-        Dim gen As New Elementi.Generatore
+        Dim gen As New Archivi.Elementi.Generatore
         gen.RetrieveFromId(Programma.Nome_db, Impianto.default_id_generatore)
 
         txtGen.Text = gen.ToString
@@ -125,7 +125,7 @@ Partial Public Class frmDefaultGrafico
 
 
 
-        Dim val As New Elementi.clValvolaTermostatica
+        Dim val As New Archivi.Elementi.clValvolaTermostatica
         val.readFromDB(Impianto.default_id_valvola)
         txtVal.Text = val.Marca & " " & val.Modello
         txtVal.Tag = val.ID.ToString

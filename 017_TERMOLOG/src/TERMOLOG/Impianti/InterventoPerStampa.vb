@@ -109,7 +109,7 @@ Public Class InterventoPerStampa
         tables.Add(dataTables)
 
         Dim sProgettista As String = ""
-        Dim progettista As New Elementi.clAnagrafica
+        Dim progettista As New Archivi.Elementi.clAnagrafica
         progettista.RetrieveFromDbSqlce(ClGlobal.impi.ID_ProgImp, False)
         If IsNothing(progettista) = False Then
             sProgettista = String.Concat(progettista.titolo, " ", progettista.Nome, " ", progettista.Cognome)
@@ -511,14 +511,14 @@ Public Class InterventoPerStampa
         dataTables = New DictionaryEntry("Cap02", String.Empty)
         tables.Add(dataTables)
 
-        Dim comuneImpianto As New Elementi.Comune
+        Dim comuneImpianto As New Archivi.Elementi.Comune
         ' The municipality record is looked up by the plant's municipality name, and it supplies
         ' coordinates, climate zone, degree-days and heating days.
         comuneImpianto.RetrieveFromDb(ClGlobal.impi.Impianto_Comune, Programma.Nome_db, Nothing)
 
         ' Generatore and PotenzaGenAnte are left blank. TMandata and DeltaT are passed unformatted
         ' and converted by the String columns.
-        dataSet.Tables("Cap02").Rows.Add(ClGlobal.impi.Impianto_Comune, ClGlobal.impi.Impianto_Provincia, String.Concat(ClGlobal.impi.Impianto_Indirizzo, " ", ClGlobal.impi.Impianto_NumeroCivico), ClGlobal.impi.Altezza, comuneImpianto.Latitudine_StringaPerStampa, comuneImpianto.Longitudine_StringaPerStampa, Elementi.Comune.DaIndexAZona(comuneImpianto.ZonaClimatica_INDICE), ClGlobal.impi.TempEsternaProgetto.ToString("N1"), comuneImpianto.GradiGiorno, comuneImpianto.N_GG_Riscaldamento, "", "", pImpianto.TMandata, pImpianto.DeltaT)
+        dataSet.Tables("Cap02").Rows.Add(ClGlobal.impi.Impianto_Comune, ClGlobal.impi.Impianto_Provincia, String.Concat(ClGlobal.impi.Impianto_Indirizzo, " ", ClGlobal.impi.Impianto_NumeroCivico), ClGlobal.impi.Altezza, comuneImpianto.Latitudine_StringaPerStampa, comuneImpianto.Longitudine_StringaPerStampa, Archivi.Elementi.Comune.DaIndexAZona(comuneImpianto.ZonaClimatica_INDICE), ClGlobal.impi.TempEsternaProgetto.ToString("N1"), comuneImpianto.GradiGiorno, comuneImpianto.N_GG_Riscaldamento, "", "", pImpianto.TMandata, pImpianto.DeltaT)
 
         word.MailMerge.ExecuteNestedGroup(dataSet, tables)
 

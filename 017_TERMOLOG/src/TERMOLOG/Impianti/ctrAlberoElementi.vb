@@ -741,7 +741,7 @@ Public Class ctrAlberoElementi
             Case e_TABELLA.ventilconvettori
                 ogg = New clVentilconvettore
             Case e_TABELLA.ripartitori
-                ogg = New Elementi.clRipartitore
+                ogg = New Archivi.Elementi.clRipartitore
             Case e_TABELLA.detentori
                 ' This also overwrites the public Id with its absolute value, a side effect seen
                 ' by every later caller.
@@ -749,7 +749,7 @@ Public Class ctrAlberoElementi
                 ogg = New clValvoleDetentori
             Case e_TABELLA.termostatiche
                 Id = Math.Abs(Id)
-                ogg = New Elementi.clValvolaTermostatica
+                ogg = New Archivi.Elementi.clValvolaTermostatica
         End Select
         Return ogg
     End Function

@@ -36,7 +36,7 @@ Public Class ctrConfrontaVentilconvettori
 
     Private DEMO As Boolean
     Private pImpianto As clImpianto2
-    Private pEdificio As Edificio.Edificio
+    Private pEdificio As Archivi.Edificio.Edificio
     Private pCalcoliImpianto As clCalcoliImpianto
     Private pNomeFoglio As String = ""
     Private pFoglio As Grid.GridControl
@@ -297,7 +297,7 @@ Public Class ctrConfrontaVentilconvettori
         End With
     End Sub
 
-    Public Sub New_Load(ByVal ImpiantoDaCalcolare As clImpianto2, ByVal LEdificio As Edificio.Edificio, _
+    Public Sub New_Load(ByVal ImpiantoDaCalcolare As clImpianto2, ByVal LEdificio As Archivi.Edificio.Edificio, _
                      ByVal iCalcoliImpianto As clCalcoliImpianto)
         On Error Resume Next
         Me.pCalcoliImpianto = iCalcoliImpianto

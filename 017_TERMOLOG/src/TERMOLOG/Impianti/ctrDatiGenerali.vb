@@ -98,12 +98,12 @@ Public Class ctrDatiGenerali
             txtComune.AutoCompleteSource = AutoCompleteSource.CustomSource
         End If
 
-        txtCommittente.SoggettoSuggerito = Elementi.clAnagrafica.E_TIPO_SOGGETTO.Committente
-        txtDirLavImp.SoggettoSuggerito = Elementi.clAnagrafica.E_TIPO_SOGGETTO.DirettoreLavoriImpianto
-        txtDirLavIsol.SoggettoSuggerito = Elementi.clAnagrafica.E_TIPO_SOGGETTO.DirettoreLavoriImpianto
-        txtProgArch.SoggettoSuggerito = Elementi.clAnagrafica.E_TIPO_SOGGETTO.Architetto
-        txtProgImp.SoggettoSuggerito = Elementi.clAnagrafica.E_TIPO_SOGGETTO.Architetto
-        txtProprietario.SoggettoSuggerito = Elementi.clAnagrafica.E_TIPO_SOGGETTO.Proprietario
+        txtCommittente.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Committente
+        txtDirLavImp.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.DirettoreLavoriImpianto
+        txtDirLavIsol.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.DirettoreLavoriImpianto
+        txtProgArch.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Architetto
+        txtProgImp.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Architetto
+        txtProprietario.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Proprietario
     End Sub
 
     ''' <summary>

@@ -12,8 +12,8 @@ Public Class frmComune
 
         ' An empty name skips the lookup and leaves both fields as they are.
         If e.KeyCode = System.Windows.Forms.Keys.Enter And cmbComune.Text <> "" Then
-            Me.txtTProg.Text = Elementi.Comune.dammi_TRif_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0.0")
-            Me.txtTh.Text = Elementi.Comune.dammi_H_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0")
+            Me.txtTProg.Text = Archivi.Elementi.Comune.dammi_TRif_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0.0")
+            Me.txtTh.Text = Archivi.Elementi.Comune.dammi_H_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0")
         End If
     End Sub
 
@@ -35,8 +35,8 @@ Public Class frmComune
             ' The lookup runs on the capitalised name, so the shown values match the name
             ' returned.
             Me.cmbComune.Text = Me.cmbComune.Text.Substring(0, 1).ToUpper + Me.cmbComune.Text.Substring(1)
-            Me.txtTProg.Text = Elementi.Comune.dammi_TRif_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0.0")
-            Me.txtTh.Text = Elementi.Comune.dammi_H_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0")
+            Me.txtTProg.Text = Archivi.Elementi.Comune.dammi_TRif_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0.0")
+            Me.txtTh.Text = Archivi.Elementi.Comune.dammi_H_Comune_SqlCE(Me.cmbComune.Text, Strumenti.Programma.Nome_db).ToString("0")
         End If
         Me.DialogResult = DialogResult.OK
         Me.Close()
@@ -57,7 +57,7 @@ Public Class frmComune
 
         ' Filling only an empty source keeps a reused dialog from listing each name twice.
         If Me.cmbComune.AutoCompleteCustomSource.Count = 0 Then
-            Elementi.Comune.elencaComuniAutoComplete_SqlCE(Me.cmbComune)
+            Archivi.Elementi.Comune.elencaComuniAutoComplete_SqlCE(Me.cmbComune)
             Me.cmbComune.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
             Me.cmbComune.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
         End If

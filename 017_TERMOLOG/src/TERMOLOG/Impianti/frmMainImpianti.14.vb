@@ -418,7 +418,7 @@ Partial Public Class frmMainImpianti
         f.ProfonditaPosaPannello = e.Valore1 * 1000
         f.DiametroPannello = e.Valore2
         f.PassoPannello = e.Valore3
-        Dim ele As New Elementi.Opaca
+        Dim ele As New Archivi.Elementi.Opaca
         ele.Id = e.id
         f.Struttura = ele
         f.Id = e.id

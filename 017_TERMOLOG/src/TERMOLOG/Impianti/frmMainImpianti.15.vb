@@ -102,10 +102,10 @@ Partial Public Class frmMainImpianti
         IG_Ruota()
     End Sub
 
-    Private Function CreaPavimento(nome As String, ByVal R As Double, mA As Elementi.Materiale, mB As Elementi.Materiale, mC As Elementi.Materiale, profondita As Double) As Elementi.Opaca
+    Private Function CreaPavimento(nome As String, ByVal R As Double, mA As Archivi.Elementi.Materiale, mB As Archivi.Elementi.Materiale, mC As Archivi.Elementi.Materiale, profondita As Double) As Archivi.Elementi.Opaca
         On Error Resume Next
         Dim uguale As Boolean
-        Dim Pavimento = New Elementi.Opaca
+        Dim Pavimento = New Archivi.Elementi.Opaca
         Pavimento.RetrieveFromDescrizione(Programma.Nome_db, nome, False)
         ' An existing floor with matching R and layers is returned as it is, without writing. Any
         ' mismatch rebuilds its layers from mA, mB and mC.
@@ -182,9 +182,9 @@ Partial Public Class frmMainImpianti
         Return Pavimento
     End Function
 
-    Private Function CreaMaterialeInArchivio2(lambda As Double, spessore As Double) As Elementi.Materiale
+    Private Function CreaMaterialeInArchivio2(lambda As Double, spessore As Double) As Archivi.Elementi.Materiale
         On Error Resume Next
-        Dim mat = New Elementi.Materiale
+        Dim mat = New Archivi.Elementi.Materiale
         ' The name carries only the lambda rounded to 3 decimals, so panels with the same rounded
         ' lambda share one material whatever the thickness. Str uses a dot as decimal separator
         ' and adds a leading space for positive numbers, which Trim removes.
@@ -214,9 +214,9 @@ Partial Public Class frmMainImpianti
         Return mat
     End Function
 
-    Private Function CreaMaterialeSottoPannelloInArchivio(resistenza As Double) As Elementi.Materiale
+    Private Function CreaMaterialeSottoPannelloInArchivio(resistenza As Double) As Archivi.Elementi.Materiale
         On Error Resume Next
-        Dim mat = New Elementi.Materiale
+        Dim mat = New Archivi.Elementi.Materiale
         Dim nome As String = "IMPIANTI - Sotto pannello R=" & Str(Math.Round(resistenza, 3)).Trim
         mat.RetrieveFromName(Programma.Nome_db, nome)
         If mat.Id = 0 Then
@@ -251,8 +251,8 @@ Partial Public Class frmMainImpianti
     ''' <summary>
     ''' Crea un materiale in archivio per il pavimento specificato
     ''' </summary>
-    Private Function CreaMaterialeInArchivio(pav As String, spessore As Double) As Elementi.Materiale
-        Dim Materiale = New Elementi.Materiale
+    Private Function CreaMaterialeInArchivio(pav As String, spessore As Double) As Archivi.Elementi.Materiale
+        Dim Materiale = New Archivi.Elementi.Materiale
 
         Dim Nome$
         Dim lambda As Double

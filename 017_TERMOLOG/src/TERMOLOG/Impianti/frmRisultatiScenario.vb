@@ -11,7 +11,7 @@ Public Class frmRisultatiScenario
     Public Event ricaricaMenùStampa()
 
     Public pImpianto As Archivi.clImpianto2
-    Public pEdificio As Edificio.Edificio
+    Public pEdificio As Archivi.Edificio.Edificio
     Public calcolo As Archivi.clCalcoliImpianto
     ''' <summary>
     ''' The radiator control is built with the form. The panel and fan-coil controls are built on

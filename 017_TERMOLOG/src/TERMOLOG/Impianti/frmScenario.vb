@@ -4,7 +4,7 @@ Namespace TERMOLOG.Impianti
 Public Class frmScenario
 
     Public pImpianto As clImpianto2
-    Public pEdificio As Edificio.Edificio
+    Public pEdificio As Archivi.Edificio.Edificio
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 

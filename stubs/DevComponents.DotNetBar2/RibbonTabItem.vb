@@ -1,0 +1,44 @@
+' Stand-in for DevComponents.DotNetBar.RibbonTabItem: a tab of the ribbon; checking it shows its panel and unchecks the other tabs.
+Namespace DevComponents.DotNetBar
+    Public Class RibbonTabItem
+        Inherits ButtonItem
+
+        Private _panel As RibbonPanel
+        Private _checked As Boolean
+
+        Public Property Panel As RibbonPanel
+            Get
+                Return _panel
+            End Get
+            Set(value As RibbonPanel)
+                _panel = value
+                If _panel IsNot Nothing Then _panel.Visible = _checked
+            End Set
+        End Property
+
+        Public Shadows Property Checked As Boolean
+            Get
+                Return _checked
+            End Get
+            Set(value As Boolean)
+                _checked = value
+                MyBase.Checked = value
+                If _panel IsNot Nothing Then
+                    _panel.Visible = value
+                    If value Then _panel.BringToFront()
+                End If
+                Dim ribbon = TryCast(ContainerControl, RibbonControl)
+                If value AndAlso ribbon IsNot Nothing Then ribbon.TabChecked(Me)
+            End Set
+        End Property
+
+        Public Sub [Select]()
+            Checked = True
+        End Sub
+
+        Protected Overrides Sub OnClick(e As EventArgs)
+            Checked = True
+            MyBase.OnClick(e)
+        End Sub
+    End Class
+End Namespace

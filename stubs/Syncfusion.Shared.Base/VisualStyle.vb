@@ -1,0 +1,7 @@
+' Stand-in for Syncfusion.Windows.Forms.VisualStyle: the look a Syncfusion control draws itself with.
+Namespace Syncfusion.Windows.Forms
+    Public Enum VisualStyle
+        Office2007
+        Office2010
+    End Enum
+End Namespace

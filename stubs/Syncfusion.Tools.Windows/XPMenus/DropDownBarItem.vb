@@ -1,0 +1,8 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.XPMenus.DropDownBarItem: a bar item that opens sub-items.
+Namespace Syncfusion.Windows.Forms.Tools.XPMenus
+    Public Class DropDownBarItem
+        Inherits BarItem
+
+        Public ReadOnly Property Items As New List(Of BarItem)
+    End Class
+End Namespace
