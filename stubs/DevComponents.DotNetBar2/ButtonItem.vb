@@ -16,7 +16,21 @@ Namespace DevComponents.DotNetBar
         Public Property HotTrackingStyle As eHotTrackingStyle
 
         Public Property Image As System.Drawing.Image
+        Private _checked As Boolean
+        Public Event CheckedChanged As EventHandler
+        Public Event PopupShowing As EventHandler
+        Public Event ExpandChange As EventHandler
+
         Public Property Checked As Boolean
+            Get
+                Return _checked
+            End Get
+            Set(value As Boolean)
+                If _checked = value Then Return
+                _checked = value
+                RaiseEvent CheckedChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
         Public Property ImageIndex As Integer = -1
         Public Property ImagePosition As eImagePosition
         Public Property ImageFixedSize As System.Drawing.Size
@@ -36,6 +50,7 @@ Namespace DevComponents.DotNetBar
         ''' <summary>Shows the sub-items as a drop-down at the screen point: hosted controls as they are, other items as menu entries.</summary>
         Public Sub PopupMenu(screenPoint As System.Drawing.Point)
             ClosePopup()
+            RaiseEvent PopupShowing(Me, EventArgs.Empty)
             Dim dd As New System.Windows.Forms.ToolStripDropDown()
             For Each item As BaseItem In SubItems
                 Dim it As BaseItem = item
@@ -54,9 +69,11 @@ Namespace DevComponents.DotNetBar
             AddHandler dd.Closed, Sub()
                                       If _popup Is dd Then _popup = Nothing
                                       RaiseEvent PopupClose(Me, EventArgs.Empty)
+                                      RaiseEvent ExpandChange(Me, EventArgs.Empty)
                                   End Sub
             _popup = dd
             dd.Show(screenPoint)
+            RaiseEvent ExpandChange(Me, EventArgs.Empty)
         End Sub
 
         Public Sub ClosePopup()

@@ -4,6 +4,13 @@ Namespace DevComponents.DotNetBar
         Inherits BaseItem
 
         Public ReadOnly Property TextBox As New Controls.TextBoxX
+        Public Event ButtonCustomClick As EventHandler
+        Public Event KeyDown As System.Windows.Forms.KeyEventHandler
+
+        Public Sub New()
+            AddHandler TextBox.ButtonCustomClick, Sub(s, e) RaiseEvent ButtonCustomClick(Me, e)
+            AddHandler TextBox.KeyDown, Sub(s, e) RaiseEvent KeyDown(Me, e)
+        End Sub
         Public Property WatermarkColor As System.Drawing.Color
 
         Public ReadOnly Property ButtonCustom As Controls.InputButtonSettings

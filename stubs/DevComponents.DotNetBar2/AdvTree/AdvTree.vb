@@ -10,6 +10,9 @@ Namespace DevComponents.AdvTree
         Public Event AfterNodeSelect As EventHandler(Of AdvTreeNodeEventArgs)
         Public Event BeforeNodeSelect As EventHandler(Of AdvTreeNodeCancelEventArgs)
         Public Event SelectionChanged As EventHandler
+        Public Event SelectedIndexChanged As EventHandler
+        Public Shadows Event AfterExpand As EventHandler(Of AdvTreeNodeEventArgs)
+        Public Shadows Event AfterCollapse As EventHandler(Of AdvTreeNodeEventArgs)
         Public Event NodeClick As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeDoubleClick As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeMouseDown As EventHandler(Of TreeNodeMouseEventArgs)
@@ -126,6 +129,16 @@ Namespace DevComponents.AdvTree
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
+        Protected Overrides Sub OnAfterExpand(e As System.Windows.Forms.TreeViewEventArgs)
+            MyBase.OnAfterExpand(e)
+            RaiseEvent AfterExpand(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
+        End Sub
+
+        Protected Overrides Sub OnAfterCollapse(e As System.Windows.Forms.TreeViewEventArgs)
+            MyBase.OnAfterCollapse(e)
+            RaiseEvent AfterCollapse(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
+        End Sub
+
         Protected Overrides Sub OnBeforeExpand(e As System.Windows.Forms.TreeViewCancelEventArgs)
             MyBase.OnBeforeExpand(e)
             Dim a As New AdvTreeNodeCancelEventArgs(TryCast(e.Node, Node))
@@ -137,6 +150,7 @@ Namespace DevComponents.AdvTree
             MyBase.OnAfterSelect(e)
             RaiseEvent AfterNodeSelect(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)) With {.Action = ToAction(e.Action)})
             RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+            RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnBeforeSelect(e As System.Windows.Forms.TreeViewCancelEventArgs)

@@ -696,7 +696,7 @@ Partial Public Class ctrRisultati
 
     End Sub
 
-    Private Sub GridControl1_Paint(sender As Object, e As Windows.Forms.PaintEventArgs) Handles foglioRad.Paint,
+    Private Sub GridControl1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles foglioRad.Paint,
         foglioPann.Paint, foglioVentil.Paint
 
         On Error Resume Next

@@ -189,6 +189,6 @@ Partial Public Class frmDefaultGrafico
     ''' This is private and Nothing until a status form is assigned, so any use must follow that
     ''' assignment.
     ''' </summary>
-    Private frmS As Termolog.frmStatus
+    Private frmS As TERMOLOG.Strumenti.frmStatus
 End Class
 End Namespace
