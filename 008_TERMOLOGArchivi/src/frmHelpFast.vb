@@ -2,11 +2,35 @@
 ''' Short help shown beside the mouse while a command waits for clicks. The text comes in HTML
 ''' (line breaks and bold); a file name adds a link to that guide in the help folder.
 ''' </summary>
-Public Class frmHelpFast
+Partial Public Class frmHelpFast
     Inherits Form
 
     Public Enum E_HELP
         SCHEDULE
+        GENERICO_SELEZIONA
+        Help_TuboAdduzione
+        Help_griglia_generica
+        IMPIANTI_DEFINISCI_LOCALE_PER_PUNTI
+        IMPIANTI_DEFINISCI_LOCALE_PER_PUNTO_INTERNO
+        IMPIANTI_DEFINISCI_LOCALE_PER_PUNTO_INTERNO_DXF
+        IMPIANTI_DISEGNA_TUBO
+        IMPIANTO_COLLEGAMENTO
+        IMPIANTO_COLLETTORE
+        IMPIANTO_EMETTITORE
+        IMPIANTO_GENERATORE
+        IMPIANTO_MONTANTE
+        IMPIANTO_RADIATORE
+        IMPIANTO_VALVOLA
+        IMPIANTO_curva
+        IMPIANTO_rubinetto
+        IMPIANTO_t
+        Tubi_ComeH
+        Tubi_Misura
+        Tubi_Paralleli
+        Tubi_Semplifica
+        Tubi_Separa
+        Tubi_Unisci
+        Tubi_Verticali
     End Enum
 
     Private Shared istanza As frmHelpFast
@@ -27,6 +51,7 @@ Public Class frmHelpFast
     Public Property Argomento As E_HELP
 
     Public Shared Sub GetHelp(ByVal html As String, ByVal argomento As E_HELP, ByVal file As String)
+        If Disattivato Then Return
         If istanza Is Nothing OrElse istanza.IsDisposed Then istanza = New frmHelpFast
         istanza.Argomento = argomento
         istanza.Text = argomento.ToString.Replace("_", " ")
