@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ApplicationButton: the application (file) button of a ribbon.
 Namespace DevComponents.DotNetBar
-    Public Class ApplicationButton
+    Partial Public Class ApplicationButton
         Inherits ButtonItem
     End Class
 End Namespace

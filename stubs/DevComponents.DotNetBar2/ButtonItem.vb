@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ButtonItem: a button of a bar or menu.
 Namespace DevComponents.DotNetBar
-    Public Class ButtonItem
+    Partial Public Class ButtonItem
         Inherits BaseItem
 
         Public Property AutoDisposeImages As Boolean

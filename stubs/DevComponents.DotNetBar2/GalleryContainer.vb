@@ -2,5 +2,8 @@
 Namespace DevComponents.DotNetBar
     Public Class GalleryContainer
         Inherits ItemContainer
+
+        Public Property EnableGalleryPopup As Boolean
+        Public Property PopupUsesStandardScrollbars As Boolean
     End Class
 End Namespace

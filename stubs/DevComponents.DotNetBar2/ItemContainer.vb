@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ItemContainer: an item that groups sub-items in a bar.
 Namespace DevComponents.DotNetBar
-    Public Class ItemContainer
+    Partial Public Class ItemContainer
         Inherits BaseItem
 
         Public Property LayoutOrientation As eOrientation

@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.LabelItem: a text item of a bar.
 Namespace DevComponents.DotNetBar
-    Public Class LabelItem
+    Partial Public Class LabelItem
         Inherits BaseItem
 
         Public Property ItemAlignment As eItemAlignment

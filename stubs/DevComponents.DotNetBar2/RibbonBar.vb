@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.RibbonBar: a bar that shows its items (buttons, labels, hosted controls) in a row.
 Namespace DevComponents.DotNetBar
-    Public Class RibbonBar
+    Partial Public Class RibbonBar
         Inherits System.Windows.Forms.FlowLayoutPanel
 
         Public ReadOnly Property Items As New SubItemsCollection()

@@ -3,6 +3,10 @@ Namespace DevComponents.DotNetBar
     Public Class StyleManager
         Inherits System.ComponentModel.Component
 
+        Public Property ManagerColorTint As System.Drawing.Color
+        Public Property ManagerStyle As eStyle
+        Public Property MetroColorParameters As Metro.ColorTables.MetroColorGeneratorParameters
+
         Public Sub New()
         End Sub
 

@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.SuperTabControl: a control with a strip of tabs (SuperTabItems and command buttons), each tab showing its panel.
 Namespace DevComponents.DotNetBar
-    Public Class SuperTabControl
+    Partial Public Class SuperTabControl
         Inherits System.Windows.Forms.Panel
 
         Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28}

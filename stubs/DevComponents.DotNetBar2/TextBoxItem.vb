@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.TextBoxItem: a text box item of a bar; its TextBox holds the text.
 Namespace DevComponents.DotNetBar
-    Public Class TextBoxItem
+    Partial Public Class TextBoxItem
         Inherits BaseItem
 
         Public ReadOnly Property TextBox As New Controls.TextBoxX

@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         None
         SingleLine
         RaisedInner
+        Etched
     End Enum
 End Namespace

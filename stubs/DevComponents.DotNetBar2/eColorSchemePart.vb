@@ -15,5 +15,10 @@ Namespace DevComponents.DotNetBar
         ItemPressedBackground2
         ItemHotBackground
         ItemHotBackground2
+        CategoryGroupBackground
+        CategoryGroupBackground2
+        CategoryGroupBorder
+        CategoryGroupText
+        ItemPressedText
     End Enum
 End Namespace

@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eHorizontalItemsAlignment
         Center
+        Right
     End Enum
 End Namespace

@@ -3,5 +3,6 @@ Namespace DevComponents.DotNetBar
     Public Enum eHotTrackingStyle
         Image
         HighlightImage
+        Color
     End Enum
 End Namespace

@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        Dash
     End Enum
 End Namespace

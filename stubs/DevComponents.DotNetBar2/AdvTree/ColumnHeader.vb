@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.AdvTree.ColumnHeader: a column of the tree.
 Namespace DevComponents.AdvTree
-    Public Class ColumnHeader
+    Partial Public Class ColumnHeader
         Public Sub New()
         End Sub
 

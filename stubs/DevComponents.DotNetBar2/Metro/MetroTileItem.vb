@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.Metro.MetroTileItem: a tile of a Metro tile panel, with its style and title.
 Namespace DevComponents.DotNetBar.Metro
-    Public Class MetroTileItem
+    Partial Public Class MetroTileItem
         Inherits DevComponents.DotNetBar.BaseItem
 
         Public ReadOnly Property TileStyle As New DevComponents.DotNetBar.ElementStyle

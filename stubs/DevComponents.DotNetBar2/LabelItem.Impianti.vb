@@ -1,0 +1,14 @@
+' Stand-in for DevComponents.DotNetBar.LabelItem (continued): group start, colours, border and padding
+Namespace DevComponents.DotNetBar
+    Partial Public Class LabelItem
+        Public Property BeginGroup As Boolean
+        Public Property PaddingBottom As Integer
+        Public Property FontBold As Boolean
+        Public Property BackColor As System.Drawing.Color
+        Public Property ForeColor As System.Drawing.Color
+        Public Property Stretch As Boolean
+        Public Property CanCustomize As Boolean
+        Public Property BorderType As eBorderType
+        Public Property BorderSide As eBorderSide
+    End Class
+End Namespace

@@ -1,0 +1,9 @@
+' Stand-in for DevComponents.DotNetBar.eNotificationMarkPosition: where an item shows its notification mark
+Namespace DevComponents.DotNetBar
+    Public Enum eNotificationMarkPosition
+        TopRight
+        BottomRight
+        TopLeft
+        BottomLeft
+    End Enum
+End Namespace

@@ -1,0 +1,20 @@
+' Stand-in for DevComponents.DotNetBar.eShortcut: a keyboard shortcut of an item
+Namespace DevComponents.DotNetBar
+    Public Enum eShortcut
+        None
+        F1
+        F3
+        F4
+        F7
+        F8
+        F9
+        F10
+        F11
+        F12
+        ShiftF3
+        CtrlS
+        CtrlO
+        CtrlN
+        CtrlP
+    End Enum
+End Namespace
