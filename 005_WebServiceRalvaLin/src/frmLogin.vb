@@ -44,6 +44,8 @@ Public Class frmLogin
         _TRAVILOG_TITANIUM_8
         _TERMOLOG_EPIX15_1
         Termolog = _TERMOLOG_EPIX15_1
+        ' the plant program logs in as TERMOLOG
+        Termolog_Impianti = _TERMOLOG_EPIX15_1
     End Enum
 
     Private Property programmaSettato As _QualeProgramma = _QualeProgramma._TERMOLOG_EPIX15_1

@@ -14,6 +14,9 @@ Imports System.Xml.Serialization
     Public Enum E_METODO_CALCOLO_PERDITE
         METODO_DIRETTO
         METODO_PORTATE_NOMINALI
+        ' the plant archives' names (both read the Csi coefficients)
+        Csi = METODO_DIRETTO
+        CRAMER = METODO_DIRETTO
     End Enum
 
     ''' <summary>
@@ -58,6 +61,31 @@ Imports System.Xml.Serialization
         VALVOLETERMOSTATICHE
 
         PANNELLO_NEW
+        POMPA
+        VASO_ESPANSIONE
+        TUBO_GENERATORE
+        SCARICO_LIQUIDO
+        SCARICO_ARIA
+        DIMENSIONI
+        ' the plant program's names for the kinds above
+        TuboImpianto = TUBO
+        tubi = TUBO
+        collettori = COLLETTORE
+        curve = CURVA
+        tee = T
+        rubinetti = RUBINETTO
+        valvole = VALVOLA
+        radiatori = RADIATORE
+        Rad = RADIATORE
+        control_radiatore = RADIATORE
+        pannelli = PANNELLO
+        PannelloRadiante = PANNELLO
+        control_Pannello = PANNELLO
+        VENTILCONVETTORE = VENTILCONVETTORI
+        control_ventilconvettore = VENTILCONVETTORI
+        ripartitoreCalore = RIPARTITORI
+        termostatica = VALVOLETERMOSTATICHE
+        detentore = VALVOLADETENTORE
     End Enum
     ''' <summary>
     ''' E_NULLO is 0, the default value, so a new object shows no marker.

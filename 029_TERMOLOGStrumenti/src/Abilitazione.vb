@@ -46,6 +46,11 @@ Public Class Abilitazione
         Antincendio = 21
         Acustica = 22
         Compensi = 100
+        ' the plant program's checks of its own module
+        MODULO_IMPIANTI = Impianti
+        CALCOLO = Impianti
+        CalcolaLog = Impianti
+        Impianti_IlluminaCalcolo = Impianti
     End Enum
 
     Public Shared Function E_MODULO_ToString(ByVal modulo As Abilitazione.E_MODULI_DALNOTIX) As String

@@ -91,6 +91,9 @@ Public Class Statistica
     DiagnosiIntelligente = 62
     GCON_Termotecnica = 63
 
+        ' the plant program's starts
+        APERTURA_CON_IMPIANTI = TERMOLOG_IMPIANTI
+        Impianti_Avvio = TERMOLOG_IMPIANTI
   End Enum
 
 

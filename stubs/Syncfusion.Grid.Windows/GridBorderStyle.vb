@@ -12,5 +12,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Dot
         Custom
         FlatTrack
+        Thin
+        Header
+        DashDot
     End Enum
 End Namespace

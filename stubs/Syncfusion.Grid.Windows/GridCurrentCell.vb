@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridCurrentCell: the current cell of a grid.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridCurrentCell
+    Partial Public Class GridCurrentCell
         Public Property RowIndex As Integer
         Public Property ColIndex As Integer
         Friend Property Grid As GridControl

@@ -9,5 +9,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Top
         Bottom
         Horizontal
+        WrapCell
     End Enum
 End Namespace

@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridModel: the cells of a grid. Row 0 and column 0 are the headers; data rows and columns count from 1.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridModel
+    Partial Public Class GridModel
         Private ReadOnly _cells As New Dictionary(Of Long, GridStyleInfo)
         Private _rowCount As Integer
         Private _colCount As Integer

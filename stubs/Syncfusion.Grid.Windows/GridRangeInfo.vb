@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridRangeInfo: a range of cells (1-based rows and columns; row or column 0 the headers).
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridRangeInfo
+    Partial Public Class GridRangeInfo
         Public ReadOnly Property RangeType As GridRangeInfoType
         Public ReadOnly Property Top As Integer
         Public ReadOnly Property Left As Integer

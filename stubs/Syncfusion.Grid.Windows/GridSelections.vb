@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridSelections: the selected cells of a grid (model rows and columns).
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridSelections
+    Partial Public Class GridSelections
         Private ReadOnly owner As GridControl
 
         Public Sub New(owner As GridControl)

@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridStyleInfo: one cell of a grid (or a base, row or column style): its text and look.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridStyleInfo
+    Partial Public Class GridStyleInfo
         Private _font As GridFontInfo
 
         Public Property Text As String = ""

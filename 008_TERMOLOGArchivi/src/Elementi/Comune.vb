@@ -13,7 +13,7 @@ Namespace Elementi
 ''' back unchanged.
 ''' </summary>
 <Serializable()>
-Public Class Comune
+Partial Public Class Comune
 
     ''' <summary>IDRegione of the Regione table.</summary>
     Public Enum E_ID_REGIONE

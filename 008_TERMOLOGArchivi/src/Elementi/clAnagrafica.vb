@@ -72,6 +72,10 @@ Public Class clAnagrafica
         Amministratore
         Responsabile
         Produttore
+        ' the names the plant program suggests its subjects by
+        Committente = Proprietario
+        DirettoreLavoriImpianto = DirettoreLavori
+        Architetto = Progettista
     End Enum
 
     Private pIDAccess As Integer

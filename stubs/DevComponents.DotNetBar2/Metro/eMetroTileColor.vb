@@ -1,7 +1,7 @@
 ' Stand-in for DevComponents.DotNetBar.Metro.eMetroTileColor: the colour of a tile
 Namespace DevComponents.DotNetBar.Metro
     Public Enum eMetroTileColor
-        Default
+        [Default]
         Blue
         Green
         Orange
