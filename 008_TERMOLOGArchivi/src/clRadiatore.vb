@@ -181,7 +181,7 @@ Public Class clRadiatore
     Public Property TipoCorpo As String = ""
 
 
-    Public Function GetCoefficienti(ByRef coeffAttacchi As Double, ByRef coeffVernice As Double, ByRef coeffProtezione As Double, ByRef coeffAltezza As Double, altezza As Double) As Double
+    Public Function GetCoefficienti(ByRef coeffAttacchi As Double, ByRef coeffVernice As Double, ByRef coeffProtezione As Double, ByRef coeffAltezza As Double, Optional altezza As Double = 0) As Double
 
         ' Any runtime error skips only the failing step, so a coefficient can keep whatever
         ' the caller passed in.

@@ -41,6 +41,7 @@ Partial Public Class ctrRisultati
     Private hot As Color = Color.FromArgb(96, 76, 120)
     Private Const chHead As Integer = 50
     Private Const chRiga As Integer = 30
+    Private Const chLivello As Integer = 40
     ''' <summary>
     ''' Formatting the number 1.1 with the current culture and taking its second character gives the
     ''' local decimal separator, e.g. "1,1" gives "," and "1.1" gives ".".
