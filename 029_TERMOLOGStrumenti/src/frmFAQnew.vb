@@ -17,6 +17,8 @@ Public Class frmFAQnew
         legge10_calcolo
         legge10_confronta
         legge10_stampa
+        ' the plant program's report topic
+        Relazione = legge10_relazione
     End Enum
 
     Private pCosa As E_COSA_ESPONGO

@@ -47,11 +47,14 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
         Private _showClose As Boolean
 
-        Public ReadOnly Property SelectedTab As TabPageAdv
+        Public Property SelectedTab As TabPageAdv
             Get
                 If _selectedIndex < 0 OrElse _selectedIndex >= Controls.Count Then Return Nothing
                 Return TryCast(Controls(_selectedIndex), TabPageAdv)
             End Get
+            Set(value As TabPageAdv)
+                SelectedIndex = Controls.IndexOf(value)
+            End Set
         End Property
 
         Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection

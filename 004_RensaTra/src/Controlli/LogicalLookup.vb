@@ -66,6 +66,7 @@ Public Class LogicalLookup
         TextBox = Lista
         Maschera = Griglia
         DropDown = Griglia
+        FinestraDialogo = Griglia
     End Enum
 
 #End Region

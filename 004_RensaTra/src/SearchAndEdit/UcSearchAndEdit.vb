@@ -82,6 +82,7 @@ Public Class UcSearchAndEdit
         TASTO_NUOVO
         Apri
         DocCollegati
+        Preferito
     End Enum
 
     ''' <summary>

@@ -32,6 +32,11 @@ Namespace Elementi
             SERRASOLARE = 128
             SOFFITTO = 256
             PRECALCOLATA = 512
+            ' kinds of floors and of thermal-bridge elements the plant program reads
+            BASESP1 = 1024
+            BASESP2 = 2048
+            SPALLASP1 = 4096
+            elemPONTI = 8192
         End Enum
 
         Public Enum E_GAS

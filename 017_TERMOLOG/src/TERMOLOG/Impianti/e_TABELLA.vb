@@ -1,4 +1,4 @@
-Namespace TERMOLOG.Impianti
+Namespace TERMOLOG
 ''' <summary>
 ''' The plant archives (the tables of elements a plant is built from), as the archive views and trees choose them.
 ''' </summary>

@@ -217,7 +217,7 @@ Partial Public Class frmMainImpianti
 
     End Sub
 
-    Private Sub help_SpostaPulsante(dove As RibbonBar, tagga As frmFAQnew.E_COSA_ESPONGO)
+    Private Sub help_SpostaPulsante(dove As RibbonBar, Optional tagga As frmFAQnew.E_COSA_ESPONGO = frmFAQnew.E_COSA_ESPONGO.legge10_relazione)
         On Error Resume Next
         If DizioPulsanti.ContainsKey("btnHelp_SelfService_relazione") = False Then Exit Sub
 

@@ -191,23 +191,23 @@ Partial Public Class frmMainImpianti
             Dim c As String = gen.Combustibile.ToLower()
             Dim e_vett As Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO
             If c.Contains("gas ") OrElse c.Contains("metano") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.METANO_13
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASNATURALE
             ElseIf c.Contains("gasolio") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASOLIO_7
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASOLIO
             ElseIf c.Contains("gpl") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_23
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_30_70
             ElseIf c.Contains("olio") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.OLIO_COMBUSTIBILE_6
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.OLIO
             ElseIf c.Contains("propano") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.PROPANO_25
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_100_PROPANO
             ElseIf c.Contains("butano") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.BUTANHO_28
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_100_BUTANO
             ElseIf c.Contains("biomasse") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.RINNOVABILI_85
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.LEGNA
             ElseIf c.Contains("energia") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIA_111
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIAELETTRICA
             ElseIf c.Contains("telerisc") Then
-                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.TELERISCALDAMENTO_112
+                e_vett = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.TELERISCALDAMENTO
             End If
 
             Dim ig_gen As New Contabilizzazione.Generatore

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.IG.IG
 Imports TERMOLOG.LICENZA.clLicenza
 Imports TERMOLOG.Libreria.clsSubTemperature
-Imports TERMOLOG.IG.frmHelpFast
+Imports TERMOLOG.Archivi.frmHelpFast
 
 Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
