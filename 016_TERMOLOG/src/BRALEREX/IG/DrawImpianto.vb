@@ -1,14 +1,14 @@
 Imports Bralerex.XCAD2D.D2D.Entities
-Imports BRALEREX.XCAD2D.D2D.Entities.Common
-Imports BRALEREX.Archivi
+Imports Bralerex.XCAD2D.D2D.Entities.Common
+Imports TERMOLOG.Archivi
 Imports System.Drawing.Drawing2D
 Imports Bralerex.XCAD2D
-Imports BRALEREX.IG.Disegno.DrawImpianto
+Imports TERMOLOG.IG.Disegno.DrawImpianto
 Imports Bralerex.XCAD2D.D2D
 Imports Bralerex
 
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 
     Namespace Disegno
         Partial Public Class DrawImpianto

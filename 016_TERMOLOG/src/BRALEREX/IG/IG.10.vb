@@ -6,26 +6,26 @@ Imports WW.Math.Geometry
 Imports System.Windows.Forms
 Imports DevComponents.AdvTree
 
-Imports BRALEREX.Archivi.ElementiGraficiElettrici
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Archivi.Edificio
+Imports TERMOLOG.Archivi.ElementiGraficiElettrici
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.Edificio
 Imports System.Drawing
 
 Imports Newtonsoft.Json
-Imports BRALEREX.Archivi.Oggetti
+Imports TERMOLOG.Archivi.Oggetti
 
 Imports System.Collections.Generic
-Imports BRALEREX.XCAD2D
-Imports BRALEREX.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Designer
 
 
 Imports Syncfusion.Windows.Forms.Tools
-Imports BRALEREX.Archivi.Libreria
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.Libreria
+Imports TERMOLOG.Archivi
 
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 
     Partial Public Class IG
         Inherits System.Windows.Forms.UserControl
@@ -560,8 +560,6 @@ Namespace BRALEREX.IG
             Me.Modifica_Modifica(True)
         End Sub
 
-        Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
-        Public WithEvents AdvTree1 As DevComponents.AdvTree.AdvTree
 
         Private Sub btnEdificio_Elimina_Click(sender As Object, e As EventArgs) Handles btnEdificio_Elimina.Click
             Me.Modifica_Elimina()

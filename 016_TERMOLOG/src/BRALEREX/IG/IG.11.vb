@@ -1,21 +1,17 @@
 Imports devDept.Eyeshot
 Imports devDept.Graphics
 Imports devDept.Geometry
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports System.Drawing.Drawing2D
 Imports System.Linq
 Imports System.Windows.Forms
 Imports System.Collections.Generic
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Public Event Cambiata_Selezione As Cambiata_SelezioneEventHandler
 
-    Public WithEvents PanelProprietà As System.Windows.Forms.Panel
-    Private WithEvents ctrStileStruttura1 As ctrStileStruttura
-    Private WithEvents ctrParete1 As ctrParete
 
     Private Sub selezione_MostraProprietà()
         On Error Resume Next
@@ -27,7 +23,7 @@ Partial Public Class IG
         Cois = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.QualcheStrutturaSelezionata
 
         If pGUIDPrimaStrutturaSelezionata <> "" Then
-            Dim v As BRALEREX.Archivi.ElementiGrafici.Struttura
+            Dim v As TERMOLOG.Archivi.ElementiGrafici.Struttura
             v = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Find(pGUIDPrimaStrutturaSelezionata)
             PrimitivaSingola = v.isBidimensionale
         End If
@@ -38,10 +34,10 @@ Partial Public Class IG
 
         If GroupBarDestra.SelectedItem <> GROUP_PROPRIETA Then Exit Sub
 
-        Dim v1 As BRALEREX.Archivi.ElementiGrafici.Struttura
+        Dim v1 As TERMOLOG.Archivi.ElementiGrafici.Struttura
         Dim SelessiKey As String
 
-        Dim struttureSelezionate As New Dictionary(Of String, BRALEREX.Archivi.ElementiGrafici.Struttura)
+        Dim struttureSelezionate As New Dictionary(Of String, TERMOLOG.Archivi.ElementiGrafici.Struttura)
 
 
         For i = 0 To pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Count - 1
@@ -67,7 +63,7 @@ Partial Public Class IG
             End If
         ElseIf struttureSelezionate.Count = 1 Then 'Singola selezione
             Modifica_CostruisciElencoSelezionate()
-            For Each keyval As KeyValuePair(Of String, BRALEREX.Archivi.ElementiGrafici.Struttura) In struttureSelezionate
+            For Each keyval As KeyValuePair(Of String, TERMOLOG.Archivi.ElementiGrafici.Struttura) In struttureSelezionate
 
                 v1 = keyval.Value
                 If v1.hasProperty Then
@@ -134,7 +130,7 @@ Partial Public Class IG
     Public Function Selezione_GetLista() As List(Of String)
         On Error Resume Next
         Selezione_GetLista = New List(Of String)
-        Dim v As BRALEREX.Archivi.ElementiGrafici.Struttura
+        Dim v As TERMOLOG.Archivi.ElementiGrafici.Struttura
         For u = 0 To pEdificio.Livelli.Count - 1
             For i = 0 To pEdificio.Livelli(u).Strutture.Count - 1
                 v = pEdificio.Livelli(u).Strutture(i)
@@ -160,7 +156,7 @@ Partial Public Class IG
             Next
         End If
         ' This local hides the StrutturaCorrente field, so the field is not changed here.
-        Dim StrutturaCorrente As BRALEREX.Archivi.ElementiGrafici.Struttura
+        Dim StrutturaCorrente As TERMOLOG.Archivi.ElementiGrafici.Struttura
         For y = 0 To pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Count - 1
             StrutturaCorrente = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture(y)
             If StrutturaCorrente.Grafica.Selezionata Then
@@ -318,7 +314,7 @@ Partial Public Class IG
                         If Not Ruota.ShowDialog = Windows.Forms.DialogResult.OK Then Exit Sub
                         rAngolo = Ruota.Angolo
                     Else
-                        Dim vPrima As BRALEREX.Archivi.ElementiGrafici.Struttura
+                        Dim vPrima As TERMOLOG.Archivi.ElementiGrafici.Struttura
                         vPrima = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Find(pGUIDPrimaStrutturaSelezionata)
                         Dim vb As New Vector2D(New Point2D(vPrima.Grafica.Punti(0).X, vPrima.Grafica.Punti(0).Y), New Point2D(vPrima.Grafica.Punti(1).X, vPrima.Grafica.Punti(1).Y))
                         Dim Mov As New Vector2D(New Point2D(x1, y1), New Point2D(x2, y2))
@@ -350,7 +346,7 @@ Partial Public Class IG
                 Undo_KillLast()
             End If
         Else
-            Dim strutturecopiate As BRALEREX.Archivi.ElementiGrafici.Strutture
+            Dim strutturecopiate As TERMOLOG.Archivi.ElementiGrafici.Strutture
             strutturecopiate = pEdificio.Livelli(LivelloCorrente).Strutture.Duplica(LivelloCorrente, True, dx, dy, e_Taglia Or p_Modo = E_MODO.E_RUOTA, -1, True, Nothing)
             If strutturecopiate.Count > 0 Then
                 If e_Ruota Then
@@ -360,7 +356,7 @@ Partial Public Class IG
                         If Not Ruota.ShowDialog = Windows.Forms.DialogResult.OK Then Exit Sub
                         rAngolo = Ruota.Angolo
                     Else
-                        Dim vPrima As BRALEREX.Archivi.ElementiGrafici.Struttura
+                        Dim vPrima As TERMOLOG.Archivi.ElementiGrafici.Struttura
                         vPrima = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Find(pGUIDPrimaStrutturaSelezionata)
                         Dim vb As New Vector2D(New Point2D(vPrima.Grafica.Punti(0).X, vPrima.Grafica.Punti(0).Y), New Point2D(vPrima.Grafica.Punti(1).X, vPrima.Grafica.Punti(1).Y))
                         Dim Mov As New Vector2D(New Point2D(x1, y1), New Point2D(x2, y2))
@@ -428,9 +424,9 @@ Partial Public Class IG
         pEdificio.Livelli(LivelloCorrente).Strutture.AddRange(strutturecopiate.ToArray)
 
         GuidStrutturaPiuVicina = ""
-        Dim futurastruttureinterrate As New List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
-        Dim futurastruttureapiano As New List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
-        For Each sc As BRALEREX.Archivi.ElementiGrafici.Struttura In pEdificio.Livelli(LivelloCorrente).Strutture
+        Dim futurastruttureinterrate As New List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
+        Dim futurastruttureapiano As New List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
+        For Each sc As TERMOLOG.Archivi.ElementiGrafici.Struttura In pEdificio.Livelli(LivelloCorrente).Strutture
             Select Case True
                 Case sc.Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Contenitore
                     ' On any level other than 0, a container is moved to level 0 and removed from

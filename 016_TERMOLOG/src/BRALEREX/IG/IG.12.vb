@@ -3,27 +3,26 @@ Imports Syncfusion.Windows.Forms.Tools
 Imports Syncfusion.Windows.Forms
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports Bralerex.XCAD2D.D2D.Helper
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports Bralerex.XCAD2D.D2D
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports System.Data.SqlClient
 Imports Bralerex.XCAD2D.D2D.Commands.Modify
-Imports BRALEREX.XCAD2D.DesktopModified.Base
+Imports Bralerex.XCAD2D.DesktopModified.Base
 Imports Bralerex.XCAD2D
 Imports System.Drawing.Drawing2D
 Imports System.Xml
 Imports Newtonsoft
 Imports System.IO
-Imports BRALEREX.XCAD2D.BaseModel
+Imports Bralerex.XCAD2D.BaseModel
 Imports RensaTra
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
     'Variabili per salvataggio
 
-    Private WithEvents frmAnte As frmAnteprima
 
     ''' <summary>
     ''' Moves or copies the selected elements of the current level to the level above (su = True) or
@@ -46,10 +45,10 @@ Partial Public Class IG
         ' move.
         Dim ris_SpostaCopia As Boolean = MsgBox(My.Resources.Vuoi_lasciare_una_copia_degli_, vbYesNo + MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.Yes
         Dim indice_livello_partenza As Integer = Me.Livelli_LivelloCorrente
-        Dim ris As BRALEREX.Archivi.ElementiGrafici.Struttura
+        Dim ris As TERMOLOG.Archivi.ElementiGrafici.Struttura
         Dim ris_primo_giro As Boolean = True
         Dim ris_lista_guid_spostare As New List(Of String)
-        Dim ris_lista_da_levare As New List(Of BRALEREX.Archivi.clClasseBase)
+        Dim ris_lista_da_levare As New List(Of TERMOLOG.Archivi.clClasseBase)
         Dim list_guidstruttura_spostate As New List(Of String)
         Dim list_guidstruttura_spostate_nuovi_guid As New List(Of String)
         ' One temporary file is overwritten for every cloned structure and deleted after both
@@ -91,9 +90,9 @@ Partial Public Class IG
 
                 ' Radiators, fan coils and panels update their room from the original's position,
                 ' before the clone is added.
-                If pImpianto.collOggetti(i).isRadiatore Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), BRALEREX.Archivi.clRadiatore))
-                If pImpianto.collOggetti(i).isVentilConvettore Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), BRALEREX.Archivi.clVentilconvettore))
-                If pImpianto.collOggetti(i).isPannello Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), BRALEREX.Archivi.clPannello))
+                If pImpianto.collOggetti(i).isRadiatore Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), TERMOLOG.Archivi.clRadiatore))
+                If pImpianto.collOggetti(i).isVentilConvettore Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), TERMOLOG.Archivi.clVentilconvettore))
+                If pImpianto.collOggetti(i).isPannello Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), TERMOLOG.Archivi.clPannello))
 
                 pImpianto.collOggetti.Add(oggettoHVASC_copy)
 
@@ -117,7 +116,7 @@ Partial Public Class IG
         Else
 
             Dim guids_vecchigeometrie_riempimento As New Dictionary(Of String, String)
-            Dim guidStrutture_to_check As New List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+            Dim guidStrutture_to_check As New List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
 
             ' First pass: this handles the free-standing structures only. Included elements such
             ' as doors and windows wait for the second pass, so their hosts already exist on the
@@ -261,10 +260,10 @@ Partial Public Class IG
                     'se l'oggetto è una finestra o un yha correggo la distanza da p1 in modo da spostarlo dal punto di controlo finestra se sono rispettivamente su una porta o finestra
                     If ris_GuidMadre_tosearch <> "" Then
                         If ris.IsFinestra(False) OrElse ris.IsPorta() Then
-                            Dim tmp_ris_struttura As BRALEREX.Archivi.ElementiGrafici.Struttura = pEdificio.dizionarioStrutture(ris_GuidMadre_tosearch)
+                            Dim tmp_ris_struttura As TERMOLOG.Archivi.ElementiGrafici.Struttura = pEdificio.dizionarioStrutture(ris_GuidMadre_tosearch)
                             ' At this point the clone's GUIDMadre still holds the original host,
                             ' because it is replaced only further down. Keep this order.
-                            Dim tmp_ris_struttura_finestra_di_partenza As BRALEREX.Archivi.ElementiGrafici.Struttura = pEdificio.dizionarioStrutture(ris_OGGETTO_ris.GUIDMadre)
+                            Dim tmp_ris_struttura_finestra_di_partenza As TERMOLOG.Archivi.ElementiGrafici.Struttura = pEdificio.dizionarioStrutture(ris_OGGETTO_ris.GUIDMadre)
 
                             Dim ris_distanza_pSopr_pFinestra As Single
                             ' This is the distance between the first points of the original host
@@ -346,7 +345,7 @@ Partial Public Class IG
     ''' order. A parameter is filled only if it arrives as Nothing. A wall with m1's GUID is never
     ''' taken for m2. With fewer than two selected walls, the missing ones stay Nothing.
     ''' </summary>
-    Public Sub Selezione_GetParetiSelezionati(ByRef m1 As BRALEREX.Archivi.ElementiGrafici.Struttura, ByRef m2 As BRALEREX.Archivi.ElementiGrafici.Struttura)
+    Public Sub Selezione_GetParetiSelezionati(ByRef m1 As TERMOLOG.Archivi.ElementiGrafici.Struttura, ByRef m2 As TERMOLOG.Archivi.ElementiGrafici.Struttura)
         On Error Resume Next
 
         For i = 0 To pEdificio.Livelli(Livelli_LivelloCorrente()).Strutture.Count - 1
@@ -369,7 +368,7 @@ Partial Public Class IG
     ''' Returns the type of the first selected structure and sets iddb to its idDb. It returns -1
     ''' with iddb = 0 when nothing is selected, and always in plant mode.
     ''' </summary>
-    Public Function Selezione_GetTipo(ByRef iddb As Integer) As BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI
+    Public Function Selezione_GetTipo(ByRef iddb As Integer) As TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI
         On Error Resume Next
 
         iddb = 0
@@ -377,7 +376,7 @@ Partial Public Class IG
         If Me.OttimizzaPerImpianti Then
 
         Else
-            Dim ris As BRALEREX.Archivi.ElementiGrafici.Struttura
+            Dim ris As TERMOLOG.Archivi.ElementiGrafici.Struttura
             For i = 0 To pEdificio.Livelli(Livelli_LivelloCorrente()).Strutture.Count - 1
                 ris = pEdificio.Livelli(Livelli_LivelloCorrente()).Strutture.Item(i)
 

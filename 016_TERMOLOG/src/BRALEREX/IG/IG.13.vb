@@ -1,20 +1,20 @@
-Imports BRALEREX.Archivi.ClGlobal
+Imports TERMOLOG.Archivi.ClGlobal
 Imports Syncfusion.Windows.Forms.Grid
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Imports devDept.Graphics
 Imports devDept.Eyeshot
 Imports devDept.Geometry
 Imports devDept.Eyeshot.Entities
 Imports devDept.Eyeshot.Control
-Imports BRALEREX.Archivi.clProprietaProgetto
+Imports TERMOLOG.Archivi.clProprietaProgetto
 
 Imports System.Math
 Imports System.Drawing
 Imports System.Drawing.Drawing2D
 
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
@@ -106,8 +106,8 @@ Partial Public Class IG
                     ' Exploded view: each level is lifted by its index times TREDSepara/10.
                     ' Example: TREDSepara 5 lifts level 2 by 1.0. The flag comes from pEdificio,
                     ' but the gap is read from the global edificio.
-                    Altezza = Altezza + (LivelloCorrenteDB * BRALEREX.Archivi.ClGlobal.edificio.My_Settings_TREDSepara) / 10
-                    ultimaQuota = ultimaQuota + (LivelloCorrenteDB * BRALEREX.Archivi.ClGlobal.edificio.My_Settings_TREDSepara) / 10
+                    Altezza = Altezza + (LivelloCorrenteDB * TERMOLOG.Archivi.ClGlobal.edificio.My_Settings_TREDSepara) / 10
+                    ultimaQuota = ultimaQuota + (LivelloCorrenteDB * TERMOLOG.Archivi.ClGlobal.edificio.My_Settings_TREDSepara) / 10
                 End If
             End If
 
@@ -132,14 +132,14 @@ Partial Public Class IG
             Dim Altezza2Grafica As New Drawing.Color
 
             For sCorr = 0 To pEdificio.Livelli(LivelloCorrenteDB).Strutture.Count - 1
-                Dim CurStruttura As BRALEREX.Archivi.ElementiGrafici.Struttura
+                Dim CurStruttura As TERMOLOG.Archivi.ElementiGrafici.Struttura
                 CurStruttura = pEdificio.Livelli(LivelloCorrenteDB).Strutture(sCorr)
 
                 ' A hidden layer or a degenerate outline leaves the case through Exit Select, and
                 ' nothing is added for that structure.
                 Select Case CurStruttura.Tipo
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO
                         Dim E1, E2 As Single
 
                         ' Ceiling bridges and floor bridges are shown by two separate layers.
@@ -193,7 +193,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_VERTICALE
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_VERTICALE
                         If pEdificio.Layers.LayerVisibile("PontiTermici_Verticali") = False Then Exit Select
 
                         Dim zQuota As Single
@@ -231,7 +231,7 @@ Partial Public Class IG
 
                         End If
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.AGGETTANTEV
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.AGGETTANTEV
                         If pEdificio.Layers.LayerVisibile("AggettiV") = False Then Exit Select
                         Dim Vp1, Vp2, Vp3, Vp4 As New WW.Math.Point2D
 
@@ -299,7 +299,7 @@ Partial Public Class IG
                         Altezza = Altezza - differenzaS
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.AGGETTANTEH
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.AGGETTANTEH
                         If pEdificio.Layers.LayerVisibile("AggettiH") = False Then Exit Select
 
 
@@ -335,7 +335,7 @@ Partial Public Class IG
                             leaderT.Alignment = ContentAlignment.BottomCenter
                         End If
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.AGGETTANTEH_NUOVO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.AGGETTANTEH_NUOVO
                         If pEdificio.Layers.LayerVisibile("AggettiH") = False Then Exit Select
 
                         Dim poligono3D As List(Of Point3D) = TreD_CreaPoligono3D2(CurStruttura, Altezza, pEdificio.Livelli(LivelloCorrenteDB).hPav, pEdificio.Livelli(LivelloCorrenteDB).hSof, pEdificio.Livelli(LivelloCorrenteDB).hNetta, True)
@@ -384,7 +384,7 @@ Partial Public Class IG
 
                         End If
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.OSTACOLO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.OSTACOLO
                         If pEdificio.Layers.LayerVisibile("Ostacoli") = False Then Exit Select
 
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -414,7 +414,7 @@ Partial Public Class IG
                             leaderT.Alignment = ContentAlignment.BottomCenter
                         End If
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ALBERATURE
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ALBERATURE
                         ' Any failure while reading or placing a tree model drops only that tree
                         ' and writes a debug line.
                         Try
@@ -512,7 +512,7 @@ Partial Public Class IG
                         Catch ex As Exception
                             System.Diagnostics.Debug.WriteLine("Errore generazione albero 3D - 2")
                         End Try
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.GEOTERMIA
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.GEOTERMIA
                         If pEdificio.Layers.LayerVisibile("Geotermia") = False Then Exit Select
 
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -536,7 +536,7 @@ Partial Public Class IG
                         entità3d(entità3d.Count - 1).ColorMethod = colorMethodType.byEntity
                         entità3d(entità3d.Count - 1).Color = Altezza2Grafica
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COLONNINA
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COLONNINA
                         '*******************************************************************
                         '*** prendo il modello del 3D di riferimento dal disco fisso
                         '*******************************************************************
@@ -619,7 +619,7 @@ Partial Public Class IG
                         End Try
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO
                         If pEdificio.Layers.LayerVisibile("Pilastri") = False Then Exit Select
 
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -644,7 +644,7 @@ Partial Public Class IG
                         entità3d(entità3d.Count - 1).ColorMethod = colorMethodType.byEntity
                         entità3d(entità3d.Count - 1).Color = Altezza2Grafica
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARAPETTO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARAPETTO
                         If pEdificio.Layers.LayerVisibile("Parapetti") = False Then Exit Select
                         Dim nuovopoligonoA As New List(Of PointF)
                         Dim nuovopoligonoB As New List(Of PointF)
@@ -898,7 +898,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE
                         If pEdificio.Layers.LayerVisibile("Locali") = False Then Exit Select
 
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -947,7 +947,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SPAZIO_NON_RISCALDATO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SPAZIO_NON_RISCALDATO
                         If pEdificio.Layers.LayerVisibile("Zone_non_riscaldate") = False Then Exit Select
 
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -980,7 +980,7 @@ Partial Public Class IG
                             entità3d(entità3d.Count - 1).Color = Altezza2Grafica
                         End If
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO
                         If pEdificio.Layers.LayerVisibile("Pavimenti") = False Then Exit Select
 
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -1001,14 +1001,14 @@ Partial Public Class IG
                         '*******************************************************************
                         '** gestisco eventuali vuoti
                         '*******************************************************************
-                        Dim localiAll As List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+                        Dim localiAll As List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
                         ' GetFinestre returns the openings hosted by this structure. Each of them
                         ' needs an entry in DizionarioStrutture under the key built below.
                         localiAll = pEdificio.Livelli(LivelloCorrenteDB).Strutture.GetFinestre(CurStruttura.GUID, False)
 
 
                         For k = 0 To localiAll.Count - 1
-                            Dim curLocale As BRALEREX.Archivi.ElementiGrafici.Struttura = localiAll(k)
+                            Dim curLocale As TERMOLOG.Archivi.ElementiGrafici.Struttura = localiAll(k)
                             Dim posX As Single = curLocale.Grafica.Punti(0).X
                             Dim posY As Single = curLocale.Grafica.Punti(0).Y
                             Dim curCos As Single = Math.Cos(PI * curLocale.Grafica.AngoloRotazione / 180)
@@ -1161,7 +1161,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOFFITTO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOFFITTO
 
                         If pEdificio.Layers.LayerVisibile("Soffitti") = False Then Exit Select
                         If CurStruttura.Grafica.Punti.Count <= 2 OrElse CurStruttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea < 0.01 Then Exit Select
@@ -1186,12 +1186,12 @@ Partial Public Class IG
                         SpessoreVuoti = CurStruttura.Spessore - pEdificio.Livelli(LivelloCorrenteDB).hSof
 
 
-                        Dim localiAll As List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+                        Dim localiAll As List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
                         localiAll = pEdificio.Livelli(LivelloCorrenteDB).Strutture.GetFinestre(CurStruttura.GUID, False)
 
 
                         For k = 0 To localiAll.Count - 1
-                            Dim curLocale As BRALEREX.Archivi.ElementiGrafici.Struttura = localiAll(k)
+                            Dim curLocale As TERMOLOG.Archivi.ElementiGrafici.Struttura = localiAll(k)
 
                             Dim posX As Single = curLocale.Grafica.Punti(0).X
                             Dim posY As Single = curLocale.Grafica.Punti(0).Y
@@ -1339,7 +1339,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURE
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURE
                         '*************************  disegno disperdente orizzontale
 
                         If pEdificio.Layers.LayerVisibile("Coperture") = False Then Exit Select
@@ -1372,14 +1372,14 @@ Partial Public Class IG
                             SpessoreVuoti = CurStruttura.Spessore - pEdificio.Livelli(LivelloCorrenteDB).hSof
 
 
-                            Dim localiAll As List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+                            Dim localiAll As List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
                             localiAll = pEdificio.Livelli(LivelloCorrenteDB).Strutture.GetFinestre(CurStruttura.GUID, False)
 
                             ' Roof openings are cut and drawn only while the Finestre layer is
                             ' visible. With that layer hidden, the roof solid stays whole.
                             If pEdificio.Layers.LayerVisibile("Finestre") Then
                                 For k = 0 To localiAll.Count - 1
-                                    Dim curLocale As BRALEREX.Archivi.ElementiGrafici.Struttura = localiAll(k)
+                                    Dim curLocale As TERMOLOG.Archivi.ElementiGrafici.Struttura = localiAll(k)
 
                                     Dim posX As Single = curLocale.Grafica.Punti(0).X
                                     Dim posY As Single = curLocale.Grafica.Punti(0).Y
@@ -1541,7 +1541,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA_INCLINATA
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA_INCLINATA
                         '************** disperdente inclinato 
 
                         If pEdificio.Layers.LayerVisibile("Coperture") = False Then
@@ -1574,7 +1574,7 @@ Partial Public Class IG
                         End If
 
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.MURO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.MURO
                         '*************************  disegno disperdente verticale
                         If Me.pEdificio.Layers.LayerVisibile("Pareti") = False Then Exit Select
 
@@ -1644,7 +1644,7 @@ Partial Public Class IG
                                 If Altezza = Single.MaxValue Then Altezza = 0 'default
                                 ' CentroInverso flips the thickness to the other side of the IFC
                                 ' outline.
-                                If CurStruttura.Allineamento = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.CentroInverso Then VnB.Negate()
+                                If CurStruttura.Allineamento = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.CentroInverso Then VnB.Negate()
                                 SPoligono = Tred_GetSolido(poligono3D.ToArray, VnB * CurStruttura.Spessore, 0)
 
                             Else
@@ -1699,15 +1699,15 @@ Partial Public Class IG
 
                         If SPoligono Is Nothing = False Then
 
-                            Dim localiAll As List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+                            Dim localiAll As List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
                             localiAll = pEdificio.Livelli(LivelloCorrenteDB).Strutture.GetFinestre(CurStruttura.GUID, False)
 
                             For k = 0 To localiAll.Count - 1
-                                Dim CurLocale As BRALEREX.Archivi.ElementiGrafici.Struttura = localiAll(k)
+                                Dim CurLocale As TERMOLOG.Archivi.ElementiGrafici.Struttura = localiAll(k)
                                 ' Hidden windows and doors are skipped entirely, so no hole is cut
                                 ' for them either.
-                                If (CurLocale.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.FINESTRA AndAlso pEdificio.Layers.LayerVisibile("Finestre") = False) _
-                                 OrElse (CurLocale.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PORTA AndAlso pEdificio.Layers.LayerVisibile("Porte") = False) Then
+                                If (CurLocale.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.FINESTRA AndAlso pEdificio.Layers.LayerVisibile("Finestre") = False) _
+                                 OrElse (CurLocale.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PORTA AndAlso pEdificio.Layers.LayerVisibile("Porte") = False) Then
                                     Continue For
                                 End If
                                 If CurLocale.Lunghezza <= 0 Or CurLocale.H = 0 Then Continue For
@@ -1739,7 +1739,7 @@ Partial Public Class IG
                                 ' Doors, and windows that have no entry in DizionarioStrutture,
                                 ' are cut as plain rectangles. Only windows with an entry get a
                                 ' frame, glass and shutter boxes.
-                                If CurLocale.Tipo = BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PORTA OrElse progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(chiavestru) = False Then
+                                If CurLocale.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PORTA OrElse progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(chiavestru) = False Then
 
                                     ReDim Preserve poligonoLocale(4)
 
@@ -1777,7 +1777,7 @@ Partial Public Class IG
 
                                     If progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(chiavestru) = True Then
 
-                                        Dim cls As BRALEREX.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
+                                        Dim cls As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
                                         cls = progettoCorrente.IstanzaProprieta.DizionarioStrutture(chiavestru)
 
                                         Dim dx As Single
@@ -2050,7 +2050,7 @@ Partial Public Class IG
 
                         Altezza = Altezza - differenzaS
 
-                    Case BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SERRAMENTO_CONTORNO
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SERRAMENTO_CONTORNO
 
                         '*************************  disegno disperdente verticale
 
@@ -2173,8 +2173,8 @@ Partial Public Class IG
             ' With cumulative heights this adds one gap per level. With QuoteLibere the increment
             ' is overwritten when the next level recomputes Altezza and ultimaQuota.
             If pEdificio.My_Settings_TREDSeparare Then
-                Altezza = Altezza + BRALEREX.Archivi.ClGlobal.edificio.My_Settings_TREDSepara / 10
-                ultimaQuota = ultimaQuota + BRALEREX.Archivi.ClGlobal.edificio.My_Settings_TREDSepara / 10
+                Altezza = Altezza + TERMOLOG.Archivi.ClGlobal.edificio.My_Settings_TREDSepara / 10
+                ultimaQuota = ultimaQuota + TERMOLOG.Archivi.ClGlobal.edificio.My_Settings_TREDSepara / 10
             End If
 
         Next

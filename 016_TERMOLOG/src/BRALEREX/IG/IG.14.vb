@@ -3,11 +3,11 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports Syncfusion.Windows.Forms.Tools
 
 Imports BRALEREX.AsSupport.Stringhe
-Imports BRALEREX.Archivi
-Imports SGEN = BRALEREX.Archivi.SpazioGenerico
-Imports BRALEREX.IG.Input
-Imports BRALEREX.IG.ListeOggetti
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports SGEN = TERMOLOG.Archivi.SpazioGenerico
+Imports TERMOLOG.IG.Input
+Imports TERMOLOG.IG.ListeOggetti
+Imports TERMOLOG.Strumenti
 
 Imports devDept.Geometry
 Imports devDept.Graphics
@@ -18,7 +18,7 @@ Imports devDept.Eyeshot.Translators
 Imports WW
 Imports WW.Cad.Base
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 

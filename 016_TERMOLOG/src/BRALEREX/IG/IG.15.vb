@@ -1,12 +1,12 @@
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.XCAD2D
+Imports TERMOLOG.Archivi.Edificio
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports Bralerex.XCAD2D
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports devDept.Geometry
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits UserControl
 
@@ -64,7 +64,7 @@ Partial Public Class IG
             spostamentoText = New Vector2D(0, 5)
             fText = New Font("Arial", 10)
 
-            Dim solarGeometry As New BRALEREX.Archivi.Solare.clSole(progettoCorrente.istanzaComune.Latitudine_sessagesimale)
+            Dim solarGeometry As New TERMOLOG.Archivi.Solare.clSole(progettoCorrente.istanzaComune.Latitudine_sessagesimale)
 
             Dim solaraxis As Integer
             For monthIndex As Integer = 1 To 12 'disegna le 12 curve dei mesi

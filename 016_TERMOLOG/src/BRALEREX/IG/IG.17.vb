@@ -2,14 +2,14 @@ Imports devDept.Eyeshot.Entities
 Imports devDept.Graphics
 Imports devDept.Geometry.nurbs
 Imports devDept.Eyeshot.Translators
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports devDept.Geometry
 Imports System.Windows.Forms
 Imports System.Data.SqlServerCe
 Imports System.Drawing.Imaging
 Imports devDept.Eyeshot.Control
 Imports devDept.Eyeshot
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports Syncfusion.Windows.Forms.Tools
 Imports Syncfusion.Windows.Forms.Grid
 Imports devDept.Eyeshot.Labels
@@ -27,7 +27,7 @@ Imports DevComponents.DotNetBar
 Imports System.Windows.Interop
 #End If
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG 'USERCONTROL
     Inherits System.Windows.Forms.UserControl
 
@@ -113,7 +113,6 @@ Partial Public Class IG 'USERCONTROL
     Public Delegate Sub Aggiorna_PorteEventHandler(Combo As ComboBox)
     Public Delegate Sub Aggiorna_SoffittiEventHandler(Combo As ComboBox)
     Public Delegate Sub Aggiorna_TramezziEventHandler(Combo As ComboBox)
-    Public Delegate Sub AggiornatoDatabaseEventHandler()
     ''' <summary>
     ''' Preview handlers receive an id and the PictureBox to draw into. The control raising them
     ''' does not fill the picture itself.
@@ -127,9 +126,9 @@ Partial Public Class IG 'USERCONTROL
     ''' Archive handlers identify the element by a string id plus its E_TIPO. The same id text can
     ''' therefore stand for different elements of different types.
     ''' </summary>
-    Public Delegate Sub ArchivioIG_DropEventHandler(id As String, cosa As BRALEREX.Archivi.SingoloElementoImpianto.E_TIPO)
-    Public Delegate Sub ArchivioIG_EliminaEventHandler(id As String, cosa As BRALEREX.Archivi.SingoloElementoImpianto.E_TIPO)
-    Public Delegate Sub ArchivioIG_ModificaEventHandler(id As String, cosa As BRALEREX.Archivi.SingoloElementoImpianto.E_TIPO)
+    Public Delegate Sub ArchivioIG_DropEventHandler(id As String, cosa As TERMOLOG.Archivi.SingoloElementoImpianto.E_TIPO)
+    Public Delegate Sub ArchivioIG_EliminaEventHandler(id As String, cosa As TERMOLOG.Archivi.SingoloElementoImpianto.E_TIPO)
+    Public Delegate Sub ArchivioIG_ModificaEventHandler(id As String, cosa As TERMOLOG.Archivi.SingoloElementoImpianto.E_TIPO)
     Public Delegate Sub ArchivioIG_NuovoEventHandler()
     Public Delegate Sub ArmonizzaArchivioEventHandler(sender As Object, e As EventArgs)
     Public Delegate Sub BMP_ChiediScalaEventHandler()
@@ -140,7 +139,6 @@ Partial Public Class IG 'USERCONTROL
     ''' </summary>
     Public Delegate Sub Cambiato_ModoEventHandler(NuovoModo As E_MODO)
     Public Delegate Sub Cambiato_Testo_StatusBarEventHandler(stringa As String)
-    Public Delegate Sub ChiediUtenteEventHandler(sender As Object, e As EventArgs)
     Public Delegate Sub CreaZonaClimatizzataEventHandler(sender As Object, e As EventArgs)
     Public Delegate Sub CreaZoneNonRiscaldateEventHandler(sender As Object, e As EventArgs)
     Public Delegate Sub DisegnoModificatoEventHandler()
@@ -321,7 +319,7 @@ Partial Public Class IG 'USERCONTROL
         Public h As Single
         Public deltaHBar As Single
         Public dimensione As Single
-        Public tipo As BRALEREX.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA
+        Public tipo As TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA
     End Structure
 
     ''' <summary>
@@ -365,13 +363,13 @@ Partial Public Class IG 'USERCONTROL
     ''' element object itself. Handlers that receive GUID and idDB must look the element up
     ''' themselves.
     ''' </summary>
-    Public Delegate Sub Modifica_AdduzioneEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_AdduzioneEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_AggettoHEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_AggettoIEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_AggettoVEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_CentraleEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_CollegaEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
-    Public Delegate Sub Modifica_CollettoreEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_CollegaEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_CollettoreEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_ColonninaEventHandler(GUID As String, idDB As Integer)
     ''' <summary>
     ''' Comment and image edits carry only the GUID, with no idDB.
@@ -379,16 +377,16 @@ Partial Public Class IG 'USERCONTROL
     Public Delegate Sub Modifica_CommentoEventHandler(GUID As String)
     Public Delegate Sub Modifica_CoperturaEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_CoperturaVetrataEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_CurvaEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_CurvaEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_FinestraEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_GeneratoreEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_GeneratoreEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_IlluminazioneEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_ImmagineEventHandler(GUID As String)
     Public Delegate Sub Modifica_LocaleEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_MuroEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_MuroVetratoEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_OstacoloEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_PannelloEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_PannelloEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_PannelloFotoEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_PannelloTermoEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_PavimentoEventHandler(GUID As String, idDB As Integer)
@@ -400,24 +398,24 @@ Partial Public Class IG 'USERCONTROL
     Public Delegate Sub Modifica_PonteHEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_PonteVEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Modifica_PortaEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_ProvieneEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
-    Public Delegate Sub Modifica_RadiatoreEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
-    Public Delegate Sub Modifica_RubinettoEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_ProvieneEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_RadiatoreEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_RubinettoEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_SoffittoEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_TEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_TEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_TerminaleEmissioneHEventHandler(GUID As String, idDB As Integer)
-    Public Delegate Sub Modifica_TuboEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_TuboEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     ''' <summary>
     ''' Valve-with-detentore edits have a handler separate from Modifica_Valvola. Both receive the
     ''' element object.
     ''' </summary>
-    Public Delegate Sub Modifica_ValvolaDetentoreEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
-    Public Delegate Sub Modifica_ValvolaEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
-    Public Delegate Sub Modifica_VentilConvettoreEventHandler(oggetto As BRALEREX.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_ValvolaDetentoreEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_ValvolaEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
+    Public Delegate Sub Modifica_VentilConvettoreEventHandler(oggetto As TERMOLOG.Archivi.clClasseBase)
     Public Delegate Sub Modifica_ZonaNONEventHandler(GUID As String, idDB As Integer)
     Public Delegate Sub Mouse_UpEventHandler(sender As Object, e As MouseEventArgs)
     Public Delegate Sub SalvaSuTabellaEventHandler()
-    Public Delegate Sub Selezione_StruttureEventHandler(Cosa As BRALEREX.Archivi.SingoloElementoImpianto.E_TIPO)
+    Public Delegate Sub Selezione_StruttureEventHandler(Cosa As TERMOLOG.Archivi.SingoloElementoImpianto.E_TIPO)
     Public Delegate Sub SfondoImportatoEventHandler()
     ''' <summary>
     ''' The Termopad handlers pass the clicked element's GUID together with the ComboBox that the
@@ -431,11 +429,11 @@ Partial Public Class IG 'USERCONTROL
     ''' These handlers carry an EventArgsImpianti instead of plain EventArgs, so the subscriber can
     ''' read the element details from e.
     ''' </summary>
-    Public Delegate Sub ViewElementoArchivioEventHandler(sender As Object, e As BRALEREX.Strumenti.EventArgsImpianti)
-    Public Delegate Sub ViewGeneratoriEventHandler(sender As Object, e As BRALEREX.Strumenti.EventArgsImpianti)
-    Public Delegate Sub ViewLocaliEventHandler(sender As Object, e As BRALEREX.Strumenti.EventArgsImpianti)
-    Public Delegate Sub ViewStruttureEventHandler(sender As Object, e As BRALEREX.Strumenti.EventArgsImpianti)
-    Public Delegate Sub ViewTubiInSezioneEventHandler(sender As Object, e As BRALEREX.Strumenti.EventArgsImpianti)
+    Public Delegate Sub ViewElementoArchivioEventHandler(sender As Object, e As TERMOLOG.Strumenti.EventArgsImpianti)
+    Public Delegate Sub ViewGeneratoriEventHandler(sender As Object, e As TERMOLOG.Strumenti.EventArgsImpianti)
+    Public Delegate Sub ViewLocaliEventHandler(sender As Object, e As TERMOLOG.Strumenti.EventArgsImpianti)
+    Public Delegate Sub ViewStruttureEventHandler(sender As Object, e As TERMOLOG.Strumenti.EventArgsImpianti)
+    Public Delegate Sub ViewTubiInSezioneEventHandler(sender As Object, e As TERMOLOG.Strumenti.EventArgsImpianti)
     Public Delegate Sub drawAreaEventHandler(sender As Object, e As EventArgs)
     Public Delegate Sub importa_gbxmlEventHandler(sender As Object, e As EventArgs)
     Public Delegate Sub vaiA3DEventHandler()

@@ -1,28 +1,18 @@
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Windows.Forms.Tools
 Imports System.IO
 Imports System.Xml
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
     Partial Public Class IG
         Inherits System.Windows.Forms.UserControl
 
-        Public Event vaiA3D As vaiA3DEventHandler
 
-        Public pEdificio As Edificio.Edificio
-        Public pImpianto As clImpianto2
-        Public pFolderTemp As String
-        Public p_Modo As E_MODO
 
-        Private versioneDemo As Boolean
 
-        Private GroupBarDestra As Syncfusion.Windows.Forms.Tools.GroupBar
-        Friend WithEvents lblLivello As DevComponents.DotNetBar.LabelX
-        Friend WithEvents Viewport1 As devDept.Eyeshot.Model
-        Friend WithEvents ctrSelettore1 As ctrSelettore
 
 #Region "Resize"
         Private Sub Me_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
@@ -423,7 +413,6 @@ Namespace BRALEREX.IG
 #End Region
 
 #Region "Proprie variabili"
-        Private pSostenibilita As Boolean
 #End Region
     End Class
 

@@ -1,7 +1,7 @@
 Imports WW.Math
 Imports WW.Math.Geometry
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
     Partial Public Class IG
         Inherits System.Windows.Forms.UserControl
 
@@ -9,34 +9,23 @@ Namespace BRALEREX.IG
         ''' These are the clicks so far. The last one is the reference for ortho locks and line
         ''' intersections.
         ''' </summary>
-        Public pListaCLIC As List(Of PointF)
         ''' <summary>
         ''' There are 16 per-cell point lists for the background drawing, which are indexed by view
         ''' cell.
         ''' </summary>
-        Private Property ListaHit As List(Of List(Of PointF))
         ''' <summary>
         ''' These are the layer names, parallel to ListaHit entry for entry.
         ''' </summary>
-        Private Property ListaHitLayer As List(Of List(Of String))
 
-        Private Property pPuntiOggetti As List(Of PointF)
         ''' <summary>
         ''' This holds consecutive pairs of segment endpoints.
         ''' </summary>
-        Private Property pLineeOggetti As List(Of PointF)
 
-        Private Property pDizionarioLayer As Dictionary(Of String, Boolean)
-        Private Property pDizionarioLayerSnap As Dictionary(Of String, Boolean)
 
-        Private grid_ox As Single
-        Private grid_oy As Single
         ''' <summary>
         ''' These are the grid axes, treated as unit vectors. grid_ox and grid_oy give the grid
         ''' origin.
         ''' </summary>
-        Private grid_versore_x As Vector2D
-        Private grid_versore_y As Vector2D
 
         ''' <summary>
         ''' Decides where the cursor at pixel (x, y) snaps. x and y may come back moved onto the

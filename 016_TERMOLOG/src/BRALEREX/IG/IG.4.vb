@@ -1,15 +1,14 @@
 Imports System.Math
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Strumenti
-Imports BRALEREX.XCAD2D.D2D.Entities
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Strumenti
+Imports Bralerex.XCAD2D.D2D.Entities
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 
 
     Partial Public Class IG
         Inherits System.Windows.Forms.UserControl
 
-        Friend WithEvents lblCoord2 As System.Windows.Forms.Label
         ''' <summary>
         ''' Finds the perimeter outline on the given level (current level when -1) that contains the
         ''' point, and returns its GUID and absolute area. When nothing is hit and the system has no
@@ -250,7 +249,7 @@ Namespace BRALEREX.IG
             Return False
 
         End Function
-        Private Function hitTest_SonoSuUnaOpacaSuperficialeAtXY(ByVal x As Single, ByVal y As Single, ByRef GUID As String, ByRef tipo As BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI, Optional ByVal qualeLivello As Integer = -1) As Boolean
+        Private Function hitTest_SonoSuUnaOpacaSuperficialeAtXY(ByVal x As Single, ByVal y As Single, ByRef GUID As String, ByRef tipo As TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI, Optional ByVal qualeLivello As Integer = -1) As Boolean
             On Error Resume Next
 
             GUID = ""
@@ -292,7 +291,7 @@ Namespace BRALEREX.IG
         ''' Same search as above, but always on the current level, with layer flags supplied by the
         ''' caller and the polygon test flag set to False.
         ''' </summary>
-        Private Function hitTest_SonoSuUnaOpacaSuperficialeAtXY2(ByVal x As Single, ByVal y As Single, ByRef GUID As String, ByRef tipo As BRALEREX.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI, ByVal copv As Boolean, ByVal sofv As Boolean, ByVal pavv As Boolean) As Boolean
+        Private Function hitTest_SonoSuUnaOpacaSuperficialeAtXY2(ByVal x As Single, ByVal y As Single, ByRef GUID As String, ByRef tipo As TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI, ByVal copv As Boolean, ByVal sofv As Boolean, ByVal pavv As Boolean) As Boolean
             On Error Resume Next
             GUID = ""
             If sofv Or copv Then
@@ -357,8 +356,6 @@ Namespace BRALEREX.IG
 
 
         Public Property InputSpessoreStruttura As Single
-        Private Property p_LastHDaTerra As Single
-        Private Property p_LastShape As String
 
         ''' <summary>
         ''' Besides storing the height, this changes the building's default window glass alignment.
@@ -367,7 +364,6 @@ Namespace BRALEREX.IG
             p_LastHDaTerra = H
             pEdificio.default_finestra_AllineaVetro = Allinea
         End Sub
-        Private p_LastAllineaPOnteHSoffitto As Boolean
         Public Sub Input_AggiornaAllineamentoPonteH(ByVal sopra As Boolean)
             p_LastAllineaPOnteHSoffitto = sopra
         End Sub
@@ -561,7 +557,6 @@ Namespace BRALEREX.IG
         End Function
 
 
-        Private Property p_Angolo As Single
 
 
     End Class

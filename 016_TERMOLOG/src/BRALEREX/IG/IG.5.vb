@@ -1,50 +1,48 @@
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Dispersione
-Imports BRALEREX.Archivi.Dispersione.pScambiatore
-Imports BRALEREX.Archivi.Dispersione.pTipologia
-Imports BRALEREX.Archivi.Dispersione.pTipologiaTasto
-Imports BRALEREX.Archivi.Globali
-Imports BRALEREX.Archivi.DBCommon
-Imports BRALEREX.Archivi.Spazio.pSpazio
-Imports BRALEREX.Archivi.Spazio.pSpazioTasto
-Imports BRALEREX.Archivi.Struttura
-Imports BRALEREX.Archivi.Struttura.pPromemoria
-Imports BRALEREX.Archivi.Struttura.pStruttura
-Imports BRALEREX.Archivi.Struttura.pStrutturaElemento
-Imports BRALEREX.Archivi.SISTEMA
-Imports BRALEREX.Archivi.Impianto
-Imports BRALEREX.Archivi.Impianto.pImpianto
-Imports BRALEREX.Archivi.Impianto.pImpiantoElemento
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.Archivi.Edificio.pLivello
-Imports BRALEREX.Archivi.Edificio.pCentroStellaEtichetta
-Imports BRALEREX.Archivi.pArchivio
-Imports BRALEREX.Archivi.Edificio.pVerticale
-Imports BRALEREX.Archivi.Edificio.pOrizzontale
-Imports BRALEREX.Archivi.Edificio.pSezione3D
-Imports BRALEREX.Archivi.Edificio.pCentroStella
-Imports BRALEREX.XCAD2D
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Dispersione
+Imports TERMOLOG.Archivi.Dispersione.pScambiatore
+Imports TERMOLOG.Archivi.Dispersione.pTipologia
+Imports TERMOLOG.Archivi.Dispersione.pTipologiaTasto
+Imports TERMOLOG.Archivi.Globali
+Imports TERMOLOG.Archivi.DBCommon
+Imports TERMOLOG.Archivi.Spazio.pSpazio
+Imports TERMOLOG.Archivi.Spazio.pSpazioTasto
+Imports TERMOLOG.Archivi.Struttura
+Imports TERMOLOG.Archivi.Struttura.pPromemoria
+Imports TERMOLOG.Archivi.Struttura.pStruttura
+Imports TERMOLOG.Archivi.Struttura.pStrutturaElemento
+Imports TERMOLOG.Archivi.SISTEMA
+Imports TERMOLOG.Archivi.Impianto
+Imports TERMOLOG.Archivi.Impianto.pImpianto
+Imports TERMOLOG.Archivi.Impianto.pImpiantoElemento
+Imports TERMOLOG.Archivi.Edificio
+Imports TERMOLOG.Archivi.Edificio.pLivello
+Imports TERMOLOG.Archivi.Edificio.pCentroStellaEtichetta
+Imports TERMOLOG.Archivi.pArchivio
+Imports TERMOLOG.Archivi.Edificio.pVerticale
+Imports TERMOLOG.Archivi.Edificio.pOrizzontale
+Imports TERMOLOG.Archivi.Edificio.pSezione3D
+Imports TERMOLOG.Archivi.Edificio.pCentroStella
+Imports Bralerex.XCAD2D
 Imports BRALEREX.W
 Imports BRALEREX.RensaTra
 Imports BRALEREX.ku
 Imports BRALEREX.KulTools
-Imports BRALEREX.Strumenti.Tools
+Imports TERMOLOG.Strumenti.Tools
 Imports Newtonsoft.Json.Linq
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi.Dispersione.pFinestra
-Imports BRALEREX.Archivi.Dispersione.pNonVetrata
-Imports BRALEREX.XCAD2D.D2D
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi.Dispersione.pFinestra
+Imports TERMOLOG.Archivi.Dispersione.pNonVetrata
+Imports Bralerex.XCAD2D.D2D
 Imports BRALEREX.Impianti
 
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
 
-    Private p_xmm As Single
-    Private p_ymm As Single
 
     ''' <summary>
     ''' Filtro runs before any panel refresh. With OttimizzaPerImpianti set, the results panel is

@@ -1,11 +1,11 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.IG.XCad
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.IG.XCad
 Imports Bralerex.XCAD2D.D2D.Designer
 Imports WW.Math
 Imports WW.Math.Geometry
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
     Partial Public Class IG
         Inherits System.Windows.Forms.UserControl
 

@@ -1,20 +1,19 @@
 Imports System.Data.SqlServerCe
 Imports System.Math
 Imports System.IO
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Imports BRALEREX.XCad2D
+Imports Bralerex.XCAD2D
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
     ''' Maps a structure's TabellaDB name to the type code passed to GetStruttura.
     ''' </summary>
-    Private dizioTipiTabelle As Dictionary(Of String, Integer)
 
-    Private Function Disegna_dammiStrutturaDB(ByVal stru As Archivi.ElementiGrafici.Struttura) As BRALEREX.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
+    Private Function Disegna_dammiStrutturaDB(ByVal stru As Archivi.ElementiGrafici.Struttura) As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
         On Error Resume Next
         Dim identificativoPadre As Integer
 
@@ -144,7 +143,7 @@ Partial Public Class IG
         Dim cacheY As Dictionary(Of Integer, WW.Math.Geometry.Segment2D) = New Dictionary(Of Integer, WW.Math.Geometry.Segment2D)
         Dim parametroInterz1End2, parametroInterz1Start2 As Double
         Dim Coordpuntointerz As WW.Math.Point2D
-        Dim strut1 As BRALEREX.Archivi.ElementiGrafici.Struttura
+        Dim strut1 As TERMOLOG.Archivi.ElementiGrafici.Struttura
         Dim interz1End2, interz1Start2 As WW.Math.Geometry.Segment2D
 
         Dim strut2 As Archivi.ElementiGrafici.Struttura

@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi
 
 Imports System.Drawing
 Imports System.Drawing.Drawing2D
@@ -9,7 +9,7 @@ Imports WW.Math.Geometry
 Imports System.Math
 
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
@@ -18,24 +18,13 @@ Partial Public Class IG
     ''' <summary>
     ''' Each Add_ event carries the GUID of the element just added to the current level.
     ''' </summary>
-    Public Event Add_Ostacolo As Add_OstacoloEventHandler
-    Public Event Add_Pilastro As Add_PilastroEventHandler
-    Public Event Add_Illuminazione As Add_IlluminazioneEventHandler
 
-    Public preset_Nome As String
 
-    Private Property pColoreStruttura As Integer
-    Public Property pInputIDStruttura As Integer
-    Public Property pInputTabellaDB As String
-    Private Property pListaCLIC3D As List(Of Punto3D)
-    Private Property pListaPuntiRicLocale As List(Of System.Drawing.PointF)
 
     ''' <summary>
     ''' When True, the Aggiungi_ methods still add elements to the model but raise no Add_ event.
     ''' </summary>
-    Public Silenzia As Boolean
 
-    Public StrutturaCorrente As BRALEREX.Archivi.ElementiGrafici.Struttura
 
     ''' <summary>
     ''' Uses pListaCLIC(0) as the click point and rewrites pListaCLIC in place. Afterwards the list

@@ -1,26 +1,23 @@
 Imports WW.Math.Geometry
 Imports WW.Math
 Imports System.Math
-Imports BRALEREX.Archivi.Edificio
+Imports TERMOLOG.Archivi.Edificio
 Imports System.Collections.Generic
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.ElementiGrafici
 Imports BRALEREX_DATABASE_SVILUPPO.Strutture
-Imports BRALEREX.Archivi.Edificio.Zona
+Imports TERMOLOG.Archivi.Edificio.Zona
 Imports BRALEREX_DATABASE_SVILUPPO.ClassiCategorieGenerali
 Imports BRALEREX_DATABASE_SVILUPPO.UnitàTecnologiche
-Imports BRALEREX.Archivi.ElementiGrafici.GraficaStrutture
+Imports TERMOLOG.Archivi.ElementiGrafici.GraficaStrutture
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents PanelTAB2 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents ProgressBarAnalisi As System.Windows.Forms.ProgressBar
 
 #Region "FUNZIONI PER la MODIFICA DELLE STRUTTURE"
 
-    Private pUNDOFatto As Boolean
 
 
     Public Function Modifica_Pareti_Raccorda_DuePareti(muro1 As ElementiGrafici.Struttura,

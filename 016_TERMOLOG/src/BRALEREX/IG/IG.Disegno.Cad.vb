@@ -1,26 +1,24 @@
 Imports System.Drawing
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.DXF
-Imports BRALEREX.XCAD2D
-Imports BRALEREX.IG.Disegno
-Imports BRALEREX.Archivi.RadianteBase
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.DXF
+Imports Bralerex.XCAD2D
+Imports TERMOLOG.IG.Disegno
+Imports TERMOLOG.Archivi.RadianteBase
 Imports WW.Math
 Imports WW.Math.Geometry
 Imports WW.Cad.Geometry
-Imports BRALEREX.IG.Disegno.DrawPannelli
-Imports BRALEREX.XCAD2D.D2D.Designer
-Imports BRALEREX.XCAD2D.D2D.Entity
+Imports TERMOLOG.IG.Disegno.DrawPannelli
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entity
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.XCAD2D.DXF
+Imports TERMOLOG.Archivi.Edificio
+Imports Bralerex.XCAD2D.DXF
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits UserControl
 
-    Public AlNetto As Boolean
-    Public WithEvents PanelLivelli As System.Windows.Forms.Panel
 
     Public Sub IMG_Importa(ByRef NomeFile As String, ByRef Scala As Single, ByRef W As Single, ByRef H As Single,
    ByVal sfondo As SfondoDXF, ByRef NonCancellare As Boolean)
@@ -67,7 +65,6 @@ Partial Public Class IG
 
     End Sub
 
-    Public Event importa_gbxml As importa_gbxmlEventHandler
 
     Public Sub gbXML_Importa(nomeFile As String)
 
@@ -142,7 +139,6 @@ Partial Public Class IG
         ctrLivelli1.New_Load("")
 
     End Sub
-    Private Property ctrLivelli1 As ctrLivelli
     Public Sub Livelli_CreaControllo()
         On Error Resume Next
 

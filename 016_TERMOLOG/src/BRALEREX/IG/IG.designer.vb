@@ -1,4 +1,4 @@
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Class IG
     Inherits System.Windows.Forms.UserControl
 
@@ -40,8 +40,5 @@ Partial Class IG
     Public WithEvents SpezzaTuboToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents QatCustomizeItem1 As DevComponents.DotNetBar.QatCustomizeItem
     Public WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
-    Friend WithEvents PanelElementi_ElementoDaInserire As System.Windows.Forms.Panel
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents PanelBottomTools As System.Windows.Forms.Panel
 End Class
 End Namespace

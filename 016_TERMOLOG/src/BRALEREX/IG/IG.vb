@@ -2,10 +2,10 @@ Imports Syncfusion.Windows.Forms.Tools
 Imports DevComponents.AdvTree
 Imports System.Environment
 Imports System.IO
-Imports BRALEREX.IG.Disegno
+Imports TERMOLOG.IG.Disegno
 Imports WW
 Imports System.Windows.Forms.DataVisualization.Charting
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports System.Drawing.Imaging
 Imports devDept.Eyeshot.Labels
 Imports Syncfusion.Windows.Forms
@@ -36,18 +36,16 @@ Imports System.Drawing.Drawing2D
 Imports System.Data.SqlServerCe
 Imports BRALEREX.Viewer
 Imports Bralerex.XCAD2D
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports Bralerex.XCAD2D.D2D
 Imports Bralerex.XCAD2D.D2D.Entities
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
     Partial Public Class IG
         Inherits Windows.Forms.UserControl
 
         Dim ListaHit As New List(Of List(Of PointF))
         Dim ListaHitLayer As New List(Of List(Of String))
-        Dim InputVersoStruttura As String = "Esterno"
-        Dim listaOggettiImpiantiSelezionati As New clCollezioneOggetti
         Dim pBloccoGriglie As Boolean
         Dim prevCamera As VideoCameraCapturer = Nothing
 
@@ -137,8 +135,6 @@ Namespace BRALEREX.IG
         ''' Clients for the DXF and Insert items. Each is created and added to the control before
         ''' being attached to its item.
         ''' </summary>
-        Dim GroupBarpanelDXF1 As Panel
-        Dim GroupBarpanelInserisci As Panel
 
 
         'APERTURA DEI PANNELLI V2
@@ -326,7 +322,6 @@ Namespace BRALEREX.IG
 
         End Sub
 
-        Dim pSplitterMainPos As Integer
 
         ''' <summary>
         ''' initD2D and Aggiorna run after the toggle, so they see the new splitter position.

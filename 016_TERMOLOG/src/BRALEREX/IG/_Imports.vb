@@ -1,13 +1,13 @@
 Imports System.Data.SqlServerCe
 Imports WW.Math
 Imports WW.Math.Geometry
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Edificio
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
     Partial Public Class Helper_gbXML
 
         ''' <summary>

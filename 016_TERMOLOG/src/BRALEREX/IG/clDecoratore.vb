@@ -1,7 +1,7 @@
-Imports BRALEREX.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports System.Drawing.Drawing2D
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Public Class clDecoratore
     Public Shared Function disegnaCollettore(oxz As Single, oyz As Single, scala As Single, collettore As Archivi.clCollettore, guidLivello As String,
                                              ScegliColore As Color, ScegliColoreTesto As Color, conta As Integer, passivo As Boolean, ByRef testo As Shape, esecutivoPannelli As Boolean) As Shape

@@ -1,17 +1,17 @@
 Imports System.Math
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Archivi.ClGlobal
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.Programma
-Imports BRALEREX.Strumenti.Griglia
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.ClGlobal
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.Programma
+Imports TERMOLOG.Strumenti.Griglia
 Imports BRALEREX.viewer.Controlli
 Imports Syncfusion.Windows.Forms.Grid.Grouping
 Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Windows.Forms.Tools
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 ''' <summary>
 ''' This control edits a single clLocaleImpianti and the terminals in impi.collOggetti that belong
 ''' to it.

@@ -1,4 +1,4 @@
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Class ctrParete
     Inherits System.Windows.Forms.UserControl
 
@@ -36,7 +36,7 @@ Partial Class ctrParete
         Me.chkAggettiAuto = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.lblP1 = New System.Windows.Forms.Label()
         Me.txtDistanzaP1 = New Syncfusion.Windows.Forms.Tools.DoubleTextBox()
-        Me.CtrColore1 = New BRALEREX.Strumenti.ctrColore()
+        Me.CtrColore1 = New TERMOLOG.Strumenti.ctrColore()
         Me.txtLL = New Syncfusion.Windows.Forms.Tools.DoubleTextBox()
         Me.chkMisuraManuale = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.chkAltezza = New DevComponents.DotNetBar.Controls.CheckBoxX()

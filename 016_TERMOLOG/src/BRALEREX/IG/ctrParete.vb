@@ -1,18 +1,15 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 Imports Newtonsoft.Json
-Imports BRALEREX.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.ElementiGrafici
 Imports System.ComponentModel
 
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Partial Public Class ctrParete
     Inherits System.Windows.Forms.UserControl
 
-    Public Event SalvaUndo As SalvaUndoEventHandler
-    Public Event SelezionaElemento As SelezionaElementoEventHandler
 
-    Private WithEvents ctrPontiAssociati1 As ctrPontiAssociati
 
     Public Property Modificato As Boolean
     Public Property Struttura As Archivi.ElementiGrafici.Struttura
@@ -24,50 +21,6 @@ Partial Public Class ctrParete
 
     Private pEsci As Boolean = True
 
-    Friend WithEvents TableLayoutPanelStruttura As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents cmbStruttura As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents lblDisperdeVerso As System.Windows.Forms.Label
-    Friend WithEvents cmbDisperdeVerso As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Public WithEvents RadioIncludi As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents lblSchermo As System.Windows.Forms.Label
-    Friend WithEvents cmbSchermo_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents cmbbtrgAmbienteConfinante_11300 As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents chkAltezza As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents chkAltezzaPartenza As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents chkMisuraManuale As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents txtLL As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents txtLn As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents txtHp As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents txtH1L As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents txtH1n As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents txtH2L As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents txtH2n As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents Label16 As System.Windows.Forms.Label
-    Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents Label18 As System.Windows.Forms.Label
-    Friend WithEvents Label19 As System.Windows.Forms.Label
-    Friend WithEvents txtBtrg_11300 As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents txtS As System.Windows.Forms.NumericUpDown
-    Friend WithEvents txtHfin As System.Windows.Forms.NumericUpDown
-    Friend WithEvents txtLfin As System.Windows.Forms.NumericUpDown
-    Friend WithEvents txtHPav As System.Windows.Forms.NumericUpDown
-    Friend WithEvents TableLayoutPanelFinestra As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents Label31 As System.Windows.Forms.Label
-    Public WithEvents chkAggettiAuto As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents txtHP2 As Syncfusion.Windows.Forms.Tools.DoubleTextBox
-    Friend WithEvents cmbAllineaCodice As DevComponents.DotNetBar.Controls.ComboBoxEx
 
 
     Public Sub New()

@@ -1,7 +1,7 @@
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 ''' <summary>
 ''' Lists the project's elements of one kind, chosen by tipoStruttura together with tipoOpaca or
 ''' tipoPrecalcolata. These fields must be set before New_Load is called.

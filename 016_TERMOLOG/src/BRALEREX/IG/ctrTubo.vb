@@ -1,8 +1,8 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
-Imports BRALEREX.XCAD2D.clCostanti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
+Imports Bralerex.XCAD2D.clCostanti
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Public Class ctrTubo
 
     ''' <summary>

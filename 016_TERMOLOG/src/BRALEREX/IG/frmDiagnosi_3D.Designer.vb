@@ -1,4 +1,4 @@
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmDiagnosi_3D
     Inherits RensaTra.LogicalForm

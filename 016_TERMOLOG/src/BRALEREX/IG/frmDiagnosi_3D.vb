@@ -1,7 +1,7 @@
 Imports Syncfusion.Windows.Forms
 Imports Syncfusion.Windows.Forms.Tools.XPMenus
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 ''' <summary>
 ''' Dialog that shows the Disegno3D entities in an Eyeshot model and keeps PNG captures with
 ''' optional text captions in the temp folder.

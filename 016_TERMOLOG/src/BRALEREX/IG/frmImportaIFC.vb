@@ -1,4 +1,4 @@
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Public Class frmImportaIFC
     Private Const ctxtImp = "Importazione IFC"
     Public Property Importa_Strutture As Boolean
@@ -37,7 +37,7 @@ Public Class frmImportaIFC
         ' Mostra runs first so the stored values reach the controls. When started from the viewer,
         ' splitting and layer import are forced on and the dialog confirms itself while still
         ' invisible (opacity 0, set in Load).
-        If BRALEREX.Archivi.ClGlobal.prog.avviatoDaBIMViewer Then
+        If TERMOLOG.Archivi.ClGlobal.prog.avviatoDaBIMViewer Then
             chkInterseca.Checked = True
             chkImportaLeStratigrafie.Checked = True
             OK_Button.PerformClick()
@@ -65,7 +65,7 @@ Public Class frmImportaIFC
         Me.Close()
     End Sub
     Private Sub KeyPress_NumericTextBox(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLCattura.KeyPress
-        e.Handled = BRALEREX.Strumenti.Decimali.txtNumbersWithDecimalOnly(e.KeyChar, DirectCast(sender, TextBox).Text, Trim(BRALEREX.Strumenti.Programma.Sep_Dec))
+        e.Handled = TERMOLOG.Strumenti.Decimali.txtNumbersWithDecimalOnly(e.KeyChar, DirectCast(sender, TextBox).Text, Trim(TERMOLOG.Strumenti.Programma.Sep_Dec))
     End Sub
     Private Function iMateriali() As List(Of String)
         On Error Resume Next
@@ -176,7 +176,7 @@ Public Class frmImportaIFC
     End Sub
 
     Private Sub frmImportaIFC_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If BRALEREX.Archivi.ClGlobal.prog.avviatoDaBIMViewer Then
+        If TERMOLOG.Archivi.ClGlobal.prog.avviatoDaBIMViewer Then
             Me.Opacity = 0
         Else
             Me.Opacity = 1

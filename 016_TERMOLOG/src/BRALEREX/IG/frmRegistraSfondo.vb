@@ -1,7 +1,7 @@
-Imports BRALEREX.Archivi.DXF
+Imports TERMOLOG.Archivi.DXF
 Imports System.IO
 
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 ''' <summary>
 ''' Lines up two backgrounds. Each side has its own origin on screen (DXFOxZ, DXFOyZ) and scale
 ''' (DXFP_Scala, screen pixels per drawing unit). BMPP_Scala is bitmap pixels per drawing unit, and

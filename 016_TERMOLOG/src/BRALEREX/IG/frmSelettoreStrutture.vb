@@ -1,4 +1,4 @@
-Namespace BRALEREX.IG
+Namespace TERMOLOG.IG
 Public Class frmSelettoreStrutture
 
   Private WithEvents ctrSelFin As ctrSelettoreStrutture

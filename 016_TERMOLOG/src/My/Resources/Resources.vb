@@ -39,7 +39,7 @@ Namespace My.Resources
 					' either is renamed and this string is not changed to match, the first lookup
 					' throws MissingManifestResourceException. Satellite assemblies for other
 					' cultures are searched relative to the assembly that holds this module.
-					Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("BRALEREX.IG.Resources", GetType(Resources).Assembly)
+					Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("TERMOLOG.IG.Resources", GetType(Resources).Assembly)
 					resourceMan = temp
 				End If
 				Return resourceMan

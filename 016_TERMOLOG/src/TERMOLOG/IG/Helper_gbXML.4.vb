@@ -9,7 +9,7 @@ Imports devDept.Geometry
 Imports devDept.Graphics
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 
 #End Region
 

@@ -4,8 +4,8 @@ Imports System.ComponentModel
 Imports devDept.Geometry
 
 Imports devDept.Graphics
-Imports TERMOLOG.XCAD2D
-Imports TERMOLOG.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Designer
 
 Imports Syncfusion
 Imports Syncfusion.Windows.Forms

@@ -6,9 +6,9 @@ Imports Termolog.Archivi
 Imports Termolog.Archivi.Edificio
 Imports Termolog.Strumenti
 Imports Termolog.Viewer.UI
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 Imports WW.Cad.IO
 Imports WW.Math
 Imports WW.Math.Geometry
@@ -18,7 +18,6 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits UserControl
 
-    Private Property CtrErrori2 As ctrErrori
     Private Property pViewer As Boolean
     Private Property pinchiusura As Boolean
     Public Property OttimizzaPerImpianti As Boolean
@@ -27,7 +26,7 @@ Partial Public Class IG
     ''' Guid of the shape under the mouse, or "" when none.
     ''' </summary>
     Private Property p_LastShape As String
-    Private Property p_Config As Termolog.XCAD2D.D2D.Entities.DesignerConfiguration
+    Private Property p_Config As Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
 
     '###############################################################################################
     '###############################################################################################
@@ -162,7 +161,7 @@ Partial Public Class IG
         p_Config.PaperHeight = D2DImpianto.ClientRectangle.Height - 1
         p_Config.RuleStep = 1
         p_Config.ScaleFactor = 1
-        p_Config.ScaleUnit = Termolog.XCAD2D.D2D.Entities.Common.nmScaleUnit.mm
+        p_Config.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.mm
         p_Config.ScrollFactor = 1
         p_Config.MarginX = 0
         p_Config.MarginY = 0
@@ -407,7 +406,7 @@ Partial Public Class IG
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub D2DImpianto_eMouseEnterObject(e As Termolog.XCAD2D.D2D.Entities.SelectedObjectEventArgs) Handles D2DImpianto.eMouseEnterObject
+    Private Sub D2DImpianto_eMouseEnterObject(e As Bralerex.XCAD2D.D2D.Entities.SelectedObjectEventArgs) Handles D2DImpianto.eMouseEnterObject
         On Error Resume Next
         ' Viewer mode never shows tooltips.
         If (pViewer) Then Exit Sub
@@ -415,9 +414,9 @@ Partial Public Class IG
         ' Tooltips are shown over a shape when no insertion is in progress. Holding Ctrl shows
         ' them in any mode.
         If (p_LastShape <> "" And Not (Input_InInserimento() Or Input_InInserimentoPoligono())) Or ModifierKeys = Keys.Control Then
-            Dim ly As Termolog.XCAD2D.D2D.Entities.Layer
+            Dim ly As Bralerex.XCAD2D.D2D.Entities.Layer
             ly = D2DImpianto.LayerCollection.GetLayerByShapeBase(p_LastShape)
-            Dim l As Termolog.XCAD2D.D2D.Entities.Shape
+            Dim l As Bralerex.XCAD2D.D2D.Entities.Shape
 
             l = ly.GetShapeByBaseShape(p_LastShape)
 

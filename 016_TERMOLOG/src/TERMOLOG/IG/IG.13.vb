@@ -10,8 +10,8 @@ Imports System.Drawing.Drawing2D
 Imports Newtonsoft.Json
 Imports System.Security.Cryptography.X509Certificates
 Imports TERMOLOG.Archivi.ElementiGrafici
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D
 Imports WW.Math
 Imports WW.Cad.Drawing
 Imports TERMOLOG.Archivi
@@ -67,7 +67,7 @@ Partial Public Class IG
 
             ' Only Translation transformations are applied. Other actions still reach the
             ' recalculation and event at the end.
-            If TypeOf DrawingAction.Transformation Is Termolog.XCAD2D.D2D.Entities.Translation Then
+            If TypeOf DrawingAction.Transformation Is Bralerex.XCAD2D.D2D.Entities.Translation Then
 
                 ' Field 0 of the shape ID selects the branch. Field 1 indexes Strutture on the
                 ' current level. Field 3 or 4 indexes pImpianto.collOggetti, depending on the

@@ -1,21 +1,12 @@
-Imports Termolog.XCAD2D
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Entities
 
 Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits UserControl
 
-    Private p_xmid!, p_ymid!, p_xmid2!, p_ymid2!, p_xmm!, p_ymm!
+    Private p_xmid!
 
-    Private Property ctrTimerClicDestro As System.Windows.Forms.Timer
-    Private Property pViewer As Boolean
-    Private Property pStartTimeZoom As Double
-    Private Property pZoomWheel As Boolean
-    Private Property p_rmd As PointF
-    Private Property Pxg As Single
-    Private Property Pyg As Single
-    Private Property Pxp As Single
-    Private Property Pyp As Single
 
 
 #Region " EVENTI MOUSE DOWN "

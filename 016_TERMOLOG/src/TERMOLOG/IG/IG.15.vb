@@ -3,13 +3,12 @@ Imports TERMOLOG.Archivi.Documenti
 Imports TERMOLOG.Strumenti
 Imports DevComponents.AdvTree
 Imports TERMOLOG.Archivi
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 
 Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits UserControl
 
-    Public WithEvents PanelProprietàImpianto As System.Windows.Forms.Panel
 
 #Region "Mouse"
 

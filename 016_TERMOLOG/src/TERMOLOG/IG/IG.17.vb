@@ -1,8 +1,8 @@
 Imports System.Drawing.Drawing2D
-Imports Termolog.XCAD2D
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports WW.Math
 Imports WW.Math.Geometry
 

@@ -1,6 +1,6 @@
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D.UserInterface
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.UserInterface
+Imports Bralerex.XCAD2D.D2D.Entities
 
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio

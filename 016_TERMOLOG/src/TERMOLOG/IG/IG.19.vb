@@ -8,9 +8,9 @@ Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Strumenti.CostantiColori
 Imports TERMOLOG.IG.Disegno
 Imports TERMOLOG.IG.XCad
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 
 Namespace TERMOLOG.IG
 Partial Public Class IG

@@ -39,7 +39,7 @@ Partial Class IG
         Me.ButtonItem16 = New DevComponents.DotNetBar.ButtonItem()
         Me.SplitContainerMain = New System.Windows.Forms.SplitContainer()
         Me.Viewport1 = New devDept.Eyeshot.Model()
-        Me.D2DImpianto = New Termolog.XCAD2D.D2D.Designer.Designer2D()
+        Me.D2DImpianto = New Bralerex.XCAD2D.D2D.Designer.Designer2D()
         Me.PanelBottomTools = New System.Windows.Forms.Panel()
         Me.lblLivello = New DevComponents.DotNetBar.LabelX()
         Me.lblCoord2 = New System.Windows.Forms.Label()

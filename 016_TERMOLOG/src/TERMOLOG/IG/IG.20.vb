@@ -1,4 +1,4 @@
-Imports TERMOLOG.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D
 Imports TERMOLOG.Archivi
 Imports WW.Math
 Imports devDept.Eyeshot
@@ -23,8 +23,6 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Public WithEvents PanelLayers As System.Windows.Forms.Panel
-    Public WithEvents chkformins As System.Windows.Forms.CheckBox
 
     ''' <summary>
     ''' Adds wall-to-wall crossing points to pPuntiOggetti. With anchesegmenti it also adds wall

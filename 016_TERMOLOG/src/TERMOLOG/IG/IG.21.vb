@@ -7,7 +7,7 @@ Imports WW.Math
 Imports TERMOLOG.Strumenti
 Imports System.Math
 Imports WW.Math.Geometry
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports WW.Cad.Drawing.GDI
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports TERMOLOG.Archivi.ElementiGrafici

@@ -1,6 +1,6 @@
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports WW
 Imports WW.Math

@@ -32,7 +32,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports rensaTra
 Imports geo = TERMOLOG.Archivi.Geometria
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.IG.IG
 Imports TERMOLOG.IG.Global_Variables
 Imports System.Drawing.Imaging

@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports Termolog.XCAD2D
+Imports Bralerex.XCAD2D
 Imports Termolog.XCAD.D2D
 Imports Termolog.XCAD.D2D.Designer
 Imports Termolog.XCAD.D2D.Entities
@@ -758,11 +758,11 @@ Partial Public Class IG
         ' these three leaves the previous alignment in place.
         Select Case pEdificio.FiloFisso
             Case E_TIPO_ALLINEAMENTO.FILO_ESTERNO
-                D2DImpianto.LineaCostruzioneAllineamento = Termolog.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.FILO_ESTERNO
+                D2DImpianto.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.FILO_ESTERNO
             Case E_TIPO_ALLINEAMENTO.FILO_INTERNO
-                D2DImpianto.LineaCostruzioneAllineamento = Termolog.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.FILO_INTERNO
+                D2DImpianto.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.FILO_INTERNO
             Case E_TIPO_ALLINEAMENTO.FILO_MEZZERIA
-                D2DImpianto.LineaCostruzioneAllineamento = Termolog.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.FILO_MEZZERIA
+                D2DImpianto.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.FILO_MEZZERIA
 
         End Select
         ' Layers are made visible before colours, form and combos are refreshed, so the refreshed

@@ -1,7 +1,7 @@
 Imports Newtonsoft.Json
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.ElementiNodali
-Imports TERMOLOG.XCAD2D.LineUtils2D
+Imports Bralerex.XCAD2D.LineUtils2D
 Imports System.Math
 Imports WW.Math
 Imports WW.Math.Point

@@ -1,7 +1,7 @@
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.Entities
-Imports Termolog.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.Entities
+Imports Bralerex.XCAD2D
 Imports WW.Math.Geometry
 Imports TERMOLOG.Archivi
 Imports WW.Math

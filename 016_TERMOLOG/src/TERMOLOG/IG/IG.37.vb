@@ -2,10 +2,10 @@ Imports Eyeshot
 Imports Eyeshot.Entities
 Imports devDept.Geometry
 Imports Syncfusion.Windows.Forms.Grid
-Imports TERMOLOG.XCAD2D.EyeshotExtension
+Imports Bralerex.XCAD2D.EyeshotExtension
 
 
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 
 Namespace TERMOLOG.IG
 Partial Public Class IG

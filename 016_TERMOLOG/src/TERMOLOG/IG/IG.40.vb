@@ -18,7 +18,7 @@ Imports TERMOLOG.Strumenti.Geometria
 Imports TERMOLOG.Strumenti.proggen
 Imports TERMOLOG.Strumenti.Scheduler
 Imports TERMOLOG.WW.Campi.Proprieta
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.Enumeratori

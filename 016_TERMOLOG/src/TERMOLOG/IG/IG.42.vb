@@ -4,7 +4,7 @@ Imports devDept.Eyeshot
 Imports Syncfusion.Windows.Forms.Tools
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.ElementiGrafici
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 
 Namespace TERMOLOG.IG
 Partial Public Class IG

@@ -9,14 +9,12 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.GBXML
 Imports TERMOLOG.Archivi.GBXML.gbXML
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 
 Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Private Property ListaHit As List(Of List(Of Drawing.PointF))
-    Private Property ListaHitLayer As List(Of List(Of String))
     ''' <summary>
     ''' Unlike the lists further down, this has no Browsable(False) or hidden serialization
     ''' attribute, so it appears in the designer's property grid.
@@ -28,20 +26,12 @@ Partial Public Class IG
     Public Property StopRedraw As Boolean
 
 #Region "Variabili di input in modalità disegno singola struttura"
-    Private Property pColoreStruttura As Integer
     ''' <summary>
     ''' With no access modifier these input properties are Public, so the host can set them, and the
     ''' Windows Forms designer can show them and write their values into the host form's designer
     ''' code.
     ''' </summary>
-    Property pInputIDStruttura As Integer
-    Property pInputTabellaDB As String
-    Property InputSpessoreStruttura As Single
-    Property InputVersoStruttura As String
-    Property pInputHfinestra As Single
-    Property pInputBfinestra As Single
-    Property pInputTrasmittanza As Single
-    Property pInputAreaFinestra As Single
+    Property InputVersoStruttura As String = "Esterno"
     Property pInputFinestraNonRettangolare As Boolean
 
 
@@ -60,7 +50,7 @@ Partial Public Class IG
     ''' <summary>Lista degli impianti tecnologici presenti in pianta.</summary>
     <Browsable(False)>
     <DesignerSerializationVisibilityAttribute(DesignerSerializationVisibility.Hidden)>
-    Public Property listaOggettiImpiantiSelezionati As Archivi.clCollezioneOggetti
+    Public Property listaOggettiImpiantiSelezionati As New Archivi.clCollezioneOggetti
 
     ''' <summary>Entità 3d inserite.</summary>
     <Browsable(False)>

@@ -9,12 +9,12 @@ Imports WW.Cad.Model
 Imports WW.Cad.Drawing
 Imports WW.Math
 Imports WW.Cad.Model.Entities
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports clGlobal = TERMOLOG.Strumenti.clGlobal
 Imports DevComponents.DotNetBar
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports Newtonsoft.Json
-Imports TERMOLOG.XCAD2D.Funzioni
+Imports Bralerex.XCAD2D.Funzioni
 Imports TERMOLOG.IG.clFunzioni
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.ElementiGrafici.Linea

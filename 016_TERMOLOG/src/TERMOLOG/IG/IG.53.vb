@@ -12,7 +12,7 @@ Imports IVL.CONN
 Imports System.Drawing.Drawing2D
 Imports System.Data.SqlServerCe
 Imports TERMOLOG.Archivi.Database
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Strumenti.ClDatabase
 Imports TERMOLOG.Strumenti.ClStrumenti
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Window

@@ -7,24 +7,7 @@ Partial Public Class IG
 
 #Region "IMPIANTI"
     Private WithEvents ctrPropLocale As ctrLocale
-    Public Property EsecutivoPannelli As Boolean
-    Private Property p_LastGUIDImpianti As String
 
-    Private Property ctrPropAdduzione As ctrAdduzione
-    Private Property ctrPropPannello As ctrPannello
-    Private Property ctrPropRadiatore As ctrRadiatore
-    Private Property ctrPropVentilo As ctrVentilconvettore
-    Private Property ctrPropTubo As ctrTubo
-    Private Property ctrPropImpianto As ctrImpianto
-    Private Property ctrPropT As ctrT
-    Private Property ctrPropCollettore As ctrCollettore
-    Private Property ctrPropCollega As ctrCollegaProviene
-    Private Property ctrPropProviene As ctrProviene
-    Private Property ctrPropGeneratore As ctrGeneratore
-    Private Property ctrPropValvola As ctrValvola
-    Private Property ctrPropCurva As ctrCurva
-    Private Property ctrPropRubinetto As ctrRubinetto
-    Public Property gridRisultati As Syncfusion.Windows.Forms.Grid.GridControl
 
     ''' <summary>
     ''' Each editor is created on first use, added to the panel once and reused afterwards.

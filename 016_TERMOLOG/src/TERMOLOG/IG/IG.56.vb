@@ -7,7 +7,6 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
    Inherits UserControl
 
-   Public WithEvents gridRisultati As Syncfusion.Windows.Forms.Grid.GridControl
 
    Private Sub Impianti_MostraRisultati()
       'Calcoli di rete

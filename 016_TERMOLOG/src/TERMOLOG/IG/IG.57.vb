@@ -11,7 +11,7 @@ Imports WW.Cad.Model.Entities
 Imports WW.Cad.Model
 Imports WW.Cad.Drawing
 Imports System.Drawing.Drawing2D
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports System.IO
 Imports System.Drawing.Imaging
 Imports System.Windows.Forms

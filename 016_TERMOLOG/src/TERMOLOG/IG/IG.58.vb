@@ -13,7 +13,6 @@ Partial Public Class IG
 
     'Importante: l'effetto dei tag va SEMPRE disattivato prima di eseguire la funzione così come va attivata dopo. In questo modo si può fare il Undo_Push prima di qualunque modifica senza doversi preoccupare che le vecchie strutture abbiano effetto.
 
-    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 
 #End Region
 

@@ -6,8 +6,8 @@ Imports stdole
 Imports System.Drawing.Drawing2D
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
-Imports Termolog.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports WW.Math
 Imports WW.Math.Geometry
 Imports System.ComponentModel
@@ -86,8 +86,6 @@ Partial Public Class IG
 
     Private Property pSplitterNotePos As Integer
     Private Property pSplitterMainPos As Integer
-    Private Property pViewer As Boolean
-    Private Property pinchiusura As Boolean
 
     Private Property pSemeAssociazioniPA As Integer
     Private Property pSemeAssociazioniPV As Integer
@@ -104,7 +102,6 @@ Partial Public Class IG
     Public Property pDizInter As List(Of String)
 
     Public Property MostraSconnessi As Boolean
-    Private Property pGUIDBottone As String
 
 
     ''' <summary>
@@ -122,11 +119,8 @@ Partial Public Class IG
 
     Private Property pPrimoTuboSelezionato As String
 
-    Private Property pDaOggettoTermopad As Boolean
 
-    Public Property OttimizzaPerImpianti As Boolean
 
-    Public Property progettoCorrente As clProgetto
 
     ''' <summary>
     ''' This is evaluated on every read and not cached, so it follows changes of the current level.
@@ -149,7 +143,6 @@ Partial Public Class IG
         End Get
     End Property
 
-    Private Property p_LastHDaTerra As Single
     Private Property p_LastMuro As Integer
     Private Property p_LastFinestra As Integer
     Private Property p_LastSoffitto As Integer
@@ -160,7 +153,6 @@ Partial Public Class IG
     Private Property p_LastTramezzo As Integer
     Private Property p_LastPorta As Integer
 
-    Public Property pEsci As Boolean
     Public Property pEsciPerValori As Boolean
     Private Property pProgettoAperto As Boolean
     Public Property Modificato As Boolean
@@ -169,7 +161,6 @@ Partial Public Class IG
     Private Property pPuntiOggetti As List(Of PointF)
     Private Property pLineeOggetti As List(Of PointF)
     Private Property pSegmentiMuri As List(Of Segment2D)
-    Private Property p_LastShape As String
     Private Property p_Angolo As Single 'es. per richiedree angolo meteoblu
     Private Property pTermopad As Boolean
 
@@ -182,7 +173,6 @@ Partial Public Class IG
     Private Property p_UltimoModoInserimento As E_MODO
     Private Property p_StringaUltimoInserimento As String
 
-    Private Property p_Config As DesignerConfiguration
     Private Property p_rmd As PointF 'punto centro corrente
     Private Property Pxg As Single
     Private Property Pyg As Single
@@ -196,14 +186,10 @@ Partial Public Class IG
 
     Private Property p_Disegno As DrawImpianto
     Private Property pListaPuntiRicLocale As List(Of PointF)
-    Private Property p_Clone As Shape
-    Private Property p_Pompa As Shape
     Public Property btnInvolucro_3D_Checked As Boolean
 
-    Private Property pDizioSerre As Dictionary(Of String, Boolean)
 
 #End Region
-    Private WithEvents btnFloatEsportaSezione As System.Windows.Forms.Button
 
 End Class
 End Namespace

@@ -16,7 +16,6 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Public WithEvents cmbStrutturaInInserimento As DevComponents.DotNetBar.Controls.ComboBoxEx
 
     ''' <summary>
     ''' Works on the given room or, when none is given, on the first selected room of the current

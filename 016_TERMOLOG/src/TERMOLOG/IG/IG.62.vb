@@ -10,10 +10,10 @@ Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports TERMOLOG.IG.PianoCartesianoClass
 
-Imports TERMOLOG.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Utility
-Imports Termolog.XCAD2D.D2D.Painters
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Utility
+Imports Bralerex.XCAD2D.D2D.Painters
+Imports Bralerex.XCAD2D.D2D.Entities
 
 Namespace TERMOLOG.IG
 Partial Public Class IG

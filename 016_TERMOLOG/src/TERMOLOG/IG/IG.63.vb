@@ -11,7 +11,6 @@ Partial Public Class IG
     '###################################################### VARIABILI ################################################################
     '#################################################################################################################################
 
-    Public WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
 
     Public Property progettoCorrente As Archivi.clProgetto
     Private Sub menuContestuale_Aggiungi()

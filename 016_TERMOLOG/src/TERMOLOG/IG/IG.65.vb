@@ -14,7 +14,7 @@ Imports TERMOLOG.Archivi.FabbricatoIPE
 Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Archivi.ASolaretti
 Imports TERMOLOG.Archivi.Elementi
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports WW
 Imports WW.Math.Geometry
 Imports WW.Cad.Drawing
@@ -29,11 +29,11 @@ Imports Kaliko.ImageLibrary
 Imports System.Drawing.Imaging
 Imports System.Drawing.Drawing2D
 Imports System.IO
-Imports TERMOLOG.XCAD2D.XEntity
+Imports Bralerex.XCAD2D.XEntity
 Imports devDept.Eyeshot.Entities
 Imports devDept.Graphics
 Imports devDept.Eyeshot
-Imports TERMOLOG.XCAD2D.Viste2D
+Imports Bralerex.XCAD2D.Viste2D
 
 #End Region
 

@@ -1,6 +1,6 @@
 Imports System.IO
-Imports TERMOLOG.XCAD2D
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Netwin
@@ -12,14 +12,14 @@ Imports TERMOLOG.Archivi.ElementiGrafici.W3D
 Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Archivi.DXF
 Imports TERMOLOG.Archivi.Database
-Imports Termolog.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Designer
 
 Imports DevComponents.DotNetBar
 Imports TERMOLOG.Archivi.ElementiGrafici.Ostacoli
 
-Imports Termolog.XCAD2D.GEO2D
-Imports Termolog.XCAD2D.GEO2D.Geometries
+Imports Bralerex.XCAD2D.GEO2D
+Imports Bralerex.XCAD2D.GEO2D.Geometries
 Imports WW.Drawing
 Imports WW.Windows.Forms
 Imports Microsoft.VisualBasic.ControlChars
@@ -27,8 +27,8 @@ Imports System.Data.SqlServerCe
 
 Imports TERMOLOG.Archivi.clSuperficieDispersante
 Imports TERMOLOG.Strumenti
-Imports Termolog.XCAD2D.D2D.Design
-Imports Termolog.XCAD2D.D2D.Serializers
+Imports Bralerex.XCAD2D.D2D.Design
+Imports Bralerex.XCAD2D.D2D.Serializers
 
 Imports System.Net.Mime.MediaTypeNames
 Imports devDept.Eyeshot
@@ -45,9 +45,8 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits UserControl
 
-    Private Property p_LastShape As String
-    Private WithEvents p_Clone As Termolog.XCAD2D.D2D.Entities.Shape
-    Private WithEvents p_Pompa As Termolog.XCAD2D.D2D.Entities.Shape
+    Private WithEvents p_Clone As Bralerex.XCAD2D.D2D.Entities.Shape
+    Private WithEvents p_Pompa As Bralerex.XCAD2D.D2D.Entities.Shape
     Private WithEvents frmAnte As frmAnteprima
 
     ''' <summary>
@@ -531,9 +530,7 @@ Partial Public Class IG
 
 #Region "X Variabili CREAZIONE IMPIANTO"
 
-    Public WithEvents SplitContainerMain As SplitContainer
 
-    Public Property listaOggettiSelezionati As List(Of Struttura)
 
 #End Region
 
@@ -647,8 +644,8 @@ Partial Public Class IG
         Else
             If p_LastShape <> "" Then
                 'ho selezionato tramite tree view
-                Dim la As Termolog.XCAD2D.D2D.Entities.Layer = D2DImpianto.LayerCollection.GetLayerByShapeBase(p_LastShape)
-                Dim shp As Termolog.XCAD2D.D2D.Entities.Shape = la.GetShapeByBaseShape(p_LastShape)
+                Dim la As Bralerex.XCAD2D.D2D.Entities.Layer = D2DImpianto.LayerCollection.GetLayerByShapeBase(p_LastShape)
+                Dim shp As Bralerex.XCAD2D.D2D.Entities.Shape = la.GetShapeByBaseShape(p_LastShape)
                 If shp Is Nothing Then Exit Sub
                 ' The third "|" field of the shape Id is the structure key. The lookup covers the
                 ' current level only.

@@ -18,7 +18,6 @@ Partial Public Class IG
 
     Private WithEvents ctrElencoGenerico1 As ctrElencoGenerico
 
-    Public WithEvents btnRight As System.Windows.Forms.Button
 
     Private Sub ctrPropRadiatore_ViewLocali(ByVal sender As Object, ByVal e As TERMOLOG.Strumenti.EventArgsImpianti) Handles ctrPropRadiatore.ViewLocali, ctrPropPannello.ViewLocali, ctrPropVentilo.ViewLocali
         RaiseEvent ViewLocali(Me, e)

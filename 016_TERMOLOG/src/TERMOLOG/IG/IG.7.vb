@@ -1,5 +1,5 @@
 Imports TERMOLOG.Strumenti.CostantiColori
-Imports TERMOLOG.XCAD2D.D2DImpianto
+Imports Bralerex.XCAD2D.D2DImpianto
 Imports TERMOLOG.Archivi.strutture
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.ElementiGrafici.MuroImpianto

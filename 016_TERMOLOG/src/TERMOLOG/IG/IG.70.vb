@@ -6,12 +6,12 @@ Imports devDept.Graphics
 Imports devDept.Eyeshot.Labels
 Imports System.Drawing.Imaging
 Imports TERMOLOG.Archivi.DXF
-Imports TERMOLOG.XCAD2D.PrimitiveCAD2D
+Imports Bralerex.XCAD2D.PrimitiveCAD2D
 Imports devDept.Serialization
 Imports System.Drawing.Printing
 Imports System.Drawing.Drawing2D
-Imports TERMOLOG.XCAD2D.GestorePolilinee
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D.GestorePolilinee
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Strumenti
 Imports devDept.Eyeshot.Translators
 Imports TERMOLOG.Archivi.ElementiGrafici

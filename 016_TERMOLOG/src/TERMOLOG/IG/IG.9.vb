@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.Windows.Forms
-Imports Termolog.XCAD2D
-Imports Termolog.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Designer
 Imports TERMOLOG.Archivi.Edificio
 Imports devDept.Eyeshot
 
@@ -9,8 +9,6 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Public WithEvents TabControlAdv1 As Syncfusion.Windows.Forms.Tools.TabControlAdv
-    Public WithEvents D2DImpianto As Termolog.XCAD2D.D2D.Designer.Designer2D
 
     ''' <summary>
     ''' Runs the levels wizard. On OK it rebuilds the levels view and, if the wizard asked for a
@@ -195,7 +193,7 @@ Partial Public Class IG
         D2DImpianto.PosizioneMouse_Snappato_Mostra = False
         D2DImpianto.MostraLineaCostruzione = False
         D2DImpianto.MostraLineaCostruzione2 = False
-        D2DImpianto.PosizioneMouse_Snappato_MostraSimbolo = Termolog.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.nessuno
+        D2DImpianto.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.nessuno
 
         ' Viewport1 can be Nothing, so the Eyeshot selection is cleared only when the viewport
         ' exists.

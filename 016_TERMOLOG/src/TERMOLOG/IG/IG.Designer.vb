@@ -1,14 +1,14 @@
 Imports WW.Math.Geometry
 Imports WW.Math
 Imports WW
-Imports TERMOLOG.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D
 Imports TERMOLOG.Archivi.ElementiGrafici.Strutture
 Imports TERMOLOG.Archivi.ElementiGrafici
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
-Imports TERMOLOG.XCAD2D.D2D.Snapping
-Imports TERMOLOG.XCAD2D.D2D.Entities.Shapes
+Imports Bralerex.XCAD2D.D2D.Snapping
+Imports Bralerex.XCAD2D.D2D.Entities.Shapes
 
 Namespace TERMOLOG.IG
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -18,34 +18,6 @@ Partial Public Class IG
     'Richiesto da Progettazione Windows Form
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents PanelEdificio As System.Windows.Forms.Panel
-    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
-    Friend WithEvents btnEdificio_Refresh As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents btnEdificio_Nuovo As System.Windows.Forms.ToolStripButton
-    Friend WithEvents btnEdificio_Modifica As System.Windows.Forms.ToolStripButton
-    Friend WithEvents btnEdificio_Duplica As System.Windows.Forms.ToolStripButton
-    Friend WithEvents btnEdificio_Elimina As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents txtEdificio_Trova As System.Windows.Forms.ToolStripTextBox
-    Friend WithEvents trvEdificio As System.Windows.Forms.TreeView
-    Friend WithEvents TabPageAdv1 As Syncfusion.Windows.Forms.Tools.TabPageAdv
-    Friend WithEvents TabPageAdv2 As Syncfusion.Windows.Forms.Tools.TabPageAdv
-    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
-    Friend WithEvents PanelElementi As System.Windows.Forms.Panel
-    Friend WithEvents LinkLabelSelezionaAltreStrutture As System.Windows.Forms.LinkLabel
-    Friend WithEvents EliminaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ModificaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents RipetiUltimoInserimentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents btnEdificio_Blocca As System.Windows.Forms.ToolStripButton
-    Friend WithEvents PanelVisualizzazione As System.Windows.Forms.Panel
-    Friend WithEvents RicalcolaILocaliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AttivaDisattivaCommentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents SpezzaTuboToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents QatCustomizeItem1 As DevComponents.DotNetBar.QatCustomizeItem
-    Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
     Friend WithEvents PanelElementi_ElementoDaInserire As System.Windows.Forms.Panel
     Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PanelBottomTools As System.Windows.Forms.Panel
@@ -308,13 +280,8 @@ Partial Public Class IG
 #End Region
 
     Public preset_Nome As String
-    Private prevCamera As devDept.Eyeshot.Camera
     Private ctrRisultati1 As ctrRisultati
     Private pStileDestra As DevComponents.DotNetBar.ElementStyle
-    Private pErrori As List(Of String)
-    Private nfprof1 As String
-    Private nfprof2 As String
-    Private nfprof3 As String
     Private sonoLogical As Boolean
     Private prof1 As System.Diagnostics.Stopwatch
     Private pModo3D As E_MODO_3D
@@ -345,19 +312,11 @@ Partial Public Class IG
     Private Const GROUP_DXFDWG As Integer = 1
     Private Const GROUP_LIVELLI As Integer = 2
     Private Const GROUP_LAYERS As Integer = 3
-    Private GROUP_VISTE As Integer
-    Private GROUP_INSERISCI As Integer
-    Private GROUP_PROPRIETA As Integer
-    Private GROUP_VISUALIZZA As Integer
-    Private GROUP_RISULTATI As Integer
-    Private nascondiCursore As Boolean
     Private versioneDemo As Boolean
     Private pUNDOFatto As Boolean
     Private Sempreverde2D As WW.Math.Geometry.Polygon2D
     Private caducifoglie2D As WW.Math.Geometry.Polygon2D
     Private colonnina2D As WW.Math.Geometry.Polygon2D
-    Private siepe2D As Dictionary(Of String, WW.Math.Geometry.Polygon2D)
-    Private alberi3D As Dictionary(Of String, devDept.Eyeshot.Entities.Solid)
     Private GroupBarDestra As Syncfusion.Windows.Forms.Tools.GroupBar
     Private GroupBarItemEdificio As Syncfusion.Windows.Forms.Tools.GroupBarItem
     Private GroupBarItemDXFDWG As Syncfusion.Windows.Forms.Tools.GroupBarItem

@@ -10,7 +10,7 @@ Imports devDept.Eyeshot
 Imports TERMOLOG.IG.IG.DrawSolid
 Imports TERMOLOG.Gel.GEO.Equipotenziale
 Imports TERMOLOG.Archivi
-Imports TERMOLOG.XCAD2D.CONVERTITORE
+Imports Bralerex.XCAD2D.CONVERTITORE
 Imports TERMOLOG.Letture_Servizi
 Imports TERMOLOG.Strutture
 Imports TERMOLOG.Solai

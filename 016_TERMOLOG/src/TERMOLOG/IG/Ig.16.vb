@@ -1,12 +1,12 @@
 Option Explicit On
 
 Imports TERMOLOG.Archivi
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports Syncfusion.Drawing
-Imports Termolog.XCAD2D.D2D.Entities.D2D
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports WW.Math
-Imports TERMOLOG.XCAD2D.Mutualships
+Imports Bralerex.XCAD2D.Mutualships
 Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Comune
 Imports TERMOLOG.Archivi.Backup

@@ -4,8 +4,8 @@ Imports Syncfusion.GridExcelConverter
 Imports System.Math
 Imports WW.Math
 Imports WW.Math.Geometry
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D.IDesigner
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.IDesigner
 
 Namespace TERMOLOG.IG
 
@@ -567,7 +567,6 @@ Partial Public Class IG
 
     Public Property pInputIDStruttura As Integer
     Public Property pInputTabellaDB As String
-    Public Property InputVersoStruttura As String
     Public Property pInputHfinestra As Single
     Public Property pInputBfinestra As Single
     Public Property pInputTrasmittanza As Single

@@ -2,7 +2,7 @@ Imports TERMOLOG.Strumenti
 
 Imports System.Xml.XPath
 Imports System.Data.SqlServerCe
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Archivi
 Imports System.Math
 Imports System.Drawing.Drawing2D

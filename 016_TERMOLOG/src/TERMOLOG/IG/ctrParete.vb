@@ -76,7 +76,6 @@ Partial Public Class ctrParete
     ''' <summary>
     ''' Starts False, as every unassigned Boolean field does.
     ''' </summary>
-    Private pEsci As Boolean
 
 End Class
 End Namespace

@@ -1,5 +1,5 @@
-Imports TERMOLOG.XCAD2D
-Imports TERMOLOG.XCAD2D.IG
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.IG
 Imports devDept.Eyeshot
 Imports devDept.Graphics
 Imports devDept.Geometry

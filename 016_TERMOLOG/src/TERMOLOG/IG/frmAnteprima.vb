@@ -48,7 +48,7 @@ Public Class frmAnteprima
     Public Property FoglioOrizzontale As Boolean
     Public Property Scala As Single
 
-    Public Property d2dDaStampare As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Public Property d2dDaStampare As Bralerex.XCAD2D.D2D.Designer.Designer2D
 
     Private Sub frmAnteprima_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then Me.Close()

@@ -15,7 +15,6 @@ Namespace TERMOLOG.IG
 Partial Public Class frmImportaDXFDWG
     Inherits RensaTra.LogicalForm
 
-    Private Property pNomeLayer As String
 #Region " Windows Form Designer generated code "
 
 #End Region
@@ -39,9 +38,7 @@ Partial Public Class frmImportaDXFDWG
         End Set
     End Property
 
-    Public Overloads Property LayerAccesi As List(Of String)
 
-    Public Overloads Property LeZone As List(Of Tuple(Of Integer, String))
     Public Overloads Property HMin As Double
     Public Overloads Property LivelloCorrente As Integer
     ''' <summary>

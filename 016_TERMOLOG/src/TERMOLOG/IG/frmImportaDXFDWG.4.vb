@@ -22,9 +22,7 @@ Partial Public Class frmImportaDXFDWG
     Public Property LeZone As New List(Of Tuple(Of Integer, String))
 
 
-    Public Property LivelloCorrente As Integer
 
-    Public Property annullato As Boolean = False
     Private Sub Sfoglia()
         ' With On Error Resume Next, a failing statement is skipped and the following ones still
         ' run. A failed analysis therefore does not stop the label update.

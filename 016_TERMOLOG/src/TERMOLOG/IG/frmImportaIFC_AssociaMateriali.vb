@@ -1,5 +1,5 @@
 Imports TERMOLOG.GENERALE
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Archivi
 
 Namespace TERMOLOG.IG

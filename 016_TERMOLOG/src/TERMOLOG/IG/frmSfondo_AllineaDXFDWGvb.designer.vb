@@ -26,14 +26,14 @@ Partial Class frmSfondo_AllineaDXFDWGvb
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSfondo_AllineaDXFDWGvb))
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.Designer2DLeft = New Termolog.XCAD2D.D2D.Designer.Designer2D()
+        Me.Designer2DLeft = New Bralerex.XCAD2D.D2D.Designer.Designer2D()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.cmbLeft = New DevComponents.DotNetBar.Controls.ComboBoxEx()
-        Me.Designer2DRight = New Termolog.XCAD2D.D2D.Designer.Designer2D()
+        Me.Designer2DRight = New Bralerex.XCAD2D.D2D.Designer.Designer2D()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Panel4 = New System.Windows.Forms.Panel()
@@ -197,10 +197,10 @@ Partial Class frmSfondo_AllineaDXFDWGvb
         Me.Designer2DLeft.PuntiCollegatiPoligono = False
         Me.Designer2DLeft.RighelloHPStart = CType(0.0!, Single)
         Me.Designer2DLeft.ScaleFactor = CType(1.0!, Single)
-        Me.Designer2DLeft.ScaleUnit = CType(1, Termolog.XCAD2D.D2D.Entities.Common.nmScaleUnit)
+        Me.Designer2DLeft.ScaleUnit = CType(1, Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit)
         Me.Designer2DLeft.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.Designer2DLeft.ScrollFactor = CType(0.1!, Single)
-        Me.Designer2DLeft.ScrollMode = Termolog.XCAD2D.D2D.Entities.Common.nmScrollMode.Pan
+        Me.Designer2DLeft.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.Pan
         Me.Designer2DLeft.SetStatusPan = Nothing
         Me.Designer2DLeft.ShowCrossHair = False
         Me.Designer2DLeft.ShowFps = False
@@ -392,10 +392,10 @@ Partial Class frmSfondo_AllineaDXFDWGvb
         Me.Designer2DRight.PuntiCollegatiPoligono = False
         Me.Designer2DRight.RighelloHPStart = CType(0.0!, Single)
         Me.Designer2DRight.ScaleFactor = CType(1.0!, Single)
-        Me.Designer2DRight.ScaleUnit = CType(1, Termolog.XCAD2D.D2D.Entities.Common.nmScaleUnit)
+        Me.Designer2DRight.ScaleUnit = CType(1, Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit)
         Me.Designer2DRight.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.Designer2DRight.ScrollFactor = CType(0.1!, Single)
-        Me.Designer2DRight.ScrollMode = Termolog.XCAD2D.D2D.Entities.Common.nmScrollMode.Pan
+        Me.Designer2DRight.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.Pan
         Me.Designer2DRight.SetStatusPan = Nothing
         Me.Designer2DRight.ShowCrossHair = False
         Me.Designer2DRight.ShowFps = False
@@ -534,8 +534,8 @@ Partial Class frmSfondo_AllineaDXFDWGvb
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents Designer2DLeft As Termolog.XCAD2D.D2D.Designer.Designer2D
-    Friend WithEvents Designer2DRight As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents Designer2DLeft As Bralerex.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents Designer2DRight As Bralerex.XCAD2D.D2D.Designer.Designer2D
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents cmbLeft As DevComponents.DotNetBar.Controls.ComboBoxEx

@@ -1,8 +1,8 @@
 Imports System.Windows.Forms
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 
-Imports TERMOLOG.XCAD2D.D2D.Designer
-Imports TERMOLOG.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 Imports TERMOLOG.Archivi.Edificio
 Imports RensaTra
 
@@ -18,8 +18,8 @@ Public Class frmSfondo_AllineaDXFDWGvb
 #End Region
 
 #Region "VARIABILI PROTETTE"
-    Private pConfigLeft As New TERMOLOG.XCAD2D.D2D.Entities.DesignerConfiguration
-    Private pConfigRight As New TERMOLOG.XCAD2D.D2D.Entities.DesignerConfiguration
+    Private pConfigLeft As New Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
+    Private pConfigRight As New Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
     ''' <summary>
     ''' Pan tracking in pixels. pxmid is the last mouse position while dragging; pxmid2 is where the
     ''' button went down.
@@ -92,7 +92,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
     ''' Resets a view's paper to its client size at scale factor 1 in mm and puts the origin at the
     ''' paper centre.
     ''' </summary>
-    Private Sub initD2D(ByVal ctrD2D As Designer2D, ByVal pConfig As TERMOLOG.XCAD2D.D2D.Entities.DesignerConfiguration, skipDelta As Boolean)
+    Private Sub initD2D(ByVal ctrD2D As Designer2D, ByVal pConfig As Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration, skipDelta As Boolean)
         On Error Resume Next
         ctrD2D.Clear()
         If Edificio Is Nothing Then Exit Sub
@@ -308,7 +308,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
         ' units.
         Dim Delta_W As Single = DELTA / scala
 
-        dove.PosizioneMouse_Snappato_MostraSimbolo = TERMOLOG.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.LINEA_CENTRALE
+        dove.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.LINEA_CENTRALE
         Dim xfitt, yfitt As Single
         dove.FromPixelToUser(x, y, xfitt, yfitt)
         dove.PosizioneMouse_Snappato_x = x
@@ -387,7 +387,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
                         xong = xq
                         yong = yq
                         dove.PosizioneMouse_Snappato_Mostra = True
-                        dove.PosizioneMouse_Snappato_MostraSimbolo = TERMOLOG.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.NESSUNO
+                        dove.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.NESSUNO
                         Return True
                     End With
                 End If
@@ -654,7 +654,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
     End Sub
 
 
-    Private Sub Designer2DLeft_eMouseDown(ByVal sender As Object, ByVal e As TERMOLOG.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DLeft.eMouseDown
+    Private Sub Designer2DLeft_eMouseDown(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DLeft.eMouseDown
         If pEsci Then Exit Sub
         If (e.Button = System.Windows.Forms.MouseButtons.Middle) Or (e.Button = System.Windows.Forms.MouseButtons.Right) Then
             Designer2DLeft.CursoreCorrente = Cursors.SizeAll
@@ -693,7 +693,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
             MsgBox(My.Resources.Devi_selezionare_due_punti_da_, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
     End Sub
-    Private Sub Designer2DLeft_eMouseMove(ByVal sender As Object, ByVal e As TERMOLOG.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DLeft.eMouseMove
+    Private Sub Designer2DLeft_eMouseMove(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DLeft.eMouseMove
         On Error Resume Next
         If pEsci Then Exit Sub
         Dim dx_tmp As Single
@@ -724,7 +724,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
         End If
     End Sub
 
-    Private Sub Designer2DLeft_eMouseUp(ByVal sender As Object, ByVal e As TERMOLOG.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DLeft.eMouseUp
+    Private Sub Designer2DLeft_eMouseUp(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DLeft.eMouseUp
         If pEsci Then Exit Sub
         Dim Dxp, Dyp As Single
         If (e.Button = System.Windows.Forms.MouseButtons.Middle) Or (e.Button = System.Windows.Forms.MouseButtons.Right) Then
@@ -817,7 +817,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
     End Sub
 
 
-    Private Sub Designer2DRight_eMouseDown(ByVal sender As Object, ByVal e As TERMOLOG.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DRight.eMouseDown
+    Private Sub Designer2DRight_eMouseDown(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DRight.eMouseDown
         If (e.Button = System.Windows.Forms.MouseButtons.Middle) Or (e.Button = System.Windows.Forms.MouseButtons.Right) Then
             Designer2DRight.CursoreCorrente = Cursors.SizeAll
             If Not (pxmidRight = 0) And Not (pymidRight = 0) Then
@@ -838,7 +838,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
         End If
     End Sub
 
-    Private Sub Designer2DRight_eMouseMove(ByVal sender As Object, ByVal e As TERMOLOG.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DRight.eMouseMove
+    Private Sub Designer2DRight_eMouseMove(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DRight.eMouseMove
         On Error Resume Next
         Dim dx_tmp As Single
         Dim dy_tmp As Single
@@ -866,7 +866,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
         End If
     End Sub
 
-    Private Sub Designer2DRight_eMouseUp(ByVal sender As Object, ByVal e As TERMOLOG.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DRight.eMouseUp
+    Private Sub Designer2DRight_eMouseUp(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles Designer2DRight.eMouseUp
         Dim Dxp, Dyp As Single
         If (e.Button = System.Windows.Forms.MouseButtons.Middle) Or (e.Button = System.Windows.Forms.MouseButtons.Right) Then
             Designer2DRight.CursoreCorrente = Cursors.Arrow

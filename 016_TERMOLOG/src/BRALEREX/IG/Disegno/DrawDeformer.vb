@@ -6,7 +6,7 @@ Imports WW.Cad.Model.Entities
 Imports WW.Cad.Base
 Imports Kaliko.ImageLibrary
 
-Namespace BRALEREX.IG.Disegno
+Namespace TERMOLOG.IG.Disegno
 Public Class DrawDeformer
     Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
@@ -135,7 +135,7 @@ Public Class DrawDeformer
         Return pfontBottone
     End Function
 
-    Property Grafica() As BRALEREX.Archivi.ElementiGrafici.Primitiva
+    Property Grafica() As TERMOLOG.Archivi.ElementiGrafici.Primitiva
 
     Public Sub Disegna(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal spessore As Single, ByVal scala As Single, Optional ByVal Testo As String = "", Optional ByVal Marcato As Boolean = False)
         On Error Resume Next

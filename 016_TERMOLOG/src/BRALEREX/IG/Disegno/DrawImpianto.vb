@@ -1,7 +1,7 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.Draw
 Imports System.Drawing.Drawing2D
-Namespace BRALEREX.IG.Disegno
+Namespace TERMOLOG.IG.Disegno
 Partial Public Class DrawImpianto
     ''' <summary>
     ''' Builds a component's label from its template. Each placeholder is swapped for the matching
@@ -204,8 +204,8 @@ Partial Public Class DrawImpianto
     ''' names are compared case-insensitively. The default "" selects objects whose layer name is
     ''' empty.
     ''' </summary>
-    Public Shared Function BoundingBox(ByVal Impianto As BRALEREX.Archivi.clImpianto2, Optional ByVal Livello As String = "") As RectangleF
-        Dim oggetto As BRALEREX.Archivi.clClasseBase
+    Public Shared Function BoundingBox(ByVal Impianto As TERMOLOG.Archivi.clImpianto2, Optional ByVal Livello As String = "") As RectangleF
+        Dim oggetto As TERMOLOG.Archivi.clClasseBase
         On Error Resume Next
         ' The sentinels make the first point processed set all four edges. If no point is found,
         ' the result keeps X = Single.MaxValue, and its width overflows to negative infinity

@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 Imports Bralerex.XCAD2D.D2D
 
 
-Namespace BRALEREX.IG.XCad
+Namespace TERMOLOG.IG.XCad
 ''' <summary>
 ''' Crosshair marker centred on (Ox, Oy), with arm half-lengths Lx and Ly, an optional circle and an
 ''' optional caption.

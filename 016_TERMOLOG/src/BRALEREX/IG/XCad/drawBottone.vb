@@ -1,9 +1,9 @@
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports Bralerex.XCAD2D
-Imports BRALEREX.IG.Disegno
-Imports Bralerex.Archivi
+Imports TERMOLOG.IG.Disegno
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.IG.XCad
+Namespace TERMOLOG.IG.XCad
 
 ''' <summary>
 ''' Framed button: a rectangle centred on a point, with an optional label and a mark drawn when

@@ -1,13 +1,13 @@
 Imports Bralerex.XCAD2D.D2D.Entities
-Imports BRALEREX.IG.Disegno
+Imports TERMOLOG.IG.Disegno
 
-Namespace BRALEREX.IG.XCad
+Namespace TERMOLOG.IG.XCad
 ''' <summary>
 ''' Text label laid along the segment (x1, y1)-(x2, y2) and rotated to its slope.
 ''' </summary>
 Public Class drawCodice
     Inherits Bralerex.XCAD2D.D2D.Entities.Shape
-    Public Property Grafica As BRALEREX.Archivi.ElementiGrafici.Primitiva
+    Public Property Grafica As TERMOLOG.Archivi.ElementiGrafici.Primitiva
     Public Sub Disegna(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal scala As Single, ByVal Testo As String)
         On Error Resume Next
         Dim bar As Pen = Grafica.Linea

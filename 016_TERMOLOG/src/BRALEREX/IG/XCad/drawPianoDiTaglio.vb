@@ -3,7 +3,7 @@ Imports System.Drawing.Drawing2D
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports Bralerex.XCAD2D.D2D.Entities.Common
 
-Namespace BRALEREX.IG.XCad
+Namespace TERMOLOG.IG.XCad
 Public Class drawPianoDiTaglio
     Inherits Bralerex.XCAD2D.D2D.Entities.Shape
     Public Sub New(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal Testo As String, ByVal Colore As Color, ByVal Spessore As Single, ByVal GUID As String, ByVal inverti As Boolean, ByVal vx As Single, ByVal vy As Single, ByVal scala As Single)
@@ -111,7 +111,7 @@ Public Class drawPianoDiTaglio
             If inverti Then FileString.LineAlignment = StringAlignment.Far
             FileString.Alignment = StringAlignment.Center
             ' The font size is fixed at scale 100, which is 0.03 * 100 = 3 mm.
-            Dim Txt As New D2DText(Testo, BRALEREX.IG.Disegno.DrawDeformer.GetFontNomi(100), p, FileString, PatTesto)
+            Dim Txt As New D2DText(Testo, TERMOLOG.IG.Disegno.DrawDeformer.GetFontNomi(100), p, FileString, PatTesto)
             Me.mShapes.Add(Txt)
 
             Dim Teta As Single
@@ -129,7 +129,7 @@ Public Class drawPianoDiTaglio
             End If
 
             p = New D2DPoint(x2 + vy * dimY * fator, y2 - vx * dimY * fator, patLineaF)
-            Txt = New D2DText(Testo, BRALEREX.IG.Disegno.DrawDeformer.GetFontNomi(100), p, FileString, PatTesto)
+            Txt = New D2DText(Testo, TERMOLOG.IG.Disegno.DrawDeformer.GetFontNomi(100), p, FileString, PatTesto)
             Me.mShapes.Add(Txt)
 
             If Teta <> 0 Then

@@ -1,4 +1,4 @@
-Namespace BRALEREX.IG.XCad
+Namespace TERMOLOG.IG.XCad
 ''' <summary>
 ''' A Shape that builds a door symbol, or a plain opening, as child shapes added to mShapes. Grafica
 ''' supplies the line pen, the fill brush and the selection state.
@@ -6,7 +6,7 @@ Namespace BRALEREX.IG.XCad
 Public Class drawPorta
     Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
-    Public Property Grafica As BRALEREX.Archivi.ElementiGrafici.Primitiva
+    Public Property Grafica As TERMOLOG.Archivi.ElementiGrafici.Primitiva
     Public Property DisegnaNonUnaPorta As Boolean
     Public Property spessore As Single
     Public Property spessoreOpaca As Single

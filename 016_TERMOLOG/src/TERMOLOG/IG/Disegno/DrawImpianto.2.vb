@@ -16,7 +16,7 @@ Imports TERMOLOG.IG.Disegno.InterfacciaDisegno
 
 Imports System.Drawing.Drawing2D
 Imports WW.GeometryRendering
-Imports Termolog.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Designer
 
 Namespace TERMOLOG.IG.Disegno
 

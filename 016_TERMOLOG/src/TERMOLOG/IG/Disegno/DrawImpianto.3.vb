@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports Syncfusion.Windows.Forms.Grid
 Imports System.Drawing
-Imports TERMOLOG.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Designer
 Imports devDept.Serialization
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities

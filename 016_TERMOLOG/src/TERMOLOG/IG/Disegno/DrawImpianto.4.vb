@@ -1,10 +1,10 @@
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.clGruppo
 Imports TERMOLOG.IG
-Imports Termolog.XCAD2D
-Imports Termolog.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Designer
 Imports System.Math
 Imports System.Drawing.Drawing2D
 

@@ -1,7 +1,7 @@
 Imports System.Drawing.Drawing2D
 Imports Termolog.Archivi
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 
 Namespace TERMOLOG.IG.Disegno
 Partial Public Class DrawImpianto

@@ -1,6 +1,6 @@
 Imports System.Drawing.Drawing2D
 Imports WW.Math
-Imports TERMOLOG.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D
 
 
 Namespace TERMOLOG.IG.Disegno

@@ -1,5 +1,5 @@
 Imports Termolog.IG.Disegno
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports System.Drawing
 
 Namespace TERMOLOG.IG.XCad

@@ -1,5 +1,5 @@
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D
 Imports Termolog.Archivi.ElementiGrafici
 Imports TERMOLOG.IG.Disegno
 
@@ -256,7 +256,7 @@ Namespace TERMOLOG.IG.XCad
                 mShapes.Add(t)
 
                 If ang <> 0 Then
-                    Dim tr As New Termolog.XCAD2D.D2D.Entities.RotationFromPoint(ang, p1.X, p1.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
+                    Dim tr As New Bralerex.XCAD2D.D2D.Entities.RotationFromPoint(ang, p1.X, p1.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
                     t.ApplyTransformation(tr)
                 End If
                 x1 -= u
@@ -290,7 +290,7 @@ Namespace TERMOLOG.IG.XCad
                 mShapes.Add(t)
 
                 If ang <> 0 Then
-                    Dim tr As New Termolog.XCAD2D.D2D.Entities.RotationFromPoint(ang, p1.X, p1.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
+                    Dim tr As New Bralerex.XCAD2D.D2D.Entities.RotationFromPoint(ang, p1.X, p1.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
                     t.ApplyTransformation(tr)
                 End If
             End If
@@ -360,7 +360,7 @@ Namespace TERMOLOG.IG.XCad
             Dim rp As New D2DPoint(x1, y1, dp)
 
             ' One rotation is built once and applied to both rectangles.
-            Dim tr As New Termolog.XCAD2D.D2D.Entities.RotationFromPoint(angolo, rp.X, rp.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
+            Dim tr As New Bralerex.XCAD2D.D2D.Entities.RotationFromPoint(angolo, rp.X, rp.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
             If angolo <> 0 Then st.ApplyTransformation(tr)
 
             '**************************************************************************************
@@ -390,7 +390,7 @@ Namespace TERMOLOG.IG.XCad
                 t1.Sensibile = False
                 mShapes.Add(t1)
                 If angolo <> 0 Then
-                    Dim tr1 As New Termolog.XCAD2D.D2D.Entities.RotationFromPoint(angolo, rp.X, rp.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
+                    Dim tr1 As New Bralerex.XCAD2D.D2D.Entities.RotationFromPoint(angolo, rp.X, rp.Y, Common.nmDesigner2DStatus.dstatRotate, 0)
                     t1.ApplyTransformation(tr1)
                 End If
             End If

@@ -8,7 +8,7 @@ Namespace TERMOLOG.IG.XCad
 ''' A selectable guide line drawn between two points already in drawing coordinates.
 ''' </summary>
 Public Class drawGuida
-    Inherits Termolog.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
     Public Sub New(x1 As Single, y1 As Single, x2 As Single, y2 As Single, Testo As String, Colore As Color, Spessore As Single, GUID As String)
         On Error Resume Next
@@ -19,9 +19,9 @@ Public Class drawGuida
         SP = New XCAD2D.D2D.Entities.DesignPattern(p, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel, p, Brushes.Black,
                          Brushes.Black, Brushes.Black)
 
-        Dim D2DP1 = New Termolog.XCAD2D.D2D.Entities.D2DPoint(x1, y1, SP)
-        Dim D2DP2 = New Termolog.XCAD2D.D2D.Entities.D2DPoint(x2, y2, SP)
-        Dim D2DL = New Termolog.XCAD2D.D2D.Entities.D2DLine(D2DP1, D2DP2, SP)
+        Dim D2DP1 = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(x1, y1, SP)
+        Dim D2DP2 = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(x2, y2, SP)
+        Dim D2DL = New Bralerex.XCAD2D.D2D.Entities.D2DLine(D2DP1, D2DP2, SP)
         D2DL.PenWidth = 15.0
         D2DL.Sensibile = True
         Me.mShapes.Add(D2DL)

@@ -8,7 +8,7 @@ Namespace TERMOLOG.IG.XCad
 ''' P1 and P2 are distinct, it also draws the P1-P2 segment and fills with a gradient along it.
 ''' </summary>
 Public Class drawLampadina
-    Inherits Termolog.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
     Public Property Grafica As Primitiva
     Public Property P1 As PointF
@@ -27,14 +27,14 @@ Public Class drawLampadina
 
         If punti.Count = 0 Then Exit Sub
 
-        Dim SP As Termolog.XCAD2D.D2D.Entities.DesignPattern
-        Dim D2DPointL As List(Of Termolog.XCAD2D.D2D.Entities.D2DPoint)
-        Dim D2DPoly As Termolog.XCAD2D.D2D.Entities.D2DPolyLine
+        Dim SP As Bralerex.XCAD2D.D2D.Entities.DesignPattern
+        Dim D2DPointL As List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        Dim D2DPoly As Bralerex.XCAD2D.D2D.Entities.D2DPolyLine
 
         ' The gradient fill is used only when P1 is set and P1, P2 differ by at least 0.01 on some
         ' axis. Otherwise the plain interior brush is used.
         If P1.IsEmpty Or ((Abs(P1.X - P2.X) < 0.01) And (Abs(P1.Y - P2.Y) < 0.01)) Then
-            SP = New Termolog.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
+            SP = New Bralerex.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
         Else
             Dim c As Color
             ' For any other brush type c stays Color.Empty, which is fully transparent.
@@ -55,9 +55,9 @@ Public Class drawLampadina
             Dim FillDirection As New Drawing2D.LinearGradientBrush(p2d, p1d, c, Color.Transparent)
             FillDirection.SetSigmaBellShape(1)
 
-            SP = New Termolog.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, FillDirection, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
+            SP = New Bralerex.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, FillDirection, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
 
-            Dim DX As New Termolog.XCAD2D.D2D.Entities.D2DLine(New Termolog.XCAD2D.D2D.Entities.D2DPoint(p1d.X, p1d.Y, SP), New Termolog.XCAD2D.D2D.Entities.D2DPoint(p2d.X, p2d.Y, SP), SP)
+            Dim DX As New Bralerex.XCAD2D.D2D.Entities.D2DLine(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(p1d.X, p1d.Y, SP), New Bralerex.XCAD2D.D2D.Entities.D2DPoint(p2d.X, p2d.Y, SP), SP)
             Me.mShapes.Add(DX)
         End If
 
@@ -70,7 +70,7 @@ Public Class drawLampadina
             Xb += x1
             Yb += y1
 
-            D2DPointL.Add(New Termolog.XCAD2D.D2D.Entities.D2DPoint(x1, y1, SP))
+            D2DPointL.Add(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(x1, y1, SP))
 
             If i = punti.Count - 1 Then
                 momenti += (punti(0).X * punti(i).Y - punti(i).X * punti(0).Y) / 2
@@ -86,7 +86,7 @@ Public Class drawLampadina
         Xb /= punti.Count
         Yb /= punti.Count
 
-        D2DPoly = New Termolog.XCAD2D.D2D.Entities.D2DPolyLine(D2DPointL, SP)
+        D2DPoly = New Bralerex.XCAD2D.D2D.Entities.D2DPolyLine(D2DPointL, SP)
         D2DPoly.Closed = True
 
         Me.mShapes.Add(D2DPoly)
@@ -96,20 +96,20 @@ Public Class drawLampadina
         ' diagonals, since 0.707 is about cos 45°.
         r = Sqrt((D2DPointL(0).X - Xb) ^ 2 + (D2DPointL(0).Y - Yb) ^ 2)
 
-        Dim d2dc As New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        Dim d2dc1 As New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb + r * 0.707, Yb + r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        Dim d2dc2 As New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb - r * 0.707, Yb - r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        Dim d2drl As New Termolog.XCAD2D.D2D.Entities.D2DLine(d2dc1, d2dc2, SP)
+        Dim d2dc As New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+        Dim d2dc1 As New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb + r * 0.707, Yb + r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+        Dim d2dc2 As New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb - r * 0.707, Yb - r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+        Dim d2drl As New Bralerex.XCAD2D.D2D.Entities.D2DLine(d2dc1, d2dc2, SP)
         Me.mShapes.Add(d2drl)
 
-        d2dc1 = New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb - r * 0.707, Yb + r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        d2dc2 = New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb + r * 0.707, Yb - r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        d2drl = New Termolog.XCAD2D.D2D.Entities.D2DLine(d2dc1, d2dc2, SP)
+        d2dc1 = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb - r * 0.707, Yb + r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+        d2dc2 = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb + r * 0.707, Yb - r * 0.707, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+        d2drl = New Bralerex.XCAD2D.D2D.Entities.D2DLine(d2dc1, d2dc2, SP)
         Me.mShapes.Add(d2drl)
 
         ' The label sits at the vertex average and is not selectable.
         If Testo <> "" Then
-            Dim Testoc = New Termolog.XCAD2D.D2D.Entities.D2DText(Testo, IG.Disegno.DrawDeformer.GetFontNomi(scala), d2dc, IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+            Dim Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, IG.Disegno.DrawDeformer.GetFontNomi(scala), d2dc, IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
             Testoc.Sensibile = False
             Me.mShapes.Add(Testoc)
         End If

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.IG.Disegno
-Imports TERMOLOG.XCAD2D.D2D.Entities
-Imports TERMOLOG.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 
 Namespace TERMOLOG.IG.XCad
 

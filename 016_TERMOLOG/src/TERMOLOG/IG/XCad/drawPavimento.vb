@@ -8,7 +8,7 @@ Namespace TERMOLOG.IG.XCad
 ''' reference-direction arrow derived from P1-P2, and a centred name.
 ''' </summary>
 Public Class drawPavimento
-    Inherits Termolog.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
     Public Property Grafica As Primitiva
     Public Property P1 As PointF
@@ -28,22 +28,22 @@ Public Class drawPavimento
 
         If punti.Count = 0 Then Exit Sub
 
-        Dim SP As Termolog.XCAD2D.D2D.Entities.DesignPattern
-        Dim D2DPointL As List(Of Termolog.XCAD2D.D2D.Entities.D2DPoint)
-        Dim D2DPoly As Termolog.XCAD2D.D2D.Entities.D2DPolyLine
+        Dim SP As Bralerex.XCAD2D.D2D.Entities.DesignPattern
+        Dim D2DPointL As List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        Dim D2DPoly As Bralerex.XCAD2D.D2D.Entities.D2DPolyLine
 
         ' The arrow is drawn only when P1 is set and P1, P2 differ by at least 0.01 on some axis.
         If P1.IsEmpty Or ((Abs(P1.X - P2.X) < 0.01) And (Abs(P1.Y - P2.Y) < 0.01)) Then
-            SP = New Termolog.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
+            SP = New Bralerex.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
         Else
             Dim p1d As PointF
             Dim p2d As PointF
             p1d = New PointF(ox + P1.X * scala, oy - P1.Y * scala)
             p2d = New PointF(ox + P2.X * scala, oy - P2.Y * scala)
 
-            SP = New Termolog.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
+            SP = New Bralerex.XCAD2D.D2D.Entities.DesignPattern(Grafica.Linea, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
 
-            Dim SP2 As New Termolog.XCAD2D.D2D.Entities.DesignPattern(Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPen(), Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Termolog.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
+            Dim SP2 As New Bralerex.XCAD2D.D2D.Entities.DesignPattern(Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPen(), Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel(), Grafica.Linea, Grafica.BrushInterno, Bralerex.XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel(), Grafica.BrushInterno)
             Dim XC As Single
             Dim YC As Single
             XC = (p1d.X + p2d.X)
@@ -68,7 +68,7 @@ Public Class drawPavimento
             Dim DX As Single = DXU * DM
             Dim DY As Single = DYU * DM
 
-            Dim DHX As New Termolog.XCAD2D.D2D.Entities.D2DLine(New Termolog.XCAD2D.D2D.Entities.D2DPoint(XC - DX, YC - DY, SP2), New Termolog.XCAD2D.D2D.Entities.D2DPoint(XC + DX, YC + DY, SP2), SP2)
+            Dim DHX As New Bralerex.XCAD2D.D2D.Entities.D2DLine(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(XC - DX, YC - DY, SP2), New Bralerex.XCAD2D.D2D.Entities.D2DPoint(XC + DX, YC + DY, SP2), SP2)
             ' Arrow pieces and their endpoints are not selectable, so they cannot be picked or
             ' dragged.
             DHX.Sensibile = False
@@ -85,7 +85,7 @@ Public Class drawPavimento
             DM = 0.1 * scala
             AX *= DM
             AY *= DM
-            DHX = New Termolog.XCAD2D.D2D.Entities.D2DLine(New Termolog.XCAD2D.D2D.Entities.D2DPoint(XC - DX + AX, YC - DY + AY, SP2), New Termolog.XCAD2D.D2D.Entities.D2DPoint(XC - DX, YC - DY, SP2), SP2)
+            DHX = New Bralerex.XCAD2D.D2D.Entities.D2DLine(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(XC - DX + AX, YC - DY + AY, SP2), New Bralerex.XCAD2D.D2D.Entities.D2DPoint(XC - DX, YC - DY, SP2), SP2)
             DHX.Sensibile = False
             DHX.LeftPoint.Sensibile = False
             DHX.RightPoint.Sensibile = False
@@ -94,7 +94,7 @@ Public Class drawPavimento
             AY = DYU + DXU
             AX *= DM
             AY *= DM
-            DHX = New Termolog.XCAD2D.D2D.Entities.D2DLine(New Termolog.XCAD2D.D2D.Entities.D2DPoint(XC - DX + AX, YC - DY + AY, SP2), New Termolog.XCAD2D.D2D.Entities.D2DPoint(XC - DX, YC - DY, SP2), SP2)
+            DHX = New Bralerex.XCAD2D.D2D.Entities.D2DLine(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(XC - DX + AX, YC - DY + AY, SP2), New Bralerex.XCAD2D.D2D.Entities.D2DPoint(XC - DX, YC - DY, SP2), SP2)
             DHX.Sensibile = False
             DHX.LeftPoint.Sensibile = False
             DHX.RightPoint.Sensibile = False
@@ -112,7 +112,7 @@ Public Class drawPavimento
             Xb += x1
             Yb += y1
 
-            D2DPointL.Add(New Termolog.XCAD2D.D2D.Entities.D2DPoint(x1, y1, SP))
+            D2DPointL.Add(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(x1, y1, SP))
 
             If i = punti.Count - 1 Then
                 momenti += (punti(0).X * punti(i).Y - punti(i).X * punti(0).Y) / 2
@@ -126,10 +126,10 @@ Public Class drawPavimento
         Xb /= punti.Count
         Yb /= punti.Count
 
-        D2DPoly = New Termolog.XCAD2D.D2D.Entities.D2DPolyLine(D2DPointL, SP)
+        D2DPoly = New Bralerex.XCAD2D.D2D.Entities.D2DPolyLine(D2DPointL, SP)
         D2DPoly.Closed = True
 
-        Dim Centro = New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, SP)
+        Dim Centro = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, SP)
         ' Rotation is about the vertex average and is applied only to the polygon. Edge labels are
         ' placed from the unrotated points.
         Dim DR = New XCAD2D.D2D.Entities.RotationFromPoint(angoloRotazione, Centro.X, Centro.Y, XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.RotatingEntity, False)
@@ -188,17 +188,17 @@ Public Class drawPavimento
                 End If
                 ST.Alignment = StringAlignment.Center
 
-                Dim D2DTestoCentro = New Termolog.XCAD2D.D2D.Entities.D2DPoint((D2DPointL(i).X + D2DPointL(i + 1).X) / 2, (D2DPointL(i).Y + D2DPointL(i + 1).Y) / 2, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
+                Dim D2DTestoCentro = New Bralerex.XCAD2D.D2D.Entities.D2DPoint((D2DPointL(i).X + D2DPointL(i + 1).X) / 2, (D2DPointL(i).Y + D2DPointL(i + 1).Y) / 2, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
                 If noTesto = False Then
 
-                    Dim Testoc As Termolog.XCAD2D.D2D.Entities.D2DText
+                    Dim Testoc As Bralerex.XCAD2D.D2D.Entities.D2DText
 
                     ' Only the edge from punti(0) to punti(1) is tagged, and only when the arrow
                     ' was drawn and coordinates are not manual.
                     If primoSegmento AndAlso Not coordinatemanuali AndAlso i = 0 Then
-                        Testoc = New Termolog.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00") + "  ◄ RIFERIMENTO ► ", IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
+                        Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00") + "  ◄ RIFERIMENTO ► ", IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
                     Else
-                        Testoc = New Termolog.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00"), IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
+                        Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00"), IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
 
                     End If
                     Testoc.Sensibile = False
@@ -218,9 +218,9 @@ Public Class drawPavimento
 
         ' The name label is placed at the unrotated vertex average.
         If Testo <> "" Then
-            Dim CentroTesto = New Termolog.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+            Dim CentroTesto = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
 
-            Dim Testoc = New Termolog.XCAD2D.D2D.Entities.D2DText(Testo, IG.Disegno.DrawDeformer.GetFontNomi(scala), CentroTesto, IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+            Dim Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, IG.Disegno.DrawDeformer.GetFontNomi(scala), CentroTesto, IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
             Testoc.Sensibile = False
             Me.mShapes.Add(Testoc)
         End If

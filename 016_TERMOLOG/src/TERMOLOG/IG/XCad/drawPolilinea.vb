@@ -1,17 +1,17 @@
 Imports System.Drawing.Drawing2D
-Imports Termolog.XCAD2D
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 Imports WW.Math
 Imports WW.Math.Geometry
 Imports TERMOLOG.IG.Disegno
-Imports TF = Termolog.XCAD2D
-Imports TT = Termolog.XCAD2D.D2D.Entities
+Imports TF = Bralerex.XCAD2D
+Imports TT = Bralerex.XCAD2D.D2D.Entities
 Imports TERMOLOG.Archivi.ElementiGrafici
 
 Namespace TERMOLOG.IG.XCad
 Public Class drawPolilinea
-    Inherits TERMOLOG.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
 
     Public Property Grafica As Primitiva
@@ -161,7 +161,7 @@ Public Class drawPolilinea
 End Class
 
 Public Class drawPonteH
-    Inherits TERMOLOG.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
     Public Property Grafica As Primitiva
 
@@ -210,7 +210,7 @@ Public Class drawPonteH
 End Class
 
 Public Class drawPonteLucernario
-    Inherits TERMOLOG.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
 
     Public Property Grafica As Primitiva
@@ -315,7 +315,7 @@ Public Class drawPonteLucernario
 End Class
 
 Public Class drawPonteV
-    Inherits TERMOLOG.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
     Public Property Grafica As Primitiva
 

@@ -7,7 +7,7 @@ Namespace TERMOLOG.IG.XCad
 ''' Draws a probe marker: Testo rendered in red with the Wingdings font, centred on a point.
 ''' </summary>
 Public Class drawSonda
-    Inherits Termolog.XCAD2D.D2D.Entities.Shape
+    Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
     Public Property Grafica As Primitiva
 
@@ -23,8 +23,8 @@ Public Class drawSonda
         SP = New XCAD2D.D2D.Entities.DesignPattern(Pens.Red, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPenSel, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPen, Brushes.Red,
                          XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel, XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrush)
         HP = 0.12 * Scala
-        Dim D2DCentro = New Termolog.XCAD2D.D2D.Entities.D2DPoint(x1, y1, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        Dim D2dtest As New Termolog.XCAD2D.D2D.Entities.D2DText(Testo, New Font("Wingdings", HP, FontStyle.Regular, GraphicsUnit.Millimeter), D2DCentro, IG.Disegno.DrawDeformer.getFsCC(), SP)
+        Dim D2DCentro = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(x1, y1, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+        Dim D2dtest As New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, New Font("Wingdings", HP, FontStyle.Regular, GraphicsUnit.Millimeter), D2DCentro, IG.Disegno.DrawDeformer.getFsCC(), SP)
         ' The text carries this shape's Id, so picking it identifies the probe.
         D2dtest.Id = Me.Id
 
