@@ -3,7 +3,20 @@ Namespace DevComponents.DotNetBar
     Public Class CheckBoxItem
         Inherits BaseItem
 
+        Private _checked As Boolean
+
+        Public Event CheckedChanged As EventHandler(Of CheckBoxChangeEventArgs)
+
         Public Property Checked As Boolean
+            Get
+                Return _checked
+            End Get
+            Set(value As Boolean)
+                If value = _checked Then Return
+                _checked = value
+                RaiseEvent CheckedChanged(Me, New CheckBoxChangeEventArgs(Me, eEventSource.Code))
+            End Set
+        End Property
         Public Property CheckBoxImageChecked As System.Drawing.Image
         Public Property CheckBoxImageUnChecked As System.Drawing.Image
     End Class

@@ -8,6 +8,7 @@ Namespace DevComponents.DotNetBar
         Private _titleHeight As Integer = 26
 
         Public Event ExpandedChanged As EventHandler(Of ExpandedChangeEventArgs)
+        Public Event ExpandedChanging As EventHandler(Of ExpandedChangeEventArgs)
 
         Public ReadOnly Property Style As New ItemStyle
         Public ReadOnly Property TitleStyle As New ItemStyle
@@ -47,6 +48,7 @@ Namespace DevComponents.DotNetBar
 
         Private Sub SetExpanded(value As Boolean, source As eEventSource)
             If value = _expanded Then Return
+            RaiseEvent ExpandedChanging(Me, New ExpandedChangeEventArgs(source, value))
             _expanded = value
             If value Then
                 Height = _expandedHeight

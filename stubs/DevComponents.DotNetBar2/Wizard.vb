@@ -33,7 +33,8 @@ Namespace DevComponents.DotNetBar
         Public Property LicenseKey As String
 
         Public Event WizardPageChanging As EventHandler(Of WizardCancelPageChangeEventArgs)
-        Public Event WizardPageChanged As EventHandler
+        Public Event WizardPageChanged As EventHandler(Of WizardPageChangeEventArgs)
+        Public Event NextButtonClick As System.ComponentModel.CancelEventHandler
         Public Event FinishButtonClick As System.ComponentModel.CancelEventHandler
         Public Event CancelButtonClick As System.ComponentModel.CancelEventHandler
         Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
@@ -44,7 +45,11 @@ Namespace DevComponents.DotNetBar
             Controls.Add(_footer)
             Controls.Add(_header)
             AddHandler _back.Click, Sub() Move(-1, eWizardPageChangeSource.BackButton)
-            AddHandler _next.Click, Sub() Move(1, eWizardPageChangeSource.NextButton)
+            AddHandler _next.Click, Sub()
+                                        Dim c As New System.ComponentModel.CancelEventArgs()
+                                        RaiseEvent NextButtonClick(Me, c)
+                                        If Not c.Cancel Then Move(1, eWizardPageChangeSource.NextButton)
+                                    End Sub
             AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _help.Click, Sub() RaiseEvent HelpButtonClick(Me, New System.ComponentModel.CancelEventArgs())
@@ -84,8 +89,9 @@ Namespace DevComponents.DotNetBar
             Dim a As New WizardCancelPageChangeEventArgs(_selected, WizardPages(i), source)
             RaiseEvent WizardPageChanging(Me, a)
             If a.Cancel OrElse a.NewPage Is Nothing Then Return
+            Dim old = _selected
             SelectedPage = a.NewPage
-            RaiseEvent WizardPageChanged(Me, EventArgs.Empty)
+            RaiseEvent WizardPageChanged(Me, New WizardPageChangeEventArgs(old, a.NewPage, source))
         End Sub
 
         Private Sub UpdateButtons()

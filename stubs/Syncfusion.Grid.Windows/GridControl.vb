@@ -6,6 +6,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public ReadOnly Property Model As New GridModel
 
         Public Event CurrentCellValidated As EventHandler
+        Public Event CurrentCellDeleting As System.ComponentModel.CancelEventHandler
         Public Event CurrentCellKeyPress As System.Windows.Forms.KeyPressEventHandler
         Public Event CurrentCellEditingComplete As EventHandler
         Public Event CurrentCellActivating As EventHandler(Of GridCurrentCellActivatingEventArgs)
@@ -433,6 +434,19 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Private Sub EditorDropDownClosed(sender As Object, e As EventArgs)
             RaiseEvent CurrentCellCloseDropDown(Me, New Syncfusion.Windows.Forms.PopupClosedEventArgs(Syncfusion.Windows.Forms.PopupCloseType.Done))
+        End Sub
+
+        ' Delete clears the current cell unless a CurrentCellDeleting handler cancels it.
+        Protected Overrides Sub OnKeyDown(e As System.Windows.Forms.KeyEventArgs)
+            If e.KeyCode = System.Windows.Forms.Keys.Delete AndAlso CurrentCell IsNot Nothing AndAlso Not IsCurrentCellInEditMode Then
+                Dim c As New System.ComponentModel.CancelEventArgs()
+                RaiseEvent CurrentCellDeleting(Me, c)
+                If c.Cancel Then
+                    e.Handled = True
+                    Return
+                End If
+            End If
+            MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnKeyPress(e As System.Windows.Forms.KeyPressEventArgs)

@@ -10,6 +10,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private tipPage As Integer = -1
 
         Public Event SelectedIndexChanged As EventHandler
+        Public Event SelectedIndexChanging As EventHandler(Of SelectedIndexChangingEventArgs)
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
@@ -66,6 +67,9 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
             Set(value As Integer)
                 If value = _selectedIndex Then Return
+                Dim a As New SelectedIndexChangingEventArgs(value)
+                RaiseEvent SelectedIndexChanging(Me, a)
+                If a.Cancel Then Return
                 _selectedIndex = value
                 PerformLayout()
                 Invalidate()

@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.AdvTree.AdvTree: a Windows Forms TreeView holding Node objects, with the AdvTree selection, check, mouse, drag and expand events.
 Namespace DevComponents.AdvTree
-    Public Class AdvTree
+    Partial Public Class AdvTree
         Inherits System.Windows.Forms.TreeView
         Implements System.ComponentModel.ISupportInitialize
 

@@ -5,7 +5,18 @@ Namespace DevComponents.DotNetBar.Controls
 
         Private ReadOnly _close As New System.Windows.Forms.Button With {.Text = "x", .Dock = System.Windows.Forms.DockStyle.Right, .Width = 22, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
 
+        Private ReadOnly _options As New System.Windows.Forms.Button With {.Text = "...", .Dock = System.Windows.Forms.DockStyle.Right, .Width = 28, .Visible = False}
+
+        Public Event OptionsClick As EventHandler
+
         Public Property OptionsButtonVisible As Boolean
+            Get
+                Return _options.Visible
+            End Get
+            Set(value As Boolean)
+                _options.Visible = value
+            End Set
+        End Property
 
         Public Event CloseClick As EventHandler
 
@@ -17,6 +28,8 @@ Namespace DevComponents.DotNetBar.Controls
                                          RaiseEvent CloseClick(Me, EventArgs.Empty)
                                      End Sub
             Controls.Add(_close)
+            AddHandler _options.Click, Sub() RaiseEvent OptionsClick(Me, EventArgs.Empty)
+            Controls.Add(_options)
         End Sub
 
         Public Property CloseButtonVisible As Boolean

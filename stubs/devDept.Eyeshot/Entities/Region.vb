@@ -3,7 +3,7 @@ Imports devDept.Geometry
 
 Namespace devDept.Eyeshot.Entities
     Public Class Region
-        Inherits Entity
+        Inherits PlanarEntity
 
         Public Property ContourList As List(Of LinearPath)
 

@@ -47,7 +47,7 @@ Namespace TERMOLOG.IG
         Dim ListaHit As New List(Of List(Of PointF))
         Dim ListaHitLayer As New List(Of List(Of String))
         Dim pBloccoGriglie As Boolean
-        Dim prevCamera As VideoCameraCapturer = Nothing
+        Dim prevCamera As devDept.Eyeshot.Camera = Nothing
 
 
         Dim pErrori As New List(Of String)
@@ -418,11 +418,11 @@ Namespace TERMOLOG.IG
         End Sub
 
 
-        Dim siepe2D As New Dictionary(Of String, Polygon2D)
+        Dim siepe2D As New Dictionary(Of String, WW.Math.Geometry.Polygon2D)
         Dim alberi3D As New Dictionary(Of String, Solid)
 
 
-        Dim btnFloatEsportaSezione As New Button
+        Private WithEvents btnFloatEsportaSezione As New Button
 
         ''' <summary>
         ''' Must run only once per instance. A second run would add duplicate keys to

@@ -41,7 +41,7 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
    Inherits System.Windows.Forms.UserControl
 
-   Private Function TreD_CreaPoligono3D(stru As Struttura, hq As Single, hpav As Single, hsof As Single, hnetta As Single, chiudi As Boolean) As List(Of Point3D)
+   Private Function TreD_CreaPoligono3D(stru As Struttura, hq As Single, hpav As Single, hsof As Single, hnetta As Single, chiudi As Boolean) As List(Of devDept.Geometry.Point3D)
       If stru.IsCopertura AndAlso stru.Grafica.Punti3D.Count > 0 Then
         Return TreD_CreaPoligono3D2(stru, hq, hpav, hsof, 0, chiudi)
       End If
@@ -71,7 +71,7 @@ Partial Public Class IG
       Return pp
    End Function
 
-   Private Function TreD_CreaPoligono3D2(stru As Struttura, hq As Single, hpav As Single, hsof As Single, hnetta As Single, chiudi As Boolean) As List(Of Point3D)
+   Private Function TreD_CreaPoligono3D2(stru As Struttura, hq As Single, hpav As Single, hsof As Single, hnetta As Single, chiudi As Boolean) As List(Of devDept.Geometry.Point3D)
       Dim pp As New List(Of Point3D)
       Dim uguale As Boolean
       Dim ptemp As Point3D

@@ -211,7 +211,7 @@ Public Class ctrVentilconvettore
 
 
     Public Event Aggiorna(sender As Object, e As EventArgs)
-    Private WithEvents ctrGrafica As IG.ctrGraficaImpianti
+    Private WithEvents ctrGrafica As TERMOLOG.IG.ctrGraficaImpianti
     ''' <summary>
     ''' Passes the preview's refresh request on to the host.
     ''' </summary>

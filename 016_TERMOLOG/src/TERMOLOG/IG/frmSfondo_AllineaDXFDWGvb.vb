@@ -929,7 +929,7 @@ Public Class frmSfondo_AllineaDXFDWGvb
         Aggiorna()
     End Sub
 
-    Private Sub PanelMain_Paint(sender As Object, e As PaintEventArgs) Handles PanelMain.Paint
+    Private Sub PanelMain_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PanelMain.Paint
         On Error Resume Next
         e.Graphics.DrawRectangle(Pens.Silver, 0, 0, PanelMain.Width - 1, PanelMain.Height - 1)
     End Sub

@@ -1,0 +1,61 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.GroupBar: an accordion: one header button per GroupBarItem; the selected item's Client fills the space between them.
+Namespace Syncfusion.Windows.Forms.Tools
+    Public Class GroupBar
+        Inherits System.Windows.Forms.Panel
+
+        Private _selected As Integer = -1
+
+        Public Event GroupBarItemSelected As EventHandler
+
+        Public ReadOnly Property GroupBarItems As New GroupBarItemCollection
+        Public ReadOnly Property ThemeStyle As New GroupBarStyleInfo
+        Public Property AnimatedSelection As Boolean
+        Public Property DrawClientBorder As Boolean
+        Public Property FlatLook As Boolean
+        Public Property HeaderBackColor As System.Drawing.Color = System.Drawing.SystemColors.Control
+        Public Property GroupBarItemHeight As Integer = 24
+        Public Property PopupClientSize As System.Drawing.Size
+        Public Property TextAlign As TextAlignment
+        Public Property ThemesEnabled As Boolean
+        Public Property ThemeName As String
+        Public Property VisualStyle As VisualStyle
+        Public Property BorderColor As System.Drawing.Color
+
+        Public Sub New()
+            AddHandler GroupBarItems.CollectionChanged, Sub() Disponi()
+        End Sub
+
+        Public Property SelectedItem As Integer
+            Get
+                Return _selected
+            End Get
+            Set(value As Integer)
+                If value = _selected Then Return
+                _selected = value
+                Disponi()
+                RaiseEvent GroupBarItemSelected(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        ' The selected item's client fills the middle; headers up to it dock at the top, the others at the bottom
+        ' (WinForms docks the controls added last first, so the fill goes in first).
+        Private Sub Disponi()
+            SuspendLayout()
+            Controls.Clear()
+            If _selected >= 0 AndAlso _selected < GroupBarItems.Count AndAlso GroupBarItems(_selected).Client IsNot Nothing Then
+                GroupBarItems(_selected).Client.Dock = System.Windows.Forms.DockStyle.Fill
+                GroupBarItems(_selected).Client.Visible = True
+                Controls.Add(GroupBarItems(_selected).Client)
+            End If
+            For Each i In Enumerable.Range(0, _selected + 1).Reverse().Concat(Enumerable.Range(_selected + 1, Math.Max(0, GroupBarItems.Count - _selected - 1)))
+                If i < 0 OrElse i >= GroupBarItems.Count Then Continue For
+                Dim it = GroupBarItems(i), n = i
+                Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = GroupBarItemHeight, .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
+                If it.Font IsNot Nothing Then b.Font = it.Font
+                AddHandler b.Click, Sub() SelectedItem = n
+                Controls.Add(b)
+            Next
+            ResumeLayout()
+        End Sub
+    End Class
+End Namespace

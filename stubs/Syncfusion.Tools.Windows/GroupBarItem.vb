@@ -1,0 +1,11 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.GroupBarItem: one section of a GroupBar: a header text and the control it shows (Client).
+Namespace Syncfusion.Windows.Forms.Tools
+    Public Class GroupBarItem
+        Inherits System.ComponentModel.Component
+
+        Public Property Text As String
+        Public Property Client As System.Windows.Forms.Control
+        Public Property Font As System.Drawing.Font
+        Public Property BackColor As System.Drawing.Color
+    End Class
+End Namespace
