@@ -19,7 +19,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public ReadOnly Property CurrentCell As New GridCurrentCell
         Public ReadOnly Property CutPaste As GridCutPaste
         Private ReadOnly rowStyles As New Dictionary(Of Integer, GridStyleInfo)
-        Private ReadOnly colStyles As New Dictionary(Of Integer, GridStyleInfo)
+        Private ReadOnly colStyleMap As New Dictionary(Of Integer, GridStyleInfo)
 
         Public Sub New()
             CutPaste = New GridCutPaste(Me)
@@ -50,8 +50,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Function
 
         Public Function ColStyle(col As Integer) As GridStyleInfo
-            If Not colStyles.ContainsKey(col) Then colStyles(col) = New GridStyleInfo
-            Return colStyles(col)
+            If Not colStyleMap.ContainsKey(col) Then colStyleMap(col) = New GridStyleInfo
+            Return colStyleMap(col)
         End Function
 
         Public Property RowCount As Integer

@@ -11,8 +11,6 @@ Namespace DevComponents.AdvTree
         Public Event BeforeNodeSelect As EventHandler(Of AdvTreeNodeCancelEventArgs)
         Public Event SelectionChanged As EventHandler
         Public Event SelectedIndexChanged As EventHandler
-        Public Shadows Event AfterExpand As EventHandler(Of AdvTreeNodeEventArgs)
-        Public Shadows Event AfterCollapse As EventHandler(Of AdvTreeNodeEventArgs)
         Public Event NodeClick As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeDoubleClick As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeMouseDown As EventHandler(Of TreeNodeMouseEventArgs)
@@ -127,16 +125,6 @@ Namespace DevComponents.AdvTree
         End Sub
 
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
-        End Sub
-
-        Protected Overrides Sub OnAfterExpand(e As System.Windows.Forms.TreeViewEventArgs)
-            MyBase.OnAfterExpand(e)
-            RaiseEvent AfterExpand(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
-        End Sub
-
-        Protected Overrides Sub OnAfterCollapse(e As System.Windows.Forms.TreeViewEventArgs)
-            MyBase.OnAfterCollapse(e)
-            RaiseEvent AfterCollapse(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)))
         End Sub
 
         Protected Overrides Sub OnBeforeExpand(e As System.Windows.Forms.TreeViewCancelEventArgs)
