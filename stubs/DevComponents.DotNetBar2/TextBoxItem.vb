@@ -1,9 +1,16 @@
 ' Stand-in for DevComponents.DotNetBar.TextBoxItem: a text box item of a bar; its TextBox holds the text.
 Namespace DevComponents.DotNetBar
-    Public Class TextBoxItem
+    Partial Public Class TextBoxItem
         Inherits BaseItem
 
         Public ReadOnly Property TextBox As New Controls.TextBoxX
+        Public Event ButtonCustomClick As EventHandler
+        Public Event KeyDown As System.Windows.Forms.KeyEventHandler
+
+        Public Sub New()
+            AddHandler TextBox.ButtonCustomClick, Sub(s, e) RaiseEvent ButtonCustomClick(Me, e)
+            AddHandler TextBox.KeyDown, Sub(s, e) RaiseEvent KeyDown(Me, e)
+        End Sub
         Public Property WatermarkColor As System.Drawing.Color
 
         Public ReadOnly Property ButtonCustom As Controls.InputButtonSettings

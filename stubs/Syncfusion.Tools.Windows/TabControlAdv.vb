@@ -10,6 +10,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private tipPage As Integer = -1
 
         Public Event SelectedIndexChanged As EventHandler
+        Public Event SelectedIndexChanging As EventHandler(Of SelectedIndexChangingEventArgs)
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
@@ -47,11 +48,14 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
         Private _showClose As Boolean
 
-        Public ReadOnly Property SelectedTab As TabPageAdv
+        Public Property SelectedTab As TabPageAdv
             Get
                 If _selectedIndex < 0 OrElse _selectedIndex >= Controls.Count Then Return Nothing
                 Return TryCast(Controls(_selectedIndex), TabPageAdv)
             End Get
+            Set(value As TabPageAdv)
+                SelectedIndex = Controls.IndexOf(value)
+            End Set
         End Property
 
         Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
@@ -66,6 +70,9 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
             Set(value As Integer)
                 If value = _selectedIndex Then Return
+                Dim a As New SelectedIndexChangingEventArgs(value)
+                RaiseEvent SelectedIndexChanging(Me, a)
+                If a.Cancel Then Return
                 _selectedIndex = value
                 PerformLayout()
                 Invalidate()

@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.AdvTree.AdvTree: a Windows Forms TreeView holding Node objects, with the AdvTree selection, check, mouse, drag and expand events.
 Namespace DevComponents.AdvTree
-    Public Class AdvTree
+    Partial Public Class AdvTree
         Inherits System.Windows.Forms.TreeView
         Implements System.ComponentModel.ISupportInitialize
 
@@ -10,6 +10,7 @@ Namespace DevComponents.AdvTree
         Public Event AfterNodeSelect As EventHandler(Of AdvTreeNodeEventArgs)
         Public Event BeforeNodeSelect As EventHandler(Of AdvTreeNodeCancelEventArgs)
         Public Event SelectionChanged As EventHandler
+        Public Event SelectedIndexChanged As EventHandler
         Public Event NodeClick As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeDoubleClick As EventHandler(Of TreeNodeMouseEventArgs)
         Public Event NodeMouseDown As EventHandler(Of TreeNodeMouseEventArgs)
@@ -137,6 +138,7 @@ Namespace DevComponents.AdvTree
             MyBase.OnAfterSelect(e)
             RaiseEvent AfterNodeSelect(Me, New AdvTreeNodeEventArgs(TryCast(e.Node, Node)) With {.Action = ToAction(e.Action)})
             RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+            RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnBeforeSelect(e As System.Windows.Forms.TreeViewCancelEventArgs)
