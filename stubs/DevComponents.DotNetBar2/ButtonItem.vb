@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ButtonItem: a button of a bar or menu.
 Namespace DevComponents.DotNetBar
-    Public Class ButtonItem
+    Partial Public Class ButtonItem
         Inherits BaseItem
 
         Public Property AutoDisposeImages As Boolean
@@ -16,14 +16,17 @@ Namespace DevComponents.DotNetBar
         Public Property HotTrackingStyle As eHotTrackingStyle
 
         Public Property Image As System.Drawing.Image
-        Public Event CheckedChanged As EventHandler
         Private _checked As Boolean
+        Public Event CheckedChanged As EventHandler
+        Public Event PopupShowing As EventHandler
+        Public Event ExpandChange As EventHandler
+
         Public Property Checked As Boolean
             Get
                 Return _checked
             End Get
             Set(value As Boolean)
-                If value = _checked Then Return
+                If _checked = value Then Return
                 _checked = value
                 RaiseEvent CheckedChanged(Me, EventArgs.Empty)
             End Set
@@ -47,6 +50,7 @@ Namespace DevComponents.DotNetBar
         ''' <summary>Shows the sub-items as a drop-down at the screen point: hosted controls as they are, other items as menu entries.</summary>
         Public Sub PopupMenu(screenPoint As System.Drawing.Point)
             ClosePopup()
+            RaiseEvent PopupShowing(Me, EventArgs.Empty)
             Dim dd As New System.Windows.Forms.ToolStripDropDown()
             For Each item As BaseItem In SubItems
                 Dim it As BaseItem = item
@@ -65,9 +69,11 @@ Namespace DevComponents.DotNetBar
             AddHandler dd.Closed, Sub()
                                       If _popup Is dd Then _popup = Nothing
                                       RaiseEvent PopupClose(Me, EventArgs.Empty)
+                                      RaiseEvent ExpandChange(Me, EventArgs.Empty)
                                   End Sub
             _popup = dd
             dd.Show(screenPoint)
+            RaiseEvent ExpandChange(Me, EventArgs.Empty)
         End Sub
 
         Public Sub ClosePopup()

@@ -46,10 +46,10 @@ Namespace DevComponents.DotNetBar
             Controls.Add(_header)
             AddHandler _back.Click, Sub() Move(-1, eWizardPageChangeSource.BackButton)
             AddHandler _next.Click, Sub()
-                                          Dim c As New System.ComponentModel.CancelEventArgs()
-                                          RaiseEvent NextButtonClick(Me, c)
-                                          If Not c.Cancel Then Move(1, eWizardPageChangeSource.NextButton)
-                                      End Sub
+                                        Dim c As New System.ComponentModel.CancelEventArgs()
+                                        RaiseEvent NextButtonClick(Me, c)
+                                        If Not c.Cancel Then Move(1, eWizardPageChangeSource.NextButton)
+                                    End Sub
             AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _help.Click, Sub() RaiseEvent HelpButtonClick(Me, New System.ComponentModel.CancelEventArgs())

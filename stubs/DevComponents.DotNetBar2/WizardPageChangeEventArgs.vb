@@ -1,7 +1,7 @@
-' Stand-in for DevComponents.DotNetBar.WizardPageChangeEventArgs: a wizard page change that has happened (old and new page).
+' Stand-in for DevComponents.DotNetBar.WizardPageChangeEventArgs: the pages of a wizard page change that has happened.
 Namespace DevComponents.DotNetBar
     Public Class WizardPageChangeEventArgs
-        Inherits EventArgs
+        Inherits System.EventArgs
 
         Public ReadOnly Property OldPage As WizardPage
         Public ReadOnly Property NewPage As WizardPage

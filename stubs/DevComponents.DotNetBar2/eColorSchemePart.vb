@@ -17,5 +17,10 @@ Namespace DevComponents.DotNetBar
         ItemHotBackground2
         PanelBackground2
         PanelControlText
+        CategoryGroupBackground
+        CategoryGroupBackground2
+        CategoryGroupBorder
+        CategoryGroupText
+        ItemPressedText
     End Enum
 End Namespace

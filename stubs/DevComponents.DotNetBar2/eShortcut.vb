@@ -1,7 +1,21 @@
-' Stand-in for DevComponents.DotNetBar.eShortcut: the keys a button's shortcut may name.
+' Stand-in for DevComponents.DotNetBar.eShortcut: a keyboard shortcut of an item
 Namespace DevComponents.DotNetBar
     Public Enum eShortcut
-        None = 0
-        F2 = &H71
+        None
+        F1
+        F2
+        F3
+        F4
+        F7
+        F8
+        F9
+        F10
+        F11
+        F12
+        ShiftF3
+        CtrlS
+        CtrlO
+        CtrlN
+        CtrlP
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace DevComponents.DotNetBar
         None
         [Double]
         Etched
+        Dash
     End Enum
 End Namespace

@@ -13,5 +13,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Custom
         FlatTrack
         Office2007Custom
+        Thin
+        Header
+        DashDot
     End Enum
 End Namespace

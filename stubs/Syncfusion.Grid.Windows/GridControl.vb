@@ -1,11 +1,12 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridControl: a DataGridView showing the cells of its GridModel (row 0 and column 0 as headers) and writing edits back to it.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridControl
+    Partial Public Class GridControl
         Inherits System.Windows.Forms.DataGridView
 
         Public ReadOnly Property Model As New GridModel
 
         Public Event CurrentCellValidated As EventHandler
+        Public Event CurrentCellDeleting As System.ComponentModel.CancelEventHandler
         Public Event CurrentCellKeyPress As System.Windows.Forms.KeyPressEventHandler
         Public Event CurrentCellEditingComplete As EventHandler
         Public Event CurrentCellActivating As EventHandler(Of GridCurrentCellActivatingEventArgs)
@@ -241,10 +242,6 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return Model.RowHeights(row)
         End Function
 
-        Public Function GetColHidden(col As Integer) As Boolean
-            Return Model.HideCols(col)
-        End Function
-
         Public Sub SetRowHidden(first As Integer, last As Integer, hide As Boolean)
             Model.HideRows.SetRange(first, last, hide)
             ShowModel()
@@ -472,6 +469,20 @@ Namespace Syncfusion.Windows.Forms.Grid
             RaiseEvent CurrentCellCloseDropDown(Me, New Syncfusion.Windows.Forms.PopupClosedEventArgs(Syncfusion.Windows.Forms.PopupCloseType.Done))
         End Sub
 
+        ' Delete clears the current cell unless a CurrentCellDeleting handler cancels it.
+        Protected Overrides Sub OnKeyDown(e As System.Windows.Forms.KeyEventArgs)
+            If e.KeyCode = System.Windows.Forms.Keys.Delete AndAlso CurrentCell IsNot Nothing AndAlso Not IsCurrentCellInEditMode Then
+                Dim c As New System.ComponentModel.CancelEventArgs()
+                RaiseEvent CurrentCellDeleting(Me, c)
+                If c.Cancel Then
+                    e.Handled = True
+                    Return
+                End If
+            End If
+            If MyBase.CurrentCell IsNot Nothing Then RaiseEvent CurrentCellKeyDown(Me, e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
+        End Sub
+
         Protected Overrides Sub OnKeyPress(e As System.Windows.Forms.KeyPressEventArgs)
             RaiseEvent CurrentCellKeyPress(Me, e)
             MyBase.OnKeyPress(e)
@@ -521,11 +532,6 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New GridCurrentCellErrorMessageEventArgs(e.Exception.Message)
             RaiseEvent CurrentCellErrorMessage(Me, a)
             MyBase.OnDataError(displayErrorDialogIfNoHandler AndAlso Not a.Cancel, e)
-        End Sub
-
-        Protected Overrides Sub OnKeyDown(e As System.Windows.Forms.KeyEventArgs)
-            If MyBase.CurrentCell IsNot Nothing Then RaiseEvent CurrentCellKeyDown(Me, e)
-            If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnCellMouseEnter(e As System.Windows.Forms.DataGridViewCellEventArgs)

@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridModelProperties: the grid-wide settings of a model.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridModelProperties
+    Partial Public Class GridModelProperties
         Public Property RowHeaders As Boolean = True
         Public Property ColHeaders As Boolean = True
         Public Property Buttons3D As Boolean
@@ -13,7 +13,5 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property ForceImmediateRepaint As Boolean = True
         Public Property MarkColHeader As Boolean = True
         Public Property MarkRowHeader As Boolean = True
-        Public Property DisplayHorzLines As Boolean = True
-        Public Property DisplayVertLines As Boolean = True
     End Class
 End Namespace

@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridRangeInfo: a range of cells (1-based rows and columns; row or column 0 the headers).
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridRangeInfo
+    Partial Public Class GridRangeInfo
         Public ReadOnly Property RangeType As GridRangeInfoType
         Public ReadOnly Property Top As Integer
         Public ReadOnly Property Left As Integer
@@ -23,10 +23,6 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Shared Function Row(rowIndex As Integer) As GridRangeInfo
             Return New GridRangeInfo(GridRangeInfoType.Rows, rowIndex, 0, rowIndex, Integer.MaxValue)
-        End Function
-
-        Public Shared Function Col(colIndex As Integer) As GridRangeInfo
-            Return Cols(colIndex, colIndex)
         End Function
 
         Public Shared Function Cols(first As Integer, last As Integer) As GridRangeInfo

@@ -1,4 +1,4 @@
-' Stand-in for Syncfusion.Windows.Forms.Tools.SelectedIndexChangingEventArgs: a tab about to be selected; Cancel keeps the current one.
+' Stand-in for Syncfusion.Windows.Forms.Tools.SelectedIndexChangingEventArgs: the tab about to be selected; Cancel keeps the current one.
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class SelectedIndexChangingEventArgs
         Inherits System.ComponentModel.CancelEventArgs

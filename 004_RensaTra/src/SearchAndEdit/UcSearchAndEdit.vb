@@ -82,6 +82,7 @@ Public Class UcSearchAndEdit
         TASTO_NUOVO
         Apri
         DocCollegati
+        Preferito
         ' Names part 009's search panels use for the same buttons; the last two have no button here.
         BtnNuovo = Nuovo
         BtnNuovoElemento = Nuovo
@@ -89,7 +90,7 @@ Public Class UcSearchAndEdit
         BtnEditDettaglio = Modifica
         BtnStampaElemento = Stampa
         BtnImportaDatiClimaticiOrari = Importa
-        BtnRefresh = DocCollegati + 1
+        BtnRefresh = Preferito + 1
         BtnApriSchedaEliminaRicerca
     End Enum
 

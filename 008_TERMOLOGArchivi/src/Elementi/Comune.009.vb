@@ -145,12 +145,6 @@ Partial Public Class Comune
         Next
     End Sub
 
-    Public Shared Function dammi_TRif_Comune_SqlCE(ByVal nomeComune As String, ByVal nomeDB As String) As Double
-        Dim c As New Comune
-        If Not c.RetrieveFromDbSqlCE(nomeComune, nomeDB) Then Return 0
-        Return c.TRif
-    End Function
-
     ''' <summary>The municipality's sheet, written in folder (the temporary folder when none); opened when mostra.</summary>
     Public Shared Sub Stampa(ByVal idComune As Integer, ByVal mostra As Boolean, ByVal folder As String)
         Dim p As New ComunePerStampa(idComune, Programma.Nome_db)

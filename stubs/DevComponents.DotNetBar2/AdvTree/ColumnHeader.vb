@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.AdvTree.ColumnHeader: a column of the tree.
 Namespace DevComponents.AdvTree
-    Public Class ColumnHeader
+    Partial Public Class ColumnHeader
         Public Sub New()
         End Sub
 
@@ -10,7 +10,6 @@ Namespace DevComponents.AdvTree
 
         Public Property Name As String
         Public Property Text As String
-        Public Property Visible As Boolean = True
         Public Property Width As New ColumnWidth
         Public Property StretchToFill As Boolean
         Public Property Tooltip As String

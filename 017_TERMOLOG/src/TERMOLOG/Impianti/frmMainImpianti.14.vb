@@ -418,7 +418,7 @@ Partial Public Class frmMainImpianti
         f.ProfonditaPosaPannello = e.Valore1 * 1000
         f.DiametroPannello = e.Valore2
         f.PassoPannello = e.Valore3
-        Dim ele As New Elementi.Opaca
+        Dim ele As New Archivi.Elementi.Opaca
         ele.Id = e.id
         f.Struttura = ele
         f.Id = e.id
@@ -470,16 +470,6 @@ Partial Public Class frmMainImpianti
 
 #Region "Variabili di classe"
 
-    Private Property FolderTemp As String
-    ''' <summary>
-    ''' Key is the button name given to creaPulsante. Its entries are filled once by
-    ''' Interfaccia_CreaIG.
-    ''' </summary>
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
-    Private btnImpianto_Grid_OnOff As DevComponents.DotNetBar.ButtonItem
-    Private btnImpianto_Grid_Passo As DevComponents.DotNetBar.ButtonItem
-    Private btnImpianto_Grid_Imposta As DevComponents.DotNetBar.ButtonItem
-    Private btnImpianto_Grid_Reset As DevComponents.DotNetBar.ButtonItem
 
 #End Region
 
