@@ -161,6 +161,11 @@ Partial Public Class clProgetto
         Semplificato
         Analitico_B2
         Analitico_B3
+        ' the generator-of-record methods the plant wizard sets
+        UNI_10348_2016
+        NAEVLARIX
+        LOMBARDIA
+        NormaUNI_TS_11300_2014
     End Enum
 
 

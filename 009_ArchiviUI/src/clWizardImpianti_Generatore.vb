@@ -91,6 +91,23 @@ Public Class clWizardImpianti_Generatore
         SINGOLOFLUSSO
     End Enum
 
+    ''' <summary>The generator kinds the plant builds, numbered as clWizardImpianti_Generatori.E_GENERATORI (Tipo is compared with them as a number).</summary>
+    Public Enum E_TIPO_GENERATORE
+        Caldaia_CondensaTradievlarixAcquaTubi = 1
+        TERMOCAMINO = 2
+        IndeterminatoElettrico = 3
+        Caldaia_CondensaACondensazione = 4
+        CaldaiaAlimentataABiomasssaTradievlarix = 5
+        Caldaia_CondensaABiomasssa = 6
+        PDCMonoblocco = 7
+        ChillerReversibile = 7
+        HeatLogic = 10
+        Teleriscaldamento = 12
+        PDC_SOLO_C = 13
+        Cogeneratore = 19
+        Micro_cogeneratore = 19
+    End Enum
+
     Public Enum E_TIPO_IMPIANTO
         centralizzato
         termoautonomo

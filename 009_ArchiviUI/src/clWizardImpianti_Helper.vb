@@ -842,13 +842,13 @@ Public Class clWizardImpianti_Helper
                 ' backwards so RemoveAt skips nothing. A scenario's substitutions and accessory
                 ' files are removed while it is still in the list.
                 For K = sce.Count - 1 To 0 Step -1
-                    If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
-                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
+                    If sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
+                        sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
 
                         '---------------------------------------------------
                         ' PERDITA SINCRONIA DEI GENERATORI
                         '---------------------------------------------------
-                        sce(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
+                        sce.Item(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
 
                         '---------------------------------------------------
                         sce.RemoveAt(K)
@@ -864,13 +864,13 @@ Public Class clWizardImpianti_Helper
                     sce.Carica(True, "")
 
                     For K = sce.Count - 1 To 0 Step -1
-                        If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
-                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
+                        If sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
+                        sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
 
                             '---------------------------------------------------
                             ' PERDITA SINCRONIA DEI GENERATORI
                             '---------------------------------------------------
-                            sce(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
+                            sce.Item(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
 
                             '---------------------------------------------------
                             sce.RemoveAt(K)

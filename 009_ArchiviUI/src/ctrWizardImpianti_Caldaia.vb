@@ -58,7 +58,7 @@ Public Class ctrWizardImpianti_Caldaia
         ' The cmbUI items and their positions depend on the plant type. Centralised shows 8, 9, 12
         ' and autonomous shows 9, 12, 16, so the same SelectedIndex means different things. The
         ' index is stored only through MappaUI and read back through deMappaUI.
-        If cmbTACEN.SelectedIndex = clWizardImpianti.E_TIPO_IMPIANTO.Centralizzato Then
+        If cmbTACEN.SelectedIndex = clWizardImpianti_Generatore.E_TIPO_IMPIANTO.Centralizzato Then
             Me.ComboItem12.Text = "Serve un gruppo di unità o zone"
             cmbUI.Items.AddRange(New Object() {Me.ComboItem8, Me.ComboItem9, Me.ComboItem12})
         Else
@@ -144,7 +144,7 @@ Public Class ctrWizardImpianti_Caldaia
             If Registra() Then
                 RaiseEvent mostraSpot()
                 If clWizardImpianti_Helper.attivaRichiestaConnessioni Then
-                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti_Generatore.E_TIPO_IMPIANTO.termoautonomo)
                 End If
 
 
@@ -154,7 +154,7 @@ Public Class ctrWizardImpianti_Caldaia
             If Registra() Then
                 RaiseEvent mostraSpot()
                 If clWizardImpianti_Helper.attivaRichiestaConnessioni Then
-                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti_Generatore.E_TIPO_IMPIANTO.termoautonomo)
                 End If
                 RaiseEvent nascondiSpot()
             End If
@@ -281,7 +281,7 @@ Public Class ctrWizardImpianti_Caldaia
         If impianto.perAPESmart Then
             ' For APE Smart, the plant type follows the building's heating centralisation, not the
             ' saved value. cmbTACEN is then disabled in abilitaDisabilita.
-            Me.cmbTACEN.SelectedIndex = IIf(ClGlobal.edificio.CENTRALIZZATO_Riscaldamento, clWizardImpianti.E_TIPO_IMPIANTO.Centralizzato, clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+            Me.cmbTACEN.SelectedIndex = IIf(ClGlobal.edificio.CENTRALIZZATO_Riscaldamento, clWizardImpianti_Generatore.E_TIPO_IMPIANTO.Centralizzato, clWizardImpianti_Generatore.E_TIPO_IMPIANTO.termoautonomo)
         Else
 
             Me.cmbTACEN.SelectedIndex = CInt(generatoreDiCalore.tipoimpianto)

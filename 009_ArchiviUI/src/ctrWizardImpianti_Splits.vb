@@ -141,7 +141,7 @@ Public Class ctrWizardImpianti_Splits
       On Error Resume Next
 
       Dim iGeneratore As Integer = sender
-      Dim generatore As clWizardImpianti_Generatore = DirectCast(Impianto.generatori_Split().Item(iGeneratore).Clone, clWizardImpianti_Generatore)
+      Dim generatore As clWizardImpianti_Generatore = DirectCast(Impianto.generatori_Split.Item(iGeneratore).Clone, clWizardImpianti_Generatore)
 
       ' The copy gets a new GUID so it does not share the original's identity. The name "Split 1"
       ' becomes "Split 1 (1)".

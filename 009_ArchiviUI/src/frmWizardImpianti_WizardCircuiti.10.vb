@@ -78,7 +78,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
 				If boolFan Then
 
-					For Each l As Edificio.clLocale_11300 In m.collLocali
+					For Each l As TERMOLOG.Archivi.Edificio.clLocale_11300 In m.collLocali
 						Dim v As TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio
 
 						v = l.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)

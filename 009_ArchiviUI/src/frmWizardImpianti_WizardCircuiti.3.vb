@@ -154,7 +154,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim terminale As clWizardImpianti_TerminaleDiGeneratore = Nothing
         Dim tf As Single, tr As Single
 
-        For Each zr As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each zr As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
 
             boolAttiva = gen.Terminali.TryGetTerminale(zr.GUID, terminale)
 

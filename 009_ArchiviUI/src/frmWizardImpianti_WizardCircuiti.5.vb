@@ -145,8 +145,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim GUID_SI As String = ""
 
         Dim SiStH As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
-        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H)
-        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
+        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
         SiStH.RipartizioneAutomaticaCENED = gen.ripartito
 
         ' The GUID is kept before the reference is dropped, because the branches link to the
@@ -252,8 +252,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim GUID_SI As String = ""
 
         Dim SiStH As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
-        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H)
-        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        SiStH.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        SiStH.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         SiStH.RipartizioneAutomaticaCENED = gen.ripartito
 
         If Not misto Then

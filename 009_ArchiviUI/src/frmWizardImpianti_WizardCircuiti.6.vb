@@ -92,7 +92,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         CentraleH.Nome = ClGlobal.edificio.CentraliTermiche.getNomeNuovo(gen.Nome)
         ' Links to the last heating system in the list, so the matching system must be added
         ' before this call.
-        CentraleH.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+        CentraleH.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H.Item(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
         CentraleH.bool31 = False
         ' Generators share load without priority only when there is more than one and they run in
         ' parallel.
@@ -190,7 +190,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             db_gendb.GUIDCentraleTermica = GUID_CT
             db_gendb.Priorita = priorita
             db_gendb.boolAlternato = False
-            db_gendb.writeOnDB()
+            db_gendb.writeOnDB(Nothing)
         End If
         Return nGeneratore
     End Function

@@ -276,7 +276,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         sist_C = Nothing
 
 
-        Dim ZRdaCancellare As New List(Of clZonaRiscaldata_11300)
+        Dim ZRdaCancellare As New List(Of Archivi.Edificio.clZonaRiscaldata_11300)
         Dim presenzaRaffresc As Boolean
         Dim t As clWizardImpianti_TerminaleDiGeneratore = Nothing
 
@@ -318,7 +318,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                     GUID_ram_s_3.Add(.GUID)
 
-                    For Each loc In zr.collLocali
+                    For Each loc As Archivi.Edificio.clLocale_11300 In zr.collLocali
                         Dim qve As Archivi.Edificio.clLocale_Ventilazione_Servizio = loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                         If qve.boolVentilazioneMeccanica Then
                             If qve.boolHoPortataDiretta Then

@@ -8,6 +8,7 @@ Namespace Syncfusion.Windows.Forms
         Public Property CaptionBarHeight As Integer
         Public Property BorderColor As System.Drawing.Color
         Public Property BorderThickness As Integer
+        Public Property InnerBorderVisibility As Boolean = True
         Public Property CaptionFont As System.Drawing.Font
         Public Property CaptionForeColor As System.Drawing.Color
         Public Property CaptionAlign As System.Windows.Forms.HorizontalAlignment

@@ -67,6 +67,7 @@ Public Class LogicalLookup
         Maschera = Griglia
         DropDown = Griglia
         FinestraDialogo = Griglia
+        Visibile = Griglia
     End Enum
 
 #End Region

@@ -145,6 +145,18 @@ Partial Public Class Comune
         Next
     End Sub
 
+    ''' <summary>The municipality names, as a search box's suggestions (every caller passes False).</summary>
+    Public Shared Function elencaComuniAutoComplete_SqlCE(ByVal aggiorna As Boolean) As AutoCompleteStringCollection
+        Dim voci As New AutoCompleteStringCollection
+        Dim tabella As DataTable = DAComune.GetComuniLookup(Programma.Nome_db)
+        If tabella IsNot Nothing Then
+            For Each r As DataRow In tabella.Rows
+                If Not IsDBNull(r("Comune")) Then voci.Add(r("Comune").ToString)
+            Next
+        End If
+        Return voci
+    End Function
+
     ''' <summary>The municipality's sheet, written in folder (the temporary folder when none); opened when mostra.</summary>
     Public Shared Sub Stampa(ByVal idComune As Integer, ByVal mostra As Boolean, ByVal folder As String)
         Dim p As New ComunePerStampa(idComune, Programma.Nome_db)

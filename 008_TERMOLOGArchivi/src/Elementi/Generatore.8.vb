@@ -39,6 +39,7 @@ Namespace Elementi
             ENERGIA_ELETTRICA
             TELERISCALDAMENTO
             BIOMASSE_LEGNA
+            NONDEFINITO
         End Enum
         Public Enum E_FIAMMA_PILOTA
             ASSENTE

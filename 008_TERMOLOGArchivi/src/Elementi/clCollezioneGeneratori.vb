@@ -46,7 +46,7 @@ Namespace Elementi
             Select Case ordina
                 Case E_SORT.MODELLO : sql &= " ORDER BY modello"
                 Case E_SORT.Marca : sql &= " ORDER BY Marca,modello"
-                Case E_SORT.DATA_MODIFICA : sql &= " ORDER BY DataModifica DESC"
+                Case E_SORT.DATA_MODIFICA : sql &= " ORDER BY DataUltimaModifica DESC"
             End Select
             Carica(nomeDB, sql, marca)
         End Sub

@@ -237,7 +237,7 @@ Namespace Comune
             DatiClimatici_CreaControlli(False)
 
             ProgressOrari.Size = New Size(200, 200)
-            ProgressOrari.ProgressColor = CostantiColori.VERDE_BRILLANTE
+            ProgressOrari.ProgressColor = RensaTra.CostantiColori.VERDE_BRILLANTE
             ProgressOrari.ProgressBarType = DevComponents.DotNetBar.eCircularProgressType.Dot
             ProgressOrari.AnimationSpeed = 80
             ProgressOrari.Value = 100

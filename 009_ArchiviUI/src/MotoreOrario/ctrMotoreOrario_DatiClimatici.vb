@@ -275,7 +275,7 @@ Public Class ctrMotoreOrario_DatiClimatici
     Private Sub btnDatiOrari_Elimina_Click(sender As Object, e As EventArgs) Handles btnDatiOrari_Elimina.Click
         On Error Resume Next
         Dim sMsg As String = "Vuoi eliminare i dati climatici orari importati per questo comune e ricalcolarli a partire dalle informazioni geografiche impostate?"
-        Using msg As New LogicalMsgBox(sMsg, "Ricalcola", My.Resources.Annulla2, LogicalMsgBoxButtons.OKCancel)
+        Using msg As New LogicalMsgBox(sMsg, "Ricalcola", My.Resources.Annulla2)
             If msg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 ' Only raises the event; this control neither clears nor recalculates the data
                 ' itself.
