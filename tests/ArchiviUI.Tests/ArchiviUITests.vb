@@ -46,4 +46,35 @@ Public Class ArchiviUITests
             f.Close()
         End Using
     End Sub
+
+    <Fact> Sub Preferito_del_materiale_cliccato_nell_albero_salvato_e_riletto()
+        Dim db = ArchivioGenerale()
+        Dim m As New Elementi.Materiale()
+        m.RetrieveFromName(db, "Mattoni pieni")
+        Dim albero As New ArchiviUI.ctrAlberoStrutture With {.nomeDB = db, .tipo = ArchiviUI.ctrAlberoStrutture.QUALE_STRUTTURA.MATERIALE, .Albero = True, .Dock = DockStyle.Fill}
+        Using f As New Form With {.Size = New Drawing.Size(800, 600)}
+            f.Controls.Add(albero)
+            f.Show()
+            albero.New_Load(True)
+            Dim tree = Trova(Of DevComponents.AdvTree.AdvTree)(albero)
+            Dim nodo = Tutti(DirectCast(tree, TreeView).Nodes).First(Function(n) CInt(n.Tag) = m.Id)
+            tree.SelectedNode = nodo
+            nodo.EnsureVisible()
+            ' a click on the node's icon toggles the favourite and writes it
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tree, {New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Left, 1, nodo.Bounds.X + 4, nodo.Bounds.Y + 2)})
+            f.Close()
+        End Using
+        Dim riletto As New Elementi.Materiale()
+        riletto.RetrieveFromId(db, m.Id, False)
+        Assert.NotEqual(m.Preferito, riletto.Preferito)
+    End Sub
+
+    Private Shared Iterator Function Tutti(nodi As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        For Each n As TreeNode In nodi
+            Yield n
+            For Each c In Tutti(n.Nodes)
+                Yield c
+            Next
+        Next
+    End Function
 End Class
