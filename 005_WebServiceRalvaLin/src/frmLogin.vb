@@ -46,6 +46,8 @@ Public Class frmLogin
         Termolog = _TERMOLOG_EPIX15_1
         CANNE_FUMARIE
         TERMOLOG_CANNE_FUMARIE
+        ' the plant program logs in as TERMOLOG
+        Termolog_Impianti = _TERMOLOG_EPIX15_1
     End Enum
 
     Private Property programmaSettato As _QualeProgramma = _QualeProgramma._TERMOLOG_EPIX15_1

@@ -480,9 +480,9 @@ Public Class clWizardImpianti_Helper
                 ' Riscaldamento_ACS, Riscaldamento_Raffrescamento or
                 ' Riscaldamento_Acs_Raffrescamento. privato2 does the same for hot water and
                 ' privato3 for cooling.
-                privato1 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Acs_Raffrescamento)
-                privato2 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Acs_Raffrescamento)
-                privato3 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Solo_Raffrescamento) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Acs_Raffrescamento)
+                privato1 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)
+                privato2 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.ACS) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_ACS)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)
+                privato3 = Not ((generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO) AndAlso (generatori(i).Utilizzo <> TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.Riscaldamento_Raffrescamento)) OrElse (generatori(i).Utilizzo = TERMOLOG.Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS)
 
                 ' The generator must cover every service in the requested code. For example,
                 ' Servizio 2 needs heating and hot water, so only Riscaldamento_ACS or
@@ -842,13 +842,13 @@ Public Class clWizardImpianti_Helper
                 ' backwards so RemoveAt skips nothing. A scenario's substitutions and accessory
                 ' files are removed while it is still in the list.
                 For K = sce.Count - 1 To 0 Step -1
-                    If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.tre_dcambio_impianto_ACS OrElse
-                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.quattro_installaz_impianto_ACS Then
+                    If sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
+                        sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
 
                         '---------------------------------------------------
                         ' PERDITA SINCRONIA DEI GENERATORI
                         '---------------------------------------------------
-                        sce(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
+                        sce.Item(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
 
                         '---------------------------------------------------
                         sce.RemoveAt(K)
@@ -864,13 +864,13 @@ Public Class clWizardImpianti_Helper
                     sce.Carica(True, "")
 
                     For K = sce.Count - 1 To 0 Step -1
-                        If sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.tre_dcambio_impianto_ACS OrElse
-                        sce(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.quattro_installaz_impianto_ACS Then
+                        If sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse
+                        sce.Item(K).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 Then
 
                             '---------------------------------------------------
                             ' PERDITA SINCRONIA DEI GENERATORI
                             '---------------------------------------------------
-                            sce(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
+                            sce.Item(K).Remove_Sostituzioni_Con_File_accessori(pEdificio)
 
                             '---------------------------------------------------
                             sce.RemoveAt(K)
@@ -933,17 +933,17 @@ Public Class clWizardImpianti_Helper
         For i = pEdificio.CentraliTermiche.Count - 1 To 0 Step -1
             Dim daCancellare As Boolean = True
             Select Case pEdificio.CentraliTermiche(i).Servizio
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     If escludih Then daCancellare = False
                     ' Only a heating plant that is actually being deleted adds its GuidIbrida, and
                     ' that triggers the full sweep below.
                     If pEdificio.CentraliTermiche(i).GuidIbrida <> "" AndAlso daCancellare Then
                         listacg1.Add(pEdificio.CentraliTermiche(i).GuidIbrida)
                     End If
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     If escludiw Then daCancellare = False
 
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Climatizzazione
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     If escludic Then daCancellare = False
 
                     ' A cooling plant with a GuidIbrida is never deleted in the first pass, even
@@ -954,7 +954,7 @@ Public Class clWizardImpianti_Helper
                         listacg2.Add(pEdificio.CentraliTermiche(i).GUID_SI_C)
                     End If
 
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     If escludih Then daCancellare = False
                     If escludiw Then daCancellare = False
                     If pEdificio.CentraliTermiche(i).GuidIbrida <> "" AndAlso daCancellare Then

@@ -124,7 +124,7 @@ Public Class ctrWizardImpianti_VRF
         RaiseEvent mostraSpot()
 
 
-        Using frm As New frmArchivio_PompaDiCalore(TERMOLOG.Archivi.ClGlobal.folderTemp, idgen, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.VRF_VRV_Modulari_esterne_PompaDiCalore, False, 0)
+        Using frm As New frmArchivio_PompaDiCalore(TERMOLOG.Archivi.ClGlobal.folderTemp, idgen, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, False, 0)
 
             If frm.ShowDialog() = DialogResult.OK Then
                 EsponiGeneratori()
@@ -237,6 +237,6 @@ Public Class ctrWizardImpianti_VRF
         ' forms appear at once.
         Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
 
-        clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ARIA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.ARIA, codifica(cmbServizi.SelectedIndex), 0)
+        clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ARIA, TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE, codifica(cmbServizi.SelectedIndex), 0)
     End Sub
 End Class

@@ -92,6 +92,9 @@ Public Class Statistica
     GCON_Termotecnica = 63
 
     Programma_Canne
+        ' the plant program's starts
+        APERTURA_CON_IMPIANTI = TERMOLOG_IMPIANTI
+        Impianti_Avvio = TERMOLOG_IMPIANTI
   End Enum
 
 

@@ -18,6 +18,8 @@ Public Class frmFAQnew
         legge10_confronta
         legge10_stampa
         SELF_SERVICE
+        ' the plant program's report topic
+        Relazione = legge10_relazione
     End Enum
 
     Private pCosa As E_COSA_ESPONGO

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.BarUtilities: settings shared by all the controls.
+' Stand-in for DevComponents.DotNetBar.BarUtilities: the library-wide drawing setting the callers set.
 Namespace DevComponents.DotNetBar
     Public Class BarUtilities
         Public Shared Property UseTextRenderer As Boolean

@@ -1,11 +1,12 @@
 ' Stand-in for DevComponents.DotNetBar.Controls.CheckBoxX: a Windows Forms CheckBox that can show an image per state and hide its text.
 Namespace DevComponents.DotNetBar.Controls
-    Public Class CheckBoxX
+    Partial Public Class CheckBoxX
         Inherits System.Windows.Forms.CheckBox
 
         Public Property CheckBoxStyle As eCheckBoxStyle
         Public Property CheckSignSize As System.Drawing.Size
         Public Property FocusCuesEnabled As Boolean
+        Public Property EnableMarkup As Boolean
 
         Private _imageChecked As System.Drawing.Image
         Private _imageUnChecked As System.Drawing.Image

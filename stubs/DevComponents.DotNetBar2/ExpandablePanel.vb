@@ -8,6 +8,7 @@ Namespace DevComponents.DotNetBar
         Private _titleHeight As Integer = 26
 
         Public Event ExpandedChanged As EventHandler(Of ExpandedChangeEventArgs)
+        Public Event ExpandedChanging As EventHandler(Of ExpandedChangeEventArgs)
 
         Public ReadOnly Property Style As New ItemStyle
         Public ReadOnly Property TitleStyle As New ItemStyle
@@ -15,6 +16,15 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property TitlePanel As New PanelEx
         Public ReadOnly Property ExpandButton As New ButtonItem
         Public Property TextMarkupEnabled As Boolean
+
+        Public Property ExpandButtonVisible As Boolean
+            Get
+                Return ExpandButton.Visible
+            End Get
+            Set(value As Boolean)
+                ExpandButton.Visible = value
+            End Set
+        End Property
         Public Property TitleText As String = ""
         Public Property CanvasColor As System.Drawing.Color
         Public Property ColorSchemeStyle As eDotNetBarStyle
@@ -47,6 +57,7 @@ Namespace DevComponents.DotNetBar
 
         Private Sub SetExpanded(value As Boolean, source As eEventSource)
             If value = _expanded Then Return
+            RaiseEvent ExpandedChanging(Me, New ExpandedChangeEventArgs(source, value))
             _expanded = value
             If value Then
                 Height = _expandedHeight

@@ -15,6 +15,8 @@ Namespace DevComponents.DotNetBar
         ItemPressedBackground2
         ItemHotBackground
         ItemHotBackground2
+        PanelBackground2
+        PanelControlText
         CategoryGroupBackground
         CategoryGroupBackground2
         CategoryGroupBorder

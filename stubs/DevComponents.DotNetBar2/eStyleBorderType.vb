@@ -4,6 +4,7 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        Etched
         Dash
         Etch
     End Enum

@@ -13,5 +13,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         Custom
         FlatTrack
         Flat
+        Office2007Custom
+        Thin
+        Header
+        DashDot
     End Enum
 End Namespace

@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridSelections: the selected cells of a grid (model rows and columns).
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridSelections
+    Partial Public Class GridSelections
         Private ReadOnly owner As GridControl
 
         Public Sub New(owner As GridControl)
@@ -22,6 +22,17 @@ Namespace Syncfusion.Windows.Forms.Grid
             For r As Integer = Math.Max(1, range.Top) To Math.Min(range.Bottom, v.RowCount)
                 For c As Integer = Math.Max(1, range.Left) To Math.Min(range.Right, v.ColumnCount)
                     v.Rows(r - 1).Cells(c - 1).Selected = True
+                Next
+            Next
+        End Sub
+
+        ' The range becomes (select) or stops being selected.
+        Public Sub SelectRange(range As GridRangeInfo, [select] As Boolean)
+            If [select] Then Add(range) : Return
+            Dim v As System.Windows.Forms.DataGridView = owner
+            For r As Integer = Math.Max(1, range.Top) To Math.Min(range.Bottom, v.RowCount)
+                For c As Integer = Math.Max(1, range.Left) To Math.Min(range.Right, v.ColumnCount)
+                    v.Rows(r - 1).Cells(c - 1).Selected = False
                 Next
             Next
         End Sub

@@ -7,5 +7,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeIntoCode
         SerializeAsRangeStylesIntoCode
         SerializeIntoResource
+        Disabled
     End Enum
 End Namespace

@@ -10,6 +10,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private tipPage As Integer = -1
 
         Public Event SelectedIndexChanged As EventHandler
+        Public Event SelectedIndexChanging As EventHandler(Of SelectedIndexChangingEventArgs)
+        Public Event DrawItem As EventHandler(Of DrawTabEventArgs)
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
@@ -34,6 +36,14 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property InactiveCloseButtonForeColor As System.Drawing.Color
         Public Property ShowCloseButtonForActiveTabOnly As Boolean
         Public Property ShowToolTips As Boolean
+        Public Property ShowSuperToolTips As Boolean
+        Public Property Alignment As System.Windows.Forms.TabAlignment
+        Public Property ItemSize As System.Drawing.Size
+        Public Property Multiline As Boolean
+        Public Property SizeMode As TabSizeMode
+        Public Property TabGap As Integer
+        Public Shadows Property Padding As System.Drawing.Point
+        Public Property TextAlignment As System.Drawing.StringAlignment
         Public ReadOnly Property ThemeStyle As New TabControlAdvStyleInfo()
 
         Public Property ShowTabCloseButton As Boolean
@@ -47,18 +57,17 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
         Private _showClose As Boolean
 
-        Public ReadOnly Property SelectedTab As TabPageAdv
+        Public Property SelectedTab As TabPageAdv
             Get
                 If _selectedIndex < 0 OrElse _selectedIndex >= Controls.Count Then Return Nothing
                 Return TryCast(Controls(_selectedIndex), TabPageAdv)
             End Get
+            Set(value As TabPageAdv)
+                SelectedIndex = Controls.IndexOf(value)
+            End Set
         End Property
 
-        Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
-            Get
-                Return Controls
-            End Get
-        End Property
+        Public ReadOnly Property TabPages As New TabPageAdvCollection(Me)
 
         Public Property SelectedIndex As Integer
             Get
@@ -66,6 +75,9 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
             Set(value As Integer)
                 If value = _selectedIndex Then Return
+                Dim a As New SelectedIndexChangingEventArgs(value)
+                RaiseEvent SelectedIndexChanging(Me, a)
+                If a.Cancel Then Return
                 _selectedIndex = value
                 PerformLayout()
                 Invalidate()
@@ -135,6 +147,10 @@ Namespace Syncfusion.Windows.Forms.Tools
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             For Each t In Tabs()
+                If DrawItemEvent IsNot Nothing Then
+                    RaiseEvent DrawItem(Me, New DrawTabEventArgs(e.Graphics, Font, t.Value, t.Key, If(t.Key = _selectedIndex, System.Windows.Forms.DrawItemState.Selected, System.Windows.Forms.DrawItemState.None), Controls(t.Key).Text))
+                    Continue For
+                End If
                 If t.Key = _selectedIndex Then e.Graphics.FillRectangle(System.Drawing.SystemBrushes.ControlLight, t.Value)
                 e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, t.Value)
                 Dim box = CloseBox(t.Key, t.Value)

@@ -66,6 +66,8 @@ Public Class LogicalLookup
         TextBox = Lista
         Maschera = Griglia
         DropDown = Griglia
+        FinestraDialogo = Griglia
+        Visibile = Griglia
     End Enum
 
 #End Region

@@ -23,6 +23,10 @@ Namespace Controlli
         SoloPositivo
         None = Nessuno
         PositivoConVirgola
+        ' Names part 009 uses: Reale is Normale, PositivoEuropeo is SoloPositivo, NoNumerico is Testo.
+        Reale = Normale
+        PositivoEuropeo = SoloPositivo
+        NoNumerico = Testo
     End Enum
 
 End Namespace

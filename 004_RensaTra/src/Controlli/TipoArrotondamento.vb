@@ -24,6 +24,11 @@ Namespace Controlli
         Decimale
         arr0_1
         NessunArrotondamento = Nessuno
+        ' Names part 009 uses: Intero is ZeroDecimali, NoRound is Nessuno, RoundAwayFromZero is Matematico.
+        Intero = ZeroDecimali
+        NoRound = Nessuno
+        RoundAwayFromZero = Matematico
+        PrimaDecimale = Decimale + 1
     End Enum
 
 End Namespace

@@ -31,6 +31,10 @@ Namespace Controlli
         TestoMultiriga
         Intero
         SoloNumeri = Numerico
+        ' Names part 009 uses: Decimale is NUMERICO_DECIMALI, SoloTesto is Testo.
+        Decimale = NUMERICO_DECIMALI
+        SoloTesto = Testo
+        ConEccezioni = Intero + 1
     End Enum
 
 End Namespace

@@ -82,6 +82,16 @@ Public Class UcSearchAndEdit
         TASTO_NUOVO
         Apri
         DocCollegati
+        Preferito
+        ' Names part 009's search panels use for the same buttons; the last two have no button here.
+        BtnNuovo = Nuovo
+        BtnNuovoElemento = Nuovo
+        BtnEliminaElemento = Elimina
+        BtnEditDettaglio = Modifica
+        BtnStampaElemento = Stampa
+        BtnImportaDatiClimaticiOrari = Importa
+        BtnRefresh = Preferito + 1
+        BtnApriSchedaEliminaRicerca
         Annulla
         Conferma
     End Enum

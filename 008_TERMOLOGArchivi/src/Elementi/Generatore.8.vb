@@ -39,6 +39,7 @@ Namespace Elementi
             ENERGIA_ELETTRICA
             TELERISCALDAMENTO
             BIOMASSE_LEGNA
+            NONDEFINITO
             ' members the CanneFumarie program (010) names
             BIOMASSA_COMBUSTIBILE
             CARBONE_ANTRACITE
