@@ -31,6 +31,10 @@ Public Class frmGeneratoriNew
         TERMOCONVETTORIELETTRICI = 7
         BOILER = 8
         SCALDAACQUAGAS = 9
+        ' names the chimney-flue program (010) uses: the generators that need a flue, the combustion ones
+        CANNA_FUMARIA = COMBUSTIONE
+        CANNE_E_FUMARIE = COMBUSTIONE
+        TERMICO = COMBUSTIONE
     End Enum
     Private pTipoDiGeneratoreSelezionato As E_TIPO_GENERATORE = E_TIPO_GENERATORE.TUTTI
 

@@ -3,6 +3,7 @@ Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridCurrentCell
         Public Property RowIndex As Integer
         Public Property ColIndex As Integer
+        Public Property ErrorMessage As String = ""
         Friend Property Grid As GridControl
 
         Public ReadOnly Property Renderer As GridTextBoxCellRenderer
@@ -28,14 +29,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Function Activate(rowIndex As Integer, colIndex As Integer) As Boolean
             Return MoveTo(rowIndex, colIndex)
         End Function
-
-        Public Function Activate(rowIndex As Integer, colIndex As Integer, options As GridSetCurrentCellOptions) As Boolean
-            Return MoveTo(rowIndex, colIndex)
-        End Function
-
-        Public Sub SetCurrentCellNoActivate(rowIndex As Integer, colIndex As Integer)
-            SetPositionNoActivate(rowIndex, colIndex)
-        End Sub
 
         Public Sub SetPositionNoActivate(rowIndex As Integer, colIndex As Integer)
             Me.RowIndex = rowIndex

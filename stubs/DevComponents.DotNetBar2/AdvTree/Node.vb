@@ -150,12 +150,6 @@ Namespace DevComponents.AdvTree
                 End Set
             End Property
         End Class
-        Public ReadOnly Property HasChildNodes As Boolean
-            Get
-                Return Nodes.Count > 0
-            End Get
-        End Property
-        
         Public ReadOnly Property IsDisplayed As Boolean
             Get
                 Return IsVisible

@@ -1,0 +1,81 @@
+Imports System.IO
+Imports System.Reflection
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.CanneFumarie
+Imports TERMOLOG.CanneFumarie
+Imports Xunit
+
+' The main window's jobs (new, calculation, save/open) are its private IO_/calcola functions, called here as its buttons do.
+Public Class CanneFumarieTests
+
+    Private Shared Function Chiama(f As Object, nome As String, ParamArray args() As Object) As Object
+        Return f.GetType().GetMethod(nome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, args)
+    End Function
+
+    Private Shared Function NuovaFinestra() As frmMAIN
+        Dim f As New frmMAIN With {.FolderTemp = Path.Combine(Path.GetTempPath(), "caf" & Guid.NewGuid().ToString("N"))}
+        Directory.CreateDirectory(f.FolderTemp)
+        Assert.True(CBool(Chiama(f, "IO_Nuovo", True)))
+        Globale.ilProgettoCanna.Crea(1, 0)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Nuovo_progetto_semplice_con_un_generatore()
+        Using f = NuovaFinestra()
+            Assert.Equal(ProgettoCannaFumaria.E_TIPO_PROGETTO.E_CAMINO_SEMPLICE, Globale.ilProgettoCanna.TipoDiProgetto)
+            Assert.Equal(1, Globale.ilProgettoCanna.Generatori.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dati_del_comignolo_registrati_nel_progetto()
+        Dim cam As New Camino
+        Using c As New ctrComignolo With {.Comignolo = cam}
+            c.New_Load()
+            c.Controls.Find("txtComignolo_h", True)(0).Text = "2"
+            c.Controls.Find("txtComignolo_Press", True)(0).Text = "15"
+            Assert.True(c.Registra())
+        End Using
+        Assert.Equal(2.0, cam.H)
+        Assert.Equal(15.0, cam.Pressione)
+    End Sub
+
+    <Fact>
+    Public Sub Calcolo_da_dodici_risultati()
+        Using f = NuovaFinestra()
+            Dim g = Globale.ilProgettoCanna.Generatori(0)
+            g.mw_max = 0.01
+            g.CanaleFumo.diametroIdraulicoInterno = 130
+            g.CaminoFumo.diametroIdraulicoInterno = 160
+            Dim r = CType(Chiama(f, "calcolaCamino"), List(Of cl_calcola_risultati))
+            Assert.Equal(12, r.Count)
+            Console.WriteLine("DBG " & String.Join(";", r.Select(Function(x) x.Tm & "|" & x.Te & "|" & x.wm)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Salva_e_riapri_il_progetto()
+        Dim nome = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".CafX")
+        Using f = NuovaFinestra()
+            Globale.ilProgettoCanna.DatiGenerali.Nome = "Condominio Rossi"
+            Globale.nomeFileCannaFumaria = nome
+            Chiama(f, "IO_SalvaFile")
+            Assert.True(f.IO_ComprimiProgettoCorrente())
+            Assert.True(File.Exists(nome))
+            f.GetType().GetField("pModo", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, frmMAIN.E_MODO.E_SHOW_LASTFILES)
+            Globale.ilProgettoCanna = New ProgettoCannaFumaria
+            Chiama(f, "IO_Apri", nome)
+        End Using
+        Assert.Equal("Condominio Rossi", Globale.ilProgettoCanna.DatiGenerali.Nome)
+    End Sub
+
+    <Fact>
+    Public Sub Relazione_scrive_la_copertina()
+        Using f = NuovaFinestra()
+            Dim c As New copertina_PerStampa(f.FolderTemp, Nothing)
+            c.Stampa()
+            Assert.True(File.Exists(c.nomeFileFinale))
+        End Using
+    End Sub
+End Class
