@@ -50,8 +50,14 @@ Public Class CanneFumarieTests
             g.CaminoFumo.diametroIdraulicoInterno = 160
             Dim r = CType(Chiama(f, "calcolaCamino"), List(Of cl_calcola_risultati))
             Assert.Equal(12, r.Count)
-            Console.WriteLine("DBG " & String.Join(";", r.Select(Function(x) x.Tm & "|" & x.Te & "|" & x.wm)))
         End Using
+    End Sub
+
+    ' Outside air pressure falls with the altitude: pL = 97000 Pa * e^(-g z / (R T)).
+    <Fact>
+    Public Sub Pressione_aria_cala_con_la_quota()
+        Dim c As New cl_calcola With {.hslm = 1000, .Taria = 273.15}
+        Assert.Equal(97000 * Math.Exp(-9.81 * 1000 / (288 * 273.15)), c.PL(), 6)
     End Sub
 
     <Fact>
