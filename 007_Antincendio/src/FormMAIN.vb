@@ -478,7 +478,7 @@ Public Class FormMAIN
     ''' With no nomeFile a new pratica is created with the given activity and category. Otherwise
     ''' the file is loaded and both are ignored.
     ''' </summary>
-    Private Sub NewPiano(Optional nomeFile As String = "", Optional attività As Pratica.TIPO_ATTIVITA = Pratica.TIPO_ATTIVITA.PIANO_EVACUAZIONE_c3, Optional categoria As UInt16 = 1)
+    Private Sub NewPiano(Optional nomeFile As String = "", Optional attività As Pratica.TIPO_ATTIVITA = Pratica.TIPO_ATTIVITA.Att_74, Optional categoria As UInt16 = 1)
 
         Try
 

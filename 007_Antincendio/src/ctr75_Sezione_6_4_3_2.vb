@@ -21,13 +21,13 @@ Partial Public Class ctr75_Sezione_6_4_3_2
 		cmbRvita = New CompilaCombo(GetType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA), New UInteger() {CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_SETTE, Integer)})
 		cmbRvita.Testo = "Rvita"
 		cmbRvita.Precompilato = True
-		derogaRvita = New Compilazione.ctrDeroga()
+		derogaRvita = New ctrDeroga()
 		Aggiungi(cmbRvita, derogaRvita)
 
 		cmbRvitaAtteso = New CompilaCombo(GetType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA))
 		cmbRvitaAtteso.Testo = "RvitaAtteso"
 		cmbRvitaAtteso.Precompilato = True
-		derogaRvitaAtteso = New Compilazione.ctrDeroga()
+		derogaRvitaAtteso = New ctrDeroga()
 		Aggiungi(cmbRvitaAtteso, derogaRvitaAtteso)
 
 	End Sub
@@ -43,8 +43,8 @@ Partial Public Class ctr75_Sezione_6_4_3_2
 	''' </summary>
 	Dim cmbRvita As CompilaCombo
 	Dim WithEvents cmbRvitaAtteso As CompilaCombo
-	Dim derogaRvita As Compilazione.ctrDeroga
-	Dim derogaRvitaAtteso As Compilazione.ctrDeroga
+	Dim derogaRvita As ctrDeroga
+	Dim derogaRvitaAtteso As ctrDeroga
 
 #End Region
 

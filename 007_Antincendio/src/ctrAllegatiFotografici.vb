@@ -489,14 +489,14 @@ Public Class ctrAllegatiFotografici
 
         Dim nomeFinale As String = IO.Path.Combine(clGlobal.folderTemp, "allegato_fotografico.doc")
 
-        Using p As Syncfusion.DocIO.DLS.WordDocument = HelperStampe.NewWordDocument
+        Using p As Syncfusion.DocIO.DLS.WordDocument = GestoreSyncfusion.NewWordDocument
             ' One flag per file to be merged.
             Dim numerate As New List(Of Boolean)()
             For i As Integer = 0 To preparazione.Count - 1
                 numerate.Add(True)
             Next
-            AccodaFile(p, preparazione, numerate)
-            SalvaFile(p, nomeFinale)
+            GestoreSyncfusion.AccodaFile(p, preparazione, numerate)
+            GestoreSyncfusion.SalvaFile(p, nomeFinale)
             StampaGenerica.ApriFile(nomeFinale)
             Application.DoEvents()
         End Using

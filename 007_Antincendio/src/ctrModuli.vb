@@ -84,7 +84,7 @@ Public Class ctrModuli
                 .TabStripColor.Background = New SuperTabLinearGradientColorTable(clGlobal.Colori.Programma_SCURISSIMO)
                 .TabHorizontalSpacing = 10
                 .TabVerticalSpacing = 1
-                .ItemPadding = New DevComponents.DotNetBar.Padding(0)
+                .ItemPadding = New System.Windows.Forms.Padding(0)
                 .FixedTabSize = Size.Empty
                 .ControlBox.Visible = True
                 .ControlBox.CloseBox.Visible = False

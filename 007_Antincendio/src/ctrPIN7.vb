@@ -23,7 +23,7 @@ Public Class ctrPIN7
     Private ctrPersoneA1 As ctrPersoneA
     Private ctrPIN7_A1 As ctrPIN7_A
 
-    Private istanzaPIN7 As TERMOLOG.Archivi.Antincendio.clPIN7
+    Private istanzaPIN7 As clPIN7
 
     ''' <summary>
     ''' Both sections dock to the top. In Windows Forms, the control added last is laid out first,

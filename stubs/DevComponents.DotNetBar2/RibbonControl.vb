@@ -42,6 +42,7 @@ Namespace DevComponents.DotNetBar
                 If t IsNot tab AndAlso t.Checked Then t.Checked = False
             Next
             If tab.Panel IsNot Nothing Then tab.Panel.Dock = System.Windows.Forms.DockStyle.Fill
+            RaiseEvent SelectedRibbonTabChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnControlAdded(e As System.Windows.Forms.ControlEventArgs)

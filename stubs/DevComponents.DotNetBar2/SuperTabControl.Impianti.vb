@@ -13,9 +13,7 @@ Namespace DevComponents.DotNetBar
                 Return _selectedIndex
             End Get
             Set(value As Integer)
-                _selectedIndex = value
-                Dim t = TryCast(If(value >= 0 AndAlso value < Tabs.Count, Tabs(value), Nothing), SuperTabItem)
-                If t IsNot Nothing AndAlso t.AttachedControl IsNot Nothing Then t.AttachedControl.BringToFront()
+                Seleziona(value)
             End Set
         End Property
         Private _selectedIndex As Integer

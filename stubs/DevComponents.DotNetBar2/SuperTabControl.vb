@@ -21,7 +21,7 @@ Namespace DevComponents.DotNetBar
                 Dim b As New System.Windows.Forms.Button With {.Text = i.Text, .AutoSize = True, .Visible = i.Visible}
                 AddHandler b.Click, Sub()
                                         Dim t = TryCast(item, SuperTabItem)
-                                        If t IsNot Nothing AndAlso t.AttachedControl IsNot Nothing Then t.AttachedControl.BringToFront() Else item.RaiseClick()
+                                        If t IsNot Nothing Then SelectedTab = t Else item.RaiseClick()
                                     End Sub
                 strip.Controls.Add(b)
             Next

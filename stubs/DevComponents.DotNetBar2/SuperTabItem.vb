@@ -7,5 +7,7 @@ Namespace DevComponents.DotNetBar
         Public Property TabFont As System.Drawing.Font
         Public Property SelectedTabFont As System.Drawing.Font
         Public ReadOnly Property TabColor As New SuperTabItemColorTable()
+        Public Property Image As System.Drawing.Image
+        Public Property FixedTabSize As System.Drawing.Size
     End Class
 End Namespace

@@ -1,7 +1,7 @@
 Namespace Controlli
 <System.ComponentModel.ToolboxItemAttribute(True)> _
 Public Class LogicalLabel
-    Inherits System.Windows.Forms.Label
+    Inherits DevComponents.DotNetBar.LabelX
 
     Private components As System.ComponentModel.IContainer  'Required by the Component Designer
 

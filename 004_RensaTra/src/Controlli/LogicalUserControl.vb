@@ -4,7 +4,7 @@ Namespace Controlli
     ''' The first New_Load builds the panel (Init_Controllo) and, with RegistraModifiche, has the Listener watch its
     ''' inputs; HaModifiche then tells whether the user changed something since the last load.
     ''' </summary>
-    Public Class LogicalUserControl
+    Partial Public Class LogicalUserControl
         Inherits System.Windows.Forms.UserControl
 
         Public ReadOnly Listener As New DataChangeListener

@@ -21,6 +21,25 @@ Namespace Controlli
         Testo
         Stringa
         SoloPositivo
+        ' Names part 009 uses: Reale is Normale, PositivoEuropeo is SoloPositivo, NoNumerico is Testo.
+        Reale = Normale
+        PositivoEuropeo = SoloPositivo
+        NoNumerico = Testo
+        ' Names part 007's panels set: Nessuna is Nessuno, the integer ones Intero, senzaSeparatore Decimale, the one with
+        ' thousands separator Normale, Testuale Testo; the others new.
+        Nessuna = Nessuno
+        NumeroIntero = Intero
+        IntegerNumber = Intero
+        senzaSeparatore = Decimale
+        Libero_con_separatore_delle_migliaia = Normale
+        Testuale = Testo
+        Float = SoloPositivo + 1
+        Generico
+        Lista
+        Non_Definito
+        Qualsiasi
+        Standard
+        SystemDefault
     End Enum
 
 End Namespace

@@ -22,6 +22,24 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
+        ' Names part 009 uses: Intero is ZeroDecimali, NoRound is Nessuno, RoundAwayFromZero is Matematico.
+        Intero = ZeroDecimali
+        NoRound = Nessuno
+        RoundAwayFromZero = Matematico
+        PrimaDecimale = Decimale + 1
+        ' Names part 007's panels set: the no-rounding, truncating, default and mathematical ones as the existing kinds; the others new.
+        NessunArrotondamento = Nessuno
+        Tronca = Difetto
+        TroncaDecimali = Difetto
+        Predefinito = Automatico
+        ROUND = Matematico
+        ROUND_CLASSIC = Matematico
+        ArrotondaTermini = PrimaDecimale + 1
+        ArrSQL
+        ConVirgola_due_cifre_interezza
+        Non_Definito
+        Normale
+        SessoVari
     End Enum
 
 End Namespace

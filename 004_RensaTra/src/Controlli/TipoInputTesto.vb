@@ -30,6 +30,20 @@ Namespace Controlli
         Generico
         TestoMultiriga
         Intero
+        ' Names part 009 uses: Decimale is NUMERICO_DECIMALI, SoloTesto is Testo.
+        Decimale = NUMERICO_DECIMALI
+        SoloTesto = Testo
+        ConEccezioni = Intero + 1
+        ' Names part 007's panels set: Tutto is Tutti, UPPERCASE is Maiuscolo; the others new.
+        Tutto = Tutti
+        UPPERCASE = Maiuscolo
+        Alfanumerico_Senza_Punteggiatura = ConEccezioni + 1
+        AllCaratteri
+        FullText
+        Libero_SoloLettere
+        Qualsiasi_testo
+        TestoComune
+        Vincolato
     End Enum
 
 End Namespace

@@ -373,8 +373,8 @@ Public Module LoggerAntincendio
                 Exit Sub
             End If
             Dim nomeTemp As String = IO.Path.Combine(Archivi.ClGlobal.folderTemp, "Temp_" & categoria & ".docx")
-            Using doc As Syncfusion.DocIO.DLS.WordDocument = LOGICAL_ControlliBase.Helper.HelperStampe.HelperStampe.NewWordDocument
-                LOGICAL_ControlliBase.Helper.HelperStampe.HelperStampe.CaricaFile(doc, template)
+            Using doc As Syncfusion.DocIO.DLS.WordDocument = TERMOLOG.Strumenti.GestoreSyncfusion.NewWordDocument
+                TERMOLOG.Strumenti.GestoreSyncfusion.CaricaFile(doc, template)
                 ' ExecuteGroup takes the group name from the table name. The template's group must
                 ' be "Foto" and its fields must match these three column names.
                 Dim dt As New DataTable("Foto")
@@ -392,7 +392,7 @@ Public Module LoggerAntincendio
                 ' capitolo is converted implicitly from Integer to String.
                 Dim dati As String() = {capitolo, categoria}
                 doc.MailMerge.Execute(nomi, dati)
-                LOGICAL_ControlliBase.Helper.HelperStampe.HelperStampe.SalvaFile(doc, nomeTemp)
+                TERMOLOG.Strumenti.GestoreSyncfusion.SalvaFile(doc, nomeTemp)
                 ' The path is added only after saving succeeds. On an exception the list is
                 ' unchanged.
                 ListaDocs.Add(nomeTemp)
@@ -437,7 +437,7 @@ Public Module LoggerAntincendio
         ' Example: attivita "74" and pagina 12 give "<Folder_Antincendio>\74.pdf#page=12". A
         ' pagina of 0 or less opens the first page.
         If pagina > 0 Then path = path & "#page=" & pagina
-        Dim pdfViewer As New LOGICAL_ControlliBase.Form.LogicalPDFViewer("file://" & path)
+        Dim pdfViewer As New LOGICAL_ControlliBase.Controlli.LogicalPDFViewer("file://" & path)
         ' Show is non-modal, so this returns at once.
         pdfViewer.Show()
     End Sub
