@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Antincendio
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Antincendio
+Imports TERMOLOG.Strumenti
 Imports LOGICAL_Archivio.Base
 Imports LOGICAL_Strumenti.Renderer
 Imports System.ComponentModel
@@ -324,7 +324,7 @@ Public Class ctrAllegatiFotografici
     ''' Category nodes are keyed as "C_" plus the category name and searched only among top-level
     ''' nodes. Returns Nothing when no such category exists.
     ''' </summary>
-    Private Default ReadOnly Property NodoCategoria(ByVal categoria As String) As Node
+    Friend Default ReadOnly Property NodoCategoria(ByVal categoria As String) As Node
         Get
             If trvAllegati.Nodes.Count > 0 Then
                 Dim n() As Node = trvAllegati.Nodes.Find("C_" + categoria, False)
@@ -489,14 +489,14 @@ Public Class ctrAllegatiFotografici
 
         Dim nomeFinale As String = IO.Path.Combine(clGlobal.folderTemp, "allegato_fotografico.doc")
 
-        Using p As Syncfusion.DocIO.DLS.WordDocument = HelperStampe.NewWordDocument
+        Using p As Syncfusion.DocIO.DLS.WordDocument = GestoreSyncfusion.NewWordDocument
             ' One flag per file to be merged.
             Dim numerate As New List(Of Boolean)()
             For i As Integer = 0 To preparazione.Count - 1
                 numerate.Add(True)
             Next
-            AccodaFile(p, preparazione, numerate)
-            SalvaFile(p, nomeFinale)
+            GestoreSyncfusion.AccodaFile(p, preparazione, numerate)
+            GestoreSyncfusion.SalvaFile(p, nomeFinale)
             StampaGenerica.ApriFile(nomeFinale)
             Application.DoEvents()
         End Using

@@ -8,5 +8,6 @@ Namespace DevComponents.DotNetBar
         Public Property TabFont As System.Drawing.Font
         Public Property SelectedTabFont As System.Drawing.Font
         Public ReadOnly Property TabColor As New SuperTabItemColorTable()
+        Public Property FixedTabSize As System.Drawing.Size
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.eSuperTabStyle: the look of a SuperTabControl's tabs.
+' Stand-in for DevComponents.DotNetBar.eSuperTabStyle: the look of a tab strip
 Namespace DevComponents.DotNetBar
     Public Enum eSuperTabStyle
         Office2007

@@ -1,9 +1,9 @@
-' Stand-in for DevComponents.DotNetBar.eTabStripAlignment: the side a tab strip sits on.
+' Stand-in for DevComponents.DotNetBar.eTabStripAlignment: the side of a tab strip
 Namespace DevComponents.DotNetBar
     Public Enum eTabStripAlignment
         Top
-        Bottom
         Left
+        Bottom
         Right
     End Enum
 End Namespace

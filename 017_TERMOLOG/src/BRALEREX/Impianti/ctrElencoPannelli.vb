@@ -1,9 +1,9 @@
-Imports BRALEREX.Archivi.AccessoDati.Database
-Imports BRALEREX.Strumenti.Programma
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.AccessoDati.Database
+Imports TERMOLOG.Strumenti.Programma
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Impianti
+Namespace TERMOLOG.Impianti
 Public Class ctrElencoPannelli
 
 #Region "Costanti riferite al foglio pannello"
@@ -38,7 +38,7 @@ Public Class ctrElencoPannelli
     ''' pImpianto and pEdificio must both be set before New_Load; MostraPannelli reads them.
     ''' </summary>
     Public pImpianto As clImpianto2
-    Public pEdificio As Edificio.Edificio
+    Public pEdificio As Archivi.Edificio.Edificio
 #End Region
 
 #Region "New, Dispose, Init"

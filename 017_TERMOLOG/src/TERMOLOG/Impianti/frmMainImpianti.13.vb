@@ -10,8 +10,6 @@ Namespace TERMOLOG.Impianti
 Partial Public Class frmMainImpianti
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Dim pCreaSelfService As Boolean
-    Dim pMinutiPerTicketRapidi As Integer
 
 #Region "PULSANTE SELF SERVICE"
 
@@ -219,7 +217,7 @@ Partial Public Class frmMainImpianti
 
     End Sub
 
-    Private Sub help_SpostaPulsante(dove As RibbonBar, tagga As frmFAQnew.E_COSA_ESPONGO)
+    Private Sub help_SpostaPulsante(dove As RibbonBar, Optional tagga As frmFAQnew.E_COSA_ESPONGO = frmFAQnew.E_COSA_ESPONGO.legge10_relazione)
         On Error Resume Next
         If DizioPulsanti.ContainsKey("btnHelp_SelfService_relazione") = False Then Exit Sub
 
@@ -560,6 +558,5 @@ Partial Public Class frmMainImpianti
 
     End Sub
 
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
 End Class
 End Namespace
