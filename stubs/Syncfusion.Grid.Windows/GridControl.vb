@@ -6,6 +6,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public ReadOnly Property Model As New GridModel
 
         Public Event CurrentCellValidated As EventHandler
+        Public Event CurrentCellValidating As System.ComponentModel.CancelEventHandler
         Public Event CurrentCellKeyPress As System.Windows.Forms.KeyPressEventHandler
         Public Event CurrentCellEditingComplete As EventHandler
         Public Event CurrentCellActivating As EventHandler(Of GridCurrentCellActivatingEventArgs)
@@ -478,6 +479,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New GridCurrentCellErrorMessageEventArgs(e.Exception.Message)
             RaiseEvent CurrentCellErrorMessage(Me, a)
             MyBase.OnDataError(displayErrorDialogIfNoHandler AndAlso Not a.Cancel, e)
+        End Sub
+
+        Protected Overrides Sub OnCellValidating(e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+            Dim a As New System.ComponentModel.CancelEventArgs()
+            RaiseEvent CurrentCellValidating(Me, a)
+            e.Cancel = a.Cancel
+            MyBase.OnCellValidating(e)
         End Sub
 
         Protected Overrides Sub OnCellValidated(e As System.Windows.Forms.DataGridViewCellEventArgs)

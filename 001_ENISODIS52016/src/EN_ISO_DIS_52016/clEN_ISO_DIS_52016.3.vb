@@ -16,7 +16,6 @@ Partial Public Class clEN_ISO_DIS_52016
 
 #Region "Variabili private"
 
-    Const h_we As Double = 2466000.0 '(2466kJ/kg) LATENT HEATH OF EVAPORATION
 
 #End Region
 

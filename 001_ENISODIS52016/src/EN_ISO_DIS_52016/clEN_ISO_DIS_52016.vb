@@ -28,7 +28,6 @@ Partial Public Class clEN_ISO_DIS_52016
     Private Const P_atm As Double = 100000 'Pa 'Atmospheric pressure
     Private Const c_a As Double = 1006 'J/kgK ' specific heat capacity of air
     Private Const rho_a As Double = 1.204 'kg/m3 'air density
-    Private Const h_we As Double = 2466 * (10 ^ 3)  ' (J/kg) 'sensible heat of vapourization for water
     Private Const v_int As Double = 0 'm3/m2/h 'specific infiltration by internal leakage
     Private Const sigma As Double = 5.67 * (10 ^ -8) 'W/(m2K4) 'Stefan-Boltzman constant
     Private Const f_int_c As Double = 0.5
