@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.vano
 Imports TERMOLOG.Archivi.vanoStruttura
 Module main
     <STAThread>
-    Public Sub p()
+    Public Sub Main()
         Dim args() As String
 
         args = System.Environment.GetCommandLineArgs()
@@ -38,7 +38,7 @@ Module main
 
         ClGlobal.edificio.Livelli(0).Strutture.CreaDizionari(False)
 
-        TERMOLOG.Archivi.Dati.clDati.AggiornaDati_Comune_Zone_Strutture(ClGlobal.folderTemp, ClGlobal.prog, True)
+        TERMOLOG.Archivi.clDati.AggiornaDati_Comune_Zone_Strutture(ClGlobal.folderTemp, ClGlobal.prog, True)
 
         Dim m As New EN_ISO_DIS_52016.clEN_ISO_DIS_52016(False, CInt(args(3)), CInt(args(4)))
 

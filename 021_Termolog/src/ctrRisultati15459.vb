@@ -366,7 +366,7 @@ Public Class ctrRisultati15459
         ' Every later write needs fileWriter to be set by this call. If it stays Nothing, each
         ' write fails and is skipped.
         HTML_ScriviIntestazione(fileWriter, nomefilehtml, dic.ToUpper,
-                                IO.Path.GetFileName(Termolog.Strumenti.Programma.PathRelXCorrente), "", "")
+                                IO.Path.GetFileName(Termolog.Strumenti.Programma.PathRelXCorrente), "")
 
         fileWriter.WriteLine(String.Format("<p style='font-size:10px;'><i>calcolo effettuato il {0}</i></p>", Now.ToString))
 
@@ -441,7 +441,7 @@ Public Class ctrRisultati15459
             'incentivi
             Dim incentivo As Double = 0
             For ca As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
-                If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(ca).Tipo = Certificazione.clCosto_Calcolo.E_TIPO_COSTO.incentivo Then
+                If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(ca).Tipo = Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi Then
                     If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(ca).Costo < 0 Then
                         ' Reads the row periodo and column ca of the discounted values, so the
                         ' column order must match the order of Costi. Only incentives with a
@@ -537,7 +537,7 @@ Public Class ctrRisultati15459
             With pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(ii)
                 ' Incentives get a fixed label. Other types use their enum description with the
                 ' "Costi " prefix removed.
-                If .Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.incentivo Then
+                If .Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi Then
                     tipostr = "incentivi"
                 Else
                     tipostr = Archivi.Globale.GetEnumDescription(.Tipo)

@@ -61,17 +61,17 @@ Public Class ctrMain
         Get
             Dim ritorno As String = String.Empty
             Select Case TipoSelezionato
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali
                     ritorno = My.Resources.I_costi_di_investimento_inizia & vbCrLf & My.Resources.Per_ogni_voce_di_costo_è_possi
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costo_periodico
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici
                     ritorno = My.Resources.I_costi_periodici_comprendono_ & vbCrLf & My.Resources.Sono_costi_periodici_ad_esempi
-                Case clCosto_Calcolo.E_TIPO_COSTO.Ricavo_periodico
+                Case clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici
                     ritorno = My.Resources.Il_beneficio_energetico_ottenu
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costi_durante_vita_utile
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum
                     ritorno = My.Resources.Durante_la_vita_utile_dell_edi & vbCrLf & My.Resources.È_possibile_quindi_specificare
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costo_di_Smaltimento
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento
                     ritorno = My.Resources.Al_termine_della_vita_utile_de & vbCrLf & My.Resources.Il_costo_di_smaltimento_viene_
-                Case clCosto_Calcolo.E_TIPO_COSTO.Incentivi_Prestiti
+                Case clCosto_Calcolo.E_TIPO_COSTO.Incentivi
                     ritorno = My.Resources.Il_progetto_può_essere_sostenu & My.Resources.Ciascun_flusso_di_cassa_defini & My.Resources.I_valori_inseriti_con_segno_po
             End Select
             Return ritorno
@@ -84,17 +84,17 @@ Public Class ctrMain
     Private ReadOnly Property GrigliaSelezionata As GridControl
         Get
             Select Case TipoSelezionato
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali
                     Return gridCostiIniziali
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costo_periodico
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici
                     Return gridCostiPeriodici
-                Case clCosto_Calcolo.E_TIPO_COSTO.Ricavo_periodico
+                Case clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici
                     Return gridRicavi
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costi_durante_vita_utile
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum
                     Return gridCostiTantum
-                Case clCosto_Calcolo.E_TIPO_COSTO.Costo_di_Smaltimento
+                Case clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento
                     Return gridCostiSmalt
-                Case clCosto_Calcolo.E_TIPO_COSTO.Incentivi_Prestiti
+                Case clCosto_Calcolo.E_TIPO_COSTO.Incentivi
                     Return gridIncentiviPrestiti
             End Select
             Return Nothing
@@ -517,19 +517,19 @@ Public Class ctrMain
 
         ' Import applies only to initial costs. The bonus controls show for initial costs and
         ' incentives. The extend option shows for periodic costs and revenues.
-        btnImporta.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale)
-        SeparatorBonus.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale _
-                                  OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Incentivi_Prestiti)
+        btnImporta.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali)
+        SeparatorBonus.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali _
+                                  OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Incentivi)
 
-        lblBonus.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale _
-                            OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Incentivi_Prestiti)
-        cmbBonus.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale _
-                            OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Incentivi_Prestiti)
+        lblBonus.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali _
+                            OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Incentivi)
+        cmbBonus.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali _
+                            OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Incentivi)
 
-        Me.SeparatorEstendi.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_periodico _
-                                       OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Ricavo_periodico)
-        Me.chkEstendi.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_periodico _
-                                 OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Ricavo_periodico)
+        Me.SeparatorEstendi.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici _
+                                       OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
+        Me.chkEstendi.Visible = (TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici _
+                                 OrElse TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
 
         SistemaBordi()
         Me.GrigliaSelezionata.BringToFront()
@@ -887,35 +887,35 @@ Public Class ctrMain
 
         ' Checks stop at the first failure, in this order: name, quantities per grid, then useful
         ' life. The user is taken to the first bad cell only.
-        If Not ControllaQuantita(gridCostiIniziali, clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale) Then
+        If Not ControllaQuantita(gridCostiIniziali, clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) Then
             Return False
         End If
 
-        If Not ControllaQuantita(gridCostiPeriodici, clCosto_Calcolo.E_TIPO_COSTO.Costo_periodico) Then
+        If Not ControllaQuantita(gridCostiPeriodici, clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici) Then
             Return False
         End If
 
-        If Not ControllaQuantita(gridRicavi, clCosto_Calcolo.E_TIPO_COSTO.Ricavo_periodico) Then
+        If Not ControllaQuantita(gridRicavi, clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici) Then
             Return False
         End If
 
-        If Not ControllaQuantita(gridCostiTantum, clCosto_Calcolo.E_TIPO_COSTO.Costi_durante_vita_utile) Then
+        If Not ControllaQuantita(gridCostiTantum, clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum) Then
             Return False
         End If
 
         ' The incentives grid gets no quantity check, because its Quantita column holds a growth
         ' rate.
-        If Not ControllaQuantita(gridCostiSmalt, clCosto_Calcolo.E_TIPO_COSTO.Costo_di_Smaltimento) Then
+        If Not ControllaQuantita(gridCostiSmalt, clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento) Then
             Return False
         End If
 
-        If Not ControllaVitaUtile(gridCostiIniziali, clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale) Then
+        If Not ControllaVitaUtile(gridCostiIniziali, clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) Then
             Return False
         End If
 
         ' This call checks gridCostiIniziali and passes Costo_di_Smaltimento only to pick the
         ' warning text and the tab to show.
-        If Not ControllaVitaUtile(gridCostiIniziali, clCosto_Calcolo.E_TIPO_COSTO.Costo_di_Smaltimento) Then
+        If Not ControllaVitaUtile(gridCostiIniziali, clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento) Then
             Return False
         End If
 
@@ -948,9 +948,9 @@ Public Class ctrMain
             ' A value of zero is rejected as well as negative values. The spin cells keep the
             ' value within 0 to 100.
             If CDbl(grid(i, E_COLONNE.VitaAnno).CellValue) <= 0 Then
-                If tipo = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale Then
+                If tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
                     MsgBox(My.Resources.Un_costo_iniziale_deve_avere_u, vbExclamation, My.Resources.Attenzione)
-                ElseIf tipo = clCosto_Calcolo.E_TIPO_COSTO.Costo_di_Smaltimento Then
+                ElseIf tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento Then
                     MsgBox(My.Resources.Un_costo_di_smaltimento_non_pu, vbExclamation, My.Resources.Attenzione)
                 End If
                 Mostra(tipo)
@@ -1118,12 +1118,12 @@ Public Class ctrMain
             ' One-off, disposal and incentive rows come after Ricavo_periodico in the enum and
             ' start at year 0. Initial, periodic and revenue rows start with a useful life of 20
             ' years.
-            grid(riga, E_COLONNE.VitaAnno).CellValue = IIf(TipoSelezionato > clCosto_Calcolo.E_TIPO_COSTO.Ricavo_periodico, 0, 20)
+            grid(riga, E_COLONNE.VitaAnno).CellValue = IIf(TipoSelezionato > clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici, 0, 20)
 
             grid(riga, E_COLONNE.Manut_Perc).CellValue = 0
 
             'COLONNE PER COSTI_INIZIALI
-            If TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale Then
+            If TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
                 grid(riga, E_COLONNE.Manut_Costo).CellValue = 0
                 grid(riga, E_COLONNE.Manut_Tasso).CellValue = 0
 
@@ -1141,7 +1141,7 @@ Public Class ctrMain
         ' columns before it settles on Voce.
         grid.CurrentCell.MoveTo(riga, E_COLONNE.Manut_Perc)
 
-        If TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale Then
+        If TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
             grid.CurrentCell.MoveTo(riga, E_COLONNE.Manut_Tasso)
             grid.CurrentCell.MoveTo(riga, E_COLONNE.Smalt_Perc)
             grid.CurrentCell.MoveTo(riga, E_COLONNE.Smalt_Tasso)
@@ -1194,7 +1194,7 @@ Public Class ctrMain
             grid(riga2, E_COLONNE.VitaAnno).CellValue = grid(riga, E_COLONNE.VitaAnno).CellValue
             grid(riga2, E_COLONNE.Manut_Perc).CellValue = grid(riga, E_COLONNE.Manut_Perc).CellValue
 
-            If TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale Then
+            If TipoSelezionato = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
 
                 grid(riga2, E_COLONNE.Manut_Costo).CellValue = grid(riga, E_COLONNE.Manut_Costo).CellValue
                 grid(riga2, E_COLONNE.Manut_Tasso).CellValue = grid(riga, E_COLONNE.Manut_Tasso).CellValue
@@ -1363,7 +1363,7 @@ Public Class ctrMain
 
         ' Mostra runs first so TipoSelezionato and the visible grid are set before any scenario
         ' data is shown.
-        Mostra(clCosto_Calcolo.E_TIPO_COSTO.Costo_iniziale)
+        Mostra(clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali)
 
         ' Without a scenario, nothing is loaded and Chiudi is raised to the host.
         If Scenario Is Nothing Then

@@ -17,6 +17,9 @@ Namespace DevComponents.DotNetBar
         End Sub
         Public Property SingleLineColor As System.Drawing.Color
         Public Property Style As eDotNetBarStyle
+        Public Property Symbol As String = ""
+        Public Property SymbolColor As System.Drawing.Color
+        Public Property SymbolSize As Single
 
         Public Property FontBold As Boolean
             Get

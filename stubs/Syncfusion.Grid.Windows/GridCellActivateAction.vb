@@ -9,5 +9,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         PositionCaret = 8
         SelectAll = 16
         ClickOnCellText = 32
+        SingleClick = 64
     End Enum
 End Namespace

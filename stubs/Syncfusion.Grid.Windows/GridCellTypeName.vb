@@ -7,5 +7,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Const CheckBox As String = "CheckBox"
         Public Const ComboBox As String = "ComboBox"
         Public Const Image As String = "Image"
+        Public Const Currency As String = "Currency"
+        Public Const NumericUpDown As String = "NumericUpDown"
     End Class
 End Namespace

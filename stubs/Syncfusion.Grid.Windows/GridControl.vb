@@ -68,10 +68,13 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Model.RowStyle(row)
             End Get
         End Property
-        Public ReadOnly Property ColStyles(col As Integer) As GridStyleInfo
+        Public Property ColStyles(col As Integer) As GridStyleInfo
             Get
                 Return Model.ColStyle(col)
             End Get
+            Set(value As GridStyleInfo)
+                Model.SetColStyle(col, value)
+            End Set
         End Property
         Public Shadows ReadOnly Property CurrentCell As GridCurrentCell
             Get

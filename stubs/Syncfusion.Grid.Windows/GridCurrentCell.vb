@@ -3,6 +3,7 @@ Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridCurrentCell
         Public Property RowIndex As Integer
         Public Property ColIndex As Integer
+        Public Property ErrorMessage As String = ""
         Friend Property Grid As GridControl
 
         Public ReadOnly Property Renderer As GridTextBoxCellRenderer

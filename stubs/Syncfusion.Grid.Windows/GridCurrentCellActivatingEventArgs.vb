@@ -5,6 +5,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Property RowIndex As Integer
         Public Property ColIndex As Integer
+        Public Property Options As GridSetCurrentCellOptions
 
         Public Sub New(rowIndex As Integer, colIndex As Integer)
             Me.RowIndex = rowIndex

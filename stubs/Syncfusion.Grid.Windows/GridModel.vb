@@ -54,6 +54,11 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return colStyles(col)
         End Function
 
+        ' Gives the column a copy of the style.
+        Public Sub SetColStyle(col As Integer, style As GridStyleInfo)
+            colStyles(col) = CType(style.MemberwiseCopy(), GridStyleInfo)
+        End Sub
+
         Public Property RowCount As Integer
             Get
                 Return _rowCount

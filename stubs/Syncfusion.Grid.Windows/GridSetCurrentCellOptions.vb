@@ -5,5 +5,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         None = 0
         SetFocus = 1
         ScrollInView = 2
+        SelectCurrentCellContent = 4
     End Enum
 End Namespace

@@ -35,6 +35,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property CheckBoxOptions As GridCheckBoxCellInfo
         Public Property StrictValueType As Boolean
         Public Property Enabled As Boolean = True
+        Public Property NumericUpDown As GridNumericUpDownCellInfo
+        Public Property Trimming As System.Drawing.StringTrimming
 
         ' The cell's value: its text.
         Public Property CellValue As Object
@@ -45,6 +47,10 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Text = If(value Is Nothing, "", value.ToString())
             End Set
         End Property
+
+        Friend Function MemberwiseCopy() As Object
+            Return MemberwiseClone()
+        End Function
 
         Public Property Font As GridFontInfo
             Get

@@ -13,6 +13,9 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
+        Public Property ActiveTabFont As System.Drawing.Font
+        Public Property ItemSize As System.Drawing.Size
+        Public Shadows Property Padding As System.Drawing.Point
         Public Property AdjustTopGap As Integer
         Public Property BeforeTouchSize As System.Drawing.Size
         Public Property BorderStyle As System.Windows.Forms.BorderStyle

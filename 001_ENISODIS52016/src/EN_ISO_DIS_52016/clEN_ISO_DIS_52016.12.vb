@@ -145,7 +145,7 @@ Namespace EN_ISO_DIS_52016
             ' it indexes output_t, climate and schedule alike, so schedule and climate must be at
             ' least as long as the steps visited. The idMax/idMin values saved below are these
             ' indices.
-            For it = 0 To NTimeStep - 1 Step general.TimeStep
+            For it As Integer = 0 To NTimeStep - 1 Step general.TimeStep
                 ' The block for the month just ended is saved with currentMonth/currentYear before
                 ' they are moved on at the end of this If. The step that triggered the change is
                 ' then counted in the new month.

@@ -104,11 +104,11 @@ Namespace EN_ISO_DIS_52016
             ' If level 0 holds any structure of this type, every window goes through the obstacle
             ' shading check.
             For cnt As Integer = 0 To ClGlobal.edificio.Livelli(0).Strutture.Count - 1
-                If (ClGlobal.edificio.Livelli(0).Strutture(cnt).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.TruxWinLntlTB_34_140) Then
+                If (ClGlobal.edificio.Livelli(0).Strutture(cnt).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_OSTACOLO) Then
                     Coperture = True
                 End If
 
-                If (ClGlobal.edificio.Livelli(0).Strutture(cnt).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.TruxWinSillTB_36_142) Then
+                If (ClGlobal.edificio.Livelli(0).Strutture(cnt).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_AGGETTO_ORIZZONTALE) Then
                     Finestre = True
                 End If
             Next

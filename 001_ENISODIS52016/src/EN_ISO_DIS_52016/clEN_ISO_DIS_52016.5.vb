@@ -46,8 +46,8 @@ Partial Public Class clEN_ISO_DIS_52016
         For i As Integer = 0 To ClGlobal.edificio.Livelli(0).Strutture.Count - 1
             ' Any SZ_HL structure on level 0 makes every element query obstacle geometry, even an
             ' element without its own obstacle.
-            If ClGlobal.edificio.Livelli(0).Strutture(i).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SZ_HL Then OverhangAttivo = True
-            If ClGlobal.edificio.Livelli(0).Strutture(i).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ZT_HDL_V Then GeneraViste = True
+            If ClGlobal.edificio.Livelli(0).Strutture(i).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_OSTACOLO Then OverhangAttivo = True
+            If ClGlobal.edificio.Livelli(0).Strutture(i).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_AGGETTO_ORIZZONTALE Then GeneraViste = True
         Next
 
         ' Example: AngoloOrientamento = 180 gives omega_rad = π/2.

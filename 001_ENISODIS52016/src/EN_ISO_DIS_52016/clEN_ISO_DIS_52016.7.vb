@@ -102,8 +102,8 @@ Namespace EN_ISO_DIS_52016
 
             ' Only structures of level 0 are scanned for obstacles.
             For indiceStruttura As Integer = 0 To ClGlobal.edificio.Livelli(0).Strutture.Count - 1
-                If ClGlobal.edificio.Livelli(0).Strutture(indiceStruttura).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.Ostruzione Then hasObstacle = True
-                If ClGlobal.edificio.Livelli(0).Strutture(indiceStruttura).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.SchermaturaSolare Then isInsideSolarShading = True
+                If ClGlobal.edificio.Livelli(0).Strutture(indiceStruttura).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_OSTACOLO Then hasObstacle = True
+                If ClGlobal.edificio.Livelli(0).Strutture(indiceStruttura).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_AGGETTO_ORIZZONTALE Then isInsideSolarShading = True
             Next
 
             ' Building orientation is shifted by 90° and converted to radians; 180° gives π/2.

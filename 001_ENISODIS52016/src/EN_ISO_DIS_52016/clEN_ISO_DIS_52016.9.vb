@@ -89,8 +89,8 @@ Partial Public Class clEN_ISO_DIS_52016
         ' Any obstruction on the first level turns on the obstacle check for every window, not
         ' only for windows with their own obstacle.
         For iStr = 0 To ClGlobal.edificio.Livelli(0).Strutture.Count - 1
-            If ClGlobal.edificio.Livelli(0).Strutture(iStr).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.Ostruzione Then criticaloutRiocccci = True
-            If ClGlobal.edificio.Livelli(0).Strutture(iStr).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.Schermatura Then criticalwall = True
+            If ClGlobal.edificio.Livelli(0).Strutture(iStr).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_OSTACOLO Then criticaloutRiocccci = True
+            If ClGlobal.edificio.Livelli(0).Strutture(iStr).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_AGGETTO_ORIZZONTALE Then criticalwall = True
         Next
 
         ' Building orientation minus 90 degrees, in radians, as passed to GetHLOstruzione.

@@ -375,9 +375,9 @@ Partial Public Class clEN_ISO_DIS_52016
                 newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).hour = dataStep.Hour + 1
                 ' Week number uses Monday-start weeks where week 1 holds at least four days of the
                 ' new year.
-                newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).week = clDefault.GetWeekOfYear(dataStep, CalendarWeekRule.FirstFourDayWeek, RensaTra.Monday)
+                newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).week = clDefault.GetWeekOfYear(dataStep, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
                 ' Days are numbered 1 = Monday to 7 = Sunday; DayOfWeek gives Sunday as 0.
-                If dataStep.DayOfWeek = RensaTra.Sunday Then
+                If dataStep.DayOfWeek = DayOfWeek.Sunday Then
                     newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).day = 7
                 Else
                     newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).day = CType(dataStep.DayOfWeek, Integer)
@@ -427,7 +427,7 @@ Partial Public Class clEN_ISO_DIS_52016
                 schedule(ore) = New clEN_ISO_DIS_52016_Schedule
                 schedule(ore).hour = h
                 schedule(ore).month = dt.Month
-                If dt.DayOfWeek = RensaTra.Sunday Then
+                If dt.DayOfWeek = DayOfWeek.Sunday Then
                     schedule(ore).day = 7
                 Else
                     schedule(ore).day = CType(dt.DayOfWeek, Integer)

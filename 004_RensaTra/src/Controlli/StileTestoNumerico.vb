@@ -21,6 +21,8 @@ Namespace Controlli
         Testo
         Stringa
         SoloPositivo
+        ' Part 033: Numero is Normale
+        Numero = Normale
     End Enum
 
 End Namespace

@@ -22,6 +22,8 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
+        ' Part 033: Intero is ZeroDecimali
+        Intero = ZeroDecimali
     End Enum
 
 End Namespace

@@ -30,6 +30,8 @@ Namespace Controlli
         Generico
         TestoMultiriga
         Intero
+        ' Part 033: Numeri_virgola is Numerico
+        Numeri_virgola = Numerico
     End Enum
 
 End Namespace

@@ -157,7 +157,7 @@ End Class
 ''' Singolo dato di un file csv di uso orario , per ogni ora dell anno. Definisce lo schedule di consumo/produzione di un edificio
 ''' </summary>
 <Serializable()> _
-Public Class clEN_ISO_DIS_52016_Schedule
+Partial Public Class clEN_ISO_DIS_52016_Schedule
     Implements ICloneable, IXmlSerializable
 
     Public Property month As Integer

@@ -4,7 +4,7 @@ Namespace EN_ISO_DIS_52016
 ''' attributes, plus one child element per occupied hour. It is cloned with its own copy of the
 ''' occupancy grid.
 ''' </summary>
-<Serializable()> Public Class clEN_ISO_DIS_52016_GeneralData
+<Serializable()> Partial Public Class clEN_ISO_DIS_52016_GeneralData
     Implements System.Xml.Serialization.IXmlSerializable, ICloneable
 
     Public Property City As String

@@ -13,7 +13,7 @@ Namespace Elementi
 ''' back unchanged.
 ''' </summary>
 <Serializable()>
-Public Class Comune
+Partial Public Class Comune
 
     ''' <summary>IDRegione of the Regione table.</summary>
     Public Enum E_ID_REGIONE
@@ -38,6 +38,7 @@ Public Class Comune
         Calabria = 18
         Sicilia = 19
         Sardegna = 20
+        SardegnaNavi = 21
     End Enum
 
     Public Enum ClasseVento
