@@ -112,7 +112,7 @@ Partial Public Class clEN_ISO_DIS_52016
             End If
         Next
 
-        Dim ListSchedule_Tau As TERMOLOG.Archivi.DIAGNOSI.clSchedulings = ClGlobal.getScheduling(ClGlobal.folderTemp)
+        Dim ListSchedule_Tau As TERMOLOG.Archivi.DIAGNOSI.clSchedulings = ClGlobal.getScheduling()
         pDizTau = New List(Of TauWindows)
         Dim oldDal = DataStart
         Dim newDal = DataEnd
