@@ -22,8 +22,8 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
-        ' Part 033: Intero is ZeroDecimali
-        Intero = ZeroDecimali
+        ' Part 033: Intero (whole numbers in the box) rounds as Automatico, to the box's decimals; the code takes CInt of it
+        Intero = Automatico
     End Enum
 
 End Namespace
