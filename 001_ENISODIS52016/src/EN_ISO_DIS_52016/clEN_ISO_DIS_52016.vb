@@ -28,7 +28,6 @@ Partial Public Class clEN_ISO_DIS_52016
     Private Const P_atm As Double = 100000 'Pa 'Atmospheric pressure
     Private Const c_a As Double = 1006 'J/kgK ' specific heat capacity of air
     Private Const rho_a As Double = 1.204 'kg/m3 'air density
-    Private Const h_we As Double = 2466 * (10 ^ 3)  ' (J/kg) 'sensible heat of vapourization for water
     Private Const v_int As Double = 0 'm3/m2/h 'specific infiltration by internal leakage
     Private Const sigma As Double = 5.67 * (10 ^ -8) 'W/(m2K4) 'Stefan-Boltzman constant
     Private Const f_int_c As Double = 0.5
@@ -376,9 +375,9 @@ Partial Public Class clEN_ISO_DIS_52016
                 newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).hour = dataStep.Hour + 1
                 ' Week number uses Monday-start weeks where week 1 holds at least four days of the
                 ' new year.
-                newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).week = clDefault.GetWeekOfYear(dataStep, CalendarWeekRule.FirstFourDayWeek, RensaTra.Monday)
+                newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).week = clDefault.GetWeekOfYear(dataStep, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
                 ' Days are numbered 1 = Monday to 7 = Sunday; DayOfWeek gives Sunday as 0.
-                If dataStep.DayOfWeek = RensaTra.Sunday Then
+                If dataStep.DayOfWeek = DayOfWeek.Sunday Then
                     newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).day = 7
                 Else
                     newClimate_FirstWeek(newClimate_FirstWeek.Count - 1).day = CType(dataStep.DayOfWeek, Integer)
@@ -428,7 +427,7 @@ Partial Public Class clEN_ISO_DIS_52016
                 schedule(ore) = New clEN_ISO_DIS_52016_Schedule
                 schedule(ore).hour = h
                 schedule(ore).month = dt.Month
-                If dt.DayOfWeek = RensaTra.Sunday Then
+                If dt.DayOfWeek = DayOfWeek.Sunday Then
                     schedule(ore).day = 7
                 Else
                     schedule(ore).day = CType(dt.DayOfWeek, Integer)

@@ -40,6 +40,8 @@ Namespace Controlli
         Qualsiasi
         Standard
         SystemDefault
+        ' Part 033: Numero is Normale
+        Numero = Normale
     End Enum
 
 End Namespace

@@ -22,8 +22,7 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
-        ' Names part 009 uses: Intero is ZeroDecimali, NoRound is Nessuno, RoundAwayFromZero is Matematico.
-        Intero = ZeroDecimali
+        ' Names part 009 uses: NoRound is Nessuno, RoundAwayFromZero is Matematico.
         NoRound = Nessuno
         RoundAwayFromZero = Matematico
         PrimaDecimale = Decimale + 1
@@ -40,6 +39,8 @@ Namespace Controlli
         Non_Definito
         Normale
         SessoVari
+        ' Part 033: Intero (whole numbers in the box) rounds as Automatico, to the box's decimals; the code takes CInt of it
+        Intero = Automatico
     End Enum
 
 End Namespace

@@ -45,6 +45,8 @@ Namespace Controlli
         Qualsiasi_testo
         TestoComune
         Vincolato
+        ' Part 033: Numeri_virgola is Numerico
+        Numeri_virgola = Numerico
     End Enum
 
 End Namespace

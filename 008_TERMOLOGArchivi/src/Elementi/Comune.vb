@@ -38,6 +38,7 @@ Partial Public Class Comune
         Calabria = 18
         Sicilia = 19
         Sardegna = 20
+        SardegnaNavi = 21
     End Enum
 
     Public Enum ClasseVento
