@@ -52,6 +52,17 @@ Public Class ClGlobal
         altro
         NON_DEFINITO
         trasparente
+        ' named by part 016 (IG)
+        N = 10
+        Nessuno = 11
+        Piano = 12
+        Verso_est = 13
+        Verso_esterno = 14
+        Verso_locale = 15
+        Verticale = 16
+        ZNRDanno = 17
+        ZNRDissipazione = 18
+        ZNRSolare = 19
     End Enum
 
     Public Enum E_SERVIZIO

@@ -29,5 +29,16 @@ Public Class SingoloElementoImpianto
         VENTILCONVETTORE 'T.V.b.4.5.0
         OPACA_CASSONETTO
         AGGETTOI
+        ' named by part 016 (IG)
+        AGGETTOINCLINATO = 24
+        ALTROELEMENTO = 25
+        MURO = 26
+        MV = 27
+        P = 28
+        PAVIMENTIO = 29
+        PO = 30
+        PORTA = 31
+        SO = 32
+        VETRATA = 33
     End Enum
 End Class

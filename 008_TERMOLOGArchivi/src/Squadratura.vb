@@ -31,6 +31,11 @@ Public Class Squadratura
         E_DOPPIO = 1
         E_TRIPLO = 2
         E_MODERNA = 3
+        ' named by part 016 (IG)
+        con_rientranze = 4
+        con_rientranze_e_linea = 5
+        Nessuno = 6
+        solo_linea = 7
     End Enum
 #End Region
 

@@ -58,6 +58,77 @@ Imports System.Xml.Serialization
         VALVOLETERMOSTATICHE
 
         PANNELLO_NEW
+    ' named by part 016 (IG)
+    caldaia = 19
+    centrale = 20
+    CIRCUITO = 21
+    COLLEGA_VERTICALE = 22
+    COMPONENTE_TERMICO = 23
+    CORPO_CURVA = 24
+    CORPO_SCALDANTE = 25
+    E_COLLEGA = 26
+    E_PROVIENE = 27
+    eCurva = 28
+    eGeneratore = 29
+    enuPannello = 30
+    ESPANSIONE = 31
+    Finestra = 32
+    GIUNTO = 33
+    Gruppo = 34
+    illuminazione = 35
+    INT_ALIS = 36
+    OGG_COLLEGA = 37
+    OGG_COLLETTORE = 38
+    OGG_GENERATORE = 39
+    OGG_PANNELLO = 40
+    OGG_PROVIENE = 41
+    OGG_RADIATORE = 42
+    OGG_TUBO = 43
+    OGG_VENTILCONVETTORE = 44
+    OGGETTO_TIPO_GENERATORE = 45
+    pannello_fv = 46
+    PANNELLO_RADIANTE = 47
+    PANNELLO_SOPRAFINESTRA = 48
+    piede = 49
+    PONTE = 50
+    Porta = 51
+    Provienedaaltrocircuito = 52
+    Punto = 53
+    RADIANTE = 54
+    Radiator = 55
+    RADIATORE_TERMOVALVOLA = 56
+    serbatoio = 57
+    SONDA_TERMICA = 58
+    TEE = 59
+    TERMINALE = 60
+    TERMINALE_TUBO = 61
+    Terna = 62
+    TO_COLLEGA = 63
+    TO_CURVA = 64
+    TO_PROVIENE = 65
+    TO_RUBINETTO = 66
+    TO_T = 67
+    TO_VALVOLA = 68
+    TO_VENTILCONVETTORE_DINAMICO = 69
+    TUBAZIONI_ADDUZIONE = 70
+    Tubo_sanitario_ricircolo = 71
+    UTA_VentilConvettore = 72
+    VALVOLA_3_VIE_MAN = 73
+    VALVOLA_4_VIE = 74
+    VALVOLA_4_VIE_MAN = 75
+    VALVOLA_4_VIE_ZONA1 = 76
+    VALVOLA_4_VIE_ZONA1_MAN = 77
+    VALVOLA_4_VIE_ZONA2 = 78
+    VALVOLA_4_ZONE = 79
+    VALVOLA_INTERCETTAZIONE_LINEA_ADDUZIONE = 80
+    VALVOLA_MISCELATRICE = 81
+    VALVOLA_SHUNT = 82
+    VALVOLA_TERMOSTATICA_YLOR = 83
+    ValvoleDetentori = 84
+    VENTILCONV = 85
+    VENTILCONVETTORE = 86
+    VUOTO = 87
+    VUOTO_STRUMENTALE = 88
     End Enum
     ''' <summary>
     ''' E_NULLO is 0, the default value, so a new object shows no marker.
@@ -69,6 +140,11 @@ Imports System.Xml.Serialization
         E_VERDE
         E_WARN
         E_ERROR
+        ' named by part 016 (IG)
+        Bollino_Contatore = 6
+        Bollino_Mandata = 7
+        Bollino_Ritorno = 8
+        No_Bollino = 9
     End Enum
 #End Region
     ''' <summary>

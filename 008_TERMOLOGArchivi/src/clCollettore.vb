@@ -17,6 +17,10 @@ Public Class clCollettore
     Public Enum E_STILE
         NORMALE = 0
         PANNELLI_2019 = 1
+        ' named by part 016 (IG)
+        CLASSICO = 2
+        stile_orizzontale = 3
+        stile_verticale = 4
     End Enum
     ''' <summary>
     ''' New objects default to the panel style; ReadXml sets NORMALE for files that carry no style.

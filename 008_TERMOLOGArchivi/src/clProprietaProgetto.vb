@@ -350,6 +350,20 @@ Public Class clProprietaProgetto
         E_ELEMENTOTRASPARENTE
         E_CASSONETTO
         E_SOFFITTO
+        ' named by part 016 (IG)
+        CASSONETTO = E_CASSONETTO
+        Chiusura_Trasparente = 7
+        Chiusura_Verticale = 8
+        Contro_Terra = 9
+        Copertura = E_COPERTURA
+        Divisorio_Verticale = 10
+        MURO = 11
+        PARETE = E_PARETE
+        PAVIMENTIO = 12
+        Pavimento = E_PAVIMENTO
+        Porta = 13
+        SOFFITTO = E_SOFFITTO
+        Solaio_Copertura = 14
     End Enum
     Public Enum E_TIPO_PRECALCOLATA
         E_PARETE
@@ -358,6 +372,20 @@ Public Class clProprietaProgetto
         E_PAVIMENTO
         E_CASSONETTO
         E_SOFFITTO
+        ' named by part 016 (IG)
+        CASSONETTO = E_CASSONETTO
+        Chiusura_Trasparente = 6
+        Chiusura_Verticale = 7
+        Contro_Terra = 8
+        Copertura = E_COPERTURA
+        Divisorio_Verticale = 9
+        MURO = 10
+        PARETE = E_PARETE
+        PAVIMENTIO = 11
+        Pavimento = E_PAVIMENTO
+        Porta = 12
+        SOFFITTO = E_SOFFITTO
+        Solaio_Copertura = 13
     End Enum
     ''' <summary>
     ''' XmlSerializer writes enum members by name, so renaming a member breaks saved projects. The
@@ -388,6 +416,35 @@ Public Class clProprietaProgetto
         ZONA_RISCALDATA = 20
         ZONA_NON_RISCALDATA = 21
         SERR_C_A = 22
+        ' named by part 016 (IG)
+        BALC_LOGGIA = 23
+        CASSONETTO = 24
+        Chiusura_Trasparente = 25
+        Chiusura_Verticale = 26
+        COPERTAPIANA = 27
+        COPERTURA = 28
+        Divisorio_Verticale = 29
+        FINESTRATO = 30
+        INTERPIANO = 31
+        OPACA = 32
+        P_CONT_TERR = 33
+        PARETE = 34
+        PARETE_ESTERNA = 35
+        PARETI_CART_ARIA_ESTERNA = 36
+        PAV_CONT_ARIA_EST = 37
+        PAV_CONT_FINESTRA = 38
+        PAV_CONT_LOC_NON_RISC_IN_SEMINT = 39
+        PAVIMENTO = 40
+        PONTE_TERMICO = 41
+        PORTA = 42
+        PRECALCOLATA = 43
+        SERRAMENTO = 44
+        SERRAMENTO_VERTICALE = 45
+        SOFFITTO = 46
+        Superficiale = 47
+        TETTO = 48
+        VETRATA = 49
+        VETRO = 50
     End Enum
 
     ''' <summary>

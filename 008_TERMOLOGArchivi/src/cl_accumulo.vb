@@ -423,6 +423,8 @@ Public Class cl_Accumulo
 		SolareTermico = 2
 		Centrale = 3
 		Compensatore = 4
+		' named by part 016 (IG)
+		Accumulo_di_sistema_solare_termico = 5
 	End Enum
 
 End Class

@@ -7,6 +7,13 @@ Public Class frmHelpFast
 
     Public Enum E_HELP
         SCHEDULE
+    ' named by part 016 (IG)
+    E_COPIA = 1
+    E_RUOTA = 2
+    E_SEZIONE = 3
+    E_SONDA = 4
+    E_SPECCHIA = 5
+    E_TAGLIA = 6
     End Enum
 
     Private Shared istanza As frmHelpFast

@@ -12,5 +12,7 @@ Namespace DevComponents.DotNetBar
         Office2007WithBackground
         Lime
         Brown
+        ' named by part 016 (IG)
+        Silver = 11
     End Enum
 End Namespace

@@ -2,5 +2,7 @@
 Namespace DevComponents.DotNetBar
     Public Enum eButtonTextAlignment
         Left
+    ' named by part 016 (IG)
+    Center = 1
     End Enum
 End Namespace

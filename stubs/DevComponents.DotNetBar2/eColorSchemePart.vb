@@ -15,5 +15,9 @@ Namespace DevComponents.DotNetBar
         ItemPressedBackground2
         ItemHotBackground
         ItemHotBackground2
+        ' named by part 016 (IG)
+        ItemCheckedBackground = 14
+        MenuBackground = 15
+        None = 16
     End Enum
 End Namespace

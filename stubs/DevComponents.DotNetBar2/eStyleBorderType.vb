@@ -4,5 +4,7 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        ' named by part 016 (IG)
+        Etched = 3
     End Enum
 End Namespace

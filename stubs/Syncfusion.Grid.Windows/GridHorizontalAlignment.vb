@@ -4,5 +4,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Left
         Center
         Right
+        ' named by part 016 (IG)
+        General = 3
     End Enum
 End Namespace

@@ -21,6 +21,8 @@ Namespace Controlli
         Testo
         Stringa
         SoloPositivo
+        ' named by part 016 (IG)
+        StandardInternaevlarix = 10
     End Enum
 
 End Namespace

@@ -22,6 +22,8 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
+        ' named by part 016 (IG)
+        Numerico = 7
     End Enum
 
 End Namespace

@@ -67,6 +67,8 @@ Public Class Sostituzione
         E_STRUTTURA_ZNR
         E_CHIUSURE
         NESSUNO = 20
+        ' named by part 016 (IG)
+        CAMBIO_REGIME = 21
     End Enum
 
     ''' <summary>
@@ -91,6 +93,8 @@ Public Class Sostituzione
         E_PAVIMENTO
         E_CASSONETTO
         E_SOFFITTO
+        ' named by part 016 (IG)
+        Serramento = 11
     End Enum
 
     ''' <summary>
@@ -124,6 +128,11 @@ Public Class Sostituzione
         ''' Change the colore of the faces
         ''' </summary>
         Colore
+        ' named by part 016 (IG)
+        SCHERMO = 5
+        SINGOLO = 6
+        SPECIFICO = 7
+        STRUTTURA = 8
     End Enum
 
     Public Property GUID() As String

@@ -23,6 +23,18 @@ Namespace Edificio
             PORTA
             COPERTURA
             PONTETERMICO
+            ' named by part 016 (IG)
+            EXPORT_TERMOTAB = 9
+            FINESTRINO = 10
+            Radiatore_Piastra = 11
+            Radiatore_Vettore = 12
+            VARIAZIONE_AMBIENTE_DATOCLIMA = 13
+            VARIAZIONE_APERTURA_DATO_APERTURA = 14
+            VARIAZIONE_APERTURA_DATO_STRUTTURA = 15
+            VARIAZIONE_APERTURA_DATO_TAVOLA = 16
+            VARIAZIONE_STRATIGRAFICO_DATO_STRUTTURA = 17
+            VARIAZIONE_STRATIGRAFICO_DATO_TAVOLA = 18
+            VARIAZIONE_SUPERFICIE_DATO_TAVOLA = 19
         End Enum
 
         ''' <summary>

@@ -17,6 +17,8 @@ Namespace Edificio
             verticale
             orizzontale
             obliqua
+            ' named by part 016 (IG)
+            Costruzione = 3
         End Enum
 
         <XmlElement("x1")>

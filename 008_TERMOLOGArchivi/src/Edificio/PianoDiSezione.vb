@@ -12,6 +12,18 @@ Public Class PianoDiSezione
         XZ
         ZY
         GENERICO
+        ' named by part 016 (IG)
+        ALT_Zcost = 4
+        INCLINATA = 5
+        Orizzontale = 6
+        PARALLELA_X = 7
+        PARALLELA_Y = 8
+        TAGLIO_IMPOSTATO = 9
+        TAGLIO_ORIZZONTALE = 10
+        TAGLIO_VERTICALE = 11
+        Verticale = 12
+        Vista_3D = 13
+        VP_Ycost = 14
     End Enum
 
     ''' <summary>

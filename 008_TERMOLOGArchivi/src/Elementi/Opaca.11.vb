@@ -32,6 +32,12 @@ Namespace Elementi
             SERRASOLARE = 128
             SOFFITTO = 256
             PRECALCOLATA = 512
+            ' named by part 016 (IG)
+            ST_SOFFITTO = 1024
+            UNI6946r2008_solaio = 2048
+            uParetePrima = 4096
+            uParetePrimaScala = 8192
+            uPavimento = 16384
         End Enum
 
         Public Enum E_GAS

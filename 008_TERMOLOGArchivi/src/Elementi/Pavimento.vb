@@ -164,6 +164,13 @@ Namespace Elementi
             <Description("Pavimento su piano interrato non riscaldato")> PIANO_INTERRATO_NON_RISCALDATO
             <Description("Pavimento su piano interrato e ambiente riscaldato sovrastante con solaio sotto il piano campagna")> PIANO_INTERRATO_AMBIENTE_RISCALDATO_SOVRASTANTE_CON_SOLAIO
             <Description("Pavimento su piano interrato costituito da ambienti affiancati riscaldati e non riscaldati")> PIANO_INTERRATO_COSTITUITO_AMBIENTI_AFFIANCATI_RISCALDATI_E_NON
+            ' named by part 016 (IG)
+            A_terreno = 6
+            Controterra = 7
+            ControTerraPerimetraleETerra = 8
+            ControterraSuSuolo = 9
+            SuPiani = 10
+            SuPianiETerra = 11
         End Enum
 
         ''' <summary>

@@ -29,6 +29,8 @@ Namespace Elementi
             naturale = 10
             codice_asc = 11
             codice_desc = 12
+            ' named by part 016 (IG)
+            ID_incr = 13
         End Enum
 
         Private foldertemp As String

@@ -25,6 +25,9 @@ Public Class clCollezionePavimenti
 		data_desc
 		spessore_asc
 		spessore_desc
+		' named by part 016 (IG)
+		ID_incr = 10
+		Nome = 11
 	End Enum
 
 	''' <summary>

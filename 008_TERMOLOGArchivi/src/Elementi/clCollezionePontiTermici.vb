@@ -146,6 +146,8 @@ Namespace Elementi
             codice_asc
             codice_desc
 
+            ' named by part 016 (IG)
+            ID_incr = 11
         End Enum
         Public Sub RetrieveFromDB(_nomeDb As String, Ordine As E_ORDINA_PONTI, Optional testodacercare As String = "",
                                   Optional SoloPreferite As Boolean = False,

@@ -892,6 +892,8 @@ Uscire:
         c1_desc = 14
         yie_asc = 15
         yie_desc = 16
+        ' named by part 016 (IG)
+        ID_incr = 17
     End Enum
 
     ''' <summary> legge da file xml le Precalcolate e popola la collezione corrente </summary>

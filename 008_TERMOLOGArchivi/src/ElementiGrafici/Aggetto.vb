@@ -404,6 +404,17 @@ Namespace ElementiGrafici
             AGGETTO_VERTICALE_SINISTRO
             AGGETTO_VERTICALE_DESTRO
             ALBERO
+            ' named by part 016 (IG)
+            ARETTA = 5
+            ASOLA = 6
+            CONTATTO_EQUATORIALE = 7
+            CORPO_NERO = 8
+            FINESTRA_ALA_TIPO_1 = 9
+            FINESTRA_ALA_TIPO_2 = 10
+            FINESTRA_ALA_TIPO_3 = 11
+            FISSO = 12
+            MARCATO = 13
+            RAGGIO_DIRETTO = 14
         End Enum
 
 #End Region

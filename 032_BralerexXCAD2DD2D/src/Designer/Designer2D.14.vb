@@ -31,6 +31,14 @@ Partial Class Designer2D
         NESSUNO = 5
         MAGNETICO_XY = 6
         NORMALE = 7
+        ' named by part 016 (IG)
+        CLICK = 8
+        LINEA_CENTRALE = 9
+        ORTOGONALE = 10
+        ORTOGONALE_RING = 11
+        ORTOGONALE_Y = 12
+        STDPUNTO = 13
+        VICINO_ORTOGONALE = 14
     End Enum
 
     ''' <summary>
@@ -40,6 +48,13 @@ Partial Class Designer2D
         SINISTRA = 0
         CENTRO = 1
         DESTRA = 2
+        ' named by part 016 (IG)
+        E_FILOCENTROPARETE = 3
+        E_FILOLIBERO = 4
+        E_FILOSXPARETE = 5
+        FILO_ESTERNO = 6
+        FILO_INTERNO = 7
+        FILO_MEZZERIA = 8
     End Enum
 
     Public Delegate Sub InputTastieraEventHandler(ByVal Testo As String)

@@ -47,11 +47,23 @@ Public Class Common
         MovingMagnetic
         ShouldStart
         Scaling
+        ' named by part 016 (IG)
+        dstatRotate = 18
+        e2DSelected = 19
+        MULTISELECT = 20
+        nmDoRotSelEn = 21
+        RestoreEditMode = 22
+        RotatingEntity = 23
+        Rotation = 24
+        RotationByPoint = 25
+        ruotaOB = 26
     End Enum
 
     Public Enum nmScrollMode As Byte
         Zoom
         Pan
+        ' named by part 016 (IG)
+        PageToPage = 2
     End Enum
 
     Public Enum nmGroupMode As Byte

@@ -6,6 +6,8 @@ Namespace Entities
         Public Enum DrawStyleEnum As Byte
             Rectangle = 0
             Circle = 1
+            ' named by part 016 (IG)
+            Full = 2
         End Enum
 
         Private mX As Single

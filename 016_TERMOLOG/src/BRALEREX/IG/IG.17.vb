@@ -272,6 +272,20 @@ Partial Public Class IG 'USERCONTROL
         E_ILLUMINAZIONE = 115
         E_INSERT_TUBOSEC = 116
         E_INSERT_AGGETTOINCLINATO = 117
+        ' named by part 016 (IG)
+        E_DIVIDI_LOCALE_A_2 = 118
+        E_INSERT_IMMAGINE = 119
+        E_INSERT_TERMINALE_EMISSIONE_v = 120
+        E_NO_INSERIMENTO = 121
+        E_NULL = 122
+        E_NULLA = 123
+        E_SELECT = 124
+        E_TRASLA = 125
+        E_ZOOM_IN = 126
+        E_ZOOM_WINDOW = 127
+        Edit_interattivo = 128
+        NONE = 129
+        STAMPA = 130
     End Enum
 
     ''' <summary>
@@ -335,6 +349,8 @@ Partial Public Class IG 'USERCONTROL
         L = 6
         HT = 7
         C = 8
+        ' named by part 016 (IG)
+        S = 9
     End Enum
 
     ''' <summary>

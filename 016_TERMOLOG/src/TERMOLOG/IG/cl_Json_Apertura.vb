@@ -16,6 +16,9 @@ Public Class cl_Json_Apertura
         e_rettangolare
         e_circolare
         e_altro
+        ' named by part 016 (IG)
+        e_rettangolo = 3
+        e_rettangolo_arrotondato = 4
     End Enum
 
     Public Property lambda As Double

@@ -1026,6 +1026,8 @@ Public Class DXFViewer
     Public Enum E_APPLICAZIONE As Integer
         InputGrafico = 0
         PontiFEM = 1
+        ' named by part 016 (IG)
+        Standard = 2
     End Enum
 
     Public Enum E_VIEW As Integer
@@ -1034,6 +1036,8 @@ Public Class DXFViewer
         PDF = 2
         IFC = 3
         gbXML = 4
+        ' named by part 016 (IG)
+        Preview = 5
     End Enum
 
     Delegate Sub Invisibile()

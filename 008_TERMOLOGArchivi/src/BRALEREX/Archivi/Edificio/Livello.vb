@@ -33,6 +33,15 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             APP_ALTRO = 3
             APP_STESSO = 4
             INTERNO = 5
+            ' named by part 016 (IG)
+            LATO_EST = 6
+            LATO_NORD = 7
+            LATO_OVEST = 8
+            LATO_SUD = 9
+            nonDisperde = 10
+            terra = 11
+            VERSO_FRONTE_PRINCIPALE = 12
+            VERSO_RETRO = 13
         End Enum
 
 
@@ -46,6 +55,9 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             ''' </summary>
             VALORE_UTENTE = 0
             AGGANCIATO = 1
+            ' named by part 016 (IG)
+            DA_DIMENSIONI = 2
+            fissa = 3
         End Enum
 
         ''' <summary>

@@ -300,6 +300,8 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO = 4
       <Description("Doppia finestra")>
       DOPPIA_FINESTRA = 5
+      ' named by part 016 (IG)
+      SINGOLO_CHIARO = 6
     End Enum
 
   End Class
