@@ -1,0 +1,36 @@
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.IG
+Imports Xunit
+
+Public Class IGTests
+
+    ' Assigning a structure to façade groups: the groups already written are shown as tokens and
+    ' OK writes the chosen ones back, joined by ";".
+    <Fact>
+    Public Sub GruppoDellaStrutturaRiscrittoDaiToken()
+        Dim s As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE)
+        s.Grafica.Gruppo = "Facciata N;Copertura;"
+        Using f As New frmEdificio_Gruppo With {.Struttura = s}
+            f.Show()
+            Application.DoEvents()
+            f.AcceptButton.PerformClick()
+        End Using
+        Assert.Equal("Facciata N;Copertura", s.Grafica.Gruppo)
+    End Sub
+
+    ' Rotating the drawing: the angle confirmed with OK is offered again the next time.
+    <Fact>
+    Public Sub AngoloDiRotazioneRicordato()
+        Using f As New frmRuota
+            f.Show()
+            f.Angolo = 30
+            f.AcceptButton.PerformClick()
+        End Using
+        Using f As New frmRuota
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(30.0, f.Angolo)
+            f.Close()
+        End Using
+    End Sub
+End Class
