@@ -62,5 +62,9 @@ Namespace DevComponents.DotNetBar
                 Controls.Add(b)
             Next
         End Sub
+
+        Public Sub RecalcLayout()
+            PerformLayout()
+        End Sub
     End Class
 End Namespace

@@ -3,6 +3,8 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class ListViewEx
         Inherits System.Windows.Forms.ListView
 
+        Public Property ColumnHeaderFont As System.Drawing.Font
+
         Public ReadOnly Property Border As New ElementStyle
         Public Property DisabledBackColor As System.Drawing.Color
         Public Property FocusCuesEnabled As Boolean

@@ -18,6 +18,7 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property HeaderStyle As New ElementStyle
         Public ReadOnly Property FooterStyle As New ElementStyle
         Public Property HeaderImage As System.Drawing.Image
+        Public Property HeaderImageVisible As Boolean = True
         Public Property HeaderImageSize As System.Drawing.Size
         Public Property HeaderHeight As Integer = 60
         Public Property HeaderDescriptionIndent As Integer

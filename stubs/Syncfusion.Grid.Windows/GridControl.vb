@@ -103,6 +103,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property AccessibilityEnabled As Boolean
         Public Property SmoothMouseWheelScrolling As Boolean
         Public Property ThemeName As String = ""
+        Public Property MetroScrollBars As Boolean
         Public Property HScrollIncrement As Integer
         Private _vScroll As GridScrollbarMode
         Private _hScroll As GridScrollbarMode

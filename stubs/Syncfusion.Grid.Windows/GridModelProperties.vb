@@ -1,6 +1,8 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridModelProperties: the grid-wide settings of a model.
 Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridModelProperties
+        Public Property DisplayHorzLines As Boolean = True
+        Public Property DisplayVertLines As Boolean = True
         Public Property RowHeaders As Boolean = True
         Public Property ColHeaders As Boolean = True
         Public Property Buttons3D As Boolean

@@ -55,6 +55,12 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
         End Property
 
+        Public ReadOnly Property TabCount As Integer
+            Get
+                Return TabPages.Count
+            End Get
+        End Property
+
         Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
             Get
                 Return Controls

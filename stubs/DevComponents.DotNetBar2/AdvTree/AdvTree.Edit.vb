@@ -6,6 +6,12 @@ Namespace DevComponents.AdvTree
         Public Shadows Event BeforeCheck As EventHandler(Of AdvTreeCellBeforeCheckEventArgs)
         Public Event BeforeCellEdit As EventHandler(Of CellEditEventArgs)
         Public Event AfterCellEditComplete As EventHandler(Of CellEditEventArgs)
+        Public Property SelectionPerCell As Boolean
+        Public Property NodeHorizontalSpacing As Integer
+        Public Property MultiNodeDragCountVisible As Boolean
+
+        ' A double click on a node opens or closes it, as the TreeView does by itself.
+        Public Property DoubleClickTogglesNode As Boolean = True
 
         Protected Overrides Sub OnAfterExpand(e As System.Windows.Forms.TreeViewEventArgs)
             MyBase.OnAfterExpand(e)

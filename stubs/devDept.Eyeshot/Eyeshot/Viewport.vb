@@ -8,5 +8,9 @@ Namespace devDept.Eyeshot
 
         Public Sub New()
         End Sub
+
+        ' The stand-in draws nothing, so there is no view to fit: the camera stays as it is.
+        Public Sub ZoomFit()
+        End Sub
     End Class
 End Namespace

@@ -229,7 +229,7 @@ Public Class ctrVentilconvettore
         Mostra()
         ' The preview is created once and reused on later loads, docked above the panel.
         If ctrGrafica Is Nothing Then
-            ctrGrafica = New IG.ctrGraficaImpianti
+            ctrGrafica = New TERMOLOG.IG.ctrGraficaImpianti
             ctrGrafica.Dock = System.Windows.Forms.DockStyle.Top
             Me.Controls.Add(ctrGrafica)
             ctrGrafica.BringToFront()

@@ -337,7 +337,7 @@ Partial Public Class frmImportaDXFDWG
 
         ' One value per line in a fixed order. Inserting, removing or reordering a line shifts
         ' every later value, so anything reading this file must follow the same order.
-        Dim content As New Text.StringBuilder
+        Dim content As New System.Text.StringBuilder
 
         content.Append(cmbLayers.Text & vbCrLf)
         content.Append(cmbLayers_Finestre.Text & vbCrLf)

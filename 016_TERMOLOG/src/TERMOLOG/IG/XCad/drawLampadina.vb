@@ -109,7 +109,7 @@ Public Class drawLampadina
 
         ' The label sits at the vertex average and is not selectable.
         If Testo <> "" Then
-            Dim Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, IG.Disegno.DrawDeformer.GetFontNomi(scala), d2dc, IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+            Dim Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, TERMOLOG.IG.Disegno.DrawDeformer.GetFontNomi(scala), d2dc, TERMOLOG.IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
             Testoc.Sensibile = False
             Me.mShapes.Add(Testoc)
         End If

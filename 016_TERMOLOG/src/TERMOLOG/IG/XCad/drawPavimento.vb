@@ -196,9 +196,9 @@ Public Class drawPavimento
                     ' Only the edge from punti(0) to punti(1) is tagged, and only when the arrow
                     ' was drawn and coordinates are not manual.
                     If primoSegmento AndAlso Not coordinatemanuali AndAlso i = 0 Then
-                        Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00") + "  ◄ RIFERIMENTO ► ", IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
+                        Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00") + "  ◄ RIFERIMENTO ► ", TERMOLOG.IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
                     Else
-                        Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00"), IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
+                        Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Format(D, "0.00"), TERMOLOG.IG.Disegno.DrawDeformer.GetFontNomi(scala), D2DTestoCentro, ST, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPatternTestoTrasp)
 
                     End If
                     Testoc.Sensibile = False
@@ -220,7 +220,7 @@ Public Class drawPavimento
         If Testo <> "" Then
             Dim CentroTesto = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Xb, Yb, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
 
-            Dim Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, IG.Disegno.DrawDeformer.GetFontNomi(scala), CentroTesto, IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
+            Dim Testoc = New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, TERMOLOG.IG.Disegno.DrawDeformer.GetFontNomi(scala), CentroTesto, TERMOLOG.IG.Disegno.DrawDeformer.getFsCC(), XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
             Testoc.Sensibile = False
             Me.mShapes.Add(Testoc)
         End If

@@ -24,7 +24,7 @@ Public Class drawSonda
                          XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrushSel, XCAD2D.D2D.Entities.DesignPattern.GetDefaultBrush)
         HP = 0.12 * Scala
         Dim D2DCentro = New Bralerex.XCAD2D.D2D.Entities.D2DPoint(x1, y1, XCAD2D.D2D.Entities.DesignPattern.GetDefaultPattern)
-        Dim D2dtest As New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, New Font("Wingdings", HP, FontStyle.Regular, GraphicsUnit.Millimeter), D2DCentro, IG.Disegno.DrawDeformer.getFsCC(), SP)
+        Dim D2dtest As New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, New Font("Wingdings", HP, FontStyle.Regular, GraphicsUnit.Millimeter), D2DCentro, TERMOLOG.IG.Disegno.DrawDeformer.getFsCC(), SP)
         ' The text carries this shape's Id, so picking it identifies the probe.
         D2dtest.Id = Me.Id
 
