@@ -31,6 +31,13 @@ Partial Public Class frmHelpFast
         Tubi_Separa
         Tubi_Unisci
         Tubi_Verticali
+    ' named by part 016 (IG)
+    E_COPIA = 25
+    E_RUOTA = 26
+    E_SEZIONE = 27
+    E_SONDA = 28
+    E_SPECCHIA = 29
+    E_TAGLIA = 30
     End Enum
 
     Private Shared istanza As frmHelpFast

@@ -20,5 +20,9 @@ Namespace DevComponents.DotNetBar
         CategoryGroupBorder
         CategoryGroupText
         ItemPressedText
+        ' named by part 016 (IG)
+        ItemCheckedBackground = 19
+        MenuBackground = 20
+        None = 21
     End Enum
 End Namespace

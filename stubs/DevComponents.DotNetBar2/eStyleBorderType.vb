@@ -5,5 +5,7 @@ Namespace DevComponents.DotNetBar
         None
         [Double]
         Dash
+        ' named by part 016 (IG)
+        Etched = 4
     End Enum
 End Namespace

@@ -42,6 +42,8 @@ Namespace Controlli
         SystemDefault
         ' Part 033: Numero is Normale
         Numero = Normale
+        ' named by part 016 (IG)
+        StandardInternaevlarix = 19
     End Enum
 
 End Namespace

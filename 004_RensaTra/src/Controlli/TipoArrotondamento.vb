@@ -41,6 +41,8 @@ Namespace Controlli
         SessoVari
         ' Part 033: Intero (whole numbers in the box) rounds as Automatico, to the box's decimals; the code takes CInt of it
         Intero = Automatico
+        ' named by part 016 (IG)
+        Numerico = 19
     End Enum
 
 End Namespace

@@ -37,6 +37,12 @@ Namespace Elementi
             BASESP2 = 2048
             SPALLASP1 = 4096
             elemPONTI = 8192
+            ' named by part 016 (IG)
+            ST_SOFFITTO = 16384
+            UNI6946r2008_solaio = 32768
+            uParetePrima = 65536
+            uParetePrimaScala = 131072
+            uPavimento = 262144
         End Enum
 
         Public Enum E_GAS
