@@ -37,7 +37,7 @@ Public Class ctrWizardImpianti_Caldaia
             clWizardImpianti_Helper.sistemaUI(cmbUI)
             ' When exactly one of hot water and heating is centralised, the combined service
             ' choice is dropped.
-            If edificio IsNot Nothing AndAlso (edificio.CENTRALIZZATO_ACS Xor edificio.CENTRALIZZATO_Riscaldamento) Then
+            If ClGlobal.edificio IsNot Nothing AndAlso (ClGlobal.edificio.CENTRALIZZATO_ACS Xor ClGlobal.edificio.CENTRALIZZATO_Riscaldamento) Then
                 cmbServizi.Items.Remove(2)
             End If
             clWizardImpianti_Helper.sistemaTooltip(Me.ToolTip1, Me)
@@ -58,7 +58,7 @@ Public Class ctrWizardImpianti_Caldaia
         ' The cmbUI items and their positions depend on the plant type. Centralised shows 8, 9, 12
         ' and autonomous shows 9, 12, 16, so the same SelectedIndex means different things. The
         ' index is stored only through MappaUI and read back through deMappaUI.
-        If cmbTACEN.SelectedIndex = clWizardImpianti.E_TIPO_IMPIANTO.Centralizzato Then
+        If cmbTACEN.SelectedIndex = clWizardImpianti_Generatore.E_TIPO_IMPIANTO.Centralizzato Then
             Me.ComboItem12.Text = "Serve un gruppo di unità o zone"
             cmbUI.Items.AddRange(New Object() {Me.ComboItem8, Me.ComboItem9, Me.ComboItem12})
         Else
@@ -124,7 +124,7 @@ Public Class ctrWizardImpianti_Caldaia
         On Error Resume Next
         If sender Is Me.ArchivioToolStripMenuItem Then
             Dim f As New frmArchivio_Generatori_Seleziona()
-            f.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.Caldaia
+            f.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
             f.CtrArchivio_Generatori_Seleziona1.acqua = True
             RaiseEvent mostraSpot()
             f.ShowDialog()
@@ -144,7 +144,7 @@ Public Class ctrWizardImpianti_Caldaia
             If Registra() Then
                 RaiseEvent mostraSpot()
                 If clWizardImpianti_Helper.attivaRichiestaConnessioni Then
-                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti_Generatore.E_TIPO_IMPIANTO.termoautonomo)
                 End If
 
 
@@ -154,7 +154,7 @@ Public Class ctrWizardImpianti_Caldaia
             If Registra() Then
                 RaiseEvent mostraSpot()
                 If clWizardImpianti_Helper.attivaRichiestaConnessioni Then
-                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+                    Call clWizardImpianti_Helper.UIModifica(sender Is Me.btnTerm, cmbTerminale.SelectedIndex, generatoreDiCalore.Terminali, generatoreDiCalore.Connessioni, clWizardImpianti_Helper.MappaUI(Me.cmbTACEN, Me.cmbUI), Me.cmbTACEN.SelectedIndex = clWizardImpianti_Generatore.E_TIPO_IMPIANTO.termoautonomo)
                 End If
                 RaiseEvent nascondiSpot()
             End If
@@ -281,7 +281,7 @@ Public Class ctrWizardImpianti_Caldaia
         If impianto.perAPESmart Then
             ' For APE Smart, the plant type follows the building's heating centralisation, not the
             ' saved value. cmbTACEN is then disabled in abilitaDisabilita.
-            Me.cmbTACEN.SelectedIndex = IIf(edificio.CENTRALIZZATO_Riscaldamento, clWizardImpianti.E_TIPO_IMPIANTO.Centralizzato, clWizardImpianti.E_TIPO_IMPIANTO.Autonomo)
+            Me.cmbTACEN.SelectedIndex = IIf(ClGlobal.edificio.CENTRALIZZATO_Riscaldamento, clWizardImpianti_Generatore.E_TIPO_IMPIANTO.Centralizzato, clWizardImpianti_Generatore.E_TIPO_IMPIANTO.termoautonomo)
         Else
 
             Me.cmbTACEN.SelectedIndex = CInt(generatoreDiCalore.tipoimpianto)
@@ -522,11 +522,11 @@ Public Class ctrWizardImpianti_Caldaia
 
         Select Case Me.cmbServizi.SelectedIndex
             Case 0
-                b = edificio.CENTRALIZZATO_Riscaldamento
+                b = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                b = edificio.CENTRALIZZATO_ACS
+                b = ClGlobal.edificio.CENTRALIZZATO_ACS
             Case 2
-                b = edificio.CENTRALIZZATO_ACS And edificio.CENTRALIZZATO_Riscaldamento
+                b = ClGlobal.edificio.CENTRALIZZATO_ACS And ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
         End Select
 
 
@@ -553,15 +553,15 @@ Public Class ctrWizardImpianti_Caldaia
 
         ' Recirculation applies only to services that include hot water (1 or 2), and only when
         ' the building's hot water is centralised.
-        Me.cmbRicircolo.Enabled = Me.cmbServizi.SelectedIndex >= 1 AndAlso edificio.CENTRALIZZATO_ACS
+        Me.cmbRicircolo.Enabled = Me.cmbServizi.SelectedIndex >= 1 AndAlso ClGlobal.edificio.CENTRALIZZATO_ACS
         Me.txtRicircolo.Enabled = Me.cmbRicircolo.Enabled AndAlso Me.cmbRicircolo.SelectedIndex > 0
         Select Case Me.cmbServizi.SelectedIndex
             Case 0
-                b = edificio.CENTRALIZZATO_Riscaldamento
+                b = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                b = edificio.CENTRALIZZATO_ACS
+                b = ClGlobal.edificio.CENTRALIZZATO_ACS
             Case 2
-                b = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_ACS
+                b = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And ClGlobal.edificio.CENTRALIZZATO_ACS
         End Select
         ' This is the last assignment of cmbRipartisci.Enabled, so it overrides the earlier plain
         ' bGen value.
@@ -576,7 +576,7 @@ Public Class ctrWizardImpianti_Caldaia
     ''' </summary>
     Private Sub EsponiGeneratori()
         Me.Generatori = clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        clWizardImpianti_Helper.riempiComboGeneratori2(Me.cmbGeneratore, Me.Generatori, Generatore.E_FLUIDO.acqua, Generatore.E_SISTEMA_GENERAZIONE.Caldaia, Me.cmbServizi.SelectedIndex, 0)
+        clWizardImpianti_Helper.riempiComboGeneratori2(Me.cmbGeneratore, Me.Generatori, Generatore.E_FLUIDO.acqua, Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE, Me.cmbServizi.SelectedIndex, 0)
     End Sub
     Private Sub EsponiAccumuli()
         Me.Accumuli = clWizardImpianti_Helper.leggiAccumuliDaDB(True)

@@ -24,15 +24,15 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             ' Only the first connection decides. A zone of "-" makes the plant apply to the whole
             ' project.
             If gen.Connessioni(0).guidZona = "-" Then
-                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.progetto
+                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Tutte
             Else
-                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Zona_Individuata
+                Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Selezione
             End If
         Else
-            Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Zona_Individuata
+            Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Selezione
         End If
 
-        If Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Zona_Individuata Then
+        If Impianto.SelezioneUI = cl_SolareFotovoltaico.E_SEL_UI.Selezione Then
             If _guidUI = "" Then
                 Dim _guidnuova As String
                 For Each connessione As clWizardImpianti_Connessione In gen.Connessioni
@@ -49,7 +49,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             End If
         End If
 
-        edificio.SolariFotovoltaici.Add(Impianto)
+        ClGlobal.edificio.SolariFotovoltaici.Add(Impianto)
 
 
         registraSuFileSolare(Impianto, gen)
@@ -110,9 +110,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         Dim GUIDS As String
 
-        Dim SistemaImp As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Ideale_EN15316_2008)
-        SistemaImp.Codice = cl_SistemaImpiantistico_H.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-        SistemaImp.Nome = cl_SistemaImpiantistico_H.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, SistemaImp.Tipologia)
+        Dim SistemaImp As New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        SistemaImp.Codice = cl_SistemaImpiantistico_H.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H)
+        SistemaImp.Nome = cl_SistemaImpiantistico_H.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.H, SistemaImp.Tipologia)
         SistemaImp.RipartizioneAutomaticaCENED = gen.ripartito
         ' Option 0 means tabular, option 2 means tabular plus detailed. Any other value sets
         ' neither flag.
@@ -120,7 +120,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         SistemaImp.DistribuzioneIdronica.boolTabellare_piu_Dettagliata_2013 = (tipoDistribuzione = 2)
 
         If SistemaImp.DistribuzioneIdronica.boolTabellareIdronico Then
-            If edificio.CENTRALIZZATO_Riscaldamento Then
+            If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
                 SistemaImp.DistribuzioneIdronica.cmbImpianto = 0
                 SistemaImp.DistribuzioneIdronica.cmbTipoDistribuzione_H = 0
                 ' Buildings from after 1993 get option 0, older ones option 1.
@@ -146,7 +146,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' The GUID is kept before the reference is dropped, because the branches below refer to
         ' the system only by GUID.
         GUIDS = SistemaImp.GUID
-        edificio.SistemiImpiantistici_H.Add(SistemaImp)
+        ClGlobal.edificio.SistemiImpiantistici_H.Add(SistemaImp)
         SistemaImp = Nothing
 
 
@@ -154,7 +154,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim terminale As clWizardImpianti_TerminaleDiGeneratore = Nothing
         Dim tf As Single, tr As Single
 
-        For Each zr As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each zr As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
 
             boolAttiva = gen.Terminali.TryGetTerminale(zr.GUID, terminale)
 
@@ -184,7 +184,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
                 ' A second terminal type gets its own branch, with temperatures read for that
                 ' type.
-                If terminale.T2 <> clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.nessuno Then
+                If terminale.T2 <> clWizardImpianti_TerminaleDiGeneratore.E_TERMINALE.assente Then
 
                     zr.Ramificazioni_H.Add(New cl_Ramificazione_H(GUIDS))
 
@@ -212,8 +212,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim SistemaImp As New cl_SistemaImpiantistico_W
 
 
-        SistemaImp.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.acs)
-        SistemaImp.Nome = cl_SistemaImpiantistico_W.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.acs, SistemaImp.Tipologia)
+        SistemaImp.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.W)
+        SistemaImp.Nome = cl_SistemaImpiantistico_W.CreaNome_Default(ClGlobal.edificio, clDati.E_SINGOLO_SERVIZIO.W, SistemaImp.Tipologia)
         SistemaImp.RipartizioneAutomaticaCENED = gen.ripartito
 
         ' Tabular distribution holds only for option 0 without recirculation. Recirculation always
@@ -234,9 +234,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             t = New clTubazione
             t.Lunghezza = 1
             t.Diametro_est = 15
-            t.Servizio_2013 = ClGlobal.E_SERVIZIO.acs
-            t.Tipo = clTubazione.E_TIPO_TUBAZ.interne
-            t.Disposizione_2013 = clTubazione.E_Disposizione_2013.VANo_noninsulated
+            t.Servizio_2013 = ClGlobal.E_SERVIZIO.W
+            t.Tipo = clTubazione.E_TIPO_TUBAZ.Tubazione_isolata_corrente_in_aria_all_interno_dell_edificio
+            t.Disposizione_2013 = clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati
             t.calcoloUAutomatico = True
             t.Uutente = t.CalcolaU
             SistemaImp.Distribuzione.Tubazioni.Add(t)
@@ -244,7 +244,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         End If
 
         GUIDS = SistemaImp.GUID
-        edificio.SistemiImpiantistici_W.Add(SistemaImp)
+        ClGlobal.edificio.SistemiImpiantistici_W.Add(SistemaImp)
 
         For Each ZR In ZoneRiscaldate
 
@@ -269,7 +269,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             ZR.Ramificazioni_W.Add(New cl_Ramificazione_W(GUIDS))
             With ZR.Ramificazioni_W(ZR.Ramificazioni_W.Count - 1)
                 ' The count is taken after the add, so the first branch of a zone is numbered 1.
-                .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_W.Count, clDati.E_SINGOLO_SERVIZIO.acs)
+                .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_W.Count, clDati.E_SINGOLO_SERVIZIO.W)
                 .boolAttiva_2013 = boolAttiva
                 If boolAttiva Then
                     .boolRegolazioneClimatica = gen.ricircolo
@@ -309,12 +309,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 t1.IDZR = ZR.Id
                 t1.GUID_appartenenza = ZR.Id
                 t1.GUID_Ramificazione_2013 = ZR.Ramificazioni_W(ZR.Ramificazioni_W.Count - 1).GUID
-                t1.Servizio_2013 = ClGlobal.E_SERVIZIO.acs
-                t1.Tipo = clTubazione.E_TIPO_TUBAZ.interne
-                t1.Disposizione_2013 = clTubazione.E_Disposizione_2013.VANo_noninsulated
+                t1.Servizio_2013 = ClGlobal.E_SERVIZIO.W
+                t1.Tipo = clTubazione.E_TIPO_TUBAZ.Tubazione_isolata_corrente_in_aria_all_interno_dell_edificio
+                t1.Disposizione_2013 = clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati
                 t1.calcoloUAutomatico = True
                 t1.Uutente = t1.CalcolaU
-                edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t1)
+                ClGlobal.edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t1)
 
             End If
 
@@ -390,19 +390,19 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
             ' The power is scaled in place by the share of volume actually served. With volServito
             ' 1000 and 400 served, a 200 W pump becomes 80 W. A second call would scale it again.
-            edificio.SistemiImpiantistici_H.Find(ct.GUID_SI_H).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
+            ClGlobal.edificio.SistemiImpiantistici_H.Find(ct.GUID_SI_H).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
 
         End If
 
         If ct.Serve_W Then
 
-            edificio.SistemiImpiantistici_W.Find(ct.GUID_SI_W).Waux_d_Ricircolo *= volZoneServite / gen.volServito
+            ClGlobal.edificio.SistemiImpiantistici_W.Find(ct.GUID_SI_W).Waux_d_Ricircolo *= volZoneServite / gen.volServito
 
         End If
 
         If ct.Serve_C Then
 
-            edificio.SistemiImpiantistici_C.Find(ct.GUID_SI_C).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
+            ClGlobal.edificio.SistemiImpiantistici_C.Find(ct.GUID_SI_C).DistribuzioneIdronica.PA_SistemaDistribuzione *= volZoneServite / gen.volServito
 
         End If
 
@@ -433,15 +433,15 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         SettaRipartizione(C, gen.ripartito, gen.volServito)
 
-        C.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acs
+        C.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
-        C.Nome = edificio.CentraliTermiche.getNomeNuovo(gen.Nome, "STATODIFATTO")
+        C.Nome = ClGlobal.edificio.CentraliTermiche.getNomeNuovo(gen.Nome, "STATODIFATTO")
         ' Takes the last hot-water system in the list, so the matching hot-water circuit must be
         ' created just before this plant.
-        C.GUID_SI_W = edificio.SistemiImpiantistici_W(edificio.SistemiImpiantistici_W.Count - 1).GUID
+        C.GUID_SI_W = ClGlobal.edificio.SistemiImpiantistici_W(ClGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
         ' A centralised hot-water service, or a generator taken from the archive, clears bool31.
         ' Otherwise it is set.
-        If edificio.CENTRALIZZATO_ACS Then C.bool31 = False Else C.bool31 = True
+        If ClGlobal.edificio.CENTRALIZZATO_ACS Then C.bool31 = False Else C.bool31 = True
         ' Generators run without priority only when there is more than one and they work in
         ' parallel.
         C.MultiGenerazione_SenzaPrioritaGeneratori = gen.numero > 1 AndAlso gen.funzionamento = clWizardImpianti_Generatore.E_FUNZIONAMENTO.PARALLELO
@@ -452,7 +452,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         Dim Servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica = C.Servizio
 
-        edificio.CentraliTermiche.Add(C)
+        ClGlobal.edificio.CentraliTermiche.Add(C)
         ' Runs after the plant is linked to its hot-water system, because the scaling looks that
         ' system up by GUID_SI_W.
         calcolaRipartizione(gen, C)

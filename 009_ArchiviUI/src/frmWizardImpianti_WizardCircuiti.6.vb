@@ -16,7 +16,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' writeOnDB at the end is reached even if an earlier assignment failed.
         On Error Resume Next
         serv.PortataDiretta.PortataMeccanica.boolImpiantoMistoAriaAcqua = misto
-        serv.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Unidireevlarix
+        serv.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
         serv.PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaDiffusore.nessunoSpecificare
         Dim changed As Boolean
         ' Only 0, 1 and 2 are mapped; any other value leaves the fan mode as it was and changed
@@ -24,16 +24,16 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Select Case ventilazione
 
             Case 0
-                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.adRegolazioneAutomatica
-                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.adRegolazioneAutomatica
+                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
+                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
 
             Case 1
-                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàInvernale
-                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàInvernale
+                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
+                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
 
             Case 2
-                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàEstiva
-                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ModalitàEstiva
+                changed = serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori <> Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
+                serv.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
         End Select
 
         Dim VolConsigliato As Double
@@ -85,14 +85,14 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             Case clWizardImpianti_Generatore.E_SERVIZI.W
             Case clWizardImpianti_Generatore.E_SERVIZI.HW
             Case clWizardImpianti_Generatore.E_SERVIZI.HCW
-                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_E_RaffrescamentoConSonde
+                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
             Case clWizardImpianti_Generatore.E_SERVIZI.HC
-                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_riscaldamento
+                CentraleH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
         End Select
         CentraleH.Nome = ClGlobal.edificio.CentraliTermiche.getNomeNuovo(gen.Nome)
         ' Links to the last heating system in the list, so the matching system must be added
         ' before this call.
-        CentraleH.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+        CentraleH.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H.Item(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
         CentraleH.bool31 = False
         ' Generators share load without priority only when there is more than one and they run in
         ' parallel.
@@ -119,7 +119,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         If gen.ServeC Then
             Dim CentraleC As cl_CentraleTermica
             CentraleC = CentraleH.Clone()
-            CentraleC.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_raffrescamento
+            CentraleC.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
             CentraleC.GUID = System.Guid.NewGuid.ToString
             CentraleH.GuidIbrida = CentraleC.GUID
             CentraleC.GuidIbrida = CentraleH.GUID
@@ -185,12 +185,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
             ImpostaDatiGeneratore(genNewMarca, nGeneratore)
             ImpostaUbicazione(gen, genNewMarca)
             genNewMarca.SalvaXML(db_gendb.GUID_XML)
-            db_gendb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_FIAMMA_SENZA_POMPA_DI_CALORE
+            db_gendb.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
             db_gendb.NomeGeneratore = genNewMarca.NomeGeneratore
             db_gendb.GUIDCentraleTermica = GUID_CT
             db_gendb.Priorita = priorita
             db_gendb.boolAlternato = False
-            db_gendb.writeOnDB()
+            db_gendb.writeOnDB(Nothing)
         End If
         Return nGeneratore
     End Function

@@ -4,5 +4,6 @@ Namespace DevComponents.DotNetBar
         Image
         HighlightImage
         Color
+        Glow
     End Enum
 End Namespace

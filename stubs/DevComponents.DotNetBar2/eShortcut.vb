@@ -3,6 +3,7 @@ Namespace DevComponents.DotNetBar
     Public Enum eShortcut
         None
         F1
+        F2
         F3
         F4
         F7

@@ -4,8 +4,7 @@ Namespace DevComponents.DotNetBar
         Solid
         None
         [Double]
+        Etched
         Dash
-        ' named by part 016 (IG)
-        Etched = 4
     End Enum
 End Namespace

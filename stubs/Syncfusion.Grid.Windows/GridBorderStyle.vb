@@ -12,6 +12,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Dot
         Custom
         FlatTrack
+        Office2007Custom
         Thin
         Header
         DashDot

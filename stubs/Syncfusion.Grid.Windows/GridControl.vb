@@ -23,6 +23,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Shadows Event CellClick As EventHandler(Of GridCellClickEventArgs)
         Public Shadows Event CellDoubleClick As EventHandler(Of GridCellClickEventArgs)
         Public Event CurrentCellErrorMessage As EventHandler(Of GridCurrentCellErrorMessageEventArgs)
+        Public Event CurrentCellKeyDown As System.Windows.Forms.KeyEventHandler
+        Public Event CellMouseHoverEnter As EventHandler(Of GridCellMouseEventArgs)
+        Public Event CellMouseHoverLeave As EventHandler(Of GridCellMouseEventArgs)
+        Public Event DrawCurrentCellBorder As EventHandler(Of GridDrawCurrentCellBorderEventArgs)
 
         Public ReadOnly Property Properties As GridModelProperties
             Get
@@ -64,11 +68,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Model.CommandStack
             End Get
         End Property
-        Public ReadOnly Property RowStyles(row As Integer) As GridStyleInfo
-            Get
-                Return Model.RowStyle(row)
-            End Get
-        End Property
+        Public ReadOnly Property RowStyles As New GridRowStyles(Model)
         Public Property ColStyles(col As Integer) As GridStyleInfo
             Get
                 Return Model.ColStyle(col)
@@ -247,6 +247,38 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return Model.RowHeights(row)
         End Function
 
+        Public Sub SetRowHidden(first As Integer, last As Integer, hide As Boolean)
+            Model.HideRows.SetRange(first, last, hide)
+            ShowModel()
+        End Sub
+
+        Public Sub SetColWidth(first As Integer, last As Integer, width As Integer)
+            Model.ColWidths.SetRange(first, last, width)
+            ShowModel()
+        End Sub
+
+        ' The first row shown at the top (model numbering, from 1).
+        Public Property TopRowIndex As Integer
+            Get
+                Return Math.Max(0, FirstDisplayedScrollingRowIndex) + 1
+            End Get
+            Set(value As Integer)
+                If value >= 1 AndAlso value <= MyBase.RowCount Then FirstDisplayedScrollingRowIndex = value - 1
+            End Set
+        End Property
+
+        ' The area the cells of a range take: as wide as its shown columns, as high as its shown rows.
+        Public Function RangeInfoToRectangle(range As GridRangeInfo) As System.Drawing.Rectangle
+            Dim w = 0, h = 0
+            For c As Integer = Math.Max(1, range.Left) To Math.Min(range.Right, Model.ColCount)
+                If Not Model.HideCols(c) Then w += Model.ColWidths(c)
+            Next
+            For r As Integer = Math.Max(1, range.Top) To Math.Min(range.Bottom, Model.RowCount)
+                If Not Model.HideRows(r) Then h += Model.RowHeights(r)
+            Next
+            Return New System.Drawing.Rectangle(0, 0, w, h)
+        End Function
+
         Public Sub SetColHidden(first As Integer, last As Integer, hide As Boolean)
             Model.HideCols.SetRange(first, last, hide)
             ShowModel()
@@ -348,6 +380,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             MyBase.RowCount = Model.RowCount
             For r As Integer = 1 To Model.RowCount
                 MyBase.Rows(r - 1).Height = Math.Max(2, Model.RowHeights(r))
+                MyBase.Rows(r - 1).Visible = Not Model.HideRows(r)
             Next
             Dim hosted As New List(Of System.Windows.Forms.Control)
             For Each c As GridCellInfo In Model.GetCells()
@@ -451,7 +484,8 @@ Namespace Syncfusion.Windows.Forms.Grid
                     Return
                 End If
             End If
-            MyBase.OnKeyDown(e)
+            If MyBase.CurrentCell IsNot Nothing Then RaiseEvent CurrentCellKeyDown(Me, e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnKeyPress(e As System.Windows.Forms.KeyPressEventArgs)
@@ -488,7 +522,13 @@ Namespace Syncfusion.Windows.Forms.Grid
         Protected Overrides Sub OnCellPainting(e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             If e.Handled Then Return
-            e.Paint(e.ClipBounds, System.Windows.Forms.DataGridViewPaintParts.All)
+            Dim parts = System.Windows.Forms.DataGridViewPaintParts.All
+            If MyBase.CurrentCell IsNot Nothing AndAlso MyBase.CurrentCell.RowIndex = e.RowIndex AndAlso MyBase.CurrentCell.ColumnIndex = e.ColumnIndex Then
+                Dim b As New GridDrawCurrentCellBorderEventArgs()
+                RaiseEvent DrawCurrentCellBorder(Me, b)
+                If b.Cancel Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.Focus
+            End If
+            e.Paint(e.ClipBounds, parts)
             e.Handled = True
             RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))
         End Sub
@@ -504,6 +544,16 @@ Namespace Syncfusion.Windows.Forms.Grid
             RaiseEvent CurrentCellValidating(Me, a)
             e.Cancel = a.Cancel
             MyBase.OnCellValidating(e)
+        End Sub
+
+        Protected Overrides Sub OnCellMouseEnter(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellMouseEnter(e)
+            RaiseEvent CellMouseHoverEnter(Me, New GridCellMouseEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
+        End Sub
+
+        Protected Overrides Sub OnCellMouseLeave(e As System.Windows.Forms.DataGridViewCellEventArgs)
+            MyBase.OnCellMouseLeave(e)
+            RaiseEvent CellMouseHoverLeave(Me, New GridCellMouseEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
         End Sub
 
         Protected Overrides Sub OnCellValidated(e As System.Windows.Forms.DataGridViewCellEventArgs)

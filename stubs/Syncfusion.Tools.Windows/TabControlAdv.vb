@@ -11,6 +11,7 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         Public Event SelectedIndexChanged As EventHandler
         Public Event SelectedIndexChanging As EventHandler(Of SelectedIndexChangingEventArgs)
+        Public Event DrawItem As EventHandler(Of DrawTabEventArgs)
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
@@ -38,6 +39,12 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property InactiveCloseButtonForeColor As System.Drawing.Color
         Public Property ShowCloseButtonForActiveTabOnly As Boolean
         Public Property ShowToolTips As Boolean
+        Public Property ShowSuperToolTips As Boolean
+        Public Property Alignment As System.Windows.Forms.TabAlignment
+        Public Property Multiline As Boolean
+        Public Property SizeMode As TabSizeMode
+        Public Property TabGap As Integer
+        Public Property TextAlignment As System.Drawing.StringAlignment
         Public ReadOnly Property ThemeStyle As New TabControlAdvStyleInfo()
 
         Public Property ShowTabCloseButton As Boolean
@@ -67,11 +74,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
         End Property
 
-        Public ReadOnly Property TabPages As System.Windows.Forms.Control.ControlCollection
-            Get
-                Return Controls
-            End Get
-        End Property
+        Public ReadOnly Property TabPages As New TabPageAdvCollection(Me)
 
         Public Property SelectedIndex As Integer
             Get
@@ -151,6 +154,10 @@ Namespace Syncfusion.Windows.Forms.Tools
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             For Each t In Tabs()
+                If DrawItemEvent IsNot Nothing Then
+                    RaiseEvent DrawItem(Me, New DrawTabEventArgs(e.Graphics, Font, t.Value, t.Key, If(t.Key = _selectedIndex, System.Windows.Forms.DrawItemState.Selected, System.Windows.Forms.DrawItemState.None), Controls(t.Key).Text))
+                    Continue For
+                End If
                 If t.Key = _selectedIndex Then e.Graphics.FillRectangle(System.Drawing.SystemBrushes.ControlLight, t.Value)
                 e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, t.Value)
                 Dim box = CloseBox(t.Key, t.Value)

@@ -1,0 +1,80 @@
+Imports System.Data.SqlServerCe
+Imports System.IO
+Imports System.Windows.Forms
+Imports TERMOLOG.Archivi
+Imports Xunit
+
+Public Class ArchiviUITests
+
+    ''' <summary>The shipped archive, made from its script as the installation makes it.</summary>
+    Private Shared Function ArchivioGenerale() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "archui_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Dim db = Path.Combine(d, "archiviogenerale.sdf")
+        Dim cs = "Data Source=" & db
+        Call New SqlCeEngine(cs).CreateDatabase()
+        Using cn As New SqlCeConnection(cs)
+            cn.Open()
+            For Each istruzione In File.ReadAllText("archiviogenerale.sql").Split({";" & vbLf, ";" & vbCrLf}, StringSplitOptions.None)
+                Dim sql = String.Join(vbLf, istruzione.Split(ChrW(10)).Where(Function(r) Not r.TrimStart().StartsWith("--")))
+                If sql.Trim() = "" Then Continue For
+                Using cmd As New SqlCeCommand(sql, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Return db
+    End Function
+
+    Private Shared Function Trova(Of T As Control)(c As Control) As T
+        For Each f As Control In c.Controls
+            If TypeOf f Is T Then Return DirectCast(f, T)
+            Dim r = Trova(Of T)(f)
+            If r IsNot Nothing Then Return r
+        Next
+        Return Nothing
+    End Function
+
+    <Fact> Sub Archivio_materiali_aperto_sull_archivio_generale()
+        Dim albero As New ArchiviUI.ctrAlberoStrutture With {.nomeDB = ArchivioGenerale(), .tipo = ArchiviUI.ctrAlberoStrutture.QUALE_STRUTTURA.MATERIALE, .Albero = False, .Dock = DockStyle.Fill}
+        Using f As New Form
+            f.Controls.Add(albero)
+            f.Show()
+            albero.New_Load(True)
+            Dim lista = Trova(Of ListView)(albero)
+            Assert.Contains(lista.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "Mattoni pieni")
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact> Sub Preferito_del_materiale_cliccato_nell_albero_salvato_e_riletto()
+        Dim db = ArchivioGenerale()
+        Dim m As New Elementi.Materiale()
+        m.RetrieveFromName(db, "Mattoni pieni")
+        Dim albero As New ArchiviUI.ctrAlberoStrutture With {.nomeDB = db, .tipo = ArchiviUI.ctrAlberoStrutture.QUALE_STRUTTURA.MATERIALE, .Albero = True, .Dock = DockStyle.Fill}
+        Using f As New Form With {.Size = New Drawing.Size(800, 600)}
+            f.Controls.Add(albero)
+            f.Show()
+            albero.New_Load(True)
+            Dim tree = Trova(Of DevComponents.AdvTree.AdvTree)(albero)
+            Dim nodo = Tutti(DirectCast(tree, TreeView).Nodes).First(Function(n) CInt(n.Tag) = m.Id)
+            tree.SelectedNode = nodo
+            nodo.EnsureVisible()
+            ' a click on the node's icon toggles the favourite and writes it
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tree, {New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Left, 1, nodo.Bounds.X + 4, nodo.Bounds.Y + 2)})
+            f.Close()
+        End Using
+        Dim riletto As New Elementi.Materiale()
+        riletto.RetrieveFromId(db, m.Id, False)
+        Assert.NotEqual(m.Preferito, riletto.Preferito)
+    End Sub
+
+    Private Shared Iterator Function Tutti(nodi As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        For Each n As TreeNode In nodi
+            Yield n
+            For Each c In Tutti(n.Nodes)
+                Yield c
+            Next
+        Next
+    End Function
+End Class
