@@ -86,6 +86,75 @@ Imports System.Xml.Serialization
         ripartitoreCalore = RIPARTITORI
         termostatica = VALVOLETERMOSTATICHE
         detentore = VALVOLADETENTORE
+    ' named by part 016 (IG)
+    caldaia = 25
+    centrale = 26
+    CIRCUITO = 27
+    COLLEGA_VERTICALE = 28
+    COMPONENTE_TERMICO = 29
+    CORPO_CURVA = 30
+    CORPO_SCALDANTE = 31
+    E_COLLEGA = 32
+    E_PROVIENE = 33
+    eCurva = 34
+    eGeneratore = 35
+    enuPannello = 36
+    ESPANSIONE = 37
+    Finestra = 38
+    GIUNTO = 39
+    Gruppo = 40
+    illuminazione = 41
+    INT_ALIS = 42
+    OGG_COLLEGA = 43
+    OGG_COLLETTORE = 44
+    OGG_GENERATORE = 45
+    OGG_PANNELLO = 46
+    OGG_PROVIENE = 47
+    OGG_RADIATORE = 48
+    OGG_TUBO = 49
+    OGG_VENTILCONVETTORE = 50
+    OGGETTO_TIPO_GENERATORE = 51
+    pannello_fv = 52
+    PANNELLO_RADIANTE = 53
+    PANNELLO_SOPRAFINESTRA = 54
+    piede = 55
+    PONTE = 56
+    Porta = 57
+    Provienedaaltrocircuito = 58
+    Punto = 59
+    RADIANTE = 60
+    Radiator = 61
+    RADIATORE_TERMOVALVOLA = 62
+    serbatoio = 63
+    SONDA_TERMICA = 64
+    TERMINALE = 65
+    TERMINALE_TUBO = 66
+    Terna = 67
+    TO_COLLEGA = 68
+    TO_CURVA = 69
+    TO_PROVIENE = 70
+    TO_RUBINETTO = 71
+    TO_T = 72
+    TO_VALVOLA = 73
+    TO_VENTILCONVETTORE_DINAMICO = 74
+    TUBAZIONI_ADDUZIONE = 75
+    Tubo_sanitario_ricircolo = 76
+    UTA_VentilConvettore = 77
+    VALVOLA_3_VIE_MAN = 78
+    VALVOLA_4_VIE = 79
+    VALVOLA_4_VIE_MAN = 80
+    VALVOLA_4_VIE_ZONA1 = 81
+    VALVOLA_4_VIE_ZONA1_MAN = 82
+    VALVOLA_4_VIE_ZONA2 = 83
+    VALVOLA_4_ZONE = 84
+    VALVOLA_INTERCETTAZIONE_LINEA_ADDUZIONE = 85
+    VALVOLA_MISCELATRICE = 86
+    VALVOLA_SHUNT = 87
+    VALVOLA_TERMOSTATICA_YLOR = 88
+    ValvoleDetentori = 89
+    VENTILCONV = 90
+    VUOTO = 91
+    VUOTO_STRUMENTALE = 92
     End Enum
     ''' <summary>
     ''' E_NULLO is 0, the default value, so a new object shows no marker.
@@ -97,6 +166,11 @@ Imports System.Xml.Serialization
         E_VERDE
         E_WARN
         E_ERROR
+        ' named by part 016 (IG)
+        Bollino_Contatore = 6
+        Bollino_Mandata = 7
+        Bollino_Ritorno = 8
+        No_Bollino = 9
     End Enum
 #End Region
     ''' <summary>

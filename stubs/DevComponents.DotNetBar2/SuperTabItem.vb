@@ -9,5 +9,6 @@ Namespace DevComponents.DotNetBar
         Public Property SelectedTabFont As System.Drawing.Font
         Public ReadOnly Property TabColor As New SuperTabItemColorTable()
         Public Property KeyTips As String
+        Public Property FixedTabSize As System.Drawing.Size
     End Class
 End Namespace

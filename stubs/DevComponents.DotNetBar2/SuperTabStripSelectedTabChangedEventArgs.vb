@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.SuperTabStripSelectedTabChangedEventArgs: the tab left and the tab now selected.
+' Stand-in for DevComponents.DotNetBar.SuperTabStripSelectedTabChangedEventArgs: the tab left and the tab chosen.
 Namespace DevComponents.DotNetBar
     Public Class SuperTabStripSelectedTabChangedEventArgs
         Inherits EventArgs

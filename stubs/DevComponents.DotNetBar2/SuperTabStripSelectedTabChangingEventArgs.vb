@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.SuperTabStripSelectedTabChangingEventArgs: the tab being left and the one chosen; Cancel keeps the old tab.
+' Stand-in for DevComponents.DotNetBar.SuperTabStripSelectedTabChangingEventArgs: the tab left and the tab chosen; Cancel keeps the old one.
 Namespace DevComponents.DotNetBar
     Public Class SuperTabStripSelectedTabChangingEventArgs
         Inherits System.ComponentModel.CancelEventArgs

@@ -22,8 +22,11 @@ Namespace DevComponents.DotNetBar
         CategoryGroupBorder
         CategoryGroupText
         ItemPressedText
-        ItemPressedBorder
-        MenuText
-        ItemCheckedBackground
+        ' named by part 016 (IG)
+        ItemCheckedBackground = 19
+        MenuBackground = 20
+        None = 21
+        ItemPressedBorder = 22
+        MenuText = 23
     End Enum
 End Namespace

@@ -1,7 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridControl (continued): grid lines, scroll bar look, hidden columns, initialisation
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridControl
-        Public Property MetroScrollBars As Boolean
 
         Public Property DisplayVerticalLines As Boolean
             Get

@@ -7,6 +7,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Event CurrentCellValidated As EventHandler
         Public Event CurrentCellDeleting As System.ComponentModel.CancelEventHandler
+        Public Event CurrentCellValidating As System.ComponentModel.CancelEventHandler
         Public Event CurrentCellKeyPress As System.Windows.Forms.KeyPressEventHandler
         Public Event CurrentCellEditingComplete As EventHandler
         Public Event CurrentCellActivating As EventHandler(Of GridCurrentCellActivatingEventArgs)
@@ -68,10 +69,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
         Public ReadOnly Property RowStyles As New GridRowStyles(Model)
-        Public ReadOnly Property ColStyles(col As Integer) As GridStyleInfo
+        Public Property ColStyles(col As Integer) As GridStyleInfo
             Get
                 Return Model.ColStyle(col)
             End Get
+            Set(value As GridStyleInfo)
+                Model.SetColStyle(col, value)
+            End Set
         End Property
         Public Shadows ReadOnly Property CurrentCell As GridCurrentCell
             Get
@@ -103,6 +107,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property AccessibilityEnabled As Boolean
         Public Property SmoothMouseWheelScrolling As Boolean
         Public Property ThemeName As String = ""
+        Public Property MetroScrollBars As Boolean
         Public Property HScrollIncrement As Integer
         Private _vScroll As GridScrollbarMode
         Private _hScroll As GridScrollbarMode
@@ -532,6 +537,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New GridCurrentCellErrorMessageEventArgs(e.Exception.Message)
             RaiseEvent CurrentCellErrorMessage(Me, a)
             MyBase.OnDataError(displayErrorDialogIfNoHandler AndAlso Not a.Cancel, e)
+        End Sub
+
+        Protected Overrides Sub OnCellValidating(e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+            Dim a As New System.ComponentModel.CancelEventArgs()
+            RaiseEvent CurrentCellValidating(Me, a)
+            e.Cancel = a.Cancel
+            MyBase.OnCellValidating(e)
         End Sub
 
         Protected Overrides Sub OnCellMouseEnter(e As System.Windows.Forms.DataGridViewCellEventArgs)

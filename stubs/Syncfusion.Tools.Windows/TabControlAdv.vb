@@ -15,6 +15,9 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabForeColor As System.Drawing.Color
+        Public Property ActiveTabFont As System.Drawing.Font
+        Public Property ItemSize As System.Drawing.Size
+        Public Shadows Property Padding As System.Drawing.Point
         Public Property AdjustTopGap As Integer
         Public Property BeforeTouchSize As System.Drawing.Size
         Public Property BorderStyle As System.Windows.Forms.BorderStyle
@@ -38,11 +41,9 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property ShowToolTips As Boolean
         Public Property ShowSuperToolTips As Boolean
         Public Property Alignment As System.Windows.Forms.TabAlignment
-        Public Property ItemSize As System.Drawing.Size
         Public Property Multiline As Boolean
         Public Property SizeMode As TabSizeMode
         Public Property TabGap As Integer
-        Public Shadows Property Padding As System.Drawing.Point
         Public Property TextAlignment As System.Drawing.StringAlignment
         Public ReadOnly Property ThemeStyle As New TabControlAdvStyleInfo()
 
@@ -65,6 +66,12 @@ Namespace Syncfusion.Windows.Forms.Tools
             Set(value As TabPageAdv)
                 SelectedIndex = Controls.IndexOf(value)
             End Set
+        End Property
+
+        Public ReadOnly Property TabCount As Integer
+            Get
+                Return TabPages.Count
+            End Get
         End Property
 
         Public ReadOnly Property TabPages As New TabPageAdvCollection(Me)

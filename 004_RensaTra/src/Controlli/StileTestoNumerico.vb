@@ -27,6 +27,25 @@ Namespace Controlli
         Reale = Normale
         PositivoEuropeo = SoloPositivo
         NoNumerico = Testo
+        ' Names part 007's panels set: Nessuna is Nessuno, the integer ones Intero, senzaSeparatore Decimale, the one with
+        ' thousands separator Normale, Testuale Testo; the others new.
+        Nessuna = Nessuno
+        NumeroIntero = Intero
+        IntegerNumber = Intero
+        senzaSeparatore = Decimale
+        Libero_con_separatore_delle_migliaia = Normale
+        Testuale = Testo
+        Float = SoloPositivo + 1
+        Generico
+        Lista
+        Non_Definito
+        Qualsiasi
+        Standard
+        SystemDefault
+        ' Part 033: Numero is Normale
+        Numero = Normale
+        ' named by part 016 (IG)
+        StandardInternaevlarix = 19
     End Enum
 
 End Namespace

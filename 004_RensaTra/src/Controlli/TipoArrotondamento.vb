@@ -22,13 +22,29 @@ Namespace Controlli
         Stretto
         ZeroDecimali
         Decimale
-        arr0_1
-        NessunArrotondamento = Nessuno
-        ' Names part 009 uses: Intero is ZeroDecimali, NoRound is Nessuno, RoundAwayFromZero is Matematico.
-        Intero = ZeroDecimali
+        ' Names part 009 uses: NoRound is Nessuno, RoundAwayFromZero is Matematico.
         NoRound = Nessuno
         RoundAwayFromZero = Matematico
         PrimaDecimale = Decimale + 1
+        ' Names part 007's panels set: the no-rounding, truncating, default and mathematical ones as the existing kinds; the others new.
+        NessunArrotondamento = Nessuno
+        Tronca = Difetto
+        TroncaDecimali = Difetto
+        Predefinito = Automatico
+        ROUND = Matematico
+        ROUND_CLASSIC = Matematico
+        ArrotondaTermini = PrimaDecimale + 1
+        ArrSQL
+        ConVirgola_due_cifre_interezza
+        Non_Definito
+        Normale
+        SessoVari
+        ' Part 033: Intero (whole numbers in the box) rounds as Automatico, to the box's decimals; the code takes CInt of it
+        Intero = Automatico
+        ' named by part 016 (IG)
+        Numerico = 19
+        ' named by part 010 (chimney-flue program)
+        arr0_1 = 20
     End Enum
 
 End Namespace

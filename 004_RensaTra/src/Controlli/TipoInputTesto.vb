@@ -35,6 +35,18 @@ Namespace Controlli
         Decimale = NUMERICO_DECIMALI
         SoloTesto = Testo
         ConEccezioni = Intero + 1
+        ' Names part 007's panels set: Tutto is Tutti, UPPERCASE is Maiuscolo; the others new.
+        Tutto = Tutti
+        UPPERCASE = Maiuscolo
+        Alfanumerico_Senza_Punteggiatura = ConEccezioni + 1
+        AllCaratteri
+        FullText
+        Libero_SoloLettere
+        Qualsiasi_testo
+        TestoComune
+        Vincolato
+        ' Part 033: Numeri_virgola is Numerico
+        Numeri_virgola = Numerico
     End Enum
 
 End Namespace

@@ -43,10 +43,6 @@ Partial Public Class Comune
         End Get
     End Property
 
-    Public Function WriteOnDBSqlCE(ByVal nomeDB As String) As Boolean
-        Return WriteOnDB(nomeDB, Nothing, False)
-    End Function
-
     ''' <summary>The hourly climate of the municipality's file, when it has one (DatiClimaticiOrariDaFile).</summary>
     Public Sub CaricaDatiClimaticiOrariDaXML()
         If Not DatiClimaticiOrariDaFile Then Return
