@@ -7,9 +7,9 @@ Public Class clGeneratore_2013
     Public Enum E_TIPO_GENERATORE
         PDC_INVERTER = 7
         PDC_ON_OFF = 16
-        Boiler = 16
-        BOLLER = 7
-        ChillerReversibile = 7
+        Boiler = 17
+        BOLLER = 18
+        ChillerReversibile = 19
         HeatLogic = 10
     End Enum
 End Class

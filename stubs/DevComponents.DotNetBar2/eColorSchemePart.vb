@@ -23,10 +23,10 @@ Namespace DevComponents.DotNetBar
         CategoryGroupText
         ItemPressedText
         ' named by part 016 (IG)
-        ItemCheckedBackground = 19
-        MenuBackground = 20
-        None = 21
-        ItemPressedBorder = 22
-        MenuText = 23
+        ItemCheckedBackground
+        MenuBackground
+        None
+        ItemPressedBorder
+        MenuText
     End Enum
 End Namespace

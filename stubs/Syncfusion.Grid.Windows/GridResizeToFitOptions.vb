@@ -6,6 +6,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         ResizeCoveredCells = 1
         IncludeHeaders = 2
         NoShrinkSize = 4
-        NoShrink = 4
+        NoShrink = 5
     End Enum
 End Namespace

@@ -22,7 +22,7 @@ Namespace Controlli
         Stringa
         SoloPositivo
         None = Nessuno
-        PositivoConVirgola
+        PositivoConVirgola = 20
         ' Names part 009 uses: Reale is Normale, PositivoEuropeo is SoloPositivo, NoNumerico is Testo.
         Reale = Normale
         PositivoEuropeo = SoloPositivo

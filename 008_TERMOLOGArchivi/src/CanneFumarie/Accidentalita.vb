@@ -77,7 +77,7 @@ Public Class Accidentalita
         <Description("Valore utente")> UTENTE = 55
         ' members the CanneFumarie program (010) names
         ACCIDENTALITA_NONE = NON_ASSEGNATO
-        ACCIDENTALITA_PERSONALIZZATA
+        ACCIDENTALITA_PERSONALIZZATA = 56
     End Enum
 
     Private pValore As Double

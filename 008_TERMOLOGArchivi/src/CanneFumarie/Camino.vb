@@ -141,14 +141,14 @@ Public Class Camino
         Acciaio_inossidabile
         Acciaio_zincato
         AccialoSaldato = ACCIAIO_SALDATO
-        Acriplex
+        Acriplex = 13
         Eternit
         Gres_porcellana
         Laterizio
         Legno
         MetalloCorrugato = METALLO_CORRUGATO
         MetalloSaldato = METALLO_SALDATO
-        PVC
+        PVC = 18
     End Enum
 
 

@@ -50,7 +50,7 @@ Namespace CanneFumarie
             <Description("Metallo corrugato")> METALLO_CORRUGATO
             ' members the CanneFumarie program (010) names
             AccialoSaldato = ACCIAIO_SALDATO
-            CONC_MUFFOLE_RIVESTITE
+            CONC_MUFFOLE_RIVESTITE = 11
             CONC_NORMALE
             CTA
             CTE
@@ -59,7 +59,7 @@ Namespace CanneFumarie
             MEATALLICO_COIBENTATO_MP
             MetalloCorrugato = METALLO_CORRUGATO
             MetalloSaldato = METALLO_SALDATO
-            NERO
+            NERO = 18
             SENZA_MPG
             SENZA_MPG_COND_0
         End Enum

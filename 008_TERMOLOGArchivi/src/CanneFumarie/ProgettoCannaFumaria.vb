@@ -35,7 +35,7 @@ Namespace CanneFumarie
          CAMINETTO
          Canna_a_tubi_paralleli
          Non_bilanciato = NONBILANCIATO
-         UNIFICATO
+         UNIFICATO = 6
          singolo_incassato
          singolo_modulare
       End Enum
@@ -47,7 +47,7 @@ Namespace CanneFumarie
          <Description("Funzionamento in pressione")> PRESSIONE
          ' members the CanneFumarie program (010) names
          BY_DEPRESSIONE_IN_CAMINO = DEPRESSIONE
-         CALCOLO_10641_1_v2008
+         CALCOLO_10641_1_v2008 = 5
          CALCOLO_17151_1_2021
          MULTIPLO
          Termoingegneria
