@@ -15,6 +15,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Event CurrentCellControlKeyMessage As EventHandler(Of GridCurrentCellControlKeyMessageEventArgs)
         Public Event CurrentCellCloseDropDown As EventHandler(Of Syncfusion.Windows.Forms.PopupClosedEventArgs)
         Public Event CheckBoxClick As EventHandler(Of GridCellClickEventArgs)
+        Public Event CellButtonClicked As EventHandler(Of GridCellButtonClickedEventArgs)
         Public Event CellDrawn As EventHandler(Of GridDrawCellEventArgs)
         Public Event SelectionChanging As EventHandler(Of GridSelectionChangingEventArgs)
         Public Shadows Event SelectionChanged As EventHandler(Of GridSelectionChangedEventArgs)
@@ -92,6 +93,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property ShowCurrentCellBorderBehavior As GridShowCurrentCellBorder
         Public Property ResizeRowsBehavior As GridResizeCellsBehavior
         Public Property AccelerateScrolling As Syncfusion.Windows.Forms.AccelerateScrollingBehavior
+        Public Property ShouldSynchronizeCurrentCell As Boolean
         Public Property ColorStyles As Syncfusion.Windows.Forms.ColorStyles
         Public Property GridOfficeScrollBars As Syncfusion.Windows.Forms.OfficeScrollBars
         Public Property Office2016ScrollBarsColorScheme As Syncfusion.Windows.Forms.ScrollBarOffice2016ColorScheme
@@ -463,6 +465,8 @@ Namespace Syncfusion.Windows.Forms.Grid
             MyBase.OnCellContentClick(e)
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso String.Equals(Model(e.RowIndex + 1, e.ColumnIndex + 1).CellType, "CheckBox", StringComparison.OrdinalIgnoreCase) Then
                 RaiseEvent CheckBoxClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, e.ColumnIndex + 1, Nothing))
+            ElseIf e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso String.Equals(Model(e.RowIndex + 1, e.ColumnIndex + 1).CellType, "PushButton", StringComparison.OrdinalIgnoreCase) Then
+                RaiseEvent CellButtonClicked(Me, New GridCellButtonClickedEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
             End If
         End Sub
 

@@ -25,6 +25,11 @@ Namespace Syncfusion.Windows.Forms.Grid
             Return Grid Is Nothing OrElse Grid.EndEdit()
         End Function
 
+        ''' <summary>Commits the value being edited into the cell.</summary>
+        Public Function ConfirmChanges(closeDropDown As Boolean) As Boolean
+            Return Grid Is Nothing OrElse Grid.CommitEdit(System.Windows.Forms.DataGridViewDataErrorContexts.Commit)
+        End Function
+
         Public Function Activate(rowIndex As Integer, colIndex As Integer) As Boolean
             Return MoveTo(rowIndex, colIndex)
         End Function

@@ -25,6 +25,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property Format As String = ""
         Public ReadOnly Property ValidateValue As New GridCellValidateValueInfo
         Public ReadOnly Property TextMargins As New GridMarginsInfo
+        Public Property BorderMargins As New GridMarginsInfo
         Public ReadOnly Property CurrencyEdit As New GridCurrencyEditInfo
         Public Property AutoSize As Boolean
         Public Property BackgroundImage As System.Drawing.Image

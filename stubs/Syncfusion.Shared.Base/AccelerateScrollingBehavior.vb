@@ -5,5 +5,6 @@ Namespace Syncfusion.Windows.Forms
         Vertical
         Horizontal
         Both
+        Low
     End Enum
 End Namespace

@@ -7,6 +7,7 @@ Namespace TXTextControl
         MSWordTXFormFields = 4
         All = 7
         MergeField = MSWord
+        MergefieldFormat = MSWord
         MSWordWriter = MSWord
         UseFieldCodes = 8
         UnprotectedField = 16

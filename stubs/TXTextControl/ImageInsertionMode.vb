@@ -3,5 +3,6 @@ Namespace TXTextControl
     Public Enum ImageInsertionMode
         AsCharacter
         Paragraph
+        InFrontOfText
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace TXTextControl
         ''' <summary>The document's page margins after the load (in 1/100 inch, as PageMargins).</summary>
         Public Property PageMargins As PageMargins
         Public Property LoadImages As Boolean
+        Public Property PageSize As System.Drawing.SizeF
     End Class
 End Namespace

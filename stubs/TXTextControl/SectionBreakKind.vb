@@ -4,5 +4,6 @@ Namespace TXTextControl
         BeginAtNewPage = 1
         BeginAtNewLine = 2
         NextPage = BeginAtNewPage
+        BeginOnNewPage = BeginAtNewPage
     End Enum
 End Namespace

@@ -3,5 +3,6 @@ Namespace TXTextControl
     Public Enum TableAddPosition
         Before
         After
+        Below = After
     End Enum
 End Namespace

@@ -44,6 +44,7 @@ Namespace TXTextControl
         Public ReadOnly Property TextChars As TextCharCollection
         Public ReadOnly Property DisplayColors As New DisplayColors()
         Public Property PageMargins As New PageMargins()
+        Public Property PageSize As New System.Drawing.SizeF(827, 1169)
         Public Property ViewMode As ViewMode
         Public Property UserNames As String()
 

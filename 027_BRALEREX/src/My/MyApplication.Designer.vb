@@ -13,12 +13,12 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.BRALEREX.RetiGas.frmMAIN
+            Me.MainForm = Global.TERMOLOG.RetiGas.frmMAIN
         End Sub
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.BRALEREX.RetiGas.frmSplash
+            Me.SplashScreen = Global.TERMOLOG.RetiGas.frmSplash
         End Sub
     End Class
 End Namespace

@@ -3,7 +3,7 @@ Imports BRALEREX.Strumenti
 Imports BRALEREX.Archivi
 Imports Newtonsoft.Json
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Fills the general data chapter: gas properties, supply pressure, limits, and a table with one
 ''' entry per gas appliance.

@@ -3,7 +3,7 @@ Imports Nevron.Diagram.Maps
 Imports Nevron.Diagram
 Imports Nevron.GraphicsCore
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Styles shapes created while importing map shape files. Only polylines and point labels are
 ''' changed; other geometry keeps the importer's defaults.

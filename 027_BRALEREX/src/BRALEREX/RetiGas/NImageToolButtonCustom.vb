@@ -2,7 +2,7 @@ Imports Nevron
 Imports Nevron.Diagram
 Imports Nevron.Diagram.WinForm
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class NCustomDiagramContextMenuBuilder
 	Inherits NDiagramContextMenuBuilder
 	Private customCommandIds As ArrayList = Nothing
@@ -38,21 +38,21 @@ Public Class NCustomContextMenuDiagramButtonCommand
 		' TypeOf also matches derived types, so the first matching branch decides which form
 		' opens.
 		If TypeOf TypeElemento Is tContatore Then
-			Dim frm As New BRALEREX.RetiGas.frmContatore(shapecorrente.Tag)
+			Dim frm As New TERMOLOG.RetiGas.frmContatore(shapecorrente.Tag)
 			frm.ShowDialog()
 		ElseIf TypeOf TypeElemento Is tTubo Then
-			Dim frm As New BRALEREX.RetiGas.frmTubo(shapecorrente.Tag)
+			Dim frm As New TERMOLOG.RetiGas.frmTubo(shapecorrente.Tag)
 			frm.ShowDialog()
 		ElseIf TypeOf TypeElemento Is tVerso OrElse TypeOf TypeElemento Is tPassante OrElse TypeOf TypeElemento Is tTpassante OrElse TypeOf TypeElemento Is tCPassante _
 				 Then
-			Dim frm As New BRALEREX.RetiGas.frmVerso(shapecorrente.Tag)
+			Dim frm As New TERMOLOG.RetiGas.frmVerso(shapecorrente.Tag)
 			frm.ShowDialog()
 		ElseIf TypeOf TypeElemento Is tCaldaia OrElse TypeOf TypeElemento Is tCucina OrElse TypeOf TypeElemento Is tScaldabagno OrElse TypeOf TypeElemento Is tStufa OrElse TypeOf TypeElemento Is tUtilizzatore Then
-			Dim frm As New BRALEREX.RetiGas.frmUtilizzatore(shapecorrente.Tag)
+			Dim frm As New TERMOLOG.RetiGas.frmUtilizzatore(shapecorrente.Tag)
 			frm.ShowDialog()
 		ElseIf TypeOf TypeElemento Is tCroce OrElse TypeOf TypeElemento Is tCurva OrElse TypeOf TypeElemento Is tGiuntoDielettrico OrElse TypeOf TypeElemento Is tPresaPressione OrElse TypeOf TypeElemento Is tT OrElse TypeOf TypeElemento Is tValvola OrElse TypeOf TypeElemento Is tValvolaSquadra _
 			OrElse TypeOf TypeElemento Is tRiduttorePressione Then
-			Dim frm As New BRALEREX.RetiGas.frmConcentrata(shapecorrente.Tag)
+			Dim frm As New TERMOLOG.RetiGas.frmConcentrata(shapecorrente.Tag)
 			frm.ShowDialog()
 		Else
 			MsgBox("Per questo oggetto non è possibile modificare nessuna proprietà", vbInformation, "Attenzione")

@@ -3,7 +3,7 @@ Imports BRALEREX.Strumenti
 Imports BRALEREX.Archivi
 Imports Newtonsoft.Json
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Fills the standards chapter, ticking which loss calculation and which verification standards
 ''' apply.

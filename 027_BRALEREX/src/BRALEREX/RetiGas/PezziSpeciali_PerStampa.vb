@@ -6,7 +6,7 @@ Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Fills the report template from the network tree and saves it as a file in the temp folder. Pipe
 ''' sections, appliances and fittings each fill their own table, located by an application field in

@@ -13,7 +13,7 @@ Imports DevComponents.DotNetBar
 Imports Newtonsoft.Json
 Imports Syncfusion.Windows.Forms.Tools
 ''' <summary> Contiene entità da usare nel sistema BRALEREX per il calcolo delle reti gas </summary>
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 #Region "Schema base Reti Gas"
 ''' <summary> Un elemento di una rete gas </summary>
 <System.Serializable>

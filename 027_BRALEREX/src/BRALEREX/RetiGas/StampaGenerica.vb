@@ -2,7 +2,7 @@ Imports System.IO
 Imports BRALEREX.Strumenti
 Imports TXTextControl
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Module StampaGenerica
     ''' <summary>
     ''' Errors are swallowed, so a missing cell or a failed write leaves the table unchanged without

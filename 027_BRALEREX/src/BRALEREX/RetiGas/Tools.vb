@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 Imports BRALEREX.RetiGas
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class Tools
     ''' <summary>
     ''' Elements built by GetElementoFromString receive these defaults; if they are not set

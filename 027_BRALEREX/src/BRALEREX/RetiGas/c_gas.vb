@@ -1,4 +1,4 @@
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 <Serializable()> Public Class c_gas
     Implements ICloneable
 

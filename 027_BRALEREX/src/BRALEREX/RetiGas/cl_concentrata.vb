@@ -1,4 +1,4 @@
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class cl_concentrata
     Implements ICloneable
     Public numero As Integer

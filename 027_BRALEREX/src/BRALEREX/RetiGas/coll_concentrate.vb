@@ -1,4 +1,4 @@
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class coll_concentrate
     Inherits List(Of cl_concentrata)
 

@@ -4,7 +4,7 @@ Imports BRALEREX.Archivi
 Imports Newtonsoft.Json
 
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Fills the cover page template and saves it as Copertina.doc in the temporary folder.
 ''' </summary>

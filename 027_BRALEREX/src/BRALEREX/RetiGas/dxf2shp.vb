@@ -2,7 +2,7 @@ Imports ArcShapeFileDLL
 Imports BRALEREX.Archivi.DXF
 Imports WW.Cad.Model.Tables
 Imports BRALEREX.Strumenti
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
     ''' <summary>
     ''' Reads the DXF once in the constructor, then writes its lines and texts to two shapefiles in
     ''' Convert.
@@ -10,8 +10,8 @@ Namespace BRALEREX.RetiGas
     Public Class dxf2shp
         Implements IDisposable
 
-        Private lLinee As List(Of BRALEREX.Archivi.DXF.CoordinatesCollector.LineaDXF)
-        Private lTesti As List(Of BRALEREX.Archivi.DXF.CoordinatesCollector.TestoDXF)
+        Private lLinee As List(Of TERMOLOG.Archivi.DXF.CoordinatesCollector.LineaDXF)
+        Private lTesti As List(Of TERMOLOG.Archivi.DXF.CoordinatesCollector.TestoDXF)
         Private pBounds As RectangleF
         Private pFolderDest As String
         Private pShpPrefix As String
@@ -93,7 +93,7 @@ Namespace BRALEREX.RetiGas
             If reportprogress = 0 Then reportprogress = 1
 
             ' Each DXF line becomes a two-vertex polyline from p1 to p2.
-            For Each l As BRALEREX.Archivi.DXF.CoordinatesCollector.LineaDXF In lLinee
+            For Each l As TERMOLOG.Archivi.DXF.CoordinatesCollector.LineaDXF In lLinee
                 With oShape.Vertices
                     .AddVertice(l.p1.X, l.p1.Y)
                     .AddVertice(l.p2.X, l.p2.Y)
@@ -146,7 +146,7 @@ Namespace BRALEREX.RetiGas
             End With
             oShape.AppendFieldDefs()
 
-            For Each t As BRALEREX.Archivi.DXF.CoordinatesCollector.TestoDXF In lTesti
+            For Each t As TERMOLOG.Archivi.DXF.CoordinatesCollector.TestoDXF In lTesti
                 oShape.Vertices.AddVertice(t.p.X, t.p.Y)
 
                 If Not Color.Equals(Drawing.Color.Empty) Then t.Colore = Color

@@ -1,7 +1,7 @@
 Imports Syncfusion.Windows.Forms.Tools
 Imports Nevron.Diagram
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class frmCreateConnection
     Private pResult As RESULT_TYPE
     Public ReadOnly Property Result() As RESULT_TYPE

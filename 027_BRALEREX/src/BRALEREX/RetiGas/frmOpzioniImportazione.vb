@@ -4,7 +4,7 @@ Imports WW.Cad.IO
 Imports WW.Cad.Model
 Imports WW.Cad.Model.Tables
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Import options dialog. Call sites read the ticked layers, the background colour and DialogResult
 ''' after it closes.

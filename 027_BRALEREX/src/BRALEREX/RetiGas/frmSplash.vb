@@ -1,6 +1,6 @@
 Imports BRALEREX.Archivi
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Partial Public NotInheritable Class frmSplash
 
     Public Sub New()

@@ -1,4 +1,4 @@
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmWizard
     Inherits RensaTra.LogicalForm

@@ -2,7 +2,7 @@ Imports BRALEREX.Archivi
 Imports RensaTra.SearchAndEdit
 Imports Newtonsoft.Json
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class frmWizard
 
     Public gas As c_gas

@@ -1,6 +1,6 @@
 Imports Nevron.Diagram
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 Public Class tCaldaia
     Inherits tElemento
 

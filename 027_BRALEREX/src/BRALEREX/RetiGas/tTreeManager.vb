@@ -1,6 +1,6 @@
 Imports Nevron.Diagram
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 
     ''' <summary>
     ''' Groups the layer's shapes into trees. There is one tree per root shape (matched by RootTag)
