@@ -37,7 +37,7 @@ Partial Public Class frmMAIN
         Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.btnNuovo, Me.btnApri, Me.btnSalva, New ToolStripSeparator(), Me.btnParametri, Me.btnContatore, Me.btnUtilizzatore, Me.btnValvola, Me.btnCurva, Me.btnTubo, Me.btnProprieta, New ToolStripSeparator(), Me.btnCalcola, Me.btnRelazione})
         Me.ToolStrip1.ImageScalingSize = New Size(16, 16)
         Me.SplitContainer1.Dock = DockStyle.Fill
-        Me.SplitContainer1.SplitterDistance = 340
+        Me.SplitContainer1.FixedPanel = FixedPanel.Panel1
         Me.CtrDatiGenerali1.Dock = DockStyle.Top
         Me.trvRisultati.Dock = DockStyle.Fill
         Me.SplitContainer1.Panel1.Controls.Add(Me.trvRisultati)
@@ -51,6 +51,7 @@ Partial Public Class frmMAIN
         Me.Controls.Add(Me.StatusStrip1)
         Me.Name = "frmMAIN"
         Me.Text = "TERMOLOG Reti Gas"
+        Me.SplitContainer1.SplitterDistance = 360
     End Sub
 End Class
 End Namespace

@@ -46,7 +46,7 @@ Partial Public Class frmMAIN
         NuovoProgetto()
         ' Un file passato da TERMOLOG (Termolog_AvviaRetiGAS) viene aperto subito
         Dim args As String() = Environment.GetCommandLineArgs
-        If args.Length > 1 AndAlso File.Exists(args(1)) Then Apri(args(1))
+        If args.Length > 1 AndAlso args(1).ToLower.EndsWith(".gasx") AndAlso File.Exists(args(1)) Then Apri(args(1))
     End Sub
 
     Public ReadOnly Property Layer As NLayer
