@@ -12,6 +12,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Event SelectedIndexChanged As EventHandler
 
         Public Property ActiveTabColor As System.Drawing.Color
+        Public Property ActiveTabFont As System.Drawing.Font
         Public Property ActiveTabForeColor As System.Drawing.Color
         Public Property AdjustTopGap As Integer
         Public Property BeforeTouchSize As System.Drawing.Size

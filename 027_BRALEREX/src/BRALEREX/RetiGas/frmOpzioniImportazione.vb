@@ -198,7 +198,7 @@ Public Class frmOpzioniImportazione
     End Sub
 
     Private Sub LoadImageFromModel(CompleteFilePath As String)
-        BRALEREX.Strumenti.DXFViewer.DXFDisegna(pctBoxModel, CompleteFilePath)
+        Strumenti.DXFViewer.DXFDisegna(pctBoxModel, CompleteFilePath)
     End Sub
 
     Private Sub RiempiTreeLayers()
