@@ -24,7 +24,7 @@ Namespace TERMOLOG.RetiGas
         Public Sub New(CompleteFilePath As String, shp_file_prefix As String, folder_dest As String, Optional ExcludedLayerDictionary As Dictionary(Of String, DxfLayer) = Nothing)
             pFolderDest = folder_dest
             pShpPrefix = shp_file_prefix
-            Dim _dxf As New dxf
+            Dim _dxf As New DXF.dxf
             ' Convert needs an existing file. With a missing one the line and text lists stay
             ' Nothing.
             If Not IO.File.Exists(CompleteFilePath) Then Exit Sub
