@@ -10,17 +10,26 @@ Public Class RetiGasTests
         Return di.Select(Function(d) New tElemento.c_diamat(d, "Acciaio") With {.DN = d, .epsilon = 0.05}).ToList
     End Function
 
-    ''' <summary>Contatore (metano, 5 m/s) - tubo di 2 m - caldaia da 36 kW, pipe sizes 10/16/20/26 mm.</summary>
-    Private Shared Function Rete(frm As frmMAIN, ByRef tubo As tTubo, ByRef caldaia As tCaldaia) As tContatore
+    Private Shared Function NuovoTubo(frm As frmMAIN, da As NShape, a As NShape) As tTubo
+        Dim t As tTubo = frm.Collega(da, a).Tag
+        t.autolunghezza = False : t.Lunghezza = 2
+        t.diametriPossibili = Diametri(10, 16, 20, 26)
+        t.d_min = t.diametriPossibili.First : t.d_max = t.diametriPossibili.Last
+        Return t
+    End Function
+
+    ''' <summary>Contatore (metano, 5 m/s) - [valvola -] tubo di 2 m - caldaia da 36 kW, pipe sizes 10/16/20/26 mm.</summary>
+    Private Shared Function Rete(frm As frmMAIN, ByRef tubo As tTubo, ByRef caldaia As tCaldaia, Optional valvola As NShape = Nothing) As tContatore
         Dim sc As NShape = frm.AggiungiElemento("tContatore", 50, 50)
         Dim su As NShape = frm.AggiungiElemento("tCaldaia", 250, 50)
         Dim ctr As tContatore = sc.Tag
         ctr.gas = New c_gas With {.nome = "Metano", .ro = 0.8, .nu = 0.000015, .Hi = 36000, .famiglia = 2}
         ctr.vlim = 5 : ctr.pressioneErogazione = 20
-        tubo = frm.Collega(sc, su).Tag
-        tubo.autolunghezza = False : tubo.Lunghezza = 2
-        tubo.diametriPossibili = Diametri(10, 16, 20, 26)
-        tubo.d_min = tubo.diametriPossibili.First : tubo.d_max = tubo.diametriPossibili.Last
+        If valvola IsNot Nothing Then
+            NuovoTubo(frm, sc, valvola)
+            sc = valvola
+        End If
+        tubo = NuovoTubo(frm, sc, su)
         caldaia = su.Tag
         caldaia.potenza_utilizzatore = 36 : caldaia.dPMax = 1
         Return ctr
@@ -86,6 +95,18 @@ Public Class RetiGasTests
             tubo.dZ = 10
             frm.Calcola()
             Assert.True(tubo.dPh < 0)
+        End Using
+    End Sub
+
+    <Fact> Public Sub Calcola_ValvolaTraDueTubi_PrendeIlDiametroEPerde()
+        Using frm As New frmMAIN
+            Dim tubo As tTubo = Nothing, caldaia As tCaldaia = Nothing
+            Dim sv As NShape = frm.AggiungiElemento("tValvola", 150, 50)
+            Dim ctr As tContatore = Rete(frm, tubo, caldaia, sv)
+            frm.Calcola()
+            Dim valvola As tValvola = sv.Tag
+            Assert.Equal(16, valvola.Di)
+            Assert.Equal(0.12 * ctr.gas.roS * tubo.V ^ 2 / 200, valvola.dPl, 9)
         End Using
     End Sub
 

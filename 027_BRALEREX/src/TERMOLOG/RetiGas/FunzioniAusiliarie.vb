@@ -67,6 +67,8 @@ Public Module FunzioniAusiliarie
                 Dim dmin As Double = 1000 * Math.Sqrt(4 * e.Q / 3600 / (Math.PI * vlim))
                 Dim d As tElemento.c_diamat = e.ScegliDiametro(dmin)
                 If d IsNot Nothing Then e.diaMat = d
+                ' Un pezzo speciale senza diametri propri ha il diametro del tratto a monte
+                If e.diaMat Is Nothing Then e.diaMat = monte.diaMat
             End If
             If e.diaMat IsNot Nothing Then e.Di = e.diaMat.Di
             e.epsilon = If(e.diaMat Is Nothing, 0, If(e.tuboUsato, e.diaMat.epsilonUsato, e.diaMat.epsilon))
