@@ -14,6 +14,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Event DrawItem As EventHandler(Of DrawTabEventArgs)
 
         Public Property ActiveTabColor As System.Drawing.Color
+        Public Property ActiveTabFont As System.Drawing.Font
         Public Property ActiveTabForeColor As System.Drawing.Color
         Public Property ActiveTabFont As System.Drawing.Font
         Public Property ItemSize As System.Drawing.Size

@@ -4,7 +4,7 @@ Imports WW.Cad.IO
 Imports WW.Cad.Model
 Imports WW.Cad.Model.Tables
 
-Namespace BRALEREX.RetiGas
+Namespace TERMOLOG.RetiGas
 ''' <summary>
 ''' Import options dialog. Call sites read the ticked layers, the background colour and DialogResult
 ''' after it closes.
@@ -198,7 +198,7 @@ Public Class frmOpzioniImportazione
     End Sub
 
     Private Sub LoadImageFromModel(CompleteFilePath As String)
-        BRALEREX.Strumenti.DXFViewer.DXFDisegna(pctBoxModel, CompleteFilePath)
+        Strumenti.DXFViewer.DXFDisegna(pctBoxModel, CompleteFilePath)
     End Sub
 
     Private Sub RiempiTreeLayers()
