@@ -4,7 +4,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property RowHeaders As Boolean = True
         Public Property ColHeaders As Boolean = True
         Public Property Buttons3D As Boolean
-        Public Property DisplayVertLines As Boolean = True
         Public Property GridLineColor As System.Drawing.Color = System.Drawing.Color.Silver
         Public Property FixedLinesColor As System.Drawing.Color
         Public Property BackgroundColor As System.Drawing.Color

@@ -16,7 +16,6 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property ActiveTabColor As System.Drawing.Color
         Public Property ActiveTabFont As System.Drawing.Font
         Public Property ActiveTabForeColor As System.Drawing.Color
-        Public Property ActiveTabFont As System.Drawing.Font
         Public Property ItemSize As System.Drawing.Size
         Public Shadows Property Padding As System.Drawing.Point
         Public Property AdjustTopGap As Integer
