@@ -57,6 +57,9 @@ Public Class Common
         Rotation = 24
         RotationByPoint = 25
         ruotaOB = 26
+        ' named by part 028 (Solare)
+        RotationPoint = RotationByPoint
+        NotVisible = 27
     End Enum
 
     Public Enum nmScrollMode As Byte

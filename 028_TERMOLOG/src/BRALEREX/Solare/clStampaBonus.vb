@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Syncfusion.DocIO.DLS
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Fills the photovoltaic tax-incentive assessment template by mail merge. There is one group for
 ''' the inputs, one per bonus, and one per payment option: direct deduction, invoice discount,
@@ -122,7 +122,7 @@ Public Class clStampaBonus
 
 
         Dim attivazione As Boolean = False
-        Dim valutazione As BRALEREX.Archivi.Certificazione.AccessoDetrazione = Nothing
+        Dim valutazione As TERMOLOG.Archivi.Certificazione.AccessoDetrazione = Nothing
         Dim bonus110 As Boolean = False
         Dim sbonusCasa As Boolean = False
 

@@ -1,12 +1,12 @@
 Option Strict Off
 Imports BRALEREX
 Imports BRALEREX.Libreria
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports RensaTra
-Imports BRALEREX.Archivi.Servizi
-Imports BRALEREX.WordProcessor
+Imports TERMOLOG.Archivi.Servizi
+Imports Bralerex.WordProcessor
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class clStampaComunita
 
     ''' <summary>

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 
     Partial Public Class ctrCartaSolare
         Inherits System.Windows.Forms.UserControl
@@ -427,7 +427,7 @@ Namespace BRALEREX.Solare
 
             r1 = r1 / (2 * Math.PI / 4)
 
-            For Each o As BRALEREX.Archivi.Solare.clOstacolo In Ostacoli.Ostacoli
+            For Each o As TERMOLOG.Archivi.Solare.clOstacolo In Ostacoli.Ostacoli
                 ' Opacità is a percentage mapped to alpha 0–255. For example, 50 gives 127.5,
                 ' which the conversion rounds to 128.
                 Dim colorF As Color = Color.FromArgb(255 * o.Opacità / 100, o.ColoreSfondo.R, o.ColoreSfondo.G, o.ColoreSfondo.B)

@@ -1,10 +1,10 @@
-Imports BRALEREX.Archivi.Geometria
-Imports BRALEREX.Archivi.Solare
+Imports TERMOLOG.Archivi.Geometria
+Imports TERMOLOG.Archivi.Solare
 Imports Bralerex.XCAD2D
 Imports Bralerex.XCAD2D.D2D.Designer
 Imports Bralerex.XCAD2D.D2D.Entities
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 
     ''' <summary>
     ''' Gestisce i fattori di scala e definisce gli strumenti per la selezione ed il calcolo della verticale e dell'orientazione degli edifici 
@@ -201,7 +201,7 @@ Namespace BRALEREX.Solare
                                 Modo_Cambia(E_STATI.E_SELEZIONE, False)
                             End If
                         Else
-                            Dim frm As New BRALEREX.Solare.frmOstacolo2
+                            Dim frm As New TERMOLOG.Solare.frmOstacolo2
                             frm.Ostacolo = Ostacoli.Ostacoli(CInt(sh(1)))
 
                             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrConsumoDettagliato
     Inherits System.Windows.Forms.UserControl
@@ -43,7 +43,7 @@ Partial Class ctrConsumoDettagliato
         Me.btnSave = New DevComponents.DotNetBar.ButtonX()
         Me.btnAnnulla = New DevComponents.DotNetBar.ButtonX()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.CtrConsumoSettimanale1 = New BRALEREX.Solare.ctrConsumoSettimanale()
+        Me.CtrConsumoSettimanale1 = New TERMOLOG.Solare.ctrConsumoSettimanale()
         Me.Panel1 = New System.Windows.Forms.Panel()
         CType(Me.gridApparecchi, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Tools.SuspendLayout()
@@ -404,7 +404,7 @@ Partial Class ctrConsumoDettagliato
     Friend WithEvents btnCopiaFormato As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnNuovo As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnElimina As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents CtrConsumoSettimanale1 As BRALEREX.Solare.ctrConsumoSettimanale
+    Friend WithEvents CtrConsumoSettimanale1 As TERMOLOG.Solare.ctrConsumoSettimanale
     Friend WithEvents btnSave As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnCalcolaOre As DevComponents.DotNetBar.ButtonX
     Friend WithEvents btnAnnulla As DevComponents.DotNetBar.ButtonX

@@ -1,8 +1,8 @@
-Imports BRALEREX.Archivi.Solare
+Imports TERMOLOG.Archivi.Solare
 Imports Syncfusion.Windows.Forms.Grid
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Windows.Forms
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Grid of the appliances in use for one month. Row 0 is the header and data rows start at 1. A row
 ''' counts only when its description in column 1 is not empty. The Tag of the hours cell holds the

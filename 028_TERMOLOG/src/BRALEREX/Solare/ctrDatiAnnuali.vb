@@ -1,8 +1,8 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Drawing
 Imports Syncfusion.Windows.Forms
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Shows twelve monthly values in a 2 x 13 grid. Row 1 holds January to June and row 2 July to
 ''' December; odd columns hold the month names, even columns the values, and column 13 the unit.

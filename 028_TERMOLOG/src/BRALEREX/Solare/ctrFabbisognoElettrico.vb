@@ -1,8 +1,8 @@
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Monthly electricity demand panel. The tree has one node per month, with that month's loads as
 ''' children. Selecting a node opens a load editor or the coverage panel on the right.

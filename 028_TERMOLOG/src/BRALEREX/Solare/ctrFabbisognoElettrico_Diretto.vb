@@ -1,8 +1,8 @@
 Imports DevComponents.AdvTree
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.Archivi.Contabilizzazione
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.Archivi.Contabilizzazione
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class ctrFabbisognoElettrico_Diretto
 
     Public Event Aggiorna(sender As Object, e As EventArgs)

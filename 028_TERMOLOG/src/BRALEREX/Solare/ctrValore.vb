@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class ctrValore
     Public Sub New()
 

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrWizardFotovoltaico_Passo1
     Inherits System.Windows.Forms.UserControl

@@ -1,7 +1,7 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Wizard step one. Exactly one project-kind button and one plant-type button stay checked; the
 ''' CheckedChanged handlers below enforce this because ButtonX with AutoCheckOnClick toggles on its

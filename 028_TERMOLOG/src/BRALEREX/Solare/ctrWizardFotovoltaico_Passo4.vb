@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class ctrWizardFotovoltaico_Passo4
     ''' <summary>
     ''' One tooltip component serves every control on the step. It is created in initForm.

@@ -3,12 +3,12 @@ Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Translators
 Imports devDept.Geometry
 Imports System.IO
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class ctr_3D
 
     Public Property Modificato As Boolean

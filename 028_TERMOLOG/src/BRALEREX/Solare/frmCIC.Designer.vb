@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCIC
     Inherits RensaTra.LogicalForm
@@ -23,7 +23,7 @@ Partial Class frmCIC
     'Non modificarla mediante l'editor del codice.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.CtrCIC1 = New BRALEREX.Solare.ctrCIC()
+        Me.CtrCIC1 = New TERMOLOG.Solare.ctrCIC()
         Me.SuspendLayout()
         '
         'CtrCIC1

@@ -1,7 +1,7 @@
 Imports System.Web.Services
 
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class frmCIC
     Public TotalePreventivo As Double
 

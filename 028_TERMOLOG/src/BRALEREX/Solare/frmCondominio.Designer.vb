@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCondominio
     Inherits RensaTra.LogicalForm
@@ -23,7 +23,7 @@ Partial Class frmCondominio
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.CtrGestoreCondominio1 = New BRALEREX.Archivi.ctrGestoreCondominioEnh()
+        Me.CtrGestoreCondominio1 = New TERMOLOG.Archivi.ctrGestoreCondominioEnh()
         Me.SuspendLayout()
         '
         'CtrGestoreCondominio1
@@ -55,6 +55,6 @@ Partial Class frmCondominio
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents CtrGestoreCondominio1 As BRALEREX.Archivi.ctrGestoreCondominioEnh
+    Friend WithEvents CtrGestoreCondominio1 As TERMOLOG.Archivi.ctrGestoreCondominioEnh
 End Class
 End Namespace

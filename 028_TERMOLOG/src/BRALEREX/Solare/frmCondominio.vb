@@ -1,7 +1,7 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Contabilizzazione
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Contabilizzazione
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Wrapper ad alto livello per gestire il condominio in formato contabilizzazione
 ''' </summary>

@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class frmDiagnosi_Bollette
     Public Property Modificato As Boolean
     ''' <summary>
@@ -89,7 +89,7 @@ Public Class frmDiagnosi_Bollette
         On Error Resume Next
 
         Me.cmbCadenza.SelectedIndex = 0
-        Me.cmbValore.Enabled = clGlobal.impiantoSolareF.TipoEdificio = BRALEREX.Archivi.Solare.clWizardPhv.ETIPOEDIFICIO.Condominio
+        Me.cmbValore.Enabled = clGlobal.impiantoSolareF.TipoEdificio = TERMOLOG.Archivi.Solare.clWizardPhv.ETIPOEDIFICIO.Condominio
         RiempiComboPOD()
     End Sub
     Private Sub RiempiComboPOD()

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFotovoltaico_Bollette
     Inherits RensaTra.LogicalForm
@@ -25,7 +25,7 @@ Partial Class frmFotovoltaico_Bollette
     Private Sub InitializeComponent()
         Me.PanelConverti = New System.Windows.Forms.Panel()
         Me.btnConverti = New DevComponents.DotNetBar.ButtonX()
-        Me.CtrBollette1 = New BRALEREX.Solare.ctrBollette()
+        Me.CtrBollette1 = New TERMOLOG.Solare.ctrBollette()
         Me.PanelConverti.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -86,7 +86,7 @@ Partial Class frmFotovoltaico_Bollette
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents CtrBollette1 As BRALEREX.Solare.ctrBollette
+    Friend WithEvents CtrBollette1 As TERMOLOG.Solare.ctrBollette
     Friend WithEvents PanelConverti As System.Windows.Forms.Panel
     Friend WithEvents btnConverti As DevComponents.DotNetBar.ButtonX
 End Class

@@ -1,8 +1,8 @@
 Imports LOGICAL.Controlli
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.DIAGNOSI
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.DIAGNOSI
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class frmFotovoltaico_Bollette
     Private Sub frmFotovoltaico_Bollette_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         On Error Resume Next

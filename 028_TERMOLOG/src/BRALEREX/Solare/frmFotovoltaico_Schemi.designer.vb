@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFotovoltaico_Schemi
     Inherits RensaTra.LogicalForm
@@ -23,7 +23,7 @@ Partial Class frmFotovoltaico_Schemi
     'Non modificarla nell'editor del codice.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.CtrFotovoltaico_Schemi1 = New BRALEREX.Solare.ctrFotovoltaico_Schemi()
+        Me.CtrFotovoltaico_Schemi1 = New TERMOLOG.Solare.ctrFotovoltaico_Schemi()
         Me.SuspendLayout()
         '
         'CtrFotovoltaico_Schemi1
@@ -52,6 +52,6 @@ Partial Class frmFotovoltaico_Schemi
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents CtrFotovoltaico_Schemi1 As BRALEREX.Solare.ctrFotovoltaico_Schemi
+    Friend WithEvents CtrFotovoltaico_Schemi1 As TERMOLOG.Solare.ctrFotovoltaico_Schemi
 End Class
 End Namespace

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 ''' <summary>
 ''' No logic here; everything shown comes from the docked CtrFotovoltaico_Schemi1.
 ''' </summary>

@@ -1,10 +1,10 @@
-Imports BRALEREX.Archivi.DIAGNOSI
+Imports TERMOLOG.Archivi.DIAGNOSI
 Imports Syncfusion.Windows.Forms.Grid
 Imports System.ComponentModel
 Imports Syncfusion.GridHelperClasses
 Imports System.Text
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class frmImportaBolletta
     Dim pNomeFile As String
     Dim iin As Integer = 2 'Dove c'è la prima riga da importare

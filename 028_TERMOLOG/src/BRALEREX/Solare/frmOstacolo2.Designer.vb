@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmOstacolo2
     Inherits RensaTra.LogicalForm
@@ -27,7 +27,7 @@ Partial Class frmOstacolo2
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
-        Me.CtrOstacolo1 = New BRALEREX.Solare.ctrOstacolo()
+        Me.CtrOstacolo1 = New TERMOLOG.Solare.ctrOstacolo()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
         '

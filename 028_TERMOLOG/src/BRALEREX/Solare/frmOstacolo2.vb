@@ -1,7 +1,7 @@
 Option Strict On
-Imports BRALEREX.Archivi.Solare
+Imports TERMOLOG.Archivi.Solare
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Public Class frmOstacolo2
     Public Property Modificato As Boolean
     Public Property Ostacolo As clOstacolo

@@ -1,6 +1,6 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 
 Partial Public Class frmSolareFotovoltaico
   Inherits DevComponents.DotNetBar.RibbonForm
@@ -20,7 +20,7 @@ Partial Public Class frmSolareFotovoltaico
   Friend WithEvents Label20 As System.Windows.Forms.Label
   Friend WithEvents txtNumAcc As System.Windows.Forms.NumericUpDown
   Friend WithEvents Label21 As System.Windows.Forms.Label
-  Friend WithEvents CtrFabbisognoElettrico1 As BRALEREX.Solare.ctrFabbisognoElettrico
+  Friend WithEvents CtrFabbisognoElettrico1 As TERMOLOG.Solare.ctrFabbisognoElettrico
   Friend WithEvents btnFAbbisogniElettrici_NuovoDiretto As DevComponents.DotNetBar.ButtonItem
   Friend WithEvents btnFAbbisogniElettrici_Apparecchio As DevComponents.DotNetBar.ButtonItem
   Friend WithEvents btnFAbbisogniElettrici_Elimina As DevComponents.DotNetBar.ButtonItem

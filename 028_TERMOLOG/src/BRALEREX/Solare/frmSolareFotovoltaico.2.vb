@@ -1,8 +1,8 @@
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareFotovoltaico
     Inherits DevComponents.DotNetBar.RibbonForm
     ''' <summary>

@@ -1,16 +1,16 @@
 Imports System.IO
 Imports System.Math
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports LOGICAL.STR_SolraDex
-Imports BRALEREX.Solare.clWizardPhv
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.Archivi
-Imports BRALEREX.Strumenti.Archivi.FileRecenti
-Imports BRALEREX.Archivi.db
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.Archivi.EN_ISO_DIS_52016
+Imports TERMOLOG.Solare.clWizardPhv
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.Archivi
+Imports TERMOLOG.Strumenti.Archivi.FileRecenti
+Imports TERMOLOG.Archivi.db
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareFotovoltaico
     Inherits DevComponents.DotNetBar.RibbonForm
 
@@ -180,7 +180,7 @@ Partial Public Class frmSolareFotovoltaico
         If Tabella(0, 1).Text <> "" Then Comune_MostraHeatMapAnnuale(pGraficojs, Tabella)
     End Sub
     Private Sub frmSolareFotovoltaico_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
-        ToolStripStatusLabel1.Text = Global.BRALEREX.Strumenti.Programma.VersioneStatusBar("")
+        ToolStripStatusLabel1.Text = Global.TERMOLOG.Strumenti.Programma.VersioneStatusBar("")
 
         Interfaccia_CreaHelpSelfService()
         ctrUltimiFiles.Aggiorna2(recentDocsItemPane, recentPlacesItemsPanel, True, ".slry")
@@ -330,10 +330,10 @@ Partial Public Class frmSolareFotovoltaico
     Private Sub IO_CreaThumb(nomeFile As String)
         Dim thumb As String
 
-        thumb = System.IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Thumb, System.IO.Path.GetFileName(nomeFile) & ".jpg")
+        thumb = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Thumb, System.IO.Path.GetFileName(nomeFile) & ".jpg")
         Strumenti.Immagini.CreaThumbNail(Me.CtrDatiProgetto1.NomeImmagine, Programma.DimensioneThumb(), thumb, 0)
 
-        thumb = System.IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Thumb, System.IO.Path.GetFileName(nomeFile) & ".txt")
+        thumb = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Thumb, System.IO.Path.GetFileName(nomeFile) & ".txt")
         ' The text file holds the municipality and the address, one per line.
         File.WriteAllText(thumb, Me.CtrDatiProgetto1.Comune & vbCrLf & Me.CtrDatiProgetto1.txtIndirizzo.Text & vbCrLf)
     End Sub
@@ -388,7 +388,7 @@ Partial Public Class frmSolareFotovoltaico
             Exit Sub
         End If
         IO_SalvaFast()
-        appoggio = BRALEREX.Strumenti.Programma.GetTempFolder
+        appoggio = TERMOLOG.Strumenti.Programma.GetTempFolder
         'scrivo solo i due file nella cartella appoggio, non chiamo salva proprio evitando comunque di ricreare anche il motore orario.
         'l'allinemento del motore orario è qui
 

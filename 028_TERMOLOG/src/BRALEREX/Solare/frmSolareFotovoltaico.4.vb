@@ -1,11 +1,11 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.EN_ISO_DIS_52016
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.Strumenti
 Imports WW
-Imports BRALEREX.Archivi.Edificio
+Imports TERMOLOG.Archivi.Edificio
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareFotovoltaico
     Inherits DevComponents.DotNetBar.RibbonForm
     '----------------------------------------------
@@ -19,7 +19,7 @@ Partial Public Class frmSolareFotovoltaico
         ' cancels the whole load.
         If IO_Chiudi() = False Then Return False
 
-        Dim myEdificio As BRALEREX.Archivi.Edificio.Edificio = Nothing
+        Dim myEdificio As TERMOLOG.Archivi.Edificio.Edificio = Nothing
         Dim myProgetto As clProgetto = Nothing
         Dim PrimoAmministratoreTrovato As Boolean
         Dim PrimoResponsabileImpiantiTrovato As Boolean
@@ -82,7 +82,7 @@ Partial Public Class frmSolareFotovoltaico
 
         'In caso di apertura progetto svuoto le variabili globali per essere ricaricati al calcolo
         pLastComune = ""
-        pComuneCorrente = New BRALEREX.Archivi.Elementi.Comune
+        pComuneCorrente = New TERMOLOG.Archivi.Elementi.Comune
         pMotoreOrario = New clEN_ISO_DIS_52016
 
         CtrDatiProgetto1.Reset()
@@ -100,7 +100,7 @@ Partial Public Class frmSolareFotovoltaico
                                                clWizardPhv.ETIPOEDIFICIO.Mono_Bi))
             ' qui inserire dati del condominio quali
             istanzaPhv.NumUnita = myEdificio.UnitàImmobiliari.Count
-            istanzaPhv.Condominio = New BRALEREX.Archivi.Contabilizzazione.Condominio
+            istanzaPhv.Condominio = New TERMOLOG.Archivi.Contabilizzazione.Condominio
             ' City and address are copied from the source project only when no bridge file name
             ' came back.
             If pNomeFileCorrente = "" Then
@@ -108,7 +108,7 @@ Partial Public Class frmSolareFotovoltaico
                 istanzaPhv.Condominio.Città.Indirizzo = myProgetto.Indirizzo & " " & myProgetto.NCivico
             End If
             For i = 0 To myEdificio.Edifici.Count - 1
-                Dim myEdificioTemp As New BRALEREX.Archivi.Contabilizzazione.Edificio
+                Dim myEdificioTemp As New TERMOLOG.Archivi.Contabilizzazione.Edificio
                 myEdificioTemp = myEdificio.Edifici.Item(i).Clone
                 istanzaPhv.Condominio.Edifici.Add(myEdificioTemp)
 
@@ -116,7 +116,7 @@ Partial Public Class frmSolareFotovoltaico
                     ' A unit is attached only to the building whose cloned GUID matches its
                     ' Edificio field. Units that match no building are not imported at all.
                     If myEdificio.UnitàImmobiliari.Item(z).Edificio = myEdificioTemp.GUID Then
-                        Dim myUnita As New BRALEREX.Archivi.Contabilizzazione.Appartamento
+                        Dim myUnita As New TERMOLOG.Archivi.Contabilizzazione.Appartamento
                         myUnita.Nome = myEdificio.UnitàImmobiliari.Item(z).Nome
                         myUnita.GUID = myEdificio.UnitàImmobiliari.Item(z).GUID
                         myUnita.Scala = myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.Scala
@@ -133,7 +133,7 @@ Partial Public Class frmSolareFotovoltaico
                         ' SQL Server Compact archive and the occupant gets its own clone of that
                         ' owner.
                         If myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.IdProprietario <> 0 Then
-                            Dim myAna As New BRALEREX.Archivi.Elementi.clAnagrafica
+                            Dim myAna As New TERMOLOG.Archivi.Elementi.clAnagrafica
                             myAna.RetrieveFromDbSqlce(myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.IdProprietario, False)
                             myUnita.Proprietario = myAna.Clone
                             myUnita.Occupante = myUnita.Proprietario.Clone
@@ -144,7 +144,7 @@ Partial Public Class frmSolareFotovoltaico
                         ' and the same rule applies to the plant manager below.
                         If Not PrimoAmministratoreTrovato Then
                             If myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.idAmministratore <> 0 Then
-                                Dim myA As New BRALEREX.Archivi.Elementi.clAnagrafica
+                                Dim myA As New TERMOLOG.Archivi.Elementi.clAnagrafica
                                 myA.RetrieveFromDbSqlce(myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.idAmministratore, False)
                                 istanzaPhv.Condominio.Amministratore = myA.Clone
                                 PrimoAmministratoreTrovato = True
@@ -153,7 +153,7 @@ Partial Public Class frmSolareFotovoltaico
 
                         If Not PrimoResponsabileImpiantiTrovato Then
                             If myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.IdResponsabile <> 0 Then
-                                Dim myB As New BRALEREX.Archivi.Elementi.clAnagrafica
+                                Dim myB As New TERMOLOG.Archivi.Elementi.clAnagrafica
                                 myB.RetrieveFromDbSqlce(myEdificio.UnitàImmobiliari.Item(z).Dati_Aggiuntivi.IdResponsabile, False)
                                 istanzaPhv.Condominio.ResponsabileImpianti = myB.Clone
                                 PrimoResponsabileImpiantiTrovato = True
@@ -465,7 +465,7 @@ Partial Public Class frmSolareFotovoltaico
     End Sub
     Private Sub btnSuperTab_Note_Click(sender As Object, e As EventArgs) Handles btnSuperTab_Note.Click
         On Error Resume Next
-        Dim frmNote As New BRALEREX.Archivi.frmNote(foldertemp)
+        Dim frmNote As New TERMOLOG.Archivi.frmNote(foldertemp)
         frmNote.LeRevisioni = istanzaPhv.Revisioni
         frmNote.ShowDialog()
     End Sub
@@ -618,7 +618,7 @@ Partial Public Class frmSolareFotovoltaico
         Using frm As New UNI15459.frmConfronta_15459
             frm.Text = ""
 
-            frm.Scenario = New BRALEREX.Archivi.Certificazione.Scenario(System.Guid.NewGuid.ToString, foldertemp)
+            frm.Scenario = New TERMOLOG.Archivi.Certificazione.Scenario(System.Guid.NewGuid.ToString, foldertemp)
             frm.Scenario.PrecalcolatoPerVAN = True
             frm.Scenario.Note = "Scenario precalcolato per la valutazione economica"
             If frm.ShowDialog() = DialogResult.OK Then

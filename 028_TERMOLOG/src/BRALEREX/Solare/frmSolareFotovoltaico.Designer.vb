@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Class frmSolareFotovoltaico
     Inherits DevComponents.DotNetBar.RibbonForm
 

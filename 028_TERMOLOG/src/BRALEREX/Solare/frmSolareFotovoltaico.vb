@@ -4,14 +4,14 @@ Imports DevComponents.DotNetBar.Metro
 Imports DevComponents.DotNetBar.SuperGrid
 Imports RensaTra.HelperUserControl.HelperTextBox
 Imports LOGICAL.Strumenti
-Imports BRALEREX.Archivi.OggettiComuni
+Imports TERMOLOG.Archivi.OggettiComuni
 Imports LOGICAL.STR.TeamSystem
 Imports System.Drawing
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports RensaTra
 
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareFotovoltaico
 
 #Region "SUPERTOOLTIP"
@@ -78,11 +78,11 @@ Partial Public Class frmSolareFotovoltaico
         LinkLabel1.Text = ""
         RibbonControl1.BackgroundImage = My.Resources.top_interfaccia_TRM
 
-        StatusStrip1.BackColor = BRALEREX.Strumenti.CostantiColori.NERO_INTERFACCIA
+        StatusStrip1.BackColor = TERMOLOG.Strumenti.CostantiColori.NERO_INTERFACCIA
         StatusStrip1.BackgroundImageLayout = ImageLayout.None
 
         'aspetto super Tab
-        BRALEREX.Strumenti.RibbonControl.SistemaSuperTAB(Me.superTabControl1, Me.panelEx1, Me.panelEx2, Me.LabelX1, Me.LabelX2, ApplicationButton1, StatusStrip1)
+        TERMOLOG.Strumenti.RibbonControl.SistemaSuperTAB(Me.superTabControl1, Me.panelEx1, Me.panelEx2, Me.LabelX1, Me.LabelX2, ApplicationButton1, StatusStrip1)
 
         btnHeatMapAggiorna.Image = My.Resources.aggiorna_16
 
@@ -122,7 +122,7 @@ Partial Public Class frmSolareFotovoltaico
         SuperToolTip2 = New SuperTooltip
 
         ' Imposto il font NUOVO
-        SuperToolTip2.DefaultFont = BRALEREX.Strumenti.Programma.fontNuovo
+        SuperToolTip2.DefaultFont = TERMOLOG.Strumenti.Programma.fontNuovo
 
         ' Imposto la larghezza massima
         SuperToolTip2.MaximumWidth = 500
@@ -493,7 +493,7 @@ Partial Public Class frmSolareFotovoltaico
 
         ' The recent-documents and recent-places panels are filled using the .slry extension. This
         ' runs last, after the window layout has been settled.
-        BRALEREX.Archivi.ctrUltimiFiles.Aggiorna2(Me.recentDocsItemPane, Me.recentPlacesItemsPanel, True, ".slry")
+        TERMOLOG.Archivi.ctrUltimiFiles.Aggiorna2(Me.recentDocsItemPane, Me.recentPlacesItemsPanel, True, ".slry")
 
     End Sub
 

@@ -1,14 +1,14 @@
-Imports BRALEREX.Archivi.pannelli.Solare
+Imports TERMOLOG.Archivi.pannelli.Solare
 Imports Newtonsoft.Json
-Imports BRALEREX.Archivi.Solare
+Imports TERMOLOG.Archivi.Solare
 Imports System.IO
 Imports LOGICAL.STR.DatiForm.clsDatiDForm
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports System.Windows.Threading
 
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareTermico_11328_11300
     Inherits DevComponents.DotNetBar.RibbonForm
 

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Xml
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareTermico_11328_11300
     Inherits DevComponents.DotNetBar.RibbonForm
 
@@ -49,7 +49,7 @@ Partial Public Class frmSolareTermico_11328_11300
     Private p_Provincia As String
     Private coeff_Um As Double
     Private testo_Um As String
-    Private graficojs As BRALEREX.Strumenti.Chart.ctrChartJS
+    Private graficojs As TERMOLOG.Strumenti.Chart.ctrChartJS
     Private Tabella As Syncfusion.Windows.Forms.Grid.GridControl
 
     Private Sub RadioButtonSunChart_3D_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonSunChart_3D.Click, RadioButtonSunChart_Circolare.Click, RadioButtonSunChart_Cilindrica.Click
@@ -151,11 +151,11 @@ Partial Public Class frmSolareTermico_11328_11300
     Private Sub cartaSolare3D_init()
 
         ' The 3D view is built only when this check passes, and only once.
-        If Not BRALEREX.Strumenti.AbilitazioneCache.Cache.AbilitatoComunitaEnergetiche(True) Then Exit Sub
+        If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoComunitaEnergetiche(True) Then Exit Sub
 
         If ctr3D IsNot Nothing Then Exit Sub
 
-        ctr3D = New BRALEREX.Solare.ctr_3D
+        ctr3D = New TERMOLOG.Solare.ctr_3D
         ctr3D.Dock = DockStyle.Fill
         ctr3D.Visible = True
         ctr3D.BringToFront()
@@ -202,7 +202,7 @@ Partial Public Class frmSolareTermico_11328_11300
         End With
 
     End Sub
-    Private Sub Mostra_Grafico(ByVal grafico As BRALEREX.Strumenti.Chart.ctrChartJS, ByVal tabella As Syncfusion.Windows.Forms.Grid.GridControl)
+    Private Sub Mostra_Grafico(ByVal grafico As TERMOLOG.Strumenti.Chart.ctrChartJS, ByVal tabella As Syncfusion.Windows.Forms.Grid.GridControl)
         'GRAFICO
         On Error Resume Next
 

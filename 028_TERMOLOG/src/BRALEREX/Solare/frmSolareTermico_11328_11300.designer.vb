@@ -1,4 +1,4 @@
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Class frmSolareTermico_11328_11300
     Inherits DevComponents.DotNetBar.RibbonForm
 

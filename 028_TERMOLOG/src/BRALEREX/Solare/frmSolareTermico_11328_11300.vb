@@ -3,11 +3,11 @@
 Imports System.Math
 Imports System.IO
 Imports System.ComponentModel
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.Dialog
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.Dialog
 
 Imports DevComponents.Editors
 Imports DevComponents.AdvTree
@@ -21,13 +21,13 @@ Imports System.Web
 Imports devDept.Eyeshot
 
 Imports TXTextControl
-Imports BRALEREX.Strumenti.Chart
+Imports TERMOLOG.Strumenti.Chart
 Imports System.Runtime.InteropServices
 
 
 #End Region
 
-Namespace BRALEREX.Solare
+Namespace TERMOLOG.Solare
 Partial Public Class frmSolareTermico_11328_11300
     Inherits DevComponents.DotNetBar.RibbonForm
 
@@ -127,7 +127,7 @@ Partial Public Class frmSolareTermico_11328_11300
     Private Property p_Provincia As String = ""
 #End Region
 
-    Private Property graficojs As New BRALEREX.Strumenti.Chart.ctrChartJS
+    Private Property graficojs As New TERMOLOG.Strumenti.Chart.ctrChartJS
 
     Private Property Tabella As New GridControl()
 
@@ -145,7 +145,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
         ' Aggiungo BETA e Build
         On Error Resume Next
-        ToolStripStatusLabel1.Text = BRALEREX.Strumenti.Programma.VersioneStatusBar("")
+        ToolStripStatusLabel1.Text = TERMOLOG.Strumenti.Programma.VersioneStatusBar("")
 
         Interfaccia_CreaHelpSelfService()
 
@@ -226,17 +226,17 @@ Partial Public Class frmSolareTermico_11328_11300
             AggiornaCaption_ConPannelloSolare()
 
             ' Statistica
-            BRALEREX.Strumenti.Statistica.generaStatisticheAsync(BRALEREX.Strumenti.Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
+            TERMOLOG.Strumenti.Statistica.generaStatisticheAsync(TERMOLOG.Strumenti.Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
 
 
             ' Controllo Solare Ticket
             Programma.ControllaTicket()
 
 
-            If Not (BRALEREX.Strumenti.Programma.IsProva()) Then
+            If Not (TERMOLOG.Strumenti.Programma.IsProva()) Then
 
-                If BRALEREX.Strumenti.Programma.VersioneDEMO Then
-                    BRALEREX.Strumenti.Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.SOLAREPRO, Me, "")
+                If TERMOLOG.Strumenti.Programma.VersioneDEMO Then
+                    TERMOLOG.Strumenti.Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.SOLAREPRO, Me, "")
                 End If
             End If
 
@@ -258,12 +258,12 @@ Partial Public Class frmSolareTermico_11328_11300
         '*******************************************************************
         On Error Resume Next
         cmbACS_Riscaldamento.Items.Clear()
-        cmbACS_Riscaldamento.Items.Add(BRALEREX.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.ACS_FV))
+        cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.ACS_FV))
 
         ' Without the solar licence only the ACS_FV service is offered.
-        If (BRALEREX.Strumenti.AbilitazioneCache.Cache.AbilitatoSolare(True)) Then
-            cmbACS_Riscaldamento.Items.Add(BRALEREX.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.Risc_Acs))
-            cmbACS_Riscaldamento.Items.Add(BRALEREX.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.RISC_FV))
+        If (TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoSolare(True)) Then
+            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.Risc_Acs))
+            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.RISC_FV))
 
         End If
 
@@ -333,20 +333,20 @@ Partial Public Class frmSolareTermico_11328_11300
 
 
         btnHelp_Autoupdate.Visible = False
-        BRALEREX.Strumenti.RibbonControl.SistemaSuperTAB(superTabControl1, panelEx1, panelEx2, labelX1, labelX2, ApplicationButton1, StatusStrip1)
-        BRALEREX.Strumenti.RibbonControl.initExpandable(ExpandablePanelFabbisognoACS, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.SistemaSuperTAB(superTabControl1, panelEx1, panelEx2, labelX1, labelX2, ApplicationButton1, StatusStrip1)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(ExpandablePanelFabbisognoACS, True, False, True)
         ExpandablePanelFabbisognoACS.ExpandButtonVisible = False
         ExpandablePanelFabbisognoACS.ExpandOnTitleClick = False
 
-        BRALEREX.Strumenti.RibbonControl.initExpandable(ExpandablePanelFabbisognoRISC, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(ExpandablePanelFabbisognoRISC, True, False, True)
         ExpandablePanelFabbisognoRISC.ExpandButtonVisible = False
         ExpandablePanelFabbisognoRISC.ExpandOnTitleClick = False
 
-        BRALEREX.Strumenti.RibbonControl.initExpandable(PanelAusiliariDistribuzione, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(PanelAusiliariDistribuzione, True, False, True)
         PanelAusiliariDistribuzione.ExpandButtonVisible = False
         PanelAusiliariDistribuzione.ExpandOnTitleClick = False
 
-        BRALEREX.Strumenti.RibbonControl.initExpandable(ExpandablePanelFabbisognoAccumulo, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(ExpandablePanelFabbisognoAccumulo, True, False, True)
         ExpandablePanelFabbisognoAccumulo.ExpandButtonVisible = False
         ExpandablePanelFabbisognoAccumulo.ExpandOnTitleClick = False
 
@@ -394,7 +394,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
 #If DEBUG = False Then
         If Programma.CopiaFiles_DaEseguibile_AMyBralerex Then
-            BRALEREX.Archivi.Cloud.ElementiCloud.CreaGUIDUnivociPerInstallazione()
+            TERMOLOG.Archivi.Cloud.ElementiCloud.CreaGUIDUnivociPerInstallazione()
         End If
 #End If
 
@@ -513,7 +513,7 @@ Partial Public Class frmSolareTermico_11328_11300
         TabHome.Visible = False
         AddHandler ctrUltimiFiles.ApriFile, AddressOf CtrHome1_ApriFile
 
-        BRALEREX.Strumenti.RibbonControl.ImpostaColori(Me.superTabControl1)
+        TERMOLOG.Strumenti.RibbonControl.ImpostaColori(Me.superTabControl1)
 
         Me.ApplicationButton1.Cursor = System.Windows.Forms.Cursors.Hand
 
@@ -548,7 +548,7 @@ Partial Public Class frmSolareTermico_11328_11300
         RibbonControl1.BackgroundImage = My.Resources.top_interfaccia_TRM
 
 
-        BRALEREX.Strumenti.RibbonControl.ImpostaColori(Me.superTabControl1)
+        TERMOLOG.Strumenti.RibbonControl.ImpostaColori(Me.superTabControl1)
 
         Me.ApplicationButton1.Cursor = System.Windows.Forms.Cursors.Hand
 
@@ -703,7 +703,7 @@ Partial Public Class frmSolareTermico_11328_11300
         Dim _calcolato As Boolean
 
         ' Prima controllo i dati 1994, che compatibilità posso usare anche nei vecchi progetti, poi controllo il 2013
-        If (Comune.Comune_HaDatiCimatici_1994_SqlCE(BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(CtrDatiProgetto1.Comune, False), Programma.Nome_db()) = False) Then
+        If (Comune.Comune_HaDatiCimatici_1994_SqlCE(TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(CtrDatiProgetto1.Comune, False), Programma.Nome_db()) = False) Then
             Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(CtrDatiProgetto1.Comune, False), False)
 
             _calcolato = True
@@ -713,7 +713,7 @@ Partial Public Class frmSolareTermico_11328_11300
         ' Checked only when the 1994 data were present.
         If (_calcolato = False) Then
 
-            If (Comune.Comune_HaDatiCimatici_2013_SqlCE(BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(CtrDatiProgetto1.Comune, False), Programma.Nome_db()) = False) Then
+            If (Comune.Comune_HaDatiCimatici_2013_SqlCE(TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(CtrDatiProgetto1.Comune, False), Programma.Nome_db()) = False) Then
                 Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(CtrDatiProgetto1.Comune, False), False)
             End If
 

@@ -1,7 +1,7 @@
 Imports LOGICAL.SAFE.Import
 Imports TERMOLOG.Strumenti.Utility
-Imports TERMOLOG.XCAD2D.D2D.Entities
-Imports TERMOLOG.XCAD2D.D2D.Base
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Base
 Imports TERMOLOG.Strumenti
 Imports LOGICAL.Strumenti.Services
 Imports TERMOLOG.Archivi
@@ -264,7 +264,7 @@ Partial Public Class ctrCartaSolare
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub D2DF_eMouseEnterObject(ByVal e As TERMOLOG.XCAD2D.D2D.Entities.SelectedObjectEventArgs) Handles D2DF.eMouseEnterObject
+    Private Sub D2DF_eMouseEnterObject(ByVal e As Bralerex.XCAD2D.D2D.Entities.SelectedObjectEventArgs) Handles D2DF.eMouseEnterObject
         On Error Resume Next
 
         Dim sp() As String
@@ -279,10 +279,10 @@ Partial Public Class ctrCartaSolare
                 ' The lookup uses the guid stored at the end of the previous call, not
                 ' e.ObjectGuid.
                 If p_LastShape <> "" Then
-                    Dim pLayer As TERMOLOG.XCAD2D.D2D.Entities.Layer = D2DF.LayerCollection.GetLayerByShapeBase(p_LastShape)
+                    Dim pLayer As Bralerex.XCAD2D.D2D.Entities.Layer = D2DF.LayerCollection.GetLayerByShapeBase(p_LastShape)
                     If pLayer IsNot Nothing Then
 
-                        Dim pShape As TERMOLOG.XCAD2D.D2D.Entities.Shape = pLayer.GetShapeByBaseShape(p_LastShape)
+                        Dim pShape As Bralerex.XCAD2D.D2D.Entities.Shape = pLayer.GetShapeByBaseShape(p_LastShape)
                         If pShape IsNot Nothing Then
                             ' Shape ids have the form "ost|n", where n indexes Ostacoli.Ostacoli.
                             ' Other prefixes leave the tooltip empty. If the index is malformed,

@@ -1,8 +1,8 @@
-Imports Termolog.XCAD2D.Primitive
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.Primitive
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Designer
 Imports TERMOLOG.Archivi
-Imports Termolog.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D
 Imports TERMOLOG.Archivi.Solare
 Imports TERMOLOG.Archivi.Geometria
 

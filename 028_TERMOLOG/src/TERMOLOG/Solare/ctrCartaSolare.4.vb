@@ -1,7 +1,7 @@
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Commands
-Imports Termolog.XCAD2D.D2D
-Imports Termolog.XCAD2D.D2D.Collections
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Commands
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Collections
 Imports System.Math
 Imports TERMOLOG.Archivi.DXF
 Imports System.Drawing
@@ -10,7 +10,7 @@ Namespace TERMOLOG.Solare
 Partial Public Class ctrCartaSolare
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub D2DF_eMouseUp(sender As Object, e As Termolog.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles D2DF.eMouseUp
+    Private Sub D2DF_eMouseUp(sender As Object, e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) Handles D2DF.eMouseUp
         ' Any failing statement is skipped and execution resumes at the next one, so the resets at
         ' the end of this handler still run after a failure partway through.
         On Error Resume Next

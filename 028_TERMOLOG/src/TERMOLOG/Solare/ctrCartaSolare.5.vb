@@ -1,6 +1,6 @@
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Designer
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 
 Namespace TERMOLOG.Solare
 Partial Public Class ctrCartaSolare
@@ -12,7 +12,7 @@ Partial Public Class ctrCartaSolare
         Me.D2DF.SetToolTip("")
 
     End Sub
-    Private Sub initD2D(ByVal dove As Termolog.XCAD2D.D2D.Designer.Designer2D)
+    Private Sub initD2D(ByVal dove As Bralerex.XCAD2D.D2D.Designer.Designer2D)
         On Error Resume Next
 
         ' Sheet width in degrees of azimuth, matching the grid span from -150 to +150.
@@ -24,7 +24,7 @@ Partial Public Class ctrCartaSolare
 
 
         Me.mDefaultConfiguration.ScaleFactor = 1
-        Me.mDefaultConfiguration.ScaleUnit = Termolog.XCAD2D.D2D.Entities.Common.nmScaleUnit.unMil_1t0
+        Me.mDefaultConfiguration.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.unMil_1t0
         Me.mDefaultConfiguration.ScrollFactor = 1
         Me.mDefaultConfiguration.MarginX = 0
         Me.mDefaultConfiguration.MarginY = 0
@@ -52,11 +52,11 @@ Partial Public Class ctrCartaSolare
     End Sub
 
 
-    Private Sub d2df_eIconDeleteClicK(ByVal elem As Termolog.XCAD2D.D2D.Entities.Shape) Handles D2DF.eIconDeleteClicK
+    Private Sub d2df_eIconDeleteClicK(ByVal elem As Bralerex.XCAD2D.D2D.Entities.Shape) Handles D2DF.eIconDeleteClicK
         Me.elimina()
     End Sub
 
-    Private Sub d2df_eIconPropertyClick(ByVal elem As Termolog.XCAD2D.D2D.Entities.Shape) Handles D2DF.eIconPropertyClick
+    Private Sub d2df_eIconPropertyClick(ByVal elem As Bralerex.XCAD2D.D2D.Entities.Shape) Handles D2DF.eIconPropertyClick
         Me.Selezione_MostraProprietà()
     End Sub
 

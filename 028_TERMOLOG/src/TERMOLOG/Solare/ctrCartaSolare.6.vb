@@ -44,9 +44,9 @@ Namespace TERMOLOG.Solare
         Dim pAttenuazioneSfondoInGrigio As Single = 55
         Dim pRaggioSunChart As Single = 5
         Dim p_Poligono As New Archivi.Geometria.Poligono
-        Dim mDefaultConfiguration As New Termolog.XCAD2D.D2D.Entities.DesignerConfiguration
+        Dim mDefaultConfiguration As New Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
 
-        Dim p_TestoPos As New Termolog.XCAD2D.D2D.Entities.Shape
+        Dim p_TestoPos As New Bralerex.XCAD2D.D2D.Entities.Shape
 
 
 #End Region
@@ -447,7 +447,7 @@ Namespace TERMOLOG.Solare
                     D2DF.LayerCollection.RemoveAt(2)
                 End While
                 For i As Integer = 0 To sfondoDaImportare.ListaLayerDXF.Count - 1
-                    Dim l As New Termolog.XCAD2D.D2D.Entities.Layer
+                    Dim l As New Bralerex.XCAD2D.D2D.Entities.Layer
                     l.Name = sfondoDaImportare.ListaLayerDXF(i).Nome
                     l.Colore = sfondoDaImportare.ListaLayerDXF(i).Colore
                     l.Visible = True
@@ -471,7 +471,7 @@ Namespace TERMOLOG.Solare
 
 #Region "GESTIONE ZOOM"
 
-        Private Sub D2DF_eMouseWheel(ByVal sender As Object, ByVal e As Termolog.XCAD2D.D2D.Entities.D2DMouseEventArgs) _
+        Private Sub D2DF_eMouseWheel(ByVal sender As Object, ByVal e As Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs) _
             Handles D2DF.eMouseWheel
 
             On Error Resume Next

@@ -111,7 +111,7 @@ Partial Public Class ctrCartaSolare
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ctrCartaSolare))
-        Me.D2DF = New Termolog.XCAD2D.D2D.Designer.Designer2D()
+        Me.D2DF = New Bralerex.XCAD2D.D2D.Designer.Designer2D()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.EliminaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
@@ -196,7 +196,7 @@ Partial Public Class ctrCartaSolare
         Me.D2DF.Linea2 = CType(resources.GetObject("D2DF.Linea2"), System.Drawing.PointF)
         Me.D2DF.LineaCostruzione_Stringa = Nothing
         Me.D2DF.LineaCostruzione2_Stringa = Nothing
-        Me.D2DF.LineaCostruzioneAllineamento = Termolog.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.Punteggiata
+        Me.D2DF.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.Punteggiata
         Me.D2DF.LineaCostruzioneSpessore = 0!
         Me.D2DF.ListaPunti = CType(resources.GetObject("D2DF.ListaPunti"), System.Collections.Generic.List(Of System.Drawing.PointF))
         Me.D2DF.ListaPuntiCollegati = CType(resources.GetObject("D2DF.ListaPuntiCollegati"), System.Collections.Generic.List(Of System.Drawing.PointF))
@@ -246,7 +246,7 @@ Partial Public Class ctrCartaSolare
         Me.D2DF.PosizioneMouse_LCroce = 0!
         Me.D2DF.PosizioneMouse_Mostra = False
         Me.D2DF.PosizioneMouse_Snappato_Mostra = False
-        Me.D2DF.PosizioneMouse_Snappato_MostraSimbolo = Termolog.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.Nessuno
+        Me.D2DF.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.Nessuno
         Me.D2DF.PosizioneMouse_Snappato_x = 0!
         Me.D2DF.PosizioneMouse_Snappato_y = 0!
         Me.D2DF.PosizioneMouse_Testo = Nothing
@@ -257,11 +257,11 @@ Partial Public Class ctrCartaSolare
         Me.D2DF.PuntiCollegatiPoligono = False
         Me.D2DF.RighelloHPStart = 0!
         Me.D2DF.ScaleFactor = 1!
-        Me.D2DF.ScaleUnit = Termolog.XCAD2D.D2D.Entities.Common.nmScaleUnit.centimeter
+        Me.D2DF.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.centimeter
         Me.D2DF.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.D2DF.ScrollFactor = 0.1!
-        Me.D2DF.ScrollMode = Termolog.XCAD2D.D2D.Entities.Common.nmScrollMode.FocusOnMouse
-        Me.D2DF.SetStatusPan = Termolog.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.Nothing
+        Me.D2DF.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.FocusOnMouse
+        Me.D2DF.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.Nothing
         Me.D2DF.ShowCrossHair = False
         Me.D2DF.ShowFps = False
         Me.D2DF.ShowGrid = False
@@ -401,7 +401,7 @@ Partial Public Class ctrCartaSolare
     ''' Because the field is WithEvents, any Handles clause bound to D2DF follows a new instance
     ''' assigned to it.
     ''' </summary>
-    Friend WithEvents D2DF As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents D2DF As Bralerex.XCAD2D.D2D.Designer.Designer2D
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents EliminaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator

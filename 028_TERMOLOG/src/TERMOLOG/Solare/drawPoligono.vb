@@ -1,10 +1,10 @@
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 Imports RensaTra.ProRensaTra
 Imports TERMOLOG.Archivi.Geometria
 Imports TERMOLOG.Strumenti
 
 Namespace TERMOLOG.Solare
-Public Class drawPoligono : Inherits Termolog.XCAD2D.D2D.Entities.Shape
+Public Class drawPoligono : Inherits Bralerex.XCAD2D.D2D.Entities.Shape
 
   ''' <summary>
   ''' Draws a closed polygon scaled from its own coordinates, with an optional label at its
@@ -23,19 +23,19 @@ Public Class drawPoligono : Inherits Termolog.XCAD2D.D2D.Entities.Shape
     bPen.DashStyle = stile
     Dim fBrush As System.Drawing.SolidBrush
     fBrush = New System.Drawing.SolidBrush(ColoreSfondo)
-    Dim dPattern As New Termolog.XCAD2D.D2D.Entities.DesignPattern(bPen, bPen, bPen, fBrush, fBrush, fBrush)
+    Dim dPattern As New Bralerex.XCAD2D.D2D.Entities.DesignPattern(bPen, bPen, bPen, fBrush, fBrush, fBrush)
 
-    Dim GruppoPunti As New List(Of Termolog.XCAD2D.D2D.Entities.D2DPoint)
-    Dim Linea As Termolog.XCAD2D.D2D.Entities.D2DPolyLine
+    Dim GruppoPunti As New List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+    Dim Linea As Bralerex.XCAD2D.D2D.Entities.D2DPolyLine
 
     Dim pg As New TERMOLOG.Solare.Geometria.ParametriGeometrici(Poligono)
-    GruppoPunti = New List(Of Termolog.XCAD2D.D2D.Entities.D2DPoint)
+    GruppoPunti = New List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
     For j As Integer = 0 To Poligono.Count - 1
       ' Maps x to Ox + Scala * x and y to Oy - ScalaY * y, so polygon y runs opposite to drawing
       ' y. Example: Ox 100, Oy 200, both scales 2 and vertex (10, 5) give (120, 190).
-      GruppoPunti.Add(New Termolog.XCAD2D.D2D.Entities.D2DPoint(Ox + Scala * Poligono(j).x, Oy - ScalaY * Poligono(j).y, dPattern))
+      GruppoPunti.Add(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Ox + Scala * Poligono(j).x, Oy - ScalaY * Poligono(j).y, dPattern))
     Next j
-    Linea = New Termolog.XCAD2D.D2D.Entities.D2DPolyLine(GruppoPunti, dPattern)
+    Linea = New Bralerex.XCAD2D.D2D.Entities.D2DPolyLine(GruppoPunti, dPattern)
     ' Adds the closing edge back to the first vertex.
     Linea.Closed = True
     Me.mShapes.Add(Linea)
@@ -44,7 +44,7 @@ Public Class drawPoligono : Inherits Termolog.XCAD2D.D2D.Entities.Shape
       ' Font size follows the scale as 3 * Scala, so Scala 2 gives 6. Scala must be positive,
       ' since Font rejects a size of zero or less.
       Dim FT As New Font("arial", 3 * Scala, FontStyle.Regular)
-      Dim dpText As New Termolog.XCAD2D.D2D.Entities.DesignPattern(New Pen(Color.Black, 1), New Pen(Color.Black, 1), New Pen(Color.Black, 1),
+      Dim dpText As New Bralerex.XCAD2D.D2D.Entities.DesignPattern(New Pen(Color.Black, 1), New Pen(Color.Black, 1), New Pen(Color.Black, 1),
                                                                   Brushes.Black, Brushes.Black, Brushes.Black)
 
       Dim stringFormat As New System.Drawing.StringFormat()
@@ -52,7 +52,7 @@ Public Class drawPoligono : Inherits Termolog.XCAD2D.D2D.Entities.Shape
       stringFormat.LineAlignment = alv
       ' The centroid goes through the same mapping as the vertices, so the label stays aligned
       ' with the drawn shape.
-      Dim Text1 As New Termolog.XCAD2D.D2D.Entities.D2DText(Testo, FT, New Termolog.XCAD2D.D2D.Entities.D2DPoint(Ox + Scala * pg.BaricentroGeometrico.X, Oy - ScalaY * pg.BaricentroGeometrico.Y, dPattern),
+      Dim Text1 As New Bralerex.XCAD2D.D2D.Entities.D2DText(Testo, FT, New Bralerex.XCAD2D.D2D.Entities.D2DPoint(Ox + Scala * pg.BaricentroGeometrico.X, Oy - ScalaY * pg.BaricentroGeometrico.Y, dPattern),
                                                             stringFormat, dpText)
       Me.mShapes.Add(Text1)
     End If

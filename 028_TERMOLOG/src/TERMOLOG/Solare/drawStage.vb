@@ -1,5 +1,5 @@
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 Imports TERMOLOG.IG
 Namespace TERMOLOG.Solare
 ''' <summary>

@@ -1,5 +1,5 @@
-Imports Termolog.XCAD2D.D2D.Entities
-Imports Termolog.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 Namespace TERMOLOG.Solare
 ''' <summary>
 ''' Builds one text label. Set Scala and Colore before calling Crea, because Crea reads them when it

@@ -3,8 +3,8 @@ Imports Syncfusion.GridHelperClasses.Windows
 Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Grid.Windows
 Imports System.Drawing
-Imports TERMOLOG.XCAD2D.D2D
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
 Namespace TERMOLOG.Solare
 Public Class frmAnteprima
     Inherits RensaTra.LogicalForm

@@ -20,7 +20,7 @@ Imports TERMOLOG.Archivi.Solare.Carta
 Imports WW.Math
 Imports System.Windows.Forms
 
-Imports Termolog.XCAD2D
+Imports Bralerex.XCAD2D
 Imports System.Globalization.CultureInfo
 
 Imports TERMOLOG.STR.SolraDex
@@ -455,7 +455,7 @@ Partial Public Class frmSolareFotovoltaico
     End Sub
 
     Private Sub btnCartaSolare_Ruota_Click(sender As Object, e As EventArgs) Handles btnCartaSolare_Ruota.Click
-        Dim frm As New Termolog.XCAD2D.frmAngoloCompass
+        Dim frm As New Bralerex.XCAD2D.frmAngoloCompass
 
         ' The previous angle is saved before it is overwritten because Sfondo_Ruota takes both the
         ' new and the old angle.

@@ -131,7 +131,7 @@ Partial Class frmSolareFotovoltaico
         Me.btnSuperTab_Esci = New DevComponents.DotNetBar.ButtonItem()
         Me.PanelDatiGenerali = New System.Windows.Forms.Panel()
         Me.CtrDatiProgetto1 = New TERMOLOG.Solare.ctrDatiProgettoFotovoltaico()
-        Me.D2DF = New Termolog.XCAD2D.D2D.Designer.Designer2D()
+        Me.D2DF = New Bralerex.XCAD2D.D2D.Designer.Designer2D()
         Me.PanelRisultati = New System.Windows.Forms.Panel()
         Me.CtrRisultati = New TERMOLOG.Solare.ctrPannelloFotovoltaico_Risultati()
         Me.StyleManager1 = New DevComponents.DotNetBar.StyleManager(Me.components)
@@ -1455,7 +1455,7 @@ Partial Class frmSolareFotovoltaico
         Me.D2DF.Linea2 = CType(resources.GetObject("D2DF.Linea2"), System.Drawing.PointF)
         Me.D2DF.LineaCostruzione_Stringa = Nothing
         Me.D2DF.LineaCostruzione2_Stringa = Nothing
-        Me.D2DF.LineaCostruzioneAllineamento = Termolog.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.Inferiore
+        Me.D2DF.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.Inferiore
         Me.D2DF.LineaCostruzioneSpessore = 0!
         Me.D2DF.ListaPunti = CType(resources.GetObject("D2DF.ListaPunti"), System.Collections.Generic.List(Of System.Drawing.PointF))
         Me.D2DF.ListaPuntiCollegati = CType(resources.GetObject("D2DF.ListaPuntiCollegati"), System.Collections.Generic.List(Of System.Drawing.PointF))
@@ -1509,7 +1509,7 @@ Partial Class frmSolareFotovoltaico
         Me.D2DF.PosizioneMouse_LCroce = 0!
         Me.D2DF.PosizioneMouse_Mostra = False
         Me.D2DF.PosizioneMouse_Snappato_Mostra = False
-        Me.D2DF.PosizioneMouse_Snappato_MostraSimbolo = Termolog.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.GRID
+        Me.D2DF.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.GRID
         Me.D2DF.PosizioneMouse_Snappato_x = 0!
         Me.D2DF.PosizioneMouse_Snappato_y = 0!
         Me.D2DF.PosizioneMouse_Testo = Nothing
@@ -1520,11 +1520,11 @@ Partial Class frmSolareFotovoltaico
         Me.D2DF.PuntiCollegatiPoligono = False
         Me.D2DF.RighelloHPStart = 0!
         Me.D2DF.ScaleFactor = 1.0!
-        Me.D2DF.ScaleUnit = Termolog.XCAD2D.D2D.Entities.Common.nmScaleUnit.cm
+        Me.D2DF.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.cm
         Me.D2DF.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.D2DF.ScrollFactor = 0.1!
-        Me.D2DF.ScrollMode = Termolog.XCAD2D.D2D.Entities.Common.nmScrollMode.Factor
-        Me.D2DF.SetStatusPan = Termolog.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.None
+        Me.D2DF.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.Factor
+        Me.D2DF.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.None
         Me.D2DF.ShowCrossHair = False
         Me.D2DF.ShowFps = False
         Me.D2DF.ShowGrid = False

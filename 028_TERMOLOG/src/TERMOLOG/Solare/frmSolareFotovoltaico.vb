@@ -17,7 +17,7 @@ Imports DevComponents.DotNetBar.TabStrip
 Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
 Imports WW.Cad.Math
 Imports TERMOLOG.Strumenti
-Imports TERMOLOG.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D
 Imports TERMOLOG.Archivi.Elementi.Emissione
 
 Namespace TERMOLOG.Solare
@@ -188,7 +188,7 @@ Partial Public Class frmSolareFotovoltaico
     Friend WithEvents btnHeatMapAggiorna As DevComponents.DotNetBar.ButtonX
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents CtrDatiProgetto1 As ctrDatiProgettoFotovoltaico
-    Friend WithEvents D2DF As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents D2DF As Bralerex.XCAD2D.D2D.Designer.Designer2D
     ''' <summary>
     ''' DoWork runs on a thread-pool thread, so it must not read or write any control of this form.
     ''' Results should come back through ProgressChanged or RunWorkerCompleted, which are raised on

@@ -11,7 +11,7 @@ Imports UNI15459
 Imports TxTextControl
 Imports TxtEditor
 Imports TERMOLOG.WordProcessor
-Imports TERMOLOG.XCAD2D
+Imports Bralerex.XCAD2D
 Imports TERMOLOG.Archivi.DB.Comune
 Imports RensaTra.Controlli
 Imports Syncfusion.Windows

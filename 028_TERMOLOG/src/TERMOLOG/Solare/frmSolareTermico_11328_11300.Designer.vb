@@ -11,7 +11,7 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents chkCalcolaAreaMinimaNecessaria As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents cmbCollettore As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents D2DF As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents D2DF As Bralerex.XCAD2D.D2D.Designer.Designer2D
     Friend WithEvents SuperToolTip1 As Syncfusion.Windows.Forms.Tools.SuperToolTip
     Friend WithEvents cmbACS_Riscaldamento As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
@@ -73,7 +73,7 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents Label54 As System.Windows.Forms.Label
     Friend WithEvents chkCalcoloAutomaticoAccumulo As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents txtSs As RensaTra.Controlli.LogicalTextBox
-    Friend WithEvents D2DF_ConOstruzioni As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents D2DF_ConOstruzioni As Bralerex.XCAD2D.D2D.Designer.Designer2D
     Friend WithEvents cmbUbicazioneAccumulo As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label55 As System.Windows.Forms.Label
     Friend WithEvents chkCircolatoreAmbieneRiscaldato As DevComponents.DotNetBar.Controls.CheckBoxX
