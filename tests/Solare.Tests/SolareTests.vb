@@ -26,4 +26,19 @@ Public Class SolareTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UserLoadEnteredGivesMonthlyEnergy()
+        TERMOLOG.Strumenti.Formattazione.UMEnergia = "kWh"
+        Using f As New frmCaricoUtenza_Phv(New List(Of TERMOLOG.Archivi.Solare.clUtenzaPhv), 1, frmCaricoUtenza_Phv.E_COSA_FARE.Nuovo)
+            f.Show()
+            f.Controls.Find("cmbDescrizione", True)(0).Text = "Frigorifero"
+            f.Controls.Find("txtPotenza", True)(0).Text = "100"
+            f.Controls.Find("txtDurata", True)(0).Text = "5"
+            f.Controls.Find("txtNggUtilizzo", True)(0).Text = "30"
+            CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+            Assert.Equal("Frigorifero", f.UtenzaCorrente.Descrizione)
+            Assert.Equal(15.0, f.UtenzaCorrente.Energia, 2)
+        End Using
+    End Sub
+
 End Class
