@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports WW.Math
 Imports WW.Math.Geometry
 Public Class frmTaglia

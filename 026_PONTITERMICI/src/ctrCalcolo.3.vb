@@ -1,6 +1,6 @@
 Imports Meta.Numerics.Matrices
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Archivi.Globale
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.Globale
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports devDept.Eyeshot.Fem
@@ -12,8 +12,8 @@ Imports TriangleNet4.Geometry
 Imports TriangleNet4.Meshing
 Imports TriangleNet4.Tools
 Imports System.Drawing
-Imports BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper
-Imports BRALEREX.Strumenti.Programma
+Imports TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper
+Imports TERMOLOG.Strumenti.Programma
 
 Partial Public Class ctrCalcolo
     Inherits System.Windows.Forms.UserControl

@@ -1,9 +1,9 @@
 #Region "Imports"
 
 Imports System.ComponentModel
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
 Imports System.Drawing.Drawing2D
 Imports Syncfusion.Windows.Forms.Grid
 Imports devDept.Graphics
@@ -33,12 +33,12 @@ Partial Public Class ctrCalcolo
         Dim L As New List(Of devDept.Geometry.PointRGB)(pLaFemMesh.Vertices.Length - 1)
         Dim tri As New List(Of devDept.Geometry.SmoothTriangle)
         Dim la As New Mesh
-        Dim r As RectangleF = BRALEREX.Archivi.Globale.ilPonte.getBoundingBox
+        Dim r As RectangleF = TERMOLOG.Archivi.Globale.ilPonte.getBoundingBox
         ' Height is taken as absolute because the bounding box can have negative height.
         unM = Math.Min(r.Width, Math.Abs(r.Height)) * 2
         ' Scale per degree; for example, a 0.5 × 0.3 box gives 0.6, and across 20 °C that is 0.03
         ' per °C.
-        unM = unM / (BRALEREX.Archivi.Globale.ilPonte.TemperaturaInterna - BRALEREX.Archivi.Globale.ilPonte.TemperaturaEsterna)
+        unM = unM / (TERMOLOG.Archivi.Globale.ilPonte.TemperaturaInterna - TERMOLOG.Archivi.Globale.ilPonte.TemperaturaEsterna)
         la.NormalAveragingMode = Mesh.normalAveragingType.Averaged
         la.LineTypeMethod = colorMethodType.byEntity
         la.LineWeight = 0.25
@@ -277,15 +277,15 @@ Partial Public Class ctrCalcolo
             'isoterma a 0
             Calcolo_Isoterma(0, Color.Blue, "Isoterma a 0 °C")
             'le isoterme richieste
-            Calcolo_Isoterma(BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi, Color.Gray, "Isoterma a " _
-            & BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi.ToString("N2") + " °C per frsi=" _
-            & BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi.ToString("N3"))
-            Calcolo_Isoterma(BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax, Color.Green, "Isoterma a " _
-            & BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax.ToString("N2") + " °C per frsi,max=" _
-            & BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax.ToString("N3"))
+            Calcolo_Isoterma(TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi, Color.Gray, "Isoterma a " _
+            & TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi.ToString("N2") + " °C per frsi=" _
+            & TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi.ToString("N3"))
+            Calcolo_Isoterma(TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax, Color.Green, "Isoterma a " _
+            & TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax.ToString("N2") + " °C per frsi,max=" _
+            & TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax.ToString("N3"))
 
-            Calcolo_DisegnaLabelTMinima(BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi, BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.PTsi.X,
-                                        BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.PTsi.Y)
+            Calcolo_DisegnaLabelTMinima(TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.PTsi.X,
+                                        TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.PTsi.Y)
 
             Calcolo_RisultatiFinali(possoCalcolarePonte)
 
@@ -309,29 +309,29 @@ Partial Public Class ctrCalcolo
 
 
         If pTemp IsNot Nothing Then
-            laL = CreaRiga(My.Resources.Flusso & "Φ", Math.Abs(BRALEREX.Archivi.Globale.ilPonte.CalcoloPSI.FlussoE).ToString("N3"), "W", 0)
+            laL = CreaRiga(My.Resources.Flusso & "Φ", Math.Abs(TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.FlussoE).ToString("N3"), "W", 0)
             RigheAGrid.Add(laL)
 
 
             ' Linear coupling is the flow divided by the temperature difference; for example, 12 W
             ' over 20 − (−5) °C gives 0.480 W/mK.
-            laL = CreaRiga("L2D", Math.Abs(BRALEREX.Archivi.Globale.ilPonte.CalcoloPSI.FlussoE / (BRALEREX.Archivi.Globale.ilPonte.TemperaturaInterna -
-                                                                                                  BRALEREX.Archivi.Globale.ilPonte.TemperaturaEsterna)).ToString("N3"), "W/mK", 0)
+            laL = CreaRiga("L2D", Math.Abs(TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.FlussoE / (TERMOLOG.Archivi.Globale.ilPonte.TemperaturaInterna -
+                                                                                                  TERMOLOG.Archivi.Globale.ilPonte.TemperaturaEsterna)).ToString("N3"), "W/mK", 0)
             RigheAGrid.Add(laL)
 
             'if vano non riscaldato
-            If BRALEREX.Archivi.Globale.ilPonte.PonteSuLocaleNonRiscaldato Then
+            If TERMOLOG.Archivi.Globale.ilPonte.PonteSuLocaleNonRiscaldato Then
 
 
-                laL = CreaRiga("Lie", Math.Abs(BRALEREX.Archivi.Globale.ilPonte.CalcoloPSI.Lie).ToString("N3"), "W/mK", 0)
+                laL = CreaRiga("Lie", Math.Abs(TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.Lie).ToString("N3"), "W/mK", 0)
                 RigheAGrid.Add(laL)
-                laL = CreaRiga("Lif", Math.Abs(BRALEREX.Archivi.Globale.ilPonte.CalcoloPSI.Lif).ToString("N3"), "W/mK", 0)
+                laL = CreaRiga("Lif", Math.Abs(TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.Lif).ToString("N3"), "W/mK", 0)
                 RigheAGrid.Add(laL)
 
             End If
 
             If possoCalcolarePonte Then
-                laL = CreaRiga("Ψ" & My.Resources._esterno, BRALEREX.Archivi.Globale.ilPonte.CalcoloPSI.PsiE.ToString("N3"), "W/mK", 0)
+                laL = CreaRiga("Ψ" & My.Resources._esterno, TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.PsiE.ToString("N3"), "W/mK", 0)
                 laL.SubItems(0).BackColor = CostantiColori.VERDE_CHIARO
                 laL.SubItems(1).BackColor = CostantiColori.VERDE_CHIARO
                 laL.SubItems(2).BackColor = CostantiColori.VERDE_CHIARO
@@ -339,7 +339,7 @@ Partial Public Class ctrCalcolo
                 laL.SubItems(1).Font = New Font("segoe ui", 10, FontStyle.Bold)
                 RigheAGrid.Add(laL)
 
-                laL = CreaRiga("Ψ" & My.Resources._interno, BRALEREX.Archivi.Globale.ilPonte.CalcoloPSI.PsiI.ToString("N3"), "W/mK", 0)
+                laL = CreaRiga("Ψ" & My.Resources._interno, TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.PsiI.ToString("N3"), "W/mK", 0)
                 laL.SubItems(0).BackColor = CostantiColori.VERDE_CHIARO
                 laL.SubItems(1).BackColor = CostantiColori.VERDE_CHIARO
                 laL.SubItems(2).BackColor = CostantiColori.VERDE_CHIARO
@@ -364,22 +364,22 @@ Partial Public Class ctrCalcolo
             RigheAGrid.Add(laL)
 
 
-            laL = CreaRiga(My.Resources.mese_critico, BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.meseCritico, "", 2)
+            laL = CreaRiga(My.Resources.mese_critico, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.meseCritico, "", 2)
             RigheAGrid.Add(laL)
-            laL = CreaRiga("frsi,max", BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax.ToString("N3"), "", 2)
-            RigheAGrid.Add(laL)
-
-            laL = CreaRiga(ChrW(&H3B8) & ",frsimax", BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax.ToString("N2"), "°C", 2)
+            laL = CreaRiga("frsi,max", TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax.ToString("N3"), "", 2)
             RigheAGrid.Add(laL)
 
-            laL = CreaRiga("frsi", BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi.ToString("N3"), "", 2)
+            laL = CreaRiga(ChrW(&H3B8) & ",frsimax", TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax.ToString("N2"), "°C", 2)
             RigheAGrid.Add(laL)
-            laL = CreaRiga(ChrW(&H3B8) & ",min", BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi.ToString("N2"), "°C", 2)
+
+            laL = CreaRiga("frsi", TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi.ToString("N3"), "", 2)
+            RigheAGrid.Add(laL)
+            laL = CreaRiga(ChrW(&H3B8) & ",min", TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi.ToString("N2"), "°C", 2)
             RigheAGrid.Add(laL)
 
 
             ' The test is strict, so frsi equal to frsi,max counts as failing.
-            Dim verificaOk As Boolean = BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi > BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax
+            Dim verificaOk As Boolean = TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi > TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax
 
 
             laL = CreaRiga("frsi > frsi,max", IIf(verificaOk, My.Resources.Si, My.Resources.NO),
@@ -391,17 +391,17 @@ Partial Public Class ctrCalcolo
 
             ' The same comparison also sets the stored outcome, so the grid colour and Verificata
             ' always agree.
-            If BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi > BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax Then
+            If TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsi > TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.frsiMax Then
                 laL.SubItems(1).BackColor = Color.FromArgb(0, 255, 0)
-                BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Verificata = True
+                TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Verificata = True
             Else
                 laL.SubItems(1).BackColor = Color.FromArgb(255, 0, 0)
-                BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.Verificata = False
+                TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Verificata = False
             End If
             laL.SubItems(1).ForeColor = Color.White
 
 
-            laL = CreaRiga("Metodo: " & BRALEREX.Archivi.Globale.ilPonte.VerificaSuperficiale.TipoDiCalcolo.ToString.Replace("_", " ").ToLower, "", "", 2)
+            laL = CreaRiga("Metodo: " & TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.TipoDiCalcolo.ToString.Replace("_", " ").ToLower, "", "", 2)
             RigheAGrid.Add(laL)
 
 
@@ -416,8 +416,8 @@ Partial Public Class ctrCalcolo
             Dim didx As New Dictionary(Of String, List(Of String))
             ' Segments are grouped by U formatted to three decimals plus description, so U values
             ' that differ only beyond the third decimal fall into one group.
-            For i As Integer = 0 To BRALEREX.Archivi.Globale.ilPonte.SegmentiDiMisura.Count - 1
-                Dim misu As PonteTermicoFEM_SegmentoDiMisura = BRALEREX.Archivi.Globale.ilPonte.SegmentiDiMisura(i)
+            For i As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura.Count - 1
+                Dim misu As PonteTermicoFEM_SegmentoDiMisura = TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura(i)
                 Dim laK As String = misu.U.ToString("N3")
                 laK &= "-" & misu.Descrizione
                 If Not didx.ContainsKey(laK) Then
@@ -455,19 +455,19 @@ Partial Public Class ctrCalcolo
             laL = CreaRiga("&Dati", " ", " ", 2)
             RigheAGrid.Add(laL)
 
-            laL = CreaRiga(My.Resources.Comune, BRALEREX.Archivi.Globale.ilPonte.Città.Nome, "", 3)
+            laL = CreaRiga(My.Resources.Comune, TERMOLOG.Archivi.Globale.ilPonte.Città.Nome, "", 3)
             RigheAGrid.Add(laL)
 
-            laL = CreaRiga(My.Resources.T_est, BRALEREX.Archivi.Globale.ilPonte.TemperaturaEsterna.ToString("N1"), "°C", 3)
+            laL = CreaRiga(My.Resources.T_est, TERMOLOG.Archivi.Globale.ilPonte.TemperaturaEsterna.ToString("N1"), "°C", 3)
             RigheAGrid.Add(laL)
-            laL = CreaRiga(My.Resources.T_int, BRALEREX.Archivi.Globale.ilPonte.TemperaturaInterna.ToString("N1"), "°C", 3)
+            laL = CreaRiga(My.Resources.T_int, TERMOLOG.Archivi.Globale.ilPonte.TemperaturaInterna.ToString("N1"), "°C", 3)
             RigheAGrid.Add(laL)
 
             'if vano non riscaldato
-            If BRALEREX.Archivi.Globale.ilPonte.PonteSuLocaleNonRiscaldato Then
+            If TERMOLOG.Archivi.Globale.ilPonte.PonteSuLocaleNonRiscaldato Then
 
 
-                laL = CreaRiga("T znr", BRALEREX.Archivi.Globale.ilPonte.TemperaturaZnr.ToString("N2"), "°C", 3)
+                laL = CreaRiga("T znr", TERMOLOG.Archivi.Globale.ilPonte.TemperaturaZnr.ToString("N2"), "°C", 3)
                 RigheAGrid.Add(laL)
 
             End If

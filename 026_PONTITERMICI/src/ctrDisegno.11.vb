@@ -1,12 +1,12 @@
 Imports devDept.Eyeshot.Entities
 Imports devDept.Geometry
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
 Imports devDept.Eyeshot.Labels
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Translators
 Imports devDept.Graphics
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Partial Public Class ctrDisegno
 	Inherits UserControl

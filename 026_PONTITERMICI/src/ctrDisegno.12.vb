@@ -9,9 +9,9 @@ Imports PONTITERMICI.Analisi
 Imports PONTITERMICI.clsDATI_ANALISI_SUPERFICIALE_PONTE
 Imports PONTITERMICI.Utente
 Imports PONTITERMICI.VisualizzaRisultato
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Globale
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Globale
+Imports TERMOLOG.Archivi.PontiTermici
 Imports BRALEREX.Viewer.clsColori
 
 Partial Public Class ctrDisegno

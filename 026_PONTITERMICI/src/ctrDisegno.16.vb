@@ -10,9 +10,9 @@ Imports GeometriaSemplice
 Imports Meta.Numerics.Analysis
 Imports Meta.Numerics.Statistics
 Imports System.Xml.Serialization
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Stratigrafie
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Stratigrafie
+Imports TERMOLOG.Archivi.PontiTermici
 Imports WW.Cad.Model.Entities
 Imports WW.Cad.Model.Tables
 
@@ -312,7 +312,7 @@ Partial Public Class ctrDisegno
         If nomeFile = "" Then
             Dim openFileDialog As New OpenFileDialog
             openFileDialog.Title = My.Resources.Seleziona_il_ponte_termico_da_
-            openFileDialog.InitialDirectory = BRALEREX.Strumenti.Programma.Folder_Progetti
+            openFileDialog.InitialDirectory = TERMOLOG.Strumenti.Programma.Folder_Progetti
             openFileDialog.Filter = My.Resources.DISEGNO_CAD_dxf_dxf_dwg_dwg
             openFileDialog.DefaultExt = ".dxf"
             openFileDialog.CheckPathExists = True
@@ -357,7 +357,7 @@ Partial Public Class ctrDisegno
 
         Dim SaveFileDialog As New SaveFileDialog
         SaveFileDialog.Title = My.Resources.Salva_il_ponte_termico_in_form
-        SaveFileDialog.InitialDirectory = BRALEREX.Strumenti.Programma.Folder_Progetti
+        SaveFileDialog.InitialDirectory = TERMOLOG.Strumenti.Programma.Folder_Progetti
         SaveFileDialog.Filter = My.Resources.DISEGNO_PONTE_TERMICO_dwg_dwg_
         SaveFileDialog.DefaultExt = ".dwg"
         SaveFileDialog.CheckPathExists = True
@@ -456,7 +456,7 @@ Partial Public Class ctrDisegno
         Dim SaveFileDialog As New SaveFileDialog
 
         SaveFileDialog.Title = My.Resources.Salva_il_ponte_termico_in_form0
-        SaveFileDialog.InitialDirectory = BRALEREX.Strumenti.Programma.Folder_Progetti
+        SaveFileDialog.InitialDirectory = TERMOLOG.Strumenti.Programma.Folder_Progetti
         SaveFileDialog.Filter = My.Resources.DISEGNO_VETTORIALE_emf_emf
         SaveFileDialog.DefaultExt = ".emf"
         SaveFileDialog.CheckPathExists = True

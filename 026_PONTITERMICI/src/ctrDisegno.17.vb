@@ -1,8 +1,8 @@
 Imports System.Text
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Archivi.DB
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.DB
+Imports TERMOLOG.Archivi.Elementi
 Imports System.Xml
 
 Imports devDept.Eyeshot.Environment
@@ -15,8 +15,8 @@ Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.GridExcelConverter
 
 Imports SPC = Tools.Statistics.StandardProbabilityCalculator
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi.User
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi.User
 
 Imports <xmlns:ns="BRALEREX.RelaxNG.xsd">
 

@@ -2,7 +2,7 @@ Imports DevComponents.AdvTree
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports BRALEREX
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.PontiTermici
 
 Partial Public Class ctrDisegno
     Inherits System.Windows.Forms.UserControl

@@ -1,6 +1,6 @@
 Imports PONTITERMICI.ctrDisegno
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Control

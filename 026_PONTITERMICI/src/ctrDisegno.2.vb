@@ -2,14 +2,14 @@ Imports devDept.Geometry
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports devDept.Eyeshot.Translators
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.PontiTermici
 Imports RensaTra
 Imports devDept.Graphics
 Imports BRALEREX.ModConst
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports System.Windows.Forms.DataVisualization.Charting
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Partial Public Class ctrDisegno
     Inherits System.Windows.Forms.UserControl

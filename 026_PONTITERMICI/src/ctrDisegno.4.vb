@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports devDept.Geometry
@@ -114,7 +114,7 @@ Partial Public Class ctrDisegno
 
     Private Sub PropertyGrid1_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles PropertyGrid1.PropertyValueChanged
         On Error Resume Next
-        If TypeOf Me.PropertyGrid1.SelectedObject Is BRALEREX.Archivi.PontiTermici.PonteTermicoFEM_Griglia Then
+        If TypeOf Me.PropertyGrid1.SelectedObject Is TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Griglia Then
 
             ' The undo entry is pushed before the viewport grid is changed.
             Undo_Push(True)
@@ -129,7 +129,7 @@ Partial Public Class ctrDisegno
             ViewportLayout1.ActiveViewport.Grid.Min = New Point2D(-Globale.ilPonte.Griglia.L, -Globale.ilPonte.Griglia.H)
             ViewportLayout1.Invalidate()
 
-        ElseIf TypeOf Me.PropertyGrid1.SelectedObject Is BRALEREX.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno Then
+        ElseIf TypeOf Me.PropertyGrid1.SelectedObject Is TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno Then
 
             Select Case e.ChangedItem.Label
                 Case "Visibile"

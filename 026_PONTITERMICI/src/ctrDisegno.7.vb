@@ -1,8 +1,8 @@
 Imports devDept.Eyeshot
 Imports devDept.Eyeshot.Entities
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 
 Partial Public Class ctrDisegno
     Inherits System.Windows.Forms.UserControl

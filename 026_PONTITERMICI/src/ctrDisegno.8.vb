@@ -1,6 +1,6 @@
 Imports System.Data.SqlServerCe
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 Imports BRALEREX.Viewer
 Imports Syncfusion
 Imports devDept

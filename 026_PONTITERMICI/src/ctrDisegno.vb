@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.Elementi
 
 Imports devDept.Eyeshot.Translators
 Imports System.ComponentModel
@@ -10,10 +10,10 @@ Imports devDept.Eyeshot.Control
 Imports devDept.Eyeshot.Labels
 Imports Syncfusion.Windows.Forms.Tools
 Imports BRALEREX.DXF_Viewer
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports Meta.Numerics.Analysis
 
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports BRALEREX.ArchiviUI
 Imports TXTextControl
 
@@ -149,7 +149,7 @@ Partial Public Class ctrDisegno
     Private _pnomeDB As String
 
 
-    Public Property MaterialeSelezionato As BRALEREX.Archivi.Elementi.Materiale
+    Public Property MaterialeSelezionato As TERMOLOG.Archivi.Elementi.Materiale
     ''' <summary>
     ''' This auto-property starts as Nothing. Callers must assign a list before calling Add or
     ''' iterating over it.

@@ -3,8 +3,8 @@ Imports DevComponents.AdvTree
 
 Public Class ctrWizard_Copertura
     Public Property nomeDB As String
-    Public Property pOpache As New BRALEREX.Archivi.Elementi.clCollezioneOpache
-    Public Property pMateriali As New BRALEREX.Archivi.Elementi.clCollezioneMateriali
+    Public Property pOpache As New TERMOLOG.Archivi.Elementi.clCollezioneOpache
+    Public Property pMateriali As New TERMOLOG.Archivi.Elementi.clCollezioneMateriali
     Public Property idTrave As Integer
         Get
             ' Returns -1 when no material is selected; otherwise the material id held in the
@@ -103,7 +103,7 @@ Public Class ctrWizard_Copertura
 
         ' Only ids above zero are stored and saved as the default material.
         If idx > 0 Then
-            BRALEREX.Archivi.Globale.iMaterialiDefault.DefaultCls = idx
+            TERMOLOG.Archivi.Globale.iMaterialiDefault.DefaultCls = idx
             PONTITERMICI.frmMain.SalvaDefaultMateriali()
         End If
     End Sub
@@ -158,10 +158,10 @@ Public Class ctrWizard_Copertura
 
     End Sub
 
-    Public Sub MostraMaterialiTrave(pmateriali As BRALEREX.Archivi.Elementi.clCollezioneMateriali)
+    Public Sub MostraMaterialiTrave(pmateriali As TERMOLOG.Archivi.Elementi.clCollezioneMateriali)
         ' The combo must be filled here before idTrave is set, because the setter only matches
         ' nodes already in the list.
-        frmWizard.MostraMaterialiInCombo(cmbMatTrave, pmateriali, BRALEREX.Archivi.Globale.iMaterialiDefault.DefaultCls, New List(Of Integer) From {3, 4, 8, 9, 99})
+        frmWizard.MostraMaterialiInCombo(cmbMatTrave, pmateriali, TERMOLOG.Archivi.Globale.iMaterialiDefault.DefaultCls, New List(Of Integer) From {3, 4, 8, 9, 99})
     End Sub
 
 End Class

@@ -1,11 +1,11 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 Public Class ctrWizard_Pilastro
     ''' <summary>
     ''' This is the source of the wall thickness used by CalcolaMinimiPilastro. If it is empty, no
     ''' minimum is applied.
     ''' </summary>
-    Public Property leOpache As BRALEREX.Archivi.Elementi.clCollezioneOpache = New BRALEREX.Archivi.Elementi.clCollezioneOpache
+    Public Property leOpache As TERMOLOG.Archivi.Elementi.clCollezioneOpache = New TERMOLOG.Archivi.Elementi.clCollezioneOpache
     Public Enum E_TIPO_PILASTRO
         PilastroInParete
         PilastroAngolo
@@ -375,11 +375,11 @@ Public Class ctrWizard_Pilastro
 
     End Sub
 
-    Public Sub MostraMaterialiPilastro(pmateriali As BRALEREX.Archivi.Elementi.clCollezioneMateriali)
+    Public Sub MostraMaterialiPilastro(pmateriali As TERMOLOG.Archivi.Elementi.clCollezioneMateriali)
         frmWizard.MostraMaterialiInCombo(cmbMaterialePilastro, pmateriali, Globale.iMaterialiDefault.DefaultCls, New List(Of Integer)(New Integer() {3, 4, 8, 9, 99}))
 
     End Sub
-    Public Sub MostraMaterialiIntonacoInterno(pmateriali As BRALEREX.Archivi.Elementi.clCollezioneMateriali)
+    Public Sub MostraMaterialiIntonacoInterno(pmateriali As TERMOLOG.Archivi.Elementi.clCollezioneMateriali)
         ' The outer cladding combo is filled here as well, from the same collection and list.
         ' There is no separate method for it.
         frmWizard.MostraMaterialiInCombo(cmbMaterialeInternoPilastro, pmateriali, Globale.iMaterialiDefault.DefaultIntonacoInterno, New List(Of Integer)(New Integer() {1, 3, 30}))

@@ -1,7 +1,7 @@
 #Region "Imports"
 
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 Imports RensaTra
 #End Region
 

@@ -25,7 +25,7 @@ Partial Class ctrWizard_Strutture
         Me.components = New System.ComponentModel.Container()
         Me.PanelStrutture = New System.Windows.Forms.Panel()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-        Me.CtrView_Opaca1 = New BRALEREX.Archivi.ctrView_Opaca()
+        Me.CtrView_Opaca1 = New TERMOLOG.Archivi.ctrView_Opaca()
         Me.cmbStrutturaTerziaria = New DevComponents.DotNetBar.Controls.ComboTree()
         Me.ColumnHeader10 = CType(New DevComponents.AdvTree.ColumnHeader(), DevComponents.AdvTree.ColumnHeader)
         Me.ColumnHeader11 = CType(New DevComponents.AdvTree.ColumnHeader(), DevComponents.AdvTree.ColumnHeader)
@@ -52,8 +52,8 @@ Partial Class ctrWizard_Strutture
         Me.LabelX1 = New DevComponents.DotNetBar.LabelX()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.ToolTip2 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.CtrView_Opaca2 = New BRALEREX.Archivi.ctrView_Opaca()
-        Me.CtrView_Opaca3 = New BRALEREX.Archivi.ctrView_Opaca()
+        Me.CtrView_Opaca2 = New TERMOLOG.Archivi.ctrView_Opaca()
+        Me.CtrView_Opaca3 = New TERMOLOG.Archivi.ctrView_Opaca()
         Me.PanelStrutture.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.PanelSolaio.SuspendLayout()
@@ -491,7 +491,7 @@ Partial Class ctrWizard_Strutture
     Friend WithEvents txtCompenetrazioneSecondaria As Syncfusion.Windows.Forms.Tools.NumericUpDownExt
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents CtrView_Opaca1 As BRALEREX.Archivi.ctrView_Opaca
-    Friend WithEvents CtrView_Opaca2 As BRALEREX.Archivi.ctrView_Opaca
-    Friend WithEvents CtrView_Opaca3 As BRALEREX.Archivi.ctrView_Opaca
+    Friend WithEvents CtrView_Opaca1 As TERMOLOG.Archivi.ctrView_Opaca
+    Friend WithEvents CtrView_Opaca2 As TERMOLOG.Archivi.ctrView_Opaca
+    Friend WithEvents CtrView_Opaca3 As TERMOLOG.Archivi.ctrView_Opaca
 End Class

@@ -1,10 +1,10 @@
 Imports BRALEREX
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.Elementi
 Imports WW
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports System.IO
 
 Public Class ctrWizard_Strutture

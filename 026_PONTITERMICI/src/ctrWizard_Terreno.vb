@@ -1,10 +1,10 @@
 Imports DevComponents.DotNetBar.Controls
 Imports Syncfusion.Windows.Forms.Tools
 Imports DevComponents.AdvTree
-Imports BRALEREX.Archivi.ArchiviMateriali
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.ArchiviMateriali
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Archivi.PontiTermici
 Imports System.Math
 Imports BRALEREX.LogicaEsterna
 Imports System.Drawing.Drawing2D
@@ -58,11 +58,11 @@ Public Class ctrWizard_Terreno
     ''' The enum is read straight from the item index (Centrato, Sinistra, Destra), so the item
     ''' order must match the enum numbering.
     ''' </summary>
-    Public Property Allineamento As BRALEREX.Archivi.PontiTermici.E_ALLINEAMENTO
+    Public Property Allineamento As TERMOLOG.Archivi.PontiTermici.E_ALLINEAMENTO
         Get
-            Return CType(cmbAllineamentoFondazione.SelectedIndex, BRALEREX.Archivi.PontiTermici.E_ALLINEAMENTO)
+            Return CType(cmbAllineamentoFondazione.SelectedIndex, TERMOLOG.Archivi.PontiTermici.E_ALLINEAMENTO)
         End Get
-        Set(ByVal value As BRALEREX.Archivi.PontiTermici.E_ALLINEAMENTO)
+        Set(ByVal value As TERMOLOG.Archivi.PontiTermici.E_ALLINEAMENTO)
             cmbAllineamentoFondazione.SelectedIndex = value
         End Set
     End Property
@@ -70,13 +70,13 @@ Public Class ctrWizard_Terreno
     ''' Index 0 makes the SelectedIndexChanged handler untick chkFondazione, so storing type 0
     ''' always leaves the foundation off.
     ''' </summary>
-    Public Property tipoFondazione As BRALEREX.Archivi.PontiTermici.E_TIPO_FONDAZIONE
+    Public Property tipoFondazione As TERMOLOG.Archivi.PontiTermici.E_TIPO_FONDAZIONE
         Get
             ' This has the same coupling. The cmbTipoFondazione items, in designer order, are
             ' indexes 0 to 3.
-            Return CType(cmbTipoFondazione.SelectedIndex, BRALEREX.Archivi.PontiTermici.E_TIPO_FONDAZIONE)
+            Return CType(cmbTipoFondazione.SelectedIndex, TERMOLOG.Archivi.PontiTermici.E_TIPO_FONDAZIONE)
         End Get
-        Set(ByVal value As BRALEREX.Archivi.PontiTermici.E_TIPO_FONDAZIONE)
+        Set(ByVal value As TERMOLOG.Archivi.PontiTermici.E_TIPO_FONDAZIONE)
             cmbTipoFondazione.SelectedIndex = CType(value, Integer)
         End Set
     End Property

@@ -4,7 +4,7 @@ Imports System.ComponentModel
 Imports Syncfusion.Windows.Forms.Chart
 
 Public Class ctrWizard_cc
-    Private Property pIstanzaComune As New BRALEREX.Archivi.Elementi.Comune
+    Private Property pIstanzaComune As New TERMOLOG.Archivi.Elementi.Comune
     Public Sub New()
         MyBase.New()
 
@@ -172,8 +172,8 @@ Public Class ctrWizard_cc
 
         cmbComune.Visible = False
 
-        If (BRALEREX.Strumenti.Programma.opzioniGenerali.Comune.Comune <> "") Then
-            txtComune.Text = BRALEREX.Strumenti.Programma.opzioniGenerali.Comune.Comune
+        If (TERMOLOG.Strumenti.Programma.opzioniGenerali.Comune.Comune <> "") Then
+            txtComune.Text = TERMOLOG.Strumenti.Programma.opzioniGenerali.Comune.Comune
         Else
             txtComune.Text = "Milano"
         End If
@@ -189,10 +189,10 @@ Public Class ctrWizard_cc
         SuperTooltip1 = New DevComponents.DotNetBar.SuperTooltip
 
         SuperTooltip1.DefaultFont = New System.Drawing.Font("segoe ui", 10)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, cmbTipoCalcolo, "Tipo di calcolo|Per le verifiche di legge è richiesto il metodo per Classi di concentrazione. Per lavorare ad umidità relativa costante selezionare la seconda voce del menù", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, cmbTipoCalcolo, "Tipo di calcolo|Per le verifiche di legge è richiesto il metodo per Classi di concentrazione. Per lavorare ad umidità relativa costante selezionare la seconda voce del menù", Nothing)
 
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtG, "Produzione di vapore|Vapore prodotto in un'ora. Il dato è utilizzato per ambienti fortemente umidi", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtV, "Volume interno|Volume netto della stanza adiacente al nodo. Il dato non è utilizzato per il metodo con classi di concentrazione", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtG, "Produzione di vapore|Vapore prodotto in un'ora. Il dato è utilizzato per ambienti fortemente umidi", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtV, "Volume interno|Volume netto della stanza adiacente al nodo. Il dato non è utilizzato per il metodo con classi di concentrazione", Nothing)
 
         ' Index 0 (concentration classes) also disables txtG and txtV through the
         ' SelectedIndexChanged handler.
@@ -257,24 +257,24 @@ Public Class ctrWizard_cc
 #Region "Visualizza dati"
     Private Sub Mostra_Comune()
         On Error Resume Next
-        pIstanzaComune.RetrieveFromDbSqlCE(txtComune.Text, BRALEREX.Strumenti.Programma.Nome_db)
+        pIstanzaComune.RetrieveFromDbSqlCE(txtComune.Text, TERMOLOG.Strumenti.Programma.Nome_db)
 
         ' An ID above zero means the lookup found the municipality. Otherwise the temperatures,
         ' charts, CAP and Provincia keep their previous values.
         If pIstanzaComune.ID > 0 Then
-            Dim haDatiClimatiCci2013 As Boolean = BRALEREX.Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), BRALEREX.Strumenti.Programma.Nome_db)
+            Dim haDatiClimatiCci2013 As Boolean = TERMOLOG.Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), TERMOLOG.Strumenti.Programma.Nome_db)
 
             ' Without 2013 climate data the data is regenerated first, then reloaded so
             ' pIstanzaComune holds the new monthly values before they are read below.
             If haDatiClimatiCci2013 = False Then
-                BRALEREX.Archivi.Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(BRALEREX.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), True)
-                pIstanzaComune.RetrieveFromDbSqlCE(txtComune.Text, BRALEREX.Strumenti.Programma.Nome_db)
+                TERMOLOG.Archivi.Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), True)
+                pIstanzaComune.RetrieveFromDbSqlCE(txtComune.Text, TERMOLOG.Strumenti.Programma.Nome_db)
             End If
 
             ' Both flags must be set for the full 2013 climate data to be recalculated on the
             ' loaded instance.
             If AvviatoDaProgettistaOCertificatore = True AndAlso DatiClimaticiProvincia = True Then
-                Call BRALEREX.Archivi.Elementi.Comune.Calcola_DatiClimaticiCompleti_2013(pIstanzaComune, True)
+                Call TERMOLOG.Archivi.Elementi.Comune.Calcola_DatiClimaticiCompleti_2013(pIstanzaComune, True)
             End If
 
             Dim Min As Double = Double.MaxValue
@@ -448,7 +448,7 @@ Public Class ctrWizard_cc
     End Sub
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         On Error Resume Next
-        pAutoComplete = BRALEREX.Archivi.Elementi.Comune.elencaComuniAutoComplete_SqlCE(False)
+        pAutoComplete = TERMOLOG.Archivi.Elementi.Comune.elencaComuniAutoComplete_SqlCE(False)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

@@ -1,8 +1,8 @@
 #Region " Imports "
 
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.ArchiviUI
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports Syncfusion.Windows.Forms.Grid
 Imports System.Drawing.Printing
 Imports BRALEREX.ArchiviUI.clLayoutUI
@@ -56,7 +56,7 @@ Partial Public Class frmMain
     ''' This auto-property is Nothing until it is assigned, so anything that reads it must cope with
     ''' no project being loaded.
     ''' </summary>
-    Public Property ProgettoCorrente As BRALEREX.Archivi.clProgetto
+    Public Property ProgettoCorrente As TERMOLOG.Archivi.clProgetto
 
     Private WithEvents ctrStampa1 As BRALEREX.ArchiviUI.ctrStampa
 

@@ -1,9 +1,9 @@
 Imports System.Collections.Generic
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Strumenti
 Imports System.IO
 
 Imports System.Xml

@@ -12,10 +12,10 @@ Imports Microsoft.Win32
 Imports Syncfusion.Windows.Forms
 Imports Syncfusion.Windows.Forms.Tools
 Imports System.Security.Cryptography
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Database
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Database
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Strumenti
 Imports BRALEREX.ArchiviUI
 
 

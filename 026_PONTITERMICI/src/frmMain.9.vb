@@ -16,7 +16,7 @@ Imports devDept.Geometry
 Imports devDept.Graphics
 Imports devDept.Serialization
 Imports BRALEREX
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Partial Public Class frmMain
     Inherits DevComponents.DotNetBar.RibbonForm
@@ -221,9 +221,9 @@ Partial Public Class frmMain
         Dim nomeFEM As String
         Dim Button As DevComponents.DotNetBar.ButtonItem
         Dim nomeDir = Path.GetDirectoryName(pNomeDB)
-        Dim frmt = BRALEREX.Strumenti.Formattazione.FormatU
+        Dim frmt = TERMOLOG.Strumenti.Formattazione.FormatU
         ItemPanel1.ItemSpacing = 20
-        ItemPanel1.Font = BRALEREX.Strumenti.Programma.fontNuovo
+        ItemPanel1.Font = TERMOLOG.Strumenti.Programma.fontNuovo
         ItemPanel1.Visible = True
         ' Checked means "A-Z", as the tooltip set in btnNavAZ_Click says.
         If btnNavAZ.Checked Then lista.Reverse()

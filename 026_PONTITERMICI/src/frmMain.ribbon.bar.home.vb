@@ -1,9 +1,9 @@
 Imports DevComponents.DotNetBar
 Imports RensaTra.functions
 Imports System.IO
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Strumenti
 
 Partial Public Class frmMain
     Inherits DevComponents.DotNetBar.RibbonForm

@@ -1,13 +1,13 @@
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Metro
 Imports DevComponents.DotNetBar.Controls
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports RensaTra.Utility_WS
 Imports DevComponents.Instrumentation
-Imports BRALEREX.Archivi.DatiWeb
+Imports TERMOLOG.Archivi.DatiWeb
 Imports Meta.Numerics.Matrices
 Imports System.ComponentModel
-Imports BRALEREX.Archivi.UI
+Imports TERMOLOG.Archivi.UI
 Imports BRALEREX.Viewer
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>

@@ -1,11 +1,11 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports devDept.Eyeshot
-Imports BRALEREX.Strumenti.ControlliStringhe
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Strumenti.ControlliStringhe
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 Imports BRALEREX.Viewer
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports DevComponents.DotNetBar
 
 

@@ -1,5 +1,5 @@
 Imports BRALEREX
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Public Class frmSingolaCC
 
     ''' <summary>

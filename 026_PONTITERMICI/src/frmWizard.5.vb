@@ -1,10 +1,10 @@
 Imports DevComponents
 Imports DevComponents.DotNetBar
 Imports RensaTra
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Archivi.LetturaScrittura
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Archivi.LetturaScrittura
+Imports TERMOLOG.Archivi.Elementi
 Imports BRALEREX.Common
 
 Partial Public Class frmWizard

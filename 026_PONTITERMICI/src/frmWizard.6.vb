@@ -1,10 +1,10 @@
-Imports BRALEREX.Archivi.PontiTermici
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Strumenti.ControlliStringhe
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Archivi.PontiTermici
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.ControlliStringhe
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Elementi
 Imports BRALEREX.Viewer.UI
-Imports BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper
+Imports TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper
 
 Partial Public Class frmWizard
     Inherits RensaTra.LogicalForm
@@ -21,23 +21,23 @@ Partial Public Class frmWizard
         ' stopping Crea, and every step after the Select still runs.
         On Error Resume Next
 
-        Dim ml As New BRALEREX.Archivi.Elementi.Materiale
+        Dim ml As New TERMOLOG.Archivi.Elementi.Materiale
 
         '....altre variabili (cosi' non crea problemi)
         'variabili materiali
-        Dim mIc As BRALEREX.Archivi.Elementi.Materiale = Nothing
-        Dim mIi As BRALEREX.Archivi.Elementi.Materiale = Nothing
-        Dim mSi As BRALEREX.Archivi.Elementi.Materiale = Nothing
-        Dim mSe As BRALEREX.Archivi.Elementi.Materiale = Nothing
+        Dim mIc As TERMOLOG.Archivi.Elementi.Materiale = Nothing
+        Dim mIi As TERMOLOG.Archivi.Elementi.Materiale = Nothing
+        Dim mSi As TERMOLOG.Archivi.Elementi.Materiale = Nothing
+        Dim mSe As TERMOLOG.Archivi.Elementi.Materiale = Nothing
 
         'variabili varie
-        Dim mTerra As BRALEREX.Archivi.Elementi.Materiale
-        Dim Matt As BRALEREX.Archivi.Elementi.Materiale = Nothing
+        Dim mTerra As TERMOLOG.Archivi.Elementi.Materiale
+        Dim Matt As TERMOLOG.Archivi.Elementi.Materiale = Nothing
 
-        Dim chi As BRALEREX.Archivi.Elementi.Opaca = New BRALEREX.Archivi.Elementi.Opaca
-        Dim che As BRALEREX.Archivi.Elementi.Opaca = New BRALEREX.Archivi.Elementi.Opaca
-        Dim chd As BRALEREX.Archivi.Elementi.Opaca = New BRALEREX.Archivi.Elementi.Opaca
-        Dim chb As BRALEREX.Archivi.Elementi.Opaca = New BRALEREX.Archivi.Elementi.Opaca
+        Dim chi As TERMOLOG.Archivi.Elementi.Opaca = New TERMOLOG.Archivi.Elementi.Opaca
+        Dim che As TERMOLOG.Archivi.Elementi.Opaca = New TERMOLOG.Archivi.Elementi.Opaca
+        Dim chd As TERMOLOG.Archivi.Elementi.Opaca = New TERMOLOG.Archivi.Elementi.Opaca
+        Dim chb As TERMOLOG.Archivi.Elementi.Opaca = New TERMOLOG.Archivi.Elementi.Opaca
 
         Dim rsi As Double
         Dim rse As Double
@@ -178,18 +178,18 @@ Partial Public Class frmWizard
         Select Case True
             Case Me.btnPareteConPilastro.Checked
 
-                ml = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idPilastro)
+                ml = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idPilastro)
                 ml.Spessore = Me.ctrWizard_Pilastro1.LPilastro * 10.0
 
                 ltas = (Me.ctrWizard_Pilastro1.LPilastro) / cento
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
 
                 If ctrWizard_Pilastro1.IntonacoInterno = True Then
 
                     mIi = New Materiale
 
-                    mIi = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoInterno)
+                    mIi = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoInterno)
                     mIi.Spessore = Me.ctrWizard_Pilastro1.sIntonacoInterno
 
                 End If
@@ -198,7 +198,7 @@ Partial Public Class frmWizard
 
                     mIc = New Materiale
 
-                    mIc = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoEsterno)
+                    mIc = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoEsterno)
                     mIc.Spessore = Me.ctrWizard_Pilastro1.sIntonacoEsterno
 
                 End If
@@ -207,7 +207,7 @@ Partial Public Class frmWizard
 
                     mSi = New Materiale
 
-                    mSi = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Isolamento1.idIsolante1)
+                    mSi = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Isolamento1.idIsolante1)
                     mSi.Spessore = Me.ctrWizard_Isolamento1.sIsolante1
                     posI1 = (Me.ctrWizard_Isolamento1.posizioneIsolante1 = 0)
 
@@ -255,7 +255,7 @@ Partial Public Class frmWizard
                 If ctrWizard_Isolamento1.IsolatoAltro = True Then
 
                     mSe = New Materiale
-                    mSe = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Isolamento1.idIsolante2)
+                    mSe = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Isolamento1.idIsolante2)
                     mSe.Spessore = Me.ctrWizard_Isolamento1.sIsolante2
 
                     lmo = chi.Spessore
@@ -305,7 +305,7 @@ Partial Public Class frmWizard
 
                 End If
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPilastro(chi, ltas, ml, mSi, mSe, posI1, lf1, lf2, fI1, mIi, mIc, test, tint)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPilastro(chi, ltas, ml, mSi, mSe, posI1, lf1, lf2, fI1, mIi, mIc, test, tint)
                 ' Setting allineaPonte suppresses the default dimensioning after the Select.
                 ' Branches that leave it False get QuotaPonte instead.
                 allineaPonte = True
@@ -315,7 +315,7 @@ Partial Public Class frmWizard
                 mpi = Me.ctrWizard_Pilastro1.LPilastro / cento
                 mur = Me.ctrWizard_Pilastro1.HPilastro / cento
 
-                ml = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idPilastro).Clone, Materiale)
+                ml = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idPilastro).Clone, Materiale)
 
                 '....isolante interno
 
@@ -325,7 +325,7 @@ Partial Public Class frmWizard
 
                     ' The id is looked up by its absolute value, so a negative id selects the same
                     ' material as the positive one.
-                    mSi = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Math.Abs(Me.ctrWizard_Isolamento1.idIsolante1)).Clone, Materiale)
+                    mSi = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Math.Abs(Me.ctrWizard_Isolamento1.idIsolante1)).Clone, Materiale)
                     mSi.Spessore = Me.ctrWizard_Isolamento1.sIsolante1
                     fI1 = True
 
@@ -338,7 +338,7 @@ Partial Public Class frmWizard
 
                     mSe = New Materiale
 
-                    mSe = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Math.Abs(Me.ctrWizard_Isolamento1.idIsolante2)).Clone, Materiale)
+                    mSe = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Math.Abs(Me.ctrWizard_Isolamento1.idIsolante2)).Clone, Materiale)
                     mSe.Spessore = Me.ctrWizard_Isolamento1.sIsolante2
 
                     lf2 = Me.ctrWizard_Isolamento1.Lfasciatura2
@@ -350,7 +350,7 @@ Partial Public Class frmWizard
 
                     mIi = New Materiale
 
-                    mIi = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoInterno).Clone, Materiale)
+                    mIi = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoInterno).Clone, Materiale)
                     mIi.Spessore = Me.ctrWizard_Pilastro1.sIntonacoInterno
 
                 End If
@@ -360,14 +360,14 @@ Partial Public Class frmWizard
 
                     mIc = New Materiale
 
-                    mIc = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoEsterno).Clone, Materiale)
+                    mIc = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Pilastro1.idIntonacoEsterno).Clone, Materiale)
                     mIc.Spessore = Me.ctrWizard_Pilastro1.sIntonacoEsterno
 
                 End If
 
                 '....sezione
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
                 ml.Spessore = chi.Spessore
                 ltas = (ml.Spessore) / mille
 
@@ -375,11 +375,11 @@ Partial Public Class frmWizard
                 ' builder.
                 If Me.ctrWizard_Pilastro1.Pilastro Then
 
-                    PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_AngoloInternoConPilastroNew(Me.ctrWizard_Angolo1.AngoloRientrante, chi, mpi, mur, ml, mSi, mSe, fI1, lf1, lf2, mIi, mIc, test, tint)
+                    PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_AngoloInternoConPilastroNew(Me.ctrWizard_Angolo1.AngoloRientrante, chi, mpi, mur, ml, mSi, mSe, fI1, lf1, lf2, mIi, mIc, test, tint)
 
                 Else
 
-                    PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_AngoloInternoEsterno(Me.ctrWizard_Angolo1.AngoloRientrante, chi, tint, test)
+                    PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_AngoloInternoEsterno(Me.ctrWizard_Angolo1.AngoloRientrante, chi, tint, test)
 
                 End If
                 allineaPonte = True
@@ -387,34 +387,34 @@ Partial Public Class frmWizard
 
             Case Me.btnPareteDiversa.Checked
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_Parete1ConParete2(chi, che, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_Parete1ConParete2(chi, che, tint, test)
 
                 allineaPonte = True
 
             Case Me.btnAngoloDiverso.Checked
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
 
                 ' The IIf gives 0 for a re-entrant corner and 1 otherwise, and CType turns these
                 ' into False and True. The builder therefore receives the negation of
                 ' AngoloRientrante.
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_AngoloPareteConPareteDiversa(0, 0, chi, che, tint, test, CType(IIf(Me.ctrWizard_Angolo1.AngoloRientrante = True, 0, 1), Boolean))
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_AngoloPareteConPareteDiversa(0, 0, chi, che, tint, test, CType(IIf(Me.ctrWizard_Angolo1.AngoloRientrante = True, 0, 1), Boolean))
 
             Case Me.btnPareteInterna.Checked
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
                 If Me.ctrWizard_Strutture1.Id3 > 0 Then
-                    chd = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
+                    chd = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
                 Else
                     chd = chi
                 End If
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConParete(0, 0, chi, che, tint, test, tznr, zfi1, iDove)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConParete(0, 0, chi, che, tint, test, tznr, zfi1, iDove)
 
                 allineaPonte = True
 
@@ -434,16 +434,16 @@ Partial Public Class frmWizard
                 End If
 
                 'sezioni
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
 
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
 
                 'materiale
                 Matt = New Materiale
-                Matt = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Copertura1.idTrave)
+                Matt = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Copertura1.idTrave)
 
                 'ponte termico
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConCopertura(0, 0, chi, che, ang, lmc, Matt, ltas, spc, smsi, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConCopertura(0, 0, chi, che, ang, lmc, Matt, ltas, spc, smsi, tint, test)
 
             Case Me.btnPareteConSolaio.Checked
 
@@ -459,16 +459,16 @@ Partial Public Class frmWizard
 
                     Matt = New Materiale
 
-                    Matt = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Trave1.idMateriale)
+                    Matt = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Trave1.idMateriale)
 
                 End If
 
                 smsi = Me.ctrWizard_Strutture1.Compenetrazione
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
                 If Me.ctrWizard_Strutture1.Id3 > 0 Then
-                    chd = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
+                    chd = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
                 Else
                     chd = chi
                 End If
@@ -507,7 +507,7 @@ Partial Public Class frmWizard
                     End If
                 End If
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConSolaio(0, 0, smsi, ltas, spc, tpf, sspv, chi, che, chd, Matt, tint, test, tznr, zfi1, iDove)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConSolaio(0, 0, smsi, ltas, spc, tpf, sspv, chi, che, chd, Matt, tint, test, tznr, zfi1, iDove)
 
                 ' This restores che.Materiali to its original order once the builder has used the
                 ' reversed list. archSezione holds the type read before the call. Because of On
@@ -529,18 +529,18 @@ Partial Public Class frmWizard
 
                     Matt = New Materiale
 
-                    Matt = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Trave1.idMateriale)
+                    Matt = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Trave1.idMateriale)
 
                 End If
 
                 smsi = Me.ctrWizard_Strutture1.Compenetrazione
                 ma = Me.ctrWizard_Balcone1.Lbalcone / cento
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
-                chb = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Balcone1.Id1)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                chb = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Balcone1.Id1)
                 If Me.ctrWizard_Strutture1.Id3 > 0 Then
-                    chd = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
+                    chd = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
                 Else
                     chd = chi
                 End If
@@ -558,7 +558,7 @@ Partial Public Class frmWizard
                     chb.Materiali.Reverse()
                 End If
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConSolaioEBalcone(0, 0, smsi, ma, sspe, ltas, spc, tpf, sspv, chi, che, chd, chb, Matt, tint, test, tznr, zfi1, iDove)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConSolaioEBalcone(0, 0, smsi, ma, sspe, ltas, spc, tpf, sspv, chi, che, chd, chb, Matt, tint, test, tznr, zfi1, iDove)
 
                 If (che.TipoOpaca = Opaca.E_TIPO.Solaio_Industrializzato OrElse che.TipoOpaca = Opaca.E_TIPO.PannelloSandwich) Then
                     che.Materiali.Reverse()
@@ -586,21 +586,21 @@ Partial Public Class frmWizard
                     tpf = Me.ctrWizard_Trave1.TipoTrave
                     sspv = Me.ctrWizard_Trave1.StratoSolaio
 
-                    Matt = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Trave1.idMateriale)
+                    Matt = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Trave1.idMateriale)
 
                 End If
 
                 smsi = Me.ctrWizard_Strutture1.Compenetrazione
                 ma = Me.ctrWizard_Balcone1.Lbalcone / cento
 
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
-                che = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
-                chb = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Balcone1.Id1)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id1)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id2)
+                chb = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Balcone1.Id1)
 
                 ' Without a muretto, chd stays the new Opaca created at the top of Crea.
                 If Me.ctrWizard_CoperturaPiana1.haMuretto Then
 
-                    chd = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_CoperturaPiana1.Id1)
+                    chd = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_CoperturaPiana1.Id1)
 
                     hm = Me.ctrWizard_CoperturaPiana1.HMuretto
 
@@ -625,7 +625,7 @@ Partial Public Class frmWizard
                 ' This builder takes the structures in the order chd, che, chi, chb, unlike the
                 ' other builders. hm stays 0 when there is no muretto, so the first argument is 0
                 ' in that case too.
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConCoperturaPiana(hm, 0, smsi, ma, sspe, ltas, spc, tpf, sspv, chd, che, chi, chb, Matt, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConCoperturaPiana(hm, 0, smsi, ma, sspe, ltas, spc, tpf, sspv, chd, che, chi, chb, Matt, tint, test)
 
 
                 allineaPonte = True
@@ -635,9 +635,9 @@ Partial Public Class frmWizard
                 ag = Me.ctrWizard_Angolo1.Angolo
 
                 idMu = Me.ctrWizard_Strutture1.Id1
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_CompluvioDispluvio(chi, ag, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_CompluvioDispluvio(chi, ag, tint, test)
 
             Case Me.btnPavimentoSuTerreno.Checked
 
@@ -651,28 +651,28 @@ Partial Public Class frmWizard
                 End If
 
                 Matt = New Materiale
-                Matt = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Terreno1.idFondazione)
+                Matt = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Terreno1.idFondazione)
 
                 '....terreno
                 mTerra = New Materiale
-                mTerra = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Terreno1.idTerra)
+                mTerra = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Terreno1.idTerra)
 
                 '....aria
                 Dim mAria As New Materiale
-                mAria = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Terreno1.idAria)
+                mAria = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Terreno1.idAria)
 
                 ' In this branch the penetration is divided by mille before it is passed. The
                 ' floor-slab branches pass it undivided.
                 smsi = Me.ctrWizard_Strutture1.Compenetrazione / mille
 
                 idMu = Me.ctrWizard_Strutture1.Id1
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
                 idMu = Me.ctrWizard_Strutture1.Id2
-                che = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                che = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
                 ' A negative Id3 matches neither test, so chd stays the new Opaca created at the
                 ' top of Crea.
                 If Me.ctrWizard_Strutture1.Id3 > 0 Then
-                    chd = BRALEREX.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
+                    chd = TERMOLOG.Archivi.Globale.leOpache.Item(Me.ctrWizard_Strutture1.Id3)
                 ElseIf Me.ctrWizard_Strutture1.Id3 = 0 Then
                     'chd equivale a chi
                     chd = chi
@@ -692,11 +692,11 @@ Partial Public Class frmWizard
 
                     Case E_TIPO_FONDAZIONE.appoggiata
 
-                        PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Appoggiato(lps, hps, chi, chd, che, smsi, mTerra, tint, test, tterra, rsiFin, rse, rsiFin, rseFin)
+                        PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Appoggiato(lps, hps, chi, chd, che, smsi, mTerra, tint, test, tterra, rsiFin, rse, rsiFin, rseFin)
 
                     Case E_TIPO_FONDAZIONE.ElevataConVespaio
 
-                        PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Fondazione(lps, hps, chi, chd, che, mTerra, Matt, mAria, lfps, lip, hfps, hip, tint, smsi, hv, hmag, ddx, ah, test, tterra, rsiFin, rse, rsiFin, rseFin)
+                        PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Fondazione(lps, hps, chi, chd, che, mTerra, Matt, mAria, lfps, lip, hfps, hip, tint, smsi, hv, hmag, ddx, ah, test, tterra, rsiFin, rse, rsiFin, rseFin)
 
 
                     Case E_TIPO_FONDAZIONE.ElevataSenzaVespaio
@@ -705,7 +705,7 @@ Partial Public Class frmWizard
                         lfps = 0
                         hfps = 0
 
-                        PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Fondazione(lps, hps, chi, chd, che, mTerra, Matt, mAria, lfps, lip, hfps, hip, tint, smsi, hv, hmag, ddx, ah, test, tterra, rsiFin, rse, rsiFin, rseFin)
+                        PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Fondazione(lps, hps, chi, chd, che, mTerra, Matt, mAria, lfps, lip, hfps, hip, tint, smsi, hv, hmag, ddx, ah, test, tterra, rsiFin, rse, rsiFin, rseFin)
 
                     Case E_TIPO_FONDAZIONE.AppoggiataConVespaio
 
@@ -714,7 +714,7 @@ Partial Public Class frmWizard
                         ' This case also sends -1 in place of the lower footing width.
                         lip = -1
 
-                        PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Fondazione(lps, hps, chi, chd, che, mTerra, Matt, mAria, lfps, lip, hfps, hip, tint, smsi, hv, hmag, ddx, ah, test, tterra, rsiFin, rse, rsiFin, rseFin)
+                        PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Fondazione(lps, hps, chi, chd, che, mTerra, Matt, mAria, lfps, lip, hfps, hip, tint, smsi, hv, hmag, ddx, ah, test, tterra, rsiFin, rse, rsiFin, rseFin)
 
                 End Select
 
@@ -729,17 +729,17 @@ Partial Public Class frmWizard
                 '....parete base
 
                 idMu = Me.ctrWizard_Strutture1.Id1
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
                 '....elemento opaco vetro
-                chd = New BRALEREX.Archivi.Elementi.Opaca
+                chd = New TERMOLOG.Archivi.Elementi.Opaca
                 idMu = Me.ctrWizard_Serramento1.IdVetro
-                chd = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chd = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
                 '....materiale telaio
                 Dim mTel As New Materiale
 
-                mTel = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTelaio)
+                mTel = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTelaio)
                 mTel.Spessore = Me.ctrWizard_Serramento1.LTelaio
 
                 '....soglia
@@ -748,7 +748,7 @@ Partial Public Class frmWizard
 
                     mSo = New Materiale
 
-                    mSo = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSoglia).Clone, Materiale)
+                    mSo = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSoglia).Clone, Materiale)
                     mSo.Spessore = Me.ctrWizard_Serramento1.SpessoreSoglia
 
                 End If
@@ -761,7 +761,7 @@ Partial Public Class frmWizard
 
                     If Me.ctrWizard_Serramento1.IdSogliaEsterna > 0 Then
 
-                        mDa = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSogliaEsterna).Clone, Materiale)
+                        mDa = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSogliaEsterna).Clone, Materiale)
                         mDa.Spessore = Me.ctrWizard_Serramento1.SpessoreSogliaEsterno
 
                     Else
@@ -778,7 +778,7 @@ Partial Public Class frmWizard
 
                     mSi = New Materiale
 
-                    mSi = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolante).Clone, Materiale)
+                    mSi = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolante).Clone, Materiale)
                     mSi.Spessore = Me.ctrWizard_Serramento1.SpessoreIsolamento
 
                 End If
@@ -786,7 +786,7 @@ Partial Public Class frmWizard
 
                 '....taglio termico
                 Dim mtt As New Materiale
-                mtt = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolanteTaglioTermico).Clone, Materiale)
+                mtt = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolanteTaglioTermico).Clone, Materiale)
                 mtt.Spessore = Me.ctrWizard_Serramento1.SpessoretaglioTermico
 
                 '....dati generali
@@ -801,7 +801,7 @@ Partial Public Class frmWizard
                 '....trave se presente
                 If Me.ctrWizard_TipoSerramento1.Tipo = 2 Then
 
-                    Matt = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTrave).Clone, Materiale)
+                    Matt = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTrave).Clone, Materiale)
 
                     If Me.ctrWizard_Serramento1.LarghezzaTraveBloccata = True Then
                         lmt = -(chi.Spessore / mille)
@@ -830,7 +830,7 @@ Partial Public Class frmWizard
 
                 '....ponte termico
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteSerramento(0, chi, chd, mTel, (Me.ctrWizard_Serramento1.LTelaio / mille), (Me.ctrWizard_Serramento1.HTelaio / mille), Me.ctrWizard_Serramento1.posizioneTelaio, mSo, mSi, mtt, p1, Me.ctrWizard_Serramento1.TipoDavanzale, mDa, Matt, lmt, hmt, postp, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteSerramento(0, chi, chd, mTel, (Me.ctrWizard_Serramento1.LTelaio / mille), (Me.ctrWizard_Serramento1.HTelaio / mille), Me.ctrWizard_Serramento1.posizioneTelaio, mSo, mSi, mtt, p1, Me.ctrWizard_Serramento1.TipoDavanzale, mDa, Matt, lmt, hmt, postp, tint, test)
 
                 '....ottieni la geometria finale in relazione al posizionamento impostato
                 Select Case Me.ctrWizard_TipoSerramento1.Tipo
@@ -854,17 +854,17 @@ Partial Public Class frmWizard
 
             Case Me.btnVelux.Checked
                 idMu = Me.ctrWizard_Strutture1.Id1
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
                 '....elemento opaco vetro
-                chd = New BRALEREX.Archivi.Elementi.Opaca
+                chd = New TERMOLOG.Archivi.Elementi.Opaca
                 idMu = Me.ctrWizard_Serramento1.IdVetro
-                chd = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chd = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
                 '....materiale telaio
                 Dim mTel As New Materiale
 
-                mTel = BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTelaio)
+                mTel = TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTelaio)
                 mTel.Spessore = Me.ctrWizard_Serramento1.LTelaio
 
                 '....soglia
@@ -873,7 +873,7 @@ Partial Public Class frmWizard
 
                     mSo = New Materiale
 
-                    mSo = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSoglia).Clone, Materiale)
+                    mSo = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSoglia).Clone, Materiale)
                     mSo.Spessore = Me.ctrWizard_Serramento1.SpessoreSoglia
 
                 End If
@@ -884,7 +884,7 @@ Partial Public Class frmWizard
 
                     If Me.ctrWizard_Serramento1.IdSogliaEsterna > 0 Then
 
-                        mArr = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSogliaEsterna).Clone, Materiale)
+                        mArr = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSogliaEsterna).Clone, Materiale)
                         mArr.Spessore = Me.ctrWizard_Serramento1.SpessoreSogliaEsterno
 
                     Else
@@ -899,7 +899,7 @@ Partial Public Class frmWizard
 
                     mSi = New Materiale
 
-                    mSi = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolante).Clone, Materiale)
+                    mSi = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolante).Clone, Materiale)
                     mSi.Spessore = Me.ctrWizard_Serramento1.SpessoreIsolamento
 
                 End If
@@ -907,7 +907,7 @@ Partial Public Class frmWizard
 
                 '....taglio termico
                 Dim mtt As New Materiale
-                mtt = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolanteTaglioTermico).Clone, Materiale)
+                mtt = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolanteTaglioTermico).Clone, Materiale)
                 mtt.Spessore = Me.ctrWizard_Serramento1.SpessoretaglioTermico
 
                 '....dati generali
@@ -919,7 +919,7 @@ Partial Public Class frmWizard
                 '....trave se presente
                 If Me.ctrWizard_TipoSerramento1.Tipo = 2 Then
 
-                    Matt = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTrave).Clone, Materiale)
+                    Matt = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTrave).Clone, Materiale)
 
                     If Me.ctrWizard_Serramento1.LarghezzaTraveBloccata = True Then
 
@@ -943,7 +943,7 @@ Partial Public Class frmWizard
 
                 '....ponte termico
 
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteSerramento(0, chi, chd, mTel, (Me.ctrWizard_Serramento1.LTelaio / mille), (Me.ctrWizard_Serramento1.HTelaio / mille), Me.ctrWizard_Serramento1.posizioneTelaio, mSo, mSi, mtt, p1, Me.ctrWizard_Serramento1.TipoDavanzale, mArr, Matt, lmt, hmt, postp, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteSerramento(0, chi, chd, mTel, (Me.ctrWizard_Serramento1.LTelaio / mille), (Me.ctrWizard_Serramento1.HTelaio / mille), Me.ctrWizard_Serramento1.posizioneTelaio, mSo, mSi, mtt, p1, Me.ctrWizard_Serramento1.TipoDavanzale, mArr, Matt, lmt, hmt, postp, tint, test)
                 ' The archetype is set after the build, so the last-choice saving at the end uses
                 ' the velux key.
                 PonteTermico.Archetipo = E_ARCHETIPO_PONTE_TERMICO.Pareti_Serramento_velux
@@ -965,17 +965,17 @@ Partial Public Class frmWizard
                 '....parete base
 
                 idMu = Me.ctrWizard_Strutture1.Id1
-                chi = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chi = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
                 '....elemento opaco
-                chd = New BRALEREX.Archivi.Elementi.Opaca
+                chd = New TERMOLOG.Archivi.Elementi.Opaca
                 idMu = Me.ctrWizard_Serramento1.IdVetro
-                chd = BRALEREX.Archivi.Globale.leOpache.Item(idMu)
+                chd = TERMOLOG.Archivi.Globale.leOpache.Item(idMu)
 
                 '....materiale
                 Matt = New Materiale
 
-                Matt = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTelaio), Materiale)
+                Matt = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeTelaio), Materiale)
                 Matt.Spessore = Me.ctrWizard_Serramento1.LTelaio
 
                 '....soglia
@@ -984,7 +984,7 @@ Partial Public Class frmWizard
 
                     mSo = New Materiale
 
-                    mSo = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSoglia).Clone, Materiale)
+                    mSo = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdSoglia).Clone, Materiale)
                     mSo.Spessore = Me.ctrWizard_Serramento1.SpessoreSoglia
 
                 End If
@@ -995,7 +995,7 @@ Partial Public Class frmWizard
 
                     mSi = New Materiale
 
-                    mSi = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolante).Clone, Materiale)
+                    mSi = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolante).Clone, Materiale)
                     mSi.Spessore = Me.ctrWizard_Serramento1.SpessoreIsolamento
 
                 End If
@@ -1004,12 +1004,12 @@ Partial Public Class frmWizard
                 '....taglio termico
                 Dim mtt As New Materiale
 
-                mtt = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolanteTaglioTermico), Materiale)
+                mtt = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdMaterialeIsolanteTaglioTermico), Materiale)
                 mtt.Spessore = Me.ctrWizard_Serramento1.SpessoretaglioTermico
 
                 '....cassonetto
                 Dim mctsp As New Materiale
-                mctsp = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdCassonetto), Materiale)
+                mctsp = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdCassonetto), Materiale)
                 mctsp.Spessore = Me.ctrWizard_Serramento1.SpessoreCassonetto
 
                 '....isolante cassonetto
@@ -1017,17 +1017,17 @@ Partial Public Class frmWizard
 
                     mSe = New Materiale
 
-                    mSe = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdCassonettoIsolante).Clone, Materiale)
+                    mSe = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdCassonettoIsolante).Clone, Materiale)
                     mSe.Spessore = Me.ctrWizard_Serramento1.SpessoreIsolamentoCassonetto
 
                 End If
 
                 '....aria tra finestra e cassonetto
                 Dim mria As New Materiale
-                mria = CType(BRALEREX.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdAria), Materiale)
+                mria = CType(TERMOLOG.Archivi.Globale.iMateriali.Item(Me.ctrWizard_Serramento1.IdAria), Materiale)
 
                 '....ponte termico
-                PonteTermico = BRALEREX.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteSerramentoCassonetto(0, chi, chd, Matt, mtt, (Me.ctrWizard_Serramento1.LTelaio / mille), (Me.ctrWizard_Serramento1.HTelaio / mille), Me.ctrWizard_Serramento1.posizioneTelaio, mSo, mSi, False, mctsp, (Me.ctrWizard_Serramento1.LCassonetto / mille), (Me.ctrWizard_Serramento1.HCassonetto / mille), mSe, mria, tint, test)
+                PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteSerramentoCassonetto(0, chi, chd, Matt, mtt, (Me.ctrWizard_Serramento1.LTelaio / mille), (Me.ctrWizard_Serramento1.HTelaio / mille), Me.ctrWizard_Serramento1.posizioneTelaio, mSo, mSi, False, mctsp, (Me.ctrWizard_Serramento1.LCassonetto / mille), (Me.ctrWizard_Serramento1.HCassonetto / mille), mSe, mria, tint, test)
 
         End Select
 

@@ -64,21 +64,21 @@ Partial Public Class frmWizard
     ''' Each junction type offered by the wizard is one ctrWizard_Archetipo tile; a new type needs
     ''' its own field here.
     ''' </summary>
-    Friend WithEvents btnPareteConPilastro As PONTITERMICI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteConPilastro As ArchiviUI.ctrWizard_Archetipo
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents btnPareteDiversa As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnAngoloSporgente As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnAngoloDiverso As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnPareteConSolaio As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnPareteInterna As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnPavimentoSuTerreno As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnSolaioBalcone As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnPareteSerramento As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnPareteCopertura As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnCompluvioDispluvio As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnPareteSerramentoCassonetto As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnImportaDXF As PONTITERMICI.ctrWizard_Archetipo
-    Friend WithEvents btnVelux As PONTITERMICI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteDiversa As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnAngoloSporgente As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnAngoloDiverso As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteConSolaio As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteInterna As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnPavimentoSuTerreno As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnSolaioBalcone As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteSerramento As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteCopertura As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnCompluvioDispluvio As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnPareteSerramentoCassonetto As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnImportaDXF As ArchiviUI.ctrWizard_Archetipo
+    Friend WithEvents btnVelux As ArchiviUI.ctrWizard_Archetipo
     Friend WithEvents WizardPageAngolo As DevComponents.DotNetBar.WizardPage
     Friend WithEvents btnPareteCoperturaPiana As ctrWizard_Archetipo
     Friend WithEvents WizardPageCoperturaPiana As DevComponents.DotNetBar.WizardPage
