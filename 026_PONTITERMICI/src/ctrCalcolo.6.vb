@@ -29,12 +29,12 @@ Partial Public Class ctrCalcolo
 
         Dim nU As Double
 
-        Dim bolo_scelto As Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+        Dim bolo_scelto As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
 
         Dim u_l, u_t, u_b, u_t2, u_dwdt, u_d As Double
         Dim Descrizione As String = ""
 
-        If ilPonte.Archetipo = Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Solaio_Lineare_locale_non_riscaldato Then
+        If ilPonte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Solaio_Lineare_locale_non_riscaldato Then
             ilPonte.CalcolaUDaPuntoAPuntodwdt(u_dwdt, u_d)
         End If
         Dim currentflipped As Boolean
@@ -46,11 +46,11 @@ Partial Public Class ctrCalcolo
             If bolo_scelto.Numerico AndAlso ilPonte.PersonalizzaCalcoloPSI = True Then
                 nU = bolo_scelto.U
                 Select Case bolo_scelto.Tipo
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Perimetrale
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Perimetrale
                         lIntN += bolo_scelto.L * nU
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Interpiano
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Interpiano
                         lIntI += bolo_scelto.L * nU
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Fondazione
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Fondazione
                         ' With a zero perimeter the foundation segment adds nothing.
                         If ilPonte.PerimetroPavimento <> 0 Then
                             ' The foundation uses A / (P/2) as a characteristic width. Example: A
@@ -63,7 +63,7 @@ Partial Public Class ctrCalcolo
             ElseIf Not bolo_scelto.Numerico AndAlso ilPonte.PersonalizzaCalcoloPSI = False Then
                 ''geometrico
                 nU = ilPonte.CalcolaUDaPuntoAPunto(bolo_scelto.PuntoA.x, bolo_scelto.PuntoA.y, _
-                                      bolo_scelto.PuntoB.x, bolo_scelto.PuntoB.y, Descrizione, bolo_scelto.Verso = Archivi.PontiTermici.E_POSIZIONE.R, u_dwdt, u_d)
+                                      bolo_scelto.PuntoB.x, bolo_scelto.PuntoB.y, Descrizione, bolo_scelto.Verso = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.R, u_dwdt, u_d)
                 ' L, U and the description are written back onto the segment, so later runs and
                 ' reports see the FEM values.
                 bolo_scelto.L = bolo_scelto.LineaDiCalcolo.GetL
@@ -71,24 +71,24 @@ Partial Public Class ctrCalcolo
                 bolo_scelto.Descrizione = Descrizione
 
                 Select Case bolo_scelto.Tipo
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Perimetrale
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Perimetrale
                         lIntN += bolo_scelto.L * nU
                         ' These side sums are read only by the unheated-space PSI formulas.
                         Select Case bolo_scelto.Verso
-                            Case Archivi.PontiTermici.E_POSIZIONE.L
+                            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.L
                                 u_l += bolo_scelto.L * nU
-                            Case Archivi.PontiTermici.E_POSIZIONE.T
+                            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.T
                                 u_t += bolo_scelto.L * nU
                         End Select
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Interpiano
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Interpiano
                         lIntI += bolo_scelto.L * nU
                         Select Case bolo_scelto.Verso
-                            Case Archivi.PontiTermici.E_POSIZIONE.B
+                            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.B
                                 u_b += bolo_scelto.L * nU
-                            Case Archivi.PontiTermici.E_POSIZIONE.T
+                            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.T
                                 u_t2 += bolo_scelto.L * nU
                         End Select
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Fondazione
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Fondazione
                         If ilPonte.PerimetroPavimento <> 0 Then
                             lIntI += 0.5 * (ilPonte.AreaPavimento / (0.5 * ilPonte.PerimetroPavimento)) * nU
                             lIntN += 0.5 * (ilPonte.SpessorePareteSuPavimento + ilPonte.AreaPavimento / (0.5 * ilPonte.PerimetroPavimento)) * nU
@@ -106,14 +106,14 @@ Partial Public Class ctrCalcolo
             ' The max/min loop below overwrites the inner and outer temperatures read here. Any
             ' condition at position R switches the flux used to FlussoI.
             ilPonte.GetCondizioni(ilPonte.TemperaturaEsterna, ilPonte.TemperaturaInterna, ilPonte.TemperaturaZnr, ilPonte.TemperaturaTerreno, currentflipped)
-            Dim lCA As Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno = ilPonte.CondizioniAlContorno(0)
+            Dim lCA As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno = ilPonte.CondizioniAlContorno(0)
             ilPonte.TemperaturaInterna = lCA.Temperatura
             ilPonte.TemperaturaEsterna = lCA.Temperatura
             For i = 0 To ilPonte.CondizioniAlContorno.Count - 1
                 lCA = ilPonte.CondizioniAlContorno(i)
                 ilPonte.TemperaturaInterna = Math.Max(lCA.Temperatura, ilPonte.TemperaturaInterna)
                 ilPonte.TemperaturaEsterna = Math.Min(lCA.Temperatura, ilPonte.TemperaturaEsterna)
-                If lCA.Posizione = Archivi.PontiTermici.E_POSIZIONE.R Then currentflipped = True
+                If lCA.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.R Then currentflipped = True
             Next
         End If
 
@@ -179,7 +179,7 @@ Partial Public Class ctrCalcolo
     Public Sub Calcolo_VerificaMuffa()
         On Error Resume Next
 
-        Dim verificaEsterno As New Archivi.Glaser.CondizioniAlContorno
+        Dim verificaEsterno As New TERMOLOG.Archivi.Glaser.CondizioniAlContorno
         verificaEsterno = Calcolo_PreparaVerifica(verificaEsterno)
 
         verificaEsterno.CalcolaMeseCritico(ilPonte.VerificaSuperficiale.frsiMax, ilPonte.VerificaSuperficiale.meseCritico)
@@ -195,7 +195,7 @@ Partial Public Class ctrCalcolo
         Dim Tznrcounter As Integer
         Dim Temp() As Double
         Dim Flux() As Double
-        If ilPonte.Archetipo = Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Solaio_Lineare_locale_non_riscaldato AndAlso ilPonte.DoppioCalcolo Then
+        If ilPonte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Solaio_Lineare_locale_non_riscaldato AndAlso ilPonte.DoppioCalcolo Then
             ReDim Temp(11)
             ReDim Flux(11)
             For i = 0 To 11
@@ -232,7 +232,7 @@ Partial Public Class ctrCalcolo
             Dim meseCritico2 As String = ""
             Dim frsiZNR As Double
             ''
-            Dim verificaEsternoZNR As New Archivi.Glaser.CondizioniAlContorno
+            Dim verificaEsternoZNR As New TERMOLOG.Archivi.Glaser.CondizioniAlContorno
             '''''''''''''''''''
             verificaEsternoZNR = Calcolo_PreparaVerifica(verificaEsternoZNR)
             verificaEsternoZNR.CalcolaMeseCritico(frsiZNR, meseCritico2)
@@ -264,7 +264,7 @@ Partial Public Class ctrCalcolo
             Dim meseCritico2 As String = ""
             Dim frsiZNR As Double
             ''
-            Dim verificaEsternoZNR As New Archivi.Glaser.CondizioniAlContorno
+            Dim verificaEsternoZNR As New TERMOLOG.Archivi.Glaser.CondizioniAlContorno
             verificaEsternoZNR = Calcolo_PreparaVerifica(verificaEsternoZNR)
             verificaEsternoZNR.CalcolaMeseCritico(frsiZNR, meseCritico2)
             ilPonte.VerificaSuperficiale.ValoriZNR = verificaEsternoZNR.Valori
@@ -303,7 +303,7 @@ Partial Public Class ctrCalcolo
     ''' </summary>
     Private Shared Function Calcolo_PreparaVerifica(ByVal verificaEsterno As Glaser.CondizioniAlContorno) As Glaser.CondizioniAlContorno
         On Error Resume Next
-        verificaEsterno.DatiMesiVerifica = New List(Of Archivi.Glaser.CondizioniAlContorno.DatiMese)
+        verificaEsterno.DatiMesiVerifica = New List(Of TERMOLOG.Archivi.Glaser.CondizioniAlContorno.DatiMese)
         Dim unMese As Glaser.CondizioniAlContorno.DatiMese
         For mm = 0 To 11
             unMese = New Glaser.CondizioniAlContorno.DatiMese
@@ -324,7 +324,7 @@ Partial Public Class ctrCalcolo
         verificaEsterno.ProduzioneVapore = CType(ilPonte.VerificaSuperficiale.G, Single)
         verificaEsterno.ClasseEdificio = CInt(ilPonte.VerificaSuperficiale.ClasseUmidità)
         verificaEsterno.VolInterno = CType(ilPonte.VerificaSuperficiale.V, Single)
-        Dim c As New Archivi.Elementi.Comune
+        Dim c As New TERMOLOG.Archivi.Elementi.Comune
         c.RetrieveFromDbSqlCE(ilPonte.Città.Nome, Nome_db)
         If c.ID > 0 Then
             ' The database months are shifted to 0-based. The defaults 9 and 3 are used only when

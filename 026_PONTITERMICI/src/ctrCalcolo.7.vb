@@ -83,7 +83,7 @@ Partial Public Class ctrCalcolo
 
         'Flussi su Facce
         '__________________________________________________________________
-        For Each _VoceB In Archivi.Globale.ilPonte.CondizioniAlContorno
+        For Each _VoceB In TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno
             ' Muffa conditions never add to these flows or extremes.
             If (_VoceB.Muffa) Then Continue For
 
@@ -232,10 +232,10 @@ Partial Public Class ctrCalcolo
         Dim Qpont = _flussi.Item4
 
         ' The Sinistra sum goes to FlussoE and the Destra sum goes to FlussoI.
-        Archivi.Globale.ilPonte.CalcoloPSI.FlussoE = QInterno
-        Archivi.Globale.ilPonte.CalcoloPSI.FlussoI = QEsterno
+        TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.FlussoE = QInterno
+        TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.FlussoI = QEsterno
 
-        If Archivi.Globale.ilPonte.Archetipo = E_ARCHETIPO_PONTE_TERMICO.Stellata_Ponti_Interni_2 Then
+        If TERMOLOG.Archivi.Globale.ilPonte.Archetipo = E_ARCHETIPO_PONTE_TERMICO.Stellata_Ponti_Interni_2 Then
             'skip 
         Else
             ' This overwrites the extremes with the mould mesh result. For
@@ -252,37 +252,37 @@ Partial Public Class ctrCalcolo
         TSiMax = _tempEst.Item1
         TSi = _tempInt.Item1
 
-        Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi = TSiMin
-        Archivi.Globale.ilPonte.VerificaSuperficiale.PTsi = New PonteTermicoFEM_Punto(TSiX, TSiY)
+        TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tsi = TSiMin
+        TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.PTsi = New PonteTermicoFEM_Punto(TSiX, TSiY)
 
-        Archivi.Globale.ilPonte.GetCondizioni(Archivi.Globale.ilPonte.VerificaSuperficiale.Te, 0, 0, 0, False)
+        TERMOLOG.Archivi.Globale.ilPonte.GetCondizioni(TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Te, 0, 0, 0, False)
 
-        Archivi.Globale.ilPonte.VerificaSuperficiale.Ti = TSi
+        TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Ti = TSi
 
         Dim _TiO, _piO, _peO, _TiV, _Tev, _qiO, _qiV As Double
 
-        If (Archivi.Globale.ilPonte.PonteSuLocaleNonRiscaldato) Then
+        If (TERMOLOG.Archivi.Globale.ilPonte.PonteSuLocaleNonRiscaldato) Then
 
             ' The current conditions are saved here and put back at the end. Each unit case below
             ' changes the conditions that the edge sum reads, so without the restore the bridge
             ' would stay on the last unit case.
-            Archivi.Globale.ilPonte.GetCondizioni(_TiO, _qiO, _TiV, _qiV, False)
+            TERMOLOG.Archivi.Globale.ilPonte.GetCondizioni(_TiO, _qiO, _TiV, _qiV, False)
 
-            Archivi.Globale.ilPonte.SetCondizioni(1, 0, 0, 0)
+            TERMOLOG.Archivi.Globale.ilPonte.SetCondizioni(1, 0, 0, 0)
             Calcolo_FlussiCalore(pLaFemMesh1, pTemp1, _flussi, _tempMin, _tempEst, _tempInt)
             ' Each unit case keeps only the magnitude of one side. Case 1 stores Sinistra in
             ' Flusso2, case 2 stores Destra in Flusso1, and case 3 stores Sopra in Flusso3.
-            Archivi.Globale.ilPonte.CalcoloPSI.Flusso2 = System.Math.Abs(_flussi.Item1)
+            TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.Flusso2 = System.Math.Abs(_flussi.Item1)
 
-            Archivi.Globale.ilPonte.SetCondizioni(0, 1, 0, 0)
+            TERMOLOG.Archivi.Globale.ilPonte.SetCondizioni(0, 1, 0, 0)
             Calcolo_FlussiCalore(pLaFemMesh2, pTemp2, _flussi, _tempMin, _tempEst, _tempInt)
-            Archivi.Globale.ilPonte.CalcoloPSI.Flusso1 = System.Math.Abs(_flussi.Item2)
+            TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.Flusso1 = System.Math.Abs(_flussi.Item2)
 
-            Archivi.Globale.ilPonte.SetCondizioni(0, 0, 1, 0)
+            TERMOLOG.Archivi.Globale.ilPonte.SetCondizioni(0, 0, 1, 0)
             Calcolo_FlussiCalore(pLaFemMesh3, pTemp3, _flussi, _tempMin, _tempEst, _tempInt)
-            Archivi.Globale.ilPonte.CalcoloPSI.Flusso3 = System.Math.Abs(_flussi.Item3)
+            TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI.Flusso3 = System.Math.Abs(_flussi.Item3)
 
-            Archivi.Globale.ilPonte.SetCondizioni(_TiO, _qiO, _TiV, _qiV)
+            TERMOLOG.Archivi.Globale.ilPonte.SetCondizioni(_TiO, _qiO, _TiV, _qiV)
 
         End If
 
@@ -385,13 +385,13 @@ Partial Public Class ctrCalcolo
         ' mean of their two temperatures.
         maxK *= 10000
 
-        For c As Integer = 0 To Archivi.Globale.ilPonte.CondizioniAlContorno.Count - 1
+        For c As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno.Count - 1
             ' Muffa conditions take part only in the mould solve. In the normal solve they are
             ' skipped.
-            If Not muffa AndAlso Archivi.Globale.ilPonte.CondizioniAlContorno(c).Muffa Then Continue For
+            If Not muffa AndAlso TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(c).Muffa Then Continue For
 
-            If Archivi.Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.Sotto Then
-                With Archivi.Globale.ilPonte.CondizioniAlContorno(c)
+            If TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.Sotto Then
+                With TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(c)
                     Dim nodi() As Integer = fm.GetNodes(New Point3D(.PuntoA.x, .PuntoA.y), New Point3D(.PuntoB.x, .PuntoB.y), 0.001)
                     For n As Integer = 0 To nodi.Length - 1
                         matrice(nodi(n), nodi(n)) += maxK
@@ -480,11 +480,11 @@ Partial Public Class ctrCalcolo
 
         maxK *= 10000
 
-        For c As Integer = 0 To Archivi.Globale.ilPonte.CondizioniAlContorno.Count - 1
-            If Not muffa AndAlso Archivi.Globale.ilPonte.CondizioniAlContorno(c).Muffa Then Continue For
+        For c As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno.Count - 1
+            If Not muffa AndAlso TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(c).Muffa Then Continue For
 
-            If Archivi.Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.Sotto Then
-                With Archivi.Globale.ilPonte.CondizioniAlContorno(c)
+            If TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.Sotto Then
+                With TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(c)
                     Dim nodi() As Integer = fm.GetNodes(New Point3D(.PuntoA.x, .PuntoA.y), New Point3D(.PuntoB.x, .PuntoB.y), 0.001)
                     For n As Integer = 0 To nodi.Length - 1
                         matrice(nodi(n), nodi(n)) += maxK
@@ -533,7 +533,7 @@ Partial Public Class ctrCalcolo
     Public Sub Fotografa()
         On Error Resume Next
 
-        If (Archivi.Globale.folderTemp = "") Then Exit Sub
+        If (TERMOLOG.Archivi.Globale.folderTemp = "") Then Exit Sub
 
         Dim conta As Integer = Me.ViewportLayout1.Entities.Count
         Dim vecchiaCamera As Camera = Nothing
@@ -558,7 +558,7 @@ Partial Public Class ctrCalcolo
         ' example, an 800 x 600 viewport gives 1500 x 1125.
         Me.ViewportLayout1.CopyToClipboardRaster(New Drawing.Size(1500,
                           1500 * Me.ViewportLayout1.Height / Me.ViewportLayout1.Width))
-        nomeFile = IO.Path.Combine(Archivi.Globale.folderTemp, "png_mesh.png")
+        nomeFile = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "png_mesh.png")
         ' The image goes through the system clipboard, so whatever the user had there is replaced.
         Windows.Forms.Clipboard.GetImage().Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
 
@@ -569,7 +569,7 @@ Partial Public Class ctrCalcolo
         System.Windows.Forms.Application.DoEvents()
         Me.ViewportLayout1.CopyToClipboardRaster(New Drawing.Size(1500,
                           1500 * Me.ViewportLayout1.Height / Me.ViewportLayout1.Width))
-        nomeFile = IO.Path.Combine(Archivi.Globale.folderTemp, "png_calcolo.png")
+        nomeFile = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "png_calcolo.png")
         Windows.Forms.Clipboard.GetImage().Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
 
         pCalcoloPSI = False
@@ -579,7 +579,7 @@ Partial Public Class ctrCalcolo
         System.Windows.Forms.Application.DoEvents()
         Me.ViewportLayout1.CopyToClipboardRaster(New Drawing.Size(1500,
                           1500 * Me.ViewportLayout1.Height / Me.ViewportLayout1.Width))
-        nomeFile = IO.Path.Combine(Archivi.Globale.folderTemp, "png_muffa.png")
+        nomeFile = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "png_muffa.png")
         Windows.Forms.Clipboard.GetImage().Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
 
 
@@ -623,8 +623,8 @@ Partial Public Class ctrCalcolo
         ' Clears any earlier report text before the new one is written.
         Me.textControl1.Text = ""
         Stampa = MiaStampa.Stampa(Me.textControl1,
-                             Archivi.Globale.folderTemp,
-                             Archivi.Globale.ilPonte)
+                             TERMOLOG.Archivi.Globale.folderTemp,
+                             TERMOLOG.Archivi.Globale.ilPonte)
         Me.textControl1.Visible = False
 
     End Function

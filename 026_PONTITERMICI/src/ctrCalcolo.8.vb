@@ -82,7 +82,7 @@ Partial Public Class ctrCalcolo
 
         '/////////////////////////////////////////////////////
         ' Il marginBound riporto il tetso Nome del ponte
-        Dim sText As String = Archivi.Globale.ilPonte.Nome
+        Dim sText As String = TERMOLOG.Archivi.Globale.ilPonte.Nome
         Dim fo As New Font(Me.Font.FontFamily, 14, FontStyle.Regular)
         Dim SizeText As SizeF = e.Graphics.MeasureString(sText, fo)
 
@@ -95,7 +95,7 @@ Partial Public Class ctrCalcolo
         nextY += SizeText.Height + 20
 
         '/////////////////////////////////////////////////////
-        Dim sText2 As String = Archivi.Globale.ilPonte.Note
+        Dim sText2 As String = TERMOLOG.Archivi.Globale.ilPonte.Note
         Dim fo2 As New Font(Me.Font.FontFamily, 8, FontStyle.Regular)
 
         SizeText = e.Graphics.MeasureString(sText2, fo2)
@@ -235,7 +235,7 @@ Partial Public Class ctrCalcolo
             If filename <> "" Then
                 .FileName = filename
             Else
-                .FileName = Archivi.Globale.ilPonte.Nome & ".dwg"
+                .FileName = TERMOLOG.Archivi.Globale.ilPonte.Nome & ".dwg"
             End If
 
             ' OrElse short-circuits, so a non-empty filename skips the dialog and exports straight
@@ -256,12 +256,12 @@ Partial Public Class ctrCalcolo
                 ggf.FixedHeight = 0.01
                 dxf.TextStyles.Add(ggf)
 
-                For i As Integer = 0 To Archivi.Globale.ilPonte.Poligoni.Count - 1
+                For i As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Count - 1
                     Dim pline As New WW.Cad.Model.Entities.DxfPolyline2D()
                     pline.Layer = dxf.Layers(1)
 
-                    For j As Integer = 0 To Archivi.Globale.ilPonte.Poligoni(i).Punti.Count - 1
-                        pline.Vertices.Add(New WW.Math.Point2D(Archivi.Globale.ilPonte.Poligoni(i).Punti(j).x, Archivi.Globale.ilPonte.Poligoni(i).Punti(j).y))
+                    For j As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.Poligoni(i).Punti.Count - 1
+                        pline.Vertices.Add(New WW.Math.Point2D(TERMOLOG.Archivi.Globale.ilPonte.Poligoni(i).Punti(j).x, TERMOLOG.Archivi.Globale.ilPonte.Poligoni(i).Punti(j).y))
 
                         ' The colour is set inside the vertex loop, so a polygon with no points
                         ' keeps the default entity colour.
@@ -329,7 +329,7 @@ Partial Public Class ctrCalcolo
             If filename <> "" Then
                 .FileName = filename
             Else
-                .FileName = Archivi.Globale.ilPonte.Nome & ".emf"
+                .FileName = TERMOLOG.Archivi.Globale.ilPonte.Nome & ".emf"
             End If
 
             If filename <> "" OrElse .ShowDialog = DialogResult.OK Then
@@ -361,7 +361,7 @@ Partial Public Class ctrCalcolo
             If filename <> "" Then
                 .FileName = filename
             Else
-                .FileName = Archivi.Globale.ilPonte.Nome & ".xls"
+                .FileName = TERMOLOG.Archivi.Globale.ilPonte.Nome & ".xls"
             End If
 
             If filename <> "" OrElse .ShowDialog = DialogResult.OK Then
@@ -391,7 +391,7 @@ Partial Public Class ctrCalcolo
 
                 ' Each polygon takes three columns holding x, y and material. Polygon 0 fills
                 ' columns 1-3 and polygon 1 fills columns 4-6. Row 0 holds the headers.
-                For j As Integer = 0 To Archivi.Globale.ilPonte.Poligoni.Count - 1
+                For j As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Count - 1
 
                     grid.ColCount = contCol + 3
                     grid.Item(0, contCol).Text = "x [m]"
@@ -399,21 +399,21 @@ Partial Public Class ctrCalcolo
                     grid.Item(0, contCol + 2).Text = "materiale"
 
                     cont = 1
-                    For i As Integer = 0 To Archivi.Globale.ilPonte.Poligoni(j).Punti.Count - 1
+                    For i As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.Poligoni(j).Punti.Count - 1
                         ' RowCount only grows, so the sheet is as tall as the polygon with the
                         ' most points. Shorter polygons leave their lower cells empty.
                         If (grid.RowCount < cont) Then
                             grid.RowCount = cont
                         End If
-                        grid.Item(cont, contCol).CellValue = Archivi.Globale.ilPonte.Poligoni(j).Punti(i).x
-                        grid.Item(cont, contCol + 1).CellValue = Archivi.Globale.ilPonte.Poligoni(j).Punti(i).y
+                        grid.Item(cont, contCol).CellValue = TERMOLOG.Archivi.Globale.ilPonte.Poligoni(j).Punti(i).x
+                        grid.Item(cont, contCol + 1).CellValue = TERMOLOG.Archivi.Globale.ilPonte.Poligoni(j).Punti(i).y
 
                         ' The material name goes in the first data row and its lambda in the
                         ' second. A polygon with a single point therefore exports no lambda.
                         If (cont = 1) Then
-                            grid.Item(cont, contCol + 2).Text = Archivi.Globale.ilPonte.Poligoni(j).Materiale.Nome
+                            grid.Item(cont, contCol + 2).Text = TERMOLOG.Archivi.Globale.ilPonte.Poligoni(j).Materiale.Nome
                         ElseIf (cont = 2) Then
-                            grid.Item(cont, contCol + 2).CellValue = Archivi.Globale.ilPonte.Poligoni(j).Materiale.Lambda
+                            grid.Item(cont, contCol + 2).CellValue = TERMOLOG.Archivi.Globale.ilPonte.Poligoni(j).Materiale.Lambda
                         End If
                         cont += 1
                     Next
@@ -462,8 +462,8 @@ Partial Public Class ctrCalcolo
     ''' </summary>
     Public Sub salvaImg()
         On Error Resume Next
-        Dim allegati As New Archivi.Allegati.clCollezione_Allegati
-        Dim pathXml As String = System.IO.Path.Combine(Archivi.Globale.folderTemp, "Allegati\Allegati.xml")
+        Dim allegati As New TERMOLOG.Archivi.Allegati.clCollezione_Allegati
+        Dim pathXml As String = System.IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "Allegati\Allegati.xml")
         ' Without an existing XML the collection starts empty. Saving it below then overwrites
         ' nothing but creates the file.
         If System.IO.File.Exists(pathXml) Then allegati.Carica(pathXml)
@@ -471,7 +471,7 @@ Partial Public Class ctrCalcolo
         ' copio negli appunti
         ViewportLayout1.CopyToClipboardRaster()
 
-        Dim path As String = System.IO.Path.Combine(Archivi.Globale.folderTemp, "Allegati\immagine_{0}.png")
+        Dim path As String = System.IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "Allegati\immagine_{0}.png")
         Dim path1 As String
 
         ' Picks the first free three-digit name. For example, if immagine_001.png exists, the
@@ -495,7 +495,7 @@ Partial Public Class ctrCalcolo
         ' whatever the clipboard held before this call.
         Clipboard.Clear()
 
-        Dim allegato = Archivi.ctrAllegati.NuovoAllegato(Archivi.Globale.folderTemp, path, "Dettaglio di calcolo")
+        Dim allegato = TERMOLOG.Archivi.ctrAllegati.NuovoAllegato(TERMOLOG.Archivi.Globale.folderTemp, path, "Dettaglio di calcolo")
         ' The XML is saved only when an attachment was created. Otherwise the PNG is deleted so no
         ' image is left without an entry.
         If allegato IsNot Nothing Then

@@ -14,14 +14,14 @@ Partial Public Class ctrDisegno
     Public Sub salvaImg()
         On Error Resume Next
 
-        Dim allegati As New Archivi.Allegati.clCollezione_Allegati
-        Dim fileAllegato As String = IO.Path.Combine(Archivi.Globale.folderTemp, "Allegati\Allegati.xml")
+        Dim allegati As New TERMOLOG.Archivi.Allegati.clCollezione_Allegati
+        Dim fileAllegato As String = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "Allegati\Allegati.xml")
 
         If IO.File.Exists(fileAllegato) Then allegati.Carica(fileAllegato)
         ' The raster image reaches the file through the clipboard; the clipboard is cleared once
         ' the image is saved.
         ViewportLayout1.CopyToClipboardRaster()
-        Dim fileImmagine As String = IO.Path.Combine(Archivi.Globale.folderTemp, "Allegati\immagine_{0}.png")
+        Dim fileImmagine As String = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "Allegati\immagine_{0}.png")
         Dim fileNuovo As String
         ' Takes the first unused name from immagine_001.png up to immagine_1000.png, so earlier
         ' captures are never overwritten.
@@ -40,8 +40,8 @@ Partial Public Class ctrDisegno
         Clipboard.GetImage().Save(fileImmagine, System.Drawing.Imaging.ImageFormat.Png)
         Clipboard.Clear()
 
-        Dim allegato As Archivi.Allegati.clAllegato
-        allegato = Archivi.ctrAllegati.NuovoAllegato(Archivi.Globale.folderTemp, iFileName:=fileImmagine, iDescrizione:="Dettaglio di disegno")
+        Dim allegato As TERMOLOG.Archivi.Allegati.clAllegato
+        allegato = TERMOLOG.Archivi.ctrAllegati.NuovoAllegato(TERMOLOG.Archivi.Globale.folderTemp, iFileName:=fileImmagine, iDescrizione:="Dettaglio di disegno")
         If allegato IsNot Nothing Then
             allegati.Add(allegato)
             allegati.Salva(fileAllegato)
@@ -153,7 +153,7 @@ Partial Public Class ctrDisegno
         On Error Resume Next
         If Undo Then Undo_Push()
         fpFrmStrato = New frmStrato
-        fpFrmStrato.Poligono = Archivi.Globale.ilPonte.Poligoni.Item(id)
+        fpFrmStrato.Poligono = TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Item(id)
         Disegna_Lettere(id)
         fpFrmStrato.nomeDB = NomeDB
         If fpFrmStrato.ShowDialog() <> DialogResult.OK Then
@@ -162,7 +162,7 @@ Partial Public Class ctrDisegno
             Selezione_ModificaStrato = False
         Else
             ' Clears the selection flag on every polygon so the redraw shows no layer as selected.
-            Archivi.Globale.ilPonte.Poligoni.ForEach(Sub(p) p.Selezionato = False)
+            TERMOLOG.Archivi.Globale.ilPonte.Poligoni.ForEach(Sub(p) p.Selezionato = False)
             Disegna()
             Albero_Aggiorna()
             ' A layer change affects the thermal model, so listeners must discard the last
@@ -176,7 +176,7 @@ Partial Public Class ctrDisegno
         On Error Resume Next
         Undo_Push()
         Dim frmCO As New frmCallOut
-        frmCO.CallOut = Archivi.Globale.ilPonte.Callout(id)
+        frmCO.CallOut = TERMOLOG.Archivi.Globale.ilPonte.Callout(id)
         If frmCO.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
@@ -192,7 +192,7 @@ Partial Public Class ctrDisegno
         On Error Resume Next
         Undo_Push()
         Dim frmLC As New frmLineaCostruzione
-        frmLC.Linea = Archivi.Globale.ilPonte.LineeCostruzione(id)
+        frmLC.Linea = TERMOLOG.Archivi.Globale.ilPonte.LineeCostruzione(id)
         If frmLC.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
@@ -208,7 +208,7 @@ Partial Public Class ctrDisegno
         On Error Resume Next
         Undo_Push()
         Dim frmQ As New frmQuota
-        frmQ.Quota = Archivi.Globale.ilPonte.Quote(id)
+        frmQ.Quota = TERMOLOG.Archivi.Globale.ilPonte.Quote(id)
         If frmQ.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
@@ -224,7 +224,7 @@ Partial Public Class ctrDisegno
         On Error Resume Next
         Undo_Push()
         Dim frmM As New frmMisura
-        frmM.Segmento = Archivi.Globale.ilPonte.SegmentiDiMisura(id)
+        frmM.Segmento = TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura(id)
         If frmM.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
@@ -239,7 +239,7 @@ Partial Public Class ctrDisegno
         On Error Resume Next
         Undo_Push()
         Dim frmCC As New frmSingolaCC
-        frmCC.CC = Archivi.Globale.ilPonte.CondizioniAlContorno(id)
+        frmCC.CC = TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno(id)
 
         ' Highlights the edited boundary in the drawing while the dialog is open.
         Disegna_CondizioneSelezionata(id)
@@ -252,7 +252,7 @@ Partial Public Class ctrDisegno
             If _Pos = frmCC.CC.Tipo Then
                 ' Copies the new temperature to every boundary condition with the same Posizione,
                 ' so they share one temperature.
-                For Each _CC As PonteTermicoFEM_CondizioneAlContorno In Archivi.Globale.ilPonte.CondizioniAlContorno
+                For Each _CC As PonteTermicoFEM_CondizioneAlContorno In TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno
                     If (_CC.Posizione = frmCC.CC.Posizione) Then _
                         _CC.Temperatura = frmCC.CC.Temperatura
                 Next
@@ -280,7 +280,7 @@ Partial Public Class ctrDisegno
         Undo_Push()
         If id > 0 Then
 
-            Dim frmMt As New Archivi.frm_Materiale(Nothing, NomeDB, id, Archivi.Globale.folderTemp)
+            Dim frmMt As New TERMOLOG.Archivi.frm_Materiale(Nothing, NomeDB, id, TERMOLOG.Archivi.Globale.folderTemp)
             If frmMt.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Albero_Aggiorna(iSelect:=True)
                 ViewportLayout1.Entities.ClearSelection()
@@ -304,7 +304,7 @@ Partial Public Class ctrDisegno
 
         ' Viewport entities for layers carry EntityData "P|<GUID>|<id>", and the matching tree
         ' node is named "p|<id>".
-        Dim key As String = "P|" & Archivi.Globale.ilPonte.Poligoni(id).GUID & "|" & id.ToString
+        Dim key As String = "P|" & TERMOLOG.Archivi.Globale.ilPonte.Poligoni(id).GUID & "|" & id.ToString
         For n As Integer = 0 To ViewportLayout1.Entities.Count - 1
             If ViewportLayout1.Entities(n).EntityData = key Then
                 ViewportLayout1.Entities.Item(n).Selected = True

@@ -334,7 +334,7 @@ Partial Public Class ctrDisegno
             ' A single click makes a text-only callout with both ends at the clicked point.
             Case E_EDITING.AggiungiCommento
                 Edit_AggiungiPunto(X, Y)
-                Dim nuovaetichetta As New Archivi.PontiTermici.PonteTermicoFEM_CallOut
+                Dim nuovaetichetta As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CallOut
                 Dim em As Entities.Entity = ViewportLayout1.Entities(ViewportLayout1.Entities.Count - 1)
 
                 nuovaetichetta.PuntoA = New PonteTermicoFEM_Punto(X, Y)
@@ -371,7 +371,7 @@ Partial Public Class ctrDisegno
                         Edit_AggiungiLinea(X, Y)
                     ElseIf pListaPunti2.Count = 2 Then
 
-                        Dim linea As New Archivi.PontiTermici.PonteTermicoFEM_CallOut
+                        Dim linea As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CallOut
                         Dim em As Entities.Entity = ViewportLayout1.Entities(ViewportLayout1.Entities.Count - 1)
 
                         linea.PuntoA = New PonteTermicoFEM_Punto(pListaPunti2.Item(0).X, pListaPunti2.Item(0).Y)

@@ -44,7 +44,7 @@ Public Class ctrProgetto
         Me.cmbTipologia.BeginUpdate()
         Me.cmbTipologia.Items.Clear()
         For Each tipo As E_ARCHETIPO_PONTE_TERMICO In [Enum].GetValues(GetType(E_ARCHETIPO_PONTE_TERMICO))
-            If tipo = E_ARCHETIPO_PONTE_TERMICO.Sconosciuto Then
+            If tipo = E_ARCHETIPO_PONTE_TERMICO.nessuno Then
                 Continue For
             End If
             Me.cmbTipologia.Items.Add(Globale.GetEnumDescription(tipo))
@@ -111,7 +111,7 @@ Public Class ctrProgetto
         Me.CtrAllegati1.Aggiorna(-1)
 
 
-        If Globale.ilPonte.Archetipo <> E_ARCHETIPO_PONTE_TERMICO.Sconosciuto Then
+        If Globale.ilPonte.Archetipo <> E_ARCHETIPO_PONTE_TERMICO.nessuno Then
             ' The combo index is taken as the archetype value here and in Registra, so the item
             ' order built in initForm must match the enum values.
             If Me.cmbTipologia.Items.Count > 0 Then Me.cmbTipologia.SelectedIndex = Globale.ilPonte.Archetipo

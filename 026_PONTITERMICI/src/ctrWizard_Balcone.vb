@@ -1,7 +1,7 @@
 Imports TERMOLOG
 Imports TERMOLOG.Archivi
 Partial Public Class ctrWizard_Balcone
-    Private Property pAnteprimaBalcone As Archivi.Elementi.OpacaPerDisegno
+    Private Property pAnteprimaBalcone As TERMOLOG.Archivi.Elementi.OpacaPerDisegno
 
     Private pOldTooltip1 As String
     Public Property HaMensola() As Boolean
@@ -47,7 +47,7 @@ Partial Public Class ctrWizard_Balcone
             _nomeDB = value
         End Set
     End Property
-    Public Property ProgettoCorrente() As Archivi.clProgetto
+    Public Property ProgettoCorrente() As TERMOLOG.Archivi.clProgetto
     Public Property Modificato() As Boolean
     Public Property Lbalcone() As Double
         Get
@@ -134,9 +134,9 @@ Partial Public Class ctrWizard_Balcone
 
         ' The picker lists balcony, cantilever and floor structures from the loaded archive,
         ' filled in that order.
-        ctrWizard_Strutture.MostraOpache(cmbBalcone, Archivi.Elementi.Opaca.E_TIPO.Balcone, Archivi.Globale.getListaOpache, False, False, False)
-        ctrWizard_Strutture.MostraOpache(cmbBalcone, Archivi.Elementi.Opaca.E_TIPO.Mensola, Archivi.Globale.getListaOpache, False, False, False)
-        ctrWizard_Strutture.MostraOpache(cmbBalcone, Archivi.Elementi.Opaca.E_TIPO.Solaio, Archivi.Globale.getListaOpache, False, False, False)
+        ctrWizard_Strutture.MostraOpache(cmbBalcone, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.Balcone, TERMOLOG.Archivi.Globale.getListaOpache, False, False, False)
+        ctrWizard_Strutture.MostraOpache(cmbBalcone, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.Mensola, TERMOLOG.Archivi.Globale.getListaOpache, False, False, False)
+        ctrWizard_Strutture.MostraOpache(cmbBalcone, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.Solaio, TERMOLOG.Archivi.Globale.getListaOpache, False, False, False)
 
         ' Id1 is read before the tree is refilled and reapplied afterwards. Id1 gives -1 when
         ' nothing is selected, so in that case no selection is restored.
@@ -150,9 +150,9 @@ Partial Public Class ctrWizard_Balcone
         ' An id of 0 reloads the whole archive from the database. Any other id reloads only that
         ' entry.
         If id = 0 Then
-            Archivi.Globale.opacheRetrieveFromDB(nomeDB, ProgettoCorrente)
+            TERMOLOG.Archivi.Globale.opacheRetrieveFromDB(nomeDB, ProgettoCorrente)
         Else
-            Archivi.Globale.relaodOpaca(id, "")
+            TERMOLOG.Archivi.Globale.relaodOpaca(id, "")
         End If
 
         Me.Cursor = Cursors.Arrow
@@ -175,7 +175,7 @@ Partial Public Class ctrWizard_Balcone
 
     Private Sub InitForm()
 
-        Archivi.helper.advTree_SistemaColori(cmbBalcone.AdvTree, False, False, 3)
+        TERMOLOG.Archivi.helper.advTree_SistemaColori(cmbBalcone.AdvTree, False, False, 3)
         Me.cmbBalcone.ButtonCustom.Image = My.Resources.modifica_16
         Me.cmbBalcone.ButtonCustom.Visible = True
         Me.cmbBalcone.ButtonCustom.Tooltip = My.Resources.Modifica_questo_elemento
@@ -214,7 +214,7 @@ Partial Public Class ctrWizard_Balcone
         If cmbBalcone.SelectedNode Is Nothing Then Exit Sub
 
         Dim _ID As Integer = cmbBalcone.SelectedNode.Tag
-        CtrView_Opaca1.StrutturaDaDisegnare = New TERMOLOG.Archivi.Elementi.OpacaPerDisegno(Archivi.Globale.getOpaca(_ID, ""))
+        CtrView_Opaca1.StrutturaDaDisegnare = New TERMOLOG.Archivi.Elementi.OpacaPerDisegno(TERMOLOG.Archivi.Globale.getOpaca(_ID, ""))
         CtrView_Opaca1.AnteprimaStruttura()
 
     End Sub

@@ -41,7 +41,7 @@ Public Class ctrWizard_Strutture
     ''' <summary>
     ''' The MostraOpache_* methods read this list, so set it before calling them.
     ''' </summary>
-    Public Property pOpache As Archivi.Elementi.clCollezioneOpache = New clCollezioneOpache
+    Public Property pOpache As TERMOLOG.Archivi.Elementi.clCollezioneOpache = New clCollezioneOpache
 
     Private Property pTipo1() As Integer
 
@@ -442,11 +442,11 @@ Public Class ctrWizard_Strutture
         Me.Cursor = Cursors.WaitCursor
 
         If id = 0 Then
-            Archivi.Globale.opacheRetrieveFromDB(nomeDB, ProgettoCorrente)
+            TERMOLOG.Archivi.Globale.opacheRetrieveFromDB(nomeDB, ProgettoCorrente)
         Else
-            Archivi.Globale.relaodOpaca(id, nomeDB)
+            TERMOLOG.Archivi.Globale.relaodOpaca(id, nomeDB)
         End If
-        pOpache = Archivi.Globale.getListaOpache
+        pOpache = TERMOLOG.Archivi.Globale.getListaOpache
         Cursor = Cursors.Arrow
 
     End Sub

@@ -21,18 +21,18 @@ Partial Public Class frmCC
         Dim lea As Double
         Dim l3ei As Double
         Dim l3ea As Double
-        Dim sdm As Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+        Dim sdm As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
         Dim l As Double
         Dim u As Double
         ' Lengths are summed over every segment. Numeric segments add neither length nor U.
-        For j As Integer = 0 To Archivi.Globale.ilPonte.SegmentiDiMisura.Count - 1
-            sdm = Archivi.Globale.ilPonte.SegmentiDiMisura(j)
+        For j As Integer = 0 To TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura.Count - 1
+            sdm = TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura(j)
             'Per ognuno dei segmenti di misura ricavo l e U, se necessario 
             If Not sdm.Numerico Then
                 Dim uPrimaria As Double = 0
                 Dim uSecondaria As Double = 0
                 Dim u3 As Double = 0
-                u = Archivi.Globale.ilPonte.CalcolaUDaPuntoAPunto(sdm.PuntoA.x, sdm.PuntoA.y, sdm.PuntoB.x, sdm.PuntoB.y, "", sdm.Verso = 2, 0, 0)
+                u = TERMOLOG.Archivi.Globale.ilPonte.CalcolaUDaPuntoAPunto(sdm.PuntoA.x, sdm.PuntoA.y, sdm.PuntoB.x, sdm.PuntoB.y, "", sdm.Verso = 2, 0, 0)
                 ' Secondario is tested before Terziario, so a segment flagged as both counts as
                 ' secondary.
                 If sdm.Secondario Then
@@ -48,7 +48,7 @@ Partial Public Class frmCC
                 ' use the floor-area formula below.
                 l = sdm.LineaDiCalcolo.GetL()
                 Select Case sdm.Tipo
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.SuperficieEsterna
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.SuperficieEsterna
                         If sdm.Secondario Then
                             lea += l
                         ElseIf sdm.Terziario Then
@@ -56,7 +56,7 @@ Partial Public Class frmCC
                         Else
                             lpa += l
                         End If
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.SuperficieInterna
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.SuperficieInterna
                         If sdm.Secondario Then
                             lei += l
                         ElseIf sdm.Terziario Then
@@ -64,21 +64,21 @@ Partial Public Class frmCC
                         Else
                             lpi += l
                         End If
-                    Case Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Pavimento 'Perimetro al piano 0.5*lp1+0,5(sp+(Ap/(0,5lp1))
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Pavimento 'Perimetro al piano 0.5*lp1+0,5(sp+(Ap/(0,5lp1))
                         ' A zero perimeter would divide by zero, so the floor segment then adds no
                         ' length at all.
-                        If Archivi.Globale.ilPonte.PerimetroPavimento <> 0 Then
+                        If TERMOLOG.Archivi.Globale.ilPonte.PerimetroPavimento <> 0 Then
                             ' Floor segments have no tertiary branch: any floor segment that is
                             ' not secondary goes to the primary totals.
                             If sdm.Secondario Then
                                 ' Inner length adds A/P. Example: A=20, P=18 gives
                                 ' 0.5*(20/9)=1.111. Outer adds half of wall thickness plus 2A/P:
                                 ' with s=0.3 it adds 0.5*(0.3+2.222)=1.261.
-                                lei += 0.5 * (Archivi.Globale.ilPonte.AreaPavimento / (0.5 * Archivi.Globale.ilPonte.PerimetroPavimento))
-                                lea += 0.5 * (Archivi.Globale.ilPonte.SpessorePareteSuPavimento + (Archivi.Globale.ilPonte.AreaPavimento / (0.5 * Archivi.Globale.ilPonte.PerimetroPavimento)))
+                                lei += 0.5 * (TERMOLOG.Archivi.Globale.ilPonte.AreaPavimento / (0.5 * TERMOLOG.Archivi.Globale.ilPonte.PerimetroPavimento))
+                                lea += 0.5 * (TERMOLOG.Archivi.Globale.ilPonte.SpessorePareteSuPavimento + (TERMOLOG.Archivi.Globale.ilPonte.AreaPavimento / (0.5 * TERMOLOG.Archivi.Globale.ilPonte.PerimetroPavimento)))
                             Else
-                                lpi += 0.5 * (Archivi.Globale.ilPonte.AreaPavimento / (0.5 * Archivi.Globale.ilPonte.PerimetroPavimento))
-                                lpa += 0.5 * (Archivi.Globale.ilPonte.SpessorePareteSuPavimento + (Archivi.Globale.ilPonte.AreaPavimento / (0.5 * Archivi.Globale.ilPonte.PerimetroPavimento)))
+                                lpi += 0.5 * (TERMOLOG.Archivi.Globale.ilPonte.AreaPavimento / (0.5 * TERMOLOG.Archivi.Globale.ilPonte.PerimetroPavimento))
+                                lpa += 0.5 * (TERMOLOG.Archivi.Globale.ilPonte.SpessorePareteSuPavimento + (TERMOLOG.Archivi.Globale.ilPonte.AreaPavimento / (0.5 * TERMOLOG.Archivi.Globale.ilPonte.PerimetroPavimento)))
                             End If
 
                         End If

@@ -78,10 +78,10 @@ Public Class frmGrafico
             maxx = Math.Max(maxx, kvp.Value)
             ' One point per position at the same value draws the maximum allowed temperature as a
             ' flat line over the same span.
-            ser1.Points.AddXY(kvp.Key, Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
+            ser1.Points.AddXY(kvp.Key, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
         Next
-        minx = Math.Min(minx, Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
-        maxx = Math.Min(maxx, Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
+        minx = Math.Min(minx, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
+        maxx = Math.Min(maxx, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
         ' Clearing removes the designer's empty Series1, so only these two series appear in the
         ' legend.
         Chart1.Series.Clear()

@@ -327,14 +327,14 @@ Public Class frmImportaDXF
     ''' </summary>
     Private Sub Mostra_Comune()
         On Error Resume Next
-        Dim lComune As New Archivi.Elementi.Comune
+        Dim lComune As New TERMOLOG.Archivi.Elementi.Comune
         Dim Comune_AggiornatoAlDataset As Boolean
 
         lComune.RetrieveFromDbSqlCE(txtComune.Text, Programma.Nome_db)
         If lComune.ID > 0 Then
-            Comune_AggiornatoAlDataset = Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), Programma.Nome_db)
+            Comune_AggiornatoAlDataset = TERMOLOG.Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), Programma.Nome_db)
             If Not Comune_AggiornatoAlDataset Then
-                Archivi.Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), True)
+                TERMOLOG.Archivi.Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), True)
                 lComune.RetrieveFromDbSqlCE(txtComune.Text, Programma.Nome_db)
             End If
             ' Starting at Double.MaxValue makes the first month always replace it.
@@ -358,13 +358,13 @@ Public Class frmImportaDXF
         ' Importa stores this index as DirezionePeso.
         cmbPeso.SelectedIndex = 0
 
-        btnAssociazioniStandard.Image = Archivi.My.Resources.Resources.Edit_16x16_72
-        btnEliminaRiga.Image = Archivi.My.Resources.Resources.elimina_16
-        btnEliminaTutto.Image = Archivi.My.Resources.Resources.nuovo_
+        btnAssociazioniStandard.Image = TERMOLOG.Archivi.My.Resources.Resources.Edit_16x16_72
+        btnEliminaRiga.Image = TERMOLOG.Archivi.My.Resources.Resources.elimina_16
+        btnEliminaTutto.Image = TERMOLOG.Archivi.My.Resources.Resources.nuovo_
         btnAssociazioniStandard.ToolTipText = My.Resources.Ripristina_le_associazioni_sta
         btnEliminaRiga.ToolTipText = My.Resources.Elimina_l_associazione_nome_ma
         btnEliminaTutto.ToolTipText = My.Resources.Elimina_tutte_le_associazioni_
-        Wizard1.HeaderImage = Archivi.My.Resources.Resources.wizard_24
+        Wizard1.HeaderImage = TERMOLOG.Archivi.My.Resources.Resources.wizard_24
         WizardPageLayerGeometria.PageTitle = My.Resources.LAYER_GEOMETRIA_PONTE_TERMICO
         WizardPageLayerGeometria.PageDescription = My.Resources.Seleziona_il_layer_che_contien0
         WizardPageLayerCC.PageTitle = My.Resources.LAYER_MATERIALI
@@ -384,7 +384,7 @@ Public Class frmImportaDXF
         cmbUM.Items.Add("metri")
 
         ' Reads the town from the current global bridge before Importa replaces that object.
-        txtComune.Text = Archivi.Globale.ilPonte.Città.Nome
+        txtComune.Text = TERMOLOG.Archivi.Globale.ilPonte.Città.Nome
         ' Default surface resistances; a saved file for this drawing overrides them on Shown.
         txtRsi.Value = 0.13D
         txtRse.Value = 0.04D
@@ -404,9 +404,9 @@ Public Class frmImportaDXF
         ' Enum value 16 is left out of the list. Importa stores the list position (SelectedIndex)
         ' as Archetipo, not the enum value, so adding, reordering or skipping values changes what
         ' each position means.
-        For Each id As Int32 In [Enum].GetValues(GetType(Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO))
+        For Each id As Int32 In [Enum].GetValues(GetType(TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO))
             If id = 16 Then Continue For
-            cmbTipologia.Items.Add(Archivi.Globale.GetEnumDescription(CType(id, Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO)))
+            cmbTipologia.Items.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(CType(id, TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO)))
         Next
 
         cmbTipologia.EndUpdate()
@@ -574,7 +574,7 @@ Public Class frmImportaDXF
                 model = DwgReader.Read(nomeFile)
             End If
 
-            Dim ilMateriale As New Archivi.Elementi.Materiale
+            Dim ilMateriale As New TERMOLOG.Archivi.Elementi.Materiale
             Dim dizionarioGiaMettiTesti As New List(Of String)
             Dim idMateriale As Int32
             For Each ent As DxfEntity In model.Entities
@@ -644,7 +644,7 @@ Public Class frmImportaDXF
     Private Sub Importa()
         On Error Resume Next
 
-        Archivi.Globale.ilPonte = New Archivi.PontiTermici.PonteTermicoFEM()
+        TERMOLOG.Archivi.Globale.ilPonte = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM()
 
         ' Dividing drawing coordinates by scala gives metres; for example, 2500 in a drawing in
         ' millimetri becomes 2500 / 1000 = 2.5.
@@ -662,7 +662,7 @@ Public Class frmImportaDXF
         Dim x, y As Double
         Dim pt As New List(Of PointF)
         Dim ps As New List(Of String)
-        Dim dxfL As Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+        Dim dxfL As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
 
         ' Label positions are scaled like the geometry, so IsInside compares both in metres. Text
         ' uses AlignmentPoint1 and mtext uses InsertionPoint.
@@ -697,24 +697,24 @@ Public Class frmImportaDXF
                     ' No segment is added from the last vertex back to the first unless the
                     ' drawing repeats the first vertex at the end.
                     For k As Int32 = 0 To ep.Vertices.Count - 2
-                        Dim b As New Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
+                        Dim b As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
                         If layX = "interno" Then
-                            b.Posizione = Archivi.PontiTermici.E_POSIZIONE.Interno
+                            b.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Interno
                             b.Temperatura = CDbl(txtTInt.Value)
                             b.RSuperficiale = CDbl(txtRsi.Value)
                         Else
-                            b.Posizione = Archivi.PontiTermici.E_POSIZIONE.Esterno
+                            b.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Esterno
                             b.Temperatura = CDbl(txtTEst.Value)
                             b.RSuperficiale = CDbl(txtRse.Value)
                         End If
-                        b.PuntoA = New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4)
-                        b.PuntoB = New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k + 1).X / scala, ep.Vertices.Item(k + 1).Y / scala, 4)
-                        Archivi.Globale.ilPonte.CondizioniAlContorno.Add(b)
+                        b.PuntoA = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4)
+                        b.PuntoB = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k + 1).X / scala, ep.Vertices.Item(k + 1).Y / scala, 4)
+                        TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno.Add(b)
                     Next
                 ElseIf ent.Layer.Name = layCC Then
-                    Dim puntiP As New Archivi.PontiTermici.PonteTermicoFEM_Poligono
+                    Dim puntiP As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono
                     For k As Int32 = 0 To ep.Vertices.Count - 1
-                        puntiP.Punti.Add(New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4))
+                        puntiP.Punti.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4))
                     Next
                     ' If the last vertex repeats the first within 0.00001 (0.01 mm once in
                     ' metres), it is dropped so the closing point is stored once.
@@ -724,35 +724,35 @@ Public Class frmImportaDXF
                         puntiP.Punti.RemoveAt(puntiP.Punti.Count - 1)
                     End If
 
-                    puntiP.Materiale = New Archivi.Elementi.Materiale
+                    puntiP.Materiale = New TERMOLOG.Archivi.Elementi.Materiale
                     ' The entity handle names the polygon, one per polyline.
                     puntiP.Nome = ep.Handle.ToString
-                    puntiP.Origine = Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Importato
-                    Archivi.Globale.ilPonte.Poligoni.Add(puntiP)
+                    puntiP.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Importato
+                    TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Add(puntiP)
 
                 End If
             ElseIf TypeOf ent Is DxfLwPolyline Then
                 Dim ep As DxfLwPolyline = CType(ent, DxfLwPolyline)
                 If layX = "interno" Or layX = "esterno" Then
                     For k As Int32 = 0 To ep.Vertices.Count - 2
-                        Dim b As New Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
+                        Dim b As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
                         If layX = "interno" Then
-                            b.Posizione = Archivi.PontiTermici.E_POSIZIONE.Interno
+                            b.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Interno
                             b.Temperatura = CDbl(txtTInt.Value)
                             b.RSuperficiale = CDbl(txtRsi.Value)
                         Else
-                            b.Posizione = Archivi.PontiTermici.E_POSIZIONE.Esterno
+                            b.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Esterno
                             b.Temperatura = CDbl(txtTEst.Value)
                             b.RSuperficiale = CDbl(txtRse.Value)
                         End If
-                        b.PuntoA = New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4)
-                        b.PuntoB = New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k + 1).X / scala, ep.Vertices.Item(k + 1).Y / scala, 4)
-                        Archivi.Globale.ilPonte.CondizioniAlContorno.Add(b)
+                        b.PuntoA = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4)
+                        b.PuntoB = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k + 1).X / scala, ep.Vertices.Item(k + 1).Y / scala, 4)
+                        TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno.Add(b)
                     Next
                 ElseIf ent.Layer.Name = layCC Then
-                    Dim puntiP As New Archivi.PontiTermici.PonteTermicoFEM_Poligono
+                    Dim puntiP As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono
                     For k As Int32 = 0 To ep.Vertices.Count - 1
-                        puntiP.Punti.Add(New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4))
+                        puntiP.Punti.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Vertices.Item(k).X / scala, ep.Vertices.Item(k).Y / scala, 4))
                     Next
                     x = Math.Abs(puntiP.Punti.Item(0).x - puntiP.Punti.Item(puntiP.Punti.Count - 1).x)
                     y = Math.Abs(puntiP.Punti.Item(0).y - puntiP.Punti.Item(puntiP.Punti.Count - 1).y)
@@ -760,29 +760,29 @@ Public Class frmImportaDXF
                         puntiP.Punti.RemoveAt(puntiP.Punti.Count - 1)
                     End If
 
-                    puntiP.Materiale = New Archivi.Elementi.Materiale
+                    puntiP.Materiale = New TERMOLOG.Archivi.Elementi.Materiale
                     puntiP.Nome = ep.Handle.ToString
-                    puntiP.Origine = Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Importato
-                    Archivi.Globale.ilPonte.Poligoni.Add(puntiP)
+                    puntiP.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Importato
+                    TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Add(puntiP)
 
 
                 End If
             ElseIf TypeOf ent Is DxfLine Then
                 If layX = "interno" Or layX = "esterno" Then
                     Dim ep As DxfLine = CType(ent, DxfLine)
-                    Dim b As New Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
+                    Dim b As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
                     If layX = "interno" Then
-                        b.Posizione = Archivi.PontiTermici.E_POSIZIONE.Interno
+                        b.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Interno
                         b.Temperatura = CDbl(txtTInt.Value)
                         b.RSuperficiale = CDbl(txtRsi.Value)
                     Else
-                        b.Posizione = Archivi.PontiTermici.E_POSIZIONE.Esterno
+                        b.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Esterno
                         b.Temperatura = CDbl(txtTEst.Value)
                         b.RSuperficiale = CDbl(txtRse.Value)
                     End If
-                    b.PuntoA = New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Start.X / scala, ep.Start.Y / scala, 4)
-                    b.PuntoB = New Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.End.X / scala, ep.End.Y / scala, 4)
-                    Archivi.Globale.ilPonte.CondizioniAlContorno.Add(b)
+                    b.PuntoA = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.Start.X / scala, ep.Start.Y / scala, 4)
+                    b.PuntoB = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(ep.End.X / scala, ep.End.Y / scala, 4)
+                    TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno.Add(b)
                 End If
             End If
         Next
@@ -790,50 +790,50 @@ Public Class frmImportaDXF
         ' A measuring segment is added only when both U and L are above zero. Primary values give
         ' up to two segments (internal and external), and secondary ones are flagged Secondario.
         If txtUPrimaria.Value > 0 And txtLInternaPrimaria.Value > 0 Then
-            dxfL = New Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            dxfL = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             dxfL.Numerico = True
             dxfL.U = txtUPrimaria.Value
             dxfL.L = txtLInternaPrimaria.Value
-            dxfL.Tipo = Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Interno
-            Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
+            dxfL.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Interno
+            TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
         End If
 
         If txtUPrimaria.Value > 0 And txtLEsternaPrimaria.Value > 0 Then
-            dxfL = New Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            dxfL = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             dxfL.Numerico = True
             dxfL.U = txtUPrimaria.Value
             dxfL.L = txtLEsternaPrimaria.Value
-            dxfL.Tipo = Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Esterno
-            Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
+            dxfL.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Esterno
+            TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
         End If
 
         If txtUSecondaria.Value > 0 And txtLEsternaSecondaria.Value > 0 Then
-            dxfL = New Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            dxfL = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             dxfL.Numerico = True
             dxfL.U = txtUSecondaria.Value
             dxfL.L = txtLEsternaSecondaria.Value
-            dxfL.Tipo = Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Esterno
+            dxfL.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Esterno
             dxfL.Secondario = True
-            Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
+            TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
         End If
 
         If txtUSecondaria.Value > 0 And txtLInternaSecondaria.Value > 0 Then
-            dxfL = New Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            dxfL = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             dxfL.Numerico = True
             dxfL.U = txtUSecondaria.Value
             dxfL.L = txtLInternaSecondaria.Value
-            dxfL.Tipo = Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Interno
+            dxfL.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Interno
             dxfL.Secondario = True
-            Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
+            TERMOLOG.Archivi.Globale.ilPonte.SegmentiDiMisura.Add(dxfL)
         End If
 
 
-        Archivi.Globale.ilPonte.DirezionePeso = cmbPeso.SelectedIndex
+        TERMOLOG.Archivi.Globale.ilPonte.DirezionePeso = cmbPeso.SelectedIndex
 
         ' These helpers run after all polygons and boundary conditions exist, and before materials
         ' are assigned.
-        Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Archivi.Globale.ilPonte, True)
-        Archivi.PontiTermici.PonteTermicoFEMHelper.SistemaDirezioneFlussiCC(Archivi.Globale.ilPonte, True)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(TERMOLOG.Archivi.Globale.ilPonte, True)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.SistemaDirezioneFlussiCC(TERMOLOG.Archivi.Globale.ilPonte, True)
 
         If layTesti <> "" Then
             Dim dizionarioMateriali As New Dictionary(Of String, Int32)
@@ -858,21 +858,21 @@ Public Class frmImportaDXF
 
 
             Dim pf As WW.Math.Geometry.Polygon2D
-            Dim mat As Archivi.Elementi.Materiale
+            Dim mat As TERMOLOG.Archivi.Elementi.Materiale
 
             ' Each polygon takes the first remaining label whose point falls inside it. That label
             ' is then removed from pt and ps, so it cannot name a second polygon. A polygon with
             ' no label inside keeps the empty Materiale set at import.
-            For i As Int32 = 0 To Archivi.Globale.ilPonte.Poligoni.Count - 1
+            For i As Int32 = 0 To TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Count - 1
                 For k As Int32 = 0 To ps.Count - 1
 
                     pf = New WW.Math.Geometry.Polygon2D
-                    For jk As Int32 = 0 To Archivi.Globale.ilPonte.Poligoni.Item(i).Punti.Count - 1
-                        pf.Add(New WW.Math.Point2D(Archivi.Globale.ilPonte.Poligoni.Item(i).Punti.Item(jk).x, Archivi.Globale.ilPonte.Poligoni.Item(i).Punti.Item(jk).y))
+                    For jk As Int32 = 0 To TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Item(i).Punti.Count - 1
+                        pf.Add(New WW.Math.Point2D(TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Item(i).Punti.Item(jk).x, TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Item(i).Punti.Item(jk).y))
                     Next
 
                     If pf.IsInside(New Point2D(pt.Item(k).X, CType(pt.Item(k).Y, Double))) Then
-                        Archivi.Globale.ilPonte.Poligoni.Item(i).Codice = ps.Item(k)
+                        TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Item(i).Codice = ps.Item(k)
                         idMateriale = 0
                         If dizionarioMateriali.ContainsKey(ps.Item(k)) Then idMateriale = dizionarioMateriali.Item(ps.Item(k))
                         If idMateriale = 0 Then
@@ -884,10 +884,10 @@ Public Class frmImportaDXF
                         End If
 
                         If idMateriale > 0 Then
-                            mat = New Archivi.Elementi.Materiale
+                            mat = New TERMOLOG.Archivi.Elementi.Materiale
                             mat.RetrieveFromId(Programma.Nome_db, idMateriale, True)
                             ' Each polygon gets its own copy of the material.
-                            Archivi.Globale.ilPonte.Poligoni.Item(i).Materiale = CType(mat.Clone, Archivi.Elementi.Materiale)
+                            TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Item(i).Materiale = CType(mat.Clone, TERMOLOG.Archivi.Elementi.Materiale)
                         End If
 
                         ps.RemoveAt(k)
@@ -898,25 +898,25 @@ Public Class frmImportaDXF
             Next
         End If
 
-        Archivi.Globale.ilPonte.Nome = IO.Path.GetFileName(nomeFile)
-        Archivi.Globale.ilPonte.Nome = Archivi.Globale.ilPonte.Nome.Substring(0, Archivi.Globale.ilPonte.Nome.LastIndexOf("."))
-        Archivi.Globale.ilPonte.Città.Nome = txtComune.Text
-        Archivi.Globale.ilPonte.TemperaturaEsterna = CDbl(txtTEst.Value)
-        Archivi.Globale.ilPonte.TemperaturaInterna = CDbl(txtTInt.Value)
-        Archivi.Globale.ilPonte.RseH = CDbl(txtRse.Value)
-        Archivi.Globale.ilPonte.RsiH = CDbl(txtRsi.Value)
-        Archivi.Globale.ilPonte.Archetipo = cmbTipologia.SelectedIndex
-        Archivi.Globale.ilPonte.AreaMaxMesh = 0.001
+        TERMOLOG.Archivi.Globale.ilPonte.Nome = IO.Path.GetFileName(nomeFile)
+        TERMOLOG.Archivi.Globale.ilPonte.Nome = TERMOLOG.Archivi.Globale.ilPonte.Nome.Substring(0, TERMOLOG.Archivi.Globale.ilPonte.Nome.LastIndexOf("."))
+        TERMOLOG.Archivi.Globale.ilPonte.Città.Nome = txtComune.Text
+        TERMOLOG.Archivi.Globale.ilPonte.TemperaturaEsterna = CDbl(txtTEst.Value)
+        TERMOLOG.Archivi.Globale.ilPonte.TemperaturaInterna = CDbl(txtTInt.Value)
+        TERMOLOG.Archivi.Globale.ilPonte.RseH = CDbl(txtRse.Value)
+        TERMOLOG.Archivi.Globale.ilPonte.RsiH = CDbl(txtRsi.Value)
+        TERMOLOG.Archivi.Globale.ilPonte.Archetipo = cmbTipologia.SelectedIndex
+        TERMOLOG.Archivi.Globale.ilPonte.AreaMaxMesh = 0.001
 
-        If Archivi.Globale.ilPonte.Poligoni.Count = 0 Then
+        If TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Count = 0 Then
             MsgBox(My.Resources.Non_ho_trovato_nessun_poligono, vbInformation + vbOKOnly, My.Resources.Attenzione)
         Else
             ' Centering and dimensioning run only when at least one polygon was imported.
-            Archivi.PontiTermici.PonteTermicoFEMHelper.CentraPonte(Archivi.Globale.ilPonte)
-            Archivi.PontiTermici.PonteTermicoFEMHelper.QuotaPonte(Archivi.Globale.ilPonte, 0.1, 0.5)
+            TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.CentraPonte(TERMOLOG.Archivi.Globale.ilPonte)
+            TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.QuotaPonte(TERMOLOG.Archivi.Globale.ilPonte, 0.1, 0.5)
         End If
 
-        Archivi.PontiTermici.PonteTermicoFEMHelper.AggiornaDatiClimatici(Archivi.Globale.ilPonte, False, 0)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.AggiornaDatiClimatici(TERMOLOG.Archivi.Globale.ilPonte, False, 0)
 
         ' Saved last, so the remembered choices are those used for this import.
         SalvaImportazione()

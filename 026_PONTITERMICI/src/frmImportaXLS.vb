@@ -133,7 +133,7 @@ Public Class frmImportaXLS
         Else
             ' With no file chosen yet, the dialog proposes the name of the global bridge plus
             ' ".xls".
-            openFileDialog1.FileName = Archivi.Globale.ilPonte.Nome & ".xls"
+            openFileDialog1.FileName = TERMOLOG.Archivi.Globale.ilPonte.Nome & ".xls"
         End If
 
 

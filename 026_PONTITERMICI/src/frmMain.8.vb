@@ -133,7 +133,7 @@ Partial Public Class frmMain
 
         Dim Errori As List(Of String) = Nothing
 
-        risultato = (Archivi.PontiTermici.PonteTermicoFEMHelper.Analizza(Globale.ilPonte, Errori))
+        risultato = (TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Analizza(Globale.ilPonte, Errori))
 
         'mostra in messaggi
         CtrErrori1.Errori = Errori
@@ -365,7 +365,7 @@ Partial Public Class frmMain
         RibbonBarStampa_Last.HorizontalItemAlignment = eHorizontalItemsAlignment.Right
         Dim BtnAssistenza As DevComponents.DotNetBar.ButtonItem = Strumenti.clStrumenti.creaPulsante("", _
                                                                                                 "btnHelp_SelfService_relazione", _
-                                                                                                Archivi.My.Resources.assistenza2, _
+                                                                                                TERMOLOG.Archivi.My.Resources.assistenza2, _
                                                                                                 False, _
                                                                                                 False, _
                                                                                                 String.Empty, _
@@ -397,7 +397,7 @@ Partial Public Class frmMain
     Private Sub Interfaccia_CreaHelpSelfService_SottoMenu2(ByVal nome As String, _
                                                            ByVal i As Strumenti.frmFAQnew.E_COSA_ESPONGO)
         On Error Resume Next
-        Dim CTR As New Archivi.ctrAiuto
+        Dim CTR As New TERMOLOG.Archivi.ctrAiuto
 
         CTR.modulo = "PONTI TERMICI FEM"
         CTR.Dock = DockStyle.Fill

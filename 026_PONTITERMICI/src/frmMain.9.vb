@@ -41,7 +41,7 @@ Partial Public Class frmMain
             Dim itm As DevComponents.DotNetBar.ItemContainer = ItemPanel1.Items(index2)
             For index = 0 To itm.SubItems.Count - 1
                 Dim btn As DevComponents.DotNetBar.ButtonItem = itm.SubItems(index)
-                If btn.Name.StartsWith(Archivi.Globale.ilPonte.GUID) Then
+                If btn.Name.StartsWith(TERMOLOG.Archivi.Globale.ilPonte.GUID) Then
                     btn.Visible = True
                     ItemPanel1.EnsureVisible(btn)
                     Exit Sub
@@ -59,7 +59,7 @@ Partial Public Class frmMain
         On Error Resume Next
         'Get TAG
         Dim idPonte As Integer = sender.tag
-        Dim tmpP As New Archivi.Elementi.PonteTermico
+        Dim tmpP As New TERMOLOG.Archivi.Elementi.PonteTermico
         tmpP.RetrieveFromId(pNomeDB, idPonte, False, Nothing)
         If tmpP.FEM Then
             'Salvo eventaulmente se modificato
@@ -190,7 +190,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         On Error Resume Next
-        Dim newList = New Archivi.Elementi.clCollezionePontiTermici()
+        Dim newList = New TERMOLOG.Archivi.Elementi.clCollezionePontiTermici()
         newList.RetrieveFromDBFastLite_Generale(pNomeDB, False, Now, False, True)
         e.Result = newList
     End Sub
@@ -205,16 +205,16 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Synchronous version of the same query, used when a filter or the sort order changes.
     ''' </summary>
-    Private Function NavigazioneGetListaElementi() As Archivi.Elementi.clCollezionePontiTermici
+    Private Function NavigazioneGetListaElementi() As TERMOLOG.Archivi.Elementi.clCollezionePontiTermici
         On Error Resume Next
-        NavigazioneGetListaElementi = New Archivi.Elementi.clCollezionePontiTermici()
+        NavigazioneGetListaElementi = New TERMOLOG.Archivi.Elementi.clCollezionePontiTermici()
         NavigazioneGetListaElementi.RetrieveFromDBFastLite_Generale(pNomeDB, False, Now, False, True)
     End Function
     ''' <summary>
     ''' Rebuilds the whole panel from scratch. Each caller passes a freshly loaded list, so the
     ''' in-place Reverse is never applied twice.
     ''' </summary>
-    Private Sub NavigazioneAggiornaMenu(lista As Archivi.Elementi.clCollezionePontiTermici)
+    Private Sub NavigazioneAggiornaMenu(lista As TERMOLOG.Archivi.Elementi.clCollezionePontiTermici)
         On Error Resume Next
         ItemPanel1.BeginUpdate()
         ItemPanel1.Items.Clear()

@@ -104,10 +104,10 @@ Public Class frmOpzioni
 
         If MsgBox("Ripristino i materiali di default?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
 
-        Dim tmp As New Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
+        Dim tmp As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
         ' Replacing the instance restores every default at once. The combos are refilled only
         ' afterwards, by MostraDefaultMateriali.
-        iMaterialiDefault = New Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
+        iMaterialiDefault = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
         frmMain.SalvaDefaultMateriali()
 
         MsgBox("Default ripristinati", MsgBoxStyle.Information, My.Resources.Attenzione)
@@ -183,7 +183,7 @@ Public Class frmOpzioni
     Private Sub MostraDefaultMateriali()
         On Error Resume Next
 
-        Dim lM As Archivi.Elementi.clCollezioneMateriali = getListaMateriali()
+        Dim lM As TERMOLOG.Archivi.Elementi.clCollezioneMateriali = getListaMateriali()
 
         frmWizard.MostraMaterialiInCombo(CtrComboMateriale1.Combo, lM, iMaterialiDefault.DefaultCls, New List(Of Integer)({3, 4, 8, 9, 99}))
         frmWizard.MostraMaterialiInCombo(CtrComboMateriale2.Combo, lM, iMaterialiDefault.DefaultClsMagro, New List(Of Integer)({3, 4, 8, 9}))

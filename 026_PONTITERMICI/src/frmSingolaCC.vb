@@ -6,7 +6,7 @@ Public Class frmSingolaCC
     ''' This must be set before the form is shown, because Mostra and Registra read it without a
     ''' check.
     ''' </summary>
-    Public Property CC As Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
+    Public Property CC As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
     Public Property Modificato As Boolean
 
     Public Sub New()
@@ -79,7 +79,7 @@ Public Class frmSingolaCC
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.Registra()
         'controllo sul valore di r se la CC è esterna o interna
-        If Me.CC.Posizione = Archivi.PontiTermici.E_POSIZIONE.pt_esterno Or Me.CC.Posizione = Archivi.PontiTermici.E_POSIZIONE.pt_interno Then
+        If Me.CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_esterno Or Me.CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_interno Then
             ' Registra has already written the dialog values into CC. CC keeps them even when this
             ' check stops the close.
             If CC.RSuperficiale = 0 Then
@@ -105,7 +105,7 @@ Public Class frmSingolaCC
         Me.cmbDove.Items.Add(StrConv(My.Resources.TERRENO, VbStrConv.ProperCase))
         ' The unheated-zone item exists only when DoppioCalcolo is set. Mostra and Registra map
         ' positions by index, so the order of these items must not change.
-        If Archivi.Globale.ilPonte.DoppioCalcolo Then
+        If TERMOLOG.Archivi.Globale.ilPonte.DoppioCalcolo Then
             Me.cmbDove.Items.Add(My.Resources.zonanr)
         End If
         ' This fires the position handler with a real sender and fills in defaults. Mostra
@@ -114,33 +114,33 @@ Public Class frmSingolaCC
         'inizializzo la combobox delle zone NR
         frmCC.RiempiCombobtrx(Me.cmbAmbienteEsterno)
 
-        Me.chkTZNRLock.CheckBoxImageChecked = Archivi.My.Resources.Resources.lock_16
-        Me.chkTZNRLock.CheckBoxImageUnChecked = Archivi.My.Resources.Resources.unlock_16
+        Me.chkTZNRLock.CheckBoxImageChecked = TERMOLOG.Archivi.My.Resources.Resources.lock_16
+        Me.chkTZNRLock.CheckBoxImageUnChecked = TERMOLOG.Archivi.My.Resources.Resources.unlock_16
     End Sub
 
     Private Sub Mostra()
         On Error Resume Next
         Select Case Me.CC.Posizione
-            Case Archivi.PontiTermici.E_POSIZIONE.pt_esterno
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_esterno
                 Me.cmbDove.SelectedIndex = 0
-            Case Archivi.PontiTermici.E_POSIZIONE.pt_interno
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_interno
                 Me.cmbDove.SelectedIndex = 1
-            Case Archivi.PontiTermici.E_POSIZIONE.pt_terreno
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_terreno
                 Me.cmbDove.SelectedIndex = 2
-            Case Archivi.PontiTermici.E_POSIZIONE.pt_zonanr
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_zonanr
                 Me.cmbDove.SelectedIndex = 3
         End Select
         Me.txtDescrizione.Text = CC.NomeCondizione
         Me.txtTInt.Value = CC.Temperatura
         ' The lock is set before the zone combo. Either change can recompute the temperature just
         ' loaded when the position is the unheated zone and the lock is on.
-        Me.chkTZNRLock.Checked = Archivi.Globale.ilPonte.TemperaturaZnrLocked
+        Me.chkTZNRLock.Checked = TERMOLOG.Archivi.Globale.ilPonte.TemperaturaZnrLocked
         Me.chkMuffa.Checked = CC.Vetro
-        Me.cmbAmbienteEsterno.SelectedIndex = Archivi.Globale.ilPonte.AmbienteEsterno
+        Me.cmbAmbienteEsterno.SelectedIndex = TERMOLOG.Archivi.Globale.ilPonte.AmbienteEsterno
 
         ' With one-way weighting, the flow direction is fixed at the first item and cannot be
         ' changed.
-        If Archivi.Globale.ilPonte.DirezionePeso = Archivi.PontiTermici.E_DIREZIONE_PESO.dp_unidireevlarix Then
+        If TERMOLOG.Archivi.Globale.ilPonte.DirezionePeso = TERMOLOG.Archivi.PontiTermici.E_DIREZIONE_PESO.dp_unidireevlarix Then
             Me.cmbDirezioneFlusso.SelectedIndex = 0
             Me.cmbDirezioneFlusso.Enabled = False
         Else
@@ -156,13 +156,13 @@ Public Class frmSingolaCC
 
         Select Case Me.cmbDove.SelectedIndex
             Case 0
-                CC.Posizione = Archivi.PontiTermici.E_POSIZIONE.pt_esterno
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_esterno
             Case 1
-                CC.Posizione = Archivi.PontiTermici.E_POSIZIONE.pt_interno
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_interno
             Case 2
-                CC.Posizione = Archivi.PontiTermici.E_POSIZIONE.pt_terreno
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_terreno
             Case 3
-                CC.Posizione = Archivi.PontiTermici.E_POSIZIONE.pt_zonanr
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_zonanr
         End Select
 
         CC.NomeCondizione = Me.txtDescrizione.Text
@@ -173,9 +173,9 @@ Public Class frmSingolaCC
         ' when the position is the unheated zone.
         If Me.cmbDove.SelectedIndex = 3 Then
             'inizializzo le proprietà globale della zona NR
-            Archivi.Globale.ilPonte.TemperaturaZnrLocked = Me.chkTZNRLock.Checked
-            Archivi.Globale.ilPonte.AmbienteEsterno = cmbAmbienteEsterno.SelectedIndex
-            Archivi.Globale.ilPonte.TemperaturaZnr = Me.txtTInt.Value
+            TERMOLOG.Archivi.Globale.ilPonte.TemperaturaZnrLocked = Me.chkTZNRLock.Checked
+            TERMOLOG.Archivi.Globale.ilPonte.AmbienteEsterno = cmbAmbienteEsterno.SelectedIndex
+            TERMOLOG.Archivi.Globale.ilPonte.TemperaturaZnr = Me.txtTInt.Value
         End If
         CC.DirezioneFlusso = Me.cmbDirezioneFlusso.SelectedIndex
     End Sub
@@ -196,7 +196,7 @@ Public Class frmSingolaCC
         Dim Interno As Boolean
         Select Case Me.cmbDove.SelectedIndex
             Case 0 'esterno
-                If sender IsNot Nothing Then Me.txtTInt.Value = Archivi.Globale.ilPonte.VerificaSuperficiale.Tmin
+                If sender IsNot Nothing Then Me.txtTInt.Value = TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tmin
                 Interno = False
             Case 1 'interno
                 If sender IsNot Nothing Then Me.txtTInt.Value = 20
@@ -204,7 +204,7 @@ Public Class frmSingolaCC
             Case 2 'terreno
                 ' Ground always takes the mean temperature, even on the first display. Its Rs
                 ' stays 0.
-                Me.txtTInt.Value = Archivi.Globale.ilPonte.VerificaSuperficiale.Tmedia
+                Me.txtTInt.Value = TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tmedia
                 Rs = 0
             Case 3 'zona nr
                 Call calcolaTznr()
@@ -240,14 +240,14 @@ Public Class frmSingolaCC
     ''' Rs is 0 when the weighting direction or the flow index matches no case.
     ''' </summary>
     Private Function calcolaRs(interno As Double) As Double
-        Select Case Archivi.Globale.ilPonte.DirezionePeso
-            Case Archivi.PontiTermici.E_DIREZIONE_PESO.dp_unidireevlarix
+        Select Case TERMOLOG.Archivi.Globale.ilPonte.DirezionePeso
+            Case TERMOLOG.Archivi.PontiTermici.E_DIREZIONE_PESO.dp_unidireevlarix
                 If interno Then
                     calcolaRs = 0.13
                 Else
                     calcolaRs = 0.04
                 End If
-            Case Archivi.PontiTermici.E_DIREZIONE_PESO.dp_bidireevlarix
+            Case TERMOLOG.Archivi.PontiTermici.E_DIREZIONE_PESO.dp_bidireevlarix
                 If interno Then
                     Select Case cmbDirezioneFlusso.SelectedIndex
                         Case 0
@@ -307,7 +307,7 @@ Public Class frmSingolaCC
 
             ' The unheated-zone temperature is Ti - (Ti - Te) * fcorr. With Ti 20, Te -5 and fcorr
             ' 0.4 it gives 20 - 25 * 0.4 = 10.
-            Dim tznrlock = Archivi.Globale.ilPonte.TemperaturaInterna - (Archivi.Globale.ilPonte.TemperaturaInterna - Archivi.Globale.ilPonte.TemperaturaEsterna) * fcorr
+            Dim tznrlock = TERMOLOG.Archivi.Globale.ilPonte.TemperaturaInterna - (TERMOLOG.Archivi.Globale.ilPonte.TemperaturaInterna - TERMOLOG.Archivi.Globale.ilPonte.TemperaturaEsterna) * fcorr
             Me.txtTInt.Value = tznrlock
         End If
     End Sub

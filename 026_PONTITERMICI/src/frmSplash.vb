@@ -11,7 +11,7 @@ Public NotInheritable Class frmSplash
         InitializeComponent()
 
         'Aggiungere le istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
-        Archivi.helper.InitFormSplash(Me, PicOrologio, lblModulo, lblNomeModulo)
+        TERMOLOG.Archivi.helper.InitFormSplash(Me, PicOrologio, lblModulo, lblNomeModulo)
 
     End Sub
 

@@ -5,7 +5,7 @@ Public Class frmUnisci
     ''' <summary>
     ''' Must be set before the form loads, because initForm fills the list from it on Load.
     ''' </summary>
-    Public Property PoligoniSelezionati As List(Of Archivi.PontiTermici.PonteTermicoFEM_Poligono)
+    Public Property PoligoniSelezionati As List(Of TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono)
     Public Property idPoligono As Integer
 
     Public Sub New()

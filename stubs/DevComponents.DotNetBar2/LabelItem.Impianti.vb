@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.LabelItem (continued): group start, colours, border and padding
+' Stand-in for DevComponents.DotNetBar.LabelItem (continued): group start, colours, border, padding and image
 Namespace DevComponents.DotNetBar
     Partial Public Class LabelItem
         Public Property BeginGroup As Boolean
@@ -10,5 +10,7 @@ Namespace DevComponents.DotNetBar
         Public Property CanCustomize As Boolean
         Public Property BorderType As eBorderType
         Public Property BorderSide As eBorderSide
+        Public Property Image As System.Drawing.Image
+        Public Property ImageTextSpacing As Integer
     End Class
 End Namespace

@@ -16,5 +16,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Thin
         Header
         DashDot
+        Thick
+        ThinPredefinedDotted4
     End Enum
 End Namespace

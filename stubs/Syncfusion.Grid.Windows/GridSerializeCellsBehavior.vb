@@ -7,5 +7,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeIntoCode
         SerializeAsRangeStylesIntoCode
         Disabled
+        ExcludeStaticCells
     End Enum
 End Namespace

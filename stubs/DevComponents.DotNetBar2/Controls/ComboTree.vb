@@ -5,6 +5,16 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public ReadOnly Property Nodes As New List(Of DevComponents.AdvTree.Node)
 
+        Public Event ButtonCustomClick As EventHandler
+        ' The custom button sits at the right end inside the box once made visible; it raises ButtonCustomClick.
+        Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton()
+
+        Private Function NewCustomButton() As InputButtonSettings
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
+            Return New InputButtonSettings(Me, b)
+        End Function
+
         ''' <summary>Refills the list from Nodes (each shown by its text).</summary>
         Public Sub RefreshItems()
             BeginUpdate()
