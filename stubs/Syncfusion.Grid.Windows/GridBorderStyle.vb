@@ -17,5 +17,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Thin
         Header
         DashDot
+        Thick
+        ThinPredefinedDotted4
     End Enum
 End Namespace

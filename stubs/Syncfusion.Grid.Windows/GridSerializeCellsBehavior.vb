@@ -8,5 +8,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeAsRangeStylesIntoCode
         SerializeIntoResource
         Disabled
+        ExcludeStaticCells
     End Enum
 End Namespace
