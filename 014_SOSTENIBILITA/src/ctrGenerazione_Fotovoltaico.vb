@@ -2,16 +2,16 @@ Public Class ctrGenerazione_Fotovoltaico
     Public Event Chiudi(ByVal sender As Object, ByVal e As System.EventArgs)
     Public Event Aggiorna(ByVal sender As Object, ByVal e As System.EventArgs)
 
-    Private pOggetto As BRALEREX.Archivi.ElementiGrafici.Struttura
-    Public ig1 As BRALEREX.IG.IG
+    Private pOggetto As TERMOLOG.Archivi.ElementiGrafici.Struttura
+    Public ig1 As TERMOLOG.IG.IG
     Public Modificato As Boolean
     Dim pEsci As Boolean
 
-    Public Property Struttura() As BRALEREX.Archivi.ElementiGrafici.Struttura
+    Public Property Struttura() As TERMOLOG.Archivi.ElementiGrafici.Struttura
         Get
             Return pOggetto
         End Get
-        Set(ByVal value As BRALEREX.Archivi.ElementiGrafici.Struttura)
+        Set(ByVal value As TERMOLOG.Archivi.ElementiGrafici.Struttura)
 
             pOggetto = value
 

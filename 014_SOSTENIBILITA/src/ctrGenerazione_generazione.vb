@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Servizi
 Imports BRALEREX.Strumenti
 
@@ -14,7 +14,7 @@ Public Class ctrGenerazione_generazione
 
 
     Private pOggetto As Struttura
-    Public ig1 As BRALEREX.IG.IG
+    Public ig1 As TERMOLOG.IG.IG
 
     Private pEsci As Boolean
 

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctrInvolucro_Grafica
 
@@ -10,7 +10,7 @@ Public Class ctrInvolucro_Grafica
     ''' Must be assigned before New_Load or Registra. Otherwise every statement fails and is
     ''' skipped.
     ''' </summary>
-    Public ig1 As BRALEREX.IG.IG
+    Public ig1 As TERMOLOG.IG.IG
 
     Private coloreInterno As Color
 

@@ -1,5 +1,5 @@
 Imports BRALEREX.Strumenti
-Imports BRALEREX.IG
+Imports TERMOLOG.IG
 Public Class ctrPannelloComandi_Zoom
     Inherits System.Windows.Forms.UserControl
 
@@ -19,7 +19,7 @@ Public Class ctrPannelloComandi_Zoom
     Public Event Chiudi(sender As Object, e As EventArgs)
 
 
-    Public ig1 As BRALEREX.IG.IG
+    Public ig1 As TERMOLOG.IG.IG
 
 
     Public Sub New()

@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi.helper
+Imports TERMOLOG.Archivi.helper
 Imports BRALEREX.Strumenti.Programma
 
 ''' <summary>

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.Strumenti.Tooltip
 Imports SOSTENIBILITA.ProgettoSostenibilita
 

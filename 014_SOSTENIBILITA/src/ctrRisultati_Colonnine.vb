@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctrRisultati_Colonnine
     Public Sub New()

@@ -1,8 +1,8 @@
 Imports System.Drawing.Imaging
 
-Imports BRALEREX.Archivi.ClGlobal
+Imports TERMOLOG.Archivi.ClGlobal
 Imports BRALEREX.Strumenti
-Imports BRALEREX.IG
+Imports TERMOLOG.IG
 
 Public Class ctrRisultati_Edificio
 

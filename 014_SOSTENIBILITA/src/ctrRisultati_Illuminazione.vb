@@ -100,7 +100,7 @@ Public Class ctrRisultati_Illuminazione
 #Region "Salvataggio"
     Public Sub Fotografa()
 
-        Dim cFileImmagine As String = System.IO.Path.Combine(BRALEREX.Archivi.ClGlobal.folderTemp, "immagini\ris_relamping.png")
+        Dim cFileImmagine As String = System.IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "immagini\ris_relamping.png")
         On Error Resume Next
         lblPerc.SendToBack()
         Dim X As Integer = 0

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Drawing.Imaging
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public Class ctrRisultati_SolareTh
 

@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar
 Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.ElementiGrafici
 ''' <summary>
 ''' Editing panel for a charging-point Struttura. Every control change writes straight back to the
 ''' element through Registra.
@@ -11,7 +11,7 @@ Public Class ctrUtilizzatore_Colonnina
     Public Event Aggiorna(ByVal sender As Object, ByVal e As EventArgs)
 
     Private pOggetto As Struttura
-    Public ig1 As BRALEREX.IG.IG
+    Public ig1 As TERMOLOG.IG.IG
 
     Public Property Oggetto() As Struttura
         Get

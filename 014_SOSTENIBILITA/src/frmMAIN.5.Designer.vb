@@ -1,5 +1,5 @@
 Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports Syncfusion.Windows.Forms.Tools
 Imports Syncfusion.Windows.Forms
 Imports DevComponents.DotNetBar

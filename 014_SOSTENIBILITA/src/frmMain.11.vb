@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Solare
-Imports BRALEREX.IG
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Solare
+Imports TERMOLOG.IG
 Imports SOSTENIBILITA.ProgettoSostenibilita
 Imports BRALEREX.Strumenti
 
@@ -63,7 +63,7 @@ Partial Public Class frmMain
         Dim AreeSolareTermico As New Dictionary(Of String, Single)
         Dim AreeFotovoltaico As New Dictionary(Of String, Single)
 
-        Dim Elemento As BRALEREX.Archivi.ElementiGrafici.Struttura
+        Dim Elemento As TERMOLOG.Archivi.ElementiGrafici.Struttura
         Dim hfin As Single
         Dim LunghezzaF As Single
         Dim Ss As Single
@@ -71,7 +71,7 @@ Partial Public Class frmMain
         Dim GradiOre As Single
         Dim hImp As Single
 
-        Dim ListaFinestre As New List(Of BRALEREX.Archivi.ElementiGrafici.Struttura)
+        Dim ListaFinestre As New List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
 
         ilProgetto.Calcolo()
 

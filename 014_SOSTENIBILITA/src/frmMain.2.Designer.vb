@@ -1,7 +1,7 @@
 Partial Class frmMain
     Inherits Syncfusion.WinForms.Controls.SfForm
 
-    Friend WithEvents Ig1 As BRALEREX.IG.IG
+    Friend WithEvents Ig1 As TERMOLOG.IG.IG
     Friend WithEvents SplitContainerMain As System.Windows.Forms.SplitContainer
     Friend WithEvents PanelToolbar1 As System.Windows.Forms.Panel
     Friend WithEvents PanelDisegno_Comandi2 As System.Windows.Forms.FlowLayoutPanel

@@ -3,9 +3,9 @@ Option Strict Off
 Option Explicit On
 #End Region
 #Region "Imports"
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Edificio
-Imports BRALEREX.IG.IG
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Edificio
+Imports TERMOLOG.IG.IG
 Imports BRALEREX.Strumenti
 #End Region
 Partial Public Class frmMain

@@ -1,7 +1,7 @@
 Imports SOSTENIBILITA.ProgettoSostenibilita
-Imports BRALEREX.Archivi.ElementiGrafici
-Imports BRALEREX.Archivi.DXF
-Imports BRALEREX.IG
+Imports TERMOLOG.Archivi.ElementiGrafici
+Imports TERMOLOG.Archivi.DXF
+Imports TERMOLOG.IG
 Imports BRALEREX.Strumenti
 
 Partial Public Class frmMain

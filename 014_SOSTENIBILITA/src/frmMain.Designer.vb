@@ -111,7 +111,7 @@ Partial Class frmMain
         Me.btnDisegna_ScattaFoto = New DevComponents.DotNetBar.ButtonX()
         Me.PanelDisegno_SelezionaStruttura = New DevComponents.DotNetBar.PanelEx()
         Me.btnDisegna_ArchvioStrutture = New DevComponents.DotNetBar.ButtonX()
-        Me.Ig1 = New BRALEREX.IG.IG()
+        Me.Ig1 = New TERMOLOG.IG.IG()
         Me.cmbPannello = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.PanelRightControlli = New System.Windows.Forms.Panel()
         Me.PanelRightControlli_Top = New System.Windows.Forms.Panel()

@@ -1,5 +1,5 @@
 Imports DevComponents.DotNetBar
-Imports BRALEREX.IG
+Imports TERMOLOG.IG
 Imports BRALEREX.Strumenti
 Imports devDept.Eyeshot.Entities
 Imports System.ComponentModel

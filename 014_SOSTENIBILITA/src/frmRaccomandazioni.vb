@@ -1,6 +1,6 @@
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.Strumenti.Programma
 Imports SOSTENIBILITA.ProgettoSostenibilita
 

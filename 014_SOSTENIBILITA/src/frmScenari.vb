@@ -1,7 +1,7 @@
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.Editors
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 Imports BRALEREX.Strumenti
 
 Public Class frmScenari

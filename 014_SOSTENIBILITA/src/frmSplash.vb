@@ -1,4 +1,4 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
 Public NotInheritable Class frmSplash
     ''' <summary>
