@@ -1,0 +1,40 @@
+Imports Xunit
+Imports SOSTENIBILITA.Archivio
+
+Public Class SostenibilitaTests
+    ' the photo report of a project is saved and read back with its chapters
+    <Fact>
+    Public Sub DocumentazioneFotografica_SalvaERiapri()
+        Dim doc As New clDocumentazioneFotografica With {.Titolo = "Villa", .Descrizione = "rilievo"}
+        doc.Capitoli.Add(New clDocumentazioneFotograficaCapitolo("Facciate", "nord", "C1"))
+        Dim sb As New Text.StringBuilder
+        Using w = Xml.XmlWriter.Create(sb)
+            doc.WriteXml(w)
+        End Using
+        Dim letto As New clDocumentazioneFotografica
+        Using r = Xml.XmlReader.Create(New IO.StringReader(sb.ToString))
+            r.MoveToContent()
+            letto.ReadXml(r)
+        End Using
+        Assert.Equal("Villa", letto.Titolo)
+        Assert.Equal(doc.GUID, letto.GUID)
+        Assert.Equal("Facciate", letto.Capitoli.Single.Nome)
+    End Sub
+
+    ' a heat pump's COP at -4 °C on radiators (calculation rule of the generators)
+    <Fact>
+    Public Sub Generatore_CopSuRadiatori()
+        Dim g As New ProgettoSostenibilita.clSostenibilita_Generatore With {.COP = 4, .Terminali = 1}
+        Assert.Equal(2.88, CSng(g.CalcolaCOP(-4)), 2)
+        Assert.Equal(0.25F, g.CorreggiCOP)
+    End Sub
+
+    ' the splash window opens
+    <Fact>
+    Public Sub Splash_SiApre()
+        Using f As New frmSplash
+            f.Show()
+            f.Close()
+        End Using
+    End Sub
+End Class
