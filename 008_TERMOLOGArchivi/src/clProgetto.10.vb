@@ -207,6 +207,7 @@ Partial Public Class clProgetto
         Superfici_scure = 14                                         '< di edifici (mattoni scuri, vernici scure, ecc.)              
         Superfici_chiare = 15                                        '< di edifici (mattoni chiari, vernici chiare, ecc.)            
         Ambiente_circostante_generico = 16                           '< costituito da case e vegetazione                                                       
+        Standard = 17
     End Enum
 
     Public Shared ReadOnly Property Albedo_FromStringa_ToENUM(ByVal stringaAlbedo As String) As E_ALBEDO

@@ -141,6 +141,7 @@ Partial Public Class clProgetto
         E_4_3_Bar
         <Description("Sale da ballo e discoteche")>
         E_4_3_Sale_da_ballo_discoteche
+        Nessuna
     End Enum
 
     Public Enum E_RIPARTIZIONE_IMPIANTO

@@ -454,7 +454,7 @@ Namespace ProgettoSostenibilita
                     Sostenibilita_NordCentroSud = 1.2
                     ' This case and two cases below also write the decree onto the global project,
                     ' so running the calculation changes it.
-                    ClGlobal.prog.Decreto = clProgetto.eDECRETO._2022_Lombardia_7
+                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_LOMBARDIA
                     ClGlobal.prog.DecretoUltimoCalcolo = ClGlobal.prog.Decreto
 
                 Case "veneto"
@@ -463,12 +463,12 @@ Namespace ProgettoSostenibilita
 
                 Case "valle d'aosta"
                     Sostenibilita_NordCentroSud = 1.2
-                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.DMINFR10112017_Valle_d_aosta
+                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     ClGlobal.prog.DecretoUltimoCalcolo = ClGlobal.prog.Decreto
                 Case "trentino - alto adige"
 
                     Sostenibilita_NordCentroSud = 1.2
-                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.DMINFR10112017_PAT_3379
+                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                     ClGlobal.prog.DecretoUltimoCalcolo = ClGlobal.prog.Decreto
                 Case "piemonte"
                     Sostenibilita_NordCentroSud = 1.2
@@ -478,7 +478,7 @@ Namespace ProgettoSostenibilita
                     Sostenibilita_NordCentroSud = 1.2
                 Case "emilia romagna"
                     Sostenibilita_NordCentroSud = 1.0
-                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.DGR_1275_24_Emilia_Romagna
+                    ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     ClGlobal.prog.DecretoUltimoCalcolo = ClGlobal.prog.Decreto
                 Case "toscana"
                     Sostenibilita_NordCentroSud = 1.0
@@ -507,7 +507,7 @@ Namespace ProgettoSostenibilita
                     .TComune(j) = c.Temperatura_MediaMensile_2013(j)
                     ' Heating days per month always come from the Lombardia decree constant,
                     ' whatever the region or the decree set above.
-                    .DurataH(j) = clDati.Calcolo_Giorni_RISCALDAMENTO_2013(clProgetto.eDECRETO.DGR_1571_50_Lombardia, c.DataInizio.Month, c.DataInizio.Day, c.DataFine.Month, c.DataFine.Day, j + 1)
+                    .DurataH(j) = clDati.Calcolo_Giorni_RISCALDAMENTO_2013(clProgetto.eDECRETO.Legge90_LOMBARDIA, c.DataInizio.Month, c.DataInizio.Day, c.DataFine.Month, c.DataFine.Day, j + 1)
                     If Sostenibilita_RiduzioneH Then
                         ' The start reduction applies to the month the season starts in, and the
                         ' end reduction to the month it ends in. If both are the same month, both
@@ -598,7 +598,7 @@ Namespace ProgettoSostenibilita
                 .ColoreCopertura = 0.6
                 For j = 0 To 11
                     .TComune(j) = c.Temperatura_MediaMensile_2013(j)
-                    .DurataH(j) = clDati.Calcolo_Giorni_RISCALDAMENTO_2013(clProgetto.eDECRETO.DGR_1571_50_Lombardia, c.DataInizio.Month, c.DataInizio.Day, c.DataFine.Month, c.DataFine.Day, j + 1)
+                    .DurataH(j) = clDati.Calcolo_Giorni_RISCALDAMENTO_2013(clProgetto.eDECRETO.Legge90_LOMBARDIA, c.DataInizio.Month, c.DataInizio.Day, c.DataFine.Month, c.DataFine.Day, j + 1)
                     If Sostenibilita_RiduzioneH Then
                         If (j + 1 = c.DataInizio.Month) Then
                             .DurataH(j) -= Sostenibilita_RiduzioneH_start
@@ -794,7 +794,7 @@ Namespace ProgettoSostenibilita
             c1 = (supUtile <= 35)
             c2 = (supUtile > 35 And supUtile <= 50)
             c3 = (supUtile > 50 And supUtile <= 200)
-            Dim A As clProgetto.E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E1_1_Abitazioni_continuativa
+            Dim A As clProgetto.E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_1_1
             ' Uso 0 and 1 both map to the residential class.
             A = ClassificazioneE(Sostenibilita_Uso)
             If clDati.CLASSIFICAZIONE_E_Residenziale(A, clProgetto.E_SUBCLASSIFICAZIONE.Nessuna, True, False) Then
@@ -850,21 +850,21 @@ Namespace ProgettoSostenibilita
         Public Shared Function ClassificazioneE(_valore As Integer) As clProgetto.E_CLASSIFICAZIONE
             Select Case _valore
                 Case 0 'Residenziale
-                    Return clProgetto.E_CLASSIFICAZIONE.E1_1_Abitazioni_continuativa
+                    Return clProgetto.E_CLASSIFICAZIONE.E_1_1
                 Case 1
-                    Return clProgetto.E_CLASSIFICAZIONE.E1_1_Abitazioni_continuativa
+                    Return clProgetto.E_CLASSIFICAZIONE.E_1_1
                 Case 2
-                    Return clProgetto.E_CLASSIFICAZIONE.E1_3_Hotel_pensioni
+                    Return clProgetto.E_CLASSIFICAZIONE.E_1_3
                 Case 3
-                    Return clProgetto.E_CLASSIFICAZIONE.E6_2_Sport_Palestre
+                    Return clProgetto.E_CLASSIFICAZIONE.E_6_2
                 Case 4
-                    Return clProgetto.E_CLASSIFICAZIONE.E2_Uffici
+                    Return clProgetto.E_CLASSIFICAZIONE.E_2
                 Case 5
-                    Return clProgetto.E_CLASSIFICAZIONE.E4_2_Ristoranti_Pizzerie_Self_service
+                    Return clProgetto.E_CLASSIFICAZIONE.E_4_2
                 Case 6
-                    Return clProgetto.E_CLASSIFICAZIONE.E5_commerciali
+                    Return clProgetto.E_CLASSIFICAZIONE.E_5
                 Case Else
-                    Return clProgetto.E_CLASSIFICAZIONE.E1_1_Abitazioni_continuativa
+                    Return clProgetto.E_CLASSIFICAZIONE.E_1_1
             End Select
         End Function
         ''' <summary>

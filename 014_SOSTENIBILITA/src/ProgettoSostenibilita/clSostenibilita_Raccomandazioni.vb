@@ -873,7 +873,7 @@ Namespace ProgettoSostenibilita
         ''' </summary>
         Public Shared Function nomeFile(tipo As String) As String
 
-            Dim f As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Archivi(), tipo)
+            Dim f As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Archivi(), tipo)
 
             f &= ".json"
 
