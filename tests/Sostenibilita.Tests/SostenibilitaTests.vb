@@ -21,6 +21,29 @@ Public Class SostenibilitaTests
         Assert.Equal("Facciate", letto.Capitoli.Single.Nome)
     End Sub
 
+    ' the project's data entered are saved and reopened
+    <Fact>
+    Public Sub Progetto_SalvaERiapri()
+        Dim p As New ProgettoSostenibilita.clSostenibilita With {.Sostenibilita_Uso = 4, .Sostenibilita_SetPointH = 19}
+        Dim sb As New Text.StringBuilder
+        Using w = Xml.XmlWriter.Create(sb)
+            p.WriteXml(w)
+        End Using
+        Dim letto As New ProgettoSostenibilita.clSostenibilita
+        Using r = Xml.XmlReader.Create(New IO.StringReader(sb.ToString))
+            r.MoveToContent()
+            letto.ReadXml(r)
+        End Using
+        Assert.Equal(4, CInt(letto.Sostenibilita_Uso))
+        Assert.Equal(19, CInt(letto.Sostenibilita_SetPointH))
+    End Sub
+
+    ' the building use picked in data entry selects the DPR 412 class the calculation uses (offices: E.2)
+    <Fact>
+    Public Sub Uso_Classificazione()
+        Assert.Equal(TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_2, ProgettoSostenibilita.clSostenibilita.ClassificazioneE(4))
+    End Sub
+
     ' a heat pump's COP at -4 °C on radiators (calculation rule of the generators)
     <Fact>
     Public Sub Generatore_CopSuRadiatori()
