@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Tools.TabControlAdv: a tab control whose pages are its TabPageAdv children; it draws a tab per visible page and shows the selected page; tabs may carry a close box (removes the page) and a tooltip.
 Namespace Syncfusion.Windows.Forms.Tools
-    Public Class TabControlAdv
+    Partial Public Class TabControlAdv
         Inherits System.Windows.Forms.Control
         Implements System.ComponentModel.ISupportInitialize
 

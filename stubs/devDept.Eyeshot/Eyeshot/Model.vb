@@ -4,7 +4,7 @@ Imports System.ComponentModel
 Imports devDept.Eyeshot.Entities
 
 Namespace devDept.Eyeshot
-    Public Class Model
+    Partial Public Class Model
         Inherits UserControl
         Implements ISupportInitialize
 

@@ -30,8 +30,8 @@ Partial Public Class IG
         angolo *= Math.PI / 180
         ' Both offsets are computed before x or y is assigned, so the second formula still uses
         ' the original x.
-        Dim un As Double = (x - xc) * Math.Cos(angolo) - (y - yc) * Math.Sin(angolo)
-        Dim due As Double = (x - xc) * Math.Sin(angolo) + (y - yc) * Math.Cos(angolo)
+        Dim un As Double = (x - xc) * System.Math.Cos(angolo) - (y - yc) * System.Math.Sin(angolo)
+        Dim due As Double = (x - xc) * System.Math.Sin(angolo) + (y - yc) * System.Math.Cos(angolo)
         x = xc + un
         y = yc + due
     End Sub

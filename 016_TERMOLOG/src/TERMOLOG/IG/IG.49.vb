@@ -26,8 +26,6 @@ Namespace TERMOLOG.IG
 Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
-    Public Delegate Sub AggiornatoDatabaseEventHandler()
-
 #Region "Query PRE Eyeshot"
 
 #End Region
@@ -488,7 +486,7 @@ Partial Public Class IG
                                     h_parete = IIf(Not struttRif.DimensioniAuto, struttRif.HSotto + (struttRif.H1 + struttRif.H2) / 2, himp)
                                     l_parete = IIf(struttRif.MisuraManuale, struttRif.ValoreManualeUtente, struttRif.Grafica.Lunghezza)
                                     areaStruttura = l_parete * (h_parete - struttRif.HSotto)
-                                    If Math.Abs(struttRif.HSotto - struttRif.HSotto2) > 0.01 Then
+                                    If System.Math.Abs(struttRif.HSotto - struttRif.HSotto2) > 0.01 Then
                                         areaStruttura += (struttRif.HSotto - struttRif.HSotto2) * l_parete / 2
                                     End If
 
@@ -501,7 +499,7 @@ Partial Public Class IG
                                     h_parete_Net = IIf(Not struttRif.DimensioniAuto, struttRif.HSotto + (struttRif.H1Netta + struttRif.H2Netta) / 2, pEdificio.Livelli(i).hNetta)
                                     l_parete_Net = IIf(struttRif.MisuraManuale, struttRif.L_A_Netta, struttRif.Grafica.LunghezzaNetta)
                                     areaNet = l_parete_Net * (h_parete_Net - struttRif.HSotto)
-                                    If Math.Abs(struttRif.HSotto - struttRif.HSotto2) > 0.01 Then
+                                    If System.Math.Abs(struttRif.HSotto - struttRif.HSotto2) > 0.01 Then
                                         areaNet += (struttRif.HSotto - struttRif.HSotto2) * l_parete_Net / 2
                                     End If
 
@@ -907,7 +905,7 @@ Partial Public Class IG
 
                                     ' Str writes a period as the decimal separator whatever the
                                     ' locale, so the SQL text keeps its numbers intact.
-                                    Dim query As String = String.Format(queryAggiornaFLDm, Str(DIZIO_FINESTRE(ii)(r).FLDm), Math.Abs(dizioStruttureDB(DIZIO_FINESTRE(ii)(r).GUID)).ToString, Str(DIZIO_FINESTRE(ii)(r).Rivestimento_epsilon), Str(DIZIO_FINESTRE(ii)(r).Rivestimento_psi))
+                                    Dim query As String = String.Format(queryAggiornaFLDm, Str(DIZIO_FINESTRE(ii)(r).FLDm), System.Math.Abs(dizioStruttureDB(DIZIO_FINESTRE(ii)(r).GUID)).ToString, Str(DIZIO_FINESTRE(ii)(r).Rivestimento_epsilon), Str(DIZIO_FINESTRE(ii)(r).Rivestimento_psi))
                                     query_querysili3.CommandText = query
                                     query_querysili3.ExecuteNonQuery()
                                     listastrutture_ZR(ii).FLDm += DIZIO_FINESTRE(ii)(r).FLDm
@@ -1038,7 +1036,7 @@ Partial Public Class IG
                                     Else
                                         dislivello = .H1 - .H2
                                         If Not dislivello = 0 Then
-                                            areaStruttura = Math.Sqrt(Math.Pow(.Grafica.Lunghezza, 2) + Math.Pow(dislivello, 2))
+                                            areaStruttura = System.Math.Sqrt(System.Math.Pow(.Grafica.Lunghezza, 2) + System.Math.Pow(dislivello, 2))
                                         Else
                                             areaStruttura = .Grafica.Lunghezza
                                         End If
@@ -1208,7 +1206,7 @@ Partial Public Class IG
                                 h_pareteloc = IIf(Not pEdificio.Livelli(i).Strutture(j).DimensioniAuto, pEdificio.Livelli(i).Strutture(j).HSotto + (pEdificio.Livelli(i).Strutture(j).H1 + pEdificio.Livelli(i).Strutture(j).H2) / 2, himp)
                                 l_pareteloc = IIf(pEdificio.Livelli(i).Strutture(j).MisuraManuale, pEdificio.Livelli(i).Strutture(j).ValoreManualeUtente, pEdificio.Livelli(i).Strutture(j).Grafica.Lunghezza)
                                 areaStruttura = l_pareteloc * (h_pareteloc - pEdificio.Livelli(i).Strutture(j).HSotto)
-                                If Math.Abs(pEdificio.Livelli(i).Strutture(j).HSotto - pEdificio.Livelli(i).Strutture(j).HSotto2) > 0.01 Then
+                                If System.Math.Abs(pEdificio.Livelli(i).Strutture(j).HSotto - pEdificio.Livelli(i).Strutture(j).HSotto2) > 0.01 Then
                                     areaStruttura += (pEdificio.Livelli(i).Strutture(j).HSotto - pEdificio.Livelli(i).Strutture(j).HSotto2) * l_pareteloc / 2
                                 End If
 
@@ -1221,7 +1219,7 @@ Partial Public Class IG
                                 l_pareteloc_Net = IIf(pEdificio.Livelli(i).Strutture(j).MisuraManuale, pEdificio.Livelli(i).Strutture(j).L_A_Netta, pEdificio.Livelli(i).Strutture(j).Grafica.LunghezzaNetta)
                                 areaNet = l_pareteloc_Net * (h_pareteloc_Net - pEdificio.Livelli(i).Strutture(j).HSotto)
 
-                                If Math.Abs(pEdificio.Livelli(i).Strutture(j).HSotto - pEdificio.Livelli(i).Strutture(j).HSotto2) > 0.01 Then
+                                If System.Math.Abs(pEdificio.Livelli(i).Strutture(j).HSotto - pEdificio.Livelli(i).Strutture(j).HSotto2) > 0.01 Then
                                     areaNet += (pEdificio.Livelli(i).Strutture(j).HSotto - pEdificio.Livelli(i).Strutture(j).HSotto2) * l_pareteloc_Net / 2
                                 End If
 
@@ -1411,7 +1409,7 @@ Partial Public Class IG
                             Else
                                 dislivello = .H1 - .H2
                                 If Not dislivello = 0 Then
-                                    areaStruttura = Math.Sqrt(Math.Pow(.Grafica.Lunghezza, 2) + Math.Pow(dislivello, 2))
+                                    areaStruttura = System.Math.Sqrt(System.Math.Pow(.Grafica.Lunghezza, 2) + System.Math.Pow(dislivello, 2))
                                 Else
                                     areaStruttura = .Grafica.Lunghezza
                                 End If
@@ -1522,7 +1520,7 @@ Partial Public Class IG
                 ' Zones with a single room keep it. In larger zones, rooms named "LOCALE UNICO"
                 ' (case-insensitive) are deleted when no Dispersioni row refers to them.
                 If .gb_Zone(z).numLoc <= 1 Then Continue For
-                For el As Integer = 1 To .gb_Zone.Item(z).numLoc
+                For el As Integer = 1 To .gb_Zone(z).numLoc
 
 
                     If .gb_Zone(z).Locali_Nomi(el).ToUpper = GUIDLocione Then
@@ -1568,7 +1566,7 @@ Partial Public Class IG
             ' Only entries whose key matches a saved row (zone;room;GUID) are used. The row id is
             ' taken as an absolute value because floors and ceilings are stored negated.
             If dizioStruttureDB_I.ContainsKey(kvp.Key) Then
-                Dim GUIDParete As Integer = Math.Abs(dizioStruttureDB_I(kvp.Key))
+                Dim GUIDParete As Integer = System.Math.Abs(dizioStruttureDB_I(kvp.Key))
                 stringaAss = kvp.Value
                 If GUIDParete > 0 Then
 
@@ -1979,7 +1977,7 @@ Partial Public Class IG
 
                                         intervallo = (.DistanzadaP1 + (.Lunghezza / 2))
 
-                                        Dim differenza = Math.Abs(intervallo - r.Grafica.Lunghezza)
+                                        Dim differenza = System.Math.Abs(intervallo - r.Grafica.Lunghezza)
                                         If intervallo > r.Grafica.Lunghezza AndAlso differenza > soglia Then
                                             Dispersioni_Avvertimenti_Add("Il serramento si estende oltre la parete che lo contiene" & stringaTrovataMadre, i)
                                         End If
@@ -2024,7 +2022,7 @@ Partial Public Class IG
 
                                     intervallo = (.DistanzadaP1 + (.Lunghezza / 2))
 
-                                    Dim differenza = Math.Abs(intervallo - r.Grafica.Lunghezza)
+                                    Dim differenza = System.Math.Abs(intervallo - r.Grafica.Lunghezza)
                                     If intervallo > r.Grafica.Lunghezza AndAlso differenza > soglia Then
                                         Dispersioni_Avvertimenti_Add("La porta si estende oltre la parete che la contiene" & stringaTrovataMadre, i)
                                     End If

@@ -222,7 +222,7 @@ Partial Public Class IG
         For i As Integer = pListaCLIC.Count - 2 To 0 Step -1
             x2 = pListaCLIC.Item(i).X
             y2 = pListaCLIC.Item(i).Y
-            If (Math.Abs(x1 - x2) < tolerance) AndAlso (Math.Abs(y1 - y2) < tolerance) Then
+            If (System.Math.Abs(x1 - x2) < tolerance) AndAlso (System.Math.Abs(y1 - y2) < tolerance) Then
                 Return True
 
             End If
@@ -288,7 +288,7 @@ Partial Public Class IG
 
                 dx1 = x1 - x2
                 dy1 = y1 - y2
-                m = CSng(Math.Sqrt((dx1 * dx1) + (dy1 * dy1)))
+                m = CSng(System.Math.Sqrt((dx1 * dx1) + (dy1 * dy1)))
                 If m <> 0 Then
                     dx1 /= m
                     dy1 /= m
@@ -296,7 +296,7 @@ Partial Public Class IG
 
                 dx2 = x3 - x2
                 dy2 = y3 - y2
-                m = CSng(Math.Sqrt((dx2 * dx2) + (dy2 * dy2)))
+                m = CSng(System.Math.Sqrt((dx2 * dx2) + (dy2 * dy2)))
                 If m <> 0 Then
                     dx2 /= m
                     dy2 /= m
@@ -320,7 +320,7 @@ Partial Public Class IG
                     ddy *= -1.0
                 End If
 
-                m = CSng(Math.Sqrt((ddx * ddx) + (ddy * ddy)))
+                m = CSng(System.Math.Sqrt((ddx * ddx) + (ddy * ddy)))
                 If m <> 0 Then
                     ddx /= m
                     ddy /= m
@@ -329,7 +329,7 @@ Partial Public Class IG
                     ' Each middle vertex moves along the bisector by spacing / sin(half angle), so
                     ' both adjacent segments end up exactly one spacing away. For a right-angle
                     ' corner with spacing 20, the move is 20 / sin(45°) ≈ 28.28.
-                    angbis = Math.Abs(interasse) / Math.Abs(Math.Sin(angbis))
+                    angbis = System.Math.Abs(interasse) / System.Math.Abs(System.Math.Sin(angbis))
 
                     x2 += ddx * angbis
                     y2 += ddy * angbis
@@ -362,10 +362,10 @@ Partial Public Class IG
 
         For i As Integer = 0 To pListaCLIC.Count - 1
             Dim p As PointF = pListaCLIC(i)
-            maxX = Math.Max(maxX, p.X)
-            maxY = Math.Max(maxY, p.Y)
-            minX = Math.Min(minX, p.X)
-            minY = Math.Min(minY, p.Y)
+            maxX = System.Math.Max(maxX, p.X)
+            maxY = System.Math.Max(maxY, p.Y)
+            minX = System.Math.Min(minX, p.X)
+            minY = System.Math.Min(minY, p.Y)
         Next
 
         ' The count of grid steps is rounded to the nearest integer. A span of 95 with Passo 20
@@ -594,11 +594,11 @@ Partial Public Class IG
         Dim vmin As Integer = Integer.MaxValue
 
 
-        If numPuntoVirgola > 0 Then vmin = Math.Min(vmin, numPuntoVirgola)
-        If numPunto > 0 Then vmin = Math.Min(vmin, numPunto)
-        If numVirgola > 0 Then vmin = Math.Min(vmin, numVirgola)
-        If numTab > 0 Then vmin = Math.Min(vmin, numTab)
-        If numSpazio > 0 Then vmin = Math.Min(vmin, numSpazio)
+        If numPuntoVirgola > 0 Then vmin = System.Math.Min(vmin, numPuntoVirgola)
+        If numPunto > 0 Then vmin = System.Math.Min(vmin, numPunto)
+        If numVirgola > 0 Then vmin = System.Math.Min(vmin, numVirgola)
+        If numTab > 0 Then vmin = System.Math.Min(vmin, numTab)
+        If numSpazio > 0 Then vmin = System.Math.Min(vmin, numSpazio)
 
         ' Text that contains none of the candidate characters imports nothing.
         If vmin = 0 OrElse vmin = Integer.MaxValue Then Exit Sub

@@ -217,8 +217,6 @@ Partial Public Class IG
         End If
     End Sub
 
-    Public Delegate Sub ChiediUtenteEventHandler(ByVal sender As Object, ByVal e As EventArgs)
-
     Public Sub IG1_ChiediUtente(ByVal sender As Object, ByVal e As System.EventArgs) Handles D2DImpianto.chiediUtente
         RaiseEvent ChiediUtente(Me, New EventArgs())
     End Sub

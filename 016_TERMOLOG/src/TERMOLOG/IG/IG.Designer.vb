@@ -166,6 +166,7 @@ Partial Public Class IG
     Public Event ViewElementoArchivio As ViewElementoArchivioEventHandler
     Public Event ViewTubiInSezione As ViewTubiInSezioneEventHandler
     Public Event ViewLocali As ViewLocaliEventHandler
+    Public Delegate Sub AggiornatoDatabaseEventHandler()
     Public Event AggiornatoDatabase As AggiornatoDatabaseEventHandler
     Public Event DisegnoModificato As DisegnoModificatoEventHandler
     Public Event CambiatoCalcoloAggetti As CambiatoCalcoloAggettiEventHandler
@@ -347,6 +348,7 @@ Partial Public Class IG
     Public Event ElencoGenerico_Elimina As ElencoGenerico_EliminaEventHandler
     Public Event ElencoGenerico_Nuovo As ElencoGenerico_NuovoEventHandler
     Private pSostenibilita As Boolean
+    Public Delegate Sub ChiediUtenteEventHandler(ByVal sender As Object, ByVal e As EventArgs)
     Public Event ChiediUtente As ChiediUtenteEventHandler
     Friend WithEvents ctrSelettore1 As ctrSelettore
 End Class

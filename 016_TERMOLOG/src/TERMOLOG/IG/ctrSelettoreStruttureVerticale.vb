@@ -20,6 +20,11 @@ Public Class ctrSelettoreStruttureVerticale
         Next
     End Sub
 
+    ''' <summary>Lists the structures again (the archive has changed).</summary>
+    Public Sub Reset()
+        New_Load()
+    End Sub
+
     ''' <summary>Selects the structure with the highest index, the one added last.</summary>
     Public Sub SelezionaPiùRecente()
         Dim ultimo As ListViewItem = Nothing
