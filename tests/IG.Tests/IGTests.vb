@@ -18,6 +18,18 @@ Public Class IGTests
         Assert.Equal("Facciata N;Copertura", s.Grafica.Gruppo)
     End Sub
 
+    ' A command added to the IG's bar goes into the group its tag names; clicking the copy there
+    ' reaches the IG through eventoClick.
+    <Fact>
+    Public Sub PulsanteNelGruppoDelTag()
+        Dim bar As New ctrBarraComandi, cliccato As Object = Nothing
+        AddHandler bar.eventoClick, Sub(s, e) cliccato = s
+        bar.AggiungiPulsante(New DevComponents.DotNetBar.ButtonItem("btnSfondo", "Sfondo") With {.Tag = "D"}, False)
+        bar.ContainerSfondo.SubItems(0).RaiseClick()
+        Assert.Equal("btnSfondo", DirectCast(cliccato, DevComponents.DotNetBar.ButtonItem).Name)
+        Assert.False(bar.isEmpty())
+    End Sub
+
     ' Rotating the drawing: the angle confirmed with OK is offered again the next time.
     <Fact>
     Public Sub AngoloDiRotazioneRicordato()

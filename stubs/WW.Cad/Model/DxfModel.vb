@@ -1,6 +1,6 @@
 ' Stand-in for WW.Cad.Model.DxfModel: a drawing: header, layers (layer "0" first), blocks and entities.
 Namespace WW.Cad.Model
-    Public Class DxfModel
+    Partial Public Class DxfModel
         Public ReadOnly Property Layers As WW.Cad.Model.Tables.DxfLayerCollection
         Public ReadOnly Property Entities As New WW.Cad.Model.Entities.DxfEntityCollection()
         Public ReadOnly Property Blocks As New List(Of DxfBlock)
