@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridCheckBoxCellInfo: the values a check box cell holds when checked, unchecked or undecided.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridCheckBoxCellInfo
+    Partial Public Class GridCheckBoxCellInfo
         Public Property CheckedValue As String
         Public Property UncheckedValue As String
         Public Property IndeterminateValue As String

@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridRangeInfoList: a list of cell ranges.
 Namespace Syncfusion.Windows.Forms.Grid
-    Public Class GridRangeInfoList
+    Partial Public Class GridRangeInfoList
         Inherits List(Of GridRangeInfo)
     End Class
 End Namespace
