@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Values not passed to a constructor stay 0.
 ''' </summary>
-Public Class EventArgsImpianti
+Partial Public Class EventArgsImpianti
     Public Property id As Integer
     Public Property Cosa As Integer
     Public Property Valore1 As Double
