@@ -3,7 +3,7 @@
 Imports devDept.Geometry
 
 Namespace devDept.Eyeshot.Entities
-    Public MustInherit Class Entity
+    Partial Public MustInherit Class Entity
         Implements ICloneable
 
         Public Property Color As Color = Color.Black

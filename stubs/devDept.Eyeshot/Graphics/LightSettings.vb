@@ -1,6 +1,6 @@
 ' Stand-in for devDept.Graphics.LightSettings: one light of the 3D scene (on/off, colour, kind, position, direction, spot angle).
 Namespace devDept.Graphics
-    Public Class LightSettings
+    Partial Public Class LightSettings
         Public Property Active As Boolean
         Public Property Color As System.Drawing.Color = System.Drawing.Color.White
         Public Property Type As lightType

@@ -2,7 +2,7 @@
 Imports devDept.Geometry
 
 Namespace devDept.Eyeshot.Labels
-    Public Class LeaderAndText
+    Partial Public Class LeaderAndText
         Inherits Label
 
         Public Property Text As String
