@@ -2,7 +2,7 @@
 Imports devDept.Geometry
 
 Namespace devDept.Eyeshot.Entities
-    Public Class Mesh
+    Partial Public Class Mesh
         Inherits Entity
 
         Public Enum natureType
