@@ -27,7 +27,7 @@ Partial Public Class IG
     ''' For example, (1, 0) about (0, 0) by 90 gives (0, 1).
     ''' </summary>
     Private Sub TreD_ruotaPunto(xc As Double, yc As Double, ByRef x As Double, ByRef y As Double, angolo As Double)
-        angolo *= Math.PI / 180
+        angolo *= System.Math.PI / 180
         ' Both offsets are computed before x or y is assigned, so the second formula still uses
         ' the original x.
         Dim un As Double = (x - xc) * System.Math.Cos(angolo) - (y - yc) * System.Math.Sin(angolo)

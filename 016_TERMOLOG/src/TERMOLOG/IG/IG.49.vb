@@ -282,7 +282,7 @@ Partial Public Class IG
 
         Dim L As Single
         Dim h As Single
-        Dim perimetro As Polygon2D
+        Dim perimetro As WW.Math.Geometry.Polygon2D
         Dim AREAFINESTRA As Single
 
         Do While resulta.Read
