@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 Imports Syncfusion.Windows.Forms.Grid
 Imports Bralerex.XCAD2D.D2D.Entities
 
-Namespace TERMOLOG.Impianti
+Namespace TERMOLOG.IG
 ''' <summary>
 ''' Adds the shapes of a sheet frame to mShapes: borders, an optional crosshair, header and footer
 ''' texts, chart titles and an optional table.
