@@ -7,5 +7,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeIntoCode
         SerializeAsRangeStylesIntoCode
         Disabled
+        IncludeStyles
     End Enum
 End Namespace

@@ -3,5 +3,8 @@ Namespace Syncfusion.Windows.Forms
     Public Enum VisualStyle
         Office2007
         Office2010
+        [Default]
+        Metro
+        Office2016Colorful
     End Enum
 End Namespace

@@ -2,5 +2,6 @@
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class TabControlAdvStyleInfo
         Public ReadOnly Property PrimitiveButtonStyle As New TabPrimitiveButtonStyleInfo()
+        Public ReadOnly Property TabStyle As New TabStyleInfo()
     End Class
 End Namespace

@@ -705,7 +705,7 @@ Public Class ctrAlberoElementi
             If Programma.UsaWpSistema_WORD Then
                 System.Diagnostics.Process.Start(nomeFile)
             Else
-                Dim frm As New Termolog.WordProcessor.frmMain
+                Dim frm As New Bralerex.WordProcessor.frmMain
                 frm.NonStampare = Programma.IsProva
                 frm.Nome = nomeFile
                 frm.ShowDialog()

@@ -581,7 +581,7 @@ Partial Class frmView
         Me.CtrMasterTabella1.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.CtrMasterTabella1, "CtrMasterTabella1")
         Me.CtrMasterTabella1.Name = "CtrMasterTabella1"
-        Me.CtrMasterTabella1.Tabella = TERMOLOG.Impianti.e_TABELLA.generatore
+        Me.CtrMasterTabella1.Tabella = TERMOLOG.e_TABELLA.generatore
         '
         'btnNuovo
         '

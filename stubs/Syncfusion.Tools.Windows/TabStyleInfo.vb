@@ -1,0 +1,6 @@
+' Stand-in for the Syncfusion TabControlAdv tab style settings (ThemeStyle.TabStyle); kept, not drawn.
+Namespace Syncfusion.Windows.Forms.Tools
+    Public Class TabStyleInfo
+        Public Property ActiveBorderColor As System.Drawing.Color
+    End Class
+End Namespace
