@@ -18,6 +18,7 @@ Public Class ctrElencoStrutture
         DESCRIZIONE_DESC = 3
         MODIFICA_ASC = 4
         MODIFICA_DESC = 5
+        Alfabetico = DESCRIZIONE_ASC
     End Enum
 
     Public Event Selected(ByVal sender As Object, ByVal e As EventArgs)

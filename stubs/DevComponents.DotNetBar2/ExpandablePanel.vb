@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ExpandablePanel: a panel with a title bar that collapses it to the title and expands it again.
 Namespace DevComponents.DotNetBar
-    Public Class ExpandablePanel
+    Partial Public Class ExpandablePanel
         Inherits System.Windows.Forms.Panel
 
         Private _expanded As Boolean = True

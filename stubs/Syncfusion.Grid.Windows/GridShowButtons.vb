@@ -5,5 +5,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Show
         ShowCurrentRow
         ShowCurrentCell
+        Floating
     End Enum
 End Namespace
