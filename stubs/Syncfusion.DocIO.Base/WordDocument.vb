@@ -1,6 +1,6 @@
 ' Stand-in for Syncfusion.DocIO.DLS.WordDocument: a Word document: sections, styles and mail merge; opened from and saved to .docx (plain text for .txt).
 Namespace Syncfusion.DocIO.DLS
-    Public Class WordDocument
+    Partial Public Class WordDocument
         Inherits Entity
 
         Public Sub New()
