@@ -9,5 +9,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeIntoResource
         Disabled
         ExcludeStaticCells
+        IncludeStyles
     End Enum
 End Namespace
