@@ -196,3 +196,17 @@ INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[Ep
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,9,100,4,0.89,0.89,0,0,0,1);
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,4,20,5,0.89,0.89,0,0,0,1);
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,2,0,6,0.89,0.89,0,0,0,1);
+
+-- Fire-safety materials (TERMOLOG.Archivi.Antincendio.Materiale, the columns of its QueryCreazione); the program
+-- fills it from 012_MaterialiAntincendio.xml, marked protected.
+CREATE TABLE [MaterialiAntincendio] (
+  [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [GUID] nvarchar(68) NOT NULL DEFAULT '',
+  [Nome] nvarchar(255) NOT NULL DEFAULT '',
+  [Preferito] bit NOT NULL DEFAULT 0,
+  [Protetto] bit NOT NULL DEFAULT 0,
+  [UM] tinyint NOT NULL DEFAULT 0,
+  [PotCal] numeric(6, 1) NOT NULL DEFAULT 0,
+  [Fr80] numeric(3, 2) NOT NULL DEFAULT 1
+);
+INSERT INTO [MaterialiAntincendio] ([GUID],[Nome],[Preferito],[Protetto],[UM],[PotCal],[Fr80]) VALUES ('5b0e8c1e-0c59-4a57-9b0c-3f1d2a6e7a01','Legno',0,1,0,17.5,1);

@@ -71,7 +71,7 @@ Public Class SearchControlListSCH
         End If
     End Sub
 
-    Protected Overrides Sub ReLoad()
+    Public Overrides Sub ReLoad()
         MyBase.ReLoad()
     End Sub
 

@@ -69,6 +69,29 @@ Public Class ArchiviUITests
         Assert.NotEqual(m.Preferito, riletto.Preferito)
     End Sub
 
+    <Fact> Sub Materiale_antincendio_salvato_dall_editor_e_riletto()
+        ' the editor reads and writes the program's archive (Programma.Nome_db): the shipped one goes there
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(ArchivioGenerale(), db, True)
+        Dim ed As New ArchiviUI.Antincendio.ctrMateriale_Edit()
+        Using f As New Form
+            f.Controls.Add(ed)
+            f.Show()
+            Dim legno = New TERMOLOG.Archivi.Antincendio.MaterialiCollection()
+            legno.SettaConnessione(TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.ConnectionArchivio)
+            legno.ReadFromDB()
+            ed.Duplica(legno.Single(Function(m) m.Nome = "Legno").ID)
+            ed.New_Load()
+            Assert.True(ed.Salva())
+            f.Close()
+        End Using
+        Dim riletto As New TERMOLOG.Archivi.Antincendio.Materiale()
+        riletto.ReadFromDB(ed.GetIDElemento())
+        Assert.Equal("Copia di Legno", riletto.Nome)
+        Assert.Equal(17.5F, riletto.PotereCalorifico)
+    End Sub
+
     Private Shared Iterator Function Tutti(nodi As TreeNodeCollection) As IEnumerable(Of TreeNode)
         For Each n As TreeNode In nodi
             Yield n

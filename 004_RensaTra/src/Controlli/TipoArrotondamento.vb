@@ -45,6 +45,7 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
+        ArrotondaNormale = 21
     End Enum
 
 End Namespace

@@ -47,6 +47,7 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
+        Tastiera_ANSI = 31
     End Enum
 
 End Namespace

@@ -10,5 +10,10 @@ Namespace Helper.LogicalMessageBox
         Public Shared Sub Show_Errore(ByVal messaggio As String)
             MessageBox.Show(messaggio, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Sub
+
+        ''' <summary>An archive already has an element of this name.</summary>
+        Public Shared Sub Show_Warning_ElementoDuplicato(ByVal nome As String)
+            MessageBox.Show("Esiste già un elemento con il nome "" & nome & "".", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Sub
     End Class
 End Namespace

@@ -1,7 +1,7 @@
 Namespace SearchAndEdit
 	<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 	Partial Class EditControlBase
-		Inherits System.Windows.Forms.UserControl
+		Inherits RensaTra.Controlli.LogicalUserControl
 
 		'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
 		<System.Diagnostics.DebuggerNonUserCode()> _

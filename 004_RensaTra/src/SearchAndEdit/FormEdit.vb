@@ -66,6 +66,8 @@ Public Class FormEdit
         Else
             _edit.Modifica(IDElemento)
         End If
+        ' The panel shows what Nuovo/Modifica loaded.
+        _edit.New_Load()
     End Sub
 
     Private Sub KeyDownShortcut(e As System.Windows.Forms.KeyEventArgs) Handles _edit.KeyDownShortcut

@@ -104,6 +104,7 @@ Public Class SearchControlBase
     ''' </summary>
     Private Sub SearchControlBase_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         InitPannelloRicerca()
+        Init_Controllo()
         ComboOrdine.Items.Clear()
         InitComboOrdine(ComboOrdine.Items)
         If ComboOrdine.Items.Count() > 0 Then
@@ -199,6 +200,9 @@ Public Class SearchControlBase
     End Function
     Protected Overridable Sub InitPannelloRicerca()
     End Sub
+    ''' <summary>Runs once when the control loads, after the list is built and before the first search.</summary>
+    Protected Overridable Sub Init_Controllo()
+    End Sub
     Protected Overridable Sub AggiungiBottoniRicerca(ByRef barItems As DevComponents.DotNetBar.SubItemsCollection)
     End Sub
     Public Overridable Sub Elimina()
@@ -238,6 +242,47 @@ Public Class SearchControlBase
     ''' <summary>
     ''' Only sets the text and does not search. settaRicerca sets the text and reloads.
     ''' </summary>
+    ''' <summary>
+    ''' The archive items (a LOGICAL_Archivio DBItemCollection) the list shows, when the derived list sets it;
+    ''' GetElementoSelezionato finds the selected one in it by ID.
+    ''' </summary>
+    Protected DBItems As Object
+
+    Public Function GetElementoSelezionato() As Object
+        Dim id = GetIDElementoSelezionato()
+        If DBItems Is Nothing OrElse id <= 0 Then Return Nothing
+        Return DBItems.Find(id)
+    End Function
+
+    ''' <summary>
+    ''' Shows the list alone in a dialog to pick an element: OK (or a double click) with an element selected
+    ''' closes it with OK.
+    ''' </summary>
+    Public Shared Function MostraInForm(ByVal ctr As SearchControlBase, ByVal titolo As String) As DialogResult
+        Using f As New Form With {.Text = titolo, .StartPosition = FormStartPosition.CenterParent, .ShowInTaskbar = False,
+                                  .MinimizeBox = False, .MaximizeBox = False}
+            Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 34}
+            Dim ok As New Button With {.Text = "OK"}
+            Dim annulla As New Button With {.Text = "Annulla", .DialogResult = DialogResult.Cancel}
+            pnl.Controls.Add(annulla)
+            pnl.Controls.Add(ok)
+            f.CancelButton = annulla
+            f.ClientSize = New Size(ctr.Width, ctr.Height + pnl.Height)
+            ctr.Dock = DockStyle.Fill
+            f.Controls.Add(ctr)
+            f.Controls.Add(pnl)
+            Dim conferma = Sub()
+                               If ctr.GetIDElementoSelezionato() > 0 Then f.DialogResult = DialogResult.OK
+                           End Sub
+            AddHandler ok.Click, Sub() conferma()
+            Dim doppioClick As ElementoDoubleClickEventHandler = Sub(id) conferma()
+            AddHandler ctr.ElementoDoubleClick, doppioClick
+            MostraInForm = f.ShowDialog()
+            RemoveHandler ctr.ElementoDoubleClick, doppioClick
+            f.Controls.Remove(ctr)
+        End Using
+    End Function
+
     Public Sub SetTextRicerca(testo As String)
         TextBoxRicerca.Text = testo
     End Sub
@@ -252,7 +297,7 @@ Public Class SearchControlBase
     Public Sub SettaPulsantePreferito(preferito As Boolean)
         btnPreferito.Checked = preferito
     End Sub
-    Public Sub Reload()
+    Public Overridable Sub Reload()
         ' The text is trimmed, so a search of only spaces behaves like an empty search.
         Ricerca(TextBoxRicerca.Text.Trim(), btnPreferito.Checked, GetOrdineIndex())
     End Sub

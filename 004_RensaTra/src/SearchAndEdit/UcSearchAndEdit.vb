@@ -94,6 +94,8 @@ Public Class UcSearchAndEdit
         BtnApriSchedaEliminaRicerca
         Annulla
         Conferma
+        GestioneRapida = Conferma + 1
+        Silenzia = Conferma + 2
     End Enum
 
     ''' <summary>
@@ -750,6 +752,7 @@ Public Class UcSearchAndEdit
 
                 '' CREA UN NUOVO ELEMENTO IN MODIFICA
                 Me._edit.Nuovo()
+                Me._edit.New_Load()
             Case BottoniToolbar.Modifica
                 If idElemento = -1 Then
                     Me.ShowMsgElementoNonValido()
@@ -758,6 +761,7 @@ Public Class UcSearchAndEdit
 
                     '' MODIFICA L'ELEMENTO SELEZIONATO
                     Me._edit.Modifica(idElemento)
+                    Me._edit.New_Load()
                 End If
             Case BottoniToolbar.Elimina
                 If idElemento = -1 Then
@@ -781,6 +785,7 @@ Public Class UcSearchAndEdit
 
                     ''MODIFICA L'ELEMENTO SELEZIONATO
                     Me._edit.Duplica(idElemento)
+                    Me._edit.New_Load()
                 End If
             Case BottoniToolbar.Salva
                 Return
@@ -847,6 +852,7 @@ Public Class UcSearchAndEdit
             Case BottoniToolbar.Nuovo
                 ''CREA UN NUOVO ELEMENTO IN MODIFICA
                 Me._edit.Nuovo()
+                Me._edit.New_Load()
             ' Modifica, Duplica, Condividi, Importa, AggiornaMAC and EsportaXML have no default
             ' action in edit mode. They happen only if the edit control handles them in
             ' EseguiComando.
@@ -909,6 +915,13 @@ Public Class UcSearchAndEdit
     ''' For the host form's closing logic. Returns True without asking when in search mode or when
     ''' nothing is modified. Otherwise only a Yes, which discards the changes, allows closing.
     ''' </summary>
+    ''' <summary>Shows a search list beside its editor in a FormSearchAndEdit.</summary>
+    Public Shared Function MostraInForm(ByVal search As SearchControlBase, ByVal edit As EditControlBase, ByVal titolo As String) As DialogResult
+        Using f As New FormSearchAndEdit(titolo, search, edit)
+            Return f.ShowDialog()
+        End Using
+    End Function
+
     Public Function CanClose() As Boolean
         If Me._mode = Modalita.Modifica AndAlso Me._edit.Modificato Then
             Return Me.ShowMsgAbbandonaModifiche() = DialogResult.Yes

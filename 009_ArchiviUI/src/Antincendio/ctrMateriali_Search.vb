@@ -234,7 +234,7 @@ Public Module HelperAntincendio
     Public Sub MostraArchivioMateriali()
 
         ' Opens the archive with this search list paired with the material editor.
-        SearchAndEdit.MostraInForm(New ctrMateriali_Search, New ctrMateriale_Edit, "Archivio materiali")
+        UcSearchAndEdit.MostraInForm(New ctrMateriali_Search, New ctrMateriale_Edit, "Archivio materiali")
 
     End Sub
 

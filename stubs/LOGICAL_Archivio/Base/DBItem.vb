@@ -25,6 +25,8 @@ Namespace Base
         Public Overridable Property ID As Integer
         Public Overridable Property GUID As String
         Public Overridable Property Nome As String
+        Public Overridable Property Preferito As Boolean
+        Public Overridable Property Protetto As Boolean
 
         <XmlIgnore()>
         Public Overridable ReadOnly Property Text As String

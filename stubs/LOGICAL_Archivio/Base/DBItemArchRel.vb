@@ -12,8 +12,8 @@ Namespace Base
             MyBase.New(tabellaDB, primaryKey)
         End Sub
 
-        Public Overridable Property Preferito As Boolean
-        Public Overridable Property Protetto As Boolean
+        Public Overrides Property Preferito As Boolean
+        Public Overrides Property Protetto As Boolean
 
         Public Overrides Sub Init()
             MyBase.Init()
