@@ -92,6 +92,42 @@ Public Class ArchiviUITests
         Assert.Equal(17.5F, riletto.PotereCalorifico)
     End Sub
 
+    <Fact> Sub Wizard_impianti_dalla_scelta_della_caldaia_alla_sua_pagina()
+        ' the wizard runs on the open project and its building
+        Dim d = Path.Combine(Path.GetTempPath(), "archui_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        ClGlobal.prog = New clProgetto(d, True)
+        ClGlobal.edificio = New Edificio.Edificio(True)
+        Dim imp As New ArchiviUI.clWizardImpianti()
+        Dim wiz As New ArchiviUI.ctrWizardImpianti_Wizard With {.impianto = imp, .Dock = DockStyle.Fill}
+        Using f As New Form With {.Size = New Drawing.Size(1100, 750)}
+            f.Controls.Add(wiz)
+            f.Show()
+            wiz.New_Load()
+            Dim caldaia = Controlli(Of ArchiviUI.ctrWizardImpianti_Archetipo)(wiz).Single(Function(t) Equals(t.Tag, ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.Caldaia))
+            GetType(ArchiviUI.ctrWizardImpianti_Archetipo).GetMethod("lblTitolo_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(caldaia, {caldaia, EventArgs.Empty})
+            Dim avanti = DirectCast(GetType(ArchiviUI.ctrWizardImpianti_Wizard).GetProperty("btnAvanti", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(wiz), Button)
+            avanti.PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.Caldaia, imp.generatori_Scelte.Single())
+        ' the boilers' page brings the plant its first boiler, which the wizard's saved state keeps
+        Dim stato = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
+        imp.salva(stato)
+        Dim riletto As New ArchiviUI.clWizardImpianti()
+        riletto.carica(stato)
+        Assert.Equal(1, riletto.generatori_Caldaie.Count)
+    End Sub
+
+    Private Shared Iterator Function Controlli(Of T As Control)(c As Control) As IEnumerable(Of T)
+        For Each f As Control In c.Controls
+            If TypeOf f Is T Then Yield DirectCast(f, T)
+            For Each x In Controlli(Of T)(f)
+                Yield x
+            Next
+        Next
+    End Function
+
     Private Shared Iterator Function Tutti(nodi As TreeNodeCollection) As IEnumerable(Of TreeNode)
         For Each n As TreeNode In nodi
             Yield n
