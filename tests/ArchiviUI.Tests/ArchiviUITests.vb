@@ -26,6 +26,13 @@ Public Class ArchiviUITests
         Return db
     End Function
 
+    ''' <summary>The shipped archive as the program's own (Programma.Nome_db), which the editors and the wizard read.</summary>
+    Private Shared Sub ArchivioDelProgramma()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(ArchivioGenerale(), db, True)
+    End Sub
+
     Private Shared Function Trova(Of T As Control)(c As Control) As T
         For Each f As Control In c.Controls
             If TypeOf f Is T Then Return DirectCast(f, T)
@@ -70,10 +77,7 @@ Public Class ArchiviUITests
     End Sub
 
     <Fact> Sub Materiale_antincendio_salvato_dall_editor_e_riletto()
-        ' the editor reads and writes the program's archive (Programma.Nome_db): the shipped one goes there
-        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
-        Directory.CreateDirectory(Path.GetDirectoryName(db))
-        File.Copy(ArchivioGenerale(), db, True)
+        ArchivioDelProgramma()
         Dim ed As New ArchiviUI.Antincendio.ctrMateriale_Edit()
         Using f As New Form
             f.Controls.Add(ed)
@@ -92,31 +96,38 @@ Public Class ArchiviUITests
         Assert.Equal(17.5F, riletto.PotereCalorifico)
     End Sub
 
-    <Fact> Sub Wizard_impianti_dalla_scelta_della_caldaia_alla_sua_pagina()
-        ' the wizard runs on the open project and its building
+    <Fact> Sub Wizard_impianti_dalla_caldaia_scelta_all_impianto()
+        ' the wizard runs on the open project and its building, with the program's archive of generators
         Dim d = Path.Combine(Path.GetTempPath(), "archui_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
         ClGlobal.prog = New clProgetto(d, True)
         ClGlobal.edificio = New Edificio.Edificio(True)
+        ArchivioDelProgramma()
         Dim imp As New ArchiviUI.clWizardImpianti()
         Dim wiz As New ArchiviUI.ctrWizardImpianti_Wizard With {.impianto = imp, .Dock = DockStyle.Fill}
+        Dim finito = False
+        AddHandler wiz.Finito, Sub() finito = True
+        Const NP = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
         Using f As New Form With {.Size = New Drawing.Size(1100, 750)}
             f.Controls.Add(wiz)
             f.Show()
             wiz.New_Load()
+            ' page of the generator kinds: the boiler's tile, then on to the boilers' page
             Dim caldaia = Controlli(Of ArchiviUI.ctrWizardImpianti_Archetipo)(wiz).Single(Function(t) Equals(t.Tag, ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.Caldaia))
-            GetType(ArchiviUI.ctrWizardImpianti_Archetipo).GetMethod("lblTitolo_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(caldaia, {caldaia, EventArgs.Empty})
-            Dim avanti = DirectCast(GetType(ArchiviUI.ctrWizardImpianti_Wizard).GetProperty("btnAvanti", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(wiz), Button)
+            GetType(ArchiviUI.ctrWizardImpianti_Archetipo).GetMethod("lblTitolo_Click", NP).Invoke(caldaia, {caldaia, EventArgs.Empty})
+            Dim avanti = DirectCast(GetType(ArchiviUI.ctrWizardImpianti_Wizard).GetProperty("btnAvanti", NP).GetValue(wiz), Button)
+            avanti.PerformClick()
+            ' boilers' page: the archive's boiler, then the end
+            Dim pagina = Controlli(Of ArchiviUI.ctrWizardImpianti_Caldaia)(wiz).Single()
+            DirectCast(GetType(ArchiviUI.ctrWizardImpianti_Caldaia).GetProperty("cmbGeneratore", NP).GetValue(pagina), ComboBox).SelectedIndex = 0
             avanti.PerformClick()
             f.Close()
         End Using
-        Assert.Equal(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.Caldaia, imp.generatori_Scelte.Single())
-        ' the boilers' page brings the plant its first boiler, which the wizard's saved state keeps
-        Dim stato = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
-        imp.salva(stato)
-        Dim riletto As New ArchiviUI.clWizardImpianti()
-        riletto.carica(stato)
-        Assert.Equal(1, riletto.generatori_Caldaie.Count)
+        Assert.True(finito)
+        Dim gen = imp.generatori_Caldaie.Single()
+        Assert.Equal(1, gen.idArchivio)
+        Assert.Equal(24.0F, gen.Potenza)
+        Assert.Equal("Caldaia a condensazione", gen.Descrizione)
     End Sub
 
     Private Shared Iterator Function Controlli(Of T As Control)(c As Control) As IEnumerable(Of T)
