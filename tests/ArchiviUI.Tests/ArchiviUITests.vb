@@ -96,6 +96,21 @@ Public Class ArchiviUITests
         Assert.Equal(17.5F, riletto.PotereCalorifico)
     End Sub
 
+    <Fact> Sub Archivio_materiali_antincendio_cercato_per_nome()
+        ArchivioDelProgramma()
+        Dim ricerca As New ArchiviUI.Antincendio.ctrMateriali_Search
+        Using f As New RensaTra.SearchAndEdit.FormSearchAndEdit("Archivio materiali", ricerca, New ArchiviUI.Antincendio.ctrMateriale_Edit)
+            f.Show()
+            Dim lista = Controlli(Of ListView)(ricerca).First()
+            ricerca.settaRicerca("LEG")
+            Assert.Equal({"Legno", "17" & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & "50", "MJ/Kg"},
+                         lista.Items.Cast(Of ListViewItem).Single().SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))
+            ricerca.settaRicerca("pietra")
+            Assert.Empty(lista.Items)
+            f.Close()
+        End Using
+    End Sub
+
     <Fact> Sub Wizard_impianti_dalla_caldaia_scelta_all_impianto()
         ' the wizard runs on the open project and its building, with the program's archive of generators
         Dim d = Path.Combine(Path.GetTempPath(), "archui_" & Guid.NewGuid().ToString("N"))

@@ -48,9 +48,13 @@ Namespace Base
             ReadFromDB(LOGICAL_ArchivioBase.SQL.Query.SelectQuery(NomeTabella, "*", CampoRicerca, True), chiudiConnessione)
         End Sub
 
-        ''' <summary>Replaces the contents with one item for each row of the query.</summary>
+        ''' <summary>
+        ''' Replaces the contents with one item for each row of the query; a collection given no connection reads
+        ''' through its items' own (the one an item sets itself when made) and keeps it.
+        ''' </summary>
         Public Sub ReadFromDB(ByVal query As String, ByVal chiudiConnessione As Boolean)
             Clear()
+            If pConnessione Is Nothing Then pConnessione = New T().GetConnessione()
             Try
                 Using cmd = Connection.Comando(query)
                     Using r = cmd.ExecuteReader()
