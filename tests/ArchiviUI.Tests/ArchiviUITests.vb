@@ -94,6 +94,7 @@ Public Class ArchiviUITests
         riletto.ReadFromDB(ed.GetIDElemento())
         Assert.Equal("Copia di Legno", riletto.Nome)
         Assert.Equal(17.5F, riletto.PotereCalorifico)
+        Assert.False(riletto.Protetto)
     End Sub
 
     <Fact> Sub Archivio_materiali_antincendio_cercato_per_nome()

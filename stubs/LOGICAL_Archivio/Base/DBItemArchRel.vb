@@ -21,6 +21,12 @@ Namespace Base
             Protetto = False
         End Sub
 
+        ''' <summary>A copy is the user's own item: new, and not protected as the shipped ones are.</summary>
+        Public Overrides Sub Duplica()
+            MyBase.Duplica()
+            Protetto = False
+        End Sub
+
         Public Overrides Function CommandParameters() As SqlCeCommand
             Dim cmd = MyBase.CommandParameters()
             cmd.Parameters.Add("@Preferito", SqlDbType.Bit)
