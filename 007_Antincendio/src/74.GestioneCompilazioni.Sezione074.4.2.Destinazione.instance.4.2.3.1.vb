@@ -94,6 +94,16 @@ Public Class ctr74_Sezione_4_2_3_1
 
         MyBase.Registra()
     End Sub
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbPareteAdiacente.SelectedValue = .PareteAdiacente
+            cmbREIAdiacente.SelectedValue = .REIAdiacente
+            cmbPareteComune.SelectedValue = .PareteComune
+            cmbREIComune.SelectedValue = .REIComune
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment skips to the next one. That property keeps its previous value, and
         ' the remaining fields are still copied.

@@ -74,6 +74,16 @@ Public Class ctr74_Sezione_4_2_4
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped, and the other fields are still copied.
         On Error Resume Next

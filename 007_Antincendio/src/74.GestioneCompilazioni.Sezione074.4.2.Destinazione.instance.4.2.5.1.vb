@@ -81,6 +81,16 @@ Public Class ctr74_Sezione_4_2_5_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbSenso.SelectedValue = .Senso
+            chkClasse.Checked = .Classe
+            txtAltezza.Value = .Altezza
+            txtLarghezza.Value = .Larghezza
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         With Sezione

@@ -46,6 +46,13 @@ Public Class ctr74_Sezione_4_2_5
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbAccesso.SelectedValue = .Accesso
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment leaves Accesso unchanged.
         On Error Resume Next

@@ -129,7 +129,7 @@ Public Class CompilaNumero
         DirectCast(lblDeroga, DevComponents.DotNetBar.LabelX).TabStop = False
         DirectCast(lblDeroga, DevComponents.DotNetBar.LabelX).TextLineAlignment = Drawing.StringAlignment.Near
         lblDeroga.Visible = False
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(txtNumero, Single.MaxValue, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(txtNumero, Single.MaxValue, 2, 0)
         txtNumero.Nullabile = True
         txtNumero.ButtonCustom.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_AGGIUNGI
         txtNumero.ButtonCustom.Tooltip = "Aggiungi una deroga per questo comma"

@@ -148,6 +148,30 @@ Public Class ctr74_Sezione_0
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbImpianto.SelectedValue = .Impianto
+            cmbDensitàGas.SelectedValue = .DensitàGas
+            chkClimatizzazione.Checked = .Climatizzazione
+            cmbLuogoImpianto.SelectedValue = .LuogoImpianto
+            txtPortataImpianto.Value = .PortataImpianto
+            chkGeneratori.Checked = .Generatori
+            cmbLuogoGeneratori.SelectedValue = .LuogoGneratori
+            txtPortataGeneratori.Value = .PortataGeneratori
+            chkNastriRadianti.Checked = .NastriRadianti
+            cmbLuogoNastri.SelectedValue = .LuogoNastri
+            txtPortataNastri.Value = .PortataNastri
+            chkApparecchiA.Checked = .ApparecchiA
+            txtPortataA.Value = .PortataA
+            chkForni.Checked = .Forni
+            txtPortataForni.Value = .PortataForni
+            chkCucine.Checked = .Cucine
+            cmbLuogoCucine.SelectedValue = .LuogoCucine
+            txtPortataCucine.Value = .PortataCucine
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' An assignment that throws is skipped. That section field keeps its previous value, and

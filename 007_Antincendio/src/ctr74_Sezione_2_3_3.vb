@@ -191,6 +191,30 @@ Public Class ctr74_Sezione_2_3_3
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkDisposizioniComunitarie.Checked = .DisposizioniComunitarie
+            chkDimensionamento.Checked = .Dimensionamento
+            chkProvaTenuta.Checked = .ProvaTenuta
+            chkGruppoMisura.Checked = .GruppoMisura
+            chkGruppoMisuraConforme.Checked = .GruppoMisuraConforme
+            cmbPosa.SelectedValue = .Posa
+            chkTubazioniVista.Checked = .TubazioniVista
+            chkAtraversamentoPortanti.Checked = .AtraversamentoPortanti
+            txtSpesoreGuaina.Value = .SpesoreGuaina
+            chkIntercapedineSigillata.Checked = .IntercapedineSigillata
+            chkAndroni.Checked = .Androni
+            chkProtezionePavimento.Checked = .ProtezionePavimento
+            chkAttivitàIndustriali.Checked = .AttivitàIndustriali
+            chkRiduttoriEsterni.Checked = .RiduttoriEsterni
+            cmbInstallazioneValvola.SelectedValue = .InstallazioneValvola
+            chkGuaine.Checked = .Guaine
+            chkPreseLibere.Checked = .PreseLibere
+            chkTubazioniSaldate.Checked = .TubazioniSaldate
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the next one still runs. The property it targets
         ' keeps its previous value.

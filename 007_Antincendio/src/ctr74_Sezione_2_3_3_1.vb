@@ -88,6 +88,17 @@ Public Class ctr74_Sezione_2_3_3_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Protocollo
+            listTipoGuaina.Value = .TipoGuaina
+            txtSpessore.Value = .Spessore
+            txtDiametro.Value = .Diametro
+            chkGiunti.Checked = .Giunti
+            cmbMateriale.SelectedValue = .Materiale
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing read is skipped and the remaining fields are still copied.
         On Error Resume Next 'nel caso il controlli siano stati cancellati a run-time

@@ -108,6 +108,20 @@ Public Class ctr74_Sezione_2_3_3_2
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkAlloggiamenti.Checked = .Alloggiamenti
+            listCaratteristiche.Value = .Caratteristiche
+            cmbREI.SelectedValue = .REI
+            chkCanalizzazioni.Checked = .Canalizzazioni
+            chkGiunti.Checked = .Giunti
+            chkAerati.Checked = .Aerati
+            chkReteTagliafiamma.Checked = .ReteTagliafiamma
+            chkPianoCampagna.Checked = .PianoCampagna
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' If one assignment fails, it is skipped and the remaining fields are still copied.

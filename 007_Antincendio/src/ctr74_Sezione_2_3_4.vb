@@ -64,6 +64,15 @@ Public Class ctr74_Sezione_2_3_4
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkRegolaArte.Checked = .RegolaArte
+            chkPosizioneRaggiungibile.Checked = .PosizioneRaggiungibile
+            cmbInterruttore.SelectedValue = .Interruttore
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' If one assignment fails, it is skipped and the other fields are still copied.

@@ -152,6 +152,26 @@ Public Class ctr74_Sezione_2_3_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbCondotteAerotermiche.Checked = .CondotteAerotermiche
+            chkPreisolate.Checked = .Preisolate
+            chkClasseNonPreisolate.Checked = .ClasseNonPreisolate
+            chkClassePreisolate.Checked = .ClassePreisolate
+            chkIncombustibile.Checked = .Incombustibile
+            txtSpessore.Value = .Spessore
+            txtLunghezza.Value = .Lunghezza
+            txtDiametro.Value = .Diametro
+            chkClasseFuoco.Checked = .ClasseFuoco
+            chkClasseIsolanti.Checked = .ClasseIsolanti
+            chkAttraversanoPareti.Checked = .AttraversanoPareti
+            chkSpazioSigillato.Checked = .SpazioSigillato
+            listAttraversamentoCondotte.Value = .AttraversamentoCondotte
+            cmbREI.SelectedValue = .REI
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the remaining fields are still copied into Sezione.
         On Error Resume Next
@@ -333,6 +353,18 @@ Public Class ctr74_Sezione_2_3_2
     Public Overrides Sub Registra()
 
         MyBase.Registra()
+    End Sub
+
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkSerrandeTagliafuoco.Checked = .SerrandeTagliafuoco
+            cmbResistenzaFuoco.SelectedValue = .ResistenzaFuoco
+            chkRicircolo.Checked = .Ricircolo
+            chkImpiantoRilevazione.Checked = .ImpiantoRilevazione
+            chkSpegnimentoAuto.Checked = .SpegnimentoAuto
+            chkEspulsioneAria.Checked = .EspulsioneAria
+        End With
     End Sub
 
     Private Sub LeggiCampiDalControllo()

@@ -87,6 +87,18 @@ Public Class ctr74_Sezione_3_1_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+            txtDescrizione.Value = .Descrizione
+            cmbREI.SelectedValue = .REI
+            chkClasse.Checked = .Classe
+            cmbAperture.SelectedValue = .Aperture
+            cmbIntegrative.SelectedValue = .Integrative
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
       
         ' A failing assignment is skipped and the rest still run, so that property keeps its

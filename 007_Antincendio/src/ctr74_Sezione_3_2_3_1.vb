@@ -72,6 +72,16 @@ Public Class ctr74_Sezione_3_2_3_1
     End Sub
 
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbPareteAdiacente.SelectedValue = .PareteAdiacente
+            cmbREIAdiacente.SelectedValue = .REIAdiacente
+            cmbPareteComune.SelectedValue = .PareteComune
+            cmbREIComune.SelectedValue = .REIComune
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the remaining combos are still copied.
         On Error Resume Next

@@ -74,6 +74,17 @@ Public Class ctr74_Sezione_3_2_4
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        If Me.Sezione Is Nothing Then Exit Sub
+        With Me.Sezione
+            Me.chkParetiEsterne.Checked = .ParetiEsterne
+            Me.chkRilevazioneGas.Checked = .RilevazioneGas
+            Me.cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the rest still run.
         On Error Resume Next

@@ -48,6 +48,14 @@ Public Class ctr74_Sezione_3_2_5
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        If Me.Sezione Is Nothing Then Exit Sub
+        With Me.Sezione
+            Me.cmbAccesso.SelectedValue = .Accesso
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped instead of stopping the read.
         On Error Resume Next

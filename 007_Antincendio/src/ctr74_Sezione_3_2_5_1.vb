@@ -83,6 +83,17 @@ Public Class ctr74_Sezione_3_2_5_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        If Me.Sezione Is Nothing Then Exit Sub
+        With Me.Sezione
+            Me.cmbSenso.SelectedValue = .Senso
+            chkClasse.Checked = .Classe
+            Me.txtAltezza.Value = .Altezza
+            Me.txtLarghezza.Value = .Larghezza
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

@@ -166,6 +166,22 @@ Partial Public Class ctr74_Sezione_3_3_3
     ''' Carica nelle variabili i controlli dell'RTI
     ''' </summary>
     ''' <remarks></remarks>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkCompartimentoAnticendio.Checked = .CompartimentoAnticendio
+            cmbRPortanti.SelectedValue = .RPortanti
+            chkReazionePortanti.Checked = .ReazionePortanti
+            cmbRSeparanti.SelectedValue = .REISeparanti
+            chkRSeparanti.Checked = .ReazioneSeparanti
+            chkReazioneAltri.Checked = .ReazioneAltri
+            chkMaggiorata.Checked = .Maggiorata
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            txtAltezza.Value = .Altezza
+            txtAltezzaRidotta.Value = .AltezzaRidotta
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment skips only that field, and the remaining fields are still copied.
         On Error Resume Next

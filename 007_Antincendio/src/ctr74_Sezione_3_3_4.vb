@@ -111,6 +111,16 @@ Partial Public Class ctr74_Sezione_3_3_4
     ''' Carica nelle variabili i controlli dell'RTI
     ''' </summary>
     ''' <remarks></remarks>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

@@ -70,6 +70,13 @@ Public Class ctr74_Sezione_3_3_5
 
 #End Region
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            Me.cmbAccesso.SelectedValue = .Accesso
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

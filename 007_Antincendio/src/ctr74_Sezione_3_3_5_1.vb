@@ -119,6 +119,17 @@ Public Class ctr74_Sezione_3_3_5_1
 
 #End Region
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            Me.cmbSenso.SelectedValue = .Senso
+            Me.txtAltezza.Value = .Altezza
+            Me.txtLarghezza.Value = .Larghezza
+            Me.chkClasse.Checked = .Classe
+            Me.cmbEI.SelectedValue = .EI
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

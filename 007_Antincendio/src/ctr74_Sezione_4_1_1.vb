@@ -69,6 +69,18 @@ Public Class ctr74_Sezione_4_1_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+            txtDescrizione.Value = .Descrizione
+            cmbREI.SelectedValue = .REI
+            chkClasse.Checked = .Classe
+            cmbAperture.SelectedValue = .Aperture
+            cmbIntegrative.SelectedValue = .Integrative
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the remaining fields are still read.
         ' LeggiCampiDalControllo reads every field, whether it is enabled or not.

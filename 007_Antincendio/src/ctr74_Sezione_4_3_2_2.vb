@@ -71,6 +71,20 @@ Partial Public Class ctr74_Sezione_4_3_2_2
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLocaliContigui.SelectedValue = .LocaliContigui
+            txtPerimetro.Value = .Perimetro
+            txtLunghezza.Value = .Lunghezza
+            txtPressione.Value = .Pressione
+        End With
+        With CType(clPratica.Archivio.Sezioni.Find_Codice("4.3.2").CompilazioneSezione, CompilazioneSezione74_3_3_2)
+            txtPerimetro.Value = .Perimetro
+            txtLunghezza.Value = .Lunghezza
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

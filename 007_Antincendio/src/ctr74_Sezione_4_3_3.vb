@@ -122,6 +122,22 @@ Public Class ctr74_Sezione_4_3_3
         Call MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkCompartimentoAnticendio.Checked = .CompartimentoAnticendio
+            cmbRPortanti.SelectedValue = .RPortanti
+            chkReazionePortanti.Checked = .ReazionePortanti
+            cmbRSeparanti.SelectedValue = .REISeparanti
+            chkRSeparanti.Checked = .ReazioneSeparanti
+            chkReazioneAltri.Checked = .ReazioneAltri
+            chkMaggiorata.Checked = .Maggiorata
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            txtAltezza.Value = .Altezza
+            txtAltezzaRidotta.Value = .AltezzaRidotta
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' A failing assignment is skipped, and the remaining fields are still copied.

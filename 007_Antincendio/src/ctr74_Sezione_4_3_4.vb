@@ -74,6 +74,16 @@ Public Class ctr74_Sezione_4_3_4
         Call MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         On Error Resume Next

@@ -47,6 +47,13 @@ Public Class ctr74_Sezione_4_3_5
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            Me.cmbAccesso.SelectedValue = .Accesso
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         '############# SEZIONE

@@ -111,6 +111,17 @@ Public Class ctr74_Sezione_4_3_5_1
     ''' <summary>
     ''' All five fields are read whether enabled or not, so a disabled field still writes its value.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            Me.cmbSenso.SelectedValue = .Senso
+            Me.txtAltezza.Value = .Altezza
+            Me.txtLarghezza.Value = .Larghezza
+            Me.chkClasse.Checked = .Classe
+            Me.cmbEI.SelectedValue = .EI
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

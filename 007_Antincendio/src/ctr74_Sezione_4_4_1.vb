@@ -55,6 +55,13 @@ Public Class ctr74_Sezione_4_4_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            Me.cmbLuogo.SelectedValue = .Luogo
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         '############# SEZIONE

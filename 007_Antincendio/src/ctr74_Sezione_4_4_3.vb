@@ -81,6 +81,18 @@ Public Class ctr74_Sezione_4_4_3
     ''' Disabled fields are read as well, so values left from an earlier place choice are still
     ''' stored.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+            txtDescrizione.Value = .Descrizione
+            cmbREI.SelectedValue = .REI
+            chkClasse.Checked = .Classe
+            cmbAperture.SelectedValue = .Aperture
+            cmbIntegrative.SelectedValue = .Integrative
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

@@ -69,6 +69,17 @@ Public Class ctr74_Sezione_4_4_4
     End Sub
 
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkSerra.Checked = .Serra
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the next one still runs.
         On Error Resume Next

@@ -96,6 +96,19 @@ Public Class ctr74_Sezione_4_4_5
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogoInstallazione.SelectedValue = .LuogoInstallazione
+            chkRecinzione.Checked = .Recinzione
+            txtDistanza.Value = .Distanza
+            chkDepressione.Checked = .Depressione
+            cmbTipologia.SelectedValue = .Tipologia
+            chkPolveri.Checked = .Polveri
+            cmbTipologia2.SelectedValue = .Tipologia2
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the remaining fields are still copied, so Sezione
         ' can end up partly updated.

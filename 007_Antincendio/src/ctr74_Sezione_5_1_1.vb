@@ -57,6 +57,13 @@ Public Class ctr74_Sezione_5_1_1
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' Errors are skipped, so a failed read leaves Sezione.Luogo as it was.
         On Error Resume Next

@@ -86,6 +86,18 @@ Public Class ctr74_Sezione_5_1_2
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+            txtDescrizione.Value = .Descrizione
+            cmbREI.SelectedValue = .REI
+            chkClasse.Checked = .Classe
+            cmbAperture.SelectedValue = .Aperture
+            cmbIntegrative.SelectedValue = .Integrative
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' Values are copied even from disabled controls, so answers entered under a previous
         ' placement are kept in Sezione.

@@ -99,6 +99,20 @@ Public Class ctr74_Sezione_5_1_3
 #End Region
 
 #Region " Funzioni e subroutine di uso generale "
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            chkTubiradianti.Checked = .Tubiradianti
+            chkNastriradianti.Checked = .Nastriradianti
+            txtVolumeLocale.Value = .VolumeLocale
+            txtVolumeInterno.Value = .VolumeInterno
+            chkAperture.Checked = .Aperture
+            chkRilevazione.Checked = .Rilevazione
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' If one assignment fails, it is skipped and the remaining fields are still copied.
         On Error Resume Next

@@ -41,6 +41,13 @@ Public Class ctr74_Sezione_5_2_1
     End Sub
 
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            Me.cmbLuogo.SelectedValue = .Luogo
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
 

@@ -78,6 +78,18 @@ Public Class ctr74_Sezione_5_2_3 : Inherits ctrCompilazioneBase
 
 #Region "Lettura campi dal controllo"
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+            txtDescrizione.Value = .Descrizione
+            cmbREI.SelectedValue = .REI
+            chkReazione.Checked = .Reazione
+            cmbAperture.SelectedValue = .Aperture
+            cmbIntegrative.SelectedValue = .Integrative
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' With On Error Resume Next a failing assignment is skipped and the remaining fields are
         ' still copied into the record.

@@ -73,6 +73,17 @@ Public Class ctr74_Sezione_5_2_4 : Inherits ctrCompilazioneBase
 
 #Region "Lettura campi dal controllo"
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkSerra.Checked = .Serra
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' With On Error Resume Next a failing assignment is skipped and the other fields are still
         ' copied.

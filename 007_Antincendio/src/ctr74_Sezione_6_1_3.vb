@@ -57,6 +57,15 @@ Partial Public Class ctr74_Sezione_6_1_3
     ''' SelectedValue is an Object converted on assignment. If a conversion fails, On Error Resume
     ''' Next skips it and that property keeps its previous value.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            chkCompartimentoAnticendio.Checked = .CompartimentoAnticendio
+            cmbRPortanti.SelectedValue = .RPortanti
+            cmbREISeparanti.SelectedValue = .REISeparanti
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         With Me.Sezione

@@ -83,6 +83,16 @@ Partial Public Class ctr74_Sezione_6_1_4
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A field that fails to convert is skipped and the remaining ones are still copied. That
         ' property keeps its previous value.

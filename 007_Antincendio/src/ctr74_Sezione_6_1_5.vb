@@ -81,6 +81,18 @@ Partial Public Class ctr74_Sezione_6_1_5
         
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkAccessoEsterno.Checked = .AccessoEsterno
+            cmbLarghezza.SelectedValue = .Larghezza
+            chkPorteClasse0.Checked = .PorteClasse0
+            cmbResistenza.SelectedValue = .Resistenza
+            chkAltreModalita.Checked = .AltreModalita
+            txtDescrizioneAccesso.Value = .DescrizioneAccesso
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A field that fails to convert is skipped and the rest are still copied. That property
         ' keeps its previous value.

@@ -75,6 +75,16 @@ Public Class ctr74_Sezione_7_1_3_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbPareteAdiacente.SelectedValue = .PareteAdiacente
+            cmbREIAdiacente.SelectedValue = .REIAdiacente
+            cmbPareteComune.SelectedValue = .PareteComune
+            cmbREIComune.SelectedValue = .REIComune
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         With Sezione

@@ -65,6 +65,15 @@ Public Class ctr74_Sezione_7_1_5
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkAccessoEsterno.Checked = .AccessoEsterno
+            chkPorteClasse0.Checked = .PorteClasse0
+            cmbLarghezza.SelectedValue = .Larghezza
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A field that fails to assign is skipped and keeps its previous value in Sezione, while
         ' the remaining fields are still read.

@@ -69,6 +69,15 @@ Public Class ctr74_Sezione_7_2_3
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkCompartimentoAnticendio.Checked = .CompartimentoAnticendio
+            cmbRPortanti.SelectedValue = .RPortanti
+            cmbREISeparanti.SelectedValue = .REISeparanti
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A SelectedValue that cannot be stored skips only that field, which keeps its previous
         ' value. The other fields are still read.

@@ -87,6 +87,17 @@ Public Class ctr74_Sezione_7_2_5
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.Sezione
+            cmbAccessoEsterno.SelectedValue = .Accesso
+            cmbLarghezza.SelectedValue = .Larghezza
+            chkClasse0.Checked = .Classe0
+            cmbResistenza.SelectedValue = .Resistenza
+            chkAutoChiusura.Checked = .AutoChiusura
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the later fields are still copied, leaving that
         ' field at its previous value.

@@ -80,6 +80,17 @@ Public Class ctr74_Sezione_7_2_6
     ''' Each failing assignment is skipped and the rest still run. If Sezione is Nothing, every line
     ''' fails silently.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            Me.chkComunicazione.Checked = .Comunicazione
+            Me.chkSpettacolo.Checked = .Spettacolo
+            Me.cmbAltriAmbienti.SelectedValue = .AltriAmbienti
+            Me.chkAltreModalita.Checked = .AltreModalita
+            Me.txtDescrizione.Value = .Descrizione
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         With Sezione

@@ -94,6 +94,19 @@ Public Class ctr74_Sezione_7_3_3
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkCompartimentoAnticendio.Checked = .CompartimentoAnticendio
+            cmbRPortanti.SelectedValue = .RPortanti
+            cmbREISeparanti.SelectedValue = .REISeparanti
+            chkSeparazione.Checked = .Separazione
+            txtQuota.Value = .Quota
+            chkSeparazioneA1.Checked = .SeparazioneA1
+            chkCappe.Checked = .Cappe
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' An assignment that raises is skipped and the rest still run. That field keeps its
         ' earlier value.

@@ -79,6 +79,18 @@ Public Class ctr74_Sezione_7_3_4
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkParetiEsterne.Checked = .ParetiEsterne
+            chkRilevazioneGas.Checked = .RilevazioneGas
+            cmbUbicazione.SelectedValue = .Ubicazione
+            txtSuperficie.Value = .Superficie
+            chkApparecchi.Checked = .Apparecchi
+            chkEvacuazione.Checked = .Evacuazione
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' An assignment that fails is skipped. That field keeps its earlier value and the
         ' remaining fields are still copied.

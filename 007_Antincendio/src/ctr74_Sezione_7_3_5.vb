@@ -51,6 +51,15 @@ Public Class ctr74_Sezione_7_3_5
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbAccessoEsterno.SelectedValue = .Accesso
+            chkClasse0.Checked = .Classe0
+            cmbLarghezza.SelectedValue = .Larghezza
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the others are still copied. Disabled width and
         ' class fields are copied as well.

@@ -80,6 +80,16 @@ Public Class ctr74_Sezione_7_3_6
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkComunicazione.Checked = .Comunicazione
+            cmbResistenza.SelectedValue = .Resistenza
+            chkAltreModalita.Checked = .AltreModalita
+            txtDescrizione.Value = .Descrizione
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' Errors are skipped, so a failing assignment does not stop the remaining fields from
         ' being copied into Sezione.

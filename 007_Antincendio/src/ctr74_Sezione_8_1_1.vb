@@ -54,6 +54,13 @@ Public Class ctr74_Sezione_8_1_1
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' Errors are skipped, so a failing assignment leaves Luogo unchanged without a message.
         On Error Resume Next

@@ -98,6 +98,20 @@ Public Class ctr74_Sezione_8_1_3
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLuogo.SelectedValue = .Luogo
+            txtDescrizione.Value = .Descrizione
+            cmbREI.SelectedValue = .REI
+            chkReazione.Checked = .Reazione
+            cmbAperture.SelectedValue = .Aperture
+            cmbIntegrative.SelectedValue = .Integrative
+            chkCombustibili.Checked = .Combustibili
+            cmbMisure.SelectedValue = .Misure
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' With Resume Next a failing assignment is skipped and the rest still run, so that field

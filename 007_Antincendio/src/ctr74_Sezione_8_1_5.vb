@@ -56,6 +56,14 @@ Public Class ctr74_Sezione_8_1_5
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbLocali.SelectedValue = .Locali
+            chkValutazione.Checked = .Valutazione
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' A failing assignment is skipped; the other field is still copied into Sezione.

@@ -87,6 +87,19 @@ Public Class ctr75_Sezione_6_3
     ''' Any assignment that throws is skipped, so the field keeps its old value and the rest are
     ''' still read.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbClassificazioneServizio.SelectedValue = .ClassificazioneServizio
+            txtSupLordaPiano.Value = .SupLordaPiano
+            cmbClassificazioneSuperficie.SelectedValue = .ClassificazioneSuperficie
+            txtQuota.Value = .Quota
+            cmbClassificazioneQuote.SelectedValue = .ClassificazioneQuote
+            cmbClassificazioneAttivita.SelectedValue = .ClassificazioneAttivita
+            cmbClassificazionePertinenze.SelectedValue = .ClassificazionePertinenze
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         On Error Resume Next
         With Sezione

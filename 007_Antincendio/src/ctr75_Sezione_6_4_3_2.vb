@@ -83,6 +83,17 @@ Partial Public Class ctr75_Sezione_6_4_3_2
 
 #Region " Utility "
 
+	Private Sub ScriviCampiNelControllo()
+		On Error Resume Next
+		With Sezione
+			cmbDeltaOcc.SelectedValue = .DeltaOcc
+			cmbDeltaA.SelectedValue = .DeltaA
+			chkMisureControllo.Checked = .MisureControllo
+			cmbRvita.SelectedValue = .Rvita
+			cmbRvitaAtteso.SelectedValue = .RvitaAtteso
+		End With
+	End Sub
+
 	Private Sub LeggiCampiDalControllo()
 		On Error Resume Next
 		With Sezione

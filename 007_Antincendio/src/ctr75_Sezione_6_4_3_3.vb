@@ -58,6 +58,15 @@ Public Class ctr75_Sezione_6_4_3_3
     ''' On Error Resume Next skips any assignment that fails and still copies the rest, so a failed
     ''' field keeps its previous value in the section.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.sezione
+            Me.chkStrategico.Checked = .Strategico
+            Me.chkVincolato.Checked = .Vincolato
+            Me.cmbRbeni.SelectedValue = .Rbeni
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         'è gestito sugli errori
         On Error Resume Next

@@ -49,6 +49,13 @@ Public Class ctr75_Sezione_6_4_3_4
     ''' <summary>
     ''' A failing assignment is skipped and the section keeps its previous Rambiente.
     ''' </summary>
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.sezione
+            Me.cmbRambiente.SelectedValue = .Rambiente
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         'è gestito sugli errori
         On Error Resume Next

@@ -71,6 +71,14 @@ Public Class ctr75_Sezione_6_5_1
 #End Region
 
 #Region " -- METODI -- "
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Me.sezione
+            Me.cmbPrestazione.SelectedValue = .Prestazione
+            Me.chkStrutturePortanti.Checked = .StrutturePortanti
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         'è gestito sugli errori
         On Error Resume Next

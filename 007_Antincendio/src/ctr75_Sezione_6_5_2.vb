@@ -106,6 +106,18 @@ Public Class ctr75_Sezione_6_5_2
 
 #Region " Procedure Locali "
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            chkIsolate.Checked = .Isolate
+            cmbTipologia.SelectedValue = .Tipologia
+            chkAltezzaAntincendi.Checked = .AltezzaAntincendi
+            txtCarico.Value = .Carico
+            cmbCaricoSpecifico.SelectedValue = .CaricoSpecifico
+            cmbRequisitoREI.SelectedValue = .RequisitoREI
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' If one control fails to read, only that field is skipped and the others are still
         ' copied.

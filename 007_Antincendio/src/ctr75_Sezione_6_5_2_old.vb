@@ -140,6 +140,19 @@ Public Class ctr75_Sezione_6_5_2_old
     End Sub
 
     '--------------------------------------------------------------------------------
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbTipologia.SelectedValue = .Tipologia
+            cmbCompartimento.SelectedValue = .Compartimenti
+            txtCarico.Value = .Carico
+            cmbCaricoSpecifico.SelectedValue = .CaricoSpecifico
+            cmbRequisitoREI.SelectedValue = .RequisitoREI
+            chkIndipendenza.Checked = .Indipendenza
+            chkSeparata.Checked = .Separata
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         'legge i campi dal controllo e li scrive nella classe
 

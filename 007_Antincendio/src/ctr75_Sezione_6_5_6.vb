@@ -86,6 +86,18 @@ Public Class ctr75_Sezione_6_5_6
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbPrestazione.SelectedValue = .Prestazione
+            cmbPericolosita.SelectedValue = .Pericolosita
+            chkProtezioneEsterna.Checked = .ProtezioneEsterna
+            chkSprinkler12845.Checked = .Sprinkler12845
+            cmbAlimentazione12845.SelectedValue = .Alimentazione12845
+            chkVerifica10779.Checked = .Verifica10779
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' With Resume Next, a field whose assignment throws is skipped and the remaining fields
         ' are still copied.

@@ -107,6 +107,19 @@ Public Class ctr75_Sezione_6_5_7
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            Me.txtSuperficieAperture.Value = .SuperficieAperture
+            Me.cmbRealizzazione.SelectedValue = .Realizzazione
+            Me.chkRoffset30.Checked = .Roffset30
+            Me.chkAltezzaLocali.Checked = .AltezzaLocali
+            Me.chkRoffset30Altezza.Checked = .Roffset30Altezza
+            Me.chkSVOF.Checked = .SVOF
+            chkBoxAuto.Checked = .BoxAuto
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' Any failing assignment is skipped and the next one still runs, so a field that cannot be
         ' read keeps its previous value in Sezione. If Sezione is Nothing, every assignment is

@@ -146,6 +146,22 @@ Public Class ctr75_Sezione_6_5_7_old
         MyBase.Registra()
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbPrestazioneFumo.SelectedValue = .PrestazioneFumo
+            txtAltezzaTA.Value = .AltezzaTA
+            txtAltezzaLocali.Value = .AltezzaLocali
+            cmbSmaltimento.SelectedValue = .Smaltimento
+            txtSuperficieAperture.Value = .SuperficieAperture
+            cmbRealizzazione.SelectedValue = .Realizzazione
+            chkRoffset20.Checked = .Roffset20
+            chkRoffset30.Checked = .Roffset30
+            chkControlloFumo.Checked = .ControlloFumo
+            chkQuadroComando.Checked = .QuadroComando
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment skips only that field, and the remaining fields are still copied.
         On Error Resume Next

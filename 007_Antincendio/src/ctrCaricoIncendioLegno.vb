@@ -141,6 +141,16 @@ Public Class ctrCaricoIncendioLegno
 
 #Region " Procedure "
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With CaricoIncendio
+            chkLegno.Checked = .Legno
+            txtSuperficie.Value = .SuperficieLegno
+            cmbTipo.SelectedValue = .TipoLegno
+            cmbDensità.SelectedValue = .DensitàLegno
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
 
         ' A failing assignment is skipped and the remaining fields are still written.

@@ -74,6 +74,20 @@ Public Class ctrCaricoIncendioMinimo
 
     End Sub
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With CaricoIncendio
+            Me.txtSuperficie.Value = .Superficie
+            Me.cmbClasse.SelectedValue = .Classe
+            Me.cmbControlloIII.SelectedValue = .ControlloIncendioIII
+            Me.cmbControlloIV.SelectedValue = .ControlloIncendioIV
+            Me.chkGestioneSicurezza.Checked = .GestioneSicurezza
+            Me.chkControlloFumi.Checked = .ControlloFumi
+            Me.chkAllarme.Checked = .Allarme
+            Me.chkOperatività.Checked = .Operatività
+        End With
+    End Sub
+
     Private Sub LeggiCampiDalControllo()
         ' A failing assignment is skipped and the following ones still run.
         On Error Resume Next

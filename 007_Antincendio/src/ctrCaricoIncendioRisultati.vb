@@ -132,6 +132,23 @@ Public Class ctrCaricoIncendioRisultati : Inherits UserControl : Implements Rens
     End Function
 
 
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With CaricoIncendio
+            txtdelta_q1.Value = .delta_q1
+            txtdelta_q2.Value = .delta_q2
+            txtdelta_qn.Value = .delta_qn
+            txtqf.Value = .qf
+            txtqf_d.Value = .qf_d
+            txtCarbonizzazione.Value = .Carbonizzazione
+            txtTempo.Value = .Tempo
+            txtPeso.Value = .Peso
+            txtqf_tot.Value = .qf_tot
+            txtqf_d_tot.Value = .qf_d_tot
+            cmbClasseREI.SelectedValue = .ClasseREI
+        End With
+    End Sub
+
     Public Sub Help() Implements RensaTra.Wizard.IWizardable.Help
 
     End Sub

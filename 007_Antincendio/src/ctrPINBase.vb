@@ -30,12 +30,12 @@ Public Class ctrPINBase
   Protected Overloads Overrides Sub Init_Controllo()
     MyBase.Init_Controllo()
 
-    Me.BackColor = clGlobal.Colori.BIANCO_FUMO
-    TableLayoutPanel1.BackColor = clGlobal.Colori.BIANCO_FUMO
+    Me.BackColor = LOGICAL_Strumenti.clGlobal.Colori.BIANCO_FUMO
+    TableLayoutPanel1.BackColor = LOGICAL_Strumenti.clGlobal.Colori.BIANCO_FUMO
 
-    LineTop.ForeColor = clGlobal.Colori.BORDER
+    LineTop.ForeColor = LOGICAL_Strumenti.clGlobal.Colori.BORDER
     LineTop.Height = 1
-    LineLeft.ForeColor = clGlobal.Colori.BORDER
+    LineLeft.ForeColor = LOGICAL_Strumenti.clGlobal.Colori.BORDER
     LineLeft.VerticalLine = True
     LineLeft.Width = 1
   End Sub
@@ -104,7 +104,7 @@ Public Class ctrPINBase
 
       StampaGenerica.ApriFile(FileNameTemporaneo)
     Catch ex As Exception                         'per ogni errore
-      LogWriter.Log.WriteException(ex)
+      TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
     Finally
       Me.Cursor = Cursors.Default
     End Try
@@ -129,7 +129,7 @@ Public Class ctrPINBase
 
     ' Painted on TableLayoutPanel1 rather than PanelContenuto, so the border can sit one pixel
     ' outside the panel's bounds.
-    e.Graphics.DrawRectangle(clGlobal.Colori.PenBorder, PanelContenuto.Left - 1, PanelContenuto.Top - 1, PanelContenuto.Width + 2, PanelContenuto.Height + 2)
+    e.Graphics.DrawRectangle(LOGICAL_Strumenti.clGlobal.Colori.PenBorder, PanelContenuto.Left - 1, PanelContenuto.Top - 1, PanelContenuto.Width + 2, PanelContenuto.Height + 2)
   End Sub
 
 #End Region

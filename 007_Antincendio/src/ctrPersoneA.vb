@@ -19,14 +19,14 @@ Public Class ctrPersoneA
     Protected Overloads Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        btnReplicaSottoscritto.Image = clGlobal.Immagini.Menu_DUPLICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
-        btnReplicaImpresa.Image = clGlobal.Immagini.Menu_DUPLICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
+        btnReplicaSottoscritto.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_DUPLICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
+        btnReplicaImpresa.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_DUPLICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
 
-        btnSelezionaPersona.Image = clGlobal.Immagini.Menu_PERSONA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
-        btnArchivioPersone.Image = clGlobal.Immagini.Menu_MODIFICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
+        btnSelezionaPersona.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_PERSONA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
+        btnArchivioPersone.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_MODIFICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
 
-        btnSelezionaImpresa.Image = clGlobal.Immagini.Menu_AZIENDA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
-        btnArchivioImprese.Image = clGlobal.Immagini.Menu_MODIFICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
+        btnSelezionaImpresa.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_AZIENDA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
+        btnArchivioImprese.Image = LOGICAL_Strumenti.clGlobal.Immagini.Menu_MODIFICA(LOGICAL_Strumenti.Renderer.Dimensioni.dim16x16)
 
         ' With a custom source in Suggest mode, only the lists assigned in settaAutocomplete are
         ' offered, in a drop-down, without completing the text in place.

@@ -2,15 +2,15 @@ Public Class ctrVersamento : Inherits LOGICAL_ControlliBase.Controlli.LogicalUse
 
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Totale_Versamento, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro2_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro3_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro4_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro5_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro6_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro7_attivita, 99999999, 2, 0)
-        LOGICAL_ControlliBase.Helper.HelperTextBox.HelperTextBox.InitNumericTextbox(Me.Euro8_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Totale_Versamento, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro2_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro3_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro4_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro5_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro6_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro7_attivita, 99999999, 2, 0)
+        LOGICAL_ControlliBase.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.Euro8_attivita, 99999999, 2, 0)
 
         ' This replaces the designer minimum and limits dates to 1990 through 2099.
         Me.Data_Versamento.MinValue = #1/1/1990#

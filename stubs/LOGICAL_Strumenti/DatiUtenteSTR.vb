@@ -20,4 +20,6 @@ Public Class DatiUtenteSTR
             Formato.Serialize(s, Me)
         End Using
     End Sub
+    ''' <summary>The maker's debug users, who may fill a form with test values.</summary>
+    Public Property IsDebug As Boolean
 End Class

@@ -1,6 +1,6 @@
 ' Stand-in for LOGICAL_Strumenti.clGlobal (the maker's shared state): the running program, the user's data for the
 ' STR cloud (kept in %APPDATA%/LOGICAL/DatiUtente.xml), the log (%APPDATA%/LOGICAL/log.txt).
-Public Module clGlobal
+Partial Public Module clGlobal
     Public Enum Programmi
         Computi
         CPM

@@ -414,11 +414,11 @@ Public Module LoggerAntincendio
             ' An image error is logged and the row is still produced. If loading fails the image
             ' is Nothing. If resizing fails the unresized image is kept.
             Try
-                img = LOGICAL_Strumenti.Utility.Immagini.Immagini.CaricaImmagine(allegato.Immagine)
+                img = TERMOLOG.Strumenti.Immagini.CaricaImmagine(allegato.Immagine)
                 ' Images wider than 18 cm, converted to pixels, are passed to Ridimensiona with
                 ' that width.
-                If img.Width > LOGICAL_Strumenti.Utility.Convertitore.Convertitore.CentrimetriToPixel(18) Then
-                    img = LOGICAL_Strumenti.Utility.Immagini.Immagini.Ridimensiona(img, CInt(LOGICAL_Strumenti.Utility.Convertitore.Convertitore.CentrimetriToPixel(18)))
+                If img.Width > RensaTra.Convertitore.Convertitore.CentrimetriToPixel(18) Then
+                    img = TERMOLOG.Strumenti.Immagini.Ridimensiona(img, CInt(RensaTra.Convertitore.Convertitore.CentrimetriToPixel(18)))
                 End If
             Catch ex As Exception
                 Strumenti.LogWriter.Log.WriteException(ex)
