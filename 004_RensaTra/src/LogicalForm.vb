@@ -36,5 +36,46 @@ Public Class LogicalForm
 		ShowInTaskbar = False
 		StartPosition = FormStartPosition.CenterParent
 	End Sub
+
+	Private pPanelControllo As Panel
+	Private pPanelBottoni As FlowLayoutPanel
+
+	''' <summary>
+	''' The area that holds the form's content (see SettaControl). It is made on first use, so a
+	''' form that never asks for it keeps its own layout.
+	''' </summary>
+	Protected ReadOnly Property panelControllo As Panel
+		Get
+			If pPanelControllo Is Nothing Then
+				pPanelControllo = New Panel With {.Dock = DockStyle.Fill}
+				Controls.Add(pPanelControllo)
+				pPanelControllo.BringToFront()
+			End If
+			Return pPanelControllo
+		End Get
+	End Property
+
+	''' <summary>
+	''' The OK and Annulla buttons under the content, which close the form with their result. Made on
+	''' first use, like panelControllo.
+	''' </summary>
+	Protected ReadOnly Property panelBottoni As FlowLayoutPanel
+		Get
+			If pPanelBottoni Is Nothing Then
+				pPanelBottoni = New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 36}
+				pPanelBottoni.Controls.Add(New Button With {.Text = "Annulla", .DialogResult = DialogResult.Cancel})
+				pPanelBottoni.Controls.Add(New Button With {.Text = "OK", .DialogResult = DialogResult.OK})
+				Controls.Add(pPanelBottoni)
+			End If
+			Return pPanelBottoni
+		End Get
+	End Property
+
+	''' <summary>Shows the control as the form's content, filling panelControllo.</summary>
+	Protected Sub SettaControl(ByVal controllo As Control)
+		panelControllo.Controls.Clear()
+		controllo.Dock = DockStyle.Fill
+		panelControllo.Controls.Add(controllo)
+	End Sub
 	
 End Class

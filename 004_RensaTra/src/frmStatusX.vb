@@ -117,4 +117,11 @@ Public Class frmStatusX
         If AnnullaVisibile Then btnAnnulla.Left = CInt((Width - 16) / 2 - (btnAnnulla.Width + btnAnnulla.Margin.Left + btnAnnulla.Margin.Right) / 2)
     End Sub
 
+    ''' <summary>The bar itself, for callers that set its text mode or hand it to a long task.</summary>
+    Public ReadOnly Property ProgressBar As Controlli.LogicalProgress
+        Get
+            Return ProgressBar1
+        End Get
+    End Property
+
 End Class

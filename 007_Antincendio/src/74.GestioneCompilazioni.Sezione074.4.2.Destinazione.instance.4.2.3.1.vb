@@ -32,19 +32,19 @@ Public Class ctr74_Sezione_4_2_3_1
 
 
         '----------------------------------------------------------------------------------------------
-        cmbPareteAdiacente = New CompilaCombo(GetType(CompilazioneSezione74_3_2_3_1.TIPO_PARETE), {CompilazioneSezione74_3_2_3_1.TIPO_PARETE.Incombustibile})
+        cmbPareteAdiacente = New CompilaCombo(GetType(CompilazioneSezione74_3_2_3_1.TIPO_PARETE), CompilazioneSezione74_3_2_3_1.TIPO_PARETE.Incombustibile)
         cmbPareteAdiacente.Testo = "Parete adiacente alla parete dell'edificio"
         derogaPareteAdiacente = New ctrDeroga()
         Aggiungi(cmbPareteAdiacente, derogaPareteAdiacente)
 
 
-        cmbREIAdiacente = New CompilaCombo(GetType(CompilazioneSezione.TIPO_REI), {CompilazioneSezione.TIPO_REI.NC})
+        cmbREIAdiacente = New CompilaCombo(GetType(CompilazioneSezione.TIPO_REI), CompilazioneSezione.TIPO_REI.NC)
         cmbREIAdiacente.Testo = "Resistenza al fuoco"
         derogaREIAdiacente = New ctrDeroga()
         Aggiungi(cmbREIAdiacente, derogaREIAdiacente)
 
         '------------------------------------------------------------------------------------------------
-        cmbPareteComune = New CompilaCombo(GetType(CompilazioneSezione74_3_2_3_1.TIPO_PARETE), {CompilazioneSezione74_3_2_3_1.TIPO_PARETE.Incombustibile})
+        cmbPareteComune = New CompilaCombo(GetType(CompilazioneSezione74_3_2_3_1.TIPO_PARETE), CompilazioneSezione74_3_2_3_1.TIPO_PARETE.Incombustibile)
         cmbPareteComune.Testo = "Parete in comune con l'edificio"
         derogaPareteComune = New ctrDeroga()
         Aggiungi(cmbPareteComune, derogaPareteComune)
@@ -52,7 +52,7 @@ Public Class ctr74_Sezione_4_2_3_1
 
         ' Unlike the adjacent wall, the common wall's resistance combo is given NC and REI30 to
         ' REI120 as its values list.
-        cmbREIComune = New CompilaCombo(GetType(CompilazioneSezione.TIPO_REI), {CompilazioneSezione.TIPO_REI.NC, CompilazioneSezione.TIPO_REI.REI30, CompilazioneSezione.TIPO_REI.REI60, CompilazioneSezione.TIPO_REI.REI90, CompilazioneSezione.TIPO_REI.REI120})
+        cmbREIComune = New CompilaCombo(GetType(CompilazioneSezione.TIPO_REI), CompilazioneSezione.TIPO_REI.NC, CompilazioneSezione.TIPO_REI.REI_30, CompilazioneSezione.TIPO_REI.REI_60, CompilazioneSezione.TIPO_REI.REI_90, CompilazioneSezione.TIPO_REI.REI_120)
         cmbREIComune.Testo = "Resistenza al fuoco"
         derogaREIComune = New ctrDeroga()
         Aggiungi(cmbREIComune, derogaREIComune)

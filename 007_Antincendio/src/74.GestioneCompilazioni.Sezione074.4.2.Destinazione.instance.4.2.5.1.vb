@@ -27,7 +27,7 @@ Public Class ctr74_Sezione_4_2_5_1
 
         ' Only v is passed as the values list. Enabling the size fields depends on the selected
         ' value being 0.
-        cmbSenso = New CompilaCombo(GetType(CompilazioneSezione.TIPO_SENSO_APERTURA), {CompilazioneSezione.TIPO_SENSO_APERTURA.v})
+        cmbSenso = New CompilaCombo(GetType(CompilazioneSezione.TIPO_SENSO_APERTURA), CompilazioneSezione.TIPO_SENSO_APERTURA.Interno)
         cmbSenso.Testo = "Senso di apertura delle porte"
         derogaSenso = New ctrDeroga()
         Aggiungi(cmbSenso, derogaSenso)
@@ -43,7 +43,7 @@ Public Class ctr74_Sezione_4_2_5_1
         Aggiungi(txtAltezza, derogaAltezza)
 
 
-        txtLarghezza = New CompilaNumero(CompilaBase.CONDIZIONE_DEROGA.OnMinore, {0.6})
+        txtLarghezza = New CompilaNumero(CompilaBase.CONDIZIONE_DEROGA.OnMinore, 0.6)
         txtLarghezza.Testo = "Larghezza minima delle porte apribili verso esterno"
         txtLarghezza.UnitàDiMisura = "m"
         txtLarghezza.Enabled = False

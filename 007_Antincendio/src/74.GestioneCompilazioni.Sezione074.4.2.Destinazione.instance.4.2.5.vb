@@ -19,7 +19,7 @@ Public Class ctr74_Sezione_4_2_5
         MyBase.Init_Controllo()
 
         ' Only NO_PUBBLICO is passed as the values list.
-        cmbAccesso = New CompilaCombo(GetType(CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO), {CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO.NO_PUBBLICO})
+        cmbAccesso = New CompilaCombo(GetType(CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO), CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO.NO_PUBBLICO)
         cmbAccesso.Testo = "Accesso dall'esterno"
         derogaAccesso = New ctrDeroga()
         Aggiungi(cmbAccesso, derogaAccesso)

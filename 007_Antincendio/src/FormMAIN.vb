@@ -216,7 +216,7 @@ Public Class FormMAIN
         Call Strumenti.Tooltip.Tooltip_CreaSuper(TABDatiGenerali, "PRATICA", "Dati generali del progetto", Nothing)
 
         TABStampa.Text = "Stampa"
-        Call Strumenti.Tooltip.Tooltip_CreaSuper(TABStampa, Pratica.DescrizionePIN(Pratica.TIPO_PIN.STAMPA__ShortCut_CTRL_K, True), Pratica.DescrizionePIN(Pratica.TIPO_PIN.STAMPA__ShortCut_CTRL_K, False), Nothing)
+        Call Strumenti.Tooltip.Tooltip_CreaSuper(TABStampa, Pratica.DescrizionePIN(Pratica.TIPO_PIN.Stampa, True), Pratica.DescrizionePIN(Pratica.TIPO_PIN.Stampa, False), Nothing)
 
         Call Strumenti.Tooltip.Tooltip_CreaSuper(btnHelp, "AIUTO", "Comandi per l'aiuto immediato e altro", Nothing)
         Call Strumenti.Tooltip.Tooltip_CreaSuper(ApplicationButton1, "COMANDI GENERALI", "Comandi principali del programma", Nothing)
@@ -722,7 +722,7 @@ Public Class FormMAIN
                     ' The notice is shown only for projects with RegolaTecnica below 1 whose
                     ' activity is CENTRI_COMMERCIALI_c5.
                     If clPratica.RegolaTecnica < 1 Then
-                        If clPratica.Archivio.Pratica.Attivita = Pratica.TIPO_ATTIVITA.CENTRI_COMMERCIALI_c5 Then
+                        If clPratica.Archivio.Pratica.Attivita = Pratica.TIPO_ATTIVITA.Att_75 Then
                             LogicalMessageBox.Show_Info("Il progetto verrà convertito secondo la nuova Regola Tecnica Verticale prevista dal DM 25/05/2020." & vbCrLf &
                                                         "Verifica le informazioni riportate dopo la conversione")
                         End If
@@ -1066,7 +1066,7 @@ Public Class FormMAIN
 
         On Error Resume Next
 
-        Dim myctrAiuto As New ctrAiuto
+        Dim myctrAiuto As New TERMOLOG.CanneFumarie.ctrAiuto
         myctrAiuto.modulo = "ANTINCENDIO"
         myctrAiuto.Dock = DockStyle.Fill
         AddHandler myctrAiuto.apriFAQ, AddressOf Aiuto_FAQ

@@ -21,6 +21,9 @@ Public Class clPin4_Stampa
 
     Dim parte As E_ParteStampaPIN4
 
+    ''' <summary>Index of the first derogation the body page holds (set by the logger).</summary>
+    Public numero_struttura As Integer
+
     ''' <summary>
     ''' numDeroga is used only for E_CORPO, where it goes into the output file name. It is a
     ''' Byte, so it ranges from 0 to 255, and it defaults to 0 when omitted.

@@ -45,7 +45,7 @@ Public Class ctr74_Sezione_3_3_5_1
         Me.derogaAltezza = New ctrDeroga
         Me.Aggiungi(Me.txtAltezza, Me.derogaAltezza)
 
-        Me.txtLarghezza = New CompilaNumero(CompilaBase.CONDIZIONE_DEROGA.OnMinore, {0.6})
+        Me.txtLarghezza = New CompilaNumero(CompilaBase.CONDIZIONE_DEROGA.OnMinore, 0.6)
         Me.txtLarghezza.Testo = "Larghezza minima delle porte apribili verso esterno"
         Me.txtLarghezza.UnitàDiMisura = "m"
         Me.txtLarghezza.Enabled = False

@@ -67,7 +67,7 @@ Public Class ctr74_Sezione_4_2_3
         ' If the height or the power is missing, SettaDeroga is called with no message.
         If txtAltezza.Value Is Nothing OrElse
                 CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).PortataGeneratori Is Nothing Then
-            txtAltezza.SettaDeroga()
+            txtAltezza.SettaDeroga(String.Empty)
         Else
             Potenza = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).PortataGeneratori.Value
             Altezza = txtAltezza.Value.Value

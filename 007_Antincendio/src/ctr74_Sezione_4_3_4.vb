@@ -123,10 +123,10 @@ Public Class ctr74_Sezione_4_3_4
                         Valore5 = 0.001
                         Valore6 = IIf(chkRilevazioneGas.Checked.Value, 0.8, 1)
                     ' Underground and partly underground rooms share the same factors.
-                    Case CompilazioneSezione74_3_3_4.TIPO_UBICAZIONE_LOCALE.INTERRATO, CompilazioneSezione74_3_3_4.TIPO_UBICAZIONE_LOCALE.SEMINTERRATO
+                    Case CompilazioneSezione74_3_3_4.TIPO_UBICAZIONE_LOCALE.INTERRATO, CompilazioneSezione74_3_3_4.TIPO_UBICAZIONE_LOCALE.Seminterrati
                         Valore5 = 0.0015
                         Valore6 = IIf(chkRilevazioneGas.Checked.Value, 0.9, 1)
-                    Case CompilazioneSezione74_3_3_4.TIPO_UBICAZIONE_LOCALE.FUORI_TERRA
+                    Case CompilazioneSezione74_3_3_4.TIPO_UBICAZIONE_LOCALE.Fuori
                         Valore5 = 0.002
                         Valore6 = 1
                 End Select

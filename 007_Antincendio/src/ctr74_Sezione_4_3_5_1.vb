@@ -36,7 +36,7 @@ Public Class ctr74_Sezione_4_3_5_1
         Me.derogaAltezza = New ctrDeroga
         Me.Aggiungi(Me.txtAltezza, Me.derogaAltezza)
 
-        Me.txtLarghezza = New CompilaNumero(CompilaBase.CONDIZIONE_DEROGA.OnMinore, {0.6})
+        Me.txtLarghezza = New CompilaNumero(CompilaBase.CONDIZIONE_DEROGA.OnMinore, 0.6)
         Me.txtLarghezza.Testo = "Larghezza minima delle porte apribili verso esterno"
         Me.txtLarghezza.UnitàDiMisura = "m"
         Me.txtLarghezza.Enabled = False
@@ -144,7 +144,7 @@ Public Class ctr74_Sezione_4_3_5_1
     ''' </summary>
     Private Sub cmb1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSenso.SelectedIndexChanged
         Dim boh As Boolean
-        boh = (Me.cmbSenso.SelectedValue IsNot Nothing AndAlso Me.cmbSenso.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione.TIPO_SENSO_APERTURA.ToEsterno)
+        boh = (Me.cmbSenso.SelectedValue IsNot Nothing AndAlso Me.cmbSenso.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione.TIPO_SENSO_APERTURA.Esterno)
 
         If boh Then
             Me.txtAltezza.Enabled = True

@@ -134,7 +134,7 @@ Public Class ctr74_Sezione_5_1_2
         Select Case cmbLuogo.SelectedValue.Value
             Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.Altro
                 txtDescrizione.Enabled = True
-            Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.PARETE
+            Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.Pareti
                 cmbREI.Enabled = True
                 chkClasse.Enabled = True
         End Select

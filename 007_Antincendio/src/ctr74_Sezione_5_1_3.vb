@@ -222,4 +222,31 @@ Public Class ctr74_Sezione_5_1_3
     End Sub
 
 #End Region
+    ''' <summary>
+    ''' Minimum area of the openings, S * K * q with q the heat input of the plant (kW), as in 3.3.4
+    ''' and 4.3.4: S is 0.001 above ground and 0.0015 below, K is 0.8 (above) or 0.9 (below)
+    ''' with gas detection, else 1. Without an answer, a location or q, no derogation is shown.
+    ''' </summary>
+    Private Sub SetDerogaSuperficie()
+        If Not txtSuperficie.Value.HasValue OrElse Not chkRilevazione.Checked.HasValue OrElse Not cmbUbicazione.SelectedValue.HasValue _
+            OrElse Not CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).PortataNastri.HasValue Then
+            txtSuperficie.SettaDeroga(String.Empty)
+            derogaSuperficie.Visible = False
+            Exit Sub
+        End If
+
+        Dim q As Single = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).PortataNastri.Value
+        Dim fuoriTerra As Boolean = (cmbUbicazione.SelectedValue.Value = TERMOLOG.Archivi.Antincendio.CompilazioneSezione74_5_1_3.TIPO_LUOGO_UBICAZIONE.Fuori)
+        Dim S As Single = IIf(fuoriTerra, 0.001, 0.0015)
+        Dim K As Single = IIf(chkRilevazione.Checked.Value, IIf(fuoriTerra, 0.8, 0.9), 1)
+        Dim min As Single = S * K * q
+
+        If txtSuperficie.Value.Value < min Then
+            txtSuperficie.SettaDeroga(String.Format("La superficie deve essere superiore a {0} * {1} * {2}, ovvero {3} m2", S, K, q, min))
+        Else
+            txtSuperficie.SettaDeroga(String.Empty)
+            derogaSuperficie.Visible = False
+        End If
+    End Sub
+
 End Class

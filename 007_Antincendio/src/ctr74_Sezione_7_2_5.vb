@@ -39,7 +39,7 @@ Public Class ctr74_Sezione_7_2_5
         cmbAccessoEsterno.Testo = "Accesso"
         Me.Aggiungi(cmbAccessoEsterno)
 
-        cmbLarghezza = New CompilaCombo(GetType(CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7), {CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.dpPiccola})
+        cmbLarghezza = New CompilaCombo(GetType(CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7), CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.meno09)
         cmbLarghezza.Testo = "Larghezza porta"
         derogaLarghezza = New ctrDeroga
         Me.Aggiungi(cmbLarghezza, derogaLarghezza)
@@ -49,7 +49,7 @@ Public Class ctr74_Sezione_7_2_5
         derogaClasse0 = New ctrDeroga
         Me.Aggiungi(chkClasse0, derogaClasse0)
 
-        cmbResistenza = New CompilaCombo(GetType(CompilazioneSezione.TIPO_EI), {CompilazioneSezione.TIPO_EI.m30})
+        cmbResistenza = New CompilaCombo(GetType(CompilazioneSezione.TIPO_EI), CompilazioneSezione.TIPO_EI.EI_30)
         cmbResistenza.Testo = "Resistenza al fuoco"
         derogaResistenza = New ctrDeroga
         Me.Aggiungi(cmbResistenza, derogaResistenza)
@@ -119,7 +119,7 @@ Public Class ctr74_Sezione_7_2_5
     ''' selection, the checkbox stays disabled.
     ''' </summary>
     Private Sub enablechkClasse0()
-        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.ttPorta AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.gtGrande Then
+        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.ttPorta AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.piu09 Then
             chkClasse0.Enabled = True
         Else
             chkClasse0.Enabled = False
@@ -131,7 +131,7 @@ Public Class ctr74_Sezione_7_2_5
     ''' controls are always enabled or disabled together.
     ''' </summary>
     Private Sub enablecmbResistenza()
-        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.ttdisFumo AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.gtGrande Then
+        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.ttdisFumo AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.piu09 Then
             cmbResistenza.Enabled = True
             chkAutoChiusura.Enabled = True
         Else

@@ -18,7 +18,7 @@ Partial Public Class ctr75_Sezione_6_4_3_2
 		chkMisureControllo.Testo = "Attività servita da misure di controllo dell’incendio di livello di prestazione V"
 		Aggiungi(chkMisureControllo)
 
-		cmbRvita = New CompilaCombo(GetType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA), New UInteger() {CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_SETTE, Integer)})
+		cmbRvita = New CompilaCombo(GetType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA), New UInteger() {CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.NonAmmesso, Integer)})
 		cmbRvita.Testo = "Rvita"
 		cmbRvita.Precompilato = True
 		derogaRvita = New ctrDeroga()
@@ -120,42 +120,42 @@ Partial Public Class ctr75_Sezione_6_4_3_2
 			cmbRvita.SelectedValue = Nothing
 		Else
 			Select Case cmbDeltaOcc.SelectedValue.Value
-				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.Civile
+				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.A
 
 					Select Case cmbDeltaA.SelectedValue.Value
-						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Ultradeflagrante
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_ZERO, UInteger?)
+						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Ultrarapida
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.A1, UInteger?)
 
-						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Veloce
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_UNO, UInteger?)
+						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Rapida
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.A2, UInteger?)
 
 						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Media
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_DUE, UInteger?)
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.A3, UInteger?)
 
 						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Lenta
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_TRE, UInteger?)
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.A4, UInteger?)
 
 					End Select
 
-				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.NonCivile
+				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.B
 
 					Select Case cmbDeltaA.SelectedValue.Value
-						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Ultradeflagrante
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_QUATTRO, UInteger?)
+						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Ultrarapida
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.B1, UInteger?)
 
-						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Veloce
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_CINQUE, UInteger?)
+						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Rapida
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.B2, UInteger?)
 
 						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Media
-							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_SEI, UInteger?)
+							cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.B3, UInteger?)
 
 						Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_VELOCITA_INCENDIO.Lenta
 							' Only NonCivile with Lenta depends on the checkbox. A checked box
 							' gives SEI. An unchecked or indeterminate box gives SETTE.
 							If chkMisureControllo.Checked.HasValue AndAlso CBool(chkMisureControllo.Checked.Value) Then
-								cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_SEI, UInteger?)
+								cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.B3, UInteger?)
 							Else
-								cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_SETTE, UInteger?)
+								cmbRvita.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.NonAmmesso, UInteger?)
 							End If
 
 					End Select
@@ -175,11 +175,11 @@ Partial Public Class ctr75_Sezione_6_4_3_2
 			cmbRvitaAtteso.SelectedValue = Nothing
 		Else
 			Select Case cmbDeltaOcc.SelectedValue.Value
-				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.Civile
-					cmbRvitaAtteso.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_UNO, UInteger?)
+				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.A
+					cmbRvitaAtteso.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.A2, UInteger?)
 
-				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.NonCivile
-					cmbRvitaAtteso.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.RVITA_CINQUE, UInteger?)
+				Case Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_OCCUPANTI.B
+					cmbRvitaAtteso.SelectedValue = CType(Archivi.Antincendio.CompilazioneSezione75_6_4_3_2.TIPO_RVITA.B2, UInteger?)
 
 			End Select
 		End If

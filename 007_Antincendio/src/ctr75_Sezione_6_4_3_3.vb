@@ -91,10 +91,10 @@ Public Class ctr75_Sezione_6_4_3_3
             ' The four cases cover every pair of values, so exactly one always applies: both
             ' checked gives Ri3, strategic only Ri2, protected only Ri1, neither Ri0.
             Select Case True
-                Case Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri3 'Ri3
-                Case Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri2 'Ri2
-                Case Not Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri1 'Ri1
-                Case Not Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.Ri0 'Ri0 
+                Case Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.B4 'Ri3
+                Case Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.B3 'Ri2
+                Case Not Me.chkStrategico.Checked.Value AndAlso Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.B2 'Ri1
+                Case Not Me.chkStrategico.Checked.Value AndAlso Not Me.chkVincolato.Checked.Value : Me.cmbRbeni.SelectedValue = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_4_3_3.TIPO_RBENI.B1 'Ri0 
             End Select
         End If
 

@@ -98,7 +98,7 @@ Public Class ctr75_Sezione_6_5_1
         If Me.cmbPrestazione.SelectedValue Is Nothing OrElse Me.Sezione6_3.ClassificazioneAttivita Is Nothing Then
             Me.derogaPrestazione.Visible = False
         Else
-            Me.derogaPrestazione.Visible = Me.cmbPrestazione.SelectedValue = TIPO_PRESTAZIONE_MATERIALI.Prestazione_2 AndAlso Me.Sezione6_3.ClassificazioneAttivita = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_ATTIVITA.Attivita_780_1
+            Me.derogaPrestazione.Visible = Me.cmbPrestazione.SelectedValue = TIPO_PRESTAZIONE_MATERIALI.II AndAlso Me.Sezione6_3.ClassificazioneAttivita = TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_3.TIPO_CLASSE_ATTIVITA.Attivita_780_1
         End If
     End Sub
 End Class

@@ -152,12 +152,12 @@ Public Class ctr75_Sezione_6_5_2
                 Select Case Sezione6_3.ClassificazioneQuote.Value
                     Case CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.ClasseQuoteC1_C2_o_C3
                         If chkAltezzaAntincendi.Checked Then
-                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI60 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 60")
+                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 60")
                         Else
-                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI30 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 30")
+                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R30 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 30")
                         End If
                     Case Else
-                        If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI60 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 60")
+                        If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 60")
                 End Select
             ' Above ground: quote classes A1 or B need 60, or 90 when the building is over 24 m.
             ' Every other quote class needs 90. Any other type gets no minimum.
@@ -165,12 +165,12 @@ Public Class ctr75_Sezione_6_5_2
                 Select Case Sezione6_3.ClassificazioneQuote.Value
                     Case CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.ClasseQuoteA1, CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.ClasseQuoteB
                         If chkAltezzaAntincendi.Checked Then
-                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI90 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 90")
+                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R90 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 90")
                         Else
-                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI60 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 60")
+                            If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 60")
                         End If
                     Case Else
-                        If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI90 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 90")
+                        If ReiSel < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R90 Then cmbRequisitoREI.SettaDeroga("Classe di resistenza minima 90")
                 End Select
         End Select
     End Sub
@@ -209,23 +209,23 @@ Public Class ctr75_Sezione_6_5_2
             ' Each bound is inclusive. For example, 200 gives qf_200, 250 gives qf_300, and 2401
             ' gives qf_oltre_2400.
             If .Value <= 200.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_200
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_200
             ElseIf .Value <= 300.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_300
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_300
             ElseIf .Value <= 450.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_450
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_450
             ElseIf .Value <= 600.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_600
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_600
             ElseIf .Value <= 900.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_900
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_900
             ElseIf .Value <= 1200.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_1200
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_1200
             ElseIf .Value <= 1800.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_1800
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_1800
             ElseIf .Value <= 2400.0F Then
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_2400
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_2400
             Else
-                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qf_oltre_2400
+                cmbCaricoSpecifico.SelectedValue = CompilazioneSezione75_6_5_2.TIPO_CARICO.qfd_oltre_2400
             End If
         End With
     End Sub

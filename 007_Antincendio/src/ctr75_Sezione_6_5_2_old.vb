@@ -91,7 +91,7 @@ Public Class ctr75_Sezione_6_5_2_old
         Sezione = SezioneInCompilazione
         ' Section V.6.3 is fetched once here. ReLoad and SetDerogaRequisitoREI read it later, so
         ' they need this call to have run first.
-        Me.Sezione6_3 = Me.clPratica.Archivio.Sezioni.Find_Codice("V.6.3").CompilazioneSezione
+        Me.Sezione6_3 = clPratica.Archivio.Sezioni.Find_Codice("V.6.3").CompilazioneSezione
     End Sub
 
     '--------------------------------------------------------------------------------
@@ -212,21 +212,21 @@ Public Class ctr75_Sezione_6_5_2_old
                                 ' The "<" tests assume TIPO_REQUISITO_REI_old members are declared
                                 ' in ascending class order. Reordering the enum would break every
                                 ' check here.
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_15 Then .SettaDeroga("Classe di resistenza minima 15")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R15 Then .SettaDeroga("Classe di resistenza minima 15")
                             Case 2
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_30 Then .SettaDeroga("Classe di resistenza minima 30")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R30 Then .SettaDeroga("Classe di resistenza minima 30")
                             Case 3
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_45 Then .SettaDeroga("Classe di resistenza minima 45")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R45 Then .SettaDeroga("Classe di resistenza minima 45")
                             Case 4
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_60 Then .SettaDeroga("Classe di resistenza minima 60")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R60 Then .SettaDeroga("Classe di resistenza minima 60")
                             Case 5
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_90 Then .SettaDeroga("Classe di resistenza minima 90")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R90 Then .SettaDeroga("Classe di resistenza minima 90")
                             Case 6
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_120 Then .SettaDeroga("Classe di resistenza minima 120")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R120 Then .SettaDeroga("Classe di resistenza minima 120")
                             Case 7
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_180 Then .SettaDeroga("Classe di resistenza minima 180")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R180 Then .SettaDeroga("Classe di resistenza minima 180")
                             Case 8
-                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_240 Then .SettaDeroga("Classe di resistenza minima 240")
+                                If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R240 Then .SettaDeroga("Classe di resistenza minima 240")
                             Case Else
                         End Select
                     End If
@@ -238,9 +238,9 @@ Public Class ctr75_Sezione_6_5_2_old
                             If cmbCompartimento.SelectedValue Is Nothing Then Exit Sub
                             Select Case cmbCompartimento.SelectedValue
                                 Case 0
-                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_30 Then .SettaDeroga("Classe di resistenza minima 30")
+                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R30 Then .SettaDeroga("Classe di resistenza minima 30")
                                 Case 1
-                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_60 Then .SettaDeroga("Classe di resistenza minima 60")
+                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R60 Then .SettaDeroga("Classe di resistenza minima 60")
                             End Select
                         Case 2
                             ' If the height classification is missing, the method stops with no
@@ -248,9 +248,9 @@ Public Class ctr75_Sezione_6_5_2_old
                             If Sezione6_3.ClassificazioneQuote Is Nothing Then Exit Sub
                             Select Case Sezione6_3.ClassificazioneQuote
                                 Case CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.B_1T2
-                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_90 Then .SettaDeroga("Classe di resistenza minima 90")
+                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R90 Then .SettaDeroga("Classe di resistenza minima 90")
                                 Case CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.B_3T4, CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.B_5T6
-                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.T_60 Then .SettaDeroga("Classe di resistenza minima 60")
+                                    If classificazione < CompilazioneSezione75_6_5_2_old.TIPO_REQUISITO_REI_old.R60 Then .SettaDeroga("Classe di resistenza minima 60")
                             End Select
                     End Select
                 End If

@@ -247,14 +247,14 @@ Public Class ctr75_Sezione_6_5_3
 							' its members must stay in ascending rating order. For example, an
 							' automated car park at quota minoreUguale5 with AltezzaAntincendi
 							' True shows the panel for any rating below REI_120.
-							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI_120 Then derogaComunicazionePertinenze.Visible = True
+							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R120 Then derogaComunicazionePertinenze.Visible = True
 						Else
-							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI_60 Then derogaComunicazionePertinenze.Visible = True
+							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60 Then derogaComunicazionePertinenze.Visible = True
 						End If
 					Case Else
 						'Se : negli altri casi
 						'       requisito < 120'
-						If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI_120 Then derogaComunicazionePertinenze.Visible = True
+						If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R120 Then derogaComunicazionePertinenze.Visible = True
 
 				End Select
 
@@ -268,14 +268,14 @@ Public Class ctr75_Sezione_6_5_3
 						'se l’autorimessa semiautomatizzata ≤  5 m e antincendi ≤ 10 m
 						'	requisito < 180'
 						If sezione6_5_2.AltezzaAntincendi.HasValue AndAlso sezione6_5_2.AltezzaAntincendi.Value = True Then
-							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI_180 Then derogaComunicazionePertinenze.Visible = True
+							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R180 Then derogaComunicazionePertinenze.Visible = True
 						Else
-							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI_120 Then derogaComunicazionePertinenze.Visible = True
+							If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R120 Then derogaComunicazionePertinenze.Visible = True
 						End If
 					Case Else
 						'negli altri casi
 						'requisito < 180' 	
-						If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.REI_180 Then derogaComunicazionePertinenze.Visible = True
+						If Requisito < CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R180 Then derogaComunicazionePertinenze.Visible = True
 				End Select
 
 		End Select

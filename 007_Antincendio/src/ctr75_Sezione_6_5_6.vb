@@ -116,7 +116,7 @@ Public Class ctr75_Sezione_6_5_6
     Private Sub SetDerogaPrestazione()
         On Error Resume Next
 
-        cmbPrestazione.SettaDeroga()
+        cmbPrestazione.SettaDeroga(String.Empty)
 
         ' SettaDeroga is called with no message before this exit, so it runs on every change even
         ' when classification or level is still empty.
@@ -124,14 +124,14 @@ Public Class ctr75_Sezione_6_5_6
 
         Dim WTemp As CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO = cmbPrestazione.SelectedValue
 
-        Dim AutoRimessa As Boolean = Not Sezione6_5_2.Tipologia.HasValue OrElse Sezione6_5_2.Tipologia = CompilazioneSezione75_6_5_2.TIPO_AUTORIMESSE.Aperto
+        Dim AutoRimessa As Boolean = Not Sezione6_5_2.Tipologia.HasValue OrElse Sezione6_5_2.Tipologia = CompilazioneSezione75_6_5_2.TIPO_AUTORIMESSE.Aperte
 
         ' A mechanized service class requires level V whatever the surface or quote class. It is
         ' tested first, so surface and quote only matter for other service classes.
         If Sezione6_3.ClassificazioneServizio.Value = CompilazioneSezione75_6_3.TIPO_CLASSE_SERVIZIO.smMeccanizzato Then
             ' The < tests rely on the TIPO_PRESTAZIONE_CONTROLLO values rising with the level
             ' (prII < prIII < prIV < prV). Reordering that enum changes every flag raised here.
-            If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.prV Then
+            If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.V Then
                 cmbPrestazione.SettaDeroga("Previsto livello di prestazione V")
             End If
         Else
@@ -141,7 +141,7 @@ Public Class ctr75_Sezione_6_5_6
             ' the quote class.
             If Sezione6_3.ClassificazioneSuperficie = CompilazioneSezione75_6_3.TIPO_CLASSE_SUPERFICIE.ssSuperiore1500 _
              OrElse Sezione6_3.ClassificazioneSuperficie = CompilazioneSezione75_6_3.TIPO_CLASSE_SUPERFICIE.ssSuperore1000 Then
-                If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.prIV Then
+                If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.IV Then
                     cmbPrestazione.SettaDeroga("Previsto livello di prestazione almeno IV")
                 End If
             Else
@@ -153,11 +153,11 @@ Public Class ctr75_Sezione_6_5_6
                     Case CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.esInferiore24, CompilazioneSezione75_6_3.TIPO_CLASSE_QUOTE.esCompresa24_32
                         Select Case Sezione6_3.ClassificazioneSuperficie.Value
                             Case CompilazioneSezione75_6_3.TIPO_CLASSE_SUPERFICIE.ssInferiore1000
-                                If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.prII Then
+                                If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.II Then
                                     cmbPrestazione.SettaDeroga("Previsto livello di prestazione almeno II")
                                 End If
                             Case CompilazioneSezione75_6_3.TIPO_CLASSE_SUPERFICIE.ssCompresa1000_1500
-                                If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.prIII Then
+                                If WTemp < CompilazioneSezione.TIPO_PRESTAZIONE_CONTROLLO.III Then
                                     cmbPrestazione.SettaDeroga("Previsto livello di prestazione almeno III")
                                 End If
                         End Select

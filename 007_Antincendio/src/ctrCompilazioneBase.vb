@@ -381,8 +381,8 @@ Public MustInherit Class ctrCompilazioneBase
         On Error Resume Next
 
         Select Case attivita
-            Case Pratica.TIPO_ATTIVITA.CINEMA : Return GetCtrCompilazioneSezione74(codice)
-            Case Pratica.TIPO_ATTIVITA.ASILI_NIDO : Return GetCtrCompilazioneSezione75(codice)
+            Case Pratica.TIPO_ATTIVITA.Att_74 : Return GetCtrCompilazioneSezione74(codice)
+            Case Pratica.TIPO_ATTIVITA.Att_75 : Return GetCtrCompilazioneSezione75(codice)
             Case Else : Return Nothing
         End Select
 

@@ -41,7 +41,7 @@ Public Class ctrModuli
             Dim titolo As String = [String].Empty
             Dim tooltip As String = [String].Empty
 
-            If PIN = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
+            If PIN = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Attivita Then
                 titolo = String.Format(format, "Prevenzione incendi", "Attività " & clPratica.Archivio.Pratica.Codice)
                 tooltip = clPratica.Archivio.Pratica.Descrizione
             Else
@@ -170,7 +170,7 @@ Public Class ctrModuli
             ' Each page is shown only if the current activity and category require that form.
             Me.Tab.Tabs(idx).Visible = TERMOLOG.Archivi.Antincendio.Pratica.RichiestoPIN(idx - 1, clPratica.Archivio.Pratica.Attivita, clPratica.Archivio.Pratica.Categoria)
 
-            If idx - 1 = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
+            If idx - 1 = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Attivita Then
                 ' The activity code can change between loads, so the title of the dossier tab is
                 ' rebuilt each time.
                 Me.Tab.Tabs(idx).Text = String.Format(format, "Prevenzione incendi", "Attività " & clPratica.Archivio.Pratica.Codice)
@@ -194,33 +194,33 @@ Public Class ctrModuli
         ' Tab index minus one gives the TIPO_PIN value. Any index outside the enum gets an empty
         ' base control.
         Select Case tabPage - 1
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Attivita
                 Return New Antincendio.ctrPratica
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN1
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_1
                 Return New Antincendio.ctrPIN1
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2
                 Return New Antincendio.ctrPIN2
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN21
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_1
                 Return New Antincendio.ctrPIN21
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN22
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_2
                 Return New Antincendio.ctrPIN22
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN23
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_3
                 Return New Antincendio.ctrPIN23
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN24
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_4
                 Return New Antincendio.ctrPIN24
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN25
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_5
                 Return New Antincendio.ctrPIN25
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN3
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3
                 Return New Antincendio.ctrPIN3
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN31
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3_1
                 Return New Antincendio.ctrPIN31
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN4
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_4
                 Return New Antincendio.ctrPIN4
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN5
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_5
                 Return New Antincendio.ctrPIN5
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN6
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_6
                 Return New Antincendio.ctrPIN6
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN7
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_7
                 Return New Antincendio.ctrPIN7
             Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Stampa
                 Return New Antincendio.ctrStampa
@@ -314,7 +314,7 @@ Public Class ctrModuli
         Dim pin As TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN = index - 1
         Dim titolo As String = [String].Empty
 
-        If pin = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica Then
+        If pin = TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Attivita Then
             If corto Then
                 titolo = "Prevenzione incendi"
             Else
@@ -400,7 +400,7 @@ Public Class ctrModuli
         ' Print goes to the selected page. Pages that are not ctrPINBase and are neither the
         ' dossier nor the print page print nothing.
         Select Case CType(Me.Tab.SelectedTabIndex - 1, TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN)
-            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pratica
+            Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Attivita
                 CType(Me.SelectedTab.Controllo, Antincendio.ctrPratica).Stampa()
             Case TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Stampa
                 CType(Me.SelectedTab.Controllo, Antincendio.ctrStampa).Stampa()

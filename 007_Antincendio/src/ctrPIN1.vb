@@ -28,7 +28,7 @@ Public Class ctrPIN1
     ''' The base is told which PIN type this panel handles before the designer layout is applied.
     ''' </summary>
     Public Sub New()
-        MyBase.New(TIPO_PIN.PIN1_ValutazioneProgetto)
+        MyBase.New(TIPO_PIN.PIN_1)
         InitializeComponent()
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class ctrPIN2
     ''' notice.
     ''' </summary>
     Public Sub New()
-        MyBase.New(Global.TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2_SCIA)
+        MyBase.New(Global.TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2)
 
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()

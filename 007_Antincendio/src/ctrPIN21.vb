@@ -10,7 +10,7 @@ Partial Public Class ctrPIN21
     ''' Pin21 tells the base panel which form type this is.
     ''' </summary>
     Public Sub New()
-        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.Pin21)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_1)
         InitializeComponent()
     End Sub
 

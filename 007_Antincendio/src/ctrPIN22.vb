@@ -22,7 +22,7 @@ Public Class ctrPIN22
     Private istanzaPIN22 As clPIN2_2
 
     Public Sub New()
-        MyBase.New(Pratica.TIPO_PIN.PIN2_2)
+        MyBase.New(Pratica.TIPO_PIN.PIN_2_2)
 
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()

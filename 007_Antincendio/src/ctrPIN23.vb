@@ -9,7 +9,7 @@ Public Class ctrPIN23
     Public Sub New()
         ' The base is given the PIN23 type before the designer code runs, so the panel is bound to
         ' this declaration from construction onward.
-        MyBase.New(Pratica.TIPO_PIN.PIN23)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_3)
         'Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
     End Sub

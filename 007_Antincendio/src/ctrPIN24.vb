@@ -18,7 +18,7 @@ Public Class ctrPIN24
     Public Sub New()
         ' The base is given the PIN2_4 type; this is the only place the panel states which
         ' declaration it edits.
-        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN2_4)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_2_4)
 
         'Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()

@@ -14,7 +14,7 @@ Public Class ctrPIN3
 
     Public Sub New()
         ' The renewal type passed here tells the shared base which kind of form this panel is.
-        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.RINNOVO_PERIODICO)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_3)
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().

@@ -12,7 +12,7 @@ Public Class ctrPIN31
     Public Sub New()
         ' The form type passed to the base ties this panel to the periodic-renewal sworn
         ' statement.
-        MyBase.New(Pratica.TIPO_PIN.PIN3_1_ASSEVERAZIONE_RINNOVO)
+        MyBase.New(Pratica.TIPO_PIN.PIN_3_1)
 
         InitializeComponent()
 

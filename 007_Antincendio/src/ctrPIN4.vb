@@ -35,7 +35,7 @@ Public Class ctrPIN4
 
     Public Sub New()
         ' The base receives the PIN4 type before the designer builds the control.
-        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN4)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_4)
         'La chiamata è richiesta da Progettazione Windows Form.
         InitializeComponent()
     End Sub

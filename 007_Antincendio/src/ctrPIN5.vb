@@ -30,7 +30,7 @@ Public Class ctrPIN5
         ' The request type passed to the base matches the archive member read in ReLoad,
         ' PIN5_RichiestaNOF. Both must change together if this panel is reused for another request
         ' type.
-        MyBase.New(Pratica.TIPO_PIN.RichiestaNOF)
+        MyBase.New(Pratica.TIPO_PIN.PIN_5)
 
         InitializeComponent()
 

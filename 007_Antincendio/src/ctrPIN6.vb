@@ -18,7 +18,7 @@ Public Class ctrPIN6
 
     Sub New()
         ' The PIN6 type is passed to the base before the designer initialisation runs.
-        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN6)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_6)
         InitializeComponent()
 
     End Sub

@@ -8,12 +8,12 @@ Public Class ctrPIN7
     Inherits ctrPINBase
 
     ''' <summary>
-    ''' Passes TIPO_PIN.PIN7 so the base control knows which form type it hosts.
+    ''' Passes TIPO_PIN.PIN_7 so the base control knows which form type it hosts.
     ''' </summary>
     Sub New()
 
         ' La chiamata è richiesta da Progettazione Windows Form.
-        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN7)
+        MyBase.New(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN.PIN_7)
         InitializeComponent()
 
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().

@@ -569,7 +569,7 @@ Public Class ctrPratica
             End Using
 
             'documento generale
-            Dim docNameGen As String = IO.Path.Combine(Strumenti.Programma.Folder_Temp_Stampe(archivi.folderTemp), "Pratica antincendio.doc")
+            Dim docNameGen As String = IO.Path.Combine(Strumenti.Programma.Folder_Temp_Stampe(archivi.ClGlobal.folderTemp), "Pratica antincendio.doc")
             Using txt As New TXTextControl.TextControl
 
                 ' The handle is created so the control can load and save without being placed on a

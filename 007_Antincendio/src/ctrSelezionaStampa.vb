@@ -298,7 +298,7 @@ Public Class ctrSelezionaStampa
 
             GrigliaDoc.Height = GrigliaDoc.DefaultRowHeight * nrighe
         Catch ex As Exception
-            WriteException(ex)
+            Log.WriteException(ex)
         Finally
             GrigliaDoc.Visible = True
             GrigliaDoc.EndUpdate()
@@ -457,7 +457,7 @@ Public Class ctrSelezionaStampa
 
             Processi.ApriCartella(path)
         Catch ex As Exception
-            WriteException(ex)
+            Log.WriteException(ex)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -485,7 +485,7 @@ Public Class ctrSelezionaStampa
                 End If
             Next
         Catch ex As Exception
-            WriteException(ex)
+            Log.WriteException(ex)
         End Try
     End Sub
 
@@ -493,7 +493,7 @@ Public Class ctrSelezionaStampa
         Try
             ctrAllegati.MostraInForm()
         Catch ex As Exception
-            WriteException(ex)
+            Log.WriteException(ex)
         End Try
     End Sub
 
@@ -501,7 +501,7 @@ Public Class ctrSelezionaStampa
         Try
             ctrAllegatiFotografici.MostraInForm(True)
         Catch ex As Exception
-            WriteException(ex)
+            Log.WriteException(ex)
         End Try
 
     End Sub

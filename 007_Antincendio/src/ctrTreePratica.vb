@@ -32,7 +32,7 @@ Public Class ctrTreePratica
         AllowDrop = False
         AllowInternalDrop = False
 
-        Albero.Font = clFont.FontStandard
+        Albero.Font = clFont.FontStandard(9)
         Albero.BackColor = CostantiColori.GRIGIO_CHIARISSIMO
         Albero.BackgroundStyle.BackColor = Albero.BackColor
         Albero.BackgroundStyle.BackColor2 = Albero.BackColor
@@ -225,7 +225,7 @@ Public Class ctrTreePratica
         If sezione.Livello = 1 Then
             n.Style.Font = clFont.FontStandard(12)
         Else
-            n.Style.Font = clFont.FontStandard
+            n.Style.Font = clFont.FontStandard(9)
         End If
         n.Style.WordWrap = True
     End Sub

@@ -248,6 +248,8 @@ Public Class Abilitazione
         COMPENSI
 
         CICLOTERMICO
+        ' named by part 007 (Antincendio)
+        ANTINCENDIO = 27
     End Enum
     Public Shared Function E_BUNDLE_ToString(ByVal cosa As Abilitazione.E_BUNDLE) As String
         Dim ris As String = String.Empty

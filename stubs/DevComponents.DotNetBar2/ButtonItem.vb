@@ -99,5 +99,8 @@ Namespace DevComponents.DotNetBar
             Me.Name = name
             Me.Text = text
         End Sub
+        ' named by part 007 (Antincendio)
+        Public Property AutoHide As Boolean
+        Public Property ShowTabsOnly As Boolean
     End Class
 End Namespace

@@ -19,5 +19,14 @@ Namespace DevComponents.DotNetBar
         End Property
         Public Property CheckBoxImageChecked As System.Drawing.Image
         Public Property CheckBoxImageUnChecked As System.Drawing.Image
+        ' named by part 007 (Antincendio)
+        Public Property CheckSignSize As System.Drawing.Size
+        Public Property Stretch As Boolean
+        Public Property Cursor As System.Windows.Forms.Cursor
+        Public Property CheckBoxPosition As eCheckBoxPosition
+
+        Public Sub SetChecked(ByVal valore As Boolean, ByVal origine As eEventSource)
+            Checked = valore
+        End Sub
     End Class
 End Namespace

@@ -48,5 +48,8 @@ Namespace DevComponents.DotNetBar
         Public Property BackgroundImagePosition As eStyleBackgroundImage
         Public Property MarginTop As Integer
         Public Property MarginBottom As Integer
+        ' named by part 007 (Antincendio)
+        Public Property WordWrap As Boolean
+        Public Property BorderColorSchemePart As eColorSchemePart
     End Class
 End Namespace

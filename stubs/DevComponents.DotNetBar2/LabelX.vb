@@ -88,5 +88,10 @@ Namespace DevComponents.DotNetBar
                 Padding = New System.Windows.Forms.Padding(Padding.Left, Padding.Top, Padding.Right, value)
             End Set
         End Property
+        ' named by part 007 (Antincendio)
+        Public Property BorderSide As eBorderSide
+        Public Property BorderType As eBorderType
+        Public Property ImagePosition As eImagePosition
+        Public Property ImageTextSpacing As Integer
     End Class
 End Namespace

@@ -62,5 +62,9 @@ Namespace DevComponents.DotNetBar
             Dim sel = SelectedRibbonTabItem
             If sel IsNot Nothing Then TabChecked(sel)
         End Sub
+        ' named by part 007 (Antincendio)
+        Public Sub SelectFirstVisibleRibbonTab()
+            SelectedRibbonTabItem = Items.OfType(Of RibbonTabItem)().FirstOrDefault(Function(t) t.Visible)
+        End Sub
     End Class
 End Namespace

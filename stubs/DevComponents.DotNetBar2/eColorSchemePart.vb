@@ -28,5 +28,7 @@ Namespace DevComponents.DotNetBar
         None
         ItemPressedBorder
         MenuText
+        ' named by part 007 (Antincendio)
+        BorderColor = 26
     End Enum
 End Namespace

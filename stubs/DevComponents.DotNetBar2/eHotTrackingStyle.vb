@@ -5,5 +5,7 @@ Namespace DevComponents.DotNetBar
         HighlightImage
         Color
         Glow
+        ' named by part 007 (Antincendio)
+        Underline = 4
     End Enum
 End Namespace

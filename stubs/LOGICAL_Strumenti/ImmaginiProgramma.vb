@@ -4,6 +4,9 @@ Public NotInheritable Class ImmaginiProgramma
         Dim lato As Integer = If(dimensione = Renderer.Dimensioni.Medie, 24, 16)
         Return New Bitmap(lato, lato)
     End Function
+    Public Function Menu_NUOVO(Optional dimensione As Renderer.Dimensioni = Renderer.Dimensioni.dim16x16) As Image
+        Return Vuota(dimensione)
+    End Function
     Public Function Menu_AGGIUNGI(Optional dimensione As Renderer.Dimensioni = Renderer.Dimensioni.dim16x16) As Image
         Return Vuota(dimensione)
     End Function

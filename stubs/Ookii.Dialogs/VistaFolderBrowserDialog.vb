@@ -35,5 +35,14 @@ Namespace Ookii.Dialogs
             If disposing Then _dialog.Dispose()
             MyBase.Dispose(disposing)
         End Sub
+
+        Public Property RootFolder As Environment.SpecialFolder
+            Get
+                Return _dialog.RootFolder
+            End Get
+            Set(value As Environment.SpecialFolder)
+                _dialog.RootFolder = value
+            End Set
+        End Property
     End Class
 End Namespace

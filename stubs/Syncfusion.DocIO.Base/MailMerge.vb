@@ -188,5 +188,18 @@ Namespace Syncfusion.DocIO.DLS
                 End If
             Next
         End Sub
+        ''' <summary>Fills the fields outside any group from the names and values given side by side.</summary>
+        Public Sub Execute(fieldNames As String(), fieldValues As String())
+            Dim table As New DataTable
+            For Each n In fieldNames
+                If Not table.Columns.Contains(n) Then table.Columns.Add(n, GetType(String))
+            Next
+            Dim row = table.NewRow()
+            For i = 0 To Math.Min(fieldNames.Length, fieldValues.Length) - 1
+                row(fieldNames(i)) = fieldValues(i)
+            Next
+            table.Rows.Add(row)
+            Execute(table)
+        End Sub
     End Class
 End Namespace

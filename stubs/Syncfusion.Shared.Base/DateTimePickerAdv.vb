@@ -16,5 +16,13 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property Spacing As Integer
         Public Property UseCurrentCulture As Boolean
         Public Property NullString As String
+        Public Property MaxValue As Date
+            Get
+                Return MaxDate
+            End Get
+            Set(value As Date)
+                MaxDate = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -145,6 +145,12 @@ Namespace Controlli
             Albero.SelectedNode = n
         End Sub
 
+
+        ''' <summary>Selects the selected node again: SelectedNodeChanged is raised once more for it.</summary>
+        Public Sub RiselezionaNodo()
+            Dim n As Node = SelectedNode
+            If n IsNot Nothing Then RaiseEvent SelectedNodeChanged(Me, n)
+        End Sub
     End Class
 
 End Namespace

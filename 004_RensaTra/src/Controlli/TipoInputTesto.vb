@@ -47,6 +47,8 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
+        ' Part 007: Default, any text.
+        [Default] = 31
     End Enum
 
 End Namespace

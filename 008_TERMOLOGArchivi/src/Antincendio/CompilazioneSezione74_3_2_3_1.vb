@@ -17,6 +17,9 @@ Namespace Antincendio
             <ComponentModel.Description("Assente")> Assente
             <ComponentModel.Description("Priva di aperture")> NoAperture
             <ComponentModel.Description("Con aperture")> Aperture
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            Incombustibile = 3
+            CLS = 4
         End Enum
 
 #End Region

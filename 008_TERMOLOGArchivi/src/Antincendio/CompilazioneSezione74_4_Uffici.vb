@@ -46,6 +46,8 @@ Namespace Antincendio
             <ComponentModel.Description("Su elementi verticali")> Verticali
             <ComponentModel.Description("Su elementi orizzontali e verticali")> Entrambi
             <ComponentModel.Description("Altro")> Altro
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            P4 = 4
         End Enum
 
         ''' <summary>
@@ -206,6 +208,10 @@ Namespace Antincendio
             <ComponentModel.Description("A pavimento")> Pavimento
             <ComponentModel.Description("Ad altezza inferiore di 2,5m")> AltezzaInferiore2_5
             <ComponentModel.Description("Ad altezza superiore di 2,5m")> AltezzaSuperiore2_5
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            PAREETE = 3
+            INTERNO = 4
+            ESTERNO = 5
         End Enum
 
         Public Enum TIPO_APPARECCHI

@@ -21,6 +21,11 @@ Public Class CompilazioneSezione75_6_5_2
         <ComponentModel.Description("Autorimesse aperte")> Aperte
         <ComponentModel.Description("Autorimesse chiuse")> Chiuse
 
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        Strutture_interrate = 2
+        Strutture_fuori_terra = 3
+        automatizzata = 4
+        semiautomatizzata = 5
     End Enum
     Public Enum TIPO_CARICO
 

@@ -30,6 +30,10 @@ Namespace Antincendio
             Due
             <Description("3")>
             Tre
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            pElevata = 4
+            pMedia = 5
+            pLieve = 6
         End Enum
 
         <JsonMemberName("c")>
@@ -47,6 +51,9 @@ Namespace Antincendio
             Singola
             <Description("Alimentazione singola superiore")>
             Superiore
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            assTOTALITARIA = 3
+            assConforme_12845 = 4
         End Enum
 
         <JsonMemberName("f")>

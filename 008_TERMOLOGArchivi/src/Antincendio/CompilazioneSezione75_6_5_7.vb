@@ -35,6 +35,9 @@ Namespace Antincendio
             SEd
             <Description("SEe")>
             SEe
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            PerEsigenzeSpecifiche = 5
+            NonDefinito = 6
         End Enum
 
         <JsonMemberName("c")>

@@ -157,6 +157,13 @@ Namespace Antincendio
             InterratiA = 2
             <Description("Locali interrati di tipo B")>
             InterratiB = 3
+            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+            Principale = 4
+            VanoScala_Esalatore = 5
+            VanoScala_Metodo1 = 6
+            VanoScala_Metodo2 = 7
+            ESTERNO = 8
+            INTERRATO = 9
         End Enum
     End Class
     ''' <summary>

@@ -68,6 +68,18 @@ Public Class CompilazioneSezione75_6_3
         ''' SC: autosilo
         ''' </summary>
         <ComponentModel.Description("SC: autosilo")> SC
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        IMS_Impatto_Significativo = 3
+        C = 4
+        ClasseServizioIV = 5
+        Rischio_326 = 6
+        A = 7
+        AutoriparazioneAutorimesseAaPertinenze = 8
+        Non_Compilato = 9
+        smMeccanizzato = 10
+        smDeposito = 11
+        RifugioAlpino = 12
+        NonRiconducibile = 13
     End Enum
 
     ''' <summary>
@@ -90,6 +102,19 @@ Public Class CompilazioneSezione75_6_3
         ''' AD: A &gt; 10000 mq
         ''' </summary>
         <ComponentModel.Description("AD: A > 10000 mq")> AD
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        M = 4
+        MaggioreS1 = 5
+        Minoreuguale500S2 = 6
+        P = 7
+        ssSuperiore1500 = 8
+        ssSuperore1000 = 9
+        ssInferiore1000 = 10
+        ssCompresa1000_1500 = 11
+        Minore1000 = 12
+        Minore3000 = 13
+        Minore10000 = 14
+        Oltre10000 = 15
     End Enum
     ''' <summary>
     ''' Classificazione delle quote espresse in metri
@@ -113,6 +138,24 @@ Public Class CompilazioneSezione75_6_3
         ''' </summary>
         <ComponentModel.Description("HD: qualsiasi h, non ricomprese in HA, HB e HC")> HD
 
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        ClasseQuoteC1_C2_o_C3 = 4
+        ClasseQuoteA1 = 5
+        ClasseQuoteB = 6
+        B_1T2 = 7
+        B_3T4 = 8
+        B_5T6 = 9
+        Interrato = 10
+        minoreUguale5 = 11
+        F = 12
+        I1 = 13
+        _I = 14
+        esInferiore24 = 15
+        esCompresa24_32 = 16
+        esCompresa32_54 = 17
+        esSuperiore54 = 18
+        Sottosuolo = 19
+        NeiPressi = 20
     End Enum
     ''' <summary>
     ''' Classificazione dell’attività
@@ -131,6 +174,9 @@ Public Class CompilazioneSezione75_6_3
         ''' "TZ: aree destinate ai servizi annessi all’autorimessa"
         ''' </summary>
         <ComponentModel.Description("TZ: aree destinate ai servizi annessi all’autorimessa")> TZ
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        Attivita_780_1 = 2
+        RifugioAlpino = 3
     End Enum
     ''' <summary>
     ''' Classificazione delle aree o pertinenze
@@ -153,6 +199,8 @@ Public Class CompilazioneSezione75_6_3
         ''' "TT: locali tecnici rilevanti ai fini della sicurezza antincendio"
         ''' </summary>
         <ComponentModel.Description("TT: locali tecnici rilevanti ai fini della sicurezza antincendio")> TT
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        Non_compilato = 3
     End Enum
 
 

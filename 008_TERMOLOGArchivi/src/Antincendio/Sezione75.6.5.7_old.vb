@@ -13,6 +13,10 @@ Public Class CompilazioneSezione75_6_5_7_old
         <Description("SE1")> SE1
         <Description("SE2")> SE2
         <Description("SE3")> SE3
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        NonRichiesto = 3
+        Diurno = 4
+        Notturno = 5
     End Enum
 
     Public Enum TIPO_REALIZZAZIONE_APERTURE_old
@@ -21,6 +25,8 @@ Public Class CompilazioneSezione75_6_5_7_old
         <Description("SEc")> SEc
         <Description("SEd")> SEd
         <Description("SEe")> SEe
+        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
+        Camini = 5
     End Enum
 
     ' SEZIONE :

@@ -219,5 +219,7 @@ Namespace DevComponents.AdvTree
                 Return ClientSize.Height < Nodes.Cast(Of System.Windows.Forms.TreeNode).Sum(Function(n) n.Bounds.Height)
             End Get
         End Property
+        ' named by part 007 (Antincendio)
+        Public Property SelectionFocusAware As Boolean = True
     End Class
 End Namespace

@@ -155,5 +155,15 @@ Namespace DevComponents.AdvTree
                 Return IsVisible
             End Get
         End Property
+        ' named by part 007 (Antincendio)
+        Public Property ExpandVisibility As eNodeExpandVisibility
+
+        Public Sub CollapseAll()
+            Collapse(False)
+        End Sub
+
+        Public Function DeepCopy() As Node
+            Return Copy()
+        End Function
     End Class
 End Namespace

@@ -6,5 +6,7 @@ Namespace DevComponents.AdvTree
         Ellipse
         Glyph
         CircleCross
+        ' named by part 007 (Antincendio)
+        Simple = 5
     End Enum
 End Namespace

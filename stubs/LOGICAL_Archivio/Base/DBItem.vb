@@ -202,5 +202,10 @@ Namespace Base
             ID = 0
             GUID = System.Guid.NewGuid().ToString()
         End Sub
+
+        ''' <summary>A copy of the item with the same values (the same ID until Duplica is called).</summary>
+        Public Function Clone() As Object
+            Return MemberwiseClone()
+        End Function
     End Class
 End Namespace
