@@ -59,4 +59,66 @@ Public Class PraticaAntincendioTests
         Assert.NotEmpty(Antincendio.clPratica.Archivio.Sezioni)
     End Sub
 
+    ' The fire load of an 800 m2 compartment (class II, hydrants inside and outside, alarm) holding
+    ' 50 t of wood at 17.5 MJ/kg: the results page of the wizard computes qf = 875 MJ/m2 and
+    ' qf,d = 1.2 * 1.0 * 0.8 * 0.85 * 875 = 714 MJ/m2, which asks for R60.
+    <Fact>
+    Public Sub CaricoIncendio_CalcolatoDallaPaginaRisultati()
+        Dim carico = CaricoDiProva()
+        Using f As New Form, pagina As New Antincendio.ctrCaricoIncendioRisultati With {.CaricoIncendio = carico}
+            f.Controls.Add(pagina)
+            f.Show()
+            pagina.New_Load()
+            f.Close()
+        End Using
+        Assert.Equal(875.0F, carico.qf, 1)
+        Assert.Equal(714.0F, carico.qf_d, 1)
+        Assert.Equal(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60, carico.ClasseREI)
+    End Sub
+
+    ' The fire-load report is written from its template with the computed values in its fields.
+    <Fact>
+    Public Sub CaricoIncendio_RelazioneScritta()
+        Dim carico = CaricoDiProva()
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Antincendio())
+        Using modello As New TXTextControl.TextControl
+            modello.CreateControl()
+            modello.Text = "Carico di incendio specifico di progetto: "
+            modello.Select(modello.Text.Length, 0)
+            modello.ApplicationFields.Add(New TXTextControl.ApplicationField("MERGEFIELD", "qfd", New String() {"qfd"}) With {.Text = "qfd"})
+            modello.Save(IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Antincendio(), "carico_incendio.doc"), TXTextControl.StreamType.WordprocessingML)
+        End Using
+
+        Dim relazione As String = Antincendio.LoggerAntincendio.LoggerAntincendio.CompilaCaricoIncendio(carico)
+
+        Assert.True(IO.File.Exists(relazione))
+        Using letta As New TXTextControl.TextControl
+            letta.CreateControl()
+            letta.Load(relazione, TXTextControl.StreamType.All)
+            Assert.Contains(carico.qf_d.ToString("N2"), letta.Text)
+        End Using
+    End Sub
+
+    Private Shared Function CaricoDiProva() As TERMOLOG.Archivi.Antincendio.CaricoIncendio
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_carico_" & Guid.NewGuid().ToString("N"))).FullName
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+
+        Dim legno As New TERMOLOG.Archivi.Antincendio.Materiale With {.Nome = "Legno", .UM = TERMOLOG.Archivi.Antincendio.Materiale.UM_MATERIALE.Kg, .PotereCalorifico = 17.5, .Frattile = 1}
+        legno.SettaConnessione(TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.ConnectionRelazione)
+        legno.WriteOnDB()
+
+        Dim carico As New TERMOLOG.Archivi.Antincendio.CaricoIncendio With {
+            .Superficie = 800,
+            .Classe = TERMOLOG.Archivi.Antincendio.CaricoIncendio.CLASSE_RISCHIO_AREE.II,
+            .ControlloIncendioIII = TERMOLOG.Archivi.Antincendio.CaricoIncendio.CONTROLLO_INCENDIO_III.InternaEsterna,
+            .Allarme = True}
+        carico.AnalisiCaricoIncendio.Add(New TERMOLOG.Archivi.Antincendio.CaricoIncendioAnalisi With {
+            .Quantità = 50000,
+            .Tipo = TERMOLOG.Archivi.Antincendio.CaricoIncendioAnalisi.TIPO_MATERIALE.Legno,
+            .Contenitore = TERMOLOG.Archivi.Antincendio.CaricoIncendioAnalisi.TIPO_CONTENITORE.Altro,
+            .IDMateriale = legno.ID})
+        Return carico
+    End Function
+
 End Class
