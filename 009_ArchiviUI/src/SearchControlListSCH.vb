@@ -58,20 +58,20 @@ Public Class SearchControlListSCH
             Me.AbilitaContextMenu = False
             Me.AllowDrop = True
             Me.ListRicerca.AllowDrop = True
-            Me.ListRicerca.Lista.HeaderStyle = ColumnHeaderStyle.None
+            Me.ListRicerca.HeaderStyle = ColumnHeaderStyle.None
             ' in selezione rapida resta visibile solo la prima colonna
-            If Me.ListRicerca.Lista.Columns.Count > 1 Then
-                For j As Integer = 1 To Me.ListRicerca.Lista.Columns.Count - 1
+            If Me.ListRicerca.Columns.Count > 1 Then
+                For j As Integer = 1 To Me.ListRicerca.Columns.Count - 1
                     ' Columns are hidden by zero width rather than removed, so subitem indices
                     ' still line up.
-                    Me.ListRicerca.Lista.Columns(j).Width = 0
+                    Me.ListRicerca.Columns(j).Width = 0
                 Next
                 Me.ListRicerca.FillColumnIndex = 0
             End If
         End If
     End Sub
 
-    Protected Overrides Sub ReLoad()
+    Public Overrides Sub ReLoad()
         MyBase.ReLoad()
     End Sub
 
@@ -110,7 +110,7 @@ Public Class SearchControlListSCH
     Protected Overrides Sub CaricaImmagini(ByRef listaImmagini As ImageList)
         MyBase.CaricaImmagini(listaImmagini)
         listaImmagini.ImageSize = New Size(16, 16)
-        ListRicerca.Lista.SmallImageList = listaImmagini
+        ListRicerca.SmallImageList = listaImmagini
     End Sub
 
 #End Region

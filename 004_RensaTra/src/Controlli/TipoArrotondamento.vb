@@ -45,6 +45,8 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
+        ' named by part 009 (fire-safety materials editor)
+        ArrotondaNormale = 21
     End Enum
 
 End Namespace

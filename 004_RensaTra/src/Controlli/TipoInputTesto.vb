@@ -49,6 +49,8 @@ Namespace Controlli
         Numeri_virgola = Numerico
         ' Part 007: Default, any text.
         [Default] = 31
+        ' Part 009 (fire-safety materials editor): any character of the keyboard.
+        Tastiera_ANSI = 32
     End Enum
 
 End Namespace

@@ -14,6 +14,13 @@ Namespace Helper.HelperEnumeratori
             cmb.ValueMember = "Key"
         End Sub
 
+        ''' <summary>Adds one ElementoCombo for each value of the enumeration to the items of a list.</summary>
+        Public Sub FillCollection(ByVal elementi As ComboBox.ObjectCollection, ByVal EnumType As Type)
+            For Each valore As [Enum] In [Enum].GetValues(EnumType)
+                elementi.Add(New Classi.ElementoCombo With {.Key = Convert.ToInt32(valore), .Text = Descrizione(valore)})
+            Next
+        End Sub
+
         Private Function Descrizione(ByVal valore As [Enum]) As String
             Dim campo = valore.GetType().GetField(valore.ToString())
             If campo IsNot Nothing Then

@@ -11,6 +11,10 @@ Namespace Helper.LogicalMessageBox
             MessageBox.Show(messaggio, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Sub
 
+        Public Shared Sub Show_Warning_ElementoDuplicato(ByVal nome As String)
+            MessageBox.Show(String.Format("Esiste già un elemento con il nome ""{0}"".", nome), "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Sub
+
         Public Shared Sub Show_Warning_SelezionaElemento()
             MessageBox.Show("Seleziona un elemento.", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Sub

@@ -48,11 +48,19 @@ Namespace SearchAndEdit
 		Public Overridable Sub Nuovo()
 			Modificato = True
 			IDElemento = -1
+			If DBItem IsNot Nothing Then
+				DBItem.Init()
+				CaricaElemento()
+			End If
 		End Sub
 
 		Public Overridable Sub Modifica(ByVal IDElemento As Integer)
 			Modificato = False
 			Me.IDElemento = IDElemento
+			If DBItem IsNot Nothing Then
+				DBItem.ReadFromDB(IDElemento)
+				CaricaElemento()
+			End If
 		End Sub
 
 		''' <summary>
@@ -62,6 +70,11 @@ Namespace SearchAndEdit
 		Public Overridable Sub Duplica(ByVal IDElemento As Integer)
 			Modificato = True
 			Me.IDElemento = -1
+			If DBItem IsNot Nothing Then
+				DBItem.ReadFromDB(IDElemento)
+				DBItem.Duplica()
+				CaricaElemento()
+			End If
 		End Sub
 
 		Public Overridable Function Elimina() As Boolean
@@ -70,6 +83,10 @@ Namespace SearchAndEdit
 		End Function
 
 		Public Overridable Function Salva() As Boolean
+			If DBItem IsNot Nothing Then
+				If Not Controlla() Then Return False
+				Registra()
+			End If
 			Modificato = False
 			Return True
 		End Function
@@ -112,5 +129,53 @@ Namespace SearchAndEdit
 		Private Sub EditControlBase_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 			RaiseEvent KeyDownShortcut(e)
 		End Sub
+
+		''' <summary>
+		''' The archive item the control edits (a LOGICAL_Archivio DBItem), when the control works on
+		''' one: Nuovo, Modifica and Duplica then read it and write it into the fields
+		''' (ScriviCampiNelControllo, ReLoad), Salva checks it (Controlla) and writes it (Registra).
+		''' </summary>
+		Protected Property DBItem As Object
+
+		Private Sub CaricaElemento()
+			ScriviCampiNelControllo()
+			ReLoad()
+		End Sub
+
+		Private Sub EditControlBase_Load(sender As Object, e As EventArgs) Handles Me.Load
+			If Not DesignMode Then Init_Controllo()
+		End Sub
+
+		Protected Overridable Sub Init_Controllo()
+		End Sub
+
+		Protected Overridable Sub ReLoad()
+		End Sub
+
+		Protected Overridable Sub ScriviCampiNelControllo()
+		End Sub
+
+		Protected Overridable Sub LeggiCampiDalControllo()
+		End Sub
+
+		Public Overridable Function Controlla() As Boolean
+			Return True
+		End Function
+
+		''' <summary>Reads the fields into the item and writes it; the control then edits the item written.</summary>
+		Public Overridable Sub Registra()
+			If DBItem Is Nothing Then Return
+			LeggiCampiDalControllo()
+			DBItem.WriteOnDB()
+			IDElemento = DBItem.ID
+		End Sub
+
+		''' <summary>Shows the control in a dialog on the element idElemento (-1: a new one); idElemento is then the element saved.</summary>
+		Public Shared Function MostraInForm(ByVal edit As EditControlBase, ByRef idElemento As Integer, ByVal titolo As String) As DialogResult
+			Using f As New FormEdit(titolo, edit, idElemento)
+				MostraInForm = f.ShowDialog()
+				If MostraInForm = DialogResult.OK Then idElemento = f.IDElemento
+			End Using
+		End Function
 	End Class
 End Namespace

@@ -88,6 +88,13 @@ Public Class FormSearchAndEdit
     ''' <param name="Search">Control di ricerca</param>
     ''' <param name="Edit">Control di modifica</param>
     ''' <param name="Simple">Se vero, non visualizza la search (stile vecchio).</param>
+    ''' <summary>Shows an archive (its search list and its editor) in a dialog.</summary>
+    Public Shared Function MostraInForm(ByVal Search As SearchControlBase, ByVal Edit As EditControlBase, ByVal Titolo As String) As DialogResult
+        Using f As New FormSearchAndEdit(Titolo, Search, Edit)
+            Return f.ShowDialog()
+        End Using
+    End Function
+
     Public Sub New(ByVal Titolo As String, ByVal Search As SearchControlBase, ByVal Edit As EditControlBase, Optional ByVal Simple As Boolean = False)
         Me.New()
         If Me.DesignMode Then Exit Sub

@@ -103,6 +103,7 @@ Public Class SearchControlBase
     ''' one initial search also happens when the subclass adds no sort options.
     ''' </summary>
     Private Sub SearchControlBase_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        Init_Controllo()
         InitPannelloRicerca()
         ComboOrdine.Items.Clear()
         InitComboOrdine(ComboOrdine.Items)
@@ -171,6 +172,44 @@ Public Class SearchControlBase
     End Sub
 #End Region
 #Region "metodi da implementare"
+    ''' <summary>Runs once, when the control is loaded, before the first search.</summary>
+    Protected Overridable Sub Init_Controllo()
+    End Sub
+
+    ''' <summary>The archive items the list shows (a collection of LOGICAL_Archivio DBItems), when it shows one.</summary>
+    Protected Property DBItems As IEnumerable
+
+    ''' <summary>The item of DBItems whose ID is the selected one; Nothing when none is selected.</summary>
+    Public Function GetElementoSelezionato() As Object
+        Dim id As Integer = GetIDElementoSelezionato()
+        If DBItems Is Nothing OrElse id < 0 Then Return Nothing
+        For Each elemento As Object In DBItems
+            If elemento.ID = id Then Return elemento
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Shows the list in a dialog to choose an element: OK with one selected, or Annulla.</summary>
+    Public Shared Function MostraInForm(ByVal ricerca As SearchControlBase, ByVal titolo As String) As DialogResult
+        Using f As New Form With {.Text = titolo, .StartPosition = FormStartPosition.CenterParent, .ShowInTaskbar = False}
+            Dim bottoni As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 36}
+            Dim annulla As New Button With {.Text = "Annulla", .DialogResult = DialogResult.Cancel}
+            Dim ok As New Button With {.Text = "OK"}
+            AddHandler ok.Click, Sub() If ricerca.GetIDElementoSelezionato() >= 0 Then f.DialogResult = DialogResult.OK
+            AddHandler ricerca.ElementoDoubleClick, Sub(id) If id >= 0 Then f.DialogResult = DialogResult.OK
+            bottoni.Controls.Add(annulla)
+            bottoni.Controls.Add(ok)
+            f.ClientSize = New Size(ricerca.Width, ricerca.Height + bottoni.Height)
+            ricerca.Dock = DockStyle.Fill
+            f.Controls.Add(ricerca)
+            f.Controls.Add(bottoni)
+            f.CancelButton = annulla
+            Dim risultato = f.ShowDialog()
+            f.Controls.Remove(ricerca)
+            Return risultato
+        End Using
+    End Function
+
     Public Overridable Function GetVisibilitaBottoni() As Dictionary(Of UcSearchAndEdit.BottoniToolbar, Boolean)
         Return New Dictionary(Of UcSearchAndEdit.BottoniToolbar, Boolean)()
     End Function
@@ -252,7 +291,7 @@ Public Class SearchControlBase
     Public Sub SettaPulsantePreferito(preferito As Boolean)
         btnPreferito.Checked = preferito
     End Sub
-    Public Sub Reload()
+    Public Overridable Sub Reload()
         ' The text is trimmed, so a search of only spaces behaves like an empty search.
         Ricerca(TextBoxRicerca.Text.Trim(), btnPreferito.Checked, GetOrdineIndex())
     End Sub

@@ -94,6 +94,9 @@ Public Class UcSearchAndEdit
         BtnApriSchedaEliminaRicerca
         Annulla
         Conferma
+        ' Named by part 009's fire-safety materials search: no button here, so they are ignored.
+        Silenzia = Conferma + 1
+        GestioneRapida = Conferma + 2
     End Enum
 
     ''' <summary>

@@ -89,15 +89,15 @@ Public Class ctrMateriale_Edit
 
     End Sub
 
-    Protected Overrides Sub Nuovo()
+    Public Overrides Sub Nuovo()
         MyBase.Nuovo()
     End Sub
 
-    Protected Overrides Sub Modifica(ByVal IDElemento As Integer)
+    Public Overrides Sub Modifica(ByVal IDElemento As Integer)
         MyBase.Modifica(IDElemento)
     End Sub
 
-    Protected Overrides Sub Duplica(ByVal IDElemento As Integer)
+    Public Overrides Sub Duplica(ByVal IDElemento As Integer)
         MyBase.Duplica(IDElemento)
         ' The copy gets the prefix "Copia di ", so it does not keep its source's name.
         Materiale.Nome = "Copia di " & Materiale.Nome
@@ -166,7 +166,7 @@ Public Class ctrMateriale_Edit
         txtPotCal.IsReadonly = protetto
         txtFrattile.IsReadonly = protetto
         ' Locking the fields also turns off the toolbar's edit button.
-        RaiseRichiestaAbilitazioneBottoni(LOGICAL_ControlliBase.SearchAndEdit.SearchAndEdit.BottoniToolbar.Modifica, Not protetto)
+        RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Modifica, Not protetto)
 
     End Sub
 #End Region

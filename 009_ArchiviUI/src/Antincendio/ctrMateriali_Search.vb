@@ -95,12 +95,12 @@ Public Class ctrMateriali_Search
     ''' <summary>
     '''   Restituisce la collecion della visibilità dei bottoni di toolbar per il presente controllo.
     ''' </summary>
-    Public Overrides Function GetVisibilitaBottoni() As Dictionary(Of SearchAndEdit.UcSearchAndEdit.BottoniToolbar, Boolean)
+    Public Overrides Function GetVisibilitaBottoni() As Dictionary(Of UcSearchAndEdit.BottoniToolbar, Boolean)
         GetVisibilitaBottoni = MyBase.GetVisibilitaBottoni()
         ' Item is used instead of Add because the base has already added these keys. Add would
         ' throw on a duplicate key.
-        GetVisibilitaBottoni.Item(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.GestioneRapida) = False
-        GetVisibilitaBottoni.Item(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Silenzia) = False
+        GetVisibilitaBottoni.Item(UcSearchAndEdit.BottoniToolbar.GestioneRapida) = False
+        GetVisibilitaBottoni.Item(UcSearchAndEdit.BottoniToolbar.Silenzia) = False
 
     End Function
 
@@ -116,18 +116,18 @@ Public Class ctrMateriali_Search
         ' selection and disables every action.
         If idElementoSelezionato <= 0 Then
             DettaglioVisible = False
-            Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Modifica, False)
-            Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Elimina, False)
-            Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Nuovo, False)
-            Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.GestioneRapida, False)
+            Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Modifica, False)
+            Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Elimina, False)
+            Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Nuovo, False)
+            Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.GestioneRapida, False)
             Exit Sub
         End If
         Dim materiale As Materiale = Materiali.Find(idElementoSelezionato)
-        Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Modifica, True)
+        Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Modifica, True)
         ' A protected material can be deleted only when Programma.isLogicalInterno(False) is true.
-        Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Elimina, Not materiale.Protetto OrElse Programma.isLogicalInterno(False))
-        Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.Nuovo, True)
-        Me.RaiseRichiestaAbilitazioneBottoni(SearchAndEdit.UcSearchAndEdit.BottoniToolbar.GestioneRapida, True)
+        Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Elimina, Not materiale.Protetto OrElse Programma.isLogicalInterno(False))
+        Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Nuovo, True)
+        Me.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.GestioneRapida, True)
 
     End Sub
 
@@ -234,7 +234,7 @@ Public Module HelperAntincendio
     Public Sub MostraArchivioMateriali()
 
         ' Opens the archive with this search list paired with the material editor.
-        SearchAndEdit.MostraInForm(New ctrMateriali_Search, New ctrMateriale_Edit, "Archivio materiali")
+        FormSearchAndEdit.MostraInForm(New ctrMateriali_Search, New ctrMateriale_Edit, "Archivio materiali")
 
     End Sub
 

@@ -204,6 +204,9 @@ Namespace Base
         End Sub
 
         ''' <summary>A copy of the item with the same values (the same ID until Duplica is called).</summary>
+        ''' <summary>The item is among the user's favourites (column Preferito).</summary>
+        Public Overridable Property Preferito As Boolean
+
         Public Function Clone() As Object
             Return MemberwiseClone()
         End Function
