@@ -1,11 +1,14 @@
 Namespace Controlli
 
     ''' <summary>
-    ''' Casella del preferito di un elemento d'archivio: EditControlBase la riempie con il Preferito dell'elemento
-    ''' e lo rilegge da essa quando registra.
+    ''' The favourite mark of an archive item: a check box that only shows its state.
     ''' </summary>
     Public Class LogicalCheckPreferito
         Inherits DevComponents.DotNetBar.Controls.CheckBoxX
+
+        Public Sub New()
+            TextVisible = False
+        End Sub
 
     End Class
 

@@ -47,7 +47,10 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
-        Tastiera_ANSI = 31
+        ' Part 007: Default, any text.
+        [Default] = 31
+        ' Part 009 (fire-safety materials editor): any character of the keyboard.
+        Tastiera_ANSI = 32
     End Enum
 
 End Namespace

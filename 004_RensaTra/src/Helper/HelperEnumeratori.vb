@@ -1,44 +1,34 @@
-Imports System.ComponentModel
-
-Namespace Helper
+Namespace Helper.HelperEnumeratori
     ''' <summary>
-    ''' Combo and list items made from an enumeration, one per member in its order, shown by the member's Description.
+    ''' Fills the drop-down lists from an enumeration: one ElementoCombo for each value, its Key the
+    ''' value and its text the Description of the member (the member's name when it has none).
     ''' </summary>
     Public Module HelperEnumeratori
 
-        ''' <summary>One member of the enumeration: Key is the member itself, Text its description.</summary>
-        Public Class VoceEnumeratore
-            Public Property Key As Object
-            Public Property Text As String
-            Public Overrides Function ToString() As String
-                Return Text
-            End Function
-        End Class
-
-        Private Function Voci(ByVal tipo As Type) As List(Of VoceEnumeratore)
-            Dim lista As New List(Of VoceEnumeratore)
-            For Each v As [Enum] In [Enum].GetValues(tipo)
-                Dim campo = tipo.GetField(v.ToString())
-                Dim attr = If(campo Is Nothing, Nothing, CType(Attribute.GetCustomAttribute(campo, GetType(DescriptionAttribute)), DescriptionAttribute))
-                lista.Add(New VoceEnumeratore With {.Key = v, .Text = If(attr Is Nothing, v.ToString(), attr.Description)})
+        Public Sub FillCombo(ByVal cmb As ComboBox, ByVal EnumType As Type)
+            cmb.Items.Clear()
+            For Each valore As [Enum] In [Enum].GetValues(EnumType)
+                cmb.Items.Add(New Classi.ElementoCombo With {.Key = Convert.ToInt32(valore), .Text = Descrizione(valore)})
             Next
-            Return lista
-        End Function
-
-        ''' <summary>Fills the combo with the members of tipo; SelectedValue is then the member.</summary>
-        Public Sub FillCombo(ByVal cmb As ComboBox, ByVal tipo As Type)
-            cmb.DataSource = Nothing
             cmb.DisplayMember = "Text"
             cmb.ValueMember = "Key"
-            cmb.DataSource = Voci(tipo)
         End Sub
 
-        ''' <summary>Adds the members of tipo (as their descriptions) to the items, in the enumeration's order.</summary>
-        Public Sub FillCollection(ByVal items As ComboBox.ObjectCollection, ByVal tipo As Type)
-            For Each v In Voci(tipo)
-                items.Add(v)
+        ''' <summary>Adds one ElementoCombo for each value of the enumeration to the items of a list.</summary>
+        Public Sub FillCollection(ByVal elementi As ComboBox.ObjectCollection, ByVal EnumType As Type)
+            For Each valore As [Enum] In [Enum].GetValues(EnumType)
+                elementi.Add(New Classi.ElementoCombo With {.Key = Convert.ToInt32(valore), .Text = Descrizione(valore)})
             Next
         End Sub
+
+        Private Function Descrizione(ByVal valore As [Enum]) As String
+            Dim campo = valore.GetType().GetField(valore.ToString())
+            If campo IsNot Nothing Then
+                Dim attr = CType(campo.GetCustomAttributes(GetType(System.ComponentModel.DescriptionAttribute), False), System.ComponentModel.DescriptionAttribute())
+                If attr.Length > 0 Then Return attr(0).Description
+            End If
+            Return valore.ToString()
+        End Function
 
     End Module
 End Namespace

@@ -11,9 +11,16 @@ Namespace Helper.LogicalMessageBox
             MessageBox.Show(messaggio, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Sub
 
-        ''' <summary>An archive already has an element of this name.</summary>
         Public Shared Sub Show_Warning_ElementoDuplicato(ByVal nome As String)
-            MessageBox.Show("Esiste già un elemento con il nome "" & nome & "".", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(String.Format("Esiste già un elemento con il nome ""{0}"".", nome), "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Sub
+
+        Public Shared Sub Show_Warning_SelezionaElemento()
+            MessageBox.Show("Seleziona un elemento.", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Sub
+
+        Public Shared Function Show(ByVal messaggio As String, ByVal titolo As String, ByVal pulsanti As MessageBoxButtons, ByVal icona As MessageBoxIcon) As DialogResult
+            Return MessageBox.Show(messaggio, titolo, pulsanti, icona)
+        End Function
     End Class
 End Namespace
