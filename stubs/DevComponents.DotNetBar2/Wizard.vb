@@ -48,7 +48,8 @@ Namespace DevComponents.DotNetBar
             AddHandler _back.Click, Sub() Move(-1, eWizardPageChangeSource.BackButton)
             AddHandler _next.Click, Sub()
                                         Dim c As New System.ComponentModel.CancelEventArgs()
-                                        RaiseEvent NextButtonClick(Me, c)
+                                        If _selected IsNot Nothing Then _selected.OnNextButtonClick(c)
+                                        If Not c.Cancel Then RaiseEvent NextButtonClick(Me, c)
                                         If Not c.Cancel Then Move(1, eWizardPageChangeSource.NextButton)
                                     End Sub
             AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())

@@ -17,5 +17,12 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property Style As New ElementStyle
         Public ReadOnly Property StyleMouseOver As New ElementStyle
         Public ReadOnly Property StyleMouseDown As New ElementStyle
+
+        Public Event NextButtonClick As System.ComponentModel.CancelEventHandler
+
+        ' The wizard's Next asks the page first.
+        Friend Sub OnNextButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent NextButtonClick(Me, e)
+        End Sub
     End Class
 End Namespace

@@ -486,6 +486,10 @@ Namespace Syncfusion.Windows.Forms.Grid
                     Return
                 End If
             End If
+            If e.Control AndAlso e.KeyCode = System.Windows.Forms.Keys.V AndAlso Not IsCurrentCellInEditMode AndAlso IncollaDaAppunti() Then
+                e.Handled = True
+                Return
+            End If
             If MyBase.CurrentCell IsNot Nothing Then RaiseEvent CurrentCellKeyDown(Me, e)
             If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
@@ -535,6 +539,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             e.Paint(e.ClipBounds, parts)
             e.Handled = True
             RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))
+            DisegnaCornice(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1)
         End Sub
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As System.Windows.Forms.DataGridViewDataErrorEventArgs)

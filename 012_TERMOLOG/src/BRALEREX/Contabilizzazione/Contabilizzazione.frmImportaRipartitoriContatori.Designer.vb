@@ -1,4 +1,4 @@
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmImportaRipartitoriContatori
     Inherits System.Windows.Forms.Form

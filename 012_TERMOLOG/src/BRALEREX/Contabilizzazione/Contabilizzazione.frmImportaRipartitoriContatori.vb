@@ -1,8 +1,8 @@
 Imports Syncfusion.Windows.Forms.Grid
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports System.IO
-Imports BRALEREX.Archivi.Contabilizzazione
-Namespace BRALEREX.Contabilizzazione
+Imports TERMOLOG.Archivi.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 ''' <summary>
 ''' Import dialog for heat-cost-allocator or heat-meter readings. The first tab maps sheet columns,
 ''' and the second previews per-device start, end and consumption before OK hands the readings back
@@ -491,7 +491,7 @@ Public Class frmImportaRipartitoriContatori
         Dim f As New OpenFileDialog
         f.Title = "Seleziona il file da importare"
         ' Programma.Folder_Progetti supplies the starting folder.
-        f.InitialDirectory = BRALEREX.Strumenti.Programma.Folder_Progetti
+        f.InitialDirectory = TERMOLOG.Strumenti.Programma.Folder_Progetti
         f.Filter = "Foglio di calcolo (*.xls;*.csv)|*.xls;*.csv|Foglio di calcolo (*.xls)|*.xls|Foglio di calcolo (*.csv)|*.csv"
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
             pNomeFile = f.FileName
@@ -504,8 +504,8 @@ Public Class frmImportaRipartitoriContatori
         ' These are placeholder dimensions until a file is loaded.
         gridRipartitore.RowCount = 100
         gridRipartitore.ColCount = 30
-        BRALEREX.Strumenti.Griglia.initGriglia(gridRipartitore, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
-        BRALEREX.Strumenti.Griglia.initGriglia(gridVerifica, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        TERMOLOG.Strumenti.Griglia.initGriglia(gridRipartitore, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        TERMOLOG.Strumenti.Griglia.initGriglia(gridVerifica, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
         ' The loop starts at 0 so the header row also gets the left border.
         For j As Integer = 0 To gridRipartitore.RowCount
             gridRipartitore(j, 0).Borders.Left = New GridBorder(GridBorderStyle.Solid, Color.Silver)

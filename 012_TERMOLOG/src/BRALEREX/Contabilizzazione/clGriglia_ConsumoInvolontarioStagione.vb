@@ -1,11 +1,11 @@
-Imports BRALEREX.Archivi.Contabilizzazione
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi.Contabilizzazione
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
 Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Drawing
-Imports BRALEREX.Contabilizzazione.clGriglia_Base
+Imports TERMOLOG.Contabilizzazione.clGriglia_Base
 
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 ''' <summary>
 ''' Builds the season's involuntary consumption report. It has an optional table of unit costs, then
 ''' one table per building with a row per unit and a building total row. An overall total row

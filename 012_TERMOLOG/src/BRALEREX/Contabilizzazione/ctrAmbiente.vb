@@ -1,7 +1,7 @@
-Imports BRALEREX.Strumenti.CopiaIncolla
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti.CopiaIncolla
+Imports TERMOLOG.Strumenti
 
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 Public Class ctrAmbiente
 
     Public Event Registrato(guid As String)

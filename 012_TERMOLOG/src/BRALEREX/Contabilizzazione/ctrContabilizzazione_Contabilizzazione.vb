@@ -1,7 +1,7 @@
 Imports System.Collections.Specialized
-Imports BRALEREX.Archivi.Contabilizzazione
+Imports TERMOLOG.Archivi.Contabilizzazione
 
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 Public Class ctrContabilizzazione_Contabilizzazione
 
 #Region "Eventi"
@@ -170,11 +170,11 @@ Public Class ctrContabilizzazione_Contabilizzazione
         ' not at the caret; for example, with a ',' separator, typing '.' after "12" gives "12,".
         If e.KeyChar.Equals(Convert.ToChar(".")) Or e.KeyChar.Equals(Convert.ToChar(",")) Then
             'verifico che il carattere separatore decimale locale sia la virgola
-            If Not (Asc(e.KeyChar.ToString) = Asc(Trim(BRALEREX.Strumenti.Programma.Sep_Dec))) Then
+            If Not (Asc(e.KeyChar.ToString) = Asc(Trim(TERMOLOG.Strumenti.Programma.Sep_Dec))) Then
                 pModificato = True
                 e.Handled = True
                 With CType(sender.CurrentCell.Renderer, Syncfusion.Windows.Forms.Grid.GridTextBoxCellRenderer)
-                    .ControlText = .ControlText & BRALEREX.Strumenti.Programma.Sep_Dec
+                    .ControlText = .ControlText & TERMOLOG.Strumenti.Programma.Sep_Dec
                     .TextBox.SelectionStart = .TextBox.TextLength
                     .TextBox.SelectionLength = 1
                 End With
@@ -196,7 +196,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
     Private Sub initForm()
         On Error Resume Next
 
-        BRALEREX.Strumenti.Griglia.initGriglia(gridFabbisogniEdificio, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        TERMOLOG.Strumenti.Griglia.initGriglia(gridFabbisogniEdificio, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
 
         gridFabbisogniEdificio.Properties.RowHeaders = False
 
@@ -238,7 +238,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
         Next
         gridFabbisogniEdificio.Width = Ret + 1
 
-        BRALEREX.Strumenti.Griglia.initGriglia(gridFabbisogniEdificio2018, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        TERMOLOG.Strumenti.Griglia.initGriglia(gridFabbisogniEdificio2018, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
 
         gridFabbisogniEdificio2018.Properties.RowHeaders = False
 
@@ -274,7 +274,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
         ' column 4.
         Syncfusion.GridHelperClasses.RegisterCellModel.GridCellType(gridFabbisogniEdificio2018, Syncfusion.GridHelperClasses.CustomCellTypes.ComboBoxCell)
 
-        BRALEREX.Strumenti.Griglia.initGriglia(gridPerditeGenerali, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        TERMOLOG.Strumenti.Griglia.initGriglia(gridPerditeGenerali, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
 
         gridPerditeGenerali.Properties.RowHeaders = False
 
@@ -310,7 +310,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
         gridPerditeGenerali(4, 1).Text = "Servizio V"
 
         'Perdite a livello di singolo edificio
-        BRALEREX.Strumenti.Griglia.initGriglia(gridPerdite, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
+        TERMOLOG.Strumenti.Griglia.initGriglia(gridPerdite, BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
 
         gridPerdite.Properties.RowHeaders = False
 
@@ -349,9 +349,9 @@ Public Class ctrContabilizzazione_Contabilizzazione
         gridPerdite.ColStyles(8).CellTipText = "Perdite della distribuzione interna al fabbricato, servizio di ventilazione"
         gridPerdite.ColStyles(9).CellTipText = "Perdite della distribuzione esterna al fabbricato, servizio di ventilazione"
 
-        BRALEREX.Strumenti.RibbonControl.initExpandable(ExpandablePanelEdificio, True, False, True)
-        BRALEREX.Strumenti.RibbonControl.initExpandable(ExpandablePanelPerditeGenerali, True, False, True)
-        BRALEREX.Strumenti.RibbonControl.initExpandable(ExpandablePanelPerditeEdifici, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(ExpandablePanelEdificio, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(ExpandablePanelPerditeGenerali, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(ExpandablePanelPerditeEdifici, True, False, True)
 
         ' All four grids start editing only on a double click.
         gridFabbisogniEdificio.ActivateCurrentCellBehavior = Syncfusion.Windows.Forms.Grid.GridCellActivateAction.DblClickOnCell
@@ -531,13 +531,13 @@ Public Class ctrContabilizzazione_Contabilizzazione
         Me.pModificato = False
 
 
-        BRALEREX.Strumenti.Griglia.SettaHGriglia(Me.gridFabbisogniEdificio, True, -1)
+        TERMOLOG.Strumenti.Griglia.SettaHGriglia(Me.gridFabbisogniEdificio, True, -1)
         ' The check box is placed 5 pixels below the grid, so this must come after SettaHGriglia
         ' has resized that grid.
         Me.chkSemplificato.Top = Me.gridFabbisogniEdificio.Top + Me.gridFabbisogniEdificio.Height + 5
-        BRALEREX.Strumenti.Griglia.SettaHGriglia(Me.gridFabbisogniEdificio2018, True, -1)
-        BRALEREX.Strumenti.Griglia.SettaHGriglia(Me.gridPerdite, True, -1)
-        BRALEREX.Strumenti.Griglia.SettaHGriglia(Me.gridPerditeGenerali, True, -1)
+        TERMOLOG.Strumenti.Griglia.SettaHGriglia(Me.gridFabbisogniEdificio2018, True, -1)
+        TERMOLOG.Strumenti.Griglia.SettaHGriglia(Me.gridPerdite, True, -1)
+        TERMOLOG.Strumenti.Griglia.SettaHGriglia(Me.gridPerditeGenerali, True, -1)
         ' The picture follows the general-losses grid, so it must come after that grid's height is
         ' set.
         PictureBox2.Top = gridPerditeGenerali.Top + gridPerditeGenerali.Height + 10

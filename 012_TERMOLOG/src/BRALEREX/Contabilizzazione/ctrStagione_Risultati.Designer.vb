@@ -1,4 +1,4 @@
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrStagione_Risultati
     Inherits System.Windows.Forms.UserControl

@@ -1,8 +1,8 @@
 Imports Syncfusion.Drawing
 Imports Syncfusion.Windows.Forms.Grid
-Imports BRALEREX.Archivi.Contabilizzazione
-Imports BRALEREX.Strumenti
-Namespace BRALEREX.Contabilizzazione
+Imports TERMOLOG.Archivi.Contabilizzazione
+Imports TERMOLOG.Strumenti
+Namespace TERMOLOG.Contabilizzazione
 Public Class ctrStagione_Risultati
 
     Private pStagione As Stagione

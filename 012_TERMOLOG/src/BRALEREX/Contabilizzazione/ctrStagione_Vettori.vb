@@ -1,4 +1,4 @@
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 Public Class ctrStagione_Vettori
     Private Enum E_COLONNA
         Vettore = 1

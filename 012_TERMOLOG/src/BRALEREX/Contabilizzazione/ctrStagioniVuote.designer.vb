@@ -1,4 +1,4 @@
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrStagioniVuote
     Inherits System.Windows.Forms.UserControl

@@ -1,4 +1,4 @@
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 Public Class ctrStagioniVuote
 
 #Region " Costruttori "
@@ -77,7 +77,7 @@ Public Class ctrStagioniVuote
 
         ' Items come from Stagioni in Mostra, so the cast holds; the host receives only the
         ' season's GUID.
-        Dim GUID As String = DirectCast(cmbStagione.SelectedItem, BRALEREX.Archivi.Contabilizzazione.Stagione).GUID
+        Dim GUID As String = DirectCast(cmbStagione.SelectedItem, TERMOLOG.Archivi.Contabilizzazione.Stagione).GUID
 
         RaiseEvent CopiaStagione(Me, New EventArgsLogical(GUID))
 

@@ -1,16 +1,16 @@
 Imports DevComponents.DotNetBar
 Imports System.IO
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.Contabilizzazione
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Contabilizzazione
 Imports BRALEREX.WordProcessor
-Imports BRALEREX.Contabilizzazione.ctrAlbero
-Imports BRALEREX.Contabilizzazione.frmGetNomePerSalva
-Imports BRALEREX.Contabilizzazione.frmMODULI
-Imports BRALEREX.Contabilizzazione.ctrCodaMessaggi
-Imports BRALEREX.Contabilizzazione.frmOpzioni
-Imports BRALEREX.Moduli.Globale
-Namespace BRALEREX.Contabilizzazione
+Imports TERMOLOG.Contabilizzazione.ctrAlbero
+Imports TERMOLOG.Contabilizzazione.frmGetNomePerSalva
+Imports TERMOLOG.Contabilizzazione.frmMODULI
+Imports TERMOLOG.Contabilizzazione.ctrCodaMessaggi
+Imports TERMOLOG.Contabilizzazione.frmOpzioni
+Imports TERMOLOG.Moduli.Globale
+Namespace TERMOLOG.Contabilizzazione
 Partial Public Class frmMAIN
     Inherits RibbonForm
 #Region "Loads"

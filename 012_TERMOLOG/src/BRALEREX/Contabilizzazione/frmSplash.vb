@@ -1,6 +1,6 @@
-Imports BRALEREX.Archivi
+Imports TERMOLOG.Archivi
 
-Namespace BRALEREX.Contabilizzazione
+Namespace TERMOLOG.Contabilizzazione
 
     ''' <summary>
     ''' Defines the <see cref="frmSPLASH" />

@@ -74,9 +74,9 @@ Partial Class ctrAppartamento
         Me.cmbCatCatastale = New RensaTra.Controlli.LogicalHighlighted()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.PanelOccupante = New System.Windows.Forms.Panel()
-        Me.CtrPersonaOccupante = New TERMOLOG.ctrPersona()
+        Me.CtrPersonaOccupante = New TERMOLOG.Contabilizzazione.ctrPersona()
         Me.PanelProprietario = New System.Windows.Forms.Panel()
-        Me.CtrPersonaProprietario = New TERMOLOG.ctrPersona()
+        Me.CtrPersonaProprietario = New TERMOLOG.Contabilizzazione.ctrPersona()
         Me.ExpandablePanelPotenze = New DevComponents.DotNetBar.ExpandablePanel()
         Me.PanelPotenzeInstallate = New System.Windows.Forms.Panel()
         Me.Label9 = New System.Windows.Forms.Label()
@@ -900,7 +900,7 @@ Partial Class ctrAppartamento
         Me.CtrPersonaOccupante.Persona = Nothing
         Me.CtrPersonaOccupante.Size = New System.Drawing.Size(444, 103)
         Me.CtrPersonaOccupante.TabIndex = 14
-        Me.CtrPersonaOccupante.View = TERMOLOG.ctrPersona.E_VIEW.SEMPLICE
+        Me.CtrPersonaOccupante.View = TERMOLOG.Contabilizzazione.ctrPersona.E_VIEW.SEMPLICE
         '
         'PanelProprietario
         '
@@ -926,7 +926,7 @@ Partial Class ctrAppartamento
         Me.CtrPersonaProprietario.Persona = Nothing
         Me.CtrPersonaProprietario.Size = New System.Drawing.Size(444, 153)
         Me.CtrPersonaProprietario.TabIndex = 15
-        Me.CtrPersonaProprietario.View = TERMOLOG.ctrPersona.E_VIEW.DETAILS
+        Me.CtrPersonaProprietario.View = TERMOLOG.Contabilizzazione.ctrPersona.E_VIEW.DETAILS
         '
         'ExpandablePanelPotenze
         '
@@ -1317,9 +1317,9 @@ Partial Class ctrAppartamento
     Friend WithEvents txtScala As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents txtAppartamento As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents CtrPersonaProprietario As TERMOLOG.ctrPersona
+    Friend WithEvents CtrPersonaProprietario As TERMOLOG.Contabilizzazione.ctrPersona
     Friend WithEvents chkOccupatoDaProprietario As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents CtrPersonaOccupante As TERMOLOG.ctrPersona
+    Friend WithEvents CtrPersonaOccupante As TERMOLOG.Contabilizzazione.ctrPersona
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents cmbTipo As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip

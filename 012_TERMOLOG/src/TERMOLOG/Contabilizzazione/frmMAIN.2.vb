@@ -28,7 +28,6 @@ Partial Public Class frmMAIN
 
     Public Property Modificato As Boolean
 
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
 
     'Inizializza le variabili dell'applicazione
     Private Sub init_Variables()

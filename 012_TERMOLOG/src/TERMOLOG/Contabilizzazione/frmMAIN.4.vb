@@ -565,7 +565,7 @@ Partial Public Class frmMAIN
 
     Dim pnomefilehelpfast As String = "help_condominio.pdf"
 
-    Dim BackgroundWorker2 As New BackgroundWorker
+    Private WithEvents BackgroundWorker2 As New BackgroundWorker
     Private DizioPulsanti As Dictionary(Of String, ButtonItem) = New Dictionary(Of String, ButtonItem)
 
 #End Region

@@ -15,8 +15,6 @@ Partial Public Class frmMAIN
 
 #Region "Property & campi"
 
-    Public Property FolderTemp As String
-    Public Property Modificato As Boolean
 
 #End Region
 

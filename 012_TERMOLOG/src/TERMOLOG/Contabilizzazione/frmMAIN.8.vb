@@ -11,7 +11,6 @@ Namespace TERMOLOG.Contabilizzazione
 Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private WithEvents DizioPulsanti As System.Collections.Generic.Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
 
     'Required by the Windows Form Designer
 

@@ -74,58 +74,13 @@ Partial Public Class frmMAIN
     '-----------------------
     ' Worker Background per Help
     '----------------------------
-    Friend WithEvents BackgroundWorker2 As BackgroundWorker
 
 #End Region
 
 #End Region
 
 
-#Region "Properties"
-    '----------------------------------
-    '--- PATH DELLA CARTELLA TEMP
-    '----------------------------------
-    Private Property FolderTemp As String
-    ''' <summary>
-    ''' Members have no explicit values, so they are numbered from 0 in declaration order: NORMALE
-    ''' 0, PREVENTIVO 1, VERIFICA 2, INSTALLAZIONE 3, ANALIZZA 4. Inserting or reordering a member
-    ''' shifts every later value, which changes the meaning of any mode stored or compared as an
-    ''' integer.
-    ''' </summary>
-    Enum E_MODO
-        NORMALE
-        PREVENTIVO
-        VERIFICA
-        INSTALLAZIONE
 
-        ''' <summary>
-        ''' The blank line above does not skip a value, so ANALIZZA is 4, right after INSTALLAZIONE
-        ''' at 3.
-        ''' </summary>
-        ANALIZZA
-    End Enum
-    ''' <summary>
-    ''' An enum-typed auto property starts at 0, so Modo reads NORMALE until something assigns it.
-    ''' </summary>
-    Private Property Modo As E_MODO
-    ''' <summary>
-    ''' Nothing until a tab is assigned, so check for Nothing before reading its members.
-    ''' </summary>
-    Private Property TabSelezionata As DevComponents.DotNetBar.RibbonTabItem
-    ''' <summary>
-    ''' Starts False on each new form instance.
-    ''' </summary>
-    Private Property Modificato As Boolean
-
-    ''' <summary>
-    ''' The property is declared but no Dictionary is created here, so it is Nothing until one is
-    ''' assigned. With the default String comparer, keys are case sensitive. Add with a key already
-    ''' present throws ArgumentException, and reading a missing key through the indexer throws
-    ''' KeyNotFoundException. TryGetValue avoids both.
-    ''' </summary>
-    Private Property DizioPulsanti As Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
-
-#End Region
 
 #Region "Worker per recupero app"
     ''' <summary>
