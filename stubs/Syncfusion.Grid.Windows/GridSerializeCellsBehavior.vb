@@ -10,5 +10,12 @@ Namespace Syncfusion.Windows.Forms.Grid
         Disabled
         ExcludeStaticCells
         IncludeStyles
+        SerializeAsString
+        SerializeValue
+        SerializeText
+        SerializeDisplayText
+        SerializeData
+        ValueOnly
+        IncludeContent
     End Enum
 End Namespace

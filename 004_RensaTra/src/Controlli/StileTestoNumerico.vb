@@ -46,6 +46,9 @@ Namespace Controlli
         Numero = Normale
         ' named by part 016 (IG)
         StandardInternaevlarix = 19
+        ' named by part 012: NumeroDecimale is Decimale, NessunoStile is Nessuno
+        NumeroDecimale = Decimale
+        NessunoStile = Nessuno
     End Enum
 
 End Namespace

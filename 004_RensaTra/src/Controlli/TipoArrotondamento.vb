@@ -45,6 +45,9 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
+        ' named by part 012: ArrotondaMatematico is Matematico; PadLeft new
+        ArrotondaMatematico = Matematico
+        PadLeft = 21
     End Enum
 
 End Namespace

@@ -47,6 +47,10 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
+        ' named by part 012 (heat accounting): Numeri is Numerico, NumericoDecimale_Illimitato is NUMERICO_DECIMALI; Valuta new
+        Numeri = Numerico
+        NumericoDecimale_Illimitato = NUMERICO_DECIMALI
+        Valuta = Vincolato + 1
     End Enum
 
 End Namespace

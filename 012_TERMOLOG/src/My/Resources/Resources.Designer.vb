@@ -500,5 +500,287 @@ Namespace My.Resources
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
+        Friend ReadOnly Property ABCD() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("ABCD", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FolderOpen_16x16_72() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("FolderOpen_16x16_72", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property RADIATORE_() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("RADIATORE_", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property RefreshArrow_Green_16x16_72() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("RefreshArrow_Green_16x16_72", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Team_Viewer_icon() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Team_Viewer_icon", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property acs_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("acs_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property aeraulico_ventilazione() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("aeraulico_ventilazione", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property aggiorna_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("aggiorna_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property apri_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("apri_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property archivi() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("archivi", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property bar_apri_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("bar_apri_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property bar_nuovo_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("bar_nuovo_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property bar_salva_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("bar_salva_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property calcola_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("calcola_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property centrale_termica_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("centrale_termica_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property chiudi_ricerca() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("chiudi_ricerca", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property combustibili() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("combustibili", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property combustibili_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("combustibili_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property comprimi_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("comprimi_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property condividi_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("condividi_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property dopo_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("dopo_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property duplica_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("duplica_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property duplica_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("duplica_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property elimina_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("elimina_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property elimina_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("elimina_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property espandi_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("espandi_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property espandi_selezione_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("espandi_selezione_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generatori_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generatori_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generica_TV_2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generica_TV_2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property generica_TV_disattivo() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("generica_TV_disattivo", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property idronico_caldo_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("idronico_caldo_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property importa_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("importa_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property info_pdf_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("info_pdf_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property modifica_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("modifica_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property nuova_unita_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("nuova_unita_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property nuovo_() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("nuovo_", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property nuovo_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("nuovo_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property nuovo_locale_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("nuovo_locale_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property prima_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("prima_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property raffrescamento16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("raffrescamento16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property risultati_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("risultati_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property stampa_() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("stampa_", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property top_interfaccia_TRM() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("top_interfaccia_TRM", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property warning_16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("warning_16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property wizard_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("wizard_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property xls_24() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("xls_24", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Attenzione() As String
+            Get
+                Return ResourceManager.GetString("Attenzione", resourceCulture)
+            End Get
+        End Property
+
     End Module
 End Namespace

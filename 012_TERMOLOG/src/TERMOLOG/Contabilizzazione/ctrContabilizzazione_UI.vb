@@ -161,9 +161,9 @@ Public Class ctrContabilizzazione_UI
         gridFabbisogno.ColStyles(3).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
         gridFabbisogno.ColStyles(3).BackColor = Color.WhiteSmoke
         '############ToolTip cella###############################
-        gridFabbisogno.ColStyles.Item(1).CellTipText = "Nome del servizio"
-        gridFabbisogno.ColStyles.Item(2).CellTipText = "Fabbisogno di energia utile"
-        gridFabbisogno.ColStyles.Item(3).CellTipText = "Percentuale di ripartizione per servizio"
+        gridFabbisogno.ColStyles(1).CellTipText = "Nome del servizio"
+        gridFabbisogno.ColStyles(2).CellTipText = "Fabbisogno di energia utile"
+        gridFabbisogno.ColStyles(3).CellTipText = "Percentuale di ripartizione per servizio"
 
         gridFabbisogno.ColWidths(1) = 100
         gridFabbisogno.ColWidths(2) = 130
@@ -191,9 +191,9 @@ Public Class ctrContabilizzazione_UI
         gridMillesimi.ColStyles(2).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
         gridMillesimi.ColStyles(3).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
         '############ToolTip cella###############################
-        gridMillesimi.ColStyles.Item(1).CellTipText = "Nome del servizio"
-        gridMillesimi.ColStyles.Item(2).CellTipText = "Fabbisogno di energia per il servizio"
-        gridMillesimi.ColStyles.Item(3).CellTipText = "Millesimi dell'unità immobiliare"
+        gridMillesimi.ColStyles(1).CellTipText = "Nome del servizio"
+        gridMillesimi.ColStyles(2).CellTipText = "Fabbisogno di energia per il servizio"
+        gridMillesimi.ColStyles(3).CellTipText = "Millesimi dell'unità immobiliare"
 
         gridMillesimi.ColWidths(1) = 100
         gridMillesimi.ColWidths(2) = 130

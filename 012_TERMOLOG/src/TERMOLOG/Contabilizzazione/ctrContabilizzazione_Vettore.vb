@@ -137,9 +137,9 @@ Public Class ctrContabilizzazione_Vettore
     gridK.RowCount = 4
     gridK.ColCount = 3
 
-    gridK.ColStyles.Item(1).CellTipText = "Nome del servizio"
-    gridK.ColStyles.Item(2).CellTipText = "Fabbisogno del vettore energetico"
-    gridK.ColStyles.Item(3).CellTipText = "Coefficiente di ripartizione del servizio"
+    gridK.ColStyles(1).CellTipText = "Nome del servizio"
+    gridK.ColStyles(2).CellTipText = "Fabbisogno del vettore energetico"
+    gridK.ColStyles(3).CellTipText = "Coefficiente di ripartizione del servizio"
 
 
     gridK.ColWidths.Item(1) = 100

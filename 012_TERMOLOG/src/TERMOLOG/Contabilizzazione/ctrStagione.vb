@@ -132,31 +132,31 @@ Public Class ctrStagione
             .Properties.RowHeaders = False
 
             .Item(0, E_COLONNA.Edificio).Text = "Edificio"
-            .ColStyles.Item(E_COLONNA.Edificio).CellTipText = "Nome dell'edificio"
+            .ColStyles(E_COLONNA.Edificio).CellTipText = "Nome dell'edificio"
             .Item(0, E_COLONNA.Servizio).Text = "Servizio"
-            .ColStyles.Item(E_COLONNA.Servizio).CellTipText = "Servizio servito"
+            .ColStyles(E_COLONNA.Servizio).CellTipText = "Servizio servito"
             .Item(0, E_COLONNA.Codice).Text = "Codice"
-            .ColStyles.Item(E_COLONNA.Codice).CellTipText = "Codice del contatore"
+            .ColStyles(E_COLONNA.Codice).CellTipText = "Codice del contatore"
             .Item(0, E_COLONNA.LetturaIni).Text = "Lett. iniziale"
-            .ColStyles.Item(E_COLONNA.LetturaIni).CellTipText = "Lettura iniziale del contatore"
+            .ColStyles(E_COLONNA.LetturaIni).CellTipText = "Lettura iniziale del contatore"
             .Item(0, E_COLONNA.LetturaFin).Text = "Lett. finale"
-            .ColStyles.Item(E_COLONNA.LetturaFin).CellTipText = "Lettura finale del contatore"
+            .ColStyles(E_COLONNA.LetturaFin).CellTipText = "Lettura finale del contatore"
             .Item(0, E_COLONNA.LetturaAgg).Text = "Lett. agg."
-            .ColStyles.Item(E_COLONNA.LetturaAgg).CellTipText = "Lettura aggiuntiva di correzione"
+            .ColStyles(E_COLONNA.LetturaAgg).CellTipText = "Lettura aggiuntiva di correzione"
             .Item(0, E_COLONNA.Consumo).Text = "Consumo"
-            .ColStyles.Item(E_COLONNA.Consumo).CellTipText = "Consumo totale"
+            .ColStyles(E_COLONNA.Consumo).CellTipText = "Consumo totale"
             .Item(0, E_COLONNA.FuoriUso).Text = "Stato"
-            .ColStyles.Item(E_COLONNA.Consumo).CellTipText = "Stato del contatore"
+            .ColStyles(E_COLONNA.Consumo).CellTipText = "Stato del contatore"
 
-            .ColStyles.Item(E_COLONNA.Edificio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
-            .ColStyles.Item(E_COLONNA.Servizio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
-            .ColStyles.Item(E_COLONNA.Codice).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+            .ColStyles(E_COLONNA.Edificio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+            .ColStyles(E_COLONNA.Servizio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+            .ColStyles(E_COLONNA.Codice).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
 
 
-            .ColStyles.Item(E_COLONNA.Edificio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-            .ColStyles.Item(E_COLONNA.Servizio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-            .ColStyles.Item(E_COLONNA.Consumo).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-            .ColStyles.Item(E_COLONNA.Consumo).BackColor = Color.WhiteSmoke
+            .ColStyles(E_COLONNA.Edificio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
+            .ColStyles(E_COLONNA.Servizio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
+            .ColStyles(E_COLONNA.Consumo).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
+            .ColStyles(E_COLONNA.Consumo).BackColor = Color.WhiteSmoke
 
             .ColWidths.Item(E_COLONNA.Edificio) = 150
             .ColWidths.Item(E_COLONNA.Servizio) = 60
