@@ -36,16 +36,16 @@ Namespace TERMOLOG.Contabilizzazione
 				Dim idNew As String = ""
 				Select Case tipo
 					Case ctrAlbero.E_LIVELLO.RADIATORE
-						Dim rad As Contabilizzazione.Radiatore = elemento
+						Dim rad As Archivi.Contabilizzazione.Radiatore = elemento
 						frm.Stato = "Duplicazione radiatore " & rad.Codice
 						frm.Maximum = 2
 						frm.Show()
-						Dim resRad As Contabilizzazione.Radiatore = rad.Clone
+						Dim resRad As Archivi.Contabilizzazione.Radiatore = rad.Clone
 						If Not resRad Is Nothing Then
 							frm.Avanza()
 							' The parent is looked up from the original's GUID. If none is found,
 							' the clone is dropped and nothing is added.
-							Dim amb As Contabilizzazione.Ambiente = ilCondo.GetElementoParentByGUID(rad.GUID)
+							Dim amb As Archivi.Contabilizzazione.Ambiente = ilCondo.GetElementoParentByGUID(rad.GUID)
 							If Not amb Is Nothing Then
 								resRad.Codice = ilCondo.CodiceRadiatoreNuovo()
 								' Every copy gets a new GUID before it goes into the model or
@@ -62,16 +62,16 @@ Namespace TERMOLOG.Contabilizzazione
 							End If
 						End If
 					Case ctrAlbero.E_LIVELLO.AMBIENTE
-						Dim amb As Contabilizzazione.Ambiente = elemento
+						Dim amb As Archivi.Contabilizzazione.Ambiente = elemento
 						frm.Stato = "Duplicazione ambiente " & amb.Nome
 						' One progress step for the clone plus one per radiator. A room with 3
 						' radiators gives a maximum of 4.
 						frm.Maximum = amb.Radiatori.Count + 1
 						frm.Show()
-						Dim resAmb As Contabilizzazione.Ambiente = amb.Clone
+						Dim resAmb As Archivi.Contabilizzazione.Ambiente = amb.Clone
 						If Not resAmb Is Nothing Then
 							frm.Avanza()
-							Dim app As Contabilizzazione.Appartamento = ilCondo.GetElementoParentByGUID(amb.GUID)
+							Dim app As Archivi.Contabilizzazione.Appartamento = ilCondo.GetElementoParentByGUID(amb.GUID)
 							If Not app Is Nothing Then
 								resAmb.Nome = "Copia di " & resAmb.Nome
 								resAmb.CambiaGUID()
@@ -79,7 +79,7 @@ Namespace TERMOLOG.Contabilizzazione
 								Me.CtrAlbero1.Add_Ambiente(app, resAmb)
 
 								Dim nomeRadCloneBase As String = ""
-								For Each resRad As Contabilizzazione.Radiatore In resAmb.Radiatori
+								For Each resRad As Archivi.Contabilizzazione.Radiatore In resAmb.Radiatori
 									' Each new code is passed as the base for the next call, so
 									' radiators copied in one pass get codes that follow one
 									' another.
@@ -94,16 +94,16 @@ Namespace TERMOLOG.Contabilizzazione
 							End If
 						End If
 					Case ctrAlbero.E_LIVELLO.APPARTAMENTO
-						Dim app As Contabilizzazione.Appartamento = elemento
+						Dim app As Archivi.Contabilizzazione.Appartamento = elemento
 						frm.Stato = "Duplicazione appartamento " & app.Nome
 						' One step for the clone plus one per room; radiators do not advance the
 						' bar.
 						frm.Maximum = app.Ambienti.Count + 1
 						frm.Show()
-						Dim resApp As Contabilizzazione.Appartamento = app.Clone
+						Dim resApp As Archivi.Contabilizzazione.Appartamento = app.Clone
 						If Not resApp Is Nothing Then
 							frm.Avanza()
-							Dim edif As Contabilizzazione.Edificio = ilCondo.GetElementoParentByGUID(app.GUID)
+							Dim edif As Archivi.Contabilizzazione.Edificio = ilCondo.GetElementoParentByGUID(app.GUID)
 							If Not edif Is Nothing Then
 								resApp.Nome = "Copia di " & resApp.Nome
 								resApp.Codice = ilCondo.CodiceAppartamentoNuovo()
@@ -114,10 +114,10 @@ Namespace TERMOLOG.Contabilizzazione
 								Dim nomeRadCloneBase As String = ""
 								' Rooms copied with a flat keep their names; only the top copied
 								' item gets the "Copia di " prefix.
-								For Each resAmb As Contabilizzazione.Ambiente In resApp.Ambienti
+								For Each resAmb As Archivi.Contabilizzazione.Ambiente In resApp.Ambienti
 									resAmb.CambiaGUID()
 									Me.CtrAlbero1.Add_Ambiente(resApp, resAmb)
-									For Each resRad As Contabilizzazione.Radiatore In resAmb.Radiatori
+									For Each resRad As Archivi.Contabilizzazione.Radiatore In resAmb.Radiatori
 										resRad.Codice = ilCondo.CodiceRadiatoreNuovo(nomeRadCloneBase)
 										nomeRadCloneBase = resRad.Codice
 										resRad.CambiaGUID()
@@ -130,13 +130,13 @@ Namespace TERMOLOG.Contabilizzazione
 							End If
 						End If
 					Case ctrAlbero.E_LIVELLO.EDIFICIO
-						Dim edif As Contabilizzazione.Edificio = elemento
+						Dim edif As Archivi.Contabilizzazione.Edificio = elemento
 
 						frm.Stato = "Duplicazione edificio " & edif.Nome
 						' One step for the clone plus one per flat.
 						frm.Maximum = edif.Appartamenti.Count + 1
 						frm.Show()
-						Dim resEdif As Contabilizzazione.Edificio = edif.Clone
+						Dim resEdif As Archivi.Contabilizzazione.Edificio = edif.Clone
 						If Not resEdif Is Nothing Then
 							frm.Avanza()
 							resEdif.Nome = "Copia di " & resEdif.Nome
@@ -148,7 +148,7 @@ Namespace TERMOLOG.Contabilizzazione
 
 							Dim nomeApartCloneBase As String = ""
 							Dim nomeRadCloneBase As String = ""
-							For Each resApp As Contabilizzazione.Appartamento In resEdif.Appartamenti
+							For Each resApp As Archivi.Contabilizzazione.Appartamento In resEdif.Appartamenti
 								' Flat codes are chained the same way as radiator codes. The
 								' radiator base is shared across the whole building, not reset per
 								' flat.
@@ -158,10 +158,10 @@ Namespace TERMOLOG.Contabilizzazione
 								' Tree nodes are added top-down, so each Add_ call gets a parent
 								' that is already in the tree.
 								Me.CtrAlbero1.Add_Appartamento(resEdif, resApp)
-								For Each resAmb As Contabilizzazione.Ambiente In resApp.Ambienti
+								For Each resAmb As Archivi.Contabilizzazione.Ambiente In resApp.Ambienti
 									resAmb.CambiaGUID()
 									Me.CtrAlbero1.Add_Ambiente(resApp, resAmb)
-									For Each resRad As Contabilizzazione.Radiatore In resAmb.Radiatori
+									For Each resRad As Archivi.Contabilizzazione.Radiatore In resAmb.Radiatori
 										resRad.Codice = ilCondo.CodiceRadiatoreNuovo(nomeRadCloneBase)
 										nomeRadCloneBase = resRad.Codice
 										resRad.CambiaGUID()
@@ -195,7 +195,7 @@ Namespace TERMOLOG.Contabilizzazione
 			Generale_controllaChiaveNelProgramma()
 
 
-			Dim edif As New Contabilizzazione.Edificio
+			Dim edif As New Archivi.Contabilizzazione.Edificio
 			' The number is the current count plus one. With 2 buildings, the new one is "Edificio
 			' 3". The nome and Seleziona arguments are not used here.
 			edif.Nome = "Edificio " & (ilCondo.Edifici.Count + 1).ToString
@@ -216,13 +216,13 @@ Namespace TERMOLOG.Contabilizzazione
 			On Error Resume Next
 			Generale_controllaChiaveNelProgramma()
 
-			Dim edif As Contabilizzazione.Edificio = Me.CtrAlbero1.GetEdificioSelezionato
+			Dim edif As Archivi.Contabilizzazione.Edificio = Me.CtrAlbero1.GetEdificioSelezionato
 			If edif Is Nothing Then
 				MsgBox("Seleziona un edificio", MsgBoxStyle.Information, cTxtAttenzione)
 				Exit Sub
 			End If
 
-			Dim app As New Contabilizzazione.Appartamento
+			Dim app As New Archivi.Contabilizzazione.Appartamento
 			app.Nome = "Appartamento " & (edif.Appartamenti.Count + 1).ToString
 			app.Codice = ilCondo.CodiceAppartamentoNuovo()
 			' Occupant and owner addresses are prefilled from the project's city, not from the
@@ -245,13 +245,13 @@ Namespace TERMOLOG.Contabilizzazione
 			On Error Resume Next
 			Generale_controllaChiaveNelProgramma()
 
-			Dim app As Contabilizzazione.Appartamento = Me.CtrAlbero1.GetAppartamentoSelezionato
+			Dim app As Archivi.Contabilizzazione.Appartamento = Me.CtrAlbero1.GetAppartamentoSelezionato
 			If app Is Nothing Then
 				MsgBox("Seleziona un appartamento", MsgBoxStyle.Information, cTxtAttenzione)
 				Exit Sub
 			End If
 
-			Dim amb As New Contabilizzazione.Ambiente
+			Dim amb As New Archivi.Contabilizzazione.Ambiente
 			' A non-empty nome overrides the default name. This is the only add routine here that
 			' honours Seleziona.
 			amb.Nome = IIf(nome = "", "Ambiente " & (app.Ambienti.Count + 1).ToString, nome)
@@ -267,13 +267,13 @@ Namespace TERMOLOG.Contabilizzazione
 			On Error Resume Next
 			Generale_controllaChiaveNelProgramma()
 
-			Dim amb As Contabilizzazione.Ambiente = Me.CtrAlbero1.GetAmbienteSelezionato
+			Dim amb As Archivi.Contabilizzazione.Ambiente = Me.CtrAlbero1.GetAmbienteSelezionato
 			If amb Is Nothing Then
 				MsgBox("Seleziona un ambiente", MsgBoxStyle.Information, cTxtAttenzione)
 				Exit Sub
 			End If
 
-			Dim rad As New Contabilizzazione.Radiatore
+			Dim rad As New Archivi.Contabilizzazione.Radiatore
 			rad.Codice = ilCondo.CodiceRadiatoreNuovo()
 
 			amb.Radiatori.Add(rad)
@@ -325,21 +325,21 @@ Namespace TERMOLOG.Contabilizzazione
 
 			Dim trovato As Boolean = False
 			For k As Integer = 0 To ilCondo.Contabilizzazione.VettoriEnergetici.Count - 1
-				If ilCondo.Contabilizzazione.VettoriEnergetici.Item(k).Tipo = Contabilizzazione.VettoreEnergetico.E_TIPO.CONTATORE Then
+				If ilCondo.Contabilizzazione.VettoriEnergetici.Item(k).Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CONTATORE Then
 					' C'e' già il contatore globale di condominio
 					trovato = True
 					Exit For
 				End If
 			Next
 
-			Dim vet As Contabilizzazione.VettoreEnergetico
+			Dim vet As Archivi.Contabilizzazione.VettoreEnergetico
 			' The first carrier is always GASOLIO. A CONTATORE is created only when carriers exist
 			' and none is a CONTATORE. Empty list gives GASOLIO; [GASOLIO] gives CONTATORE;
 			' [GASOLIO, CONTATORE] gives GASOLIO.
 			If Not (trovato) And ilCondo.Contabilizzazione.VettoriEnergetici.Count > 0 Then
-				vet = New Contabilizzazione.VettoreEnergetico(Contabilizzazione.VettoreEnergetico.E_TIPO.CONTATORE)
+				vet = New Archivi.Contabilizzazione.VettoreEnergetico(Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CONTATORE)
 			Else
-				vet = New Contabilizzazione.VettoreEnergetico(Contabilizzazione.VettoreEnergetico.E_TIPO.GASOLIO)
+				vet = New Archivi.Contabilizzazione.VettoreEnergetico(Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASOLIO)
 			End If
 			vet.Nome = GetEnumDescription(vet.Tipo)
 
@@ -406,7 +406,7 @@ Namespace TERMOLOG.Contabilizzazione
 			' The distribution is created before the check and is discarded if no building is
 			' selected.
 			Dim dist As New Distribuzione
-			Dim edif As Contabilizzazione.Edificio = Me.CtrAlbero1.GetEdificioSelezionato
+			Dim edif As Archivi.Contabilizzazione.Edificio = Me.CtrAlbero1.GetEdificioSelezionato
 			If edif Is Nothing Then
 				MsgBox("Seleziona un edificio", MsgBoxStyle.Information, cTxtAttenzione)
 				Exit Sub
