@@ -48,6 +48,8 @@ Public Class frmLogin
         TERMOLOG_CANNE_FUMARIE
         ' the plant program logs in as TERMOLOG
         Termolog_Impianti = _TERMOLOG_EPIX15_1
+        ' the heat-accounting program (v9) logs in as TERMOLOG EpiX 9
+        TERMOLOG_v9_contabilizzazione = _TERMOLOG_EPIX9
     End Enum
 
     Private Property programmaSettato As _QualeProgramma = _QualeProgramma._TERMOLOG_EPIX15_1

@@ -95,6 +95,8 @@ Public Class Statistica
         ' the plant program's starts
         APERTURA_CON_IMPIANTI = TERMOLOG_IMPIANTI
         Impianti_Avvio = TERMOLOG_IMPIANTI
+        ' the heat-accounting program's start
+        ContabilizzazioneAvvio = TERMOLOG_CONTABILIZZAZIONE
   End Enum
 
 

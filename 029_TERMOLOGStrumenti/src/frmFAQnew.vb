@@ -20,6 +20,9 @@ Public Class frmFAQnew
         SELF_SERVICE
         ' the plant program's report topic
         Relazione = legge10_relazione
+        ' named by the heat-accounting program
+        vuoto = SELF_SERVICE + 1
+        SELFSERVICE_RELAZIONE = SELF_SERVICE + 2
     End Enum
 
     Private pCosa As E_COSA_ESPONGO

@@ -5,5 +5,6 @@ Namespace DevComponents.DotNetBar
         Public Property CanCustomize As Boolean
         Public Property TitleText As String
         Public Property UseCustomizeDialog As Boolean
+        Public Property FadeEffect As Boolean
     End Class
 End Namespace

@@ -27,5 +27,9 @@ Namespace DevComponents.DotNetBar
                 TextBox.Text = value
             End Set
         End Property
+
+        Public Function Focus() As Boolean
+            Return TextBox.Focus()
+        End Function
     End Class
 End Namespace

@@ -5,5 +5,6 @@ Namespace DevComponents.DotNetBar
         SingleLine
         RaisedInner
         Etched
+        RoundedRectangle
     End Enum
 End Namespace

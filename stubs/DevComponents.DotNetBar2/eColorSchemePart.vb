@@ -28,5 +28,6 @@ Namespace DevComponents.DotNetBar
         None
         ItemPressedBorder
         MenuText
+        BarDockedText
     End Enum
 End Namespace

@@ -19,5 +19,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         DashDot
         Thick
         ThinPredefinedDotted4
+        FrameBarsVariable
     End Enum
 End Namespace

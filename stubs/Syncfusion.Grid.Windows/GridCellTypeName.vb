@@ -9,5 +9,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Const Image As String = "Image"
         Public Const Currency As String = "Currency"
         Public Const NumericUpDown As String = "NumericUpDown"
+        Public Const PushButton As String = "PushButton"
+        Public Const FormulaCell As String = "FormulaCell"
     End Class
 End Namespace

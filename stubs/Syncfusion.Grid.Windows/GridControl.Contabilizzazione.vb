@@ -6,6 +6,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Event ClipboardPaste As EventHandler(Of GridCutPasteEventArgs)
         Public Event PasteCellText As EventHandler(Of GridPasteCellTextEventArgs)
 
+        ' The styles the designer gives to ranges, kept as set.
+        Public ReadOnly Property RangeStyles As New List(Of GridRangeStyle)
+
         ' After a cell is painted: the handler may draw its own frame over it.
         Private Sub DisegnaCornice(g As System.Drawing.Graphics, bounds As System.Drawing.Rectangle, row As Integer, col As Integer)
             If row < 1 OrElse col < 1 Then Return
@@ -35,5 +38,25 @@ Namespace Syncfusion.Windows.Forms.Grid
             Invalidate()
             Return True
         End Function
+
+        ' The first column shown at the left (model numbering, from 1).
+        Public Property LeftColIndex As Integer
+            Get
+                Return Math.Max(0, FirstDisplayedScrollingColumnIndex) + 1
+            End Get
+            Set(value As Integer)
+                If value >= 1 AndAlso value <= MyBase.ColumnCount Then FirstDisplayedScrollingColumnIndex = value - 1
+            End Set
+        End Property
+
+        ' A grid only to look at: its cells are not edited.
+        Public Property BrowseOnly As Boolean
+            Get
+                Return [ReadOnly]
+            End Get
+            Set(value As Boolean)
+                [ReadOnly] = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -10,5 +10,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Bottom
         Horizontal
         WrapCell
+        NextCell
+        [Next]
+        Same
     End Enum
 End Namespace

@@ -17,5 +17,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeData
         ValueOnly
         IncludeContent
+        CurrentCellsOnly
+        SerializeDataModel
+        SerializeValues
     End Enum
 End Namespace

@@ -6,5 +6,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SetFocus = 1
         ScrollInView = 2
         SelectCurrentCellContent = 4
+        SelectCurrentCell = 8
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         WrapRow
         NextControlInForm
         WrapGrid
+        SizeToFit
     End Enum
 End Namespace

@@ -2,5 +2,6 @@
 Namespace Syncfusion.XlsIO
     Public Enum ExcelVersion
         Excel2013
+        Excel97to2003
     End Enum
 End Namespace

@@ -12,5 +12,7 @@ Namespace TXTextControl
         UseFieldCodes = 8
         UnprotectedField = 16
         UnprocessedDOCFormat = 32
+        HighEdit = 64
+        HtmlUnicode = 128
     End Enum
 End Namespace

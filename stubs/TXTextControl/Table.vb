@@ -75,5 +75,10 @@ Namespace TXTextControl
                 _length = value
             End Set
         End Property
+
+        ' Merging the selected cells: the stand-in's tables keep their cells as they are.
+        Public Function MergeCells() As Boolean
+            Return False
+        End Function
     End Class
 End Namespace

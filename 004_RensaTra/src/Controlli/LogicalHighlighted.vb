@@ -17,6 +17,8 @@ Partial Public Class LogicalHighlighted
         Testo = 0
         Combo = 1
         Label = 2
+        ' named by part 012: the combo
+        ComboBox = Combo
     End Enum
 
     Public Event Changed As System.EventHandler

@@ -68,6 +68,9 @@ Public Class LogicalLookup
         DropDown = Griglia
         FinestraDialogo = Griglia
         Visibile = Griglia
+        ' named by part 012 (heat accounting)
+        SQLCompact = 2
+        ad_Leggera = 3
     End Enum
 
 #End Region

@@ -49,6 +49,7 @@ Namespace Controlli
         ' named by part 012: NumeroDecimale is Decimale, NessunoStile is Nessuno
         NumeroDecimale = Decimale
         NessunoStile = Nessuno
+        PercentoNessuno = 21
     End Enum
 
 End Namespace

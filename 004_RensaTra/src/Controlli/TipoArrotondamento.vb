@@ -48,6 +48,7 @@ Namespace Controlli
         ' named by part 012: ArrotondaMatematico is Matematico; PadLeft new
         ArrotondaMatematico = Matematico
         PadLeft = 21
+        La1 = 22
     End Enum
 
 End Namespace

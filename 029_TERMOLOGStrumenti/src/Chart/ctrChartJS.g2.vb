@@ -27,5 +27,20 @@ Partial Public Class ctrChartJS
         ChartHelper.GeneraChart_Line(NomeFile, Width, Height, titolo, "", "", categorie, sb.ToString(), "null", mostraValori)
     End Sub
 
+    ''' <summary>
+    ''' Writes a pie chart page with one slice per pair of valori (name, value), coloured by colori (name to a quoted
+    ''' colour) where given; NomeFile gets a temporary page when empty. Call CaricaGrafico afterwards to show it.
+    ''' </summary>
+    Public Sub SetGrafico_Pie(titolo As String, sottotitolo As String, unitàMisura As String, valori As List(Of KeyValuePair(Of String, Double)), colori As Dictionary(Of String, String))
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = Path.Combine(Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In valori
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', y: " & Str(kv.Value).Trim())
+            If colori IsNot Nothing AndAlso colori.ContainsKey(kv.Key) Then sb.Append(", color: " & colori(kv.Key))
+            sb.Append(" }, ")
+        Next
+        ChartHelper.GeneraChart_Pie(NomeFile, Width, Height, titolo, sottotitolo, unitàMisura, sb.ToString())
+    End Sub
+
 End Class
 End Namespace

@@ -40,5 +40,15 @@ Namespace DevComponents.DotNetBar.Controls
                 _close.Visible = value
             End Set
         End Property
+
+        ' The text of the options button.
+        Public Property OptionsText As String
+            Get
+                Return _options.Text
+            End Get
+            Set(value As String)
+                _options.Text = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -115,5 +115,14 @@ Public Class Globale
     End Function
 
 
+    ''' <summary>
+    ''' Binds the control's property to the object's member, replacing an earlier binding of that property; the
+    ''' object is written as the control changes.
+    ''' </summary>
+    Public Shared Sub SetBinding(controllo As Control, proprieta As String, oggetto As Object, membro As String)
+        Dim b As Binding = controllo.DataBindings(proprieta)
+        If b IsNot Nothing Then controllo.DataBindings.Remove(b)
+        controllo.DataBindings.Add(proprieta, oggetto, membro, True, DataSourceUpdateMode.OnPropertyChanged)
+    End Sub
 End Class
 End Namespace

@@ -215,8 +215,8 @@ Public Class ctrContabilizzazione_Vettore
     chkKAuto.Checked = Vettore.KAuto
     ' With KAuto on, the stored factors are replaced by values computed from the stored energies.
     CalcolaK()
-    Strumenti.SettaHGriglia(gridK, True, -1)
-    Strumenti.SettaLGriglia(gridK, -1)
+    Strumenti.Griglia.SettaHGriglia(gridK, True, -1)
+    Strumenti.Griglia.SettaLGriglia(gridK, -1)
 
     WarningBox1.Text = ""
     WarningBox1.Visible = Not Vettore.isOK

@@ -162,7 +162,7 @@ Partial Public Class frmMAIN
         Me.btnCondominio_Stampa.Image = My.Resources.stampa_
         Me.btnCondominio_Archivio.Image = My.Resources.archivi
         Me.btnCondominio_ImportaExcel.Image = My.Resources.importa_24
-        Me.btnCondominio_ImportaTermolog.Image = TERMOLOG.Strumenti.Moduli.ImmagineModulo(TERMOLOG.Strumenti.Moduli.Modulo.contabilizzazioneCaldo, True)
+        Me.btnCondominio_ImportaTermolog.Image = TERMOLOG.Strumenti.Moduli.ImmagineModulo(TERMOLOG.Strumenti.Moduli.Modulo.Contabilizzazione, True)
         Me.btnCondominio_Aggiorna.Image = My.Resources.aggiorna_24
 
         Me.btnCondominio_ImportaExcel.Tooltip = "Importa un file excel compatibile"
