@@ -27,6 +27,8 @@ Public Class ClGlobal
         ORARIO = 4
         Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199 = 5
         Legge90_EDIFICIO_RIFERIMENTO_Legge90 = 3
+        ' named by part 012 (heat accounting)
+        PREVENTIVO = 6
     End Enum
 
     Public Enum E_QUANTO_CALCOLO

@@ -86,6 +86,11 @@ Public Class clGeneratoreBase_XML
         CALDAIA_A_CONDENSAZIONE
         PDC_ELETTRICA
         PDC_A_METANO
+        ' named by part 012 (heat accounting)
+        CALDAIA_A_BASSA_TEMPERATURA = 16
+        CALDAIA_IBRIDA = 17
+        CALDAIA_TRADIEVLARIX = 18
+        GRUPPO_TERMICO_DA_FINESTRA = 19
     End Enum
 
     ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>

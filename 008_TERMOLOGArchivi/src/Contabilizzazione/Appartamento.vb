@@ -39,6 +39,15 @@ Namespace Contabilizzazione
 			INVOLONTARIA
 			<Description("Unità non climatizzata")>
 			NON_CLIMATIZZATA
+		    ' named by part 012 (heat accounting)
+		    LOCALI_CONS = 6
+		    LOCALI_ADU = 7
+		    Lettura_In_comune = 8
+		    Nessuna = 9
+		    Immobile = 10
+		    POSTO_AUTO = 11
+		    CANTINA = 12
+		    ascensore = 13
 		End Enum
 		''' <summary>
 		''' Uses the localized resource strings, whereas the combos show the fixed Description
@@ -73,6 +82,11 @@ Namespace Contabilizzazione
 			CONTATORE_CALORE
 			<Description("Ripartitori")>
 			RIPARTITORI
+		    ' named by part 012 (heat accounting)
+		    Contabile = 3
+		    Emissione_rilasciata_a_fattor_primo = 4
+		    Ripartizione_in_base_ai_fabbisogni_energetici = 5
+		    Solo_fabbisogni_energetici = 6
 		End Enum
 		Public Shared Function TIPO_CONTABILIZZAZIONE_H_DaEnumAString(ByVal value As Appartamento.E_TIPO_CONTABILIZZAZIONE_H) As String
 			On Error Resume Next
@@ -93,6 +107,10 @@ Namespace Contabilizzazione
 			CONTATORE_CALORE
 			<Description("Contatore volumetrico")>
 			CONTATORE_VOLUMETRICO
+		    ' named by part 012 (heat accounting)
+		    Forfait_a_contatore = 3
+		    PERCENTUALE = 4
+		    Ripartizione = 5
 		End Enum
 		Public Shared Function TIPO_CONTABILIZZAZIONE_W_DaEnumAString(ByVal value As Appartamento.E_TIPO_CONTABILIZZAZIONE_W) As String
 			On Error Resume Next
@@ -111,6 +129,8 @@ Namespace Contabilizzazione
 			NESSUNO
 			<Description("Contatore di calore")>
 			CONTATORE_CALORE
+		    ' named by part 012 (heat accounting)
+		    Contabile = 2
 		End Enum
 		Public Shared Function TIPO_CONTABILIZZAZIONE_C_DaEnumAString(ByVal value As Appartamento.E_TIPO_CONTABILIZZAZIONE_C) As String
 			On Error Resume Next

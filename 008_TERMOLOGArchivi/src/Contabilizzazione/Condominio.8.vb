@@ -362,6 +362,14 @@ Namespace Contabilizzazione
         Enum E_NORMATIVA
             UNI_10200_2015
             UNI_10200_2018
+            ' named by part 012 (heat accounting)
+            UNI10200 = 2
+            UNI_TS_11300 = 3
+            E_1_952 = 4
+            UNI_11242_1986 = 5
+            UNI_DIN = 6
+            UNI_TS_10200_2009 = 7
+            en10200_1998 = 8
         End Enum
         Enum E_SISTEMA_CONTABILIZZAZIONE
             CONTATORI_DIRETTI

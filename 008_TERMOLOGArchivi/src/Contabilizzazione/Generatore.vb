@@ -36,6 +36,13 @@ Public Class Generatore
 
         <ComponentModel.Description("Impianto solare termico")>
         IMPIANTOSOLARETERMICO
+        ' named by part 012 (heat accounting)
+        Camino = 7
+        STUFA = 8
+        ALLACCIAMENTO_TELERAFFREDDAMENTO = 9
+        caldaia_a_bassa_temperatura = 10
+        caldaia_temperatura_media = 11
+        ibrido = 12
     End Enum
 
     Public Enum E_TIPO_CONTABILIZZAZIONE
@@ -47,6 +54,8 @@ Public Class Generatore
 
         <ComponentModel.Description("Contatore di calore")>
         CONTATORE_CALORE_CONSOLARETERMICO
+        ' named by part 012 (heat accounting)
+        Letture_H_COP_pr = 3
     End Enum
 
     Private pGUID As String

@@ -22,6 +22,11 @@ Public Class Radiatore
         METODOUNIEN442 = 1
         <ComponentModel.Description("Potenza assegnata")>
         POTENZAASSEGNATA=2
+        ' named by part 012 (heat accounting)
+        Manuale = 3
+        Pot_term = 4
+        POTENZA_RADIATORE_AMBIENTE_CARICO = 5
+        POTENZA_TOTALE_AMBIENTE_CARICA = 6
     End Enum
 
     Enum E_MONTAGGIO_TESTINA
@@ -64,6 +69,8 @@ Public Class Radiatore
         ACCIAIO_CON_ALETTE_FRA_RANGHI = 12
         <ComponentModel.Description("Tubo nudo, tubi verticali od orizzontali")>
         TUBO_NUDO = 13
+        ' named by part 012 (heat accounting)
+        PiastraRadiante = 14
     End Enum
 
     ''' <summary>
@@ -101,6 +108,9 @@ Public Class Radiatore
         ACCIAIO_CON_ALETTE_FRA_RANGHI = 13
         <ComponentModel.Description("Tubo nudo, tubi verticali od orizzontali")>
         TUBO_NUDO = 14
+        ' named by part 012 (heat accounting)
+        PiastraRadiante = 15
+        Piastre_Flat_Panel = 16
     End Enum
 
     <Xml.Serialization.XmlAttribute("r3")>

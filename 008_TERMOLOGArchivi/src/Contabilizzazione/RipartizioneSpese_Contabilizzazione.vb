@@ -11,6 +11,8 @@ Namespace Contabilizzazione
         <ComponentModel.Description("Contabilizzazione centralizzata")> CONTATORE_CALORE_CENTRALIZZATO = 0
         <ComponentModel.Description("Contabilizzazione di ogni singolo edificio")> CONTATORE_CALORE_EDIFICIO
         <ComponentModel.Description("Contabilizzazione di ogni singolo generatore")> CONTABILIZZAZIONE_SINGOLO_GENERATORE
+        ' named by part 012 (heat accounting)
+        Diretta = 3
     End Enum
 
     Private pContatoriDiCalore_H As Boolean = True

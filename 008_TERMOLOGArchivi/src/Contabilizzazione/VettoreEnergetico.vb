@@ -25,6 +25,13 @@ Namespace Contabilizzazione
             <Description("Cippato (30% di umidità)")> CIPPATO
             <Description("Energia elettrica")> ENERGIAELETTRICA
             <Description("Teleriscaldamento")> TELERISCALDAMENTO
+            ' named by part 012 (heat accounting)
+            BIOMASSA_SOLIDA = 13
+            COMBUSTIBILE_LIQUIDO = 14
+            CONTATORE = 15
+            GPL = 16
+            GPL_LIQUIDO = 17
+            GPL_SOLIDO = 18
         End Enum
 
         Private pNome As String

@@ -15,6 +15,8 @@ Namespace Edificio
             NESSUN_FILTRO = 0
             ''' <summary>only the zones of the real-estate unit whose GUID is given</summary>
             UI = 1
+            ' named by part 012 (heat accounting)
+            AttivatoH_2013 = 2
         End Enum
 
         Private progettocorrente As clProgetto

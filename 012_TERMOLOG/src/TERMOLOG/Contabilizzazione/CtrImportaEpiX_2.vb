@@ -768,7 +768,7 @@ Public Class ctrImportaEpiX_2
                                 For numTerm As Int32 = 0 To zr.Ramificazioni_H(nRH).coll_TerminaliEmissione.Count - 1
                                     Dim radiatore As New Archivi.Contabilizzazione.Radiatore
                                     radiatore.Codice = Globale.ilCondo.CodiceRadiatoreNuovo("")
-                                    radiatore.MetodoCalcolo = Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.Tabella_dati_forniti_dal_produttore
+                                    radiatore.MetodoCalcolo = Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.METODOUNIEN442
                                     radiatore.Esponente442 = zr.Ramificazioni_H(nRH).coll_TerminaliEmissione(numTerm).Esponente_curva
                                     ' CInt rounds half to even, so a factor of 2.5 gives 2
                                     ' elements and 3.5 gives 4.
@@ -888,7 +888,7 @@ Public Class ctrImportaEpiX_2
 
                         Dim znr As New Archivi.Contabilizzazione.Appartamento
                         znr.Nome = prog.IstanzaProprieta.gb_ZoneNon(i).Nome
-                        znr.Tipo = Archivi.Contabilizzazione.Appartamento.E_TIPO.SpazioCollettivo
+                        znr.Tipo = Archivi.Contabilizzazione.Appartamento.E_TIPO.PUBBLICO
                         znr.AutoreRilievo = ""
                         znr.DataRilievo = Now
                         znr.Note = ""
@@ -988,18 +988,18 @@ Public Class ctrImportaEpiX_2
                             vettoreEnergeticoNelGen.UM = leggoCombustibile.UM_PotereCalorifico
                             vettoreEnergeticoNelGen.c_ve = leggoCombustibile.Costo
                             Select Case leggoCombustibile.Categoria
-                                Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.BIOMASSA_SOLIDA
+                                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.BIOMASSA_SOLIDA
                                 Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.BIOMASSA_SOLIDA
                                 Case Archivi.clCombustibile.E_CATEGORIA.CARBONE : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CARBONE
-                                Case Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIA_ELETTRICA
-                                Case Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GAS_NATURALE
+                                Case Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIAELETTRICA
+                                Case Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASNATURALE
                                 Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASOLIO
                                 Case Archivi.clCombustibile.E_CATEGORIA.GPL : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL
                                 ' G_P_LIQUIDO is stored as fuel oil, and RIFIUTI as district
                                 ' heating flagged with EraRSU. TELERAFFRESCAMENTO is only reported
                                 ' and keeps the default type.
-                                Case Archivi.clCombustibile.E_CATEGORIA.G_P_LIQUIDO : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.OLIO_COMBUSTIBILE
-                                Case Archivi.clCombustibile.E_CATEGORIA.RIFIUTI
+                                Case Archivi.clCombustibile.E_CATEGORIA.GPL : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.OLIO
+                                Case Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                                     vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.TELERISCALDAMENTO
                                     vettoreEnergeticoNelGen.EraRSU = True
                                 Case Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO : vettoreEnergeticoNelGen.Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.TELERISCALDAMENTO
@@ -1067,10 +1067,10 @@ Public Class ctrImportaEpiX_2
                         Select Case fabbricato.CentraliTermiche(nCT).generatori_XML(nG).categoria
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_TRADIEVLARIX
                                 generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.caldaia_temperatura_media
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA
-                                generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.pompa_calore_a_compressione
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA
+                                generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.POMPADICALORE
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE
-                                generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.caldaia_a_condensazione
+                                generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.CALDAIACONDENSAZIONE
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_BASSA_TEMPERATURA
                                 generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.caldaia_a_bassa_temperatura
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GRUPPO_TERMICO_DA_FINESTRA
@@ -1127,7 +1127,7 @@ Public Class ctrImportaEpiX_2
 
                 generatore.Nome = fabbricato.SolariTermici(nST).Nome
 
-                generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.solare_termico
+                generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.IMPIANTOSOLARETERMICO
                 generatore.RendimentoCOP = 1
 
                 If generatore.ServizioH Then Globale.ilCondo.Contabilizzazione.DatiGenerali.ServizioH = generatore.ServizioH
@@ -1155,7 +1155,7 @@ Public Class ctrImportaEpiX_2
             Dim presentioEnergiaElettrica As Boolean = False
             With Globale.ilCondo
                 For nve As Int32 = 0 To .Contabilizzazione.VettoriEnergetici.Count - 1
-                    If .Contabilizzazione.VettoriEnergetici(nve).Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIA_ELETTRICA Then
+                    If .Contabilizzazione.VettoriEnergetici(nve).Tipo = Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIAELETTRICA Then
                         presentioEnergiaElettrica = True
                         Exit For
                     End If
@@ -1164,7 +1164,7 @@ Public Class ctrImportaEpiX_2
                 ' centralised service and takes its cost from the "Energia elettrica" fuel record.
                 If Not presentioEnergiaElettrica Then
                     'creo un vettore energetico elettrico "dummy"
-                    Dim veelettrico = New Archivi.Contabilizzazione.VettoreEnergetico(Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIA_ELETTRICA)
+                    Dim veelettrico = New Archivi.Contabilizzazione.VettoreEnergetico(Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIAELETTRICA)
                     veelettrico.ServizioH = CENTRALIZZATO_Riscaldamento
                     veelettrico.ServizioW = CENTRALIZZATO_ACS
                     veelettrico.ServizioC = CENTRALIZZATO_Raffrescamento
@@ -1653,11 +1653,11 @@ Public Class ctrImportaEpiX_2
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE_Stagionale
-                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIA_ELETTRICA
+                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.ENERGIAELETTRICA
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_ENERGIA_ELETTRICA
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_ENERGIA_ELETTRICA
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_ENERGIA_ELETTRICA
-                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GAS_NATURALE
+                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GASNATURALE
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE_Stagionale
@@ -1673,7 +1673,7 @@ Public Class ctrImportaEpiX_2
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL_Stagionale
-                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.PROPANO
+                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_100_PROPANO
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL_Stagionale
@@ -1681,11 +1681,11 @@ Public Class ctrImportaEpiX_2
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA_Stagionale
-                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.OLIO_COMBUSTIBILE
+                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.OLIO
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE_Stagionale
-                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.PELLET_IN_SACCHI
+                    Case Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.PELLET
                         If CENTRALIZZATO_Riscaldamento Then v.Qve_cli = progressInv.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA_Stagionale
                         If CENTRALIZZATO_ACS Then v.Qve_acs = progressInv.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA_Stagionale
                         If CENTRALIZZATO_Raffrescamento Then v.Qve_cle = progressInv.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA_Stagionale

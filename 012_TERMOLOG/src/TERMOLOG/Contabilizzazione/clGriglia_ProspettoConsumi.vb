@@ -157,7 +157,7 @@ Public Class clGriglia_ProspettoConsumi
         RigaLegenda("QX,gn,k", "Fabbisogno di energia termica utile in uscita dal generatore")
         ' Same precedence as in RigaAppartamento. This selects "vol" under the new rules and "ui"
         ' otherwise, matching the dwelling table header.
-        Dim n As Boolean = (IsStagione AndAlso Stagione.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.NuovaNorma OrElse Not IsStagione AndAlso Condominio.NuovaNorma)
+        Dim n As Boolean = (IsStagione AndAlso Stagione.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.UNI_10200_2018 OrElse Not IsStagione AndAlso Condominio.NuovaNorma)
 
         RigaLegenda(String.Format("QX,{0}", IIf(n, "vol", "ui")), "Fabbisogno di energia termica utile di involucro dell'unità immobiliare")
         RigaLegenda("QX,inv", "Consumo involontario per il servizio")
@@ -236,7 +236,7 @@ Public Class clGriglia_ProspettoConsumi
     Private Sub IntestazioneTabellaUI()
         On Error Resume Next
         MyBase.IntestazioneTabella()
-        Dim n As Boolean = (IsStagione AndAlso Stagione.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.NuovaNorma OrElse Not IsStagione AndAlso Condominio.NuovaNorma)
+        Dim n As Boolean = (IsStagione AndAlso Stagione.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.UNI_10200_2018 OrElse Not IsStagione AndAlso Condominio.NuovaNorma)
 
         Grid(nRiga, E_COLONNA.Nome).Text = "Unità immobiliare"
         ' Merges the k and fabb pair into one cell. The text goes in the first column of the
@@ -266,7 +266,7 @@ Public Class clGriglia_ProspettoConsumi
             ' Normativa is NuovaNorma, or for a forecast whose condominium has NuovaNorma set. The
             ' same test drives the vol/ui labels in the header and the legend, so those labels
             ' always match the values chosen here.
-            If ((Me.IsStagione AndAlso Stagione.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.NuovaNorma) OrElse (Not Me.IsStagione AndAlso Condominio.NuovaNorma)) Then
+            If ((Me.IsStagione AndAlso Stagione.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.UNI_10200_2018) OrElse (Not Me.IsStagione AndAlso Condominio.NuovaNorma)) Then
                 If (Me.IsStagione) Then
                     ' Only season mode under the new rules tells dwellings apart. Buildings that
                     ' are not Ripartito show Q_ui_cli, and the others show QclivolTeorico. The

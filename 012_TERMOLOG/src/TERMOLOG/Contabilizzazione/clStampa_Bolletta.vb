@@ -130,7 +130,7 @@ Public Class clStampa_Bolletta
         For Each e As Archivi.Contabilizzazione.Edificio In pStagione.Edifici
             For Each ui As Archivi.Contabilizzazione.Appartamento In e.Appartamenti
                 ' Units not read by allocator have no allocator readings to sum and get no entry.
-                If ui.TipoContabilizzazioneH <> Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Ripartitore Then Continue For
+                If ui.TipoContabilizzazioneH <> Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then Continue For
 
                 ' Reset for each unit so its entry holds only its own radiators.
                 Ur = 0
@@ -248,7 +248,7 @@ Public Class clStampa_Bolletta
                         field.Text = "-"
                         ' The lookup is guarded because dictUR has entries only for
                         ' allocator-billed units.
-                        If ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Ripartitore Then
+                        If ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then
                             field.Text = dictUR(ui.GUID).ToString("N2")
                         End If
 
@@ -290,9 +290,9 @@ Public Class clStampa_Bolletta
 
                     Case "CONTATORI"
                         field.Text = "-"
-                        Dim hasH As Boolean = pStagione.DatiGenerali.ServizioH AndAlso ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Contatore
-                        Dim hasW As Boolean = pStagione.DatiGenerali.ServizioW AndAlso (ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Forfait_a_contatore OrElse ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Contatore)
-                        Dim hasC As Boolean = pStagione.DatiGenerali.ServizioC AndAlso ui.TipoContabilizzazioneC = Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contatore
+                        Dim hasH As Boolean = pStagione.DatiGenerali.ServizioH AndAlso ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE
+                        Dim hasW As Boolean = pStagione.DatiGenerali.ServizioW AndAlso (ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Forfait_a_contatore OrElse ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.CONTATORE_VOLUMETRICO)
+                        Dim hasC As Boolean = pStagione.DatiGenerali.ServizioC AndAlso ui.TipoContabilizzazioneC = Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE
 
                         ' With no metered service the field keeps "-" and the table keeps its
                         ' single template row. Continue For moves on to the next field.
@@ -360,7 +360,7 @@ Public Class clStampa_Bolletta
 
                         field.Text = "-"
                         ' Units not billed by allocator keep "-" and an unfilled table.
-                        If ui.TipoContabilizzazioneH <> Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Ripartitore Then Continue For
+                        If ui.TipoContabilizzazioneH <> Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then Continue For
 
                         tx.InputPosition = New TXTextControl.InputPosition(field.Start)
 
@@ -641,7 +641,7 @@ Public Class clStampa_Bolletta
 
         Dim ur_UI As String = "-"
         ' The lookup is guarded because only allocator-billed units have an entry in dictUR.
-        If ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Ripartitore Then
+        If ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then
             ur_UI = dictUR(ui.GUID).ToString("N2")
         End If
 
@@ -817,9 +817,9 @@ Public Class clStampa_Bolletta
         ' These are the same conditions as the CONTATORI field in Compila_Bollette_UI. A service
         ' gets a row only when it is enabled for the season and the unit reads it by meter. For W,
         ' a flat rate on a meter also counts.
-        Dim hasH As Boolean = pStagione.DatiGenerali.ServizioH AndAlso ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Contatore
-        Dim hasW As Boolean = pStagione.DatiGenerali.ServizioW AndAlso (ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Forfait_a_contatore OrElse ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Contatore)
-        Dim hasC As Boolean = pStagione.DatiGenerali.ServizioC AndAlso ui.TipoContabilizzazioneC = Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contatore
+        Dim hasH As Boolean = pStagione.DatiGenerali.ServizioH AndAlso ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE
+        Dim hasW As Boolean = pStagione.DatiGenerali.ServizioW AndAlso (ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Forfait_a_contatore OrElse ui.TipoContabilizzazioneW = Appartamento.E_TIPO_CONTABILIZZAZIONE_W.CONTATORE_VOLUMETRICO)
+        Dim hasC As Boolean = pStagione.DatiGenerali.ServizioC AndAlso ui.TipoContabilizzazioneC = Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE
 
         ' With no metered service the table stays empty. The merge below still runs on it, so
         ' RemoveEmptyGroup drops the Contatori region instead of leaving its fields in place.
@@ -876,7 +876,7 @@ salta_contatori:
 
         ' Only allocator-billed units get rows. For the others the table stays empty and the merge
         ' drops the Ripartitori region, as for the meters.
-        If ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Ripartitore Then
+        If ui.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then
 
             For Each amb As Archivi.Contabilizzazione.Ambiente In ui.Ambienti
                 For Each rad As Archivi.Contabilizzazione.Radiatore In amb.Radiatori

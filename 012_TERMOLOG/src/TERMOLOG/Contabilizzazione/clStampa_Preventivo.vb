@@ -180,11 +180,11 @@ Public Class clStampa_Preventivo
             filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_III_Fabb.doc")
             ' The print type is read from Globale.ilCondo, while the table data come from Condo.
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.SOLO_H
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                     filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_III_Fabb_soloH.doc")
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                     filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_III_Fabb_H+W.doc")
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                     filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_III_Fabb_H+W+C.doc")
             End Select
         Else
@@ -375,11 +375,11 @@ Public Class clStampa_Preventivo
 
         Dim filename As String = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_edificio.doc")
         Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.SOLO_H
+            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                 filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_edificio_soloH.doc")
-            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                 filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_edificio_H+W.doc")
-            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                 filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_edificio_H+W+C.doc")
         End Select
 
@@ -440,15 +440,15 @@ Public Class clStampa_Preventivo
                                 ' The column of the unit cost depends on the print type: 4 for
                                 ' SOLO_H, 6 for H_W and 8 for H_W_C. It is set again for each
                                 ' source.
-                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.SOLO_H
+                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                     intConlonne = 4
-                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                                     Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 4, Condo.Contabilizzazione.VettoriEnergetici(i).Qve_acs.ToString("N2") & " " & Condo.Contabilizzazione.VettoriEnergetici(i).UM)
                                     TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                     Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 5, Condo.Contabilizzazione.VettoriEnergetici(i).k_acs.ToString("N2"))
                                     TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                     intConlonne = 6
-                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                                     Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 4, Condo.Contabilizzazione.VettoriEnergetici(i).Qve_acs.ToString("N2") & " " & Condo.Contabilizzazione.VettoriEnergetici(i).UM)
                                     TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                     Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 5, Condo.Contabilizzazione.VettoriEnergetici(i).k_acs.ToString("N2"))
@@ -617,14 +617,14 @@ Public Class clStampa_Preventivo
                                 Dim intColonneTotCivetiali As Integer, intColonneTotCleVeniali As Integer
                                 Dim intColonneTot As Integer
                                 Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.SOLO_H
+                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 3, ui.Spese.Suc_CLI.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 4, ui.Spese.Sp_CLI.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         intColonneTotClivetiali = 5
                                         intColonneTot = 6
-                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 3, ui.Spese.Sui_ACS.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 4, ui.Spese.Suc_CLI.ToString("N2"))
@@ -642,7 +642,7 @@ Public Class clStampa_Preventivo
                                     ' 7 Suc and 8 to 10 Sp, each as heating, ACS and cooling.
                                     ' Columns 11 to 13 are the service totals and 14 is the grand
                                     ' total.
-                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 3, ui.Spese.Sui_ACS.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 4, ui.Spese.Sui_Cle.ToString("N2"))
@@ -797,11 +797,11 @@ Public Class clStampa_Preventivo
 
         Dim filename As String = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_UI.doc")
         Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.SOLO_H
+            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                 filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_UI_soloH.doc")
-            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                 filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_UI_H+W.doc")
-            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                 filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_IV_Prev_UI_H+W+C.doc")
         End Select
 
@@ -833,7 +833,7 @@ Public Class clStampa_Preventivo
                         ' reset per building.
                         Dim cont As Integer = 1
                         Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.SOLO_H
+                            Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                 For i = 0 To Condo.Edifici.Count - 1
                                     For u = 0 To Condo.Edifici(i).Appartamenti.Count - 1
                                         Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, t, riga, 1, cont.ToString("N0"))

@@ -208,7 +208,7 @@ Namespace TERMOLOG.Contabilizzazione
 
             ' The Fabbisogno criterion selects the Fabb template; any other criterion uses the Pot
             ' template.
-            If pStagione.DatiGenerali.Criterio_ServizioH = RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Fabbisogno Then
+            If pStagione.DatiGenerali.Criterio_ServizioH = RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO Then
                 txTable = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_III_Fabb.doc")
             Else
                 txTable = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_III_Pot.doc")
@@ -539,11 +539,11 @@ Namespace TERMOLOG.Contabilizzazione
             ' source, so templates and column indexes agree. Any other value keeps the default
             ' template set above.
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.Solo_H
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                     txFileStag = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_V_Cons_edificio_soloH.doc")
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                     txFileStag = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_V_Cons_edificio_H+W.doc")
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                     txFileStag = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_V_Cons_edificio_H+W+C.doc")
             End Select
 
@@ -607,17 +607,17 @@ Namespace TERMOLOG.Contabilizzazione
                                 ' TipoStampe at the top of the method: c_ve goes in column 4, 6 or
                                 ' 8 for Solo_H, H_W and H_W_C.
                                 Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.Solo_H
+                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                         col = 4
 
-                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                                         GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 4, pStagione.VettoriEnergetici(A).Qve_acs.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 5, pStagione.VettoriEnergetici(A).k_acs.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         col = 6
 
-                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                                    Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                                         GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 4, pStagione.VettoriEnergetici(A).Qve_acs.ToString("N2"))
                                         TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                         GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 5, pStagione.VettoriEnergetici(A).k_acs.ToString("N2"))
@@ -783,7 +783,7 @@ Namespace TERMOLOG.Contabilizzazione
 
 
                                     Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.Solo_H
+                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 2, apt.Spese.Sui_CLI.ToString("N2"))
                                             TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 3, apt.Spese.Suc_CLI.ToString("N2"))
@@ -810,7 +810,7 @@ Namespace TERMOLOG.Contabilizzazione
                                             End If
 
 
-                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 2, apt.Spese.Sui_CLI.ToString("N2"))
                                             TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 3, apt.Spese.Sui_ACS.ToString("N2"))
@@ -849,7 +849,7 @@ Namespace TERMOLOG.Contabilizzazione
                                                 TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                             End If
 
-                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 2, apt.Spese.Sui_CLI.ToString("N2"))
                                             TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, educt, 3, apt.Spese.Sui_ACS.ToString("N2"))
@@ -1100,11 +1100,11 @@ Namespace TERMOLOG.Contabilizzazione
             txFileStag = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_V_CONS_UI.doc")
 
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.Solo_H
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                     txFileStag = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_V_Cons_UI_soloH.doc")
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HW
                     txFileStag = Path.Combine(Programma.Folder_Templates, "Contabilizzazione_V_Cons_UI_H+W.doc")
-                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H_W_C
+                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.HWC
                     ' H_W_C reuses the H+W template; every TipoStampe switch in this method sends
                     ' H_W and H_W_C through the same Case Else, so the columns written match that
                     ' template.
@@ -1175,7 +1175,7 @@ Namespace TERMOLOG.Contabilizzazione
                                     ' Solo_H layout, 7 in the others, where the hot water
                                     ' criterion and hot water consumption take columns 4 and 6.
                                     Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.Solo_H
+                                        Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, row, 4, pStagione.Edifici(I).appartamenti(U).Q_ui_cli.ToString("N2"))
                                             TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
@@ -1223,7 +1223,7 @@ Namespace TERMOLOG.Contabilizzazione
                             GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, row, 2, "TOTALI")
                             TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe
-                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.Solo_H
+                                Case RipartizioneSpese_DatiGenerali.E_TIPO_STAMPE.H
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, row, 4, x_qui_t.ToString("N2"))
                                     TxText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(TxText, tabella, row, 5, x_qui_s_t.ToString("N0"))

@@ -135,12 +135,12 @@ Namespace TERMOLOG.Contabilizzazione
 
             ' Example: a caption "Solo abitate" with 4 ABITATA units across all buildings becomes
             ' "Solo abitate [4]". The counts ignore the current filter.
-            Me.SoloGliAppartamentiAbitatiToolStripMenuItem.Text = $"{Me.SoloGliAppartamentiAbitatiToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.ABITATA).ToString}]"
+            Me.SoloGliAppartamentiAbitatiToolStripMenuItem.Text = $"{Me.SoloGliAppartamentiAbitatiToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.ABITATO).ToString}]"
             Me.SoloGliAppartamentiAffittatiToolStripMenuItem.Text = $"{Me.SoloGliAppartamentiAffittatiToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.AFFITTATO).ToString}]"
             Me.SoloGliAppartamentiSfittiToolStripMenuItem.Text = $"{Me.SoloGliAppartamentiSfittiToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.SFITTO).ToString}]"
             Me.SoloILocaliAdUsoPubblicoToolStripMenuItem.Text = $"{Me.SoloILocaliAdUsoPubblicoToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.LOCALI_ADU).ToString}]"
             Me.SoloILocaliConConsumoInvolontarioToolStripMenuItem.Text = $"{Me.SoloILocaliConConsumoInvolontarioToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.LOCALI_CONS).ToString}]"
-            Me.SoloILocaliNonClimatizzatiToolStripMenuItem.Text = $"{Me.SoloILocaliNonClimatizzatiToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.LOCALI_NRISC).ToString}]"
+            Me.SoloILocaliNonClimatizzatiToolStripMenuItem.Text = $"{Me.SoloILocaliNonClimatizzatiToolStripMenuItem.Tag} [{listap(Appartamento.E_TIPO.NON_CLIMATIZZATA).ToString}]"
         End Sub
         Private Sub SoloGliAppartamentiAbitatiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SoloGliAppartamentiAbitatiToolStripMenuItem.Click
             ' Dececca followed by Checked = True leaves exactly one filter entry checked, which
@@ -375,10 +375,10 @@ Namespace TERMOLOG.Contabilizzazione
                 Dim nEdificio As DevComponents.AdvTree.Node = Add_Edificio(cNode, edifici)
                 For Each app As Appartamento In edifici.Appartamenti
                     If FiltraTipiAppartamento Then
-                        If SoloGliAppartamentiAbitatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.ABITATA Then Continue For
+                        If SoloGliAppartamentiAbitatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.ABITATO Then Continue For
                         If SoloILocaliAdUsoPubblicoToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_ADU Then Continue For
                         If SoloILocaliConConsumoInvolontarioToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_CONS Then Continue For
-                        If SoloILocaliNonClimatizzatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_NRISC Then Continue For
+                        If SoloILocaliNonClimatizzatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.NON_CLIMATIZZATA Then Continue For
                         If SoloGliAppartamentiSfittiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.SFITTO Then Continue For
                         If SoloGliAppartamentiAffittatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.AFFITTATO Then Continue For
                     End If
@@ -661,10 +661,10 @@ Namespace TERMOLOG.Contabilizzazione
                 nEdificio.Name = edifici.GUID
                 For Each app As Appartamento In edifici.Appartamenti
                     If FiltraTipiAppartamento Then
-                        If SoloGliAppartamentiAbitatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.ABITATA Then Continue For
+                        If SoloGliAppartamentiAbitatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.ABITATO Then Continue For
                         If SoloILocaliAdUsoPubblicoToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_ADU Then Continue For
                         If SoloILocaliConConsumoInvolontarioToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_CONS Then Continue For
-                        If SoloILocaliNonClimatizzatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_NRISC Then Continue For
+                        If SoloILocaliNonClimatizzatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.NON_CLIMATIZZATA Then Continue For
                         If SoloGliAppartamentiSfittiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.SFITTO Then Continue For
                         If SoloGliAppartamentiAffittatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.AFFITTATO Then Continue For
                     End If
@@ -772,7 +772,7 @@ Namespace TERMOLOG.Contabilizzazione
             Dim nStagione As New DevComponents.AdvTree.Node
             ' IIf evaluates both texts. Any normativa other than the 2015 one is labelled
             ' 10200:2018.
-            nStagione.Text = $"{stagione.Nome} [{IIf(stagione.Normativa = Condominio.E_NORMATIVA.UNI_TS_10200_2015, "10200:2015", "10200:2018")}]"
+            nStagione.Text = $"{stagione.Nome} [{IIf(stagione.Normativa = Condominio.E_NORMATIVA.UNI_10200_2015, "10200:2015", "10200:2018")}]"
             nStagione.Tag = E_LIVELLO.STAGIONE
             nStagione.Name = "STAGIONE_DATIGEN|" & stagione.GUID
             nStagione.DragDropEnabled = False
@@ -831,9 +831,9 @@ Namespace TERMOLOG.Contabilizzazione
                         Select Case Gen.TipoContabilizzazione
                             ' Heat accounting shows kWh, and fuel accounting shows the fuel's own
                             ' unit. Any other type shows "-".
-                            Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTABILIZZAZIONE_CALORE
+                            Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_CALORE_CONSOLARETERMICO
                                 simboloConsumo = Gen.LetturaCalore.Qct.ToString("N2") & " kWh"
-                            Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTABILIZZAZIONE_COMBUSTIBILE
+                            Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_COMBUSTIBILE
                                 simboloConsumo = Gen.LetturaCombustibile.Qct.ToString("N2") & " " & Gen.Combustibile.GetUM()
                             Case Else
                         End Select
@@ -866,10 +866,10 @@ Namespace TERMOLOG.Contabilizzazione
                 For Each app As Appartamento In edificio.Appartamenti
 
                     If FiltraTipiAppartamento Then
-                        If SoloGliAppartamentiAbitatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.ABITATA Then Continue For
+                        If SoloGliAppartamentiAbitatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.ABITATO Then Continue For
                         If SoloILocaliAdUsoPubblicoToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_ADU Then Continue For
                         If SoloILocaliConConsumoInvolontarioToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_CONS Then Continue For
-                        If SoloILocaliNonClimatizzatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.LOCALI_NRISC Then Continue For
+                        If SoloILocaliNonClimatizzatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.NON_CLIMATIZZATA Then Continue For
                         If SoloGliAppartamentiSfittiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.SFITTO Then Continue For
                         If SoloGliAppartamentiAffittatiToolStripMenuItem.Checked AndAlso app.Tipo <> Appartamento.E_TIPO.AFFITTATO Then Continue For
                     End If
@@ -1027,7 +1027,7 @@ Namespace TERMOLOG.Contabilizzazione
             ' Only LOCALI_CONS, LOCALI_NRISC and SFITTO get the greyed icon. Any other Tipo keeps
             ' the image set above.
             Select Case appa.Tipo
-                Case Appartamento.E_TIPO.ABITATA
+                Case Appartamento.E_TIPO.ABITATO
                     nAppa.Image = My.Resources.Resources.generica_TV_2
 
                 Case Appartamento.E_TIPO.AFFITTATO
@@ -1035,7 +1035,7 @@ Namespace TERMOLOG.Contabilizzazione
                 Case Appartamento.E_TIPO.LOCALI_CONS
                     nAppa.Image = My.Resources.Resources.generica_TV_disattivo
 
-                Case Appartamento.E_TIPO.LOCALI_NRISC
+                Case Appartamento.E_TIPO.NON_CLIMATIZZATA
                     nAppa.Image = My.Resources.Resources.generica_TV_disattivo
 
                 Case Appartamento.E_TIPO.LOCALI_ADU
@@ -1621,9 +1621,9 @@ Namespace TERMOLOG.Contabilizzazione
                             nodo.Text = Gen.Nome
                             Dim simboloConsumo As String = "-"
                             Select Case Gen.TipoContabilizzazione
-                                Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTABILIZZAZIONE_CALORE
+                                Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_CALORE_CONSOLARETERMICO
                                     simboloConsumo = Gen.LetturaCalore.Qct.ToString("N2") & " kWh"
-                                Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTABILIZZAZIONE_COMBUSTIBILE
+                                Case Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_COMBUSTIBILE
                                     simboloConsumo = Gen.LetturaCombustibile.Qct.ToString("N2") & " " & Gen.Combustibile.GetUM()
                                 Case Else
 

@@ -552,7 +552,7 @@ Public Class ctrContabilizzazione_Edificio
             ' A row is hidden unless the apartment has a meter for at least one of H, W or C. A
             ' code column is shown if any apartment has that meter. If no row is visible, the
             ' whole panel is hidden.
-            If Ap.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.contatore Then
+            If Ap.TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE Then
                 GridContacalorie(i, 2).Text = Ap.CodiceContatore_H
                 bVisibleH = True
                 bHide = False
@@ -560,14 +560,14 @@ Public Class ctrContabilizzazione_Edificio
                 GridContacalorie(i, 2).Text = ""
             End If
             ' W uses >= rather than =, so every W type at or above contatore gets a code cell.
-            If Ap.TipoContabilizzazioneW >= Appartamento.E_TIPO_CONTABILIZZAZIONE_W.contatore Then
+            If Ap.TipoContabilizzazioneW >= Appartamento.E_TIPO_CONTABILIZZAZIONE_W.CONTATORE_VOLUMETRICO Then
                 GridContacalorie(i, 3).Text = Ap.CodiceContatore_W
                 bVisibleW = True
                 bHide = False
             Else
                 GridContacalorie(i, 3).Text = ""
             End If
-            If Ap.TipoContabilizzazioneC = Appartamento.E_TIPO_CONTABILIZZAZIONE_C.contatore Then
+            If Ap.TipoContabilizzazioneC = Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE Then
                 GridContacalorie(i, 4).Text = Ap.CodiceContatore_C
                 bVisibleC = True
                 bHide = False

@@ -302,7 +302,7 @@ Public Class ctrContabilizzazione_Generatore
             ' Enum-to-index mapping, which must mirror the Select in Registra. An unlisted type
             ' keeps the index already selected.
             Select Case .Tipo
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO.Caldaia
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO.CALDAIASTANDARD
                     Me.cmbTipoGeneratore.SelectedIndex = 0
                 Case Archivi.Contabilizzazione.Generatore.E_TIPO.STUFA
                     Me.cmbTipoGeneratore.SelectedIndex = 1
@@ -310,10 +310,10 @@ Public Class ctrContabilizzazione_Generatore
                 Case Archivi.Contabilizzazione.Generatore.E_TIPO.Camino
                     Me.cmbTipoGeneratore.SelectedIndex = 2
 
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO.POMPA_DI_CALORE
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO.POMPADICALORE
                     Me.cmbTipoGeneratore.SelectedIndex = 3
 
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO.ALLACCIAMENTO_TELERISCALDAMENTO
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO.TELERISCALDAMENTO
                     Me.cmbTipoGeneratore.SelectedIndex = 4
 
                 Case Archivi.Contabilizzazione.Generatore.E_TIPO.ALLACCIAMENTO_TELERAFFREDDAMENTO
@@ -386,15 +386,15 @@ Public Class ctrContabilizzazione_Generatore
         With Generatore
             Select Case cmbTipoGeneratore.SelectedIndex
                 Case 0
-                    .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.Caldaia
+                    .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.CALDAIASTANDARD
                 Case 1
                     .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.STUFA
                 Case 2
                     .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.Camino
                 Case 3
-                    .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.POMPA_DI_CALORE
+                    .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.POMPADICALORE
                 Case 4
-                    .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.ALLACCIAMENTO_TELERISCALDAMENTO
+                    .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.TELERISCALDAMENTO
                 Case 5
                     .Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.ALLACCIAMENTO_TELERAFFREDDAMENTO
             End Select

@@ -372,7 +372,7 @@ Public Class ctrContabilizzazione_UI
 
             'Ventilazione
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.Criterio_ServizioV
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi, Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Portata
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi, Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_PORTATA
                     gridMillesimi(4, 2).CellType = "TextBox"
                     gridMillesimi(4, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                 Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Volume
@@ -617,7 +617,7 @@ Public Class ctrContabilizzazione_UI
         On Error Resume Next
 
         Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria
-            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.Area
+            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.SUPERFICIE
                 lblRipartizione.Text = Globale.GetEnumDescription(Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria)
                 lblRipartizioneUM.Text = "m²"
                 RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtRipartizione, 100000, Formattazione.DecimaliArea, 0)
@@ -625,7 +625,7 @@ Public Class ctrContabilizzazione_UI
                 lblRipartizione.Text = Globale.GetEnumDescription(Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria)
                 lblRipartizioneUM.Text = "m³"
                 RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtRipartizione, 100000, Formattazione.DecimaliVolume, 0)
-            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.Proprietà
+            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.MILLESIMI_PROP
                 lblRipartizione.Text = Globale.GetEnumDescription(Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria)
                 lblRipartizioneUM.Text = "%"
                 RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtRipartizione, 100, 1, 0)

@@ -81,7 +81,7 @@ Public Class ctrContabilizzazione_Vettore
     Label7.Text = "€/" & v.GetUM
     ' PCI and its unit are hidden for GPL_SOLIDO and LEGNA_CHIPS. Mostra applies the same rule, so
     ' keep both in step.
-    Dim Visibile As Boolean = v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.LEGNA_CHIPS
+    Dim Visibile As Boolean = v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CIPPATO
     txtPCI.Visible = Visibile
     lblPCI.Visible = Visibile
     lblUM.Visible = Visibile
@@ -191,7 +191,7 @@ Public Class ctrContabilizzazione_Vettore
 
       Label7.Text = "€/" & .GetUM
 
-      Dim Visibile As Boolean = .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.LEGNA_CHIPS
+      Dim Visibile As Boolean = .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CIPPATO
       txtPCI.Visible = Visibile
       lblPCI.Visible = Visibile
       lblUM.Visible = Visibile

@@ -49,7 +49,7 @@ Partial Public Class ctrRadiatore
                 txtDeltaT.Value = .DeltaT
                 chkScaldasalviette.Checked = .ElementoSingolo
                 lookupRadiatore.ID = .Anagrafica.IDDB
-            ElseIf .MetodoCalcolo = TERMOLOG.Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.DIMENSIONI Then
+            ElseIf .MetodoCalcolo = TERMOLOG.Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE Then
                 cmbMetodoCalcolo.SelectedIndex = 0
                 txtaDim.Value = .Larghezza
                 txtbDim.Value = .Altezza
@@ -160,7 +160,7 @@ Partial Public Class ctrRadiatore
                     .Anagrafica.Tipo = ""
                 End If
             ElseIf cmbMetodoCalcolo.SelectedIndex = 0 Then
-                .MetodoCalcolo = TERMOLOG.Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.DIMENSIONI
+                .MetodoCalcolo = TERMOLOG.Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE
                 .Larghezza = txtaDim.Value
                 .Altezza = txtbDim.Value
                 .Profondità = txtcDim.Value

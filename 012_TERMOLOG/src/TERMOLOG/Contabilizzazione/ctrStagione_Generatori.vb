@@ -370,7 +370,7 @@ Public Class ctrStagione_Generatori
             Me.gridGeneratori.Item(r, E_COLONNA.Generatore).Tag = irow
             Me.gridGeneratori.Item(r, E_COLONNA.Servizio).Text = Stagione.Generatori.Item(irow).Servizi
             Select Case Stagione.Generatori.Item(irow).TipoContabilizzazione
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.Calorie
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_CALORE_CONSOLARETERMICO
                     Me.gridGeneratori.Item(r, E_COLONNA.UM).Text = "kWh"
                     Me.gridGeneratori.Item(r, E_COLONNA.Contatore).Text = "Calorie"
                     Me.gridGeneratori.Item(r, E_COLONNA.LetturaIni).Text = Stagione.Generatori.Item(irow).LetturaCalore.L1.ToString("N2")
@@ -385,7 +385,7 @@ Public Class ctrStagione_Generatori
                     Me.gridGeneratori.Item(r, E_COLONNA.LetturaFin).CellType = GridCellTypeName.TextBox
                     Me.gridGeneratori.Item(r, E_COLONNA.LetturaAgg).CellType = GridCellTypeName.TextBox
                     MettiCombo(r)
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.Combustibile
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_COMBUSTIBILE
                     Me.gridGeneratori.Item(r, E_COLONNA.UM).Text = Stagione.Generatori.Item(irow).Combustibile.GetUM
                     Me.gridGeneratori.Item(r, E_COLONNA.Contatore).Text = "Combustibile"
                     Me.gridGeneratori.Item(r, E_COLONNA.LetturaIni).Text = Stagione.Generatori.Item(irow).LetturaCombustibile.L1.ToString("N2")
@@ -400,7 +400,7 @@ Public Class ctrStagione_Generatori
                     MettiCombo(r)
                 ' Generators without metering get a fully static, shaded row with no combo, and
                 ' Registra leaves them unchanged.
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.Nessuno
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.NESSUN_CONTATORE
                     Me.gridGeneratori.Item(r, E_COLONNA.Contatore).Text = "-"
                     Me.gridGeneratori.Item(r, E_COLONNA.UM).Text = "-"
                     Me.gridGeneratori.Item(r, E_COLONNA.LetturaIni).Text = "-"
@@ -461,19 +461,19 @@ Public Class ctrStagione_Generatori
         For irow As Integer = 1 To Me.gridGeneratori.RowCount
             generatori = CInt(Me.gridGeneratori.Item(irow, E_COLONNA.Generatore).Tag)
             Select Case Stagione.Generatori(generatori).TipoContabilizzazione
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.Calorie
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_CALORE_CONSOLARETERMICO
                     Stagione.Generatori(generatori).LetturaCalore.L1 = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaIni).Text)
                     Stagione.Generatori(generatori).LetturaCalore.L2 = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaFin).Text)
                     Stagione.Generatori(generatori).LetturaCalore.L2N = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaAgg).Text)
                     Stagione.Generatori(generatori).LetturaCalore.Qct = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.Consumo).Text)
                     Stagione.Generatori(generatori).LetturaCalore.StatoContatore = CInt(Me.gridGeneratori.Item(irow, E_COLONNA.FuoriUso).Tag)
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.Combustibile
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_COMBUSTIBILE
                     Stagione.Generatori(generatori).LetturaCombustibile.L1 = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaIni).Text)
                     Stagione.Generatori(generatori).LetturaCombustibile.L2 = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaFin).Text)
                     Stagione.Generatori(generatori).LetturaCombustibile.L2N = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaAgg).Text)
                     Stagione.Generatori(generatori).LetturaCombustibile.Qct = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.Consumo).Text)
                     Stagione.Generatori(generatori).LetturaCombustibile.StatoContatore = CInt(Me.gridGeneratori.Item(irow, E_COLONNA.FuoriUso).Tag)
-                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.Nessuno
+                Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.NESSUN_CONTATORE
             End Select
         Next
 

@@ -600,7 +600,7 @@ Public Class ctrStagione_TutteUI
             For Each Appartamento As Archivi.Contabilizzazione.Appartamento In Edificio.Appartamenti
 
                 Dim bHaContatoreH As Boolean = (Stagione.DatiGenerali.ServizioH AndAlso Appartamento.TipoContabilizzazioneH = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Contabile)
-                Dim bHaContatoreW As Boolean = (Stagione.DatiGenerali.ServizioW AndAlso (Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Ripartizione OrElse Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Diretta))
+                Dim bHaContatoreW As Boolean = (Stagione.DatiGenerali.ServizioW AndAlso (Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.Ripartizione OrElse Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.CONTATORE_CALORE))
                 Dim bHaContatoreC As Boolean = (Stagione.DatiGenerali.ServizioC AndAlso Appartamento.TipoContabilizzazioneC = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contabile)
 
                 ' Apartments with no meter get no rows at all, not even an empty header.
@@ -713,7 +713,7 @@ Public Class ctrStagione_TutteUI
 
                 ' Only apartments whose H accounting is Ripartizione get a block in gridUR. The
                 ' header row is added even when the apartment has no radiators.
-                If Appartamento.TipoContabilizzazioneH = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Ripartizione Then
+                If Appartamento.TipoContabilizzazioneH = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then
 
                     iur += 1
                     gridUR.RowCount = iur

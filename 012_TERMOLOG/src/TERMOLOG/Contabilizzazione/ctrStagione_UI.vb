@@ -421,9 +421,9 @@ Public Class ctrStagione_UI
 
         ' A row stays visible only when the season has the service and the unit accounts for it
         ' directly. For W, percentage accounting also keeps the row visible.
-        gridContatore.HideRows(1) = Not Me.Stagione.DatiGenerali.ServizioH Or Not (Me.Appartamento.TipoContabilizzazioneH = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.DIRETTA)
-        gridContatore.HideRows(2) = Not Me.Stagione.DatiGenerali.ServizioW Or Not (Me.Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.DIRETTA Or Me.Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.PERCENTUALE)
-        gridContatore.HideRows(3) = Not Me.Stagione.DatiGenerali.ServizioC Or Not (Me.Appartamento.TipoContabilizzazioneC = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.DIRETTA)
+        gridContatore.HideRows(1) = Not Me.Stagione.DatiGenerali.ServizioH Or Not (Me.Appartamento.TipoContabilizzazioneH = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE)
+        gridContatore.HideRows(2) = Not Me.Stagione.DatiGenerali.ServizioW Or Not (Me.Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.CONTATORE_CALORE Or Me.Appartamento.TipoContabilizzazioneW = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_W.PERCENTUALE)
+        gridContatore.HideRows(3) = Not Me.Stagione.DatiGenerali.ServizioC Or Not (Me.Appartamento.TipoContabilizzazioneC = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE)
 
         gridContatore.Refresh()
 
@@ -432,7 +432,7 @@ Public Class ctrStagione_UI
 
         gridUR.RowCount = 0
 
-        visibleRipartitori = Not (Appartamento.Tipo = Archivi.Contabilizzazione.Appartamento.E_TIPO.SOLO_INVOLONTARIA Or Appartamento.Tipo = Archivi.Contabilizzazione.Appartamento.E_TIPO.NO_CLIMATIZZATA)
+        visibleRipartitori = Not (Appartamento.Tipo = Archivi.Contabilizzazione.Appartamento.E_TIPO.INVOLONTARIA Or Appartamento.Tipo = Archivi.Contabilizzazione.Appartamento.E_TIPO.NON_CLIMATIZZATA)
 
         If visibleRipartitori Then
             If Appartamento.TipoContabilizzazioneH = Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI Then
@@ -494,18 +494,18 @@ Public Class ctrStagione_UI
             Case Archivi.Contabilizzazione.Appartamento.E_TIPO.ABITATO
                 lblTipo.Text = "Unità abitata"
 
-            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.AFFITTO
+            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.AFFITTATO
                 lblTipo.Text = "Unità in affitto"
 
-            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.SOLO_INVOLONTARIA
+            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.INVOLONTARIA
                 lblTipo.Text = "Unità con quota solo involontaria: non è richiesto inserimento dati"
                 PanelNon.Visible = True
 
-            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.NO_CLIMATIZZATA
+            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.NON_CLIMATIZZATA
                 lblTipo.Text = "Unità non climatizzata: non è richiesto inserimento dati"
                 PanelNon.Visible = True
 
-            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.USO_COMUNE
+            Case Archivi.Contabilizzazione.Appartamento.E_TIPO.PUBBLICO
                 lblTipo.Text = "Unità ad uso comune"
 
             Case Archivi.Contabilizzazione.Appartamento.E_TIPO.SFITTO
@@ -763,11 +763,11 @@ Public Class ctrStagione_UI
         lblRipartizione.Text = GetEnumDescription(Stagione.DatiGenerali.RipartizioneQuotaInvolontaria)
 
         Select Case Stagione.DatiGenerali.RipartizioneQuotaInvolontaria
-            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.SUP_RISCALDATA
+            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.SUPERFICIE
                 lblRipartizioneUM.Text = "m²"
                 InitNumericTextbox(Me.txtRipartizione, 100000, Formattazione.DecimaliArea, 0)
 
-            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.VOLUME_RISCALDATO
+            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.VOLUME
                 lblRipartizioneUM.Text = "m³"
                 InitNumericTextbox(Me.txtRipartizione, 100000, Formattazione.DecimaliVolume, 0)
 
