@@ -7,5 +7,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         ScrollInView = 2
         SelectCurrentCellContent = 4
         SelectCurrentCell = 8
+        MoveAcross = 16
     End Enum
 End Namespace

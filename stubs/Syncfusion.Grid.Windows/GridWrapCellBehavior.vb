@@ -6,5 +6,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         NextControlInForm
         WrapGrid
         SizeToFit
+        ControlText
     End Enum
 End Namespace

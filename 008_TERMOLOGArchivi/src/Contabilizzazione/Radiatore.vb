@@ -28,6 +28,21 @@ Public Class Radiatore
         POTENZA_RADIATORE_AMBIENTE_CARICO = 5
         POTENZA_TOTALE_AMBIENTE_CARICA = 6
     End Enum
+    ' the heat-cost allocator's mounting on the radiator and the valve pipe's material, as the accounting program's radiator
+    ' panel names them
+    Public Enum E_RIP_INSTALLAZIONE
+        NON_DEFINITA
+        INFERIORE_AL_CENTRO
+        INFERIORE_AL_CENTRO_DX
+        INFERIORE_SUL_LATO
+        SUPERIORE_ALLA_MEDIA
+        FINO_ALLA_META
+    End Enum
+    Public Enum E_MATERIALETUBOVALVOLA
+        NESSUNO
+        RAME
+        COMPOSITO
+    End Enum
 
     Enum E_MONTAGGIO_TESTINA
         <ComponentModel.Description("Diretto su radiatore")>

@@ -42,5 +42,21 @@ Partial Public Class ctrChartJS
         ChartHelper.GeneraChart_Pie(NomeFile, Width, Height, titolo, sottotitolo, unitàMisura, sb.ToString())
     End Sub
 
+    ''' <summary>
+    ''' Writes a column chart page comparing, over the labels etichette, one series per key of valori, coloured by colori
+    ''' (key to a quoted colour) where given; NomeFile gets a temporary page when empty. Call CaricaGrafico afterwards.
+    ''' </summary>
+    Public Sub SetGrafico_Millesimi(titolo As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), colori As Dictionary(Of String, String))
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = Path.Combine(Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim categorie As String = String.Join(", ", etichette.Select(Function(e) "'" & e.Replace("'", "\'") & "'"))
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In valori
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', data: [" & String.Join(", ", kv.Value.Select(Function(v) Str(v).Trim())) & "]")
+            If colori IsNot Nothing AndAlso colori.ContainsKey(kv.Key) Then sb.Append(", color: " & colori(kv.Key))
+            sb.Append(" }, ")
+        Next
+        ChartHelper.GeneraChart_Column(NomeFile, Width, Height, titolo, "", "", categorie, sb.ToString())
+    End Sub
+
 End Class
 End Namespace

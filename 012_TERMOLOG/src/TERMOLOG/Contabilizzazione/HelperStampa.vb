@@ -62,7 +62,7 @@ Public Class HelperStampa
           ' Every call writes to the same file name in the temp folder, overwriting the previous
           ' photo.
           Dim nomeTemp As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "temp.jpg")
-          Dim imm As Image = Strumenti.Immagini.DecodeImage(condo.Immagine)
+          Dim imm As System.Drawing.Image = Strumenti.Immagini.DecodeImage(condo.Immagine)
           imm.Save(nomeTemp)
           ' The image is inserted only if saving actually produced the file.
           If IO.File.Exists(nomeTemp) Then
@@ -161,7 +161,7 @@ Public Class HelperStampa
         ' Here a missing stamp is Nothing, not an empty string as for the building photo.
         If studio.Immagine IsNot Nothing Then
           txtext.Selection.Start = campo.Start
-          Dim imm As Image = Strumenti.Immagini.CaricaImmagine(studio.Immagine)
+          Dim imm As System.Drawing.Image = Strumenti.Immagini.CaricaImmagine(studio.Immagine)
           ' The stamp is inserted at its native size, unlike the building photo, which is rescaled
           ' to width 300.
           Dim perc As Integer = 100

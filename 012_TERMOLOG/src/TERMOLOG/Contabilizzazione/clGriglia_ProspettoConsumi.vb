@@ -63,7 +63,7 @@ Public Class clGriglia_ProspettoConsumi
         ' but does not stop the report, and EndUpdate is still reached.
         On Error Resume Next
         Me.InitGrid()
-        Grid.GrigliaDefaultAlignRight()
+        Strumenti.Griglia.GrigliaDefaultAlignRight(Grid)
         ' Painting stays suspended until EndUpdate near the end. Every row in between must be
         ' added inside this pair.
         Grid.BeginUpdate()

@@ -306,7 +306,7 @@ Public Class ctrCondominio
             ' Tetaf comes from the town's 2013 annual mean temperature, and the climate data is
             ' computed first if it is missing.
             If .Contabilizzazione.Contabilizzazione.TetafComune Then
-               If Not comuneSel.Calcolato_2013 Then Comune.Calcola_DatiClimatici_2013(comuneSel)
+               If Not comuneSel.Calcolato_2013 Then Comune.Calcola_DatiClimaticiCompleti_2013(comuneSel, False)
                .Contabilizzazione.Contabilizzazione.Tetaf = comuneSel.Temperatura_MediaAnnuale_2013
             End If
          Else

@@ -181,7 +181,7 @@ Partial Public Class ctrContabilizzazione_DatiGenerali
                 Dim Citta2 As New Archivi.Elementi.Comune
                 If Citta2.RetrieveFromDbSqlCE(Me.Condominio.Città.Id, TERMOLOG.Strumenti.Programma.Nome_db) Then
                     If Not Citta2.Calcolato_2013 Then
-                        Archivi.Elementi.Comune.Calcola_DatiClimatici_2013(Citta2)
+                        Archivi.Elementi.Comune.Calcola_DatiClimaticiCompleti_2013(Citta2, False)
                     End If
                     txtTf.Value = Citta2.Temperatura_MediaAnnuale_2013
                     Citta2 = Nothing

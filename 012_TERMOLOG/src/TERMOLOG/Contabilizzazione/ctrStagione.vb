@@ -262,9 +262,9 @@ Public Class ctrStagione
         gridContCent.Item(3, E_COLONNA.FuoriUso).Tag = Stagione.ContatoreCentralizzatoC.StatoContatore
 
         ' A service row is shown only when that service uses direct accounting.
-        gridContCent.HideRows.Item(1) = Not Stagione.Contabilizzazione.TipoContab_ServizioH = Archivi.Contabilizzazione.E_TIPOLOGIA_CONTABILIZZAZIONE.CONTABILIZZAZIONE_DIRETTA
-        gridContCent.HideRows.Item(2) = Not Stagione.Contabilizzazione.TipoContab_ServizioW = Archivi.Contabilizzazione.E_TIPOLOGIA_CONTABILIZZAZIONE.CONTABILIZZAZIONE_DIRETTA
-        gridContCent.HideRows.Item(3) = Not Stagione.Contabilizzazione.TipoContab_ServizioC = Archivi.Contabilizzazione.E_TIPOLOGIA_CONTABILIZZAZIONE.CONTABILIZZAZIONE_DIRETTA
+        gridContCent.HideRows.Item(1) = Not Stagione.Contabilizzazione.TipoContab_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
+        gridContCent.HideRows.Item(2) = Not Stagione.Contabilizzazione.TipoContab_ServizioW = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
+        gridContCent.HideRows.Item(3) = Not Stagione.Contabilizzazione.TipoContab_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
 
         ' The grid is sized to the header plus the visible rows, with 5 pixels of margin, so it
         ' needs no scrollbar.

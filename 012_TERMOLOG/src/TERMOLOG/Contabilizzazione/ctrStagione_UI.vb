@@ -115,7 +115,7 @@ Public Class ctrStagione_UI
                 Exit Sub
         End Select
 
-        If (e.Options And CurrentCellOptions.MoveAcross) = CurrentCellOptions.MoveAcross OrElse (e.Options And CurrentCellOptions.None) = 0 Then
+        If (e.Options And GridSetCurrentCellOptions.MoveAcross) = GridSetCurrentCellOptions.MoveAcross OrElse (e.Options And GridSetCurrentCellOptions.None) = 0 Then
             If e.RowIndex = gridUR.RowCount Then
                 e.RowIndex = 1
             Else
@@ -149,7 +149,7 @@ Public Class ctrStagione_UI
                 Exit Sub
         End Select
 
-        If (e.Options And CurrentCellOptions.MoveAcross) = CurrentCellOptions.MoveAcross OrElse (e.Options And CurrentCellOptions.None) = 0 Then
+        If (e.Options And GridSetCurrentCellOptions.MoveAcross) = GridSetCurrentCellOptions.MoveAcross OrElse (e.Options And GridSetCurrentCellOptions.None) = 0 Then
             If e.RowIndex = sender.rowcount Then
                 e.RowIndex = 2
             Else

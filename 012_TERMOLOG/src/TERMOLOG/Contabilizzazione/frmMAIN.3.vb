@@ -357,7 +357,7 @@ Namespace TERMOLOG.Contabilizzazione
 				MsgBox("Prima devi inserire almeno un combustibile", MsgBoxStyle.Information, cTxtAttenzione)
 				Exit Sub
 			End If
-			Dim vet As New Contabilizzazione.Generatore
+			Dim vet As New Archivi.Contabilizzazione.Generatore
 			vet.Nome = "Generatore " & (ilCondo.Contabilizzazione.Generatori.Count + 1).ToString
 			ilCondo.Contabilizzazione.Generatori.Add(vet)
 			Me.CtrAlbero1.Add_Generatore(vet)
@@ -374,7 +374,7 @@ Namespace TERMOLOG.Contabilizzazione
 			ilCondo.Calcolo_Previsionale()
 
 
-			Dim sta As New Contabilizzazione.Stagione
+			Dim sta As New Archivi.Contabilizzazione.Stagione
 			sta.Normativa = ilCondo.Normativa
 			' In year Y the name is "Stagione (Y-1)-Y".
 			sta.Nome = "Stagione " & (Now.Year - 1).ToString & "-" & (Now.Year).ToString
@@ -391,7 +391,7 @@ Namespace TERMOLOG.Contabilizzazione
 			Me.CtrAlbero1.Add_Stagione(sta)
 			' Season nodes are selected by the composite key "STAGIONE_DATIGEN|GUID", not by the
 			' bare GUID.
-			Me.CtrAlbero1.SelezioneElemento(ctrAlbero.TagElementoSetEdificio.STAGIONE_DATIGEN.ToString & "|" & sta.GUID)
+			Me.CtrAlbero1.SelezioneElemento("STAGIONE_DATIGEN|" & sta.GUID)
 
 
 		End Sub
@@ -436,7 +436,7 @@ Namespace TERMOLOG.Contabilizzazione
 			On Error Resume Next
 
 			Dim term As New TerminaleEmissione
-			Dim col As Contabilizzazione.Montante = Me.CtrAlbero1.GetColonnaSelezionata
+			Dim col As Archivi.Contabilizzazione.Montante = Me.CtrAlbero1.GetColonnaSelezionata
 			If col Is Nothing Then
 				MsgBox("Seleziona una colonna", MsgBoxStyle.Information, cTxtAttenzione)
 				Exit Sub

@@ -301,7 +301,7 @@ Partial Public Class frmMAIN
     Public Shared Sub ApriFile(ByVal nomeFilefinale As String, Optional ByVal ForzaAperturaSuWPInterno As Boolean = False, Optional ByVal BloccaStampa As Boolean = False)
         On Error Resume Next
         If ForzaAperturaSuWPInterno Then
-            Dim wp As New Termolog.WordProcessor.frmMain
+            Dim wp As New Bralerex.WordProcessor.frmMain
             If BloccaStampa Then
                 wp.textControl1.EditMode = TXTextControl.EditMode.ReadOnly
                 wp.NonStampare = True
@@ -313,7 +313,7 @@ Partial Public Class frmMAIN
             wp = Nothing
         Else
             If Not Programma.UsaWpSistema_WORD() Then
-                Dim wp As New Termolog.WordProcessor.frmMain
+                Dim wp As New Bralerex.WordProcessor.frmMain
                 If Programma.IsProva And Programma.NGP <= 10 Then
                     wp.textControl1.EditMode = TXTextControl.EditMode.ReadOnly
                     wp.NonStampare = True
@@ -469,7 +469,7 @@ Partial Public Class frmMAIN
             If Programma.IsProva() AndAlso Not Programma.VersioneDEMO Then
                 Err.Clear()
                 Dim fr As New frmLogin
-                fr.SettaProgramma(frmLogin._QualeProgramma.TERMOLOG_FINITO)
+                fr.SettaProgramma(frmLogin._QualeProgramma.Termolog)
                 fr.Owner = Me
                 fr.ChiudiProva(CodiceClienteStrongAncheInTrial())
                 If fr.RichiestaOfferta Then OffertaTRIAL()

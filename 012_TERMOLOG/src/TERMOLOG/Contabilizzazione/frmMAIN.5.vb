@@ -14,6 +14,8 @@ Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 
 #Region "Property & campi"
+    ' the project of the temp folder, made on first use (notes)
+    Private prog As Archivi.clProgetto
 
 
 #End Region

@@ -431,7 +431,7 @@ Partial Public Class frmMAIN
     End Sub
 
     Private Sub btnRecenti_CambiaCartellaProgetti_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRecenti_Cartella.Click
-        Dim f As String = UltimiFilesVarie.SelezionaCartella()
+        UltimiFilesVarie.SelezionaCartella()
         ' The tooltip is read back from Folder_Progetti, so it shows the folder actually stored.
         Me.btnRecenti_Cartella.Tooltip = Termolog.Strumenti.Programma.Folder_Progetti()
     End Sub
