@@ -10,6 +10,11 @@ Namespace DevComponents.DotNetBar
             Me.TextColor = textColor
         End Sub
 
+        Public Sub New(ByVal textColor As System.Drawing.Color, ByVal backColor As System.Drawing.Color)
+            Me.TextColor = textColor
+            Me.BackColor = backColor
+        End Sub
+
         Public Property Border As eStyleBorderType
         Public Property BorderRight As eStyleBorderType
         Public Property BorderRightColor As System.Drawing.Color

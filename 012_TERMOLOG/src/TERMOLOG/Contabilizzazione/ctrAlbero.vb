@@ -313,7 +313,7 @@ Namespace TERMOLOG.Contabilizzazione
             ' branch of AggiornaColonneAlbero.
             pModo = E_MODO.CONDOMINIO
 
-            advTree_SistemaColori(AdvTree1, True, False, 3)
+            Archivi.helper.advTree_SistemaColori(AdvTree1, True, False, 3)
             AdvTree1.ShowToolTips = True
             AdvTree1.Columns(0).ShowToolTips = True
             AdvTree1.Columns(1).ShowToolTips = True
