@@ -36,4 +36,28 @@ Public Class ContabilizzazioneTests
             Assert.Contains("Totale perdite edifici", testo.Last(Function(r) r.Contains("Totale")))
         End Using
     End Sub
+
+    ' The print of a season fills the documents' merge fields: the number of units counts the apartments of every
+    ' building, and the condominium's name goes where the template names it.
+    <Fact>
+    Public Sub StampaCampiCondominio_ContaLeUnitaDiTuttiGliEdifici()
+        Dim condo As New Condominio With {.Nome = "Condominio Aurora"}
+        For Each n In {4, 6}
+            Dim edi As New Edificio
+            For i As Integer = 1 To n
+                edi.Appartamenti.Add(New Appartamento)
+            Next
+            condo.Edifici.Add(edi)
+        Next
+        Using tx As New TXTextControl.TextControl
+            Dim unita As New TXTextControl.ApplicationField("MERGEFIELD", "NUNITAIMM", {"NUNITAIMM"})
+            Dim nome As New TXTextControl.ApplicationField("MERGEFIELD", "condominio", {"condominio"})
+            tx.ApplicationFields.Add(unita)
+            tx.ApplicationFields.Add(nome)
+            HelperStampa.StampaCondominio(tx, unita, condo)
+            HelperStampa.StampaCondominio(tx, nome, condo)
+            Assert.Equal("10", unita.Text)
+            Assert.Equal("Condominio Aurora", nome.Text)
+        End Using
+    End Sub
 End Class
