@@ -379,14 +379,15 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Columns(c - 1).HeaderText = Model(0, c).Text
                 Columns(c - 1).Visible = Not Model.HideCols(c)
             Next
-            MyBase.RowCount = Model.RowCount
-            For r As Integer = 1 To Model.RowCount
+            ' a grid without columns holds no rows yet (the rows come once the columns are set)
+            MyBase.RowCount = If(ColumnCount > 0, Model.RowCount, 0)
+            For r As Integer = 1 To MyBase.RowCount
                 MyBase.Rows(r - 1).Height = Math.Max(2, Model.RowHeights(r))
                 MyBase.Rows(r - 1).Visible = Not Model.HideRows(r)
             Next
             Dim hosted As New List(Of System.Windows.Forms.Control)
             For Each c As GridCellInfo In Model.GetCells()
-                If c.StyleInfo.Control Is Nothing OrElse c.Row < 1 OrElse c.Row > Model.RowCount Then Continue For
+                If c.StyleInfo.Control Is Nothing OrElse c.Row < 1 OrElse c.Row > MyBase.RowCount Then Continue For
                 hosted.Add(c.StyleInfo.Control)
                 If Not Controls.Contains(c.StyleInfo.Control) Then Controls.Add(c.StyleInfo.Control)
                 Dim b As System.Drawing.Rectangle = GetRowDisplayRectangle(c.Row - 1, False)
