@@ -196,3 +196,67 @@ INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[Ep
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,9,100,4,0.89,0.89,0,0,0,1);
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,4,20,5,0.89,0.89,0,0,0,1);
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,2,0,6,0.89,0.89,0,0,0,1);
+
+-- The municipalities' archive (Regione, Provincia, Comune): the tables and columns the code reads and writes
+-- (DAComune), without rows; the panels that fill province and postcode lists from them open on an empty list.
+CREATE TABLE [Regione] (
+  [IDRegione] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Regione] nvarchar(100),
+  [Codice] nvarchar(10)
+);
+CREATE TABLE [Provincia] (
+  [IDProvincia] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Provincia] nvarchar(100),
+  [Sigla] nvarchar(4),
+  [IDRegione] int
+);
+CREATE TABLE [Comune] (
+  [IDComune] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Comune] nvarchar(100),
+  [IDRegione] int,
+  [IDProvincia] int,
+  [CAP] nvarchar(5),
+  [EventoSismico] bit,
+  [Montano] bit,
+  [Infrazione] bit,
+  [Biomassa] bit,
+  [IDProvRiferimento] int,
+  [IDProvRiferimento2] int,
+  [Altezza] smallint,
+  [Zona] tinyint,
+  [GradiGiorno] smallint,
+  [Trif] numeric(18,4),
+  [Dal] datetime,
+  [Al] datetime,
+  [VelVento] numeric(18,4),
+  [DirVento] tinyint,
+  [Abitanti] int,
+  [LatitudineG] smallint,
+  [LatitudineM] tinyint,
+  [LatitudineS] tinyint,
+  [LongitudineG] smallint,
+  [LongitudineM] tinyint,
+  [LongitudineS] tinyint,
+  [WMO] nvarchar(30),
+  [ZonaVento] tinyint,
+  [Logo] image,
+  [Protetto] bit,
+  [ZonaGeografica] nvarchar(50),
+  [Calcolato] bit,
+  [TMax] numeric(18,4),
+  [DeltaTMax] numeric(18,4),
+  [N_GG_Riscaldamento] tinyint,
+  [E_Una_Provincia] bit,
+  [Istat] int,
+  [IDStazione] int,
+  [StazioneProvincia] bit,
+  [Categoria_Catastale] nvarchar(4),
+  [TMax_2013] numeric(18,4),
+  [DeltaTMax_2013] numeric(18,4),
+  [VelVento_2013] numeric(18,4),
+  [DirVento_2013] tinyint,
+  [ZonaVento_2013] tinyint,
+  [Calcolato_2013] bit,
+  [Nazione] nvarchar(100),
+  [TimeZone] numeric(18,4)
+);
