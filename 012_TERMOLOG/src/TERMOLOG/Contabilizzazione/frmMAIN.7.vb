@@ -655,7 +655,7 @@ Partial Public Class frmMAIN
 
             If Programma.IsProva Then Exit Sub
 
-            Dim x As New Archivi.it.logical.www.Service1
+            Dim x As New Strumenti.it.logical.www4.Service1
 
             ' eventuale gestione Cloud + PROXY!
             Dim proxyUrl As String = ""
