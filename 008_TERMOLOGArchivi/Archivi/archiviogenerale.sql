@@ -322,3 +322,66 @@ CREATE TABLE [Caldaie] (
   [fpnren] float NOT NULL DEFAULT 0
 );
 INSERT INTO [Caldaie] ([tipo],[marca],[modello],[descrizione],[utilizzo],[Fluido],[sistemagenerazione],[100Pu1],[PnTarga],[preferito],[protetto],[Visibile],[GUID]) VALUES (1,'Generica','Caldaia a condensazione 24 kW','Caldaia murale a condensazione',2,1,0,24,24,0,1,1,'0f6c2b8e-7a4d-4c1e-9b7a-5d2e8c9f1a02');
+-- The municipalities' archive (Regione, Provincia, Comune): the tables and columns the code reads and writes
+-- (DAComune), without rows; the panels that fill province and postcode lists from them open on an empty list.
+CREATE TABLE [Regione] (
+  [IDRegione] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Regione] nvarchar(100),
+  [Codice] nvarchar(10)
+);
+CREATE TABLE [Provincia] (
+  [IDProvincia] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Provincia] nvarchar(100),
+  [Sigla] nvarchar(4),
+  [IDRegione] int
+);
+CREATE TABLE [Comune] (
+  [IDComune] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Comune] nvarchar(100),
+  [IDRegione] int,
+  [IDProvincia] int,
+  [CAP] nvarchar(5),
+  [EventoSismico] bit,
+  [Montano] bit,
+  [Infrazione] bit,
+  [Biomassa] bit,
+  [IDProvRiferimento] int,
+  [IDProvRiferimento2] int,
+  [Altezza] smallint,
+  [Zona] tinyint,
+  [GradiGiorno] smallint,
+  [Trif] numeric(18,4),
+  [Dal] datetime,
+  [Al] datetime,
+  [VelVento] numeric(18,4),
+  [DirVento] tinyint,
+  [Abitanti] int,
+  [LatitudineG] smallint,
+  [LatitudineM] tinyint,
+  [LatitudineS] tinyint,
+  [LongitudineG] smallint,
+  [LongitudineM] tinyint,
+  [LongitudineS] tinyint,
+  [WMO] nvarchar(30),
+  [ZonaVento] tinyint,
+  [Logo] image,
+  [Protetto] bit,
+  [ZonaGeografica] nvarchar(50),
+  [Calcolato] bit,
+  [TMax] numeric(18,4),
+  [DeltaTMax] numeric(18,4),
+  [N_GG_Riscaldamento] tinyint,
+  [E_Una_Provincia] bit,
+  [Istat] int,
+  [IDStazione] int,
+  [StazioneProvincia] bit,
+  [Categoria_Catastale] nvarchar(4),
+  [TMax_2013] numeric(18,4),
+  [DeltaTMax_2013] numeric(18,4),
+  [VelVento_2013] numeric(18,4),
+  [DirVento_2013] tinyint,
+  [ZonaVento_2013] tinyint,
+  [Calcolato_2013] bit,
+  [Nazione] nvarchar(100),
+  [TimeZone] numeric(18,4)
+);

@@ -30,5 +30,6 @@ Namespace DevComponents.DotNetBar
         MenuText
         ' named by part 007 (Antincendio)
         BorderColor = 26
+        BarDockedText
     End Enum
 End Namespace

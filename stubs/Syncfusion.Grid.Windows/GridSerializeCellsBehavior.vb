@@ -10,5 +10,15 @@ Namespace Syncfusion.Windows.Forms.Grid
         Disabled
         ExcludeStaticCells
         IncludeStyles
+        SerializeAsString
+        SerializeValue
+        SerializeText
+        SerializeDisplayText
+        SerializeData
+        ValueOnly
+        IncludeContent
+        CurrentCellsOnly
+        SerializeDataModel
+        SerializeValues
     End Enum
 End Namespace

@@ -5,5 +5,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         WrapRow
         NextControlInForm
         WrapGrid
+        SizeToFit
+        ControlText
     End Enum
 End Namespace

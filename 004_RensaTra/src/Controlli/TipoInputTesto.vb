@@ -51,6 +51,10 @@ Namespace Controlli
         [Default] = 31
         ' Part 009 (fire-safety materials editor): any character of the keyboard.
         Tastiera_ANSI = 32
+        ' named by part 012 (heat accounting): Numeri is Numerico, NumericoDecimale_Illimitato is NUMERICO_DECIMALI; Valuta new
+        Numeri = Numerico
+        NumericoDecimale_Illimitato = NUMERICO_DECIMALI
+        Valuta = Vincolato + 1
     End Enum
 
 End Namespace
