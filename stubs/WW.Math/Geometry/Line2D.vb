@@ -49,5 +49,12 @@ Namespace WW.Math.Geometry
         Public Shared Function Intersects(line As Line2D, segment As Segment2D) As Boolean
             Return GetIntersection(line, segment).HasValue
         End Function
+
+        ''' <summary>Where two endless lines cross (Nothing when parallel).</summary>
+        Public Shared Function GetIntersection(a As Line2D, b As Line2D) As WW.Math.Point2D?
+            Dim p As WW.Math.Point2D, parallel As Boolean
+            If a.Intersects(b, p, parallel) Then Return p
+            Return Nothing
+        End Function
     End Class
 End Namespace

@@ -82,5 +82,9 @@ Namespace WW.Math.Geometry
             End If
             Return True
         End Function
+
+        Public Function GetCenter() As WW.Math.Point2D
+            Return New WW.Math.Point2D((Start.X + [End].X) / 2, (Start.Y + [End].Y) / 2)
+        End Function
     End Class
 End Namespace

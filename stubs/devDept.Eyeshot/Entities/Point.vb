@@ -26,5 +26,10 @@ Namespace devDept.Eyeshot.Entities
         Public Overrides Function Clone() As Object
             Return CopiaDati(New Point(CType(Position.Clone(), Point3D)))
         End Function
+
+        Public Sub New(position As Point3D, size As Single)
+            Me.New(position)
+            LineWeight = size
+        End Sub
     End Class
 End Namespace

@@ -58,5 +58,8 @@ Namespace devDept.Eyeshot.Entities
             Dim c As New Text(Plane, CType(InsertionPoint.Clone(), Point3D), TextString, Height) With {.Alignment = Alignment}
             Return CopiaDati(c)
         End Function
+
+        ''' <summary>Whether the text always faces the eye (kept; nothing is drawn).</summary>
+        Public Property Billboard As Boolean
     End Class
 End Namespace

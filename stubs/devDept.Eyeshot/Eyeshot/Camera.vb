@@ -35,5 +35,16 @@ Namespace devDept.Eyeshot
             Me.FocalLength = focalLength
             Me.ZoomFactor = zoomFactor
         End Sub
+
+        ''' <summary>Where the eye is: the target moved back by the distance along the view direction (the rotated Z axis).</summary>
+        Public ReadOnly Property Location As Point3D
+            Get
+                Dim q = Rotation
+                If q Is Nothing Then Return New Point3D(Target.X, Target.Y, Target.Z + Distance)
+                ' third column of the rotation matrix of the unit quaternion (X, Y, Z, W)
+                Dim zx = 2 * (q.X * q.Z + q.W * q.Y), zy = 2 * (q.Y * q.Z - q.W * q.X), zz = 1 - 2 * (q.X * q.X + q.Y * q.Y)
+                Return New Point3D(Target.X + zx * Distance, Target.Y + zy * Distance, Target.Z + zz * Distance)
+            End Get
+        End Property
     End Class
 End Namespace

@@ -14,5 +14,9 @@ Namespace devDept.Eyeshot
             Me.New(name)
             Me.Color = color
         End Sub
+
+        Public Sub New(name As String, color As Color, locked As Boolean)
+            Me.New(name, color)
+        End Sub
     End Class
 End Namespace

@@ -113,5 +113,16 @@ Namespace devDept.Geometry
                 Return AxisZ.Length > 0.5
             End Get
         End Property
+
+        ''' <summary>Turns the plane about an axis through a point.</summary>
+        Public Sub Rotate(angleInRadians As Double, axis As Vector3D, center As Point3D)
+            TransformBy(New Rotation(angleInRadians, axis, center))
+        End Sub
+
+        ''' <summary>Makes this the plane through three points.</summary>
+        Public Sub CreateFromPoints(p1 As Point3D, p2 As Point3D, p3 As Point3D)
+            Dim p As New Plane(p1, p2, p3)
+            Origin = p.Origin : AxisX = p.AxisX : AxisY = p.AxisY : AxisZ = p.AxisZ
+        End Sub
     End Class
 End Namespace

@@ -559,10 +559,10 @@ Namespace TERMOLOG.IG
 
             ' These layer names are referenced by name elsewhere. Renaming one here breaks the
             ' entities placed on it.
-            Viewport1.Layers.Add(New Layer("direzionigeografiche", Color.Black, False))
-            Viewport1.Layers.Add(New Layer("sunchart", Color.Black, False))
-            Viewport1.Layers.Add(New Layer("base", Color.Black, True))
-            Viewport1.Layers.Add(New Layer("livelli", Color.Black, False))
+            Viewport1.Layers.Add(New devDept.Eyeshot.Layer("direzionigeografiche", Color.Black, False))
+            Viewport1.Layers.Add(New devDept.Eyeshot.Layer("sunchart", Color.Black, False))
+            Viewport1.Layers.Add(New devDept.Eyeshot.Layer("base", Color.Black, True))
+            Viewport1.Layers.Add(New devDept.Eyeshot.Layer("livelli", Color.Black, False))
 
 
             AddHandler Viewport1.MouseClick, AddressOf Viewport_MouseClick

@@ -45,13 +45,13 @@ Partial Public Class IG
       If stru.IsCopertura AndAlso stru.Grafica.Punti3D.Count > 0 Then
         Return TreD_CreaPoligono3D2(stru, hq, hpav, hsof, 0, chiudi)
       End If
-      Dim pp As New List(Of Point3D)
+      Dim pp As New List(Of devDept.Geometry.Point3D)
       Dim uguale As Boolean
-      Dim ptemp As Point3D
+      Dim ptemp As devDept.Geometry.Point3D
       Dim hzero = hq + hpav + hsof + hnetta
       For i = 0 To stru.Grafica.Punti.Count - 1
          Dim p = stru.Grafica.Punti(i)
-         ptemp = New Point3D(p.X, p.Y, hzero)
+         ptemp = New devDept.Geometry.Point3D(p.X, p.Y, hzero)
          uguale = False
          If pp.Count > 0 AndAlso
            Math.Abs(pp(pp.Count - 1).X - ptemp.X) < 0.001 And
@@ -72,13 +72,13 @@ Partial Public Class IG
    End Function
 
    Private Function TreD_CreaPoligono3D2(stru As Struttura, hq As Single, hpav As Single, hsof As Single, hnetta As Single, chiudi As Boolean) As List(Of devDept.Geometry.Point3D)
-      Dim pp As New List(Of Point3D)
+      Dim pp As New List(Of devDept.Geometry.Point3D)
       Dim uguale As Boolean
-      Dim ptemp As Point3D
+      Dim ptemp As devDept.Geometry.Point3D
       Dim hzero = hq + hpav + hsof + hnetta
       For i = 0 To stru.Grafica.Punti3D.Count - 1
          Dim p = stru.Grafica.Punti3D(i)
-         ptemp = New Point3D(p.X, p.Y, hzero + p.Z)
+         ptemp = New devDept.Geometry.Point3D(p.X, p.Y, hzero + p.Z)
          uguale = False
          If pp.Count > 0 AndAlso
            Math.Abs(pp(pp.Count - 1).X - ptemp.X) < 0.001 And

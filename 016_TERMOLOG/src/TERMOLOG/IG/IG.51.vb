@@ -301,7 +301,7 @@ Namespace TERMOLOG.IG
                         Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.FINESTRATO,
                              Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_A_MURO
                             Dim kz As Single = 0
-                            Dim gPuntoMedioStruttura As Point3D = pEdificio.GetPuntoMedioStruttura(stru, kz, stru.IdLivello, Nothing)
+                            Dim gPuntoMedioStruttura As WW.Math.Point3D = pEdificio.GetPuntoMedioStruttura(stru, kz, stru.IdLivello, Nothing)
                             '
                             apporti &= Str(stru.PuntoEsterno.X) & ","
                             apporti &= Str(stru.PuntoEsterno.Y) & ","
@@ -318,7 +318,7 @@ Namespace TERMOLOG.IG
                         Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.INTERPIANO,
                              Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO
                             Dim kz As Single = 0
-                            Dim gPuntoMedioStruttura As Point3D = pEdificio.GetPuntoMedioStruttura(stru, kz, stru.IdLivello, Nothing)
+                            Dim gPuntoMedioStruttura As WW.Math.Point3D = pEdificio.GetPuntoMedioStruttura(stru, kz, stru.IdLivello, Nothing)
                             '
                             apporti &= Str(stru.PuntoMedio.X) & ","
                             apporti &= Str(stru.PuntoMedio.Y) & ","
@@ -356,7 +356,7 @@ Namespace TERMOLOG.IG
                 If stru.Proprietà.GliAggetti.Count > 0 And Not stru.Proprietà.EscludiSole Then
                     ' One new GUID, prefixed "_IG_", links all shading rows to the heat-loss row.
                     ' It is written to that row first and then to each Apporti row.
-                    Dim guidapporti As String = "_IG_" & Guid.NewGuid.ToString
+                    Dim guidapporti As String = "_IG_" & System.Guid.NewGuid.ToString
                     cmd.CommandText = String.Format("UPDATE Dispersioni SET GUIDApporti='{0}' WHERE id={1}", guidapporti, ind.ToString)
                     cmd.ExecuteNonQuery()
 

@@ -323,9 +323,9 @@ Partial Public Class IG
     Private Function Impianti_EstendiPannello(ByVal soloSuSelezione As Boolean) As Boolean
         On Error Resume Next
         Dim tolleranza As Single = 0.01
-        Dim pts As New List(Of Point2D)
+        Dim pts As New List(Of WW.Math.Point2D)
         For i As Integer = 0 To pListaCLIC.Count - 1
-            pts.Add(New Point2D(pListaCLIC(i).X, pListaCLIC(i).Y))
+            pts.Add(New WW.Math.Point2D(pListaCLIC(i).X, pListaCLIC(i).Y))
         Next
         Dim ok As Boolean = True
         For k As Integer = 0 To pImpianto.collOggetti.Count - 1
@@ -418,9 +418,9 @@ Partial Public Class IG
         Dim frm As New frmPannello
         Dim ch As WW.Math.Geometry.Polygon2D = New WW.Math.Geometry.Polygon2D()
         For i As Integer = 0 To pListaCLIC.Count - 1
-            ch.Add(New Point2D(pListaCLIC(i).X, pListaCLIC(i).Y))
+            ch.Add(New WW.Math.Point2D(pListaCLIC(i).X, pListaCLIC(i).Y))
         Next
-        Dim ct As Point2D = ch.GetCentroid
+        Dim ct As WW.Math.Point2D = ch.GetCentroid
         Dim dp As Double
         Dim listP As List(Of TERMOLOG.Archivi.clPannello) = pImpianto.collOggetti.GetPannelli(False, pEdificio.Livelli(Me.Livelli_LivelloCorrente).Nome)
         frm.Pannelli = listP

@@ -110,7 +110,7 @@ Partial Public Class IG
         ' Undo_Push runs once, just before the first selected room changes, so one undo restores
         ' the whole batch; with no selected rooms no undo step is pushed.
         Dim Push As Boolean = True
-        For Each loc In pEdificio.Livelli(Me.Livelli_LivelloCorrente()).Strutture
+        For Each loc As Struttura In pEdificio.Livelli(Me.Livelli_LivelloCorrente()).Strutture
             If loc.IsLocale() AndAlso loc.Grafica.Selezionata Then
                 If Push Then
                     Undo_Push(True)

@@ -134,20 +134,20 @@ Partial Public Class IG
         ButtonXView.SubItems.Clear()
 
         If OttimizzaPerImpianti Then
-            ButtonXView.SubItems.Add(RibbonControl.getButtonItem(My.Resources.Colori_utente, 0, AddressOf Visualizzazione_CambiaColori))
-            ButtonXView.SubItems.Add(RibbonControl.getButtonItem(My.Resources.Colori_logici, 1, AddressOf Visualizzazione_CambiaColori))
+            ButtonXView.SubItems.Add(Strumenti.RibbonControl.getButtonItem(My.Resources.Colori_utente, 0, AddressOf Visualizzazione_CambiaColori))
+            ButtonXView.SubItems.Add(Strumenti.RibbonControl.getButtonItem(My.Resources.Colori_logici, 1, AddressOf Visualizzazione_CambiaColori))
         Else
-            ButtonXView.SubItems.AddRange(RibbonControl.getButtonItems(Visualizzazione_GetStili.ToArray, 0, AddressOf Visualizzazione_CambiaColori).ToArray)
+            ButtonXView.SubItems.AddRange(Strumenti.RibbonControl.getButtonItems(Visualizzazione_GetStili.ToArray, 0, AddressOf Visualizzazione_CambiaColori).ToArray)
             If (progettoCorrente.SoloBonusFiscali OrElse progettoCorrente.SuperBonusCertificatore) Then
                 ' The tag is the current item count, so this extra item's tag equals its position.
                 ' Visualizzazione_SelezionaCheck and the ButtonXView.Text lookups treat the stored
                 ' index as a position in SubItems.
-                ButtonXView.SubItems.Add(RibbonControl.getButtonItem("Colori per intervento", ButtonXView.SubItems.Count, AddressOf Visualizzazione_CambiaColori))
+                ButtonXView.SubItems.Add(Strumenti.RibbonControl.getButtonItem("Colori per intervento", ButtonXView.SubItems.Count, AddressOf Visualizzazione_CambiaColori))
             End If
         End If
 
         '' seleziono il pulsante utilizzato
-        Dim index As Integer = edificio.My_Settings_ColoriStrutture
+        Dim index As Integer = ClGlobal.edificio.My_Settings_ColoriStrutture
         Visualizzazione_SelezionaCheck(index)
     End Sub
     Sub Visualizzazione_CambiaColori(sender As Object, e As EventArgs)
@@ -159,7 +159,7 @@ Partial Public Class IG
         Visualizzazione_SelezionaCheck(index)
         btn.Checked = True
         ButtonXView.Text = btn.Text
-        edificio.My_Settings_ColoriStrutture = index
+        ClGlobal.edificio.My_Settings_ColoriStrutture = index
 
         GroupBar_GoTo_Visualizzazione()
         ctrVisualizzazione1.MostraLegendaColori()
@@ -309,7 +309,7 @@ Partial Public Class IG
         ' In live 3D the shadow and projection settings are applied and the view is refreshed
         ' without changing the framing. Otherwise the 2D drawing gets a full redraw.
         If Not pEsciDa3D AndAlso Viewport1.Visible Then
-            Viewport1.Shaded.ShadowMode = IIf(edificio.My_Settings_TREDOmbra, shadowType.Realistic, shadowType.None)
+            Viewport1.Shaded.ShadowMode = IIf(ClGlobal.edificio.My_Settings_TREDOmbra, shadowType.Realistic, shadowType.None)
             ' Projection 0 means parallel; any other value means perspective.
             If pEdificio.My_Settings_Proiezione3D = 0 Then
                 Viewport1.ActiveViewport.Camera.ProjectionMode = projectionType.Parallel
@@ -320,10 +320,10 @@ Partial Public Class IG
         Else
             Aggiorna(True)
         End If
-        Visualizzazione_SelezionaCheck(edificio.My_Settings_ColoriStrutture)
+        Visualizzazione_SelezionaCheck(ClGlobal.edificio.My_Settings_ColoriStrutture)
         ' An index beyond the menu raises an error here, and On Error Resume Next leaves the
         ' button text unchanged.
-        ButtonXView.Text = ButtonXView.SubItems.Item(edificio.My_Settings_ColoriStrutture).Text
+        ButtonXView.Text = ButtonXView.SubItems.Item(ClGlobal.edificio.My_Settings_ColoriStrutture).Text
     End Sub
     Private Sub ctrVisualizzazione1_AggiornaClipping() Handles ctrViste1.AggiornaClipping
         On Error Resume Next
@@ -338,7 +338,7 @@ Partial Public Class IG
     Private Sub ctrVisualizzazione1_AggiornaConZoomFit() Handles ctrVisualizzazione1.AggiornaConZoomFit, ctrViste1.AggiornaConZoomFit
         On Error Resume Next
         If Not pEsciDa3D AndAlso Viewport1.Visible Then
-            Viewport1.Shaded.ShadowMode = IIf(edificio.My_Settings_TREDOmbra, shadowType.Realistic, shadowType.None)
+            Viewport1.Shaded.ShadowMode = IIf(ClGlobal.edificio.My_Settings_TREDOmbra, shadowType.Realistic, shadowType.None)
             If pEdificio.My_Settings_Proiezione3D = 0 Then
                 Viewport1.ActiveViewport.Camera.ProjectionMode = projectionType.Parallel
             Else
@@ -349,8 +349,8 @@ Partial Public Class IG
         ' Unlike the plain refresh, the zoom-to-fit runs in both branches. Outside 3D there is no
         ' explicit redraw before it.
         Zoom_Tutto()
-        Visualizzazione_SelezionaCheck(edificio.My_Settings_ColoriStrutture)
-        ButtonXView.Text = ButtonXView.SubItems.Item(edificio.My_Settings_ColoriStrutture).Text
+        Visualizzazione_SelezionaCheck(ClGlobal.edificio.My_Settings_ColoriStrutture)
+        ButtonXView.Text = ButtonXView.SubItems.Item(ClGlobal.edificio.My_Settings_ColoriStrutture).Text
     End Sub
     Private Sub ctrVisualizzazione1_SpostaPunto(sender As Object, e As EventArgs) Handles ctrVisualizzazione1.SpostaPunto
         Luce_EditPunto()
@@ -391,7 +391,7 @@ Partial Public Class IG
                 ' Direction from point 0 to point 1, scaled to unit length. The new end is start +
                 ' l * direction, so for points (0,0) and (3,4) with l = 10 the direction is (0.6,
                 ' 0.8) and the end becomes (6, 8).
-                Dim r As Vector2D = New Vector2D(ctrParete1.Struttura.Grafica.Punti(1).X - ctrParete1.Struttura.Grafica.Punti(0).X, ctrParete1.Struttura.Grafica.Punti(1).Y - ctrParete1.Struttura.Grafica.Punti(0).Y)
+                Dim r As WW.Math.Vector2D = New WW.Math.Vector2D(ctrParete1.Struttura.Grafica.Punti(1).X - ctrParete1.Struttura.Grafica.Punti(0).X, ctrParete1.Struttura.Grafica.Punti(1).Y - ctrParete1.Struttura.Grafica.Punti(0).Y)
                 r.Normalize()
                 ' The new end is appended after removing index 1. It lands back at index 1 only
                 ' when the wall has exactly two points.

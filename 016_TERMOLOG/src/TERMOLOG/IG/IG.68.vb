@@ -302,10 +302,10 @@ Partial Public Class IG
                     dy2 /= m
                 End If
 
-                Dim myVector1 As New Vector2D(dx1, dy1)
-                Dim myVector2 As New Vector2D(dx2, dy2)
+                Dim myVector1 As New WW.Math.Vector2D(dx1, dy1)
+                Dim myVector2 As New WW.Math.Vector2D(dx2, dy2)
 
-                Dim angbis As Double = Vector2D.GetAngle(myVector1, myVector2)
+                Dim angbis As Double = WW.Math.Vector2D.GetAngle(myVector1, myVector2)
                 angbis /= 2
 
                 Call Input_CostruisciPerpendicolare2(x1, y1, x2, y2, interasse, x2Pre, y2Pre)
@@ -313,9 +313,9 @@ Partial Public Class IG
                 ddx = dx1 + dx2
                 ddy = dy1 + dy2
 
-                myVector1 = New Vector2D(x2Pre, y2Pre)
-                myVector2 = New Vector2D(ddx, ddy)
-                If Vector2D.DotProduct(myVector1, myVector2) < 0 Then
+                myVector1 = New WW.Math.Vector2D(x2Pre, y2Pre)
+                myVector2 = New WW.Math.Vector2D(ddx, ddy)
+                If WW.Math.Vector2D.DotProduct(myVector1, myVector2) < 0 Then
                     ddx *= -1.0
                     ddy *= -1.0
                 End If

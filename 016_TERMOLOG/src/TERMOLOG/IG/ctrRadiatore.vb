@@ -301,7 +301,7 @@ Public Class ctrRadiatore
         Dim selItem As New Strumenti.clElementoCombo
         If Not pImpianto.collLocali Is Nothing Then
 
-            For Each loc In pImpianto.collLocali
+            For Each loc As clLocaleImpianti In pImpianto.collLocali
                 ' Only rooms on the current level are listed.
                 If loc.GUIDLivello = pGUIDLivelloCorrente Then
                     Dim elem As New Strumenti.clElementoCombo

@@ -23,6 +23,12 @@ Namespace TERMOLOG.IG
 ''' and snapshots are delegated to the host through events.
 ''' </summary>
 Public Class ctrViste
+    ' the building being edited: ClGlobal's, which the file's Imports of the Edificio namespace would otherwise hide
+    Private ReadOnly Property edificio As Archivi.Edificio.Edificio
+        Get
+            Return ClGlobal.edificio
+        End Get
+    End Property
 
     Public Event Fotografa(ByVal sender As Object, ByVal e As EventArgs)
     Public Event InserisciSezione(ByVal sender As Object, ByVal e As EventArgs)

@@ -8,6 +8,12 @@ Namespace TERMOLOG.IG
 ''' heated room, 4 to 6 headers, 7 to 9 rooms under headers, 10 and 11 unassigned rooms.
 ''' </summary>
 Public Class frmEdificio_ZoneLocali
+    ' the building being edited: ClGlobal's, which the file's Imports of the Edificio namespace would otherwise hide
+    Private ReadOnly Property edificio As Archivi.Edificio.Edificio
+        Get
+            Return ClGlobal.edificio
+        End Get
+    End Property
     Private stileTitolo As New DevComponents.DotNetBar.ElementStyle
     Private pPuntoIFC, pPuntoEPIX As Drawing.Point
     Private Property Modificato As Boolean

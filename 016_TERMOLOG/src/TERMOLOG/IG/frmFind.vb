@@ -3,6 +3,12 @@ Imports TERMOLOG.Archivi
 Namespace TERMOLOG.IG
 Public Class frmFind
     Inherits LogicalForm
+    ' the building being edited: ClGlobal's, which the file's Imports of the Edificio namespace would otherwise hide
+    Private ReadOnly Property edificio As Archivi.Edificio.Edificio
+        Get
+            Return ClGlobal.edificio
+        End Get
+    End Property
     Private pnomefile As String = System.IO.Path.Combine(ClGlobal.folderTemp, "find.txt")
     Public Property livello As Integer
     Public Property StrutturaSelezionata() As Archivi.ElementiGrafici.Struttura

@@ -365,7 +365,7 @@ Partial Public Class frmImportaDXFDWG
         ' visible.
         WarningBox1.Visible = False
         WarningBox1.ColorScheme = DevComponents.DotNetBar.Controls.eWarningBoxColorScheme.Default
-        WarningBox1.BackColor = CostantiColori.VERDE_CHIARO
+        WarningBox1.BackColor = RensaTra.CostantiColori.VERDE_CHIARO
         WarningBox1.UpdateColorScheme()
 
         If (xCalcoloLimiti.Bounds.Delta.X > xAreaMax OrElse xCalcoloLimiti.Bounds.Delta.Y > xAreaMax) Then

@@ -312,7 +312,7 @@ Partial Public Class frmSfondo_Wiz
         margine = 500 / scala
         WarningBox1.Visible = False
         WarningBox1.ColorScheme = DevComponents.DotNetBar.Controls.eWarningBoxColorScheme.Deafult
-        WarningBox1.BackColor = CostantiColori.VERDE_CHIARO
+        WarningBox1.BackColor = RensaTra.CostantiColori.VERDE_CHIARO
         WarningBox1.UpdateColorScheme()
 
         If (boundsCalc.Bounds.Delta.X > margine OrElse boundsCalc.Bounds.Delta.Y > margine) Then

@@ -2,6 +2,12 @@ Imports TERMOLOG.Archivi
 
 Namespace TERMOLOG.IG
 Public Class frmSpostaDisegno
+    ' the building being edited: ClGlobal's, which the file's Imports of the Edificio namespace would otherwise hide
+    Private ReadOnly Property edificio As Archivi.Edificio.Edificio
+        Get
+            Return ClGlobal.edificio
+        End Get
+    End Property
     Public Property LivelloCorrente As Integer
     Public Property Riferimento As Integer
 

@@ -1,0 +1,8 @@
+' Stand-in for devDept.Eyeshot's CoordinateSystemIcon: the axes icon of a view. Kept as set; nothing is drawn.
+Namespace devDept.Eyeshot
+    Public Class CoordinateSystemIcon
+        Public Property Visible As Boolean = True
+        Public Sub New(ParamArray settings As Object())
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,10 @@
+' Stand-in for devDept.Eyeshot's MagnifyingGlassToolBarButton: a toolbar button kept as set.
+Namespace devDept.Eyeshot
+    Public Class MagnifyingGlassToolBarButton
+        Inherits ToolBarButton
+
+        Public Sub New(name As String, style As ToolBarButton.styleType, visible As Boolean, enabled As Boolean)
+            MyBase.New(name, style, visible, enabled)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,71 @@
+' Stand-in for devDept.Eyeshot.Model (continued): the settings the IG's 3D view sets (kept as set), its materials,
+' blocks and saved views. Nothing is drawn: no entity is ever under the cursor.
+Imports devDept.Geometry
+
+Namespace devDept.Eyeshot
+    Partial Public Class Model
+        Public ReadOnly Property Materials As New List(Of devDept.Graphics.Material)
+        Public ReadOnly Property Blocks As New List(Of Block)
+        Public ReadOnly Property Wireframe As New DisplayModeSettings()
+        Public ReadOnly Property HiddenLines As New DisplayModeSettings()
+        Public Property ProgressBar As ProgressBar
+        Public Property Renderer As rendererType = rendererType.Standard
+        Public Property AccurateTransparency As Boolean
+        Public Property AmbientLight As Color
+        Public Property AntiAliasing As Boolean
+        Public Property AskForHardwareAcceleration As Boolean
+        Public Property PlanarShadowOpacity As Double
+
+        ''' <summary>The licence of the renderer: the stand-in takes no key.</summary>
+        Public Sub Unlock(key As String)
+        End Sub
+
+        Public Sub SaveView(ByRef saved As Camera)
+            ActiveViewport.SaveView(saved)
+        End Sub
+
+        Public Sub RestoreView(saved As Camera)
+            ActiveViewport.RestoreView(saved)
+        End Sub
+
+        Public Sub AdjustNearAndFarPlanes()
+        End Sub
+
+        Public Sub HideCursor(hide As Boolean)
+            If hide Then Cursor.Hide() Else Cursor.Show()
+        End Sub
+
+        Public Function GetAllEntitiesUnderMouseCursor(location As System.Drawing.Point, firstOnly As Boolean) As Integer()
+            Return {}
+        End Function
+
+        Public Function GetEntityUnderMouseCursor(location As System.Drawing.Point, firstOnly As Boolean) As Integer
+            Return -1
+        End Function
+
+        ''' <summary>The point on the XY plane under a screen point, with the view fitted to the entities' box.</summary>
+        Public Function ScreenToWorld(location As System.Drawing.Point) As Point3D
+            Entities.UpdateBoundingBox()
+            If Entities.BoxMin Is Nothing OrElse Width = 0 OrElse Height = 0 Then Return New Point3D(location.X, -location.Y, 0)
+            Dim s = Math.Max(Entities.BoxSize.X / Width, Entities.BoxSize.Y / Height)
+            Return New Point3D(Entities.BoxMin.X + location.X * s, Entities.BoxMax.Y - location.Y * s, 0)
+        End Function
+
+        ''' <summary>Prints what the control shows (its plain surface) on the default printer.</summary>
+        Public Sub Print(Optional showDialog As Boolean = False)
+            Using doc As New System.Drawing.Printing.PrintDocument()
+                AddHandler doc.PrintPage, Sub(s, e)
+                                              Using bmp As New Bitmap(Math.Max(1, Width), Math.Max(1, Height))
+                                                  DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                                                  e.Graphics.DrawImage(bmp, 0, 0)
+                                              End Using
+                                          End Sub
+                doc.Print()
+            End Using
+        End Sub
+
+        ''' <summary>Saves the model: the stand-in has no file format of its own, so it writes nothing.</summary>
+        Public Sub SaveFile(fileName As String, a As Object, b As Object)
+        End Sub
+    End Class
+End Namespace

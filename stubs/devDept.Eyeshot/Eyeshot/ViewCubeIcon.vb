@@ -1,0 +1,10 @@
+' Stand-in for devDept.Eyeshot's ViewCubeIcon: the view cube of a view. Kept as set; nothing is drawn.
+Namespace devDept.Eyeshot
+    Public Class ViewCubeIcon
+        Public Property Visible As Boolean = True
+        Public Property ShowRing As Boolean = True
+        Public Property InitialRotation As devDept.Geometry.Quaternion
+        Public Sub New(ParamArray settings As Object())
+        End Sub
+    End Class
+End Namespace

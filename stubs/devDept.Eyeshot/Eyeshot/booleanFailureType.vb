@@ -1,0 +1,9 @@
+' Stand-in for devDept.Eyeshot's booleanFailureType: how a solid boolean or cut ended.
+Namespace devDept.Eyeshot
+    Public Enum booleanFailureType
+        Success
+        Failure
+        FaceIntersection
+        EdgeIntersection
+    End Enum
+End Namespace

@@ -1,0 +1,9 @@
+' Stand-in for devDept.Eyeshot's modifierKeys: the key held with a navigation button.
+Namespace devDept.Eyeshot
+    Public Enum modifierKeys
+        None
+        Shift
+        Control
+        Alt
+    End Enum
+End Namespace

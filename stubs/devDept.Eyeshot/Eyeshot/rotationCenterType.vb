@@ -1,0 +1,9 @@
+' Stand-in for devDept.Eyeshot's rotationCenterType: what the view turns about.
+Namespace devDept.Eyeshot
+    Public Enum rotationCenterType
+        CursorLocation
+        ViewportCenter
+        ModelExtentsCenter
+        Point
+    End Enum
+End Namespace
