@@ -19,5 +19,20 @@ Namespace DevComponents.DotNetBar
         End Property
         Public Property CheckBoxImageChecked As System.Drawing.Image
         Public Property CheckBoxImageUnChecked As System.Drawing.Image
+
+        Public Property CheckBoxStyle As eCheckBoxStyle = eCheckBoxStyle.CheckBox
+        Public Property CheckBoxPosition As eCheckBoxPosition = eCheckBoxPosition.Left
+        Public Property TextVisible As Boolean = True
+        Public Property AutoCheck As Boolean = True
+        Public Property Cursor As System.Windows.Forms.Cursor
+
+        Public Property CheckState As System.Windows.Forms.CheckState
+            Get
+                Return If(Checked, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
+            End Get
+            Set(value As System.Windows.Forms.CheckState)
+                Checked = value <> System.Windows.Forms.CheckState.Unchecked
+            End Set
+        End Property
     End Class
 End Namespace

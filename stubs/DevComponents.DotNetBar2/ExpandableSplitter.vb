@@ -50,5 +50,7 @@ Namespace DevComponents.DotNetBar
             MyBase.OnDoubleClick(e)
             Expanded = Not Expanded
         End Sub
+
+        Public Property AnimationTime As Integer
     End Class
 End Namespace

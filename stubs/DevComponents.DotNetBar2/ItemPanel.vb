@@ -66,5 +66,8 @@ Namespace DevComponents.DotNetBar
         Public Sub RecalcLayout()
             PerformLayout()
         End Sub
+
+        Public Property FadeEffect As Boolean
+        Public Property TouchEnabled As Boolean
     End Class
 End Namespace

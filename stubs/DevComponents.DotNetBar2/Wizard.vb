@@ -105,5 +105,11 @@ Namespace DevComponents.DotNetBar
             _back.Enabled = i > 0
             _next.Enabled = i >= 0 AndAlso i < WizardPages.Count - 1
         End Sub
+
+        Public Property BackButtonText As String = "< Back"
+        Public Property NextButtonText As String = "Next >"
+        Public Property FinishButtonText As String = "Finish"
+        Public Property CancelButtonText As String = "Cancel"
+        Public Property HelpButtonText As String = "Help"
     End Class
 End Namespace

@@ -42,5 +42,12 @@ Namespace Kaliko.ImageLibrary
         Public Sub Dispose() Implements IDisposable.Dispose
             Image?.Dispose()
         End Sub
+
+        ''' <summary>Keeps only the given rectangle of the image.</summary>
+        Public Sub Crop(x As Integer, y As Integer, width As Integer, height As Integer)
+            Dim src = Image
+            Image = src.Clone(Rectangle.Intersect(New Rectangle(x, y, width, height), New Rectangle(0, 0, src.Width, src.Height)), src.PixelFormat)
+            src.Dispose()
+        End Sub
     End Class
 End Namespace

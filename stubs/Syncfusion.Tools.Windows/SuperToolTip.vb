@@ -49,5 +49,12 @@ Namespace Syncfusion.Windows.Forms.Tools
             If _window IsNot Nothing Then _window.Close()
             _window = Nothing
         End Sub
+
+        Private ReadOnly tipsAltri As New Dictionary(Of Object, ToolTipInfo)
+
+        ''' <summary>The tip of an item that is not a control (a bar item): kept, shown by no hover of its own.</summary>
+        Public Sub SetToolTip(item As Object, info As ToolTipInfo)
+            tipsAltri(item) = info
+        End Sub
     End Class
 End Namespace

@@ -29,5 +29,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                 Parent?.Invalidate()
             End Set
         End Property
+
+        Public Property IsTransparent As Boolean
     End Class
 End Namespace

@@ -155,5 +155,14 @@ Namespace DevComponents.AdvTree
                 Return IsVisible
             End Get
         End Property
+
+        ''' <summary>The columns of the node's child nodes, and whether their header shows.</summary>
+        Public ReadOnly Property NodesColumns As New ColumnHeaderCollection
+        Public Property NodesColumnsHeaderVisible As Boolean = True
+
+        ''' <summary>Takes the node out of its tree.</summary>
+        Public Sub Dispose()
+            Remove()
+        End Sub
     End Class
 End Namespace

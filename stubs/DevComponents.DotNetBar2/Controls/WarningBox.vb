@@ -40,5 +40,26 @@ Namespace DevComponents.DotNetBar.Controls
                 _close.Visible = value
             End Set
         End Property
+
+        Public Property ColorScheme As eWarningBoxColorScheme = eWarningBoxColorScheme.Default
+        Public Property OptionsText As String
+            Get
+                Return _options.Text
+            End Get
+            Set(value As String)
+                _options.Text = value
+            End Set
+        End Property
+        Public Property AutoSizeMode As System.Windows.Forms.AutoSizeMode
+
+        ''' <summary>Paints the box in its colour scheme (the default is the light yellow it starts with).</summary>
+        Public Sub UpdateColorScheme()
+            Select Case ColorScheme
+                Case eWarningBoxColorScheme.Default : BackColor = System.Drawing.Color.LightYellow
+                Case eWarningBoxColorScheme.Green : BackColor = System.Drawing.Color.PaleGreen
+                Case eWarningBoxColorScheme.Yellow : BackColor = System.Drawing.Color.Khaki
+                Case eWarningBoxColorScheme.Red : BackColor = System.Drawing.Color.LightPink
+            End Select
+        End Sub
     End Class
 End Namespace

@@ -13,5 +13,9 @@ Namespace devDept.Eyeshot.Entities
             Me.StartRadius = startRadius
             Me.EndRadius = endRadius
         End Sub
+
+        Public Sub New(p1 As Point3D, p2 As Point3D, startRadius As Double, endRadius As Double, slices As Integer)
+            Me.New(p1.X, p1.Y, p1.Z, p2.X, p2.Y, p2.Z, startRadius, endRadius, slices)
+        End Sub
     End Class
 End Namespace

@@ -63,5 +63,9 @@ Namespace devDept.Eyeshot.Entities
         Public Overrides Function Clone() As Object
             Return CopiaDati(New Region(ContourList.Select(Function(c) CType(c.Clone(), LinearPath)).ToArray()))
         End Function
+
+        Public Function ExtrudeAsSolid(amount As Vector3D, tolerance As Double) As Solid
+            Return ExtrudeAsSolid(amount.X, amount.Y, amount.Z, tolerance)
+        End Function
     End Class
 End Namespace

@@ -21,5 +21,10 @@ Namespace devDept.Eyeshot.Entities
         Public Function CutBy(plane As Plane) As booleanFailureType
             Return maglia.CutBy(plane)
         End Function
+
+        ''' <summary>The mesh of the solid; the smoothing flag changes nothing in a triangle mesh.</summary>
+        Public Function ConvertToMesh(smooth As Boolean) As Mesh
+            Return ConvertToMesh()
+        End Function
     End Class
 End Namespace

@@ -12,5 +12,6 @@ Namespace devDept.Eyeshot
         Public Property PlanarReflections As Boolean
         Public Property PlanarReflectionsIntensity As Single
         Public Property EnvironmentMapping As Boolean
+        Public Property DashedHiddenLines As Boolean
     End Class
 End Namespace

@@ -39,5 +39,13 @@ Namespace devDept.Eyeshot
             BoxMin = New Point3D(con.Min(Function(e) e.BoxMin.X), con.Min(Function(e) e.BoxMin.Y), con.Min(Function(e) e.BoxMin.Z))
             BoxMax = New Point3D(con.Max(Function(e) e.BoxMax.X), con.Max(Function(e) e.BoxMax.Y), con.Max(Function(e) e.BoxMax.Z))
         End Sub
+
+        ''' <summary>Adds an entity on a layer with its own colour.</summary>
+        Public Overloads Sub Add(item As Entity, layerName As String, color As Color)
+            item.LayerName = layerName
+            item.Color = color
+            item.ColorMethod = colorMethodType.byEntity
+            Add(item)
+        End Sub
     End Class
 End Namespace

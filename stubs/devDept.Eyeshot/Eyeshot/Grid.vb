@@ -4,5 +4,6 @@ Namespace devDept.Eyeshot
         Public Property Visible As Boolean = True
         Public Sub New(ParamArray settings As Object())
         End Sub
+        Public Property AlwaysBehind As Boolean
     End Class
 End Namespace

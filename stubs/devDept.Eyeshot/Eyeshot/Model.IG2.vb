@@ -67,5 +67,15 @@ Namespace devDept.Eyeshot
         ''' <summary>Saves the model: the stand-in has no file format of its own, so it writes nothing.</summary>
         Public Sub SaveFile(fileName As String, a As Object, b As Object)
         End Sub
+
+        ''' <summary>Copies what the control shows (its plain surface) to the clipboard as an image of the given size.</summary>
+        Public Sub CopyToClipboardRaster(size As Size)
+            Using bmp As New Bitmap(Math.Max(1, Width), Math.Max(1, Height))
+                DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                Using scaled As New Bitmap(bmp, Math.Max(1, size.Width), Math.Max(1, size.Height))
+                    Clipboard.SetImage(scaled)
+                End Using
+            End Using
+        End Sub
     End Class
 End Namespace

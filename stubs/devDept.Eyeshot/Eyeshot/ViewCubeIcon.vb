@@ -6,5 +6,7 @@ Namespace devDept.Eyeshot
         Public Property InitialRotation As devDept.Geometry.Quaternion
         Public Sub New(ParamArray settings As Object())
         End Sub
+        Public Property TextColor As Color = Color.Black
+        Public Property Lighting As Boolean = True
     End Class
 End Namespace

@@ -5,5 +5,6 @@ Namespace devDept.Eyeshot
         Failure
         FaceIntersection
         EdgeIntersection
+        NoIntersections
     End Enum
 End Namespace

@@ -124,5 +124,10 @@ Namespace devDept.Geometry
             Dim p As New Plane(p1, p2, p3)
             Origin = p.Origin : AxisX = p.AxisX : AxisY = p.AxisY : AxisZ = p.AxisZ
         End Sub
+
+        ''' <summary>Turns the plane about an axis through its origin.</summary>
+        Public Sub Rotate(angleInRadians As Double, axis As Vector3D)
+            Rotate(angleInRadians, axis, Origin)
+        End Sub
     End Class
 End Namespace

@@ -13,5 +13,6 @@ Namespace devDept.Graphics
             Me.BottomColor = bottomColor
             TopColor = bottomColor
         End Sub
+        Public Property IntermediateColor As Color = Color.White
     End Class
 End Namespace
