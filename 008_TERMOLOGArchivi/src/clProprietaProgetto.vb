@@ -22,6 +22,11 @@ Public Class clProprietaProgetto
     <Serializable()> _
     <System.Xml.Serialization.XmlRootAttribute("TipoZona")> _
     Public Class TIPO_ZONE
+        ''' <summary>The kinds of an unheated zone (TipoZNR): 0 unheated room, 2 heated building next door (see
+        ''' Conta_ZoneNonRiscaldate, Conta_EdificiRiscaldatiConfinanti); an attic after them.</summary>
+        Public Const AMBIENTE_NON_RISCALDATO As Integer = 0
+        Public Const EDIFICIO_CONFINANTE_RISCALDATO As Integer = 2
+        Public Const SOTTOTETTO As Integer = 3
 
         ''' <summary>
         ''' ColoreFill is not saved, so it has to be set again after loading.
@@ -446,6 +451,13 @@ Public Class clProprietaProgetto
         VETRATA = 49
         VETRO = 50
     End Enum
+
+    ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge
+    ''' of the IG's thermal-bridge wizard (a thermal bridge).</summary>
+    Public NotInheritable Class STRUTTURA_TIPO_STRUTTURA
+        Public Const FINESTRA As Integer = E_TIPO_STRUTTURA.FINESTRA
+        Public Const SERRAMENTO As Integer = E_TIPO_STRUTTURA.PONTE
+    End Class
 
     ''' <summary>
     ''' This is the default property, so project(guid) returns the first heated zone whose GUIDZona

@@ -333,6 +333,13 @@ Namespace ElementiGrafici
             Mezzeria = 20
             Normale = 21
             sotto = 22
+            ' the building's fixed line (Edificio.FiloFisso) as the IG sets and reads it
+            FILO_ESTERNO = 23
+            FILO_INTERNO = 24
+            FILO_MEZZERIA = 25
+            E_FILOCENTROPARETE = 26
+            E_FILOLIBERO = 27
+            E_FILOSXPARETE = 28
         End Enum
 
         ''' <summary>

@@ -64,6 +64,10 @@ Namespace Entities
 		''' The base constructor runs implicitly, so the matrix and the point buffer exist. The
 		''' vector and start point stay at zero.
 		''' </summary>
+		' the IG rotates about a point with no angle snap, naming the status the rotation leaves
+		Sub New(ByVal piRealAngle As Single, ByVal piRotatePointX As Single, ByVal piRotatePointY As Single, Optional ByVal ChangedEntityStatus As Common.nmDesigner2DStatus = Common.nmDesigner2DStatus.RestoreEditMode)
+			Me.New(piRealAngle, piRotatePointX, piRotatePointY, ChangedEntityStatus, 0)
+		End Sub
 		Sub New(ByVal piRealAngle As Single, ByVal piRotatePointX As Single, ByVal piRotatePointY As Single, ByVal piActionType As Common.nmDesigner2DStatus, ByVal piSnapAngle As Integer)
 			mRealAngle = piRealAngle
 			mRotatePointX = piRotatePointX

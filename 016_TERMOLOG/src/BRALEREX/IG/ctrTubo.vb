@@ -27,7 +27,7 @@ Public Class ctrTubo
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Handlers run before the list reloads, so an IdIniettato they set is used below.
-        RaiseEvent ViewElementoArchivio(Me, New EventArgsImpianti(, clUserLivello.LIVELLI.COSTRUTTORE))
+        RaiseEvent ViewElementoArchivio(Me, New EventArgsImpianti(0, clUserLivello.LIVELLI.COSTRUTTORE))
         lista.Clear()
         lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.TUBO)
         mostraelementi()

@@ -136,7 +136,7 @@ Partial Public Class IG
         ' Disegna_GhostElemento then translates. It is kept hidden.
         p_Clone = p_Pompa.Clone
         For Each BaseShape As D2DShapeBase In p_Clone.BaseShapes
-            Dim Rotazione As New RotationFromPoint(p_Angolo, 0, 0, D2DMODE.MODO_ROTAZIONE_ARBITRARIA, 0)
+            Dim Rotazione As New RotationFromPoint(p_Angolo, 0, 0, nmDesigner2DStatus.Rotation, 0)
             BaseShape.ApplyTransformation(Rotazione)
         Next
         p_Clone.Visible = False

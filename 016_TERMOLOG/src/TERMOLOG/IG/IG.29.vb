@@ -166,11 +166,11 @@ Partial Public Class IG
                 If OttimizzaPerImpianti = True Then
                     ' Only the tab currently open on the right group bar is refreshed, either
                     ' properties or results. The other tab is refreshed when it is shown.
-                    If GroupBarDestra.SelectedItem Is GROUP_PROPRIETA Then
+                    If GroupBarDestra.SelectedItem = GROUP_PROPRIETA Then
                         Impianti_MostraProprietà(Nothing)
                     End If
 
-                    If GroupBarDestra.SelectedItem Is GROUP_RISULTATI Then
+                    If GroupBarDestra.SelectedItem = GROUP_RISULTATI Then
                         Impianti_MostraRisultati()
                     End If
                 End If

@@ -197,7 +197,7 @@ Partial Public Class IG
 
         ' Work is done only while the visualization group is selected. The control is created
         ' lazily on the first such call.
-        If GroupBarDestra.SelectedItem IsNot GROUP_VISUALIZZA Then
+        If GroupBarDestra.SelectedItem <> GROUP_VISUALIZZA Then
             Exit Sub
         End If
 

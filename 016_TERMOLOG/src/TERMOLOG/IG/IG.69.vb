@@ -35,7 +35,7 @@ Partial Public Class IG
         ' The results group is made current first so that the list control exists, and DoEvents
         ' handles pending window messages before the list is read. If the control was never
         ' created, this returns an empty string.
-        If GroupBarDestra.SelectedItem IsNot GROUP_RISULTATI Then
+        If GroupBarDestra.SelectedItem <> GROUP_RISULTATI Then
             GroupBar_GoTo_BonusFiscali()
         End If
         Application.DoEvents()

@@ -943,7 +943,7 @@ Partial Public Class IG
             ' SortedDictionary lists the group names in the order of its default string comparer,
             ' each name once.
             Dim pCollNomeGruppi As New SortedDictionary(Of String, String)
-            For Each it In pCollLayerGruppi
+            For Each it As KeyValuePair(Of String, String) In pCollLayerGruppi
                 Dim pNomi() As String = it.Value.Split(";")
 
                 For NV As Integer = 0 To pNomi.Length - 1
@@ -961,7 +961,7 @@ Partial Public Class IG
             nodeGruppi.Tag = E_TIPO_OGGETTO_DISPERSIONI.Gruppi
             AdvTree1.Nodes.Add(nodeGruppi)
 
-            For Each it In pCollNomeGruppi
+            For Each it As KeyValuePair(Of String, String) In pCollNomeGruppi
                 Dim nodeG As New Node
                 nodeG.Text = it.Value
                 nodeG.Image = ImageList2.Images(12)
@@ -980,7 +980,7 @@ Partial Public Class IG
             nodeLayerVerso.Name = "Q0"
             nodeLayerVerso.Tag = E_TIPO_OGGETTO_DISPERSIONI.Verso
             AdvTree1.Nodes.Add(nodeLayerVerso)
-            For Each it In pCollLayerVerso
+            For Each it As KeyValuePair(Of String, String) In pCollLayerVerso
                 If it.Value = "" Then Continue For
                 Dim nodeG As New Node
                 nodeG.Text = it.Value
@@ -998,7 +998,7 @@ Partial Public Class IG
             nodeLayerTipologia.Name = "ù0"
             nodeLayerTipologia.Tag = E_TIPO_OGGETTO_DISPERSIONI.tipologia
             AdvTree1.Nodes.Add(nodeLayerTipologia)
-            For Each it In pCollLayerTipologia
+            For Each it As KeyValuePair(Of String, String) In pCollLayerTipologia
                 If it.Value = "" Then Continue For
                 Dim nodeG As New Node
                 nodeG.Text = it.Value

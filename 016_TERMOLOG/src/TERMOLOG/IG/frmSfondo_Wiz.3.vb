@@ -311,7 +311,7 @@ Partial Public Class frmSfondo_Wiz
         ' this page.
         margine = 500 / scala
         WarningBox1.Visible = False
-        WarningBox1.ColorScheme = DevComponents.DotNetBar.Controls.eWarningBoxColorScheme.Deafult
+        WarningBox1.ColorScheme = DevComponents.DotNetBar.Controls.eWarningBoxColorScheme.Default
         WarningBox1.BackColor = RensaTra.CostantiColori.VERDE_CHIARO
         WarningBox1.UpdateColorScheme()
 
