@@ -107,7 +107,7 @@ Partial Public Class IG
 
     Private Sub Guide_Aggiungi(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
         On Error Resume Next
-        Dim gd As New Guida(0)
+        Dim gd As New Guida()
         gd.X1 = x1 : gd.Y1 = y1
         gd.X2 = x2 : gd.Y2 = y2
         ' Guides added here are always construction guides, whatever the direction.

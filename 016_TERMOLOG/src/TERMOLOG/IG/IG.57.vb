@@ -274,7 +274,7 @@ Partial Public Class IG
                     If clBg IsNot Nothing Then
                         ' A vertical guide moves only by the X part of the shift, and any other
                         ' guide only by the Y part.
-                        If clBg.Tipo = Edificio.Guida.eTipo.eGuidaVerticale Then
+                        If clBg.Tipo = Archivi.Edificio.Guida.eTipo.verticale Then
                             clBg.Trasla(deltaX)
                         Else
                             clBg.Trasla(deltaY)
