@@ -76,7 +76,7 @@ Namespace Edificio
 
         End Function
 
-        Public Function GetStruttura(ByVal guid As String, ByRef livello As Integer) As ElementiGrafici.Struttura
+        Public Function GetStruttura(ByVal guid As String, Optional ByRef livello As Integer = 0) As ElementiGrafici.Struttura
             On Error Resume Next
             For I As Integer = 0 To Livelli.Count - 1
                 For mi As Integer = 0 To Livelli(I).Strutture.Count - 1

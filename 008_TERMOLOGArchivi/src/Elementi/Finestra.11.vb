@@ -740,6 +740,12 @@ Namespace Elementi
 		End Class
 
 		Public Structure E_ASSOCIAZIONE
+			''' <summary>What an association links (Tipo, the TipoStruttura of Finestre_Associazioni).</summary>
+			Public Enum ElementoTipo
+				Struttura = 1
+				PonteTermico = 4
+				Precalcolata = 5
+			End Enum
 			Public id As Integer
 			Public IDStruttura As Integer
 			Public Descrizione As String

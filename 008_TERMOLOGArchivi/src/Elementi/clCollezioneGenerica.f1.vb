@@ -9,12 +9,14 @@ Namespace Elementi
             FINESTRA
             PRECALCOLATA
             GENERATORE
+            OPACA = 3
         End Enum
 
         Private Shared Function Tabella(tipo As E_TIPO) As String()
             Select Case tipo
                 Case E_TIPO.FINESTRA : Return {"Finestre", "IdFinestra", "DescrizioneS"}
                 Case E_TIPO.PRECALCOLATA : Return {"Precalcolate", "id", "Descrizione"}
+                Case E_TIPO.OPACA : Return {"Struttura", "idStruttura", "descrizione"}
                 Case Else : Return {"Caldaie", "id", "Descrizione"}
             End Select
         End Function

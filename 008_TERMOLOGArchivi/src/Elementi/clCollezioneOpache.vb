@@ -5,7 +5,7 @@ Namespace Elementi
     ''' Collection of opaque structures (table Struttura, layers in Struttura_Def), with shared
     ''' helpers for those tables. Most members use On Error Resume Next like the sibling collections.
     ''' </summary>
-    Public Class clCollezioneOpache
+    Partial Public Class clCollezioneOpache
         Inherits List(Of Opaca)
 
         Public Enum E_ORDINAOPACHE
@@ -119,7 +119,7 @@ Namespace Elementi
         ''' <summary>
         ''' Whole structures (layers too unless SenzaMateriali), each bound to the project.
         ''' </summary>
-        Public Sub RetrieveFromDB(_nomeDb As String, _progettoCorrente As clProgetto, SoloPreferite As Boolean, SenzaMateriali As Boolean)
+        Public Sub RetrieveFromDB(_nomeDb As String, _progettoCorrente As clProgetto, Optional SoloPreferite As Boolean = False, Optional SenzaMateriali As Boolean = False)
             On Error Resume Next
             Me.Clear()
             Dim folder As String = ""

@@ -149,7 +149,7 @@ Namespace Elementi
             ' named by part 016 (IG)
             ID_incr = 11
         End Enum
-        Public Sub RetrieveFromDB(_nomeDb As String, Ordine As E_ORDINA_PONTI, Optional testodacercare As String = "",
+        Public Sub RetrieveFromDB(_nomeDb As String, Optional Ordine As E_ORDINA_PONTI = E_ORDINA_PONTI.Descrizione_asc, Optional testodacercare As String = "",
                                   Optional SoloPreferite As Boolean = False,
                                   Optional DoEve As Boolean = False, Optional LavoroSuArchivio As Boolean = False)
             On Error Resume Next

@@ -354,7 +354,7 @@ Public Class clCollezionePrecalcolate
     ''' <param name="DoEve">  contesto EVE </param>
     ''' <remarks></remarks>
     Public Sub RetrieveFromDB(nomedb As String, _progettoCorrente As clProgetto, folderTemp As String,
-                              ordina As E_ORDINA_PRECAL, Optional TrovaTesto As String = "", Optional SoloPreferite As Boolean = False,
+                              Optional ordina As E_ORDINA_PRECAL = E_ORDINA_PRECAL.Descrizione_asc, Optional TrovaTesto As String = "", Optional SoloPreferite As Boolean = False,
                               Optional DoEve As Boolean = False)
         On Error Resume Next
         Me.Clear()

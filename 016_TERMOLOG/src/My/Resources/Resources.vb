@@ -3865,5 +3865,145 @@ Namespace My.Resources
 			End Get
 		End Property
 
+		Friend ReadOnly Property _023_Tip_16x16_72() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("_023_Tip_16x16_72", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property generica_TV() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("generica_TV", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property limiti_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("limiti_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property espandi_selezione_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("espandi_selezione_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property espandi_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("espandi_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property comprimi_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("comprimi_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property aggiungi_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("aggiungi_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property zone_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("zone_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property taglia_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("taglia_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property ruota_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("ruota_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property modifica_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("modifica_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property lampadina() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("lampadina", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property esempi_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("esempi_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property elimina_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("elimina_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property edificio_16() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("edificio_16", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property chiudi_ricerca_trasp() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("chiudi_ricerca_trasp", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property aggiungi_livello() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("aggiungi_livello", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property aggetti_ostacolo() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("aggetti_ostacolo", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property Pilastro() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("Pilastro", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property Parapetto() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("Parapetto", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
 	End Module
 End Namespace

@@ -117,30 +117,30 @@ Namespace TERMOLOG.IG
                             ' KS and KA elements take their model from the opaque archive; every
                             ' other table goes to the precalculated archive.
                             Case "KS", "KA"
-                                If Not CoOpache.Contains(_str.idDb) Then
-                                    CoOpache.Add(CollOpa.Find(_str.idDb))
+                                If Not CoOpache.Contains(CInt(_str.idDb)) Then
+                                    CoOpache.Add(CollOpa.Find(CInt(_str.idDb)))
                                 End If
                             Case Else
-                                If Not CoPrecalcolate.Contains(_str.idDb) Then
-                                    CoPrecalcolate.Add(CollPrecal.Find(_str.idDb))
+                                If Not CoPrecalcolate.Contains(CInt(_str.idDb)) Then
+                                    CoPrecalcolate.Add(CollPrecal.Find(CInt(_str.idDb)))
                                 End If
                         End Select
 
 
                     Case Struttura.E_TIPO_OGGETTO_DISPERSIONI.FinestraConMaschera
 
-                        If Not CoFinestre.Contains(_str.idDb) Then
-                            CoFinestre.Add(CollFin.Find(_str.idDb))
+                        If Not CoFinestre.Contains(CInt(_str.idDb)) Then
+                            CoFinestre.Add(CollFin.Find(CInt(_str.idDb)))
 
                             'Se uno dei due vetri è monoparete aggiungo l'opaca se non è già stata inserita
-                            Dim _opaca As Archivi.Elementi.Opaca = CollOpa.FindByDesc(CollFin.Find(_str.idDb).primoVetro.NomeOpaca_Vetro)
+                            Dim _opaca As Archivi.Elementi.Opaca = CollOpa.FindByDesc(CollFin.Find(CInt(_str.idDb)).primoVetro.NomeOpaca_Vetro)
                             If Not IsNothing(_opaca) Then
                                 If Not CoOpache.Contains(_opaca) Then
                                     CoOpache.Add(_opaca)
                                 End If
                             End If
 
-                            _opaca = CollOpa.FindByDesc(CollFin.Find(_str.idDb).secondoVetro.NomeOpaca_Vetro)
+                            _opaca = CollOpa.FindByDesc(CollFin.Find(CInt(_str.idDb)).secondoVetro.NomeOpaca_Vetro)
                             If Not IsNothing(_opaca) Then
                                 If Not CoOpache.Contains(_opaca) Then
                                     CoOpache.Add(_opaca)
@@ -150,9 +150,9 @@ Namespace TERMOLOG.IG
 
                             ' A masked window also brings along the thermal bridges, masonry and
                             ' precalculated models listed in its associations.
-                            For Each _ass As Archivi.Elementi.Finestra.E_ASSOCIAZIONE In CollFin.Find(_str.idDb).Finestre_Associazioni
+                            For Each _ass As Archivi.Elementi.Finestra.E_ASSOCIAZIONE In CollFin.Find(CInt(_str.idDb)).Finestre_Associazioni
                                 Select Case _ass.Tipo
-                                    Case Archivi.Strutture.E_TIPOLOGIA.PONTO_TERMICO
+                                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico
                                         Dim _ponte As Archivi.Elementi.PonteTermico = CollPonTer.Find(_ass.IDStruttura)
                                         If Not IsNothing(_ponte) Then
                                             If Not CoPonti.Contains(_ponte) Then
@@ -169,7 +169,7 @@ Namespace TERMOLOG.IG
                                             End If
                                         End If
 
-                                    Case Archivi.Strutture.E_TIPOLOGIA.MURATURA
+                                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura
                                         _opaca = CollOpa.Find(_ass.IDStruttura)
                                         If Not IsNothing(_opaca) Then
                                             If Not CoOpache.Contains(_opaca) Then
@@ -177,7 +177,7 @@ Namespace TERMOLOG.IG
                                             End If
                                         End If
 
-                                    Case Archivi.Strutture.E_TIPOLOGIA.PRECALCOLATA
+                                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata
                                         Dim _preca As Archivi.Elementi.Precalcolata = CollPrecal.Find(_ass.IDStruttura)
                                         If Not IsNothing(_preca) Then
                                             If Not CoPrecalcolate.Contains(_preca) Then
@@ -190,39 +190,39 @@ Namespace TERMOLOG.IG
 
                     Case Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTO_TERMICO,
                         Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTO_TERMICO_GEOMETRICO
-                        If Not CoPonti.Contains(_str.idDb) Then
-                            CoPonti.Add(CollPonTer.Find(_str.idDb))
+                        If Not CoPonti.Contains(CInt(_str.idDb)) Then
+                            CoPonti.Add(CollPonTer.Find(CInt(_str.idDb)))
                         End If
 
                     Case Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO
-                        If Not CoTerreno.Contains(_str.idDb) Then
-                            CoTerreno.Add(CollPavimenti.Find(_str.idDb))
+                        If Not CoTerreno.Contains(CInt(_str.idDb)) Then
+                            CoTerreno.Add(CollPavimenti.Find(CInt(_str.idDb)))
                         End If
 
                         ' A ground floor refers to up to four opaque models by description, and
                         ' each one is collected separately.
-                        Dim _opaca As Archivi.Elementi.Opaca = CollOpa.FindByDesc(CollPavimenti.Find(_str.idDb).ParetePerimetraleControterra)
+                        Dim _opaca As Archivi.Elementi.Opaca = CollOpa.FindByDesc(CollPavimenti.Find(CInt(_str.idDb)).ParetePerimetraleControterra)
                         If Not IsNothing(_opaca) Then
                             If Not CoOpache.Contains(_opaca.Id) Then
                                 CoOpache.Add(_opaca)
                             End If
                         End If
 
-                        _opaca = CollOpa.FindByDesc(CollPavimenti.Find(_str.idDb).PareteVsEsternoSopraTerreno)
+                        _opaca = CollOpa.FindByDesc(CollPavimenti.Find(CInt(_str.idDb)).PareteVsEsternoSopraTerreno)
                         If Not IsNothing(_opaca) Then
                             If Not CoOpache.Contains(_opaca.Id) Then
                                 CoOpache.Add(_opaca)
                             End If
                         End If
 
-                        _opaca = CollOpa.FindByDesc(CollPavimenti.Find(_str.idDb).PavimentoControterra)
+                        _opaca = CollOpa.FindByDesc(CollPavimenti.Find(CInt(_str.idDb)).PavimentoControterra)
                         If Not IsNothing(_opaca) Then
                             If Not CoOpache.Contains(_opaca.Id) Then
                                 CoOpache.Add(_opaca)
                             End If
                         End If
 
-                        _opaca = CollOpa.FindByDesc(CollPavimenti.Find(_str.idDb).SolettaSospesa)
+                        _opaca = CollOpa.FindByDesc(CollPavimenti.Find(CInt(_str.idDb)).SolettaSospesa)
                         If Not IsNothing(_opaca) Then
                             If Not CoOpache.Contains(_opaca.Id) Then
                                 CoOpache.Add(_opaca)
