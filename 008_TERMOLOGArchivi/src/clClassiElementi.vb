@@ -144,6 +144,25 @@
 
     End Function
 
+    ''' <summary>The room the supply duct starts in (GUID of one of the plant's rooms), set by registraLocale.</summary>
+    Public Property GUID_Locale As String
+
+    ''' <summary>Finds among the plant's rooms the one whose outline holds the duct's first point, and keeps its GUID.</summary>
+    Public Sub registraLocale(locali As clCollezioneLocaliImpianti)
+        If locali Is Nothing OrElse istanzaDisegno.Punti.Count = 0 Then Return
+        Dim p = istanzaDisegno.Punti(0)
+        GUID_Locale = ""
+        For Each l As clLocaleImpianti In locali
+            If l.Punti Is Nothing OrElse l.Punti.Count < 3 Then Continue For
+            Dim dentro As Boolean = False
+            Dim k As Integer = l.Punti.Count - 1
+            For h As Integer = 0 To l.Punti.Count - 1
+                If (l.Punti(h).Y > p.Y) <> (l.Punti(k).Y > p.Y) AndAlso p.X < (l.Punti(k).X - l.Punti(h).X) * (p.Y - l.Punti(h).Y) / (l.Punti(k).Y - l.Punti(h).Y) + l.Punti(h).X Then dentro = Not dentro
+                k = h
+            Next
+            If dentro Then GUID_Locale = l.GUID : Return
+        Next
+    End Sub
 End Class
 
 

@@ -24,6 +24,8 @@ Public Class PianoDiSezione
         Verticale = 12
         Vista_3D = 13
         VP_Ycost = 14
+        AP_Xcost = 15
+        SP_XYcost = 16
     End Enum
 
     ''' <summary>

@@ -122,6 +122,11 @@ Namespace Entities
         ''' <param name="piHeight">Altezza del rettangolo (espressa in millimetri)</param>
         ''' <param name="piPattern">DesignPattern per la gestione dell'oggetto</param>
         ''' <remarks></remarks>
+        ''' <summary>A rectangle standing for an object of the drawing (piTipo: what it stands for, e.g. a picture); drawn as the plain one.</summary>
+        Public Sub New(ByVal piX As Single, ByVal piY As Single, ByVal piWidth As Single, ByVal piHeight As Single, ByVal piTipo As Integer, ByVal piPattern As DesignPattern)
+            Me.New(piX, piY, piWidth, piHeight, piPattern)
+        End Sub
+
         Public Sub New(ByVal piX As Single, ByVal piY As Single, ByVal piWidth As Single, ByVal piHeight As Single, ByVal piPattern As DesignPattern)
             ' Vertices run from (piX, piY) to (piX + piWidth, piY + piHeight), while the control
             ' points surround (piX, piY) as a centre. For example, 0, 0, 10, 4 gives vertices

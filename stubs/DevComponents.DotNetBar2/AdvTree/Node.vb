@@ -164,5 +164,10 @@ Namespace DevComponents.AdvTree
         Public Sub Dispose()
             Remove()
         End Sub
+
+        ''' <summary>Closes the node and all the nodes under it.</summary>
+        Public Sub CollapseAll()
+            Collapse(False)
+        End Sub
     End Class
 End Namespace

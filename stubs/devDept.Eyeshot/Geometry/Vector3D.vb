@@ -120,5 +120,12 @@ Namespace devDept.Geometry
         Public Overrides Function ToString() As String
             Return X & ", " & Y & ", " & Z
         End Function
+
+        ''' <summary>The unit normal of the plane through three points ((p2 - p1) x (p3 - p1)).</summary>
+        Public Sub New(p1 As Point3D, p2 As Point3D, p3 As Point3D)
+            Me.New((p2.Y - p1.Y) * (p3.Z - p1.Z) - (p2.Z - p1.Z) * (p3.Y - p1.Y), (p2.Z - p1.Z) * (p3.X - p1.X) - (p2.X - p1.X) * (p3.Z - p1.Z), (p2.X - p1.X) * (p3.Y - p1.Y) - (p2.Y - p1.Y) * (p3.X - p1.X))
+            Dim l = Math.Sqrt(X * X + Y * Y + Z * Z)
+            If l > 0 Then X /= l : Y /= l : Z /= l
+        End Sub
     End Class
 End Namespace

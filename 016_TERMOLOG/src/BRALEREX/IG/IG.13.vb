@@ -1826,7 +1826,7 @@ Partial Public Class IG
 
                                         ' Entries for inner polygons that have no points stay
                                         ' Nothing.
-                                        Dim poligonoLocaleInterna(cls.poligoniinterni.Count - 1) As Point3D()
+                                        Dim poligonoLocaleInterna(cls.poligoniinterni.Count - 1)() As Point3D
                                         For i = 0 To cls.poligoniinterni.Count - 1
                                             If cls.poligoniinterni(i).punti.Length = 0 Then
                                                 Continue For

@@ -291,7 +291,7 @@ Namespace TERMOLOG.IG
         ''' Same search as above, but always on the current level, with layer flags supplied by the
         ''' caller and the polygon test flag set to False.
         ''' </summary>
-        Private Function hitTest_SonoSuUnaOpacaSuperficialeAtXY2(ByVal x As Single, ByVal y As Single, ByRef GUID As String, ByRef tipo As TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI, ByVal copv As Boolean, ByVal sofv As Boolean, ByVal pavv As Boolean) As Boolean
+        Private Function hitTest_SonoSuUnaOpacaSuperficialeAtXY2(ByVal x As Single, ByVal y As Single, ByRef GUID As String, Optional ByRef tipo As TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI = Nothing, Optional ByVal copv As Boolean = False, Optional ByVal sofv As Boolean = False, Optional ByVal pavv As Boolean = False) As Boolean
             On Error Resume Next
             GUID = ""
             If sofv Or copv Then

@@ -4005,5 +4005,26 @@ Namespace My.Resources
 			End Get
 		End Property
 
+		Friend ReadOnly Property GRONDA() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("GRONDA", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property ATTACCOALLAPARETE() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("ATTACCOALLAPARETE", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
+		Friend ReadOnly Property COLMO() As System.Drawing.Bitmap
+			Get
+				Dim obj As Object = ResourceManager.GetObject("COLMO", resourceCulture)
+				Return CType(obj, System.Drawing.Bitmap)
+			End Get
+		End Property
+
 	End Module
 End Namespace

@@ -182,15 +182,15 @@ Partial Public Class IG
 
                 ' A new panel is created at 0,0 and shown in the property panel before the tab is
                 ' switched to properties.
-                Impianti_CreaNuovoPannello(0, 0, True)
+                Dim pannelloNuovo As TERMOLOG.Archivi.clPannello = Impianti_CreaNuovoPannello(0, 0, True)
 
-                Impianti_Selezione_Mostra_Pannello(D2DImpianto.p_Oggetto)
+                Impianti_Selezione_Mostra_Pannello(pannelloNuovo)
 
                 GroupBarDestra.SelectedItem = GROUP_PROPRIETA
                 ' This relies on D2DImpianto.p_Oggetto being a clPannello after the creation call.
                 ' If the cast fails, the line is skipped and pImpianto.Passo keeps its old value.
                 ' PassoImposto is divided by 100, so 15 gives a Passo of 0.15.
-                pImpianto.Passo = CType(D2DImpianto.p_Oggetto, TERMOLOG.Archivi.clPannello).PassoImposto / 100
+                pImpianto.Passo = pannelloNuovo.PassoImposto / 100
 
             ' Plant element modes share one pattern: open the properties tab, set the repeat label
             ' and the click prompt, reset LFinestra and draw the element that follows the cursor.

@@ -531,7 +531,7 @@ Partial Public Class IG
         If mesh IsNot Nothing AndAlso mesh.IsValid Then
 
             ' *** Calcola il nuovo Z mantendo xy bidimensionale
-            Dim hpArr As New devDept.Geometry.Plane(New devDept.Geometry.Point3D(strutturaCopertura.grafica.Punti3D.Item(0).X, strutturaCopertura.grafica.Punti3D.Item(0).Y, strutturaCopertura.grafica.Punti3D.Item(0).Z), mesh.Normals.Item(0))
+            Dim hpArr As New devDept.Geometry.Plane(New devDept.Geometry.Point3D(strutturaCopertura.grafica.Punti3D(0).X, strutturaCopertura.grafica.Punti3D(0).Y, strutturaCopertura.grafica.Punti3D(0).Z), mesh.Normals(0))
 
             strutturaCopertura.grafica.Punti3D.Clear()
             Dim z As Single

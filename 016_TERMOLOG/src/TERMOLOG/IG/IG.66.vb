@@ -54,7 +54,7 @@ Partial Public Class IG
     ''' </summary>
     Private Function èImmagine(ByVal p_nomefile As String) As Boolean
         If p_nomefile = "" Then Return False
-        Select Case IO.Path.GetExtension(p_nomefile).ToLower
+        Select Case System.IO.Path.GetExtension(p_nomefile).ToLower
             Case ".jpg", ".png", ".gif", ".jpeg", ".bmp"
                 Return True
             Case Else

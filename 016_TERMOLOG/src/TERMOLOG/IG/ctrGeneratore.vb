@@ -67,6 +67,14 @@ Public Class ctrGeneratore
         ctrAdduzione.MostraElemento(CInt(Oggetto.idDB), cmbElementoArchivio)
         pEsci = False
     End Sub
+    ''' <summary>The generator chosen in the archive becomes the element's (its archive id), and the panel shows it.</summary>
+    Private Sub AggiornaElemento()
+        On Error Resume Next
+        Dim id As Integer = getID(cmbElementoArchivio)
+        If id <= 0 Then Exit Sub
+        Oggetto.idDB = id
+        Mostra()
+    End Sub
     Private Sub Registra()
         On Error Resume Next
         If pEsci Then Exit Sub

@@ -201,7 +201,7 @@ Public Class ctrLivelli
             Exit Sub
         End If
 
-        Dim pVal As Double = Math.Abs(e.NewText)
+        Dim pVal As Double = Math.Abs(CDbl(e.NewText))
         ' The cell tags come from New_Load: 1000 net height, 2000 floor slab, 3000 ceiling slab,
         ' 4000 elevation. The name cell gets no tag, so it falls into the < 1000 branch. The
         ' elevation is shown but never written back.

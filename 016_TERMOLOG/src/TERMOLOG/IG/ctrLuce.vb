@@ -98,8 +98,8 @@ Public Class ctrLuce
         txtOz.Text = (CType(Luce.Position, Point3D)).Z.ToString("N2")
 
 
-        txtVx.Text = (CType(Luce.Direction, Vector2D)).X
-        txtVy.Text = (CType(Luce.Direction, Vector2D)).Y
+        txtVx.Text = (CType(Luce.Direction, Vector3D)).X
+        txtVy.Text = (CType(Luce.Direction, Vector3D)).Y
         txtVz.Text = (CType(Luce.Direction, Vector3D)).Z
 
         ' Radians to degrees, e.g. π/6 gives 30. A value outside the 1–180 range throws, so the
@@ -130,8 +130,8 @@ Public Class ctrLuce
         CType(Luce.Position, Point2D).Y = txtOy.Text
         CType(Luce.Position, Point3D).Z = txtOz.Text
 
-        CType(Luce.Direction, Vector2D).X = txtVx.Text
-        CType(Luce.Direction, Vector2D).Y = txtVy.Text
+        CType(Luce.Direction, Vector3D).X = txtVx.Text
+        CType(Luce.Direction, Vector3D).Y = txtVy.Text
         CType(Luce.Direction, Vector3D).Z = txtVz.Text
 
         Luce.SpotHalfAngle = Math.PI * CDbl(txtAngolo.Value) / 180

@@ -295,7 +295,7 @@ PanelColore1.Click, PanelColore2.Click, PanelColore3.Click, PanelColore4.Click, 
                 ' Panel2 needs at least as many controls as there are styles; extra controls stay
                 ' hidden. Tag equals the position, so the saved style index checks the matching
                 ' button, and that check is skipped by the handler because pEsci is True.
-                Dim s As List(Of String) = Visualizzazione_GetStili()
+                Dim s As List(Of String) = IG.Visualizzazione_GetStili()
 
                 For i = 0 To s.Count - 1
 

@@ -271,7 +271,7 @@ Partial Public Class frmSfondo_Wiz
         Err.Clear()
         Dim Sinistra, Destra, Alto, Basso As Single
 
-        Dim TemporaneoDXF As New DXF.dxf
+        Dim TemporaneoDXF As New Archivi.DXF.dxf
         Dim pOK = TemporaneoDXF.ImportaDXF(nomeFile, 0, 0, Nothing)
         ' Conversion is offered only when the first import fails and the file ends in .dwg. A
         ' failing .dxf goes straight on to the bounds and reader steps.
@@ -303,7 +303,7 @@ Partial Public Class frmSfondo_Wiz
                 Dim Filedxf As String = System.IO.Path.GetFileNameWithoutExtension(nomeFile) & "_conv" & System.IO.Path.GetExtension(nomeFile)
                 Filedxf = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(nomeFile), Filedxf)
                 If System.IO.File.Exists(Filedxf) Then
-                    TemporaneoDXF = New DXF.dxf
+                    TemporaneoDXF = New Archivi.DXF.dxf
                     Dim res As Boolean = TemporaneoDXF.ImportaDXF(Filedxf, 0, 0, Nothing)
                     If Not res Then
                         MsgBox("Formato del DWG non riconosciuto: ti consiglio di salvare il disegno in formato DXF", MsgBoxStyle.Information, My.Resources.Attenzione)

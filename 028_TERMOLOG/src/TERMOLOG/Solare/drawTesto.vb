@@ -49,5 +49,11 @@ Public Class drawTesto
         End If
     End Sub
 
+    ''' <summary>As Crea, with the font scale given here (the IG's drawing tables write at the building's scale).</summary>
+    Public Sub CreaFontScala(ByVal Ox As Single, ByVal Oy As Single, ByVal Testo As String, ByVal AlignH As StringAlignment, AlignV As StringAlignment, ByVal ScalaFont As Single, Optional ByVal Angolo As Single = 0)
+        Scala = ScalaFont
+        Crea(Ox, Oy, Testo, AlignH, AlignV, Angolo)
+    End Sub
+
 End Class
 End Namespace
