@@ -33,6 +33,8 @@ Public Class ClGlobal
         Tutto
         Una_Zona_Riscaldata
         Una_Unita_Immobiliare
+        ' named by part 017 (the plant window)
+        invernale = 3
     End Enum
 
 

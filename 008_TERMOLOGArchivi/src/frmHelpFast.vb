@@ -38,6 +38,20 @@ Partial Public Class frmHelpFast
     E_SONDA = 28
     E_SPECCHIA = 29
     E_TAGLIA = 30
+        ' named by part 017 (the plant window)
+        PANNELLO_A_SPIRALE = 31
+        PANNELLO_A_SERPENTINA = 32
+        TAGLIA = 33
+        COPIA = 34
+        SPECCHIA = 35
+        RUOTA = 36
+        SPOSTA_IN_ALTO = 37
+        SPOSTA_IN_BASSO = 38
+        PANNELLI_REGOLA = 39
+        PANNELLI_INFITTISCI = 40
+        PANNELLI_DISEGNO = 41
+        PANNELLI_CORRENTE = 42
+        PANNELLI_AREA_OCCUPATA_DA_PANNELLI = 43
     End Enum
 
     Private Shared istanza As frmHelpFast

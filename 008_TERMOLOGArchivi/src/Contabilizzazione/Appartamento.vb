@@ -39,6 +39,8 @@ Namespace Contabilizzazione
 			INVOLONTARIA
 			<Description("Unità non climatizzata")>
 			NON_CLIMATIZZATA
+			' named by part 017 (the plant window)
+			E_TIPO_NON_SPECIFICATO = 6
 		End Enum
 		''' <summary>
 		''' Uses the localized resource strings, whereas the combos show the fixed Description

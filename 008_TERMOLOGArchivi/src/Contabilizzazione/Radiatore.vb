@@ -22,6 +22,8 @@ Public Class Radiatore
         METODOUNIEN442 = 1
         <ComponentModel.Description("Potenza assegnata")>
         POTENZAASSEGNATA=2
+        ' named by part 017 (the plant window)
+        METODO_DIRETTO_1 = 3
     End Enum
 
     Enum E_MONTAGGIO_TESTINA

@@ -151,6 +151,8 @@ Namespace Elementi
             SCALDA_ACQUA
             SOLO_ACQUA_CALDA
             TERMOCOPPIA
+            ' named by part 017 (the plant report)
+            pdcalore = 25
         End Enum
         Public Enum E_TIPOLOGIA_GEN
             ''' <summary>

@@ -122,5 +122,11 @@ Namespace Elementi
             c.RetrieveFromDBFast(_nomeDb, ETIPOSTRUTTURA.PAVIMENTO Or ETIPOSTRUTTURA.SOFFITTO Or ETIPOSTRUTTURA.COPERTURA, E_ORDINAOPACHE.Descrizione_asc)
             Return c.Select(Function(o) Tuple.Create(o.Id, o.Nome)).ToList()
         End Function
+        ''' <summary>The names of all the structures of a database.</summary>
+        Public Shared Function GetListaNomi(_nomeDb As String) As List(Of String)
+            Dim c As New clCollezioneOpache
+            c.RetrieveFromDBFast(_nomeDb, ETIPOSTRUTTURA.ALL, E_ORDINAOPACHE.Descrizione_asc)
+            Return c.Select(Function(o) o.Nome).ToList()
+        End Function
     End Class
 End Namespace

@@ -801,6 +801,8 @@ Namespace ElementiGrafici
             Invernale = 345
             TraveTer = 346
             Vespaio = 347
+            ' named by part 017 (the plant window)
+            pDefinizioneLocale = 348
         End Enum
 
     End Class

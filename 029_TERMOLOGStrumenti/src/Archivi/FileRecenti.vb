@@ -92,6 +92,8 @@ Public Class FileRecenti
         PdcSmart
         Antincendio
         TERMOLOG_CAF = Camini
+        ' named by part 017 (the plant window)
+        IMPIANTO = 20
     End Enum
     ''' <summary>
     ''' Tipo del documento

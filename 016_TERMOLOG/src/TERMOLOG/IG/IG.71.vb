@@ -127,5 +127,93 @@ Namespace TERMOLOG.IG
         Private Shared Function Pavimento_soffittiSelection(ByVal s As Struttura) As Boolean
             Return s.Verso <> "Terreno" AndAlso LocaliPoligonSelection(s)
         End Function
+        ''' <summary>The generic snap grid back to the drawing's axes, from the origin.</summary>
+        Public Sub Impianti_ResetGriglia()
+            grid_ox = 0 : grid_oy = 0
+            grid_versore_x = WW.Math.Vector2D.XAxis
+            grid_versore_y = WW.Math.Vector2D.YAxis
+            D2DImpianto.griglia_ox = 0
+            D2DImpianto.griglia_oy = 0
+            D2DImpianto.griglia_angolo = 0
+        End Sub
+
+        ''' <summary>The selected pipes of the current level that have at least two points.</summary>
+        Private Function Impianti_TubiSelezionati() As List(Of clClasseBase)
+            Dim nomeLivello As String = pEdificio.Livelli(Livelli_LivelloCorrente()).Nome
+            Return pImpianto.collOggetti.Cast(Of clClasseBase).Where(Function(o) (o.isTubo OrElse o.isAdduzione) AndAlso o.Selezionato AndAlso o.istanzaDisegno.Livello = nomeLivello AndAlso o.istanzaDisegno.Punti.Count > 1).ToList()
+        End Function
+
+        ''' <summary>Makes the selected pipes horizontal: every point takes the Y of the pipe's first point.</summary>
+        Public Sub Impianti_Tubi_Rendi_H()
+            Dim tubi = Impianti_TubiSelezionati()
+            If tubi.Count = 0 Then Return
+            Undo_Push(True)
+            For Each t In tubi
+                Dim p = t.istanzaDisegno.Punti
+                For i As Integer = 1 To p.Count - 1
+                    p(i) = New PointF(p(i).X, p(0).Y)
+                Next
+            Next
+            Aggiorna(False)
+        End Sub
+
+        ''' <summary>Makes the selected pipes vertical: every point takes the X of the pipe's first point.</summary>
+        Public Sub Impianti_Tubi_Rendi_V()
+            Dim tubi = Impianti_TubiSelezionati()
+            If tubi.Count = 0 Then Return
+            Undo_Push(True)
+            For Each t In tubi
+                Dim p = t.istanzaDisegno.Punti
+                For i As Integer = 1 To p.Count - 1
+                    p(i) = New PointF(p(0).X, p(i).Y)
+                Next
+            Next
+            Aggiorna(False)
+        End Sub
+
+        ''' <summary>
+        ''' Turns the other selected pipes about their first point so that each runs the way the first selected one runs
+        ''' (from its first to its last point), keeping their lengths.
+        ''' </summary>
+        Public Sub Impianti_Tubi_Rendi_Paralleli()
+            Dim tubi = Impianti_TubiSelezionati()
+            If tubi.Count < 2 Then Return
+            Dim r = tubi(0).istanzaDisegno.Punti
+            Dim dx As Double = r(r.Count - 1).X - r(0).X, dy As Double = r(r.Count - 1).Y - r(0).Y
+            Dim l0 As Double = Math.Sqrt(dx * dx + dy * dy)
+            If l0 = 0 Then Return
+            Undo_Push(True)
+            For Each t In tubi.Skip(1)
+                Dim p = t.istanzaDisegno.Punti
+                Dim lung As Double = Math.Sqrt((p(p.Count - 1).X - p(0).X) ^ 2 + (p(p.Count - 1).Y - p(0).Y) ^ 2)
+                Dim inizio = p(0)
+                p.Clear()
+                p.Add(inizio)
+                p.Add(New PointF(CSng(inizio.X + dx / l0 * lung), CSng(inizio.Y + dy / l0 * lung)))
+            Next
+            Aggiorna(False)
+        End Sub
+
+        ''' <summary>
+        ''' Connects the selected emitters (radiators, fan coils, panels) of the current level to the selected manifold, each
+        ''' with a new pipe from the manifold to the emitter.
+        ''' </summary>
+        Public Sub Impianti_ConnettiTerminali()
+            Dim nomeLivello As String = pEdificio.Livelli(Livelli_LivelloCorrente()).Nome
+            Dim sel = pImpianto.collOggetti.Cast(Of clClasseBase).Where(Function(o) o.Selezionato AndAlso o.istanzaDisegno.Livello = nomeLivello AndAlso o.istanzaDisegno.Punti.Count > 0).ToList()
+            Dim collettore = sel.FirstOrDefault(Function(o) o.isCollettore)
+            If collettore Is Nothing Then Return
+            Dim terminali = sel.Where(Function(o) o.isRadiatore OrElse o.isVentilConvettore OrElse o.isPannello).ToList()
+            If terminali.Count = 0 Then Return
+            Undo_Push(True)
+            Dim pc = collettore.istanzaDisegno.Punti(0)
+            For Each t In terminali
+                Dim tubo = Impianti_CreaNuovoTubo(pc.X, pc.Y)
+                If tubo Is Nothing Then Continue For
+                tubo.istanzaDisegno.Punti = New List(Of PointF) From {pc, t.istanzaDisegno.Punti(0)}
+            Next
+            Impianti_RicalcolaConnessioni()
+            Aggiorna(False)
+        End Sub
     End Class
 End Namespace
