@@ -60,4 +60,16 @@ Public Class clWS
         End If
     End Sub
 
+    ''' <summary>The modules whose starts are counted while they are on trial.</summary>
+    Public Enum e_Moduli
+        Termolog_Scale = 0
+    End Enum
+
+    ''' <summary>
+    ''' Tells the maker's service that a module on trial was started; the service counts the starts of the user logged in,
+    ''' and this machine keeps no logged-in user between runs, so there is no one to count them for and nothing is sent.
+    ''' </summary>
+    Public Shared Sub AggiornaAvviiModuli_SeInProva(ByVal modulo As e_Moduli, ByVal programma As frmLogin._QualeProgramma)
+    End Sub
+
 End Class

@@ -52,6 +52,9 @@ Partial Public Class frmHelpFast
         PANNELLI_DISEGNO = 41
         PANNELLI_CORRENTE = 42
         PANNELLI_AREA_OCCUPATA_DA_PANNELLI = 43
+        ' named by part 017 (the plant window's pipes and emitters)
+        ADDUZIONE_ESTENDI = 44
+        EMISSIONI_CONNETTI = 45
     End Enum
 
     Private Shared istanza As frmHelpFast

@@ -158,7 +158,7 @@ Partial Class frmPerditeLocalizzate
     Friend WithEvents cmbTipo As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents cmbDiametro As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents cmbT As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label

@@ -40,5 +40,8 @@ Namespace DevComponents.DotNetBar
             Checked = True
             MyBase.OnClick(e)
         End Sub
+
+        ''' <summary>The outline the tab is drawn with (kept as set).</summary>
+        Public Property Shape As RoundRectangleShapeDescriptor
     End Class
 End Namespace

@@ -18,5 +18,10 @@ Namespace DevComponents.DotNetBar
             p.CloseFigure()
             Return p
         End Function
+
+        ''' <summary>Corners rounded each by its own size (top-left, top-right, bottom-left, bottom-right): the outline uses the largest.</summary>
+        Public Sub New(topLeft As Integer, topRight As Integer, bottomLeft As Integer, bottomRight As Integer)
+            Me.New(Math.Max(Math.Max(topLeft, topRight), Math.Max(bottomLeft, bottomRight)))
+        End Sub
     End Class
 End Namespace

@@ -98,7 +98,7 @@ Public Class frmArchivioPannelli
         GridPasso.Model.Rows.Hidden(0) = True
 
         GridPasso.ColWidths(1) = 40
-        GridPasso.ColStyles.Item(1).HorizontalAlignment = GridHorizontalAlignment.Right
+        GridPasso.ColStyles(1).HorizontalAlignment = GridHorizontalAlignment.Right
 
         GridPasso.EndUpdate()
 

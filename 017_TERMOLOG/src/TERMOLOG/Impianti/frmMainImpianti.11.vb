@@ -124,7 +124,7 @@ Partial Public Class frmMainImpianti
             End If
         End If
 
-        Dim frmS As New Termolog.frmStatus()
+        Dim frmS As New Strumenti.frmStatus()
         frmS.Maximum = 3
         frmS.Show()
         Application.DoEvents()

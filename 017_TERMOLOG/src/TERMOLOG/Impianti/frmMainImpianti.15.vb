@@ -394,7 +394,7 @@ Partial Public Class frmMainImpianti
         Next
         Dim statusBar As frmStatus
         If elementiDaAggiornare > 0 Then
-            statusBar = New Termolog.frmStatus
+            statusBar = New Strumenti.frmStatus
             statusBar.AnnullaAbilitato = False
             ' One step per panel to convert, plus one. The second loop advances only for panels,
             ' once each.

@@ -58,7 +58,7 @@ Partial Public Class frmMainImpianti
         ItemContainerArchivi.BackgroundStyle.PaddingBottom = cMinutiUpdateTicketRapidi
 
 
-        MetroTileItemAnagrafica.Image = My.Resources.Resources.anagrafica
+        MetroTileItemAnagrafica.Image = TERMOLOG.Archivi.My.Resources.anagrafica
 
 
         MetroTileItemGeneratore.Image = My.Resources.Resources.generatori_24
