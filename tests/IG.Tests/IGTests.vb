@@ -45,4 +45,26 @@ Public Class IGTests
             f.Close()
         End Using
     End Sub
+
+    ' A new level from the level form: it takes the heights typed and, when asked, a copy of the current level's room.
+    <Fact>
+    Public Sub NuovoLivelloConCopiaDelLocale()
+        Dim ed As New TERMOLOG.Archivi.Edificio.Edificio
+        Dim terra As New TERMOLOG.Archivi.Edificio.Livello With {.Nome = "Terra", .hNetta = 2.7, .hSof = 0.3}
+        Dim locale As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE) With {.Nome = "Soggiorno"}
+        locale.Grafica.Punti = New List(Of PointF) From {New PointF(0, 0), New PointF(4, 0), New PointF(4, 3), New PointF(0, 3)}
+        terra.Strutture.Add(locale)
+        ed.Livelli.Add(terra)
+        Dim nuovo As New TERMOLOG.Archivi.Edificio.Livello With {.Nome = "Primo", .hNetta = 3}
+        Using f As New frmEdificio_Livello(False) With {.Edificio = ed, .Livello = nuovo, .Livello_Corrente = ed.Livelli.IndexOf(terra)}
+            f.chkCopiaStrutture.Checked = True
+            f.Show()
+            Application.DoEvents()
+            f.AcceptButton.PerformClick()
+            Assert.True(f.Ultimo)
+        End Using
+        Assert.Equal(3.0, nuovo.hNetta, 3)
+        Assert.Equal("Soggiorno", nuovo.Strutture.Single().Nome)
+        Assert.Equal(4, nuovo.Strutture.Single().Grafica.Punti.Count)
+    End Sub
 End Class

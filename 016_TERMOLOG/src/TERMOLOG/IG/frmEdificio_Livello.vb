@@ -94,15 +94,12 @@ Namespace TERMOLOG.IG
             Livello.hSof = numHSof.Value
             If InModifica OrElse Edificio Is Nothing OrElse Livello_Corrente < 0 OrElse Livello_Corrente >= Edificio.Livelli.Count Then Return
             Dim sorgente = Edificio.Livelli(Livello_Corrente)
-            If chkCopiaStrutture.Checked OrElse chkCopiaSfondo.Checked Then
-                Dim copia = sorgente.Clone2()
-                If chkCopiaStrutture.Checked AndAlso copia IsNot Nothing Then
-                    For Each s In copia.Strutture
-                        Livello.Strutture.Add(s)
-                    Next
-                End If
-                If chkCopiaSfondo.Checked AndAlso copia IsNot Nothing Then Livello.SfondoDXF = copia.SfondoDXF
+            If chkCopiaStrutture.Checked Then
+                For Each s As Archivi.ElementiGrafici.Struttura In sorgente.Strutture
+                    Livello.Strutture.Add(CType(s.Clone(), Archivi.ElementiGrafici.Struttura))
+                Next
             End If
+            If chkCopiaSfondo.Checked AndAlso sorgente.SfondoDXF IsNot Nothing Then Livello.SfondoDXF = CType(sorgente.SfondoDXF.Clone(), Archivi.DXF.SfondoDXF)
         End Sub
     End Class
 End Namespace
