@@ -77,5 +77,45 @@ Namespace devDept.Eyeshot
                 End Using
             End Using
         End Sub
+
+        ''' <summary>Brings the camera nearer by the given percent of its distance.</summary>
+        Public Sub ZoomIn(percent As Integer)
+            ActiveViewport.Camera.Distance *= Math.Max(0.01, 1 - percent / 100.0)
+            Invalidate()
+        End Sub
+
+        ''' <summary>Takes the camera farther by the given percent of its distance.</summary>
+        Public Sub ZoomOut(percent As Integer)
+            ActiveViewport.Camera.Distance /= Math.Max(0.01, 1 - percent / 100.0)
+            Invalidate()
+        End Sub
+
+        ' Turns the camera by an angle about an axis: the camera's rotation becomes r * q (unit quaternions, X Y Z W).
+        Private Sub RuotaCamera(axis As Vector3D, angleInDegrees As Double)
+            Dim c = ActiveViewport.Camera
+            Dim q = If(c.Rotation, New Quaternion(0, 0, 0, 1))
+            Dim r As New Quaternion(axis, angleInDegrees)
+            c.Rotation = New Quaternion(r.W * q.X + r.X * q.W + r.Y * q.Z - r.Z * q.Y,
+                                        r.W * q.Y - r.X * q.Z + r.Y * q.W + r.Z * q.X,
+                                        r.W * q.Z + r.X * q.Y - r.Y * q.X + r.Z * q.W,
+                                        r.W * q.W - r.X * q.X - r.Y * q.Y - r.Z * q.Z)
+            Invalidate()
+        End Sub
+
+        Public Sub RotateUp(angleInDegrees As Double)
+            RuotaCamera(New Vector3D(1, 0, 0), angleInDegrees)
+        End Sub
+
+        Public Sub RotateDown(angleInDegrees As Double)
+            RuotaCamera(New Vector3D(1, 0, 0), -angleInDegrees)
+        End Sub
+
+        Public Sub RotateLeft(angleInDegrees As Double)
+            RuotaCamera(New Vector3D(0, 0, 1), angleInDegrees)
+        End Sub
+
+        Public Sub RotateRight(angleInDegrees As Double)
+            RuotaCamera(New Vector3D(0, 0, 1), -angleInDegrees)
+        End Sub
     End Class
 End Namespace

@@ -8,5 +8,11 @@ Namespace devDept.Eyeshot
         End Sub
         Public Property TextColor As Color = Color.Black
         Public Property Lighting As Boolean = True
+        Public Property BackColor As Color
+        Public Property FrontColor As Color
+        Public Property TopColor As Color
+        Public Property BottomColor As Color
+        Public Property LeftColor As Color
+        Public Property RightColor As Color
     End Class
 End Namespace

@@ -55,5 +55,9 @@ Namespace devDept.Eyeshot
         Public Sub RestoreView(saved As Camera)
             If saved IsNot Nothing Then Camera = New Camera(saved.Target, saved.Distance, saved.Rotation, saved.ProjectionMode, saved.FocalLength, saved.ZoomFactor, False)
         End Sub
+
+        Public Property Pan As PanSettings
+        Public Property Zoom As ZoomSettings
+        Public Property ShowLabels As Boolean = True
     End Class
 End Namespace

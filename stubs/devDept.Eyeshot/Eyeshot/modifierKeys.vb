@@ -5,5 +5,6 @@ Namespace devDept.Eyeshot
         Shift
         Control
         Alt
+        Ctrl
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace devDept.Eyeshot
         ViewportCenter
         ModelExtentsCenter
         Point
+        ModelCenter
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace devDept.Graphics
         LinearGradient
         CubicGradient
         Image
+        Gradient
     End Enum
 End Namespace
