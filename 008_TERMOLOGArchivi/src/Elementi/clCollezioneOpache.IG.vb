@@ -16,6 +16,10 @@ Namespace Elementi
             Return Nothing
         End Function
 
+        Public Overloads Function Find(Id As Long) As Opaca
+            Return Find(CInt(Id))
+        End Function
+
         ''' <summary>The structure with that name (case-insensitive), Nothing when none.</summary>
         Public Function FindByDesc(descrizione As String) As Opaca
             For Each o In Me
