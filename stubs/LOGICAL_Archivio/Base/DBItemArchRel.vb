@@ -12,12 +12,18 @@ Namespace Base
             MyBase.New(tabellaDB, primaryKey)
         End Sub
 
-        Public Overridable Property Preferito As Boolean
-        Public Overridable Property Protetto As Boolean
+        Public Overrides Property Preferito As Boolean
+        Public Overrides Property Protetto As Boolean
 
         Public Overrides Sub Init()
             MyBase.Init()
             Preferito = False
+            Protetto = False
+        End Sub
+
+        ''' <summary>A copy is the user's own item: new, and not protected as the shipped ones are.</summary>
+        Public Overrides Sub Duplica()
+            MyBase.Duplica()
             Protetto = False
         End Sub
 
