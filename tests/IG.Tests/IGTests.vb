@@ -67,4 +67,27 @@ Public Class IGTests
         Assert.Equal("Soggiorno", nuovo.Strutture.Single().Nome)
         Assert.Equal(4, nuovo.Strutture.Single().Grafica.Punti.Count)
     End Sub
+
+    ' The heat-loss analysis of a level: a room drawn with its four walls, and each wall is told the room it bounds.
+    <Fact>
+    Public Sub MuriAssociatiAlLocale()
+        Using ig As New TERMOLOG.IG.IG
+            ig.IO_Nuovo()
+            ig.progettoCorrente = New TERMOLOG.Archivi.clProgetto
+            Dim liv = ig.pEdificio.Livelli(0)
+            Dim locale As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE) With {.Nome = "Soggiorno"}
+            locale.Grafica.Punti = New List(Of PointF) From {New PointF(0, 0), New PointF(4, 0), New PointF(4, 3), New PointF(0, 3)}
+            liv.Strutture.Add(locale)
+            Dim angoli = locale.Grafica.Punti
+            For k = 0 To 3
+                Dim muro As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Disperdente_chiuso_muro) With {.Spessore = 0.3}
+                muro.Grafica.Punti = New List(Of PointF) From {angoli(k), angoli((k + 1) Mod 4)}
+                liv.Strutture.Add(muro)
+            Next
+            ig.Dispersioni_Calcola()
+            Assert.NotEmpty(locale.GUID)
+            Assert.Equal(5, liv.Strutture.Count)
+            Assert.All(liv.Strutture.Cast(Of Struttura).Where(Function(x) x IsNot locale), Sub(m) Assert.Equal(locale.GUID, m.GUIDLocale))
+        End Using
+    End Sub
 End Class
