@@ -289,7 +289,7 @@ Public Class ctrElencoVentilconvettore
             If .Item(r, e_col.locale).Tag <> "" Then
 
                .Item(r, e_col.carico).BackColor = Color.FromArgb(240, 240, 240)
-               .Item(r, e_col.carico).TextColor = CostantiColori.NERO80
+               .Item(r, e_col.carico).TextColor = Strumenti.CostantiColori.NERO80
 
             End If
 
