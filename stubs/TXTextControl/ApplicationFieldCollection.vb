@@ -19,5 +19,10 @@ Namespace TXTextControl
         Public Sub Remove(field As ApplicationField)
             Owner.RemoveField(field, False)
         End Sub
+
+        ''' <summary>The field at the given place in the document's order of fields.</summary>
+        Public Function GetItem(index As Integer) As ApplicationField
+            Return CType(Items()(index), ApplicationField)
+        End Function
     End Class
 End Namespace

@@ -143,5 +143,8 @@ Namespace TXTextControl
             other.Rtf = tc.SelectedRtf
             other.Save(fileName, streamType)
         End Sub
+
+        ''' <summary>The name of the paragraph style at the selection: the stand-in keeps no styles but the one it is given.</summary>
+        Public Property FormattingStyle As String = "[Normal]"
     End Class
 End Namespace
