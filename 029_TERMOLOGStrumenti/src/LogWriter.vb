@@ -44,6 +44,8 @@ Public Class LogWriter
     Private Sub ConfigLogWriter()
         LogListener = My.Application.Log.DefaultFileLogWriter
         LogListener.Location = Logging.LogFileLocation.Custom
+        ' Mono's file log writer does not make its folder, as a fresh user folder lacks it.
+        IO.Directory.CreateDirectory(Programma.Folder_Log)
         LogListener.CustomLocation = Programma.Folder_Log
         ' A new file is started every week, and its name begins with LOGFILE_NAME, which
         ' MostraLog's "LogTermolog*.log" pattern depends on.

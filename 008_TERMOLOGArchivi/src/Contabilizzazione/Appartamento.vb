@@ -48,6 +48,8 @@ Namespace Contabilizzazione
 		    POSTO_AUTO = 11
 		    CANTINA = 12
 		    ascensore = 13
+			' named by part 017 (the plant window)
+			E_TIPO_NON_SPECIFICATO = 14
 		End Enum
 		''' <summary>
 		''' Uses the localized resource strings, whereas the combos show the fixed Description

@@ -27,6 +27,8 @@ Public Class Radiatore
         Pot_term = 4
         POTENZA_RADIATORE_AMBIENTE_CARICO = 5
         POTENZA_TOTALE_AMBIENTE_CARICA = 6
+        ' named by part 017 (the plant window)
+        METODO_DIRETTO_1 = 7
     End Enum
     ' the heat-cost allocator's mounting on the radiator and the valve pipe's material, as the accounting program's radiator
     ' panel names them
