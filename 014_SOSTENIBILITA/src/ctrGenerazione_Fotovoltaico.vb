@@ -50,18 +50,18 @@ Public Class ctrGenerazione_Fotovoltaico
         Next
         cmbFile.SelectedIndex = 0
 
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtNome, "NOME", "Nome del pannello fotovoltaico", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtCapacita, "ENERGIA ACCUMULABILE", "Energia accumulabile nella singola batteria", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtBatterie, "NUMERO DI BATTERIE", "Numero di batterie connesse all'impianto", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbConnessione, "CONNESSIONE", "Come l'impianto è connesso alla rete elettrica naevlarix", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbFile, "FILE", "Numero di file dell'impianto", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbStato, "STATO", "Stato dell'impianto (nuovo, esistente)", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipologia, "TIPOLOGIA", "La tecnologia del pannello solare", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbVentilazione, "VENTILAZIONE", "Grado di ventilazione dell'impianto", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtNome, "NOME", "Nome del pannello fotovoltaico", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtCapacita, "ENERGIA ACCUMULABILE", "Energia accumulabile nella singola batteria", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtBatterie, "NUMERO DI BATTERIE", "Numero di batterie connesse all'impianto", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbConnessione, "CONNESSIONE", "Come l'impianto è connesso alla rete elettrica naevlarix", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbFile, "FILE", "Numero di file dell'impianto", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbStato, "STATO", "Stato dell'impianto (nuovo, esistente)", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipologia, "TIPOLOGIA", "La tecnologia del pannello solare", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbVentilazione, "VENTILAZIONE", "Grado di ventilazione dell'impianto", Nothing)
 
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(chkOrientamento, "ORIENTAMENTO", "Attiva/disattiva il calcolo automatico di azimut ed inclinazione dell'impianto", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtGamma, "AZIMUT", "Orientamento del pannello rispetto al sud. Espressa in gradi, positiva verso Est", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtBeta, "INCLINAZIONE", "Inclinazione del pannello rispetto al piano orizzontale. Espressa in gradi", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(chkOrientamento, "ORIENTAMENTO", "Attiva/disattiva il calcolo automatico di azimut ed inclinazione dell'impianto", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtGamma, "AZIMUT", "Orientamento del pannello rispetto al sud. Espressa in gradi, positiva verso Est", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtBeta, "INCLINAZIONE", "Inclinazione del pannello rispetto al piano orizzontale. Espressa in gradi", Nothing)
 
     End Sub
     Public Sub Registra()

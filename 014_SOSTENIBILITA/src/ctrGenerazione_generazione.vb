@@ -1,6 +1,6 @@
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Servizi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Public Class ctrGenerazione_generazione
     Public Event Chiudi(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -60,19 +60,19 @@ Public Class ctrGenerazione_generazione
         chkValvole.CheckBoxImageChecked = My.Resources.Resources.on_24
         chkValvole.CheckBoxImageUnChecked = My.Resources.Resources.off_24
 
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtNome, "NOME", "Nome del generatore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtCOP, "COP", "COP della pompa di calore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtPotenza, "POTENZA", "Potenza del generatore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtPotenzaFreddo, "POTENZA", "Potenza del generatore per il raffrescamento", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(txtEER, "EER", "Rapporto di efficenza energetica del generatore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipoGeneratore, "TIPO", "Seleziona la tecnologia del generatore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbServizi, "SERVIZI", "Seleziona quali servizi eroga il generatore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbCombustibile, "COMBUSTIBILE", "Combustibile del generatore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbStato, "STATO", "Stato del generatore: esistente, nuovo, esistente e nuovo", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTerminale, "TERMINALE", "Terminale di emissione del calore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(chkValvole, "VALVOLE", "Indica la presenza o assenza delle valvole di regolazione sul terminale", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipoSonda, "TIPO DI SONDA", "Tipologia di scambiatore di calore", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipoTerreno, "TIPO DI TERRENO", "Tipologia del terreno", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtNome, "NOME", "Nome del generatore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtCOP, "COP", "COP della pompa di calore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtPotenza, "POTENZA", "Potenza del generatore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtPotenzaFreddo, "POTENZA", "Potenza del generatore per il raffrescamento", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(txtEER, "EER", "Rapporto di efficenza energetica del generatore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipoGeneratore, "TIPO", "Seleziona la tecnologia del generatore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbServizi, "SERVIZI", "Seleziona quali servizi eroga il generatore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbCombustibile, "COMBUSTIBILE", "Combustibile del generatore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbStato, "STATO", "Stato del generatore: esistente, nuovo, esistente e nuovo", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTerminale, "TERMINALE", "Terminale di emissione del calore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(chkValvole, "VALVOLE", "Indica la presenza o assenza delle valvole di regolazione sul terminale", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipoSonda, "TIPO DI SONDA", "Tipologia di scambiatore di calore", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(cmbTipoTerreno, "TIPO DI TERRENO", "Tipologia del terreno", Nothing)
 
     End Sub
 

@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 ''' <summary>
 ''' Contiene un datagrid view in cui inserire i nomi delle strutture.
@@ -34,10 +34,10 @@ Public Class ctrPannelloComandi_ArchivioStrutture
     End Sub
 
     Private Sub initForm()
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnNuovo, "NUOVO", "Aggiunge un nuovo elemento", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnSalva, "REGISTRA", "Registra e chiude la finestra", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnElimina, "CANCELLA", "Cancella la riga selezionata", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnChiudi, "CHIUDI", "Salva e chiudi", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnNuovo, "NUOVO", "Aggiunge un nuovo elemento", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnSalva, "REGISTRA", "Registra e chiude la finestra", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnElimina, "CANCELLA", "Cancella la riga selezionata", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnChiudi, "CHIUDI", "Salva e chiudi", Nothing)
 
 
     End Sub

@@ -1,5 +1,5 @@
 Imports System.Windows.Forms
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Public Class ctrPannelloComandi_ArchivioStruttureS
     Public Modificato As Boolean
@@ -23,10 +23,10 @@ Public Class ctrPannelloComandi_ArchivioStruttureS
     End Sub
 
     Private Sub initForm()
-        Tooltip.Tooltip_CreaSuper(btnNuovo, "NUOVO", "Aggiunge un nuovo elemento", Nothing)
-        Tooltip.Tooltip_CreaSuper(btnSalva, "REGISTRA", "Registra e chiude la finestra", Nothing)
-        Tooltip.Tooltip_CreaSuper(btnElimina, "CANCELLA", "Cancella la riga selezionata", Nothing)
-        Tooltip.Tooltip_CreaSuper(btnChiudi, "CHIUDI", "Salva e chiudi", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnNuovo, "NUOVO", "Aggiunge un nuovo elemento", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnSalva, "REGISTRA", "Registra e chiude la finestra", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnElimina, "CANCELLA", "Cancella la riga selezionata", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnChiudi, "CHIUDI", "Salva e chiudi", Nothing)
 
 
     End Sub

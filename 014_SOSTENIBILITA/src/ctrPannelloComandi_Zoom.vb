@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports TERMOLOG.IG
 Public Class ctrPannelloComandi_Zoom
     Inherits System.Windows.Forms.UserControl

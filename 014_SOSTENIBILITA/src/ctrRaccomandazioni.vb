@@ -54,15 +54,15 @@ Public Class ctrRaccomandazioni
         gridRaccomandazioni.HideCols(3) = True
         gridRaccomandazioni.HideCols(4) = True
 
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnFinestraRacc, "APRI", "Visualizza le raccomandazioni in una finestra separata", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnDuplica, "DUPLICA", "Duplica la raccomandazione corrente", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnNuovo, "AGGIUNGI", "Aggiungi alla fine una nuova raccomandazione", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnInsert, "INSERISCI", "Aggiungi nella posizione corrente una nuova raccomandazione", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnElimina, "ELIMINA", "Elimina la raccomandazione selezionata", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnGiu, "SPOSTA DOPO", "Sposta dopo la raccomandazione corrente", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnSu, "SPOSTA PRIMA", "Sposta prima la raccomandazione corrente", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnSalva, "SALVA", "Salva le raccomandazioni correnti", Nothing)
-        Call BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnReload, "RICARICA", "Ricarica le raccomandazioni dall'archivio", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnFinestraRacc, "APRI", "Visualizza le raccomandazioni in una finestra separata", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnDuplica, "DUPLICA", "Duplica la raccomandazione corrente", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnNuovo, "AGGIUNGI", "Aggiungi alla fine una nuova raccomandazione", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnInsert, "INSERISCI", "Aggiungi nella posizione corrente una nuova raccomandazione", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnElimina, "ELIMINA", "Elimina la raccomandazione selezionata", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnGiu, "SPOSTA DOPO", "Sposta dopo la raccomandazione corrente", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnSu, "SPOSTA PRIMA", "Sposta prima la raccomandazione corrente", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnSalva, "SALVA", "Salva le raccomandazioni correnti", Nothing)
+        Call TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnReload, "RICARICA", "Ricarica le raccomandazioni dall'archivio", Nothing)
 
         PanelToolbar.Visible = False
 
@@ -131,7 +131,7 @@ Public Class ctrRaccomandazioni
 
                 Dim i1 As Integer
                 For i1 = 1 To gridRaccomandazioni.RowCount
-                    gridRaccomandazioni(i1, 1).Borders.Left = BRALEREX.Strumenti.Griglia.bordoGrigio220
+                    gridRaccomandazioni(i1, 1).Borders.Left = TERMOLOG.Strumenti.Griglia.bordoGrigio220
 
                     If (pEditing) Then
                         gridRaccomandazioni.Item(i1, 1).CellType = "Static"
@@ -149,7 +149,7 @@ Public Class ctrRaccomandazioni
             PanelToolbar.Visible = False
 
         End If
-        gridRaccomandazioni(1, 1).Borders.Top = BRALEREX.Strumenti.Griglia.bordoGrigio220
+        gridRaccomandazioni(1, 1).Borders.Top = TERMOLOG.Strumenti.Griglia.bordoGrigio220
 
         PanelMain.Visible = (raccomandazioni Is Nothing)
         gridRaccomandazioni.Visible = Not (raccomandazioni Is Nothing)
@@ -252,7 +252,7 @@ Public Class ctrRaccomandazioni
                 n = gridRaccomandazioni.RowCount
 
         End Select
-        gridRaccomandazioni.Item(n, 1).Borders.Left = BRALEREX.Strumenti.Griglia.bordoGrigio220
+        gridRaccomandazioni.Item(n, 1).Borders.Left = TERMOLOG.Strumenti.Griglia.bordoGrigio220
 
         gridRaccomandazioni.CurrentCell.SetCurrentCellNoActivate(n, 1)
         gridRaccomandazioni.CurrentCell.BeginEdit(True)
@@ -277,7 +277,7 @@ Public Class ctrRaccomandazioni
 
             pText = gridRaccomandazioni.Item(n, 1).Text
             gridRaccomandazioni.Rows.InsertRange(n, 1)
-            gridRaccomandazioni.Item(n, 1).Borders.Left = BRALEREX.Strumenti.Griglia.bordoGrigio220
+            gridRaccomandazioni.Item(n, 1).Borders.Left = TERMOLOG.Strumenti.Griglia.bordoGrigio220
             gridRaccomandazioni.Item(n, 1).Text = pText
             gridRaccomandazioni.Model.RowHeights.ResizeToFit(Syncfusion.Windows.Forms.Grid.GridRangeInfo.Row(n), Syncfusion.Windows.Forms.Grid.GridResizeToFitOptions.IncludeHeaders)
 

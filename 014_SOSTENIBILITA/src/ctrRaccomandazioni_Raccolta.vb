@@ -1,5 +1,5 @@
 Imports TERMOLOG.Archivi.helper
-Imports BRALEREX.Strumenti.Programma
+Imports TERMOLOG.Strumenti.Programma
 
 ''' <summary>
 ''' Lists one tree node per recommendation area, leaving out generale and edificio, and hosts the

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Strumenti.Tooltip
+Imports TERMOLOG.Strumenti.Tooltip
 Imports SOSTENIBILITA.ProgettoSostenibilita
 
 Public Class ctrRisultati

@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 
 Imports TERMOLOG.Archivi.ClGlobal
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports TERMOLOG.IG
 
 Public Class ctrRisultati_Edificio
@@ -18,7 +18,7 @@ Public Class ctrRisultati_Edificio
         Me.Height = CtrRisultati_Header1.Height + TableLayoutPanel3.Height + CtrRisultati_DettagliERaccomandazioni1.Height
 
         ' The tooltip text is fixed at construction and is not refreshed by New_Load.
-        If frmMain.ilProgetto.Sostenibilita_TipoIntervento = ProgettoSostenibilita.clsSostenibilita.TIPO_INTERVENTI_SOSTENIBILITA.NUOVO_EDIFICIO Then
+        If frmMain.ilProgetto.Sostenibilita_TipoIntervento = ProgettoSostenibilita.clSostenibilita.TIPO_INTERVENTI_SOSTENIBILITA.NUOVO_EDIFICIO Then
             Tooltip.Tooltip_CreaSuper(Chart1, "INVERNO", "Fabbisogno di energia dell'edificio: in colore verde il fabbisogno dell'edificio al nuovo", Nothing)
             Tooltip.Tooltip_CreaSuper(Chart2, "ESTATE", "Fabbisogno di energia dell'edificio: in colore verde il fabbisogno dell'edificio al nuovo", Nothing)
             Tooltip.Tooltip_CreaSuper(Chart3, "ACS", "Fabbisogno di energia dell'edificio: in colore verde il fabbisogno dell'edificio al nuovo", Nothing)
@@ -46,7 +46,7 @@ Public Class ctrRisultati_Edificio
         ' RisultatiPost feeds the values and RisultatiAnte the before-work figures and deltas.
         ' Both are read from frmMain.ilProgetto on each call, not cached.
         Dim risPost As ProgettoSostenibilita.clSostenibilita_Risultati = frmMain.ilProgetto.RisultatiPost
-        Dim bInterventoEdificio As Boolean = frmMain.ilProgetto.Sostenibilita_TipoIntervento = ProgettoSostenibilita.clsSostenibilita.TIPO_INTERVENTI_SOSTENIBILITA.INTERVENTO_EDIFICIO
+        Dim bInterventoEdificio As Boolean = frmMain.ilProgetto.Sostenibilita_TipoIntervento = ProgettoSostenibilita.clSostenibilita.TIPO_INTERVENTI_SOSTENIBILITA.INTERVENTO_EDIFICIO
 
         Dim s As New DataVisualization.Charting.Series
         s.ChartType = DataVisualization.Charting.SeriesChartType.Doughnut

@@ -15,7 +15,7 @@ Public Class ctrRisultati_SolareTh
     Private Sub initform()
         CalcolaLayout()
 
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(Me.Chart3, "SOLARE TERMICO", "Rappresenta l'energia prodotta dal pannello (colore verde) e l'energia richiesta dall'edificio ma non coperta dall'impianto (colore grigio)", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(Me.Chart3, "SOLARE TERMICO", "Rappresenta l'energia prodotta dal pannello (colore verde) e l'energia richiesta dall'edificio ma non coperta dall'impianto (colore grigio)", Nothing)
     End Sub
 
     '--------------------------------------------------------------------------------------

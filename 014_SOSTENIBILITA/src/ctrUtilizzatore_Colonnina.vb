@@ -1,5 +1,5 @@
 Imports DevComponents.DotNetBar
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Archivi.ElementiGrafici
 ''' <summary>
 ''' Editing panel for a charging-point Struttura. Every control change writes straight back to the

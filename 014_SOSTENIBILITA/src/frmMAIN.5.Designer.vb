@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Archivi
 Imports Syncfusion.Windows.Forms.Tools
 Imports Syncfusion.Windows.Forms

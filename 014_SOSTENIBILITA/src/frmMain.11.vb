@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Solare
 Imports TERMOLOG.IG
 Imports SOSTENIBILITA.ProgettoSostenibilita
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Partial Public Class frmMain
     Inherits Syncfusion.WinForms.Controls.SfForm

@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.Utilita_File
 Imports TERMOLOG.IG
-Imports BRALEREX.Strumenti.Programma
+Imports TERMOLOG.Strumenti.Programma
 
 Partial Public Class frmMain
     Inherits Syncfusion.WinForms.Controls.SfForm

@@ -6,7 +6,7 @@ Option Explicit On
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.IG.IG
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 #End Region
 Partial Public Class frmMain
     Inherits Syncfusion.WinForms.Controls.SfForm

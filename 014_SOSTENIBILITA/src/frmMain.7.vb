@@ -2,7 +2,7 @@ Imports SOSTENIBILITA.ProgettoSostenibilita
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.DXF
 Imports TERMOLOG.IG
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Partial Public Class frmMain
     Inherits Syncfusion.WinForms.Controls.SfForm

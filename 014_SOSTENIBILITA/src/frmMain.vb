@@ -1,6 +1,6 @@
 Imports DevComponents.DotNetBar
 Imports TERMOLOG.IG
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports devDept.Eyeshot.Entities
 Imports System.ComponentModel
 Imports Syncfusion.DocIO.DLS

@@ -1,7 +1,7 @@
 Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Strumenti.Programma
+Imports TERMOLOG.Strumenti.Programma
 Imports SOSTENIBILITA.ProgettoSostenibilita
 
 Public Class frmRaccomandazioni

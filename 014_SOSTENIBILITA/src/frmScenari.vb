@@ -2,7 +2,7 @@ Imports DevComponents.AdvTree
 Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.Editors
 Imports TERMOLOG.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Public Class frmScenari
 

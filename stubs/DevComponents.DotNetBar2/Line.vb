@@ -7,11 +7,15 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property VerticalLine As Boolean
         Public Property DashStyle As System.Drawing.Drawing2D.DashStyle
         Public Property LineAlignment As System.Drawing.StringAlignment = System.Drawing.StringAlignment.Center
+        Public Property StartLineCap As eLineEndType
+        Public Property EndLineCap As eLineEndType
 
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             Using p As New System.Drawing.Pen(ForeColor, Thickness)
                 p.DashStyle = DashStyle
+                p.StartCap = CapDi(StartLineCap)
+                p.EndCap = CapDi(EndLineCap)
                 If Not VerticalLine Then
                     e.Graphics.DrawLine(p, 0, Height \ 2, Width, Height \ 2)
                 Else
@@ -19,5 +23,14 @@ Namespace DevComponents.DotNetBar.Controls
                 End If
             End Using
         End Sub
+
+        Private Shared Function CapDi(t As eLineEndType) As System.Drawing.Drawing2D.LineCap
+            Select Case t
+                Case eLineEndType.Arrow : Return System.Drawing.Drawing2D.LineCap.ArrowAnchor
+                Case eLineEndType.Rectangle : Return System.Drawing.Drawing2D.LineCap.SquareAnchor
+                Case eLineEndType.Circle : Return System.Drawing.Drawing2D.LineCap.RoundAnchor
+            End Select
+            Return System.Drawing.Drawing2D.LineCap.Flat
+        End Function
     End Class
 End Namespace

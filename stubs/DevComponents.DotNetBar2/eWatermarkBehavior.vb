@@ -7,5 +7,8 @@ Namespace DevComponents.DotNetBar
         HideNonFocused
         HideNonMatchingText
         HideNonFocusedOrEnabled
+        ' named by part 014 (SOSTENIBILITA)
+        HideNonMatching = 6
+        AlwaysVisible = 7
     End Enum
 End Namespace

@@ -46,6 +46,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             sizes.Clear()
         End Sub
 
+        ' the rows (or columns) from first to last go back to the default size
+        Public Sub ResetRange(first As Integer, last As Integer)
+            For i As Integer = first To last
+                sizes.Remove(i)
+            Next
+        End Sub
+
         ' Rows (or columns) of the range get the height of one text line of the grid font at least.
         Public Sub ResizeToFitOptimized(range As GridRangeInfo, options As GridResizeToFitOptions)
             ResizeToFit(range, options)

@@ -44,5 +44,15 @@ Namespace Syncfusion.XlsIO
                 GetCell(True).SetCellValue(value)
             End Set
         End Property
+
+        ' the cell's value as text (what Text shows)
+        Public Property Value As String Implements IRange.Value
+            Get
+                Return Text
+            End Get
+            Set(value As String)
+                Text = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -3,5 +3,6 @@ Namespace Syncfusion.XlsIO
     Public Interface IRange
         Property Text As String
         Property Number As Double
+        Property Value As String
     End Interface
 End Namespace

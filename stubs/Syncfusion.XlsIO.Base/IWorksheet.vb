@@ -6,6 +6,7 @@ Namespace Syncfusion.XlsIO
         ReadOnly Property Pictures As IPictures
         Property Name As String
         Sub AutofitColumn(column As Integer)
+        ReadOnly Property Rows As IRange()
         Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer
     End Interface
 End Namespace

@@ -65,5 +65,17 @@ Namespace Syncfusion.XlsIO
                 Return New PictureList(Me)
             End Get
         End Property
+
+        ' the used rows, from row 1 to the last one written
+        Public ReadOnly Property Rows As IRange() Implements IWorksheet.Rows
+            Get
+                Dim n As Integer = If(Sheet.PhysicalNumberOfRows = 0, 0, Sheet.LastRowNum + 1)
+                Dim r(n - 1) As IRange
+                For i As Integer = 0 To n - 1
+                    r(i) = New CellRange(Sheet, i, 0)
+                Next
+                Return r
+            End Get
+        End Property
     End Class
 End Namespace

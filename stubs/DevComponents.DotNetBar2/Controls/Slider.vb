@@ -5,6 +5,8 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property Style As eDotNetBarStyle
         Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public Property LabelPosition As eSliderLabelPosition
+        Public Property LabelVisible As Boolean = True
 
         <System.ComponentModel.Browsable(True)>
         Public Overrides Property Text As String

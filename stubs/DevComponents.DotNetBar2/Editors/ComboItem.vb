@@ -8,6 +8,10 @@ Namespace DevComponents.Editors
         Public Property Tag As Object
         Public Property FontSize As Single
         Public Property ForeColor As System.Drawing.Color
+        Public Property FontStyle As System.Drawing.FontStyle
+        Public Property FontName As String = ""
+        Public Property TextLineAlignment As System.Drawing.StringAlignment
+        Public Property BackColor As System.Drawing.Color
 
         Public Sub New()
         End Sub
