@@ -151,4 +151,10 @@ Partial Public Class frmMain
         Ig1.Aggiorna(False)
     End Sub
 
+
+    Private Sub Licenza()
+        ' the licence program (licenza.exe beside the program), as the other programs start it
+        TERMOLOG.Strumenti.Abilitazione.AvviaLicenza(True, False)
+    End Sub
+
 End Class

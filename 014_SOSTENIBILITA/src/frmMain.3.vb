@@ -45,7 +45,7 @@ Partial Public Class frmMain
                 ' Archive thickness is multiplied by 10 for the project list: 30 becomes 300.
                 .spessore = str.Spessore * 10
                 .U = 1
-                .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.ST_PRECALCOLATA
+                .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.M_MURATURA
                 .id = str.id
                 .verso = "Esterno"
@@ -77,7 +77,7 @@ Partial Public Class frmMain
                     .Nome = str.Nome
                     .spessore = str.Spessore * 10
                     .U = 1
-                    .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.ST_PRECALCOLATA
+                    .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     ' Choose is 1-based, so z = 1, 2 and 3 give controterra, rovescio and sopra
                     ' portico. Every archive floor is added once per type: 5 archive entries give
                     ' 15 project entries.
@@ -142,7 +142,7 @@ Partial Public Class frmMain
                 .poligoniinterni(0).punti(1) = New PointF(larg - s, s)
                 .poligoniinterni(0).punti(2) = New PointF(larg - s, alt - s)
                 .poligoniinterni(0).punti(3) = New PointF(s, alt - s)
-                .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.ST_FINESTRA
+                .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 .id = str.id
                 .verso = "Esterno"
                 .versoAbbr = "Ext"

@@ -235,7 +235,7 @@ Partial Public Class frmMain
 			rec.DataModifica = Now
 			rec.Indirizzo = Strumenti.Archivi.FileRecenti.GetIndirizzoFormattato(Archivi.ClGlobal.prog.Comune, Archivi.ClGlobal.prog.istanzaComune.Provincia, _
 																				 Archivi.ClGlobal.prog.Indirizzo, Archivi.ClGlobal.prog.NCivico)
-			rec.Tipo = Strumenti.Archivi.FileRecenti.TIPO_FILE.Sostenibilita
+			rec.Tipo = Strumenti.Archivi.FileRecenti.TIPO_FILE.Green
 		Else
 			rec.RecuperaInfoDaFile()
 		End If

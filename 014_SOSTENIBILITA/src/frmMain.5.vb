@@ -32,7 +32,7 @@ Partial Public Class frmMain
         On Error Resume Next
         '------------------------------------------------------------------------
 
-        If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.Valutazione_Energetica_e_Sostenibilita_Edifici, False) Then Return False
+        If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.Green, False) Then Return False
 
 
         ' Stores the open side panel's edits into the data before anything is written.

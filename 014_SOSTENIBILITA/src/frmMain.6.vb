@@ -172,18 +172,18 @@ Partial Public Class frmMain
         For j As Integer = 1 To i
             With ClGlobal.prog.IstanzaProprieta.gb_Strutture(j)
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                         ' Both precalculated and opaque structures are listed, but each only when
                         ' its subtype is a wall.
                         If .TipoPrecalcolata <> clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE Then Continue For
                         Combo.Items.Add(Strutture_DammiNodo(j, tbPRECALCOLATA, chiavePARETE))
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaOPACA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                         If .TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.PARETE Then Continue For
                         Combo.Items.Add(Strutture_DammiNodo(j, tbOPACA, chiavePARETE))
                 End Select
             End With
         Next
-        Toolbar_PredisponiStruttura("pareti", clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA)
+        Toolbar_PredisponiStruttura("pareti", clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA)
     End Sub
     Private Sub Ig1_Aggiorna_Pavimenti(Combo As ComboBox, terreno As Boolean) Handles Ig1.Aggiorna_Pavimenti
         On Error Resume Next
@@ -194,16 +194,16 @@ Partial Public Class frmMain
         For j As Integer = 1 To i
             With ClGlobal.prog.IstanzaProprieta.gb_Strutture(j)
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                         If .TipoPrecalcolata <> clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO Then Continue For
                         Combo.Items.Add(Strutture_DammiNodo(j, tbPRECALCOLATA, chiavePAVIMENTO))
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaOPACA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                         If .TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO Then Continue For
                         Combo.Items.Add(Strutture_DammiNodo(j, tbOPACA, chiavePAVIMENTO))
                 End Select
             End With
         Next
-        Toolbar_PredisponiStruttura("solai", clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA)
+        Toolbar_PredisponiStruttura("solai", clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA)
     End Sub
     Private Sub Ig1_Aggiorna_Soffitti(Combo As ComboBox) Handles Ig1.Aggiorna_Soffitti
         On Error Resume Next
@@ -217,10 +217,10 @@ Partial Public Class frmMain
             For j As Integer = 1 To i
                 With ClGlobal.prog.IstanzaProprieta.gb_Strutture(j)
                     Select Case .Tipo
-                        Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA
+                        Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                             If .TipoPrecalcolata <> clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO Then Continue For
                             Combo.Items.Add(Strutture_DammiNodo(j, tbPRECALCOLATA, chiaveSOFFITTO))
-                        Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaOPACA
+                        Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             If .TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.SOFFITTO Then Continue For
                             Combo.Items.Add(Strutture_DammiNodo(j, tbOPACA, chiaveSOFFITTO))
                     End Select
@@ -231,10 +231,10 @@ Partial Public Class frmMain
             For j As Integer = 1 To i
                 With ClGlobal.prog.IstanzaProprieta.gb_Strutture(j)
                     Select Case .Tipo
-                        Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA
+                        Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                             If .TipoPrecalcolata <> clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA Then Continue For
                             Combo.Items.Add(Strutture_DammiNodo(j, tbPRECALCOLATA, chiaveCOPERTURA))
-                        Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaOPACA
+                        Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             If .TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.COPERTURA Then Continue For
                             Combo.Items.Add(Strutture_DammiNodo(j, tbOPACA, chiaveCOPERTURA))
                     End Select
@@ -242,7 +242,7 @@ Partial Public Class frmMain
             Next
         End If
         ' Ceilings and roofs prepare the same "solai" toolbar as floors.
-        Toolbar_PredisponiStruttura("solai", clProprietaProgetto.E_TIPO_STRUTTURA.strutturaPRECALCOLATA)
+        Toolbar_PredisponiStruttura("solai", clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA)
     End Sub
     Private Sub Ig1_Aggiorna_Finestre(Combo As ComboBox) Handles Ig1.Aggiorna_Finestre
         On Error Resume Next
@@ -254,14 +254,14 @@ Partial Public Class frmMain
             With ClGlobal.prog.IstanzaProprieta.gb_Strutture(j)
                 Select Case .Tipo
                     ' Only window-type structures are listed, whatever their subtype.
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaFINESTRA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                         Combo.Items.Add(Strutture_DammiNodo(j, tbFINESTRA, chiaveFINESTRA))
                     Case Else
                         Continue For
                 End Select
             End With
         Next
-        Toolbar_PredisponiStruttura("finestre", clProprietaProgetto.E_TIPO_STRUTTURA.strutturaFINESTRA)
+        Toolbar_PredisponiStruttura("finestre", clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA)
     End Sub
 #End Region
 

@@ -89,7 +89,7 @@ Partial Public Class frmMain
         Next
 
         'COLONNINE
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.ColonninaElettrica)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.COLONNINA)
         For myCont As Integer = 0 To myStrutture.Count - 1
             mydati = myStrutture(myCont).Proprietà.Dizionario.Split(";"c)
             Dim myColonnina As New clSostenibilita_Colonnina
@@ -166,7 +166,7 @@ Partial Public Class frmMain
         Next
 
         'SOLARE TERMICO
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Edificio_Solare_Termico)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_SOLARE_TERMICO)
         For myCont As Integer = 0 To myStrutture.Count - 1
             mydati = myStrutture(myCont).Proprietà.Dizionario.Split(";"c)
             Dim myTherma As New clSostenibilita_SolareTh
@@ -216,7 +216,7 @@ Partial Public Class frmMain
         Next
 
         'FOTOVOLTAICI
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Edificio_Solare_Fotovoltaico)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_FOTOVOLTAICO)
         For myCont As Integer = 0 To myStrutture.Count - 1
             mydati = myStrutture(myCont).Proprietà.Dizionario.Split(";"c)
             Dim myFotovoltaico As New clSostenibilita_SolareFv

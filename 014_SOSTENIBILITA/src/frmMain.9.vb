@@ -201,7 +201,7 @@ Partial Public Class frmMain
         End If
 
         Modo_AggiornaCaption()
-        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.AVVIO_GREEN, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
+        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_GREEN, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
         Programma.ControllaTicket()
 
         Ig1.Visible = True

@@ -112,7 +112,7 @@ Public Class ctrFoto_Collezione
             If docs.Capitoli(nc).PermettiCopia Then
                 Dim cellaC As New Cell
                 Dim btncopiaC As New DevComponents.DotNetBar.ButtonItem
-                btncopiaC.Image = Global.PDC.My.Resources.Resources.copia_16
+                btncopiaC.Image = PDC.My.Resources.Resources.copia_16
                 btncopiaC.Tag = nc
                 s = "Usa questo comando per copiare l’intero capitolo della {0} nella {1}. L'operazione comporta la sovrascrittura di eventuale testo precedentemente inserito nel capitolo di destinazione."
                 s = String.Format(s, IIf(fl_dsh, "relazione DNSH", "relazione di Bonus Smart"), IIf(fl_dsh, "relazione di Bonus Smart", "relazione DNSH"))
@@ -144,7 +144,7 @@ Public Class ctrFoto_Collezione
                 If docs.Capitoli(nc).Paragrafi(np).PermettiCopia Then
                     Dim cellaP As New Cell
                     Dim btncopiaP As New DevComponents.DotNetBar.ButtonItem
-                    btncopiaP.Image = Global.PDC.My.Resources.Resources.copia_16
+                    btncopiaP.Image = PDC.My.Resources.Resources.copia_16
                     ' Composite tag, for example "2;0" for the first paragraph of the third
                     ' chapter. copia_click tells the two cases apart by the ";".
                     btncopiaP.Tag = nc & ";" & np

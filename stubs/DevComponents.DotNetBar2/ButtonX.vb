@@ -6,6 +6,7 @@ Namespace DevComponents.DotNetBar
         Public Property Symbol As String = ""
         Public Property SymbolColor As System.Drawing.Color
         Public Property SymbolSize As Single
+        Public Property SubItemsExpandWidth As Integer = 14
         Public Property Tooltip As String = ""
 
         Public Property Style As eDotNetBarStyle

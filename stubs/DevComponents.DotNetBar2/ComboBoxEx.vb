@@ -43,5 +43,6 @@ Namespace DevComponents.DotNetBar.Controls
         End Sub
         Public Property MultiColumnDisplayControl As AdvTree.AdvTree
         Public Property DropDownColumnsHeaders As String
+        Public Property EnablePopupResize As Boolean = True
     End Class
 End Namespace

@@ -61,3 +61,12 @@ End Enum
 Public Enum enuSostenibilita_TipoIntervento
     InterventoUrbanistico = 3
 End Enum
+
+''' <summary>
+''' Le fasi del modello: con Sostenibilita_TipoIntervento 0 (nuova costruzione) c'è un solo modello 3D.
+''' </summary>
+Public Class FasiVBA
+    Public Enum E_FasiVBA
+        FaseAnte = 0
+    End Enum
+End Class
