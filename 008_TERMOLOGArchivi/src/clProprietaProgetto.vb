@@ -386,6 +386,11 @@ Public Class clProprietaProgetto
         Porta = 12
         SOFFITTO = E_SOFFITTO
         Solaio_Copertura = 13
+        ' named by part 014 (SOSTENIBILITA): the kinds of its archive walls and floors
+        M_MURATURA = 14
+        M_SOLAIO_CONTROTERRA = 15
+        M_SOLAIO_ROVESCIO = 16
+        M_SOLAIO_SOPRA_PORTICO = 17
     End Enum
     ''' <summary>
     ''' XmlSerializer writes enum members by name, so renaming a member breaks saved projects. The

@@ -1000,7 +1000,7 @@ Partial Public Class frmMain
 
                 ' Servizi 0, 1 and 2 select heating, hot water or both. Other values make Choose
                 ' return Nothing.
-                Pannello_Solare_Th.cmbACS_Riscaldamento = CType(Choose(PTh.Servizi + 1, clSolare.E_SERVIZIO.RISCALDAMENTO, clSolare.E_SERVIZIO.ACS, clSolare.E_SERVIZIO.ACS_RISCALDAMENTO), clSolare.E_SERVIZIO)
+                Pannello_Solare_Th.cmbACS_Riscaldamento = CType(Choose(PTh.Servizi + 1, clSolare.E_SERVIZIO.H, clSolare.E_SERVIZIO.W, clSolare.E_SERVIZIO.HW), clSolare.E_SERVIZIO)
 
                 Pannello_Solare_Th.dblFrazioneF_ACS = 60
                 Pannello_Solare_Th.dblFrazioneF_RISC = 60
@@ -1038,7 +1038,7 @@ Partial Public Class frmMain
 
                 Pannello_Solare_Th.cmbTipoDiSistema = 0
 
-                Pannello_Solare_Th.Acc_cmbUbicazioneAccumulo = cl_Accumulo.E_UBICAZIONE.EDIFICIO
+                Pannello_Solare_Th.Acc_cmbUbicazioneAccumulo = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                 Pannello_Solare_Th.dblCapacitaAccumulo = 55 * PTh.Superficie
 
                 Pannello_Solare_Th.Acc_checkRicavaKboll = False
@@ -1073,7 +1073,7 @@ Partial Public Class frmMain
                 Pannello_Solare_Th.EtaLoop = 80
                 Pannello_Solare_Th.Ust = 78
 
-                If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.RISCALDAMENTO OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.ACS_RISCALDAMENTO Then
+                If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.H OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.HW Then
 
                     For p1 As Integer = 1 To cmbIGLIVELLI
                         ' The calculator arrays start at 1, while the result arrays start at 0.
@@ -1082,7 +1082,7 @@ Partial Public Class frmMain
 
                 End If
 
-                If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.ACS OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.ACS_RISCALDAMENTO Then
+                If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.W OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.HW Then
 
                     For p1 As Integer = 1 To cmbIGLIVELLI
                         Pannello_Solare_Th.Q_gn_w_out(p1) = S.Qwnd(p1 - 1) * AreeSolareTermico(PTh.GUID) / QElth_tot
@@ -1108,11 +1108,11 @@ Partial Public Class frmMain
                     PTh.EnergiaSol(q) = Pannello_Solare_Th.Q_sol_out_H(q + 1)
                     PTh.EnergiaSol(q) += Pannello_Solare_Th.Q_sol_out_W(q + 1)
 
-                    If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.RISCALDAMENTO OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.ACS_RISCALDAMENTO Then
+                    If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.H OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.HW Then
                         PTh.EnergiaRichiesta(q) = S.Qhnd(q) * AreeSolareTermico(PTh.GUID) / QElth_tot
                     End If
 
-                    If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.ACS OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.ACS_RISCALDAMENTO Then
+                    If Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.W OrElse Pannello_Solare_Th.cmbACS_Riscaldamento = clSolare.E_SERVIZIO.HW Then
                         PTh.EnergiaRichiesta(q) += S.Qwnd(q) * AreeSolareTermico(PTh.GUID) / QElth_tot
                     End If
 
