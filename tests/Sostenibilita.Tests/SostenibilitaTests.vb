@@ -52,6 +52,16 @@ Public Class SostenibilitaTests
         Assert.Equal(0.25F, g.CorreggiCOP)
     End Sub
 
+    ' calculation: the hot-water daily volume of a 100 m² home (UNI 11300-2: 1.067 * S + 36.67 litres), and none for no area
+    <Fact>
+    Public Sub Calcolo_VolumeACS()
+        Dim p As New ProgettoSostenibilita.clSostenibilita With {.Sostenibilita_Uso = 0}
+        p.Calcola_ACS(100)
+        Assert.Equal(143.37F, CSng(p.Sostenibilita_pVolACS), 1)
+        p.Calcola_ACS(0)
+        Assert.Equal(0F, CSng(p.Sostenibilita_pVolACS))
+    End Sub
+
     ' the splash window opens
     <Fact>
     Public Sub Splash_SiApre()
