@@ -502,5 +502,6 @@ Partial Public Class frmMain
         E_SHOW_LASTFILES
 
         E_PROGETTO_APERTO
+        E_chiuso = 2
     End Enum
 End Class

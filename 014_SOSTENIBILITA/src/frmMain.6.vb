@@ -212,7 +212,7 @@ Partial Public Class frmMain
         Dim TN As New TreeNode
         ' Only in this drawing mode are ceilings listed. In every other mode the combo gets roof
         ' structures with the roof key instead.
-        If Ig1.p_Modo = E_MODO.wdwPassaggioEssiccatoAudio_Disegna_Ambiente Then
+        If Ig1.p_Modo = TERMOLOG.IG.IG.E_MODO.E_INSERT_SOFFITTO Then
             Dim i As Integer = ClGlobal.prog.IstanzaProprieta.gb_numStrutture
             For j As Integer = 1 To i
                 With ClGlobal.prog.IstanzaProprieta.gb_Strutture(j)
