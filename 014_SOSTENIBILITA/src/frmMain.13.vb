@@ -152,6 +152,26 @@ Partial Public Class frmMain
     End Sub
 
 
+    ''' <summary>
+    ''' Ctrl+V with something copied outside the program: a picture becomes the level's background picture, a DXF
+    ''' file copied in a folder its background drawing.
+    ''' </summary>
+    Private Sub IG_IncollaDaEsterno()
+        On Error Resume Next
+        If Clipboard.ContainsImage Then
+            Dim nome As String = IO.Path.Combine(ClGlobal.folderTemp, "incolla.png")
+            Clipboard.GetImage.Save(nome, System.Drawing.Imaging.ImageFormat.Png)
+            Ig1.IMG_Importa(nome, 1, 0, 0, New TERMOLOG.Archivi.DXF.SfondoDXF, True)
+        ElseIf Clipboard.ContainsFileDropList Then
+            For Each f As String In Clipboard.GetFileDropList
+                If IO.Path.GetExtension(f).ToLower = ".dxf" Then
+                    Ig1.DXF_Importa(f, 1, False, "")
+                    Exit For
+                End If
+            Next
+        End If
+    End Sub
+
     Private Sub Licenza()
         ' the licence program (licenza.exe beside the program), as the other programs start it
         TERMOLOG.Strumenti.Abilitazione.AvviaLicenza(True, False)
