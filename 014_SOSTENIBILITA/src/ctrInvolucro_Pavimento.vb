@@ -262,7 +262,7 @@ Public Class ctrInvolucro_Pavimento
         ' Only elements of type ELEMENTO_IN_AMBIENTE are changed, and they receive only Verso and
         ' Dizionario. Name and structure type are not copied.
         For Each x In ig1.listaOggettiSelezionati
-            If x.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ELEMENTO_IN_AMBIENTE Then
+            If x.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.pavimento Then
                 x.Verso = Struttura.Verso
                 x.Proprietà.Dizionario = Struttura.Proprietà.Dizionario
             End If

@@ -172,7 +172,7 @@ Partial Public Class frmMain
                             disizo_pareti(key).pareteVentilata = True
                         End If
 
-                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.serramento_singolo
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra
                         Dim inter As New ProgettoSostenibilita.clSostenibilita_Intervento
                         inter.verso = str.Verso
                         ' The first field of the property dictionary is the shading type index,
@@ -219,7 +219,7 @@ Partial Public Class frmMain
                         End If
 
 
-                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.muri_controterra
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.pavimento
                         Cappotto = Calcola_getCappotto(str, CappottoDescri)
                         If IsInterventoPresente = False Then
                             Cappotto = True
@@ -340,7 +340,7 @@ Partial Public Class frmMain
                         End If
 
 
-                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.solaio_verso_esterno
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Soffitto
                         Cappotto = Calcola_getCappotto(str, CappottoDescri)
                         If IsInterventoPresente = False Then
                             Cappotto = True
@@ -404,9 +404,9 @@ Partial Public Class frmMain
                         End If
 
                     ' Slabs on ground at lowered level produce no intervention.
-                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.solaio_contro_terra_esterno_piano_ribassato
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTOSUTERRENO
 
-                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.solaio_contro_terra_piano_ribassato
+                    Case TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTOSUTERRENO
 
                 End Select
             Next

@@ -277,7 +277,7 @@ Partial Public Class frmMain
         Next
 
         'tetti verdi
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Utente)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_VERDE)
         ' Every green roof uses this density. Peso is thickness in metres times myRO, e.g.
         ' substrate 2: 15 cm gives 0.15 * 1350 = 202.5.
         Dim myRO As Single = 1350    'ro di default
