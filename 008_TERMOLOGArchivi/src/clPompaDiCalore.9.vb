@@ -303,6 +303,8 @@ Partial Public Class clPompaDiCalore
         Aria = AriaEsterna
         Acqua = AriaInternaDipClima
         Terreno = 8
+        ' named by part 014 (SOSTENIBILITA)
+        Elettrica = 9
     End Enum
 
     Public Enum E_FonteEnergia_Fluido
@@ -317,6 +319,8 @@ Partial Public Class clPompaDiCalore
     Public Enum E_TipoPompa
         Compressione = 0
         Assorbimento = 1
+        ' named by part 014 (SOSTENIBILITA)
+        ariaacqua = 2
     End Enum
 
     Public Enum E_TipoFunzionamento
@@ -326,6 +330,8 @@ Partial Public Class clPompaDiCalore
         Gradini = 1
         <DescriptionAttribute("Modulante")>
         Modulante = 2
+        ' named by part 014 (SOSTENIBILITA)
+        riscaldamentoIverno = 3
     End Enum
 
     Public Enum E_FluidoPompa
@@ -359,6 +365,8 @@ Partial Public Class clPompaDiCalore
     Public Enum e_Tipo_PozzoCaldo
         Con_Accumulo
         Senza_Accumulo
+        ' named by part 014 (SOSTENIBILITA)
+        Acqua = 2
     End Enum
 
     Public Enum E_TipoMacchinaAssorbimento

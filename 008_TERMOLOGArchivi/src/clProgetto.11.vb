@@ -219,6 +219,8 @@ Partial Public Class clProgetto
         riqualificazione_energetica
         ampliamenti_senza_nuovo_volume_climatizzato
         manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro
+        ' named by part 014 (SOSTENIBILITA)
+        Nessuno = 24
     End Enum
 
     ''' <summary>

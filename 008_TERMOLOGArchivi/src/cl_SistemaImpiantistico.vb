@@ -126,6 +126,9 @@ Public MustInherit Class cl_SistemaImpiantistico
 		Caldaia = 3
 		TeleriscaldamentoRaggiante = 4
 		TeleriscaldamentoConvettivo = 5
+		' named by part 014 (SOSTENIBILITA)
+		CentraleTermica = 6
+		PompaDiCalore = 7
 	End Enum
 
 	Public Shared Function CreaNome_Default(Edificio As Edificio.Edificio, singoloServizio As clDati.E_SINGOLO_SERVIZIO, Tipologia As E_TIPOLOGIA_Sistema_Impiantistico) As String

@@ -309,7 +309,7 @@ Public Class clSostenibilita_Converti
 
                             Case 0, 1
                                 'generatore gas
-                                Dim gen As New clGeneratore_Gas_CombustibileFossile(clGlobal.folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, 2000)
+                                Dim gen As New clGeneratore_Gas_CombustibileFossile(clGlobal.folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
                                 gen.NomeGeneratore = generatoreS.Nome
 
                                 If riscPres Then
@@ -326,7 +326,7 @@ Public Class clSostenibilita_Converti
                                 gen.CodiceCatastoRegionaleImpiantiTermici = ""
                                 gen.AnnoInstallazione = Now.Year
 
-                                generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaie
+                                generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                 generatoreD.NomeGeneratore = gen.NomeGeneratore
                                 generatoreD.Priorita = 1
                                 generatoreD.boolAlternato = False
@@ -335,7 +335,7 @@ Public Class clSostenibilita_Converti
                                 genConversione = gen
                             Case 2
                                 'generatore biomassa
-                                Dim gen As New clGeneratore_Biomassa(clGlobal.folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                                Dim gen As New clGeneratore_Biomassa(clGlobal.folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                 gen.NomeGeneratore = generatoreS.Nome
                                 gen.SetPn(generatoreS.Potenza, False, False)
                                 If riscPres Then
@@ -352,7 +352,7 @@ Public Class clSostenibilita_Converti
                                 gen.CodiceCatastoRegionaleImpiantiTermici = ""
                                 gen.AnnoInstallazione = Now.Year
 
-                                generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Altro
+                                generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 generatoreD.NomeGeneratore = gen.NomeGeneratore
                                 generatoreD.Priorita = 1
                                 generatoreD.boolAlternato = False
@@ -362,7 +362,7 @@ Public Class clSostenibilita_Converti
                             Case 4, 5
                                 ' This branch writes no record to the report database. The
                                 ' generator is stored only by the XML save after the outer Select.
-                                genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                                genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                 CType(genConversione, clPompaDiCalore).TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.Acqua
                                 CType(genConversione, clPompaDiCalore).TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.riscaldamentoIverno
                                 CType(genConversione, clPompaDiCalore).TemperaturaMandataProgetto = 50
@@ -381,10 +381,10 @@ Public Class clSostenibilita_Converti
 
 
                         'generatore pdC
-                        Dim gen As New clPompaDiCalore(clGlobal.folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                        Dim gen As New clPompaDiCalore(clGlobal.folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                         gen.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.riscaldamentoIverno
                         gen.TipoPompa = clPompaDiCalore.E_TipoPompa.ariaacqua
-                        generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                        generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
                         gen.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Elettrica
                         ' The sink temperature is 45 for hot water only. Any generator that heats
                         ' uses 50.
@@ -423,10 +423,10 @@ Public Class clSostenibilita_Converti
                         ' Type 6 gets a default heat pump with no further settings. Type 7 gets an
                         ' electric generator.
                         If generatoreS.Tipo = 6 Then
-                            genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                            genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                         Else
                             'generatore elettrico
-                            genConversione = New clGeneratore_EnergiaElettrica(folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                            genConversione = New clGeneratore_EnergiaElettrica(folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                             With CType(genConversione, clGeneratore_EnergiaElettrica)
                                 .NomeGeneratore = generatoreS.Nome
                                 .cmbTipoGeneratore = 1
@@ -455,24 +455,24 @@ Public Class clSostenibilita_Converti
                 ' heating-only branch.
                 Dim nuovaCentraleTermica As New cl_CentraleTermica
                 If riscPres And acsPres And raffPres Then
-                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RisAcsCond
-                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
+                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H.Item(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
                     nuovaCentraleTermica.GUID_SI_W = clGlobal.edificio.SistemiImpiantistici_W(clGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
                     nuovaCentraleTermica.GUID_SI_C = clGlobal.edificio.SistemiImpiantistici_C(clGlobal.edificio.SistemiImpiantistici_C.Count - 1).GUID
                 ElseIf riscPres And raffPres And Not acsPres Then
-                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.AcsCond
-                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
+                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H.Item(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
                     nuovaCentraleTermica.GUID_SI_C = clGlobal.edificio.SistemiImpiantistici_C(clGlobal.edificio.SistemiImpiantistici_C.Count - 1).GUID
                 ElseIf riscPres And acsPres And Not raffPres Then
-                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RisAcs
-                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H.Item(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
                     nuovaCentraleTermica.GUID_SI_W = clGlobal.edificio.SistemiImpiantistici_W(clGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
                 ElseIf Not riscPres And acsPres And Not raffPres Then
-                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     nuovaCentraleTermica.GUID_SI_W = clGlobal.edificio.SistemiImpiantistici_W(clGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
                 Else
-                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
-                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                    nuovaCentraleTermica.GUID_SI_H = clGlobal.edificio.SistemiImpiantistici_H.Item(clGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    nuovaCentraleTermica.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 End If
 
                 generatoreD.GUIDCentraleTermica = nuovaCentraleTermica.GUID
@@ -500,7 +500,7 @@ Public Class clSostenibilita_Converti
             id_SI_C = ""
             For n As Integer = 0 To clGlobal.edificio.SistemiImpiantistici_H.Count - 1
                 If clGlobal.edificio.SistemiImpiantistici_H.Count > 0 Then
-                    id_SI_H = clGlobal.edificio.SistemiImpiantistici_H(n).GUID
+                    id_SI_H = clGlobal.edificio.SistemiImpiantistici_H.Item(n).GUID
                 Else
                     id_SI_H = ""
                 End If
