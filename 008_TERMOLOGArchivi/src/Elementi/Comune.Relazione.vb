@@ -1,0 +1,18 @@
+Imports TERMOLOG.Strumenti
+
+Namespace Elementi
+    Partial Public Class Comune
+        ''' <summary>
+        ''' Copies the municipality, with its climate data, from the general archive into the report database of the
+        ''' project folder, over the one of the same name already there. A name the archive lacks copies nothing.
+        ''' </summary>
+        Public Shared Sub CopiaComune_DaArchivioaRelazione(ByVal folder As String, ByVal nomeComune As String)
+            Dim c As New Comune
+            If Not c.RetrieveFromDbSqlCE(nomeComune, Programma.Nome_db) Then Exit Sub
+            Dim nomeRelazione As String = Programma.Nome_dbRelazioneCorrente(folder)
+            Dim presente As New Comune
+            c.ID = If(presente.RetrieveFromDb(nomeComune, nomeRelazione, Nothing), presente.ID, 0)
+            c.WriteOnDB(nomeRelazione, Nothing, False)
+        End Sub
+    End Class
+End Namespace
