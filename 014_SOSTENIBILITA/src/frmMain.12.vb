@@ -408,10 +408,10 @@ Partial Public Class frmMain
                                                                                    mnu_Modifica_Taglia.Click, mnu_Modifica_Sostituzione.Click, mnu_Modifica_Filo.Click
         ' Dispatches on which menu item raised the shared handler.
         Select Case True
-            Case (sender Is Me.mnu_Modifica_Copia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPYPROPERTIES)
+            Case (sender Is Me.mnu_Modifica_Copia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
             Case (sender Is Me.mnu_Modifica_Filo)
             Case (sender Is Me.mnu_Modifica_Sostituzione)
-            Case (sender Is Me.mnu_Modifica_Taglia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_CUTOBJECT)
+            Case (sender Is Me.mnu_Modifica_Taglia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TAGLIA)
 
         End Select
     End Sub
@@ -422,9 +422,9 @@ Partial Public Class frmMain
         Select Case True
             Case (sender Is Me.mnu_Sposta_Giu) : Me.Ig1.Selezione_SpostaCopia_Oggetti_In_Su_Giu(False)
             Case (sender Is Me.mnu_Sposta_Orienta) : Me.Ig1.Stage_CambiaOrientamentoDisegno()
-            Case (sender Is Me.mnu_Sposta_Ruota) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_ROTATEOBJECT)
-            Case (sender Is Me.mnu_Sposta_Selezione) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_CUTOBJECT)
-            Case (sender Is Me.mnu_Sposta_Specchia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIAOBJECT)
+            Case (sender Is Me.mnu_Sposta_Ruota) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_RUOTA)
+            Case (sender Is Me.mnu_Sposta_Selezione) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TAGLIA)
+            Case (sender Is Me.mnu_Sposta_Specchia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIA)
             Case (sender Is Me.mnu_Sposta_Su) : Me.Ig1.Selezione_SpostaCopia_Oggetti_In_Su_Giu(True)
         End Select
     End Sub
@@ -432,8 +432,8 @@ Partial Public Class frmMain
 #Region "Strumenti"
     Private Sub mnu_Strumenti_Guida_Click(sender As Object, e As EventArgs) Handles mnu_Strumenti_Guida.Click, mnu_Strumenti_Misura.Click
         Select Case True
-            Case (sender Is Me.mnu_Strumenti_Guida) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_LINEAGUIDA)
-            Case (sender Is Me.mnu_Strumenti_Misura) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_AUTOSEGNALAZIONI)
+            Case (sender Is Me.mnu_Strumenti_Guida) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_GUIDA_G)
+            Case (sender Is Me.mnu_Strumenti_Misura) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_MISURA_L)
 
         End Select
     End Sub
@@ -451,7 +451,7 @@ Partial Public Class frmMain
                 ' Copying works only for vector backgrounds. The message appears only when
                 ' some background is loaded; with none, nothing happens.
                 If Me.Ig1.Sfondo_CanCopy Then
-                    Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SFONDO_COPY)
+                    Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA_SFONDODXF)
                 Else
                     If (Me.Ig1.Sfondo_HaSfondo) Then
                         MsgBox("Il comando copia sfondo è attivo solo per gli sfondi vettoriali (dxf, dwg)", MsgBoxStyle.Information, "BRALEREX GREEN")
@@ -459,9 +459,9 @@ Partial Public Class frmMain
                     End If
                 End If
             Case (sender Is Me.mnu_Sfondo_Elimina) : Me.Ig1.Sfondo_Elimina(True, True)
-            Case (sender Is Me.mnu_Sfondo_Ruota) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SFONDO_ROTATE)
-            Case (sender Is Me.mnu_Sfondo_Specchia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SFONDO_SPECCHIA)
-            Case (sender Is Me.mnu_Sfondo_Trasla) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SFONDO_TRASLA)
+            Case (sender Is Me.mnu_Sfondo_Ruota) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXF)
+            Case (sender Is Me.mnu_Sfondo_Specchia) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXF)
+            Case (sender Is Me.mnu_Sfondo_Trasla) : Me.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXF)
         End Select
     End Sub
 #End Region

@@ -556,14 +556,14 @@ Partial Public Class frmMain
 
     Private Sub btnDisegna_Immagine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisegna_Immagine.Click
         If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
-        Ig1.Modo_Cambia(IG.E_MODO.DB_IMMAGINI)
+        Ig1.Modo_Cambia(IG.E_MODO.E_INSERT_IMMAGINE)
         IG_SpegniToolbar()
 
     End Sub
 
     Private Sub btnDisegna_AggettoH_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDisegna_AggettoH.Click
         If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
-        Ig1.Modo_Cambia(IG.E_MODO.LUOGO_ISOLA_DI_CALORE)
+        Ig1.Modo_Cambia(IG.E_MODO.E_INSERT_AGGETTOH)
         IG_SpegniToolbar()
 
     End Sub

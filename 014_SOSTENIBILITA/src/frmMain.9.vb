@@ -301,7 +301,7 @@ Partial Public Class frmMain
         End If
 
         If btnDisegna_3D.Checked = True And e.KeyCode = Keys.Escape Then
-            Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.DISEGNO)
+            Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
             btnDisegna_3D.Checked = True
 
 
