@@ -24,7 +24,7 @@ Public Class ctrPannelloComandi_Snaps
     Public Sub New_Load()
         On Error Resume Next
         pCaricamento = True
-        With ig1.Edificio
+        With ig1.pEdificio
             chkGriglia.Checked = .SnapGriglia
             chkOggetti.Checked = .SnapOGGETTI
             chkOrto.Checked = .SnapORTHO
@@ -37,7 +37,7 @@ Public Class ctrPannelloComandi_Snaps
     Private Sub chk_CheckedChanged(sender As Object, e As EventArgs) Handles chkGriglia.CheckedChanged, chkOggetti.CheckedChanged, chkOrto.CheckedChanged, chkGuide.CheckedChanged, chkMagnete.CheckedChanged
         On Error Resume Next
         If pCaricamento Then Exit Sub
-        With ig1.Edificio
+        With ig1.pEdificio
             .SnapGriglia = chkGriglia.Checked
             .GridON = chkGriglia.Checked
             .SnapOGGETTI = chkOggetti.Checked

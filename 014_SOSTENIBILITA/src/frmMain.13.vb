@@ -82,7 +82,6 @@ Partial Public Class frmMain
             ctr.Visible = True
             ctr.BringToFront()
         End If
-        lblComboPannello.Text = cmbPannello.Text
     End Sub
 
     ''' <summary>
