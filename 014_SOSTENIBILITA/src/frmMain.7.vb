@@ -2,7 +2,7 @@ Imports SOSTENIBILITA.ProgettoSostenibilita
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.DXF
 Imports TERMOLOG.IG
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 
 Partial Public Class frmMain
     Inherits Syncfusion.WinForms.Controls.SfForm
@@ -89,7 +89,7 @@ Partial Public Class frmMain
         Next
 
         'COLONNINE
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.ColonninaElettrica)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.COLONNINA)
         For myCont As Integer = 0 To myStrutture.Count - 1
             mydati = myStrutture(myCont).Proprietà.Dizionario.Split(";"c)
             Dim myColonnina As New clSostenibilita_Colonnina
@@ -166,7 +166,7 @@ Partial Public Class frmMain
         Next
 
         'SOLARE TERMICO
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Edificio_Solare_Termico)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_SOLARE_TERMICO)
         For myCont As Integer = 0 To myStrutture.Count - 1
             mydati = myStrutture(myCont).Proprietà.Dizionario.Split(";"c)
             Dim myTherma As New clSostenibilita_SolareTh
@@ -216,7 +216,7 @@ Partial Public Class frmMain
         Next
 
         'FOTOVOLTAICI
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Edificio_Solare_Fotovoltaico)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_FOTOVOLTAICO)
         For myCont As Integer = 0 To myStrutture.Count - 1
             mydati = myStrutture(myCont).Proprietà.Dizionario.Split(";"c)
             Dim myFotovoltaico As New clSostenibilita_SolareFv
@@ -277,7 +277,7 @@ Partial Public Class frmMain
         Next
 
         'tetti verdi
-        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.Utente)
+        myStrutture = Ig1.pEdificio.GetStrutture(Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_VERDE)
         ' Every green roof uses this density. Peso is thickness in metres times myRO, e.g.
         ' substrate 2: 15 cm gives 0.15 * 1350 = 202.5.
         Dim myRO As Single = 1350    'ro di default
@@ -556,14 +556,14 @@ Partial Public Class frmMain
 
     Private Sub btnDisegna_Immagine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisegna_Immagine.Click
         If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
-        Ig1.Modo_Cambia(IG.E_MODO.DB_IMMAGINI)
+        Ig1.Modo_Cambia(IG.E_MODO.E_INSERT_IMMAGINE)
         IG_SpegniToolbar()
 
     End Sub
 
     Private Sub btnDisegna_AggettoH_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDisegna_AggettoH.Click
         If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
-        Ig1.Modo_Cambia(IG.E_MODO.LUOGO_ISOLA_DI_CALORE)
+        Ig1.Modo_Cambia(IG.E_MODO.E_INSERT_AGGETTOH)
         IG_SpegniToolbar()
 
     End Sub

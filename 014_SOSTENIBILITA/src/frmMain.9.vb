@@ -201,7 +201,7 @@ Partial Public Class frmMain
         End If
 
         Modo_AggiornaCaption()
-        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.AVVIO_GREEN, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
+        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_GREEN, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
         Programma.ControllaTicket()
 
         Ig1.Visible = True
@@ -301,7 +301,7 @@ Partial Public Class frmMain
         End If
 
         If btnDisegna_3D.Checked = True And e.KeyCode = Keys.Escape Then
-            Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.DISEGNO)
+            Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
             btnDisegna_3D.Checked = True
 
 
