@@ -5,7 +5,7 @@ Imports LOGICAL_Strumenti.Utility
 Imports LOGICAL_ControlliBase.ExtensionMethods
 Public Class CompilaCombo
 
-    Private tip As LogicalToolTip
+    Private tip As New LogicalToolTip
 
     Sub New()
         MyBase.New(CompilaBase.CONDIZIONE_DEROGA.Nessuno)

@@ -99,6 +99,42 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Every section page of a new case, for activity 74 and for 75, opens on its section and checks it
+    ' (a page whose combo answered before it was loaded failed here).
+    <Fact>
+    Public Sub PagineDelleSezioni_SiApronoSullaPratica()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_sezioni_" & Guid.NewGuid().ToString("N"))).FullName
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Dim errori As New List(Of String)
+        For Each att In {TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_75}
+            Antincendio.clPratica.Nuovo()
+            Antincendio.clPratica.Archivio.Pratica.SettaAttività(att, 2)
+            Antincendio.clPratica.Archivio.Pratica.WriteOnDB()
+            Dim sezioni = TERMOLOG.Archivi.Antincendio.HelperAntincendio.SezioneDefault(att)
+            sezioni.SettaConnessione(TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.ConnectionRelazione)
+            TERMOLOG.Archivi.Antincendio.HelperAntincendio.AbilitaSezioni(att, Antincendio.clPratica.Archivio.Pratica.CompilazioneSezione, sezioni)
+            sezioni.WriteOnDB(Nothing)
+            Antincendio.clPratica.Archivio.Sezioni.ReadFromDB()
+            For Each sezione As TERMOLOG.Archivi.Antincendio.Sezione In sezioni
+                Dim pagina = Antincendio.ctrCompilazioneBase.GetCtrCompilazioneSezione(att, sezione.Codice)
+                If pagina Is Nothing Then Continue For
+                Try
+                    Using f As New Form
+                        f.Controls.Add(pagina)
+                        f.Show()
+                        pagina.New_Load(TERMOLOG.Archivi.Antincendio.HelperAntincendio.TipoCompilazioneSezione(att, sezione.Codice))
+                        pagina.Controlla()
+                        f.Close()
+                    End Using
+                Catch ex As Exception
+                    errori.Add(sezione.Codice & ": " & ex.Message)
+                End Try
+            Next
+        Next
+        Assert.Empty(errori)
+    End Sub
+
     Private Shared Function CaricoDiProva() As TERMOLOG.Archivi.Antincendio.CaricoIncendio
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_carico_" & Guid.NewGuid().ToString("N"))).FullName
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
