@@ -135,6 +135,34 @@ Public Class PraticaAntincendioTests
         Assert.Empty(errori)
     End Sub
 
+    ' Every form panel of a new case (the case itself, each PIN, the print list) opens on it, checks
+    ' and stores what it shows (empty dates and date pickers set up by the designer failed here).
+    <Fact>
+    Public Sub PannelliDeiModuli_SiApronoEdRegistrano()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pin_" & Guid.NewGuid().ToString("N"))).FullName
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        Antincendio.clPratica.Nuovo()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Antincendio.clPratica.Archivio.Pratica.WriteOnDB()
+        Dim errori As New List(Of String)
+        For Each tipo In {GetType(Antincendio.ctrPratica), GetType(Antincendio.ctrPIN1), GetType(Antincendio.ctrPIN2), GetType(Antincendio.ctrPIN21), GetType(Antincendio.ctrPIN22), GetType(Antincendio.ctrPIN23), GetType(Antincendio.ctrPIN24), GetType(Antincendio.ctrPIN25), GetType(Antincendio.ctrPIN3), GetType(Antincendio.ctrPIN31), GetType(Antincendio.ctrPIN4), GetType(Antincendio.ctrPIN5), GetType(Antincendio.ctrPIN6), GetType(Antincendio.ctrPIN7), GetType(Antincendio.ctrStampa)}
+            Try
+                Using f As New Form With {.Size = New Size(1200, 800)}, pannello As RensaTra.Controlli.LogicalUserControl = Activator.CreateInstance(tipo)
+                    f.Controls.Add(pannello)
+                    f.Show()
+                    pannello.New_Load()
+                    pannello.Controlla()
+                    pannello.Registra()
+                    f.Close()
+                End Using
+            Catch ex As Exception
+                errori.Add(tipo.Name & ": " & If(ex.InnerException, ex).Message)
+            End Try
+        Next
+        Assert.Empty(errori)
+    End Sub
+
     Private Shared Function CaricoDiProva() As TERMOLOG.Archivi.Antincendio.CaricoIncendio
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_carico_" & Guid.NewGuid().ToString("N"))).FullName
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()

@@ -7,6 +7,11 @@ Namespace Utility.Stringhe
         End Function
 
         Public Function Height(testo As String, font As System.Drawing.Font, larghezza As Integer, g As System.Drawing.Graphics) As Integer
+            If g Is Nothing Then
+                Using misura As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+                    Return Height(testo, font, larghezza, misura)
+                End Using
+            End If
             Return CInt(Math.Ceiling(g.MeasureString(If(testo, String.Empty), font, Math.Max(1, larghezza)).Height))
         End Function
     End Module
