@@ -12,7 +12,7 @@ Namespace Base
             MyBase.New(tabellaDB, primaryKey)
         End Sub
 
-        Public Overridable Property Preferito As Boolean
+        ' Preferito is DBItem's (every item's table has the column).
         Public Overridable Property Protetto As Boolean
 
         Public Overrides Sub Init()

@@ -48,22 +48,26 @@ Namespace Base
             ReadFromDB(LOGICAL_ArchivioBase.SQL.Query.SelectQuery(NomeTabella, "*", CampoRicerca, True), chiudiConnessione)
         End Sub
 
-        ''' <summary>Replaces the contents with one item for each row of the query.</summary>
+        ''' <summary>
+        ''' Replaces the contents with one item for each row of the query. A collection given no connection reads
+        ''' where a new item of its kind is kept.
+        ''' </summary>
         Public Sub ReadFromDB(ByVal query As String, ByVal chiudiConnessione As Boolean)
             Clear()
+            Dim conn = If(Connection, New T().Connection)
             Try
-                Using cmd = Connection.Comando(query)
+                Using cmd = conn.Comando(query)
                     Using r = cmd.ExecuteReader()
                         While r.Read()
                             Dim item As New T()
-                            item.SettaConnessione(Connection)
+                            item.SettaConnessione(conn)
                             item.LeggiRecord(r)
                             Add(item)
                         End While
                     End Using
                 End Using
             Finally
-                If chiudiConnessione Then Connection.Chiudi()
+                If chiudiConnessione AndAlso conn IsNot Nothing Then conn.Chiudi()
             End Try
         End Sub
 
