@@ -118,7 +118,7 @@ Public Class copertina_PerStampa
         ' Forces creation of the control so it can load and edit a document without being placed
         ' on a form.
         TxtDaStamp.CreateControl()
-        Call Strumenti.StampaGenerica.CaricaFile(TxtDaStamp, _nomeTemplate, False)
+        Call StampaGenerica.CaricaFile(TxtDaStamp, _nomeTemplate, False)
 
         Dim campo As ApplicationField
         Dim testo As String

@@ -28,7 +28,7 @@ Public Class ctrStampaRelazioni
         Me.UpdateStyles()
         Me.BackColor = Color.White
 
-        initExpandable(Me.ExpandablePanel1, True, True, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanel1, True, True, True)
         ExpandablePanel1.TitleStyle.Font = New Font("Segoe UI", 10, FontStyle.Bold)
 
         advTree_SistemaColori14(Me.AdvTree2, False, False, 5)

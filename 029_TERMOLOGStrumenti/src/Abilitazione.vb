@@ -51,6 +51,8 @@ Public Class Abilitazione
         CALCOLO = Impianti
         CalcolaLog = Impianti
         Impianti_IlluminaCalcolo = Impianti
+        ' the INAIL program's generic document print
+        stampa_generica_documento = 101
     End Enum
 
     Public Shared Function E_MODULO_ToString(ByVal modulo As Abilitazione.E_MODULI_DALNOTIX) As String

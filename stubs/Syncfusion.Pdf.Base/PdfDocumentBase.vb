@@ -13,6 +13,11 @@ Namespace Syncfusion.Pdf
             Next
         End Sub
 
+        ' The pages of a loaded document, as it stands in its file.
+        Public Shared Sub Merge(dest As PdfDocumentBase, src As Syncfusion.Pdf.Parsing.PdfLoadedDocument)
+            Merge(dest, {src.NomeFile})
+        End Sub
+
         Public Sub Save(fileName As String)
             Documento.Save(fileName)
         End Sub

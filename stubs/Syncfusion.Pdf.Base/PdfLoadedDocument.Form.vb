@@ -1,4 +1,6 @@
 ' Stand-in for Syncfusion.Pdf.Parsing.PdfLoadedDocument (its form): the file's AcroForm, opened for changes with PDFsharp, and Save.
+Imports Syncfusion.Pdf
+
 Namespace Syncfusion.Pdf.Parsing
     Partial Public Class PdfLoadedDocument
         Private _form As PdfLoadedForm
@@ -13,6 +15,9 @@ Namespace Syncfusion.Pdf.Parsing
         Public Sub Save(fileName As String)
             If _form IsNot Nothing Then
                 _form.Documento.Save(fileName)
+            ElseIf PdfGraphics.Chiudi(doc) OrElse _security IsNot Nothing Then
+                If _security IsNot Nothing AndAlso _security.OwnerPassword <> "" Then doc.SecuritySettings.OwnerPassword = _security.OwnerPassword
+                doc.Save(fileName)
             Else
                 IO.File.Copy(path, fileName, True)
             End If

@@ -8,9 +8,22 @@ Namespace Syncfusion.Pdf.Parsing
 
         Public Sub New(fileName As String)
             path = fileName
-            doc = PdfSharp.Pdf.IO.PdfReader.Open(fileName, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            doc = PdfSharp.Pdf.IO.PdfReader.Open(fileName, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Modify)
             Pages = New PdfLoadedPageCollection(doc)
         End Sub
+
+        ' A PDF read from a stream: kept in a temporary file, read as one given by name.
+        Public Sub New(stream As IO.Stream)
+            Me.New(CopiaTemporanea(stream))
+        End Sub
+
+        Private Shared Function CopiaTemporanea(stream As IO.Stream) As String
+            Dim f = IO.Path.GetTempFileName()
+            Using w = IO.File.Create(f)
+                stream.CopyTo(w)
+            End Using
+            Return f
+        End Function
 
         Public ReadOnly Property Pages As PdfLoadedPageCollection
 

@@ -9,6 +9,12 @@ Namespace Syncfusion.Pdf
             page = p
         End Sub
 
+        Public ReadOnly Property Graphics As Syncfusion.Pdf.PdfGraphics
+            Get
+                Return Syncfusion.Pdf.PdfGraphics.DellaPagina(page)
+            End Get
+        End Property
+
         ''' <summary>The page's image XObjects: JPEG (DCTDecode) as stored, 8-bit RGB or grey Flate images decoded; other kinds are skipped.</summary>
         Public Function ExtractImages() As System.Drawing.Image()
             Dim result As New List(Of System.Drawing.Image)

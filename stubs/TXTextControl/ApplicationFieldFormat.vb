@@ -12,5 +12,7 @@ Namespace TXTextControl
         UseFieldCodes = 8
         UnprotectedField = 16
         UnprocessedDOCFormat = 32
+        ' the fields' values are loaded as text
+        FieldValues = 64
     End Enum
 End Namespace

@@ -4,5 +4,7 @@ Namespace TXTextControl
         Before
         After
         Below = After
+        ' after the table's last row
+        Bottom = 2
     End Enum
 End Namespace

@@ -14,6 +14,7 @@ Namespace TXTextControl
             Dim row = table.Owner.TextRange(table.Start, tc.SelectionStart - table.Start).Count(Function(c) c = ChrW(10))
             If tc.SelectionStart < table.Start OrElse tc.SelectionStart > table.Start + table.Length Then row = g.Count - 1
             If position = TableAddPosition.After Then row += 1
+            If position = TableAddPosition.Bottom Then row = g.Count
             Dim p = table.Start
             For r = 0 To row - 1
                 p += String.Join(vbTab, g(r)).Length + 1

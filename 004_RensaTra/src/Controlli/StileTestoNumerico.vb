@@ -46,6 +46,10 @@ Namespace Controlli
         Numero = Normale
         ' named by part 016 (IG)
         StandardInternaevlarix = 19
+        ' named by part 019 (INAIL)
+        PartiteDecimali = 21
+        Senza_separatore_decimale = 22
+        NessunoStile = 23
     End Enum
 
 End Namespace

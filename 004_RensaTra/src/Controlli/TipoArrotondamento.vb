@@ -45,6 +45,12 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
+        ' named by part 019 (INAIL)
+        Vuoto = 21
+        LimiteAMeZero = 22
+        NoRounding = 23
+        MatematicaClassica = 24
+        NoArrotondamento = 25
     End Enum
 
 End Namespace

@@ -47,6 +47,13 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
+        ' named by part 019 (INAIL)
+        SoloNumeriDecimali = 31
+        OpenText = 32
+        Decimali = 33
+        Decimale1 = 34
+        Qualsiasi = 35
+        Nessuno = 36
     End Enum
 
 End Namespace

@@ -94,6 +94,9 @@ Public Class UcSearchAndEdit
         BtnApriSchedaEliminaRicerca
         Annulla
         Conferma
+        ' named by part 019's search panel
+        RICERCA = 60
+        DETTAGLI = 61
     End Enum
 
     ''' <summary>

@@ -65,6 +65,12 @@ Namespace Elementi
             nd
             olio
             pellet
+            ' members the INAIL program (019) names
+            GASULIO = 36
+            CARBONE = 37
+            GANCE_DI_OLIVA = 38
+            GAS_NATURALE_LIQUIFATTO = 39
+            OLG = 40
         End Enum
         Public Enum E_FIAMMA_PILOTA
             ASSENTE

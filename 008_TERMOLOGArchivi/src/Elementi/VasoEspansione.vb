@@ -14,6 +14,9 @@ Public Class VasoEspansione
         Aperto = 0
         AutoPressurizzato = 1
         ADiaframma = 2
+        ' named by the INAIL program (019)
+        Chiuso = 3
+        prePressurizzato = 4
 
     End Enum
 

@@ -5,7 +5,7 @@ Namespace Elementi
     Partial Public Class clCollezioneGeneratori
 
         ''' <summary>The brands in the archive (of one category when given), for the search box's suggestions.</summary>
-        Public Shared Function ElencoMarche(nomeDB As String, categoria As String) As System.Windows.Forms.AutoCompleteStringCollection
+        Public Shared Function ElencoMarche(nomeDB As String, Optional categoria As String = "") As System.Windows.Forms.AutoCompleteStringCollection
             On Error Resume Next
             ElencoMarche = New System.Windows.Forms.AutoCompleteStringCollection
             Dim conn As SqlCeConnection = clHelperDBSqlCE.getConnection(nomeDB)
@@ -19,6 +19,16 @@ Namespace Elementi
                 r.Close()
             End Using
             conn.Close()
+        End Function
+
+        ''' <summary>The models of one brand, each as "model|firing power|useful power|fuel|description" (INAIL's generator list).</summary>
+        Public Shared Function ElencoModelli(nomeDB As String, marca As String) As List(Of String)
+            ElencoModelli = New List(Of String)
+            Dim c As New clCollezioneGeneratori
+            c.retrieveFromDBFast(nomeDB, marca, E_SORT.NessunOrdinamento, False)
+            For Each g As Generatore In c
+                ElencoModelli.Add(g.Modello & "|" & g.PotenzaTarga & "|" & g.Dati100.Potenza1 & "|" & g.Combustibile.ToString & "|" & g.Descrizione)
+            Next
         End Function
 
         ''' <summary>True when a generator with this GUID is in the archive; Nome and dataModifica then hold its model and last change.</summary>

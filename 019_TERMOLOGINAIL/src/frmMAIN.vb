@@ -1,0 +1,205 @@
+Imports System.IO
+Imports Newtonsoft.Json
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+
+''' <summary>
+''' The main window of the INAIL dossier (the heating plant's report to INAIL, Raccolta R): one tab per page
+''' of the dossier (P01 ... P07), the file menu (new, open, save), the prints (the filled PDF forms of the
+''' report, the technical report) and the prints already made. Each page is kept in the dossier's database
+''' (cl_inail) under its name as JSON: one record for P01, P02, P06, P07, a list of records for the generators
+''' (P03), the groups (P04) and the circuits (P05), of which the window edits the first.
+''' Arguments, as the main program starts it: the file to open ("*.relx" for none), the main program's
+''' folder, "ok" or "demo".
+''' </summary>
+Public Class frmMAIN
+    Inherits System.Windows.Forms.Form
+
+    Public Shared ReadOnly Pagine() As String = {"P01", "P02", "P03", "P04", "P05", "P06", "P07"}
+
+    Friend WithEvents tabPagine As New TabControl With {.Dock = DockStyle.Fill}
+    Friend WithEvents menu As New MenuStrip
+    Friend WithEvents mnuNuovo As New ToolStripMenuItem("Nuovo")
+    Friend WithEvents mnuApri As New ToolStripMenuItem("Apri...")
+    Friend WithEvents mnuSalva As New ToolStripMenuItem("Salva")
+    Friend WithEvents mnuSalvaConNome As New ToolStripMenuItem("Salva con nome...")
+    Friend WithEvents mnuEsci As New ToolStripMenuItem("Esci")
+    Friend WithEvents mnuStampaDenuncia As New ToolStripMenuItem("Denuncia di impianto (PDF)...")
+    Friend WithEvents mnuStampaRelazione As New ToolStripMenuItem("Relazione tecnica...")
+
+    Friend p01 As New P01
+    Friend p02 As New P02
+    Friend p03 As New P03
+    Friend p04 As New P04
+    Friend p05 As New P05
+    Friend p06 As New P06
+    Friend p07 As New P07
+    Friend WithEvents stampe As New ctrStampaRelazioni
+
+    Private ReadOnly inail As cl_inail = cl_inail.IstanzaINAIL
+    Public demo As Boolean = True
+
+    Public Sub New()
+        Text = "INAIL - Raccolta R"
+        ClientSize = New Size(1100, 760)
+        Dim mnuFile As New ToolStripMenuItem("File")
+        mnuFile.DropDownItems.AddRange({mnuNuovo, mnuApri, mnuSalva, mnuSalvaConNome, New ToolStripSeparator, mnuEsci})
+        Dim mnuStampa As New ToolStripMenuItem("Stampa")
+        mnuStampa.DropDownItems.AddRange({mnuStampaDenuncia, mnuStampaRelazione})
+        menu.Items.AddRange({mnuFile, mnuStampa})
+        Dim titoli() As String = {"Denuncia", "Installatore e progettista", "Generatori", "Gruppi", "Circuiti", "Recipienti a pressione", "Progettista", "Stampe"}
+        Dim controlli() As Control = {p01, p02, p03, p04, p05, p06, p07, stampe}
+        For i As Integer = 0 To controlli.Length - 1
+            Dim t As New TabPage(titoli(i)) With {.AutoScroll = True}
+            t.Controls.Add(controlli(i))
+            tabPagine.TabPages.Add(t)
+        Next
+        Controls.Add(tabPagine)
+        Controls.Add(menu)
+        MainMenuStrip = menu
+    End Sub
+
+    ''' <summary>
+    ''' Copies the dossier's files shipped beside the program (the blank database, the PDF forms) into the
+    ''' user's INAIL folder, where the program reads them; a file already there is kept.
+    ''' </summary>
+    Public Shared Sub CopiaFilesInail()
+        Dim origine As String = Path.Combine(My.Application.Info.DirectoryPath, "inail")
+        If Not Directory.Exists(origine) Then Return
+        For Each f As String In Directory.GetFiles(origine, "*", SearchOption.AllDirectories)
+            Dim nuovo As String = Path.Combine(Programma.Folder_Inail(), f.Substring(origine.Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(nuovo))
+            If Not File.Exists(nuovo) Then File.Copy(f, nuovo)
+        Next
+        ' cl_stampa writes the filled pages here.
+        Directory.CreateDirectory(Path.Combine(Programma.Folder_Inail(), "PDF", "inail"))
+    End Sub
+
+    Private Sub frmMAIN_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Programma.CopiaFiles_DaEseguibile_AMyTermolog()
+        CopiaFilesInail()
+        If ClGlobal.prog Is Nothing Then ClGlobal.prog = New clProgetto
+
+        Dim args() As String = Environment.GetCommandLineArgs()
+        If args.Length > 3 Then demo = (args(3) <> "ok")
+        If args.Length > 1 AndAlso File.Exists(args(1)) Then
+            Apri(args(1))
+        Else
+            Nuovo()
+        End If
+    End Sub
+
+    ''' <summary>A new dossier: a new temporary folder holding a blank database, the pages emptied.</summary>
+    Public Sub Nuovo()
+        inail.folderTemp = ""
+        inail.percorsoFileAperto = ""
+        inail.nomeFileAperto = ""
+        inail.creaNuovaTemp(True)
+        inail.modificato = False
+        Mostra()
+    End Sub
+
+    ''' <summary>Opens a dossier (.InaX) or brings in a project of the main program (.RelX, .CerX).</summary>
+    Public Sub Apri(Optional nomeFile As String = "")
+        If inail.caricaFileProgetto(nomeFile) Then Mostra()
+    End Sub
+
+    ''' <summary>Writes each page into the dossier's database, as its record (or list of records) in JSON.</summary>
+    Public Sub Registra()
+        ScriviPagina("P01", JsonConvert.SerializeObject(p01.Registra()))
+        ScriviPagina("P02", JsonConvert.SerializeObject(p02.Registra()))
+        ScriviPagina("P03", Lista("P03", p03.Registra()))
+        ScriviPagina("P04", Lista("P04", p04.Registra()))
+        ScriviPagina("P05", Lista("P05", p05.Registra()))
+        ScriviPagina("P06", JsonConvert.SerializeObject(p06.Registra()))
+        ScriviPagina("P07", JsonConvert.SerializeObject(p07.Registra()))
+    End Sub
+
+    ' The page's stored list with its first record replaced by the one on screen.
+    Private Function Lista(tipo As String, primo As Dictionary(Of String, String)) As String
+        Dim l = genCaleGruppi_PerStampa.Leggi(inail, tipo)
+        If l.Count = 0 Then l.Add(primo) Else l(0) = primo
+        Return JsonConvert.SerializeObject(l)
+    End Function
+
+    Private Sub ScriviPagina(tipo As String, json As String)
+        inail.tipo = tipo
+        inail.dati = json
+        inail.nomeProgetto = inail.nomeFileAperto
+        If inail.CercaProgettoEsistente(tipo) > 0 Then
+            inail.UpdateProgetto()
+        Else
+            inail.AddProgetto()
+        End If
+    End Sub
+
+    ' The first record of a page's list, as JSON ("" when there is none).
+    Private Function Primo(tipo As String) As String
+        Dim l = genCaleGruppi_PerStampa.Leggi(inail, tipo)
+        If l.Count = 0 Then Return ""
+        Return JsonConvert.SerializeObject(l(0))
+    End Function
+
+    ''' <summary>Shows the dossier's pages as its database holds them.</summary>
+    Public Sub Mostra()
+        p01.new_load(inail.ReadTable("P01")) : p01.Mostra()
+        p02.new_load(inail.ReadTable("P02")) : p02.Mostra()
+        p03.new_load(Primo("P03")) : p03.Mostra(0)
+        p04.new_load(Primo("P04"), "", "") : p04.Mostra()
+        p05.new_load(Primo("P05")) : p05.Mostra()
+        p06.new_load(inail.ReadTable("P06")) : p06.Mostra()
+        p07.new_load(inail.ReadTable("P07")) : p07.Mostra()
+        stampe.New_Load(inail.folderTemp)
+        Text = "INAIL - Raccolta R - " & If(inail.nomeFileAperto = "", "nuova pratica", inail.nomeFileAperto)
+    End Sub
+
+    Public Function Salva(Optional conNome As Boolean = False) As Boolean
+        Registra()
+        Salva = inail.salvaFileProgetto(conNome)
+        Mostra()
+    End Function
+
+    Private Sub mnuNuovo_Click(sender As Object, e As EventArgs) Handles mnuNuovo.Click
+        If inail.messaggioChiusura() Then Nuovo()
+    End Sub
+
+    Private Sub mnuApri_Click(sender As Object, e As EventArgs) Handles mnuApri.Click
+        Apri()
+    End Sub
+
+    Private Sub mnuSalva_Click(sender As Object, e As EventArgs) Handles mnuSalva.Click
+        Salva()
+    End Sub
+
+    Private Sub mnuSalvaConNome_Click(sender As Object, e As EventArgs) Handles mnuSalvaConNome.Click
+        Salva(True)
+    End Sub
+
+    Private Sub mnuEsci_Click(sender As Object, e As EventArgs) Handles mnuEsci.Click
+        Close()
+    End Sub
+
+    Private Sub Stampa(modo As frmPrestampa.E_TIPO_STAMPA_INAIL)
+        Registra()
+        Using f As New frmPrestampa(modo, inail.folderTemp)
+            If f.ShowDialog() = DialogResult.OK Then stampe.Carica_Stampe_Esistenti()
+        End Using
+    End Sub
+
+    Private Sub mnuStampaDenuncia_Click(sender As Object, e As EventArgs) Handles mnuStampaDenuncia.Click
+        Stampa(frmPrestampa.E_TIPO_STAMPA_INAIL.DENUNCIA_DI_IMPIANTO)
+    End Sub
+
+    Private Sub mnuStampaRelazione_Click(sender As Object, e As EventArgs) Handles mnuStampaRelazione.Click
+        Stampa(frmPrestampa.E_TIPO_STAMPA_INAIL.RELAZIONE_TECNICA)
+    End Sub
+
+    Private Sub frmMAIN_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Registra()
+        If Not inail.messaggioChiusura() Then
+            e.Cancel = True
+            Return
+        End If
+        inail.pulisciTemp()
+    End Sub
+End Class
