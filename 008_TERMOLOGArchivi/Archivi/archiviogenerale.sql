@@ -196,3 +196,64 @@ INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[Ep
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,9,100,4,0.89,0.89,0,0,0,1);
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,4,20,5,0.89,0.89,0,0,0,1);
 INSERT INTO [Struttura_Def] ([IDSTRUTTURA],[idmateriale],[spessore],[ordine],[EpsilonI],[EpsilonE],[Rinnovabile],[Rivestimento],[distanzaproduzione],[siDisCAM]) VALUES (1,2,0,6,0.89,0.89,0,0,0,1);
+
+-- Producers, expansion vessels and safety valves (the INAIL program's pages pick them by producer and model).
+CREATE TABLE [Produttore] (
+  [IDProduttore] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [RagioneSociale] nvarchar(150),
+  [Tel] nvarchar(50),
+  [Fax] nvarchar(50),
+  [Email] nvarchar(50),
+  [Sito] nvarchar(100),
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Autore] int, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint
+);
+CREATE TABLE [VasiEspansione] (
+  [IDVaso] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDProduttore] int,
+  [Nome] nvarchar(50),
+  [Modello] nvarchar(50),
+  [Codice] nvarchar(50),
+  [Tipo] int,
+  [CapacitaLT] numeric,
+  [VolAcquaInitLT] numeric,
+  [PressioneMaxBAR] numeric,
+  [RaccordoPOLLICI] int,
+  [RaccordoMaschio] bit,
+  [DimensioniMM] nvarchar(30),
+  [PesoKG] numeric,
+  [PressionePrecaricaBAR] numeric,
+  [TempMaxC] numeric,
+  [TempMinC] numeric,
+  [Documenti] ntext,
+  [Disegni] ntext,
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Autore] int, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint
+);
+CREATE TABLE [ValvoleSicurezza] (
+  [IDValvola] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDProduttore] int,
+  [Nome] nvarchar(50),
+  [Modello] nvarchar(50),
+  [Codice] nvarchar(50),
+  [PED] nvarchar(10),
+  [EntrataPOLLICI] int,
+  [EntrataMinMM] numeric,
+  [UscitaPOLLICI] int,
+  [UscitaMinMM] numeric,
+  [PTaraturaBAR] numeric,
+  [Sovrappressione] smallint,
+  [PScaricoBAR] numeric,
+  [Scarto] smallint,
+  [PChiusuraBAR] numeric,
+  [KEfflusso] numeric,
+  [PortataScaricoKGH] numeric,
+  [PotenzialitaKW] numeric,
+  [TempMaxC] numeric,
+  [TempMinC] numeric,
+  [AltezzaMM] smallint,
+  [PesoKG] numeric,
+  [Documenti] ntext,
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Autore] int, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint
+);
+INSERT INTO [Produttore] ([IDProduttore],[RagioneSociale],[Visibile]) VALUES (1,'Produttore esempio',1);
+INSERT INTO [VasiEspansione] ([IDVaso],[IDProduttore],[Nome],[Modello],[Tipo],[CapacitaLT],[PressioneMaxBAR],[RaccordoPOLLICI],[PressionePrecaricaBAR],[TempMaxC],[TempMinC],[Visibile]) VALUES (1,1,'VE 80','VE 80',2,80,6,7,1.5,99,-10,1);
+INSERT INTO [ValvoleSicurezza] ([IDValvola],[IDProduttore],[Nome],[Modello],[EntrataPOLLICI],[EntrataMinMM],[UscitaPOLLICI],[UscitaMinMM],[PTaraturaBAR],[Sovrappressione],[PScaricoBAR],[KEfflusso],[PortataScaricoKGH],[PotenzialitaKW],[TempMaxC],[Visibile]) VALUES (1,1,'VS 3 bar','VS 3 bar',7,15,9,20,3,10,3.3,0.4,650,300,110,1);

@@ -27,19 +27,23 @@ Public Class frmMAIN
     Friend WithEvents mnuStampaDenuncia As New ToolStripMenuItem("Denuncia di impianto (PDF)...")
     Friend WithEvents mnuStampaRelazione As New ToolStripMenuItem("Relazione tecnica...")
 
-    Friend p01 As New P01
-    Friend p02 As New P02
-    Friend p03 As New P03
-    Friend p04 As New P04
-    Friend p05 As New P05
-    Friend p06 As New P06
-    Friend p07 As New P07
-    Friend WithEvents stampe As New ctrStampaRelazioni
+    Friend p01 As P01
+    Friend p02 As P02
+    Friend p03 As P03
+    Friend p04 As P04
+    Friend p05 As P05
+    Friend p06 As P06
+    Friend p07 As P07
+    Friend WithEvents stampe As ctrStampaRelazioni
 
     Private ReadOnly inail As cl_inail = cl_inail.IstanzaINAIL
     Public demo As Boolean = True
 
     Public Sub New()
+        ' The pages read the archives as they are made: the user's folders and files come first.
+        PreparaCartelle()
+        p01 = New P01 : p02 = New P02 : p03 = New P03 : p04 = New P04
+        p05 = New P05 : p06 = New P06 : p07 = New P07 : stampe = New ctrStampaRelazioni
         Text = "INAIL - Raccolta R"
         ClientSize = New Size(1100, 760)
         Dim mnuFile As New ToolStripMenuItem("File")
@@ -75,9 +79,15 @@ Public Class frmMAIN
         Directory.CreateDirectory(Path.Combine(Programma.Folder_Inail(), "PDF", "inail"))
     End Sub
 
-    Private Sub frmMAIN_Load(sender As Object, e As EventArgs) Handles Me.Load
+    ''' <summary>The user's folders the program writes in (log, archives) and the files it copies there.</summary>
+    Public Shared Sub PreparaCartelle()
+        Directory.CreateDirectory(Programma.Folder_Log())
+        Directory.CreateDirectory(Path.GetDirectoryName(Programma.Nome_db()))
         Programma.CopiaFiles_DaEseguibile_AMyTermolog()
         CopiaFilesInail()
+    End Sub
+
+    Private Sub frmMAIN_Load(sender As Object, e As EventArgs) Handles Me.Load
         If ClGlobal.prog Is Nothing Then ClGlobal.prog = New clProgetto
 
         Dim args() As String = Environment.GetCommandLineArgs()
