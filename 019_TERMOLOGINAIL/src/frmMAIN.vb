@@ -44,6 +44,7 @@ Public Class frmMAIN
         PreparaCartelle()
         p01 = New P01 : p02 = New P02 : p03 = New P03 : p04 = New P04
         p05 = New P05 : p06 = New P06 : p07 = New P07 : stampe = New ctrStampaRelazioni
+        CaricaAutocompletamento()
         Text = "INAIL - Raccolta R"
         ClientSize = New Size(1100, 760)
         Dim mnuFile As New ToolStripMenuItem("File")
@@ -77,6 +78,34 @@ Public Class frmMAIN
         Next
         ' cl_stampa writes the filled pages here.
         Directory.CreateDirectory(Path.Combine(Programma.Folder_Inail(), "PDF", "inail"))
+    End Sub
+
+    ''' <summary>
+    ''' The suggestions of the people's pages (P01, P02): the archive's people by name, surname and company
+    ''' (keys in lower case, as the pages look them up), and the towns (none in the archive: an empty list).
+    ''' </summary>
+    Private Sub CaricaAutocompletamento()
+        Dim nomiCognomi As New AutoCompleteStringCollection, cognomiNomi As New AutoCompleteStringCollection
+        Dim imprese As New AutoCompleteStringCollection, comuni As New AutoCompleteStringCollection
+        Dim anagrafiche As New AutoCompleteStringCollection
+        Dim dictNomi As New Dictionary(Of String, Integer), dictCognomi As New Dictionary(Of String, Integer)
+        Dim dictImprese As New Dictionary(Of String, Integer), dictAnagrafiche As New Dictionary(Of String, Integer)
+        Dim dictComuni As New Dictionary(Of String, Anagrafica)
+        Dim persone As New Archivi.Elementi.clCollezione_Anagrafica
+        Try
+            persone.RetrieveFromDbSqlce(False)
+        Catch ex As Exception
+            LogWriter.Log.WriteException(ex)
+        End Try
+        For Each a As Archivi.Elementi.clAnagrafica In persone
+            nomiCognomi.Add(a.Nome) : cognomiNomi.Add(a.Cognome) : anagrafiche.Add(a.Text)
+            dictNomi(LCase(a.Nome)) = a.Id
+            dictCognomi(LCase(a.Cognome)) = a.Id
+            dictAnagrafiche(LCase(a.Text)) = a.Id
+            If a.RagioneSociale <> "" Then imprese.Add(a.RagioneSociale) : dictImprese(LCase(a.RagioneSociale)) = a.Id
+        Next
+        p01.new_load_autocomplete(nomiCognomi, cognomiNomi, imprese, comuni, dictNomi, dictCognomi, dictImprese, dictComuni, anagrafiche, dictAnagrafiche)
+        p02.new_load_autocomplete(nomiCognomi, cognomiNomi, imprese, comuni, dictNomi, dictCognomi, dictImprese, dictComuni, anagrafiche, dictAnagrafiche)
     End Sub
 
     ''' <summary>The user's folders the program writes in (log, archives) and the files it copies there.</summary>

@@ -1103,7 +1103,7 @@ Public Class Programma
     Public Shared Function Folder_Inail() As String
         On Error Resume Next
         Dim percorso As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, cartellaMyTermolog)
-        percorso = IO.Path.Combine(percorso, "Inail")
+        percorso = IO.Path.Combine(percorso, "inail")
         If Not IO.Directory.Exists(percorso) Then
             Directory.CreateDirectory(percorso)
         End If

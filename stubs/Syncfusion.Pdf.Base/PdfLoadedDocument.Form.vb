@@ -14,6 +14,7 @@ Namespace Syncfusion.Pdf.Parsing
 
         Public Sub Save(fileName As String)
             If _form IsNot Nothing Then
+                If _form.Flatten Then _form.Appiattisci()
                 _form.Documento.Save(fileName)
             ElseIf PdfGraphics.Chiudi(doc) OrElse _security IsNot Nothing Then
                 If _security IsNot Nothing AndAlso _security.OwnerPassword <> "" Then doc.SecuritySettings.OwnerPassword = _security.OwnerPassword

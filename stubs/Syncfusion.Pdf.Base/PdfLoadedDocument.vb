@@ -12,10 +12,13 @@ Namespace Syncfusion.Pdf.Parsing
             Pages = New PdfLoadedPageCollection(doc)
         End Sub
 
-        ' A PDF read from a stream: kept in a temporary file, read as one given by name.
+        ' A PDF read from a stream: kept in a temporary file, read as one given by name. Close(True) closes the stream.
         Public Sub New(stream As IO.Stream)
             Me.New(CopiaTemporanea(stream))
+            flusso = stream
         End Sub
+
+        Private flusso As IO.Stream
 
         Private Shared Function CopiaTemporanea(stream As IO.Stream) As String
             Dim f = IO.Path.GetTempFileName()
@@ -29,6 +32,7 @@ Namespace Syncfusion.Pdf.Parsing
 
         Public Sub Close(Optional completely As Boolean = False)
             doc.Dispose()
+            If completely AndAlso flusso IsNot Nothing Then flusso.Dispose()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose

@@ -1,11 +1,12 @@
 ' Stand-in for Syncfusion.Pdf.Parsing.PdfLoadedForm: the AcroForm of a PDF opened with PDFsharp.
 Namespace Syncfusion.Pdf.Parsing
-    Public Class PdfLoadedForm
+    Partial Public Class PdfLoadedForm
         Inherits Syncfusion.Pdf.Interactive.PdfForm
 
         Friend ReadOnly Documento As PdfSharp.Pdf.PdfDocument
 
         Friend Sub New(doc As PdfSharp.Pdf.PdfDocument)
+            FontDiSistema.Installa()
             Documento = doc
         End Sub
 

@@ -332,7 +332,7 @@ Namespace Controlli
                                 Catch
                                     tempValue = Convert.ToDouble(0)
                                 End Try
-                            Case StileTestoNumerico.Nessuno
+                            Case StileTestoNumerico.Nessuno, StileTestoNumerico.NessunoStile
                                 strNewValue = Me.Text
                                 Try
                                     'PATCH: se il testo comincia o termina con "-" va gestito appositamente
@@ -346,7 +346,7 @@ Namespace Controlli
                                 Catch
                                     tempValue = Convert.ToDouble(0)
                                 End Try
-                            Case StileTestoNumerico.Decimale
+                            Case StileTestoNumerico.Decimale, StileTestoNumerico.PartiteDecimali, StileTestoNumerico.Senza_separatore_decimale
                                 strNewValue = Me.Text
                                 Try
                                     'PATCH: se il testo comincia o termina con "-" va gestito appositamente
@@ -462,8 +462,8 @@ Namespace Controlli
                         ' Separators are removed so the user edits plain digits. OnLeave adds them
                         ' back through OnFormaText, which also rounds.
                         Me.Text = Me.Text.Replace(_NumberFormatInfo.CurrencyGroupSeparator, "")
-                    Case StileTestoNumerico.Nessuno
-                    Case StileTestoNumerico.Decimale
+                    Case StileTestoNumerico.Nessuno, StileTestoNumerico.NessunoStile
+                    Case StileTestoNumerico.Decimale, StileTestoNumerico.PartiteDecimali, StileTestoNumerico.Senza_separatore_decimale
                         Me.Text = Me.Text.Replace(_NumberFormatInfo.CurrencyGroupSeparator, "")
                 End Select
                 _innerChange = False
@@ -744,9 +744,9 @@ Namespace Controlli
             Select Case _NumericStyle
                 Case StileTestoNumerico.Normale 'Caso normale
                     mask = "{0:#,##0" + msk
-                Case StileTestoNumerico.Nessuno
+                Case StileTestoNumerico.Nessuno, StileTestoNumerico.NessunoStile
                     mask = "{0:###0.#########}"
-                Case StileTestoNumerico.Decimale
+                Case StileTestoNumerico.Decimale, StileTestoNumerico.PartiteDecimali, StileTestoNumerico.Senza_separatore_decimale
                     mask = "{0:###0" + msk
             End Select
             Return mask

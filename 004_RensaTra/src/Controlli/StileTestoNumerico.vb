@@ -46,7 +46,7 @@ Namespace Controlli
         Numero = Normale
         ' named by part 016 (IG)
         StandardInternaevlarix = 19
-        ' named by part 019 (INAIL)
+        ' named by part 019 (INAIL); LogicalTextBox shows the first two as Decimale, the third as Nessuno
         PartiteDecimali = 21
         Senza_separatore_decimale = 22
         NessunoStile = 23

@@ -1,0 +1,87 @@
+Imports System.IO
+Imports TERMOLOG.INAIL
+Imports Xunit
+
+Public Class INAILTests
+
+    Private Shared Function Ctl(Of T As Control)(f As Control, nome As String) As T
+        Return CType(f.Controls.Find(nome, True)(0), T)
+    End Function
+
+    Private Shared Function NuovaPratica() As frmMAIN
+        Dim f As New frmMAIN
+        f.Show()
+        Return f
+    End Function
+
+    Private Shared Sub Chiudi(f As frmMAIN)
+        cl_inail.IstanzaINAIL.modificato = False
+        f.Dispose()
+    End Sub
+
+    ' A new dossier: a temporary folder with the blank database; a page's data are written into it as JSON.
+    <Fact>
+    Public Sub NuovaPraticaRegistraLaPagina()
+        Dim f = NuovaPratica()
+        Dim inail = cl_inail.IstanzaINAIL
+        Assert.True(File.Exists(Path.Combine(inail.folderTemp, "inail.sdf")))
+        Assert.Equal("", inail.ReadTable("P01"))
+        Ctl(Of Control)(f, "P01_Nome_Pratica").Text = "Centrale termica via Roma"
+        f.Registra()
+        Assert.Contains("""P01_Nome_Pratica"":""Centrale termica via Roma""", inail.ReadTable("P01"))
+        Chiudi(f)
+    End Sub
+
+    ' The open expansion vessel: 1000 l of water at 100 °C expand by 4.21 %, so the vessel takes 42.1 l;
+    ' OK writes the chosen capacity and the water content back to the page's data.
+    <Fact>
+    Public Sub VasoApertoDimensionato()
+        Dim dati As New Dictionary(Of String, String) From {{"P04_Cont_Acqua", "1000"}, {"P04_buf_dVA_tm", "100"}}
+        Using f As New frmDimVasoAperto(dati)
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(42.1, CDbl(Ctl(Of RensaTra.Controlli.LogicalTextBox)(f, "P04_dVA_VolVA").Value), 3)
+            Ctl(Of RensaTra.Controlli.LogicalTextBox)(f, "P04_dVA_VolVero").Value = "50"
+            Ctl(Of Button)(f, "Button1").PerformClick()
+            Assert.True(f.premutoOk)
+        End Using
+        Assert.Equal("50", dati("P04_VA_CapUt"))
+        Assert.Equal("1000", dati("P04_Cont_Acqua"))
+    End Sub
+
+    ' Save writes the dossier (.InaX) and open brings its pages back after a new one.
+    <Fact>
+    Public Sub SalvaEApriPratica()
+        Dim f = NuovaPratica()
+        Dim inail = cl_inail.IstanzaINAIL
+        Dim nomeFile = Path.Combine(Path.GetTempPath(), "pratica-" & Guid.NewGuid.ToString("N") & ".InaX")
+        Ctl(Of Control)(f, "P01_Nome_Pratica").Text = "Pratica salvata"
+        inail.percorsoFileAperto = nomeFile
+        Assert.True(f.Salva())
+        Assert.True(File.Exists(nomeFile))
+        f.Nuovo()
+        Assert.NotEqual("Pratica salvata", Ctl(Of Control)(f, "P01_Nome_Pratica").Text)
+        f.Apri(nomeFile)
+        Assert.Equal("Pratica salvata", Ctl(Of Control)(f, "P01_Nome_Pratica").Text)
+        Assert.Equal(nomeFile, inail.percorsoFileAperto)
+        Chiudi(f)
+        File.Delete(nomeFile)
+    End Sub
+
+    ' The report to INAIL: the page's PDF form filled with the dossier's data, flattened into the page.
+    <Fact>
+    Public Sub StampaDenunciaPdf()
+        Dim f = NuovaPratica()
+        Ctl(Of Control)(f, "P01_Imp_comune").Text = "Bergamo"
+        f.Registra()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "denuncia-" & Guid.NewGuid.ToString("N") & ".pdf")
+        Dim s As New cl_stampa
+        s.Stampa("", "", "P01", pdf)
+        Chiudi(f)
+        Assert.True(File.Exists(pdf))
+        Using doc = UglyToad.PdfPig.PdfDocument.Open(pdf)
+            Assert.Contains("Bergamo", doc.GetPage(1).Text)
+        End Using
+        File.Delete(pdf)
+    End Sub
+End Class
