@@ -10,7 +10,7 @@ Imports TERMOLOG.Archivi
 ''' (cl_inail) under its name as JSON: one record for P01, P02, P06, P07, a list of records for the generators
 ''' (P03), the groups (P04) and the circuits (P05), of which the window edits the first.
 ''' Arguments, as the main program starts it: the file to open ("*.relx" for none), the main program's
-''' folder, "ok" or "demo".
+''' folder, "ok" or "demo" (the print window asks the licence itself).
 ''' </summary>
 Public Class frmMAIN
     Inherits System.Windows.Forms.Form
@@ -37,7 +37,6 @@ Public Class frmMAIN
     Friend WithEvents stampe As ctrStampaRelazioni
 
     Private ReadOnly inail As cl_inail = cl_inail.IstanzaINAIL
-    Public demo As Boolean = True
 
     Public Sub New()
         ' The pages read the archives as they are made: the user's folders and files come first.
@@ -120,7 +119,6 @@ Public Class frmMAIN
         If ClGlobal.prog Is Nothing Then ClGlobal.prog = New clProgetto
 
         Dim args() As String = Environment.GetCommandLineArgs()
-        If args.Length > 3 Then demo = (args(3) <> "ok")
         If args.Length > 1 AndAlso File.Exists(args(1)) Then
             Apri(args(1))
         Else

@@ -806,9 +806,10 @@ Namespace Controlli
                     ' Math.Round defaults to rounding half to even, so 0.125 with 2 decimals gives
                     ' 0.12, not 0.13.
                     result = Math.Round(valore, _NumberFormatInfo.NumberDecimalDigits)
-                Case Controlli.TipoArrotondamento.Matematico
+                Case Controlli.TipoArrotondamento.Matematico, Controlli.TipoArrotondamento.MatematicaClassica
                     result = ArrotondaMath(valore, _NumberFormatInfo.NumberDecimalDigits)
-                Case Controlli.TipoArrotondamento.Nessuno
+                Case Controlli.TipoArrotondamento.Nessuno, Controlli.TipoArrotondamento.NoArrotondamento, Controlli.TipoArrotondamento.NoRounding,
+                     Controlli.TipoArrotondamento.Vuoto, Controlli.TipoArrotondamento.LimiteAMeZero
                     result = valore
             End Select
             ' A rounding type not listed above leaves result at its default, so the value becomes

@@ -705,9 +705,9 @@ Public Class LogicalTextBoxEx
                 ' Math.Round with no mode rounds halves to even: 0.125 at 2 decimals gives 0.12.
                 valoreArrotondato = Math.Round(valore, _NumberFormatInfo.NumberDecimalDigits)
 
-            Case TipoArrotondamento.Matematico
+            Case TipoArrotondamento.Matematico, TipoArrotondamento.MatematicaClassica
                 valoreArrotondato = ArrotondaMath(valore, _NumberFormatInfo.NumberDecimalDigits)
-            Case TipoArrotondamento.Nessuno
+            Case TipoArrotondamento.Nessuno, TipoArrotondamento.NoRounding
                 valoreArrotondato = valore
 
             Case Else

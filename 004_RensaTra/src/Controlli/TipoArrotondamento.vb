@@ -45,7 +45,7 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
-        ' named by part 019 (INAIL)
+        ' named by part 019 (INAIL); LogicalTextBox(Ex) rounds MatematicaClassica as Matematico and keeps the value as it is for the others
         Vuoto = 21
         LimiteAMeZero = 22
         NoRounding = 23
