@@ -10,8 +10,7 @@ for proj in tests/*/*.vbproj tests/*/*.csproj; do
   [ -e "$proj" ] || continue
   name=$(basename "${proj%.*}")
   dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"
-  # each test project in a clean home: the programs keep their user folders (My Termolog 15) there
-  out=$(HOME="$(mktemp -d)" xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then status=1; failed=$((failed+1)); continue; fi

@@ -4,6 +4,28 @@ Imports Xunit
 
 Public Class INAILTests
 
+    ' An archive already in the user's folder from before the vessel and valve tables (the program copies its own
+    ' only when there is none) gets them from the one beside the program.
+    Shared Sub New()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db()
+        If Not File.Exists(db) Then Return
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & db)
+            c.Open()
+            Dim cmd = c.CreateCommand()
+            cmd.CommandText = "ATTACH DATABASE @b AS b"
+            cmd.Parameters.AddWithValue("@b", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"))
+            cmd.ExecuteNonQuery()
+            For Each t In {"Produttore", "VasiEspansione", "ValvoleSicurezza"}
+                cmd.Parameters.Clear()
+                cmd.CommandText = "SELECT sql FROM b.sqlite_master WHERE name = '" & t & "' AND NOT EXISTS (SELECT 1 FROM main.sqlite_master WHERE name = '" & t & "')"
+                Dim sql = TryCast(cmd.ExecuteScalar(), String)
+                If sql Is Nothing Then Continue For
+                cmd.CommandText = sql : cmd.ExecuteNonQuery()
+                cmd.CommandText = "INSERT INTO main." & t & " SELECT * FROM b." & t : cmd.ExecuteNonQuery()
+            Next
+        End Using
+    End Sub
+
     Private Shared Function Ctl(Of T As Control)(f As Control, nome As String) As T
         Return CType(f.Controls.Find(nome, True)(0), T)
     End Function
@@ -81,6 +103,31 @@ Public Class INAILTests
         Assert.True(File.Exists(pdf))
         Using doc = UglyToad.PdfPig.PdfDocument.Open(pdf)
             Assert.Contains("Bergamo", doc.GetPage(1).Text)
+        End Using
+        File.Delete(pdf)
+    End Sub
+
+    ' The pressure vessels page lists the closed vessels of the groups and the circuits with their category
+    ' from pressure × capacity: 3 bar × 100 l = 300 is II; 0.5 bar × 800 l = 400 would be I, but a capacity over
+    ' 750 l makes it III; an open vessel and 1 bar × 40 l (under 50) are not listed.
+    <Fact>
+    Public Sub StampaRecipientiCategorie()
+        Dim f = NuovaPratica()
+        Dim inail = cl_inail.IstanzaINAIL
+        For Each pagina In {
+            ({"P04", "[{""P04_selVaso"":""002"",""P04_VC_PresPT"":""3"",""P04_VC_CapTot"":""100"",""P04_VC_Fabbricante"":""Alfa""},{""P04_selVaso"":""001"",""P04_VC_PresPT"":""9"",""P04_VC_CapTot"":""900"",""P04_VC_Fabbricante"":""Aperto""}]"}),
+            ({"P05", "[{""P05_PresTarga"":""0.5"",""P05_Cap_Vasi"":""800"",""P05_VC_Fabbricante"":""Beta""},{""P05_PresTarga"":""1"",""P05_Cap_Vasi"":""40"",""P05_VC_Fabbricante"":""Piccolo""}]"}),
+            ({"P06", "{""P06_Matricola"":""M-1""}"})}
+            inail.tipo = pagina(0)
+            inail.dati = pagina(1)
+            inail.AddProgetto()
+        Next
+        Dim pdf = Path.Combine(Path.GetTempPath(), "recipienti-" & Guid.NewGuid.ToString("N") & ".pdf")
+        Call New cl_stampa().Stampa("", "", "P06", pdf)
+        Chiudi(f)
+        Using doc = UglyToad.PdfPig.PdfDocument.Open(pdf)
+            Dim parole = doc.GetPage(1).GetWords().Select(Function(w) w.Text).ToList()
+            Assert.Equal({"Alfa", "II", "Beta", "III"}, parole.Where(Function(w) {"Alfa", "Beta", "Aperto", "Piccolo", "I", "II", "III", "IV"}.Contains(w)))
         End Using
         File.Delete(pdf)
     End Sub
