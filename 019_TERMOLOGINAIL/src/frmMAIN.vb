@@ -8,7 +8,7 @@ Imports TERMOLOG.Archivi
 ''' of the dossier (P01 ... P07), the file menu (new, open, save), the prints (the filled PDF forms of the
 ''' report, the technical report) and the prints already made. Each page is kept in the dossier's database
 ''' (cl_inail) under its name as JSON: one record for P01, P02, P06, P07, a list of records for the generators
-''' (P03), the groups (P04) and the circuits (P05), of which the window edits the first.
+''' (P03), the groups (P04) and the circuits (P05), one at a time (the bar above those pages picks, adds, deletes).
 ''' Arguments, as the main program starts it: the file to open ("*.relx" for none), the main program's
 ''' folder, "ok" or "demo" (the print window asks the licence itself).
 ''' </summary>
@@ -56,6 +56,7 @@ Public Class frmMAIN
         For i As Integer = 0 To controlli.Length - 1
             Dim t As New TabPage(titoli(i)) With {.AutoScroll = True}
             t.Controls.Add(controlli(i))
+            If i >= 2 AndAlso i <= 4 Then BarraElementi(t, controlli(i), Pagine(i))
             tabPagine.TabPages.Add(t)
         Next
         Controls.Add(tabPagine)
@@ -128,6 +129,7 @@ Public Class frmMAIN
 
     ''' <summary>A new dossier: a new temporary folder holding a blank database, the pages emptied.</summary>
     Public Sub Nuovo()
+        For Each k In {"P03", "P04", "P05"} : indici(k) = 0 : Next
         inail.folderTemp = ""
         inail.percorsoFileAperto = ""
         inail.nomeFileAperto = ""
@@ -138,7 +140,9 @@ Public Class frmMAIN
 
     ''' <summary>Opens a dossier (.InaX) or brings in a project of the main program (.RelX, .CerX).</summary>
     Public Sub Apri(Optional nomeFile As String = "")
-        If inail.caricaFileProgetto(nomeFile) Then Mostra()
+        If Not inail.caricaFileProgetto(nomeFile) Then Return
+        For Each k In {"P03", "P04", "P05"} : indici(k) = 0 : Next
+        Mostra()
     End Sub
 
     ''' <summary>Writes each page into the dossier's database, as its record (or list of records) in JSON.</summary>
@@ -152,10 +156,46 @@ Public Class frmMAIN
         ScriviPagina("P07", JsonConvert.SerializeObject(p07.Registra()))
     End Sub
 
-    ' The page's stored list with its first record replaced by the one on screen.
-    Private Function Lista(tipo As String, primo As Dictionary(Of String, String)) As String
+    ' The record each list page shows (generator, group, circuit), and the bar that picks, adds and deletes one.
+    Private ReadOnly indici As New Dictionary(Of String, Integer) From {{"P03", 0}, {"P04", 0}, {"P05", 0}}
+    Private ReadOnly scelte As New Dictionary(Of String, ToolStripComboBox)
+
+    Private Sub BarraElementi(t As TabPage, pagina As Control, tipo As String)
+        Dim barra As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+        Dim scelta As New ToolStripComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
+        Dim aggiungi As New ToolStripButton("Aggiungi"), elimina As New ToolStripButton("Elimina")
+        barra.Items.AddRange({New ToolStripLabel("Elemento"), scelta, aggiungi, elimina})
+        scelte(tipo) = scelta
+        AddHandler scelta.SelectedIndexChanged, Sub()
+                                                    If scelta.SelectedIndex < 0 OrElse scelta.SelectedIndex = indici(tipo) Then Return
+                                                    Registra()
+                                                    indici(tipo) = scelta.SelectedIndex
+                                                    Mostra()
+                                                End Sub
+        AddHandler aggiungi.Click, Sub()
+                                       Registra()
+                                       Dim l = genCaleGruppi_PerStampa.Leggi(inail, tipo)
+                                       l.Add(New Dictionary(Of String, String))
+                                       ScriviPagina(tipo, JsonConvert.SerializeObject(l))
+                                       indici(tipo) = l.Count - 1
+                                       Mostra()
+                                   End Sub
+        AddHandler elimina.Click, Sub()
+                                      Dim l = genCaleGruppi_PerStampa.Leggi(inail, tipo)
+                                      If l.Count <= 1 Then Return
+                                      l.RemoveAt(indici(tipo))
+                                      ScriviPagina(tipo, JsonConvert.SerializeObject(l))
+                                      indici(tipo) = System.Math.Min(indici(tipo), l.Count - 1)
+                                      Mostra()
+                                  End Sub
+        pagina.Top = barra.PreferredSize.Height
+        t.Controls.Add(barra)
+    End Sub
+
+    ' The page's stored list with the record shown replaced by the one on screen.
+    Private Function Lista(tipo As String, record As Dictionary(Of String, String)) As String
         Dim l = genCaleGruppi_PerStampa.Leggi(inail, tipo)
-        If l.Count = 0 Then l.Add(primo) Else l(0) = primo
+        If indici(tipo) >= l.Count Then l.Add(record) Else l(indici(tipo)) = record
         Return JsonConvert.SerializeObject(l)
     End Function
 
@@ -170,20 +210,28 @@ Public Class frmMAIN
         End If
     End Sub
 
-    ' The first record of a page's list, as JSON ("" when there is none).
-    Private Function Primo(tipo As String) As String
+    ' The record shown of a page's list, as JSON ("" when there is none), and the list of its records in the bar.
+    Private Function Elemento(tipo As String) As String
         Dim l = genCaleGruppi_PerStampa.Leggi(inail, tipo)
+        If indici(tipo) >= l.Count Then indici(tipo) = 0
+        If scelte.ContainsKey(tipo) Then
+            scelte(tipo).Items.Clear()
+            For i As Integer = 1 To System.Math.Max(1, l.Count)
+                scelte(tipo).Items.Add(i.ToString)
+            Next
+            scelte(tipo).SelectedIndex = indici(tipo)
+        End If
         If l.Count = 0 Then Return ""
-        Return JsonConvert.SerializeObject(l(0))
+        Return JsonConvert.SerializeObject(l(indici(tipo)))
     End Function
 
     ''' <summary>Shows the dossier's pages as its database holds them.</summary>
     Public Sub Mostra()
         p01.new_load(inail.ReadTable("P01")) : p01.Mostra()
         p02.new_load(inail.ReadTable("P02")) : p02.Mostra()
-        p03.new_load(Primo("P03")) : p03.Mostra(0)
-        p04.new_load(Primo("P04"), "", "") : p04.Mostra()
-        p05.new_load(Primo("P05")) : p05.Mostra()
+        p03.new_load(Elemento("P03")) : p03.Mostra(indici("P03"))
+        p04.new_load(Elemento("P04"), "", "") : p04.Mostra()
+        p05.new_load(Elemento("P05")) : p05.Mostra()
         p06.new_load(inail.ReadTable("P06")) : p06.Mostra()
         p07.new_load(inail.ReadTable("P07")) : p07.Mostra()
         stampe.New_Load(inail.folderTemp)
