@@ -35,6 +35,10 @@ Public Class frmMAIN
     Friend p06 As P06
     Friend p07 As P07
     Friend WithEvents stampe As ctrStampaRelazioni
+    ' The side panel the pages ask for: the archive's people and generators, dragged onto the pages.
+    Friend pannello As New Panel With {.Dock = DockStyle.Right, .Width = 320, .Visible = False}
+    Friend persone As ctrPersone
+    Friend generatori As ctrGeneratori
 
     Private ReadOnly inail As cl_inail = cl_inail.IstanzaINAIL
 
@@ -59,9 +63,32 @@ Public Class frmMAIN
             If i >= 2 AndAlso i <= 4 Then BarraElementi(t, controlli(i), Pagine(i))
             tabPagine.TabPages.Add(t)
         Next
+        persone = New ctrPersone With {.Dock = DockStyle.Fill}
+        generatori = New ctrGeneratori With {.Dock = DockStyle.Fill}
+        pannello.Controls.AddRange({persone, generatori})
+        AddHandler p01.MostraAnagrafica, Sub() MostraPannello(persone)
+        AddHandler p02.MostraAnagrafica, Sub() MostraPannello(persone)
+        AddHandler p06.MostraAnagrafica, Sub() MostraPannello(persone)
+        AddHandler p03.MostraGeneratori, Sub() MostraPannello(generatori)
         Controls.Add(tabPagine)
+        Controls.Add(pannello)
         Controls.Add(menu)
         MainMenuStrip = menu
+    End Sub
+
+    ' Shows the panel with the list asked for, loaded from the archive the first time; asked again, hides it.
+    Private Sub MostraPannello(lista As Control)
+        If pannello.Visible AndAlso lista.Visible Then
+            pannello.Visible = False
+            Return
+        End If
+        persone.Visible = (lista Is persone)
+        generatori.Visible = (lista Is generatori)
+        If lista.Tag Is Nothing Then
+            lista.Tag = True
+            If lista Is persone Then persone.New_Load() Else generatori.New_Load()
+        End If
+        pannello.Visible = True
     End Sub
 
     ''' <summary>
