@@ -12,7 +12,9 @@ Namespace TXTextControl
         UseFieldCodes = 8
         UnprotectedField = 16
         UnprocessedDOCFormat = 32
+        HighEdit = 64
+        HtmlUnicode = 128
         ' the fields' values are loaded as text
-        FieldValues = 64
+        FieldValues = 256
     End Enum
 End Namespace

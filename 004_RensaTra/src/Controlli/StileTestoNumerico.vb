@@ -46,10 +46,13 @@ Namespace Controlli
         Numero = Normale
         ' named by part 016 (IG)
         StandardInternaevlarix = 19
-        ' named by part 019 (INAIL); LogicalTextBox shows the first two as Decimale, the third as Nessuno
-        PartiteDecimali = 21
-        Senza_separatore_decimale = 22
-        NessunoStile = 23
+        ' named by part 012: NumeroDecimale is Decimale, NessunoStile is Nessuno
+        NumeroDecimale = Decimale
+        NessunoStile = Nessuno
+        PercentoNessuno = 21
+        ' named by part 019 (INAIL); LogicalTextBox shows them as Decimale
+        PartiteDecimali = 22
+        Senza_separatore_decimale = 23
     End Enum
 
 End Namespace

@@ -45,12 +45,18 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
+        ' named by part 009 (fire-safety materials editor)
+        ArrotondaNormale = 21
+        ' named by part 012: ArrotondaMatematico is Matematico; PadLeft new
+        ArrotondaMatematico = Matematico
+        PadLeft = 22
+        La1 = 23
         ' named by part 019 (INAIL); LogicalTextBox(Ex) rounds MatematicaClassica as Matematico and keeps the value as it is for the others
-        Vuoto = 21
-        LimiteAMeZero = 22
-        NoRounding = 23
-        MatematicaClassica = 24
-        NoArrotondamento = 25
+        Vuoto = 24
+        LimiteAMeZero = 25
+        NoRounding = 26
+        MatematicaClassica = 27
+        NoArrotondamento = 28
     End Enum
 
 End Namespace

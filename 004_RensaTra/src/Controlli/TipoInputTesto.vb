@@ -47,13 +47,21 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
+        ' Part 007: Default, any text.
+        [Default] = 31
+        ' Part 009 (fire-safety materials editor): any character of the keyboard.
+        Tastiera_ANSI = 32
+        ' named by part 012 (heat accounting): Numeri is Numerico, NumericoDecimale_Illimitato is NUMERICO_DECIMALI; Valuta new
+        Numeri = Numerico
+        NumericoDecimale_Illimitato = NUMERICO_DECIMALI
+        Valuta = Vincolato + 1
         ' named by part 019 (INAIL)
-        SoloNumeriDecimali = 31
-        OpenText = 32
-        Decimali = 33
-        Decimale1 = 34
-        Qualsiasi = 35
-        Nessuno = 36
+        SoloNumeriDecimali = 33
+        OpenText = 34
+        Decimali = 35
+        Decimale1 = 36
+        Qualsiasi = 37
+        Nessuno = 38
     End Enum
 
 End Namespace

@@ -25,6 +25,8 @@ Namespace Base
         Public Overridable Property ID As Integer
         Public Overridable Property GUID As String
         Public Overridable Property Nome As String
+        Public Overridable Property Preferito As Boolean
+        Public Overridable Property Protetto As Boolean
 
         <XmlIgnore()>
         Public Overridable ReadOnly Property Text As String
@@ -202,5 +204,10 @@ Namespace Base
             ID = 0
             GUID = System.Guid.NewGuid().ToString()
         End Sub
+
+        ''' <summary>A copy of the item with the same values (the same ID until Duplica is called).</summary>
+        Public Function Clone() As Object
+            Return MemberwiseClone()
+        End Function
     End Class
 End Namespace

@@ -161,9 +161,9 @@ Public Class ctrContabilizzazione_UI
         gridFabbisogno.ColStyles(3).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
         gridFabbisogno.ColStyles(3).BackColor = Color.WhiteSmoke
         '############ToolTip cella###############################
-        gridFabbisogno.ColStyles.Item(1).CellTipText = "Nome del servizio"
-        gridFabbisogno.ColStyles.Item(2).CellTipText = "Fabbisogno di energia utile"
-        gridFabbisogno.ColStyles.Item(3).CellTipText = "Percentuale di ripartizione per servizio"
+        gridFabbisogno.ColStyles(1).CellTipText = "Nome del servizio"
+        gridFabbisogno.ColStyles(2).CellTipText = "Fabbisogno di energia utile"
+        gridFabbisogno.ColStyles(3).CellTipText = "Percentuale di ripartizione per servizio"
 
         gridFabbisogno.ColWidths(1) = 100
         gridFabbisogno.ColWidths(2) = 130
@@ -191,9 +191,9 @@ Public Class ctrContabilizzazione_UI
         gridMillesimi.ColStyles(2).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
         gridMillesimi.ColStyles(3).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
         '############ToolTip cella###############################
-        gridMillesimi.ColStyles.Item(1).CellTipText = "Nome del servizio"
-        gridMillesimi.ColStyles.Item(2).CellTipText = "Fabbisogno di energia per il servizio"
-        gridMillesimi.ColStyles.Item(3).CellTipText = "Millesimi dell'unità immobiliare"
+        gridMillesimi.ColStyles(1).CellTipText = "Nome del servizio"
+        gridMillesimi.ColStyles(2).CellTipText = "Fabbisogno di energia per il servizio"
+        gridMillesimi.ColStyles(3).CellTipText = "Millesimi dell'unità immobiliare"
 
         gridMillesimi.ColWidths(1) = 100
         gridMillesimi.ColWidths(2) = 130
@@ -372,7 +372,7 @@ Public Class ctrContabilizzazione_UI
 
             'Ventilazione
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.Criterio_ServizioV
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi, Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Portata
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi, Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_PORTATA
                     gridMillesimi(4, 2).CellType = "TextBox"
                     gridMillesimi(4, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                 Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Volume
@@ -617,7 +617,7 @@ Public Class ctrContabilizzazione_UI
         On Error Resume Next
 
         Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria
-            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.Area
+            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.SUPERFICIE
                 lblRipartizione.Text = Globale.GetEnumDescription(Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria)
                 lblRipartizioneUM.Text = "m²"
                 RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtRipartizione, 100000, Formattazione.DecimaliArea, 0)
@@ -625,7 +625,7 @@ Public Class ctrContabilizzazione_UI
                 lblRipartizione.Text = Globale.GetEnumDescription(Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria)
                 lblRipartizioneUM.Text = "m³"
                 RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtRipartizione, 100000, Formattazione.DecimaliVolume, 0)
-            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.Proprietà
+            Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_QUOTA_INVOLONTARIA.MILLESIMI_PROP
                 lblRipartizione.Text = Globale.GetEnumDescription(Globale.ilCondo.Contabilizzazione.DatiGenerali.RipartizioneQuotaInvolontaria)
                 lblRipartizioneUM.Text = "%"
                 RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtRipartizione, 100, 1, 0)

@@ -14,9 +14,9 @@ Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 
 #Region "Property & campi"
+    ' the project of the temp folder, made on first use (notes)
+    Private prog As Archivi.clProgetto
 
-    Public Property FolderTemp As String
-    Public Property Modificato As Boolean
 
 #End Region
 
