@@ -70,10 +70,18 @@ Public Class frmMAIN
         AddHandler p02.MostraAnagrafica, Sub() MostraPannello(persone)
         AddHandler p06.MostraAnagrafica, Sub() MostraPannello(persone)
         AddHandler p03.MostraGeneratori, Sub() MostraPannello(generatori)
+        ' A person saved from a page goes into the suggestions and the people's list.
+        AddHandler p01.RefreshAnagrafica, Sub() AggiornaAnagrafiche()
+        AddHandler p02.RefreshAnagrafica, Sub() AggiornaAnagrafiche()
         Controls.Add(tabPagine)
         Controls.Add(pannello)
         Controls.Add(menu)
         MainMenuStrip = menu
+    End Sub
+
+    Private Sub AggiornaAnagrafiche()
+        CaricaAutocompletamento()
+        If persone.Tag IsNot Nothing Then persone.New_Load(True)
     End Sub
 
     ' Shows the panel with the list asked for, loaded from the archive the first time; asked again, hides it.
