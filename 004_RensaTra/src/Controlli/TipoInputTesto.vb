@@ -55,6 +55,13 @@ Namespace Controlli
         Numeri = Numerico
         NumericoDecimale_Illimitato = NUMERICO_DECIMALI
         Valuta = 33
+        ' named by part 019 (INAIL)
+        SoloNumeriDecimali = 34
+        OpenText = 35
+        Decimali = 36
+        Decimale1 = 37
+        Qualsiasi = 38
+        Nessuno = 39
     End Enum
 
 End Namespace

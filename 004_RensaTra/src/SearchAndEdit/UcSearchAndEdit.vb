@@ -96,6 +96,9 @@ Public Class UcSearchAndEdit
         Conferma
         GestioneRapida = Conferma + 1
         Silenzia = Conferma + 2
+        ' named by part 019's search panel
+        RICERCA = 62
+        DETTAGLI = 63
     End Enum
 
     ''' <summary>
