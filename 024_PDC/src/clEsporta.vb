@@ -1,8 +1,8 @@
 Imports BRALEREX
-Imports BRALEREX.Archivi
-Imports BRALEREX.Archivi.DIAGNOSI
-Imports BRALEREX.Archivi.Elementi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.DIAGNOSI
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.Strumenti
 
 Public Class clEsporta
 
@@ -31,7 +31,7 @@ Public Class clEsporta
         Dim iterminale As Integer
         Dim iramificazione_H, iramificazione_W, iramificazione_C As Integer
 
-        folderTemp = BRALEREX.Archivi.ClGlobal.folderTemp
+        folderTemp = TERMOLOG.Archivi.ClGlobal.folderTemp
 
         'definisco e preparo la cartella temporanea dove copiare tutto
         cartella = System.IO.Path.Combine(folderTemp, IIf(relx, "relx", "cerx"))
@@ -158,7 +158,7 @@ Public Class clEsporta
 
         zr.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(0).GUID
 
-        zr.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_categoria_E1_1
+        zr.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1
         zr.boolGeometriaGrafica = False
 
         zr.cmbIntonaco_11300 = 0
@@ -375,7 +375,7 @@ Public Class clEsporta
         zc.Descrizione = "Vano scala"
         zc.Btr_x_input = 0.4
         zc.listindexAmbienteConfinante = 1
-        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_categoria_E1_1
+        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1
         zc.TipoZNRindex = Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NONDEFINITA
         zc.WriteOnDB(Nothing, ftO)
 
@@ -383,7 +383,7 @@ Public Class clEsporta
         zc.Descrizione = "Cantina-Garage"
         zc.Btr_x_input = 0.8
         zc.listindexAmbienteConfinante = 1
-        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_categoria_E1_1
+        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1
         zc.TipoZNRindex = Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NONDEFINITA
         zc.WriteOnDB(Nothing, ftO)
 
@@ -391,7 +391,7 @@ Public Class clEsporta
         zc.Descrizione = "Sottotetto"
         zc.Btr_x_input = 0.9
         zc.listindexAmbienteConfinante = 1
-        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_categoria_E1_1
+        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1
         zc.TipoZNRindex = Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NONDEFINITA
         zc.WriteOnDB(Nothing, ftO)
 
@@ -399,7 +399,7 @@ Public Class clEsporta
         zc.Descrizione = "Altro non riscaldato"
         zc.Btr_x_input = 0.4
         zc.listindexAmbienteConfinante = 1
-        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_categoria_E1_1
+        zc.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1
         zc.TipoZNRindex = Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NONDEFINITA
         zc.WriteOnDB(Nothing, ftO)
 
@@ -1174,7 +1174,7 @@ Public Class clEsporta
     ''' January to the season end, and cooling from 1 May to 30 September. All dates use the year
     ''' 2010.
     ''' </summary>
-    Public Sub FaiSchedule(ByVal locale As ProgettoPDC.clLocale, ByVal comune As Archivi.Elementi.Comune, ByVal cartella As String, ByVal sch As clSchedulings)
+    Public Sub FaiSchedule(ByVal locale As ProgettoPDC.clLocale, ByVal comune As TERMOLOG.Archivi.Elementi.Comune, ByVal cartella As String, ByVal sch As clSchedulings)
 
         'creo lo scheduling
         '------------------

@@ -426,21 +426,21 @@ Public Class ctrCalcolo
     Public Shared Function ClassificazioneE(ByVal _valore As Integer) As clProgetto.E_CLASSIFICAZIONE
         Select Case _valore
             Case 0 ' Residenziale
-                Return clProgetto.E_CLASSIFICAZIONE.E1_1
+                Return clProgetto.E_CLASSIFICAZIONE.E_1_1
             Case 1 ' Residenziale
-                Return clProgetto.E_CLASSIFICAZIONE.E1_1
+                Return clProgetto.E_CLASSIFICAZIONE.E_1_1
             Case 2 ' Alberghiero / assistenziale
-                Return clProgetto.E_CLASSIFICAZIONE.E2
+                Return clProgetto.E_CLASSIFICAZIONE.E_2
             Case 3 ' Uso scolastico
-                Return clProgetto.E_CLASSIFICAZIONE.E7
+                Return clProgetto.E_CLASSIFICAZIONE.E_7
             Case 4 ' Ospedali
-                Return clProgetto.E_CLASSIFICAZIONE.E3
+                Return clProgetto.E_CLASSIFICAZIONE.E_3
             Case 5 ' Sportivi
-                Return clProgetto.E_CLASSIFICAZIONE.E5
+                Return clProgetto.E_CLASSIFICAZIONE.E_5
             Case 6 ' Commerciali
-                Return clProgetto.E_CLASSIFICAZIONE.E6_1
+                Return clProgetto.E_CLASSIFICAZIONE.E_6_1
             Case Else
-                Return clProgetto.E_CLASSIFICAZIONE.E1_1
+                Return clProgetto.E_CLASSIFICAZIONE.E_1_1
         End Select
 
 

@@ -16,8 +16,6 @@ Partial Public Class ctrDispersioniGriglia
 #Region "INI"
   ' Evento Esci
 
-  Public Property Modificato As Boolean
-
   Private vis(4) As Boolean
   Private pColonne As New Colonne
   Private pStrutture As New Dictionary(Of String, Struttura)

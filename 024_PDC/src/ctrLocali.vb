@@ -52,7 +52,7 @@ Public Class ctrLocali
 
         plistaVent.AddRange(New String() {"Naturale", "Meccanica"})
 
-        BRALEREX.Strumenti.Griglia.initGrigliaMetro(foglio)
+        TERMOLOG.Strumenti.Griglia.initGrigliaMetro(foglio)
 
         Me.foglio.Properties.DisplayVertLines = True
         Me.foglio.MarkColHeader = False
@@ -84,7 +84,7 @@ Public Class ctrLocali
 
         Me.foglio.AllowDrop = True
 
-        foglio.Font = BRALEREX.Strumenti.Programma.fontNuovo
+        foglio.Font = TERMOLOG.Strumenti.Programma.fontNuovo
 
         Me.foglio.ActivateCurrentCellBehavior = CType(10, GridCellActivateAction)
 
@@ -442,12 +442,12 @@ Public Class ctrLocali
         For h = 0 To nr
 
             If Not (foglio(h, ECOL.nome).Borders.HasLeft) Then
-                foglio(h, ECOL.nome).Borders.Left = BRALEREX.Strumenti.Griglia.bordoGrigio220
+                foglio(h, ECOL.nome).Borders.Left = TERMOLOG.Strumenti.Griglia.bordoGrigio220
             End If
 
 
             If Not (foglio(h, ECOL.PORTATA).Borders.HasRight) Then
-                foglio(h, ECOL.PORTATA).Borders.Right = BRALEREX.Strumenti.Griglia.bordoGrigio220
+                foglio(h, ECOL.PORTATA).Borders.Right = TERMOLOG.Strumenti.Griglia.bordoGrigio220
             End If
 
         Next
@@ -551,9 +551,9 @@ Public Class ctrLocali
 
         Dim lis As String = ""
 
-        Dim cmb As New BRALEREX.Archivi.Elementi.Comune
+        Dim cmb As New TERMOLOG.Archivi.Elementi.Comune
 
-        cmb.RetrieveFromDb(frmMAIN.ilProgetto.Comune, BRALEREX.Strumenti.Programma.Nome_db(), Nothing)
+        cmb.RetrieveFromDb(frmMAIN.ilProgetto.Comune, TERMOLOG.Strumenti.Programma.Nome_db(), Nothing)
 
         ' The zone letter is 65 + index, so index 1 gives "B". A zone outside B–F leaves all four
         ' hours at 0.

@@ -1,5 +1,5 @@
-Imports BRALEREX.Strumenti.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti.Archivi
+Imports TERMOLOG.Strumenti
 
 Public Class ctrProgettiNew
 
@@ -19,7 +19,7 @@ Public Class ctrProgettiNew
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
 
         'AGGIUNGO I super TOOLTIP DEI CONTROLLI DEL MENU
-        SuperTooltip1.DefaultFont = BRALEREX.Strumenti.clFont.FontStandard(10)
+        SuperTooltip1.DefaultFont = TERMOLOG.Strumenti.clFont.FontStandard(10)
         ' This replaces the colour 17 set by the designer defaults.
         SuperTooltip1.DefaultTooltipSettings.Color = CType(18, DevComponents.DotNetBar.eTooltipColor)
         SuperTooltip1.PositionBelowControl = True
@@ -54,13 +54,13 @@ Public Class ctrProgettiNew
         SpegniProgetti()
 
         'CARICO L'ELENCO DEI PROGETTI RECENTI
-        Dim ArchivioFileProgetti As BRALEREX.Strumenti.Archivi.ArchivioFileRecenti = BRALEREX.Strumenti.Archivi.ArchivioFileRecenti.CaricaArchivioUtente(".pdcx")
+        Dim ArchivioFileProgetti As TERMOLOG.Strumenti.Archivi.ArchivioFileRecenti = TERMOLOG.Strumenti.Archivi.ArchivioFileRecenti.CaricaArchivioUtente(".pdcx")
 
         'CARICO I DATI DEL FILE NEL CONTROLLO MENU ABILITANDOLO
         Dim i As Integer = 1
         Dim CTR As ctrProgetto
 
-        For Each ElementoArchivio As BRALEREX.Strumenti.Archivi.FileRecenti In ArchivioFileProgetti
+        For Each ElementoArchivio As TERMOLOG.Strumenti.Archivi.FileRecenti In ArchivioFileProgetti
 
             ' Entry numbers 1 to 12 map to CtrProgetto3 to CtrProgetto14. A 13th entry ends the
             ' loop, so longer archives show only their first twelve files.
@@ -97,17 +97,17 @@ Public Class ctrProgettiNew
             CTR.Titolo = ElementoArchivio.FileName
 
             'CARICO IL THUMBNAIL SE TROVATO ALTRIMENTI CARICO UNA IMMAGINE GENERICA
-            Dim FileThumb As String = IO.Path.Combine(BRALEREX.Strumenti.Programma.Folder_Thumb, IO.Path.GetFileName(ElementoArchivio.FilePath) & ".jpg")
+            Dim FileThumb As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Thumb, IO.Path.GetFileName(ElementoArchivio.FilePath) & ".jpg")
             ' Thumbnails are looked up by file name plus ".jpg", so "Casa.pdcx" maps to
             ' "Casa.pdcx.jpg" in Folder_Thumb.
             If IO.File.Exists(FileThumb) = True Then
-                CTR.Immagine = BRALEREX.Strumenti.Immagini.CaricaImmagine(FileThumb)
+                CTR.Immagine = TERMOLOG.Strumenti.Immagini.CaricaImmagine(FileThumb)
             Else
                 CTR.Immagine = My.Resources.pdc_file
             End If
 
             'CARICO LA DESCRIZIONE CHE APPARIRA' AL MOUSE OVER
-            BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, CTR.ControlloPrincipale, CTR.Titolo, IO.Path.GetDirectoryName(ElementoArchivio.FilePath), Nothing)
+            TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, CTR.ControlloPrincipale, CTR.Titolo, IO.Path.GetDirectoryName(ElementoArchivio.FilePath), Nothing)
 
             'ASSEGNO L'EVENTO DI CLICK ALL'INTERNO DEL CONTROLLO RECENT1...POI DEFINISCO QUEL CONTROLLO IN
             'USSCITA SULL'EVENTO CLICK DI QUESTO 

@@ -1,4 +1,4 @@
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Strumenti
 Imports PDC.ProgettoPDC
 Imports Syncfusion.Windows.Forms
 Imports Syncfusion.Windows.Forms.Grid

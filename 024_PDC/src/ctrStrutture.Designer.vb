@@ -231,6 +231,6 @@ Partial Class ctrStrutture
     Friend WithEvents PanelArchivio As System.Windows.Forms.Panel
     Friend WithEvents btnHoverArchivio As DevComponents.DotNetBar.Controls.SymbolBox
     Friend WithEvents Panel1 As Panel
-    Friend WithEvents CtrSelettoreStrutture1 As BRALEREX.Archivi.ctrSelettoreStrutture
+    Friend WithEvents CtrSelettoreStrutture1 As TERMOLOG.Archivi.ctrSelettoreStrutture
 
 End Class

@@ -11,7 +11,7 @@ Public Class ctrWizardImpianti_Centrale
         ' edits are kept.
         If CtrWizardImpianti_PDC1.generatoreDiCalore IsNot Nothing Then CtrWizardImpianti_PDC1.Registra()
 
-        With New BRALEREX.Strumenti.frmNome
+        With New TERMOLOG.Strumenti.frmNome
             .SetAutocomplete(New List(Of String) From {"Generatore", "Pompa di calore", "PDC", "Centrale"})
             ' Counted before Add, so with two generators the default is "PDC 3".
             .Nome = "PDC " & (frmMAIN.ilProgetto.generatori.Count + 1).ToString

@@ -161,12 +161,12 @@ Public Class ctrWizardImpianti_PDC
         ' Key codes 46 and 44 are '.' and ','. Either one is turned into the program's decimal
         ' separator before validation.
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
-            If Not (e.KeyChar.ToString.Equals(BRALEREX.Strumenti.Programma.Sep_Dec)) Then
-                e.KeyChar = BRALEREX.Strumenti.Programma.Sep_Dec
+            If Not (e.KeyChar.ToString.Equals(TERMOLOG.Strumenti.Programma.Sep_Dec)) Then
+                e.KeyChar = TERMOLOG.Strumenti.Programma.Sep_Dec
             End If
         End If
         ' e.Handled True drops the key.
-        e.Handled = Strumenti.Decimali.txtNumbersWithDecimalAndNegative(CType(e.KeyChar, Char), CType(sender, TextBox).Text, Trim(BRALEREX.Strumenti.Programma.Sep_Dec))
+        e.Handled = Strumenti.Decimali.txtNumbersWithDecimalAndNegative(CType(e.KeyChar, Char), CType(sender, TextBox).Text, Trim(TERMOLOG.Strumenti.Programma.Sep_Dec))
     End Sub
 
     Private Sub cmbGasCombustibileFossile_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmbGeneratore.SelectionChangeCommitted
@@ -534,36 +534,36 @@ Public Class ctrWizardImpianti_PDC
         ' building and the type is 0.
         Select Case cmbServizi.SelectedIndex
             Case 0
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
             Case 2
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 3
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 4
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 5
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
         End Select
         disabiliteEmettitori = disabiliteEmettitori And IsAriaAria
         txtPotenzaPompe.Enabled = disabiliteEmettitori
         Dim disabiliteACS As Boolean = False
         Select Case cmbServizi.SelectedIndex
             Case 0
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
                 disabiliteACS = True
             Case 2
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
                 disabiliteACS = True
             Case 3
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 4
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 5
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
                 disabiliteACS = True
         End Select
         cmbACSPunta.Enabled = disabiliteACS

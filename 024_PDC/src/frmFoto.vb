@@ -7,9 +7,9 @@ Public Class frmFoto
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(Btnfoto, "Relazione di Bonus Smart", "Compila la relazione di Bonus Smart. Puoi aggiungere alla relazione finale delle immagini con un commento", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnRaccomanda, "Raccomandazioni", "Visualizza le raccomandazioni progettuali del progetto corrente", Nothing)
-        BRALEREX.Strumenti.Tooltip.Tooltip_CreaSuper(btnFoto2, "Relazione DNSH", "Compila la relazione tecnica DNSH. Puoi aggiungere alla relazione finale delle immagini con un commento", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(Btnfoto, "Relazione di Bonus Smart", "Compila la relazione di Bonus Smart. Puoi aggiungere alla relazione finale delle immagini con un commento", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnRaccomanda, "Raccomandazioni", "Visualizza le raccomandazioni progettuali del progetto corrente", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(btnFoto2, "Relazione DNSH", "Compila la relazione tecnica DNSH. Puoi aggiungere alla relazione finale delle immagini con un commento", Nothing)
         btnFoto2.Visible = True
         ' The tab buttons stay hidden, so tabs change only through selezionaTAB; the bonus
         ' collection shows at start.

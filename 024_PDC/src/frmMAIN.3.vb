@@ -1,13 +1,13 @@
 Imports System.IO
 Imports RensaTra
-Imports BRALEREX.Strumenti
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti.SendFileTo
-Imports BRALEREX.Archivi.Elementi
+Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti.SendFileTo
+Imports TERMOLOG.Archivi.Elementi
 
-Imports BRALEREX.Archivi.clProgetto
-Imports BRALEREX.Strumenti.Abilitazione
-Imports BRALEREX.Strumenti.AbilitazioneCache
+Imports TERMOLOG.Archivi.clProgetto
+Imports TERMOLOG.Strumenti.Abilitazione
+Imports TERMOLOG.Strumenti.AbilitazioneCache
 Imports System.Data.SqlServerCe
 Imports System.Collections.ObjectModel
 Partial Public Class frmMAIN

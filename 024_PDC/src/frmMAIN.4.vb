@@ -1,5 +1,5 @@
-Imports BRALEREX.Archivi
-Imports BRALEREX.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
 Imports System.IO
 Imports RensaTra
 Imports System.Linq
@@ -127,7 +127,7 @@ Partial Public Class frmMAIN
                 ctrOutputCalcolo.Dock = DockStyle.Fill
                 PanelInputInterno2.Controls.Add(ctrOutputCalcolo)
                 ' folderTemp is assigned before New_Load so the load can use it.
-                ctrOutputCalcolo.folderTemp = BRALEREX.Archivi.ClGlobal.folderTemp
+                ctrOutputCalcolo.folderTemp = TERMOLOG.Archivi.ClGlobal.folderTemp
                 ctrOutputCalcolo.New_Load()
             Case (GetType(T).ToString.ToLower = "pdc.ctrdispersionigriglia")
                 ctrInputDatiDispersioni1 = New ctrDispersioniGriglia()

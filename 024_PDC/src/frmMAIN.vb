@@ -38,6 +38,7 @@ Partial Public Class frmMAIN
         StrInDatiLocali
         InImpianti
         UscitaInfo
+        E_PROGETTO_APERTO = 7
     End Enum
 
     ''' <summary>

@@ -43,7 +43,7 @@ Partial Public Class clDispersioni
 
         writer.WriteStartElement("ds")
         writer.WriteAttributeString("n", Me.Count.ToString)
-        For Each item In Me
+        For Each item As clDispersione In Me
             item.WriteXml(writer)
         Next
         writer.WriteEndElement()

@@ -87,7 +87,7 @@ Partial Public Class clLocali
         writer.WriteStartElement("lo")
         writer.WriteAttributeString("n", Me.Count.ToString)
 
-        For Each item In Me
+        For Each item As clLocale In Me
             item.WriteXml(writer)
         Next
         writer.WriteEndElement()

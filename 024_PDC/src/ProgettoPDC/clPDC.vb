@@ -1049,7 +1049,7 @@ Namespace ProgettoPDC
         ' Values of Uso that ClassificazioneE maps to a residential class use the area formula.
         ' All other values go through the Select below. A Uso with no Case there leaves p_vw at
         ' the zero set by Calcola_ACS.
-        If TERMOLOG.Archivi.clDati.CLASSIFICAZIONE_E_Residenziale(C) Then
+        If TERMOLOG.Archivi.clDati.CLASSIFICAZIONE_E_Residenziale(C, Nothing, True, False) Then
 
             If First Then
                 p_a = 0
@@ -1114,21 +1114,21 @@ Namespace ProgettoPDC
     Public Shared Function ClassificazioneE(_valore As Integer) As Archivi.clProgetto.E_CLASSIFICAZIONE
         Select Case _valore
             Case 0
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.PROVA
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
             Case 1
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.PROVA
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
             Case 2
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.EDIFICIO_UTILIZZATO_CULTO
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_4_2
             Case 3
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.RESIDENZIALE_RSA
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_3
             Case 4
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.EDIFICI_ADIBITI_A_RISTORANTI__LOCALI_ASSIMILABILI
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_4_3
             Case 5
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.EDIFICIO_ADIBITO_AD_ALBERGHI__PENSIONI__BED_AND_BREEKFAST
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_3
             Case 6
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.EDIFICIO_ADIBITO_AD_ATTIVITA_SPORTIVE_CENTRI_BENESSERE
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_6_1
             Case Else
-                Return Archivi.clProgetto.E_CLASSIFICAZIONE.PROVA
+                Return Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
         End Select
     End Function
 
