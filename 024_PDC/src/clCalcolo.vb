@@ -39,7 +39,7 @@ Public Class clCalcolo
         On Error Resume Next
 
         ' Without the module enabled, nothing is computed and Calcolato is left unchanged.
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.GOPDC, False) = False Then Exit Sub
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PDC, False) = False Then Exit Sub
 
         Dim Orientamento As New Dictionary(Of String, Single)
         Dim UMurature As New Dictionary(Of String, Single)
