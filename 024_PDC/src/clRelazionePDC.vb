@@ -1170,7 +1170,7 @@ Public Class clRelazionePDC
 
             Dim listaSplits = frmMAIN.ilProgetto.listaSplit
             For Each locale In listaSplits
-                For Each split In locale.Value
+                For Each split As clSplit In locale.Value
                     dsStampa.Tables("EmissioneS").Rows.Add(locale.Key, split.nome, split.generatore, split.potenza.ToString("N2"))
 
                 Next
@@ -1652,7 +1652,7 @@ Public Class clRelazionePDC
                 Dim nrad As Single = locale.split.Ptot
                 listaSplits = frmMAIN.ilProgetto.listaSplit(locale.nome)
                 For Each locspli As KeyValuePair(Of String, clSplits) In listaSplits
-                    For Each split In locspli.Value
+                    For Each split As clSplit In locspli.Value
                         If (nrad <> 0) Then
                             po = split.potenza / nrad
                         Else

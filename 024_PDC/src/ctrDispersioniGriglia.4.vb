@@ -615,7 +615,7 @@ Partial Public Class ctrDispersioniGriglia
                 lisItem(discp.locale) += discp.sup
             End If
         Next
-        For Each loc In frmMAIN.ilProgetto.locali
+        For Each loc As ProgettoPDC.clLocale In frmMAIN.ilProgetto.locali
             If Not lisItem.ContainsKey(loc.nome) Then Continue For
             ' S and V are filled only while still zero, so values already set on a room are kept.
             ' With S = 20 and h = 2.7, V = 54.

@@ -78,7 +78,7 @@ Public Class ctrRisultati_Gaia
         termkoH = False
         termkoC = False
 
-        For Each loc In frmMAIN.ilProgetto.locali
+        For Each loc As ProgettoPDC.clLocale In frmMAIN.ilProgetto.locali
             If Not gen.servoIlLocale(loc.guid) Then Continue For
             'RISC
             If gen.Carico.ContainsKey(loc.guid) Then cariloH = gen.Carico.Item(loc.guid) Else cariloH = 0

@@ -130,7 +130,7 @@ Public Class ctrRisultati_Locali
         Dim dispC As Single
 
 
-        For Each loc In frmMAIN.ilProgetto.locali
+        For Each loc As ProgettoPDC.clLocale In frmMAIN.ilProgetto.locali
             If Not gen.servoIlLocale(loc.guid) Then Continue For
 
             riga += 1

@@ -188,7 +188,7 @@ Public Class ctrTerminaliDiretti
             End If
 
 
-            For Each split In locale.split
+            For Each split As clSplit In locale.split
                 foglio.RowCount += 1
                 riga += 1
                 foglio.Item(riga, ECOL.LOCALE).Text = locale.nome

@@ -1,0 +1,53 @@
+Imports PDC.ProgettoPDC
+Imports Xunit
+
+Public Class PDCTests
+
+    ' A new project, as frmMAIN makes it, starts with one heat pump to size.
+    <Fact>
+    Public Sub NuovoProgettoHaUnaPompaDiCalore()
+        Dim p As New clPDC
+        Assert.Single(p.generatori)
+        Assert.Equal(clWizardImpianti_Generatori.E_GENERATORI.PDC, p.generatori(0).Tipo)
+    End Sub
+
+    ' Hot water of a dwelling (use 0) from its floor area: 100 m² need 1.067 * 100 + 36.67 L a day, and January's
+    ' heat is 1.162 Wh/(L K) * that volume * 30 K * 31 days, with 7.4% lost in distribution.
+    <Fact>
+    Public Sub CalcoloACSResidenziale()
+        Dim p As New clPDC With {.Uso = 0}
+        p.Calcola_ACS(100)
+        Assert.Equal(143.37, p.pVolACS, 2)
+        Assert.Equal(1.162 * 143.37 * 30 * 31 / 1000 / 0.926, p.GetQwnd(0), 1)
+    End Sub
+
+    ' A hotel (use 5) with the per-guest choice is not a dwelling: 65 L for each of its 10 guests.
+    <Fact>
+    Public Sub CalcoloACSAlbergoPerOspite()
+        Dim p As New clPDC With {.Uso = 5, .ACSScelta = 2, .ACSNumero = 10}
+        p.Calcola_ACS(100)
+        Assert.Equal(650.0F, p.pVolACS)
+    End Sub
+
+    ' Data entered (address, use, a room) is saved as the program saves PDCSmart.xml and read back.
+    <Fact>
+    Public Sub SalvaERiapri()
+        Dim p As New clPDC With {.Comune = "Torino", .Indirizzo = "Via Roma", .Uso = 4, .Sup = 120}
+        p.locali.Add(New ProgettoPDC.clLocale With {.nome = "Cucina", .S = 20, .V = 54})
+        Dim f = IO.Path.GetTempFileName()
+        Using w As New Xml.XmlTextWriter(New IO.StreamWriter(f))
+            p.WriteXml(w)
+        End Using
+        Dim q As New clPDC
+        Using r As New Xml.XmlTextReader(New IO.StreamReader(f))
+            r.XmlResolver = Nothing
+            q.ReadXml(r)
+        End Using
+        IO.File.Delete(f)
+        Assert.Equal("Via Roma", q.Indirizzo)
+        Assert.Equal(4, q.Uso)
+        Assert.Equal(120.0F, q.Sup)
+        Assert.Equal("Cucina", Assert.Single(q.locali).nome)
+        Assert.Equal(20.0F, q.locali(0).S)
+    End Sub
+End Class
