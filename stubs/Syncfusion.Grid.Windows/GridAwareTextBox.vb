@@ -3,16 +3,11 @@ Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridAwareTextBox
         Inherits System.Windows.Forms.TextBox
         Private pGriglia As GridControl
-        Public Property WiredGrid As GridControl
-            Get
-                Return pGriglia
-            End Get
-            Set(value As GridControl)
-                If pGriglia IsNot Nothing Then RemoveHandler pGriglia.CurrentCellActivated, AddressOf Aggiorna
-                pGriglia = value
-                If pGriglia IsNot Nothing Then AddHandler pGriglia.CurrentCellActivated, AddressOf Aggiorna
-            End Set
-        End Property
+        Public Sub WireGrid(grid As GridControl)
+            If pGriglia IsNot Nothing Then RemoveHandler pGriglia.CurrentCellActivated, AddressOf Aggiorna
+            pGriglia = grid
+            If pGriglia IsNot Nothing Then AddHandler pGriglia.CurrentCellActivated, AddressOf Aggiorna
+        End Sub
         Private Sub Aggiorna(sender As Object, e As EventArgs)
             Dim c = CType(pGriglia, System.Windows.Forms.DataGridView).CurrentCell
             Text = If(c Is Nothing OrElse c.Value Is Nothing, "", c.Value.ToString())

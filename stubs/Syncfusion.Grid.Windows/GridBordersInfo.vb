@@ -19,5 +19,16 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Left = value : Right = value : Top = value : Bottom = value
             End Set
         End Property
+
+        Public ReadOnly Property HasLeft As Boolean
+            Get
+                Return Left IsNot Nothing
+            End Get
+        End Property
+        Public ReadOnly Property HasRight As Boolean
+            Get
+                Return Right IsNot Nothing
+            End Get
+        End Property
     End Class
 End Namespace

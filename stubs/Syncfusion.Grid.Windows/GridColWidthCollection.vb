@@ -12,5 +12,9 @@ Namespace Syncfusion.Windows.Forms.Grid
                 sizes(w.Index) = w.Width
             Next
         End Sub
+
+        Public Sub Add(item As GridColWidth)
+            sizes(item.Index) = item.Width
+        End Sub
     End Class
 End Namespace

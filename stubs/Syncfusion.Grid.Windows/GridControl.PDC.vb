@@ -2,6 +2,7 @@
 ' a combo cell about to open its list, the top row moved by scrolling, the scroll bars shown or hidden.
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridControl
+        Implements GridControlBase
         Public Event CurrentCellActivated As EventHandler
         Public Event CurrentCellShowingDropDown As EventHandler(Of GridCurrentCellShowingDropDownEventArgs)
         Public Event TopRowChanged As EventHandler(Of GridRowColIndexChangedEventArgs)
@@ -55,5 +56,30 @@ Namespace Syncfusion.Windows.Forms.Grid
         Friend Sub CambiataIntestazione(vecchio As Integer, nuovo As Integer)
             RaiseEvent HeaderRowCountChanged(Me, New GridCountChangedEventArgs(vecchio, nuovo))
         End Sub
+
+        Public ReadOnly Property CutPaste As GridCutPaste
+            Get
+                Return Model.CutPaste
+            End Get
+        End Property
+        Public ReadOnly Property ThemeStyle As New GridThemeStyle
+        Public Property AllowRowResizeUsingCellBoundaries As Boolean
+        Public Property AllowColumnResizeUsingCellBoundaries As Boolean
+        Public Property UnHideColsOnDblClick As Boolean = True
+        Public Property MarkRowHeader As Boolean = True
+        Public Property MarkColHeader As Boolean = True
+
+        ' The editor of the current cell.
+        Public ReadOnly Property CurrentCellRenderer As GridTextBoxCellRenderer
+            Get
+                Return If(CurrentCell Is Nothing, Nothing, CurrentCell.Renderer)
+            End Get
+        End Property
+
+        Private ReadOnly Property CellaCorrente As GridCurrentCell Implements GridControlBase.CurrentCell
+            Get
+                Return CurrentCell
+            End Get
+        End Property
     End Class
 End Namespace

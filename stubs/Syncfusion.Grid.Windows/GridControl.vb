@@ -403,6 +403,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Protected Overrides Sub OnCellValuePushed(e As System.Windows.Forms.DataGridViewCellValueEventArgs)
+            Model.CommandStack.Registra(Model(e.RowIndex + 1, e.ColumnIndex + 1), e.RowIndex + 1, e.ColumnIndex + 1, If(e.Value Is Nothing, "", e.Value.ToString()))
             Model(e.RowIndex + 1, e.ColumnIndex + 1).Text = If(e.Value Is Nothing, "", e.Value.ToString())
             MyBase.OnCellValuePushed(e)
         End Sub

@@ -8,6 +8,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public ReadOnly Property Renderer As GridTextBoxCellRenderer
             Get
+                If Grid IsNot Nothing AndAlso Grid.Model(RowIndex, ColIndex).CellType = "ComboBox" Then Return New GridComboBoxCellRenderer(Grid, Me)
                 Return New GridTextBoxCellRenderer(Grid, Me)
             End Get
         End Property
@@ -58,6 +59,10 @@ Namespace Syncfusion.Windows.Forms.Grid
             Me.RowIndex = rowIndex
             Me.ColIndex = colIndex
             Return True
+        End Function
+
+        Public Function MoveRight(n As Integer) As Boolean
+            Return MoveTo(RowIndex, ColIndex + n)
         End Function
     End Class
 End Namespace

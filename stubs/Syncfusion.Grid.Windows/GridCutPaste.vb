@@ -28,5 +28,8 @@ Namespace Syncfusion.Windows.Forms.Grid
             Next
             Return True
         End Function
+
+        ' What copy and paste carry (texts, styles ...); the stand-in always carries the texts.
+        Public Property ClipboardFlags As GridDragDropFlags = GridDragDropFlags.Text Or GridDragDropFlags.Styles
     End Class
 End Namespace

@@ -41,5 +41,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Function Contains(rowIndex As Integer, colIndex As Integer) As Boolean
             Return rowIndex >= Top AndAlso rowIndex <= Bottom AndAlso colIndex >= Left AndAlso colIndex <= Right
         End Function
+
+        Public Function Contains(range As GridRangeInfo) As Boolean
+            If range Is Nothing Then Return False
+            Return Contains(range.Top, range.Left) AndAlso Contains(range.Bottom, range.Right)
+        End Function
     End Class
 End Namespace

@@ -12,5 +12,9 @@ Namespace Syncfusion.Windows.Forms.Grid
                 sizes(h.Index) = h.Height
             Next
         End Sub
+
+        Public Sub Add(item As GridRowHeight)
+            AddRange({item})
+        End Sub
     End Class
 End Namespace

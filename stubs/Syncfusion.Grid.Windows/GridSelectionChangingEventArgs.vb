@@ -10,5 +10,12 @@ Namespace Syncfusion.Windows.Forms.Grid
             Me.Range = range
             Me.Reason = reason
         End Sub
+
+        ' The range the click selects.
+        Public ReadOnly Property ClickRange As GridRangeInfo
+            Get
+                Return Range
+            End Get
+        End Property
     End Class
 End Namespace

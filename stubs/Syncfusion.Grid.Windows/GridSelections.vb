@@ -57,5 +57,11 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return l
             End Get
         End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As GridRangeInfo
+            Get
+                Return If(index < Ranges.Count, Ranges(index), Nothing)
+            End Get
+        End Property
     End Class
 End Namespace

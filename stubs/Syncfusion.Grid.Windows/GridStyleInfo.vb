@@ -24,7 +24,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property CellTipText As String = ""
         Public Property Format As String = ""
         Public ReadOnly Property ValidateValue As New GridCellValidateValueInfo
-        Public ReadOnly Property TextMargins As New GridMarginsInfo
+        Public Property TextMargins As New GridMarginsInfo
         Public Property BorderMargins As New GridMarginsInfo
         Public ReadOnly Property CurrencyEdit As New GridCurrencyEditInfo
         Public Property AutoSize As Boolean
@@ -64,5 +64,19 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Property
         Public Property Clickable As Boolean = True
         Public Property FloodCell As Boolean
+
+        Public Property CultureInfo As System.Globalization.CultureInfo
+        Public Property AutoCompleteInEditMode As GridComboSelectionOptions
+        ' The value GridFormulaEngine computed for a formula cell ("=..."), as text.
+        Friend Property ValoreFormula As String
+        ' The text as the cell shows it: its number formatted with Format, else the text itself.
+        Public ReadOnly Property FormattedText As String
+            Get
+                Dim d As Double
+                If ValoreFormula IsNot Nothing Then Return ValoreFormula
+                If Not String.IsNullOrEmpty(Format) AndAlso Double.TryParse(Text, d) Then Return d.ToString(Format)
+                Return Text
+            End Get
+        End Property
     End Class
 End Namespace

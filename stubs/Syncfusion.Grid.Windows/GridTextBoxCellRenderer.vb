@@ -29,5 +29,18 @@ Namespace Syncfusion.Windows.Forms.Grid
                 If t IsNot Nothing Then t.Text = value Else If grid IsNot Nothing Then grid.Model(cell.RowIndex, cell.ColIndex).Text = value
             End Set
         End Property
+
+        ' The cell's rectangle on the grid, in the grid's client coordinates.
+        Public Function GetCellBoundsCore(rowIndex As Integer, colIndex As Integer) As System.Drawing.Rectangle
+            If grid Is Nothing OrElse rowIndex < 1 OrElse colIndex < 1 Then Return System.Drawing.Rectangle.Empty
+            Return grid.GetCellDisplayRectangle(colIndex - 1, rowIndex - 1, False)
+        End Function
+
+        ' The style of the cell being edited.
+        Public ReadOnly Property StyleInfo As GridStyleInfo
+            Get
+                Return If(grid Is Nothing, New GridStyleInfo, grid.Model(cell.RowIndex, cell.ColIndex))
+            End Get
+        End Property
     End Class
 End Namespace

@@ -1,0 +1,102 @@
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridFormulaEngine: computes the formula cells ("=A1*B1", numbers, cell
+' references, + - * / ^ and brackets) of a grid model; a cell's FormattedText then gives the result.
+Namespace Syncfusion.Windows.Forms.Grid
+    Public Class GridFormulaEngine
+        Public Shared Property ParseDecimalSeparator As Char = "."c
+        Public Shared Property ParseArgumentSeparator As Char = ","c
+
+        Private ReadOnly model As GridModel
+        Private testo As String
+        Private pos As Integer
+
+        Public Sub New(model As GridModel)
+            Me.model = model
+        End Sub
+
+        Public Sub RecalculateRange(range As GridRangeInfo)
+            For r = Math.Max(1, range.Top) To Math.Min(range.Bottom, model.RowCount)
+                For c = Math.Max(1, range.Left) To Math.Min(range.Right, model.ColCount)
+                    Dim cella = model(r, c)
+                    If cella.Text IsNot Nothing AndAlso cella.Text.StartsWith("=") Then
+                        Try
+                            cella.ValoreFormula = Calcola(cella.Text.Substring(1)).ToString()
+                        Catch ex As Exception
+                            cella.ValoreFormula = "#ERR"
+                        End Try
+                    Else
+                        cella.ValoreFormula = Nothing
+                    End If
+                Next
+            Next
+        End Sub
+
+        Public Function Calcola(formula As String) As Double
+            testo = formula.Replace(" ", "").ToUpperInvariant()
+            pos = 0
+            Dim v = Somma()
+            If pos < testo.Length Then Throw New FormatException(formula)
+            Return v
+        End Function
+
+        Private Function Somma() As Double
+            Dim v = Prodotto()
+            While pos < testo.Length AndAlso (testo(pos) = "+"c OrElse testo(pos) = "-"c)
+                Dim op = testo(pos) : pos += 1
+                v = If(op = "+"c, v + Prodotto(), v - Prodotto())
+            End While
+            Return v
+        End Function
+
+        Private Function Prodotto() As Double
+            Dim v = Potenza()
+            While pos < testo.Length AndAlso (testo(pos) = "*"c OrElse testo(pos) = "/"c)
+                Dim op = testo(pos) : pos += 1
+                v = If(op = "*"c, v * Potenza(), v / Potenza())
+            End While
+            Return v
+        End Function
+
+        Private Function Potenza() As Double
+            Dim v = Fattore()
+            If pos < testo.Length AndAlso testo(pos) = "^"c Then
+                pos += 1
+                v = Math.Pow(v, Potenza())
+            End If
+            Return v
+        End Function
+
+        Private Function Fattore() As Double
+            If pos >= testo.Length Then Throw New FormatException(testo)
+            Dim ch = testo(pos)
+            If ch = "-"c Then pos += 1 : Return -Fattore()
+            If ch = "+"c Then pos += 1 : Return Fattore()
+            If ch = "("c Then
+                pos += 1
+                Dim v = Somma()
+                If pos >= testo.Length OrElse testo(pos) <> ")"c Then Throw New FormatException(testo)
+                pos += 1
+                Return v
+            End If
+            If Char.IsLetter(ch) Then
+                Dim col = 0
+                While pos < testo.Length AndAlso Char.IsLetter(testo(pos))
+                    col = col * 26 + (AscW(testo(pos)) - AscW("A"c) + 1) : pos += 1
+                End While
+                Dim inizio = pos
+                While pos < testo.Length AndAlso Char.IsDigit(testo(pos))
+                    pos += 1
+                End While
+                Dim riga = Integer.Parse(testo.Substring(inizio, pos - inizio))
+                Dim cella = model(riga, col)
+                Dim t = If(cella.ValoreFormula, cella.Text)
+                If String.IsNullOrEmpty(t) Then Return 0
+                Return Double.Parse(t.Replace(ParseDecimalSeparator, "."c), Globalization.CultureInfo.InvariantCulture)
+            End If
+            Dim s = pos
+            While pos < testo.Length AndAlso (Char.IsDigit(testo(pos)) OrElse testo(pos) = ParseDecimalSeparator OrElse testo(pos) = "."c)
+                pos += 1
+            End While
+            Return Double.Parse(testo.Substring(s, pos - s).Replace(ParseDecimalSeparator, "."c), Globalization.CultureInfo.InvariantCulture)
+        End Function
+    End Class
+End Namespace
