@@ -66,5 +66,7 @@ Namespace DevComponents.DotNetBar
             Next
             menu.Show(Me, 0, Height)
         End Sub
+
+        Public Property SubItemsExpandWidth As Integer
     End Class
 End Namespace

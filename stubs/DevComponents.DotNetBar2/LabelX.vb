@@ -88,5 +88,7 @@ Namespace DevComponents.DotNetBar
                 Padding = New System.Windows.Forms.Padding(Padding.Left, Padding.Top, Padding.Right, value)
             End Set
         End Property
+
+        Public Property ImagePosition As eImagePosition
     End Class
 End Namespace

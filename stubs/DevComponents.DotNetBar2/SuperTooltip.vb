@@ -48,5 +48,12 @@ Namespace DevComponents.DotNetBar
             If shownOn IsNot Nothing Then tip.Hide(shownOn)
             shownOn = Nothing
         End Sub
+
+        ' The tooltips kept, by control or item.
+        Public ReadOnly Property SuperTooltipInfoTable As System.Collections.IDictionary
+            Get
+                Return infos
+            End Get
+        End Property
     End Class
 End Namespace

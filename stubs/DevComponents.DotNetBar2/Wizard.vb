@@ -105,5 +105,48 @@ Namespace DevComponents.DotNetBar
             _back.Enabled = i > 0
             _next.Enabled = i >= 0 AndAlso i < WizardPages.Count - 1
         End Sub
+
+        Public Property SelectedPageIndex As Integer
+            Get
+                Return WizardPages.IndexOf(_selected)
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < WizardPages.Count Then SelectedPage = WizardPages(value)
+            End Set
+        End Property
+        Public Property NextButtonText As String
+            Get
+                Return _next.Text
+            End Get
+            Set(value As String)
+                _next.Text = value
+            End Set
+        End Property
+        Public Property FinishButtonText As String
+            Get
+                Return _finish.Text
+            End Get
+            Set(value As String)
+                _finish.Text = value
+            End Set
+        End Property
+        Public Property HelpButtonText As String
+            Get
+                Return _help.Text
+            End Get
+            Set(value As String)
+                _help.Text = value
+            End Set
+        End Property
+        Public Property HelpButtonVisible As Boolean
+            Get
+                Return _help.Visible
+            End Get
+            Set(value As Boolean)
+                _help.Visible = value
+            End Set
+        End Property
+        Public Property FormAcceptButton As eWizardFormAcceptButton
+        Public Property FormCancelButton As eWizardFormCancelButton
     End Class
 End Namespace

@@ -17,5 +17,7 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property Style As New ElementStyle
         Public ReadOnly Property StyleMouseOver As New ElementStyle
         Public ReadOnly Property StyleMouseDown As New ElementStyle
+
+        Public Property InteriorPage As Boolean = True
     End Class
 End Namespace

@@ -14,5 +14,7 @@ Namespace DevComponents.DotNetBar
         Brown
         ' named by part 016 (IG)
         Silver = 11
+        ' named by part 024 (PDC)
+        White = 12
     End Enum
 End Namespace

@@ -4,5 +4,7 @@ Namespace DevComponents.DotNetBar
         Left
     ' named by part 016 (IG)
     Center = 1
+    ' named by part 024 (PDC)
+    Right = 2
     End Enum
 End Namespace

@@ -16,5 +16,7 @@ Namespace DevComponents.DotNetBar
         VisualStudio2012Light
         VS2008
         VS2010
+        ' named by part 024 (PDC)
+        VS2012 = 15
     End Enum
 End Namespace

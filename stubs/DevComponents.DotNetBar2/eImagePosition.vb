@@ -5,5 +5,7 @@ Namespace DevComponents.DotNetBar
         Right
         Top
         Bottom
+        ' named by part 024 (PDC)
+        Overlay = 4
     End Enum
 End Namespace

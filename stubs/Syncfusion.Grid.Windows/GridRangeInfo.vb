@@ -46,5 +46,16 @@ Namespace Syncfusion.Windows.Forms.Grid
             If range Is Nothing Then Return False
             Return Contains(range.Top, range.Left) AndAlso Contains(range.Bottom, range.Right)
         End Function
+
+        Public ReadOnly Property IsCols As Boolean
+            Get
+                Return RangeType = GridRangeInfoType.Cols
+            End Get
+        End Property
+        Public ReadOnly Property IsRows As Boolean
+            Get
+                Return RangeType = GridRangeInfoType.Rows
+            End Get
+        End Property
     End Class
 End Namespace

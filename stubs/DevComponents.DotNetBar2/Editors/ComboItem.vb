@@ -19,5 +19,9 @@ Namespace DevComponents.Editors
         Public Overrides Function ToString() As String
             Return Text
         End Function
+
+        Public Property FontStyle As System.Drawing.FontStyle
+        Public Property TextLineAlignment As System.Drawing.StringAlignment
+        Public Property BackColor As System.Drawing.Color
     End Class
 End Namespace
