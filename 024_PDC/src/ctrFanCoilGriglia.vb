@@ -184,7 +184,7 @@ Public Class ctrFanCoilGriglia
         listaTipi = New System.Collections.Specialized.StringCollection()
 
         For Each ee As clRadiatore.E_TIPO_CORPO_SCALDANTE_10200_2018 In System.Enum.GetValues(GetType(clRadiatore.E_TIPO_CORPO_SCALDANTE_10200_2018))
-            listaTipi.Add(clInvolucro.GetEnumDescription(ee))
+            listaTipi.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(ee))
         Next
 
 

@@ -162,7 +162,7 @@ Public Class ctrPannelliGriglia
 
         listaTipi = New Specialized.StringCollection
         For Each t As Object In [Enum].GetValues(GetType(clRadiatore.E_TIPO_CORPO_SCALDANTE_10200_2018))
-            listaTipi.Add(clInvolucro.GetEnumDescription(t))
+            listaTipi.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(t))
         Next
 
         listaLocali = New Specialized.StringCollection

@@ -254,7 +254,7 @@ Public Class ctrRadiatoriGriglia
         ' tipo is stored as the position in this list, so the list must follow the order in which
         ' GetValues returns the enum.
         For Each t In [Enum].GetValues(GetType(clRadiatore.E_TIPO_CORPO_SCALDANTE_10200_2018))
-            listaTipi.Add(clInvolucro.GetEnumDescription(t))
+            listaTipi.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(t))
         Next
 
         listaLocali = New StringCollection

@@ -157,7 +157,7 @@ Partial Public Class frmMAIN
         If aggiorna Then
             elem.DataModifica = Now
             elem.Indirizzo = FileRecenti.GetIndirizzoFormattato(ilProgetto.Comune, String.Empty, ilProgetto.Indirizzo, ilProgetto.civico)
-            elem.Tipo = FileRecenti.TIPO_FILE.E_PROGETTO_PDCSMART
+            elem.Tipo = FileRecenti.TIPO_FILE.PdcSmart
         Else
             elem.RecuperaInfoDaFile()
         End If
@@ -353,7 +353,7 @@ Partial Public Class frmMAIN
 
         On Error Resume Next
 
-        If Not ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.E_BASE_MODULE_ACTIVATION, False) Then Return False
+        If Not Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.PDCSmart, False) Then Return False
 
         ' The checks run in this order: module enabled, no pending edit, then demo mode. Any
         ' failure leaves the files untouched.

@@ -69,7 +69,7 @@ Partial Public Class frmMAIN
     ''' True means the calculation must be blocked.
     ''' </summary>
     Private Function Abilitazione_Test() As Boolean
-        Return Programma.VersioneDEMO OrElse (AbilitatoPDCSmart(True) = False)
+        Return Programma.VersioneDEMO OrElse (Cache.AbilitatoPDCSmart(True) = False)
     End Function
 
     ''' <summary>
@@ -138,25 +138,25 @@ Partial Public Class frmMAIN
         ' different name from the project's. Otherwise the existing instance is kept.
         If Not ClGlobal.prog.istanzaComune Is Nothing AndAlso ClGlobal.prog.istanzaComune.ID <> 0 AndAlso ClGlobal.prog.istanzaComune.Nome = ilProgetto.Comune Then
         Else
-            Dim nuovocomune As New Comune
+            Dim nuovocomune As New Elementi.Comune
             nuovocomune.RetrieveFromDb(ilProgetto.Comune, Programma.Nome_db(), Nothing)
             ' If the municipality lacks the 2013 climatic data, it is recomputed and then read
             ' again. Reading after the recompute is what puts the new data into the instance
             ' stored on the project.
-            Dim aggiornamentoComune As Boolean = Comune.Comune_HaDatiCimatici_2013_SqlCE(ilProgetto.Comune, Programma.Nome_db())
+            Dim aggiornamentoComune As Boolean = Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(ilProgetto.Comune, Programma.Nome_db())
             If Not aggiornamentoComune Then
-                Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ilProgetto.Comune, True)
+                Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ilProgetto.Comune, True)
                 nuovocomune.RetrieveFromDb(ilProgetto.Comune, Programma.Nome_db(), Nothing)
             End If
             ClGlobal.prog.istanzaComune = nuovocomune
             ClGlobal.prog.Comune = ilProgetto.Comune
-            Comune.CopiaComune_DaArchivioaRelazione(clGlobal.folderTemp, controlloStringaDaRegistrare(clGlobal.prog.Comune, False))
+            Elementi.Comune.CopiaComune_DaArchivioaRelazione(clGlobal.folderTemp, controlloStringaDaRegistrare(clGlobal.prog.Comune, False))
         End If
 
 
         ' These two values are overwritten on every call, whatever the project held before.
         clGlobal.prog.Limiti = "Normativa naevlarix Legge 90"
-        clGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.nuova_costruzione
+        clGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
     End Sub
 #End Region
 
@@ -230,7 +230,7 @@ Partial Public Class frmMAIN
     Private Sub btnToolbarStampa_Click(sender As Object, e As EventArgs) Handles btnToolbarStampa.Click
         ' The report template opens only when the module check passes and the file exists. Errors
         ' from the shell are ignored.
-        If Not Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.Modulo_Pannello_xTech, False) Then Exit Sub
+        If Not Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.PDCSmart, False) Then Exit Sub
         Dim pathTemplate As String = IO.Path.Combine(Programma.Folder_Templates, "Relazione_PDC.docx")
         Try
             If IO.File.Exists(pathTemplate) Then
@@ -345,11 +345,11 @@ Partial Public Class frmMAIN
         End If
 
         Modo_AggiornaCaption()
-        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.UtilizzoPDCSmart, EmailCliente, CodiceClienteStrong.ToString)
+        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_PROGETTOPDC, EmailCliente, CodiceClienteStrong.ToString)
         Programma.ControllaTicket()
         Generale_controllaChiaveNelProgramma()
         If Programma.IsProva = False AndAlso Programma.VersioneDEMO Then
-            Programma.MessaggioModuloDEMO(E_BUNDLE.bundlePDCSmart, Me, "")
+            Programma.MessaggioModuloDEMO(E_BUNDLE.PDC_SMART, Me, "")
         End If
     End Sub
 
