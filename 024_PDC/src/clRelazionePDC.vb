@@ -97,7 +97,7 @@ Public Class clRelazionePDC
             Dim generatore As New TERMOLOG.Archivi.Elementi.Generatore
             generatore.RetrieveFromId(Programma.Nome_db, generatore0.idArchivio)
 
-            Dim pdc As New TERMOLOG.Archivi.clPompaDiCalore("", "", TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+            Dim pdc As New TERMOLOG.Archivi.clPompaDiCalore("", "", TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
             pdc.FromXMLNew(generatore.PompaCalore)
 
             tmpfilename = IO.Path.Combine(System.IO.Path.GetTempPath(), "capitolo3a" & generatore0.GUID & ".docx")
@@ -747,16 +747,16 @@ Public Class clRelazionePDC
         Dim stringaServizio As String = String.Empty
         ' Any service not listed here leaves UtilizzoGen empty.
         Select Case gen.Servizio
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 stringaServizio = "Riscaldamento"
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 stringaServizio = "Riscaldamento ed acqua calda sanitaria"
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 stringaServizio = "Acqua calda sanitaria"
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 stringaServizio = "Raffrescamento"
 
         End Select
@@ -793,7 +793,7 @@ Public Class clRelazionePDC
                     stringaEER50 = gen.RAFF_EER(2)
                     StringaEER25 = gen.RAFF_EER(3)
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     StringaEER = "-"
                     StringaEER75 = "-"
                     stringaEER50 = "-"
@@ -822,7 +822,7 @@ Public Class clRelazionePDC
             Dim StringaGUE As String = String.Empty
 
             Select Case gen.categoria
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     StringaGUE = Format(gen.RAFF_GUE, "#,##0.00")
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchineFrigorifere
                     StringaGUE = "-"

@@ -171,11 +171,11 @@ Public Class ctrCalcolo
         SpegniAccendi(False)
         ' The engine reads these shared statics, so they are replaced before any simulation: an
         ' empty building with one level and a fresh project.
-        EN_ISO_DIS_52016.ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
-        EN_ISO_DIS_52016.ClGlobal.edificio.Livelli = New TERMOLOG.Archivi.Edificio.Livelli
-        CType(EN_ISO_DIS_52016.ClGlobal.edificio.Livelli, List(Of TERMOLOG.Archivi.Edificio.Livello)).Add(New TERMOLOG.Archivi.Edificio.Livello)
-        EN_ISO_DIS_52016.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto
-        EN_ISO_DIS_52016.ClGlobal.folderTemp = folderTemp
+        TERMOLOG.Archivi.ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        TERMOLOG.Archivi.ClGlobal.edificio.Livelli = New TERMOLOG.Archivi.Edificio.Livelli
+        CType(TERMOLOG.Archivi.ClGlobal.edificio.Livelli, List(Of TERMOLOG.Archivi.Edificio.Livello)).Add(New TERMOLOG.Archivi.Edificio.Livello)
+        TERMOLOG.Archivi.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto
+        TERMOLOG.Archivi.ClGlobal.folderTemp = folderTemp
 
         ' DoEvents repaints during the synchronous run and also lets queued clicks run
         ' mid-calculation.
@@ -205,7 +205,7 @@ Public Class ctrCalcolo
         ' without heating, e.g. 31 × 24 = 744.
         For mese As Integer = 0 To 11
             frmMAIN.ilProgetto.tcomune(mese) = CSng(comune.Temperatura_MediaMensile_2013(mese))
-            frmMAIN.ilProgetto.duratah(mese) = TERMOLOG.Archivi.clDati.Calcolo_Giorni_RISCALDAMENTO_2013(TERMOLOG.Archivi.clProgetto.eDECRETO.DM_26_06_2015, comune.DataInizio.Month, comune.DataInizio.Day, comune.DataFine.Month, comune.DataFine.Day, mese + 1)
+            frmMAIN.ilProgetto.duratah(mese) = TERMOLOG.Archivi.clDati.Calcolo_Giorni_RISCALDAMENTO_2013(TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, comune.DataInizio.Month, comune.DataInizio.Day, comune.DataFine.Month, comune.DataFine.Day, mese + 1)
             If frmMAIN.ilProgetto.Sostenibilita_RiduzioneH Then
                 If mese + 1 = comune.DataInizio.Month Then frmMAIN.ilProgetto.duratah(mese) -= frmMAIN.ilProgetto.RiduzioneH_start
                 If mese + 1 = comune.DataFine.Month Then frmMAIN.ilProgetto.duratah(mese) -= frmMAIN.ilProgetto.RiduzioneH_end
@@ -635,19 +635,19 @@ Public Class ctrCalcolo
             ' DayOfWeek puts Sunday first. The schedule keys number days 1 = Monday to 7 = Sunday,
             ' as built in CalcolaOrario.
             Select Case STARTDATE.DayOfWeek
-                Case RensaTra.Monday
+                Case DayOfWeek.Monday
                     day_pre = 1
-                Case RensaTra.Tuesday
+                Case DayOfWeek.Tuesday
                     day_pre = 2
-                Case RensaTra.Wednesday
+                Case DayOfWeek.Wednesday
                     day_pre = 3
-                Case RensaTra.Thursday
+                Case DayOfWeek.Thursday
                     day_pre = 4
-                Case RensaTra.Friday
+                Case DayOfWeek.Friday
                     day_pre = 5
-                Case RensaTra.Saturday
+                Case DayOfWeek.Saturday
                     day_pre = 6
-                Case RensaTra.Sunday
+                Case DayOfWeek.Sunday
                     day_pre = 7
             End Select
             Dim hour_pre As Integer = MotoreOrario.climate(ii).hour
@@ -661,18 +661,18 @@ Public Class ctrCalcolo
             Dim eseguito = schedSCelti.Valori(STARTDATE, day_pre, hour_pre, tetaH_pre, tetaC_pre, vent, iga, moisture, inlettemp, changedtemp, changedvent, changediga, occupancy, changedmoisture, changedinlettemp)
 
             Select Case MotoreOrario.TipoDiCalcolo
-                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.FreeFloating
+                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
                     tetaH_pre = schedSCelti.FreeFloatingTetaH
                     tetaC_pre = schedSCelti.FreeFloatingTetaC
-                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.setpoint_no
+                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
                     tetaH_pre = MotoreOrario.general.FreeFloatingTetaH
                     tetaC_pre = MotoreOrario.general.FreeFloatingTetaC
                     vent = schedSCelti.FreeFloatingVent
                     iga = schedSCelti.FreeFloatingIGains
                     moisture = schedSCelti.FreeFloatingMoisture
                     inlettemp = schedSCelti.FreeFloatingInletAirTemp
-                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.Piena_potenza
-                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.setpoint_si
+                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
+                Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
             End Select
 
             MotoreOrario.schedule(iorac).OK = eseguito
@@ -756,7 +756,7 @@ Public Class ctrCalcolo
             orario.ImportaDatiClimatici(Comune, True)
         End If
         ' Piena_potenza for the first pass, setpoint_si for the second.
-        orario.TipoDiCalcolo = IIf(infinito, clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.Piena_potenza, clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.setpoint_si)
+        orario.TipoDiCalcolo = IIf(infinito, clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H, clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE)
         orario.GUID_UI = ""
         orario.GUIDZona = ""
         orario.CalcolaImpiantoOraPerOra = False
@@ -954,7 +954,7 @@ Public Class ctrCalcolo
                             prete = opas(disp.iddb)
                         End If
                         If prete.hre = 0 And prete.hce = 0 And prete.hre = 0 And prete.hri = 0 Then prete.initH(prete.Tipo)
-                        s = clEN_ISO_DIS_52016_Helper.modelloOpaca(prete, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta, Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.non_definito, disp.verso)
+                        s = clEN_ISO_DIS_52016_Helper.modelloOpaca(prete, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta, Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO, disp.verso)
 
                         s.Beta = disp.beta
                         s.Gamma = fromOrientaToGamma(disp.orienta, vx, vy)
@@ -1579,7 +1579,7 @@ Public Class ctrCalcolo
 
             End Select
 
-            Dim PompaDiCalore As New TERMOLOG.Archivi.clPompaDiCalore("", "", TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPADICALORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldaAcqua)
+            Dim PompaDiCalore As New TERMOLOG.Archivi.clPompaDiCalore("", "", TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
             PompaDiCalore.FromXMLNew(gen.PompaCalore)
             generatore.CopGue = New Double(PompaDiCalore.TFredda.Count, PompaDiCalore.TCalda.Count) {}
             generatore.PTU = New Double(PompaDiCalore.TFredda.Count, PompaDiCalore.TCalda.Count) {}

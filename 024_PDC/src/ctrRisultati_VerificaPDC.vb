@@ -806,7 +806,7 @@ Public Class ctrRisultati_VerificaPDC
 
     Chart1.Update()
 
-    Dim path As String = IO.Path.Combine(EN_ISO_DIS_52016.ClGlobal.folderTemp, "grafico-" & indexLocale.ToString & ".png")
+    Dim path As String = IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "grafico-" & indexLocale.ToString & ".png")
     Chart1.SaveImage(path, DataVisualization.Charting.ChartImageFormat.Png)
 
   End Sub

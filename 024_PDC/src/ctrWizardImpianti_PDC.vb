@@ -92,7 +92,7 @@ Public Class ctrWizardImpianti_PDC
         If sender Is ModificaToolStripMenuItem Then
             idGen = CType(cmbGeneratore.SelectedItem, Tuple(Of String, Integer, Integer, Integer, Single)).Item2
         End If
-        Using dlg As New ArchiviUI.frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCACS)
+        Using dlg As New ArchiviUI.frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
 
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
@@ -294,13 +294,13 @@ Public Class ctrWizardImpianti_PDC
         Try
             ' Reads the unit's XML to split power by service. A cooling-only unit gets heating
             ' power 0.
-            Dim pdc As New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, "", Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore)
+            Dim pdc As New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, "", Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE)
             pdc.FromXMLNew(Generatori.Find(generatoreDiCalore.idArchivio).PompaCalore)
             Select Case pdc.Servizio
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCRAFFR
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     generatoreDiCalore.Potenza = 0
                     generatoreDiCalore.PotenzaFreddo = pdc.RAFF_PotNom
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCSolaRAFFR, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCRiscRAFF
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     generatoreDiCalore.Potenza = pdc.PUtileNominale
                     generatoreDiCalore.PotenzaFreddo = pdc.RAFF_PotNom
                 Case Else
