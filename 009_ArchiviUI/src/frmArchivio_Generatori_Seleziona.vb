@@ -5,7 +5,7 @@
 Public Class frmArchivio_Generatori_Seleziona
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents CtrArchivio_Generatori_Seleziona1 As New ctrArchivio_Generatori_Seleziona With {.Dock = DockStyle.Fill}
+    Public WithEvents CtrArchivio_Generatori_Seleziona1 As New ctrArchivio_Generatori_Seleziona With {.Dock = DockStyle.Fill}
     Public Property idSelezione As Integer
 
     Public Sub New()

@@ -726,7 +726,7 @@ Public Class ctrFanCoilGriglia
         On Error Resume Next
         If e.Data.GetDataPresent("DevComponents.AdvTree.Node", True) Then
             Dim nodo As DevComponents.AdvTree.Node = e.Data.GetData("DevComponents.AdvTree.Node")
-            Dim radOdb As New clRadiatore
+            Dim radOdb As New TERMOLOG.Archivi.clRadiatore
             Dim idb As Integer = nodo.Tag
             radOdb.readFromDB(idb, Nothing)
             Dim pf As Point = foglio.PointToClient(New Point(e.X, e.Y))

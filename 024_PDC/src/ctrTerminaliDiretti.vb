@@ -776,7 +776,7 @@ Public Class ctrTerminaliDiretti
         If e.Data.GetDataPresent("DevComponents.AdvTree.Node", True) Then
             Dim mynode As DevComponents.AdvTree.Node = e.Data.GetData("DevComponents.AdvTree.Node")
 
-            Dim rad As New clRadiatore
+            Dim rad As New TERMOLOG.Archivi.clRadiatore
             Dim id As Integer = CInt(mynode.Tag)
             rad.readFromDB(id, Nothing)
             Dim p As Point = foglio.PointToClient(New Point(e.X, e.Y))

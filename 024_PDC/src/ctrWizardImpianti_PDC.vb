@@ -92,7 +92,7 @@ Public Class ctrWizardImpianti_PDC
         If sender Is ModificaToolStripMenuItem Then
             idGen = CType(cmbGeneratore.SelectedItem, Tuple(Of String, Integer, Integer, Integer, Single)).Item2
         End If
-        Using dlg As New ArchiviUI.frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
+        Using dlg As New ArchiviUI.frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cmbInstallazione.SelectedIndex = ProgettoPDC.clWizardImpianti_Generatore.E_INSTALLAZIONE.ESTERNO)
 
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
@@ -128,7 +128,7 @@ Public Class ctrWizardImpianti_PDC
         If sender Is ArchivioToolStripMenuItem Then
             'aggiungi generatore
             Dim dlg As New ArchiviUI.frmArchivio_Generatori_Seleziona
-            dlg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Versamento_Acqua
+            dlg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
             ' The archive dialog is filtered by the fluid implied by the type: water for index 0,
             ' air otherwise.
             If fluidoPozzoCaldo() = Archivi.Elementi.Generatore.E_FLUIDO.Acqua Then
@@ -187,7 +187,7 @@ Public Class ctrWizardImpianti_PDC
         Label3.Enabled = txtPotenzaPompe.Enabled
     End Sub
     Private Sub cmbUI_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles cmbGeneratore.MouseWheel, cmbUI.MouseWheel, cmbTerminale.MouseWheel, cmbServizi.MouseWheel, cmbInstallazione.MouseWheel, cmbConAccumulo.MouseWheel
-        BRALEREX.ArchiviUI.clWizardImpianti_Helper.EvitaRotella(sender, e)
+        ArchiviUI.clWizardImpianti_Helper.EvitaRotella(sender, e)
     End Sub
 
     ''' <summary>
@@ -575,7 +575,7 @@ Public Class ctrWizardImpianti_PDC
     End Sub
     Private Sub EsponiGeneratori()
         Generatori = ArchiviUI.clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        ArchiviUI.clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo(), Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Versamento_Acqua, cmbServizi.SelectedIndex, 0)
+        ArchiviUI.clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo(), Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE, cmbServizi.SelectedIndex, 0)
     End Sub
     ''' <summary>
     ''' Index 0 maps to water. Anything else, including -1, maps to air.

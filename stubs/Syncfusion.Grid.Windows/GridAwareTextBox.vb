@@ -12,5 +12,9 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim c = CType(pGriglia, System.Windows.Forms.DataGridView).CurrentCell
             Text = If(c Is Nothing OrElse c.Value Is Nothing, "", c.Value.ToString())
         End Sub
+
+        Public Property AutoSuggestFormula As Boolean
+        Public Property DisabledBackColor As System.Drawing.Color
+        Public Property EnabledBackColor As System.Drawing.Color
     End Class
 End Namespace

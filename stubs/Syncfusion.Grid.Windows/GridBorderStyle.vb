@@ -19,5 +19,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         DashDot
         Thick
         ThinPredefinedDotted4
+        ' named by part 024 (PDC)
+        Office2016DarkGray = 18
     End Enum
 End Namespace

@@ -7,5 +7,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         CopyStyles = 2
         PasteText = 4
         CopyRowHeader = 16
+        ' the stand-in keeps copied cells inside the program
+        InternalClipboard = 32
     End Enum
 End Namespace

@@ -81,5 +81,38 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return CurrentCell
             End Get
         End Property
+
+        ' Set after the cells are loaded; the handlers of typed edits set it again.
+        Public Property Modified As Boolean
+        Public Property ApplyVisualStyles As Boolean = True
+        ' True makes the grid read-only.
+        Public Property BrowseOnly As Boolean
+            Get
+                Return [ReadOnly]
+            End Get
+            Set(value As Boolean)
+                [ReadOnly] = value
+            End Set
+        End Property
+        ' The first scrollable column shown (1 = the first after the header).
+        Public Property LeftColIndex As Integer
+            Get
+                Return Math.Max(1, FirstDisplayedScrollingColumnIndex + 1)
+            End Get
+            Set(value As Integer)
+                If value >= 1 AndAlso value <= Columns.Count Then FirstDisplayedScrollingColumnIndex = value - 1
+            End Set
+        End Property
+        Public Sub ClearCells(range As GridRangeInfo, clearStyle As Boolean)
+            Model.ClearCells(range, clearStyle)
+            Invalidate()
+        End Sub
+        Private pColHidden As GridColHiddenCollection
+        Public ReadOnly Property ColHiddenEntries As GridColHiddenCollection
+            Get
+                If pColHidden Is Nothing Then pColHidden = New GridColHiddenCollection(Me)
+                Return pColHidden
+            End Get
+        End Property
     End Class
 End Namespace

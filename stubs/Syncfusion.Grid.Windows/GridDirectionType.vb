@@ -10,5 +10,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         Bottom
         Horizontal
         WrapCell
+        ' named by part 024 (PDC)
+        LastnNext = 9
+        GoToNextCellExpandRows = 10
+        GoToNextCellAppendRows = 11
     End Enum
 End Namespace

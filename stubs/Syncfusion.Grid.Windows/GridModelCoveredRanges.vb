@@ -16,5 +16,10 @@ Namespace Syncfusion.Windows.Forms.Grid
                 If r IsNot Nothing Then Me.Ranges.Add(r)
             Next
         End Sub
+
+        ' Drops the merged ranges that lie within range.
+        Public Sub Remove(range As GridRangeInfo)
+            Ranges.RemoveAll(Function(r) range.Contains(r))
+        End Sub
     End Class
 End Namespace

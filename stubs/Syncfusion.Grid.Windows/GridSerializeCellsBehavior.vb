@@ -10,5 +10,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Disabled
         ExcludeStaticCells
         IncludeStyles
+        ' named by part 024 (PDC)
+        IncludeDefault = 9
     End Enum
 End Namespace

@@ -6,5 +6,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         ShowCurrentRow
         ShowCurrentCell
         Floating
+        ' named by part 024 (PDC)
+        OnCellMouseOver = 5
     End Enum
 End Namespace

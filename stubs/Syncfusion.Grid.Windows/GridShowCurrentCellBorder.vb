@@ -6,5 +6,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         ShowAlways
         WhenGridActive
         GrayWhenLostFocus
+        ' named by part 024 (PDC)
+        AlwaysVisible = 5
+        GrayAlways = 6
     End Enum
 End Namespace

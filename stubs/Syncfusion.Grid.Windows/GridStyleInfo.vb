@@ -78,5 +78,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Text
             End Get
         End Property
+
+        Public Property Description As String
     End Class
 End Namespace

@@ -5,5 +5,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         WrapRow
         NextControlInForm
         WrapGrid
+        ' named by part 024 (PDC)
+        Content = 4
+        GrowCell = 5
     End Enum
 End Namespace
