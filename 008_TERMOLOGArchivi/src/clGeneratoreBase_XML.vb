@@ -86,6 +86,8 @@ Public Class clGeneratoreBase_XML
         CALDAIA_A_CONDENSAZIONE
         PDC_ELETTRICA
         PDC_A_METANO
+        ' named by part 024 (PDC)
+        MacchineFrigorifere = 16
     End Enum
 
     ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>

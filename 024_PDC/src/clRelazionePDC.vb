@@ -2003,7 +2003,7 @@ Public Class clRelazionePDC
         ' That is why this loop, and the list loops below, run over Valuta.Costi by index. The
         ' list from get_CostiPerTipo only decides whether a section gets any rows.
         For idx As Integer = 0 To Valuta.Costi.Count - 1
-            If Valuta.Costi(idx).Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazione AndAlso Valuta.Costi(idx).Costo < 0 Then
+            If Valuta.Costi(idx).Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi AndAlso Valuta.Costi(idx).Costo < 0 Then
                 CG -= Valuta.DatiOutput.ValoriAttualizzati(Valuta.DatiOutput.Periodo, idx)
             End If
         Next
@@ -2126,11 +2126,11 @@ Public Class clRelazionePDC
 
         ciTot = 0
 
-        Dim r_costiPeriodiciVita = Valuta.get_CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostoRicavoSmaltimento)
+        Dim r_costiPeriodiciVita = Valuta.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento)
         If r_costiPeriodiciVita IsNot Nothing AndAlso r_costiPeriodiciVita.Count > 0 Then
             For cnt As Integer = 0 To Valuta.Costi.Count - 1
                 Dim stc As Archivi.Certificazione.clCosto_Calcolo = Valuta.Costi(cnt)
-                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostoRicavoSmaltimento Then
+                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento Then
                     ' anno is the smaller of AnnoFine and Periodo. The rate column shows "VAR"
                     ' when Periodo is at least twice AnnoFine, and otherwise Rd at anno. Example:
                     ' Periodo 30 with AnnoFine 15 gives "VAR"; with AnnoFine 20 it gives Rd(20).
@@ -2161,14 +2161,14 @@ Public Class clRelazionePDC
 
         ciTot = 0
 
-        r_costiPeriodiciVita = Valuta.get_CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostoPeriodico)
+        r_costiPeriodiciVita = Valuta.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici)
         If r_costiPeriodiciVita IsNot Nothing AndAlso r_costiPeriodiciVita.Count > 0 Then
             For cnt As Integer = 0 To Valuta.Costi.Count - 1
                 Dim stc As Archivi.Certificazione.clCosto_Calcolo = Valuta.Costi(cnt)
                 ' Periodic entries are split by sign. Costo above 0 goes here; Costo of 0 or below
                 ' goes to the revenue table further down. Each CostoPeriodico entry therefore
                 ' appears in exactly one of the two.
-                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostoPeriodico AndAlso stc.Costo > 0 Then
+                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici AndAlso stc.Costo > 0 Then
                     ' Values are read at anno, the smaller of AnnoFine and Periodo, and the total
                     ' adds up those values. Example: AnnoFine 10 with Periodo 30 reads year 10.
                     Dim anno As Integer = IIf(stc.AnnoFine < Valuta.DatiOutput.Periodo, stc.AnnoFine, Valuta.DatiOutput.Periodo)
@@ -2196,11 +2196,11 @@ Public Class clRelazionePDC
 
         ciTot = 0
 
-        r_costiPeriodiciVita = Valuta.get_CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicavoPeriodico)
+        r_costiPeriodiciVita = Valuta.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
         If r_costiPeriodiciVita IsNot Nothing AndAlso r_costiPeriodiciVita.Count > 0 Then
             For cnt As Integer = 0 To Valuta.Costi.Count - 1
                 Dim stc As Archivi.Certificazione.clCosto_Calcolo = Valuta.Costi(cnt)
-                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostoPeriodico AndAlso stc.Costo <= 0 Then
+                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici AndAlso stc.Costo <= 0 Then
                     Dim anno As Integer = IIf(stc.AnnoFine < Valuta.DatiOutput.Periodo, stc.AnnoFine, Valuta.DatiOutput.Periodo)
                     dsStampa.Tables("15459RicaviPeriodici").Rows.Add(stc.Descrizione, stc.Costo.ToString("N2"), stc.AnnoFine, Valuta.DatiOutput.fpv(anno).ToString("N3"), Valuta.DatiOutput.ValoriAttualizzati(anno, cnt).ToString("N2"))
                     ciTot += Valuta.DatiOutput.ValoriAttualizzati(anno, cnt)
@@ -2226,11 +2226,11 @@ Public Class clRelazionePDC
 
         ciTot = 0
 
-        r_costiPeriodiciVita = Valuta.get_CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.UnaTantum)
+        r_costiPeriodiciVita = Valuta.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum)
         If r_costiPeriodiciVita IsNot Nothing AndAlso r_costiPeriodiciVita.Count > 0 Then
             For cnt As Integer = 0 To Valuta.Costi.Count - 1
                 Dim stc As Archivi.Certificazione.clCosto_Calcolo = Valuta.Costi(cnt)
-                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.UnaTantum Then
+                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum Then
                     ' One-off items are read from ValoriFinali at anno, and the rate column shows
                     ' Rd for that same year.
                     Dim anno As Integer = IIf(stc.AnnoFine < Valuta.DatiOutput.Periodo, stc.AnnoFine, Valuta.DatiOutput.Periodo)
@@ -2260,7 +2260,7 @@ Public Class clRelazionePDC
 
         ciTot = 0
 
-        r_costiPeriodiciVita = Valuta.get_CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.ValoriFinali)
+        r_costiPeriodiciVita = Valuta.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.ValoriFinali)
         If r_costiPeriodiciVita IsNot Nothing AndAlso r_costiPeriodiciVita.Count > 0 Then
             For idx As Integer = 0 To Valuta.Costi.Count - 1
                 Dim fi As Archivi.Certificazione.clCosto_Calcolo = Valuta.Costi(idx)
@@ -2299,11 +2299,11 @@ Public Class clRelazionePDC
 
         ' Only deductions with negative Costo are counted and listed. The rate column uses fpv at
         ' Periodo for every row.
-        r_costiPeriodiciVita = Valuta.get_CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazione).Where(Function(x) x.Costo < 0)
+        r_costiPeriodiciVita = Valuta.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi).Where(Function(x) x.Costo < 0)
         If r_costiPeriodiciVita IsNot Nothing AndAlso r_costiPeriodiciVita.Count > 0 Then
             For cnt As Integer = 0 To Valuta.Costi.Count - 1
                 Dim stc As Archivi.Certificazione.clCosto_Calcolo = Valuta.Costi(cnt)
-                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazione AndAlso stc.Costo < 0 Then
+                If stc.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi AndAlso stc.Costo < 0 Then
                     dsStampa.Tables("15459Detrazionifiscali").Rows.Add(stc.Descrizione, stc.Costo.ToString("N2"), stc.AnnoFine, Valuta.DatiOutput.fpv(Valuta.DatiOutput.Periodo).ToString("N3"), Valuta.DatiOutput.ValoriAttualizzati(Valuta.DatiOutput.Periodo, cnt).ToString("N2"))
                     ciTot += Valuta.DatiOutput.ValoriAttualizzati(Valuta.DatiOutput.Periodo, cnt)
                 End If
@@ -2403,7 +2403,7 @@ Public Class clRelazionePDC
             'netti
             Dim incentivo As Double = 0
             For cnt As Integer = 0 To Valuta.Costi.Count - 1
-                If Valuta.Costi(cnt).Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazione AndAlso Valuta.Costi(cnt).Costo < 0 Then
+                If Valuta.Costi(cnt).Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi AndAlso Valuta.Costi(cnt).Costo < 0 Then
                     ' Detrazione entries with negative Costo are summed at vita with the sign
                     ' reversed. A value of -2 000 therefore prints as an incentive of 2 000.
                     incentivo -= .ValoriAttualizzati(vita, cnt)

@@ -335,7 +335,7 @@ Partial Public Class ctrDispersioniGriglia
     pConstraint(oTags).Add(Tuple.Create(Colonnas.VERSO, "@seed=1000"))
     ' ChrW(57996) must stay among the COLORE allowed values set in the permissions block, or this
     ' forced value would fall outside them.
-    pConstraint(oTags).Add(Tuple.Create(Colonnas.COLORE, ChrW(57996)))
+    pConstraint(oTags).Add(Tuple.Create(Colonnas.COLORE, CStr(ChrW(57996))))
 
 
     ''Col, PreText, Seed, PostText
@@ -357,9 +357,9 @@ Partial Public Class ctrDispersioniGriglia
     ' pPreset is replaced with an empty dictionary on every call.
     pPreset = New Dictionary(Of String, List(Of Tuple(Of Integer, String)))
 
-    For Each ostruttura In pProg.pGeometria.pStrutture
+    For Each ostruttura In frmMAIN.ilProgetto.strutture
 
-      Select Case ostruttura.pCodice
+      Select Case ostruttura.codice
 
 
         Case Else

@@ -357,7 +357,7 @@ Partial Class ctrDispersioniGriglia
                 Case E_RIGA.Nulla
                     localeStrutture = -1
             End Select
-            CopiaStrutture(CtrSelettoreStrutture1.selezione(), localeStrutture)
+            CopiaStrutture(CtrSelettoreStrutture1.selezione, localeStrutture)
         Else
             Dim t As String = e.Data.GetData("Text")
             Select Case tipoRiga(riga)

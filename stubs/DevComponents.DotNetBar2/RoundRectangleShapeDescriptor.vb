@@ -18,5 +18,10 @@ Namespace DevComponents.DotNetBar
             p.CloseFigure()
             Return p
         End Function
+
+        ' the designer's default corner
+        Public Sub New()
+            Me.New(2)
+        End Sub
     End Class
 End Namespace

@@ -364,10 +364,15 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Set
         End Property
 
-        Default Public Shadows ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
+        Default Public Shadows Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get
                 Return Model(row, col)
             End Get
+            ' A cell set from another style takes a copy of it.
+            Set(value As GridStyleInfo)
+                Model.SetCell(row, col, New GridStyleInfo(value))
+                Invalidate()
+            End Set
         End Property
 
         ' Shows the model: columns (hidden ones not), rows with their heights, the controls cells hold over their rows.

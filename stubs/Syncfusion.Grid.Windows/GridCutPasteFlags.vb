@@ -8,5 +8,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         PasteText = 4
         PasteCellData = 8
         InternalClipboard = 32
+        CutCells = 64
+        DeleteData = 128
     End Enum
 End Namespace

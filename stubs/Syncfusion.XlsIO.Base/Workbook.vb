@@ -14,6 +14,12 @@ Namespace Syncfusion.XlsIO
             Worksheets = New WorksheetList(Me)
         End Sub
 
+        ' A workbook read from a stream (no path: SaveAs names one).
+        Public Sub New(stream As System.IO.Stream)
+            Book = NPOI.SS.UserModel.WorkbookFactory.Create(stream)
+            Worksheets = New WorksheetList(Me)
+        End Sub
+
         ' A new .xlsx workbook with the given number of sheets ("Sheet1" ...), saved with SaveAs.
         Public Sub New(sheets As Integer)
             Book = New NPOI.XSSF.UserModel.XSSFWorkbook()

@@ -10,6 +10,12 @@ Namespace Syncfusion.XlsIO
             Return wb
         End Function
 
+        Public Function Open(stream As System.IO.Stream, openType As ExcelOpenType) As IWorkbook Implements IWorkbooks.Open
+            Dim wb As New Workbook(stream)
+            Add(wb)
+            Return wb
+        End Function
+
         Public Function Create(sheets As Integer) As IWorkbook Implements IWorkbooks.Create
             Dim wb As New Workbook(sheets)
             Add(wb)

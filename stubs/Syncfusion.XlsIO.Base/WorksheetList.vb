@@ -15,6 +15,14 @@ Namespace Syncfusion.XlsIO
             End Get
         End Property
 
+        Public Function GetEnumerator() As IEnumerator(Of IWorksheet) Implements IEnumerable(Of IWorksheet).GetEnumerator
+            Return Enumerable.Range(0, Count).Select(Function(i) Item(i)).GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+
         Public ReadOnly Property Count As Integer Implements IWorksheets.Count
             Get
                 Return owner.Book.NumberOfSheets

@@ -243,6 +243,8 @@ Namespace Certificazione
             <ComponentModel.Description("Costi una tantum")> CostiUnaTantum
             <ComponentModel.Description("Costi di smaltimento")> CostiSmaltimento
             <ComponentModel.Description("Incentivi-Prestiti-Flussi di cassa")> Incentivi
+            ' named by part 024 (PDC)
+            <ComponentModel.Description("Valori finali")> ValoriFinali = 6
         End Enum
 
         Public Property Descrizione As String
