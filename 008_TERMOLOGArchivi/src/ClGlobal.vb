@@ -63,6 +63,12 @@ Public Class ClGlobal
         ZNRDanno = 17
         ZNRDissipazione = 18
         ZNRSolare = 19
+        ' orientations named by part 024 (PDC)
+        EST = 20
+        NORD = 21
+        OVEST = 22
+        SUD = 23
+        ORIZZONTALE = 24
     End Enum
 
     Public Enum E_SERVIZIO
@@ -2166,6 +2172,11 @@ Public Class ClGlobal
                 Return "Da zona non riscaldata verso esterno"
             Case E_VERSO.LOCALE_INTERNO_ALLA_ZONA
                 Return "Locale interno alla zona"
+            Case E_VERSO.EST : Return "Est"
+            Case E_VERSO.NORD : Return "Nord"
+            Case E_VERSO.OVEST : Return "Ovest"
+            Case E_VERSO.SUD : Return "Sud"
+            Case E_VERSO.ORIZZONTALE : Return "Orizzontale"
             Case Else
                 Return ""
         End Select

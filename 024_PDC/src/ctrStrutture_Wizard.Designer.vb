@@ -856,7 +856,7 @@ Partial Class ctrStrutture_Wizard
 		Me.ProgressGenera.Font = New System.Drawing.Font("Segoe UI", 14.0!)
 		Me.ProgressGenera.LimiteTimer = CType(0UL, UInt64)
 		Me.ProgressGenera.Location = New System.Drawing.Point(93, 266)
-		Me.ProgressGenera.ModalitaTesto = RensaTra.Controlli.LogicalProgress.TipoModalitaTesto.TestoPersonalizzato
+		Me.ProgressGenera.ModalitaTesto = RensaTra.Controlli.LogicalProgress.TipoModalitaTesto.Testo
 		Me.ProgressGenera.Name = "ProgressGenera"
 		Me.ProgressGenera.Size = New System.Drawing.Size(848, 30)
 		Me.ProgressGenera.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled

@@ -220,7 +220,7 @@ Public Class ctrStrutture_Wizard
         ' When DeltaTMax is 0, the phase-shift fields are left untouched.
         If calcoloSfasamento.CondizioniAlContorno.DeltaTMax <> 0 Then
 
-            calcoloSfasamento.Colore = Sfasamento.Sfasamento_Calcolo.E_COLORE.MEDIO
+            calcoloSfasamento.Colore = Sfasamento.Sfasamento_Calcolo.E_COLORE.E_MEDIO
             calcoloSfasamento.CalcolaIrraggiamento = False
             calcoloSfasamento.Direzione = nuovaOpaca.Orientamento
             calcoloSfasamento.Calcola(24)
@@ -278,7 +278,7 @@ Public Class ctrStrutture_Wizard
         nuovaFinestra.primoCoeffTrasmSolare.indexTipoVetro = struttura.TipoVetro
         nuovaFinestra.TipoTapparella = struttura.TipoChiusura
         ' Kept consistent with TipoTapparella: true only for senza_protezione.
-        nuovaFinestra.SenzaTapparelle = (struttura.TipoChiusura = Finestra.E_TIPO_CHIUSURA.senza_protezione)
+        nuovaFinestra.SenzaTapparelle = (struttura.TipoChiusura = Finestra.E_TIPO_CHIUSURA.Nessuna)
         nuovaFinestra.Permeabilita = 2
         nuovaFinestra.Fshut = 0.6
 
@@ -287,7 +287,7 @@ Public Class ctrStrutture_Wizard
         ' gglSun, uTelaio and uVetro are passed in here and read later for the solar factor, frame
         ' and glass, so this call must come before those assignments. Uw is always computed
         ' without a closure, whatever TipoChiusura is.
-        nuovaFinestra.Uw = clWizardStrutture_Serramento.CalcolaU(struttura.TipoTelaio, struttura.TipoVetro, Finestra.E_TIPO_CHIUSURA.senza_protezione, gglSun, uTelaio, uVetro)
+        nuovaFinestra.Uw = clWizardStrutture_Serramento.CalcolaU(struttura.TipoTelaio, struttura.TipoVetro, Finestra.E_TIPO_CHIUSURA.Nessuna, gglSun, uTelaio, uVetro)
 
         nuovaFinestra.Calcola_DR()
         nuovaFinestra.Calcola_UprimoW()
@@ -310,7 +310,7 @@ Public Class ctrStrutture_Wizard
 
         'se ho chiusura senza tapparella devo azzerare il g>gl
         'se non è senza tapparelle devo comunque fargli vedere che nn è un'opzione mobile ma ad es tende e imposta g>gl=0.14
-        If struttura.TipoChiusura = Finestra.E_TIPO_CHIUSURA.senza_protezione Then
+        If struttura.TipoChiusura = Finestra.E_TIPO_CHIUSURA.Nessuna Then
             'azzzero i g>gl e lo faccio solo se senza protezione
             If struttura.Tende = False Then
                 ' Only with no closure and no curtains is the ratio zeroed. With curtains it keeps
@@ -327,7 +327,7 @@ Public Class ctrStrutture_Wizard
         nuovaFinestra.boolNessunaSchermaturaMobile = Not (struttura.Tende)
         ' With any closure, the window is marked as having a movable shading even when Tende is
         ' False, overriding the previous line.
-        If struttura.TipoChiusura <> Finestra.E_TIPO_CHIUSURA.senza_protezione Then
+        If struttura.TipoChiusura <> Finestra.E_TIPO_CHIUSURA.Nessuna Then
             nuovaFinestra.cmbTipoSchermaturaSolare = 5
             nuovaFinestra.testoSchermatureMobili = "0;0;0;0;False;0;0;0;0;0;0;1;1"
             nuovaFinestra.boolNessunaSchermaturaMobile = False
@@ -357,21 +357,21 @@ Public Class ctrStrutture_Wizard
         nuovaFinestra.primoTelaio.Uf = uTelaio
 
         Select Case struttura.TipoTelaio
-            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.MetalloSenzaTR
+            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.METALLO
                 nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
-            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.MetalloConTR
+            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.METALLO_TAGLIO
                 nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_TAGLIO_TERMICO
-            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.PVC_1_Camera
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.PVC
+            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.PVC
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                 nuovaFinestra.primoTelaio.indexTipo = 0
-            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.PVC_Multicamera
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.PVC
+            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.PVC
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                 nuovaFinestra.primoTelaio.indexTipo = 1
-            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.Legno_duro_bergersen
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO_Bergersen
+            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.LEGNO_DURO
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO
                 nuovaFinestra.primoTelaio.indexTipo = 1
-            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.Legno_duro_abete
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO_Bergersen
+            Case clWizardStrutture_Serramento.MATERIALE_TELAIO.LEGNO_TENERO
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO
                 nuovaFinestra.primoTelaio.indexTipo = 0
         End Select
 
@@ -566,23 +566,23 @@ Public Class ctrStrutture_Wizard
         IstanzaWizard.NonConoscoAnno = True
         Select Case True
             Case Val(frmMain.ilProgetto.annoCostruzione) <= 1900
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Prima1900
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Fino_1900
             ' Each upper bound is inclusive: 1920 gives Da1900a1920 and 1921 gives Da1920a1945;
             ' 1975 gives Da1960a1975.
             Case Val(frmMain.ilProgetto.annoCostruzione) > 1900 AndAlso Val(frmMain.ilProgetto.annoCostruzione) <= 1920
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Da1900a1920
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Periodo_1901_1920
             Case Val(frmMain.ilProgetto.annoCostruzione) > 1920 AndAlso Val(frmMain.ilProgetto.annoCostruzione) <= 1945
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Da1920a1945
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Periodo_1921_1945
             Case Val(frmMain.ilProgetto.annoCostruzione) > 1945 AndAlso Val(frmMain.ilProgetto.annoCostruzione) <= 1960
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Da1945a1960
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Periodo_1946_1960
             Case Val(frmMain.ilProgetto.annoCostruzione) > 1960 AndAlso Val(frmMain.ilProgetto.annoCostruzione) <= 1975
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Da1960a1975
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Periodo_1961_1975
             Case Val(frmMain.ilProgetto.annoCostruzione) > 1975 AndAlso Val(frmMain.ilProgetto.annoCostruzione) <= 1990
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Da1975a1990
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Periodo_1976_1990
             Case Val(frmMain.ilProgetto.annoCostruzione) > 1990 AndAlso Val(frmMain.ilProgetto.annoCostruzione) <= 2005
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Da1990a2005
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Periodo_1991_2005
             Case Val(frmMain.ilProgetto.annoCostruzione) > 2005
-                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Dopo2005
+                IstanzaWizard.EpocaCostruzione = clWizardStrutture.EPOCA_COSTRUZIONE.Dopo_2005
         End Select
         ' Windows are offered only when Finestre was called beforehand.
         IstanzaWizard.CreaSerramenti = pfinestre
@@ -600,7 +600,7 @@ Public Class ctrStrutture_Wizard
 
         On Error Resume Next
 
-        clCollezioneMateriali.AggiornaRelazioneConMaterialiTermolog(ClGlobal.folderTemp)
+        clCollezioneMateriali.AggiornaRelazioneConMateriali(True, ClGlobal.folderTemp, False, 0)
 
     End Sub
 
@@ -634,7 +634,7 @@ Public Class ctrStrutture_Wizard
         Dim u As Double = IIf(isolato, 1, 6)
 
         Dim precalcolate As New clCollezionePrecalcolate
-        precalcolate.RetrieveFromDBFast(ClGlobal.File_DB, Precalcolata.E_TIPO_PRECALCOLATA.Cassonetti, cnn)
+        precalcolate.RetrieveFromDBFast(ClGlobal.File_DB, Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO, cnn)
 
         For Each item In precalcolate
             If item.Uunica AndAlso (item.U = u) Then
@@ -653,7 +653,7 @@ Public Class ctrStrutture_Wizard
         Cassonetto.Capacita = 1
         Cassonetto.DisperdeVerso = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.esterno)
         Cassonetto.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-        Cassonetto.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Cassonetti
+        Cassonetto.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
 
 
         Cassonetto.ValoreRicavatoDa = "UNITR 11552:2014"
@@ -684,15 +684,15 @@ Public Class ctrStrutture_Wizard
         Dim nome As String = String.Empty
 
         Select Case tipo
-            Case Finestra.E_TIPO_VETRO.monolastra
+            Case Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                 nome = "vetro singolo"
-            Case Finestra.E_TIPO_VETRO.doppia_A12
+            Case Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
                 nome = "vetro doppio (4-12-4) aria"
-            Case Finestra.E_TIPO_VETRO.doppia_A12Myf175
+            Case Finestra.E_TIPO_VETRO.DOPPIO_VETRO_CON_RIVESTIMENTO_BASSO_EMISSIVO
                 nome = "vetro doppio (4-12-4) aria BE"
-            Case Finestra.E_TIPO_VETRO.tripla_A12
+            Case Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                 nome = "vetro triplo (4-12-4-12-4) aria"
-            Case Finestra.E_TIPO_VETRO.tripla_A12Myf175
+            Case Finestra.E_TIPO_VETRO.TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO
                 nome = "vetro triplo (4-12-4-12-4) aria BE"
         End Select
 
@@ -726,36 +726,36 @@ Public Class ctrStrutture_Wizard
 
         If IstanzaWizard.IsolamentoOpache Then
             stru = New ULimiteStruttura(ClGlobal.folderTemp)
-            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Verticali
+            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
             stru.Verso = ClGlobal.E_VERSO.esterno
             stru.E_UnaStruttura_Relazione(ClGlobal.prog, dataDiRif, String.Empty)
-            ULimitePareti = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+            ULimitePareti = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         End If
 
 
         If IstanzaWizard.IsolamentoSolai Then
             stru = New ULimiteStruttura(ClGlobal.folderTemp)
-            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SolaiPavimenti
+            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
             stru.Verso = ClGlobal.E_VERSO.esterno
             stru.E_UnaStruttura_Relazione(ClGlobal.prog, dataDiRif, String.Empty)
-            ULimitePavimenti = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+            ULimitePavimenti = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         End If
 
         ' One flag drives both the ceiling and the roof limits, each computed for its own
         ' category.
         If IstanzaWizard.IsolamentoCopertura Then
             stru = New ULimiteStruttura(ClGlobal.folderTemp)
-            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SottotettiSoffitti
+            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
             stru.Verso = ClGlobal.E_VERSO.esterno
             stru.E_UnaStruttura_Relazione(ClGlobal.prog, dataDiRif, String.Empty)
-            ULimiteSoffitti = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+            ULimiteSoffitti = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
             stru = New ULimiteStruttura(ClGlobal.folderTemp)
-            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SottotettiTerrazze
+            stru.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
             stru.Verso = ClGlobal.E_VERSO.esterno
             stru.E_UnaStruttura_Relazione(ClGlobal.prog, dataDiRif, String.Empty)
-            ULimiteCoperture = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+            ULimiteCoperture = stru.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         End If
 
 

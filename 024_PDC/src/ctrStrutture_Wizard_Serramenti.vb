@@ -175,8 +175,8 @@ Public Class ctrStrutture_Wizard_Serramenti
     Public Sub New_Load(ByVal elencoStrutture As List(Of clWizardStrutture_Opaca.CODICE_STRUTTURA))
         On Error Resume Next
 
-        For Each codice In elencoStrutture
-            If clWizardStrutture_Opaca.TipoFromCodice(codice) = TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.Serramento Then
+        For Each codice As clWizardStrutture_Opaca.CODICE_STRUTTURA In elencoStrutture
+            If clWizardStrutture_Opaca.TipoFromCodice(codice) = TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.VETRO Then
                 Me.New_Load_Serramento(codice)
                 Exit For
             End If
@@ -231,7 +231,7 @@ Public Class ctrStrutture_Wizard_Serramenti
             Dim msgAvviso As String = String.Format("Non hai indicato le dimensioni per uno o più serramenti.{0}" &
                                                    "Proseguendo le righe senza dimensioni verranno ignorate in fase di creazione.{0}" &
                                                    "Vuoi proseguire?", vbCrLf)
-            Using msg = New RensaTra.Controlli.LogicalMsgBox(msgAvviso, RensaTra.Controlli.LogicalMsgBoxTipi.YesNo)
+            Using msg = New RensaTra.Controlli.LogicalMsgBox(msgAvviso, RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.YESNO)
                 If msg.ShowDialog(Me) = DialogResult.OK Then
                     Return True
                 Else

@@ -148,5 +148,21 @@ Namespace DevComponents.DotNetBar
         End Property
         Public Property FormAcceptButton As eWizardFormAcceptButton
         Public Property FormCancelButton As eWizardFormCancelButton
+        Public Property BackButtonText As String
+            Get
+                Return _back.Text
+            End Get
+            Set(value As String)
+                _back.Text = value
+            End Set
+        End Property
+        Public Property CancelButtonText As String
+            Get
+                Return _cancel.Text
+            End Get
+            Set(value As String)
+                _cancel.Text = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -6,5 +6,7 @@ Namespace Syncfusion.Windows.Forms
         Horizontal
         Both
         Low
+        ' named by part 024 (PDC)
+        ClickAndScroll = 5
     End Enum
 End Namespace

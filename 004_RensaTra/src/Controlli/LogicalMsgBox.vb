@@ -42,6 +42,20 @@ Namespace Controlli
             Me.BottoneCANCELText = buttonCANCEL
         End Sub
 
+        ''' <summary>The buttons a box offers; YESNO names them Sì and No.</summary>
+        Public Enum E_TipoBottoni
+            OKCANCEL = 0
+            YESNO = 1
+        End Enum
+
+        Public Sub New(ByVal msg As String, ByVal bottoni As E_TipoBottoni)
+            Me.New(msg, 0)
+            If bottoni = E_TipoBottoni.YESNO Then
+                Me.BottoneOKText = "Sì"
+                Me.BottoneCANCELText = "No"
+            End If
+        End Sub
+
         Public Property BottoneOKText As String
             Get
                 Return OK_Button.Text

@@ -102,8 +102,9 @@ Public Class clWizardStrutture_Opaca
         SER_06
         SER_07
         SER_08
-
-    End Enum
+            ' named by part 024 (PDC)
+            SOTTOTETTO_3A = 75
+        End Enum
 #Region "PROPRIETÀ"
     Public Property Codice As CODICE_STRUTTURA
     Public ReadOnly Property CodiceToString As String

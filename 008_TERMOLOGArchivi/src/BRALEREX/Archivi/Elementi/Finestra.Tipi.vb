@@ -247,6 +247,8 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       METALLO_LEGNO = 3
       <Description("Metallo")>
       METALLO = 4
+            ' named by part 024 (PDC)
+            METALLO_TAGLIO_TERMICO = 5
     End Enum
 
     Public Enum E_TIPO_RIVESTIMENTO_VETRO

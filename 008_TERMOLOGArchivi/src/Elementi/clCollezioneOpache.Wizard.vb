@@ -1,0 +1,49 @@
+Imports System.Data.SqlServerCe
+
+Namespace Elementi
+    ' What the structures wizard of part 024 asks of the collection: a code no row uses yet, and the saving of a new element.
+    Partial Public Class clCollezioneOpache
+        ''' <summary>
+        ''' Returns codice, or codice followed by formato filled with 1, 2 ... (".1", ".2" for ".{0}"), the first that no
+        ''' row of tabella uses yet (compared without case).
+        ''' </summary>
+        Public Shared Function GetCodiceUnivoco(nomeDB As String, codice As String, formato As String, tabella As String, Optional connection As SqlCeConnection = Nothing) As String
+            On Error Resume Next
+            Dim destroy As Boolean
+            If connection Is Nothing Then
+                connection = clHelperDBSqlCE.getConnection(nomeDB)
+                destroy = True
+            End If
+            Dim codici As New HashSet(Of String)
+            Using cmd As SqlCeCommand = connection.CreateCommand
+                cmd.CommandText = String.Format("SELECT codice FROM {0}", tabella)
+                Dim r As SqlCeDataReader = cmd.ExecuteReader
+                While r.Read
+                    If Not IsDBNull(r(0)) Then codici.Add(CStr(r(0)).ToLower)
+                End While
+                r.Close()
+            End Using
+            If destroy Then connection.Close()
+            Dim ris As String = codice
+            Dim i As Integer = 0
+            While codici.Contains(ris.ToLower)
+                i += 1
+                ris = codice & String.Format(formato, i)
+            End While
+            Return ris
+        End Function
+
+        ''' <summary>
+        ''' Saves the new element into the database nomeDB (through connection when given) and gives back its id.
+        ''' </summary>
+        Public Shared Sub IniettaElementoLocale(opaca As Opaca, nomeDB As String, ByRef id As Integer, Optional connection As SqlCeConnection = Nothing)
+            Dim destroy As Boolean
+            If connection Is Nothing Then
+                connection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
+                destroy = True
+            End If
+            id = opaca.writeOnDB(connection)
+            If destroy Then connection.Close()
+        End Sub
+    End Class
+End Namespace
