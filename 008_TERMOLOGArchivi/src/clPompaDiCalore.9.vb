@@ -317,6 +317,8 @@ Partial Public Class clPompaDiCalore
     Public Enum E_TipoPompa
         Compressione = 0
         Assorbimento = 1
+        ' named by part 024 (PDC)
+        ACQUA = 2
     End Enum
 
     Public Enum E_TipoFunzionamento
@@ -326,6 +328,8 @@ Partial Public Class clPompaDiCalore
         Gradini = 1
         <DescriptionAttribute("Modulante")>
         Modulante = 2
+        ' named by part 024 (PDC)
+        REVERSIBILE = 3
     End Enum
 
     Public Enum E_FluidoPompa
@@ -359,6 +363,8 @@ Partial Public Class clPompaDiCalore
     Public Enum e_Tipo_PozzoCaldo
         Con_Accumulo
         Senza_Accumulo
+        ' named by part 024 (PDC)
+        TUTTA_ARIA = 2
     End Enum
 
     Public Enum E_TipoMacchinaAssorbimento

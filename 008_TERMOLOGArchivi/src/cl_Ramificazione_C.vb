@@ -547,6 +547,8 @@ Imports TERMOLOG.Strumenti
         Pannelli_isolati_annegati_a_pavimento = 4
         '"Pannelli isolati annegati a soffitto"
         Pannelli_isolati_annegati_a_soffitto = 5
+        ' named by part 024 (PDC)
+        NON_DEFINITO = 6
     End Enum
 
     ''' <summary>

@@ -426,6 +426,8 @@ Public Class cl_Accumulo
 		Compensatore = 4
 		' named by part 016 (IG)
 		Accumulo_di_sistema_solare_termico = 5
+		' named by part 024 (PDC)
+		REALE = 6
 	End Enum
 
 End Class

@@ -76,8 +76,8 @@ Public Class clEsporta
 
 
         'setto dati in Progetto
-        ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.MANUTENZIONE_STRAORDINARIA
-        ClGlobal.prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.NUOVO_IMPIANTO
+        ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
+        ClGlobal.prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Riqualificazione_energetica
 
         ' The "not provided" flags are the inverse of the project's service flags. The zone flags
         ' further down read them, so these must be set first.
@@ -112,7 +112,7 @@ Public Class clEsporta
         If anagrafica.ID > 0 Then
             ClGlobal.prog.IDCommittente = anagrafica.ID
         Else
-            progetto.Committente.Soggetto = clAnagrafica.E_TIPO_SOGGETTO.CLIENTE
+            progetto.Committente.Soggetto = clAnagrafica.E_TIPO_SOGGETTO.Committente
             progetto.Committente.WriteOnDBSqlce()
             ClGlobal.prog.IDCommittente = progetto.Committente.ID
         End If
@@ -121,7 +121,7 @@ Public Class clEsporta
         If anagrafica.ID > 0 Then
             ClGlobal.prog.IDProgettistaImpiantiTermici = anagrafica.ID
         Else
-            progetto.Progettista.Soggetto = clAnagrafica.E_TIPO_SOGGETTO.CLIENTE
+            progetto.Progettista.Soggetto = clAnagrafica.E_TIPO_SOGGETTO.Committente
             progetto.Progettista.WriteOnDBSqlce()
             ClGlobal.prog.IDProgettistaImpiantiTermici = progetto.Progettista.ID
         End If
@@ -487,11 +487,11 @@ Public Class clEsporta
 
                 If dispersione.precalcolata Then
                     'uso il secondo
-                    Dispers_.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATO_UOPACO
+                    Dispers_.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                 Else
                     'uso il primo 
-                    Dispers_.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATO
+                    Dispers_.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 End If
             End If
 
@@ -552,7 +552,7 @@ Public Class clEsporta
         ClGlobal.edificio.SistemiImpiantistici_C.Clear()
 
         'Scrittura sistemi impiantistici 
-        Dim generatore As Archivi.clGeneratoreBase_XML = Nothing
+        Dim generatore As TERMOLOG.Archivi.clGeneratoreBase_XML = Nothing
 
 
         ' Maps are keyed by generator GUID. A repeated GUID fails Add, which is skipped.
@@ -566,10 +566,10 @@ Public Class clEsporta
 
             For Each gen In progetto.generatori
 
-                Dim gen_ As New Archivi.Elementi.Generatore
+                Dim gen_ As New TERMOLOG.Archivi.Elementi.Generatore
                 gen_.RetrieveFromId(Programma.Nome_db, gen.idArchivio)
 
-                Dim pompaArchivio As New Archivi.clPompaDiCalore("", "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.DATI_PD, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO)
+                Dim pompaArchivio As New TERMOLOG.Archivi.clPompaDiCalore("", "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                 pompaArchivio.FromXMLNew(gen_.PompaCalore)
 
                 ' The archive heat pump is saved as <GUID>.xml in the package. Both cases below
@@ -578,7 +578,7 @@ Public Class clEsporta
                 pompaArchivio.SalvaXMLNew(NomeFileXML)
                 gen.nomefile = NomeFileXML
 
-                Dim generatore_db As New Archivi.clGeneratore_DB(cartella)
+                Dim generatore_db As New TERMOLOG.Archivi.clGeneratore_DB(cartella)
                 ' The central plant does not exist yet. Its GUID is set after it is built, and the
                 ' generator row is written a second time.
                 generatore_db.GUIDCentraleTermica = ""
@@ -628,13 +628,13 @@ Public Class clEsporta
                         End If
 
                         'creo il generatore
-                        Dim pdc1 As New Archivi.clPompaDiCalore(cartella, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.DATI_PDC_ACQUA_H_C, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO)
+                        Dim pdc1 As New TERMOLOG.Archivi.clPompaDiCalore(cartella, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                         pdc1.GUID_XML = gen.GUID
                         pdc1.CaricaDaXMLNew(NomeFileXML)
                         pdc1.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.REVERSIBILE
                         pdc1.TipoPompa = clPompaDiCalore.E_TipoPompa.ACQUA
-                        pdc1.FonteEnergia = clPompaDiCalore.E_FonteEnergia.ENERGIA_ELETTRICA
-                        pdc1.FluidoPompa = clPompaDiCalore.E_FluidoPompa.ACQUA_GLICOLATA
+                        pdc1.FonteEnergia = clPompaDiCalore.E_FonteEnergia.a_Elettrica
+                        pdc1.FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua
                         ' Radiant panels, alone or with radiators, get 35; every other terminal
                         ' type gets 55.
                         If gen.tipoTerminali = ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.PANNELLIRADIANTI Or gen.tipoTerminali = ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.PANNELLIRADIANTIERADIATORI Then
@@ -651,7 +651,7 @@ Public Class clEsporta
 
                         'riempio clGeneratore_DB 
                         generatore_db.GUID_XML = gen.GUID
-                        generatore_db.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.DATI_PDC_ACQUA_H_C
+                        generatore_db.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         generatore_db.NomeGeneratore = pdc1.NomeGeneratore
                         generatore_db.Priorita = 1
                         generatore_db.boolAlternato = False
@@ -684,14 +684,14 @@ Public Class clEsporta
                         End If
 
                         'creo il generatore
-                        Dim pdc1 As New Archivi.clPompaDiCalore(cartella, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.DATI_PDC_ACQUA_H_C, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO)
+                        Dim pdc1 As New TERMOLOG.Archivi.clPompaDiCalore(cartella, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                         pdc1.CaricaDaXMLNew(NomeFileXML)
                         pdc1.GUID_XML = gen.GUID
 
                         pdc1.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.REVERSIBILE
                         pdc1.TipoPompa = clPompaDiCalore.E_TipoPompa.ACQUA
-                        pdc1.FonteEnergia = clPompaDiCalore.E_FonteEnergia.ENERGIA_ELETTRICA
-                        pdc1.FluidoPompa = clPompaDiCalore.E_FluidoPompa.ARIA
+                        pdc1.FonteEnergia = clPompaDiCalore.E_FonteEnergia.a_Elettrica
+                        pdc1.FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_aria
 
                         pdc1.TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.TUTTA_ARIA
 
@@ -704,7 +704,7 @@ Public Class clEsporta
 
                         'riempio clGeneratore_DB 
                         generatore_db.GUID_XML = gen.GUID
-                        generatore_db.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.DATI_PDC_ACQUA_H_C
+                        generatore_db.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         generatore_db.NomeGeneratore = pdc1.NomeGeneratore
                         generatore_db.Priorita = 1
                         generatore_db.boolAlternato = False
@@ -725,30 +725,30 @@ Public Class clEsporta
                 ' needs at least one heating system.
                 If H And W And C Then
                     'servizio riscaldamento  raffrescamento e ACS
-                    ct.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO_RAFFRESCAMENTO_ACS
-                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    ct.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
+                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H.Last().GUID
                     ct.GUID_SI_W = ClGlobal.edificio.SistemiImpiantistici_W(ClGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
                     ct.GUID_SI_C = ClGlobal.edificio.SistemiImpiantistici_C(ClGlobal.edificio.SistemiImpiantistici_C.Count - 1).GUID
 
                 ElseIf H And C And Not W Then
                     'servizio riscaldamento e raffrescamento 
-                    ct.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO_RAFFRESCAMENTO
-                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    ct.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
+                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H.Last().GUID
                     ct.GUID_SI_C = ClGlobal.edificio.SistemiImpiantistici_C(ClGlobal.edificio.SistemiImpiantistici_C.Count - 1).GUID
 
                 ElseIf H And W And Not C Then
                     'servizio riscaldamento e ACS
-                    ct.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO_ACS
-                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
+                    ct.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H.Last().GUID
                     ct.GUID_SI_W = ClGlobal.edificio.SistemiImpiantistici_W(ClGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
                 ElseIf Not H And W And Not C Then
                     'servizio ACS 
-                    ct.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_ACS
+                    ct.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     ct.GUID_SI_W = ClGlobal.edificio.SistemiImpiantistici_W(ClGlobal.edificio.SistemiImpiantistici_W.Count - 1).GUID
                 Else
                     'servizio Riscaldamento
-                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
-                    ct.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_RISCALDAMENTO
+                    ct.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H.Last().GUID
+                    ct.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 End If
 
 
@@ -812,7 +812,7 @@ Public Class clEsporta
                         splR = ClGlobal.edificio.SistemiImpiantistici_H(kv.Value)
 
 
-                        If splR.Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ACQUA Then
+                        If splR.Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
                             splR.Codice = "Circuito " & genProgetto.Nome
 
                             ' An existing branch at this index is reused; a new one is added only
@@ -831,7 +831,7 @@ Public Class clEsporta
                             For Each radiatore As clRadiatore In radiatori
                                 'creo una ramificazione e mi preparo a mettere dentro i terminali
 
-                                zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RADIATORI_bitubo
+                                zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
 
                                 radiatore.Calcola()
 
@@ -858,7 +858,7 @@ Public Class clEsporta
 
                                 For Each pannello As clPannello In pannelli
 
-                                    zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_RADIANTI
+                                    zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
 
                                     Dim terminale As cl_Ramificazione_TerminaleEmissione = creaTerminaleAcqua(ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.PANNELLIRADIANTI, genProgetto.getTemperaturaFluido, genProgetto.getTemperaturaFluido - 10, iterminale, zr, pannello.resa55)
 
@@ -870,7 +870,7 @@ Public Class clEsporta
                                 ' aggiungo i fancoil visto che sono alimentabili ad acqua  come caratteristiche
                                 For Each pannello As clFanCoil In fancoils
 
-                                    zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.FANCOIL_AdUnaTuboInverno_2
+                                    zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
 
                                     Dim terminale As cl_Ramificazione_TerminaleEmissione = creaTerminaleAcqua(ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.PANNELLIRADIANTI, genProgetto.getTemperaturaFluido, genProgetto.getTemperaturaFluido - 10, iterminale, zr, pannello.resa55)
 
@@ -891,7 +891,7 @@ Public Class clEsporta
                             End If
 
                             zr.Ramificazioni_H(iramificazione_H).boolAttiva_2013 = True
-                            zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.SPLIT_DI_ARIA_AD_ACQUA
+                            zr.Ramificazioni_H(iramificazione_H).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
 
                             ' Split units create no terminal objects. Their power is summed into
                             ' the branch, and the counter still advances so terminal names stay
@@ -921,7 +921,7 @@ Public Class clEsporta
                     If genProgetto.ServeC Then
                         splC = ClGlobal.edificio.SistemiImpiantistici_C(kv.Value)
 
-                        If splC.Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ACQUA Then
+                        If splC.Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
                             splC.Codice = "Circuito " & genProgetto.Nome
 
                             If zr.Ramificazioni_C.Count - 1 < iramificazione_C Then
@@ -953,7 +953,7 @@ Public Class clEsporta
                                 ' aggiungo i fancoil  come caratteristiche
                                 For Each pannello As clFanCoil In fancoils
 
-                                    zr.Ramificazioni_C(iramificazione_C).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.VENTILCONVETTORI_FANCOIL
+                                    zr.Ramificazioni_C(iramificazione_C).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici
 
                                     Dim terminale As cl_Ramificazione_TerminaleEmissione = creaTerminaleAcqua(ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.PANNELLIRADIANTI, genProgetto.getTemperaturaFluido, genProgetto.getTemperaturaFluido - 10, iterminale, zr, pannello.resa55)
 
@@ -973,7 +973,7 @@ Public Class clEsporta
                             If zr.Ramificazioni_C.Count - 1 < iramificazione_C Then
                                 zr.Ramificazioni_C.Add(New cl_Ramificazione_C(splC.GUID))
                             End If
-                            zr.Ramificazioni_C(iramificazione_C).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.CASSETTE_DI_RAFFRESCAMENTO
+                            zr.Ramificazioni_C(iramificazione_C).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Terminali_ad_espansione_diretta
 
                             zr.Ramificazioni_C(iramificazione_C).boolAttiva_2013 = True
                             zr.Ramificazioni_C(iramificazione_C).GUID_SI = splC.GUID
@@ -1386,7 +1386,7 @@ Public Class clEsporta
 
                 terminale.Fi_des = terminale.Fi_primo_des * terminale.CoeffMolt
 
-                terminale.Calcola(Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, 20)
+                terminale.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, 20)
 
             Case ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.PANNELLIRADIANTI
 
@@ -1400,7 +1400,7 @@ Public Class clEsporta
 
                 terminale.Fi_des = terminale.Fi_primo_des * terminale.CoeffMolt
 
-                terminale.Calcola(Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, 20)
+                terminale.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, 20)
 
             Case ProgettoPDC.clWizardImpianti_Generatore.E_TERMINALI.VENTILCONVETTORIOFANCOIL
                 terminale.Esponente_curva = 1
@@ -1420,7 +1420,7 @@ Public Class clEsporta
 
                 terminale.Fi_des = terminale.Fi_primo_des * terminale.CoeffMolt
 
-                terminale.Calcola(Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, 20)
+                terminale.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, 20)
 
         End Select
 

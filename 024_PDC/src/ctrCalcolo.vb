@@ -927,7 +927,7 @@ Public Class ctrCalcolo
 
                         ' Opaque area is net of the deducted openings; windows below use the full
                         ' sup.
-                        s = clEN_ISO_DIS_52016_Helper.modelloPrecalcolata(prec, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta)
+                        s = PerMotore(clEN_ISO_DIS_52016_Helper.modelloPrecalcolata(prec, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta))
 
                         s.Beta = disp.beta
                         s.Gamma = fromOrientaToGamma(disp.orienta, vx, vy)
@@ -954,7 +954,7 @@ Public Class ctrCalcolo
                             prete = opas(disp.iddb)
                         End If
                         If prete.hre = 0 And prete.hce = 0 And prete.hre = 0 And prete.hri = 0 Then prete.initH(prete.Tipo)
-                        s = clEN_ISO_DIS_52016_Helper.modelloOpaca(prete, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta, Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO, disp.verso)
+                        s = PerMotore(clEN_ISO_DIS_52016_Helper.modelloOpaca(prete, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta, Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO))
 
                         s.Beta = disp.beta
                         s.Gamma = fromOrientaToGamma(disp.orienta, vx, vy)
@@ -979,7 +979,7 @@ Public Class ctrCalcolo
                         fin = finestre(disp.iddb)
                     End If
 
-                    s = clEN_ISO_DIS_52016_Helper.modelloSerramento(fin, disp.sup, disp.orienta, True)
+                    s = PerMotore(clEN_ISO_DIS_52016_Helper.modelloSerramento(fin, disp.sup, disp.orienta, True))
                     s.Beta = disp.beta
                     s.Gamma = fromOrientaToGamma(disp.orienta, vx, vy)
 

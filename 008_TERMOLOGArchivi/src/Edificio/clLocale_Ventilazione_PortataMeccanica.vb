@@ -20,6 +20,8 @@ Namespace Edificio
             <Description("Ventilazione meccanica controllata")> Ventilazione_meccanica_controllata = 0
             <Description("Ventilazione ibrida meccanica-naturale")> Ventilazione_ibrida_meccanica_naturale = 1
             <Description("Ventilazione meccanica controllata da un impianto di climatizzazione")> Ventilazione_meccanica_controllata_impianto_climatizzazione = 2
+        ' named by part 024 (PDC)
+        BES = 3
         End Enum
 
         ''' <summary>
@@ -31,6 +33,8 @@ Namespace Edificio
             Ventilatori_immissione_estrazione_doppio_senza_recupero
             Solo_ventilatore_immissione
             Solo_ventilatore_estrazione
+        ' named by part 024 (PDC)
+        CM_CVENT1_Funz_con_occup_servizi = 4
         End Enum
 
         <XmlAttribute("c1")> Public Property cmbTipologiaVentilazione As E_TipologiaVentilazione

@@ -24,6 +24,8 @@ Public Class clZonaConfinante
         ZONA_NON_RISCALDATA = 0
         SERRA_SOLARE = 1
         EDIFICIO_RISCALDATO_CONFINANTE = 2
+        ' named by part 024 (PDC)
+        NONDEFINITA = 3
     End Enum
 
 #Region "CONSTRUCTOR"

@@ -45,5 +45,44 @@ Namespace Elementi
             id = opaca.writeOnDB(connection)
             If destroy Then connection.Close()
         End Sub
+
+        ''' <summary>
+        ''' Gives the project database nomeDB the version records (Versione) of the general archive that it lacks, so the
+        ''' main program finds it up to date.
+        ''' </summary>
+        Public Shared Sub SettaVersiPerBRALEREX(nomeDB As String, Optional connection As SqlCeConnection = Nothing)
+            On Error Resume Next
+            Dim destroy As Boolean
+            If connection Is Nothing Then
+                connection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
+                destroy = True
+            End If
+            Dim presenti As New HashSet(Of Integer)
+            Using cmd As SqlCeCommand = connection.CreateCommand
+                cmd.CommandText = "SELECT NrVersione FROM Versione"
+                Dim r As SqlCeDataReader = cmd.ExecuteReader
+                While r.Read
+                    presenti.Add(CInt(r(0)))
+                End While
+                r.Close()
+            End Using
+            Dim archivio As SqlCeConnection = clHelperDBSqlCE.getConnection(Strumenti.Programma.Nome_db)
+            Using cmdA As SqlCeCommand = archivio.CreateCommand, cmdR As SqlCeCommand = connection.CreateCommand
+                cmdA.CommandText = "SELECT NrVersione, Commento, Data FROM Versione"
+                cmdR.CommandText = "INSERT INTO Versione (NrVersione, Commento, Data) VALUES (@n, @c, @d)"
+                Dim r As SqlCeDataReader = cmdA.ExecuteReader
+                While r.Read
+                    If presenti.Contains(CInt(r(0))) Then Continue While
+                    cmdR.Parameters.Clear()
+                    cmdR.Parameters.AddWithValue("@n", r(0))
+                    cmdR.Parameters.AddWithValue("@c", r(1))
+                    cmdR.Parameters.AddWithValue("@d", r(2))
+                    cmdR.ExecuteNonQuery()
+                End While
+                r.Close()
+            End Using
+            archivio.Close()
+            If destroy Then connection.Close()
+        End Sub
     End Class
 End Namespace
