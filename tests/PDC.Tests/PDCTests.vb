@@ -50,4 +50,27 @@ Public Class PDCTests
         Assert.Equal("Cucina", Assert.Single(q.locali).nome)
         Assert.Equal(20.0F, q.locali(0).S)
     End Sub
+
+    ' Report: the cover template's «copertina» group is filled with the project's address and municipality.
+    <Fact>
+    Public Sub RelazioneDalModello()
+        Dim tpl = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_PDC_copertina.docx")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(tpl))
+        Dim d As New Syncfusion.DocIO.DLS.WordDocument()
+        Dim par = d.AddSection().AddParagraph()
+        par.AppendField("TableStart:copertina", Syncfusion.DocIO.FieldType.FieldMergeField)
+        par.AppendField("indirizzoEdificio", Syncfusion.DocIO.FieldType.FieldMergeField)
+        par.AppendField("Comune", Syncfusion.DocIO.FieldType.FieldMergeField)
+        par.AppendField("TableEnd:copertina", Syncfusion.DocIO.FieldType.FieldMergeField)
+        d.Save(tpl)
+        TERMOLOG.Archivi.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto With {.istanzaComune = New TERMOLOG.Archivi.Elementi.Comune}
+        frmMAIN.ilProgetto = New clPDC With {.Comune = "Torino", .Indirizzo = "Via Roma", .civico = "7"}
+        Dim out = IO.Path.Combine(IO.Path.GetTempPath(), "pdc_relazione_test.docx")
+        Dim r As New clRelazionePDC With {.BackgroundWorker1 = New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}}
+        r.stampa(out)
+        Assert.True(IO.File.Exists(out), "no report")
+        Dim testo = New Syncfusion.DocIO.DLS.WordDocument(out).GetText()
+        Assert.Contains("Via Roma 7", testo)
+        Assert.Contains("Torino", testo)
+    End Sub
 End Class
