@@ -19,7 +19,7 @@ Public Class ctr74_Sezione_4_2_5
         MyBase.Init_Controllo()
 
         ' Only NO_PUBBLICO is passed as the values list.
-        cmbAccesso = New CompilaCombo(GetType(CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO), {CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO.NO_PUBBLICO})
+        cmbAccesso = New CompilaCombo(GetType(CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO), CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO.NO_PUBBLICO)
         cmbAccesso.Testo = "Accesso dall'esterno"
         derogaAccesso = New ctrDeroga()
         Aggiungi(cmbAccesso, derogaAccesso)
@@ -44,6 +44,13 @@ Public Class ctr74_Sezione_4_2_5
     Public Overrides Sub Registra()
 
         MyBase.Registra()
+    End Sub
+
+    Private Sub ScriviCampiNelControllo()
+        On Error Resume Next
+        With Sezione
+            cmbAccesso.SelectedValue = .Accesso
+        End With
     End Sub
 
     Private Sub LeggiCampiDalControllo()

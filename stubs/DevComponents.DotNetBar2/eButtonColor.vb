@@ -14,7 +14,9 @@ Namespace DevComponents.DotNetBar
         Brown
         ' named by part 016 (IG)
         Silver = 11
+        ' named by part 007 (Antincendio)
+        Office2010WithBackground = 12
         ' named by part 024 (PDC)
-        White = 12
+        White = 13
     End Enum
 End Namespace

@@ -28,5 +28,8 @@ Namespace DevComponents.DotNetBar
         None
         ItemPressedBorder
         MenuText
+        ' named by part 007 (Antincendio)
+        BorderColor = 26
+        BarDockedText
     End Enum
 End Namespace

@@ -16,7 +16,9 @@ Namespace DevComponents.DotNetBar
         VisualStudio2012Light
         VS2008
         VS2010
+        ' named by part 007 (Antincendio)
+        [Default] = 15
         ' named by part 024 (PDC)
-        VS2012 = 15
+        VS2012 = 16
     End Enum
 End Namespace

@@ -19,7 +19,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         DashDot
         Thick
         ThinPredefinedDotted4
+        FrameBarsVariable
         ' named by part 024 (PDC)
-        Office2016DarkGray = 18
+        Office2016DarkGray = 19
     End Enum
 End Namespace

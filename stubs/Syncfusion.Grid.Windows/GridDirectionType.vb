@@ -10,9 +10,12 @@ Namespace Syncfusion.Windows.Forms.Grid
         Bottom
         Horizontal
         WrapCell
+        NextCell
+        [Next]
+        Same
         ' named by part 024 (PDC)
-        LastnNext = 9
-        GoToNextCellExpandRows = 10
-        GoToNextCellAppendRows = 11
+        LastnNext = 12
+        GoToNextCellExpandRows = 13
+        GoToNextCellAppendRows = 14
     End Enum
 End Namespace

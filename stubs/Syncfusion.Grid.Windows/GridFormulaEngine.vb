@@ -30,6 +30,11 @@ Namespace Syncfusion.Windows.Forms.Grid
             Next
         End Sub
 
+        ' The same, as part 012 calls it (the model is the engine's own).
+        Public Sub RecalculateRange(range As GridRangeInfo, model As GridModel, ancheCelleDipendenti As Boolean, forza As Boolean)
+            RecalculateRange(range)
+        End Sub
+
         Public Function Calcola(formula As String) As Double
             testo = formula.Replace(" ", "").ToUpperInvariant()
             pos = 0

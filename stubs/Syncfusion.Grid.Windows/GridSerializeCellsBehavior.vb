@@ -10,7 +10,17 @@ Namespace Syncfusion.Windows.Forms.Grid
         Disabled
         ExcludeStaticCells
         IncludeStyles
+        SerializeAsString
+        SerializeValue
+        SerializeText
+        SerializeDisplayText
+        SerializeData
+        ValueOnly
+        IncludeContent
+        CurrentCellsOnly
+        SerializeDataModel
+        SerializeValues
         ' named by part 024 (PDC)
-        IncludeDefault = 9
+        IncludeDefault = 19
     End Enum
 End Namespace

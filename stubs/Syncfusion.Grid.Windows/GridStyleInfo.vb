@@ -79,6 +79,5 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
 
-        Public Property Description As String
     End Class
 End Namespace

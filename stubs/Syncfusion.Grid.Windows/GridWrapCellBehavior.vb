@@ -5,8 +5,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         WrapRow
         NextControlInForm
         WrapGrid
+        SizeToFit
+        ControlText
         ' named by part 024 (PDC)
-        Content = 4
-        GrowCell = 5
+        Content = 6
+        GrowCell = 7
     End Enum
 End Namespace

@@ -47,6 +47,14 @@ Namespace Controlli
         Vincolato
         ' Part 033: Numeri_virgola is Numerico
         Numeri_virgola = Numerico
+        ' Part 007: Default, any text.
+        [Default] = 31
+        ' Part 009 (fire-safety materials editor): any character of the keyboard.
+        Tastiera_ANSI = 32
+        ' named by part 012 (heat accounting): Numeri is Numerico, NumericoDecimale_Illimitato is NUMERICO_DECIMALI; Valuta new
+        Numeri = Numerico
+        NumericoDecimale_Illimitato = NUMERICO_DECIMALI
+        Valuta = Vincolato + 1
     End Enum
 
 End Namespace

@@ -81,7 +81,7 @@ Public Class ctrContabilizzazione_Vettore
     Label7.Text = "€/" & v.GetUM
     ' PCI and its unit are hidden for GPL_SOLIDO and LEGNA_CHIPS. Mostra applies the same rule, so
     ' keep both in step.
-    Dim Visibile As Boolean = v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.LEGNA_CHIPS
+    Dim Visibile As Boolean = v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso v.Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CIPPATO
     txtPCI.Visible = Visibile
     lblPCI.Visible = Visibile
     lblUM.Visible = Visibile
@@ -137,9 +137,9 @@ Public Class ctrContabilizzazione_Vettore
     gridK.RowCount = 4
     gridK.ColCount = 3
 
-    gridK.ColStyles.Item(1).CellTipText = "Nome del servizio"
-    gridK.ColStyles.Item(2).CellTipText = "Fabbisogno del vettore energetico"
-    gridK.ColStyles.Item(3).CellTipText = "Coefficiente di ripartizione del servizio"
+    gridK.ColStyles(1).CellTipText = "Nome del servizio"
+    gridK.ColStyles(2).CellTipText = "Fabbisogno del vettore energetico"
+    gridK.ColStyles(3).CellTipText = "Coefficiente di ripartizione del servizio"
 
 
     gridK.ColWidths.Item(1) = 100
@@ -191,7 +191,7 @@ Public Class ctrContabilizzazione_Vettore
 
       Label7.Text = "€/" & .GetUM
 
-      Dim Visibile As Boolean = .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.LEGNA_CHIPS
+      Dim Visibile As Boolean = .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.GPL_SOLIDO AndAlso .Tipo <> Archivi.Contabilizzazione.VettoreEnergetico.E_TIPO.CIPPATO
       txtPCI.Visible = Visibile
       lblPCI.Visible = Visibile
       lblUM.Visible = Visibile
@@ -215,8 +215,8 @@ Public Class ctrContabilizzazione_Vettore
     chkKAuto.Checked = Vettore.KAuto
     ' With KAuto on, the stored factors are replaced by values computed from the stored energies.
     CalcolaK()
-    Strumenti.SettaHGriglia(gridK, True, -1)
-    Strumenti.SettaLGriglia(gridK, -1)
+    Strumenti.Griglia.SettaHGriglia(gridK, True, -1)
+    Strumenti.Griglia.SettaLGriglia(gridK, -1)
 
     WarningBox1.Text = ""
     WarningBox1.Visible = Not Vettore.isOK
