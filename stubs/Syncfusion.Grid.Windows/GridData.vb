@@ -7,7 +7,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             RowCount = model.RowCount
             ColCount = model.ColCount
             For Each c In model.GetCells()
-                cells(CLng(c.Row) << 32 Or CUInt(c.Col)) = c.StyleInfo
+                cells(GridModel.Chiave(c.Row, c.Col)) = c.StyleInfo
             Next
         End Sub
 
@@ -17,7 +17,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Default Public ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get
                 Dim cell As GridStyleInfo = Nothing
-                cells.TryGetValue(CLng(row) << 32 Or CUInt(col), cell)
+                cells.TryGetValue(GridModel.Chiave(row, col), cell)
                 Return cell
             End Get
         End Property

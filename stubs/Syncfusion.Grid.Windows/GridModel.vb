@@ -32,7 +32,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' Empties the cells of the range (with clearStyle, their look too).
         Public Sub ClearCells(range As GridRangeInfo, clearStyle As Boolean)
             For Each k In _cells.Keys.ToList()
-                If range.Contains(CInt(k >> 32), CInt(k And &HFFFFFFFFL)) Then
+                If range.Contains(CInt(k >> 32), Colonna(k)) Then
                     If clearStyle Then _cells.Remove(k) Else _cells(k).Text = ""
                 End If
             Next
@@ -41,7 +41,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         ' The cells set so far, by row and column.
         Public Function GetCells() As IEnumerable(Of GridCellInfo)
-            Return _cells.Select(Function(kv) New GridCellInfo(CInt(kv.Key >> 32), CInt(kv.Key And &HFFFFFFFFL), kv.Value)).ToList()
+            Return _cells.Select(Function(kv) New GridCellInfo(CInt(kv.Key >> 32), Colonna(kv.Key), kv.Value)).ToList()
         End Function
 
         Public Function RowStyle(row As Integer) As GridStyleInfo
@@ -102,13 +102,13 @@ Namespace Syncfusion.Windows.Forms.Grid
         Friend Sub MoveCols(first As Integer, shift As Integer)
             Dim moved As New Dictionary(Of Long, GridStyleInfo)
             For Each kv In _cells
-                Dim c As Integer = CInt(kv.Key And &HFFFFFFFFL)
+                Dim c As Integer = Colonna(kv.Key)
                 If c >= first Then
                     c += shift
                 ElseIf shift < 0 AndAlso c >= first + shift Then
                     Continue For
                 End If
-                moved((kv.Key >> 32) << 32 Or CUInt(c)) = kv.Value
+                moved(Chiave(CInt(kv.Key >> 32), c)) = kv.Value
             Next
             _cells.Clear()
             For Each kv In moved
@@ -118,13 +118,13 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Friend Sub SetCell(row As Integer, col As Integer, style As GridStyleInfo)
-            _cells(CLng(row) << 32 Or CUInt(col)) = style
+            _cells(Chiave(row, col)) = style
         End Sub
 
         ' The cell at (row, col); a cell never set reads as empty and is kept once read.
         Default Public ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get
-                Dim key As Long = CLng(row) << 32 Or CUInt(col)
+                Dim key As Long = Chiave(row, col)
                 Dim cell As GridStyleInfo = Nothing
                 If Not _cells.TryGetValue(key, cell) Then
                     cell = New GridStyleInfo
@@ -133,5 +133,15 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return cell
             End Get
         End Property
+
+        ' A cell's key: the row in the high half, the column (negative ones too, as -1 for a whole row) in the low half.
+        Friend Shared Function Chiave(row As Integer, col As Integer) As Long
+            Return CLng(row) << 32 Or (CLng(col) And &HFFFFFFFFL)
+        End Function
+
+        Friend Shared Function Colonna(chiave As Long) As Integer
+            Dim c As Long = chiave And &HFFFFFFFFL
+            Return CInt(If(c > Integer.MaxValue, c - &H100000000L, c))
+        End Function
     End Class
 End Namespace
