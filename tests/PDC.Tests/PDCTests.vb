@@ -34,6 +34,8 @@ Public Class PDCTests
     Public Sub SalvaERiapri()
         Dim p As New clPDC With {.Comune = "Torino", .Indirizzo = "Via Roma", .Uso = 4, .Sup = 120}
         p.locali.Add(New ProgettoPDC.clLocale With {.nome = "Cucina", .S = 20, .V = 54})
+        p.locali(0).schedH(0)(7) = 1
+        p.locali(0).schedH(0)(8) = 2
         Dim f = IO.Path.GetTempFileName()
         Using w As New Xml.XmlTextWriter(New IO.StreamWriter(f))
             p.WriteXml(w)
@@ -49,6 +51,9 @@ Public Class PDCTests
         Assert.Equal(120.0F, q.Sup)
         Assert.Equal("Cucina", Assert.Single(q.locali).nome)
         Assert.Equal(20.0F, q.locali(0).S)
+        ' the heating schedule keeps its set-back (1) and set-point (2) hours
+        Assert.Equal(CByte(1), q.locali(0).schedH(0)(7))
+        Assert.Equal(CByte(2), q.locali(0).schedH(0)(8))
     End Sub
 
     ' Report: the cover template's «copertina» group is filled with the project's address and municipality.
