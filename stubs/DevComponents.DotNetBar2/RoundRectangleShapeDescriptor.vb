@@ -23,5 +23,10 @@ Namespace DevComponents.DotNetBar
         Public Sub New(topLeft As Integer, topRight As Integer, bottomLeft As Integer, bottomRight As Integer)
             Me.New(Math.Max(Math.Max(topLeft, topRight), Math.Max(bottomLeft, bottomRight)))
         End Sub
+
+        ' the designer's default corner
+        Public Sub New()
+            Me.New(2)
+        End Sub
     End Class
 End Namespace

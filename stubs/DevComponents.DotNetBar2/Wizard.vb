@@ -107,10 +107,63 @@ Namespace DevComponents.DotNetBar
             _next.Enabled = i >= 0 AndAlso i < WizardPages.Count - 1
         End Sub
 
-        Public Property BackButtonText As String = "< Back"
-        Public Property NextButtonText As String = "Next >"
-        Public Property FinishButtonText As String = "Finish"
-        Public Property CancelButtonText As String = "Cancel"
-        Public Property HelpButtonText As String = "Help"
+        Public Property SelectedPageIndex As Integer
+            Get
+                Return WizardPages.IndexOf(_selected)
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < WizardPages.Count Then SelectedPage = WizardPages(value)
+            End Set
+        End Property
+        Public Property NextButtonText As String
+            Get
+                Return _next.Text
+            End Get
+            Set(value As String)
+                _next.Text = value
+            End Set
+        End Property
+        Public Property FinishButtonText As String
+            Get
+                Return _finish.Text
+            End Get
+            Set(value As String)
+                _finish.Text = value
+            End Set
+        End Property
+        Public Property HelpButtonText As String
+            Get
+                Return _help.Text
+            End Get
+            Set(value As String)
+                _help.Text = value
+            End Set
+        End Property
+        Public Property HelpButtonVisible As Boolean
+            Get
+                Return _help.Visible
+            End Get
+            Set(value As Boolean)
+                _help.Visible = value
+            End Set
+        End Property
+        Public Property FormAcceptButton As eWizardFormAcceptButton
+        Public Property FormCancelButton As eWizardFormCancelButton
+        Public Property BackButtonText As String
+            Get
+                Return _back.Text
+            End Get
+            Set(value As String)
+                _back.Text = value
+            End Set
+        End Property
+        Public Property CancelButtonText As String
+            Get
+                Return _cancel.Text
+            End Get
+            Set(value As String)
+                _cancel.Text = value
+            End Set
+        End Property
     End Class
 End Namespace

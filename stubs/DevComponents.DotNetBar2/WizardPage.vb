@@ -24,5 +24,6 @@ Namespace DevComponents.DotNetBar
         Friend Sub OnNextButtonClick(e As System.ComponentModel.CancelEventArgs)
             RaiseEvent NextButtonClick(Me, e)
         End Sub
+        Public Property InteriorPage As Boolean = True
     End Class
 End Namespace

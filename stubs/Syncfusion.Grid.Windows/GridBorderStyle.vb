@@ -20,5 +20,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Thick
         ThinPredefinedDotted4
         FrameBarsVariable
+        ' named by part 024 (PDC)
+        Office2016DarkGray = 19
     End Enum
 End Namespace

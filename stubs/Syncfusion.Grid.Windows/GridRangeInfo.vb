@@ -41,5 +41,21 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Function Contains(rowIndex As Integer, colIndex As Integer) As Boolean
             Return rowIndex >= Top AndAlso rowIndex <= Bottom AndAlso colIndex >= Left AndAlso colIndex <= Right
         End Function
+
+        Public Function Contains(range As GridRangeInfo) As Boolean
+            If range Is Nothing Then Return False
+            Return Contains(range.Top, range.Left) AndAlso Contains(range.Bottom, range.Right)
+        End Function
+
+        Public ReadOnly Property IsCols As Boolean
+            Get
+                Return RangeType = GridRangeInfoType.Cols
+            End Get
+        End Property
+        Public ReadOnly Property IsRows As Boolean
+            Get
+                Return RangeType = GridRangeInfoType.Rows
+            End Get
+        End Property
     End Class
 End Namespace

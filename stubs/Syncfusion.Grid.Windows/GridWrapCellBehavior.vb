@@ -7,5 +7,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         WrapGrid
         SizeToFit
         ControlText
+        ' named by part 024 (PDC)
+        Content = 6
+        GrowCell = 7
     End Enum
 End Namespace
