@@ -14,9 +14,9 @@ Public Class cl11300
     ''' Recupera_FEM_Combustibile_EnergiaElettrica.
     ''' </summary>
     Protected iCombustibili As Dictionary(Of String, clCombustibile) = New Dictionary(Of String, clCombustibile)
-    Public dictionaryFINESTRE As New Dictionary(Of Integer, Elementi.Finestra)
-    Public dictionaryOPACHE As New Dictionary(Of Integer, Elementi.Opaca)
-    Public dictionaryPRECALCOLATE As New Dictionary(Of Integer, Elementi.Precalcolata)
+    Public dictionaryFINESTRE As New Dictionary(Of Integer, Archivi.Elementi.Finestra)
+    Public dictionaryOPACHE As New Dictionary(Of Integer, Archivi.Elementi.Opaca)
+    Public dictionaryPRECALCOLATE As New Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
     Public Edificio As Edificio.Edificio
     Public progettoCorrente As clProgetto
     Public folderTemp As String = ""
@@ -41,7 +41,7 @@ Public Class cl11300
     Protected p_idComune As Integer
     Protected p_idRegione As Integer
     Protected p_Comune As String = ""
-    Protected Comune As Elementi.Comune
+    Protected Comune As Archivi.Elementi.Comune
     Protected nomeDB_RELAZIONE As String = ""
     Protected nomeDB_ARCHIVIO As String = ""
 

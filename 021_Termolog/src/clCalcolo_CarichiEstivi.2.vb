@@ -35,8 +35,8 @@ Partial Public Class clCalcolo_CarichiEstivi
     'Collezione con raffrescamento
     Public Property ZoneRiscaldate_conRAFF As Archivi.Edificio.clCollezione_ZoneRiscaldate
 
-    Dim dictionaryFINESTRE As New Dictionary(Of Integer, Elementi.Finestra)
-    Dim dictionaryOPACHE As New Dictionary(Of Integer, Elementi.Opaca)
+    Dim dictionaryFINESTRE As New Dictionary(Of Integer, Archivi.Elementi.Finestra)
+    Dim dictionaryOPACHE As New Dictionary(Of Integer, Archivi.Elementi.Opaca)
     Dim istanzaINVOLUCRO As clInvolucro
 
     Public Property outPRO_C_Ext As New clCalcolo_CarichiEstivi_OUTPUT_DatiEsterni

@@ -71,7 +71,7 @@ Partial Public Class clDiagnosiPerStampa
 
     End Sub
 
-    Private Sub allegatoPontiTermici(pons As Elementi.clCollezionePontiTermici)
+    Private Sub allegatoPontiTermici(pons As Archivi.Elementi.clCollezionePontiTermici)
         ' With On Error Resume Next a failing statement is skipped and execution carries on with
         ' the next one. A single element that fails therefore does not keep the annex from being
         ' saved.

@@ -11,7 +11,7 @@ Partial Public Class clStampaAsseverazione
     ''' Fills the hybrid heat pump certificate. The header group is merged first, then the PDC table
     ''' of boilers and heat pumps taken from the new centrals of qualifying scenarios.
     ''' </summary>
-    Sub Stampa_SistemiIbridi(ByRef TemplateLavoro As String, anag As Elementi.clAnagrafica, anagComm As Elementi.clAnagrafica)
+    Sub Stampa_SistemiIbridi(ByRef TemplateLavoro As String, anag As Archivi.Elementi.clAnagrafica, anagComm As Archivi.Elementi.clAnagrafica)
         Dim pathTemplate As String = Path.Combine(Programma.Folder_Templates(), "Asseverazione_PDC_ibrido.doc")
         ' The template is copied over the working file on every call, which overwrites any earlier
         ' output. Only the copy is opened and saved, so the template itself is never changed.
@@ -175,7 +175,7 @@ Partial Public Class clStampaAsseverazione
     ''' <summary>
     ''' Only the header group is merged for this certificate.
     ''' </summary>
-    Sub Stampa_Microcogenerazione(ByRef TemplateLavoro As String, anag As Elementi.clAnagrafica, anagComm As Elementi.clAnagrafica)
+    Sub Stampa_Microcogenerazione(ByRef TemplateLavoro As String, anag As Archivi.Elementi.clAnagrafica, anagComm As Archivi.Elementi.clAnagrafica)
         Dim pathTemplate As String = Path.Combine(Programma.Folder_Templates(), "Asseverazione_Microcogeneratore.doc")
         File.Copy(pathTemplate, TemplateLavoro, True)
 
@@ -229,7 +229,7 @@ Partial Public Class clStampaAsseverazione
     ''' <summary>
     ''' Same header-only merge as Stampa_Microcogenerazione, on the BACS template.
     ''' </summary>
-    Sub Stampa_BuildingAutomation(ByRef TemplateLavoro As String, anag As Elementi.clAnagrafica, anagComm As Elementi.clAnagrafica)
+    Sub Stampa_BuildingAutomation(ByRef TemplateLavoro As String, anag As Archivi.Elementi.clAnagrafica, anagComm As Archivi.Elementi.clAnagrafica)
         Dim pathTemplate As String = Path.Combine(Programma.Folder_Templates(), "Asseverazione_BACS.doc")
         File.Copy(pathTemplate, TemplateLavoro, True)
 
@@ -287,7 +287,7 @@ Partial Public Class clStampaAsseverazione
     ''' Merges the header group, then the ElementoED_U table of replaced structures with their
     ''' U-values before and after.
     ''' </summary>
-    Sub Stampa_PartiComuni70(ByRef TemplateLavoro As String, anag As Elementi.clAnagrafica, anagComm As Elementi.clAnagrafica)
+    Sub Stampa_PartiComuni70(ByRef TemplateLavoro As String, anag As Archivi.Elementi.clAnagrafica, anagComm As Archivi.Elementi.clAnagrafica)
         Dim pathTemplate As String = Path.Combine(Programma.Folder_Templates(), "Asseverazione_partiComuni70.doc")
         File.Copy(pathTemplate, TemplateLavoro, True)
 

@@ -620,7 +620,7 @@ esci:
         sf.Dispose()
     End Sub
 
-    Public Shared Sub DisegnaAssociazioni(canvas As Graphics, oxtt As Single, oytt As Single, penna As Pen, scalax As Single, rettan As RectangleF, finestra As Elementi.Finestra)
+    Public Shared Sub DisegnaAssociazioni(canvas As Graphics, oxtt As Single, oytt As Single, penna As Pen, scalax As Single, rettan As RectangleF, finestra As Archivi.Elementi.Finestra)
         On Error Resume Next
 
         If finestra Is Nothing OrElse finestra.Finestre_Associazioni Is Nothing Then
@@ -695,7 +695,7 @@ esci:
         End If
     End Sub
 
-    Public Shared Sub getDeltaH(ByRef deltahass As Single, ByRef deltaHSotto As Single, istanzaFinestra As Elementi.Finestra)
+    Public Shared Sub getDeltaH(ByRef deltahass As Single, ByRef deltaHSotto As Single, istanzaFinestra As Archivi.Elementi.Finestra)
         On Error Resume Next
         deltahass = 0
         deltaHSotto = 0
@@ -1428,7 +1428,7 @@ esci:
     End Function
 
 
-    Private Shared Function CreaCassonetto(isolato As Boolean, nomedb As String, Optional spessore As Double = 50) As Elementi.Precalcolata
+    Private Shared Function CreaCassonetto(isolato As Boolean, nomedb As String, Optional spessore As Double = 50) As Archivi.Elementi.Precalcolata
         On Error Resume Next
         Dim to_return As New Archivi.Elementi.Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
         to_return.Normalizza(Strumenti.Abilitazione.CodiceClienteStrong)

@@ -13,41 +13,9 @@ Imports RensaTra.Grafici
 Partial Public Class ctrGestioneGeneratori
     Inherits System.Windows.Forms.UserControl
 
-    Public WithEvents lblMite As System.Windows.Forms.Label
-    Private WithEvents Label116 As System.Windows.Forms.Label
-    Public WithEvents Label113 As System.Windows.Forms.Label
-    Public WithEvents txtCostoTotale As System.Windows.Forms.Label
-    Public WithEvents Label115 As System.Windows.Forms.Label
-    Private WithEvents Label112 As System.Windows.Forms.Label
-    Public WithEvents lblCostoMite As System.Windows.Forms.Label
-    Friend WithEvents txtCostoIVA As RensaTra.Controlli.LogicalTextBox
-    Public WithEvents lblCostoNonMite As System.Windows.Forms.Label
-    Friend WithEvents txtCostoNonMite As RensaTra.Controlli.LogicalTextBox
-    Private WithEvents lblUMCostoNonMite As System.Windows.Forms.Label
-    Friend WithEvents cmbMite As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private WithEvents txtMite As System.Windows.Forms.Label
-    Private WithEvents lblUMCostoMite As System.Windows.Forms.Label
-    Friend WithEvents txtCostoMite As RensaTra.Controlli.LogicalTextBox
-    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents ExpandablePanelUI As DevComponents.DotNetBar.ExpandablePanel
-    Friend WithEvents lstUI As System.Windows.Forms.ListView
-    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents PanelUI As System.Windows.Forms.Panel
-    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents NuovoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents NuovoGeneratoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EliminaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DuplicaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents PrimaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DopoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 #Region "VARIABILI LOCALI"
 
-    Private WithEvents dataListener As DataChangeListener
 
     Public ReadOnly Property Modificato() As Boolean
         Get

@@ -1421,7 +1421,7 @@ Public Class ctrImpianto_Wizard_H
 
     End Sub
 
-    Private Function CaricaGeneratori(ByVal fluido As Elementi.Generatore.E_FLUIDO, ByVal servizio As servizioBase, ByVal tipoGen As qualeGeneratore) As List(Of String)
+    Private Function CaricaGeneratori(ByVal fluido As Archivi.Elementi.Generatore.E_FLUIDO, ByVal servizio As servizioBase, ByVal tipoGen As qualeGeneratore) As List(Of String)
 
         On Error Resume Next
         Dim elencoGeneratori As New List(Of String)

@@ -316,7 +316,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
     ''' every service. The format is "Id|Text|SistemaGenerazione|Utilizzo", for example
     ''' "12|name|3|1".
     ''' </summary>
-    Private Function CaricaGeneratori(ByVal fluido As Elementi.Generatore.E_FLUIDO, ByVal servizio As servizioBase, ByVal tipoGen As qualeGeneratore) As List(Of String)
+    Private Function CaricaGeneratori(ByVal fluido As Archivi.Elementi.Generatore.E_FLUIDO, ByVal servizio As servizioBase, ByVal tipoGen As qualeGeneratore) As List(Of String)
         On Error Resume Next
         Dim Gens As New List(Of String)
 

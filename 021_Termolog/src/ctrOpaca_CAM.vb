@@ -18,7 +18,7 @@ Public Class ctrOpaca_CAM
 
 
 #Region "Properties"
-    Public Struttura As Elementi.Opaca
+    Public Struttura As Archivi.Elementi.Opaca
     Public nomeDb As String
 
 #End Region

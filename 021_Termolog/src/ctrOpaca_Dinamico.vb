@@ -164,7 +164,7 @@ Public Class ctrOpaca_Dinamico
     ''' Loads a model into the fields and then rebuilds the nodes grid, which needs foglio to be set
     ''' already.
     ''' </summary>
-    Public Sub Mostra(ByVal istanzaOpaca As Elementi.Opaca)
+    Public Sub Mostra(ByVal istanzaOpaca As Archivi.Elementi.Opaca)
 
         Me.txthre.Text = istanzaOpaca.hre
         Me.txthri.Text = istanzaOpaca.hri
@@ -197,7 +197,7 @@ Public Class ctrOpaca_Dinamico
     End Sub
 
 
-    Public Sub Registra(ByVal unaopaca As Elementi.Opaca)
+    Public Sub Registra(ByVal unaopaca As Archivi.Elementi.Opaca)
 
         ' These four are converted unconditionally. The fields below are written only when their
         ' text is numeric; otherwise the model keeps its previous value.
@@ -234,7 +234,7 @@ Public Class ctrOpaca_Dinamico
 
     End Sub
 
-    Public Sub MotoreOrario_SimulaStruttura(ByVal pos As Elementi.Opaca.E_POSIZIONE_ISOLANTE)
+    Public Sub MotoreOrario_SimulaStruttura(ByVal pos As Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE)
         ' If modelloOpaca fails or returns Nothing, each assignment below is skipped and the text
         ' boxes keep their old values. The result is written neither back to p_Struttura nor to
         ' the nodes grid. p_Struttura must be set before calling.

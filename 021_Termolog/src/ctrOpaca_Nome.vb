@@ -4,7 +4,7 @@ Imports TERMOLOG.Strumenti
 Public Class ctrOpaca_Nome
     Event CambiaAdduttanze(ByVal sender As Object, ByVal e As System.EventArgs)
     Public nomeDb As String
-    Public Struttura As Elementi.Opaca
+    Public Struttura As Archivi.Elementi.Opaca
     Public nomeOpacaAlCaricamento As String
     Friend WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
     Private pPercorsi As New AutoCompleteStringCollection

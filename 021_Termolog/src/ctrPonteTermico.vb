@@ -168,7 +168,7 @@ Public Class ctrPonteTermico
         Me.DataListener.ResetListener()
     End Sub
 
-    Public Sub SetCategoriaPonte(metodo As Elementi.PonteTermico.TIPO_CALCOLO, categoria As Integer)
+    Public Sub SetCategoriaPonte(metodo As Archivi.Elementi.PonteTermico.TIPO_CALCOLO, categoria As Integer)
         On Error Resume Next
 
         Me.DataListener.SospendiListener()
@@ -438,7 +438,7 @@ Public Class ctrPonteTermico
         End If
     End Function
 
-    Private Sub Struttura_Registra_LeggiForm(ByVal ilponte As Elementi.PonteTermico)
+    Private Sub Struttura_Registra_LeggiForm(ByVal ilponte As Archivi.Elementi.PonteTermico)
         On Error Resume Next
 
         ilponte.NomeDB = Me.pNomeDb
@@ -694,7 +694,7 @@ Public Class ctrPonteTermico
                 CaricaTipologiePonti_Suisse(Me.Categoria)
         End Select
     End Sub
-    Private Sub CaricaTipologiePonti_ValoreNoto(ByVal categoria As Elementi.PonteTermico.E_CATEGORIA_14683)
+    Private Sub CaricaTipologiePonti_ValoreNoto(ByVal categoria As Archivi.Elementi.PonteTermico.E_CATEGORIA_14683)
         On Error Resume Next
         Me.cmbTipo.Items.Clear()
         Dim elenco As List(Of Elementi.PonteTermico.E_TIPO_PONTE_14683) = Elementi.PonteTermico.GetTipiFromCategorie(categoria)
@@ -711,7 +711,7 @@ Public Class ctrPonteTermico
         Next
         Me.cmbTipo.SelectedIndex = 0
     End Sub
-    Private Sub CaricaTipologiePonti_Suisse(ByVal categoria As Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE)
+    Private Sub CaricaTipologiePonti_Suisse(ByVal categoria As Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE)
         On Error Resume Next
 
         Me.cmbTipo.Items.Clear()
@@ -727,7 +727,7 @@ Public Class ctrPonteTermico
         Next
         Me.cmbTipo.SelectedIndex = 0
     End Sub
-    Private Sub CaricaTipologiePonti_AbacoLombardia(ByVal categoria As Elementi.PonteTermicoLombardo.E_CATEGORIA)
+    Private Sub CaricaTipologiePonti_AbacoLombardia(ByVal categoria As Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA)
         On Error Resume Next
 
         Me.cmbTipo.Items.Clear()
@@ -795,7 +795,7 @@ Public Class ctrPonteTermico
             Return Me.IDPonte = 0
         End Get
     End Property
-    Public ReadOnly Property MetodoCalcolo As Elementi.PonteTermico.TIPO_CALCOLO
+    Public ReadOnly Property MetodoCalcolo As Archivi.Elementi.PonteTermico.TIPO_CALCOLO
         Get
             Return CType(Me.cmbMetodoCalcolo.SelectedIndex, Elementi.PonteTermico.TIPO_CALCOLO)
         End Get

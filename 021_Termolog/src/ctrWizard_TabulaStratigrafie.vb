@@ -22,7 +22,7 @@ Public Class ctrWizard_TabulaStratigrafie
     Private pIndiceTabellaAttuale As Integer
     ' ReSharper disable InconsistentNaming
     Private pDizVerso As Dictionary(Of Integer, String)
-    Private pDizTipo As Dictionary(Of Integer, Elementi.Opaca.E_TIPO)
+    Private pDizTipo As Dictionary(Of Integer, Archivi.Elementi.Opaca.E_TIPO)
     Private pDizInverti As Dictionary(Of Integer, Boolean)
     Private pDizNome As Dictionary(Of Integer, String)
     Private pRiconosciColonne As Boolean = True
@@ -185,7 +185,7 @@ Public Class ctrWizard_TabulaStratigrafie
         Next
     End Sub
 
-    Private Function generaNome(ByVal tipo As Elementi.Opaca.E_TIPO, ByVal nTab As Integer) As String
+    Private Function generaNome(ByVal tipo As Archivi.Elementi.Opaca.E_TIPO, ByVal nTab As Integer) As String
         Return Elementi.Opaca.FromTipoToString(tipo) & " " & (clCollezioneOpache.LastID(nomeDB, Nothing, False, False) + 1 + nTab).ToString()
     End Function
 
@@ -494,7 +494,7 @@ Public Class ctrWizard_TabulaStratigrafie
         configColonne = ret
     End Sub
 
-    Private Function inferisciTipo(ByVal DT As DataTable, ByVal colonnaDescrizione As Integer) As Elementi.Opaca.E_TIPO
+    Private Function inferisciTipo(ByVal DT As DataTable, ByVal colonnaDescrizione As Integer) As Archivi.Elementi.Opaca.E_TIPO
         For n As Integer = 0 To DT.Rows.Count - 1
             Select Case True
                 Case DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("predalle") OrElse DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("solaio") OrElse DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("soletta")

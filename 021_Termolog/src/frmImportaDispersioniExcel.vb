@@ -73,15 +73,15 @@ Partial Public Class frmImportaDispersioniExcel
     Private incrementale As Integer
     Private crono As Integer
 
-    Private dizPareti As Dictionary(Of String, Elementi.Precalcolata)
-    Private dizFinestre As Dictionary(Of String, Elementi.Finestra)
-    Private dizPavimenti As Dictionary(Of String, Elementi.Precalcolata)
-    Private dizCassonetti As Dictionary(Of String, Elementi.Precalcolata)
-    Private dizSoffitti As Dictionary(Of String, Elementi.Precalcolata)
-    Private dizCoperture As Dictionary(Of String, Elementi.Precalcolata)
-    Private dizPorte As Dictionary(Of String, Elementi.Precalcolata)
+    Private dizPareti As Dictionary(Of String, Archivi.Elementi.Precalcolata)
+    Private dizFinestre As Dictionary(Of String, Archivi.Elementi.Finestra)
+    Private dizPavimenti As Dictionary(Of String, Archivi.Elementi.Precalcolata)
+    Private dizCassonetti As Dictionary(Of String, Archivi.Elementi.Precalcolata)
+    Private dizSoffitti As Dictionary(Of String, Archivi.Elementi.Precalcolata)
+    Private dizCoperture As Dictionary(Of String, Archivi.Elementi.Precalcolata)
+    Private dizPorte As Dictionary(Of String, Archivi.Elementi.Precalcolata)
 
-    Private dizPonti As Dictionary(Of String, Elementi.PonteTermico)
+    Private dizPonti As Dictionary(Of String, Archivi.Elementi.PonteTermico)
 
     Private dizParetiTrasmittanza As Dictionary(Of String, Double)
     Private dizFinestreTrasmittanza As Dictionary(Of String, Double)

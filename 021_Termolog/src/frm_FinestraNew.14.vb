@@ -12,7 +12,7 @@ Partial Public Class frm_FinestraNew
 
     Public Property nomeDb As String
 
-    Public Property istanzaFinestra As Elementi.Finestra
+    Public Property istanzaFinestra As Archivi.Elementi.Finestra
 
 #Region "Telaio"
     Private Sub cmbTipo_Telaio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTipo_Telaio.SelectedIndexChanged

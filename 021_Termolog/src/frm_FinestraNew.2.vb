@@ -53,8 +53,8 @@ Partial Public Class frm_FinestraNew
     Private Property LAST_testoSchermatureMobili As String
     Private Property mantieniValori As Boolean
 
-    Public Property istanzaFinestra As Elementi.Finestra
-    Public Property istanzaFinestraTemplate As Elementi.Finestra
+    Public Property istanzaFinestra As Archivi.Elementi.Finestra
+    Public Property istanzaFinestraTemplate As Archivi.Elementi.Finestra
     Public Property ModalitàVeloce As Boolean
 
     ''' <summary>

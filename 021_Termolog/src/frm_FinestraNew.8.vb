@@ -17,7 +17,7 @@ Partial Public Class frm_FinestraNew
     ''<summary>Struttura da modificare</summary>
     Public IDStruttura As Integer
     Private mantieniValori As Boolean
-    Public istanzaFinestra As Elementi.Finestra
+    Public istanzaFinestra As Archivi.Elementi.Finestra
 #Region "Form"
     ''<summary>Indica se si sta lavorando su un progetto oppure su archivio</summary>
     Dim LavoroSuArchivio As Boolean

@@ -304,7 +304,7 @@ Partial Public Class frm_ProgettaNew
 
     End Sub
 
-    Public Sub New(ByVal folder As String, ByVal _IDStruttura As Integer, ByVal _CategoriaStruttura_perNuovo_COMBO As String, ByVal _nomeDb As String, ByVal _progettoCorrente As clProgetto, ByVal _Owner As Form, ByVal _StrutturaUtilizzataNelleDispersioni As Boolean, ByVal _oggettoDispersioni As ctrDispersioni, Optional ByVal _SoloVetro As Boolean = False, Optional ByVal _Struttura As Elementi.Opaca = Nothing, Optional ByVal _nome As String = "", Optional ByVal _verso As String = "")
+    Public Sub New(ByVal folder As String, ByVal _IDStruttura As Integer, ByVal _CategoriaStruttura_perNuovo_COMBO As String, ByVal _nomeDb As String, ByVal _progettoCorrente As clProgetto, ByVal _Owner As Form, ByVal _StrutturaUtilizzataNelleDispersioni As Boolean, ByVal _oggettoDispersioni As ctrDispersioni, Optional ByVal _SoloVetro As Boolean = False, Optional ByVal _Struttura As Archivi.Elementi.Opaca = Nothing, Optional ByVal _nome As String = "", Optional ByVal _verso As String = "")
         On Error Resume Next
         FolderTemp = folder
         Me.Cursor = Cursors.WaitCursor

@@ -23,7 +23,7 @@ Partial Public Class frm_ProgettaNew
   Private nomeDb As String
   Private progettoCorrente As clProgetto
 
-  Private pStruttura As Elementi.Opaca
+  Private pStruttura As Archivi.Elementi.Opaca
   Private pDisegnoOpaca As Draw.DrawOpaca
 
   Public Property IDStruttura As Integer

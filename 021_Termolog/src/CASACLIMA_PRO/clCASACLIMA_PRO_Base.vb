@@ -78,8 +78,8 @@ Namespace CASACLIMA_PRO
             End Get
         End Property
 
-        Private Shared Precalcolate As Dictionary(Of Integer, Elementi.Precalcolata)
-        Protected ReadOnly Property Precalcolata(ByVal IDStruttura As Integer) As Elementi.Precalcolata
+        Private Shared Precalcolate As Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
+        Protected ReadOnly Property Precalcolata(ByVal IDStruttura As Integer) As Archivi.Elementi.Precalcolata
             Get
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
@@ -89,7 +89,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property Precalcolata(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Elementi.Precalcolata
+        Private Shared ReadOnly Property Precalcolata(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Precalcolata
             Get
                 If Precalcolate Is Nothing Then Precalcolate = New Dictionary(Of Integer, Elementi.Precalcolata)
 
@@ -104,8 +104,8 @@ Namespace CASACLIMA_PRO
             End Get
         End Property
 
-        Private Shared Opache As Dictionary(Of Integer, Elementi.Opaca)
-        Protected ReadOnly Property Opaca(ByVal IDStruttura As Integer) As Elementi.Opaca
+        Private Shared Opache As Dictionary(Of Integer, Archivi.Elementi.Opaca)
+        Protected ReadOnly Property Opaca(ByVal IDStruttura As Integer) As Archivi.Elementi.Opaca
             Get
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
@@ -115,7 +115,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property Opaca(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Elementi.Opaca
+        Private Shared ReadOnly Property Opaca(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Opaca
             Get
                 If Opache Is Nothing Then Opache = New Dictionary(Of Integer, Elementi.Opaca)
 
@@ -130,8 +130,8 @@ Namespace CASACLIMA_PRO
             End Get
         End Property
 
-        Private Shared Finestre As Dictionary(Of Integer, Elementi.Finestra)
-        Protected ReadOnly Property Finestra(ByVal IDStruttura As Integer) As Elementi.Finestra
+        Private Shared Finestre As Dictionary(Of Integer, Archivi.Elementi.Finestra)
+        Protected ReadOnly Property Finestra(ByVal IDStruttura As Integer) As Archivi.Elementi.Finestra
             Get
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
@@ -141,7 +141,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property Finestra(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Elementi.Finestra
+        Private Shared ReadOnly Property Finestra(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Finestra
             Get
                 If Finestre Is Nothing Then Finestre = New Dictionary(Of Integer, Elementi.Finestra)
 

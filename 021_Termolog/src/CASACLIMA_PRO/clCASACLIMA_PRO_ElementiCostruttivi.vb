@@ -98,7 +98,7 @@ Namespace CASACLIMA_PRO
         ''' Filled by CaricaDati with each structure once, in zone then dispersion order, and read
         ''' by Compila.
         ''' </summary>
-        Private ListaOpache As System.Collections.Generic.List(Of Elementi.Opaca)
+        Private ListaOpache As System.Collections.Generic.List(Of Archivi.Elementi.Opaca)
         Public Sub New(GUID_UI As String)
             MyBase.New(GUID_UI)
         End Sub
@@ -227,7 +227,7 @@ Namespace CASACLIMA_PRO
         ''' Maps a structure's type and facing direction to a sheet type code. A combination not
         ''' listed here, or an error under Resume Next, returns 0, which matches no member.
         ''' </summary>
-        Private Function GetTyp(ByVal struttura As Elementi.Opaca) As E_TIPO_STRUTTURA
+        Private Function GetTyp(ByVal struttura As Archivi.Elementi.Opaca) As E_TIPO_STRUTTURA
             On Error Resume Next
 
             Select Case struttura.TipoOpaca

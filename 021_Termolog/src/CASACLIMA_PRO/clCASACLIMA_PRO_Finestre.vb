@@ -99,10 +99,10 @@ Namespace CASACLIMA_PRO
         ''' This must be set before Compila, because each window's wall is looked up here.
         ''' </summary>
         Public Property ListaOpacheEsterno As List(Of clDispersione_11300)
-        Private ListaVetri As List(Of Elementi.Finestra.VETRO)
-        Private ListaTelai As List(Of Elementi.Finestra.TELAIO)
-        Private ListaDistanziatori As List(Of Elementi.Finestra.DISTANZIATORE)
-        Private ListaOpacheFinestre As List(Of Elementi.Finestra)
+        Private ListaVetri As List(Of Archivi.Elementi.Finestra.VETRO)
+        Private ListaTelai As List(Of Archivi.Elementi.Finestra.TELAIO)
+        Private ListaDistanziatori As List(Of Archivi.Elementi.Finestra.DISTANZIATORE)
+        Private ListaOpacheFinestre As List(Of Archivi.Elementi.Finestra)
         Private ListaFinestre As List(Of clDispersione_11300)
 
         Public Sub New(GUID_UI As String)
@@ -323,7 +323,7 @@ Namespace CASACLIMA_PRO
 
         End Sub
 
-        Private Function GetOpacaFinestra(ByVal finestre As List(Of Elementi.Finestra), ByVal dispersione As clDispersione_11300) As Elementi.Finestra
+        Private Function GetOpacaFinestra(ByVal finestre As List(Of Archivi.Elementi.Finestra), ByVal dispersione As clDispersione_11300) As Archivi.Elementi.Finestra
             Try
                 ' Find returns the first window with that Id, or Nothing if none matches.
                 Return finestre.Find(Function(x) x.Id = dispersione.IDStruttura)
@@ -345,7 +345,7 @@ Namespace CASACLIMA_PRO
             Return Nothing
         End Function
 
-        Private Function GetPosizioneTenda(finestra As Elementi.Finestra) As String
+        Private Function GetPosizioneTenda(finestra As Archivi.Elementi.Finestra) As String
             On Error Resume Next
 
             ' The fields of testoSchermatureMobili are split on ';'. Field 0 is the shading kind,
@@ -376,7 +376,7 @@ Namespace CASACLIMA_PRO
 
         End Function
 
-        Private Function GetTipologiaTenda(finestra As Elementi.Finestra) As String
+        Private Function GetTipologiaTenda(finestra As Archivi.Elementi.Finestra) As String
             On Error Resume Next
 
             Select Case finestra.cmbTipoSchermaturaSolare

@@ -53,10 +53,10 @@ Partial Public Class clComputo
     ''' This is a cache of elements read from the database, keyed by id, so that each structure is
     ''' read only once per instance.
     ''' </summary>
-    Private DizionarioDB_Opache As SortedDictionary(Of Integer, Elementi.Opaca)
-    Private DizionarioDB_Finestre As Dictionary(Of Integer, Elementi.Finestra)
-    Private DizionarioDB_Pavimento As Dictionary(Of Integer, Elementi.Pavimento)
-    Private DizionarioDB_Precalcolate As Dictionary(Of Integer, Elementi.Precalcolata)
+    Private DizionarioDB_Opache As SortedDictionary(Of Integer, Archivi.Elementi.Opaca)
+    Private DizionarioDB_Finestre As Dictionary(Of Integer, Archivi.Elementi.Finestra)
+    Private DizionarioDB_Pavimento As Dictionary(Of Integer, Archivi.Elementi.Pavimento)
+    Private DizionarioDB_Precalcolate As Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
     Public ReadOnly Property Dizionario_Strutture() As Dictionary(Of String, clNumQta)
 
     Public Property CollezioneDispersioni As Edificio.clCollezioneDispersioni_11300
@@ -229,7 +229,7 @@ Partial Public Class clComputo
     ''' { Configura le variabili predefinite}
     ''' <para><paramref name="Tipo">Dichiara la riferimento .Tipo della struttura HOMER</paramref>.</para>
     ''' </summary>
-    Private Function IncorporaOpaca(id As Integer, ByRef Tipo As String, ByRef disposizione As String) As Elementi.Opaca
+    Private Function IncorporaOpaca(id As Integer, ByRef Tipo As String, ByRef disposizione As String) As Archivi.Elementi.Opaca
         ' On Error Resume Next lets a failed read go on silently: the object is still cached under
         ' id, so the same id is never read again for this instance, and if an error hits the
         ' ToLower lines, Tipo and disposizione keep whatever the caller passed in.
@@ -253,7 +253,7 @@ Partial Public Class clComputo
     ''' { Configura le variabili predefinite}
     ''' <para><paramref name="Tipo">Dichiara la riferimento .Tipo della struttura HOMER</paramref>.</para>
     ''' </summary>
-    Private Function IncorporaOpaca(nome As String, ByRef Tipo As String, ByRef disposizione As String) As Elementi.Opaca
+    Private Function IncorporaOpaca(nome As String, ByRef Tipo As String, ByRef disposizione As String) As Archivi.Elementi.Opaca
         On Error Resume Next
         Dim retVal As Elementi.Opaca = Nothing
         ' This is a linear scan of the cache that stops at the first element with the same Nome,
@@ -281,7 +281,7 @@ Partial Public Class clComputo
     ''' { Configura le variabili predefinite}
     ''' <para><paramref name="Tipo">Dichiara la riferimento .Tipo della struttura HOMER</paramref>.</para>
     ''' </summary>
-    Private Function IncorporaPrecalcolata(id As Integer, ByRef Tipo As String, ByRef disposizione As String) As Elementi.Precalcolata
+    Private Function IncorporaPrecalcolata(id As Integer, ByRef Tipo As String, ByRef disposizione As String) As Archivi.Elementi.Precalcolata
         On Error Resume Next
         Dim retVal As Elementi.Precalcolata
         'se l'opaca dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBprecalcolate sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
@@ -301,7 +301,7 @@ Partial Public Class clComputo
     ''' <summary>
     ''' { Configura le variabili predefinite}
     ''' </summary>
-    Private Function IncorporaFinestra(id As Integer) As Elementi.Finestra
+    Private Function IncorporaFinestra(id As Integer) As Archivi.Elementi.Finestra
         On Error Resume Next
         Dim retVal As Elementi.Finestra
         'se la finestra dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBfinestre sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
@@ -318,7 +318,7 @@ Partial Public Class clComputo
     ''' <summary>
     ''' { Configura le variabili predefinite}
     ''' </summary>
-    Private Function IncorporaPavimento(id As Integer) As Elementi.Pavimento
+    Private Function IncorporaPavimento(id As Integer) As Archivi.Elementi.Pavimento
         On Error Resume Next
         Dim retVal As Elementi.Pavimento
         If DizionarioDB_Pavimento.ContainsKey(id) Then

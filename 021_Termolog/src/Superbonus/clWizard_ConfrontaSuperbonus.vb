@@ -103,9 +103,9 @@ Public Class clWizard_ConfrontaSuperbonus
     End Property
 
     Public Property IDIsolante As Integer = 0
-    Dim MaterialeIsolante As Elementi.Materiale
+    Dim MaterialeIsolante As Archivi.Elementi.Materiale
     Public Property IsolanteEsterno As Boolean = True
-    Dim MaterialeIntonaco As Elementi.Materiale
+    Dim MaterialeIntonaco As Archivi.Elementi.Materiale
 
     Public Property CentraliTermiche As New Dictionary(Of String, clCentrale)
     Public Property PannelliTermici As New Dictionary(Of String, clTermico)
@@ -356,7 +356,7 @@ Public Class clWizard_ConfrontaSuperbonus
         Return out
     End Function
 
-    Private Function MiglioraOpaca(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Elementi.Opaca
+    Private Function MiglioraOpaca(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Archivi.Elementi.Opaca
         On Error Resume Next
         Dim o As New Elementi.Opaca
 
@@ -401,7 +401,7 @@ Public Class clWizard_ConfrontaSuperbonus
 
         Return o
     End Function
-    Private Function MiglioraPrecalcolata(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Elementi.Precalcolata
+    Private Function MiglioraPrecalcolata(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Archivi.Elementi.Precalcolata
         On Error Resume Next
         Dim precalc As New Elementi.Precalcolata
 
@@ -691,7 +691,7 @@ Public Class clWizard_ConfrontaSuperbonus
         Return out
     End Function
 
-    Private Function MiglioraFinestra(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Elementi.Finestra
+    Private Function MiglioraFinestra(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Archivi.Elementi.Finestra
         On Error Resume Next
         Dim f As New Elementi.Finestra
 

@@ -540,7 +540,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
         Return False
     End Function
 
-    Private dictPonti As Generic.Dictionary(Of Integer, Elementi.PonteTermico)
+    Private dictPonti As Generic.Dictionary(Of Integer, Archivi.Elementi.PonteTermico)
     Private dispersioni As Archivi.Edificio.clCollezioneDispersioni_11300
 
     Private Sub PreparaPontiPerVerifica()
