@@ -19,7 +19,7 @@ Partial Public Class EstesoV5
     ''' The caller must start them at 0 and pass the same counters for every call on the same
     ''' target.
     ''' </summary>
-    Private Sub DispersioniAC(ByVal disp As clDispersione_11300, ByVal prg As clProgetto, ByVal zona As Edificio.clZonaRiscaldata_11300, ByVal outinv As clDispersione_OUTPUT_INV, ByRef iponte As Integer, ByRef iopaca As Integer, ByRef ivetrata As Integer, ByRef confineambienteclimatizzato As documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzato)
+    Private Sub DispersioniAC(ByVal disp As clDispersione_11300, ByVal prg As clProgetto, ByVal zona As Archivi.Edificio.clZonaRiscaldata_11300, ByVal outinv As clDispersione_OUTPUT_INV, ByRef iponte As Integer, ByRef iopaca As Integer, ByRef ivetrata As Integer, ByRef confineambienteclimatizzato As documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzato)
         ' With errors suppressed, a failed lookup or assignment does not stop the method: the
         ' remaining fields are still written and the counter still advances, so an entry can be
         ' exported half-filled.

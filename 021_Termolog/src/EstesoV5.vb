@@ -12,13 +12,13 @@ Partial Public Class EstesoV5
     Dim foldertemp As String
     Dim GUID As String = ""
     Dim GUID_UNITAIMMOBILIARE As String
-    Dim ed As Edificio.Edificio
-    Dim ui As Edificio.UnitàImmobiliare
+    Dim ed As Archivi.Edificio.Edificio
+    Dim ui As Archivi.Edificio.UnitàImmobiliare
     ''' <summary>
     ''' Unita immobiliare che rappresenta l'impianto 
     ''' </summary>
     ''' <remarks>In edifici con più unita immobiliari non è la stessa cosa, in quanto L'impianto è associato al primo appartamento. Se Guid Edificio = Guid Appartamento, le due istanze sono la stessa</remarks>
-    Dim UIImpianto As Edificio.UnitàImmobiliare
+    Dim UIImpianto As Archivi.Edificio.UnitàImmobiliare
     Dim DettagliImpianto As clSalvataggio_DettagliImpianto_2013
     Dim prg As Archivi.clProgetto
     Private Cnn As SqlServerCe.SqlCeConnection
@@ -35,8 +35,8 @@ Partial Public Class EstesoV5
     Private LoScenarioCollettivo_Legge90 As Scenario = Nothing
 
     'Elenco degli impianti
-    Private ZoneRiscaldate As Edificio.clCollezione_ZoneRiscaldate
-    Private ZoneRiscaldateCalcolate As Edificio.clCollezione_ZoneRiscaldate
+    Private ZoneRiscaldate As Archivi.Edificio.clCollezione_ZoneRiscaldate
+    Private ZoneRiscaldateCalcolate As Archivi.Edificio.clCollezione_ZoneRiscaldate
     Private risultati As Archivi.clCertificazione_OUTPUT
     Private risultatiPRO As Archivi.clCertificazione_OUTPUT
 
@@ -131,7 +131,7 @@ End Class
 ''' Classe esteso 5 (impianti) per il singolo Edificio
 '''</summary>
 Partial Public Class EstesoV5
-    Public Sub New(_Edificio As Edificio.Edificio, _GUID As String, _foldertemp As String, _progettocorrente As Archivi.clProgetto)
+    Public Sub New(_Edificio As Archivi.Edificio.Edificio, _GUID As String, _foldertemp As String, _progettocorrente As Archivi.clProgetto)
         foldertemp = _foldertemp
         GUID = _GUID
         ed = _Edificio
@@ -142,7 +142,7 @@ Partial Public Class EstesoV5
 
     End Sub
 
-    Public Function EsportaCertificatoXML_Controllo(prg As Archivi.clProgetto, ui As Edificio.UnitàImmobiliare, epgl_nren As Double) As String
+    Public Function EsportaCertificatoXML_Controllo(prg As Archivi.clProgetto, ui As Archivi.Edificio.UnitàImmobiliare, epgl_nren As Double) As String
         ' With On Error Resume Next a failing statement is skipped and the next one runs, so the
         ' checks go on and the messages gathered so far are still returned.
         On Error Resume Next

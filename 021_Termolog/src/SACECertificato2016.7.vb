@@ -22,22 +22,10 @@ Partial Public Class SACECertificato2016
     ''' All six combo dictionaries are keyed by structure id: plain Id for opaque elements, Id +
     ''' 100000 for precalculated ones and Id + 500000 for floors.
     ''' </summary>
-    Public Property IDComboOpacheVerticali As Dictionary(Of Integer, String)
-    Public Property IDComboOpacheCoperture As Dictionary(Of Integer, String)
-    Public Property IDComboOpacheBasamento As Dictionary(Of Integer, String)
     ''' <summary>
     ''' The Altro dictionaries use the same keys as the matching combo dictionaries and supply the
     ''' free-text companion value.
     ''' </summary>
-    Public Property IDComboOpacheVerticaliAltro As Dictionary(Of Integer, String)
-    Public Property IDComboOpacheCopertureAltro As Dictionary(Of Integer, String)
-    Public Property IDComboOpacheBasamentoAltro As Dictionary(Of Integer, String)
-    Public Property IDChiusureVerticaliOpache As Integer
-    Public Property IDChiusureCoperturaOpache As Integer
-    Public Property IDChiusureBasamento As Integer
-    Public Property AltroChiusureVerticaliOpache As String
-    Public Property AltroChiusureCoperturaOpache As String
-    Public Property AltroChiusureBasamento As String
 
     ''' <summary>
     ''' Conversione delle dispersioni verso terreno

@@ -7,7 +7,6 @@ Imports TERMOLOG.Computi
 Partial Public Class cl11300_2017
     Inherits cl11300
 
-    Private Const ventiquattro As Double = 24
 
 #Region "QgnOut_H ancora da distribuire"
 #Region "Pompa"

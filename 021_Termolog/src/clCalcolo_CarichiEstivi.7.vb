@@ -3,15 +3,10 @@ Imports Termolog.Archivi.Edificio
 
 Partial Public Class clCalcolo_CarichiEstivi
 
-    Public Property ZoneRiscaldate_conRAFF As Archivi.Edificio.clCollezione_ZoneRiscaldate
 
-    Public Property outPRO_C_Ext As clCalcolo_CarichiEstivi_OUTPUT_DatiEsterni
 
-    Public Property outPRO_C_Irr As clCalcolo_CarichiEstivi_OUTPUT_Irr
 
-    Public Property outPRO_C_Con_Accumulo As clCalcolo_CarichiEstivi_OUTPUT
 
-    Public Property outPRO_C_Senza_Accumulo As clCalcolo_CarichiEstivi_OUTPUT
 
     ''' <summary>
     ''' Adds to each room, for every day and hour in the range, the heat entering through opaque

@@ -401,7 +401,7 @@ Public Class clGriglia_Consip
         Next
     End Sub
 
-    Private Sub CreaTabella_UI(ByVal UI As Edificio.UnitàImmobiliare)
+    Private Sub CreaTabella_UI(ByVal UI As Archivi.Edificio.UnitàImmobiliare)
         On Error Resume Next
         TitoloTabella(UI.Nome, E_COLONNA.Cosa, E_COLONNA.Totale)
 
@@ -440,7 +440,7 @@ Public Class clGriglia_Consip
 
     End Sub
 
-    Private Sub CreaTabella_ZR(ByVal ZR As Edificio.clZonaRiscaldata_11300)
+    Private Sub CreaTabella_ZR(ByVal ZR As Archivi.Edificio.clZonaRiscaldata_11300)
         On Error Resume Next
         ' The archive entry gives the general data, while ZR itself gives the computed outINV
         ' results. Both refer to the same zone through Id.

@@ -582,17 +582,8 @@ Partial Public Class clInvolucro_2017
     ''' <summary>
     ''' Cached window limit. ULimite is stored as a Single.
     ''' </summary>
-    Public Structure STRUCT_ULimite_FINESTRE
-        Public Verso As Archivi.ClGlobal.E_VERSO
-        Public ULimite As Single
-    End Structure
 
     ''' <summary>
     ''' Cached opaque structure limit, per category and verso. ULimite is stored as a Single.
     ''' </summary>
-    Public Structure STRUCT_ULimite_STRUTTURE
-        Public CategoriaStruttura As Archivi.ULimiteStruttura.Enum_CategoriaStruttura
-        Public Verso As Archivi.ClGlobal.E_VERSO
-        Public ULimite As Single
-    End Structure
 End Class

@@ -12,7 +12,7 @@ Public Class clStampaDiagnosiConsip
     Private p_ed As Edificio
     Private p_prog As clProgetto
     Private foldertemp As String
-    Private ZoneArchivio As Edificio.clCollezione_ZoneRiscaldate
+    Private ZoneArchivio As Archivi.Edificio.clCollezione_ZoneRiscaldate
     ''' <summary>
     ''' Stays Nothing if loading fails in CaricaDati, in which case no results pages are printed.
     ''' </summary>
@@ -731,7 +731,7 @@ Public Class clStampaDiagnosiConsip
         listaValoriField.Add(ValoriMensili_ToString(j_unita, 11, 2))
 
     End Sub
-    Private Sub Risultati_TableZR(ZR As Edificio.clZonaRiscaldata_11300, ByRef dt As DataTable)
+    Private Sub Risultati_TableZR(ZR As Archivi.Edificio.clZonaRiscaldata_11300, ByRef dt As DataTable)
 
         On Error Resume Next
 

@@ -67,8 +67,8 @@ Partial Public Class clStampaInterventoSuperbonus
     Private WithEvents backgroundWorker1 As BackgroundWorker
     Private WithEvents backgroundWorker2 As BackgroundWorker
     Private frm As frmStatus
-    Private ZoneRiscaldate_INV As Edificio.clCollezione_ZoneRiscaldate = Nothing
-    Private ZNR As Edificio.clCollezione_ZoneConfinanti = Nothing
+    Private ZoneRiscaldate_INV As Archivi.Edificio.clCollezione_ZoneRiscaldate = Nothing
+    Private ZNR As Archivi.Edificio.clCollezione_ZoneConfinanti = Nothing
     Private DettagliImpianto As clSalvataggio_DettagliImpianto_2013
     Private nomeFileDaAprire As String
     Private nomefileLog As String

@@ -31,7 +31,7 @@ Imports System.Drawing
 
 Partial Public Class clStampaL10_sf
 
-    Public Sub stampaCap13_ER(ByRef TemplateLavoro As String, ByVal dizionario As Dictionary(Of String, String), ByVal dizionarioim As Dictionary(Of String, String), ByVal UI As Edificio.UnitàImmobiliare, ByVal schema As Byte)
+    Public Sub stampaCap13_ER(ByRef TemplateLavoro As String, ByVal dizionario As Dictionary(Of String, String), ByVal dizionarioim As Dictionary(Of String, String), ByVal UI As Archivi.Edificio.UnitàImmobiliare, ByVal schema As Byte)
 
 
         ' With On Error Resume Next a failing step is skipped and the next one runs; if the copy
@@ -86,7 +86,7 @@ Partial Public Class clStampaL10_sf
         document.Close()
     End Sub
 
-    Public Sub stampaCap14_ER(ByRef TemplateLavoro As String, ByVal dizionario As Dictionary(Of String, String), ByVal dizionarioim As Dictionary(Of String, String), ByVal UI As Edificio.UnitàImmobiliare, ByVal schema As Byte)
+    Public Sub stampaCap14_ER(ByRef TemplateLavoro As String, ByVal dizionario As Dictionary(Of String, String), ByVal dizionarioim As Dictionary(Of String, String), ByVal UI As Archivi.Edificio.UnitàImmobiliare, ByVal schema As Byte)
 
 
         On Error Resume Next

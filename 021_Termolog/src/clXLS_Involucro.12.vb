@@ -91,7 +91,7 @@ Partial Public Class clXLS_Involucro
     ''' row. nRiga is left just past that row.
     ''' </summary>
     Private Sub XLS_ApportiSolari_Opache_ZNR_SERRE_CaptazioneEffettiva_RigheTabella(ByVal nColonneTabella As Integer, _
-                                                                                    ByRef ZNR_SERRA As Edificio.clZonaConfinante)
+                                                                                    ByRef ZNR_SERRA As Archivi.Edificio.clZonaConfinante)
 
         On Error Resume Next
 
@@ -231,7 +231,7 @@ Partial Public Class clXLS_Involucro
     End Sub
 
     Private Sub XLS_ApportiSolari_Serramenti_ZNR_SERRE_SuperficieOpaca_RigheTabella(ByVal nColonneTabella As Integer, _
-                                                                                    ByRef ZNR_SERRA As Edificio.clZonaConfinante)
+                                                                                    ByRef ZNR_SERRA As Archivi.Edificio.clZonaConfinante)
 
         On Error Resume Next
 
@@ -383,7 +383,7 @@ Partial Public Class clXLS_Involucro
         Next
     End Sub
     Private Sub XLS_ApportiSolari_Serramenti_ZNR_SERRE_CaptazioneEffettiva_RigheTabella(ByVal nColonneTabella As Integer, _
-                                                                                        ByRef ZNR_SERRA As Edificio.clZonaConfinante)
+                                                                                        ByRef ZNR_SERRA As Archivi.Edificio.clZonaConfinante)
         On Error Resume Next
         Dim Dispersione As clDispersione_11300
 

@@ -7,7 +7,6 @@ Partial Public Class ctrAbacoPonti_Lombardia
     ''' When False, the grid omits the linear transmittance heading and values and lists only the
     ''' calculation parameters.
     ''' </summary>
-    Property MostraRisultati As Boolean
 
     Private Sub Calcola_ASP2()
         ' Any failed statement, such as CDbl on a non-numeric box, is skipped and its variable

@@ -75,7 +75,6 @@ Partial Public Class ctrAbacoPonti_Lombardia
     ''' <summary>
     ''' Results stay hidden until the host sets this property to True.
     ''' </summary>
-    Public Property MostraRisultati As Boolean
     ''' <summary>
     ''' RaiseEvent on these three events does nothing when the host has not subscribed, so the panel
     ''' never fails for lack of a listener.

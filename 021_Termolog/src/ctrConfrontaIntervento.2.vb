@@ -23,7 +23,6 @@ Partial Public Class ctrConfrontaIntervento
     Private WithEvents ctrIntervento_Barriere1 As ctrIntervento_Barriere
     Private WithEvents ctrIntervento_ZNR As ctrConfrontaZNR
 
-    Public Property GUIDScenario As String
 
     ''' <summary>
     ''' Setting this does not update the child intervention controls. It only changes what later
@@ -41,10 +40,7 @@ Partial Public Class ctrConfrontaIntervento
     ''' Both lists stay Nothing until a caller assigns them, so code reading them before setup must
     ''' allow for Nothing.
     ''' </summary>
-    Public Property Scenari As Archivi.Certificazione.Scenari
-    Public Property GruppiPresenti As List(Of String)
 
-    Public Property daMappaInterattiva As Boolean
 
     ''' <summary>
     ''' The setter only stores the value and never raises CambiatoTipoREN, so code that changes the

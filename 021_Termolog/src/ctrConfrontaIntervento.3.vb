@@ -43,23 +43,6 @@ Partial Public Class ctrConfrontaIntervento
     Dim pfileValvoleRegolazione As String = ""
     Dim pMaterialeCappotto As String = "Pannello polistirene EPS"
 
-    Enum E_PASSO
-        SOSTITUZIONE_STRUTTURA = 0
-        SOSTITUZIONE_STRUTTURA_TRASPARENTE = 1
-        SOSTITUZIONE_GENERATORE = 2
-        PANNELLI_SOLARI = 3
-        AGGIUNTA_SOLARETERMICO_FOTO = 4
-        RELAMPING = 5
-        ELIMINAZIONE_IMPIANTO = 6
-        AGGIUNTA_VALVOLE = 7
-        PELLICOLE_SOLARI = 8
-        COLONNINE = 9
-        BARRIERE = 10
-        SCHERMATURE_MOBILI = 11
-        CHIUSURE_USCURANTI = 12
-        VENTILAZIONE_MECCANICA = 13
-        SOSTITUZIONE_STRUTTURA_ZNR = 14
-    End Enum
     Dim pPasso As E_PASSO = E_PASSO.SOSTITUZIONE_STRUTTURA
 
     Public Sub New()

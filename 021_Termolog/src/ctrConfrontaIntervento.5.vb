@@ -5,8 +5,6 @@ Imports TERMOLOG.Archivi.Certificazione
 Partial Public Class ctrConfrontaIntervento
     Inherits System.Windows.Forms.UserControl
 
-    Public Property GruppiPresenti As List(Of String)
-    Public Property Sostituzione As Archivi.Certificazione.Sostituzione
 
     Private Sub Strutture_Mostra_StruttureNeiCombo()
         'mostro tutte le stutture

@@ -7,22 +7,15 @@ Imports Termolog.Archivi.Elementi
 Partial Public Class ctrConfronta_Intervento
     Inherits System.Windows.Forms.UserControl
 
-    Private Property hadispTabellari As Boolean
     Public Property skipREN As Boolean = True
-    Public Property TipoREN As Archivi.Certificazione.Scenario.E_TIPO_REN
-    Public Property Sostituzione As Archivi.Certificazione.Sostituzione
-    Public Property listaSostituzioni As List(Of Archivi.Certificazione.Sostituzione)
 
     ''' <summary>
     ''' pGUID può essere UI, EDIFICIO o EI (scenario)
     ''' </summary>
     ''' <value>pGUID_UI_o_EDIFICIO_o_EI:</value>
     ''' <returns>Private stringa della guid (UI o EDIFICIO)</returns>
-    Public Property pGUID_UI_o_EDIFICIO_o_EI As String
 
-    Public Property GruppiPresenti As List(Of String)
 
-    Public Property Tabellare As Boolean
 
     Dim ListaStruttureCombo As New List(Of StrutturaIntervento)
 

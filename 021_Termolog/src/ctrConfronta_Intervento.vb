@@ -64,7 +64,6 @@ Partial Public Class ctrConfronta_Intervento
     ''' <summary>
     ''' Defaults to False, and so does Tabellare below. Only the caller changes either flag.
     ''' </summary>
-    Public Property skipREN As Boolean
 
     Public Property TipoREN As Certificazione.Scenario.E_TIPO_REN
     ''' <summary>

@@ -6,7 +6,6 @@ Imports TERMOLOG.ArchiviUI
 Partial Public Class ctrConfronta_Scenario
     Inherits System.Windows.Forms.UserControl
 
-    Private pGUID_UI_o_EDIFICIO_o_EI As String
 
 
 #Region "Eventi"

@@ -11,11 +11,6 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 #Region "Proprietà"
 
 
-	Private Property istanzaProgetto_C As clCalcolo_CarichiEstivi
-	Private Property Nome As String
-	Private Property GUID_EI As String
-	Private Property ZoneRiscaldate As clCollezione_ZoneRiscaldate
-    Private Property StoCaricando As Boolean
 #End Region
 
 #Region "Funzioni"

@@ -8,10 +8,6 @@ Imports TERMOLOG.Strumenti.Griglia
 Partial Public Class ctrDISPERSIONI_Fabbisogno
     Inherits System.Windows.Forms.UserControl
 
-    Private Property rigaGrigia As Boolean
-    Private Property Nome As String
-    Private Property istanzaILL As clIlluminazione
-    Private Property ZoneRiscaldate As TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate
 
     Private Sub MostraGrid_Illuminazione()
 

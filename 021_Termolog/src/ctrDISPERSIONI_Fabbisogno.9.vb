@@ -285,17 +285,12 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 #End Region
 
-    Private Property rigaGrigia As Boolean
 
 #Region "Calcolo"
 
-    Private Property Cosa As E_COSA
 
-    Private Property graficoEsportato As Boolean
 
-    Private Property istanzaILL As TERMOLOG.clIlluminazione
 
-    Private Property ZoneRiscaldate As TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate
 
 #End Region
 

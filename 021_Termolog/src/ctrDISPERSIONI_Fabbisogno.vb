@@ -283,23 +283,13 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 #End Region
 
-    Private Property rigaGrigia As Boolean
     Private Const spazio As String = "    "
-    Public Property GUID_EI As String
-    Public Property Cosa As E_COSA
-    Private Property Nome As String
-    Public Property graficoEsportato As Boolean
-    Public Property istanzaProgetto_H As clCalcoloProgetto
-    Public Property istanzaProgetto_C As clCalcolo_CarichiEstivi
-    Public Property istanzaILL As clIlluminazione
-    Public Property ZoneRiscaldate As clCollezione_ZoneRiscaldate
 
 
     Private Const CosaGrafico_Zona As String = "Grafico per zona"
     Private Const CosaGrafico_UI As String = "Grafico per unità immobiliare"
     Private Const CosaGrafico_Totale As String = "Totale"
 
-    Private Property StoCaricando As Boolean
     Private nColonneTotali As Integer
     Private nRiga As Integer
     Friend WithEvents PanelSelezione As System.Windows.Forms.TableLayoutPanel

@@ -16,7 +16,6 @@ Partial Public Class ctrDispersioni
     Private Const fld_areaNetta As Integer = 22
     Private Const fld_crono As Integer = 27
     Private Const fld_gamma As Integer = 28
-    Private Property foldertemp As String
 
 #End Region
 

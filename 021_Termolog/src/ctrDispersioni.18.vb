@@ -13,7 +13,6 @@ Partial Public Class ctrDispersioni
     Inherits UserControl
 
 #Region "Dichiarazione varia"
-    Private Property foldertemp As String
     Private Const chiavePAVIMENTO As String = "&&&SI"
 
 #End Region

@@ -13,7 +13,6 @@ Partial Public Class ctrDispersioni
     Private Const chiaveEDCONFRISC As String = "&&&SC4"
     Private Const chiaveDAZNRVERSOESTERNO As String = "&&&SV5"
     Private Const chiaveLOCALEINTERNOALLAZONA As String = "&&&SV6"
-    Private Property foldertemp As String
 
     Private Sub Ig1_Modifica_AggettoI(GUID As String, idDB As Integer) Handles Ig1.Modifica_AggettoI
         On Error Resume Next

@@ -31,7 +31,6 @@ Partial Public Class ctrDispersioni
 
     'costanti
 
-    Private Property foldertemp As String
 
     ''' <summary>
     ''' Rebuilds Albero from the relation database of foldertemp, optionally filtered by a substring

@@ -8,7 +8,6 @@ Imports LibraryEvidenzia
 Partial Public Class ctrDispersioni
     Inherits System.Windows.Forms.UserControl
 
-    Private Property foldertemp As String
 
     ''' <summary>
     ''' The row text has the form "guid;x|unit|index": the part before ";" is the work's guid, "|"

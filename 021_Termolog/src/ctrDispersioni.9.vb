@@ -6,7 +6,6 @@ Partial Public Class ctrDispersioni
     Private Const fld_beta As Integer = 29
     Private Const fld_boolSpecificaGamma As Integer = 30
 
-    Private Property foldertemp As String
 
     Public Sub TabellaDispersioni_Salva(ByVal EvitaAggiornaIstanza As Boolean)
         ' Any failing statement is skipped and execution continues with the next one, so the Tag

@@ -16,7 +16,6 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
     Private rigaGrigia As Boolean
     Private Cosa As E_COSA
-    Private Nome As String = ""
     Private graficoEsportato As Boolean = False
     Private ZoneRiscaldate As TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate
     Private StoCaricando As Boolean = False

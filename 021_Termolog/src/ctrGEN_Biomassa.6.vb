@@ -6,7 +6,6 @@ Imports RensaTra.Controlli
 Partial Public Class ctrGEN_Biomassa
     Inherits System.Windows.Forms.UserControl
 
-    Private Property dataListener As DataChangeListener
 
 
 #Region "gestione Pnominale semplificato"

@@ -14,11 +14,8 @@ Imports TERMOLOG.ArchiviUI.Termolog.SchedaGeneratore
 Partial Public Class ctrGestioneGeneratori
     Inherits System.Windows.Forms.UserControl
 
-    Private pStoCaricando As Boolean
 
 
-    Private pComboFunzionamento As List(Of DevComponents.DotNetBar.Controls.ComboBoxEx)
-    Private pComboServizio As List(Of DevComponents.DotNetBar.Controls.ComboBoxEx)
 
 
     Public Function ControllaGeneratoriCentraleCombinata() As Boolean

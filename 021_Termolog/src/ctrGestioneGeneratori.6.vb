@@ -20,22 +20,14 @@ Imports DevComponents.AdvTree
 Partial Public Class ctrGestioneGeneratori
     Inherits System.Windows.Forms.UserControl
 
-    Private pBoolInterventoMigliorativo As Boolean
-    Private pEdificio As Archivi.Edificio.Edificio
-    Private pProgettoCorrente As Archivi.clProgetto
 
-    Private pCentrale As Archivi.cl_CentraleTermica
-    Private pStileSenzabold As DevComponents.DotNetBar.ElementStyle
 
     ''' <summary>
     ''' Carica la lista degli generatori desiderati
     ''' </summary>
     ''' <remarks></remarks>
-    Public InfoListaGeneratori_DB As Archivi.clCollezioneGeneratore_DB
 
     'GENERATORE_XML***************
-    Public KillOnCancel As Boolean
-    Public NuovoGen_guid_xml As String
     'GENERATORE_XML***************
     ''' <summary>
     ''' Carica gli impianti in base al cambio della centrale termica

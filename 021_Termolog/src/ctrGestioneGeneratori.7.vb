@@ -7,17 +7,13 @@ Imports TERMOLOG.Archivi.My
 Partial Public Class ctrGestioneGeneratori
     Inherits UserControl
 
-    Private pModificato As Boolean
 
 
-    Private pMetodoPerNuovo2013 As Archivi.clProgetto.METODO_DI_CALCOLO
-    Private pGUIDCentraleDaSostituire As String
 
 #Region "Proprieta'"
     ''' <summary>
     ''' Utile per bypassare le form, e modificare il generatore passato come parametro
     ''' </summary>
-    Public SkipForm As Boolean
 
 #End Region
 

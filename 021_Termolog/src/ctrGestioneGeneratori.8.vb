@@ -17,7 +17,6 @@ Partial Public Class ctrGestioneGeneratori
     Inherits System.Windows.Forms.UserControl
 
 
-    Private pTipologiaGenerazione As TERMOLOG.Archivi.clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE
  
 #Region "PROPRETA AdvTree"
 

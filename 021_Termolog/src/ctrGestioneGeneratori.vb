@@ -117,11 +117,8 @@ Partial Public Class ctrGestioneGeneratori
     ''' Dim at class level makes these fields Private, the same as the explicit Private declarations
     ''' around them. The String fields hold Nothing until first assigned.
     ''' </summary>
-    Dim pGUIDCentraleTermica As String
-    Dim pFolderTemp As String ' variabile utilizzata per salvare la cartella temp
 
     Dim pProgettoCorrente As Archivi.clProgetto
-    Private pStatoGeneratori As String
 
     ''' <summary>
     ''' Boolean fields start as False until set. The enum fields, here and below, start at their

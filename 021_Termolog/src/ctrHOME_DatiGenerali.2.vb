@@ -33,8 +33,6 @@ Partial Public Class ctrHOME_DatiGenerali
     Private WithEvents cmbTrasmittanzaPiemonte As DevComponents.DotNetBar.Controls.ComboBoxEx
     Public WithEvents lblStruVersoTerreno As System.Windows.Forms.Label
 
-    Private Property pComune As String
-    Private Property pEsci As Boolean
 
     Public Event HoRegistrato As HoRegistratoEventHandler
     Public Event TrasformaInLegge10 As TrasformaInLegge10EventHandler

@@ -23,14 +23,10 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
     End Property
 
 
-    Public Property idgeneratore As Integer
-
-    Public Property guidcentrale As String
-
-    Public Property UsatoDaPannelloSolareTermico As Boolean
 
 
-    Public Property idDBAccumulo As Integer
+
+
 
     ''' <summary>
     '''Richiamata dal form chiamante solo in inserimento, per versioni precedenti al 2012, se siamo in edificio residenziale con piano casa ed il momento è quello del calcolo del risparmio

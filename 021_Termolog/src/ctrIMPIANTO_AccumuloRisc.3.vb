@@ -67,8 +67,6 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
 
     End Sub
-    Public Property idgeneratore As Integer
-    Public Property guidcentrale As String
 
     Private Sub CalcolaKboll()
         On Error Resume Next
@@ -144,7 +142,6 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
     End Function
 
-    Public Property idDBAccumulo As Integer
     ''' <summary>
     ''' Nothing on Accumulo is changed until every check has passed, so a False return leaves the
     ''' tank as it was. Because of On Error Resume Next, a failing statement after that point is
@@ -355,6 +352,5 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         Return True
     End Function
 
-    Public Property UsatoDaPannelloSolareTermico As Boolean
 
 End Class

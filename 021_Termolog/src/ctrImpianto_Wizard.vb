@@ -93,7 +93,7 @@ Public Class ctrImpianto_Wizard
 
     End Sub
 
-    Private Function pEdificio() As Edificio.Edificio
+    Private Function pEdificio() As Archivi.Edificio.Edificio
         Return ClGlobal.edificio
     End Function
     Private Function pProgettoCorrente() As Archivi.clProgetto
@@ -179,7 +179,7 @@ Public Class ctrImpianto_Wizard
     ''' systems, branches and storage. The return value is the zone collection with its branches
     ''' cleared and already saved.
     ''' </summary>
-    Shared Function CancellaTutto(ByVal pEdificio As Edificio.Edificio, ByVal pProgettoCorrente As Archivi.clProgetto, ByVal pFolderTemp As String, ByVal escludih As Boolean, ByVal escludiw As Boolean, ByVal escludic As Boolean, ByVal cancellasolare As Boolean, ByVal NonEliminareInterventi As Boolean, ByVal CircularProgress1 As Object) As clCollezione_ZoneRiscaldate
+    Shared Function CancellaTutto(ByVal pEdificio As Archivi.Edificio.Edificio, ByVal pProgettoCorrente As Archivi.clProgetto, ByVal pFolderTemp As String, ByVal escludih As Boolean, ByVal escludiw As Boolean, ByVal escludic As Boolean, ByVal cancellasolare As Boolean, ByVal NonEliminareInterventi As Boolean, ByVal CircularProgress1 As Object) As clCollezione_ZoneRiscaldate
         On Error Resume Next
         ' Renovation scenarios are left alone when NonEliminareInterventi is set or the project is
         ' SuperBonus. Otherwise the heating and heating-plus-hot-water ones are removed, first at

@@ -42,7 +42,7 @@ Public Class ctrImpianto_Wizard_H
     Public Property DizionarioGUIDW As New Dictionary(Of Integer, String)
 
     Dim pProgettoCorrente As clProgetto
-    Dim pEdificio As Edificio.Edificio
+    Dim pEdificio As Archivi.Edificio.Edificio
 
     Dim pFolderTemp As String = ""
 
@@ -582,7 +582,7 @@ Public Class ctrImpianto_Wizard_H
     End Sub
 
 
-    Private Sub Crea_Ramificazione_H_Idronica(ByVal ZR As Edificio.clZonaRiscaldata_11300, ByVal Ram_H As Archivi.cl_Ramificazione_H, ByVal attivo As Boolean, ByVal TipoRam_IDRO As TIPO_IDRONICO)
+    Private Sub Crea_Ramificazione_H_Idronica(ByVal ZR As Archivi.Edificio.clZonaRiscaldata_11300, ByVal Ram_H As Archivi.cl_Ramificazione_H, ByVal attivo As Boolean, ByVal TipoRam_IDRO As TIPO_IDRONICO)
         On Error Resume Next
 
         With Ram_H
@@ -1628,7 +1628,7 @@ Public Class ctrImpianto_Wizard_H
     ''' step. modalitàPDCRev and SoloH must already be set, because visibility and the settings file
     ''' depend on them.
     ''' </summary>
-    Public Sub New_Load(ByVal _ProgettoCorrente As clProgetto, ByVal _Edificio As Edificio.Edificio, ByVal _FolderTemp As String, ByVal SkipControllo As Boolean)
+    Public Sub New_Load(ByVal _ProgettoCorrente As clProgetto, ByVal _Edificio As Archivi.Edificio.Edificio, ByVal _FolderTemp As String, ByVal SkipControllo As Boolean)
 
         On Error Resume Next
 

@@ -8,8 +8,6 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
     ' Proprietà da valorizzare dall'esterno per l'inizializzazione
     Public Property DizionarioGUIDW As Dictionary(Of Integer, String)
-    Public Property Combinata As Boolean
-    Public Property SoloH As Boolean
     ''' <summary>
     ''' Hidden from the designer, so the collection is never written into designer code and must be
     ''' set at run time.

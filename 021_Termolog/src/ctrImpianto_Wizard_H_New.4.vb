@@ -6,7 +6,6 @@ Imports Termolog.Archivi.Edificio
 Partial Public Class ctrImpianto_Wizard_H_New
     Inherits System.Windows.Forms.UserControl
 
-    Public Property ZoneRiscaldate As Archivi.Edificio.clCollezione_ZoneRiscaldate
 
     ''' <summary>
     ''' Creates a heating plant for the ducted-air system of unit nUI and, if a generator is picked,

@@ -17,7 +17,5 @@ Imports Syncfusion.Data
 Partial Public Class ctrLeZone_Centrali
     Inherits System.Windows.Forms.UserControl
 
-    Public Property Fast As Boolean
-    Public Property ProgettoCorrente As clProgetto
 
 End Class

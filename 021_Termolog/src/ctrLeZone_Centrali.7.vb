@@ -19,7 +19,6 @@ Imports TERMOLOG.clGeneratoreBase_XML
 
 Partial Public Class ctrLeZone_Centrali
     Inherits System.Windows.Forms.UserControl
-    Public Property ProgettoCorrente As clProgetto
 
     ''' <summary>
     ''' After a sibling node is removed, the tags of siblings above the removed index are lowered by

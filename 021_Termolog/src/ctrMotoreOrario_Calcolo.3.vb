@@ -10,17 +10,8 @@ Partial Public Class ctrMotoreOrario_Calcolo
 
 #Region "Proprieta'"
 
-    Private Property SiEnergie As Boolean
-    Private Property SiStatT As Boolean
-    Private Property SiStatE As Boolean
-    Private Property SiGrafico As Boolean
-    Private Property pNoGrafico As Boolean
-    Private Property dateStart As Date
-    Private Property dateEnd As Date
 
     Public WithEvents MotoreOrario As clEN_ISO_DIS_52016
-    Public Property IgnoraEventiMotore As Boolean
-    Public Property Ready As Boolean
 
     Public ReadOnly Property GrigliaEnergie As Syncfusion.Windows.Forms.Grid.GridControl
         Get

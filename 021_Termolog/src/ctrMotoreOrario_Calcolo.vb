@@ -95,16 +95,13 @@ Partial Public Class ctrMotoreOrario_Calcolo
     ''' <summary>
     ''' Until assigned, dateStart and dateEnd hold Date.MinValue (#1/1/0001#), not a real range.
     ''' </summary>
-    Public Property dateStart As Date
 
-    Public Property dateEnd As Date
 
     Public NoPrintOrExport As Boolean
 #End Region
 
 #Region "Private Property"
 
-    Private Property IgnoraEventiMotore As Boolean
 
     Private Property Ready As Boolean
     Private pDiagnosi As clDiagnosi

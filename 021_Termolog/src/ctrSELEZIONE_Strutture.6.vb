@@ -12,7 +12,6 @@ Partial Class ctrSELEZIONE_Strutture
 
     ' identificatore dei nodi delle strutture
 
-    Private Property ScenarioBonusFiscali As Certificazione.Scenario
 
 #Region "GESTIONE ALBERO STRUTTURE RELAZIONE"
 

@@ -86,7 +86,5 @@ Partial Public Class ctrTabConfronta
         End Get
     End Property
 
-    Public Property Diagnosi As Boolean
     Public Property LaDiagnosi As Archivi.DIAGNOSI.clDiagnosi
-    Public Property SpesaBollette As Double
     End Class

@@ -13,17 +13,9 @@ Imports DevComponents.AdvTree
 Partial Public Class ctrTabConfronta
     Inherits System.Windows.Forms.UserControl
 
-    Private Property styleRightAligned As DevComponents.DotNetBar.ElementStyle
-    Private Property styleCenterAligned As DevComponents.DotNetBar.ElementStyle
 
-    Private Property Mostra_15459 As Boolean
 
-    Private Property pScenari As Scenari
-    Private Property pProgettoCorrente As clProgetto
-    Private Property pEdificio As Archivi.Edificio.Edificio
 
-    Public Property Diagnosi As Boolean
-    Public Property SpesaBollette As Double
 
     Private Sub Scenari_Mostra_Confronta(mantieniSelezione As Boolean)
         ' Any failing statement is skipped and the next one runs. This keeps EndUpdate reachable

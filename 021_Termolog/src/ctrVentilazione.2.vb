@@ -11,10 +11,6 @@ Partial Public Class ctrVentilazione
 
 #Region "Dichiarazioni"
     Private boolLabelClick As Boolean
-    Public Property Modificato As Boolean
-    Public Property Semplificato As Boolean
-    Public Property DiZona As Boolean
-    Public Property DiZonaVent As Boolean
     Private HO_Diretta As Boolean = False
     Private HO_Indiretta As Boolean = False
     Public Property Confronta As Boolean = False

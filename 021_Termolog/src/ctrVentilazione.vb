@@ -27,7 +27,6 @@ Partial Public Class ctrVentilazione
     Public Property DiZonaVent As Boolean
 
 
-    Public Property Confronta As Boolean
     ' es Diretta Meccanico
     Public PortataDirettaMeccanica As clLocale_Ventilazione_PortataDiretta
     ' Elenco delle Portate Indirette associate ad un Servizio Indiretto
@@ -52,9 +51,7 @@ Partial Public Class ctrVentilazione
     ''' Like the other object references in this class, this stays Nothing until assigned.
     ''' </summary>
     Private ilLocale As clLocale_11300
-    Public Property VisibileAiuto As Boolean
     ''' <summary>
     ''' Holds the enum's zero value until assigned, whether or not a named member has that value.
     ''' </summary>
-    Public Property QualeServizio_Attivo As clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione
 End Class

@@ -34,9 +34,7 @@ Partial Public Class ctrZone
     ''' The working folder that nomeDB is derived from. Changing it points every later nomeDB read
     ''' at the new location.
     ''' </summary>
-    Public Property FolderTemp As String
 
-    Private Property GUIDUI As String
     Private ReadOnly Property nomeDB() As String
         Get
             ' Recomputed from FolderTemp on every read and never cached, so assign FolderTemp
@@ -46,13 +44,9 @@ Partial Public Class ctrZone
     End Property
 
 
-    Private Property TProgettoINV As Double
-    Private Property TProgettoEST As Double
-    Public Property cmbEI As ComboBoxItem
     ''' <summary>
     ''' Public and freely assignable. Nothing shown here checks its format or whether it has been
     ''' set.
     ''' </summary>
-    Public Property GUID_CERTIFICAZIONE As String
 
 End Class

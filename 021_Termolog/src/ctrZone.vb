@@ -111,7 +111,6 @@ Partial Public Class ctrZone
     ''' This auto-implemented property is public by default and stays Nothing until a caller assigns
     ''' it, as does GUID_CERTIFICAZIONE.
     ''' </summary>
-    Property GUIDUI As String
 
     ''' <summary>
     ''' This is a String.Format template that places its two arguments side by side. The doubled

@@ -27,8 +27,6 @@ Partial Public Class frmConfronta_Scenario
 
     End Sub
 
-    Public Property Scenario As Archivi.Certificazione.Scenario
-    Public Property Scenari As Archivi.Certificazione.Scenari
 
     ''' <summary>
     ''' Controlla se si era in diagnosi prima della creazione dello scenario
@@ -56,7 +54,6 @@ Partial Public Class frmConfronta_Scenario
 
     Private Property pGUID_UI_o_EDIFICIO_o_EI As String = ""
 
-    Public Property IDSostituzioneSelezionata As Integer
 
     ''' <summary>
     ''' True = Se sto aggiungendo uno scenario ex-novo.
@@ -80,11 +77,8 @@ Partial Public Class frmConfronta_Scenario
         End Set
     End Property
 
-    Private Property pAggiungiElemento As Boolean
 
-    Private Property pModificato As Boolean
 
-    Private Property pIndiceSel As Integer
 
     Private pDiagnosi As Boolean = False
 

@@ -67,9 +67,7 @@ Partial Public Class frmConfronta_Scenario
     ''' <summary>
     ''' These auto-properties start as False and Nothing until set.
     ''' </summary>
-    Private Property pEsci As Boolean
     Private Property pAggiungiElemento As Boolean
-    Private Property pGUID_UI_o_EDIFICIO_o_EI As String
 
     ''' <summary>
     ''' Shadows hides any base member with the same name. Code that holds this form as a LogicalForm

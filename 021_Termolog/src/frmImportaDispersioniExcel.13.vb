@@ -19,35 +19,13 @@ Partial Public Class frmImportaDispersioniExcel
 
 #Region "Tipologia Strutture"
 
-    Private Enum E_TIPOLOGIAPARETE_A
-        CHIUSURE_VERTICALI_OPACHE = 0
-        CHIUSURE_VERTICALI_OPACHE_COIBENTATE = 1
-    End Enum
 
-    Private Enum E_TIPOLOGIAPAVIMENTO_A
-        SOLAI = 0
-    End Enum
 
-    Public Enum E_TIPOLOGIACOPERTURA_A
-        COPERTURE_PIANE = 0
-        COPERTURE_A_FALDE = 1
-    End Enum
 
-    Public Enum E_TIPOLOGIACASSONETTO_A
-        ISOLATO = 0
-        NON_ISOLATO = 1
-    End Enum
 
 #End Region
 
 #Region "Tabella Stratigrafie Documento"
-    Public Enum E_VETRO_SERRAMENTO
-        VETRO_SINGOLO = 0
-        DOPPIO_VETRO = 1
-        DOPPIO_VETRO_BASSO_EMISSIVO = 2
-        TRIPLO_VETRO = 3
-        TRIPLO_VETRO_BASSO_EMISSIVO = 4
-    End Enum
 
     Public Enum E_TELAIO_SERRAMENTO
         POLIURETANO = 0

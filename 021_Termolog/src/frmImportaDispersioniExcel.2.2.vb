@@ -9,16 +9,6 @@ Partial Public Class frmImportaDispersioniExcel
     ''' Values start at 1 and must stay in the same order as the list in Wizard1_NextButtonClick,
     ''' which matches types by position + 1. No member has the value 0.
     ''' </summary>
-    Private Enum E_TIPO_STRUTTURA
-        PARETE = 1
-        FINESTRA
-        PAVIMENTO
-        COPERTURA
-        PORTA
-        CASSONETTO
-        SOFFITTO
-        PONTE
-    End Enum
 
     ''' <summary>
     ''' Matching is exact, including case. There is no Case Else, so any other text returns 0, which

@@ -52,11 +52,6 @@ Partial Public Class frmImportaDispersioniExcel
     ''' TUTTI is 0 here too, so a default or missing value of this type reads as TUTTI. Renumbering
     ''' changes what any Integer conversion of these values yields.
     ''' </summary>
-    Private Enum E_TELAIO_SERRAMENTO
-        TUTTI = 0
-        LEGNO_PVC = 1
-        ALLUMINIO = 2
-    End Enum
     Private pNomeFile As String
     Private pFolderTemp As String
     Private pProgettoCorrente As clProgetto

@@ -19,10 +19,6 @@ Partial Public Class frmImpostazioniGenerali
     Private Property cmbFormat_Volume As DevComponents.DotNetBar.Controls.ComboBoxEx
     Private Property cmbFormat_Densita As DevComponents.DotNetBar.Controls.ComboBoxEx
     Private Property cmbFormat_Area As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbStampa_FogliDiCalcolo As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbUMEner As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property chkCalcoloRapido As DevComponents.DotNetBar.Controls.CheckBoxX
-    Private Property cmbStampa_Stile As DevComponents.DotNetBar.Controls.ComboBoxEx
 
     Private Sub initForm()
         ' Any failing step is skipped and the following lines still run, so one combo that cannot

@@ -16,12 +16,10 @@ Partial Public Class frmInserisciStruttura
     Private WithEvents PicSole As PictureBox
 
 
-    Public Property ListaStrutAssociate As List(Of Strumenti.clElementoComboOpaca)
 
 
     Public Property Gruppi As List(Of String)
 
-    Private Property PanelVerso As Boolean
 
 
 #End Region

@@ -129,11 +129,6 @@ Partial Public Class frmInserisciStruttura
 
     End Sub
 
-    Private Sub MostraZone()
-
-        On Error Resume Next
-
-    End Sub
 
 #Region "Combo"
     Private Sub chkAssociaPonte_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAssociaPonte.CheckedChanged

@@ -360,7 +360,6 @@ Partial Public Class frmInserisciStruttura
 
 #Region "   Gestione BonusFiscali"
 
-    Private Property pGUIDBF As String
     Private Property pMostraBF As Boolean
 
     Private Property pScenariBF As Archivi.Certificazione.Scenari

@@ -44,8 +44,6 @@ Partial Public Class frmInserisciStrutturaIG
         Cursor = Cursors.Default
     End Sub
 
-    Private Property pGUIDBF As String
-    Private Property pMostraBF As Boolean
     Private Sub BonusFiscali_Mostra()
 
         On Error Resume Next

@@ -36,22 +36,12 @@ Partial Public Class frmInserisciStrutturaIG
 
     Private WithEvents ctrPontiAssociati1 As ctrPontiAssociati
 
-    Public Property Livello As Integer
-    Public Property Colore As Color
-    Public Property SpessoreStruttura As Single
-    Public Property Spessore As Single
-    Public Property ColoreFill As Color
-    Public Property Altezza As Single
-    Public Property TipoFill As System.Drawing.Drawing2D.HatchStyle
-    Public Property ID As Integer
 
     ''' <summary>
     ''' Altezza lorda
     ''' </summary>
-    Public Property hMuro As Single
 
 
-    Public Property hNetta As Single
     Public p_Config As New XCAD2D.D2D.Entities.DesignerConfiguration
 
     Private pEsci As Boolean = True

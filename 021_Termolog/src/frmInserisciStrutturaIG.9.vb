@@ -685,8 +685,6 @@ Partial Public Class frmInserisciStrutturaIG
 #Region "ConfrontaBonus"
 
 
-    Private Property pGUIDBF As String
-    Private Property pMostraBF As Boolean
 
 #End Region
 

@@ -106,7 +106,6 @@ Partial Public Class frmInserisciStrutturaIG
     ''' Starts as Nothing, not as an empty string. String.IsNullOrEmpty covers both cases where the
     ''' value is tested.
     ''' </summary>
-    Private Property pGUIDBF As String
     ''' <summary>
     ''' Starts as False until code in this class sets it.
     ''' </summary>

@@ -30,9 +30,7 @@ Partial Public Class frmStampaDiagnosi
     Private fontModificato As Boolean = False
     Private directoryImmagini As String = My.Computer.FileSystem.SpecialDirectories.MyPictures
 
-    Public Property istanzaINVOLUCRO_SDF_TAILORED As clInvolucro
 
-    Public Property Disegno3D As List(Of devDept.Eyeshot.Entities.Entity)
 
     ''' <summary>
     ''' Builds the wizard for one scenario set and print type. The scenarios are loaded from

@@ -87,7 +87,7 @@ Public Class frmTabelleRisultati_2013
     Private Edificio_Riferimento As clGriglia_EdificioRiferimento
     Private Illuminazione As clGriglia_Illuminazione
     Private Cosa As E_COSA
-    Public Sub New(_Cosa As E_COSA, _Edificio As Edificio.Edificio, _progettoCorrente As clProgetto, _folderTemp As String, Optional _Diagnosi As Boolean = False, Optional _StoCalcolandoScenarioMigliorato As Boolean = False, Optional _GUID_SCENARIO_ As String = "", Optional _tailored2 As Boolean = False)
+    Public Sub New(_Cosa As E_COSA, _Edificio As Archivi.Edificio.Edificio, _progettoCorrente As clProgetto, _folderTemp As String, Optional _Diagnosi As Boolean = False, Optional _StoCalcolandoScenarioMigliorato As Boolean = False, Optional _GUID_SCENARIO_ As String = "", Optional _tailored2 As Boolean = False)
 
 
         ' Chiamata richiesta da Progettazione Windows Form.
@@ -98,7 +98,7 @@ Public Class frmTabelleRisultati_2013
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata InitializeComponent().
 
     End Sub
-    Private Sub initForm(_Cosa As E_COSA, _Edificio As Edificio.Edificio, _progettoCorrente As clProgetto, _folderTemp As String, _Diagnosi As Boolean, _StoCalcolandoScenarioMigliorato As Boolean, _GUID_SCENARIO_ As String, _tailored2 As Boolean)
+    Private Sub initForm(_Cosa As E_COSA, _Edificio As Archivi.Edificio.Edificio, _progettoCorrente As clProgetto, _folderTemp As String, _Diagnosi As Boolean, _StoCalcolandoScenarioMigliorato As Boolean, _GUID_SCENARIO_ As String, _tailored2 As Boolean)
         On Error Resume Next
         Me.BackColor = CostantiColori.VERDE_CHIARO
         Me.PanelGriglie.BackColor = Color.White

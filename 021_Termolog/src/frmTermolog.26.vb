@@ -6,8 +6,6 @@ Imports RensaTra
 Partial Public Class frmTermolog
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private Property FolderTemp() As String
-    Public Property progettoCorrente As Archivi.clProgetto
 
     ''' <summary>
     ''' Shows envelope results for the given GUID. Demo builds and unlicensed users leave before

@@ -30,9 +30,7 @@ Partial Public Class frmTermolog
 
 #Region "2 - PROGETTO CORRENTE"
 
-    Private Property FolderTemp As String
 
-    Public Property progettoCorrente As clProgetto
 
 #End Region
 

@@ -23,13 +23,11 @@ Partial Public Class frmTermolog
 
 #Region "Variabili"
 
-    Private Property FolderTemp As String
 
 
 #End Region
 
 #Region "Proprieta'"
-    Public Property progettoCorrente As clProgetto
 
 #End Region
 

@@ -51,8 +51,6 @@ Partial Public Class frmTermolog
     Inherits DevComponents.DotNetBar.RibbonForm
 
     Private Property NewTABStampa As DevComponents.DotNetBar.RibbonTabItem
-    Private Property FolderTemp As String
-    Public Property progettoCorrente As TERMOLOG.Archivi.clProgetto
     Public Property ctrHOME_Stampa1 As ctrHOME_Stampa
 
 #Region "STAMPE"

@@ -33,7 +33,6 @@ Partial Public Class frmTermolog
     Private GUIDCENEDUI As String = ""
 
     Private SoloVerifiche As Boolean = False
-    Property ApeSmart As Boolean
     Private ReadOnly Property IsSchermoGrande As Boolean
 
         Get

@@ -39,8 +39,6 @@ Partial Public Class frmTermolog
 
 #End Region
 
-    Private Property FolderTemp As String
-    Public Property progettoCorrente As TERMOLOG.Archivi.clProgetto
 
     Public Function IO_ImportaXML_CENED2_0(Optional ByVal nomeFile As String = "") As Boolean
         ' Errors are swallowed and execution moves to the next statement, so True is returned

@@ -9,7 +9,6 @@ Partial Public Class frmView
 
 #Region "Proprietà"
 #Region "Proprietà Pubbliche"
-    Public Property nomeDB As String
     Public Property EsciDopoNuova As Boolean
     Public Property NuovaSubito As Boolean
     Public Property Suisse As Boolean
@@ -53,9 +52,7 @@ Partial Public Class frmView
     ''' <summary>
     ''' Indica che si sta modificando il Database Archivi
     ''' </summary>
-    Private Property LavoroSuArchivio As Boolean
 
-    Private Property folderTemp As String
 
     Private Property VisualizzaComeCERTIFICATORE As Boolean
 
@@ -63,11 +60,9 @@ Partial Public Class frmView
     ''' <summary>
     ''' Proprietà privata che memorizza il progetto da visualizzare
     ''' </summary>
-    Private Property progettoCorrente As Archivi.clProgetto
     ''' <summary>
     ''' Proprietà privata che memorizza l'Edificio da visualizzare
     ''' </summary>
-    Private Property Edificio As Archivi.Edificio.Edificio
 
     Private Property pCosa As ETIPOSTRUTTURA
     Private Property pAggiorna As Boolean

@@ -22,13 +22,9 @@ Partial Public Class frmView
 
 #Region "proprietà"
 
-    Private Property pCosa As ETIPOSTRUTTURA
 
-    Public Property nomeDB As String
 
-    Private Property folderTemp As String
 
-    Private Property progettoCorrente As clProgetto
 
 #End Region
 

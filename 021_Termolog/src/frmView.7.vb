@@ -31,10 +31,6 @@ Partial Public Class frmView
 #Region "DICHIARAZIONI e PROPRIETA"
     Private LavoroSuArchivio As Boolean
     Private Edificio As Archivi.Edificio.Edificio
-    Public Property nomeDB As String
-    Public Property Suisse As Boolean
-    Public Property FEM As Boolean
-    Public ReadOnly Property SelectedTab() As ETIPOSTRUTTURA
 #End Region
 
     ''' <summary>

@@ -28,7 +28,6 @@ Partial Public Class frm_Finestra
     Public WithEvents Label90 As Label
 
     Private WithEvents dataListener As DataChangeListener
-    Private Property inDuplicazione As Boolean
 
     '<grafico solare >
     Private Property pSchedTot As TERMOLOG.Archivi.DIAGNOSI.clSchedulings 'dettaglio x orari/mesi (4 bytes x ora x mese)
@@ -42,15 +41,9 @@ Partial Public Class frm_Finestra
 
     Public Property DevoDuplicare As Boolean
     Public Property DevoMigliorare As Boolean
-    Private Property pModificato As Boolean
-    Public Property nomeDb As String
-    Private Property progettoCorrente As TERMOLOG.Archivi.clProgetto
     Private Property Edificio As TERMOLOG.Archivi.Edificio.Edificio  'solo x l'ALIAS
     Private Property VisualizzaComeCERTIFICATORE As Boolean
-    Public Property IDStruttura As Integer 'x Lavori su archivio
-    Private Property LavoroSuArchivio As Boolean
     Private Property pIndiceZonaComune As Integer
-    Private Property ControllareComuneELimiti As Boolean
     Public Property HoRegistrato_Cancellato_Qualcosa As Boolean
 
     Private Property StrutturaUtilizzataNelleDispersioni As Boolean
@@ -58,17 +51,11 @@ Partial Public Class frm_Finestra
     Private Property oggettoDispersioni As ctrDispersioni
 
     'serve x renderizzare in torchio img legenda
-    Private Property foldertemp As String
     Private Property SecondoSerramentoLabel As String
     Private Property PrimoSerramentoLabel As String
     Private Property DatiSecondoSerramentoLinkLabel As String
     Private Property DatiPrimoSerramentoLinkLabel As String
-    Private Property LAST_testoSchermatureMobili As String
-    Private Property UltimoTabVisitato As Byte
-    Private Property mantieniValori As Boolean
 
-    Public Property istanzaFinestra As TERMOLOG.Archivi.Elementi.Finestra
-    Public Property istanzaFinestraTemplate As TERMOLOG.Archivi.Elementi.Finestra
 
     Public Property ModalitàVeloce As Boolean
 

@@ -3,8 +3,6 @@ Option Compare Text
 Partial Public Class frm_FinestraNew
     Inherits RensaTra.LogicalForm
 
-    Private Property mantieniValori As Boolean
-    Public Property istanzaFinestra As Archivi.Elementi.Finestra
 
     ''' <summary>
     ''' Draws the selected glazing geometry to scale, centred in the canvas, with segment and

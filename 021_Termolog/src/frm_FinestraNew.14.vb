@@ -8,11 +8,8 @@ Imports TERMOLOG.Strumenti.Programma
 Partial Public Class frm_FinestraNew
     Inherits RensaTra.LogicalForm
 
-    Private WithEvents pFontStd As Font
 
-    Public Property nomeDb As String
 
-    Public Property istanzaFinestra As Archivi.Elementi.Finestra
 
 #Region "Telaio"
     Private Sub cmbTipo_Telaio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTipo_Telaio.SelectedIndexChanged

@@ -24,38 +24,14 @@ Partial Public Class frm_FinestraNew
     ''' them to the new one, because the field is WithEvents.
     ''' </summary>
     Private WithEvents dataListener As RensaTra.Controlli.DataChangeListener
-    Private Property inDuplicazione As Boolean
     Private Property pSchedTot As DIAGNOSI.clSchedulings
-    Private Property pFontStd As Font
-    Private Property TESTO_Alzata As String
-    Private Property COLORE_Alzata As System.Drawing.Color
-    Private Property TESTO_Abbassata As String
-    Private Property COLORE_Abbassata As System.Drawing.Color
     Public Property DevoDuplicare As Boolean
     Public Property DevoMigliorare As Boolean
     Private Property pModificato As Boolean
-    Public Property nomeDb As String
-    Private Property progettoCorrente As Archivi.clProgetto
     Private Property Edificio As Archivi.Edificio.Edificio
     Private Property VisualizzaComeCERTIFICATORE As Boolean
-    Public Property IDStruttura As Integer
-    Private Property LavoroSuArchivio As Boolean
-    Private Property pIndiceZonaComune As Integer
-    Private Property ControllareComuneELimiti As Boolean
-    Public Property HoRegistrato_Cancellato_Qualcosa As Boolean
-    Private Property StrutturaUtilizzataNelleDispersioni As Boolean
-    Private Property oggettoDispersioni As ctrDispersioni
-    Private Property foldertemp As String
-    Private Property SecondoSerramentoLabel As String
-    Private Property PrimoSerramentoLabel As String
-    Private Property DatiSecondoSerramentoLinkLabel As String
-    Private Property DatiPrimoSerramentoLinkLabel As String
-    Private Property LAST_testoSchermatureMobili As String
-    Private Property mantieniValori As Boolean
 
-    Public Property istanzaFinestra As Archivi.Elementi.Finestra
     Public Property istanzaFinestraTemplate As Archivi.Elementi.Finestra
-    Public Property ModalitàVeloce As Boolean
 
     ''' <summary>
     ''' Reads the tax-bonus category straight from cmbMite on every access, so it always reflects

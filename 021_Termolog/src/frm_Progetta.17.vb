@@ -7,11 +7,6 @@ Imports TERMOLOG.Archivi
 Partial Public Class frm_Progetta
     Inherits RensaTra.LogicalForm
 
-    Private Property bordoChiusura As GridBorder
-    Private Property FolderTemp As String
-    Private Property nomeDb As String
-    Private Property progettoCorrente As Archivi.clProgetto
-    Private Property p_Struttura As Archivi.Elementi.Opaca
     Private WithEvents p_DisegnoOpaca As Archivi.Draw.DrawOpaca
 
     Private Sub Struttura_SistemaRighe()

@@ -2,7 +2,6 @@ Partial Class frm_Progetta
     Inherits RensaTra.LogicalForm
 
     Friend WithEvents PicTrasmittanza As System.Windows.Forms.PictureBox
-    Friend WithEvents TWElencoMateriali As DevComponents.AdvTree.AdvTree
     Friend WithEvents TabInfo As System.Windows.Forms.TextBox
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents PreferitoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

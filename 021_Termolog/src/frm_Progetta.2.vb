@@ -8,64 +8,20 @@ Partial Class frm_Progetta
     Public WithEvents txtMite As System.Windows.Forms.Label
     Public WithEvents lblMite As System.Windows.Forms.Label
 
-    Private Property pIDComune As Integer
-    Private Property bordoscuro As Syncfusion.Windows.Forms.Grid.GridBorder
     Private Property bordoChiusura As Syncfusion.Windows.Forms.Grid.GridBorder
-    Private Property p_EsciSubito As Boolean
-    Private Property p_EsciCalcolo As Boolean
-    Private Property p_MeseInizioRisc As Integer
-    Private Property p_MeseFineRisc As Integer
     Private Property p_Irraggia As Double
     Public Property DevoDuplicare As Boolean
     Public Property DevoMigliorare As Boolean
-    Private Property nomeOpacaAlCaricamento As String
-    Private Property pModificato As Boolean
     Private WithEvents dataListener As RensaTra.Controlli.DataChangeListener
     Private Property p_nonfarloora As Boolean
-    Private Property p_IndiceZonaComune As Integer
     Public Property SoloVetro As Boolean
-    Public Property HoRegistrato_Cancellato_Qualcosa As Boolean
-    Private Property StrutturaUtilizzataNelleDispersioni As Boolean
-    Private Property oggettoDispersioni As ctrDispersioni
-    Private Property p_OrdinamentoMat As enum_OrdinaMateriale
-    Private Property FolderTemp As String
-    Private Property VisualizzaComeCERTIFICATORE As Boolean
-    Private Property pEsci As Boolean
-    Private Property ControllareComuneELimiti As Boolean
-    Private Property p_sfasamento As Double
-    Private Property p_attenuazione As Double
-    Private Property p_datiOra As List(Of Termolog.Archivi.Sfasamento.Sfasamento_Risultati.RisultatoDiUnOra)
-    Private Property p_CapacitaTermica1 As Single
-    Private Property p_CapacitaTermica2 As Single
-    Private Property p_Y11_Modulo As Double
-    Private Property p_Y11_Sfasamento As Double
-    Private Property p_Y22_Modulo As Double
-    Private Property p_Y22_Sfasamento As Double
-    Private Property p_Y12_Modulo As Double
-    Private Property context As System.Drawing.BufferedGraphicsContext
-    Private Property contesto As System.Drawing.BufferedGraphics
-    Private Property p_cartellaImmagini As Object
-    Private Property p_spessore As Single
     Private Property p_r As Single
-    Private Property p_k As Single
     Private Property p_ro As Single
-    Private Property nomeDb As String
-    Private Property progettoCorrente As Termolog.Archivi.clProgetto
-    Private Property p_Struttura As Termolog.Archivi.Elementi.Opaca
-    Private Property p_Cc As Termolog.Archivi.Glaser.CondizioniAlContorno
-    Private Property p_VerificaDiGlaser As Termolog.Archivi.Glaser.VerificaGlaser
     Private Property p_DisegnoOpaca As Termolog.Archivi.Draw.DrawOpaca
-    Public Property IDStruttura As Integer
-    Private Property CategoriaStruttura_perNuovo_COMBO As String
     Private Property CategoriaMaterialeTemp As String
-    Private Property LavoroSuArchivioGenerale As Boolean
-    Private Property p_IdMatSel As Integer
     Private Property p_SorgenteTree As Boolean
-    Private Property p_Strato As Integer
     Private Property p_Copia As Boolean
     Private Property p_oldIdCopia As Long
-    Public Property ModalitàVeloce As Boolean
-    Private Property ascoltaEventoDisegnoCompletato As Boolean
 
     Private ReadOnly Property CategoriaMiTESelezionata As Termolog.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE
         Get
@@ -81,7 +37,6 @@ Partial Class frm_Progetta
         End Get
     End Property
 
-    Public Property versoDispDefault As Integer
 
     Private Sub frm_Progetta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any error raised below is skipped and the next statement runs, so a failed load of the

@@ -15,47 +15,29 @@ Partial Public Class frm_ProgettaNew
 #Region "Variabili"
 
     Private Property pIDComune As Integer '2 per Bolzano e 76 per Sondrio
-    Private Property p_EsciSubito As Boolean
-    Private Property p_EsciCalcolo As Boolean
     Private Property p_MeseInizioRisc As Integer
     Private Property p_MeseFineRisc As Integer
-    Private Property p_Irraggia As Double
-    Public Property DevoDuplicare As Boolean
-    Public Property DevoMigliorare As Boolean
-    Private Property nomeOpacaAlCaricamento As String
-    Private Property pModificato As Boolean
     Private WithEvents dataListener As RensaTra.Controlli.DataChangeListener
-    Private Property p_nonfarloora As Boolean
-    Private Property p_IndiceZonaComune As Integer
     Public Property SoloVetro As Boolean
-    Public Property HoRegistrato_Cancellato_Qualcosa As Boolean
     Private Property StrutturaUtilizzataNelleDispersioni As Boolean
     Private Property oggettoDispersioni As ctrDispersioni
-    Private Property FolderTemp As String
-    Private Property VisualizzaComeCERTIFICATORE As Boolean
     Private Property pEsci As Boolean
     Private Property p_cartellaImmagini As Object
 
-    Private Property nomeDb As String
 
-    Private Property progettoCorrente As clProgetto
 
-    Private Property pStruttura As Opaca
     Private Property pCondizioniAlContorno As CondizioniAlContorno
-    Private Property pDisegnoOpaca As DrawOpaca
 
     ''' <summary>
     ''' Read in Load to choose between showing an existing build-up and creating a new one, so it
     ''' must be set before the form is shown.
     ''' </summary>
     Public Property IDStruttura As Integer
-    Private Property CategoriaStruttura_perNuovo_COMBO As String
     ''' <summary>
     ''' Se FALSE sono in modalità PROGETTI (e posso accedere allo slid sulla mappa del solare ed ai documenti come leggere relazioni e cose così)
     ''' se vero non posso visualizzare il solare e le relazioni perchè ho aperto gli archivi rapidi come opaca / involucro come finestra o vetrata
     ''' la farà sulla base Locale Master tendendo conto di altro
     ''' </summary>
-    Private Property LavoroSuArchivioGenerale As Boolean
     Private Property pCopia As Boolean
     Private Property p_oldIdCopia As Long
 
@@ -106,7 +88,6 @@ Partial Public Class frm_ProgettaNew
 #End Region
 
 #Region "WERT"
-    Private Property ascoltaEventoDisegnoCompletato As Boolean
 
 #End Region
 

@@ -26,20 +26,13 @@ Partial Public Class frm_ProgettaNew
   Private pStruttura As Archivi.Elementi.Opaca
   Private pDisegnoOpaca As Draw.DrawOpaca
 
-  Public Property IDStruttura As Integer
 
 #End Region
 
   Private CategoriaStruttura_perNuovo_COMBO As String
   Private LavoroSuArchivioGenerale As Boolean
-  Public Property ModalitàVeloce As Boolean
 
-  Public Property versoDispDefault As Integer
-  Public Property cmbComuneText As String
 
-  Public Property chkIgroChecked As Boolean
-  Public Property chkTrasmittanzaChecked As Boolean
-  Public Property chkSfasaChecked As Boolean
 
   '============================================================================================
   '============================================================================================

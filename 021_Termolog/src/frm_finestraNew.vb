@@ -37,7 +37,6 @@ Partial Public Class frm_FinestraNew
     Friend WithEvents CtrDocs1 As Archivi.ctrDocs
     Friend WithEvents ctrFinestreEstivo1 As ctrFinestreEstivo
     Friend WithEvents ctrFinestreAssociazioni1 As ctrFinestreAssociazioni
-    Friend WithEvents frmFinestraSchedule1 As frm_finestraSchedule
 
     ''' <summary>
     ''' The fields from here on are not WithEvents, so Handles clauses cannot target them. Events of

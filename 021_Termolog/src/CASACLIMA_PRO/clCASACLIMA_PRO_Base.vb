@@ -48,8 +48,8 @@ Namespace CASACLIMA_PRO
         ''' Clear is called. Data changed in the database after the first read is not picked up
         ''' before then.
         ''' </summary>
-        Private Shared Dispersioni As Dictionary(Of Integer, Edificio.clCollezioneDispersioni_11300)
-        Protected Default ReadOnly Property DispersioniZona(ByVal idZona As Integer) As Edificio.clCollezioneDispersioni_11300
+        Private Shared Dispersioni As Dictionary(Of Integer, Archivi.Edificio.clCollezioneDispersioni_11300)
+        Protected Default ReadOnly Property DispersioniZona(ByVal idZona As Integer) As Archivi.Edificio.clCollezioneDispersioni_11300
             Get
                 ' Opens only when no open connection exists and closes only what it opened, so
                 ' calls made inside CaricaDati reuse the open connection.
@@ -61,7 +61,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property DispersioniZona(ByVal idZona As Integer, cnn As SqlCeConnection) As Edificio.clCollezioneDispersioni_11300
+        Private Shared ReadOnly Property DispersioniZona(ByVal idZona As Integer, cnn As SqlCeConnection) As Archivi.Edificio.clCollezioneDispersioni_11300
             Get
                 If Dispersioni Is Nothing Then Dispersioni = New Dictionary(Of Integer, clCollezioneDispersioni_11300)
 
@@ -201,7 +201,7 @@ Namespace CASACLIMA_PRO
         ''' become one. For example, structure 5 at gamma 89.8 and 90.2 with beta 0 both give the
         ''' key "5|90|0".
         ''' </summary>
-        Public Shared Function AccorpaDispersioniEsterne(lista As List(Of Edificio.clDispersione_11300)) As List(Of Edificio.clDispersione_11300)
+        Public Shared Function AccorpaDispersioniEsterne(lista As List(Of Archivi.Edificio.clDispersione_11300)) As List(Of Archivi.Edificio.clDispersione_11300)
             On Error Resume Next
             If DispersioneAccorpate Is Nothing Then DispersioneAccorpate = New Dictionary(Of String, String)
 
@@ -229,7 +229,7 @@ Namespace CASACLIMA_PRO
         ''' <summary>
         ''' Here the merge key is structure plus Verso, regardless of angles.
         ''' </summary>
-        Public Shared Function AccorpaDispersioni(lista As List(Of Edificio.clDispersione_11300)) As List(Of Edificio.clDispersione_11300)
+        Public Shared Function AccorpaDispersioni(lista As List(Of Archivi.Edificio.clDispersione_11300)) As List(Of Archivi.Edificio.clDispersione_11300)
             On Error Resume Next
             If DispersioneAccorpate Is Nothing Then DispersioneAccorpate = New Dictionary(Of String, String)
 

@@ -166,7 +166,7 @@ Partial Public Class Importa_CENED2
     ''' failure on a later record leaves the earlier ones already saved. The list is empty when the
     ''' surface has no rifOmbre.
     ''' </summary>
-    Private Function creaApporti(ByVal dispersione As Termolog.CENED_2_0.dispersioneType, ByVal DictOmbr As Dictionary(Of Integer, CENED_2_0.ombreServiceType), ByVal p_disp As Edificio.clDispersione_11300, ByVal dictID As Dictionary(Of Integer, Integer), ByVal idRif As Integer, ByVal tipoStruttura As Archivi.ClProprietaProgetto.E_TIPO_STRUTTURA) As List(Of clApportoSolare)
+    Private Function creaApporti(ByVal dispersione As Termolog.CENED_2_0.dispersioneType, ByVal DictOmbr As Dictionary(Of Integer, CENED_2_0.ombreServiceType), ByVal p_disp As Archivi.Edificio.clDispersione_11300, ByVal dictID As Dictionary(Of Integer, Integer), ByVal idRif As Integer, ByVal tipoStruttura As Archivi.ClProprietaProgetto.E_TIPO_STRUTTURA) As List(Of clApportoSolare)
         Dim lstApporti As New List(Of clApportoSolare)
         ' DictOmbr(dispersione.rifOmbre) throws KeyNotFoundException if the referenced shading
         ' entry was not loaded into the dictionary.

@@ -45,7 +45,7 @@ Namespace Elementi
         ''' </summary>
         ''' <remarks></remarks>
         Private FolderTemp As String = ""
-        Private Edificio As Edificio.Edificio
+        Private Edificio As Archivi.Edificio.Edificio
         Private nrZone As Integer
         ''' <summary>
         ''' Running zone count for the "[n/N]" progress text. It is reset at the start of chapters 1
@@ -57,8 +57,8 @@ Namespace Elementi
         ''' Filled on demand by Stampa_CoeffDispersione when either is Nothing. A caller that sets
         ''' both beforehand skips the envelope calculation.
         ''' </summary>
-        Public ZR As Edificio.clCollezione_ZoneRiscaldate
-        Public ZNR As Edificio.clCollezione_ZoneConfinanti
+        Public ZR As Archivi.Edificio.clCollezione_ZoneRiscaldate
+        Public ZNR As Archivi.Edificio.clCollezione_ZoneConfinanti
         Private ThreadIstanzaProgetto As Threading.Thread
         ''' <summary>
         ''' Written only by the calculation thread. It is read through IstanzaProgetto, which waits
@@ -127,7 +127,7 @@ Namespace Elementi
         ''' everything that happens before the first chapter reads IstanzaProgetto. The base class
         ''' gets the chapter list file, the title and the output path inside folder.
         ''' </summary>
-        Public Sub New(_Edificio As Edificio.Edificio, _progettoCorrente As clProgetto, folder As String)
+        Public Sub New(_Edificio As Archivi.Edificio.Edificio, _progettoCorrente As clProgetto, folder As String)
             MyBase.New(IO.Path.Combine(Programma.Folder_Templates(), "Isolamento_Capitoli.txt"), "Stampa dettagli di isolamento", IO.Path.Combine(folder, "Dettaglio Isolamento" & GestoreTxtControl.puntoESTENSIONE_DOC))
 
             ' A failing assignment is skipped, and the calculation thread is still started.
@@ -291,7 +291,7 @@ Namespace Elementi
         ''' from the saved envelope XML of ClGlobal.edificio, ClGlobal.prog and ClGlobal.folderTemp,
         ''' not from the Edificio, progettoCorrente and folderTemp parameters.
         ''' </summary>
-        Public Shared Sub SostituisciCampiRelazione_Tabelle(Edificio As Edificio.Edificio, progettoCorrente As clProgetto, folderTemp As String, txText As TXTextControl.TextControl, Optional ZR As Edificio.clCollezione_ZoneRiscaldate = Nothing, Optional ZNR As Edificio.clCollezione_ZoneConfinanti = Nothing)
+        Public Shared Sub SostituisciCampiRelazione_Tabelle(Edificio As Archivi.Edificio.Edificio, progettoCorrente As clProgetto, folderTemp As String, txText As TXTextControl.TextControl, Optional ZR As Archivi.Edificio.clCollezione_ZoneRiscaldate = Nothing, Optional ZNR As Archivi.Edificio.clCollezione_ZoneConfinanti = Nothing)
             ' A field whose table cannot be found or written is skipped, and the loop goes on with
             ' the next field.
             On Error Resume Next
@@ -959,7 +959,7 @@ Namespace Elementi
         ''' the _Locale template, saved to a temporary file. All room files are then joined in
         ''' collLocali order into ZR.GUID.doc. Room totals are added to totale_FIt_EI.
         ''' </summary>
-        Private Sub SostituisciCampi_DispersioniTrasmissione_LocalePerLocale(txText As TXTextControl.TextControl, ZR As Edificio.clZonaRiscaldata_11300, ByRef totale_FIt_EI As Double)
+        Private Sub SostituisciCampi_DispersioniTrasmissione_LocalePerLocale(txText As TXTextControl.TextControl, ZR As Archivi.Edificio.clZonaRiscaldata_11300, ByRef totale_FIt_EI As Double)
 
             On Error Resume Next
 
@@ -1119,7 +1119,7 @@ Namespace Elementi
         ''' RecuperaStruttura, H is Hix(Uw) and the loss is outPRO_H.Fiw. For all other types stru
         ''' stays Nothing, and disp.U, Hix(disp.U) and outPRO_H.Fi are used.
         ''' </summary>
-        Private Sub DispersioniTrasmissione_AggiungiRiga(txText As TXTextControl.TextControl, tabella As TXTextControl.Table, nRiga As Integer, disp As Edificio.clDispersione_11300)
+        Private Sub DispersioniTrasmissione_AggiungiRiga(txText As TXTextControl.TextControl, tabella As TXTextControl.Table, nRiga As Integer, disp As Archivi.Edificio.clDispersione_11300)
             On Error Resume Next
 
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, nRiga, 1, disp.Elemento_Disperdente)
@@ -1356,7 +1356,7 @@ Namespace Elementi
         ''' Resume Next here, so an error returns straight to the caller, which then continues with
         ''' the next zone. The zone section can then be left half filled.
         ''' </summary>
-        Private Sub SostituisciCampi_PontiTermiciAElementiOpachi_ZR(txText As TXTextControl.TextControl, ZR As Edificio.clZonaRiscaldata_11300)
+        Private Sub SostituisciCampi_PontiTermiciAElementiOpachi_ZR(txText As TXTextControl.TextControl, ZR As Archivi.Edificio.clZonaRiscaldata_11300)
 
             Dim Template_Ponti As String = nomeTemplate_02_Ponti_ZR
 
@@ -1746,7 +1746,7 @@ Namespace Elementi
         ''' Fills one zone table with a row per room. Each room's V', Hv and Fi_v are added to the
         ''' totals passed by reference. Every room is listed, including rooms without dispersions.
         ''' </summary>
-        Private Sub SostituisciCampi_DispersioniVentilazione_ZR(txText As TXTextControl.TextControl, ZR As Edificio.clZonaRiscaldata_11300, ByRef totale_VPrimoI As Double, ByRef totale_Hv As Double, ByRef totale_FIv As Double)
+        Private Sub SostituisciCampi_DispersioniVentilazione_ZR(txText As TXTextControl.TextControl, ZR As Archivi.Edificio.clZonaRiscaldata_11300, ByRef totale_VPrimoI As Double, ByRef totale_Hv As Double, ByRef totale_FIv As Double)
             On Error Resume Next
 
             Dim Template_DispVentilazione As String = nomeTemplate_03_DispVentilazione_ZR
@@ -1817,7 +1817,7 @@ Namespace Elementi
         ''' Six columns, all with one decimal: room, net volume, V', Hv, temperature difference and
         ''' ventilation loss.
         ''' </summary>
-        Private Sub DispersioniVentilazione_AggiungiRiga(txText As TXTextControl.TextControl, tabella As TXTextControl.Table, nRiga As Integer, locale As Edificio.clLocale_11300)
+        Private Sub DispersioniVentilazione_AggiungiRiga(txText As TXTextControl.TextControl, tabella As TXTextControl.Table, nRiga As Integer, locale As Archivi.Edificio.clLocale_11300)
             On Error Resume Next
 
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, nRiga, 1, locale.Descrizione)
@@ -2007,7 +2007,7 @@ Namespace Elementi
         ''' One zone table: the zone's fRH, then usable area and Fi_rh per room, summed into
         ''' totale_Su and totale_FIrh.
         ''' </summary>
-        Private Sub SostituisciCampi_PotenzaTermicaRipresa_ZR(txText As TXTextControl.TextControl, ZR As Edificio.clZonaRiscaldata_11300, ByRef totale_Su As Double, ByRef totale_FIrh As Double)
+        Private Sub SostituisciCampi_PotenzaTermicaRipresa_ZR(txText As TXTextControl.TextControl, ZR As Archivi.Edificio.clZonaRiscaldata_11300, ByRef totale_Su As Double, ByRef totale_FIrh As Double)
             On Error Resume Next
 
             Dim Template_PotTermica_ZR As String = nomeTemplate_04_PotTermica_ZR
