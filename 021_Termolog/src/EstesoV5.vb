@@ -334,7 +334,7 @@ Partial Public Class EstesoV5
         Archivi.clHelperDBSqlCE.ApriConnessione(Cnn, Programma.Nome_dbRelazioneCorrente(foldertemp), False)
 
         For idxSC1 As Integer = 0 To prg.IstanzaProprieta.gb_numZone - 1
-            Dim collectionMuri As New Edificio.clCollezioneDispersioni_11300(prg, foldertemp)
+            Dim collectionMuri As New Archivi.Edificio.clCollezioneDispersioni_11300(prg, foldertemp)
 
             'Carica la collection
             collectionMuri.RetrieveFromDB_TutteLeDispersioniDiZonaRiscaldata(prg.IstanzaProprieta.gb_Zone(idxSC1 + 1).id, Cnn)

@@ -481,7 +481,7 @@ Public Class cl11300
                         If SolareFotovoltaico_Flora.Collettore_DaArchivio Then
                             If SolareFotovoltaico_Flora.IdCollettore > 0 Then
 
-                                Dim pv As New Elementi.clPannelloFotovoltaico
+                                Dim pv As New Archivi.Elementi.clPannelloFotovoltaico
 
                                 pv.readFromDB(SolareFotovoltaico_Flora.IdCollettore, Nothing)
                                 If pv.SupAssorbente > 0 Then
@@ -546,7 +546,7 @@ Public Class cl11300
         If Comune Is Nothing OrElse Comune.Nome <> nomeComune Then
 
             If StoCalcolandoConComuneTRENTO OrElse StoCalcolandoConComuneTORINO Then
-                Comune = New Elementi.Comune
+                Comune = New Archivi.Elementi.Comune
                 Comune.RetrieveFromDbSqlCE(nomeComune, nomeDB_ARCHIVIO)
             Else
                 Comune = progettoCorrente.istanzaComune

@@ -31,7 +31,7 @@ Partial Public Class cl11300_2017
 
             If Not oSistemaImpiantistico.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then Continue For
 
-            For Each ZoneRiscaldata As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+            For Each ZoneRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
 
                 For Each ramificazione As cl_Ramificazione_H In ZoneRiscaldata.Get_Ramificazioni_H_Attive_Di_Un_SI_H(oSistemaImpiantistico.GUID, StatoIMPIANTO_H)
 

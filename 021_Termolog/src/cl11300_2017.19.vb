@@ -333,7 +333,7 @@ Partial Public Class cl11300_2017
         If Edificio.CENTRALIZZATO_Riscaldamento Then
             Epix8_H_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO("", "")
         Else
-            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                 Epix8_H_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(UI.Nome, UI.GUID)
             Next
         End If
@@ -365,13 +365,13 @@ Partial Public Class cl11300_2017
         '''N.B. LA ZR DA PRENDERE E' LA PRIMA, PERCHE'? 
         'DA LEGGE SE CI SONO PIU' ZR COINVOLTE CON UN SISTEMA TERMICO, 
         'LE CARATTERISTICHE DI EMISSIONE SONO UGUALI PER TUTTI! QUINDI DI UNA VA BENE PRENDERE SOLO LE CARATTERISTICHE DI EMISSIONE
-        Dim ZR As Edificio.clZonaRiscaldata_11300 = Nothing
+        Dim ZR As Archivi.Edificio.clZonaRiscaldata_11300 = Nothing
 
         Dim ZR_Coinvolta_con_SI_H As Boolean
         Dim RH As cl_Ramificazione_H
         Dim EtaU As Double
         Dim Q1_H(11) As Double
-        Dim DatiH_perZR_eSI As Edificio.clZR_OUTPUT_PerOgni_SI_H_C_2013
+        Dim DatiH_perZR_eSI As Archivi.Edificio.clZR_OUTPUT_PerOgni_SI_H_C_2013
 
         For Each SI_H As cl_SistemaImpiantistico_H In SistemiImpiantistici_H
             '***PAR 14.4  UNI TS 11300-2
@@ -379,7 +379,7 @@ Partial Public Class cl11300_2017
 
             ' The first zone with at least one active branch of this system gives the emission
             ' data. The exit stops the search there, so ZR always belongs to the current system.
-            For Each Zona As Edificio.clZonaRiscaldata_11300 In collZR
+            For Each Zona As Archivi.Edificio.clZonaRiscaldata_11300 In collZR
                 If Zona.Get_Ramificazioni_H_Attive_Di_Un_SI_H(SI_H.GUID, StatoIMPIANTO_H).Count > 0 Then
                     ZR_Coinvolta_con_SI_H = True
                     ZR = Zona
@@ -451,7 +451,7 @@ Partial Public Class cl11300_2017
             ' previous system's Q' would be added to this one.
             Array.Clear(Q1_H, 0, 12)
             '***PAR 14.2 UNI/TS 11300-2
-            For Each Zona As Edificio.clZonaRiscaldata_11300 In collZR
+            For Each Zona As Archivi.Edificio.clZonaRiscaldata_11300 In collZR
                 'prendo qd-in CHE è cum 2-5-8. Voglio un mix delle 3
                 DatiH_perZR_eSI = Zona.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C(SI_H.GUID)
 
@@ -612,11 +612,11 @@ Partial Public Class cl11300_2017
         Dim strBuilderLog As New Text.StringBuilder()
         Dim tmp_d As Double
 
-        Dim Ventilazione_Servizi_zona As Edificio.clLocale_Ventilazione_Servizio
-        Dim Ventilazione_Servizio_PortateMeccaniche As Edificio.clLocale_Ventilazione_PortataMeccanica
+        Dim Ventilazione_Servizi_zona As Archivi.Edificio.clLocale_Ventilazione_Servizio
+        Dim Ventilazione_Servizio_PortateMeccaniche As Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica
 
-        For Each ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
-            For Each Locale As Edificio.clLocale_11300 In ZR.collLocali
+        For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+            For Each Locale As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                 'RISCALDIAMO => ABBIAMO UNA VENTILAZIONE PER RISCALDAMENTO
                 Ventilazione_Servizi_zona = Locale.collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Risc)
 

@@ -266,7 +266,7 @@ Partial Public Class cl11300_2017
             If ITEM_SI.IsIdronico AndAlso ITEM_SI.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then
 
 
-                For Each zona As Edificio.clZonaRiscaldata_11300 In ZoneRaffrescate
+                For Each zona As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRaffrescate
                     Dim collTubazioniDiZR As clCollezioneTubazioni = Nothing
                     collTubazioniDiZR = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, zona.Id)
                     ' Zones with no terminal water pipes for cooling are skipped entirely.

@@ -29,7 +29,7 @@ Partial Public Class cl11300_2017
             ' 0 − 0 = 0.
             Dim maxTeta_mediaDES As Double = 0
             Dim TetaIntZRdiMaxTeta_mediaDES As Double = 0
-            For Each ZoneRiscaldata As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+            For Each ZoneRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
                 For Each ramificazione As cl_Ramificazione_H In ZoneRiscaldata.Get_Ramificazioni_H_Attive_Di_Un_SI_H(oSistemaImpiantistico.GUID, StatoIMPIANTO_H)
                     Dim thisTeta_mediaDES As Double
                     ' The design mean is the average of the design flow and return temperatures.

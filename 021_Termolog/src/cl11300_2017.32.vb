@@ -570,7 +570,7 @@ Partial Public Class cl11300_2017
 
         ' Each total is the sum over the heated zones that the plant serves in the "STATODIFATTO"
         ' state. A plant that serves no zone ends with 0.
-        For Each ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
 
             'controllare solo hw o dhw o tutto
             'evitare di mettere i doubli ciclo va bene che venga poi valorizzato per mese e per zona per stampare il dato analitico e verificare
@@ -652,7 +652,7 @@ Partial Public Class cl11300_2017
 
             ' Without centralised heating, each unit gets its own output, with the classification
             ' and subclassification taken from the unit.
-            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                 UI.out_Certificazione_2013 = New clCertificazione_OUTPUT(UI.Nome, Me.folderTemp, UI.GUID,
                                                                          StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO,
                                                                          StoCalcolandoScenario_Migliorato,
@@ -683,7 +683,7 @@ Partial Public Class cl11300_2017
         ' False.
         If Edificio.CENTRALIZZATO_Riscaldamento And Edificio.UnitàImmobiliari.Count > 1 Then
 
-            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
 
                 UI.out_Certificazione_2013 = New clCertificazione_OUTPUT(UI.Nome, Me.folderTemp, UI.GUID,
                                                                          StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO,

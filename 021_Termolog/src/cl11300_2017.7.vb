@@ -195,7 +195,7 @@ Partial Public Class cl11300_2017
 
             'Verifico se almeno 1 zona utilizza il SI
             Dim utilizzato As Boolean = False
-            For Each ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+            For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
                 If ZR.Get_Utilizza_Un_SI_H(si.GUID, StatoIMPIANTO_H) Then
                     utilizzato = True
                     Exit For
@@ -225,7 +225,7 @@ Partial Public Class cl11300_2017
 
             'Verifico se almeno 1 zona utilizza il SI
             Dim utilizzato As Boolean = False
-            For Each ZR As Edificio.clZonaRiscaldata_11300 In ZoneConACS
+            For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneConACS
                 If ZR.Get_Utilizza_Un_SI_W(si.GUID, StatoIMPIANTO_W) Then
                     utilizzato = True
                     Exit For
@@ -257,7 +257,7 @@ Partial Public Class cl11300_2017
 
                 'Verifico se almeno 1 zona utilizza il SI
                 Dim utilizzato As Boolean = False
-                For Each ZR As Edificio.clZonaRiscaldata_11300 In ZoneRaffrescate
+                For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRaffrescate
                     If ZR.Get_Utilizza_Un_SI_C(si.GUID, StatoIMPIANTO_C) Then
                         utilizzato = True
                         Exit For
@@ -301,7 +301,7 @@ Partial Public Class cl11300_2017
             '----------------------------
             'Verifico se almeno 1 SI che la serve è usato da qualche zona
             Dim utilizzato As Boolean = False
-            For Each ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+            For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
                 ' The ElseIf chain looks at one service per plant, in the order H, W, C. A plant
                 ' that serves H is matched only against its heating system, and all three services
                 ' are tested against ZoneRiscaldate.

@@ -111,7 +111,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, UI.Nome)
                     Next
                 End If
@@ -120,7 +120,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, UI.Nome)
                     Next
                 End If
@@ -129,7 +129,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, UI.Nome)
                     Next
                 End If
@@ -165,7 +165,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, UI.Nome)
                     Next
                 End If
@@ -175,7 +175,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, UI.Nome)
                     Next
                 End If
@@ -185,7 +185,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, UI.Nome)
                     Next
                 End If
@@ -195,7 +195,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, UI.Nome)
                     Next
                 End If
@@ -204,7 +204,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, UI.Nome)
                     Next
                 End If
@@ -214,7 +214,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, UI.Nome)
                     Next
                 End If
@@ -246,7 +246,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, UI.Nome)
                     Next
                 End If
@@ -256,7 +256,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, UI.Nome)
                     Next
                 End If
@@ -266,7 +266,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, UI.Nome)
                     Next
                 End If
@@ -276,7 +276,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, UI.Nome)
                     Next
                 End If
@@ -285,7 +285,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, UI.Nome)
                     Next
                 End If
@@ -295,7 +295,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, "")
                 Else
-                    For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, UI.Nome)
                     Next
                 End If

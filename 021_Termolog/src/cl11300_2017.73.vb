@@ -27,7 +27,7 @@ Partial Public Class cl11300_2017
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, singoloServizio, "")
                 Else
                     ' With no dwellings in the collection, nothing runs for this service.
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(u.out_UnitaCalcoloH_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -36,7 +36,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(u.out_UnitaCalcoloW_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -45,7 +45,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(u.out_UnitaCalcoloC_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -57,7 +57,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(u.out_UnitaCalcoloL_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -66,7 +66,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(u.out_UnitaCalcoloT_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -75,7 +75,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(u.out_UnitaCalcoloV_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -97,7 +97,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(u.out_UnitaCalcoloH_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -106,7 +106,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(u.out_UnitaCalcoloW_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -115,7 +115,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(u.out_UnitaCalcoloC_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -124,7 +124,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(u.out_UnitaCalcoloL_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -133,7 +133,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(u.out_UnitaCalcoloT_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -142,7 +142,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(u.out_UnitaCalcoloV_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -162,7 +162,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(u.out_UnitaCalcoloH_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -171,7 +171,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(u.out_UnitaCalcoloW_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -180,7 +180,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(u.out_UnitaCalcoloC_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -189,7 +189,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(u.out_UnitaCalcoloL_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -198,7 +198,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(u.out_UnitaCalcoloT_2013, singoloServizio, u.Nome)
                     Next
                 End If
@@ -207,7 +207,7 @@ Partial Public Class cl11300_2017
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, singoloServizio, "")
                 Else
-                    For Each u As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                    For Each u As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(u.out_UnitaCalcoloV_2013, singoloServizio, u.Nome)
                     Next
                 End If

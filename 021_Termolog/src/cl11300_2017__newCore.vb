@@ -48,7 +48,7 @@ Partial Public Class cl11300_2017
                     'per ogni mese
                     For m As Integer = 0 To 11
 
-                        For Each Z_W As Edificio.clZonaRiscaldata_11300 In ZoneConACS
+                        For Each Z_W As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneConACS
                             Dim Ram_W As cl_Ramificazione_W = Ram_W_Dict(Z_W.Id)
 
                             If Ram_W IsNot Nothing Then
@@ -90,7 +90,7 @@ Partial Public Class cl11300_2017
 
                         ' This is a separate pass because a zone's share needs the system total
                         ' for the month summed over every zone first.
-                        For Each Z_W As Edificio.clZonaRiscaldata_11300 In ZoneConACS
+                        For Each Z_W As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneConACS
                             Dim Ram_W As cl_Ramificazione_W = Ram_W_Dict(Z_W.Id)
 
                             If Ram_W IsNot Nothing Then
@@ -252,7 +252,7 @@ Partial Public Class cl11300_2017
                     txt_Dett.Append("Sistema impiantistico: ")
                     txt_Dett.AppendLine(s_W.Nome)
 
-                    For Each Z_W As Edificio.clZonaRiscaldata_11300 In Me.ZoneConACS
+                    For Each Z_W As Archivi.Edificio.clZonaRiscaldata_11300 In Me.ZoneConACS
                         Dim Ram_W As cl_Ramificazione_W = Me.Ram_W_Dict(Z_W.Id)
 
                         If Ram_W.GUID_SI = s_W.GUID Then

@@ -351,7 +351,7 @@ Continuo:
                             ' Windows and opaque elements use separate dictionaries, so the same
                             ' ID may appear in both.
                             If (Not dictionaryFINESTRE.ContainsKey(disp.IDStruttura)) Then
-                                Dim fin As New Elementi.Finestra(Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, folderTemp)
+                                Dim fin As New Archivi.Elementi.Finestra(Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, folderTemp)
                                 fin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(folderTemp), disp.IDStruttura, Nothing)
                                 dictionaryFINESTRE.Add(disp.IDStruttura, fin)
                                 fin = Nothing
@@ -360,7 +360,7 @@ Continuo:
                         ' not put in any dictionary.
                         Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ParetePerimetrale, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Confinante
                             If (Not dictionaryOPACHE.ContainsKey(disp.IDStruttura)) Then
-                                Dim opa As New Elementi.Opaca(progettoCorrente, folderTemp)
+                                Dim opa As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                                 opa.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(folderTemp), disp.IDStruttura, False, Nothing)
                                 dictionaryOPACHE.Add(disp.IDStruttura, opa)
                                 opa = Nothing

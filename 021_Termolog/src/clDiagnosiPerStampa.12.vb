@@ -188,10 +188,10 @@ Partial Public Class clDiagnosiPerStampa
         End If
 '------------------------------------------------------
 '----------------- Pag 16 Tab 3.7 pareti--
-        Dim collFinestre As New Elementi.clCollezioneFinestre(pFoldertemp)
+        Dim collFinestre As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
         ' The windows are loaded ordered by Ordinale. The serramenti table takes its name,
         ' orientation, size and Uw from these objects, matched by id to the structures list.
-        collFinestre.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Elementi.clCollezioneFinestre.E_ORDINA.Ordinale, "", False, False)
+        collFinestre.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Ordinale, "", False, False)
         ds = New DataSet
         ds.Tables.Add("pareti")
         ds.Tables("pareti").Columns.Add("NomeStruttura", GetType(String))
@@ -348,7 +348,7 @@ Partial Public Class clDiagnosiPerStampa
                     ' A structure counts only if a window in collFinestre has the same id. The
                     ' first match adds the row and ends the search. A structure with no matching
                     ' window adds nothing and leaves trovato unchanged.
-                    For Each fin As Elementi.Finestra In collFinestre
+                    For Each fin As Archivi.Elementi.Finestra In collFinestre
                         If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).id = fin.Id Then
 
                             ' Width and height are passed as they are, without the "N2" format

@@ -95,7 +95,7 @@ Partial Public Class clDiagnosiPerStampa
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico
                     If Not prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then Continue For
-                    Dim pontino As Elementi.PonteTermico = Nothing
+                    Dim pontino As Archivi.Elementi.PonteTermico = Nothing
                     For indicePonte As Integer = 0 To pons.Count - 1
                         If pons(indicePonte).Id = prog.IstanzaProprieta.gb_Strutture(i).id Then
                             pontino = pons(indicePonte)
@@ -118,10 +118,10 @@ Partial Public Class clDiagnosiPerStampa
                         End If
                     End If
 
-                    Dim rig As New Elementi.PonteTermicoPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, cartella)
+                    Dim rig As New Archivi.Elementi.PonteTermicoPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, cartella)
                     ' Bridges computed by region go through StampaAbacoRegione instead of the
                     ' standard Stampa.
-                    If rig.MetodoCalcolo = Elementi.PonteTermico.TIPO_CALCOLO.REGIONE Then
+                    If rig.MetodoCalcolo = Archivi.Elementi.PonteTermico.TIPO_CALCOLO.REGIONE Then
                         rig.StampaAbacoRegione()
                     Else
                         rig.Stampa()
@@ -165,7 +165,7 @@ Partial Public Class clDiagnosiPerStampa
                     ' used.
                     If Not (prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse listaIDSerramentiMigliorate.Contains(prog.IstanzaProprieta.gb_Strutture(i).id)) Then Continue For
                     If prog.L10_stampa_FinestreInt Then
-                        Dim fin As New Elementi.Finestra
+                        Dim fin As New Archivi.Elementi.Finestra
                         fin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(cartella), prog.IstanzaProprieta.gb_Strutture(i).id, Nothing)
                         If Not prog.SoloCERTIFICAZIONE Then
                             If Not fin.siTrasm AndAlso Not fin.StrutturaOggettoIntervento Then Continue For
@@ -176,7 +176,7 @@ Partial Public Class clDiagnosiPerStampa
                         End If
                     End If
 
-                    Dim rig As New Elementi.FinestraPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, True, cartella)
+                    Dim rig As New Archivi.Elementi.FinestraPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, True, cartella)
                     rig.stampa(Nothing)
                     nomeFile = rig.NomeFileFinale
                     rig = Nothing
@@ -213,7 +213,7 @@ Partial Public Class clDiagnosiPerStampa
                     If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.vetro Then Continue For
                     If Not prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then Continue For
                     If prog.L10_stampa_VetriInt Then
-                        Dim fin As New Elementi.Opaca
+                        Dim fin As New Archivi.Elementi.Opaca
                         fin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(cartella), prog.IstanzaProprieta.gb_Strutture(i).id, False, Nothing)
                         If Not prog.SoloCERTIFICAZIONE Then
                             If Not fin.siTrasm AndAlso Not fin.siGlaser AndAlso Not fin.siSfasa AndAlso Not fin.StrutturaOggettoIntervento Then Continue For
@@ -224,7 +224,7 @@ Partial Public Class clDiagnosiPerStampa
                         End If
                     End If
 
-                    Dim rig As New Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, True, True, cartella)
+                    Dim rig As New Archivi.Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, True, True, cartella)
                     ' For glass only the stratigraphy is printed. The verification, inertia and
                     ' vapour sections are turned off.
                     rig.boolStampa_Stratigrafia = True
@@ -262,7 +262,7 @@ Partial Public Class clDiagnosiPerStampa
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.verso_terreno
                     If Not prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then Continue For
                     If prog.L10_stampa_PavimentiSuTerrenoInt Then
-                        Dim fin As New Elementi.Opaca
+                        Dim fin As New Archivi.Elementi.Opaca
                         fin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(cartella), prog.IstanzaProprieta.gb_Strutture(i).id, False, Nothing)
                         If Not prog.SoloCERTIFICAZIONE Then
                             If Not fin.siTrasm AndAlso Not fin.siGlaser AndAlso Not fin.siSfasa AndAlso Not fin.StrutturaOggettoIntervento Then Continue For
@@ -274,7 +274,7 @@ Partial Public Class clDiagnosiPerStampa
                     End If
 
 
-                    Dim rig As New Elementi.PavimentoPerStampa(prog.SoloCERTIFICAZIONE, prog, prog.IstanzaProprieta.gb_Strutture(i).id, cartella)
+                    Dim rig As New Archivi.Elementi.PavimentoPerStampa(prog.SoloCERTIFICAZIONE, prog, prog.IstanzaProprieta.gb_Strutture(i).id, cartella)
                     rig.Stampa()
                     nomeFile = rig.NomeFileFinale
                     rig = Nothing
@@ -311,7 +311,7 @@ Partial Public Class clDiagnosiPerStampa
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.struttura
                     If Not (prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse listaIDPrecalcolateMigliorate.Contains(prog.IstanzaProprieta.gb_Strutture(i).id)) Then Continue For
                     If prog.L10_stampa_StruttureOpacheInt Then
-                        Dim fin As New Elementi.Precalcolata
+                        Dim fin As New Archivi.Elementi.Precalcolata
                         fin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(cartella), prog.IstanzaProprieta.gb_Strutture(i).id, Nothing)
                         If Not prog.SoloCERTIFICAZIONE Then
                             If Not fin.siTrasm AndAlso Not fin.SiGlaser AndAlso Not fin.StrutturaOggettoIntervento Then Continue For
@@ -323,7 +323,7 @@ Partial Public Class clDiagnosiPerStampa
 
                     End If
 
-                    Dim rig As New Elementi.PrecalcolataPerStampa(prog.SoloCERTIFICAZIONE, prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, cartella)
+                    Dim rig As New Archivi.Elementi.PrecalcolataPerStampa(prog.SoloCERTIFICAZIONE, prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, cartella)
                     rig.Stampa()
                     nomeFile = rig.NomeFileFinale
                     rig = Nothing
@@ -352,7 +352,7 @@ Partial Public Class clDiagnosiPerStampa
                     If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.vetro Then Continue For
                     If Not (prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse listaIDOpacheMigliorate.Contains(prog.IstanzaProprieta.gb_Strutture(i).id)) Then Continue For
                     If prog.L10_stampa_StruttureOpacheInt Then
-                        Dim fin As New Elementi.Opaca
+                        Dim fin As New Archivi.Elementi.Opaca
                         fin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(cartella), prog.IstanzaProprieta.gb_Strutture(i).id, False, Nothing)
                         If Not prog.SoloCERTIFICAZIONE Then
                             If Not fin.siTrasm AndAlso Not fin.siGlaser AndAlso Not fin.siSfasa AndAlso Not fin.StrutturaOggettoIntervento Then Continue For
@@ -364,7 +364,7 @@ Partial Public Class clDiagnosiPerStampa
                     End If
 
 
-                    Dim rig As New Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, True, True, cartella)
+                    Dim rig As New Archivi.Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, True, True, cartella)
                     rig.boolStampa_Stratigrafia = prog.L10_stampa_OpacheStratigrafia
                     rig.boolStampa_Struttura_Verifica = prog.L10_stampa_OpacheVerificaTrasmittanza
                     rig.boolStampa_Struttura_vapore = prog.L10_stampa_OpacheVerificaTermoigrometrica

@@ -395,7 +395,7 @@ Public Class clGriglia_Consip
         If corta Then Exit Sub
         If DettagliInvolucro.outINV_ZoneRiscaldate Is Nothing Then Exit Sub
 
-        For Each ZR As Edificio.clZonaRiscaldata_11300 In DettagliInvolucro.outINV_ZoneRiscaldate
+        For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In DettagliInvolucro.outINV_ZoneRiscaldate
             CreaTabella_ZR(ZR)
             AvanzaProgress()
         Next
@@ -444,7 +444,7 @@ Public Class clGriglia_Consip
         On Error Resume Next
         ' The archive entry gives the general data, while ZR itself gives the computed outINV
         ' results. Both refer to the same zone through Id.
-        Dim ZoneRiscaldateArchivio As Edificio.clZonaRiscaldata_11300 = Me.ZoneArchivio.Find(ZR.Id)
+        Dim ZoneRiscaldateArchivio As Archivi.Edificio.clZonaRiscaldata_11300 = Me.ZoneArchivio.Find(ZR.Id)
 
         TitoloTabella(ZoneRiscaldateArchivio.Descrizione, E_COLONNA.Cosa, E_COLONNA.Totale)
 

@@ -387,7 +387,7 @@ Public Class clGriglia_Illuminazione
     Private Sub Tabella_EnergiaEsterna()
         On Error Resume Next
 
-        For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+        For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
 
             ResetTotaliMese()
             TitoloTabella(UI.Nome, 2, 18)

@@ -43,7 +43,7 @@ Public Class clInvolucro_Orario
         MyBase.CaricaDaDB()
 
         p_Comune = progettoCorrente.Comune
-        p_idComune = Elementi.Comune.FromComuneToId(p_Comune, nomeDB_RELAZIONE)
+        p_idComune = Archivi.Elementi.Comune.FromComuneToId(p_Comune, nomeDB_RELAZIONE)
 
         Dim cnnREL As System.Data.SqlServerCe.SqlCeConnection = Nothing
         ' This single connection is passed to all three loader threads and is also used on this

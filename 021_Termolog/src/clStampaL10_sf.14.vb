@@ -118,7 +118,7 @@ Partial Public Class clStampaL10_sf
 
         ' Only Piemonte projects get these checks. For every other region VS stays False and the
         ' Piemonte group below is removed.
-        If p_prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.PIEMONTE Then
+        If p_prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.PIEMONTE Then
 
             Dim dizionarioVERIFICHE As New Dictionary(Of String, clVerificheLegge90)
             ' With centralised heating, one check covers the whole certification. Its key is "",

@@ -17,7 +17,7 @@ Partial Public Class clXLS_Involucro
         On Error Resume Next
 
         Dim nI As Integer
-        Dim ZNR_SERRA As Edificio.clZonaConfinante
+        Dim ZNR_SERRA As Archivi.Edificio.clZonaConfinante
         Dim Descrizione As String
 
         ' The block is 8 columns by 3 rows: a title row plus the template rows below it. The 8
@@ -175,7 +175,7 @@ Partial Public Class clXLS_Involucro
         On Error Resume Next
 
         Dim nI As Integer
-        Dim ZNR_SERRA As Edificio.clZonaConfinante
+        Dim ZNR_SERRA As Archivi.Edificio.clZonaConfinante
         Dim Descrizione As String
 
         ' 16 columns: code, element, beta, gamma, then 12 months.
@@ -330,7 +330,7 @@ Partial Public Class clXLS_Involucro
 
         On Error Resume Next
         Dim nI As Integer
-        Dim ZNR_SERRA As Edificio.clZonaConfinante
+        Dim ZNR_SERRA As Archivi.Edificio.clZonaConfinante
         Dim Descrizione As String
         ' 16 columns: code, element, net area, Ff_2013, then 12 months.
         nColonneRange = 16

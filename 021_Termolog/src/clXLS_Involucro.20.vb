@@ -282,7 +282,7 @@ Partial Public Class clXLS_Involucro
         'Recupero le zone riscaldate
         Dim n As Integer = 0
 
-        For Each ZR As Edificio.clZonaRiscaldata_11300 In Me.involucroCalcolato.ZoneRiscaldate_INV
+        For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Me.involucroCalcolato.ZoneRiscaldate_INV
 
             If n > 0 Then XLS_CopiaRange()
 

@@ -36,13 +36,13 @@ Partial Public Class ctrApeHtml
         ' isLombardia comes from the region id of the municipality, while lombardia and
         ' ClGlobal.prog.IsLombardia come from the project. Checks below use one or the other,
         ' so swapping them changes which checks run.
-        Dim isLombardia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.LOMBARDIA
+        Dim isLombardia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.LOMBARDIA
         Dim lombardia As Boolean = ClGlobal.prog.IsLombardia
         Dim emiliaromagna As Boolean = ClGlobal.prog.IsEmiliaRomagna
-        Dim isbolzano As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.TRENTINO_ALTO_ADIGE
-        Dim CalabriaSicilia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.ABRUZZO_CALABRIA_SICILIA
-        Dim isVeneto As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.VENETO
-        Dim puglia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.PUGLIA
+        Dim isbolzano As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.TRENTINO_ALTO_ADIGE
+        Dim CalabriaSicilia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.ABRUZZO_CALABRIA_SICILIA
+        Dim isVeneto As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.VENETO
+        Dim puglia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.PUGLIA
         ' Leg90 marks the AQE models, and most page checks below run for only one side of this
         ' flag.
         Dim Leg90 As Boolean = Me.qualeModello = E_QUALEMODELLO.AQE OrElse Me.qualeModello = E_QUALEMODELLO.AQE_ER
@@ -256,7 +256,7 @@ Partial Public Class ctrApeHtml
                 ' Only structures of Tipo 1 or 10 are tested, TipoOpaca 4 is left out, and
                 ' each one is read again from the project database by id.
                 If (ClGlobal.prog.IstanzaProprieta.gb_Strutture(i).Tipo = 1 Or ClGlobal.prog.IstanzaProprieta.gb_Strutture(i).Tipo = 10) And (Not ClGlobal.prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = 4) Then
-                    Dim tempOpaca As New Elementi.Opaca
+                    Dim tempOpaca As New Archivi.Elementi.Opaca
                     tempOpaca.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(ClGlobal.folderTemp), ClGlobal.prog.IstanzaProprieta.gb_Strutture(i).id, False, Nothing)
 
                     Dim contatoreMat As Integer = 0

@@ -126,7 +126,7 @@ Partial Public Class ctrApeHtml
             Dim testo As String
             ' Every region except Lombardia gets the first text. Only Lombardia gets the text
             ' about the XML for the land registry.
-            If Not ClGlobal.prog.istanzaComune.IDRegione = Elementi.Comune.E_ID_REGIONE.Lombardia Then
+            If Not ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Lombardia Then
                 testo = "In questa sezione dovrebbe essere riportata la prestazione e la classificazione riferita alla media degli edifici esistenti analoghi a quello oggetto di APE. Fino ad oggi ENEA non ha ancora messo a disposizione le informazioni utili all’adempimento di tale obbligo, per cui non è possibile mostrare il valore per gli edifici esistenti simili a quello certificato."
             Else
                 testo = "In questa sezione  dovrebbe essere riportata la prestazione e la classificazione riferita alla media degli edifici esistenti analoghi a quello oggetto di APE. Fino ad oggi ENEA non ha ancora messo a disposizione le informazioni utili all’adempimento di tale obbligo, per cui TERMOLOG imposta nell'XML per il catasto la stessa classificazione e prestazione dell'edificio reale. È onere del certificatore modificare questo valore in base alla propria esperienza professionale direttamente all'interno del catasto Ve.Net."

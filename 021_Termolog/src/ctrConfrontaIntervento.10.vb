@@ -44,18 +44,18 @@ Partial Public Class ctrConfrontaIntervento
             'Trasmittanza
             Select Case Strutture_SimulaCmbTipo()
                 Case E_CMBTIPO.Parete
-                    Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Parete
+                    Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Parete
 
                 Case E_CMBTIPO.Copertura
-                    Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
+                    Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
                 Case E_CMBTIPO.Porta
-                    Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porta
+                    Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porta
                 Case E_CMBTIPO.Pavimento
-                    Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
+                    Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
                 Case E_CMBTIPO.Cassonetto
-                    Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
+                    Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
                 Case E_CMBTIPO.Soffitto
-                    Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Soffitto
+                    Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Soffitto
             End Select
             ' The dialog is shown at most once. FRM is kept outside the loop so its text can still
             ' be read on later passes.
@@ -331,25 +331,25 @@ Partial Public Class ctrConfrontaIntervento
 
         Select Case Strutture_SimulaCmbTipo()
             Case E_CMBTIPO.Parete
-                Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Parete
+                Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Parete
                 Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
 
             Case E_CMBTIPO.Copertura
-                Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
+                Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
                 Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Porta
-                Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porta
+                Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porta
                 Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Pavimento
-                Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
+                Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
                 ' Each combo type maps to its own incentive category: Pavimento uses TERRENO,
                 ' Soffitto uses Solaio, Cassonetto uses cassonettotapparella.
                 Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.TERRENO, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Cassonetto
-                Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
+                Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
                 Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.cassonettotapparella, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Soffitto
-                Precalc.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Soffitto
+                Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Soffitto
                 Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
         End Select
         Precalc.Capacita = CSng(ListaCPrima(cmbPrima.SelectedIndex))

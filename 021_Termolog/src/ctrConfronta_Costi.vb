@@ -752,7 +752,7 @@ Public Class ctrConfronta_Costi
              Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioControTerra OrElse
              Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CopertureTerrazzi) Then
             'cappotto su muro, copertura, solaio
-            Dim struttOpaca As New Elementi.Opaca : struttOpaca.RetrieveFromId(ClGlobal.File_DB, Sostituzione.IdDopo, False, Nothing)
+            Dim struttOpaca As New Archivi.Elementi.Opaca : struttOpaca.RetrieveFromId(ClGlobal.File_DB, Sostituzione.IdDopo, False, Nothing)
             ' Example: Spessore 120 and a quantity of 50 give 120 / 1000 × 50 = 6.
             Dim volume As Double = struttOpaca.Spessore / 1000 * CostoIntervento.Quantita
             qto = New clQTO(volume, clQTO.E_QTO.Volume)
@@ -761,7 +761,7 @@ Public Class ctrConfronta_Costi
             ' Unlike the test above, this one covers Cappotto alone.
             If Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto AndAlso
                 Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra Then
-                Dim finestra As New Elementi.Finestra : finestra.RetrieveFromId(ClGlobal.File_DB, Sostituzione.IdDopo, Nothing)
+                Dim finestra As New Archivi.Elementi.Finestra : finestra.RetrieveFromId(ClGlobal.File_DB, Sostituzione.IdDopo, Nothing)
                 ' The geometry is computed before its first entry is read.
                 finestra.Calcola_Geometria(True)
                 qto = New clQTO(finestra.primoGeometria.Larghezza, clQTO.E_QTO.Base)
@@ -907,7 +907,7 @@ Public Class ctrConfronta_Costi
                 dispers.RetrieveFromDB_TutteLeDispersioni(Nothing)
                 Select Case sost.TipoStruttura
                     Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
-                        Dim finestra As New Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
+                        Dim finestra As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra
@@ -917,7 +917,7 @@ Public Class ctrConfronta_Costi
                             End Select
                         Next
                     Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
-                        Dim pt As New Elementi.PonteTermico : pt.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
+                        Dim pt As New Archivi.Elementi.PonteTermico : pt.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
@@ -927,9 +927,9 @@ Public Class ctrConfronta_Costi
                             End Select
                         Next
                     Case Else
-                        Dim struttOpaca As Elementi.Opaca
+                        Dim struttOpaca As Archivi.Elementi.Opaca
                         If sost.IdPrima > 0 Then
-                            struttOpaca = New Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
+                            struttOpaca = New Archivi.Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
                                     Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteEsterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CopertureTerrazzi
@@ -939,7 +939,7 @@ Public Class ctrConfronta_Costi
                                 End Select
                             Next
                         Else
-                            Dim struttCalcolata As New Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
+                            Dim struttCalcolata As New Archivi.Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
                                     Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteVerso_VanoScaleNC
@@ -958,7 +958,7 @@ Public Class ctrConfronta_Costi
                     Dim dispersTMP As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
                     dispersTMP.RetrieveFromDB_TutteLeDispersioni(Nothing)
                     For Each guidFin As String In sost.Estensione
-                        Dim finestra As New Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromGUID(ClGlobal.File_DB, guidFin, Nothing)
+                        Dim finestra As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromGUID(ClGlobal.File_DB, guidFin, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispersTMP
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra
@@ -1155,7 +1155,7 @@ Public Class ctrConfronta_Costi
                 dispers.RetrieveFromDB_TutteLeDispersioni(Nothing)
                 Select Case sost.TipoStruttura
                     Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
-                        Dim finestra As New Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
+                        Dim finestra As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra
@@ -1165,7 +1165,7 @@ Public Class ctrConfronta_Costi
                             End Select
                         Next
                     Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
-                        Dim pt As New Elementi.PonteTermico : pt.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
+                        Dim pt As New Archivi.Elementi.PonteTermico : pt.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
@@ -1175,11 +1175,11 @@ Public Class ctrConfronta_Costi
                             End Select
                         Next
                     Case Else
-                        Dim struttOpaca As Elementi.Opaca
+                        Dim struttOpaca As Archivi.Elementi.Opaca
                         ' A positive IdPrima points to an opaque structure; zero or negative
                         ' points to a precalculated one, looked up by the absolute value.
                         If sost.IdPrima > 0 Then
-                            struttOpaca = New Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
+                            struttOpaca = New Archivi.Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
                                     Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteEsterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CopertureTerrazzi
@@ -1189,7 +1189,7 @@ Public Class ctrConfronta_Costi
                                 End Select
                             Next
                         Else
-                            Dim struttCalcolata As New Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
+                            Dim struttCalcolata As New Archivi.Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
                                     Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteVerso_VanoScaleNC
@@ -1210,7 +1210,7 @@ Public Class ctrConfronta_Costi
                 dispersN.RetrieveFromDB_TutteLeDispersioniNon(Nothing)
                 Select Case sost.TipoStruttura
                     Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
-                        Dim finestraNO As New Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestraNO.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
+                        Dim finestraNO As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestraNO.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispersN
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra
@@ -1220,7 +1220,7 @@ Public Class ctrConfronta_Costi
                             End Select
                         Next
                     Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
-                        Dim ptN As New Elementi.PonteTermico : ptN.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
+                        Dim ptN As New Archivi.Elementi.PonteTermico : ptN.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispersN
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
@@ -1230,9 +1230,9 @@ Public Class ctrConfronta_Costi
                             End Select
                         Next
                     Case Else
-                        Dim struttOpaca As Elementi.Opaca
+                        Dim struttOpaca As Archivi.Elementi.Opaca
                         If sost.IdPrima > 0 Then
-                            struttOpaca = New Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
+                            struttOpaca = New Archivi.Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispersN
                                 Select Case disp.tipoStrutt
                                     Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteEsterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CopertureTerrazzi
@@ -1242,7 +1242,7 @@ Public Class ctrConfronta_Costi
                                 End Select
                             Next
                         Else
-                            Dim struttCalcolata As New Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
+                            Dim struttCalcolata As New Archivi.Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispersN
                                 Select Case disp.tipoStrutt
                                     Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteVerso_VanoScaleNC
@@ -1261,7 +1261,7 @@ Public Class ctrConfronta_Costi
                     Dim dispersTMP As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
                     dispersTMP.RetrieveFromDB_TutteLeDispersioni(Nothing)
                     For Each guidFin As String In sost.Estensione
-                        Dim finestra As New Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromGUID(ClGlobal.File_DB, guidFin, Nothing)
+                        Dim finestra As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromGUID(ClGlobal.File_DB, guidFin, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispersTMP
                             Select Case disp.tipoStrutt
                                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra

@@ -1138,14 +1138,14 @@ esci:
             Dim id_struttura As Integer = CType(cmbCassonetto.SelectedItem, Strumenti.clElementoCombo).Id
             If id_struttura <> 0 Then
                 Dim str As clProprietaProgetto.STRUTTURA_STRUTTURE
-                Dim associa As Elementi.Finestra.E_ASSOCIAZIONE
+                Dim associa As Archivi.Elementi.Finestra.E_ASSOCIAZIONE
 
                 If id_struttura < 0 Then
                     ' A negative id marks one of the two fallback entries added by GetCassonetti:
                     ' -1 is insulated, -2 is not. A new precalculated structure is written to the
                     ' database on every save that uses them, and fatto makes the structure list
                     ' reload afterwards.
-                    Dim c As Elementi.Precalcolata = CreaCassonetto(id_struttura = -1, nomeDB, 50)
+                    Dim c As Archivi.Elementi.Precalcolata = CreaCassonetto(id_struttura = -1, nomeDB, 50)
                     associa.Descrizione = c.Nome
                     associa.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_E_PRECALCOLATA
                     associa.U = c.U
@@ -1180,7 +1180,7 @@ esci:
             Dim id_struttura As Integer = CType(cmbSottoFinestra.SelectedItem, Strumenti.clElementoCombo).Id
             If id_struttura <> 0 Then
                 Dim str As clProprietaProgetto.STRUTTURA_STRUTTURE = prog.IstanzaProprieta.RecuperaStruttura(tipo, id_struttura, False)
-                Dim associa As Elementi.Finestra.E_ASSOCIAZIONE
+                Dim associa As Archivi.Elementi.Finestra.E_ASSOCIAZIONE
                 associa.Descrizione = str.Nome
                 associa.Lunghezza = CType(txtLSottofinestra.Value, Double)
                 associa.Altezza = CType(txtHSottofinestra.Value, Double)

@@ -559,10 +559,10 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         ' tipoCentrale comes from Init. Outside RISC_IDRONICO, glycol water is offered only for a
         ' non-UTA plant; otherwise the value stays -1.
         If tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RISC_IDRONICO Then
-            intFluidoPrimario = Elementi.Generatore.E_FLUIDO.ACQUA
+            intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
         Else
             If Not tmpCentrale.boolUTA Then
-                intFluidoPrimario = Elementi.Generatore.E_FLUIDO.ACQUA_GLICOLATA
+                intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA_GLICOLATA
             End If
         End If
 
@@ -604,10 +604,10 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         'L'initialisation avec un fluide glycolé peut se produire uniquement lorsque l'eau glycolée est autorisée dans la centrale.
         Dim intFluidoPrimario As Integer = -1
         If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua Then
-            intFluidoPrimario = Elementi.Generatore.E_FLUIDO.ACQUA
+            intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
         Else
             If Not tmpCentrale.boolUTA Then
-                intFluidoPrimario = Elementi.Generatore.E_FLUIDO.ACQUA_GLICOLATA
+                intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA_GLICOLATA
             End If
         End If
 
@@ -649,9 +649,9 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
 
         Dim db As String = TERMOLOG.Strumenti.Programma.Nome_db()
 
-        Dim tmpGeneratore As New Elementi.Generatore
+        Dim tmpGeneratore As New Archivi.Elementi.Generatore
         tmpGeneratore.RetrieveFromId(db, id)
-        If tmpGeneratore.SistemaGenerazione <> Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE Then
+        If tmpGeneratore.SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE Then
             Return False
         End If
 
@@ -681,7 +681,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         If Not IsNothing(istanzaGeneratoreRev) Then
             'le nouveau générateur remplace seulement le symétrique de la pompe à chaleur reversible, si l'utilisateur sélectionne un générateur
             'spécifique pour le raffraichissement
-            If tmpGeneratore.Utilizzo <> Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO Then
+            If tmpGeneratore.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO Then
                 istanzaGeneratore.FromXMLNew(tmpGeneratore.PompaCalore)
 
                 'do not modify
@@ -736,7 +736,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         On Error Resume Next
         Dim db As String = TERMOLOG.Strumenti.Programma.Nome_db()
 
-        Dim tmpGeneratore As New Elementi.Generatore
+        Dim tmpGeneratore As New Archivi.Elementi.Generatore
         tmpGeneratore.RetrieveFromId(db, id)
         If tmpGeneratore.PompaCalore <> "" Then
 
@@ -777,32 +777,32 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         ' The form is written back into the instance first, so the XML stored below reflects the
         ' screen.
         RegistraGeneratore()
-        Dim tmpGeneratore As New Elementi.Generatore
+        Dim tmpGeneratore As New Archivi.Elementi.Generatore
         tmpGeneratore.Marca = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtMarca.Text
         tmpGeneratore.Nome = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtModello.Text
         tmpGeneratore.Marca = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtMarca.Text
         tmpGeneratore.Nome = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtModello.Text
         tmpGeneratore.Descrizione = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtDescrizione.Text
 
-        tmpGeneratore.Pompa_PozzoCaldo = CInt(IIf(CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua, Elementi.Generatore.E_POMPA_POZZOCALDO.NO, Elementi.Generatore.E_POMPA_POZZOCALDO.SI))
+        tmpGeneratore.Pompa_PozzoCaldo = CInt(IIf(CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.NO, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.SI))
         tmpGeneratore.Pompa_Pozzofreddo = CtrPompaDiCalore1.Sorgente
 
-        tmpGeneratore.SistemaGenerazione = Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
+        tmpGeneratore.SistemaGenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
 
         ' Index 0 maps to ADSORSIONE; every other index maps to ELETTRICA.
         If CtrPompaDiCalore1.cmbFunzionamentoPompa.SelectedIndex = 0 Then
-            tmpGeneratore.PompaCalore_Tipo = Elementi.Generatore.E_TIPO_POMPA_CALORE.ADSORSIONE
+            tmpGeneratore.PompaCalore_Tipo = Archivi.Elementi.Generatore.E_TIPO_POMPA_CALORE.ADSORSIONE
         Else
-            tmpGeneratore.PompaCalore_Tipo = Elementi.Generatore.E_TIPO_POMPA_CALORE.ELETTRICA
+            tmpGeneratore.PompaCalore_Tipo = Archivi.Elementi.Generatore.E_TIPO_POMPA_CALORE.ELETTRICA
         End If
         ' The fuel is matched by substring in the combo text. Anything else, including empty text,
         ' becomes GPL.
         If CtrPompaDiCalore1.cmbTipoCombustibile.Text.ToLower().Contains("gasolio") Then
-            tmpGeneratore.Combustibile = Elementi.Generatore.E_COMBUSTIBILE_GEN.GASOLIO
+            tmpGeneratore.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GASOLIO
         ElseIf CtrPompaDiCalore1.cmbTipoCombustibile.Text.ToLower().Contains("metano") Then
-            tmpGeneratore.Combustibile = Elementi.Generatore.E_COMBUSTIBILE_GEN.METANO
+            tmpGeneratore.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.METANO
         Else
-            tmpGeneratore.Combustibile = Elementi.Generatore.E_COMBUSTIBILE_GEN.GPL
+            tmpGeneratore.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GPL
         End If
 
         tmpGeneratore.Dati100.Potenza1 = CtrPompaDiCalore1.istanzaGeneratore.Pn(False, False)
@@ -811,16 +811,16 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         Select Case istanzaGeneratore.Servizio
             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
                 If Not IsNothing(istanzaGeneratoreRev) Then
-                    tmpGeneratore.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO
+                    tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO
                 Else
-                    tmpGeneratore.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO
+                    tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO
                 End If
 
             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS
                 If Not IsNothing(istanzaGeneratoreRev) Then
-                    tmpGeneratore.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS_RAFFRESCAMENTO
+                    tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS_RAFFRESCAMENTO
                 Else
-                    tmpGeneratore.Utilizzo = Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS
+                    tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS
                 End If
         End Select
 

@@ -95,7 +95,7 @@ Partial Public Class ctrGestioneGeneratori
                     'Pdc reversibile
                     Generatore_DB = New clGeneratore_DB(pFolderTemp)
                     Generatore_XML = New clPompaDiCalore(pFolderTemp, CentraleHHH.GUID, frmI.CategoriaPDC_H, CentraleHHH.Servizio)
-                    Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Generatore_XML, frmI.idPDCH, frmI.TetaCutOff)
+                    Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Generatore_XML, frmI.idPDCH, frmI.TetaCutOff)
                     Generatore_DB.boolReversibile = True
                     If Generatore_XML.NomeGeneratore.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore"
                     ' The name is captured after the blank-name default so the cooling half can be
@@ -151,7 +151,7 @@ Partial Public Class ctrGestioneGeneratori
                         Generatore_XML = New clGeneratore_Gas_CombustibileFossile(pFolderTemp, CentraleHHH.GUID, CentraleHHH.Servizio, frmI.Anno)
                         ' The backup boiler is imported on the heating plant. The hybrid path
                         ' passes 0 as the method, not pMetodoPerNuovo2013.
-                        Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, frmI.idCaldaia, 0, 80, 70, 1)
+                        Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, frmI.idCaldaia, 0, 80, 70, 1)
 
                         If Generatore_XML.NomeGeneratore.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore backup"
                         Generatore_XML.OggettoIntervento = False
@@ -173,7 +173,7 @@ Partial Public Class ctrGestioneGeneratori
                     'pdc molecolare
                     Generatore_DB = New clGeneratore_DB(pFolderTemp)
                     Generatore_XML = New clPompaDiCalore(pFolderTemp, CentraleCCC.GUID, frmI.CategoriaPDC_C, CentraleCCC.Servizio)
-                    Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, frmI.idPDCC, frmI.TetaCutOff)
+                    Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, frmI.idPDCC, frmI.TetaCutOff)
                     Generatore_DB.boolReversibile = True
                     Generatore_XML.NomeGeneratore = nome & " C"
                     If nome.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore C"
@@ -235,7 +235,7 @@ Partial Public Class ctrGestioneGeneratori
                     ' and no heat pumps.
                     If soloBackup = True Then
                         Generatore_XML = New clGeneratore_Gas_CombustibileFossile(pFolderTemp, CentraleHHH.GUID, CentraleHHH.Servizio, frmI.Anno)
-                        Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idGen, 0, 80, 70, 1)
+                        Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idGen, 0, 80, 70, 1)
 
                         If Generatore_XML.NomeGeneratore.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore backup"
                         Generatore_XML.OggettoIntervento = False
@@ -254,7 +254,7 @@ Partial Public Class ctrGestioneGeneratori
                     Else
                         'Pdc Riscaldamento
                         Generatore_XML = New clPompaDiCalore(pFolderTemp, CentraleHHH.GUID, _catGen, CentraleHHH.Servizio)
-                        Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Generatore_XML, idGen, frmI.TetaCutOff)
+                        Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Generatore_XML, idGen, frmI.TetaCutOff)
                         Generatore_DBr.boolReversibile = True
                         If Generatore_XML.NomeGeneratore.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore"
                         Generatore_XML.categoria = _catGen
@@ -301,7 +301,7 @@ Partial Public Class ctrGestioneGeneratori
                         'pdc raffrescamento 
                         Generatore_DBr = New clGeneratore_DB(pFolderTemp)
                         Generatore_XML = New clPompaDiCalore(pFolderTemp, CentraleCCC.GUID, _catGen, CentraleCCC.Servizio)
-                        Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, idGen, frmI.TetaCutOff)
+                        Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, idGen, frmI.TetaCutOff)
                         Generatore_DBr.boolReversibile = True
                         If Generatore_XML.NomeGeneratore.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore C"
                         Generatore_XML.categoria = _catGen
@@ -490,15 +490,15 @@ Partial Public Class ctrGestioneGeneratori
                 If idGen > 0 AndAlso SkipForm Then
                     Select Case CategoriaGeneratore
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
-                            Elementi.Generatore.ImportaDaArchivio_Biomassa(Generatore_XML, idGen, pMetodoPerNuovo2013, 80, 70, 1)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Biomassa(Generatore_XML, idGen, pMetodoPerNuovo2013, 80, 70, 1)
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA
-                            Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idGen, pMetodoPerNuovo2013, 80, 70, 1)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idGen, pMetodoPerNuovo2013, 80, 70, 1)
 
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_RAFFRESCAMENTO, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_RISCALDAMENTO
                             If raffrescamento = True Then
-                                Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, idGen, TetaCutOff)
+                                Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, idGen, TetaCutOff)
                             Else
-                                Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Generatore_XML, idGen, TetaCutOff)
+                                Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Generatore_XML, idGen, TetaCutOff)
                             End If
                             Generatore_XML.categoria = CategoriaGeneratore
                             If CategoriaGeneratore = 2 Then
@@ -510,16 +510,16 @@ Partial Public Class ctrGestioneGeneratori
                             Dim pren_non_riscaldabile As Single
                             Dim pnren_non_riscaldabile As Single
                             Dim kedn As Single
-                            Elementi.Generatore.ImportaDaArchivio_Teleriscaldamento(Generatore_XML, idGen, pren_non_riscaldabile, pnren_non_riscaldabile, kedn)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Teleriscaldamento(Generatore_XML, idGen, pren_non_riscaldabile, pnren_non_riscaldabile, kedn)
                             ' District-heating import sets project-wide factors, not fields of the
                             ' generator.
                             ClGlobal.prog.fpren_TeleRisc_Off = pren_non_riscaldabile
                             ClGlobal.prog.fpnren_TeleRisc_Off = pnren_non_riscaldabile
                             ClGlobal.prog.kem = kedn
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTTRICA
-                            Elementi.Generatore.ImportaDaArchivio_EnergiaElettrica(Generatore_XML, idGen)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_EnergiaElettrica(Generatore_XML, idGen)
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.IBRIDA
-                            Elementi.Generatore.ImportaDaArchivio_Cogeneratore(Generatore_XML, idGen)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Cogeneratore(Generatore_XML, idGen)
                     End Select
 
 
@@ -588,7 +588,7 @@ Partial Public Class ctrGestioneGeneratori
                         ' flag was set at 484.
                         Centrale.MultiGenerazione_SenzaPrioritaGeneratori = False
                         If idBackupIbrido > 0 AndAlso SkipForm Then
-                            Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idBackupIbrido, 0, 80, 70, 1)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idBackupIbrido, 0, 80, 70, 1)
                         End If
                         If Generatore_XML.NomeGeneratore.Trim = "" Then Generatore_XML.NomeGeneratore = "Nuovo generatore backup"
                         Generatore_XML.AnnoCostruzione = lAnnoInstallazione

@@ -164,13 +164,13 @@ Partial Public Class ctrHOME_DatiGenerali
         If (ClGlobal.prog.istanzaComune.Latitudine_sessagesimale <> txtCoordinateGISLat.Value) OrElse (ClGlobal.prog.istanzaComune.Longitudine_sessagesimale <> txtCoordinateGISLon.Value) Then
             Dim coordinate_decimali As Tuple(Of Integer, Integer, Double)
             ' The tuple holds degrees, minutes and seconds, in that order.
-            coordinate_decimali = Elementi.Comune.Calcola_Coordinate_decimali(txtCoordinateGISLat.Value)
+            coordinate_decimali = Archivi.Elementi.Comune.Calcola_Coordinate_decimali(txtCoordinateGISLat.Value)
             ClGlobal.prog.istanzaComune.LatitudineG = coordinate_decimali.Item1
             ClGlobal.prog.istanzaComune.LatitudineM = coordinate_decimali.Item2
             ClGlobal.prog.istanzaComune.LatitudineS = coordinate_decimali.Item3
 
 
-            coordinate_decimali = Elementi.Comune.Calcola_Coordinate_decimali(txtCoordinateGISLon.Value)
+            coordinate_decimali = Archivi.Elementi.Comune.Calcola_Coordinate_decimali(txtCoordinateGISLon.Value)
             ClGlobal.prog.istanzaComune.LongitudineG = coordinate_decimali.Item1
             ClGlobal.prog.istanzaComune.LongitudineM = coordinate_decimali.Item2
             ClGlobal.prog.istanzaComune.LongitudineS = coordinate_decimali.Item3

@@ -509,7 +509,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         ' If the lookup is cleared, the values already on screen are kept.
         If LookupBollitori1.BollitoreSelezionato Is Nothing Then Exit Sub
 
-        Dim bollitore As Elementi.Bollitore = LookupBollitori1.BollitoreSelezionato
+        Dim bollitore As Archivi.Elementi.Bollitore = LookupBollitori1.BollitoreSelezionato
 
         ' Both options are switched off before the catalogue values are written. The dimension
         ' calculation runs only while chkConoscoDim is checked, so it can't replace the catalogue

@@ -173,7 +173,7 @@ Public Class ctrImpianto_Wizard_C_New
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next
-        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
+        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
         MyFrm.SoloRaffrescamento = True
         MyFrm.StoSelezionandoGeneratore = True
 
@@ -200,7 +200,7 @@ Public Class ctrImpianto_Wizard_C_New
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
-        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
+        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
         MyFrm.SoloRaffrescamento = True
         MyFrm.StoSelezionandoGeneratore = True
 
@@ -225,7 +225,7 @@ Public Class ctrImpianto_Wizard_C_New
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         On Error Resume Next
-        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False)
+        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False)
         MyFrm.StoSelezionandoGeneratore = True
         If modalitàPDCRevIdro Then
             MyFrm.SoloRaffrescamento = False

@@ -299,7 +299,7 @@ Public Class ctrImpianto_Wizard_H
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnSelGenIdro.Click
         On Error Resume Next  'Per evitare un blocco Exception apparentemente non gestibile altrimenti
-        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NON_SPECIFICATO, Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
+        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NON_SPECIFICATO, Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
         ' In reversible mode with the option ticked, the dialog shows only reversible units and
         ' not heating-only ones.
         If modalitàPDCRev AndAlso chkUtilizzaXRaff1.Checked Then
@@ -352,7 +352,7 @@ Public Class ctrImpianto_Wizard_H
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next  'Per evitare un blocco Exception apparentemente non gestibile altrimenti
-        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NON_SPECIFICATO, Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
+        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NON_SPECIFICATO, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
         SelGen.SoloRiscaldamento = True
         SelGen.ShowDialog()
 
@@ -394,7 +394,7 @@ Public Class ctrImpianto_Wizard_H
         On Error Resume Next  'Per evitare un blocco Exception apparentemente non gestibile altrimenti
         ' The dialog opens filtered on biomass when the fireplace is ticked, and on heat pumps
         ' otherwise.
-        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, CType(IIf(chkCAM_H.Checked, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE), ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE), Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
+        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, CType(IIf(chkCAM_H.Checked, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE), ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE), Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
         If modalitàPDCRev AndAlso chkUtilizzaXRaff2.Checked Then
             SelGen.SoloRiscaldamento = False
             SelGen.SoloReversibili = True
@@ -478,7 +478,7 @@ Public Class ctrImpianto_Wizard_H
 
         ' In reversible mode with the option ticked, only units that can both heat and cool are
         ' listed.
-        elenco_g = CaricaGeneratori(Elementi.Generatore.E_FLUIDO.ACQUA, CType(IIf(modalitàPDCRev AndAlso chkUtilizzaXRaff1.Checked, servizioBase.HC, servizioBase.H), servizioBase), qualeGeneratore.Qualsiasi)
+        elenco_g = CaricaGeneratori(Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, CType(IIf(modalitàPDCRev AndAlso chkUtilizzaXRaff1.Checked, servizioBase.HC, servizioBase.H), servizioBase), qualeGeneratore.Qualsiasi)
 
         For i As Integer = 0 To elenco_g.Count - 1
             ' Each record is Id|Text|SistemaGenerazione|Utilizzo and is read by position, so a "|"
@@ -528,7 +528,7 @@ Public Class ctrImpianto_Wizard_H
         ElseIf chkSPLIT_H.Checked Then
             generatoreTipo = qualeGeneratore.PDC
         End If
-        elenco_g = CaricaGeneratori(Elementi.Generatore.E_FLUIDO.ARIA, CType(IIf(modalitàPDCRev AndAlso chkUtilizzaXRaff2.Checked, servizioBase.HC, servizioBase.H), servizioBase), generatoreTipo)
+        elenco_g = CaricaGeneratori(Archivi.Elementi.Generatore.E_FLUIDO.ARIA, CType(IIf(modalitàPDCRev AndAlso chkUtilizzaXRaff2.Checked, servizioBase.HC, servizioBase.H), servizioBase), generatoreTipo)
 
         lista_ID_genH_diretto.Clear()
         lista_tipo_GENH_diretto.Clear()
@@ -557,7 +557,7 @@ Public Class ctrImpianto_Wizard_H
         Dim elenco_ridotto As New List(Of String)
 
         ' Ducted air always lists heat pumps with heating service, whatever the other boxes say.
-        elenco_g = CaricaGeneratori(Elementi.Generatore.E_FLUIDO.ARIA, servizioBase.H, qualeGeneratore.PDC)
+        elenco_g = CaricaGeneratori(Archivi.Elementi.Generatore.E_FLUIDO.ARIA, servizioBase.H, qualeGeneratore.PDC)
 
         elenco_ridotto.Clear()
 
@@ -712,7 +712,7 @@ Public Class ctrImpianto_Wizard_H
         If pEdificio.CENTRALIZZATO_Riscaldamento Then
             _boolCreato = True
         Else
-            For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(pEdificio.UnitàImmobiliari(nUI).GUID)
+            For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(pEdificio.UnitàImmobiliari(nUI).GUID)
                 If ZoneAttive_diretto.Contains(_ZR.Id) Then
                     _boolCreato = True
                     Exit For
@@ -731,7 +731,7 @@ Public Class ctrImpianto_Wizard_H
             pEdificio.SistemiImpiantistici_H.Add(_SI_H)
         End With
 
-        For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             _boolCreato = False
             If _ZR.GUID_UI = pEdificio.UnitàImmobiliari(nUI).GUID OrElse pEdificio.CENTRALIZZATO_Riscaldamento Then _boolCreato = ZoneAttive_diretto.Contains(_ZR.Id)
 
@@ -779,7 +779,7 @@ Public Class ctrImpianto_Wizard_H
         If pEdificio.CENTRALIZZATO_Riscaldamento Then
             _boolCreato = True
         Else
-            For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(pEdificio.UnitàImmobiliari(nUI).GUID)
+            For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(pEdificio.UnitàImmobiliari(nUI).GUID)
                 If ZoneAttive_aria.Contains(_ZR.Id) Then
                     _boolCreato = True
                     Exit For
@@ -799,7 +799,7 @@ Public Class ctrImpianto_Wizard_H
             pEdificio.SistemiImpiantistici_H.Add(_SI_H)
         End With
 
-        For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             _boolCreato = False
             If _ZR.GUID_UI = pEdificio.UnitàImmobiliari(nUI).GUID OrElse pEdificio.CENTRALIZZATO_Riscaldamento Then _boolCreato = ZoneAttive_aria.Contains(_ZR.Id)
 
@@ -836,7 +836,7 @@ Public Class ctrImpianto_Wizard_H
         If pEdificio.CENTRALIZZATO_Riscaldamento Then
             _boolCreato = True
         Else
-            For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(pEdificio.UnitàImmobiliari(nUI).GUID)
+            For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(pEdificio.UnitàImmobiliari(nUI).GUID)
                 If ZoneAttive_idronico.Contains(_ZR.Id) Then
                     _boolCreato = True
                     Exit For
@@ -885,7 +885,7 @@ Public Class ctrImpianto_Wizard_H
         ' Every zone in the building gets one or two branches for this system. They are active
         ' only for ticked zones of this unit, or for ticked zones anywhere when heating is
         ' centralised.
-        For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             Dim _boolattiva_Ram_solo_se_attiva_la_zona As Boolean = False
             If _ZR.GUID_UI = pEdificio.UnitàImmobiliari(nUI).GUID OrElse pEdificio.CENTRALIZZATO_Riscaldamento Then _boolattiva_Ram_solo_se_attiva_la_zona = ZoneAttive_idronico.Contains(_ZR.Id)
 
@@ -1144,7 +1144,7 @@ Public Class ctrImpianto_Wizard_H
 
             ' Pn is scaled by 1000, so a value of 24 becomes 24000. Only active branches with
             ' conoscoDato_Fi_des are touched, and the direct branches created above set that flag.
-            For Each _ZR As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+            For Each _ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
                 For i As Integer = 0 To _ZR.Ramificazioni_H.Count - 1
                     If _ZR.Ramificazioni_H(i).boolAttiva_2013 AndAlso _ZR.Ramificazioni_H(i).conoscoDato_Fi_des Then
                         _ZR.Ramificazioni_H(i).Fi_des = CType(pot_caldaia * 1000.0, Single)
@@ -1413,7 +1413,7 @@ Public Class ctrImpianto_Wizard_H
             Application.DoEvents()
         Next
 
-        For Each ZRisc As Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+        For Each ZRisc As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             ZRisc.Salva_Ramificazioni_2013()
         Next
 
@@ -1433,25 +1433,25 @@ Public Class ctrImpianto_Wizard_H
                 Case servizioBase.H
                     ' H accepts four Utilizzo values, and HC accepts only the two combined ones.
                     ' Every other value skips the generator.
-                    If Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.SOLO_RISCALDAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.SOLO_ACQUA_SANITARIA_NEI_LOCALI_LUOGHI_DI_LAV AndAlso
-                 Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
+                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.SOLO_RISCALDAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.SOLO_ACQUA_SANITARIA_NEI_LOCALI_LUOGHI_DI_LAV AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
 
                         Continue For
 
                     End If
                 Case servizioBase.C
-                    If Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.SOLO_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
+                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.SOLO_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
 
                         Continue For
 
                     End If
                 Case servizioBase.HC
-                    If Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
+                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
 
                         Continue For
 
@@ -1461,11 +1461,11 @@ Public Class ctrImpianto_Wizard_H
             ' Qualsiasi applies no filter on SistemaGenerazione.
             Select Case tipoGen
                 Case qualeGeneratore.PDC
-                    If Generatori(i).SistemaGenerazione <> Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE Then
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE Then
                         Continue For
                     End If
                 Case qualeGeneratore.Biomassa
-                    If Generatori(i).SistemaGenerazione <> Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA Then
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA Then
                         Continue For
                     End If
             End Select
@@ -1669,12 +1669,12 @@ Public Class ctrImpianto_Wizard_H
             ' scorre zone
             For n As Integer = 1 To pProgettoCorrente.IstanzaProprieta.gb_numZone
 
-                Dim Zona As New Edificio.clZonaRiscaldata_11300(pProgettoCorrente, pFolderTemp)
+                Dim Zona As New Archivi.Edificio.clZonaRiscaldata_11300(pProgettoCorrente, pFolderTemp)
 
                 Zona.readFromDB(Nothing, CType(pProgettoCorrente.IstanzaProprieta.gb_Zone(n).id, Integer), True, False)
 
-                For Each Locale As Edificio.clLocale_11300 In Zona.collLocali
-                    Dim vs As Edificio.clLocale_Ventilazione_Servizio = Locale.collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.NON_SPECIFICATO)
+                For Each Locale As Archivi.Edificio.clLocale_11300 In Zona.collLocali
+                    Dim vs As Archivi.Edificio.clLocale_Ventilazione_Servizio = Locale.collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.NON_SPECIFICATO)
                     If vs.boolVentilazioneMeccanica Then
                         If vs.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CanalizzataCentralizzata Then
                             PanelAriaCanalizzata.Enabled = True

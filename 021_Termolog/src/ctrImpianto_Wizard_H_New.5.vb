@@ -121,7 +121,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                 ' Archive data is loaded only for a positive ID. Otherwise the generator keeps
                 ' what CaricaDaXML loaded.
-                If ID_GenH_selezionato_idronico > 0 Then Elementi.Generatore.ImportaDaArchivio_Caldaia(G, ID_GenH_selezionato_idronico, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
+                If ID_GenH_selezionato_idronico > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(G, ID_GenH_selezionato_idronico, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
 
                 ' These fill in gaps. The hot-water power copies the heating power, and the
                 ' minimum falls back to 30% of nominal. For example, a nominal of 24 gives a
@@ -161,7 +161,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 G.CaricaDaXML(gene.GUID_XML, guidCT)
 
                 If ID_GenH_selezionato_idronico > 0 Then
-                    Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(G, ID_GenH_selezionato_idronico, -1000)
+                    Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(G, ID_GenH_selezionato_idronico, -1000)
 
                     ' The service is forced back only when the plant is heating-only. A combined
                     ' plant keeps the service the archive set.
@@ -225,7 +225,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 G.AnnoManutenzione = CInt(txtAnnoManutenzione.Text)
                 G.CaricaDaXML(gene.GUID_XML, guidCT)
 
-                If ID_GenH_selezionato_idronico > 0 Then Elementi.Generatore.ImportaDaArchivio_Biomassa(G, ID_GenH_selezionato_idronico, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
+                If ID_GenH_selezionato_idronico > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Biomassa(G, ID_GenH_selezionato_idronico, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
 
                 G.boolUtilizzaPerAPE = True
 
@@ -261,7 +261,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
         ' The heated zones are loaded only once and reused on later calls.
         If ZoneRiscaldate Is Nothing Then
 
-            ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
+            ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
             ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, ClGlobal.edificio, "", False, False, False)
 
         End If
@@ -326,23 +326,23 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
             Select Case servizio
                 Case servizioBase.H
-                    If Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.RISC AndAlso
-                        Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.ACSRISC AndAlso
-                        Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.ALTRO AndAlso
-                        Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR Then
+                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ACSRISC AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ALTRO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR Then
                         Continue For
                     End If
 
                 Case servizioBase.C
-                    If Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.RAFFR AndAlso
-                        Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.ALTRO AndAlso
-                        Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR Then
+                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RAFFR AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ALTRO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR Then
                         Continue For
                     End If
 
                 Case servizioBase.HC
-                    If Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR AndAlso
-                        Not Generatori(i).Utilizzo = Elementi.Generatore.E_UTILIZZO.ALTRO Then
+                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ALTRO Then
                         Continue For
                     End If
 
@@ -351,9 +351,9 @@ Partial Public Class ctrImpianto_Wizard_H_New
             ' For any other tipoGen value, the generation system is not filtered.
             Select Case tipoGen
                 Case qualeGeneratore.PDC
-                    If Generatori(i).SistemaGenerazione <> Elementi.Generatore.E_SISTEMA_GENERAZIONE.Pompe_Di_Calore Then Continue For
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Pompe_Di_Calore Then Continue For
                 Case qualeGeneratore.Biomassa
-                    If Generatori(i).SistemaGenerazione <> Elementi.Generatore.E_SISTEMA_GENERAZIONE.Generatore_a_Biomassa Then Continue For
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Generatore_a_Biomassa Then Continue For
 
             End Select
 

@@ -229,7 +229,7 @@ Partial Public Class ctrLeZone
 
                         If prog.EdificioNonDotatoDiImpianto_VENT_2013 = False Then
                             nodoLoc.Cells(2).ShowToolTips = True
-                            Dim ventServ As Edificio.clLocale_Ventilazione_Servizio = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento))
+                            Dim ventServ As Archivi.Edificio.clLocale_Ventilazione_Servizio = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento))
                             If ventServ IsNot Nothing Then
                                 If ventServ.boolVentilazioneMeccanica = True Then
                                     ' A negative type means no type was chosen, so the default

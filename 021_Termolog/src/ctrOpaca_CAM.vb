@@ -95,7 +95,7 @@ Public Class ctrOpaca_CAM
         chkDisCAM.Tag = ""
 
         foglioCAM.Enabled = Struttura.siDisCAM
-        Dim curr As Elementi.Materiale
+        Dim curr As Archivi.Elementi.Materiale
 
         ' Starting from zero and adding one row per list item keeps grid row = list index + 1,
         ' which Registra and ModificaMateriale rely on.
@@ -111,14 +111,14 @@ Public Class ctrOpaca_CAM
 
                 foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.IDMateriale).CellValue = curr.Id
                 If curr.Nome <> "" Then foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Materiale).Text = curr.Nome
-                If curr.Tipo <> Elementi.E_MATERIALE.VOCI Then
+                If curr.Tipo <> Archivi.Elementi.E_MATERIALE.VOCI Then
                     foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Categoria).CellValue = Materiale.CategoriaCAM_ToString(curr.CategoriaCAM)
                     foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Verifica).CellValue = IIf(curr.siDisCAM, 1, 0)
                     foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.I_riciclo).CellValue = curr.IndiceRiciclo.ToString("N1")
                     foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.I_riciclabile).CellValue = curr.IndiceRiciclabilità.ToString("N1")
                     foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Strutturale).CellValue = IIf(curr.Strutturale, 1, 0)
                 End If
-                foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Verifica).Enabled = curr.Tipo <> Elementi.E_MATERIALE.VOCI
+                foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Verifica).Enabled = curr.Tipo <> Archivi.Elementi.E_MATERIALE.VOCI
 
             End If
             foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Materiale).WrapText = False
@@ -132,7 +132,7 @@ Public Class ctrOpaca_CAM
 
             ' VOCI items are header rows. They get a light tint chosen by their name, and their
             ' checkbox columns are made Static and blanked so they cannot be ticked.
-            If curr.Tipo = Elementi.E_MATERIALE.VOCI Then
+            If curr.Tipo = Archivi.Elementi.E_MATERIALE.VOCI Then
                 'intestazione materiale
                 If foglioCAM(foglioCAM.RowCount, E_COLONNA_CAM.Materiale).Text.ToLower.Contains("interna") Then
                     foglioCAM.RowStyles(foglioCAM.RowCount).BackColor = Color.FromArgb(30, 255, 0, 0)
@@ -185,7 +185,7 @@ Public Class ctrOpaca_CAM
 
         Dim r As Integer = 1
         For Each item In Struttura.Materiali
-            If item.Tipo <> Elementi.E_MATERIALE.VOCI Then
+            If item.Tipo <> Archivi.Elementi.E_MATERIALE.VOCI Then
                 ' Grid row r pairs with Struttura.Materiali(r - 1), as New_Load adds exactly one
                 ' row per list item. Header rows and rows whose hidden Id does not match only
                 ' advance r, so their flags are left unchanged.
@@ -296,14 +296,14 @@ Public Class ctrOpaca_CAM
             ' When the dialog is not closed with OK, nothing is reread and the grid stays as it
             ' was.
             If Archivio_ModificaMateriale(nomeDb, IDMateriale) = False Then Exit Sub
-            Dim mat As Elementi.Materiale = Nothing
+            Dim mat As Archivi.Elementi.Materiale = Nothing
             ' The same material can appear in several rows, and every match is refreshed. The
             ' record is read from the database once, on the first match.
             For r As Integer = 1 To Struttura.Materiali.Count
                 If foglioCAM(r, E_COLONNA_CAM.IDMateriale).CellValue = IDMateriale Then
 
                     If mat Is Nothing Then
-                        mat = New Elementi.Materiale
+                        mat = New Archivi.Elementi.Materiale
                         mat.RetrieveFromId(nomeDb, IDMateriale, True)
                     End If
 
@@ -318,13 +318,13 @@ Public Class ctrOpaca_CAM
                     foglioCAM(r, E_COLONNA_CAM.IDMateriale).CellValue = Struttura.Materiali(r - 1).Id
                     foglioCAM(r, E_COLONNA_CAM.Materiale).Text = Struttura.Materiali(r - 1).Nome
 
-                    If Struttura.Materiali(r - 1).Tipo <> Elementi.E_MATERIALE.VOCI Then
+                    If Struttura.Materiali(r - 1).Tipo <> Archivi.Elementi.E_MATERIALE.VOCI Then
                         foglioCAM(r, E_COLONNA_CAM.Categoria).CellValue = Materiale.CategoriaCAM_ToString(Struttura.Materiali(r - 1).CategoriaCAM)
                         foglioCAM(r, E_COLONNA_CAM.I_riciclo).CellValue = Struttura.Materiali(r - 1).IndiceRiciclo.ToString("N1")
                         foglioCAM(r, E_COLONNA_CAM.I_riciclabile).CellValue = Struttura.Materiali(r - 1).IndiceRiciclabilità.ToString("N1")
                         foglioCAM(r, E_COLONNA_CAM.Strutturale).CellValue = IIf(Struttura.Materiali(r - 1).Strutturale, 1, 0)
                     End If
-                    foglioCAM(r, E_COLONNA_CAM.Verifica).Enabled = Struttura.Materiali(r - 1).Tipo <> Elementi.E_MATERIALE.VOCI
+                    foglioCAM(r, E_COLONNA_CAM.Verifica).Enabled = Struttura.Materiali(r - 1).Tipo <> Archivi.Elementi.E_MATERIALE.VOCI
                 End If
             Next
         End If

@@ -33,23 +33,23 @@ Public Class ctrOpaca_Dinamico
     End Sub
 
     Private Sub btnCalcolaRC_Interna_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_Interna.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNA)
     End Sub
 
     Private Sub btnCalcolaRC_esterna_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_esterna.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNA)
     End Sub
 
     Private Sub btnCalcolaRC_distribuita_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_distribuita.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.DISTRIBUITA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.DISTRIBUITA)
     End Sub
 
     Private Sub btnCalcolaRC_centrale_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_centrale.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.Centrale)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Centrale)
     End Sub
 
     Private Sub btnCalcolaRC_ie_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_ie.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.InternaESterna)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.InternaESterna)
     End Sub
 
     Private Sub PanelMotoreOrario_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
@@ -227,7 +227,7 @@ Public Class ctrOpaca_Dinamico
         ' In user mode the entered node values are kept; otherwise they are recomputed with no
         ' insulation position. The nodes grid is rebuilt in both cases.
         If Me.chkOrario_SchemaUtente.Checked = False Then
-            Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.nessuna)
+            Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.nessuna)
         End If
 
         Me.generaNodiDiCalcolo()

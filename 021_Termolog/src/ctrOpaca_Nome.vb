@@ -286,11 +286,11 @@ Public Class ctrOpaca_Nome
         ' keeps its previous value.
         Select Case cmbDisposizione.Text
             Case "Orizzontale"
-                Struttura.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale
+                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale
             Case "Verticale"
-                Struttura.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.verticale
+                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.verticale
             Case "Inclinata"
-                Struttura.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.inclinata
+                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.inclinata
         End Select
 
         Return True
@@ -558,7 +558,7 @@ Public Class ctrOpaca_Nome
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         On Error Resume Next
-        Dim ListOpacheCompletAutocomplete As List(Of String) = Elementi.clCollezioneOpache.GetPercorsi(nomeDb, False)
+        Dim ListOpacheCompletAutocomplete As List(Of String) = Archivi.Elementi.clCollezioneOpache.GetPercorsi(nomeDb, False)
 
         If ListOpacheCompletAutocomplete IsNot Nothing Then
             If ListOpacheCompletAutocomplete.Count > 0 Then

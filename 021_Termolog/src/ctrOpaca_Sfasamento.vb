@@ -806,10 +806,10 @@ Public Class ctrOpaca_Sfasamento
         ' draws a roof.
         Select Case Struttura.Disposizione.ToLower
             Case "verticale"
-                disegnatore.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.PARETE
+                disegnatore.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.PARETE
 
             Case Else
-                disegnatore.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.COPERTURA
+                disegnatore.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.COPERTURA
 
         End Select
 

@@ -133,7 +133,7 @@ Public Class ctrPonteTermico
 
 
         ' Name suggestions list the bridges already in the current database.
-        Me.txtNome.AutoCompleteCustomSource = Elementi.clCollezionePontiTermici.GetElencoStrutture(Me.pNomeDb)
+        Me.txtNome.AutoCompleteCustomSource = Archivi.Elementi.clCollezionePontiTermici.GetElencoStrutture(Me.pNomeDb)
         Me.txtNome.AutoCompleteMode = AutoCompleteMode.SuggestAppend
         Me.txtNome.AutoCompleteSource = AutoCompleteSource.CustomSource
 
@@ -188,7 +188,7 @@ Public Class ctrPonteTermico
     Private Sub MostraPonte()
         On Error Resume Next
 
-        Dim iPonte As New Elementi.PonteTermico
+        Dim iPonte As New Archivi.Elementi.PonteTermico
         ' An Id of 0 after the lookup means no record was found, and the form keeps its initial
         ' values.
         iPonte.RetrieveFromId(Me.pNomeDb, Me.IDPonte, False, Nothing)
@@ -247,7 +247,7 @@ Public Class ctrPonteTermico
 
                 ' The Suisse control gets the category selected in the combo, which was just
                 ' restored from the record.
-                Me.ctrAbacoSuisse.New_Load(CType(Me.Categoria, Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE), CType(iPonte.Tipo, Elementi.PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE))
+                Me.ctrAbacoSuisse.New_Load(CType(Me.Categoria, Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE), CType(iPonte.Tipo, Archivi.Elementi.PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE))
 
         End Select
 
@@ -283,7 +283,7 @@ Public Class ctrPonteTermico
         CalcolaMuffa()
         Me.txtNote.Text = iPonte.Note
 
-        Me.CtrDocs1.Mostra(IDPonte, pNomeDb, Elementi.Documenti.E_ELEMENTO.PONTE_TERMICO)
+        Me.CtrDocs1.Mostra(IDPonte, pNomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.PONTE_TERMICO)
 
         iPonte = Nothing
     End Sub
@@ -382,14 +382,14 @@ Public Class ctrPonteTermico
         End If
 
         ' Passing 0 means any existing bridge with this name counts as a duplicate.
-        If Elementi.clCollezionePontiTermici.Esiste(Me.pNomeDb, ControlliStringhe.controlloStringaDaRegistrare(Trim(Me.txtNome.Text), False), Me.pLavoroSuArchivio, 0) Then
+        If Archivi.Elementi.clCollezionePontiTermici.Esiste(Me.pNomeDb, ControlliStringhe.controlloStringaDaRegistrare(Trim(Me.txtNome.Text), False), Me.pLavoroSuArchivio, 0) Then
             MsgBox(My.Resources.Esiste_già_un_ponte_termico_co, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
             Me.txtNome.Focus()
             System.Windows.Forms.Cursor.Current = Cursors.Default
             Return False
         End If
 
-        Dim iPonte As New Elementi.PonteTermico
+        Dim iPonte As New Archivi.Elementi.PonteTermico
         iPonte.GUID = System.Guid.NewGuid.ToString
         Me.Struttura_Registra_LeggiForm(iPonte)
         iPonte.writeOnDB(Me.pNomeDb, False, 0, False, Nothing)
@@ -409,7 +409,7 @@ Public Class ctrPonteTermico
         Dim idTROVATO As Integer
         If controlliCampi() Then
             '....se il modello esiste... lo segnala..
-            If (Elementi.clCollezionePontiTermici.Esiste(Me.pNomeDb, ControlliStringhe.controlloStringaDaRegistrare(Trim(Me.txtNome.Text), False), Me.pLavoroSuArchivio, idTROVATO)) Then
+            If (Archivi.Elementi.clCollezionePontiTermici.Esiste(Me.pNomeDb, ControlliStringhe.controlloStringaDaRegistrare(Trim(Me.txtNome.Text), False), Me.pLavoroSuArchivio, idTROVATO)) Then
                 ' A match on this bridge's own Id is not a duplicate, so a bridge can be saved
                 ' again under its own name.
                 If idTROVATO <> Me.IDPonte Then
@@ -420,7 +420,7 @@ Public Class ctrPonteTermico
                 End If
             End If
 
-            Dim iPonte As New Elementi.PonteTermico
+            Dim iPonte As New Archivi.Elementi.PonteTermico
             iPonte.RetrieveFromId(Me.pNomeDb, Me.IDPonte, False, Nothing)
             ' Records saved without a GUID get one the first time they are edited.
             If iPonte.GUID = "" Then iPonte.GUID = System.Guid.NewGuid.ToString
@@ -442,7 +442,7 @@ Public Class ctrPonteTermico
         On Error Resume Next
 
         ilponte.NomeDB = Me.pNomeDb
-        ilponte.MetodoCalcolo = CType(Me.cmbMetodoCalcolo.SelectedIndex, Elementi.PonteTermico.TIPO_CALCOLO)
+        ilponte.MetodoCalcolo = CType(Me.cmbMetodoCalcolo.SelectedIndex, Archivi.Elementi.PonteTermico.TIPO_CALCOLO)
         ' Category is stored as display text and restored by text in MostraPonte, while Tipo is
         ' stored and restored by Id.
         ilponte.Categoria = Me.cmbCategoria.Text
@@ -565,7 +565,7 @@ Public Class ctrPonteTermico
         If Programma.isLogical AndAlso Me.pLavoroSuArchivio Then
             ctrCloud.SincronizzaElemento_Elimina(clCollezionePontiTermici.RetrieveElemento(Me.IDPonte))
         End If
-        Elementi.clCollezionePontiTermici.Elimina(Programma.Nome_db, Me.IDPonte, Me.pLavoroSuArchivio, Nothing)
+        Archivi.Elementi.clCollezionePontiTermici.Elimina(Programma.Nome_db, Me.IDPonte, Me.pLavoroSuArchivio, Nothing)
 
         If Not Me.pLavoroSuArchivio And Me.pStrutturaUtilizzataNelleDispersioni Then
             If Me.formTrm IsNot Nothing Then Me.formTrm.DISPERSIONI_EliminaStrutturaDaTabella(clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, Me.IDPonte)
@@ -593,7 +593,7 @@ Public Class ctrPonteTermico
 
         Me.Cursor = Cursors.WaitCursor
 
-        Dim iDoc As New Elementi.PonteTermicoPerStampa(Me.IDPonte, Me.pNomeDb, Me.pProgettoCorrente, Me.pFoldertemp)
+        Dim iDoc As New Archivi.Elementi.PonteTermicoPerStampa(Me.IDPonte, Me.pNomeDb, Me.pProgettoCorrente, Me.pFoldertemp)
         ' Lombardia bridges use their own print layout.
         If Me.cmbMetodoCalcolo.SelectedIndex = 1 Then
             iDoc.StampaAbacoRegione()
@@ -642,13 +642,13 @@ Public Class ctrPonteTermico
         On Error Resume Next
         Me.cmbCategoria.Items.Clear()
 
-        Dim elenco As List(Of Elementi.PonteTermico.E_CATEGORIA_14683)
-        elenco = Elementi.PonteTermico.GetCategorie()
+        Dim elenco As List(Of Archivi.Elementi.PonteTermico.E_CATEGORIA_14683)
+        elenco = Archivi.Elementi.PonteTermico.GetCategorie()
 
         For i As Integer = 0 To elenco.Count - 1
             Dim iEl As New clElementoCombo
 
-            iEl.Text = Elementi.PonteTermico.GetCategoria(elenco.Item(i))
+            iEl.Text = Archivi.Elementi.PonteTermico.GetCategoria(elenco.Item(i))
             iEl.Id = elenco.Item(i)
             Me.cmbCategoria.Items.Add(iEl)
         Next
@@ -660,10 +660,10 @@ Public Class ctrPonteTermico
     Private Sub CaricaCategorie_Suisse()
         On Error Resume Next
         Me.cmbCategoria.Items.Clear()
-        Dim elenco As List(Of Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE) = Elementi.PonteTermicoSvizzero.GetCategorie()
+        Dim elenco As List(Of Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE) = Archivi.Elementi.PonteTermicoSvizzero.GetCategorie()
         For i As Integer = 0 To elenco.Count - 1
             Dim iEl As New clElementoCombo
-            iEl.Text = Elementi.PonteTermicoSvizzero.GetCategoria(elenco.Item(i))
+            iEl.Text = Archivi.Elementi.PonteTermicoSvizzero.GetCategoria(elenco.Item(i))
             iEl.Id = elenco.Item(i)
             Me.cmbCategoria.Items.Add(iEl)
         Next
@@ -672,10 +672,10 @@ Public Class ctrPonteTermico
     Private Sub CaricaCategorie_AbacoLombardia()
         On Error Resume Next
         Me.cmbCategoria.Items.Clear()
-        Dim elenco As List(Of Elementi.PonteTermicoLombardo.E_CATEGORIA) = Elementi.PonteTermicoLombardo.GetCategorie()
+        Dim elenco As List(Of Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA) = Archivi.Elementi.PonteTermicoLombardo.GetCategorie()
         For i As Integer = 0 To elenco.Count - 1
             Dim iEl As New clElementoCombo
-            iEl.Text = Elementi.PonteTermicoLombardo.GetCategoria(elenco.Item(i))
+            iEl.Text = Archivi.Elementi.PonteTermicoLombardo.GetCategoria(elenco.Item(i))
             iEl.Id = elenco.Item(i)
             Me.cmbCategoria.Items.Add(iEl)
         Next
@@ -697,15 +697,15 @@ Public Class ctrPonteTermico
     Private Sub CaricaTipologiePonti_ValoreNoto(ByVal categoria As Archivi.Elementi.PonteTermico.E_CATEGORIA_14683)
         On Error Resume Next
         Me.cmbTipo.Items.Clear()
-        Dim elenco As List(Of Elementi.PonteTermico.E_TIPO_PONTE_14683) = Elementi.PonteTermico.GetTipiFromCategorie(categoria)
+        Dim elenco As List(Of Archivi.Elementi.PonteTermico.E_TIPO_PONTE_14683) = Archivi.Elementi.PonteTermico.GetTipiFromCategorie(categoria)
 
         Dim iEl As clElementoCombo
         For i As Integer = 0 To elenco.Count - 1
             iEl = New clElementoCombo
             ' Text shows the code and the name. Campo1 keeps the code alone for txtCodice and the
             ' image file name.
-            iEl.Text = Elementi.PonteTermico.GetCodice(elenco(i)) & " " & Elementi.PonteTermico.GetNome(elenco(i))
-            iEl.Campo1 = Elementi.PonteTermico.GetCodice(elenco(i))
+            iEl.Text = Archivi.Elementi.PonteTermico.GetCodice(elenco(i)) & " " & Archivi.Elementi.PonteTermico.GetNome(elenco(i))
+            iEl.Campo1 = Archivi.Elementi.PonteTermico.GetCodice(elenco(i))
             iEl.Id = elenco(i)
             Me.cmbTipo.Items.Add(iEl)
         Next
@@ -715,13 +715,13 @@ Public Class ctrPonteTermico
         On Error Resume Next
 
         Me.cmbTipo.Items.Clear()
-        Dim elenco As List(Of Elementi.PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE) = Elementi.PonteTermicoSvizzero.GetTipiFromCategorie(categoria)
+        Dim elenco As List(Of Archivi.Elementi.PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE) = Archivi.Elementi.PonteTermicoSvizzero.GetTipiFromCategorie(categoria)
 
         Dim iEl As clElementoCombo
         For i As Integer = 0 To elenco.Count - 1
             iEl = New clElementoCombo
-            iEl.Text = Elementi.PonteTermicoSvizzero.GetCodice(elenco(i)) & " " & Elementi.PonteTermicoSvizzero.GetNome(elenco(i))
-            iEl.Campo1 = Elementi.PonteTermicoSvizzero.GetCodice(elenco(i))
+            iEl.Text = Archivi.Elementi.PonteTermicoSvizzero.GetCodice(elenco(i)) & " " & Archivi.Elementi.PonteTermicoSvizzero.GetNome(elenco(i))
+            iEl.Campo1 = Archivi.Elementi.PonteTermicoSvizzero.GetCodice(elenco(i))
             iEl.Id = elenco(i)
             Me.cmbTipo.Items.Add(iEl)
         Next
@@ -731,13 +731,13 @@ Public Class ctrPonteTermico
         On Error Resume Next
 
         Me.cmbTipo.Items.Clear()
-        Dim elenco As List(Of Elementi.PonteTermicoLombardo.E_TIPO_PONTE) = Elementi.PonteTermicoLombardo.GetTipiFromCategorie(categoria)
+        Dim elenco As List(Of Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE) = Archivi.Elementi.PonteTermicoLombardo.GetTipiFromCategorie(categoria)
 
         Dim iEl As clElementoCombo
         For i As Integer = 0 To elenco.Count - 1
             iEl = New clElementoCombo
-            iEl.Text = Elementi.PonteTermicoLombardo.GetCodice(elenco(i)) & " " & Elementi.PonteTermicoLombardo.GetNome(elenco(i))
-            iEl.Campo1 = Elementi.PonteTermicoLombardo.GetCodice(elenco(i))
+            iEl.Text = Archivi.Elementi.PonteTermicoLombardo.GetCodice(elenco(i)) & " " & Archivi.Elementi.PonteTermicoLombardo.GetNome(elenco(i))
+            iEl.Campo1 = Archivi.Elementi.PonteTermicoLombardo.GetCodice(elenco(i))
             iEl.Id = elenco(i)
             Me.cmbTipo.Items.Add(iEl)
         Next
@@ -797,7 +797,7 @@ Public Class ctrPonteTermico
     End Property
     Public ReadOnly Property MetodoCalcolo As Archivi.Elementi.PonteTermico.TIPO_CALCOLO
         Get
-            Return CType(Me.cmbMetodoCalcolo.SelectedIndex, Elementi.PonteTermico.TIPO_CALCOLO)
+            Return CType(Me.cmbMetodoCalcolo.SelectedIndex, Archivi.Elementi.PonteTermico.TIPO_CALCOLO)
         End Get
     End Property
     Public Property Nome As String

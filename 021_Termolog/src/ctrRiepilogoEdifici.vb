@@ -86,7 +86,7 @@ Public Class ctrRiepilogoEdifici
 
         ' Both sections below read the same zone collection, loaded once, so the per-zone rows and
         ' the per-unit aggregates come from the same data.
-        Dim _collezZoneRiscaldate As New Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
+        Dim _collezZoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
         _collezZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, "", False, False, False)
 
 
@@ -141,7 +141,7 @@ Public Class ctrRiepilogoEdifici
             ' RIEPILOGO PER OGNI UI
             ' --------------------------------------------------------------------------
 
-            Dim unaUI As Edificio.UnitàImmobiliare
+            Dim unaUI As Archivi.Edificio.UnitàImmobiliare
             ' Units are taken from the whole project and matched to the building by GUID. A unit
             ' whose Edificio matches no building in Edifici never appears in either section.
             For Each unaUI In ClGlobal.edificio.UnitàImmobiliari
@@ -198,7 +198,7 @@ Public Class ctrRiepilogoEdifici
                     dblVolNetto = 0
                     dblVolLordo = 0
 
-                    Dim unaZona As Edificio.clZonaRiscaldata_11300
+                    Dim unaZona As Archivi.Edificio.clZonaRiscaldata_11300
                     ' A unit with no zones still gets its header row and a total row of zeros.
                     For Each unaZona In _collezZoneRiscaldate.Get_Zone_DiUI(unaUI.GUID)
                         gridRiepilogo(Row, 1).CellValueType = GetType(String)
@@ -372,7 +372,7 @@ Public Class ctrRiepilogoEdifici
             ' --------------------------------------------------------------------------
             ' RIEPILOGO PER OGNI UI
             ' --------------------------------------------------------------------------
-            Dim unaUI As Edificio.UnitàImmobiliare
+            Dim unaUI As Archivi.Edificio.UnitàImmobiliare
             For Each unaUI In ClGlobal.edificio.UnitàImmobiliari
 
                 ' The single-unit filter is checked before the building match here. The result is
@@ -391,7 +391,7 @@ Public Class ctrRiepilogoEdifici
                     dblVolumeLordoRaff = 0
 
 
-                    Dim unaZona As Edificio.clZonaRiscaldata_11300
+                    Dim unaZona As Archivi.Edificio.clZonaRiscaldata_11300
                     For Each unaZona In _collezZoneRiscaldate.Get_Zone_DiUI(unaUI.GUID)
                         dblSupUtileNetta = dblSupUtileNetta + unaZona.SupUtile
                         dblSupUtileLorda = dblSupUtileLorda + unaZona.SupLorda

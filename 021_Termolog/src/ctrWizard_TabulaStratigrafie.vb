@@ -157,13 +157,13 @@ Public Class ctrWizard_TabulaStratigrafie
     End Sub
 
     Private Sub presetta()
-        pDizTipo = New Dictionary(Of Integer, Elementi.Opaca.E_TIPO)
+        pDizTipo = New Dictionary(Of Integer, Archivi.Elementi.Opaca.E_TIPO)
         pDizVerso = New Dictionary(Of Integer, String)
         pDizInverti = New Dictionary(Of Integer, Boolean)
         pDizNome = New Dictionary(Of Integer, String)
 
         For n As Integer = 0 To plistaDataTable.Count - 1
-            If Not pDizTipo.ContainsKey(n) Then pDizTipo.Add(n, Elementi.Opaca.E_TIPO.E_PARETE)
+            If Not pDizTipo.ContainsKey(n) Then pDizTipo.Add(n, Archivi.Elementi.Opaca.E_TIPO.E_PARETE)
             ' A description column mentioning a slab makes the type E_PIANO. Otherwise the type
             ' comes from the constructor's structure type.
             If configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.NOME) Then pDizTipo(n) = inferisciTipo(plistaDataTable(n), configColonne(ctrWizard_OCRColonne.E_COLONNA_OCR.NOME) - 1)
@@ -186,7 +186,7 @@ Public Class ctrWizard_TabulaStratigrafie
     End Sub
 
     Private Function generaNome(ByVal tipo As Archivi.Elementi.Opaca.E_TIPO, ByVal nTab As Integer) As String
-        Return Elementi.Opaca.FromTipoToString(tipo) & " " & (clCollezioneOpache.LastID(nomeDB, Nothing, False, False) + 1 + nTab).ToString()
+        Return Archivi.Elementi.Opaca.FromTipoToString(tipo) & " " & (clCollezioneOpache.LastID(nomeDB, Nothing, False, False) + 1 + nTab).ToString()
     End Function
 
     Private Sub mostraTabellaDaIndice(ByVal indice As Integer)
@@ -200,8 +200,8 @@ Public Class ctrWizard_TabulaStratigrafie
 
     Private Sub salvaTabellaSuIndice(ByVal indice As Integer)
 
-        If Not pDizTipo.ContainsKey(indice) Then pDizTipo.Add(indice, Elementi.Opaca.E_TIPO.E_PARETE)
-        pDizTipo(indice) = Elementi.Opaca.FromStringToTipo(cmbTipo.Text)
+        If Not pDizTipo.ContainsKey(indice) Then pDizTipo.Add(indice, Archivi.Elementi.Opaca.E_TIPO.E_PARETE)
+        pDizTipo(indice) = Archivi.Elementi.Opaca.FromStringToTipo(cmbTipo.Text)
 
         If Not pDizVerso.ContainsKey(indice) Then pDizVerso.Add(indice, "Esterno")
         pDizVerso(indice) = cmbDisperdeVerso.Text
@@ -386,7 +386,7 @@ Public Class ctrWizard_TabulaStratigrafie
     ''' refill.
     ''' </summary>
     Private Sub caricaControlli(ByVal nTab As Integer)
-        If pDizTipo.ContainsKey(nTab) Then cmbTipo.Text = Elementi.Opaca.FromTipoToString(pDizTipo(nTab))
+        If pDizTipo.ContainsKey(nTab) Then cmbTipo.Text = Archivi.Elementi.Opaca.FromTipoToString(pDizTipo(nTab))
         If pDizVerso.ContainsKey(nTab) Then cmbDisperdeVerso.Text = pDizVerso(nTab)
         If pDizInverti.ContainsKey(nTab) Then chkInverti.Checked = pDizInverti(nTab)
         If pDizNome.ContainsKey(nTab) Then txtNome.Text = pDizNome(nTab)
@@ -498,22 +498,22 @@ Public Class ctrWizard_TabulaStratigrafie
         For n As Integer = 0 To DT.Rows.Count - 1
             Select Case True
                 Case DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("predalle") OrElse DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("solaio") OrElse DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("soletta")
-                    Return Elementi.Opaca.E_TIPO.E_PIANO
+                    Return Archivi.Elementi.Opaca.E_TIPO.E_PIANO
             End Select
         Next
         Select Case pTipoStruttura
             Case frmTermolog.E_QUALE_STRUTTURA.E_PARETE
-                Return Elementi.Opaca.E_TIPO.E_PARETE
+                Return Archivi.Elementi.Opaca.E_TIPO.E_PARETE
             Case frmTermolog.E_QUALE_STRUTTURA.E_PAVIMENTO
-                Return Elementi.Opaca.E_TIPO.E_PIANO
+                Return Archivi.Elementi.Opaca.E_TIPO.E_PIANO
             Case frmTermolog.E_QUALE_STRUTTURA.E_SOFFITTO
-                Return Elementi.Opaca.E_TIPO.E_SOFFITTO
+                Return Archivi.Elementi.Opaca.E_TIPO.E_SOFFITTO
             Case frmTermolog.E_QUALE_STRUTTURA.E_PORTA
-                Return Elementi.Opaca.E_TIPO.E_PORTA
+                Return Archivi.Elementi.Opaca.E_TIPO.E_PORTA
             Case frmTermolog.E_QUALE_STRUTTURA.E_COPERTURA
-                Return Elementi.Opaca.E_TIPO.E_COPERTURA
+                Return Archivi.Elementi.Opaca.E_TIPO.E_COPERTURA
         End Select
-        Return Elementi.Opaca.E_TIPO.E_PARETE
+        Return Archivi.Elementi.Opaca.E_TIPO.E_PARETE
     End Function
 
     ''' <summary>
@@ -644,13 +644,13 @@ Public Class ctrWizard_TabulaStratigrafie
 
         clHelperDBSqlCE.ApriConnessione(Connessione, nomeDB, True)
         For N As Integer = 0 To plistaDataTable.Count - 1
-            tipo = Elementi.Opaca.FromTipoToString(pDizTipo(N))
+            tipo = Archivi.Elementi.Opaca.FromTipoToString(pDizTipo(N))
             nome = pDizNome(N)
             verso = pDizVerso(N)
             ' The id is re-read from the database for each structure, so structures written
             ' earlier in this loop count.
             Dim ido As Integer = clCollezioneOpache.LastID(nomeDB, Nothing, False, False) + 1
-            Dim o As New Elementi.Opaca(clGlobal.prog, clGlobal.folderTemp)
+            Dim o As New Archivi.Elementi.Opaca(clGlobal.prog, clGlobal.folderTemp)
             o.Normalizza(Abilitazione.CodiceClienteStrong)
             o.NomeDB = nomeDB
             o.Nome = frmWizard_Tabula.bonificaNome(nome)
@@ -684,7 +684,7 @@ Public Class ctrWizard_TabulaStratigrafie
                 step1 = 1
             End If
             For n1 As Integer = inizio To fine Step step1
-                Dim m As New Elementi.Materiale
+                Dim m As New Archivi.Elementi.Materiale
                 m.Normalizza(Abilitazione.CodiceClienteStrong)
                 ' These defaults are what a layer keeps for any value whose column is unmapped or
                 ' whose read fails under On Error Resume Next.

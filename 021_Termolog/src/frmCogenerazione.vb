@@ -112,7 +112,7 @@ Public Class frmCogenerazione
         If idGenratoreSelez <= 0 Then Exit Sub
 
         Dim nomeDb As String = Programma.Nome_db
-        Dim genSelez As New Elementi.Generatore
+        Dim genSelez As New Archivi.Elementi.Generatore
         Call genSelez.RetrieveFromId(nomeDb, idGenratoreSelez)
 
         If genSelez.Cogeneratore <> "" Then
@@ -135,7 +135,7 @@ Public Class frmCogenerazione
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         On Error Resume Next
-        Dim objEd As Edificio.Edificio = Archivi.ClGlobal.edificio
+        Dim objEd As Archivi.Edificio.Edificio = Archivi.ClGlobal.edificio
         Dim objProg As Archivi.clProgetto = Archivi.ClGlobal.prog
         ' The owning thermal plant is found by the unit's GUID_appartenenza, so the archive opens
         ' in that plant's context.

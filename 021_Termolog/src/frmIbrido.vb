@@ -53,10 +53,10 @@ Partial Public Class frmIbrido
         Get
             On Error Resume Next
             If cmbRisc_IdronicoRisc.Enabled AndAlso Not cmbRisc_IdronicoRisc.SelectedItem Is Nothing Then
-                idCaldaia = CType(cmbRisc_IdronicoRisc.SelectedItem, Elementi.Generatore).Id
+                idCaldaia = CType(cmbRisc_IdronicoRisc.SelectedItem, Archivi.Elementi.Generatore).Id
             End If
             If cmbRisc_IdronicoRev.Enabled AndAlso Not cmbRisc_IdronicoRev.SelectedItem Is Nothing Then
-                idCaldaia = CType(cmbRisc_IdronicoRev.SelectedItem, Elementi.Generatore).Id
+                idCaldaia = CType(cmbRisc_IdronicoRev.SelectedItem, Archivi.Elementi.Generatore).Id
             End If
         End Get
     End Property
@@ -119,20 +119,20 @@ Partial Public Class frmIbrido
             On Error Resume Next
             If RadioPompaCompressioneVaporeRisc.Checked Then
                 If cmbPDC1Risc.Enabled AndAlso Not cmbPDC1Risc.SelectedItem Is Nothing Then
-                    idPDCH = CType(cmbPDC1Risc.SelectedItem, Elementi.Generatore).Id
+                    idPDCH = CType(cmbPDC1Risc.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             Else
                 If cmbPDC2Risc.Enabled AndAlso Not cmbPDC2Risc.SelectedItem Is Nothing Then
-                    idPDCH = CType(cmbPDC2Risc.SelectedItem, Elementi.Generatore).Id
+                    idPDCH = CType(cmbPDC2Risc.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             End If
             If RadioPompaCompressioneVaporeRev.Checked Then
                 If cmbPDC1Rev.Enabled AndAlso Not cmbPDC1Rev.SelectedItem Is Nothing Then
-                    idPDCH = CType(cmbPDC1Rev.SelectedItem, Elementi.Generatore).Id
+                    idPDCH = CType(cmbPDC1Rev.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             Else
                 If cmbPDC2Rev.Enabled AndAlso Not cmbPDC2Rev.SelectedItem Is Nothing Then
-                    idPDCH = CType(cmbPDC2Rev.SelectedItem, Elementi.Generatore).Id
+                    idPDCH = CType(cmbPDC2Rev.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             End If
         End Get
@@ -146,20 +146,20 @@ Partial Public Class frmIbrido
             On Error Resume Next
             If RadioPompaCompressioneVaporeRaff.Checked Then
                 If cmbPDC1Raff.Enabled AndAlso Not cmbPDC1Raff.SelectedItem Is Nothing Then
-                    idPDCC = CType(cmbPDC1Raff.SelectedItem, Elementi.Generatore).Id
+                    idPDCC = CType(cmbPDC1Raff.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             Else
                 If cmbPDC2Raff.Enabled AndAlso Not cmbPDC2Raff.SelectedItem Is Nothing Then
-                    idPDCC = CType(cmbPDC2Raff.SelectedItem, Elementi.Generatore).Id
+                    idPDCC = CType(cmbPDC2Raff.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             End If
             If RadioPompaCompressioneVaporeRev.Checked Then
                 If cmbPDC1Rev.Enabled AndAlso Not cmbPDC1Rev.SelectedItem Is Nothing Then
-                    idPDCC = CType(cmbPDC1Rev.SelectedItem, Elementi.Generatore).Id
+                    idPDCC = CType(cmbPDC1Rev.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             Else
                 If cmbPDC2Rev.Enabled AndAlso Not cmbPDC2Rev.SelectedItem Is Nothing Then
-                    idPDCC = CType(cmbPDC2Rev.SelectedItem, Elementi.Generatore).Id
+                    idPDCC = CType(cmbPDC2Rev.SelectedItem, Archivi.Elementi.Generatore).Id
                 End If
             End If
         End Get
@@ -393,13 +393,13 @@ Partial Public Class frmIbrido
     Private Sub btnArchivio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnArchivio.Click
         On Error Resume Next
 
-        Dim obf As New ArchiviUI.frmGeneratoriNew(False, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NESSUNO, Elementi.Generatore.E_FLUIDO.Nessuno, False, False, Nothing, False)
+        Dim obf As New ArchiviUI.frmGeneratoriNew(False, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NESSUNO, Archivi.Elementi.Generatore.E_FLUIDO.Nessuno, False, False, Nothing, False)
         obf.StoSelezionandoGeneratore = True
         obf.SoloReversibili = True
         obf.ShowDialog()
         ' An idSelezione of 0 or less means the archive was closed without a choice.
         If obf.idSelezione > 0 Then
-            Dim oGen As New Elementi.Generatore
+            Dim oGen As New Archivi.Elementi.Generatore
             oGen.RetrieveFromId(Strumenti.Programma.Nome_db(), obf.idSelezione)
 
             ' A non-favourite pick would be missing from a favourites-only list. The filter is
@@ -443,7 +443,7 @@ Partial Public Class frmIbrido
         On Error Resume Next
         Dim i As Integer
         For i = 0 To combo.Items.Count - 1
-            If CType(combo.Items(i), Elementi.Generatore).Id = id Then
+            If CType(combo.Items(i), Archivi.Elementi.Generatore).Id = id Then
                 combo.SelectedIndex = i
                 combo.Refresh()
                 Exit For

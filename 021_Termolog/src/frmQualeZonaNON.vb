@@ -151,7 +151,7 @@ Public Class frmQualeZonaNON
 
         If ClGlobal.File_DB = "" Then Exit Sub
 
-        Dim col As New Edificio.clCollezione_ZoneConfinanti(ClGlobal.prog, ClGlobal.folderTemp)
+        Dim col As New Archivi.Edificio.clCollezione_ZoneConfinanti(ClGlobal.prog, ClGlobal.folderTemp)
         col.RetrieveFromDB(Nothing, False, False, False)
 
         Dim cmb As DevComponents.DotNetBar.Controls.ComboBoxEx = cmbZoneNon

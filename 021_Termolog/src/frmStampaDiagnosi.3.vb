@@ -492,12 +492,12 @@ Partial Public Class frmStampaDiagnosi
     ''' </summary>
     Private Function scegliAnag() As String
         Dim CodStruttura As Integer
-        Dim oggStruttura As Elementi.clAnagrafica = Nothing
+        Dim oggStruttura As Archivi.Elementi.clAnagrafica = Nothing
         CodStruttura = Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(oggStruttura)
 
         If CodStruttura <= 0 Then Return ""
 
-        oggStruttura = New Elementi.clAnagrafica
+        oggStruttura = New Archivi.Elementi.clAnagrafica
         If Not oggStruttura.RetrieveFromDbSqlce(CodStruttura, False) Then
             Return ""
         End If

@@ -112,7 +112,7 @@ Partial Public Class frmTermolog
                         Dim EstPrimo As Date = Date.MaxValue
                         Dim EstUltimo As Date = Date.MinValue
 
-                        For Each zR As Edificio.clZonaRiscaldata_11300 In zoneRisc
+                        For Each zR As Archivi.Edificio.clZonaRiscaldata_11300 In zoneRisc
                             ' A zone counts when it belongs to the requested unit, or when the
                             ' certification is named "intero edificio" in any letter case; in that
                             ' case every zone contributes. If SoloQuestaGUID is empty and the

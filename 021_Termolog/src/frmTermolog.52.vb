@@ -130,11 +130,11 @@ Partial Public Class frmTermolog
 
             'prima di salvare, Ricalcola_Bpicco negli edifici confinanti
 
-            Dim COLL As New Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
+            Dim COLL As New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
 
             COLL.RetrieveFromDB_SoloEdificiConfinanti()
 
-            For Each ZC As Edificio.clZonaConfinante In COLL
+            For Each ZC As Archivi.Edificio.clZonaConfinante In COLL
 
                 Dim Bpicco As Double = Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
 
@@ -251,11 +251,11 @@ Partial Public Class frmTermolog
 
             'prima di salvare, Ricalcola_Bpicco negli edifici confinanti
 
-            Dim COLL As New Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
+            Dim COLL As New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
 
             COLL.RetrieveFromDB_SoloEdificiConfinanti()
 
-            For Each ZC As Edificio.clZonaConfinante In COLL
+            For Each ZC As Archivi.Edificio.clZonaConfinante In COLL
 
                 Dim Bpicco As Double = Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
 
@@ -370,11 +370,11 @@ Partial Public Class frmTermolog
 
         'prima di salvare, Ricalcola_Bpicco negli edifici confinanti
 
-        Dim COLL As New Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
+        Dim COLL As New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
 
         COLL.RetrieveFromDB_SoloEdificiConfinanti()
 
-        For Each ZC As Edificio.clZonaConfinante In COLL
+        For Each ZC As Archivi.Edificio.clZonaConfinante In COLL
 
             Dim Bpicco As Double = Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
 

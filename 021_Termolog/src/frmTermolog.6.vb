@@ -550,7 +550,7 @@ Partial Public Class frmTermolog
 
         ' The municipality is copied from the archive into the relation before the refresh steps
         ' below.
-        Elementi.Comune.CopiaComune_DaArchivioaRelazione(FolderTemp, controlloStringaDaRegistrare(progettoCorrente.Comune, False))
+        Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(FolderTemp, controlloStringaDaRegistrare(progettoCorrente.Comune, False))
         ctrHOME_datiGenerali1.New_Load()
         Generale_AggiornaCaptionMDI_ConRelazione()
         Relazione_aggiornaTuttoCon_ProgettoCorrente(False)

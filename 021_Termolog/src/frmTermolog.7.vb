@@ -215,7 +215,7 @@ Partial Public Class frmTermolog
 
         ' Zones are indexed from 1 to gb_numZone.
         For nz = 1 To progettoCorrente.IstanzaProprieta.gb_numZone
-            Dim zonaCorr As New Edificio.clZonaRiscaldata_11300(progettoCorrente, FolderTemp)
+            Dim zonaCorr As New Archivi.Edificio.clZonaRiscaldata_11300(progettoCorrente, FolderTemp)
             zonaCorr.Id = progettoCorrente.IstanzaProprieta.gb_Zone(nz).id
             ' Each zone's _C branches are loaded, emptied and saved so no old branch survives
             ' before the defaults are added.

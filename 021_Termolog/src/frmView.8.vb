@@ -144,7 +144,7 @@ Partial Public Class frmView
             Case TabMATERIALI.Name, TabADDUTTANZE.Name
                 ' A result above 0 is the new material ID. The tree is then rebuilt and the copy
                 ' is selected under "Materiali utente".
-                Dim nuovoID As Integer = Elementi.clCollezioneMateriali.Duplica(nomeDB, IDStruttura)
+                Dim nuovoID As Integer = Archivi.Elementi.clCollezioneMateriali.Duplica(nomeDB, IDStruttura)
                 If nuovoID > 0 Then
                     MostraElementiMateriali()
                     MostraElementiMaterialiTutti("Materiali utente", nuovoID)

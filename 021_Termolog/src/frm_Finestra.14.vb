@@ -340,10 +340,10 @@ Partial Public Class frm_Finestra
                     ' The zone comes from pIndiceZonaComune with the archive database, otherwise
                     ' from the project's municipality.
                     If Me.nomeDb <> Programma.Nome_db Then
-                        Dim Zona As String = Elementi.Comune.DaIndexAZona(Me.progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
+                        Dim Zona As String = Archivi.Elementi.Comune.DaIndexAZona(Me.progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
                         TestoZona = String.Format(" ({0})", My.Resources.requisiti_ecobonus__Zona & Zona)
                     Else
-                        Dim Zona As String = Elementi.Comune.DaIndexAZona(Me.pIndiceZonaComune)
+                        Dim Zona As String = Archivi.Elementi.Comune.DaIndexAZona(Me.pIndiceZonaComune)
                         TestoZona = String.Format(" ({0})", My.Resources.requisiti_ecobonus__Zona & Zona)
                     End If
 
@@ -402,11 +402,11 @@ Partial Public Class frm_Finestra
                 Dim TestoZona As String
 
                 If Me.nomeDb <> Programma.Nome_db Then
-                    Dim Zona As String = Elementi.Comune.DaIndexAZona(Me.progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
+                    Dim Zona As String = Archivi.Elementi.Comune.DaIndexAZona(Me.progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
                     ' The legal row also shows the year, because the limits depend on it.
                     TestoZona = String.Format(" ({0})", "Zona " & Zona & " - " & Me.progettoCorrente.annoDataDIA)
                 Else
-                    Dim Zona As String = Elementi.Comune.DaIndexAZona(Me.pIndiceZonaComune)
+                    Dim Zona As String = Archivi.Elementi.Comune.DaIndexAZona(Me.pIndiceZonaComune)
                     TestoZona = String.Format(" ({0})", "Zona " & Zona & " - " & Me.cmbAnno.Text)
                 End If
 

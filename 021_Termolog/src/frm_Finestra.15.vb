@@ -56,7 +56,7 @@ Partial Public Class frm_Finestra
     Private Sub CercaComune(Optional chiamatoAllInizio As Boolean = False)
         On Error Resume Next
 
-        Elementi.Comune.CercaComune_SqlCE(cmbComune)
+        Archivi.Elementi.Comune.CercaComune_SqlCE(cmbComune)
         ' At startup, an empty or multiple result is left without a message or dropdown.
         If Not chiamatoAllInizio Then
             If cmbComune.Items.Count = 0 Then
@@ -79,7 +79,7 @@ Partial Public Class frm_Finestra
     Private Sub AggiornaIndiceZonaComune()
         On Error Resume Next
 
-        Dim comune_db As New Elementi.Comune()
+        Dim comune_db As New Archivi.Elementi.Comune()
         ' The zone is looked up by the municipality text, not by the selected item.
         comune_db.RetrieveQuickFromDb_Zona(cmbComune.Text, nomeDb, Nothing)
         pIndiceZonaComune = comune_db.ZonaClimatica_INDICE
@@ -130,7 +130,7 @@ Partial Public Class frm_Finestra
         ' saved record.
         If Struttura_Registra() Then
 
-            Dim m_primoVetro As New Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
+            Dim m_primoVetro As New Archivi.Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
             m_primoVetro.RetrieveFromId(nomeDb, IDStruttura, Nothing)
 
             Dim itemElemento As Cloud.ElementoCloud = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Finestra, m_primoVetro.Nome, m_primoVetro.ToXML)
@@ -140,14 +140,14 @@ Partial Public Class frm_Finestra
             ' An empty glass name means that pane has no component. Up to two glass components go
             ' with the window.
             If (m_primoVetro.primoVetro.NomeOpaca_Vetro <> "") Then
-                Dim puntoTecnico As New Elementi.Opaca(progettoCorrente, foldertemp)
+                Dim puntoTecnico As New Archivi.Elementi.Opaca(progettoCorrente, foldertemp)
                 puntoTecnico.RetrieveFromDescrizione(nomeDb, m_primoVetro.primoVetro.NomeOpaca_Vetro, False, Nothing)
                 itemElemento = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Vetro, puntoTecnico.Nome, puntoTecnico.ToXML)
                 listaComponenti.Add(itemElemento)
             End If
 
             If (m_primoVetro.secondoVetro.NomeOpaca_Vetro <> "") Then
-                Dim puntoTecnico As New Elementi.Opaca(progettoCorrente, foldertemp)
+                Dim puntoTecnico As New Archivi.Elementi.Opaca(progettoCorrente, foldertemp)
                 puntoTecnico.RetrieveFromDescrizione(nomeDb, m_primoVetro.secondoVetro.NomeOpaca_Vetro, False, Nothing)
                 itemElemento = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Vetro, puntoTecnico.Nome, puntoTecnico.ToXML)
                 listaComponenti.Add(itemElemento)
@@ -235,7 +235,7 @@ Partial Public Class frm_Finestra
         Cursor = Cursors.WaitCursor
         CENED_2_0_AvviaMotore()
 
-        Dim finestra As New Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
+        Dim finestra As New Archivi.Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
         finestra.RetrieveFromId(nomeDb, IDStruttura, Nothing)
 
         Dim pathXMLInput As String = Path.Combine(Programma.Folder_CENED_2_0, "outputfinestre_input_" & finestra.Id.ToString & ".xml")

@@ -57,7 +57,7 @@ Partial Public Class frm_Finestra
                                 Continue For
                             End If
 
-                            Dim Finestra As New Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
+                            Dim Finestra As New Archivi.Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
                             Finestra.RetrieveFromId(nomeDb, idTrovata, cn)
                             ' Id stays 0 when no record matched idTrovata. That window is skipped.
                             If Finestra.Id > 0 Then
@@ -104,7 +104,7 @@ Partial Public Class frm_Finestra
         ' This runs off the UI thread. If GetPercorsi throws, e.Result stays Nothing and no
         ' suggestions are loaded.
         On Error Resume Next
-        e.Result = Elementi.clCollezioneFinestre.GetPercorsi(nomeDb)
+        e.Result = Archivi.Elementi.clCollezioneFinestre.GetPercorsi(nomeDb)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

@@ -336,7 +336,7 @@ Partial Public Class frm_Finestra
         On Error Resume Next
         Dim frm As New frm_Progetta(foldertemp, 0, "Vetro", nomeDb, progettoCorrente, Me, False, Nothing, True, Nothing, "", "")
         frm.SoloVetro = True
-        Dim o As New Elementi.Opaca
+        Dim o As New Archivi.Elementi.Opaca
         ' The selected glass is looked up by its description so that the dialog opens that
         ' structure for editing.
         o.RetrieveFromDescrizione(Programma.Nome_dbRelazioneCorrente(foldertemp), cmbNomeOpaca_Vetro.SelectedItem, True, Nothing)

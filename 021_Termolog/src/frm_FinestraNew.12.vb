@@ -55,10 +55,10 @@ Partial Public Class frm_FinestraNew
                 'sincornizzzo col cloud
                 If Programma.isLogical() Then
                     If istanzaFinestra.primoVetro.NomeOpaca_Vetro <> "" Then
-                        ctrCloud.SincronizzaElemento_UpLoad(Elementi.clCollezioneOpache.RetrieveElemento(istanzaFinestra.primoVetro.NomeOpaca_Vetro))
+                        ctrCloud.SincronizzaElemento_UpLoad(Archivi.Elementi.clCollezioneOpache.RetrieveElemento(istanzaFinestra.primoVetro.NomeOpaca_Vetro))
                     End If
                     If istanzaFinestra.secondoVetro.NomeOpaca_Vetro <> "" Then
-                        ctrCloud.SincronizzaElemento_UpLoad(Elementi.clCollezioneOpache.RetrieveElemento(istanzaFinestra.secondoVetro.NomeOpaca_Vetro))
+                        ctrCloud.SincronizzaElemento_UpLoad(Archivi.Elementi.clCollezioneOpache.RetrieveElemento(istanzaFinestra.secondoVetro.NomeOpaca_Vetro))
                     End If
                     ctrCloud.SincronizzaElemento_UpLoad(istanzaFinestra)
                 End If

@@ -288,10 +288,10 @@ Partial Public Class frm_FinestraNew
                     ' In archive mode the zone comes from the town picked in cmbComune. Otherwise
                     ' it comes from the project's town.
                     If nomeDb <> Programma.Nome_db() Then
-                        Dim zonaNumero As String = Elementi.Comune.DaIndexAZona(progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
+                        Dim zonaNumero As String = Archivi.Elementi.Comune.DaIndexAZona(progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
                         zona = $" ({My.Resources.requisiti_ecobonus__Zona & zonaNumero})"
                     Else
-                        Dim zonaNumero As String = Elementi.Comune.DaIndexAZona(pIndiceZonaComune)
+                        Dim zonaNumero As String = Archivi.Elementi.Comune.DaIndexAZona(pIndiceZonaComune)
                         zona = $" ({My.Resources.requisiti_ecobonus__Zona & zonaNumero})"
                     End If
 
@@ -365,10 +365,10 @@ Partial Public Class frm_FinestraNew
                 Dim zona As String
                 Dim zonaNumero As String
                 If nomeDb <> Programma.Nome_db() Then
-                    zonaNumero = Elementi.Comune.DaIndexAZona(progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
+                    zonaNumero = Archivi.Elementi.Comune.DaIndexAZona(progettoCorrente.istanzaComune.ZonaClimatica_INDICE)
                     zona = $" ({"Zona " & zonaNumero & " - " & progettoCorrente.annoDataDIA})"
                 Else
-                    zonaNumero = Elementi.Comune.DaIndexAZona(pIndiceZonaComune)
+                    zonaNumero = Archivi.Elementi.Comune.DaIndexAZona(pIndiceZonaComune)
                     zona = $" ({"Zona " & zonaNumero & " - " & cmbAnno.Text})"
                 End If
 
@@ -529,7 +529,7 @@ Partial Public Class frm_FinestraNew
     Private Sub CercaComune(Optional ByVal chiamatoAllInizio As Boolean = False)
         On Error Resume Next
 
-        Elementi.Comune.CercaComune_SqlCE(Me.cmbComune)
+        Archivi.Elementi.Comune.CercaComune_SqlCE(Me.cmbComune)
 
         ' Called at start-up, this only fills the list. Otherwise: an empty list shows a message,
         ' several matches open the drop-down, and a single match is selected, which fires
@@ -556,7 +556,7 @@ Partial Public Class frm_FinestraNew
         'aggiorna indice zona comune
         On Error Resume Next
 
-        Dim comuneApp = New Elementi.Comune()
+        Dim comuneApp = New Archivi.Elementi.Comune()
         comuneApp.RetrieveQuickFromDb_Zona(cmbComune.Text, nomeDb, Nothing)
         pIndiceZonaComune = comuneApp.ZonaClimatica_INDICE
         comuneApp = Nothing

@@ -366,7 +366,7 @@ Partial Public Class frm_FinestraNew
 
         ' The lookup uses the normalised name. A match with this item's own Id is accepted, so an
         ' item can be saved again under its own name.
-        If Elementi.clCollezioneFinestre.EsisteElemento(nomeDb, nome, idEsistente, Nothing) Then
+        If Archivi.Elementi.clCollezioneFinestre.EsisteElemento(nomeDb, nome, idEsistente, Nothing) Then
 
 
             If idEsistente <> Me.IDStruttura Then
@@ -402,7 +402,7 @@ Partial Public Class frm_FinestraNew
 
         ' A fresh instance every time; for an existing item the defaults below are overwritten by
         ' RetrieveFromId.
-        istanzaFinestra = New Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
+        istanzaFinestra = New Archivi.Elementi.Finestra(nomeDb, progettoCorrente, foldertemp)
 
         istanzaFinestra.Codice = calcolaCodice()
 

@@ -164,7 +164,7 @@ Partial Public Class frm_Progetta
                 Brush = New SolidBrush(Color.Black)
                 canvas.DrawString(testo, Font, Brush, rettangoli(0), formatta)
             Else
-                Dim orig As String = "(" & My.Resources.requisiti_ecobonus__Zona & Elementi.Comune.DaIndexAZona(p_IndiceZonaComune) & ")"
+                Dim orig As String = "(" & My.Resources.requisiti_ecobonus__Zona & Archivi.Elementi.Comune.DaIndexAZona(p_IndiceZonaComune) & ")"
                 If p_Struttura.U > Trasmittanzasuperbonus Then
                     testo = My.Resources.trasmittanza_oltre_i_limiti_di_legge & vbCrLf
                     testo &= Format(p_Struttura.U, Formattazione.FormatU) & " > " & Format(Trasmittanzasuperbonus, Formattazione.FormatU) & " W/m²K"
@@ -205,7 +205,7 @@ Partial Public Class frm_Progetta
                 Brush = New SolidBrush(Color.Black)
                 canvas.DrawString(testo, Font, Brush, rettangoli(1 - traslatore), formatta)
             Else
-                Dim Orig As String = "(" & My.Resources.Legge_10__Zona & Elementi.Comune.DaIndexAZona(p_IndiceZonaComune) & ", " & Me.cmbAnno.Text & ")"
+                Dim Orig As String = "(" & My.Resources.Legge_10__Zona & Archivi.Elementi.Comune.DaIndexAZona(p_IndiceZonaComune) & ", " & Me.cmbAnno.Text & ")"
 
                 If p_Struttura.U > trasmittanzaLim Then
                     testo = My.Resources.trasmittanza_oltre_i_limiti_di_legge & vbCrLf

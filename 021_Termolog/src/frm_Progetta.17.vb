@@ -398,7 +398,7 @@ Partial Public Class frm_Progetta
         Dim FormattazioneU As String = Formattazione.FormatU
         ' The final Boolean picks the group. False fills the "more insulating" section and True
         ' fills the "less insulating" one, and both are filtered on lambdaCutOff.
-        Call Elementi.clCollezioneMateriali.GetMaterialiDaCategoriaFiltraSuLambda(Me.nomeDb, 10, Categoria, lambdaCutOff, False, listaNomiMateriali, listaIdMateriali, listaLambdaMateriali)
+        Call Archivi.Elementi.clCollezioneMateriali.GetMaterialiDaCategoriaFiltraSuLambda(Me.nomeDb, 10, Categoria, lambdaCutOff, False, listaNomiMateriali, listaIdMateriali, listaLambdaMateriali)
 
         ' The menu is rebuilt from scratch on each call, so items from a previous category do not
         ' remain.
@@ -439,7 +439,7 @@ Partial Public Class frm_Progetta
 
         ' The same lists are passed again and receive the second result set, so the first loop
         ' must finish before this call.
-        Call Elementi.clCollezioneMateriali.GetMaterialiDaCategoriaFiltraSuLambda(Me.nomeDb, 10, Categoria, lambdaCutOff, True, listaNomiMateriali, listaIdMateriali, listaLambdaMateriali)
+        Call Archivi.Elementi.clCollezioneMateriali.GetMaterialiDaCategoriaFiltraSuLambda(Me.nomeDb, 10, Categoria, lambdaCutOff, True, listaNomiMateriali, listaIdMateriali, listaLambdaMateriali)
 
         For cont = 0 To listaNomiMateriali.Count - 1
             lbi = New ToolStripMenuItem

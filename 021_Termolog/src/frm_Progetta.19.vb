@@ -97,7 +97,7 @@ Partial Public Class frm_Progetta
         On Error Resume Next
 
         'Trovo exe ed eventualmente apro la form comune
-        Elementi.Comune.CercaComune_SqlCE(cmbComune)
+        Archivi.Elementi.Comune.CercaComune_SqlCE(cmbComune)
 
         ' At start-up the lookup feedback and the DeltaT check are skipped, and only the boundary
         ' conditions are recomputed at label 19.
@@ -182,7 +182,7 @@ Partial Public Class frm_Progetta
         On Error Resume Next
 
         Dim m As Double
-        Dim mm As New Elementi.Materiale
+        Dim mm As New Archivi.Elementi.Materiale
 
         mm.RetrieveFromId(nomeDb, IdMateriale, True)
 
@@ -325,7 +325,7 @@ Partial Public Class frm_Progetta
 
             If Strumenti.Programma.isLogical Then
 
-                ctrCloud.SincronizzaElemento_Elimina(Elementi.clCollezioneOpache.RetrieveElemento(IDStruttura))
+                ctrCloud.SincronizzaElemento_Elimina(Archivi.Elementi.clCollezioneOpache.RetrieveElemento(IDStruttura))
 
             End If
 
@@ -333,7 +333,7 @@ Partial Public Class frm_Progetta
 
         ' The archive delete takes the absolute value of IDStruttura, while the image name and the
         ' dispersion table use it unchanged.
-        Elementi.clCollezioneOpache.Elimina(nomeDb, Math.Abs(IDStruttura), Nothing)
+        Archivi.Elementi.clCollezioneOpache.Elimina(nomeDb, Math.Abs(IDStruttura), Nothing)
 
         HoRegistrato_Cancellato_Qualcosa = True
 

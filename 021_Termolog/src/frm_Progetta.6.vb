@@ -25,7 +25,7 @@ Partial Public Class frm_Progetta
         Dim numeroProgressivoNuovaStruttura As Integer
 
         'AVANZAMENTO
-        numeroProgressivoNuovaStruttura = Elementi.clCollezioneOpache.LastID(nomeDb, Nothing, False, False) + 1
+        numeroProgressivoNuovaStruttura = Archivi.Elementi.clCollezioneOpache.LastID(nomeDb, Nothing, False, False) + 1
         Me.IDStruttura = 0
         ' Both flags stay raised while the defaults are written and are lowered just before
         ' Calcolo_ricalcolaCondizioniContorno. The boundary conditions are therefore recalculated

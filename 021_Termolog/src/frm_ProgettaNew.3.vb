@@ -366,7 +366,7 @@ Partial Public Class frm_ProgettaNew
         End If
         ctrOpaca_Nome1.Blocca(Not LavoroSuArchivioGenerale And StrutturaUtilizzataNelleDispersioni)
 
-        pStruttura = New Elementi.Opaca(progettoCorrente, FolderTemp)
+        pStruttura = New Archivi.Elementi.Opaca(progettoCorrente, FolderTemp)
 
         ' In the general archive, conditions come from the general database with the project's
         ' municipality, or the saved default without a project; otherwise they come from the
@@ -474,7 +474,7 @@ Partial Public Class frm_ProgettaNew
         If p_EsciSubito Then Exit Sub
         p_MeseInizioRisc = 9
         p_MeseFineRisc = 3
-        Dim oComune As New Elementi.Comune
+        Dim oComune As New Archivi.Elementi.Comune
         oComune.RetrieveFromDb(cmbComuneText, nomeDb, Nothing)
         p_IndiceZonaComune = oComune.ZonaClimatica_INDICE
 
@@ -541,7 +541,7 @@ Partial Public Class frm_ProgettaNew
         Me.Cursor = Cursors.WaitCursor
 
         ' An ID of 0 means the municipality has not been resolved yet, so it is looked up by name.
-        If pIDComune = 0 Then pIDComune = Elementi.Comune.FromComuneToId(cmbComuneText, nomeDb)
+        If pIDComune = 0 Then pIDComune = Archivi.Elementi.Comune.FromComuneToId(cmbComuneText, nomeDb)
 
         Dim sfasamento As New Sfasamento_Calcolo(pStruttura, pIDComune, nomeDb, pStruttura.Esposizione_Stringa, Not progettoCorrente Is Nothing)
 

@@ -571,7 +571,7 @@ Partial Public Class frm_ProgettaNew
 
     nomeAdduttanza &= ")"
 
-    Dim mat As New Elementi.Materiale
+    Dim mat As New Archivi.Elementi.Materiale
     mat.RetrieveFromName(Me.nomeDb, nomeAdduttanza, "", Nothing)
 
 
@@ -599,7 +599,7 @@ Partial Public Class frm_ProgettaNew
     Dim absIdNormativa As Integer = 0
     Dim absPresDaVerif As Single = 0
     Dim Bor As Boolean = False
-    pStruttura = New Elementi.Opaca(progettoCorrente, Me.FolderTemp)
+    pStruttura = New Archivi.Elementi.Opaca(progettoCorrente, Me.FolderTemp)
 
     ' The absolute value is used, so a negative ID loads the same record.
     pStruttura.RetrieveFromId(Me.nomeDb, Math.Abs(Me.IDStruttura), False, Nothing)
@@ -637,7 +637,7 @@ Partial Public Class frm_ProgettaNew
 
         ' The shared connection is open only around the acoustic read.
         AccessoDataBase.AccessoDB.ApriConnessioneShared(Me.nomeDb, True)
-        pStruttura.DatiAcustici = New Elementi.BaseAcustica
+        pStruttura.DatiAcustici = New Archivi.Elementi.BaseAcustica
         pStruttura.DatiAcustici.RetrieveFromDB(AccessoDataBase.AccessoDB.ConnShared, IIf(Me.IsSolaio, BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.Parete), Me.IDStruttura)
         AccessoDataBase.AccessoDB.ChiudiDBShared()
 

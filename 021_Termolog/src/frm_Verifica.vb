@@ -136,7 +136,7 @@ Public Class frm_Verifica
         foglioPressioni.VScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Enabled
         foglioTemperature.VScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Enabled
         ' Init finestra con input Opaca
-        pOpaca = New Elementi.Opaca(progettoCorrente, folderTemp)
+        pOpaca = New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
 
         pDisegno = New Archivi.Draw.DrawOpaca(progettoCorrente, folderTemp)
 

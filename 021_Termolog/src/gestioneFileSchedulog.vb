@@ -126,7 +126,7 @@ Public Class gestioneFileSchedulog
     Private Function CreaFilePersona(id As Integer) As String
         On Error Resume Next
         If String.IsNullOrEmpty(id) Then Return String.Empty
-        Dim archivio As New Elementi.clAnagrafica
+        Dim archivio As New Archivi.Elementi.clAnagrafica
         archivio.RetrieveFromDbSqlce(id, False)
         If archivio.ID <= 0 Then Return String.Empty
         Dim file As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "My RalvaLin", archivio.GUID & ".xml")

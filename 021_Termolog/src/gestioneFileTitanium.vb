@@ -168,7 +168,7 @@ Public Class gestioneFileTitanium
                 xmlClassificazione.SelectSingleNode("/Classificazione/pSub").InnerText = ClGlobal.edificio.GetUnitàImmobiliare(GUID_UI).Dati_Aggiuntivi.Subalterno
 
                 'carico i dati del progettista strutture
-                Dim AnagraficaPstrutture As New Elementi.clAnagrafica
+                Dim AnagraficaPstrutture As New Archivi.Elementi.clAnagrafica
                 ' The designer's fields are filled only when RetrieveFromDbSqlce returns True.
                 ' Otherwise the whole block is skipped and every person field keeps the template's
                 ' text. pProp_Prov_Ordine is always blanked inside the block, never filled.
@@ -229,7 +229,7 @@ Public Class gestioneFileTitanium
                 xmlTirante.Load(pFolderTemp & "\Progetto.xml")
 
                 'carico i dati del progettista strutture
-                Dim AnagraficaPstrutture As New Elementi.clAnagrafica
+                Dim AnagraficaPstrutture As New Archivi.Elementi.clAnagrafica
                 ' The four person blocks are independent. Each is filled only if its own ID is
                 ' found, so one missing person does not affect the others.
                 If AnagraficaPstrutture.RetrieveFromDbSqlce(progettoCorrente.IDProgettistaStrutture, False) Then
@@ -249,7 +249,7 @@ Public Class gestioneFileTitanium
                 End If
 
                 'carico i dati del progettista architettonico 
-                Dim AnagraficaPprogetto As New Elementi.clAnagrafica
+                Dim AnagraficaPprogetto As New Archivi.Elementi.clAnagrafica
                 If AnagraficaPprogetto.RetrieveFromDbSqlce(progettoCorrente.IDProgettistaArchitettonico, False) Then
                     xmlTirante.SelectSingleNode("/Progetto/ProgettistaArchitettonico/Nome").InnerText = AnagraficaPprogetto.Nome
                     xmlTirante.SelectSingleNode("/Progetto/ProgettistaArchitettonico/Cognome").InnerText = AnagraficaPprogetto.Cognome
@@ -267,7 +267,7 @@ Public Class gestioneFileTitanium
                 End If
 
                 'carico i dati del committente   
-                Dim ACommittente As New Elementi.clAnagrafica
+                Dim ACommittente As New Archivi.Elementi.clAnagrafica
                 If ACommittente.RetrieveFromDbSqlce(progettoCorrente.IDCommittente, False) Then
                     xmlTirante.SelectSingleNode("/Progetto/Committente/Nome").InnerText = ACommittente.Nome
                     xmlTirante.SelectSingleNode("/Progetto/Committente/Cognome").InnerText = ACommittente.Cognome
@@ -285,7 +285,7 @@ Public Class gestioneFileTitanium
                 End If
 
                 'carico i dati del proprietario
-                Dim Aprop As New Elementi.clAnagrafica
+                Dim Aprop As New Archivi.Elementi.clAnagrafica
                 If Aprop.RetrieveFromDbSqlce(progettoCorrente.IDProprietario, False) Then
                     xmlTirante.SelectSingleNode("/Progetto/Proprieta/Nome").InnerText = Aprop.Nome
                     xmlTirante.SelectSingleNode("/Progetto/Proprieta/Cognome").InnerText = Aprop.Cognome
@@ -349,7 +349,7 @@ Public Class gestioneFileTitanium
                 xmlSolaio.Load(pFolderTemp & "\Progetto.xml")
 
                 'carico i dati del progettista strutture
-                Dim AnagraficaPstrutture As New Elementi.clAnagrafica
+                Dim AnagraficaPstrutture As New Archivi.Elementi.clAnagrafica
                 If AnagraficaPstrutture.RetrieveFromDbSqlce(progettoCorrente.IDProgettistaStrutture, False) Then
                     xmlSolaio.SelectSingleNode("/Progetto/ProgettistaStrutture/Nome").InnerText = AnagraficaPstrutture.Nome
                     xmlSolaio.SelectSingleNode("/Progetto/ProgettistaStrutture/Cognome").InnerText = AnagraficaPstrutture.Cognome
@@ -384,7 +384,7 @@ Public Class gestioneFileTitanium
                 End If
 
                 'carico i dati del progettista architettonico 
-                Dim AnagraficaPprogetto As New Elementi.clAnagrafica
+                Dim AnagraficaPprogetto As New Archivi.Elementi.clAnagrafica
                 If AnagraficaPprogetto.RetrieveFromDbSqlce(progettoCorrente.IDProgettistaArchitettonico, False) Then
                     xmlSolaio.SelectSingleNode("/Progetto/ProgettistaArchitettonico/Nome").InnerText = AnagraficaPprogetto.Nome
                     xmlSolaio.SelectSingleNode("/Progetto/ProgettistaArchitettonico/Cognome").InnerText = AnagraficaPprogetto.Cognome
@@ -402,7 +402,7 @@ Public Class gestioneFileTitanium
                 End If
 
                 'carico i dati del committente   
-                Dim ACommittente As New Elementi.clAnagrafica
+                Dim ACommittente As New Archivi.Elementi.clAnagrafica
                 If ACommittente.RetrieveFromDbSqlce(progettoCorrente.IDCommittente, False) Then
                     xmlSolaio.SelectSingleNode("/Progetto/Committente/Nome").InnerText = ACommittente.Nome
                     xmlSolaio.SelectSingleNode("/Progetto/Committente/Cognome").InnerText = ACommittente.Cognome
@@ -420,7 +420,7 @@ Public Class gestioneFileTitanium
                 End If
 
                 'carico i dati del proprietario
-                Dim Aprop As New Elementi.clAnagrafica
+                Dim Aprop As New Archivi.Elementi.clAnagrafica
                 If Aprop.RetrieveFromDbSqlce(progettoCorrente.IDProprietario, False) Then
                     xmlSolaio.SelectSingleNode("/Progetto/Proprieta/Nome").InnerText = Aprop.Nome
                     xmlSolaio.SelectSingleNode("/Progetto/Proprieta/Cognome").InnerText = Aprop.Cognome

@@ -2995,7 +2995,7 @@ Partial Public Class importaXMLv5
                         ' An opaque surface needs its element in one of the two dictionaries;
                         ' unmatched surfaces are skipped and not counted.
                         If (Not IsNothing(dispersione.idComponenteStratigrafia) AndAlso dictionaryOpacaGUID.ContainsKey(dispersione.idComponenteStratigrafia)) OrElse dictionaryOpaca.ContainsKey(dispersione.descrizione) Then
-                            Dim disperdente As Edificio.clDispersione_11300
+                            Dim disperdente As Archivi.Edificio.clDispersione_11300
 
                             If Not IsNothing(dispersione.idComponenteStratigrafia) Then
                                 disperdente = clDispersione_11300.Crea(indexZona, indexLocale, dictionaryOpacaGUID(dispersione.idComponenteStratigrafia), dispersione.superficie, clDispersione_11300.From_Gamma_To_Orientamento(esposizione), False, txtID)
@@ -3036,7 +3036,7 @@ Partial Public Class importaXMLv5
                             ' If every imported window has exposure 0, the summary gets
                             ' ATTENZIONE_FINESTRE.
                             If esposizione <> 0 Then mancaEsclusioni = False
-                            Dim disperdente As Edificio.clDispersione_11300
+                            Dim disperdente As Archivi.Edificio.clDispersione_11300
 
                             disperdente = clDispersione_11300.Crea(indexZona, indexLocale, dictionaryFinestre(dispersione.descrizione), dispersione.superficie, clDispersione_11300.From_Gamma_To_Orientamento(esposizione), False, txtID)
 
@@ -3065,7 +3065,7 @@ Partial Public Class importaXMLv5
 
                     Case "pontetermico"
                         If pontiTermiciNONesistentiIMPELIC.ContainsKey(dispersione.descrizione) Then
-                            Dim disperdente As Edificio.clDispersione_11300
+                            Dim disperdente As Archivi.Edificio.clDispersione_11300
 
                             disperdente = clDispersione_11300.Crea(indexZona, indexLocale, pontiTermiciNONesistentiIMPELIC(dispersione.descrizione), dispersione.superficie, clDispersione_11300.From_Gamma_To_Orientamento(esposizione), False, txtID)
 

@@ -259,97 +259,97 @@ Public Module clCAM
     On Error Resume Next
 
     Select Case categoria
-      Case Elementi.Materiale.CATEGORIA_CAM.Legno_certificato_FSC_PEFC
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Legno_certificato_FSC_PEFC
         Return 5
-      Case Elementi.Materiale.CATEGORIA_CAM.Legno_recuperato_oriFSC_PEFC
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Legno_recuperato_oriFSC_PEFC
         Return 5
-      Case Elementi.Materiale.CATEGORIA_CAM.Legno_innovativo
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Legno_innovativo
         ' IIf evaluates both branches and returns an Object, which is converted to Double on
         ' return. For example, Legno_innovativo gives 7.5 under the 2022 decree and 0 under the
         ' older one.
         Return IIf(decreto2022, 7.5, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Plastica_riciclata_proveniente_da_contenitori_usati
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Plastica_riciclata_proveniente_da_contenitori_usati
         Return 10
-      Case Elementi.Materiale.CATEGORIA_CAM.Vetro_vetro_cellularo
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Vetro_vetro_cellularo
         Return 15
-      Case Elementi.Materiale.CATEGORIA_CAM.Acciaio_riciclato
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Acciaio_riciclato
         Return 5
-      Case Elementi.Materiale.CATEGORIA_CAM.Alluminio_riciclato
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Alluminio_riciclato
         Return 7.5
-      Case Elementi.Materiale.CATEGORIA_CAM.Bio_based_chimico
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Bio_based_chimico
         Return 0
-      Case Elementi.Materiale.CATEGORIA_CAM.Bio_based_vegetale___minerale___animale_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Bio_based_vegetale___minerale___animale_2022
         ' The 2022 decree drops this limit, giving 0 instead of 70.
         Return IIf(decreto2022, 0, 70)
-      Case Elementi.Materiale.CATEGORIA_CAM.Rigenerati_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Rigenerati_2022
         Return IIf(decreto2022, 12, 10)
-      Case Elementi.Materiale.CATEGORIA_CAM.Isolante_fibra_di_legno__sughero_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Isolante_fibra_di_legno__sughero_2022
         Return IIf(decreto2022, 75, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Isolante_fibra_di_cellulosa_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Isolante_fibra_di_cellulosa_2022
         Return IIf(decreto2022, 60, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Isolante_fibra_di_canapa_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Isolante_fibra_di_canapa_2022
         Return IIf(decreto2022, 65, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Isolante_lana_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Isolante_lana_2022
         Return IIf(decreto2022, 60, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Legno
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Legno
         ' This limit is lower under the 2022 decree: 25 against 30.
         Return IIf(decreto2022, 25, 30)
-      Case Elementi.Materiale.CATEGORIA_CAM.Prodotti_multimateriale
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Prodotti_multimateriale
         Return 0 '<<lascio zero
-      Case Elementi.Materiale.CATEGORIA_CAM.Latta_stagno_piombo_di_riciclo
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Latta_stagno_piombo_di_riciclo
         Return IIf(decreto2022, 10, 5)
-      Case Elementi.Materiale.CATEGORIA_CAM.Acciaio_zincato_preverniciato_di_riciclo
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Acciaio_zincato_preverniciato_di_riciclo
         Return IIf(decreto2022, 5, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Rame_inox_ottone_1_componenti_riciclato
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Rame_inox_ottone_1_componenti_riciclato
         Return IIf(decreto2022, 10, 5)
-      Case Elementi.Materiale.CATEGORIA_CAM.Rame_inox_ottone_2_semilavorati_riciclati
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Rame_inox_ottone_2_semilavorati_riciclati
         Return IIf(decreto2022, 5, 0)
-      Case Elementi.Materiale.CATEGORIA_CAM.Alluminio_fogli_e_nastri
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Alluminio_fogli_e_nastri
         Return 80
-      Case Elementi.Materiale.CATEGORIA_CAM.Alluminio_estruso
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Alluminio_estruso
         Return 60
-      Case Elementi.Materiale.CATEGORIA_CAM.Polietilene__alta_densita___alta_densita_bassa_pressione_LDPE_LLDPE_HDPE
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Polietilene__alta_densita___alta_densita_bassa_pressione_LDPE_LLDPE_HDPE
         Return 15
-      Case Elementi.Materiale.CATEGORIA_CAM.Polietilene_espanso_per_imballaggio
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Polietilene_espanso_per_imballaggio
         ' The polyethylene foam and polystyrene categories fall to 0 under the 2022 decree.
         Return IIf(decreto2022, 0, 30)
-      Case Elementi.Materiale.CATEGORIA_CAM.Polistirene_espanso_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Polistirene_espanso_2022
         Return IIf(decreto2022, 0, 40)
-      Case Elementi.Materiale.CATEGORIA_CAM.Polistirene_estruso_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Polistirene_estruso_2022
         Return IIf(decreto2022, 0, 8)
-      Case Elementi.Materiale.CATEGORIA_CAM.Polipropilene_2022
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Polipropilene_2022
         ' Polypropylene is 50 under the 2022 decree and 60 under the older one.
         Return IIf(decreto2022, 50, 60)
-      Case Elementi.Materiale.CATEGORIA_CAM.Ceramica_recuperata
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Ceramica_recuperata
         Return IIf(decreto2022, 15, 10)
-      Case Elementi.Materiale.CATEGORIA_CAM.Leganti_con_riuso_del_macinato_di_laterizi
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Leganti_con_riuso_del_macinato_di_laterizi
         Return IIf(decreto2022, 10, 5)
-      Case Elementi.Materiale.CATEGORIA_CAM.Polvere_Nominale
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Polvere_Nominale
         Return IIf(decreto2022, 2, 1)
-      Case Elementi.Materiale.CATEGORIA_CAM.Ferro
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Ferro
         ' This limit exists only under the 2022 decree. Ferro is 20 there and 0 otherwise.
         Return IIf(decreto2022, 20, 0)
 
-      Case Elementi.Materiale.CATEGORIA_CAM.Gesso
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Gesso
         Return 70
-      Case Elementi.Materiale.CATEGORIA_CAM.Gesso_FGD_1
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Gesso_FGD_1
         Return 60
-      Case Elementi.Materiale.CATEGORIA_CAM.Gesso_FGD_2
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Gesso_FGD_2
         ' Gesso_FGD_2 gets a limit only under the 2022 decree, while Gesso_FGD_1 keeps 60 under
         ' both.
         Return IIf(decreto2022, 60, 0)
 
-      Case Elementi.Materiale.CATEGORIA_CAM.Sabbia
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Sabbia
         ' Sand has a limit only under the older decree, 15, while natural and other sands get 20
         ' only under the 2022 decree.
         Return IIf(decreto2022, 0, 15)
-      Case Elementi.Materiale.CATEGORIA_CAM.Ghiaietto
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Ghiaietto
         Return 0 '<< lascio zero
-      Case Elementi.Materiale.CATEGORIA_CAM.Sabbie_e_ghiaie_naturali
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Sabbie_e_ghiaie_naturali
         Return IIf(decreto2022, 20, 0) '<<nuovo arg 
-      Case Elementi.Materiale.CATEGORIA_CAM.Sabbie_e_ghiaie_artificiali_di_Primo_riutilizzo
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Sabbie_e_ghiaie_artificiali_di_Primo_riutilizzo
         Return 0  '<<lascio zero
-      Case Elementi.Materiale.CATEGORIA_CAM.Altre_sabbie
+      Case Archivi.Elementi.Materiale.CATEGORIA_CAM.Altre_sabbie
         Return IIf(decreto2022, 20, 0)
 
       Case Else '<<lascio se stesso (indeterminato)

@@ -824,7 +824,7 @@ Namespace Elementi
 
                         Else
 
-                            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                                 SostituisciCampi_DispersioniTrasmissione(txText, UI.GUID)
                             Next
 
@@ -903,7 +903,7 @@ Namespace Elementi
                                 txTextEI.Selection.Start = CAMPO.Start
                                 txTextEI.Selection.Length = 0
 
-                                For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+                                For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
                                     ' Cancelling stops before the next zone. Zones not reached
                                     ' produce no file and are not inserted below.
                                     If Annulla Then
@@ -934,7 +934,7 @@ Namespace Elementi
 
                 Dim outTXT As String = ""
                 'cancello i file temporanei
-                For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+                For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
                     ' Must match the name saved at the end of
                     ' SostituisciCampi_DispersioniTrasmissione_LocalePerLocale.
                     outTXT = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, ZR.GUID & ".doc")
@@ -980,7 +980,7 @@ Namespace Elementi
                 Dim listdocumenti As New List(Of String)
 
 
-                For Each LOC As Edificio.clLocale_11300 In ZR.collLocali
+                For Each LOC As Archivi.Edificio.clLocale_11300 In ZR.collLocali
 
                     ' Total of a single room, reset for each room.
                     Dim totalezona_FiT As Double = 0
@@ -1218,7 +1218,7 @@ Namespace Elementi
 
                             Else
 
-                                For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                                For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                                     SostituisciCampi_PontiTermiciAElementiOpachi(txText, UI.GUID)
                                 Next
 
@@ -1297,7 +1297,7 @@ Namespace Elementi
                                 Campo.Text = ""
                                 txTextEI.InputPosition = New TXTextControl.InputPosition(Campo.Start)
 
-                                For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+                                For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
                                     If Annulla Then
                                         Exit For
                                     End If
@@ -1610,7 +1610,7 @@ Namespace Elementi
 
                         Else
 
-                            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                                 SostituisciCampi_DispersioniVentilazione(txText, UI.GUID)
                             Next
 
@@ -1665,7 +1665,7 @@ Namespace Elementi
 
             ' Summed before the template is filled, so EdVnetto is correct wherever it sits. The
             ' other totals need their fields after DispVentilazione_ZR.
-            For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+            For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
                 Totale_VEdificioVNTtO += ZR.VolumeNetto
             Next
 
@@ -1700,7 +1700,7 @@ Namespace Elementi
 
                                 ' Unlike chapters 2 and 4, zones here are not filtered by GUID_UI;
                                 ' every zone of the calculation instance for this GUID is listed.
-                                For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+                                For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
                                     SostituisciCampi_DispersioniVentilazione_ZR(txTextEI, ZR, Totale_VPrimoI, Totale_Hv, Totale_FIv)
                                 Next
 
@@ -1788,7 +1788,7 @@ Namespace Elementi
                             End If
 
 
-                            For Each LOC As Edificio.clLocale_11300 In ZR.collLocali
+                            For Each LOC As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                                 DispersioniVentilazione_AggiungiRiga(txText, tabella, riga, LOC)
 
                                 totale_VPrimoI += LOC.outPRO_H.Vprimo
@@ -1877,7 +1877,7 @@ Namespace Elementi
 
                         Else
 
-                            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                                 SostituisciCampi_PotenzaTermicaRipresa(txText, UI.GUID)
                             Next
 
@@ -1954,7 +1954,7 @@ Namespace Elementi
                                 CAMPO.Text = ""
                                 txTextEI.InputPosition = New TXTextControl.InputPosition(CAMPO.Start)
 
-                                For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+                                For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
 
                                     ' Same zone filter as chapter 2.
                                     Dim condizioneMet As Boolean = False
@@ -2049,7 +2049,7 @@ Namespace Elementi
                                 tabella.Rows.Add(TableAddPosition.After, cont - 1)
                             End If
 
-                            For Each LOC As Edificio.clLocale_11300 In ZR.collLocali
+                            For Each LOC As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 1, LOC.Descrizione)
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
 
@@ -2114,7 +2114,7 @@ Namespace Elementi
 
                         Else
 
-                            For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                            For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                                 SostituisciCampi_DispersioniProgettoCaricoTermicoTotale(txText, UI.GUID)
                             Next
 
@@ -2205,7 +2205,7 @@ Namespace Elementi
                             Dim Totale_FIt_zona As Double
                             Dim Totale_FIv_zona As Double
                             Dim Totale_FIrh_zona As Double
-                            For Each ZR As Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
+                            For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In istProgetto.ZoneRiscaldate
                                 Totale_FIt_zona = 0
                                 Totale_FIv_zona = 0
                                 Totale_FIrh_zona = 0
@@ -2303,7 +2303,7 @@ Namespace Elementi
 
             Else
 
-                For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
+                For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
 
                     ' One instance per UnitàImmobiliare, matching the loops over
                     ' Edificio.UnitàImmobiliari in every chapter.

@@ -259,10 +259,10 @@ Public Class clWizard_ConfrontaSuperbonus
         Dim cnn = ApriConnessioneDB(False)
 
         ' Both materials are loaded once and shared by every structure improved in the loop.
-        MaterialeIsolante = New Elementi.Materiale
+        MaterialeIsolante = New Archivi.Elementi.Materiale
         MaterialeIsolante.RetrieveFromId2(cnn, IDIsolante, True)
 
-        MaterialeIntonaco = New Elementi.Materiale
+        MaterialeIntonaco = New Archivi.Elementi.Materiale
         ' verificare se esteno o interno?
         If IsolanteEsterno Then
             MaterialeIntonaco.RetrieveFromName(File_DB, "Intonaco esterno", "", cnn)
@@ -358,7 +358,7 @@ Public Class clWizard_ConfrontaSuperbonus
 
     Private Function MiglioraOpaca(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Archivi.Elementi.Opaca
         On Error Resume Next
-        Dim o As New Elementi.Opaca
+        Dim o As New Archivi.Elementi.Opaca
 
         o.RetrieveFromId(File_DB, id, False, cnn)
 
@@ -367,12 +367,12 @@ Public Class clWizard_ConfrontaSuperbonus
         ' guid
         o.GUID = Guid.NewGuid.ToString
         'codice
-        o.Codice = o.Tipo.Substring(0, 3).ToUpper & (Elementi.clCollezioneOpache.LastID(File_DB, cnn, False, False) + 1).ToString("000")
+        o.Codice = o.Tipo.Substring(0, 3).ToUpper & (Archivi.Elementi.clCollezioneOpache.LastID(File_DB, cnn, False, False) + 1).ToString("000")
         'nome
         Dim nome As String = o.Nome & " " & My.Resources._MIGLIORATA
         ' Tries "Nome MIGLIORATA" first, then "(2)", "(3)" and so on, until the name is not found.
         Dim cont As Integer = 2
-        While Elementi.clCollezioneOpache.EsisteElemento(File_DB, nome, 0, cnn)
+        While Archivi.Elementi.clCollezioneOpache.EsisteElemento(File_DB, nome, 0, cnn)
             nome = o.Nome & " " & My.Resources._MIGLIORATA & " (" & cont & ")"
             cont = cont + 1
         End While
@@ -403,7 +403,7 @@ Public Class clWizard_ConfrontaSuperbonus
     End Function
     Private Function MiglioraPrecalcolata(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Archivi.Elementi.Precalcolata
         On Error Resume Next
-        Dim precalc As New Elementi.Precalcolata
+        Dim precalc As New Archivi.Elementi.Precalcolata
 
         precalc.RetrieveFromId(File_DB, id, Nothing)
 
@@ -425,13 +425,13 @@ Public Class clWizard_ConfrontaSuperbonus
             Case Else
                 precalc.Codice = "PAR"
         End Select
-        precalc.Codice = precalc.Codice & (Elementi.clCollezionePrecalcolate.LastID(File_DB, cnn) + 1).ToString("000")
+        precalc.Codice = precalc.Codice & (Archivi.Elementi.clCollezionePrecalcolate.LastID(File_DB, cnn) + 1).ToString("000")
 
         'nome
 
         Dim nome As String = precalc.Nome & " " & My.Resources._MIGLIORATA
         Dim cont As Integer = 2
-        While Elementi.clCollezionePrecalcolate.EsisteElemento(File_DB, nome, 0, cnn)
+        While Archivi.Elementi.clCollezionePrecalcolate.EsisteElemento(File_DB, nome, 0, cnn)
             nome = precalc.Nome & " " & My.Resources._MIGLIORATA & " (" & cont & ")"
             cont = cont + 1
         End While
@@ -693,7 +693,7 @@ Public Class clWizard_ConfrontaSuperbonus
 
     Private Function MiglioraFinestra(ByVal id As Integer, Optional ByVal cnn As SqlCeConnection = Nothing) As Archivi.Elementi.Finestra
         On Error Resume Next
-        Dim f As New Elementi.Finestra
+        Dim f As New Archivi.Elementi.Finestra
 
         f.RetrieveFromId(File_DB, id, cnn)
 
@@ -702,11 +702,11 @@ Public Class clWizard_ConfrontaSuperbonus
         ' guid
         f.GUID = Guid.NewGuid.ToString
         'codice
-        f.Codice = "SER" & (Elementi.clCollezioneFinestre.LastID(File_DB, cnn) + 1).ToString("000")
+        f.Codice = "SER" & (Archivi.Elementi.clCollezioneFinestre.LastID(File_DB, cnn) + 1).ToString("000")
         'nome
         Dim nome As String = f.Nome & " " & My.Resources._MIGLIORATA
         Dim cont As Integer = 2
-        While Elementi.clCollezioneOpache.EsisteElemento(File_DB, nome, 0, cnn)
+        While Archivi.Elementi.clCollezioneOpache.EsisteElemento(File_DB, nome, 0, cnn)
             nome = f.Nome & " " & My.Resources._MIGLIORATA & " (" & cont & ")"
             cont = cont + 1
         End While
