@@ -2,6 +2,7 @@
 Namespace Syncfusion.DocIO.DLS
     Public Class WSection
         Inherits Entity
+        Implements IWSection
 
         Public Sub New()
             Body = New WTextBody() With {.Owner = Me}
@@ -51,6 +52,20 @@ Namespace Syncfusion.DocIO.DLS
             c.HeadersFooters = New WHeadersFooters() With {.Header = CType(HeadersFooters.Header.Clone(), HeaderFooter), .Footer = CType(HeadersFooters.Footer.Clone(), HeaderFooter)}
             c.HeadersFooters.SetOwner(c)
             Return c
+        End Function
+
+        Private ReadOnly Property IWSection_PageSetup As WPageSetup Implements IWSection.PageSetup
+            Get
+                Return PageSetup
+            End Get
+        End Property
+
+        Private Function IWSection_AddParagraph() As IWParagraph Implements IWSection.AddParagraph
+            Return AddParagraph()
+        End Function
+
+        Private Function IWSection_AddTable() As IWTable Implements IWSection.AddTable
+            Return AddTable()
         End Function
     End Class
 End Namespace

@@ -79,13 +79,6 @@ Partial Public Class ctrDetrazioni
         End Get
     End Property
 
-    Public Enum E_TAB_DETRAZIONI
-        Bonus
-        Massimali
-        Verifiche
-        Verifiche90
-        Calcolo
-    End Enum
 
     Public Property SelectedTab As E_TAB_DETRAZIONI
         Get

@@ -51,7 +51,6 @@ Partial Public Class ctrDetrazioni
     Private clDetrazioni As clIstanzaDetrazioni
 
     Private IstanzaCalcolo As VerificheDiLegge.clCalcolaVerificheDiLegge_Detrazioni
-    Private IstanzaVerifiche As VerificheDiLegge.clVerificheLeggeDetrazioni
 
     ''' <summary>
     ''' String keys use the default case-sensitive comparer. Reading an absent key through the

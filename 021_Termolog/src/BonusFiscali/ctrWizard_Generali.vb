@@ -7,7 +7,7 @@ Imports RensaTra.ToolGUI
 
 Namespace BonusFiscali
 Friend Class ctrWizard_Generali
-    Implements Wizard.IWizardable
+    Implements RensaTra.Wizard.IWizardable
 
     ''' <summary>
     ''' While True, the TextChanged handlers and AdattaPanelDescrizione return at once. New_Load and
@@ -17,19 +17,19 @@ Friend Class ctrWizard_Generali
     ''' </summary>
     Dim esci As Boolean = False
 
-    Public ReadOnly Property Descrizione As String Implements Wizard.IWizardable.Descrizione
+    Public ReadOnly Property Descrizione As String Implements RensaTra.Wizard.IWizardable.Descrizione
         Get
             Return "Inserisci i dati generali dell'edificio. Indica la geometria dell'immobile e la superficie disperdente totale."
         End Get
     End Property
 
-    Public ReadOnly Property Titolo As String Implements Wizard.IWizardable.Titolo
+    Public ReadOnly Property Titolo As String Implements RensaTra.Wizard.IWizardable.Titolo
         Get
             Return My.Resources.Resources.DATI_GENERALI
         End Get
     End Property
 
-    Public Property Skip As Boolean Implements Wizard.IWizardable.Skip
+    Public Property Skip As Boolean Implements RensaTra.Wizard.IWizardable.Skip
 
     Public Sub New_Load()
         On Error Resume Next
@@ -130,7 +130,7 @@ Friend Class ctrWizard_Generali
         esci = False
     End Sub
     Private Sub Init() _
-    Implements Wizard.IWizardable.Init
+    Implements RensaTra.Wizard.IWizardable.Init
         On Error Resume Next
         esci = True
         Me.BackColor = CostantiColori.GRIGIO_CHIARO
@@ -182,7 +182,7 @@ Friend Class ctrWizard_Generali
         esci = False
 
     End Sub
-    Function Registra() As Boolean Implements Wizard.IWizardable.Registra
+    Function Registra() As Boolean Implements RensaTra.Wizard.IWizardable.Registra
         ' With On Error Resume Next, a failing step is skipped, the rest still run, and the
         ' function returns True.
         On Error Resume Next
@@ -229,7 +229,7 @@ Friend Class ctrWizard_Generali
         Return True
 
     End Function
-    Public Sub Help() Implements Wizard.IWizardable.Help
+    Public Sub Help() Implements RensaTra.Wizard.IWizardable.Help
         Call Supporto.Supporto_LanciaManuale(IO.Path.Combine(Programma.Folder_Manuale, "Manuale_BONUS_FISCALI.pdf"))
     End Sub
 
@@ -388,7 +388,7 @@ Friend Class ctrWizard_Generali
 
 #End Region
 
-    Public Function Crea() As Boolean Implements Wizard.IWizardable.Crea
+    Public Function Crea() As Boolean Implements RensaTra.Wizard.IWizardable.Crea
         ' Registra's checks and saves come first. A False result stops creation before any file or
         ' municipality data is copied. This method has no On Error, so exceptions from the calls
         ' below propagate to the caller.

@@ -16,7 +16,7 @@ Imports Bralerex.ArchiviUI
 Imports Bralerex.Computi
 Imports Bralerex.Solare.clSolare
 Imports Bralerex.Strumenti
-Namespace Global.Bralerex
+Namespace Global.Termolog
 Partial Public Class ctrHOME_DatiGenerali
     Inherits UserControl
 

@@ -1,5 +1,5 @@
 Imports Termolog
-Namespace Global.Bralerex
+Namespace Global.Termolog
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCILAS_Wizard
     Inherits RensaTra.LogicalForm
@@ -37,8 +37,8 @@ Partial Class frmCILAS_Wizard
         Me.ComboItem4 = New DevComponents.Editors.ComboItem()
         Me.ComboItem5 = New DevComponents.Editors.ComboItem()
         Me.ComboItem6 = New DevComponents.Editors.ComboItem()
-        Me.ctrProcuratore = New Bralerex.ctrPersona()
-        Me.ctrTitolare = New Bralerex.ctrPersona()
+        Me.ctrProcuratore = New ctrPersona()
+        Me.ctrTitolare = New ctrPersona()
         Me.cmbTitolare = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.ComboItem1 = New DevComponents.Editors.ComboItem()
         Me.ComboItem3 = New DevComponents.Editors.ComboItem()
@@ -50,12 +50,12 @@ Partial Class frmCILAS_Wizard
         Me.radioCondo_Si = New System.Windows.Forms.RadioButton()
         Me.WizardPage3 = New DevComponents.DotNetBar.WizardPage()
         Me.Panel3 = New System.Windows.Forms.Panel()
-        Me.ctrProgettista = New Bralerex.ctrPersona()
+        Me.ctrProgettista = New ctrPersona()
         Me.Panel6 = New System.Windows.Forms.Panel()
-        Me.CtrPersona4 = New Bralerex.ctrPersona()
-        Me.CtrPersona3 = New Bralerex.ctrPersona()
-        Me.CtrPersona2 = New Bralerex.ctrPersona()
-        Me.CtrPersona1 = New Bralerex.ctrPersona()
+        Me.CtrPersona4 = New ctrPersona()
+        Me.CtrPersona3 = New ctrPersona()
+        Me.CtrPersona2 = New ctrPersona()
+        Me.CtrPersona1 = New ctrPersona()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Wizard1.SuspendLayout()
         Me.WizardPage1.SuspendLayout()
@@ -525,13 +525,13 @@ Partial Class frmCILAS_Wizard
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents cmbTitolare As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
-    Friend WithEvents ctrTitolare As Bralerex.ctrPersona
-    Friend WithEvents ctrProcuratore As Bralerex.ctrPersona
+    Friend WithEvents ctrTitolare As ctrPersona
+    Friend WithEvents ctrProcuratore As ctrPersona
     Friend WithEvents ComboItem3 As DevComponents.Editors.ComboItem
-    Friend WithEvents CtrPersona1 As Bralerex.ctrPersona
-    Friend WithEvents CtrPersona4 As Bralerex.ctrPersona
-    Friend WithEvents CtrPersona3 As Bralerex.ctrPersona
-    Friend WithEvents CtrPersona2 As Bralerex.ctrPersona
+    Friend WithEvents CtrPersona1 As ctrPersona
+    Friend WithEvents CtrPersona4 As ctrPersona
+    Friend WithEvents CtrPersona3 As ctrPersona
+    Friend WithEvents CtrPersona2 As ctrPersona
     Friend WithEvents cmbCatCatasto As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ComboItem4 As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
@@ -542,7 +542,7 @@ Partial Class frmCILAS_Wizard
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents radioInterventi_No As System.Windows.Forms.RadioButton
     Friend WithEvents radioInterventi_Si As System.Windows.Forms.RadioButton
-    Friend WithEvents ctrProgettista As Bralerex.ctrPersona
+    Friend WithEvents ctrProgettista As ctrPersona
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Label4 As System.Windows.Forms.Label
 End Class

@@ -2,7 +2,7 @@ Imports Termolog
 Imports Bralerex.Archivi.Certificazione
 Imports Bralerex.Archivi
 
-Namespace Global.Bralerex
+Namespace Global.Termolog
 Public Class frmCILAS_Wizard
 
     Private pCilas As Cilas = New Cilas

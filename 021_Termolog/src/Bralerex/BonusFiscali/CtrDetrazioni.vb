@@ -4,29 +4,12 @@ Imports Bralerex.Archivi
 Imports TABELLE = Bralerex.VerificheDiLegge.clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE
 
 
-Namespace Global.Bralerex.BonusFiscali
+Namespace Global.Termolog.BonusFiscali
 Partial Public Class ctrDetrazioni
     Inherits System.Windows.Forms.UserControl
 
-    Private IstanzaVerifiche As clVerificheLeggeDetrazioni
-    Private IstanzaVerifiche90 As Dictionary(Of String, clVerificheLegge90)
-    Private IstanzaVerificheCENED2 As clVerificheLeggeCENED2
 
-    Private ModalitàL90 As Boolean
 
-    Private WithEvents TabVerifiche As Syncfusion.Windows.Forms.Tools.TabPageAdv
-    Private WithEvents StepProgress As Bralerex.Strumenti.ctrStepProgress
-    Friend WithEvents TabVerifiche90 As Syncfusion.Windows.Forms.Tools.TabPageAdv
-    Friend WithEvents PanelAssistenteVirtualeVero As Panel
-    Friend WithEvents PanelAssistenteVirtuale As PictureBox
-    Friend WithEvents lblAssistenteContaNonVer As Label
-    Friend WithEvents PanelAssistenteVirtuale90 As PictureBox
-    Friend WithEvents PanelAssistenteVirtualeVero90 As Panel
-    Friend WithEvents lblAssistenteContaNonVer90 As Label
-    Friend WithEvents PanelAssistenteVirtualeFumetto As Panel
-    Friend WithEvents PanelAssistenteVirtualeFumetto90 As Panel
-    Private WithEvents CtrVerifiche As ctrRisultatiVerificheEDetrazioni
-    Private WithEvents CtrVerifiche90 As ctrRisultatiVerifiche
 
     Public Enum E_TAB_DETRAZIONI
         Bonus

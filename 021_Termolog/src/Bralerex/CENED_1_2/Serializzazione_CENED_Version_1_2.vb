@@ -1,7 +1,7 @@
 Imports Termolog
 Imports System.Xml.Serialization
 
-Namespace Global.Bralerex.CENED_1_2
+Namespace Global.Termolog.CENED_1_2
 
     ''' <summary>
     ''' This is the document element, with no namespace. Reading a file whose root element is in any

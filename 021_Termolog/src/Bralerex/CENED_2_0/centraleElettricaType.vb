@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Imports System.Diagnostics
 Imports System.Xml.Serialization
 
-Namespace Global.Bralerex.CENED_2_0
+Namespace Global.Termolog.CENED_2_0
     
     ''' <summary>
     ''' An electrical plant entry with its source priorities. It follows the same namespace and

@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Imports System.Diagnostics
 Imports System.Xml.Serialization
 
-Namespace Global.Bralerex.CENED_2_0
+Namespace Global.Termolog.CENED_2_0
     
     ''' <summary>
     ''' A cooling plant entry, read and written by XmlSerializer. The generatori child element is

@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Imports System.Diagnostics
 Imports System.Xml.Serialization
 
-Namespace Global.Bralerex.CENED_2_0
+Namespace Global.Termolog.CENED_2_0
     
     ''' <summary>
     ''' A photovoltaic field entry. rifIrraggiamento, area, tipoPannello and w_fv_aux_punto have no

@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Imports System.Diagnostics
 Imports System.Xml.Serialization
 
-Namespace Global.Bralerex.CENED_2_0
+Namespace Global.Termolog.CENED_2_0
     
     ''' <summary>
     ''' An air-handling unit entry. Apart from id and nome, every attribute is optional and written

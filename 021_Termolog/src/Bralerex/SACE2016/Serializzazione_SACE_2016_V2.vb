@@ -1,7 +1,7 @@
 Imports Termolog
 Imports System.Xml.Serialization
 
-Namespace Global.Bralerex.SACE2016
+Namespace Global.Termolog.SACE2016
 ''' <summary>
 ''' The type is anonymous, so its class name never appears in the XML. Element names come from the
 ''' property names, written in declaration order inside the SaCe namespace. Reordering properties
