@@ -69,5 +69,6 @@ Partial Public Class ctrLeZone_Centrali
         BOLLETTE = 7
         INVENTARIO_ENERGETICO = 8
         NIENTE = 9
+        nulla = 10
     End Enum
 End Class

@@ -61,6 +61,7 @@ Partial Public Class ctrLeZone_Servizio_W
         E_PANNELLI
         E_DISTRIBUZIONE_ACS_PRIMARIO
         E_SISTEMAIMPIANTISTICO
+        E_SERVIZI = 11
     End Enum
 
     ''' <summary>

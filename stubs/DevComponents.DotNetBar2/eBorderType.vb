@@ -5,5 +5,7 @@ Namespace DevComponents.DotNetBar
         SingleLine
         RaisedInner
         Etched
+        DashedLine = 4
+        Sunken = 5
     End Enum
 End Namespace

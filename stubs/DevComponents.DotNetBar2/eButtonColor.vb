@@ -14,5 +14,9 @@ Namespace DevComponents.DotNetBar
         Brown
         ' named by part 016 (IG)
         Silver = 11
+        Office2010BlackWithOrange = 12
+        Office2010BlackWithOrangeMouseOver = 13
+        Office2010WithBackground = 14
+        White = 15
     End Enum
 End Namespace

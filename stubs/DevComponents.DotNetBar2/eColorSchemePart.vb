@@ -28,5 +28,6 @@ Namespace DevComponents.DotNetBar
         None
         ItemPressedBorder
         MenuText
+        BarDockedText = 26
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace DevComponents.DotNetBar
         BottomRight
         TopLeft
         BottomLeft
+        TopRightOutside = 4
     End Enum
 End Namespace

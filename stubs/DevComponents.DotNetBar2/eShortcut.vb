@@ -17,5 +17,6 @@ Namespace DevComponents.DotNetBar
         CtrlO
         CtrlN
         CtrlP
+        CtrlIns = 16
     End Enum
 End Namespace

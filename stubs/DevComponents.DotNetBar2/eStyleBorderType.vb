@@ -7,5 +7,6 @@ Namespace DevComponents.DotNetBar
         Etched
         Dash
         Etch
+        [Single] = 6
     End Enum
 End Namespace

@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eSymbolSet
         Material
+        [Default] = 1
     End Enum
 End Namespace

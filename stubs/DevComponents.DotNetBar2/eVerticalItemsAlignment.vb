@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eVerticalItemsAlignment
         Middle
+        Top = 1
     End Enum
 End Namespace

@@ -7,5 +7,6 @@ Namespace DevComponents.DotNetBar
         HideNonFocused
         HideNonMatchingText
         HideNonFocusedOrEnabled
+        HideNonMatching = 6
     End Enum
 End Namespace

@@ -5,5 +5,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Stretch
         Centered
         Tile
+        BottomLeft = 4
+        ScaleContent = 5
+        StretchImage = 6
     End Enum
 End Namespace

@@ -4,5 +4,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Thin = 1
         Medium = 2
         Thick = 3
+        ExtraExtraThick = 4
     End Enum
 End Namespace

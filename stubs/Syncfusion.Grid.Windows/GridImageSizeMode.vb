@@ -4,5 +4,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Normal
         AutoStretch
         CenterAlways
+        Squeeze = 3
+        ZoomToFit = 4
     End Enum
 End Namespace

@@ -5,5 +5,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Disabled
         Enabled
         ShowAlways
+        Always = 4
+        Normal = 5
+        Standard = 6
     End Enum
 End Namespace

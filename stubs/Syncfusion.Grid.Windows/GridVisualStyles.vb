@@ -13,5 +13,7 @@ Namespace Syncfusion.Windows.Forms
         Office2010Blue
         Office2010Black
         Office2010Silver
+        Office2003 = 12
+        Office2007Custom = 13
     End Enum
 End Namespace

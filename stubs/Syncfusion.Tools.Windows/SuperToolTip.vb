@@ -13,6 +13,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             ControlDefault
             System
             Disabled
+            None = 3
         End Enum
 
         Public Enum SuperToolTipStyle

@@ -2,5 +2,6 @@
 Namespace Syncfusion.XlsIO
     Public Enum ExcelVersion
         Excel2013
+        Xlsx = 1
     End Enum
 End Namespace

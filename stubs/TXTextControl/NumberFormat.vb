@@ -6,5 +6,6 @@ Namespace TXTextControl
         LowercaseRoman = 2
         CapitalLetters = 3
         Letters = 4
+        ArabicBullet = 5
     End Enum
 End Namespace

@@ -10,5 +10,6 @@ Namespace DevComponents.AdvTree
         CenterBottom
         FarBottom
         [Default]
+        Center = 9
     End Enum
 End Namespace
