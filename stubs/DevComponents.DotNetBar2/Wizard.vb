@@ -45,7 +45,11 @@ Namespace DevComponents.DotNetBar
             Controls.Add(_body)
             Controls.Add(_footer)
             Controls.Add(_header)
-            AddHandler _back.Click, Sub() Move(-1, eWizardPageChangeSource.BackButton)
+            AddHandler _back.Click, Sub()
+                                        Dim c As New System.ComponentModel.CancelEventArgs()
+                                        RaiseEvent BackButtonClick(Me, c)
+                                        If Not c.Cancel Then Move(-1, eWizardPageChangeSource.BackButton)
+                                    End Sub
             AddHandler _next.Click, Sub()
                                         Dim c As New System.ComponentModel.CancelEventArgs()
                                         RaiseEvent NextButtonClick(Me, c)
@@ -53,7 +57,11 @@ Namespace DevComponents.DotNetBar
                                     End Sub
             AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
-            AddHandler _help.Click, Sub() RaiseEvent HelpButtonClick(Me, New System.ComponentModel.CancelEventArgs())
+            AddHandler _help.Click, Sub()
+                                        Dim c As New System.ComponentModel.CancelEventArgs()
+                                        If _selected IsNot Nothing Then _selected.OnHelpButtonClick(c)
+                                        If Not c.Cancel Then RaiseEvent HelpButtonClick(Me, c)
+                                    End Sub
             AddHandler WizardPages.Changed, Sub()
                                                          If _selected Is Nothing OrElse Not WizardPages.Contains(_selected) Then SelectedPage = WizardPages.FirstOrDefault()
                                                          UpdateButtons()
@@ -99,6 +107,17 @@ Namespace DevComponents.DotNetBar
             SelectedPage = a.NewPage
             RaiseEvent WizardPageChanged(Me, New WizardPageChangeEventArgs(old, a.NewPage, source))
         End Sub
+
+        Public Event BackButtonClick As System.ComponentModel.CancelEventHandler
+
+        Public Property HelpButtonVisible As Boolean
+            Get
+                Return _help.Visible
+            End Get
+            Set(value As Boolean)
+                _help.Visible = value
+            End Set
+        End Property
 
         Private Sub UpdateButtons()
             Dim i = WizardPages.IndexOf(_selected)

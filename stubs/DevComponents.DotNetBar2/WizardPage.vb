@@ -17,5 +17,15 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property Style As New ElementStyle
         Public ReadOnly Property StyleMouseOver As New ElementStyle
         Public ReadOnly Property StyleMouseDown As New ElementStyle
+
+        ' An interior page shows the wizard's header; an exterior (welcome/end) page does not.
+        Public Property InteriorPage As Boolean = True
+
+        ' Raised when the wizard's Help button is clicked while this page is shown, before the wizard's own event.
+        Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
+
+        Friend Sub OnHelpButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent HelpButtonClick(Me, e)
+        End Sub
     End Class
 End Namespace
