@@ -15,7 +15,6 @@ Partial Public Class cl11300_2017
     ''' <summary>
     ''' Hours in a day, used to turn days into Ms.
     ''' </summary>
-    Private Const ventiquattro As Double = 24
 
     Private Sub Epix5_Carica_Generatori_Combustibili()
 

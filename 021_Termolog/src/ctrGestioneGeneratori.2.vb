@@ -57,13 +57,6 @@ Partial Public Class ctrGestioneGeneratori
 #End Region
 
 #Region "EVENTI"
-    Public Event ev_nuovoGeneratore As ev_nuovoGeneratoreEventHandler
-    Public Event ev_nuovaCentrale As ev_nuovaCentraleEventHandler
-    Public Event ev_eliminaGeneratore As ev_eliminaGeneratoreEventHandler
-    Public Event ev_eliminaCentrale As ev_eliminaCentraleEventHandler
-    Public Event ev_duplicaCentrale As ev_duplicaCentraleEventHandler
-    Public Event ev_su As ev_suEventHandler
-    Public Event ev_giu As ev_giuEventHandler
 
 #End Region
 

@@ -15,7 +15,6 @@ Partial Public Class ctrRisultati_Diagramma
     ''' Three format sections: positive, negative, zero. Negatives print without a minus sign, and
     ''' zero prints as "-". So -3.5 shows "3.50" and 0 shows "-".
     ''' </summary>
-    Private Const cForma As String = "#,##0.00;#,##0.00;\-"
 
 
 #Region "FUNZIONI E SUBROUTINE"

@@ -9,7 +9,6 @@ Partial Public Class ctrRisultati_Diagramma
     Inherits System.Windows.Forms.UserControl
 
     '--- Costanti Formattazione ---'
-    Const cForma As String = "#,##0.00;#,##0.00;\-"
 
     '--- Variabili Globali ---'
 

@@ -9,7 +9,6 @@ Partial Public Class ctrRisultati_Diagramma
     ''' Three sections: positive, negative, zero. The negative section has no minus sign, so -1234.5
     ''' shows as "1,234.50", and zero shows as "-".
     ''' </summary>
-    Const cForma = "#,##0.00;#,##0.00;\-"
 
     ''' <summary>
     ''' Fills the grid with the monthly cooling balance of heated zone numZona, read from the saved

@@ -6,8 +6,6 @@ Partial Public Class ctrRisultati_Diagramma
     ''' 1234.5 gives "1,234.50", -3 gives "3.00" and 0 gives "-". The separators follow the current
     ''' culture.
     ''' </summary>
-    Private Const cForma As String = _
-        "#,##0.00;#,##0.00;\-"
 
 #Region "Distribuzione Secondaria...."
     ''' <summary>

@@ -10,7 +10,6 @@ Partial Public Class ctrRisultati_Diagramma
     ''' sign, so -1234.5 prints as "1,234.50", and an exact zero prints as "-". Separators
     ''' follow the current culture.
     ''' </summary>
-    Private Const cForma As String = "#,##0.00;#,##0.00;\-"
 
 
     ''' <summary>

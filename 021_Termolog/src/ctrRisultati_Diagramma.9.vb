@@ -17,7 +17,6 @@ Partial Public Class ctrRisultati_Diagramma
     ''' sign is shown, and zero is shown as a dash. For example, 1234.5 and -1234.5 both give
     ''' "1,234.50", and 0 gives "-".
     ''' </summary>
-    Private Const cForma = "#,##0.00;#,##0.00;\-"
 
 
     '==================================================================================================================================

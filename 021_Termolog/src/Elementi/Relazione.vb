@@ -10,6 +10,10 @@ Partial Public Class Relazione
 
     Public Event Massimo2 As Massimo2EventHandler
     Public Event Avanzamento2 As Avanzamento2EventHandler
+    Public Delegate Sub MassimoEventHandler(ByVal nummax As Integer)
+    Public Delegate Sub AvanzamentoEventHandler(ByVal testo As String)
+    Public Delegate Sub Massimo2EventHandler(ByVal nummax As Integer)
+    Public Delegate Sub Avanzamento2EventHandler(ByVal testo As String)
     Private progettoCorrente As TERMOLOG.Archivi.clProgetto
     Private txText As TXTextControl.TextControl
     Private folderTemp As String = ""
