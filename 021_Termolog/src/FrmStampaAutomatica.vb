@@ -97,7 +97,7 @@ Partial Public Class FrmStampaAutomatica
 
     Public Scenario As Certificazione.Scenario
     Public GUID_Diagnosi As String
-    Public MotoreOrario As EN_ISO_DIS_52016.clEN_ISO_DIS_52016
+    Public MotoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016
 
 
     Public Property EscludiAllegati As Boolean = False

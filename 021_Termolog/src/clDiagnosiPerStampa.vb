@@ -41,7 +41,7 @@ Partial Public Class clDiagnosiPerStampa
 
     Private pChiamatoDa As E_TIPO_STAMPA
 
-    Public MotoreOrario As EN_ISO_DIS_52016.clEN_ISO_DIS_52016
+    Public MotoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016
     Private DettagliImpianto As clSalvataggio_DettagliImpianto_2013
     Private normalizza As Boolean
 

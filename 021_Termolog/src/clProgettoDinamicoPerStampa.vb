@@ -16,7 +16,7 @@ Partial Public Class clProgettoDinamicoPerStampa
     Public dictRilievoFotoImp As Dictionary(Of String, String)                        'puntamento al dictRilievoFotoImp padre
     Private pProgettoCorrente As Archivi.clProgetto
     Public pGUID_CERTIFICAZIONE As String = ""                                        'puntamento al GUID Certificazione padre
-    Public MotoreOrario As EN_ISO_DIS_52016.clEN_ISO_DIS_52016
+    Public MotoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016
     Private ThreadIstanzaInvolucro As Threading.Thread
     Private _istanzaInvolucro As clInvolucro
     Private istanzaInvolucro_Calcolato As Boolean

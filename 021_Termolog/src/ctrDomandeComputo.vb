@@ -1034,7 +1034,7 @@ Public Class ctrDomandeComputo
     ''' The climate-zone index splits some categories in two: 0 to 2 get one code and 3 to 5 the
     ''' other. Any other index returns "" for those categories.
     ''' </summary>
-    Public Shared Function codificaMitePerCiC(ByVal cat As BonusFiscali.MiTE.E_CATEGORIA_MITE, ByVal zonaClimatica As Integer) As String
+    Public Shared Function codificaMitePerCiC(ByVal cat As Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE, ByVal zonaClimatica As Integer) As String
         Select Case cat
             Case BonusFiscali.MiTE.E_CATEGORIA_MITE.solareTermico
                 Return "CM3"

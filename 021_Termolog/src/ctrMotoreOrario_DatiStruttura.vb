@@ -4,7 +4,7 @@ Public Class ctrMotoreOrario_DatiStruttura
     ''' <summary>
     ''' Dati locali e globali struttura
     ''' </summary>
-    Sub New_Load(Struttura As EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Structure)
+    Sub New_Load(Struttura As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Structure)
         ' An error skips only the failing statement, so later fields still get filled.
         On Error Resume Next
         SetDatiStruttura(Struttura)
@@ -20,7 +20,7 @@ Public Class ctrMotoreOrario_DatiStruttura
         Next
     End Sub
 
-    Private Sub SetDatiStruttura(Struttura As EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Structure)
+    Private Sub SetDatiStruttura(Struttura As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Structure)
         On Error Resume Next
         With Struttura
             lblNome.Text = String.Format("{0} ({1})", .Name, .Codice)

@@ -113,7 +113,7 @@ Public Class ctrOpaca_Mite
 
     End Sub
 
-    Public ReadOnly Property CategoriaMiTESelezionata As BonusFiscali.MiTE.E_CATEGORIA_MITE
+    Public ReadOnly Property CategoriaMiTESelezionata As Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE
         Get
 
             If cmbMite.SelectedIndex < 0 Then

@@ -37,7 +37,7 @@ Partial Public Class frm_FinestraNew
     ''' Reads the tax-bonus category straight from cmbMite on every access, so it always reflects
     ''' the current combo selection rather than a stored value.
     ''' </summary>
-    Private ReadOnly Property CategoriaMiTESelezionata As BonusFiscali.MiTE.E_CATEGORIA_MITE
+    Private ReadOnly Property CategoriaMiTESelezionata As Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE
         Get
             ' With no selection, -1 is returned cast to the enum, which need not be a defined
             ' member, so callers must test for it before treating it as a category.

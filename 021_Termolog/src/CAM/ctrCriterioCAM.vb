@@ -15,7 +15,7 @@ Public Class ctrCriterioCAM
     <System.ComponentModel.Browsable(True)> _
     <System.ComponentModel.DefaultValue(clCAM.CRITERI_CAM.Prestazione_DRM_2_3_2)> _
     <System.ComponentModel.Description("Imposta il criterio da visualizzare.")> _
-    <System.ComponentModel.DesignerSerialization.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
     Property CriterioCAM() As clCAM.CRITERI_CAM
         Get
             Return criterio

@@ -27,7 +27,7 @@ Public Class ctrPiastrellaCAM
     <System.ComponentModel.Browsable(True)> _
     <System.ComponentModel.DefaultValue(clCAM.CRITERI_CAM.Prestazione_DRM_2_3_2)> _
     <System.ComponentModel.Description("Imposta il decreto da visualizzare.")> _
-    <System.ComponentModel.DesignerSerialization.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
     Property VerificaCAM() As clCAM.CRITERI_CAM
         Get
             Return tipoVerifica
@@ -41,7 +41,7 @@ Public Class ctrPiastrellaCAM
     <System.ComponentModel.Browsable(True)> _
     <System.ComponentModel.DefaultValue("")> _
     <System.ComponentModel.Description("Titolo del decreto.")> _
-    <System.ComponentModel.DesignerSerialization.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
     Property Titolo() As String
         Get
             Return lblTitolo.Text
@@ -55,7 +55,7 @@ Public Class ctrPiastrellaCAM
     <System.ComponentModel.Browsable(True)> _
     <System.ComponentModel.DefaultValue("")> _
     <System.ComponentModel.Description("Note aggiuntive della verifica.")> _
-    <System.ComponentModel.DesignerSerialization.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
     Property Note() As String
         Get
             Return lblNote.Text
@@ -70,7 +70,7 @@ Public Class ctrPiastrellaCAM
     <System.ComponentModel.Browsable(True)> _
     <System.ComponentModel.DefaultValue(STATO_VERIFICA.ND)> _
     <System.ComponentModel.Description("Imposta lo stato della verifica del criterio.")> _
-    <System.ComponentModel.DesignerSerialization.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+    <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
     Overloads Property Verifica() As STATO_VERIFICA
         Get
             Return stato
@@ -100,7 +100,7 @@ Public Class ctrPiastrellaCAM
 <System.ComponentModel.Browsable(True)> _
 <System.ComponentModel.DefaultValue(False)> _
 <System.ComponentModel.Description("Imposta se il controllo è selezionato.")> _
-<System.ComponentModel.DesignerSerialization.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
+<System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)> _
     Overloads Property Selected() As Boolean
         Get
             Return selezionato
