@@ -25,7 +25,6 @@ Partial Public Class clDiagnosiPerStampa
     ''' Units filled ByRef by the category calls in Calcola_ConsolidaRisultati and set to "-" when
     ''' empty. They are public so other parts of the class can read them after the calculation.
     ''' </summary>
-    Public pUM_Carbone, pUM_Biomassa_liquida_o_gassosa, pUM_Rifiuti_solidi_urbani, pUM_Teleraffrescamento As String
 
     Private Sub Calcola_ConsolidaRisultati(ByRef Scenario As Scenario)
 

@@ -16,7 +16,6 @@ Partial Public Class ctrHOME_DatiGenerali
 
     Dim pListaNomiXML_LimitiNormative As New List(Of String)
 
-    Private Declare Auto Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As Integer, <MarshalAs(UnmanagedType.LPWStr)> ByVal lParam As String) As Int32
 
     Private Function controlliCampi(Optional silente As Boolean = False) As Boolean
         On Error Resume Next

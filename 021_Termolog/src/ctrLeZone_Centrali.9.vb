@@ -7,7 +7,6 @@ Imports DevComponents.AdvTree
 Partial Public Class ctrLeZone_Centrali
     Inherits System.Windows.Forms.UserControl
 
-    Dim folderTemp$
 
 
     ''' <summary>

@@ -17,7 +17,6 @@ Partial Friend Class ctrSELEZIONE_Strutture
     ''' Declare with the ANSI entry point. VB copies the ByVal String buffer back after the call, so
     ''' pszOut receives the compacted path.
     ''' </summary>
-    Private Declare Function PathCompactPathEx Lib "shlwapi.dll" Alias "PathCompactPathExA" (ByVal pszOut As String, ByVal pszSrc As String, ByVal cchMax As UInteger, ByVal dwFlags As Integer) As Boolean
 #End Region
 
     Public WithEvents PictureBox1 As System.Windows.Forms.PictureBox

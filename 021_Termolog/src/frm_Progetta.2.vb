@@ -8,7 +8,6 @@ Partial Class frm_Progetta
     Public WithEvents txtMite As System.Windows.Forms.Label
     Public WithEvents lblMite As System.Windows.Forms.Label
 
-    Private Property bordoChiusura As Syncfusion.Windows.Forms.Grid.GridBorder
     Private Property p_Irraggia As Double
     Public Property DevoDuplicare As Boolean
     Public Property DevoMigliorare As Boolean

@@ -14,7 +14,6 @@ Namespace Itaca
 Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSerializable
 
 #Region "proprietà generali"
-    Public Delegate Sub ProcessataUnaStrutturaEventHandler()
 #End Region
 
     ''' <summary>
