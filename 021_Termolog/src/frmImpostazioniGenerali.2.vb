@@ -9,16 +9,6 @@ Partial Public Class frmImpostazioniGenerali
 
     Private WithEvents Label35 As Label
 
-    Private Property cmbFormat_U As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_R As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_Spessore As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_CapacitaTermica As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_Potenza As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_Epi As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_L As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_Volume As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_Densita As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private Property cmbFormat_Area As DevComponents.DotNetBar.Controls.ComboBoxEx
 
     Private Sub initForm()
         ' Any failing step is skipped and the following lines still run, so one combo that cannot

@@ -16,7 +16,6 @@ Partial Class frm_Progetta
     Public Property SoloVetro As Boolean
     Private Property p_r As Single
     Private Property p_ro As Single
-    Private Property p_DisegnoOpaca As Termolog.Archivi.Draw.DrawOpaca
     Private Property CategoriaMaterialeTemp As String
     Private Property p_SorgenteTree As Boolean
     Private Property p_Copia As Boolean
