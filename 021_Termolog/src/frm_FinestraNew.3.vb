@@ -24,7 +24,7 @@ Partial Public Class frm_FinestraNew
     Inherits LogicalForm
 
 
-    Dim frmFinestraSchedule1 As New frm_finestraSchedule
+    Private WithEvents frmFinestraSchedule1 As New frm_finestraSchedule
 
 
     Dim pFontStd As New Font("Segoe UI", 9, FontStyle.Regular)

@@ -501,7 +501,7 @@ Partial Public Class frm_Progetta
 
     End Sub
 
-    Friend TWElencoMateriali As New AdvTree
+    Friend WithEvents TWElencoMateriali As New AdvTree
     Friend WithEvents BackgroundWorker1 As New BackgroundWorker
 
 
