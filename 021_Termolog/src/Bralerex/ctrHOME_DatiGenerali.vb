@@ -8,14 +8,14 @@ Imports DevComponents.Instrumentation
 Imports RensaTra.Controlli.LogicalHighlighted
 Imports Syncfusion.Grid.Windows.DataGrid
 Imports Syncfusion.GridExcelConverter.Windows
-Imports Bralerex.Archivi
-Imports Bralerex.Archivi.clDati
-Imports Bralerex.Archivi.clProgetto
-Imports Bralerex.Archivi.Elementi
-Imports Bralerex.ArchiviUI
-Imports Bralerex.Computi
-Imports Bralerex.Solare.clSolare
-Imports Bralerex.Strumenti
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.clDati
+Imports TERMOLOG.Archivi.clProgetto
+Imports TERMOLOG.Archivi.Elementi
+Imports TERMOLOG.ArchiviUI
+Imports TERMOLOG.Computi
+Imports TERMOLOG.Solare.clSolare
+Imports TERMOLOG.Strumenti
 Namespace Global.Termolog
 Partial Public Class ctrHOME_DatiGenerali
     Inherits UserControl

@@ -1,6 +1,6 @@
 Imports Termolog
-Imports Bralerex.Archivi.Certificazione
-Imports Bralerex.Archivi
+Imports TERMOLOG.Archivi.Certificazione
+Imports TERMOLOG.Archivi
 
 Namespace Global.Termolog
 Public Class frmCILAS_Wizard

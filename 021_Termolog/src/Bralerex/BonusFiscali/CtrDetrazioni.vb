@@ -1,7 +1,7 @@
 Imports Termolog
-Imports Bralerex.VerificheDiLegge
-Imports Bralerex.Archivi
-Imports TABELLE = Bralerex.VerificheDiLegge.clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE
+Imports TERMOLOG.VerificheDiLegge
+Imports TERMOLOG.Archivi
+Imports TABELLE = TERMOLOG.VerificheDiLegge.clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE
 
 
 Namespace Global.Termolog.BonusFiscali
