@@ -14,9 +14,9 @@ Public Class cl11300
     ''' Recupera_FEM_Combustibile_EnergiaElettrica.
     ''' </summary>
     Protected iCombustibili As Dictionary(Of String, clCombustibile) = New Dictionary(Of String, clCombustibile)
-    Public dictionaryFINESTRE As New Dictionary(Of Integer, Elementi.Finestra)
-    Public dictionaryOPACHE As New Dictionary(Of Integer, Elementi.Opaca)
-    Public dictionaryPRECALCOLATE As New Dictionary(Of Integer, Elementi.Precalcolata)
+    Public dictionaryFINESTRE As New Dictionary(Of Integer, Archivi.Elementi.Finestra)
+    Public dictionaryOPACHE As New Dictionary(Of Integer, Archivi.Elementi.Opaca)
+    Public dictionaryPRECALCOLATE As New Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
     Public Edificio As Edificio.Edificio
     Public progettoCorrente As clProgetto
     Public folderTemp As String = ""
@@ -41,7 +41,7 @@ Public Class cl11300
     Protected p_idComune As Integer
     Protected p_idRegione As Integer
     Protected p_Comune As String = ""
-    Protected Comune As Elementi.Comune
+    Protected Comune As Archivi.Elementi.Comune
     Protected nomeDB_RELAZIONE As String = ""
     Protected nomeDB_ARCHIVIO As String = ""
 
@@ -481,7 +481,7 @@ Public Class cl11300
                         If SolareFotovoltaico_Flora.Collettore_DaArchivio Then
                             If SolareFotovoltaico_Flora.IdCollettore > 0 Then
 
-                                Dim pv As New Elementi.clPannelloFotovoltaico
+                                Dim pv As New Archivi.Elementi.clPannelloFotovoltaico
 
                                 pv.readFromDB(SolareFotovoltaico_Flora.IdCollettore, Nothing)
                                 If pv.SupAssorbente > 0 Then
@@ -546,7 +546,7 @@ Public Class cl11300
         If Comune Is Nothing OrElse Comune.Nome <> nomeComune Then
 
             If StoCalcolandoConComuneTRENTO OrElse StoCalcolandoConComuneTORINO Then
-                Comune = New Elementi.Comune
+                Comune = New Archivi.Elementi.Comune
                 Comune.RetrieveFromDbSqlCE(nomeComune, nomeDB_ARCHIVIO)
             Else
                 Comune = progettoCorrente.istanzaComune

@@ -395,13 +395,13 @@ Public Class clGriglia_Consip
         If corta Then Exit Sub
         If DettagliInvolucro.outINV_ZoneRiscaldate Is Nothing Then Exit Sub
 
-        For Each ZR As Edificio.clZonaRiscaldata_11300 In DettagliInvolucro.outINV_ZoneRiscaldate
+        For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In DettagliInvolucro.outINV_ZoneRiscaldate
             CreaTabella_ZR(ZR)
             AvanzaProgress()
         Next
     End Sub
 
-    Private Sub CreaTabella_UI(ByVal UI As Edificio.UnitàImmobiliare)
+    Private Sub CreaTabella_UI(ByVal UI As Archivi.Edificio.UnitàImmobiliare)
         On Error Resume Next
         TitoloTabella(UI.Nome, E_COLONNA.Cosa, E_COLONNA.Totale)
 
@@ -440,11 +440,11 @@ Public Class clGriglia_Consip
 
     End Sub
 
-    Private Sub CreaTabella_ZR(ByVal ZR As Edificio.clZonaRiscaldata_11300)
+    Private Sub CreaTabella_ZR(ByVal ZR As Archivi.Edificio.clZonaRiscaldata_11300)
         On Error Resume Next
         ' The archive entry gives the general data, while ZR itself gives the computed outINV
         ' results. Both refer to the same zone through Id.
-        Dim ZoneRiscaldateArchivio As Edificio.clZonaRiscaldata_11300 = Me.ZoneArchivio.Find(ZR.Id)
+        Dim ZoneRiscaldateArchivio As Archivi.Edificio.clZonaRiscaldata_11300 = Me.ZoneArchivio.Find(ZR.Id)
 
         TitoloTabella(ZoneRiscaldateArchivio.Descrizione, E_COLONNA.Cosa, E_COLONNA.Totale)
 

@@ -17,7 +17,7 @@ Partial Public Class clXLS_Involucro
         On Error Resume Next
 
         Dim nI As Integer
-        Dim ZNR_SERRA As Edificio.clZonaConfinante
+        Dim ZNR_SERRA As Archivi.Edificio.clZonaConfinante
         Dim Descrizione As String
 
         ' The block is 8 columns by 3 rows: a title row plus the template rows below it. The 8
@@ -91,7 +91,7 @@ Partial Public Class clXLS_Involucro
     ''' row. nRiga is left just past that row.
     ''' </summary>
     Private Sub XLS_ApportiSolari_Opache_ZNR_SERRE_CaptazioneEffettiva_RigheTabella(ByVal nColonneTabella As Integer, _
-                                                                                    ByRef ZNR_SERRA As Edificio.clZonaConfinante)
+                                                                                    ByRef ZNR_SERRA As Archivi.Edificio.clZonaConfinante)
 
         On Error Resume Next
 
@@ -175,7 +175,7 @@ Partial Public Class clXLS_Involucro
         On Error Resume Next
 
         Dim nI As Integer
-        Dim ZNR_SERRA As Edificio.clZonaConfinante
+        Dim ZNR_SERRA As Archivi.Edificio.clZonaConfinante
         Dim Descrizione As String
 
         ' 16 columns: code, element, beta, gamma, then 12 months.
@@ -231,7 +231,7 @@ Partial Public Class clXLS_Involucro
     End Sub
 
     Private Sub XLS_ApportiSolari_Serramenti_ZNR_SERRE_SuperficieOpaca_RigheTabella(ByVal nColonneTabella As Integer, _
-                                                                                    ByRef ZNR_SERRA As Edificio.clZonaConfinante)
+                                                                                    ByRef ZNR_SERRA As Archivi.Edificio.clZonaConfinante)
 
         On Error Resume Next
 
@@ -330,7 +330,7 @@ Partial Public Class clXLS_Involucro
 
         On Error Resume Next
         Dim nI As Integer
-        Dim ZNR_SERRA As Edificio.clZonaConfinante
+        Dim ZNR_SERRA As Archivi.Edificio.clZonaConfinante
         Dim Descrizione As String
         ' 16 columns: code, element, net area, Ff_2013, then 12 months.
         nColonneRange = 16
@@ -383,7 +383,7 @@ Partial Public Class clXLS_Involucro
         Next
     End Sub
     Private Sub XLS_ApportiSolari_Serramenti_ZNR_SERRE_CaptazioneEffettiva_RigheTabella(ByVal nColonneTabella As Integer, _
-                                                                                        ByRef ZNR_SERRA As Edificio.clZonaConfinante)
+                                                                                        ByRef ZNR_SERRA As Archivi.Edificio.clZonaConfinante)
         On Error Resume Next
         Dim Dispersione As clDispersione_11300
 

@@ -33,23 +33,23 @@ Public Class ctrOpaca_Dinamico
     End Sub
 
     Private Sub btnCalcolaRC_Interna_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_Interna.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNA)
     End Sub
 
     Private Sub btnCalcolaRC_esterna_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_esterna.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNA)
     End Sub
 
     Private Sub btnCalcolaRC_distribuita_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_distribuita.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.DISTRIBUITA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.DISTRIBUITA)
     End Sub
 
     Private Sub btnCalcolaRC_centrale_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_centrale.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.Centrale)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Centrale)
     End Sub
 
     Private Sub btnCalcolaRC_ie_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_ie.Click
-        Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.InternaESterna)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.InternaESterna)
     End Sub
 
     Private Sub PanelMotoreOrario_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
@@ -164,7 +164,7 @@ Public Class ctrOpaca_Dinamico
     ''' Loads a model into the fields and then rebuilds the nodes grid, which needs foglio to be set
     ''' already.
     ''' </summary>
-    Public Sub Mostra(ByVal istanzaOpaca As Elementi.Opaca)
+    Public Sub Mostra(ByVal istanzaOpaca As Archivi.Elementi.Opaca)
 
         Me.txthre.Text = istanzaOpaca.hre
         Me.txthri.Text = istanzaOpaca.hri
@@ -197,7 +197,7 @@ Public Class ctrOpaca_Dinamico
     End Sub
 
 
-    Public Sub Registra(ByVal unaopaca As Elementi.Opaca)
+    Public Sub Registra(ByVal unaopaca As Archivi.Elementi.Opaca)
 
         ' These four are converted unconditionally. The fields below are written only when their
         ' text is numeric; otherwise the model keeps its previous value.
@@ -227,14 +227,14 @@ Public Class ctrOpaca_Dinamico
         ' In user mode the entered node values are kept; otherwise they are recomputed with no
         ' insulation position. The nodes grid is rebuilt in both cases.
         If Me.chkOrario_SchemaUtente.Checked = False Then
-            Me.MotoreOrario_SimulaStruttura(Elementi.Opaca.E_POSIZIONE_ISOLANTE.nessuna)
+            Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.nessuna)
         End If
 
         Me.generaNodiDiCalcolo()
 
     End Sub
 
-    Public Sub MotoreOrario_SimulaStruttura(ByVal pos As Elementi.Opaca.E_POSIZIONE_ISOLANTE)
+    Public Sub MotoreOrario_SimulaStruttura(ByVal pos As Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE)
         ' If modelloOpaca fails or returns Nothing, each assignment below is skipped and the text
         ' boxes keep their old values. The result is written neither back to p_Struttura nor to
         ' the nodes grid. p_Struttura must be set before calling.

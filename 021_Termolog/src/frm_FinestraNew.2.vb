@@ -24,44 +24,20 @@ Partial Public Class frm_FinestraNew
     ''' them to the new one, because the field is WithEvents.
     ''' </summary>
     Private WithEvents dataListener As RensaTra.Controlli.DataChangeListener
-    Private Property inDuplicazione As Boolean
     Private Property pSchedTot As DIAGNOSI.clSchedulings
-    Private Property pFontStd As Font
-    Private Property TESTO_Alzata As String
-    Private Property COLORE_Alzata As System.Drawing.Color
-    Private Property TESTO_Abbassata As String
-    Private Property COLORE_Abbassata As System.Drawing.Color
     Public Property DevoDuplicare As Boolean
     Public Property DevoMigliorare As Boolean
     Private Property pModificato As Boolean
-    Public Property nomeDb As String
-    Private Property progettoCorrente As Archivi.clProgetto
     Private Property Edificio As Archivi.Edificio.Edificio
     Private Property VisualizzaComeCERTIFICATORE As Boolean
-    Public Property IDStruttura As Integer
-    Private Property LavoroSuArchivio As Boolean
-    Private Property pIndiceZonaComune As Integer
-    Private Property ControllareComuneELimiti As Boolean
-    Public Property HoRegistrato_Cancellato_Qualcosa As Boolean
-    Private Property StrutturaUtilizzataNelleDispersioni As Boolean
-    Private Property oggettoDispersioni As ctrDispersioni
-    Private Property foldertemp As String
-    Private Property SecondoSerramentoLabel As String
-    Private Property PrimoSerramentoLabel As String
-    Private Property DatiSecondoSerramentoLinkLabel As String
-    Private Property DatiPrimoSerramentoLinkLabel As String
-    Private Property LAST_testoSchermatureMobili As String
-    Private Property mantieniValori As Boolean
 
-    Public Property istanzaFinestra As Elementi.Finestra
-    Public Property istanzaFinestraTemplate As Elementi.Finestra
-    Public Property ModalitàVeloce As Boolean
+    Public Property istanzaFinestraTemplate As Archivi.Elementi.Finestra
 
     ''' <summary>
     ''' Reads the tax-bonus category straight from cmbMite on every access, so it always reflects
     ''' the current combo selection rather than a stored value.
     ''' </summary>
-    Private ReadOnly Property CategoriaMiTESelezionata As BonusFiscali.MiTE.E_CATEGORIA_MITE
+    Private ReadOnly Property CategoriaMiTESelezionata As Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE
         Get
             ' With no selection, -1 is returned cast to the enum, which need not be a defined
             ' member, so callers must test for it before treating it as a category.

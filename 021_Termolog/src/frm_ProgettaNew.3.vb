@@ -304,7 +304,7 @@ Partial Public Class frm_ProgettaNew
 
     End Sub
 
-    Public Sub New(ByVal folder As String, ByVal _IDStruttura As Integer, ByVal _CategoriaStruttura_perNuovo_COMBO As String, ByVal _nomeDb As String, ByVal _progettoCorrente As clProgetto, ByVal _Owner As Form, ByVal _StrutturaUtilizzataNelleDispersioni As Boolean, ByVal _oggettoDispersioni As ctrDispersioni, Optional ByVal _SoloVetro As Boolean = False, Optional ByVal _Struttura As Elementi.Opaca = Nothing, Optional ByVal _nome As String = "", Optional ByVal _verso As String = "")
+    Public Sub New(ByVal folder As String, ByVal _IDStruttura As Integer, ByVal _CategoriaStruttura_perNuovo_COMBO As String, ByVal _nomeDb As String, ByVal _progettoCorrente As clProgetto, ByVal _Owner As Form, ByVal _StrutturaUtilizzataNelleDispersioni As Boolean, ByVal _oggettoDispersioni As ctrDispersioni, Optional ByVal _SoloVetro As Boolean = False, Optional ByVal _Struttura As Archivi.Elementi.Opaca = Nothing, Optional ByVal _nome As String = "", Optional ByVal _verso As String = "")
         On Error Resume Next
         FolderTemp = folder
         Me.Cursor = Cursors.WaitCursor
@@ -366,7 +366,7 @@ Partial Public Class frm_ProgettaNew
         End If
         ctrOpaca_Nome1.Blocca(Not LavoroSuArchivioGenerale And StrutturaUtilizzataNelleDispersioni)
 
-        pStruttura = New Elementi.Opaca(progettoCorrente, FolderTemp)
+        pStruttura = New Archivi.Elementi.Opaca(progettoCorrente, FolderTemp)
 
         ' In the general archive, conditions come from the general database with the project's
         ' municipality, or the saved default without a project; otherwise they come from the
@@ -474,7 +474,7 @@ Partial Public Class frm_ProgettaNew
         If p_EsciSubito Then Exit Sub
         p_MeseInizioRisc = 9
         p_MeseFineRisc = 3
-        Dim oComune As New Elementi.Comune
+        Dim oComune As New Archivi.Elementi.Comune
         oComune.RetrieveFromDb(cmbComuneText, nomeDb, Nothing)
         p_IndiceZonaComune = oComune.ZonaClimatica_INDICE
 
@@ -541,7 +541,7 @@ Partial Public Class frm_ProgettaNew
         Me.Cursor = Cursors.WaitCursor
 
         ' An ID of 0 means the municipality has not been resolved yet, so it is looked up by name.
-        If pIDComune = 0 Then pIDComune = Elementi.Comune.FromComuneToId(cmbComuneText, nomeDb)
+        If pIDComune = 0 Then pIDComune = Archivi.Elementi.Comune.FromComuneToId(cmbComuneText, nomeDb)
 
         Dim sfasamento As New Sfasamento_Calcolo(pStruttura, pIDComune, nomeDb, pStruttura.Esposizione_Stringa, Not progettoCorrente Is Nothing)
 

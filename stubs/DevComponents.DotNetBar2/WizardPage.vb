@@ -24,6 +24,15 @@ Namespace DevComponents.DotNetBar
         Friend Sub OnNextButtonClick(e As System.ComponentModel.CancelEventArgs)
             RaiseEvent NextButtonClick(Me, e)
         End Sub
+
+        ' An interior page shows the wizard's header; an exterior (welcome/end) page does not.
         Public Property InteriorPage As Boolean = True
+
+        ' Raised when the wizard's Help button is clicked while this page is shown, before the wizard's own event.
+        Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
+
+        Friend Sub OnHelpButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent HelpButtonClick(Me, e)
+        End Sub
     End Class
 End Namespace

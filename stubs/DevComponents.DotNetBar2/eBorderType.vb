@@ -6,5 +6,7 @@ Namespace DevComponents.DotNetBar
         RaisedInner
         Etched
         RoundedRectangle
+        DashedLine = 5
+        Sunken = 6
     End Enum
 End Namespace

@@ -18,5 +18,7 @@ Namespace DevComponents.DotNetBar
         Office2010WithBackground = 12
         ' named by parts 014 (SOSTENIBILITA) and 024 (PDC)
         White = 13
+        Office2010BlackWithOrange = 14
+        Office2010BlackWithOrangeMouseOver = 15
     End Enum
 End Namespace

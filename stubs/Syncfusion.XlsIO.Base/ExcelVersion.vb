@@ -3,5 +3,6 @@ Namespace Syncfusion.XlsIO
     Public Enum ExcelVersion
         Excel2013
         Excel97to2003
+        Xlsx = 2
     End Enum
 End Namespace

@@ -1,8 +1,8 @@
 Imports Termolog
-Imports Bralerex.Archivi.Certificazione
-Imports Bralerex.Archivi
+Imports TERMOLOG.Archivi.Certificazione
+Imports TERMOLOG.Archivi
 
-Namespace Global.Bralerex
+Namespace Global.Termolog
 Public Class frmCILAS_Wizard
 
     Private pCilas As Cilas = New Cilas

@@ -48,8 +48,8 @@ Namespace CASACLIMA_PRO
         ''' Clear is called. Data changed in the database after the first read is not picked up
         ''' before then.
         ''' </summary>
-        Private Shared Dispersioni As Dictionary(Of Integer, Edificio.clCollezioneDispersioni_11300)
-        Protected Default ReadOnly Property DispersioniZona(ByVal idZona As Integer) As Edificio.clCollezioneDispersioni_11300
+        Private Shared Dispersioni As Dictionary(Of Integer, Archivi.Edificio.clCollezioneDispersioni_11300)
+        Protected Default ReadOnly Property DispersioniZona(ByVal idZona As Integer) As Archivi.Edificio.clCollezioneDispersioni_11300
             Get
                 ' Opens only when no open connection exists and closes only what it opened, so
                 ' calls made inside CaricaDati reuse the open connection.
@@ -61,7 +61,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property DispersioniZona(ByVal idZona As Integer, cnn As SqlCeConnection) As Edificio.clCollezioneDispersioni_11300
+        Private Shared ReadOnly Property DispersioniZona(ByVal idZona As Integer, cnn As SqlCeConnection) As Archivi.Edificio.clCollezioneDispersioni_11300
             Get
                 If Dispersioni Is Nothing Then Dispersioni = New Dictionary(Of Integer, clCollezioneDispersioni_11300)
 
@@ -78,8 +78,8 @@ Namespace CASACLIMA_PRO
             End Get
         End Property
 
-        Private Shared Precalcolate As Dictionary(Of Integer, Elementi.Precalcolata)
-        Protected ReadOnly Property Precalcolata(ByVal IDStruttura As Integer) As Elementi.Precalcolata
+        Private Shared Precalcolate As Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
+        Protected ReadOnly Property Precalcolata(ByVal IDStruttura As Integer) As Archivi.Elementi.Precalcolata
             Get
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
@@ -89,7 +89,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property Precalcolata(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Elementi.Precalcolata
+        Private Shared ReadOnly Property Precalcolata(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Precalcolata
             Get
                 If Precalcolate Is Nothing Then Precalcolate = New Dictionary(Of Integer, Elementi.Precalcolata)
 
@@ -104,8 +104,8 @@ Namespace CASACLIMA_PRO
             End Get
         End Property
 
-        Private Shared Opache As Dictionary(Of Integer, Elementi.Opaca)
-        Protected ReadOnly Property Opaca(ByVal IDStruttura As Integer) As Elementi.Opaca
+        Private Shared Opache As Dictionary(Of Integer, Archivi.Elementi.Opaca)
+        Protected ReadOnly Property Opaca(ByVal IDStruttura As Integer) As Archivi.Elementi.Opaca
             Get
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
@@ -115,7 +115,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property Opaca(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Elementi.Opaca
+        Private Shared ReadOnly Property Opaca(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Opaca
             Get
                 If Opache Is Nothing Then Opache = New Dictionary(Of Integer, Elementi.Opaca)
 
@@ -130,8 +130,8 @@ Namespace CASACLIMA_PRO
             End Get
         End Property
 
-        Private Shared Finestre As Dictionary(Of Integer, Elementi.Finestra)
-        Protected ReadOnly Property Finestra(ByVal IDStruttura As Integer) As Elementi.Finestra
+        Private Shared Finestre As Dictionary(Of Integer, Archivi.Elementi.Finestra)
+        Protected ReadOnly Property Finestra(ByVal IDStruttura As Integer) As Archivi.Elementi.Finestra
             Get
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
@@ -141,7 +141,7 @@ Namespace CASACLIMA_PRO
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property Finestra(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Elementi.Finestra
+        Private Shared ReadOnly Property Finestra(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Finestra
             Get
                 If Finestre Is Nothing Then Finestre = New Dictionary(Of Integer, Elementi.Finestra)
 
@@ -201,7 +201,7 @@ Namespace CASACLIMA_PRO
         ''' become one. For example, structure 5 at gamma 89.8 and 90.2 with beta 0 both give the
         ''' key "5|90|0".
         ''' </summary>
-        Public Shared Function AccorpaDispersioniEsterne(lista As List(Of Edificio.clDispersione_11300)) As List(Of Edificio.clDispersione_11300)
+        Public Shared Function AccorpaDispersioniEsterne(lista As List(Of Archivi.Edificio.clDispersione_11300)) As List(Of Archivi.Edificio.clDispersione_11300)
             On Error Resume Next
             If DispersioneAccorpate Is Nothing Then DispersioneAccorpate = New Dictionary(Of String, String)
 
@@ -229,7 +229,7 @@ Namespace CASACLIMA_PRO
         ''' <summary>
         ''' Here the merge key is structure plus Verso, regardless of angles.
         ''' </summary>
-        Public Shared Function AccorpaDispersioni(lista As List(Of Edificio.clDispersione_11300)) As List(Of Edificio.clDispersione_11300)
+        Public Shared Function AccorpaDispersioni(lista As List(Of Archivi.Edificio.clDispersione_11300)) As List(Of Archivi.Edificio.clDispersione_11300)
             On Error Resume Next
             If DispersioneAccorpate Is Nothing Then DispersioneAccorpate = New Dictionary(Of String, String)
 
