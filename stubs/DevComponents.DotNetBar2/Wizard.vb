@@ -53,7 +53,11 @@ Namespace DevComponents.DotNetBar
                                     End Sub
             AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
-            AddHandler _help.Click, Sub() RaiseEvent HelpButtonClick(Me, New System.ComponentModel.CancelEventArgs())
+            AddHandler _help.Click, Sub()
+                                        Dim c As New System.ComponentModel.CancelEventArgs()
+                                        If _selected IsNot Nothing Then _selected.RaiseHelpButtonClick(c)
+                                        If Not c.Cancel Then RaiseEvent HelpButtonClick(Me, c)
+                                    End Sub
             AddHandler WizardPages.Changed, Sub()
                                                          If _selected Is Nothing OrElse Not WizardPages.Contains(_selected) Then SelectedPage = WizardPages.FirstOrDefault()
                                                          UpdateButtons()

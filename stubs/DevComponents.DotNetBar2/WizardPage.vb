@@ -17,5 +17,12 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property Style As New ElementStyle
         Public ReadOnly Property StyleMouseOver As New ElementStyle
         Public ReadOnly Property StyleMouseDown As New ElementStyle
+
+        ' The wizard's Help button pressed while this page is shown.
+        Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
+
+        Friend Sub RaiseHelpButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent HelpButtonClick(Me, e)
+        End Sub
     End Class
 End Namespace

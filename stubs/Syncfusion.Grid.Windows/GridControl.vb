@@ -83,7 +83,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Model.CurrentCell
             End Get
         End Property
-        Public Shadows ReadOnly Property Rows As New GridRowsInfo(Model)
+        Public Shadows ReadOnly Property Rows As New GridRowsInfo(Model) With {.Grid = Me}
         Public ReadOnly Property Selections As New GridSelections(Me)
         Public ReadOnly Property TableStyle As New GridStyleInfo
         Public Property HScrollPixel As Boolean

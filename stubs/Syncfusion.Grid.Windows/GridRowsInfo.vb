@@ -17,16 +17,21 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' Removes the rows first to last; the rows below move up.
         Public Sub RemoveRange(first As Integer, last As Integer)
             model.MoveRows(last + 1, first - last - 1)
+            If Grid IsNot Nothing Then Grid.RaiseRowsRemoved(first, last)
         End Sub
 
         ' Inserts count empty rows at index; the rows from there move down.
         Public Sub InsertRange(index As Integer, count As Integer)
             model.MoveRows(index, count)
+            If Grid IsNot Nothing Then Grid.RaiseRowsInserted(index, count)
         End Sub
 
         ' Moves the row 'from' to the place 'dest'; the rows between close up.
         Public Sub MoveRange(from As Integer, dest As Integer)
             model.MoveRow(from, dest)
         End Sub
+
+        ' The grid whose rows these are: it tells of rows inserted and removed.
+        Friend Property Grid As GridControl
     End Class
 End Namespace

@@ -9,7 +9,7 @@ Namespace Chart
 Partial Public Class ctrChartJS
     Inherits UserControl
 
-    Private ReadOnly browser As New WebView2 With {.Dock = DockStyle.Fill}
+    Private WithEvents browser As New WebView2 With {.Dock = DockStyle.Fill}
 
     ''' <summary>The chart page (.html); empty while no chart is set.</summary>
     Public Property NomeFile As String = ""
@@ -64,6 +64,13 @@ Partial Public Class ctrChartJS
             wb.Save()
             wb.Close()
         End Using
+    End Sub
+
+    ''' <summary>A mouse button released over the chart page (the browser's mouse-up, in the control's coordinates).</summary>
+    Public Event WebViewMouseUp(sender As Object, e As MouseEventArgs)
+
+    Private Sub browser_MouseUp(sender As Object, e As MouseEventArgs) Handles browser.MouseUp
+        RaiseEvent WebViewMouseUp(Me, e)
     End Sub
 
 End Class

@@ -33,5 +33,13 @@ Namespace DevComponents.DotNetBar.Controls
                 SelectedIndex = Nodes.IndexOf(value)
             End Set
         End Property
+
+        ' The drop-down list closed.
+        Public Event PopupClose As EventHandler
+
+        Protected Overrides Sub OnDropDownClosed(e As EventArgs)
+            MyBase.OnDropDownClosed(e)
+            RaiseEvent PopupClose(Me, e)
+        End Sub
     End Class
 End Namespace

@@ -12,5 +12,27 @@ Namespace devDept.Eyeshot
         ' The stand-in draws nothing, so there is no view to fit: the camera stays as it is.
         Public Sub ZoomFit()
         End Sub
+
+        Public Property Size As System.Drawing.Size
+        Public Property Location As System.Drawing.Point
+        Public Property Background As New devDept.Graphics.BackgroundSettings()
+        Public Property ShowLabels As Boolean = True
+        Public Property AutoHideLabels As Boolean
+        Public Property Rotate As New RotateSettings()
+        Public Property Zoom As New ZoomSettings()
+        Public Property Pan As New PanSettings()
+        Public Property OriginSymbol As New OriginSymbol()
+        Public Property ViewCubeIcon As New ViewCubeIcon()
+        Public Property CoordinateSystemIcon As New CoordinateSystemIcon()
+        Public Property Grid As New Grid()
+
+        ' The views a viewport keeps by number; the stand-in keeps their count only.
+        Public Class SavedViewsManager
+            Public Property Capacity As Integer
+
+            Public Sub New(capacity As Integer)
+                Me.Capacity = capacity
+            End Sub
+        End Class
     End Class
 End Namespace

@@ -3,11 +3,6 @@ Namespace TERMOLOG.Solare
     Partial Public Class ctrCartaSolare
         Inherits System.Windows.Forms.UserControl
 
-        Private pRaggioSunChart As Single
-        Private mDefaultConfiguration As Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
-        Private p_LFoglio As Single
-        Private p_gridy As Single
-        Private p_TestoPos As Bralerex.XCAD2D.D2D.Entities.Shape
 
         'ROUTINES
 

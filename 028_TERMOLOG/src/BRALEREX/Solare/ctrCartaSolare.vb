@@ -12,16 +12,6 @@ Namespace TERMOLOG.Solare
     Partial Public Class ctrCartaSolare
         Inherits UserControl
 
-        Friend WithEvents D2DF As Designer2D
-        Private p_Poligono As Archivi.Geometria.Poligono
-        Private p_Scala As Single
-        Private p_Scalay As Single
-        Private p_Ox As Single
-        Private p_Oy As Single
-        Private p_DeltaX As Single
-        Private p_DeltaY As Single
-        Private p_LastShape As String
-        Private p_latitudine As String
 
         ''' <summary>
         ''' Scales the longer side to targetSize and keeps the aspect ratio. 1100x800 with 550 gives
@@ -250,12 +240,10 @@ Namespace TERMOLOG.Solare
             ostacolo.Poligono.Add(New punto(angleSx, -45))
         End Sub
 
-        Private pOrtoChecked As Boolean
         Sub settaOrto(value As Boolean)
             pOrtoChecked = value
         End Sub
 
-        Private pCircolare As Boolean
         Sub settaCircolare(value As Boolean)
             pCircolare = value
         End Sub
@@ -415,7 +403,6 @@ Namespace TERMOLOG.Solare
             End If
         End Sub
 
-        Private pButtonPanChecked As Boolean
 
         ''' <summary>
         ''' Sposta l'immagine solare
@@ -565,12 +552,6 @@ Namespace TERMOLOG.Solare
 #Region "Sfondo DXF"
 
 
-        ''' <summary>
-        ''' Disegna lo sfondo con il file DXF
-        ''' </summary>
-        Private sfondoDaImportare As Archivi.DXF.SfondoDXF
-        Private pSfondoGrigio As Boolean
-        Private pAttenuazioneSfondoInGrigio As Single
         Public Sub DisegnaSfondo(ByVal dove As Designer2D)
 
             If sfondoDaImportare Is Nothing Then Exit Sub

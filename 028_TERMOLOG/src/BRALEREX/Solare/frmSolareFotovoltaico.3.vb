@@ -14,26 +14,7 @@ Namespace TERMOLOG.Solare
 Partial Public Class frmSolareFotovoltaico
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Dim pLastComune As String
-    Dim pComuneCorrente As Archivi.Elementi.Comune
-    Dim pMotoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016
-    Const cMinutiUpdateTicketRapidi = 15
 
-    Private WithEvents recentPlacesItemsPanel As DevComponents.DotNetBar.ItemPanel
-    Private WithEvents recentDocsItemPane As DevComponents.DotNetBar.ItemPanel
-    Friend WithEvents TABDatiGenerali As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents btnCalcolo_Calcola As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnSuperTab_SalvaConNome As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
-    Private WithEvents btnSuperTab_Condividi As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents CtrRisultati As ctrPannelloFotovoltaico_Risultati
-    Friend WithEvents TabCartaSolare As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents cmbGradoVentilazione As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Private WithEvents btnOkDaFuori As DevComponents.DotNetBar.ButtonX
-    Private WithEvents istanzaPhv As Archivi.Solare.clSolarePhv
-    Private WithEvents pGraficojs As Strumenti.Chart.ctrChartJS
-    Private WithEvents Tabella As Syncfusion.Windows.Forms.Grid.GridControl
-    Friend WithEvents ctrCartaSolare1 As ctrCartaSolare
 
 #Region "HANDLES FORM"
 

@@ -12,57 +12,16 @@ Namespace TERMOLOG.Solare
 Partial Public Class ctrCartaSolare
     Inherits System.Windows.Forms.UserControl
 
-    Public Property comune As String
 
-    Public Property Provincia As String
 
-    Public Property Sole As clSole
 
-    Enum E_STATI As Integer
 
-        E_SELEZIONE = 0
 
-        E_STOP = 1
 
-        E_LAYER_VISIBILITA = 2
 
-        E_PAN = 3
-
-        E_ZOOMWINDOW = 4
-
-        E_SPOSTA_SFONDO = 5
-
-        E_CALLOUT = 6
-
-        E_DIM_LINEARE = 7
-
-        E_DIM_ALLINEATA = 8
-
-        E_DIM_ANGOLO_INTERNO = 9
-
-        E_DIM_DIAMETRALE = 10
-
-        E_DIM_RAGGIO = 11
-
-        E_INSERTOSTACOLO = 12
-
-        E_INSERTOSTACOLO_RETTANGOLO = 13
-
-        E_INSERTOSTACOLO_EDIFICIO = 14
-
-    End Enum
-
-    Public Property Modo As E_STATI
-
-    Property Ostacoli As clOstacoli
-
-    Property AzimutPannello As Double
-
-    Property BetaPannello As Double
 
     Private WithEvents SuperToolTip2 As DevComponents.DotNetBar.SuperTooltip
 
-    Private Property pDizionarioLayer As Dictionary(Of String, Boolean)
 
     ''' <summary>
     ''' Both paths store the current mode in p_OldModo, so Modo_Resume can return to it. On Error

@@ -15,22 +15,6 @@ Namespace TERMOLOG.Solare
 Partial Public Class ctrCartaSolare
     Inherits System.Windows.Forms.UserControl
 
-    ''' <summary>
-    ''' Values after DisegnoOstacoli are numbered implicitly (ElencoShadings = 2 up to
-    ''' InserisciTesto = 5), so inserting a member in between shifts every later value.
-    ''' </summary>
-    Public Enum E_STATI
-        ''' <summary>
-        ''' Nessuno is 0, the default of any E_STATI field, so Modo and p_OldModo read as Nessuno
-        ''' until they are set.
-        ''' </summary>
-        Nessuno = 0
-        DisegnoOstacoli = 1
-        ElencoShadings
-        DisegnoEdificio
-        DisegnoIntero
-        InserisciTesto
-    End Enum
 
     Public Event CambiaInCircolare As CambiaInCircolareEventHandler
     Public Event aggiornaBottoniRibbon As aggiornaBottoniRibbonEventHandler

@@ -11,7 +11,6 @@ Partial Public Class frmSolareFotovoltaico
     Private WithEvents btnSuperTab_VideoCORSO As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnSuperTab_Note As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnSuperTab_Licenza As DevComponents.DotNetBar.ButtonItem
-    Private WithEvents SuperToolTip2 As DevComponents.DotNetBar.SuperTooltip
     Private WithEvents ctrBonus1 As ctrBonusFiscaliFotovoltaico
 
 #Region " Definizione Variabili "
@@ -38,17 +37,14 @@ Partial Public Class frmSolareFotovoltaico
 
     Private Property pProgettoAperto As Boolean
 
-    Private Property pNomeFileCorrente As String
     Private Property pModificato As Boolean
     Private Property pVersioneDEMO As Boolean
     Private Property foldertemp As String
 
     Private Property pMeseCorrente As Integer
-    Private Property p_DB_PerComune As String
 
     Private Property istanzaPhv As TERMOLOG.Archivi.Solare.clSolarePhv
 
-    Private Property pProvincia As String
 
     Private Property pSkippaStat As Boolean
     Private Property pNuovo As Boolean
@@ -57,14 +53,7 @@ Partial Public Class frmSolareFotovoltaico
     Private Property pCoeffUm As Double
     Private Property pTestoUM As String
 
-    Private Property pGraficojs As Strumenti.Chart.ctrChartJS
-    ''' <summary>
-    ''' The grid and the chart are held as properties rather than WithEvents fields, so no Handles
-    ''' clauses can bind to their events.
-    ''' </summary>
-    Private Property Tabella As Syncfusion.Windows.Forms.Grid.GridControl
 
-    Private Property DizioPulsanti As Dictionary(Of String, ButtonItem)
 
 #End Region
 

@@ -12,16 +12,7 @@ Partial Public Class frmSolareFotovoltaico
 
 #Region "DECLARE"
 
-    ''' <summary>
-    ''' Temporary working folder, used by the panel archive view, by Ctrl+click on the projects link
-    ''' and for collecting screenshots.
-    ''' </summary>
-    Private foldertemp As String
 
-    ''' <summary>
-    ''' Can be Nothing; every write to it is guarded.
-    ''' </summary>
-    Private istanzaPhv As clSolarePhv
 #End Region
 
     Private Sub cmdRiflettanza_Click(sender As System.Object, e As System.EventArgs) Handles cmdRiflettanza.Click

@@ -25,7 +25,6 @@ Partial Public Class frmSolareFotovoltaico
     Inherits DevComponents.DotNetBar.RibbonForm
 
 #Region "Variabili"
-    Public Property AvviatoDaEsterno As eAvvio
     Private pLastComune As String = ""
     Private pComuneCorrente As New Comune
     Private pMotoreOrario As New clEN_ISO_DIS_52016
@@ -36,7 +35,6 @@ Partial Public Class frmSolareFotovoltaico
     Private Tabella As New GridControl
     Private DizioPulsanti As New Generic.Dictionary(Of String, DevComponents.DotNetBar.ButtonItem)
     Private WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
-    Dim pSkippaStat As eAvvio
     Private pLastComuneInCoda As String = ""
 #End Region
 

@@ -314,7 +314,7 @@ Public Class frmView
 
     End Sub
 
-    Private Sub CtrCloud1_DownloadElemento(ByVal elemento As TERMOLOG.Archivi.it.logical.www.ElementoCommunity) Handles ctrCloud1.DownloadElemento
+    Private Sub CtrCloud1_DownloadElemento(ByVal elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity) Handles ctrCloud1.DownloadElemento
 
         On Error Resume Next
 
@@ -328,7 +328,7 @@ Public Class frmView
 
     End Sub
 
-    Public Shared Function Cloud_Download_Pannello(ByVal FolderTemp As String, ByVal Elemento As TERMOLOG.Archivi.it.logical.www.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+    Public Shared Function Cloud_Download_Pannello(ByVal FolderTemp As String, ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
 
         ' Errors are skipped, so a failed read or insert still reaches the end and returns the
         ' current daISerivere value.

@@ -1,0 +1,9 @@
+' Stand-in for DevComponents.DotNetBar.eSliderLabelPosition: where a SliderItem shows its label.
+Namespace DevComponents.DotNetBar
+    Public Enum eSliderLabelPosition
+        Left
+        Right
+        Top
+        Bottom
+    End Enum
+End Namespace
