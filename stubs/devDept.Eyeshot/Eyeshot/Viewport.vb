@@ -34,5 +34,8 @@ Namespace devDept.Eyeshot
                 Me.Capacity = capacity
             End Sub
         End Class
+
+        ' The legends of contour plots.
+        Public Property Legends As Legend() = {New Legend()}
     End Class
 End Namespace
