@@ -66,7 +66,6 @@ Partial Public Class ctrDisegno
 
     End Function
 
-    Private Property PoligoniSelezionati As List(Of PonteTermicoFEM_Poligono)
 
     Public Sub UnisciPoligoni()
         On Error Resume Next

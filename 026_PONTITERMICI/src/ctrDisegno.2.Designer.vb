@@ -1,7 +1,7 @@
 Partial Class ctrDisegno
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents ViewportLayout1 As Servizi.ctrModellatore
+    Friend WithEvents ViewportLayout1 As ctrModellatore
     Friend WithEvents GroupBarRight As Syncfusion.Windows.Forms.Tools.GroupBar
     Friend WithEvents GroupBarItem1 As Syncfusion.Windows.Forms.Tools.GroupBarItem
     Friend WithEvents GroupBarItem2 As Syncfusion.Windows.Forms.Tools.GroupBarItem

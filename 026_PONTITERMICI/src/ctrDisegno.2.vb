@@ -33,14 +33,9 @@ Partial Public Class ctrDisegno
         End Get
     End Property
 
-    Private Property MaterialeSelezionato As Materiale
-    Private Property PoligoniSelezionati As List(Of PonteTermicoFEM_Poligono)
 
-    Property Semitrasparenza As Single
 
-    Property idSegmentoMisura As Integer
 
-    Property Visualizza As E_COSA_VISUALIZZO
 
     Property Stato() As E_STATO
         Get
@@ -64,6 +59,5 @@ Partial Public Class ctrDisegno
         End Set
     End Property
 
-    Property Snap As E_SNAP
 
 End Class

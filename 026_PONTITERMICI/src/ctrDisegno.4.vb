@@ -12,7 +12,6 @@ Partial Public Class ctrDisegno
     Inherits System.Windows.Forms.UserControl
 
     'EDITING
-    Public Property Editing As E_EDITING
    
     Private Sub txtTextInput_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtTextInput.KeyDown
         ' Any exception in this handler is skipped and execution continues at the next statement,

@@ -91,12 +91,7 @@ Partial Public Class frmCC
         combo.SelectedIndex = 0
     End Sub
 
-    Public Property MostraPSI As Boolean
-    Public Property MostraMesh As Boolean
-    Public Property Modificato As Boolean
-    Public Property AvviatoDaTERMOLOG As Boolean
 
-    Private Property pListaAutoComplete As AutoCompleteStringCollection
     Private Sub me_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         On Error Resume Next
         Modificato = True

@@ -22,18 +22,12 @@ Partial Public Class frmMain
 
 #Region " Variabili "
 
-    Private Property pGUIDPerControllo As String
-    Private Property pAvviatoDaProgettistaOCertificatore As Boolean
 
     ''' <summary>
     ''' Until it is first set, this holds the enum's zero value, whichever member that is.
     ''' </summary>
     Private Property pLastModoCalcolo As ctrCalcolo.E_COSA_VISUALIZZO
 
-    ''' <summary>
-    ''' This defaults to False, so the form behaves as a full version until the flag is set.
-    ''' </summary>
-    Private Property pVersioneDEMO As Boolean
 
     ''' <summary>
     ''' This counter starts at 0 and the flag below starts at False.
@@ -41,22 +35,11 @@ Partial Public Class frmMain
     Private Property pnumProve As Integer
     Private Property pProvaSb As Boolean
 
-    Private Property pnomefilehelpfast As String
     Private Property pEsci As Boolean
-    ''' <summary>
-    ''' This is Nothing, not an empty string, until it is assigned.
-    ''' </summary>
-    Private Property _FolderTemp As String
-    Private Property pNomeDB As String
 #End Region
 
 #Region "Proprieta"
 
-    ''' <summary>
-    ''' This auto-property is Nothing until it is assigned, so anything that reads it must cope with
-    ''' no project being loaded.
-    ''' </summary>
-    Public Property ProgettoCorrente As TERMOLOG.Archivi.clProgetto
 
     Private WithEvents ctrStampa1 As BRALEREX.ArchiviUI.ctrStampa
 

@@ -18,7 +18,6 @@ Partial Public Class frmMain
     Inherits RibbonForm
 
 
-    Public Modificato As Boolean
 
 
     Private Sub btnRecenti_CambiaCartellaProgetti_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRecenti_Cartella.Click
@@ -86,7 +85,6 @@ Partial Public Class frmMain
         ' Draws a one-pixel gray line along the top edge of the status bar.
         e.Graphics.DrawLine(System.Drawing.Pens.Gray, 0, 0, StatusStrip1.Width, 0)
     End Sub
-    Public FolderTemp As String
     Private Sub TABHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TABHome.Click
         On Error Resume Next
         ' When ModificaPendente returns False, the switch is cancelled and the current panel stays
@@ -99,8 +97,6 @@ Partial Public Class frmMain
         TabSelezionata = sender
     End Sub
 
-    Public Modo As E_MODO
-    Public TabSelezionata As RibbonTabItem
 
     Private Sub TABDisegno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TABDisegno.Click
         If Not ModificaPendente() Then Exit Sub

@@ -14,11 +14,8 @@ Imports TERMOLOG.Strumenti
 Partial Public Class frmMain
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private Property pNomeDB As String
 
-    Private Property DizioPulsanti As Dictionary(Of String, ButtonItem)
 
-    Public Property FolderTemp As String
 
     ''' <summary>
     ''' The outcomes are as follows. Offline gives demo mode. A successful silent login activates

@@ -4,10 +4,7 @@ Partial Public Class frmWizard
 #Region "VARIABILI"
     Private WithEvents ctrWizard_cc1 As PONTITERMICI.ctrWizard_cc
 
-    Private Property leOpache As TERMOLOG.Archivi.Elementi.clCollezioneOpache
-    Private Property iMateriali As TERMOLOG.Archivi.Elementi.clCollezioneMateriali
 
-    Private Property pStabile As Boolean
 
 #End Region
 

@@ -16,18 +16,8 @@ Partial Public Class frmWizard
     Private WithEvents ctrWizard_CoperturaPiana1 As ctrWizard_CoperturaPiana
     Private WithEvents ctrWizard_TipoSerramento1 As ctrWizard_TipoSerramento
 
-    ''' <summary>
-    ''' When True the wizard edits an existing bridge: its data are read once loading finishes, and
-    ''' the description is not regenerated.
-    ''' </summary>
-    Public Property Modifica As Boolean
 
-    ''' <summary>
-    ''' When True the municipality field on the boundary-conditions page is disabled.
-    ''' </summary>
-    Public Property AvviatoDaProgettistaOCertificatore As Boolean
 
-    Public Property PonteTermico As PonteTermicoFEM
 
     Public Property nomeDB As String
         Get
@@ -41,12 +31,7 @@ Partial Public Class frmWizard
         End Set
     End Property
 
-    Public Property ProgettoCorrente As clProgetto
 
-    Public Property Comune As String
-    Public Property CAP As String
-    Public Property Provincia As String
-    Public Property DatiClimaticiProvincia As Boolean = False
     Public Sub New()
         MyBase.New()
         ' This call is required by the designer.

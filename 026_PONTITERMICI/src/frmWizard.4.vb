@@ -3,8 +3,6 @@ Imports TERMOLOG.Archivi
 Partial Public Class frmWizard
     Inherits RensaTra.LogicalForm
 
-    Private WithEvents leOpache As Elementi.clCollezioneOpache
-    Private WithEvents iMateriali As Elementi.clCollezioneMateriali
 
     ''' <summary>
     ''' Reloads the default materials, then pushes iMateriali into the material lists of every
