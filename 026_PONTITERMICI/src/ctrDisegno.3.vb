@@ -61,7 +61,7 @@ Partial Public Class ctrDisegno
         DxfViewer1.soloDWGDXF()
     End Sub
 
-    Private WithEvents lbl2 As New Label
+    Private WithEvents lbl2 As New System.Windows.Forms.Label
     Public Property Editing As E_EDITING
         Set(value As E_EDITING)
 

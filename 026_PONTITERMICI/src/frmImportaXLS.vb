@@ -13,7 +13,7 @@ Public Class frmImportaXLS
     Private pFattoMateriali As Boolean
     Private pDizionarioMateriali As New Dictionary(Of String, Integer)
     Public Property NomeDB As String
-    Public Property Ponte As PontiTermici.PonteTermicoFEM
+    Public Property Ponte As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
     Private pFileName As String
 
     Public Overloads Property FileName As String

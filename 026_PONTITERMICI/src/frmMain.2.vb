@@ -41,7 +41,7 @@ Partial Public Class frmMain
 #Region "Proprieta"
 
 
-    Private WithEvents ctrStampa1 As BRALEREX.ArchiviUI.ctrStampa
+    Private WithEvents ctrStampa1 As ctrStampa
 
 #End Region
 

@@ -53,6 +53,7 @@ Namespace DevComponents.DotNetBar
                 c = b
             Else
                 c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True}
+                If TypeOf item Is LabelItem Then AddHandler c.DoubleClick, Sub() DirectCast(item, LabelItem).RaiseDoubleClick()
             End If
             c.Visible = item.Visible
             c.Enabled = item.Enabled

@@ -99,9 +99,13 @@ Namespace DevComponents.DotNetBar
             Dim a As New WizardCancelPageChangeEventArgs(_selected, WizardPages(i), source)
             RaiseEvent WizardPageChanging(Me, a)
             If a.Cancel OrElse a.NewPage Is Nothing Then Return
+            a.NewPage.RaiseBeforePageDisplayed(a)
+            If a.Cancel OrElse a.NewPage Is Nothing Then Return
             Dim old = _selected
             SelectedPage = a.NewPage
-            RaiseEvent WizardPageChanged(Me, New WizardPageChangeEventArgs(old, a.NewPage, source))
+            Dim c As New WizardPageChangeEventArgs(old, a.NewPage, source)
+            RaiseEvent WizardPageChanged(Me, c)
+            a.NewPage.RaiseAfterPageDisplayed(c)
         End Sub
 
         Private Sub UpdateButtons()

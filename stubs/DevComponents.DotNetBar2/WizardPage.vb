@@ -24,5 +24,17 @@ Namespace DevComponents.DotNetBar
         Friend Sub RaiseHelpButtonClick(e As System.ComponentModel.CancelEventArgs)
             RaiseEvent HelpButtonClick(Me, e)
         End Sub
+
+        ' Before the wizard shows this page (a handler may cancel the change) and after it has.
+        Public Event BeforePageDisplayed As EventHandler(Of WizardCancelPageChangeEventArgs)
+        Public Event AfterPageDisplayed As EventHandler(Of WizardPageChangeEventArgs)
+
+        Friend Sub RaiseBeforePageDisplayed(e As WizardCancelPageChangeEventArgs)
+            RaiseEvent BeforePageDisplayed(Me, e)
+        End Sub
+
+        Friend Sub RaiseAfterPageDisplayed(e As WizardPageChangeEventArgs)
+            RaiseEvent AfterPageDisplayed(Me, e)
+        End Sub
     End Class
 End Namespace

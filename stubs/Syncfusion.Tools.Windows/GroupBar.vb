@@ -6,6 +6,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         Private _selected As Integer = -1
 
         Public Event GroupBarItemSelected As EventHandler
+        ' Asks the brush of each item's header as the headers are laid out.
+        Public Event ProvideGroupBarItemBrush As EventHandler(Of ProvideGroupBarItemBrushEventArgs)
 
         Public ReadOnly Property GroupBarItems As New GroupBarItemCollection
         Public ReadOnly Property ThemeStyle As New GroupBarStyleInfo
@@ -53,6 +55,9 @@ Namespace Syncfusion.Windows.Forms.Tools
                 Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = GroupBarItemHeight, .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
                 If it.Font IsNot Nothing Then b.Font = it.Font
                 AddHandler b.Click, Sub() SelectedItem = n
+                Dim pb As New ProvideGroupBarItemBrushEventArgs(n)
+                RaiseEvent ProvideGroupBarItemBrush(Me, pb)
+                If TypeOf pb.BackgroundBrush Is System.Drawing.SolidBrush Then b.BackColor = DirectCast(pb.BackgroundBrush, System.Drawing.SolidBrush).Color
                 Controls.Add(b)
             Next
             ResumeLayout()

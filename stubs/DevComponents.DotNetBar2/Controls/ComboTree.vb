@@ -41,5 +41,15 @@ Namespace DevComponents.DotNetBar.Controls
             MyBase.OnDropDownClosed(e)
             RaiseEvent PopupClose(Me, e)
         End Sub
+
+        ' The second custom button, beside the first; it raises ButtonCustom2Click.
+        Public Event ButtonCustom2Click As EventHandler
+        Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton2()
+
+        Private Function NewCustomButton2() As InputButtonSettings
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
+            Return New InputButtonSettings(Me, b)
+        End Function
     End Class
 End Namespace

@@ -17,6 +17,7 @@ Namespace devDept.Eyeshot
 
         Public Sub StartWork(work As WorkUnit)
             work.Run()
+            LavoroFinito(work)
         End Sub
     End Class
 End Namespace

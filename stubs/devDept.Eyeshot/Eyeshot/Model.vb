@@ -5,7 +5,7 @@ Imports devDept.Eyeshot.Entities
 
 Namespace devDept.Eyeshot
     Partial Public Class Model
-        Inherits UserControl
+        Inherits Environment
         Implements ISupportInitialize
 
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>

@@ -1,0 +1,50 @@
+' Stand-in for devDept.Eyeshot.Environment: the base of the Model viewport: its selection and work-completed events, the
+' overlay drawing step and the mapping between the control's pixels and the model's XY plane (one unit per pixel, y
+' upwards from the bottom edge, as nothing is rendered to project with a camera).
+Imports devDept.Geometry
+
+Namespace devDept.Eyeshot
+    Public Class Environment
+        Inherits System.Windows.Forms.UserControl
+
+        ' The parameters of a drawing pass.
+        Public Class DrawSceneParams
+        End Class
+
+        ' The entities that a selection change added and removed.
+        Public Class SelectionChangedEventArgs
+            Inherits EventArgs
+
+            Public ReadOnly Property AddedItems As New List(Of Object)
+            Public ReadOnly Property RemovedItems As New List(Of Object)
+        End Class
+
+        Public Event SelectionChanged As EventHandler
+        Public Event WorkCompleted As EventHandler(Of WorkCompletedEventArgs)
+
+        Protected ReadOnly Property renderContext As New devDept.Graphics.RenderContextBase()
+
+        Protected Overridable Sub DrawOverlay(myParams As DrawSceneParams)
+        End Sub
+
+        Protected Sub OnSelectionChanged(e As SelectionChangedEventArgs)
+            RaiseEvent SelectionChanged(Me, e)
+        End Sub
+
+        ' A work unit has run: it finishes its own step, then the event tells the owner.
+        Friend Sub LavoroFinito(work As WorkUnit)
+            work.Completa(Me)
+            RaiseEvent WorkCompleted(Me, New WorkCompletedEventArgs(work))
+        End Sub
+
+        Public Function ScreenToPlane(mousePos As System.Drawing.Point, plane As Plane, ByRef pt As Point3D) As Boolean
+            pt = New Point3D(mousePos.X, Height - mousePos.Y, 0)
+            Return True
+        End Function
+
+        Public Function WorldToScreen(p As Point3D) As Point3D
+            If p Is Nothing Then Return New Point3D()
+            Return New Point3D(p.X, p.Y, 0)
+        End Function
+    End Class
+End Namespace
