@@ -51,5 +51,39 @@ Namespace DevComponents.DotNetBar.Controls
             AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
             Return New InputButtonSettings(Me, b)
         End Function
+
+        ' The tree of the drop-down, with its columns and grid lines; the drawing style, background and licence key are
+        ' kept only.
+        Public ReadOnly Property AdvTree As New DevComponents.AdvTree.AdvTree
+        Public Property Style As DevComponents.DotNetBar.eDotNetBarStyle
+        Public Property LicenseKey As String
+        Public ReadOnly Property BackgroundStyle As New DevComponents.DotNetBar.ElementStyle
+
+        Public ReadOnly Property Columns As DevComponents.AdvTree.ColumnHeaderCollection
+            Get
+                Return AdvTree.Columns
+            End Get
+        End Property
+
+        Public Property GridRowLines As Boolean
+            Get
+                Return AdvTree.GridRowLines
+            End Get
+            Set(value As Boolean)
+                AdvTree.GridRowLines = value
+            End Set
+        End Property
+
+        Public Property GridLinesColor As System.Drawing.Color
+            Get
+                Return AdvTree.GridLinesColor
+            End Get
+            Set(value As System.Drawing.Color)
+                AdvTree.GridLinesColor = value
+            End Set
+        End Property
+
+        ' The drop-down arrow is the list's own: this setting is kept and shows no second button.
+        Public ReadOnly Property ButtonDropDown As InputButtonSettings = New InputButtonSettings(Me, New System.Windows.Forms.Button With {.Visible = False, .Width = 0})
     End Class
 End Namespace

@@ -49,5 +49,12 @@ Namespace devDept.Eyeshot.Entities
         Public Overrides Function Clone() As Object
             Return CopiaDati(New Line(CType(StartPoint.Clone(), Point3D), CType(EndPoint.Clone(), Point3D)))
         End Function
+
+        ' The two end points.
+        Public ReadOnly Property Vertices As Point3D()
+            Get
+                Return {StartPoint, EndPoint}
+            End Get
+        End Property
     End Class
 End Namespace

@@ -23,5 +23,7 @@ Namespace devDept.Eyeshot
             Me.Visible = visible
             Me.AlwaysBehind = alwaysBehind
         End Sub
+
+        Public Property FillColor As System.Drawing.Color = System.Drawing.Color.Transparent
     End Class
 End Namespace

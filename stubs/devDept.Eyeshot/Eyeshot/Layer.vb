@@ -14,5 +14,9 @@ Namespace devDept.Eyeshot
             Me.New(name)
             Me.Color = color
         End Sub
+
+        ' Whether the layer's entities can be picked, and whether an export writes them.
+        Public Property Locked As Boolean
+        Public Property Exportable As Boolean = True
     End Class
 End Namespace

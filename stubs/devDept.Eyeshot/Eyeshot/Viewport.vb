@@ -37,5 +37,15 @@ Namespace devDept.Eyeshot
 
         ' The legends of contour plots.
         Public Property Legends As Legend() = {New Legend()}
+
+        ' The grids the viewport can show (the first is Grid).
+        Public Property Grids As Grid()
+            Get
+                Return {Grid}
+            End Get
+            Set(value As Grid())
+                If value IsNot Nothing AndAlso value.Length > 0 Then Grid = value(0)
+            End Set
+        End Property
     End Class
 End Namespace

@@ -1,0 +1,8 @@
+' Stand-in for devDept.Eyeshot.Entities.Entity (continued): the bounding box brought up to date from the entity's points.
+Namespace devDept.Eyeshot.Entities
+    Partial Public Class Entity
+        Public Sub UpdateBoundingBox(Optional data As Object = Nothing)
+            Regen(0)
+        End Sub
+    End Class
+End Namespace
