@@ -410,6 +410,48 @@ Partial Public Class frmMain
         Ig1.Aggiorna(False)
     End Sub
 
+    ' The insulation chosen on an element's panel changes how the selected elements are drawn.
+    Private Sub ctrInv_AggiornaStile(sender As Object, e As EventArgs) Handles ctrInvParete.AggiornaStile, ctrInvCopertura.AggiornaStile, ctrInvPavimento.AggiornaStile, ctrInvSoffitto.AggiornaStile, ctrInvApertura.AggiornaStile
+        IG_resettaStile()
+        Ig1.Aggiorna(False)
+    End Sub
+
+    ' The building's data were written into the project: it has changes to save.
+    Private Sub ctrEdificio_Aggiornato(sender As Object, e As EventArgs) Handles ctrEdificio.Aggiornato
+        Modificato = True
+    End Sub
+
+    ' The roof's pitch (the panel's "Inclinazione" button): the roof dialog of the drawing, then the roof is rebuilt
+    ' from its outline with the new slope, as for the other roofs the drawing edits.
+    Private Sub ctrInvCopertura_Modifica(guid As String, idDB As Integer) Handles ctrInvCopertura.Modifica
+        On Error Resume Next
+        Dim str As ElementiGrafici.Struttura = Ig1.pEdificio.Livelli(Ig1.Livelli_LivelloCorrente).Strutture.Find(guid)
+        If str Is Nothing Then Exit Sub
+        Dim dialogo As New TERMOLOG.IG.frmCopertura_Angolo(True)
+        dialogo.SetParametri(str.ParametriCopertura, str.Grafica.coordinateCoperturaManuali)
+        dialogo.Spessore = str.Spessore
+        dialogo.Nome = str.Nome
+        If dialogo.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        str.Spessore = dialogo.Spessore
+        str.Nome = dialogo.Nome
+        Dim filo As New WW.Math.Geometry.Polygon2D
+        filo.Add(New WW.Math.Point2D(str.Grafica.Punti(0).X, str.Grafica.Punti(0).Y))
+        filo.Add(New WW.Math.Point2D(str.Grafica.Punti(1).X, str.Grafica.Punti(1).Y))
+        Dim punti3d As List(Of WW.Math.Point3D) = TERMOLOG.IG.IG.Coperture_CreaDaPoligono(str.Grafica.GetPoligono, dialogo.Pendenza, dialogo.altezzaMinima, New List(Of WW.Math.Geometry.Polygon2D) From {filo}, str.Spessore, Ig1.Livelli_LivelloCorrente)
+        If punti3d.Count > 0 Then
+            str.Grafica.Punti = New List(Of PointF)
+            str.Grafica.Punti3D = New List(Of Punto3D)
+            For Each p As WW.Math.Point3D In punti3d
+                str.Grafica.Punti.Add(New PointF(p.X, p.Y))
+                str.Grafica.Punti3D.Add(New Punto3D(p.X, p.Y, p.Z))
+            Next
+            str.ParametriCopertura = dialogo.GetParametri
+            str.Grafica.coordinateCoperturaManuali = dialogo.coordinateUtente
+        End If
+        Modificato = True
+        Ig1.Aggiorna(False)
+    End Sub
+
 
 
 
