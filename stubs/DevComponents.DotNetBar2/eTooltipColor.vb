@@ -8,5 +8,8 @@ Namespace DevComponents.DotNetBar
         Blue
         Office2003
         Lemon
+        Lime = 7
+        Office2007Black = 8
+        Office2007Yellow = 9
     End Enum
 End Namespace

@@ -19,5 +19,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             RaiseEvent CellCursor(Me, a)
             Cursor = If(a.Cancel AndAlso a.Cursor IsNot Nothing, a.Cursor, System.Windows.Forms.Cursors.Default)
         End Sub
+
+        Public ReadOnly Property ThemeStyle As New GridThemeStyleInfo
     End Class
 End Namespace

@@ -9,48 +9,9 @@ Partial Public Class frmSolareTermico_11328_11300
     '13,1.5
     '13.1,.20
     '13.1,1.15
-    Friend WithEvents txtSs As RensaTra.Controlli.LogicalTextBox
     '13.1,1.10
-    Private pComuneCorrente As Archivi.Elementi.Comune
-    ''' <summary>
-    ''' Name of the comune last loaded into pComuneCorrente, used to skip reloading.
-    ''' </summary>
-    Private pLastComune As String
-    Private cartaRettangolare As Boolean
-    Private cartaCircolare As Boolean
-    Private carta3D As Boolean
 
-    Friend WithEvents OK_Button As System.Windows.Forms.Button
-    Friend WithEvents ApplicationButton1 As DevComponents.DotNetBar.ApplicationButton
-    Friend WithEvents TABDatiGenerali As DevComponents.DotNetBar.RibbonTabItem
-    Private WithEvents recentPlacesItemsPanel As DevComponents.DotNetBar.ItemPanel
-    Private WithEvents recentDocsItemPane As DevComponents.DotNetBar.ItemPanel
-    Friend WithEvents btnRecenti_Cartella As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents gridPannelli As Syncfusion.Windows.Forms.Grid.GridControl
-    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents ProgressBar As System.Windows.Forms.ToolStripProgressBar
-    Friend WithEvents RibbonBarCartaSolare_Opzioni As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents btnCartaSolare_SfondoGrigio As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents PanelCartaSolare2 As System.Windows.Forms.Panel
-    Friend WithEvents RadioButtonSunChart_Cilindrica As RadioButton
-    Friend WithEvents RadioButtonSunChart_Circolare As RadioButton
-    Friend WithEvents RadioButtonSunChart_3D As RadioButton
-    Friend WithEvents PanelKboll As Panel
-    Friend WithEvents CtrDatiProgetto1 As ctrDatiProgettoTermico
-    Friend WithEvents ctrCartaSolare1 As ctrCartaSolare
 
-    Private pAvviatoDaEsterno As Boolean
-    Private folderTemp As String
-    Private pProgettoAperto As Boolean
-    Private pNomeFileCorrente As String
-    Private pModificato As Boolean
-    Private p_DB_PerComune As String
-    Private pIstanzaSolare As Archivi.Solare.clSolare
-    Private p_Provincia As String
-    Private coeff_Um As Double
-    Private testo_Um As String
-    Private graficojs As TERMOLOG.Strumenti.Chart.ctrChartJS
-    Private Tabella As Syncfusion.Windows.Forms.Grid.GridControl
 
     Private Sub RadioButtonSunChart_3D_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonSunChart_3D.Click, RadioButtonSunChart_Circolare.Click, RadioButtonSunChart_Cilindrica.Click
         On Error Resume Next
@@ -535,7 +496,6 @@ Partial Public Class frmSolareTermico_11328_11300
         Me.Enabled = True
     End Sub
 
-    Friend WithEvents ctr3D As ctr_3D
     Private Sub HomeApriFile(ByVal nomeFile As String)
         On Error Resume Next
         Dim estensionefile As String

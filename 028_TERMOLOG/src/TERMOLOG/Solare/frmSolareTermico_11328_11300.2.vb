@@ -42,22 +42,11 @@ Partial Public Class frmSolareTermico_11328_11300
 
 #Region " Proprieta' x Moduli di calcolo corrispondenti alla norma UNI 11328-11300"
 
-    Private Property pAvviatoDaEsterno As Boolean
-    Private Property folderTemp As String
-    Private Property pProgettoAperto As Boolean
-    Private Property pNomeFileCorrente As String
-    Private Property pModificato As Boolean
-    Private Property pVersioneDEMO As Boolean
     Private Property pStoCaricando As Boolean
-    Private Property pSkippaStat As Boolean
     Public Property Sole As clSole
 
-    Private Property p_DB_PerComune As String
 
-    Private Property pIstanzaSolare As clSolare
 
-    Private Property p_MaiCercato As Boolean
-    Private Property p_strTipoCollettore As String
 
     Private Property pPannello_Eta0 As Double
     Private Property pPannello_a1 As Double
@@ -67,14 +56,11 @@ Partial Public Class frmSolareTermico_11328_11300
     Private Property pPannello_ULoop As Double
     Private Property pPannello_Ust As Double
 
-    Private Property p_Provincia As String
 
 
     Private Property coeff_Um As Double
     Private Property testo_Um As String
 
-    Private Property graficojs As ctrChartJS
-    Private Property Tabella As GridControl
 
 #End Region
 
@@ -89,7 +75,6 @@ Partial Public Class frmSolareTermico_11328_11300
 
 #End Region
 
-    Private Property DizioPulsanti As Dictionary(Of String, ButtonItem)
 
 
     Private Sub frmWizard_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -2,15 +2,8 @@ Namespace TERMOLOG.Solare
 Partial Class frmSolareTermico_11328_11300
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private WithEvents superTabControl1 As DevComponents.DotNetBar.SuperTabControl
     Private WithEvents superTabControlPanel1 As DevComponents.DotNetBar.SuperTabControlPanel
-    Private WithEvents panelEx2 As DevComponents.DotNetBar.PanelEx
-    Private WithEvents recentPlacesItemsPanel As DevComponents.DotNetBar.ItemPanel
-    Private WithEvents labelX2 As DevComponents.DotNetBar.LabelX
-    Private WithEvents panelEx1 As DevComponents.DotNetBar.PanelEx
-    Private WithEvents recentDocsItemPane As DevComponents.DotNetBar.ItemPanel
     Private WithEvents ItemPanel3 As DevComponents.DotNetBar.ItemPanel
-    Private WithEvents labelX1 As DevComponents.DotNetBar.LabelX
     Private WithEvents btnSuperTab_Recenti As DevComponents.DotNetBar.SuperTabItem
     Private WithEvents btnSuperTab_NuovoPannello As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnSuperTab_Apri As DevComponents.DotNetBar.ButtonItem

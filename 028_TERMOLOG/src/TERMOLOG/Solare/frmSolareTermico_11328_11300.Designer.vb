@@ -9,15 +9,11 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents butSelezionaRiflettanza As System.Windows.Forms.Button
     Friend WithEvents txtRiflettanza As RensaTra.Controlli.LogicalTextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents chkCalcolaAreaMinimaNecessaria As DevComponents.DotNetBar.Controls.CheckBoxX
-    Friend WithEvents cmbCollettore As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents D2DF As Bralerex.XCAD2D.D2D.Designer.Designer2D
     Friend WithEvents SuperToolTip1 As Syncfusion.Windows.Forms.Tools.SuperToolTip
-    Friend WithEvents cmbACS_Riscaldamento As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPageACS As System.Windows.Forms.TabPage
     Friend WithEvents TabPageRISC As System.Windows.Forms.TabPage
-    Friend WithEvents LinkLabelParametri As System.Windows.Forms.LinkLabel
     Friend WithEvents TabPageAccumulo As System.Windows.Forms.TabPage
     Friend WithEvents ChartControl2 As Syncfusion.Windows.Forms.Chart.ChartControl
     Friend WithEvents Label34 As System.Windows.Forms.Label
@@ -74,17 +70,12 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents chkCalcoloAutomaticoAccumulo As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents txtSs As RensaTra.Controlli.LogicalTextBox
     Friend WithEvents D2DF_ConOstruzioni As Bralerex.XCAD2D.D2D.Designer.Designer2D
-    Friend WithEvents cmbUbicazioneAccumulo As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label55 As System.Windows.Forms.Label
     Friend WithEvents chkCircolatoreAmbieneRiscaldato As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PanelOKAnnulla_ChiamatoDaFuori As System.Windows.Forms.Panel
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Friend WithEvents OK_Button As System.Windows.Forms.Button
-    Friend WithEvents PanelPannello As System.Windows.Forms.Panel
-    Friend WithEvents PanelDatiGenerali As System.Windows.Forms.Panel
-    Friend WithEvents PanelRisultati As System.Windows.Forms.Panel
-    Friend WithEvents RibbonControl1 As DevComponents.DotNetBar.RibbonControl
     Friend WithEvents RibbonPanel1 As DevComponents.DotNetBar.RibbonPanel
     Friend WithEvents RibbonBarHome_Supporto As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents btnHome_Manuale As DevComponents.DotNetBar.ButtonItem
@@ -104,7 +95,6 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents btnDati_Archivio As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents RibbonPanel3 As DevComponents.DotNetBar.RibbonPanel
     Friend WithEvents RibbonBarCalcolo_Calcolo As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents CircularProgressItem1 As DevComponents.DotNetBar.CircularProgressItem
     Friend WithEvents btnCalcolo_Calcola As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnCalcolo_Relazione As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents RibbonPanel4 As DevComponents.DotNetBar.RibbonPanel
@@ -113,13 +103,7 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents RibbonBarPannello_Archivio As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents btnPannello_ArchivioPannelli As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnPannello_ArchivioPannelliNuovo As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ApplicationButton1 As DevComponents.DotNetBar.ApplicationButton
-    Friend WithEvents TabHome As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents TABDatiGenerali As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents TabPannello As DevComponents.DotNetBar.RibbonTabItem
     Friend WithEvents TabCalcolo As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents btnTop_Nuovo As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnTop_Apri As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnTop_Salva As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnTop_calcola As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnRecenti_Apri As DevComponents.DotNetBar.ButtonItem
@@ -133,60 +117,33 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents RibbonBarCalcolo_Last As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents RibbonBarPannello_Last As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents RibbonBar10 As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents gridPannelli As Syncfusion.Windows.Forms.Grid.GridControl
-    Friend WithEvents cmbNumFile As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents btnSuperTab_Salva As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnSuperTab_SalvaConNome As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents lblStatus As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ProgressBar As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents linkFAQ As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents linkFolderTutorials As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents linkFolderProgramma As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents linkFolderProgetti As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents CtrRisultati As TERMOLOG.Solare.ctrPannelloSolareTermico_Risultati
     Friend WithEvents RibbonPanel5 As DevComponents.DotNetBar.RibbonPanel
     Friend WithEvents TabCartaSolare As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents RibbonBarCartaSolare_Stampa As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents btnCartaSolare_Stampa As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents RibbonBarCartaSolare_Ostacoli As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents RibbonBarCartaSolare_Strumenti As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents butNuovo As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ItemContainer13 As DevComponents.DotNetBar.ItemContainer
-    Friend WithEvents btnCartaSolare_Seleziona As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ItemContainer14 As DevComponents.DotNetBar.ItemContainer
-    Friend WithEvents btnCartaSolare_Modifica As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnCartaSolare_Elimina As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
-    Friend WithEvents btnCartaSolare_Undo As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnCartaSolare_ReDo As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnOrto As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnDati_Comune As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents ExpandablePanelFabbisognoACS As DevComponents.DotNetBar.ExpandablePanel
     Friend WithEvents LinkLabelDatiSpecificatiUtente As System.Windows.Forms.LinkLabel
     Friend WithEvents cmbFrazACS As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label85 As System.Windows.Forms.Label
     Friend WithEvents cmbRISC As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label30 As System.Windows.Forms.Label
-    Friend WithEvents ExpandablePanelFabbisognoRISC As DevComponents.DotNetBar.ExpandablePanel
-    Friend WithEvents ExpandablePanelFabbisognoAccumulo As DevComponents.DotNetBar.ExpandablePanel
-    Friend WithEvents PanelAusiliariDistribuzione As DevComponents.DotNetBar.ExpandablePanel
-    Friend WithEvents btnCartaSolare_OstacoloPoligonale As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnCartaSolare_OstacoloRettangolare As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnCartaSolare_ZoomTutto As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ItemContainer12 As DevComponents.DotNetBar.ItemContainer
-    Friend WithEvents btnCartaSolare_ZoomFinestra As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents btnCartaSolare_Pan As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents RibbonBarCartaSolare_Last As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents CtrDatiAnnualiACS1 As TERMOLOG.Solare.ctrDatiAnnuali
     Friend WithEvents CtrDatiAnnualiFrazACS1 As TERMOLOG.Solare.ctrDatiAnnuali
     Friend WithEvents cmbACS As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ComboItem1 As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItem2 As DevComponents.Editors.ComboItem
     Friend WithEvents PanelACS As System.Windows.Forms.Panel
-    Friend WithEvents PanelFrazACS As System.Windows.Forms.Panel
     Friend WithEvents txtFrazioneFAnno_ACS As System.Windows.Forms.NumericUpDown
     Friend WithEvents txtFrazioneFAnno_RISC As System.Windows.Forms.NumericUpDown
     Friend WithEvents PanelFrazRisc As System.Windows.Forms.Panel
@@ -201,8 +158,6 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents ComboItem5 As DevComponents.Editors.ComboItem
     Friend WithEvents ComboItem6 As DevComponents.Editors.ComboItem
     Friend WithEvents LinkLabel1 As System.Windows.Forms.Button
-    Friend WithEvents RibbonBarCalcolo_15459 As DevComponents.DotNetBar.RibbonBar
-    Friend WithEvents btnCalcolo_15459 As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents RibbonBarCartaSolare_Opzioni As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents btnCartaSolare_Rettangolare As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnCartaSolare_Circolare As DevComponents.DotNetBar.ButtonItem
@@ -214,14 +169,12 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents btnCartaSolare_EliminaSfondo As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnCartaSolare_SfondoGrigio As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btnCartaSolare_IntensitàGrigio As DevComponents.DotNetBar.SliderItem
-    Friend WithEvents PanelCartaSolare2 As System.Windows.Forms.Panel
     Friend WithEvents FlowLayoutPanelCartaSolare As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents RadioButtonSunChart_Cilindrica As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonSunChart_Circolare As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonSunChart_3D As System.Windows.Forms.RadioButton
     Friend WithEvents RibbonPanel6 As DevComponents.DotNetBar.RibbonPanel
     Friend WithEvents TabFabbisogni As DevComponents.DotNetBar.RibbonTabItem
-    Friend WithEvents PanelFabbisogni As System.Windows.Forms.Panel
     Friend WithEvents Label95 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents Label96 As System.Windows.Forms.Label
@@ -251,14 +204,7 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents ItemPanelHelp As DevComponents.DotNetBar.ItemPanel
-    Friend WithEvents RibbonBarFabbisogni_Last As DevComponents.DotNetBar.RibbonBar
     Friend WithEvents LabelItem3 As DevComponents.DotNetBar.LabelItem
-    Friend WithEvents CtrDatiProgetto1 As TERMOLOG.Solare.ctrDatiProgettoTermico
-    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents ctrCartaSolare1 As TERMOLOG.Solare.ctrCartaSolare
-    Private pComuneCorrente As TERMOLOG.Archivi.Elementi.Comune
-    Private pLastComune As String
-    Private bordo As Syncfusion.Windows.Forms.Grid.GridBorder
     Private pChiamatoDaDiagnosi As Boolean
     Private cartaRettangolare As Boolean
     Private cartaCircolare As Boolean
@@ -266,7 +212,6 @@ Partial Class frmSolareTermico_11328_11300
     Friend WithEvents ctr3D As TERMOLOG.Solare.ctr_3D
     Private pCreaSelfService As Boolean
     Friend WithEvents TimerTicketRapidi As System.Windows.Forms.Timer
-    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
     Private pMinutiPerTicketRapidi As Integer
     Private Const cMinutiUpdateTicketRapidi As Integer = 15
 End Class

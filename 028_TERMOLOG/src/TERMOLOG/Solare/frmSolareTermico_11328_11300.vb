@@ -39,7 +39,6 @@ Partial Public Class frmSolareTermico_11328_11300
     Private WithEvents btnHelp_ZIPArchivio As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnHelp_UpLoad As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnHelp_Esempi As DevComponents.DotNetBar.ButtonItem
-    Private WithEvents btnHelp_Autoupdate As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnHelp_News As DevComponents.DotNetBar.ButtonItem
     Private WithEvents btnSuperTab_Condividi As DevComponents.DotNetBar.ButtonItem
 End Class
