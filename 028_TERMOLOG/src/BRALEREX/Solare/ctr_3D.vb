@@ -871,10 +871,10 @@ Public Class ctr_3D
                             ' Each polygon spans the bearing range horizontally and runs
                             ' vertically from −45 to altezza − 45. With altezza = 37.5, the top
                             ' edge is at −7.5.
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, -45))
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, -45))
                         End If
 
 
@@ -904,10 +904,10 @@ Public Class ctr_3D
                         If o1.Spessore <= 0 Then o1.Spessore = 1
                         If o1.Tipo = clOstacolo.E_TIPO.Filtro Then
                             o1.Poligono.clear()
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, -45))
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, -45))
                         End If
 
                         Me.ostacoli.Add(o1)
@@ -937,10 +937,10 @@ Public Class ctr_3D
                         If o1.Spessore <= 0 Then o1.Spessore = 1
                         If o1.Tipo = clOstacolo.E_TIPO.Filtro Then
                             o1.Poligono.clear()
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, -45))
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, -45))
                         End If
                         Me.ostacoli.Add(o1)
 
@@ -968,10 +968,10 @@ Public Class ctr_3D
                         If o1.Spessore <= 0 Then o1.Spessore = 1
                         If o1.Tipo = clOstacolo.E_TIPO.Filtro Then
                             o1.Poligono.clear()
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, -45))
-                            o1.Poligono.Add(New Geometria.Punto(angMas1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, altezza - 45))
-                            o1.Poligono.Add(New Geometria.Punto(angMin1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, -45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMas1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, altezza - 45))
+                            o1.Poligono.Add(New Archivi.Geometria.Punto(angMin1, -45))
                         End If
                         Me.ostacoli.Add(o1)
                     End If
@@ -993,10 +993,10 @@ Public Class ctr_3D
                     If o1.Spessore <= 0 Then o1.Spessore = 1
                     If o1.Tipo = clOstacolo.E_TIPO.Filtro Then
                         o1.Poligono.clear()
-                        o1.Poligono.Add(New Geometria.Punto(minimo, -45))
-                        o1.Poligono.Add(New Geometria.Punto(minimo, altezza - 45))
-                        o1.Poligono.Add(New Geometria.Punto(massimo, altezza - 45))
-                        o1.Poligono.Add(New Geometria.Punto(massimo, -45))
+                        o1.Poligono.Add(New Archivi.Geometria.Punto(minimo, -45))
+                        o1.Poligono.Add(New Archivi.Geometria.Punto(minimo, altezza - 45))
+                        o1.Poligono.Add(New Archivi.Geometria.Punto(massimo, altezza - 45))
+                        o1.Poligono.Add(New Archivi.Geometria.Punto(massimo, -45))
                     End If
                     Me.ostacoli.Add(o1)
                 End If

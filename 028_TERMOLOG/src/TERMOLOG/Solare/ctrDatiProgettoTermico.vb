@@ -194,7 +194,7 @@ Public Class ctrDatiProgettoTermico
     ''' </summary>
     Public Shared Sub PrecaricaComuni(cmb As Object)
         On Error Resume Next
-        Elementi.Comune.elencaComuniAutoComplete_SqlCE(cmb)
+        Archivi.Elementi.Comune.elencaComuniAutoComplete_SqlCE(cmb)
         cmb.AutoCompleteMode = AutoCompleteMode.Suggest
         cmb.AutoCompleteSource = AutoCompleteSource.CustomSource
     End Sub
@@ -310,7 +310,7 @@ Public Class ctrDatiProgettoTermico
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
-        Elementi.Comune.ComuniDaRicerca_Solari_SqlCE(Nome, text, provincia, soloQuello)
+        Archivi.Elementi.Comune.ComuniDaRicerca_Solari_SqlCE(Nome, text, provincia, soloQuello)
 
         cmbComune.BeginUpdate()
         cmbComune.Items.Clear()
@@ -358,7 +358,7 @@ Public Class ctrDatiProgettoTermico
         Else
             ' The exact text must exist in the solar municipality archive. A partial name that was
             ' never resolved fails here.
-            If Not Elementi.Comune.Comune_Esiste_Solari_SqlCE(cmbComune.Text) Then
+            If Not Archivi.Elementi.Comune.Comune_Esiste_Solari_SqlCE(cmbComune.Text) Then
                 MsgBox(My.Resources.Il_comune_che_hai_selezionato_, MsgBoxStyle.Information, My.Resources.Attenzione0)
                 cmbComune.Focus()
                 Exit Function
@@ -503,7 +503,7 @@ Public Class ctrDatiProgettoTermico
         ' If no clElementoComboInfoAggiuntiva is selected, the error is skipped and p_Provincia
         ' keeps its previous value.
         p_Provincia = CType(cmbComune.SelectedItem, TERMOLOG.Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva
-        Elementi.Comune.RecuperaLatitudineLongitudineComune_SqlCE(cmbComune.Text, la, lo)
+        Archivi.Elementi.Comune.RecuperaLatitudineLongitudineComune_SqlCE(cmbComune.Text, la, lo)
 
         txtCoordinateGISLat.Text = Math.Round(la, 6)
         txtCoordinateGISLon.Text = Math.Round(lo, 6)
@@ -520,13 +520,13 @@ Public Class ctrDatiProgettoTermico
         Dim forzatoRicalcolo As Boolean
         ' The 1994 climatic data is checked first. The 2013 data is checked only when no
         ' recalculation was forced, so at most one recalculation happens per call.
-        If Not Elementi.Comune.Comune_HaDatiCimatici_1994_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), Programma.Nome_db) Then
-            Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), False)
+        If Not Archivi.Elementi.Comune.Comune_HaDatiCimatici_1994_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), Programma.Nome_db) Then
+            Archivi.Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), False)
             forzatoRicalcolo = True
         End If
         If Not forzatoRicalcolo Then
-            If Not Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), Programma.Nome_db) Then
-                Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), False)
+            If Not Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), Programma.Nome_db) Then
+                Archivi.Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ControlliStringhe.controlloStringaDaRegistrare(Comune, False), False)
             End If
         End If
     End Sub

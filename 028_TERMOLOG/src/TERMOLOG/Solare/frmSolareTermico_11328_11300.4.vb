@@ -243,7 +243,7 @@ Partial Public Class frmSolareTermico_11328_11300
         ''''''''''''''''''''''''''''''''
         ''''CONTROLLO COMUNE TABELLA''''
         ''''''''''''''''''''''''''''''''
-        If Not Elementi.Comune.Comune_Esiste_Solari_SqlCE(CtrDatiProgetto1.Comune) Then
+        If Not Archivi.Elementi.Comune.Comune_Esiste_Solari_SqlCE(CtrDatiProgetto1.Comune) Then
             MsgBox(My.Resources.Il_comune_che_hai_specificato_, MsgBoxStyle.Information, My.Resources.Attenzione0)
             CtrDatiProgetto1.Focus()
             Exit Sub
@@ -491,7 +491,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
         If CtrDatiProgetto1.Comune = "" Then Exit Sub
 
-        If Not Elementi.Comune.Comune_Esiste_Solari_SqlCE(CtrDatiProgetto1.Comune) Then
+        If Not Archivi.Elementi.Comune.Comune_Esiste_Solari_SqlCE(CtrDatiProgetto1.Comune) Then
             Exit Sub
         End If
 
