@@ -20,4 +20,9 @@ Public Class ctrWizard_Archetipo
             lblSottoTitolo.Text = value
         End Set
     End Property
+
+    ''' <summary>As a click on the tile: its button is pressed, which switches the tile and tells Checked_Changed.</summary>
+    Public Sub RaiseClick()
+        InvokeOnClick(ButtonX1, EventArgs.Empty)
+    End Sub
 End Class

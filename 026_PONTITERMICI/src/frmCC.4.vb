@@ -394,6 +394,5 @@ Partial Public Class frmCC
     End Sub
 
 
-    Private Property SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip
 
 End Class
