@@ -46,7 +46,7 @@ Partial Public Class ctrDisegno
                Dim IndexPoly As Integer = ilPonte.getIndexOf_PoligonoFromPunto(sel.EntityData.ToString.Split("|"c)(1))
                ' The first point is appended again for a moment so that IndexLinea + 1 also exists
                ' for the closing edge, which runs from the last vertex back to point 0.
-               ilPonte.Poligoni(IndexPoly).Punti.Add(CType(ilPonte.Poligoni(IndexPoly).Punti(0).Clone, PontiTermici.PonteTermicoFEM_Punto))
+               ilPonte.Poligoni(IndexPoly).Punti.Add(CType(ilPonte.Poligoni(IndexPoly).Punti(0).Clone, TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto))
 
                Dim xA As Double = System.Math.Round(ilPonte.Poligoni(IndexPoly).Punti(IndexLinea).x, 5)
                Dim yA As Double = System.Math.Round(ilPonte.Poligoni(IndexPoly).Punti(IndexLinea).y, 5)
@@ -58,10 +58,10 @@ Partial Public Class ctrDisegno
 
                ' The segment is appended first and then addressed as Count - 1. The name number
                ' equals the new count, e.g. the third segment is "Infittimento 3".
-               ilPonte.SegmentiInfittimento.Add(New PontiTermici.PonteTermicoFEM_SegmentoInfittimento)
+               ilPonte.SegmentiInfittimento.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoInfittimento)
                ilPonte.SegmentiInfittimento(ilPonte.SegmentiInfittimento.Count - 1).Nome = String.Format("Infittimento {0}", ilPonte.SegmentiInfittimento.Count.ToString)
-               ilPonte.SegmentiInfittimento(ilPonte.SegmentiInfittimento.Count - 1).PuntoA = New PontiTermici.PonteTermicoFEM_Punto(xA, yA)
-               ilPonte.SegmentiInfittimento(ilPonte.SegmentiInfittimento.Count - 1).PuntoB = New PontiTermici.PonteTermicoFEM_Punto(xB, yB)
+               ilPonte.SegmentiInfittimento(ilPonte.SegmentiInfittimento.Count - 1).PuntoA = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(xA, yA)
+               ilPonte.SegmentiInfittimento(ilPonte.SegmentiInfittimento.Count - 1).PuntoB = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(xB, yB)
 
                ' The segment is drawn as a bar at z = 0 between the two rounded endpoints.
                Dim b As New Bar(xA, yA, 0, xB, yB, 0, 0.005, 8)
@@ -112,7 +112,7 @@ Partial Public Class ctrDisegno
       Dim to_insert_b As Boolean = False
 
       Dim Dlg As New frmSingolaCC
-      Dlg.CC = New PontiTermici.PonteTermicoFEM_CondizioneAlContorno
+      Dlg.CC = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
 
       For i As Integer = 0 To ilPonte.CondizioniAlContorno.Count - 1
          to_insert_a = ilPonte.CondizioniAlContorno(i).Posizione = E_POSIZIONE.Esterna '1
@@ -156,7 +156,7 @@ Partial Public Class ctrDisegno
                   Dim Indiceriga As Integer = CInt(sel.EntityData.ToString.Split("|"c)(2))
                   'recupero indice poligono
                   Dim Indicepoligono As Integer = ilPonte.getIndexOf_PoligonoFromPunto(sel.EntityData.ToString.Split("|"c)(1))
-                  ilPonte.Poligoni(Indicepoligono).Punti.Add(CType(ilPonte.Poligoni(Indicepoligono).Punti(0).Clone, PontiTermici.PonteTermicoFEM_Punto))
+                  ilPonte.Poligoni(Indicepoligono).Punti.Add(CType(ilPonte.Poligoni(Indicepoligono).Punti(0).Clone, TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto))
 
                   Xa = System.Math.Round(ilPonte.Poligoni(Indicepoligono).Punti(Indiceriga).x, 5)
                   Ya = System.Math.Round(ilPonte.Poligoni(Indicepoligono).Punti(Indiceriga).y, 5)

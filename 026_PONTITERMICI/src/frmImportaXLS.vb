@@ -201,7 +201,7 @@ Public Class frmImportaXLS
 
         ' The polygons, materials and boundary data are all written into this new object, not into
         ' the one the caller passed in.
-        Me.Ponte = New PontiTermici.PonteTermicoFEM
+        Me.Ponte = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
 
 
     End Sub
@@ -364,42 +364,42 @@ Public Class frmImportaXLS
         Next
 
         'Imposto segmenti di misura (solo se < 1 e l'utente ha messo qualche dato)
-        Dim Segm As PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+        Dim Segm As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
         ' A measurement segment is added only when both U and its length are positive. Internal
         ' lengths become SEGMENTO and external lengths become PARZIALE, so there are up to four
         ' segments in total.
         If Me.txtUPrimaria.Value > 0 And Me.txtLInternaPrimaria.Value > 0 Then
-            Segm = New PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            Segm = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             Segm.Numerico = True
             Segm.U = txtUPrimaria.Value
             Segm.L = txtLInternaPrimaria.Value
-            Segm.Tipo = PontiTermici.E_TIPO_SEGMENTO_MISURA.SEGMENTO
+            Segm.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.SEGMENTO
             Ponte.SegmentiDiMisura.Add(Segm)
         End If
         If Me.txtUPrimaria.Value > 0 And Me.txtLEsternaPrimaria.Value > 0 Then
-            Segm = New PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            Segm = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             Segm.Numerico = True
             Segm.U = txtUPrimaria.Value
             Segm.L = txtLEsternaPrimaria.Value
-            Segm.Tipo = PontiTermici.E_TIPO_SEGMENTO_MISURA.PARZIALE
+            Segm.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.PARZIALE
             Ponte.SegmentiDiMisura.Add(Segm)
         End If
         If Me.txtUSecondaria.Value > 0 And Me.txtLEsternaSecondaria.Value > 0 Then
-            Segm = New PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            Segm = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             Segm.Numerico = True
             Segm.U = txtUSecondaria.Value
             Segm.L = txtLEsternaSecondaria.Value
-            Segm.Tipo = PontiTermici.E_TIPO_SEGMENTO_MISURA.PARZIALE
+            Segm.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.PARZIALE
             ' Secondary segments differ from primary ones only by this flag.
             Segm.Secondario = True
             Ponte.SegmentiDiMisura.Add(Segm)
         End If
         If Me.txtUSecondaria.Value > 0 And Me.txtLInternaSecondaria.Value > 0 Then
-            Segm = New PontiTermici.PonteTermicoFEM_SegmentoDiMisura
+            Segm = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_SegmentoDiMisura
             Segm.Numerico = True
             Segm.U = txtUSecondaria.Value
             Segm.L = txtLInternaSecondaria.Value
-            Segm.Tipo = PontiTermici.E_TIPO_SEGMENTO_MISURA.SEGMENTO
+            Segm.Tipo = TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.SEGMENTO
             Segm.Secondario = True
             Ponte.SegmentiDiMisura.Add(Segm)
         End If
@@ -414,9 +414,9 @@ Public Class frmImportaXLS
         Ponte.RsiH = Me.txtRsi.Value
 
         'Pulisco il ponte e glielo rinomino
-        PontiTermici.PonteTermicoFEMHelper.NominaStrati(Ponte, True)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Ponte, True)
 
-        Ponte.Archetipo = PontiTermici.E_ARCHETIPO_PONTE_TERMICO.CUSTOM
+        Ponte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.CUSTOM
         Ponte.Nome = "Ponte termico"
         Ponte.IdStrutturaPrincipale = 0
         Ponte.Autore = Strumenti.Abilitazione.CodiceClienteStrong
@@ -428,16 +428,16 @@ Public Class frmImportaXLS
         Ponte.Griglia.H = Ponte.Griglia.L
         Ponte.Griglia.Dx = 10
         Ponte.Griglia.DxPrimario = 100
-        Ponte.Griglia.UnitàMisura = PontiTermici.PonteTermicoFEM_Griglia.E_UNITA.CENTIMETRI
+        Ponte.Griglia.UnitàMisura = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Griglia.E_UNITA.CENTIMETRI
 
         'Setto nome e descrizione dalla wizardform
         Ponte.Nome = Me.txtNome.Text
         ' Name and notes come from the first wizard page.
         Ponte.Note = Me.txtDescrizione.Text
 
-        PontiTermici.PonteTermicoFEMHelper.NominaStrati(Ponte, True)
-        PontiTermici.PonteTermicoFEMHelper.ColoraStrati(Ponte)
-        PontiTermici.PonteTermicoFEMHelper.QuotaPonte(Ponte, 0.1, 0.5)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Ponte, True)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.ColoraStrati(Ponte)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.QuotaPonte(Ponte, 0.1, 0.5)
 
         ' The material associations are saved after they are applied, so the next import can
         ' preselect them.
@@ -509,7 +509,7 @@ Public Class frmImportaXLS
         For colonna As Integer = primaColonna To 1000 Step 3
 
             'Ogni iterazione dà un poligono della lista
-            Dim poligono As New PontiTermici.PonteTermicoFEM_Poligono
+            Dim poligono As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono
             For r As Integer = riga To 1000
                 ' Both x and y must be numeric for a row to count. Rows failing the test are
                 ' skipped rather than ending the polygon, so gaps are allowed down to row 1000.
@@ -537,12 +537,12 @@ Public Class frmImportaXLS
                             End If
                         End If
                     End If
-                    poligono.Punti.Add(New PontiTermici.PonteTermicoFEM_Punto(x, y))
+                    poligono.Punti.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(x, y))
 
                 End If
             Next
             poligono.Nome = poligono.Materiale.Nome
-            poligono.Origine = PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.IMPORTATO
+            poligono.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.IMPORTATO
             ' The first column triple with no coordinate pair ends the scan, so any polygons after
             ' a blank triple are never read.
             If poligono.Punti.Count = 0 Then Exit For

@@ -227,7 +227,7 @@ Partial Public Class frmMain
         Dim filedb As String = IO.Path.Combine(Programma.Folder_INI(), "pontifem.db")
         ' LiteDatabase creates pontifem.db in the INI folder if it does not exist.
         Using db = New LiteDB.LiteDatabase(filedb)
-            Dim mycol = db.GetCollection(Of PontiTermici.PonteTermicoFEM_DefaultMateriali)
+            Dim mycol = db.GetCollection(Of TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali)
             mycol.EnsureIndex("Nome")
             Try
                 Dim res = mycol.Query.Where(Function(x) x.Nome.Equals("default")).FirstOrDefault
@@ -236,7 +236,7 @@ Partial Public Class frmMain
                     Globale.iMaterialiDefault = res
 
                 Else
-                    Globale.iMaterialiDefault = New PontiTermici.PonteTermicoFEM_DefaultMateriali
+                    Globale.iMaterialiDefault = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali
                 End If
             Catch ex As Exception
 
@@ -249,7 +249,7 @@ Partial Public Class frmMain
     Public Shared Sub SalvaDefaultMateriali()
         Dim filedb As String = IO.Path.Combine(Programma.Folder_INI(), "pontifem.db")
         Using db = New LiteDB.LiteDatabase(filedb)
-            Dim mycol = db.GetCollection(Of PontiTermici.PonteTermicoFEM_DefaultMateriali)
+            Dim mycol = db.GetCollection(Of TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_DefaultMateriali)
             mycol.EnsureIndex("tipoPonte")
             Dim res = mycol.Query.Where(Function(x) x.Nome.Equals("default")).FirstOrDefault
             ' The old "default" record is deleted before the upsert, so at most one such record

@@ -39,5 +39,11 @@ Namespace devDept.Eyeshot
             BoxMin = New Point3D(con.Min(Function(e) e.BoxMin.X), con.Min(Function(e) e.BoxMin.Y), con.Min(Function(e) e.BoxMin.Z))
             BoxMax = New Point3D(con.Max(Function(e) e.BoxMax.X), con.Max(Function(e) e.BoxMax.Y), con.Max(Function(e) e.BoxMax.Z))
         End Sub
+
+        ' Adds the entity on the layer of that position in the model's layers (the list keeps the entity; its layer
+        ' is the model's business).
+        Public Overloads Sub Add(item As Entity, layerIndex As Integer)
+            Add(item)
+        End Sub
     End Class
 End Namespace

@@ -46,5 +46,11 @@ Namespace devDept.Eyeshot
             If p Is Nothing Then Return New Point3D()
             Return New Point3D(p.X, p.Y, 0)
         End Function
+
+        Public Function ScreenToPlane(mousePos As System.Drawing.Point, plane As Plane) As Point3D
+            Dim pt As Point3D = Nothing
+            ScreenToPlane(mousePos, plane, pt)
+            Return pt
+        End Function
     End Class
 End Namespace

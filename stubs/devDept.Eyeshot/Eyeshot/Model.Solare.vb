@@ -43,5 +43,20 @@ Namespace devDept.Eyeshot
             ActiveViewport.Camera.ZoomFactor /= 1 + amount / 100.0
             Invalidate()
         End Sub
+
+        ' Fits the view leaving a margin in pixels: the stand-in keeps no view, so as ZoomFit.
+        Public Sub ZoomFit(margin As Integer)
+            ZoomFit()
+        End Sub
+
+        ' Copies what the control shows to the clipboard as an image of the given size.
+        Public Sub CopyToClipboardRaster(size As Size)
+            Using bmp As New Bitmap(Math.Max(1, Width), Math.Max(1, Height))
+                DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                Using scaled As New Bitmap(bmp, New Size(Math.Max(1, size.Width), Math.Max(1, size.Height)))
+                    Clipboard.SetImage(scaled)
+                End Using
+            End Using
+        End Sub
     End Class
 End Namespace
