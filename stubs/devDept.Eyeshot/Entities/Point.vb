@@ -26,5 +26,13 @@ Namespace devDept.Eyeshot.Entities
         Public Overrides Function Clone() As Object
             Return CopiaDati(New Point(CType(Position.Clone(), Point3D)))
         End Function
+
+        ' The size the point is drawn with, in pixels (kept only).
+        Public Property Size As Single = 1
+
+        Public Sub New(x As Double, y As Double, z As Double, size As Single)
+            Me.New(x, y, z)
+            Me.Size = size
+        End Sub
     End Class
 End Namespace

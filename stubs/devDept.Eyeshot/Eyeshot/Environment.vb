@@ -52,5 +52,9 @@ Namespace devDept.Eyeshot
             ScreenToPlane(mousePos, plane, pt)
             Return pt
         End Function
+
+        Public Function ScreenToPlane(mousePos As IList(Of System.Drawing.Point), plane As Plane) As Point3D()
+            Return mousePos.Select(Function(p) ScreenToPlane(p, plane)).ToArray()
+        End Function
     End Class
 End Namespace
