@@ -41,4 +41,21 @@ Public Class SolareTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WizardMonthlyLoadsBecomeDirectLoads()
+        Using c As New ctrWizardFotovoltaico_Passo3
+            c.carichiMensili_H.AddRange({300, 250, 200, 100, 0, 0, 0, 0, 0, 100, 200, 280})
+            For Each l In {c.carichiMensili_W, c.carichiMensili_C, c.carichiMensili_L}
+                l.AddRange(Enumerable.Repeat(0.0, 12))
+            Next
+            c.carichiMensili_L(0) = 40
+            c.New_Load()
+            Assert.True(c.Registra())
+            Assert.Equal(2, c.listaUtenze(1).Count)
+            Assert.Equal(300.0, c.listaUtenze(1)(0).Energia)
+            Assert.Equal(31, c.listaUtenze(1)(0).NggUtilizzo)
+            Assert.Empty(c.listaUtenze(6))
+        End Using
+    End Sub
+
 End Class
