@@ -21,5 +21,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Public ReadOnly Property ThemeStyle As New GridThemeStyleInfo
+
+        ' Whether the frozen rows and columns scroll with the others (kept; the frozen ones stay in view).
+        Public Property ScrollFrozen As Boolean = True
     End Class
 End Namespace
