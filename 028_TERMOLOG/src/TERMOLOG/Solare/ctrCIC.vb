@@ -926,17 +926,17 @@ Public Class ctrCIC
     Public Function Login(ByVal tenta As Boolean, Optional ByRef progress As Object = Nothing) As Boolean
         On Error Resume Next
         Dim ret As Boolean = False
-        clGlobal.Logger.WriteMessageDirect("Login al cloud STR Team System")
+        LOGICAL_Strumenti.clGlobal.Logger.WriteMessageDirect("Login al cloud STR Team System")
 
         Using frm As LOGICAL_Controlli.STR.frmLogin = New LOGICAL_Controlli.STR.frmLogin
             If tenta Then
-                clGlobal.Logger.WriteMessageDirect("Tentativo di login automatico...")
+                LOGICAL_Strumenti.clGlobal.Logger.WriteMessageDirect("Tentativo di login automatico...")
                 If frm.TentaLogin Then
                     ' è andata giù liscia, termino...
                     ret = True
 
                 Else
-                    clGlobal.Logger.WriteMessageDirect("Login automatico fallito...")
+                    LOGICAL_Strumenti.clGlobal.Logger.WriteMessageDirect("Login automatico fallito...")
                     If Not IsNothing(progress) Then
                         progress.Close()
                     End If
@@ -955,10 +955,10 @@ Public Class ctrCIC
         End Using
 
         If ret Then
-            clGlobal.Logger.WriteMessageDirect("Login al cloud STR Team System effettuato con l'utente: " & clGlobal.DatiUtente(False).STR_Username)
+            LOGICAL_Strumenti.clGlobal.Logger.WriteMessageDirect("Login al cloud STR Team System effettuato con l'utente: " & LOGICAL_Strumenti.clGlobal.DatiUtente(False).STR_Username)
 
         Else
-            clGlobal.Logger.WriteMessageDirect("Login al cloud STR Team System fallito")
+            LOGICAL_Strumenti.clGlobal.Logger.WriteMessageDirect("Login al cloud STR Team System fallito")
         End If
         Return ret
     End Function
@@ -981,10 +981,10 @@ Public Class ctrCIC
         End If
     End Function
     Private Sub LoginGetCredenziali(ByRef licenza As Integer, ByRef user As String, ByRef pwd As String, ByRef usaCPM As Boolean)
-        licenza = clGlobal.DatiUtente(False).STR_Licenza
-        user = clGlobal.DatiUtente(False).STR_Username
-        pwd = clGlobal.DatiUtente(False).STR_Password
-        usaCPM = clGlobal.DatiUtente(False).STR_usaCPM
+        licenza = LOGICAL_Strumenti.clGlobal.DatiUtente(False).STR_Licenza
+        user = LOGICAL_Strumenti.clGlobal.DatiUtente(False).STR_Username
+        pwd = LOGICAL_Strumenti.clGlobal.DatiUtente(False).STR_Password
+        usaCPM = LOGICAL_Strumenti.clGlobal.DatiUtente(False).STR_usaCPM
     End Sub
 
 End Class
