@@ -124,6 +124,8 @@ End Class
     Enum E_TIPO
         POLIGONO = 0
         RETTANGOLO = 1
+        ' named by part 028
+        Filtro = 2
     End Enum
     ''' <summary>
     ''' Deep copy through binary serialisation. Every field type must be serializable or Serialize

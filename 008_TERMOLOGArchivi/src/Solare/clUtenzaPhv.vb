@@ -35,6 +35,9 @@ Namespace Solare
         Public Enum ETIPOUTENZA
             Analitico
             Diretto
+            ' named by part 028: the loads of the plant (Carico) and the measured electric use (CONSUMO_ELETTRICO), which keep the energy they are given
+            Carico = 2
+            CONSUMO_ELETTRICO = 3
         End Enum
         Public Property Tipo As ETIPOUTENZA
         Public Property Protetto As Boolean
