@@ -27,5 +27,38 @@ Partial Public Class ctrChartJS
         ChartHelper.GeneraChart_Line(NomeFile, Width, Height, titolo, "", "", categorie, sb.ToString(), "null", mostraValori)
     End Sub
 
+    ''' <summary>
+    ''' Writes a column chart page: one column series per key of yData over the categories xData, in the colour colors
+    ''' gives for the key (a quoted CSS colour), yLabel as the unit; NomeFile gets a temporary page when empty. Call
+    ''' CaricaGrafico afterwards to show it.
+    ''' </summary>
+    Public Sub SetGrafico_ColumnMulti(titolo As String, xLabel As String, yLabel As String, xData As String(), yData As Dictionary(Of String, List(Of Double)), colors As Dictionary(Of String, String))
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = Path.Combine(Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim categorie As String = String.Join(", ", xData.Select(Function(e) "'" & If(e, "").Replace("'", "\'") & "'"))
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In yData
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', data: [" & String.Join(", ", kv.Value.Select(Function(v) Str(v))) & "]")
+            If colors IsNot Nothing AndAlso colors.ContainsKey(kv.Key) Then sb.Append(", color: " & colors(kv.Key))
+            sb.Append(" }, ")
+        Next
+        ChartHelper.GeneraChart_Column(NomeFile, Width, Height, titolo, xLabel, yLabel, categorie, sb.ToString())
+    End Sub
+
+    ''' <summary>
+    ''' Saves the chart's picture (NomePNG) at the given size (height 0 keeps the control's proportions). The headless
+    ''' browser the program exports with is not to be had here: the picture is what the control draws.
+    ''' </summary>
+    Public Sub EsportaPhantom(larghezza As Integer, altezza As Integer, zoom As Single, attesa As Integer, cartella As String, apri As Boolean, stampa As Boolean)
+        If String.IsNullOrEmpty(NomePNG) OrElse Width <= 0 OrElse Height <= 0 Then Exit Sub
+        If larghezza <= 0 Then larghezza = Width
+        If altezza <= 0 Then altezza = CInt(larghezza * Height / Width)
+        Using bmp As New Bitmap(Width, Height)
+            DrawToBitmap(bmp, New Rectangle(0, 0, Width, Height))
+            Using scaled As New Bitmap(bmp, New Size(larghezza, altezza))
+                scaled.Save(NomePNG, Imaging.ImageFormat.Png)
+            End Using
+        End Using
+    End Sub
+
 End Class
 End Namespace
