@@ -70,13 +70,10 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
         Public ReadOnly Property RowStyles As New GridRowStyles(Model)
-        Public Property ColStyles(col As Integer) As GridStyleInfo
+        Public ReadOnly Property ColStyles As GridColStyles
             Get
-                Return Model.ColStyle(col)
+                Return New GridColStyles(Model)
             End Get
-            Set(value As GridStyleInfo)
-                Model.SetColStyle(col, value)
-            End Set
         End Property
         Public Shadows ReadOnly Property CurrentCell As GridCurrentCell
             Get

@@ -1,9 +1,9 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridModel (continued): column styles by index and the hidden rows and columns
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridModel
-        Public ReadOnly Property ColStyles(col As Integer) As GridStyleInfo
+        Public ReadOnly Property ColStyles As GridColStyles
             Get
-                Return ColStyle(col)
+                Return New GridColStyles(Me)
             End Get
         End Property
 
