@@ -36,5 +36,12 @@ Namespace DevComponents.DotNetBar
         Friend Sub RaiseAfterPageDisplayed(e As WizardPageChangeEventArgs)
             RaiseEvent AfterPageDisplayed(Me, e)
         End Sub
+
+        Public Event NextButtonClick As System.ComponentModel.CancelEventHandler
+
+        ' The wizard's Next asks the page first.
+        Friend Sub OnNextButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent NextButtonClick(Me, e)
+        End Sub
     End Class
 End Namespace

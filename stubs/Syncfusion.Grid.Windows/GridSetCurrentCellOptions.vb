@@ -6,5 +6,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         SetFocus = 1
         ScrollInView = 2
         SelectCurrentCellContent = 4
+        SelectCurrentCell = 8
+        MoveAcross = 16
     End Enum
 End Namespace

@@ -45,6 +45,12 @@ Namespace Controlli
         Numerico = 19
         ' named by part 010 (chimney-flue program)
         arr0_1 = 20
+        ' named by part 009 (fire-safety materials editor)
+        ArrotondaNormale = 21
+        ' named by part 012: ArrotondaMatematico is Matematico; PadLeft new
+        ArrotondaMatematico = Matematico
+        PadLeft = 22
+        La1 = 23
     End Enum
 
 End Namespace

@@ -132,31 +132,31 @@ Public Class ctrStagione
             .Properties.RowHeaders = False
 
             .Item(0, E_COLONNA.Edificio).Text = "Edificio"
-            .ColStyles.Item(E_COLONNA.Edificio).CellTipText = "Nome dell'edificio"
+            .ColStyles(E_COLONNA.Edificio).CellTipText = "Nome dell'edificio"
             .Item(0, E_COLONNA.Servizio).Text = "Servizio"
-            .ColStyles.Item(E_COLONNA.Servizio).CellTipText = "Servizio servito"
+            .ColStyles(E_COLONNA.Servizio).CellTipText = "Servizio servito"
             .Item(0, E_COLONNA.Codice).Text = "Codice"
-            .ColStyles.Item(E_COLONNA.Codice).CellTipText = "Codice del contatore"
+            .ColStyles(E_COLONNA.Codice).CellTipText = "Codice del contatore"
             .Item(0, E_COLONNA.LetturaIni).Text = "Lett. iniziale"
-            .ColStyles.Item(E_COLONNA.LetturaIni).CellTipText = "Lettura iniziale del contatore"
+            .ColStyles(E_COLONNA.LetturaIni).CellTipText = "Lettura iniziale del contatore"
             .Item(0, E_COLONNA.LetturaFin).Text = "Lett. finale"
-            .ColStyles.Item(E_COLONNA.LetturaFin).CellTipText = "Lettura finale del contatore"
+            .ColStyles(E_COLONNA.LetturaFin).CellTipText = "Lettura finale del contatore"
             .Item(0, E_COLONNA.LetturaAgg).Text = "Lett. agg."
-            .ColStyles.Item(E_COLONNA.LetturaAgg).CellTipText = "Lettura aggiuntiva di correzione"
+            .ColStyles(E_COLONNA.LetturaAgg).CellTipText = "Lettura aggiuntiva di correzione"
             .Item(0, E_COLONNA.Consumo).Text = "Consumo"
-            .ColStyles.Item(E_COLONNA.Consumo).CellTipText = "Consumo totale"
+            .ColStyles(E_COLONNA.Consumo).CellTipText = "Consumo totale"
             .Item(0, E_COLONNA.FuoriUso).Text = "Stato"
-            .ColStyles.Item(E_COLONNA.Consumo).CellTipText = "Stato del contatore"
+            .ColStyles(E_COLONNA.Consumo).CellTipText = "Stato del contatore"
 
-            .ColStyles.Item(E_COLONNA.Edificio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
-            .ColStyles.Item(E_COLONNA.Servizio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
-            .ColStyles.Item(E_COLONNA.Codice).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+            .ColStyles(E_COLONNA.Edificio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+            .ColStyles(E_COLONNA.Servizio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
+            .ColStyles(E_COLONNA.Codice).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
 
 
-            .ColStyles.Item(E_COLONNA.Edificio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-            .ColStyles.Item(E_COLONNA.Servizio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-            .ColStyles.Item(E_COLONNA.Consumo).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-            .ColStyles.Item(E_COLONNA.Consumo).BackColor = Color.WhiteSmoke
+            .ColStyles(E_COLONNA.Edificio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
+            .ColStyles(E_COLONNA.Servizio).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
+            .ColStyles(E_COLONNA.Consumo).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
+            .ColStyles(E_COLONNA.Consumo).BackColor = Color.WhiteSmoke
 
             .ColWidths.Item(E_COLONNA.Edificio) = 150
             .ColWidths.Item(E_COLONNA.Servizio) = 60
@@ -262,9 +262,9 @@ Public Class ctrStagione
         gridContCent.Item(3, E_COLONNA.FuoriUso).Tag = Stagione.ContatoreCentralizzatoC.StatoContatore
 
         ' A service row is shown only when that service uses direct accounting.
-        gridContCent.HideRows.Item(1) = Not Stagione.Contabilizzazione.TipoContab_ServizioH = Archivi.Contabilizzazione.E_TIPOLOGIA_CONTABILIZZAZIONE.CONTABILIZZAZIONE_DIRETTA
-        gridContCent.HideRows.Item(2) = Not Stagione.Contabilizzazione.TipoContab_ServizioW = Archivi.Contabilizzazione.E_TIPOLOGIA_CONTABILIZZAZIONE.CONTABILIZZAZIONE_DIRETTA
-        gridContCent.HideRows.Item(3) = Not Stagione.Contabilizzazione.TipoContab_ServizioC = Archivi.Contabilizzazione.E_TIPOLOGIA_CONTABILIZZAZIONE.CONTABILIZZAZIONE_DIRETTA
+        gridContCent.HideRows.Item(1) = Not Stagione.Contabilizzazione.TipoContab_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
+        gridContCent.HideRows.Item(2) = Not Stagione.Contabilizzazione.TipoContab_ServizioW = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
+        gridContCent.HideRows.Item(3) = Not Stagione.Contabilizzazione.TipoContab_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
 
         ' The grid is sized to the header plus the visible rows, with 5 pixels of margin, so it
         ' needs no scrollbar.
