@@ -91,6 +91,8 @@ Public Class clGeneratoreBase_XML
         CALDAIA_IBRIDA = 17
         CALDAIA_TRADIEVLARIX = 18
         GRUPPO_TERMICO_DA_FINESTRA = 19
+        ' named by part 014 (SOSTENIBILITA)
+        Utenze_non_termiche = 20
     End Enum
 
     ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>

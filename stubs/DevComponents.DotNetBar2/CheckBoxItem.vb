@@ -22,11 +22,24 @@ Namespace DevComponents.DotNetBar
         ' named by part 007 (Antincendio)
         Public Property CheckSignSize As System.Drawing.Size
         Public Property Stretch As Boolean
-        Public Property Cursor As System.Windows.Forms.Cursor
-        Public Property CheckBoxPosition As eCheckBoxPosition
 
         Public Sub SetChecked(ByVal valore As Boolean, ByVal origine As eEventSource)
             Checked = valore
         End Sub
+
+        Public Property CheckBoxStyle As eCheckBoxStyle = eCheckBoxStyle.CheckBox
+        Public Property CheckBoxPosition As eCheckBoxPosition = eCheckBoxPosition.Left
+        Public Property TextVisible As Boolean = True
+        Public Property AutoCheck As Boolean = True
+        Public Property Cursor As System.Windows.Forms.Cursor
+
+        Public Property CheckState As System.Windows.Forms.CheckState
+            Get
+                Return If(Checked, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
+            End Get
+            Set(value As System.Windows.Forms.CheckState)
+                Checked = value <> System.Windows.Forms.CheckState.Unchecked
+            End Set
+        End Property
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.eSliderLabelPosition: where a SliderItem shows its label.
+' Stand-in for DevComponents.DotNetBar.eSliderLabelPosition: where a Slider shows its label.
 Namespace DevComponents.DotNetBar
     Public Enum eSliderLabelPosition
         Left

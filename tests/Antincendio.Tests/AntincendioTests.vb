@@ -34,6 +34,7 @@ Public Class PraticaAntincendioTests
     <Fact>
     Public Sub NuovaPratica_CompilataERiletta()
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pratica_" & Guid.NewGuid().ToString("N"))).FullName
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi())
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
 
         Antincendio.clPratica.Nuovo()
@@ -101,6 +102,7 @@ Public Class PraticaAntincendioTests
 
     Private Shared Function CaricoDiProva() As TERMOLOG.Archivi.Antincendio.CaricoIncendio
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_carico_" & Guid.NewGuid().ToString("N"))).FullName
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi())
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
 

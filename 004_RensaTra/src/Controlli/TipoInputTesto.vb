@@ -54,7 +54,7 @@ Namespace Controlli
         ' named by part 012 (heat accounting): Numeri is Numerico, NumericoDecimale_Illimitato is NUMERICO_DECIMALI; Valuta new
         Numeri = Numerico
         NumericoDecimale_Illimitato = NUMERICO_DECIMALI
-        Valuta = Vincolato + 1
+        Valuta = 33
     End Enum
 
 End Namespace

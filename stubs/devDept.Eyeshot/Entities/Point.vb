@@ -27,12 +27,13 @@ Namespace devDept.Eyeshot.Entities
             Return CopiaDati(New Point(CType(Position.Clone(), Point3D)))
         End Function
 
-        ' The size the point is drawn with, in pixels (kept only).
-        Public Property Size As Single = 1
+        Public Sub New(position As Point3D, size As Single)
+            Me.New(position)
+            LineWeight = size
+        End Sub
 
         Public Sub New(x As Double, y As Double, z As Double, size As Single)
-            Me.New(x, y, z)
-            Me.Size = size
+            Me.New(New Point3D(x, y, z), size)
         End Sub
     End Class
 End Namespace

@@ -40,6 +40,14 @@ Namespace devDept.Eyeshot
             BoxMax = New Point3D(con.Max(Function(e) e.BoxMax.X), con.Max(Function(e) e.BoxMax.Y), con.Max(Function(e) e.BoxMax.Z))
         End Sub
 
+        ''' <summary>Adds an entity on a layer with its own colour.</summary>
+        Public Overloads Sub Add(item As Entity, layerName As String, color As Color)
+            item.LayerName = layerName
+            item.Color = color
+            item.ColorMethod = colorMethodType.byEntity
+            Add(item)
+        End Sub
+
         ' Adds the entity on the layer of that position in the model's layers (the list keeps the entity; its layer
         ' is the model's business).
         Public Overloads Sub Add(item As Entity, layerIndex As Integer)

@@ -1,9 +1,9 @@
-' Stand-in for devDept.Eyeshot.HomeToolBarButton: the tool bar button that goes back to the first view; kept, not drawn.
+' Stand-in for devDept.Eyeshot's HomeToolBarButton: a toolbar button kept as set.
 Namespace devDept.Eyeshot
     Public Class HomeToolBarButton
         Inherits ToolBarButton
 
-        Public Sub New(name As String, style As styleType, visible As Boolean, enabled As Boolean)
+        Public Sub New(name As String, style As ToolBarButton.styleType, visible As Boolean, enabled As Boolean)
             MyBase.New(name, style, visible, enabled)
         End Sub
     End Class

@@ -15,6 +15,10 @@ Namespace devDept.Eyeshot
             Me.Color = color
         End Sub
 
+        Public Sub New(name As String, color As Color, locked As Boolean)
+            Me.New(name, color)
+        End Sub
+
         ' Whether the layer's entities can be picked, and whether an export writes them.
         Public Property Locked As Boolean
         Public Property Exportable As Boolean = True

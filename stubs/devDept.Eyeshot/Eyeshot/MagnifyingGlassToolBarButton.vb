@@ -1,9 +1,9 @@
-' Stand-in for devDept.Eyeshot.MagnifyingGlassToolBarButton: the tool bar button for the magnifying glass; kept, not drawn.
+' Stand-in for devDept.Eyeshot's MagnifyingGlassToolBarButton: a toolbar button kept as set.
 Namespace devDept.Eyeshot
     Public Class MagnifyingGlassToolBarButton
         Inherits ToolBarButton
 
-        Public Sub New(name As String, style As styleType, visible As Boolean, enabled As Boolean)
+        Public Sub New(name As String, style As ToolBarButton.styleType, visible As Boolean, enabled As Boolean)
             MyBase.New(name, style, visible, enabled)
         End Sub
     End Class

@@ -1,12 +1,7 @@
-' Stand-in for devDept.Eyeshot.MouseButton: the mouse button and modifier key that start zoom, pan or rotate.
+' Stand-in for devDept.Eyeshot's MouseButton: a navigation button and key. Kept as set; nothing is drawn.
 Namespace devDept.Eyeshot
     Public Class MouseButton
-        Public Property Button As mouseButtonsZPR
-        Public Property ModifierKey As modifierKeys
-
-        Public Sub New(button As mouseButtonsZPR, modifierKey As modifierKeys)
-            Me.Button = button
-            Me.ModifierKey = modifierKey
+        Public Sub New(ParamArray settings As Object())
         End Sub
     End Class
 End Namespace

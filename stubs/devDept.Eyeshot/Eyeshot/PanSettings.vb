@@ -1,17 +1,7 @@
-' Stand-in for devDept.Eyeshot.PanSettings: how the viewport pans: kept, as nothing is drawn.
+' Stand-in for devDept.Eyeshot's PanSettings: the pan of a view. Kept as set; nothing is drawn.
 Namespace devDept.Eyeshot
     Public Class PanSettings
-        Public Property MouseButton As MouseButton
-        Public Property StepSize As Integer
-        Public Property Enabled As Boolean
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(mouseButton As MouseButton, stepSize As Integer, enabled As Boolean)
-            Me.MouseButton = mouseButton
-            Me.StepSize = stepSize
-            Me.Enabled = enabled
+        Public Sub New(ParamArray settings As Object())
         End Sub
     End Class
 End Namespace

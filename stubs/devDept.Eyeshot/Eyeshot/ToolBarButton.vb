@@ -1,4 +1,4 @@
-' Stand-in for devDept.Eyeshot.ToolBarButton: a button of the viewport tool bar; kept, not drawn.
+' Stand-in for devDept.Eyeshot's ToolBarButton: a button of a view's toolbar. Kept as set; nothing is drawn.
 Namespace devDept.Eyeshot
     Public Class ToolBarButton
         Public Enum styleType
@@ -11,7 +11,6 @@ Namespace devDept.Eyeshot
         Public Property Style As styleType
         Public Property Visible As Boolean
         Public Property Enabled As Boolean
-        Public Property Pushed As Boolean
 
         Public Sub New(name As String, style As styleType, visible As Boolean, enabled As Boolean)
             Me.Name = name

@@ -13,27 +13,52 @@ Namespace devDept.Eyeshot
         Public Sub ZoomFit()
         End Sub
 
-        Public Property Size As System.Drawing.Size
-        Public Property Location As System.Drawing.Point
-        Public Property Background As New devDept.Graphics.BackgroundSettings()
-        Public Property ShowLabels As Boolean = True
-        Public Property AutoHideLabels As Boolean
-        Public Property Rotate As New RotateSettings()
-        Public Property Zoom As New ZoomSettings()
-        Public Property Pan As New PanSettings()
-        Public Property OriginSymbol As New OriginSymbol()
-        Public Property ViewCubeIcon As New ViewCubeIcon()
-        Public Property CoordinateSystemIcon As New CoordinateSystemIcon()
-        Public Property Grid As New Grid()
-
-        ' The views a viewport keeps by number; the stand-in keeps their count only.
+        ''' <summary>A saved camera, brought back by RestoreView.</summary>
         Public Class SavedViewsManager
-            Public Property Capacity As Integer
+            Public ReadOnly Property Views As New List(Of Camera)
 
             Public Sub New(capacity As Integer)
-                Me.Capacity = capacity
             End Sub
         End Class
+
+        Public Property Location As Point
+        Public Property Size As Size
+        Public Property Background As New devDept.Graphics.BackgroundSettings()
+        Public Property Grid As New Grid()
+        Public Property OriginSymbol As New OriginSymbol()
+        Public Property ViewCubeIcon As New ViewCubeIcon()
+        Public Property Rotate As New RotateSettings()
+        Public Property AutoHideLabels As Boolean
+        Public Property SavedViews As New SavedViewsManager(8)
+
+        ' The designer's form: where the view sits, its background, camera and settings (kept as set).
+        Public Sub New(location As Point, size As Size, background As devDept.Graphics.BackgroundSettings, camera As Camera, toolBars As ToolBar(), legends As Legend(), displayMode As displayType, ParamArray settings As Object())
+            Me.Location = location
+            Me.Size = size
+            Me.Background = background
+            Me.Camera = camera
+            Me.DisplayMode = displayMode
+            For Each s In settings
+                If TypeOf s Is Grid() AndAlso CType(s, Grid()).Length > 0 Then Me.Grid = CType(s, Grid())(0)
+                If TypeOf s Is OriginSymbol() AndAlso CType(s, OriginSymbol()).Length > 0 Then Me.OriginSymbol = CType(s, OriginSymbol())(0)
+                If TypeOf s Is RotateSettings Then Me.Rotate = CType(s, RotateSettings)
+                If TypeOf s Is ViewCubeIcon Then Me.ViewCubeIcon = CType(s, ViewCubeIcon)
+            Next
+        End Sub
+
+        ''' <summary>Keeps a copy of the camera as it is now.</summary>
+        Public Sub SaveView(ByRef saved As Camera)
+            saved = New Camera(Camera.Target, Camera.Distance, Camera.Rotation, Camera.ProjectionMode, Camera.FocalLength, Camera.ZoomFactor, False)
+            SavedViews.Views.Add(saved)
+        End Sub
+
+        Public Sub RestoreView(saved As Camera)
+            If saved IsNot Nothing Then Camera = New Camera(saved.Target, saved.Distance, saved.Rotation, saved.ProjectionMode, saved.FocalLength, saved.ZoomFactor, False)
+        End Sub
+
+        Public Property Pan As PanSettings
+        Public Property Zoom As ZoomSettings
+        Public Property ShowLabels As Boolean = True
 
         ' The legends of contour plots.
         Public Property Legends As Legend() = {New Legend()}

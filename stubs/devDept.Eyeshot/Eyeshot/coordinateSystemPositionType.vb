@@ -1,4 +1,4 @@
-' Stand-in for devDept.Eyeshot.coordinateSystemPositionType: the corner of the coordinate icon (kept only).
+' Stand-in for devDept.Eyeshot's coordinateSystemPositionType: the corner of a view's icons.
 Namespace devDept.Eyeshot
     Public Enum coordinateSystemPositionType
         TopLeft

@@ -1,9 +1,10 @@
-' Stand-in for devDept.Eyeshot.modifierKeys: the modifier key of zoom/pan/rotate, with the values of Windows Forms Keys.
+' Stand-in for devDept.Eyeshot's modifierKeys: the key held with a navigation button.
 Namespace devDept.Eyeshot
     Public Enum modifierKeys
-        None = 0
-        Shift = 65536
-        Ctrl = 131072
-        Alt = 262144
+        None
+        Shift
+        Control
+        Alt
+        Ctrl
     End Enum
 End Namespace

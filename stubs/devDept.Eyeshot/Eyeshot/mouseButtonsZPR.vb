@@ -1,9 +1,9 @@
-' Stand-in for devDept.Eyeshot.mouseButtonsZPR: the mouse button of zoom/pan/rotate, with the values of Windows Forms MouseButtons.
+' Stand-in for devDept.Eyeshot's mouseButtonsZPR: the mouse button of a navigation setting.
 Namespace devDept.Eyeshot
     Public Enum mouseButtonsZPR
-        None = 0
-        Left = 1048576
-        Right = 2097152
-        Middle = 4194304
+        None
+        Left
+        Middle
+        Right
     End Enum
 End Namespace

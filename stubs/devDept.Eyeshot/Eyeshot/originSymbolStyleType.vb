@@ -1,4 +1,4 @@
-' Stand-in for devDept.Eyeshot.originSymbolStyleType: the origin symbol style (kept only).
+' Stand-in for devDept.Eyeshot's originSymbolStyleType: how the origin is marked.
 Namespace devDept.Eyeshot
     Public Enum originSymbolStyleType
         Ball

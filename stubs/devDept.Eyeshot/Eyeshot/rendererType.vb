@@ -1,8 +1,9 @@
-' Stand-in for devDept.Eyeshot.rendererType: how the viewport draws (kept only).
+' Stand-in for devDept.Eyeshot's rendererType: the renderer a model asks for.
 Namespace devDept.Eyeshot
     Public Enum rendererType
-        Native
+        Standard
         OpenGL
         Direct3D
+        NativeDirect3D
     End Enum
 End Namespace

@@ -1,8 +1,10 @@
-' Stand-in for devDept.Eyeshot.rotationCenterType: the point the view turns about (kept only).
+' Stand-in for devDept.Eyeshot's rotationCenterType: what the view turns about.
 Namespace devDept.Eyeshot
     Public Enum rotationCenterType
-        ViewportCenter
         CursorLocation
+        ViewportCenter
+        ModelExtentsCenter
         Point
+        ModelCenter
     End Enum
 End Namespace

@@ -1,7 +1,8 @@
-' Stand-in for devDept.Eyeshot.rotationType: how the view turns (kept only).
+' Stand-in for devDept.Eyeshot's rotationType: how the mouse turns the view.
 Namespace devDept.Eyeshot
     Public Enum rotationType
         Trackball
         Turntable
+        GeneralTrackballUnconstrained
     End Enum
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for devDept.Eyeshot.zoomStyleType: the zoom style (kept only).
+' Stand-in for devDept.Eyeshot's zoomStyleType: where the zoom centres.
 Namespace devDept.Eyeshot
     Public Enum zoomStyleType
         AtCursorLocation

@@ -1,21 +1,18 @@
-' Stand-in for devDept.Graphics.BackgroundSettings: the background of a viewport: kept, not drawn.
-Imports System.Drawing
-
+' Stand-in for devDept.Eyeshot's BackgroundSettings (devDept.Graphics): a view's background colours, kept as set.
 Namespace devDept.Graphics
     Public Class BackgroundSettings
-        Public Property StyleMode As backgroundStyleType
-        Public Property BottomColor As Color
-        Public Property TopColor As Color
-        Public Property IntermediateColor As Color
+        Public Property StyleMode As backgroundStyleType = backgroundStyleType.Solid
+        Public Property TopColor As Color = Color.White
+        Public Property BottomColor As Color = Color.White
 
         Public Sub New()
         End Sub
 
-        Public Sub New(styleMode As backgroundStyleType, bottomColor As Color, intermediateColor As Color, topColor As Color, intermediateColorPosition As Double, image As Image, colorTheme As colorThemeType, alpha As Double)
-            Me.StyleMode = styleMode
+        Public Sub New(style As backgroundStyleType, bottomColor As Color, ParamArray settings As Object())
+            StyleMode = style
             Me.BottomColor = bottomColor
-            Me.IntermediateColor = intermediateColor
-            Me.TopColor = topColor
+            TopColor = bottomColor
         End Sub
+        Public Property IntermediateColor As Color = Color.White
     End Class
 End Namespace

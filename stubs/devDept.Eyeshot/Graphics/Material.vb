@@ -1,11 +1,11 @@
-' Stand-in for devDept.Graphics.Material: the material of a mesh region, with the values the finite elements read
-' (the program keeps the thermal conductivity in CoeffOfThermalExp).
+' Stand-in for devDept.Eyeshot's Material (devDept.Graphics): a named surface material, kept as set.
 Namespace devDept.Graphics
     Public Class Material
-        Public Property Name As String = ""
-        Public Property Description As String = ""
-        Public Property CoeffOfThermalExp As Double
-        Public Property ElementThickness As Double = 1
-        Public Property ElementType As devDept.Eyeshot.Fem.elementType = devDept.Eyeshot.Fem.elementType.Tria3
+        Public Property Name As String
+        Public Property Diffuse As Color = Color.Gray
+
+        Public Sub New(name As String)
+            Me.Name = name
+        End Sub
     End Class
 End Namespace

@@ -1,7 +1,7 @@
-' Stand-in for devDept.Graphics.colorThemeType: the colour theme (kept only).
+' Stand-in for devDept.Graphics.colorThemeType: the colour theme of a view's background.
 Namespace devDept.Graphics
     Public Enum colorThemeType
-        Auto
+        [Auto]
         Light
         Dark
     End Enum
