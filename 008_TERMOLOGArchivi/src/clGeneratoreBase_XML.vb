@@ -93,6 +93,8 @@ Public Class clGeneratoreBase_XML
         GRUPPO_TERMICO_DA_FINESTRA = 19
         ' named by part 014 (SOSTENIBILITA)
         Utenze_non_termiche = 20
+        ' named by part 024 (PDC)
+        MacchineFrigorifere = 21
     End Enum
 
     ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>

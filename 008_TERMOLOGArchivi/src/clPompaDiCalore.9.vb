@@ -321,6 +321,8 @@ Partial Public Class clPompaDiCalore
         Assorbimento = 1
         ' named by part 014 (SOSTENIBILITA)
         ariaacqua = 2
+        ' named by part 024 (PDC)
+        ACQUA = 3
     End Enum
 
     Public Enum E_TipoFunzionamento
@@ -332,6 +334,8 @@ Partial Public Class clPompaDiCalore
         Modulante = 2
         ' named by part 014 (SOSTENIBILITA)
         riscaldamentoIverno = 3
+        ' named by part 024 (PDC)
+        REVERSIBILE = 4
     End Enum
 
     Public Enum E_FluidoPompa
@@ -367,6 +371,8 @@ Partial Public Class clPompaDiCalore
         Senza_Accumulo
         ' named by part 014 (SOSTENIBILITA)
         Acqua = 2
+        ' named by part 024 (PDC)
+        TUTTA_ARIA = 3
     End Enum
 
     Public Enum E_TipoMacchinaAssorbimento

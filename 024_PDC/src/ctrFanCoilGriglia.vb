@@ -184,7 +184,7 @@ Public Class ctrFanCoilGriglia
         listaTipi = New System.Collections.Specialized.StringCollection()
 
         For Each ee As clRadiatore.E_TIPO_CORPO_SCALDANTE_10200_2018 In System.Enum.GetValues(GetType(clRadiatore.E_TIPO_CORPO_SCALDANTE_10200_2018))
-            listaTipi.Add(clInvolucro.GetEnumDescription(ee))
+            listaTipi.Add(TERMOLOG.Archivi.Globale.GetEnumDescription(ee))
         Next
 
 
@@ -726,7 +726,7 @@ Public Class ctrFanCoilGriglia
         On Error Resume Next
         If e.Data.GetDataPresent("DevComponents.AdvTree.Node", True) Then
             Dim nodo As DevComponents.AdvTree.Node = e.Data.GetData("DevComponents.AdvTree.Node")
-            Dim radOdb As New clRadiatore
+            Dim radOdb As New TERMOLOG.Archivi.clRadiatore
             Dim idb As Integer = nodo.Tag
             radOdb.readFromDB(idb, Nothing)
             Dim pf As Point = foglio.PointToClient(New Point(e.X, e.Y))

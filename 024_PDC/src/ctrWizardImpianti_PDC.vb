@@ -92,7 +92,7 @@ Public Class ctrWizardImpianti_PDC
         If sender Is ModificaToolStripMenuItem Then
             idGen = CType(cmbGeneratore.SelectedItem, Tuple(Of String, Integer, Integer, Integer, Single)).Item2
         End If
-        Using dlg As New ArchiviUI.frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCACS)
+        Using dlg As New ArchiviUI.frmArchivio_PompaDiCalore(Archivi.ClGlobal.folderTemp, idGen, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cmbInstallazione.SelectedIndex = ProgettoPDC.clWizardImpianti_Generatore.E_INSTALLAZIONE.ESTERNO)
 
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
@@ -128,7 +128,7 @@ Public Class ctrWizardImpianti_PDC
         If sender Is ArchivioToolStripMenuItem Then
             'aggiungi generatore
             Dim dlg As New ArchiviUI.frmArchivio_Generatori_Seleziona
-            dlg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Versamento_Acqua
+            dlg.CtrArchivio_Generatori_Seleziona1.sistemagenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
             ' The archive dialog is filtered by the fluid implied by the type: water for index 0,
             ' air otherwise.
             If fluidoPozzoCaldo() = Archivi.Elementi.Generatore.E_FLUIDO.Acqua Then
@@ -161,12 +161,12 @@ Public Class ctrWizardImpianti_PDC
         ' Key codes 46 and 44 are '.' and ','. Either one is turned into the program's decimal
         ' separator before validation.
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
-            If Not (e.KeyChar.ToString.Equals(BRALEREX.Strumenti.Programma.Sep_Dec)) Then
-                e.KeyChar = BRALEREX.Strumenti.Programma.Sep_Dec
+            If Not (e.KeyChar.ToString.Equals(TERMOLOG.Strumenti.Programma.Sep_Dec)) Then
+                e.KeyChar = TERMOLOG.Strumenti.Programma.Sep_Dec
             End If
         End If
         ' e.Handled True drops the key.
-        e.Handled = Strumenti.Decimali.txtNumbersWithDecimalAndNegative(CType(e.KeyChar, Char), CType(sender, TextBox).Text, Trim(BRALEREX.Strumenti.Programma.Sep_Dec))
+        e.Handled = Strumenti.Decimali.txtNumbersWithDecimalAndNegative(CType(e.KeyChar, Char), CType(sender, TextBox).Text, Trim(TERMOLOG.Strumenti.Programma.Sep_Dec))
     End Sub
 
     Private Sub cmbGasCombustibileFossile_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmbGeneratore.SelectionChangeCommitted
@@ -187,7 +187,7 @@ Public Class ctrWizardImpianti_PDC
         Label3.Enabled = txtPotenzaPompe.Enabled
     End Sub
     Private Sub cmbUI_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles cmbGeneratore.MouseWheel, cmbUI.MouseWheel, cmbTerminale.MouseWheel, cmbServizi.MouseWheel, cmbInstallazione.MouseWheel, cmbConAccumulo.MouseWheel
-        BRALEREX.ArchiviUI.clWizardImpianti_Helper.EvitaRotella(sender, e)
+        ArchiviUI.clWizardImpianti_Helper.EvitaRotella(sender, e)
     End Sub
 
     ''' <summary>
@@ -294,13 +294,13 @@ Public Class ctrWizardImpianti_PDC
         Try
             ' Reads the unit's XML to split power by service. A cooling-only unit gets heating
             ' power 0.
-            Dim pdc As New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, "", Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore)
+            Dim pdc As New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, "", Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE)
             pdc.FromXMLNew(Generatori.Find(generatoreDiCalore.idArchivio).PompaCalore)
             Select Case pdc.Servizio
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCRAFFR
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     generatoreDiCalore.Potenza = 0
                     generatoreDiCalore.PotenzaFreddo = pdc.RAFF_PotNom
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCSolaRAFFR, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDCRiscRAFF
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     generatoreDiCalore.Potenza = pdc.PUtileNominale
                     generatoreDiCalore.PotenzaFreddo = pdc.RAFF_PotNom
                 Case Else
@@ -534,36 +534,36 @@ Public Class ctrWizardImpianti_PDC
         ' building and the type is 0.
         Select Case cmbServizi.SelectedIndex
             Case 0
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
             Case 2
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 3
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 4
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 5
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
         End Select
         disabiliteEmettitori = disabiliteEmettitori And IsAriaAria
         txtPotenzaPompe.Enabled = disabiliteEmettitori
         Dim disabiliteACS As Boolean = False
         Select Case cmbServizi.SelectedIndex
             Case 0
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case 1
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
                 disabiliteACS = True
             Case 2
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
                 disabiliteACS = True
             Case 3
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 4
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
             Case 5
-                disabiliteEmettitori = BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And BRALEREX.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
+                disabiliteEmettitori = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
                 disabiliteACS = True
         End Select
         cmbACSPunta.Enabled = disabiliteACS
@@ -575,7 +575,7 @@ Public Class ctrWizardImpianti_PDC
     End Sub
     Private Sub EsponiGeneratori()
         Generatori = ArchiviUI.clWizardImpianti_Helper.leggiGeneratoriDaDB(True)
-        ArchiviUI.clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo(), Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Versamento_Acqua, cmbServizi.SelectedIndex, 0)
+        ArchiviUI.clWizardImpianti_Helper.riempiComboGeneratori2(cmbGeneratore, Generatori, fluidoPozzoCaldo(), Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE, cmbServizi.SelectedIndex, 0)
     End Sub
     ''' <summary>
     ''' Index 0 maps to water. Anything else, including -1, maps to air.

@@ -67,5 +67,6 @@ Namespace DevComponents.DotNetBar
             Next
             menu.Show(Me, 0, Height)
         End Sub
+
     End Class
 End Namespace

@@ -16,7 +16,7 @@ Namespace DevComponents.DotNetBar
         Silver = 11
         ' named by part 007 (Antincendio)
         Office2010WithBackground = 12
-        ' named by part 014 (SOSTENIBILITA)
+        ' named by parts 014 (SOSTENIBILITA) and 024 (PDC)
         White = 13
     End Enum
 End Namespace

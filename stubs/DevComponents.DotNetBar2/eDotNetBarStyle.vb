@@ -18,5 +18,7 @@ Namespace DevComponents.DotNetBar
         VS2010
         ' named by part 007 (Antincendio)
         [Default] = 15
+        ' named by part 024 (PDC)
+        VS2012 = 16
     End Enum
 End Namespace

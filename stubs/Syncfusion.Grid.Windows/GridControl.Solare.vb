@@ -20,8 +20,6 @@ Namespace Syncfusion.Windows.Forms.Grid
             Cursor = If(a.Cancel AndAlso a.Cursor IsNot Nothing, a.Cursor, System.Windows.Forms.Cursors.Default)
         End Sub
 
-        Public ReadOnly Property ThemeStyle As New GridThemeStyleInfo
-
         ' Whether the frozen rows and columns scroll with the others (kept; the frozen ones stay in view).
         Public Property ScrollFrozen As Boolean = True
     End Class

@@ -361,10 +361,15 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Set
         End Property
 
-        Default Public Shadows ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
+        Default Public Shadows Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get
                 Return Model(row, col)
             End Get
+            ' A cell set from another style takes a copy of it.
+            Set(value As GridStyleInfo)
+                Model.SetCell(row, col, New GridStyleInfo(value))
+                Invalidate()
+            End Set
         End Property
 
         ' Shows the model: columns (hidden ones not), rows with their heights, the controls cells hold over their rows.
@@ -401,6 +406,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Protected Overrides Sub OnCellValuePushed(e As System.Windows.Forms.DataGridViewCellValueEventArgs)
+            Model.CommandStack.Registra(Model(e.RowIndex + 1, e.ColumnIndex + 1), e.RowIndex + 1, e.ColumnIndex + 1, If(e.Value Is Nothing, "", e.Value.ToString()))
             Model(e.RowIndex + 1, e.ColumnIndex + 1).Text = If(e.Value Is Nothing, "", e.Value.ToString())
             MyBase.OnCellValuePushed(e)
         End Sub

@@ -13,5 +13,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         NextCell
         [Next]
         Same
+        ' named by part 024 (PDC)
+        LastnNext = 12
+        GoToNextCellExpandRows = 13
+        GoToNextCellAppendRows = 14
     End Enum
 End Namespace

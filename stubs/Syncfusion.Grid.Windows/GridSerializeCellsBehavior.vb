@@ -20,5 +20,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         CurrentCellsOnly
         SerializeDataModel
         SerializeValues
+        ' named by part 024 (PDC)
+        IncludeDefault = 19
     End Enum
 End Namespace

@@ -14,5 +14,7 @@ Namespace TXTextControl
         UnprocessedDOCFormat = 32
         HighEdit = 64
         HtmlUnicode = 128
+        ' the fields' values are loaded as text
+        FieldValues = 256
     End Enum
 End Namespace

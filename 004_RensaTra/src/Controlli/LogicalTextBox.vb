@@ -346,7 +346,7 @@ Namespace Controlli
                                 Catch
                                     tempValue = Convert.ToDouble(0)
                                 End Try
-                            Case StileTestoNumerico.Decimale
+                            Case StileTestoNumerico.Decimale, StileTestoNumerico.PartiteDecimali, StileTestoNumerico.Senza_separatore_decimale
                                 strNewValue = Me.Text
                                 Try
                                     'PATCH: se il testo comincia o termina con "-" va gestito appositamente
@@ -463,7 +463,7 @@ Namespace Controlli
                         ' back through OnFormaText, which also rounds.
                         Me.Text = Me.Text.Replace(_NumberFormatInfo.CurrencyGroupSeparator, "")
                     Case StileTestoNumerico.Nessuno
-                    Case StileTestoNumerico.Decimale
+                    Case StileTestoNumerico.Decimale, StileTestoNumerico.PartiteDecimali, StileTestoNumerico.Senza_separatore_decimale
                         Me.Text = Me.Text.Replace(_NumberFormatInfo.CurrencyGroupSeparator, "")
                 End Select
                 _innerChange = False
@@ -746,7 +746,7 @@ Namespace Controlli
                     mask = "{0:#,##0" + msk
                 Case StileTestoNumerico.Nessuno
                     mask = "{0:###0.#########}"
-                Case StileTestoNumerico.Decimale
+                Case StileTestoNumerico.Decimale, StileTestoNumerico.PartiteDecimali, StileTestoNumerico.Senza_separatore_decimale
                     mask = "{0:###0" + msk
             End Select
             Return mask
@@ -806,9 +806,10 @@ Namespace Controlli
                     ' Math.Round defaults to rounding half to even, so 0.125 with 2 decimals gives
                     ' 0.12, not 0.13.
                     result = Math.Round(valore, _NumberFormatInfo.NumberDecimalDigits)
-                Case Controlli.TipoArrotondamento.Matematico
+                Case Controlli.TipoArrotondamento.Matematico, Controlli.TipoArrotondamento.MatematicaClassica
                     result = ArrotondaMath(valore, _NumberFormatInfo.NumberDecimalDigits)
-                Case Controlli.TipoArrotondamento.Nessuno
+                Case Controlli.TipoArrotondamento.Nessuno, Controlli.TipoArrotondamento.NoArrotondamento, Controlli.TipoArrotondamento.NoRounding,
+                     Controlli.TipoArrotondamento.Vuoto, Controlli.TipoArrotondamento.LimiteAMeZero
                     result = valore
             End Select
             ' A rounding type not listed above leaves result at its default, so the value becomes

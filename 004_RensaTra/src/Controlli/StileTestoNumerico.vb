@@ -50,6 +50,9 @@ Namespace Controlli
         NumeroDecimale = Decimale
         NessunoStile = Nessuno
         PercentoNessuno = 21
+        ' named by part 019 (INAIL); LogicalTextBox shows them as Decimale
+        PartiteDecimali = 22
+        Senza_separatore_decimale = 23
     End Enum
 
 End Namespace

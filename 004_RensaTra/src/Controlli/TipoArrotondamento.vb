@@ -51,6 +51,12 @@ Namespace Controlli
         ArrotondaMatematico = Matematico
         PadLeft = 22
         La1 = 23
+        ' named by part 019 (INAIL); LogicalTextBox(Ex) rounds MatematicaClassica as Matematico and keeps the value as it is for the others
+        Vuoto = 24
+        LimiteAMeZero = 25
+        NoRounding = 26
+        MatematicaClassica = 27
+        NoArrotondamento = 28
     End Enum
 
 End Namespace
