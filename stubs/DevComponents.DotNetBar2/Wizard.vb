@@ -60,7 +60,7 @@ Namespace DevComponents.DotNetBar
             AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _help.Click, Sub()
                                         Dim c As New System.ComponentModel.CancelEventArgs()
-                                        If _selected IsNot Nothing Then _selected.OnHelpButtonClick(c)
+                                        If _selected IsNot Nothing Then _selected.RaiseHelpButtonClick(c)
                                         If Not c.Cancel Then RaiseEvent HelpButtonClick(Me, c)
                                     End Sub
             AddHandler WizardPages.Changed, Sub()
@@ -104,9 +104,13 @@ Namespace DevComponents.DotNetBar
             Dim a As New WizardCancelPageChangeEventArgs(_selected, WizardPages(i), source)
             RaiseEvent WizardPageChanging(Me, a)
             If a.Cancel OrElse a.NewPage Is Nothing Then Return
+            a.NewPage.RaiseBeforePageDisplayed(a)
+            If a.Cancel OrElse a.NewPage Is Nothing Then Return
             Dim old = _selected
             SelectedPage = a.NewPage
-            RaiseEvent WizardPageChanged(Me, New WizardPageChangeEventArgs(old, a.NewPage, source))
+            Dim c As New WizardPageChangeEventArgs(old, a.NewPage, source)
+            RaiseEvent WizardPageChanged(Me, c)
+            a.NewPage.RaiseAfterPageDisplayed(c)
         End Sub
 
         Public Event BackButtonClick As System.ComponentModel.CancelEventHandler

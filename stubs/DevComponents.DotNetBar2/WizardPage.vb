@@ -18,6 +18,25 @@ Namespace DevComponents.DotNetBar
         Public ReadOnly Property StyleMouseOver As New ElementStyle
         Public ReadOnly Property StyleMouseDown As New ElementStyle
 
+        ' The wizard's Help button pressed while this page is shown.
+        Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
+
+        Friend Sub RaiseHelpButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent HelpButtonClick(Me, e)
+        End Sub
+
+        ' Before the wizard shows this page (a handler may cancel the change) and after it has.
+        Public Event BeforePageDisplayed As EventHandler(Of WizardCancelPageChangeEventArgs)
+        Public Event AfterPageDisplayed As EventHandler(Of WizardPageChangeEventArgs)
+
+        Friend Sub RaiseBeforePageDisplayed(e As WizardCancelPageChangeEventArgs)
+            RaiseEvent BeforePageDisplayed(Me, e)
+        End Sub
+
+        Friend Sub RaiseAfterPageDisplayed(e As WizardPageChangeEventArgs)
+            RaiseEvent AfterPageDisplayed(Me, e)
+        End Sub
+
         Public Event NextButtonClick As System.ComponentModel.CancelEventHandler
 
         ' The wizard's Next asks the page first.
@@ -27,12 +46,5 @@ Namespace DevComponents.DotNetBar
 
         ' An interior page shows the wizard's header; an exterior (welcome/end) page does not.
         Public Property InteriorPage As Boolean = True
-
-        ' Raised when the wizard's Help button is clicked while this page is shown, before the wizard's own event.
-        Public Event HelpButtonClick As System.ComponentModel.CancelEventHandler
-
-        Friend Sub OnHelpButtonClick(e As System.ComponentModel.CancelEventArgs)
-            RaiseEvent HelpButtonClick(Me, e)
-        End Sub
     End Class
 End Namespace

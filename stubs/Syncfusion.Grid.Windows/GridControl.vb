@@ -70,20 +70,17 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
         Public ReadOnly Property RowStyles As New GridRowStyles(Model)
-        Public Property ColStyles(col As Integer) As GridStyleInfo
+        Public ReadOnly Property ColStyles As GridColStyles
             Get
-                Return Model.ColStyle(col)
+                Return New GridColStyles(Model)
             End Get
-            Set(value As GridStyleInfo)
-                Model.SetColStyle(col, value)
-            End Set
         End Property
         Public Shadows ReadOnly Property CurrentCell As GridCurrentCell
             Get
                 Return Model.CurrentCell
             End Get
         End Property
-        Public Shadows ReadOnly Property Rows As New GridRowsInfo(Model)
+        Public Shadows ReadOnly Property Rows As New GridRowsInfo(Model) With {.Grid = Me}
         Public ReadOnly Property Selections As New GridSelections(Me)
         Public ReadOnly Property TableStyle As New GridStyleInfo
         Public Property HScrollPixel As Boolean

@@ -33,5 +33,57 @@ Namespace DevComponents.DotNetBar.Controls
                 SelectedIndex = Nodes.IndexOf(value)
             End Set
         End Property
+
+        ' The drop-down list closed.
+        Public Event PopupClose As EventHandler
+
+        Protected Overrides Sub OnDropDownClosed(e As EventArgs)
+            MyBase.OnDropDownClosed(e)
+            RaiseEvent PopupClose(Me, e)
+        End Sub
+
+        ' The second custom button, beside the first; it raises ButtonCustom2Click.
+        Public Event ButtonCustom2Click As EventHandler
+        Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton2()
+
+        Private Function NewCustomButton2() As InputButtonSettings
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
+            Return New InputButtonSettings(Me, b)
+        End Function
+
+        ' The tree of the drop-down, with its columns and grid lines; the drawing style, background and licence key are
+        ' kept only.
+        Public ReadOnly Property AdvTree As New DevComponents.AdvTree.AdvTree
+        Public Property Style As DevComponents.DotNetBar.eDotNetBarStyle
+        Public Property LicenseKey As String
+        Public ReadOnly Property BackgroundStyle As New DevComponents.DotNetBar.ElementStyle
+
+        Public ReadOnly Property Columns As DevComponents.AdvTree.ColumnHeaderCollection
+            Get
+                Return AdvTree.Columns
+            End Get
+        End Property
+
+        Public Property GridRowLines As Boolean
+            Get
+                Return AdvTree.GridRowLines
+            End Get
+            Set(value As Boolean)
+                AdvTree.GridRowLines = value
+            End Set
+        End Property
+
+        Public Property GridLinesColor As System.Drawing.Color
+            Get
+                Return AdvTree.GridLinesColor
+            End Get
+            Set(value As System.Drawing.Color)
+                AdvTree.GridLinesColor = value
+            End Set
+        End Property
+
+        ' The drop-down arrow is the list's own: this setting is kept and shows no second button.
+        Public ReadOnly Property ButtonDropDown As InputButtonSettings = New InputButtonSettings(Me, New System.Windows.Forms.Button With {.Visible = False, .Width = 0})
     End Class
 End Namespace

@@ -31,5 +31,9 @@ Namespace devDept.Eyeshot.Entities
             Me.New(position)
             LineWeight = size
         End Sub
+
+        Public Sub New(x As Double, y As Double, z As Double, size As Single)
+            Me.New(New Point3D(x, y, z), size)
+        End Sub
     End Class
 End Namespace

@@ -47,5 +47,11 @@ Namespace devDept.Eyeshot
             item.ColorMethod = colorMethodType.byEntity
             Add(item)
         End Sub
+
+        ' Adds the entity on the layer of that position in the model's layers (the list keeps the entity; its layer
+        ' is the model's business).
+        Public Overloads Sub Add(item As Entity, layerIndex As Integer)
+            Add(item)
+        End Sub
     End Class
 End Namespace

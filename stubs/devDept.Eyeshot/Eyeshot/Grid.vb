@@ -5,5 +5,7 @@ Namespace devDept.Eyeshot
         Public Sub New(ParamArray settings As Object())
         End Sub
         Public Property AlwaysBehind As Boolean
+
+        Public Property FillColor As System.Drawing.Color = System.Drawing.Color.Transparent
     End Class
 End Namespace
