@@ -1,4 +1,4 @@
-Namespace GB
+Namespace TERMOLOG.IG.GB_XML
 
     '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.6.1055.0"),

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.Xml.Serialization
 
-Namespace GB
+Namespace TERMOLOG.IG.GB_XML
 
 
 <System.Serializable(),

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 
-Namespace GB
+Namespace TERMOLOG.IG.GB_XML
     
     ''' <summary>
     ''' Anonymous type with its own root in the gbXML namespace, so an instance can be serialized as

@@ -1,4 +1,4 @@
-Namespace GB
+Namespace TERMOLOG.IG.GB_XML
     ''' <summary>
     ''' One entry per gbXML window type. The child elements live in one mixed Items array, so they
     ''' are written in array order, and the same element may repeat.

@@ -1,4 +1,4 @@
-Namespace GB
+Namespace TERMOLOG.IG.GB_XML
 
 
 ''' <summary>

@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Diagnostics
 Imports System.Xml.Serialization
 
-Namespace GB
+Namespace TERMOLOG.IG.GB_XML
 
     '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.6.1055.0"),  _
