@@ -455,6 +455,10 @@ Public Class clProprietaProgetto
         TETTO = 48
         VETRATA = 49
         VETRO = 50
+        ' named by the gbXML importer (016)
+        PAV_STRUT = 51
+        PORT = 52
+        FIN = 53
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

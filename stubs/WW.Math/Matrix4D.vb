@@ -247,5 +247,10 @@ Namespace WW.Math
             Next
             Return New Matrix4D(res)
         End Function
+
+        ''' <summary>The matrix whose rows are the four vectors given.</summary>
+        Public Sub New(row0 As Vector4D, row1 As Vector4D, row2 As Vector4D, row3 As Vector4D)
+            _m = New Double(3, 3) {{row0.X, row0.Y, row0.Z, row0.W}, {row1.X, row1.Y, row1.Z, row1.W}, {row2.X, row2.Y, row2.Z, row2.W}, {row3.X, row3.Y, row3.Z, row3.W}}
+        End Sub
     End Structure
 End Namespace

@@ -63,5 +63,10 @@ Namespace WW.Math
         Public Shared Operator *(a As Vector3D, s As Double) As Vector3D
             Return New Vector3D(s * a.X, s * a.Y, s * a.Z)
         End Operator
+
+        ''' <summary>The point this vector reaches from the origin.</summary>
+        Public Shared Narrowing Operator CType(v As Vector3D) As Point3D
+            Return New Point3D(v.X, v.Y, v.Z)
+        End Operator
     End Structure
 End Namespace

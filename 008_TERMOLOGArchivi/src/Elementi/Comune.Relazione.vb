@@ -14,5 +14,15 @@ Namespace Elementi
             c.ID = If(presente.RetrieveFromDb(nomeComune, nomeRelazione, Nothing), presente.ID, 0)
             c.WriteOnDB(nomeRelazione, Nothing, False)
         End Sub
+
+        ''' <summary>
+        ''' Sets the altitude of the municipality of that name in the database nomeDB; a name it lacks changes nothing.
+        ''' </summary>
+        Public Shared Sub SetAltitudine_Relazione(ByVal nomeComune As String, ByVal altitudine As Double, ByVal nomeDB As String)
+            Dim c As New Comune
+            If Not c.RetrieveFromDb(nomeComune, nomeDB, Nothing) Then Exit Sub
+            c.Altezza = altitudine
+            c.WriteOnDB(nomeDB, Nothing, False)
+        End Sub
     End Class
 End Namespace

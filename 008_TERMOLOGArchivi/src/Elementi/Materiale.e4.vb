@@ -18,6 +18,8 @@ Namespace Elementi
             Intonaco = 1
             INTERCAPEDINE = 27
             intonacoNONPresente = 204
+            ' named by the gbXML importer (016)
+            STANDARD = 205
         End Enum
 
         ''' <summary>Layers of a glazing: films, panes (drawn with their coating) and gas gaps.</summary>

@@ -43,6 +43,8 @@ Namespace Elementi
             uParetePrima = 65536
             uParetePrimaScala = 131072
             uPavimento = 262144
+            ' named by the gbXML importer (016)
+            Opaca = 524288
         End Enum
 
         Public Enum E_GAS

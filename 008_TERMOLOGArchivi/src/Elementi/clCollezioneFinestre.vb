@@ -31,6 +31,8 @@ Namespace Elementi
             codice_desc = 12
             ' named by part 016 (IG)
             ID_incr = 13
+            ' named by the gbXML importer (016)
+            Nome = 14
         End Enum
 
         Private foldertemp As String

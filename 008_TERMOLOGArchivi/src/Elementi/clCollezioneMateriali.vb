@@ -84,6 +84,24 @@ Namespace Elementi
         End Sub
 
         ''' <summary>
+        ''' The materials (only favourites with soloPreferiti) whose description holds trova (all when ""), only those
+        ''' with sync&lt;&gt;0 with solosync, by description.
+        ''' </summary>
+        Public Sub RetrieveFromDB(nomeDB As String, soloPreferiti As Boolean, trova As String, solosync As Boolean)
+            Dim filtri As New List(Of String)
+            Dim parametri As New Dictionary(Of String, Object)
+            If soloPreferiti Then filtri.Add("preferito=1")
+            If trova <> "" Then
+                filtri.Add("descrizione LIKE @trova")
+                parametri.Add("@trova", "%" & trova & "%")
+            End If
+            If solosync Then filtri.Add("sync<>0")
+            Dim sql As String = "SELECT * FROM Materiali"
+            If filtri.Count > 0 Then sql &= " WHERE " & String.Join(" AND ", filtri)
+            Carica(nomeDB, sql & " ORDER BY descrizione", False, parametri)
+        End Sub
+
+        ''' <summary>
         ''' Id, name, type, GUID and date only. usaData keeps rows modified after dataModifica,
         ''' solosync rows with sync&lt;&gt;0, a non-empty norma the rows of that standard.
         ''' </summary>

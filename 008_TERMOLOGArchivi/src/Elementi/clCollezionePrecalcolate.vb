@@ -894,6 +894,8 @@ Uscire:
         yie_desc = 16
         ' named by part 016 (IG)
         ID_incr = 17
+        ' named by the gbXML importer (016)
+        Nome = 18
     End Enum
 
     ''' <summary> legge da file xml le Precalcolate e popola la collezione corrente </summary>

@@ -419,6 +419,8 @@ Namespace ElementiGrafici
             VetroColorato = 46
             VetroRiflettente = 47
             ValoreUtente = 48
+            ' named by the gbXML importer (016)
+            NESSUNO = 49
         End Enum
 
         ''' <summary>
@@ -803,6 +805,11 @@ Namespace ElementiGrafici
             Vespaio = 347
             ' named by part 017 (the plant window)
             pDefinizioneLocale = 348
+            ' named by the gbXML importer (016)
+            Apertura_Verso_Esterno = 349
+            Apertura_Verso_Soffitto = 350
+            Pavimento_Controterra = 351
+            Tetto_Abburrata = 352
         End Enum
 
     End Class

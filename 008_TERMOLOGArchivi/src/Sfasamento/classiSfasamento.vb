@@ -85,6 +85,8 @@ Public Class Sfasamento_Calcolo
 		E_CHIARO
 		E_MEDIO
 		E_SCURO
+		' named by the gbXML importer (016)
+		VERDE = 3
 	End Enum
 
 	Public Property Colore As E_COLORE

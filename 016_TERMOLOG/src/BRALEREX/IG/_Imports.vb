@@ -1055,7 +1055,7 @@ Namespace TERMOLOG.IG
 
                     Next
 
-                    zonaNR.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.NON_RISCALDATO
+                    zonaNR.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                     zonaNR.WriteOnDB(dbRel, ClGlobal.File_DB)
                     ' Unheated zones are stored with a negated id, so one dictionary holds both
                     ' heated rooms and unheated zones. A negative value marks an unheated
@@ -1746,9 +1746,9 @@ Namespace TERMOLOG.IG
                                 ' DESTRA. The choice only reaches the creation call, because the
                                 ' wall is switched to MEZZERIA right after.
                                 If Vector3D.CrossProduct(direzione, normale).Z < 0.0 Then
-                                    allineamento = Struttura.E_TIPO_ALLINEAMENTO.DESTRA
+                                    allineamento = Struttura.E_TIPO_ALLINEAMENTO.E_DESTRA
                                 Else
-                                    allineamento = Struttura.E_TIPO_ALLINEAMENTO.SINISTRA
+                                    allineamento = Struttura.E_TIPO_ALLINEAMENTO.E_SINISTRA
                                 End If
 
                             End If

@@ -26,7 +26,7 @@ Namespace TERMOLOG.IG
             ' Items are sorted into lookups by gbXML id. When an id repeats, the first occurrence
             ' wins and later ones are dropped. The listed types that have empty cases are read
             ' past on purpose and are not imported.
-            For Each it In progetto.Items
+            For Each it As Object In progetto.Items
                 Select Case True
                     Case TypeOf it Is GB_XML.Construction
                         If Not elm.ContainsKey(CType(it, GB_XML.Construction).id) Then
@@ -66,7 +66,7 @@ Namespace TERMOLOG.IG
             Dim materialiImportati As New Dictionary(Of String, Materiale)
             For Each m In el
                 Dim mm As Materiale = ImportagbXML_fromMaterialgbxml_to_epix(m.Value)
-                If mm.Tipo <> Materiale.E_TIPO_MATERIALE.ADDUTTANZA Then
+                If mm.Tipo <> Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA Then
                     ' The vapour resistance factor is 200 divided by the permeance. For example,
                     ' DeltaA = 4 gives 50. A zero permeance makes the division infinite, so it is
                     ' capped at 500000 below. Surface-resistance materials skip this step and the
@@ -219,7 +219,7 @@ Namespace TERMOLOG.IG
                 opa.Sfasamento_Y22_Sfasamento = sfc.Risultati.Y22.Sfasamento
 
                 opa.NomeDB = nomeDBRel
-                opa.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.ORIZZONTALE
+                opa.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
                 ' Reuses the single open connection shared by all writes in this import.
                 opa.ResettaAdduttanze(sq)
 
@@ -484,7 +484,7 @@ Namespace TERMOLOG.IG
             ' Any name containing "adduttanza", in any case, marks a surface-resistance layer. The
             ' import then skips the vapour and colour setup for it.
             If mat.Nome.ToLower.Contains("adduttanza") Then
-                mat.Tipo = Materiale.E_TIPO_MATERIALE.ADDUTTANZA
+                mat.Tipo = Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA
             End If
 
             Return mat

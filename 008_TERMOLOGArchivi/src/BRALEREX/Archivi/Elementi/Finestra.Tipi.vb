@@ -217,6 +217,9 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       PlasticaConSchiuma = 2
       Legno = 3
       Nessuna = 4
+        ' named by the gbXML importer (016)
+        TP1_AVVOLG = 5
+        TP0_TAPK = 6
     End Enum
 
     Public Enum E_TIPO_FINESTRA
@@ -303,6 +306,12 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       DOPPIA_FINESTRA = 5
       ' named by part 016 (IG)
       SINGOLO_CHIARO = 6
+        ' named by the gbXML importer (016)
+        VT_SL1_TT0765 = 7
+        VT_SL2_TT0675 = 8
+        VT_SL3_TT0603 = 9
+        VT_SL4_TT063 = 10
+        VT_SL5_TT0036 = 11
     End Enum
 
   End Class
