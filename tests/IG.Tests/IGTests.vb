@@ -90,4 +90,35 @@ Public Class IGTests
             Assert.All(liv.Strutture.Cast(Of Struttura).Where(Function(x) x IsNot locale), Sub(m) Assert.Equal(locale.GUID, m.GUIDLocale))
         End Using
     End Sub
+
+    ' Importing a gbXML file (the IG's import, handed to Helper_gbXML): the storey becomes a level of the building
+    ' and the space's outline reaches it as a room.
+    <Fact>
+    Public Sub ImportaGbXML_PianoELocale()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "gbxml_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim db = IO.Path.Combine(cartella, "relazione.rel")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db)
+        ' the report database's tables the import reads after the archive's own (empty: no zone in the project yet)
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & db)
+            cn.Open()
+            For Each t In {"ZoneRiscaldate(idZona)", "ZoneRiscaldate2(IDZona)", "Locali(IdZona)", "ZoneNonRiscaldate(IDZonaN,Guid)", "Finestre_Associazioni(idstruttura)",
+                           "Finestre(Descriziones,DoveDisperdo,Uw)", "PontiTermici(Descrizione,DoveDisperdo,psiI)", "Pavimenti(Descrizione,DoveDisperdo,htot)", "Precalcolate(Descrizione,DoveDisperdo,valore)"}
+                Using c = cn.CreateCommand()
+                    c.CommandText = "CREATE TABLE " & t
+                    c.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        TERMOLOG.Archivi.ClGlobal.folderTemp = cartella
+        TERMOLOG.Archivi.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto
+        TERMOLOG.Archivi.ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        Assert.True(Helper_gbXML.gbXML_Importa(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "edificio.gbxml.xml"), db, True))
+        ' the project's own empty level goes; the storey, its room (4 corners) and the wall on its side stay
+        Dim piano = TERMOLOG.Archivi.ClGlobal.edificio.Livelli.Cast(Of TERMOLOG.Archivi.Edificio.Livello).Single()
+        Assert.Equal("Piano terra", piano.Nome)
+        Dim strutture = piano.Strutture.Cast(Of Struttura).ToList()
+        Assert.Equal(4, strutture.Single(Function(x) x.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE).Grafica.Punti.Count)
+        Assert.Equal(2, strutture.Single(Function(x) x.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE).Grafica.Punti.Count)
+        Assert.Equal("Roma", TERMOLOG.Archivi.ClGlobal.prog.Comune)
+    End Sub
 End Class
