@@ -1,5 +1,7 @@
 ' The gbXML schema's value lists that the importer and the schema classes name and no part holds:
-' the members read, the choice lists with one member per element of their Items.
+' the members read, the choice lists with one member per element of their Items; the lists a file carries in
+' attributes (units, versions, surface, opening, building and space types) also hold the schema's other values, so
+' that XmlSerializer reads such a file.
 Imports System.Xml.Serialization
 
 Namespace TERMOLOG.IG.GB_XML
@@ -196,6 +198,39 @@ End Enum
  System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.gbxml.org/schema")>  _
 Public Enum buildingTypeEnum
     Unknown
+    AutomotiveFacility
+    ConventionCenter
+    Courthouse
+    DiningBarLoungeOrLeisure
+    DiningCafeteriaFastFood
+    DiningFamily
+    Dormitory
+    ExerciseCenter
+    FireStation
+    Gymnasium
+    HospitalOrHealthcare
+    Hotel
+    Library
+    Manufacturing
+    Motel
+    MotionPictureTheatre
+    MultiFamily
+    Museum
+    Office
+    ParkingGarage
+    Penitentiary
+    PerformingArtsTheater
+    PoliceStation
+    PostOffice
+    ReligiousBuilding
+    Retail
+    SchoolOrUniversity
+    SingleFamily
+    SportsArena
+    TownHall
+    Transportation
+    Warehouse
+    Workshop
 End Enum
 
 <System.SerializableAttribute(),  _
@@ -525,6 +560,40 @@ End Enum
  System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.gbxml.org/schema")>  _
 Public Enum spaceTypeEnum
     ActiveStorageHospitalOrHealthcare
+    ActiveStorage
+    AtriumFirstThreeFloors
+    AtriumEachAdditionalFloor
+    ClassroomLectureTraining
+    ConferenceMeetingMultipurpose
+    CorridorTransition
+    DiningArea
+    DormitoryLivingQuarters
+    DressingOrLockerOrFittingRoomGymnasium
+    ElectricalMechanical
+    FoodPreparation
+    GuestRooms
+    GymnasiumAudience
+    GymnasiumPlayingArea
+    InactiveStorage
+    LaboratoryOffice
+    LibraryReadingArea
+    LibraryStacks
+    LobbyHotel
+    LobbyOffice
+    LoungeRecreation
+    OfficeEnclosed
+    OfficeOpenPlan
+    ParkingAreaAttendantOnly
+    ParkingAreaPedestrian
+    RestroomsToilets
+    RetailSalesArea
+    StairsInactive
+    Stairway
+    Workshop
+    WarehouseFineMaterial
+    WarehouseMediumBulkyMaterial
+    HospitalPatientRoom
+    HospitalRecovery
 End Enum
 
 <System.SerializableAttribute(),  _
