@@ -1,7 +1,7 @@
 ' The gbXML schema's value lists that the importer and the schema classes name and no part holds:
 ' the members read, the choice lists with one member per element of their Items; the lists a file carries in
-' attributes (units, versions, surface, opening, building and space types) also hold the schema's other values, so
-' that XmlSerializer reads such a file.
+' attributes (units, versions, surface reference, surface, opening, building and space types) also hold the
+' schema's other values, so that XmlSerializer reads such a file.
 Imports System.Xml.Serialization
 
 Namespace TERMOLOG.IG.GB_XML
@@ -609,6 +609,8 @@ End Enum
  System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.gbxml.org/schema")>  _
 Public Enum surfaceReferenceLocationEnum
     InteriorSurface
+    Centerline
+    ExteriorSurface
 End Enum
 
 <System.SerializableAttribute(),  _
