@@ -45,6 +45,8 @@ Namespace Elementi
             uPavimento = 262144
             ' named by part 024 (PDC)
             CONTROTERRA = 524288
+            ' named by the gbXML importer (016)
+            Opaca = 1048576
         End Enum
 
         Public Enum E_GAS
