@@ -7,10 +7,6 @@ Namespace DevComponents.DotNetBar
             Me.CornerSize = cornerSize
         End Sub
 
-        ' corners given one by one (top left, top right, bottom left, bottom right): drawn with the top left one
-        Public Sub New(topLeft As Integer, topRight As Integer, bottomLeft As Integer, bottomRight As Integer)
-            Me.CornerSize = topLeft
-        End Sub
 
         ' The outline of a rectangle with corners rounded by CornerSize.
         Public Function GetShape(r As System.Drawing.Rectangle) As System.Drawing.Drawing2D.GraphicsPath

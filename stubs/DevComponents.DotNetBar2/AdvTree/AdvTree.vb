@@ -20,7 +20,6 @@ Namespace DevComponents.AdvTree
         Public Event Scroll As System.Windows.Forms.ScrollEventHandler
 
         Public ReadOnly Property Styles As New DotNetBar.ElementStyleCollection
-        Public Property ShowToolTips As Boolean
         Public Property TileSize As System.Drawing.Size
         Public Property NodeSpacing As Integer
         Public Property SelectionBox As Boolean
