@@ -70,4 +70,22 @@ Public Class SostenibilitaTests
             f.Close()
         End Using
     End Sub
+    ' new project from the main window: an empty sustainability project on a new building, not yet calculated
+    <Fact>
+    Public Sub FrmMain_NuovoProgetto()
+        Using f As New frmMain
+            Dim nuovo = GetType(frmMain).GetMethod("IO_Nuovo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.True(CBool(nuovo.Invoke(f, New Object() {True})))
+            Assert.Equal("Nuovo progetto di sostenibilità", TERMOLOG.Archivi.ClGlobal.prog.NomeProgetto)
+            Assert.False(frmMain.ilProgetto.Calcolato)
+        End Using
+    End Sub
+
+    ' the photo documentation panel of the report opens (its designer reads its tree icons from the resources)
+    <Fact>
+    Public Sub FotoCollezione_SiApre()
+        Using c As New ctrFoto_Collezione
+            c.CreateControl()
+        End Using
+    End Sub
 End Class
