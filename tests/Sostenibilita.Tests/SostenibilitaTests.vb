@@ -88,4 +88,20 @@ Public Class SostenibilitaTests
             c.CreateControl()
         End Using
     End Sub
+    ' data entry: the project panel shows the new project's data and hands the municipality on to the sustainability project
+    <Fact>
+    Public Sub DatiGenerali_Registra()
+        ' the archive the installation puts in the user's folder
+        Dim archivio = IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi()).FullName, "archiviogenerale.sdf")
+        If Not IO.File.Exists(archivio) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), archivio)
+        Using f As New frmMain
+            GetType(frmMain).GetMethod("IO_Nuovo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {True})
+            TERMOLOG.Archivi.ClGlobal.prog.Comune = "Bolzano"
+            Using c As New ctrDatiGenerali
+                c.New_Load()
+                c.Registra()
+            End Using
+            Assert.Equal("Bolzano", frmMain.ilProgetto.Comune)
+        End Using
+    End Sub
 End Class
