@@ -41,7 +41,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         ' The cells set so far, by row and column.
         Public Function GetCells() As IEnumerable(Of GridCellInfo)
-            Return _cells.Select(Function(kv) New GridCellInfo(CInt(kv.Key >> 32), CInt(kv.Key And &HFFFFFFFFL), kv.Value)).ToList()
+            Return _cells.Select(Function(kv) New GridCellInfo(CInt(kv.Key >> 32), CInt(kv.Key << 32 >> 32), kv.Value)).ToList()
         End Function
 
         Public Function RowStyle(row As Integer) As GridStyleInfo
@@ -118,13 +118,13 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Friend Sub SetCell(row As Integer, col As Integer, style As GridStyleInfo)
-            _cells(CLng(row) << 32 Or CUInt(col)) = style
+            _cells(CLng(row) << 32 Or (CLng(col) And &HFFFFFFFFL)) = style
         End Sub
 
         ' The cell at (row, col); a cell never set reads as empty and is kept once read.
         Default Public ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get
-                Dim key As Long = CLng(row) << 32 Or CUInt(col)
+                Dim key As Long = CLng(row) << 32 Or (CLng(col) And &HFFFFFFFFL)
                 Dim cell As GridStyleInfo = Nothing
                 If Not _cells.TryGetValue(key, cell) Then
                     cell = New GridStyleInfo
