@@ -485,7 +485,7 @@ Partial Public Class frmMain
             Case sender Is btnToolbarSave_Importagbxml
                 Dim percorsofile = ChiediFile(Folder_Progetti, "gbXML (*.xml)|*.xml")
                 If percorsofile <> "" Then
-                    If (TERMOLOG.IG.Helper_gbXML.gbXML_Importa(percorsofile, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(TERMOLOG.Archivi.ClGlobal.folderTemp))) Then
+                    If (TERMOLOG.IG.Helper_gbXML.gbXML_Importa(percorsofile, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(TERMOLOG.Archivi.ClGlobal.folderTemp), False)) Then
                         Importazione_ConcludiEdEsponi()
                         ' After a gbXML import, wall intersections are recomputed for each level
                         ' before heat losses are calculated.
