@@ -22,5 +22,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property AllowMoving As Boolean
         Public Property AllowSelecting As Boolean
         Public Property ToolTip As String = ""
+        Public Property Alignment As ContentAlignment = ContentAlignment.MiddleCenter
+        Public Property AnchorAlignment As ContentAlignment = ContentAlignment.BottomCenter
     End Class
 End Namespace

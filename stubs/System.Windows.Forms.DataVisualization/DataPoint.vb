@@ -19,6 +19,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property CustomProperties As String = ""
         Public Property Font As Font
         Public Property LabelForeColor As Color = Color.Black
+        Public Property LabelBorderColor As Color = Color.Empty
+        Public Property LabelBorderWidth As Integer = 1
+        Public Property MarkerBorderColor As Color = Color.Empty
+        Public Property MarkerBorderWidth As Integer = 1
 
         Public Sub New()
         End Sub
