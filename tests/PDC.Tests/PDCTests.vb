@@ -78,4 +78,49 @@ Public Class PDCTests
         Assert.Contains("Via Roma 7", testo)
         Assert.Contains("Torino", testo)
     End Sub
+    ' Calcolo panel: shown in a window, its chart draws a room's hourly heating (+) and cooling (-) power, as the
+    ' calculation does for each room, and writes it as grafico-0.png in the temporary folder for the report.
+    <Fact>
+    Public Sub PannelloCalcoloDisegnaIlGraficoDelLocale()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Path.Combine(IO.Path.GetTempPath(), "pdc_grafico_test")
+        IO.Directory.CreateDirectory(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Dim ore = 72
+        Dim p As New clPDC With {.fihnd = New Single(ore - 1) {}, .mese = New Integer(ore - 1) {}}
+        Dim locale As New ProgettoPDC.clLocale With {.nome = "Soggiorno", .fihnd = New Single(ore - 1) {}}
+        p.locali.Add(locale)
+        Dim motore As New EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016(True)
+        motore.climate = New EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Climate(ore - 1) {}
+        For i = 0 To ore - 1
+            p.mese(i) = If(i < 24, 1, 2)
+            locale.fihnd(i) = CSng(3000 * Math.Sin(i * Math.PI / 12))
+            motore.climate(i) = New EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Climate With {.hour = i Mod 24 + 1}
+        Next
+        frmMAIN.ilProgetto = p
+        ctrCalcolo.MotoreOrarioT = New List(Of EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016) From {motore}
+        Dim png = IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "grafico-0.png")
+        IO.File.Delete(png)
+        Using f As New Form With {.Width = 900, .Height = 700}
+            Dim pannello As New ctrCalcolo With {.Dock = DockStyle.Fill}
+            f.Controls.Add(pannello)
+            f.Show()
+            Application.DoEvents()
+            Dim grafico = pannello.Controls.Find("Chart1", False).Single()
+            grafico.Width = 600
+            grafico.Height = 300
+            ctrRisultati_VerificaPDC.DisegnaIlGrafico(grafico, 0)
+            Application.DoEvents()
+        End Using
+        Using img As New Drawing.Bitmap(png)
+            Dim rosso = False, blu = False
+            For x = 0 To img.Width - 1
+                For y = 0 To img.Height - 1
+                    Dim c = img.GetPixel(x, y)
+                    rosso = rosso OrElse c.R > c.B + 30
+                    blu = blu OrElse c.B > c.R + 30
+                Next
+            Next
+            Assert.True(rosso, "no heating points")
+            Assert.True(blu, "no cooling points")
+        End Using
+    End Sub
 End Class
