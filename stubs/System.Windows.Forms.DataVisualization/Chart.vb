@@ -465,8 +465,12 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 End If
             End Using
             If an.Text <> "" AndAlso Not Double.IsNaN(xv) AndAlso Not Double.IsNaN(yv) Then
+                ' The text is kept inside the plotting area, centred on its point.
+                Dim sz = g.MeasureString(an.Text, an.Font)
+                Dim tx = Math.Min(Math.Max(CSng(ax.ValueToPixelPosition(xv)) - sz.Width / 2, plot.Left), plot.Right - sz.Width)
+                Dim ty = Math.Min(Math.Max(CSng(ay.ValueToPixelPosition(yv)) - sz.Height / 2, plot.Top), plot.Bottom - sz.Height)
                 Using br As New SolidBrush(an.ForeColor)
-                    g.DrawString(an.Text, an.Font, br, CSng(ax.ValueToPixelPosition(xv)), CSng(ay.ValueToPixelPosition(yv)))
+                    g.DrawString(an.Text, an.Font, br, tx, ty)
                 End Using
             End If
         End Sub
