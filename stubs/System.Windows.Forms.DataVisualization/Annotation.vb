@@ -8,20 +8,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Y As Double = Double.NaN
         Public Property Width As Double = Double.NaN
         Public Property Height As Double = Double.NaN
-        Public Property AnchorX As Double = Double.NaN
-        Public Property AnchorY As Double = Double.NaN
         Public Property IsSizeAlwaysRelative As Boolean = True
         Public Property ClipToChartArea As String = "NotSet"
         Public Property LineColor As Color = Color.Black
         Public Property LineWidth As Integer = 1
         Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property Text As String = ""
+        Public Property ToolTip As String = ""
         Public Property ForeColor As Color = Color.Black
         Public Property Font As Font = New Font("Microsoft Sans Serif", 8.0F)
-        Public Property Visible As Boolean = True
-        Public Property AllowMoving As Boolean
-        Public Property AllowSelecting As Boolean
-        Public Property ToolTip As String = ""
         Public Property Alignment As ContentAlignment = ContentAlignment.MiddleCenter
         Public Property AnchorAlignment As ContentAlignment = ContentAlignment.BottomCenter
     End Class

@@ -6,12 +6,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Minimum As Double = Double.NaN
         Public Property Maximum As Double = Double.NaN
         Public Property Interval As Double = Double.NaN
-        Public Property IntervalOffset As Double
-        Public Property IntervalType As DateTimeIntervalType
         Public Property Title As String = ""
         Public Property TitleFont As Font = New Font("Microsoft Sans Serif", 8.0F)
-        Public Property TitleForeColor As Color = Color.Black
-        Public Property TitleAlignment As StringAlignment = StringAlignment.Center
         Public Property LabelStyle As New LabelStyle()
         Public Property MajorGrid As New Grid()
         Public Property MinorGrid As New Grid() With {.Enabled = False}
@@ -21,12 +17,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property LineWidth As Integer = 1
         Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property IsLogarithmic As Boolean
-        Public Property LogarithmBase As Double = 10.0
         Public Property IsStartedFromZero As Boolean = True
         Public Property IsLabelAutoFit As Boolean = True
-        Public Property IsMarginVisible As Boolean = True
-        Public Property IsReversed As Boolean
-        Public Property Crossing As Double = Double.NaN
+
+        Friend ReadOnly LogarithmBase As Double = 10.0
 
         ' The scale and the pixels the axis spans at the last drawing (set by the chart when it draws).
         Friend ScaleMin As Double = 0
@@ -34,7 +28,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Friend PixelFrom As Single
         Friend PixelTo As Single = 1
 
-        Public Function ValueToPixelPosition(value As Double) As Double
+        Friend Function ValueToPixelPosition(value As Double) As Double
             Dim v = If(IsLogarithmic, Math.Log(Math.Max(value, Double.Epsilon), LogarithmBase), value)
             If ScaleMax = ScaleMin Then Return PixelFrom
             Return PixelFrom + (v - ScaleMin) / (ScaleMax - ScaleMin) * (PixelTo - PixelFrom)

@@ -20,9 +20,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Titles As New ChartNamedElementCollection(Of Title)()
         Public ReadOnly Property Annotations As New ChartNamedElementCollection(Of Annotation)()
         Public Property SuppressExceptions As Boolean
-        Public Property BorderlineColor As Color = Color.Empty
-        Public Property BorderlineWidth As Integer = 1
-        Public Property BorderlineDashStyle As ChartDashStyle = ChartDashStyle.NotSet
 
         Public Sub New()
             ChartAreas.Owner = Me : Series.Owner = Me : Legends.Owner = Me : Titles.Owner = Me : Annotations.Owner = Me
@@ -44,22 +41,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public Sub SaveImage(imageFileName As String, format As ChartImageFormat)
-            SaveImage(imageFileName, ToImageFormat(format))
-        End Sub
-
-        Public Sub SaveImage(imageStream As Stream, format As ChartImageFormat)
-            SaveImage(imageStream, ToImageFormat(format))
-        End Sub
-
-        Public Sub SaveImage(imageFileName As String, format As ImageFormat)
             Using bmp = DrawToBitmap()
-                bmp.Save(imageFileName, format)
+                bmp.Save(imageFileName, ToImageFormat(format))
             End Using
         End Sub
 
-        Public Sub SaveImage(imageStream As Stream, format As ImageFormat)
+        Public Sub SaveImage(imageStream As Stream, format As ChartImageFormat)
             Using bmp = DrawToBitmap()
-                bmp.Save(imageStream, format)
+                bmp.Save(imageStream, ToImageFormat(format))
             End Using
         End Sub
 
@@ -101,8 +90,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Function SeriesOf(a As ChartArea) As List(Of Series)
-            Dim first = ChartAreas.FirstOrDefault(Function(c) c.Visible)
-            Return Series.Where(Function(s) s.Enabled AndAlso (s.ChartArea = a.Name OrElse ((s.ChartArea = "" OrElse ChartAreas.FindByName(s.ChartArea) Is Nothing) AndAlso a Is first))).ToList()
+            Dim first = ChartAreas.FirstOrDefault()
+            Return Series.Where(Function(s) (s.ChartArea = a.Name OrElse ((s.ChartArea = "" OrElse ChartAreas.FindByName(s.ChartArea) Is Nothing) AndAlso a Is first))).ToList()
         End Function
 
         Private Shared Function IsPie(t As SeriesChartType) As Boolean
@@ -126,7 +115,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 g.FillRectangle(b, bounds)
             End Using
             Dim rest As RectangleF = bounds
-            For Each t In Titles.Where(Function(x) x.Visible AndAlso x.Text <> "")
+            For Each t In Titles.Where(Function(x) x.Text <> "")
                 Dim sz = g.MeasureString(t.Text, t.Font, CInt(Math.Max(rest.Width, 1)))
                 Dim r As RectangleF
                 If t.Docking = Docking.Bottom Then
@@ -142,31 +131,26 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Next
             Dim legend = Legends.FirstOrDefault(Function(l) l.Enabled)
             If legend IsNot Nothing Then rest = DrawLegend(g, legend, rest)
-            Dim areas = ChartAreas.Where(Function(a) a.Visible).ToList()
+            Dim areas = ChartAreas.ToList()
             For i = 0 To areas.Count - 1
                 Dim a = areas(i)
                 Dim r = If(a.Position.Auto, New RectangleF(rest.X, rest.Y + rest.Height * i / areas.Count, rest.Width, rest.Height / areas.Count),
                            a.Position.ToRectangle(bounds))
                 DrawArea(g, a, r)
             Next
-            If Not BorderlineColor.IsEmpty AndAlso BorderlineDashStyle <> ChartDashStyle.NotSet Then
-                Using p = MakePen(BorderlineColor, BorderlineWidth, BorderlineDashStyle)
-                    g.DrawRectangle(p, bounds.X, bounds.Y, bounds.Width - 1, bounds.Height - 1)
-                End Using
-            End If
         End Sub
 
         ' Writes the legend at its edge and gives back what is left for the chart areas.
         Private Function DrawLegend(g As Graphics, legend As Legend, rest As RectangleF) As RectangleF
             Dim items As New List(Of KeyValuePair(Of String, Color))()
-            For Each s In Series.Where(Function(x) x.Enabled AndAlso x.IsVisibleInLegend)
+            For Each s In Series
                 If IsPie(s.ChartType) Then
                     For j = 0 To s.Points.Count - 1
                         Dim p = s.Points(j)
-                        items.Add(New KeyValuePair(Of String, Color)(If(p.LegendText <> "", p.LegendText, If(p.AxisLabel <> "", p.AxisLabel, CStr(p.XValue))), PointColor(s, p, j)))
+                        items.Add(New KeyValuePair(Of String, Color)(If(p.AxisLabel <> "", p.AxisLabel, CStr(p.XValue)), PointColor(s, p, j)))
                     Next
                 Else
-                    items.Add(New KeyValuePair(Of String, Color)(If(s.LegendText <> "", s.LegendText, s.Name), SeriesColor(s)))
+                    items.Add(New KeyValuePair(Of String, Color)(s.Name, SeriesColor(s)))
                 End If
             Next
             If items.Count = 0 Then Return rest
@@ -188,7 +172,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     rest.Width -= w
             End Select
             Dim y = r.Y + 2
-            Using tb As New SolidBrush(legend.ForeColor)
+            Using tb As New SolidBrush(Color.Black)
                 For Each kv In items
                     Using cb As New SolidBrush(kv.Value)
                         g.FillRectangle(cb, r.X + 3, y + 2, lineH - 4, lineH - 4)
@@ -246,7 +230,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Return
             End If
             Dim xs = list.SelectMany(Function(s) s.Points.Select(Function(p) p.XValue)).ToList()
-            Dim ys = list.SelectMany(Function(s) s.Points.Where(Function(p) Not p.IsEmpty).SelectMany(Function(p) p.YValues)).ToList()
+            Dim ys = list.SelectMany(Function(s) s.Points.SelectMany(Function(p) p.YValues)).ToList()
             If list.Any(Function(s) s.ChartType = SeriesChartType.Column OrElse s.ChartType = SeriesChartType.Bar) AndAlso xs.Count > 0 Then
                 xs.Add(xs.Min() - 0.5) : xs.Add(xs.Max() + 0.5)
             End If
@@ -274,7 +258,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             For Each s In list
                 DrawSeries(g, a, s, plot)
             Next
-            For Each an In Annotations.Where(Function(x) x.Visible)
+            For Each an In Annotations
                 DrawAnnotation(g, a, an, plot)
             Next
             g.Clip = clip
@@ -293,13 +277,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim st = g.Save()
                 g.TranslateTransform(r.X + 2, plot.Top + plot.Height / 2)
                 g.RotateTransform(-90)
-                Using br As New SolidBrush(a.AxisY.TitleForeColor), sf As New StringFormat() With {.Alignment = StringAlignment.Center}
+                Using br As New SolidBrush(Color.Black), sf As New StringFormat() With {.Alignment = StringAlignment.Center}
                     g.DrawString(a.AxisY.Title, a.AxisY.TitleFont, br, 0, 0, sf)
                 End Using
                 g.Restore(st)
             End If
             If a.AxisX.Title <> "" Then
-                Using br As New SolidBrush(a.AxisX.TitleForeColor), sf As New StringFormat() With {.Alignment = StringAlignment.Center}
+                Using br As New SolidBrush(Color.Black), sf As New StringFormat() With {.Alignment = StringAlignment.Center}
                     g.DrawString(a.AxisX.Title, a.AxisX.TitleFont, br, plot.Left + plot.Width / 2, r.Bottom - a.AxisX.TitleFont.Height - 2, sf)
                 End Using
             End If
@@ -315,7 +299,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim n = (axis.ScaleMax - axis.ScaleMin) / stp
             If n > 200 Then stp = (axis.ScaleMax - axis.ScaleMin) / 200
             Dim gridStep = If(Double.IsNaN(axis.MajorGrid.Interval) OrElse axis.MajorGrid.Interval <= 0, stp, axis.MajorGrid.Interval)
-            Using gp = MakePen(axis.MajorGrid.LineColor, axis.MajorGrid.LineWidth, axis.MajorGrid.LineDashStyle), br As New SolidBrush(axis.LabelStyle.ForeColor)
+            Using gp = MakePen(axis.MajorGrid.LineColor, axis.MajorGrid.LineWidth, axis.MajorGrid.LineDashStyle), br As New SolidBrush(Color.Black)
                 Dim v = axis.ScaleMin
                 While v <= axis.ScaleMax + gridStep * 0.001 AndAlso axis.MajorGrid.Enabled
                     Dim px = CSng(If(axis.IsLogarithmic, axis.PixelFrom + (v - axis.ScaleMin) / (axis.ScaleMax - axis.ScaleMin) * (axis.PixelTo - axis.PixelFrom), axis.ValueToPixelPosition(v)))
@@ -338,7 +322,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Private Sub DrawSeries(g As Graphics, a As ChartArea, s As Series, plot As RectangleF)
-            Dim pts = s.Points.Where(Function(p) Not p.IsEmpty AndAlso p.YValues.Length > 0).ToList()
+            Dim pts = s.Points.Where(Function(p) p.YValues.Length > 0).ToList()
             If pts.Count = 0 Then Return
             Dim c = SeriesColor(s)
             Dim X = Function(v As Double) CSng(a.AxisX.ValueToPixelPosition(v))
@@ -347,8 +331,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Select Case s.ChartType
                 Case SeriesChartType.Column, SeriesChartType.StackedColumn, SeriesChartType.StackedColumn100, SeriesChartType.Bar,
                      SeriesChartType.StackedBar, SeriesChartType.StackedBar100, SeriesChartType.RangeColumn, SeriesChartType.RangeBar
-                    Dim widthFactor = 0.8
-                    If s("PointWidth") IsNot Nothing Then Double.TryParse(s("PointWidth"), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, widthFactor)
+                    Dim widthFactor = s.CustomNumber("PointWidth", 0.8)
                     Dim xsSorted = pts.Select(Function(p) p.XValue).Distinct().OrderBy(Function(v) v).ToList()
                     Dim gap = 1.0
                     For i = 1 To xsSorted.Count - 1
@@ -379,8 +362,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     End Using
                 Case SeriesChartType.Point, SeriesChartType.FastPoint, SeriesChartType.Bubble
                     For i = 0 To pts.Count - 1
-                        DrawMarker(g, If(pts(i).MarkerStyle <> MarkerStyle.None, pts(i).MarkerStyle, If(s.MarkerStyle = MarkerStyle.None, MarkerStyle.Circle, s.MarkerStyle)),
-                                   X(pts(i).XValue), Y(pts(i).YValues(0)), s.MarkerSize, If(s.MarkerColor.IsEmpty, PointColor(s, pts(i), i), s.MarkerColor))
+                        DrawPointMarker(g, s, pts(i), i, X(pts(i).XValue), Y(pts(i).YValues(0)), MarkerStyle.Square)
                     Next
                 Case Else
                     Dim line = pts.Select(Function(p) New PointF(X(p.XValue), Y(p.YValues(0)))).ToList()
@@ -396,21 +378,28 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                         If line.Count > 1 Then g.DrawLines(pen, line.ToArray())
                     End Using
                     For i = 0 To pts.Count - 1
-                        Dim ms = If(pts(i).MarkerStyle <> MarkerStyle.None, pts(i).MarkerStyle, s.MarkerStyle)
-                        If ms <> MarkerStyle.None Then DrawMarker(g, ms, X(pts(i).XValue), Y(pts(i).YValues(0)), s.MarkerSize, If(s.MarkerColor.IsEmpty, c, s.MarkerColor))
+                        DrawPointMarker(g, s, pts(i), i, X(pts(i).XValue), Y(pts(i).YValues(0)), MarkerStyle.None)
                     Next
             End Select
-            If s.IsValueShownAsLabel OrElse pts.Any(Function(p) p.IsValueShownAsLabel OrElse p.Label <> "") Then
-                Using br As New SolidBrush(s.LabelForeColor)
-                    For Each p In pts
-                        If s.IsValueShownAsLabel OrElse p.IsValueShownAsLabel OrElse p.Label <> "" Then
-                            Dim text = If(p.Label <> "", p.Label, If(s.LabelFormat <> "", p.YValues(0).ToString(s.LabelFormat), p.YValues(0).ToString()))
-                            g.DrawString(text, s.Font, br, X(p.XValue), Y(p.YValues(0)) - s.Font.Height)
-                        End If
-                    Next
-                End Using
-            End If
+            Using br As New SolidBrush(Color.Black)
+                For Each p In pts.Where(Function(q) q.Label <> "" OrElse s.Label <> "")
+                    g.DrawString(LabelText(s, p), s.Font, br, X(p.XValue), Y(p.YValues(0)) - s.Font.Height)
+                Next
+            End Using
         End Sub
+
+        ' A marker as the point or else its series asks (a point series always has one, by default of the given style).
+        Private Sub DrawPointMarker(g As Graphics, s As Series, p As DataPoint, index As Integer, x As Single, y As Single, defaultStyle As MarkerStyle)
+            Dim style = If(p.MarkerStyle <> MarkerStyle.None, p.MarkerStyle, If(s.MarkerStyle <> MarkerStyle.None, s.MarkerStyle, defaultStyle))
+            If style = MarkerStyle.None Then Return
+            Dim c = If(Not p.MarkerColor.IsEmpty, p.MarkerColor, If(Not s.MarkerColor.IsEmpty, s.MarkerColor, PointColor(s, p, index)))
+            DrawMarker(g, style, x, y, If(p.MarkerStyle <> MarkerStyle.None, p.MarkerSize, s.MarkerSize), c)
+        End Sub
+
+        ' A point's or its series' label with its keywords (#VALX, #VALY, #VAL) replaced by the point's values.
+        Private Shared Function LabelText(s As Series, p As DataPoint) As String
+            Return If(p.Label <> "", p.Label, s.Label).Replace("#VALX", If(p.AxisLabel <> "", p.AxisLabel, p.XValue.ToString())).Replace("#VALY", p.YValues(0).ToString()).Replace("#VAL", p.YValues(0).ToString())
+        End Function
 
         Private Shared Sub DrawMarker(g As Graphics, style As MarkerStyle, x As Single, y As Single, size As Integer, c As Color)
             Dim h = Math.Max(size, 2) / 2.0F
@@ -425,12 +414,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Private Sub DrawPie(g As Graphics, s As Series, r As RectangleF)
-            Dim values = s.Points.Select(Function(p) If(p.IsEmpty, 0, Math.Abs(p.YValues(0)))).ToList()
+            Dim values = s.Points.Select(Function(p) Math.Abs(p.YValues(0))).ToList()
             Dim total = values.Sum()
             Dim d = Math.Max(Math.Min(r.Width, r.Height) - 10, 1)
             Dim box As New RectangleF(r.X + (r.Width - d) / 2, r.Y + (r.Height - d) / 2, d, d)
-            Dim start = 0.0
-            If s("PieStartAngle") IsNot Nothing Then Double.TryParse(s("PieStartAngle"), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, start)
+            Dim start = s.CustomNumber("PieStartAngle", 0)
             If total > 0 Then
                 For i = 0 To values.Count - 1
                     Dim sweep = values(i) / total * 360
@@ -441,8 +429,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Next
             End If
             If s.ChartType = SeriesChartType.Doughnut Then
-                Dim radius = 60.0
-                If s("DoughnutRadius") IsNot Nothing Then Double.TryParse(s("DoughnutRadius"), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, radius)
+                Dim radius = s.CustomNumber("DoughnutRadius", 60)
                 Dim hole = CSng(d * (1 - radius / 100))
                 Using b As New SolidBrush(BackColor)
                     g.FillEllipse(b, box.X + (d - hole) / 2, box.Y + (d - hole) / 2, hole, hole)
@@ -452,9 +439,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Private Sub DrawAnnotation(g As Graphics, a As ChartArea, an As Annotation, plot As RectangleF)
             Dim ax = If(an.AxisX, a.AxisX), ay = If(an.AxisY, a.AxisY)
-            If an.AxisX IsNot Nothing AndAlso Not a.Axes.Contains(an.AxisX) Then Return
-            If an.AxisY IsNot Nothing AndAlso Not a.Axes.Contains(an.AxisY) Then Return
-            Dim xv = If(Double.IsNaN(an.X), an.AnchorX, an.X), yv = If(Double.IsNaN(an.Y), an.AnchorY, an.Y)
+            Dim axes = {a.AxisX, a.AxisY, a.AxisX2, a.AxisY2}
+            If an.AxisX IsNot Nothing AndAlso Not axes.Contains(an.AxisX) Then Return
+            If an.AxisY IsNot Nothing AndAlso Not axes.Contains(an.AxisY) Then Return
+            Dim xv = an.X, yv = an.Y
             Using p = MakePen(an.LineColor, an.LineWidth, an.LineDashStyle)
                 If TypeOf an Is VerticalLineAnnotation AndAlso Not Double.IsNaN(xv) Then
                     Dim px = CSng(ax.ValueToPixelPosition(xv))

@@ -13,21 +13,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Position As New ElementPosition()
         Public Property InnerPlotPosition As New ElementPosition()
         Public Property IsSameFontSizeForAllAxes As Boolean
-        Public Property Visible As Boolean = True
-        Public Property AlignWithChartArea As String = "NotSet"
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(name As String)
-            Me.Name = name
-        End Sub
-
-        Public ReadOnly Property Axes As Axis()
-            Get
-                Return {AxisX, AxisY, AxisX2, AxisY2}
-            End Get
-        End Property
 
         ' The plotting rectangle at the last drawing.
         Friend PlotRect As RectangleF

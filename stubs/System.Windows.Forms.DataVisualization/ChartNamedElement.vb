@@ -2,7 +2,6 @@
 Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class ChartNamedElement
         Public Property Name As String = ""
-        Public Property Tag As Object
         Public Overrides Function ToString() As String
             Return Name
         End Function

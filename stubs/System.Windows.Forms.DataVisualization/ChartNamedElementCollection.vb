@@ -37,7 +37,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return e
         End Function
 
-        Public Function NextUniqueName() As String
+        Private Function NextUniqueName() As String
             Dim baseName = GetType(T).Name
             Dim i = 1
             While FindByName(baseName & i) IsNot Nothing

@@ -4,21 +4,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Inherits ChartNamedElement
         Public Property XValue As Double
         Public Property YValues As Double() = {0.0}
-        Public Property IsEmpty As Boolean
         Public Property Color As Color = Color.Empty
-        Public Property BorderColor As Color = Color.Empty
-        Public Property BorderWidth As Integer = 1
         Public Property Label As String = ""
-        Public Property AxisLabel As String = ""
-        Public Property LegendText As String = ""
+        Public Property BorderWidth As Integer = 1
         Public Property ToolTip As String = ""
-        Public Property IsValueShownAsLabel As Boolean
         Public Property MarkerStyle As MarkerStyle = MarkerStyle.None
         Public Property MarkerSize As Integer = 5
         Public Property MarkerColor As Color = Color.Empty
-        Public Property CustomProperties As String = ""
-        Public Property Font As Font
-        Public Property LabelForeColor As Color = Color.Black
         Public Property LabelBorderColor As Color = Color.Empty
         Public Property LabelBorderWidth As Integer = 1
         Public Property MarkerBorderColor As Color = Color.Empty
@@ -32,24 +24,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             YValues = {yValue}
         End Sub
 
-        Public Sub New(xValue As Double, yValues As Double())
-            Me.XValue = xValue
-            Me.YValues = yValues
-        End Sub
-
         ' Y values given as text, comma separated (as the designer writes them).
         Public Sub New(xValue As Double, yValues As String)
             Me.XValue = xValue
             Me.YValues = yValues.Split(","c).Select(Function(s) Double.Parse(s.Trim(), Globalization.CultureInfo.InvariantCulture)).ToArray()
         End Sub
 
-        Public Sub SetValueY(ParamArray yValue As Object())
-            YValues = yValue.Select(Function(v) Convert.ToDouble(v)).ToArray()
-        End Sub
-
-        Public Sub SetValueXY(xValue As Object, ParamArray yValue As Object())
-            Me.XValue = Convert.ToDouble(xValue)
-            SetValueY(yValue)
-        End Sub
+        ' The text shown for the X value when it was given as text.
+        Friend AxisLabel As String = ""
     End Class
 End Namespace

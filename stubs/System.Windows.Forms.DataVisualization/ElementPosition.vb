@@ -2,7 +2,7 @@
 Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class ElementPosition
         Private _x, _y, _w, _h As Single
-        Public Property Auto As Boolean = True
+        Friend Auto As Boolean = True
 
         Public Sub New()
         End Sub

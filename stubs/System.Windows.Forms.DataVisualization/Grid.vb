@@ -3,8 +3,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class Grid
         Public Property Enabled As Boolean = True
         Public Property Interval As Double = Double.NaN
-        Public Property IntervalOffset As Double
-        Public Property IntervalType As DateTimeIntervalType
         Public Property LineColor As Color = Color.Black
         Public Property LineWidth As Integer = 1
         Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid

@@ -6,20 +6,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Docking As Docking = Docking.Right
         Public Property Alignment As StringAlignment = StringAlignment.Near
         Public Property Font As Font = New Font("Microsoft Sans Serif", 8.0F)
-        Public Property ForeColor As Color = Color.Black
-        Public Property BackColor As Color = Color.Empty
         Public Property IsTextAutoFit As Boolean = True
-        Public Property Title As String = ""
-        Public Property LegendStyle As LegendStyle = LegendStyle.Table
-        Public Property Position As New ElementPosition()
-        Public Property IsDockedInsideChartArea As Boolean = True
-        Public Property DockedToChartArea As String = "NotSet"
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(name As String)
-            Me.Name = name
-        End Sub
     End Class
 End Namespace
