@@ -1,11 +1,11 @@
-' Stands in for Charting.Axis: one axis of a chart area, its scale (Minimum/Maximum/Interval, NaN = from the data), title, labels and grid.
+' Stands in for Charting.Axis: one axis of a chart area, its scale (Minimum/Maximum NaN and Interval 0 = from the data), title, labels and grid.
 Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class Axis
         Inherits ChartNamedElement
         Public Property Enabled As AxisEnabled = AxisEnabled.Auto
         Public Property Minimum As Double = Double.NaN
         Public Property Maximum As Double = Double.NaN
-        Public Property Interval As Double = Double.NaN
+        Public Property Interval As Double
         Public Property Title As String = ""
         Public Property TitleFont As Font = New Font("Microsoft Sans Serif", 8.0F)
         Public Property LabelStyle As New LabelStyle()
