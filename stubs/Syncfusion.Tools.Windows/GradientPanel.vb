@@ -2,6 +2,7 @@
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class GradientPanel
         Inherits System.Windows.Forms.Panel
+        Implements System.ComponentModel.ISupportInitialize
 
         Public Property Border3DStyle As System.Windows.Forms.Border3DStyle = System.Windows.Forms.Border3DStyle.Flat
         Public Property BorderColor As System.Drawing.Color = System.Drawing.Color.Transparent
@@ -12,6 +13,13 @@ Namespace Syncfusion.Windows.Forms.Tools
             Using p As New System.Drawing.Pen(BorderColor)
                 e.Graphics.DrawRectangle(p, 0, 0, Width - 1, Height - 1)
             End Using
+        End Sub
+
+        ' the designers bracket their setup with BeginInit/EndInit: nothing to defer here
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
     End Class
 End Namespace
