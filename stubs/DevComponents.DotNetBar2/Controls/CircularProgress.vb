@@ -16,6 +16,8 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Sub New()
             DoubleBuffered = True
+            ' the designers give it a transparent back colour
+            SetStyle(System.Windows.Forms.ControlStyles.SupportsTransparentBackColor, True)
             AddHandler timer.Tick, Sub()
                                        angle = (angle + 30) Mod 360
                                        Invalidate()
