@@ -23,6 +23,9 @@ Public Class frmFAQnew
         ' named by the heat-accounting program
         vuoto = SELF_SERVICE + 1
         SELFSERVICE_RELAZIONE = SELF_SERVICE + 2
+        ' named by the solar program (028): the FAQ page and all topics
+        FAQ = SELF_SERVICE + 3
+        Tutto = SELF_SERVICE + 4
     End Enum
 
     Private pCosa As E_COSA_ESPONGO

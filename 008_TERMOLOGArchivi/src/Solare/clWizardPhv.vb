@@ -19,6 +19,9 @@ Namespace Solare
             NuovaCostruzione = 0
             Riqualificazione = 1
             Comunita = 2
+            ' named by the solar program (028): the check of an electric load and the quick PV calculation
+            ELETTRICO_VERIFICA = 3
+            SOLARE_FV_RAPIDA = 4
         End Enum
         Public Tipo As ETIPO
 

@@ -499,32 +499,32 @@ Public Class ctrFabbisognoElettrico
                             ' fixed non-leap year is used, so February always has 28 days.
                             potenza = 1000 * impiantoSolareF.CaricoMensileH(i - 1) / Date.DaysInMonth(2010, i) / 24
                             descrizione = "di Riscaldamento"
-                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.RISCALDAMENTO
+                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ServizioH
                         Case 2
                             If impiantoSolareF.CaricoMensileW Is Nothing Then Continue For
                             potenza = 1000 * impiantoSolareF.CaricoMensileW(i - 1) / Date.DaysInMonth(2010, i) / 24
                             descrizione = "ACS"
-                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ACQUA_CALDA_SANITARIA
+                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ServizioW
                         Case 3
                             If impiantoSolareF.CaricoMensileC Is Nothing Then Continue For
                             potenza = 1000 * impiantoSolareF.CaricoMensileC(i - 1) / Date.DaysInMonth(2010, i) / 24
                             descrizione = "di Raffrescamento"
-                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.RAFFRESCAMENTO
+                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ServizioC
                         Case 4
                             If impiantoSolareF.CaricoMensileL Is Nothing Then Continue For
                             potenza = 1000 * impiantoSolareF.CaricoMensileL(i - 1) / Date.DaysInMonth(2010, i) / 24
                             descrizione = "di Illuminazione"
-                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ILLUMINAZIONE
+                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ServizioL
                         Case 5
                             If impiantoSolareF.CaricoMensileT Is Nothing Then Continue For
                             potenza = 1000 * impiantoSolareF.CaricoMensileT(i - 1) / Date.DaysInMonth(2010, i) / 24
                             descrizione = "di Trasporto"
-                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.TRASPORTO
+                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ServizioT
                         Case 6
                             If impiantoSolareF.CaricoMensileV Is Nothing Then Continue For
                             potenza = 1000 * impiantoSolareF.CaricoMensileV(i - 1) / Date.DaysInMonth(2010, i) / 24
                             descrizione = "di Ventilazione"
-                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.VENTILAZIONE
+                            el.TipoCarico = clUtenzaPhv.ETIPOCARICO.ServizioV
                         Case 7
                             If impiantoSolareF.CaricoMensileA Is Nothing Then Continue For
                             potenza = 1000 * impiantoSolareF.CaricoMensileA(i - 1) / Date.DaysInMonth(2010, i) / 24

@@ -173,12 +173,12 @@ Public Class ctrFabbisognoElettrico_Diretto
     Private Function getTipoCarico() As clUtenzaPhv.ETIPOCARICO
         ' The first checked button wins. With none checked, the load is saved as GENERICO.
         Select Case True
-            Case RadioButton1.Checked : Return clUtenzaPhv.ETIPOCARICO.RISCALDAMENTO
-            Case RadioButton2.Checked : Return clUtenzaPhv.ETIPOCARICO.ACS
-            Case RadioButton3.Checked : Return clUtenzaPhv.ETIPOCARICO.RAFFRESCAMENTO
-            Case RadioButton4.Checked : Return clUtenzaPhv.ETIPOCARICO.VENTOLE
-            Case RadioButton5.Checked : Return clUtenzaPhv.ETIPOCARICO.ILLUMINAZIONE
-            Case RadioButton6.Checked : Return clUtenzaPhv.ETIPOCARICO.ASCENSORE
+            Case RadioButton1.Checked : Return clUtenzaPhv.ETIPOCARICO.ServizioH
+            Case RadioButton2.Checked : Return clUtenzaPhv.ETIPOCARICO.ServizioW
+            Case RadioButton3.Checked : Return clUtenzaPhv.ETIPOCARICO.ServizioC
+            Case RadioButton4.Checked : Return clUtenzaPhv.ETIPOCARICO.ServizioV
+            Case RadioButton5.Checked : Return clUtenzaPhv.ETIPOCARICO.ServizioL
+            Case RadioButton6.Checked : Return clUtenzaPhv.ETIPOCARICO.ServizioT
             Case RadioButton7.Checked : Return clUtenzaPhv.ETIPOCARICO.GENERICO
 
             Case Else : Return clUtenzaPhv.ETIPOCARICO.GENERICO
@@ -187,12 +187,12 @@ Public Class ctrFabbisognoElettrico_Diretto
 
     Private Sub setTipoCarico(COSA As clUtenzaPhv.ETIPOCARICO)
         Select Case COSA
-            Case clUtenzaPhv.ETIPOCARICO.RISCALDAMENTO : RadioButton1.Checked = True
-            Case clUtenzaPhv.ETIPOCARICO.ACS : RadioButton2.Checked = True
-            Case clUtenzaPhv.ETIPOCARICO.RAFFRESCAMENTO : RadioButton3.Checked = True
-            Case clUtenzaPhv.ETIPOCARICO.VENTOLE : RadioButton4.Checked = True
-            Case clUtenzaPhv.ETIPOCARICO.ILLUMINAZIONE : RadioButton5.Checked = True
-            Case clUtenzaPhv.ETIPOCARICO.ASCENSORE : RadioButton6.Checked = True
+            Case clUtenzaPhv.ETIPOCARICO.ServizioH : RadioButton1.Checked = True
+            Case clUtenzaPhv.ETIPOCARICO.ServizioW : RadioButton2.Checked = True
+            Case clUtenzaPhv.ETIPOCARICO.ServizioC : RadioButton3.Checked = True
+            Case clUtenzaPhv.ETIPOCARICO.ServizioV : RadioButton4.Checked = True
+            Case clUtenzaPhv.ETIPOCARICO.ServizioL : RadioButton5.Checked = True
+            Case clUtenzaPhv.ETIPOCARICO.ServizioT : RadioButton6.Checked = True
             Case clUtenzaPhv.ETIPOCARICO.GENERICO : RadioButton7.Checked = True
 
             ' An unknown value shows RadioButton1, which is also the designer default.

@@ -58,7 +58,7 @@ Public Class ctrWizardFotovoltaico_Passo1
         ' A value matching no case leaves the designer default, NZEB. Setting Checked here fires
         ' the handlers, which uncheck the other buttons.
         Select Case clGlobal.impiantoSolareF.wizard.Tipo
-            Case Archivi.Solare.clWizardPhv.ETIPO.NZEB
+            Case Archivi.Solare.clWizardPhv.ETIPO.NuovaCostruzione
                 Me.btnProgetto_NZEB.Checked = True
 
             Case Archivi.Solare.clWizardPhv.ETIPO.RIQUALIFICAZIONE
@@ -100,7 +100,7 @@ Public Class ctrWizardFotovoltaico_Passo1
         ' NZEB wins over Riqualificazione; anything else is saved as COMUNITA, even with no button
         ' checked.
         If Me.btnProgetto_NZEB.Checked Then
-            clGlobal.impiantoSolareF.wizard.Tipo = Archivi.Solare.clWizardPhv.ETIPO.NZEB
+            clGlobal.impiantoSolareF.wizard.Tipo = Archivi.Solare.clWizardPhv.ETIPO.NuovaCostruzione
         Else
             If Me.btnProgetto_Riqualificazione.Checked Then
                 clGlobal.impiantoSolareF.wizard.Tipo = Archivi.Solare.clWizardPhv.ETIPO.RIQUALIFICAZIONE

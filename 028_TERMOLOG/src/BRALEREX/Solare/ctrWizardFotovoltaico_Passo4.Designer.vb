@@ -468,7 +468,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtImportoFin.TabIndex = 721
         Me.txtImportoFin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtImportoFin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtImportoFin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtImportoFin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtImportoFin.ValoreMaxValidazione = 0R
         Me.txtImportoFin.ValoreMinValidazione = 0R
         '
@@ -493,7 +493,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtTasso.TabIndex = 723
         Me.txtTasso.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtTasso.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtTasso.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtTasso.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtTasso.ValoreMaxValidazione = 0R
         Me.txtTasso.ValoreMinValidazione = 0R
         '
@@ -518,7 +518,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtVarTasso.TabIndex = 725
         Me.txtVarTasso.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtVarTasso.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtVarTasso.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtVarTasso.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtVarTasso.ValoreMaxValidazione = 0R
         Me.txtVarTasso.ValoreMinValidazione = 0R
         '
@@ -542,7 +542,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtAnni.TabIndex = 727
         Me.txtAnni.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtAnni.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtAnni.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtAnni.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtAnni.ValoreMaxValidazione = 0R
         Me.txtAnni.ValoreMinValidazione = 0R
         '
@@ -566,7 +566,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtRatePerAnno.TabIndex = 729
         Me.txtRatePerAnno.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtRatePerAnno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtRatePerAnno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtRatePerAnno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtRatePerAnno.ValoreMaxValidazione = 0R
         Me.txtRatePerAnno.ValoreMinValidazione = 0R
         '
@@ -590,7 +590,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtSconto.TabIndex = 717
         Me.txtSconto.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSconto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtSconto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtSconto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtSconto.ValoreMaxValidazione = 0R
         Me.txtSconto.ValoreMinValidazione = 0R
         '
@@ -614,7 +614,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtValCredito.TabIndex = 715
         Me.txtValCredito.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtValCredito.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtValCredito.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtValCredito.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtValCredito.ValoreMaxValidazione = 0R
         Me.txtValCredito.ValoreMinValidazione = 0R
         '
@@ -638,7 +638,7 @@ Partial Class ctrWizardFotovoltaico_Passo4
         Me.txtPercCredito.TabIndex = 713
         Me.txtPercCredito.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtPercCredito.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtPercCredito.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.MassimoDueDecimali
+        Me.txtPercCredito.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NUMERICO_DECIMALI
         Me.txtPercCredito.ValoreMaxValidazione = 0R
         Me.txtPercCredito.ValoreMinValidazione = 0R
         '

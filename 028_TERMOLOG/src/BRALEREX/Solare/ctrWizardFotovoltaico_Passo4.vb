@@ -60,9 +60,9 @@ Public Class ctrWizardFotovoltaico_Passo4
             chkEco3.Checked = .Bonus_InterventiTrainanti_1c
             ' The battery fields are enabled only for BESS plants. Their value is still loaded and
             ' saved for every plant type.
-            lblBAtterie.Enabled = .Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.BESS
-            lblBatterieUM.Enabled = .Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.BESS
-            txtCostoBatterie.Enabled = .Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.BESS
+            lblBAtterie.Enabled = .Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.Storage
+            lblBatterieUM.Enabled = .Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.Storage
+            txtCostoBatterie.Enabled = .Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.Storage
             txtCostoInstallazione.Text = .Bonus_Importo
             txtCostoBatterie.Text = .Bonus_Importo_Batterie
             ' Edificio_Tipo nonzero enables 1b and zero enables 1c, so at most one of the two is

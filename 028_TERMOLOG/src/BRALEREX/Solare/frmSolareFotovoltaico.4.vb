@@ -403,7 +403,7 @@ Partial Public Class frmSolareFotovoltaico
         ' Data is registered before ctrBonus1 reloads, so the bonus view reads current values.
         Registra()
         ' The CER bar is shown only for collective installations.
-        RibbonBarBonus_CER.Visible = (clGlobal.impiantoSolareF.Intervento = clWizardPhv.ETIPO.Collettivo)
+        RibbonBarBonus_CER.Visible = (clGlobal.impiantoSolareF.Intervento = clWizardPhv.ETIPO.Comunita)
         ctrBonus1.NewLoad()
     End Sub
 

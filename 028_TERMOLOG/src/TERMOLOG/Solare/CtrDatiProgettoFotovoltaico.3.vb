@@ -49,7 +49,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         btnCondo.Visible = (cmbTipoDiEdificio.SelectedIndex = 1 AndAlso AvviatoDa = TERMOLOG.Solare.frmSolareFotovoltaico.eAvvio.Interno)
 
         Select Case impiantoSolareF.Intervento
-            Case clWizardPhv.ETIPO.NuovoEdificio
+            Case clWizardPhv.ETIPO.NuovaCostruzione
                 btnNuovoEdificio.Checked = True
             Case clWizardPhv.ETIPO.Riqualificazione
                 btnRiqualificazione.Checked = True
@@ -149,7 +149,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         ' The first checked button wins; with none checked, Intervento keeps its previous value.
         Select Case True
             Case btnNuovoEdificio.Checked
-                impiantoSolareF.Intervento = clWizardPhv.ETIPO.NuovoEdificio
+                impiantoSolareF.Intervento = clWizardPhv.ETIPO.NuovaCostruzione
             Case btnRiqualificazione.Checked
                 impiantoSolareF.Intervento = clWizardPhv.ETIPO.Riqualificazione
             Case btnComunita.Checked

@@ -85,7 +85,7 @@ Namespace TERMOLOG.Solare
             costo_totale = pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.CostoGlobale
 
             For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
-                If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Tipo = TERMOLOG.Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazioni_fiscali AndAlso pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Costo < 0 Then
+                If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Tipo = TERMOLOG.Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi AndAlso pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Costo < 0 Then
                     ' Deductions are stored as negative costs, so subtracting their present value
                     ' at the final year raises the total. With CostoGlobale 10,000.00 and a
                     ' deduction worth -3,000.00, "Complessivo" shows 13,000.00 while "Attuale"
@@ -233,14 +233,14 @@ Namespace TERMOLOG.Solare
 
             costo_totale = 0
 
-            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento_costi)
+            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento)
             If Not costi Is Nothing AndAlso costi.Count > 0 Then
                 ' This loop walks the whole Costi list instead of the filtered costi sequence. The
                 ' second index of the DatiOutput matrices is the item's position in Costi, so
                 ' costi only serves to check that at least one item of the type exists.
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                     costo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i)
-                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento_costi Then
+                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento Then
                         ' Clamps the year index to the analysis period so the DatiOutput arrays
                         ' are never read past Periodo. AnnoFine 30 with Periodo 20 reads year 20;
                         ' AnnoFine 8 reads year 8.
@@ -274,13 +274,13 @@ Namespace TERMOLOG.Solare
 
             costo_totale = 0
 
-            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Costi_pagamenti_peridoici)
+            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici)
             If Not costi Is Nothing AndAlso costi.Count > 0 Then
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                     costo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i)
                     ' Only periodic items with a positive amount count as costs; the rest are
                     ' listed in the revenues table below.
-                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Costi_pagamenti_peridoici AndAlso costo.Costo > 0 Then
+                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici AndAlso costo.Costo > 0 Then
                         Dim I2 As Integer = IIf(costo.AnnoFine < pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, costo.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo)
                         ds.Tables("15459CostiPeriodici").Rows.Add(costo.Descrizione, costo.Costo.ToString("N2"), costo.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.fpv(I2).ToString("N3"), pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(I2, i).ToString("N2"))
                         costo_totale += pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(I2, i)
@@ -309,7 +309,7 @@ Namespace TERMOLOG.Solare
 
             costo_totale = 0
 
-            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Ricavi_pagamenti_peridoici)
+            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
             If Not costi Is Nothing AndAlso costi.Count > 0 Then
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                     costo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i)
@@ -317,7 +317,7 @@ Namespace TERMOLOG.Solare
                     ' Periodic items with Costo <= 0, zero included, land here and never in the
                     ' costs table. The loop runs only when CostiPerTipo finds a
                     ' Ricavi_pagamenti_peridoici item.
-                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Costi_pagamenti_peridoici AndAlso costo.Costo <= 0 Then
+                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici AndAlso costo.Costo <= 0 Then
                         Dim I2 As Integer = IIf(costo.AnnoFine < pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, costo.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo)
                         ds.Tables("15459RicaviPeriodici").Rows.Add(costo.Descrizione, costo.Costo.ToString("N2"), costo.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.fpv(I2).ToString("N3"), pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(I2, i).ToString("N2"))
                         costo_totale += pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(I2, i)
@@ -344,11 +344,11 @@ Namespace TERMOLOG.Solare
 
             costo_totale = 0
 
-            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Costi_una_tantum)
+            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum)
             If Not costi Is Nothing AndAlso costi.Count > 0 Then
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                     costo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i)
-                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Costi_una_tantum Then
+                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum Then
                         Dim I2 As Integer = IIf(costo.AnnoFine < pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, costo.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo)
                         ' The "anno" column shows AnnoInizio, but the factor and value are read at
                         ' the year clamped from AnnoFine.
@@ -382,11 +382,11 @@ Namespace TERMOLOG.Solare
 
             costo_totale = 0
 
-            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Valore_a_fine_vita)
+            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.ValoriFinali)
             If Not costi Is Nothing AndAlso costi.Count > 0 Then
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                     costo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i)
-                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Valore_a_fine_vita Then
+                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.ValoriFinali Then
                         ' Fraction of the current lifetime already used when the period ends.
                         ' Periodo 20 with a 15-year life gives 5 / 15 = 0.33. A period that is an
                         ' exact multiple of the life gives 0.
@@ -423,11 +423,11 @@ Namespace TERMOLOG.Solare
 
             ' Only deductions with a negative amount are listed, matching the filter used for the
             ' totals in the header and in the indices.
-            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazioni_fiscali).Where(Function(x) x.Costo < 0)
+            costi = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi).Where(Function(x) x.Costo < 0)
             If Not costi Is Nothing AndAlso costi.Count > 0 Then
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                     costo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i)
-                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazioni_fiscali AndAlso costo.Costo < 0 Then
+                    If costo.Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi AndAlso costo.Costo < 0 Then
                         ' Unlike the periodic tables, deductions are read at the final year rather
                         ' than at a clamped AnnoFine.
                         ds.Tables("15459Detrazionifiscali").Rows.Add(costo.Descrizione, costo.Costo.ToString("N2"), costo.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.fpv(pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo).ToString("N3"), pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, i).ToString("N2"))
@@ -535,7 +535,7 @@ Namespace TERMOLOG.Solare
 
                 costo_totale = 0
                 For i As Integer = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
-                    If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Detrazioni_fiscali AndAlso pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Costo < 0 Then
+                    If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi AndAlso pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Item(i).Costo < 0 Then
                         ' Summing the negated present values turns the deductions into a positive
                         ' incentive amount. This uses DatiInput.Periodo as the year, while the
                         ' header total uses DatiOutput.Periodo.

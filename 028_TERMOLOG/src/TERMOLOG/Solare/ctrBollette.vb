@@ -580,7 +580,7 @@ Public Class ctrBollette
 
                         utenzaF = New clUtenzaPhv(M_H(j), "Bollette energia - Riscaldamento")
                         utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Riscaldamento
+                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioH
 
                         If IsComplex Then
                             utenzaF.CaricoPartiComuni() = True
@@ -598,7 +598,7 @@ Public Class ctrBollette
 
                         utenzaF = New clUtenzaPhv(M_W(j), "Bollette energia - ACS")
                         utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ACS
+                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioW
 
                         If IsComplex Then
                             utenzaF.CaricoPartiComuni() = True
@@ -613,7 +613,7 @@ Public Class ctrBollette
                     If M_C(j) > 0 Then
                         utenzaF = New clUtenzaPhv(M_C(j), "Bollette energia - Raffrescamento")
                         utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Raffrescamento
+                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioC
 
                         If IsComplex Then
                             utenzaF.CaricoPartiComuni() = True
@@ -629,7 +629,7 @@ Public Class ctrBollette
 
                         utenzaF = New clUtenzaPhv(M_L(j), "Bollette energia - Illuminazione")
                         utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Illuminazione
+                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioL
 
                         If IsComplex Then
                             utenzaF.CaricoPartiComuni() = True
@@ -645,7 +645,7 @@ Public Class ctrBollette
 
                         utenzaF = New clUtenzaPhv(M_V(j), "Bollette energia - Ventilazione")
                         utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Ventilazione
+                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioV
 
                         If IsComplex Then
                             utenzaF.CaricoPartiComuni() = True
@@ -661,7 +661,7 @@ Public Class ctrBollette
 
                         utenzaF = New clUtenzaPhv(M_T(j), "Bollette energia - Trasporto")
                         utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Trasporto
+                        utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioT
 
                         If IsComplex Then
                             utenzaF.CaricoPartiComuni() = True
@@ -775,7 +775,7 @@ Public Class ctrBollette
 
                     utenzaF = New clUtenzaPhv(M_H(j), "Bollette energia - Riscaldamento")
                     utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Riscaldamento
+                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioH
                     utenzaF.CaricoPartiComuni() = True
 
                     clGlobal.impiantoSolareF.ListaUtenzeMensile(j + 1).Add(utenzaF)
@@ -786,7 +786,7 @@ Public Class ctrBollette
 
                     utenzaF = New clUtenzaPhv(M_W(j), "Bollette energia - ACS")
                     utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ACS
+                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioW
                     utenzaF.CaricoPartiComuni() = True
 
 
@@ -797,7 +797,7 @@ Public Class ctrBollette
                 If M_C(j) > 0 Then
                     utenzaF = New clUtenzaPhv(M_C(j), "Bollette energia - Raffrescamento")
                     utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Raffrescamento
+                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioC
                     utenzaF.CaricoPartiComuni() = True
 
                     clGlobal.impiantoSolareF.ListaUtenzeMensile(j + 1).Add(utenzaF)
@@ -808,7 +808,7 @@ Public Class ctrBollette
 
                     utenzaF = New clUtenzaPhv(M_L(j), "Bollette energia - Illuminazione")
                     utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Illuminazione
+                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioL
                     utenzaF.CaricoPartiComuni() = True
 
                     clGlobal.impiantoSolareF.ListaUtenzeMensile(j + 1).Add(utenzaF)
@@ -819,7 +819,7 @@ Public Class ctrBollette
 
                     utenzaF = New clUtenzaPhv(M_V(j), "Bollette energia - Ventilazione")
                     utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Ventilazione
+                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioV
                     utenzaF.CaricoPartiComuni() = True
 
                     clGlobal.impiantoSolareF.ListaUtenzeMensile(j + 1).Add(utenzaF)
@@ -830,7 +830,7 @@ Public Class ctrBollette
 
                     utenzaF = New clUtenzaPhv(M_T(j), "Bollette energia - Trasporto")
                     utenzaF.Tipo() = clUtenzaPhv.ETIPOUTENZA.Carico
-                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.Trasporto
+                    utenzaF.TipoCarico() = clUtenzaPhv.ETIPOCARICO.ServizioT
                     utenzaF.CaricoPartiComuni() = True
 
                     clGlobal.impiantoSolareF.ListaUtenzeMensile(j + 1).Add(utenzaF)

@@ -178,12 +178,12 @@ Partial Class ctrDatiProgettoFotovoltaico
         Me.txtSuperficie.Name = "txtSuperficie"
         Me.txtSuperficie.NumeroDecimali = 1
         Me.txtSuperficie.Size = New System.Drawing.Size(75, 22)
-        Me.txtSuperficie.StileNumerico = RensaTra.Controlli.StileTestoNumerico.solo_reali
+        Me.txtSuperficie.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Reale
         Me.txtSuperficie.TabIndex = 21
         Me.txtSuperficie.Text = "0,0"
         Me.txtSuperficie.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtSuperficie.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.intero
-        Me.txtSuperficie.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.testo_libero
+        Me.txtSuperficie.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoLibero
         Me.txtSuperficie.ValoreMaxValidazione = 0R
         Me.txtSuperficie.ValoreMinValidazione = 0R
         'txtMQNonRes
@@ -193,12 +193,12 @@ Partial Class ctrDatiProgettoFotovoltaico
         Me.txtMQNonRes.Name = "txtMQNonRes"
         Me.txtMQNonRes.NumeroDecimali = 1
         Me.txtMQNonRes.Size = New System.Drawing.Size(75, 22)
-        Me.txtMQNonRes.StileNumerico = RensaTra.Controlli.StileTestoNumerico.solo_reali
+        Me.txtMQNonRes.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Reale
         Me.txtMQNonRes.TabIndex = 20
         Me.txtMQNonRes.Text = "0,0"
         Me.txtMQNonRes.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtMQNonRes.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.intero
-        Me.txtMQNonRes.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.testo_libero
+        Me.txtMQNonRes.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoLibero
         Me.txtMQNonRes.ValoreMaxValidazione = 0R
         Me.txtMQNonRes.ValoreMinValidazione = 0R
         'txtNUIRes
@@ -208,12 +208,12 @@ Partial Class ctrDatiProgettoFotovoltaico
         Me.txtNUIRes.Name = "txtNUIRes"
         Me.txtNUIRes.NumeroDecimali = 0
         Me.txtNUIRes.Size = New System.Drawing.Size(75, 22)
-        Me.txtNUIRes.StileNumerico = RensaTra.Controlli.StileTestoNumerico.solo_interi
+        Me.txtNUIRes.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtNUIRes.TabIndex = 19
         Me.txtNUIRes.Text = "0"
         Me.txtNUIRes.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtNUIRes.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.intero
-        Me.txtNUIRes.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.testo_libero
+        Me.txtNUIRes.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoLibero
         Me.txtNUIRes.ValoreMaxValidazione = 0R
         Me.txtNUIRes.ValoreMinValidazione = 0R
         'Label14

@@ -204,7 +204,7 @@ Public Class ctrWizardFotovoltaico
         If pStep > 1 Then
             ' This mirrors the forward skip: from step 5 a plant that is not off-grid goes back to
             ' step 3, never to step 4.
-            If (pStep = 5 AndAlso clGlobal.impiantoSolareF.wizard.Tipo <> clWizardPhv.ETIPO.off_Grid) Then
+            If (pStep = 5 AndAlso clGlobal.impiantoSolareF.wizard.Tipo_Impianto <> clWizardPhv.ETIPOIMPIANTO.StandAlone) Then
                 pStep -= 2
             Else
                 pStep -= 1
@@ -237,7 +237,7 @@ Public Class ctrWizardFotovoltaico
         If pStep < pStepTot Then
             ' Step 4 (unit loads) is only for off-grid plants, so other plant types jump from step
             ' 3 straight to step 5. The Tipo read here is the one step 1 has just saved.
-            If pStep = 3 AndAlso clGlobal.impiantoSolareF.wizard.Tipo <> clWizardPhv.ETIPO.off_Grid Then
+            If pStep = 3 AndAlso clGlobal.impiantoSolareF.wizard.Tipo_Impianto <> clWizardPhv.ETIPOIMPIANTO.StandAlone Then
                 pStep += 2
             Else
                 pStep += 1

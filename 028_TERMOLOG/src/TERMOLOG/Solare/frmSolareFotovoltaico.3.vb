@@ -98,7 +98,7 @@ Partial Public Class frmSolareFotovoltaico
         ' pMotoreOrario.climate.
         Me.Comune_ricalcolaDatiClimatici24Ore(Nothing)
         Me.istanzaPhv.CalcolaEnergiaCaptataConvertita24Ore(Me.pMotoreOrario.climate)
-        If Me.istanzaPhv.Intervento = Archivi.Solare.clWizardPhv.ETIPO.COMUNITA_ENERGETICHE Then
+        If Me.istanzaPhv.Intervento = Archivi.Solare.clWizardPhv.ETIPO.Comunita Then
           ' The community object is created only once, using the region of the project's
           ' municipality.
           If Me.istanzaPhv.ComunitaEnergetica Is Nothing Then
@@ -215,7 +215,7 @@ Partial Public Class frmSolareFotovoltaico
           End If
 
           .ImpiantoAccumulo = New Archivi.Solare.clImpiantoAccumuloFotovoltaico
-          If .wizard.Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.CON_ACCUMULO Then
+          If .wizard.Tipo_Impianto = Archivi.Solare.clWizardPhv.ETIPOIMPIANTO.Storage Then
             Dim batteria As New Archivi.Solare.clAccumuloFotovoltaico
             batteria.Capacita = .wizard.Batteria_Capacita
             batteria.Numero = .wizard.Batteria_Numero
@@ -261,7 +261,7 @@ Partial Public Class frmSolareFotovoltaico
               .ListaUtenzeMensile(i).Add(y)
             Next
           Next
-          If .wizard.Tipo = Archivi.Solare.clWizardPhv.ETIPO.COMUNITA_ENERGETICHE Then
+          If .wizard.Tipo = Archivi.Solare.clWizardPhv.ETIPO.Comunita Then
             Dim listaGuidPartecipanti As List(Of String) = clGlobal.impiantoSolareF.Condominio.GetListaUIPartecipanti()
             Dim listaGuidNonPartecipanti As List(Of String) = clGlobal.impiantoSolareF.Condominio.GetListaUINonPartecipanti()
             ' Participants come first, then non-participants, all separated by ";". For example,

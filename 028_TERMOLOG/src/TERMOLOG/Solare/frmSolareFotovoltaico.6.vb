@@ -113,13 +113,13 @@ Partial Public Class frmSolareFotovoltaico
 
         Dim btnLocalHelp As DevComponents.DotNetBar.ButtonItem
         btnLocalHelp = Strumenti.clStrumenti.creaPulsante("", "btnHelp_SelfService_relazione", Archivi.My.Resources.Resources.assistenza2, False, False, String.Empty, Me.RibbonBarDati_Last, Nothing, Nothing)
-        btnLocalHelp.Tag = Strumenti.frmFAQnew.E_COSA_ESPONGO.RelazioneClimatizzazione
+        btnLocalHelp.Tag = Strumenti.frmFAQnew.E_COSA_ESPONGO.Relazione
         btnLocalHelp.Cursor = Cursors.Hand
         Strumenti.Tooltip.Tooltip_CreaSuper(btnLocalHelp, "Assistenza tecnica", "Le risposte alle domande più richieste", Nothing)
         AddHandler btnLocalHelp.Click, AddressOf Me.help_MostraPannelloADestra
         DizioPulsanti.Add("btnHelp_SelfService_relazione", btnLocalHelp)
 
-        Interfaccia_CreaHelpSelfService_SottoMenu2("btnHelp_SelfService_relazione", Strumenti.frmFAQnew.E_COSA_ESPONGO.RelazioneClimatizzazione)
+        Interfaccia_CreaHelpSelfService_SottoMenu2("btnHelp_SelfService_relazione", Strumenti.frmFAQnew.E_COSA_ESPONGO.Relazione)
 
         'Disposi il multiopzione PER TUTTI I PULSANTI HELP aggiunti
         btnHelp.SubItems.Clear()

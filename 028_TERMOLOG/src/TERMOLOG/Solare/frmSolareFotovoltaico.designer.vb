@@ -400,9 +400,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtEffAcc.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtEffAcc, "txtEffAcc")
         Me.txtEffAcc.Name = "txtEffAcc"
-        Me.txtEffAcc.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtEffAcc.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtEffAcc.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtEffAcc.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtEffAcc.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtEffAcc.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEffAcc.ValoreMaxValidazione = 0R
         Me.txtEffAcc.ValoreMinValidazione = 0R
         '
@@ -525,9 +525,9 @@ Partial Class frmSolareFotovoltaico
         resources.ApplyResources(Me.txtSlordaPiantaTerreno, "txtSlordaPiantaTerreno")
         Me.txtSlordaPiantaTerreno.Name = "txtSlordaPiantaTerreno"
         Me.txtSlordaPiantaTerreno.NumeroDecimali = 1
-        Me.txtSlordaPiantaTerreno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtSlordaPiantaTerreno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtSlordaPiantaTerreno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtSlordaPiantaTerreno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtSlordaPiantaTerreno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtSlordaPiantaTerreno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtSlordaPiantaTerreno.ValoreMaxValidazione = 0R
         Me.txtSlordaPiantaTerreno.ValoreMinValidazione = 0R
         '
@@ -587,9 +587,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtNOCT.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtNOCT, "txtNOCT")
         Me.txtNOCT.Name = "txtNOCT"
-        Me.txtNOCT.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtNOCT.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtNOCT.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtNOCT.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtNOCT.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtNOCT.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtNOCT.ValoreMaxValidazione = 0R
         Me.txtNOCT.ValoreMinValidazione = 0R
         '
@@ -613,9 +613,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtAltrePerdite.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtAltrePerdite, "txtAltrePerdite")
         Me.txtAltrePerdite.Name = "txtAltrePerdite"
-        Me.txtAltrePerdite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtAltrePerdite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtAltrePerdite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtAltrePerdite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtAltrePerdite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtAltrePerdite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAltrePerdite.ValoreMaxValidazione = 0R
         Me.txtAltrePerdite.ValoreMinValidazione = 0R
         '
@@ -644,9 +644,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtEffInverter.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtEffInverter, "txtEffInverter")
         Me.txtEffInverter.Name = "txtEffInverter"
-        Me.txtEffInverter.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtEffInverter.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtEffInverter.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtEffInverter.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtEffInverter.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtEffInverter.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEffInverter.ValoreMaxValidazione = 0R
         Me.txtEffInverter.ValoreMinValidazione = 0R
         '
@@ -655,9 +655,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtVarEffTemp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtVarEffTemp, "txtVarEffTemp")
         Me.txtVarEffTemp.Name = "txtVarEffTemp"
-        Me.txtVarEffTemp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtVarEffTemp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtVarEffTemp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtVarEffTemp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtVarEffTemp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtVarEffTemp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVarEffTemp.ValoreMaxValidazione = 0R
         Me.txtVarEffTemp.ValoreMinValidazione = 0R
         '
@@ -840,9 +840,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtRifle.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtRifle, "txtRifle")
         Me.txtRifle.Name = "txtRifle"
-        Me.txtRifle.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtRifle.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtRifle.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtRifle.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtRifle.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtRifle.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtRifle.ValoreMaxValidazione = 0R
         Me.txtRifle.ValoreMinValidazione = 0R
         '
@@ -926,9 +926,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtPotenzaAux.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtPotenzaAux, "txtPotenzaAux")
         Me.txtPotenzaAux.Name = "txtPotenzaAux"
-        Me.txtPotenzaAux.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtPotenzaAux.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtPotenzaAux.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtPotenzaAux.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtPotenzaAux.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtPotenzaAux.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPotenzaAux.ValoreMaxValidazione = 0R
         Me.txtPotenzaAux.ValoreMinValidazione = 0R
         '
@@ -957,9 +957,9 @@ Partial Class frmSolareFotovoltaico
         Me.txtEffPannello.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtEffPannello, "txtEffPannello")
         Me.txtEffPannello.Name = "txtEffPannello"
-        Me.txtEffPannello.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
-        Me.txtEffPannello.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
-        Me.txtEffPannello.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtEffPannello.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SystemDefault
+        Me.txtEffPannello.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
+        Me.txtEffPannello.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEffPannello.ValoreMaxValidazione = 0R
         Me.txtEffPannello.ValoreMinValidazione = 0R
         '
