@@ -48,6 +48,13 @@ Public Class clPannelloSolare
     Public Property SupApertura() As Single
     Public Property SupAssorbente() As Single
     Public Property Tipo() As Integer
+    ' Tipo's values, in the order of the archive form's list (named by the solar program, 028)
+    Public Enum E_TIPO_COLLETTORE
+        COLLETTORE_PIANO = 0
+        COLLETTORE_TUBI_SOTTOVUOTO_ASSORBITORE_PIANO = 1
+        COLLETTORE_TUBI_SOTTOVUOTO_ASSORBITORE_CIRCOLARE = 2
+        COLLETTORE_PIANO_NON_VETRATO = 3
+    End Enum
     Public Property InclMax() As Single
     Public Property InclMin() As Single
     Public Property ContenutoAssorbitore() As Single

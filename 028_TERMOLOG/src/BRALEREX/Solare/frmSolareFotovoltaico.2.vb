@@ -116,7 +116,7 @@ Partial Public Class frmSolareFotovoltaico
         CtrFabbisognoElettrico1.New_Load(Me.AvviatoDa)
 
         'BATTERIE
-        If Me.cmbBatteria.Items.Count = 0 Then Elementi.clBatteriaAccumulo.RiempiComboBatterie(Me.cmbBatteria, True)
+        If Me.cmbBatteria.Items.Count = 0 Then Archivi.Elementi.clBatteriaAccumulo.RiempiComboBatterie(Me.cmbBatteria, True)
         If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.ACCUMULO Then
             If Not Me.istanzaPhv.Accumulo Is Nothing Then
                 Me.txtNumAcc.Value = Me.istanzaPhv.Accumulo.Numero

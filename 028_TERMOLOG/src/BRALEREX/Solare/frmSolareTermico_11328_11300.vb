@@ -258,12 +258,12 @@ Partial Public Class frmSolareTermico_11328_11300
         '*******************************************************************
         On Error Resume Next
         cmbACS_Riscaldamento.Items.Clear()
-        cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.ACS_FV))
+        cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.W))
 
         ' Without the solar licence only the ACS_FV service is offered.
         If (TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoSolare(True)) Then
-            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.Risc_Acs))
-            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.RISC_FV))
+            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.HW))
+            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.H))
 
         End If
 

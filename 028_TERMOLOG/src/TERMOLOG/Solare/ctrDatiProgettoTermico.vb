@@ -149,13 +149,13 @@ Public Class ctrDatiProgettoTermico
         ' produced by SERVIZIO_DaEnumAString, which SERVIZIO_DaStringAEnum maps back.
         cmbTipoImipanto.Items.Clear()
 
-        cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.FOTOVOLTAICO))
+        cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.W))
 
         ' Without the solar feature enabled, only FOTOVOLTAICO is listed, and accumulo can never
         ' be True.
         If TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoSolare(True) Then
-            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.STORAGE))
-            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.GRID))
+            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.H))
+            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.HW))
         End If
 
         ' Selecting index 0 fires cmbACS_Riscaldamento_SelectedIndexChanged, which sets and locks
@@ -543,13 +543,13 @@ Public Class ctrDatiProgettoTermico
         ' Setting index 0 also runs cmbTipoDiEdificio_SelectedIndexChanged, which hides the unit
         ' and classification fields.
         Select Case clSolare.SERVIZIO_DaStringAEnum(cmbTipoImipanto.Text)
-            Case clSolare.E_SERVIZIO.FOTOVOLTAICO
+            Case clSolare.E_SERVIZIO.W
                 cmbTipoSistema.SelectedIndex = 0
                 cmbTipoSistema.Enabled = False
-            Case clSolare.E_SERVIZIO.STORAGE
+            Case clSolare.E_SERVIZIO.H
                 cmbTipoSistema.SelectedIndex = 0
                 cmbTipoSistema.Enabled = True
-            Case clSolare.E_SERVIZIO.GRID
+            Case clSolare.E_SERVIZIO.HW
                 cmbTipoSistema.SelectedIndex = 0
                 cmbTipoSistema.Enabled = False
 

@@ -122,9 +122,9 @@ Partial Public Class frmSolareFotovoltaico
         ' The archive may have been edited in the dialog, so the combo is refilled and the
         ' project's local panel is added back. The selection is restored only when the dialog
         ' returned a positive id.
-        Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
+        Archivi.Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
 
-        Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
+        Archivi.Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
 
         If frm.idSelezionato > 0 Then
 
@@ -313,9 +313,9 @@ Partial Public Class frmSolareFotovoltaico
 
                 ' The same refill runs here. The combo is then reselected on the id that was just
                 ' edited, because refilling loses the selection.
-                Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
+                Archivi.Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
 
-                Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
+                Archivi.Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
 
                 ctrWizardFotovoltaico_Passo2.SettaCombo(cmbCollettore, id)
 

@@ -292,7 +292,7 @@ Namespace TERMOLOG.Solare
         Private Sub AbilitaDisabilitaTAB()
             On Error Resume Next
             Select Case TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaStringAEnum(cmbACS_Riscaldamento.Text)
-                Case clSolare.E_SERVIZIO.ACS
+                Case clSolare.E_SERVIZIO.W
                     ExpandablePanelFabbisognoACS.Visible = True
                     ' Insulation applies only to configuration 1, the one with backup storage.
                     Select Case cmbConfigurazioneImpianto.SelectedIndex
@@ -301,7 +301,7 @@ Namespace TERMOLOG.Solare
                         Case 1
                             Me.cmbIsolamento.Enabled = True
                     End Select
-                Case clSolare.E_SERVIZIO.RISCALDAMENTO
+                Case clSolare.E_SERVIZIO.H
                     ExpandablePanelFabbisognoRISC.Visible = True
                     Select Case cmbTipoDiSistema.SelectedIndex
                         Case 0
@@ -315,7 +315,7 @@ Namespace TERMOLOG.Solare
                         Case 1
                             Me.cmbIsolamento.Enabled = False
                     End Select
-                Case clSolare.E_SERVIZIO.ACS_ED_RISCALDAMENTO
+                Case clSolare.E_SERVIZIO.HW
                     ExpandablePanelFabbisognoRISC.Visible = True
                     ExpandablePanelFabbisognoACS.Visible = True
                     Select Case cmbConfigurazioneImpianto.SelectedIndex
@@ -615,13 +615,13 @@ Namespace TERMOLOG.Solare
             ' Every service resets the system type to 0. Only heating alone lets the user change
             ' it.
             Select Case clSolare.SERVIZIO_DaStringAEnum(cmbACS_Riscaldamento.Text)
-                Case clSolare.E_SERVIZIO.ACS
+                Case clSolare.E_SERVIZIO.W
                     cmbTipoDiSistema.SelectedIndex = 0
                     cmbTipoDiSistema.Enabled = False
-                Case clSolare.E_SERVIZIO.RISCALDAMENTO
+                Case clSolare.E_SERVIZIO.H
                     cmbTipoDiSistema.SelectedIndex = 0
                     cmbTipoDiSistema.Enabled = True
-                Case clSolare.E_SERVIZIO.ACS_ED_RISCALDAMENTO
+                Case clSolare.E_SERVIZIO.HW
                     cmbTipoDiSistema.SelectedIndex = 0
                     cmbTipoDiSistema.Enabled = False
             End Select

@@ -256,8 +256,8 @@ Partial Public Class frmSolareTermico_11328_11300
         fo.ShowDialog()
         ' The collector list is reloaded after the archive dialog closes, and the project's own
         ' panel is added back before the chosen entry is selected.
-        Elementi.clPannelloSolare.RiempiComboCollettori(cmbCollettore, False)
-        Elementi.clPannelloSolare.aggiungiPannelloLocale(pIstanzaSolare, cmbCollettore)
+        Archivi.Elementi.clPannelloSolare.RiempiComboCollettori(cmbCollettore, False)
+        Archivi.Elementi.clPannelloSolare.aggiungiPannelloLocale(pIstanzaSolare, cmbCollettore)
         ' An id of 0 or less means nothing was chosen, and the current selection is kept.
         If fo.idSelezionato > 0 Then ctrWizardFotovoltaico_Passo2.SettaCombo(cmbCollettore, fo.idSelezionato)
         fo = Nothing
