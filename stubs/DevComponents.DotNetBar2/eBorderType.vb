@@ -8,5 +8,7 @@ Namespace DevComponents.DotNetBar
         RoundedRectangle
         DashedLine = 5
         Sunken = 6
+        ' named by part 028 (solar)
+        Flat = 7
     End Enum
 End Namespace

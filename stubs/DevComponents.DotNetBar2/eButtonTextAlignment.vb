@@ -6,5 +6,7 @@ Namespace DevComponents.DotNetBar
     Center = 1
     ' named by part 024 (PDC)
     Right = 2
+    ' named by part 028 (solar)
+    Far = 3
     End Enum
 End Namespace

@@ -46,5 +46,9 @@ Namespace DevComponents.AdvTree
                 Return segno * confronto.Compare(x, y)
             End Function
         End Class
+
+        ' named by part 028 (solar): clicking the header sorts; the editor of the column's cells
+        Public Property SortingEnabled As Boolean
+        Public Property EditorType As eCellEditorType
     End Class
 End Namespace

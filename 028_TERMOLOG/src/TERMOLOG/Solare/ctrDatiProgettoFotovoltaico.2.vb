@@ -124,9 +124,9 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         SuperTooltip1.SetSuperTooltip(CtrElementoAnagrafico3, ST)
 
         ' All three panels get identical expand settings.
-        Call RibbonControl.initExpandable(ExpandablePanelIntervento, expandOnClick:=True, showCloseButton:=False, IsSingleExpandPanel:=True)
-        Call RibbonControl.initExpandable(ExpandablePanelIndirizzo, expandOnClick:=True, showCloseButton:=False, IsSingleExpandPanel:=True)
-        Call RibbonControl.initExpandable(ExpandablePanelPersone, expandOnClick:=True, showCloseButton:=False, IsSingleExpandPanel:=True)
+        Call RibbonControl.initExpandable(ExpandablePanelIntervento, True, False, True)
+        Call RibbonControl.initExpandable(ExpandablePanelIndirizzo, True, False, True)
+        Call RibbonControl.initExpandable(ExpandablePanelPersone, True, False, True)
         ' Both combos must already hold items, or the selection is silently skipped.
         cmbTipoImipanto.SelectedIndex = 0
         cmbTipoDiEdificio.SelectedIndex = 0

@@ -135,9 +135,9 @@ Public Class ctrDatiProgettoTermico
         tt = New DevComponents.DotNetBar.SuperTooltipInfo("PROPRIETARIO", "", "Dati del proprietario dell'impianto", Nothing, Nothing, DevComponents.DotNetBar.eTooltipColor.Office2007Yellow)
         SuperTooltip1.SetSuperTooltip(Me.CtrElementoAnagrafico3, tt)
 
-        RibbonControl.initExpandable(Me.ExpandablePanelIntervento, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelIndirizzo, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelPersone, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelIntervento, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelIndirizzo, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelPersone, True, False, True)
 
 #Region "tipologie sistema"
         cmbTipoImipanto.Items.Clear()
