@@ -21,5 +21,17 @@ Partial Public Class Comune
         latitudine = c.Latitudine_sessagesimale
         longitudine = c.Longitudine_sessagesimale
     End Sub
+
+    ''' <summary>The municipalities whose name holds nome (only the one of that name with soloQuello), with their province codes in the parallel list.</summary>
+    Public Shared Sub ComuniDaRicerca_Solari_SqlCE(ByVal nome As String, ByVal comuni As List(Of String), ByVal province As List(Of String), ByVal soloQuello As Boolean)
+        Dim dt As DataTable = ArchivioGenerale.DAComune.GetListaComuni(Strumenti.Programma.Nome_db, nome)
+        If dt Is Nothing Then Return
+        For Each r As DataRow In dt.Rows
+            Dim c As String = r("Comune").ToString
+            If soloQuello AndAlso Not String.Equals(c, nome, StringComparison.OrdinalIgnoreCase) Then Continue For
+            comuni.Add(c)
+            province.Add(r("Sigla").ToString)
+        Next
+    End Sub
 End Class
 End Namespace

@@ -126,6 +126,9 @@ End Class
         RETTANGOLO = 1
         ' named by part 028
         Filtro = 2
+        ' named by part 028: the rectangle drawn from an angle (frmOstacolo2) and the building obstacle (frmOstacoloEdificio)
+        Rettangolo_a_Angolo = 3
+        E_TIPO_EDIFICIO = 4
     End Enum
     ''' <summary>
     ''' Deep copy through binary serialisation. Every field type must be serializable or Serialize

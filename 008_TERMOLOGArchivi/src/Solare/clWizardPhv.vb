@@ -36,6 +36,8 @@ Namespace Solare
             Pannelli = 0
             Potenza = 1
             Falda = 2
+            ' named by the solar program (028): no choice made yet
+            Nessuno = 3
         End Enum
         Public Collettore_Potenza As ETIPOCALCOLOPOTENZA
         Public Collettore_Potenza_ValoreUtente As Double = 3

@@ -79,7 +79,7 @@ Public Class ctrFabbisognoElettrico_Diretto
         setTipoCarico(carico.TipoCarico)
         RiempiComboUnita(cmbUnita2, carico.GUIDUnita)
         ' The unit picker is shown only for condominium buildings.
-        Dim b As Boolean = impiantoSolareF.TipoEdificio = clWizardPhv.ETIPOEDIFICIO.CONDOMINIALE
+        Dim b As Boolean = impiantoSolareF.TipoEdificio = clWizardPhv.ETIPOEDIFICIO.Condominio
         LinkLabel3.Visible = b
         cmbUnita2.Visible = b
         Label4.Visible = b

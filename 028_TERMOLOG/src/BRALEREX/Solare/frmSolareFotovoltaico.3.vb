@@ -220,7 +220,7 @@ Partial Public Class frmSolareFotovoltaico
 
             interfaccia_AggiornaCaptionConPannelloSolare()
 
-            Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
+            Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
 
             Programma.ControllaTicket()
 
@@ -288,7 +288,7 @@ Partial Public Class frmSolareFotovoltaico
         CtrFabbisognoElettrico1.New_Load(AvviatoDa)
 
         Me.TABDatiGenerali.RaiseClick(DevComponents.DotNetBar.eEventSource.Keyboard)
-        If Not pSkippaStat Then Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
+        If Not pSkippaStat Then Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
     End Sub
     Private Function IO_ChiediNomeFile() As String
         Using d1 = New SaveFileDialog

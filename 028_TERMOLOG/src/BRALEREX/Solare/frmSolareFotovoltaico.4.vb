@@ -97,7 +97,7 @@ Partial Public Class frmSolareFotovoltaico
             ' units give Condominio.
             istanzaPhv.TipoEdificio = CInt(IIf(myEdificio.UnitàImmobiliari.Count > 1,
                                                clWizardPhv.ETIPOEDIFICIO.Condominio,
-                                               clWizardPhv.ETIPOEDIFICIO.Mono_Bi))
+                                               clWizardPhv.ETIPOEDIFICIO.Villetta))
             ' qui inserire dati del condominio quali
             istanzaPhv.NumUnita = myEdificio.UnitàImmobiliari.Count
             istanzaPhv.Condominio = New TERMOLOG.Archivi.Contabilizzazione.Condominio

@@ -226,7 +226,7 @@ Partial Public Class frmSolareTermico_11328_11300
             AggiornaCaption_ConPannelloSolare()
 
             ' Statistica
-            TERMOLOG.Strumenti.Statistica.generaStatisticheAsync(TERMOLOG.Strumenti.Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
+            TERMOLOG.Strumenti.Statistica.generaStatisticheAsync(TERMOLOG.Strumenti.Statistica.E_STATISTICA.TERMOLOG_SOLARE, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
 
 
             ' Controllo Solare Ticket

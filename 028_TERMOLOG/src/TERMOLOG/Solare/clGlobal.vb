@@ -8,6 +8,8 @@ Public Class clGlobal
     Public Shared impiantoSolareT As clSolare
 
     Public Shared folderTemp As String
+    ' the archive syncs deleted panels and batteries with the cloud only when set (nothing here sets it)
+    Public Shared CLOUD As Boolean
 
     ''' <summary>
     ''' Returns the 1-based position of the first forbidden character, searched in the listed order

@@ -130,9 +130,9 @@ Public Class clPannelloFotovoltaico_Stampa
         sp.PageSize = tx.PageSize
 
         Dim NomeFile As String = ""
-        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Programma.Folder_My(False) & "\Temp\Collettore_Fotovoltaico.doc"
+        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Strumenti.Programma.Folder_My(False) & "\Temp\Collettore_Fotovoltaico.doc"
 
-        If Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
+        If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
         GestoreTxtControl.SalvaFile(tx, NomeFile)
 

@@ -147,9 +147,9 @@ Public Class clPannelloSolare_Stampa
         sp.PageSize = tx.PageSize
 
         Dim NomeFile As String = ""
-        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Programma.Folder_My(False) & "\Temp\Collettore_Solare.doc"
+        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Strumenti.Programma.Folder_My(False) & "\Temp\Collettore_Solare.doc"
 
-        If Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
+        If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
         GestoreTxtControl.SalvaFile(tx, NomeFile)
 

@@ -884,7 +884,7 @@ Public Class ctrCIC
         Dim USR_Utente As String = String.Empty
 
         Me.Cursor = Cursors.WaitCursor
-        clGlobal.SetProgramma(clGlobal.Programmi.CPM)
+        LOGICAL_Strumenti.clGlobal.SetProgramma(LOGICAL_Strumenti.clGlobal.Programmi.CPM)
 
         ' The stored address overrides the default only when non-empty. It must be forced before
         ' settaBaseUrl applies it.

@@ -65,9 +65,9 @@ Public Class ctrWizardFotovoltaico_Passo2
             ' No setting yet is treated like sizing by power.
             Case clWizardPhv.ETIPOCALCOLOPOTENZA.Nessuno       'Nessuna impostazione...
                 Me.RadioButtonPotenza.Checked = True
-            Case clWizardPhv.ETIPOCALCOLOPOTENZA.CalcoloPot
+            Case clWizardPhv.ETIPOCALCOLOPOTENZA.Potenza
                 Me.RadioButtonPotenza.Checked = True
-            Case clWizardPhv.ETIPOCALCOLOPOTENZA.CalcoloSup
+            Case clWizardPhv.ETIPOCALCOLOPOTENZA.Falda
                 Me.RadioButtonSupTetto.Checked = True
         End Select
 
@@ -102,8 +102,8 @@ Public Class ctrWizardFotovoltaico_Passo2
             .Collettore_Azimut = Me.txtAzimut.Text
             .Collettore_Inclinazione = Me.txtInclinazione.Text
             ' If neither option is checked, Collettore_Potenza keeps its previous value.
-            If (Me.RadioButtonPotenza.Checked) Then .Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.CalcoloPot
-            If (Me.RadioButtonSupTetto.Checked) Then .Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.CalcoloSup
+            If (Me.RadioButtonPotenza.Checked) Then .Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.Potenza
+            If (Me.RadioButtonSupTetto.Checked) Then .Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.Falda
 
             .Collettore_Potenza_SuperficieFalda = Me.txtSupFalda.Text
             .Collettore_Potenza_ValoreUtente = Me.txtPotenza.Text

@@ -365,7 +365,7 @@ Fine:
             ' The wizard is created on first use. Any panel change switches power calculation to
             ' manual.
             If .wizard Is Nothing Then .wizard = New clWizardPhv
-            .wizard.Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.Manuale
+            .wizard.Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.Pannelli
         End With
     End Sub
 

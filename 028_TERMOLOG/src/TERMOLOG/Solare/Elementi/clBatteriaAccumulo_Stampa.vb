@@ -107,10 +107,10 @@ Public Class clBatteriaAccumulo_Stampa
         sp.PageSize = tx.PageSize
 
         Dim NomeFile As String = ""
-        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Programma.Folder_My(False) & "\Temp\BatteriaAccumulo.doc"
+        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Strumenti.Programma.Folder_My(False) & "\Temp\BatteriaAccumulo.doc"
 
         ' Adding "x" to ".doc" gives ".docx".
-        If Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
+        If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
         GestoreTxtControl.SalvaFile(tx, NomeFile)
 
