@@ -245,6 +245,9 @@ Partial Public Class clDati
         L
         V
         T
+        ' named by the solar program (028): the total and the other uses, coloured in its charts
+        Totale = 6
+        ALTRO = 7
     End Enum
 
     ''' <summary>

@@ -13,6 +13,8 @@ Public Class frmFilmato
         FOTOVOLTAICO
         SOLARETERMICO
         VIDEOCORSO
+        ' named by the solar program (028)
+        ComunitaEnergetiche = 11
     End Enum
 
     Private pModulo As E_FILMATO

@@ -67,6 +67,8 @@ Namespace Solare
             none
             _8477
             _11328_11300
+            ' named by the solar program (028)
+            UNI15459 = 3
         End Enum
 
         Public Structure Mese_ACS

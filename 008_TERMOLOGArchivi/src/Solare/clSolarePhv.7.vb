@@ -45,11 +45,16 @@ Namespace Solare
         Public Enum E_INTERVENTO
             NUOVO_NZEB_DEMOLIZIONE_RICOSTRUZIONE
             RISTRUTTURAZIONE_RILEVANTE
+            ' named by the solar program (028)
+            SOSTITUZIONE = 2
+            Manutenzione = 3
         End Enum
 
         Public Enum E_NORMA
             NORMA_28
             NORMA_199
+            ' named by the solar program (028)
+            EN15316 = 2
         End Enum
 
         ''' <summary>

@@ -77,7 +77,7 @@ Public Class clStampaBonus
         End Select
         Dim impianto As String = ""
         Select Case clGlobal.impiantoSolareF.TipoImpianto
-            Case Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.GridConected
+            Case Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.GridConnected
                 impianto = "Grid connected"
             Case Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.Standalone
                 impianto = "Stand alone"
@@ -148,7 +148,7 @@ Public Class clStampaBonus
         ' Each Superbonus variant feeds its own section. Only the variant whose year matches
         ' DataProgetto's year supplies detrazione110 and percCasaIndice. An accessible variant for
         ' another year still sets bonus110, and its Superbonus rows then show 0.
-        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SuperBonus110q0)
+        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS)
         attivazione = valutazione.Accessibile
         If attivazione Then
             bonus110 = True
@@ -184,7 +184,7 @@ Public Class clStampaBonus
         lista.Add(pair)
 
 
-        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SuperBonus90q1_q3)
+        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90)
         attivazione = valutazione.Accessibile
         If attivazione Then
             bonus110 = True
@@ -216,7 +216,7 @@ Public Class clStampaBonus
         lista.Add(pair)
 
 
-        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SuperBonus70_2024)
+        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70)
         attivazione = valutazione.Accessibile
         If attivazione Then
             bonus110 = True
@@ -247,7 +247,7 @@ Public Class clStampaBonus
         lista.Add(pair)
 
 
-        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SuperBonus65_2025)
+        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65)
         attivazione = valutazione.Accessibile
         If attivazione Then
             bonus110 = True
@@ -279,7 +279,7 @@ Public Class clStampaBonus
 
 
         ' Bonus Casa has no year check. The available detrazione caps the flat 50% computed below.
-        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BonusCasa5Perc)
+        valutazione = scenario.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUSCASA)
         attivazione = valutazione.Accessibile
         If attivazione Then
             sbonusCasa = True

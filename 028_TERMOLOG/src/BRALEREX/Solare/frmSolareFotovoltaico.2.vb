@@ -117,7 +117,7 @@ Partial Public Class frmSolareFotovoltaico
 
         'BATTERIE
         If Me.cmbBatteria.Items.Count = 0 Then Archivi.Elementi.clBatteriaAccumulo.RiempiComboBatterie(Me.cmbBatteria, True)
-        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.ACCUMULO Then
+        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.Storage Then
             If Not Me.istanzaPhv.Accumulo Is Nothing Then
                 Me.txtNumAcc.Value = Me.istanzaPhv.Accumulo.Numero
                 Me.txtEffAcc.Value = Me.istanzaPhv.Accumulo.Efficienza
@@ -245,7 +245,7 @@ Partial Public Class frmSolareFotovoltaico
 
         ' A new storage system is built on each save and holds exactly one battery entry, taken
         ' from the form fields.
-        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.ACCUMULO Then
+        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.Storage Then
             Me.istanzaPhv.ImpiantoAccumulo = New Archivi.Solare.clImpiantoAccumuloFotovoltaico
             Dim accumulo As New Archivi.Solare.clAccumuloFotovoltaico
             accumulo.Capacita = Me.txtCap.Text

@@ -244,10 +244,10 @@ Partial Public Class frmSolareFotovoltaico
         If aggiorna Then
             frec.DataModifica = Now
             frec.Indirizzo = FileRecenti.GetIndirizzoFormattato(istanzaPhv.Comune, istanzaPhv.Provincia, istanzaPhv.Indirizzo, istanzaPhv.Civico)
-            frec.Tipo = TIPO_FILE.BRALEREX_PannelloFV
+            frec.Tipo = TIPO_FILE.SolFoto
             ' A rapid-design project overrides the default file type.
             If istanzaPhv.Intervento = Archivi.Solare.clWizardPhv.ETIPO.SOLARE_FV_RAPIDA Then
-                frec.Tipo = TIPO_FILE.BRALEREX_PannelloFV_Rapido
+                frec.Tipo = TIPO_FILE.SolFoto
             End If
         Else
             frec.RecuperaInfoDaFile()

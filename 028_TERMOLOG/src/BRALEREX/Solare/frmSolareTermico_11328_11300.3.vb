@@ -203,7 +203,7 @@ Partial Public Class frmSolareTermico_11328_11300
         If aggiorna Then
             file.DataModifica = Now()
             file.Indirizzo = Strumenti.Archivi.FileRecenti.GetIndirizzoFormattato(Me.pIstanzaSolare.Comune, Me.pIstanzaSolare.Provincia, Me.pIstanzaSolare.Indirizzo, Me.pIstanzaSolare.Civico)
-            file.Tipo = Strumenti.Archivi.FileRecenti.TIPO_FILE.Solare
+            file.Tipo = Strumenti.Archivi.FileRecenti.TIPO_FILE.SolTermico
 
         Else
             file.RecuperaInfoDaFile()

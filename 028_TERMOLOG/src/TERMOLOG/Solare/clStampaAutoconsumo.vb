@@ -319,7 +319,7 @@ Namespace TERMOLOG.Solare
             ' before banding. For example, WPicco 250 with LimitePHV_199 100 gives 150, which
             ' falls in the "≤ 200 KW" band.
             Dim potTot As Single = pIstanzaSolare.WPicco
-            If pIstanzaSolare.Normativa = clSolarePhv.E_NORMA.RED Then
+            If pIstanzaSolare.Normativa = clSolarePhv.E_NORMA.NORMA_199 Then
                 If pIstanzaSolare.InterventoPerNorma = clSolarePhv.E_INTERVENTO.SOSTITUZIONE Then
                     potTot = potTot - pIstanzaSolare.LimitePHV_199
                 End If

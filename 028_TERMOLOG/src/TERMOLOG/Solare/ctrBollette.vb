@@ -146,12 +146,12 @@ Public Class ctrBollette
 
         ' Colours are stored already wrapped in single quotes. The keys match the series keys used
         ' in Grafico.
-        Me.pDizioColori.Add("H", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)))
-        Me.pDizioColori.Add("C", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento)))
-        Me.pDizioColori.Add("W", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.ACS)))
-        Me.pDizioColori.Add("V", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.Ventilazione)))
-        Me.pDizioColori.Add("L", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.Illuminazione)))
-        Me.pDizioColori.Add("T", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto)))
+        Me.pDizioColori.Add("H", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.H)))
+        Me.pDizioColori.Add("C", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.C)))
+        Me.pDizioColori.Add("W", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.W)))
+        Me.pDizioColori.Add("V", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.V)))
+        Me.pDizioColori.Add("L", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.L)))
+        Me.pDizioColori.Add("T", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.T)))
         Me.pDizioColori.Add("A", String.Format("'{0}'", Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.Totale)))
 
         Me.btnImportaExcel.HoverImage = My.Resources.importa_excel_over

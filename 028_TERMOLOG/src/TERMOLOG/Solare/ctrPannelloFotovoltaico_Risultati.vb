@@ -635,7 +635,7 @@ Public Class ctrPannelloFotovoltaico_Risultati
 
 
         ' Any norm other than DLGS28 is labelled as Dlgs 199.
-        If pIstanzaSolare.Normativa = Archivi.Solare.clSolarePhv.E_NORMA.DLGS28 Then
+        If pIstanzaSolare.Normativa = Archivi.Solare.clSolarePhv.E_NORMA.NORMA_28 Then
             CtrValore8.SetTitolo("Dlgs 28")
             CtrValore8.SetTooltip("Potenza minima richiesta dal Dlgs 28 [kW]")
         Else
@@ -899,12 +899,12 @@ Public Class ctrPannelloFotovoltaico_Risultati
 
             ' The single quotes are kept inside each colour string.
             SerieSottocategoria.Add(My.Resources.Energia_fornita, "'#69A669'")
-            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-H", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)}'")
-            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-W", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)}'")
-            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-C", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.CLIMA)}'")
-            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-L", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)}'")
-            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-T", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO)}'")
-            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-V", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE)}'")
+            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-H", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.H)}'")
+            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-W", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.C)}'")
+            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-C", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.C)}'")
+            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-L", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.L)}'")
+            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-T", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.T)}'")
+            SerieSottocategoria.Add(My.Resources.Energia_richiesta & "-V", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.V)}'")
             SerieSottocategoria.Add(My.Resources.Energia_richiesta & " altro", $"'{Archivi.clDati.getColoreServizio_HEX(Archivi.clDati.E_SINGOLO_SERVIZIO.ALTRO)}'")
 
             ChartPhv.SetGrafico_StackedGroupedColumnWide(Titolo, SottoTitolo, TestoAsseY, CategorieEtichetta, Serie, SerieScalaLegenda, SerieSottocategoria)

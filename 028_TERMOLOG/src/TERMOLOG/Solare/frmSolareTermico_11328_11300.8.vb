@@ -233,7 +233,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
 
     Private Sub Help_VideoCORSO(sender As Object, e As EventArgs)
-        Strumenti.Supporto.AvviaFilmato(Strumenti.frmFilmato.E_FILMATO.SOLARE)
+        Strumenti.Supporto.AvviaFilmato(Strumenti.frmFilmato.E_FILMATO.SOLARETERMICO)
     End Sub
     Private Sub help_MostraPannelloADestra(sender As Object, e As EventArgs)
         On Error Resume Next
