@@ -28,5 +28,10 @@ Namespace WW.Math
         Public Overrides Function ToString() As String
             Return String.Format(System.Globalization.CultureInfo.InvariantCulture, "({0}, {1}, {2})", X, Y, Z)
         End Function
+
+        ' named by part 028 (solar): the point moved by a vector
+        Public Shared Function Add(p As Point3D, v As Vector3D) As Point3D
+            Return p + v
+        End Function
     End Structure
 End Namespace

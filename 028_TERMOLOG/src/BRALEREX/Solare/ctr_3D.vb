@@ -1044,7 +1044,7 @@ Public Class ctr_3D
                     If tmpArea > maxArea Then
                         maxArea = tmpArea
                         maglia.UpdateNormals()
-                        surfNormAreaMax = maglia.Normals.Item(0)
+                        surfNormAreaMax = maglia.Normals(0)
                     End If
                 Next
             End With

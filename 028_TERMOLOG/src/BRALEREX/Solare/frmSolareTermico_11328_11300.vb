@@ -469,7 +469,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
         Me.btnCartaSolare_Modifica.Image = My.Resources.modifica_16
 
-        Me.btnCartaSolare_Stampa.Image = My.Resources.stampa_relazione
+        Me.btnCartaSolare_Stampa.Image = Archivi.My.Resources.Resources.stampa_relazione
 
 
         Me.btnCartaSolare_ZoomFinestra.Image = My.Resources.zoom_finestra_16___Copia

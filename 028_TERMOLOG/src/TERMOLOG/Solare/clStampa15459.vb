@@ -497,10 +497,10 @@ Namespace TERMOLOG.Solare
                         ' CostiAnnuali, so they must be at least as long.
                         If j + 5 * i < .CostiAnnuali.Length Then
                             anno(j) = "Anno " & j + 5 * i
-                            costiSostenuti(j) = .CostiAnnuali.Item(j + 5 * i).ToString("N2")
-                            benefici(j) = .Benifici.Item(j + 5 * i).ToString("N2")
-                            flussoCassa(j) = .FlussiCassa.Item(j + 5 * i).ToString("N2")
-                            flussoCumulato(j) = .FlussiCumulato.Item(j + 5 * i).ToString("N2")
+                            costiSostenuti(j) = .CostiAnnuali(j + 5 * i).ToString("N2")
+                            benefici(j) = .Benifici(j + 5 * i).ToString("N2")
+                            flussoCassa(j) = .FlussiCassa(j + 5 * i).ToString("N2")
+                            flussoCumulato(j) = .FlussiCumulato(j + 5 * i).ToString("N2")
                         Else
                             anno(j) = "-"
                             costiSostenuti(j) = "-"

@@ -7,7 +7,7 @@ Namespace TERMOLOG.Solare
   ''' </summary>
   Public Class drawLinea : Inherits Bralerex.XCAD2D.D2D.Entities.Shape
     Public Sub New(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal colore As System.Drawing.Color,
-                   ByVal spessore As Single, ByVal solida As Boolean, ByVal tipo As System.Drawing.Drawing2D.DashStyle)
+                   ByVal spessore As Single, ByVal solida As Boolean, Optional ByVal tipo As System.Drawing.Drawing2D.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid)
       On Error Resume Next
       Dim bPen As System.Drawing.Pen
       bPen = New System.Drawing.Pen(colore, spessore)

@@ -49,8 +49,8 @@ Public Class frmAnteprima
         Public Sub Crea(ByVal Orizzontale As Boolean, ox As Single, oy As Single, L As Single, H As Single, Optional DisegnaTabella As Boolean = False, Optional LTabella As Single = 0, Optional HTabella As Single = 0)
             ' Any shape that fails is skipped and the rest are still added.
             On Error Resume Next
-            Dim mPenGrigio As New XCAD2D.D2D.Entities.DesignPattern(New Pen(Color.Black, 1),,,, Nothing,,, Brushes.White)
-            Dim mPenNero As New XCAD2D.D2D.Entities.DesignPattern(New Pen(Color.Gray, 1),,,, Nothing,,, Brushes.White)
+            Dim mPenGrigio As New XCAD2D.D2D.Entities.DesignPattern(New Pen(Color.Black, 1), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Brushes.White)
+            Dim mPenNero As New XCAD2D.D2D.Entities.DesignPattern(New Pen(Color.Gray, 1), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Brushes.White)
             Dim mRect As XCAD2D.D2D.Entities.D2DRectangle
 
             Dim DeltaHatch As Single = 0.5
@@ -83,7 +83,7 @@ Public Class frmAnteprima
             On Error Resume Next
             Dim DeltaHatch As Single = 0.5
 
-            Dim mPattern As New DesignPattern(Nothing,,,, Nothing,,, Brushes.Black)
+            Dim mPattern As New DesignPattern(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Brushes.Black)
             ' Texts are anchored to the grown outer rectangle, not to the inner one passed in.
             Ox -= DeltaHatch
             L += DeltaHatch * 2
@@ -224,7 +224,7 @@ Public Class frmAnteprima
             Dim OyT = OyTabella
             Dim mRows, mCols As Integer
             Dim Pen As New Pen(Color.Black, 1)
-            Dim mPattern As New DesignPattern(Nothing,,,, Nothing,,, Brushes.White)
+            Dim mPattern As New DesignPattern(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Brushes.White)
             Dim mfont As New Font("arial", 10, FontStyle.Regular, GraphicsUnit.Point)
 
             Dim mPatternCar As New DesignPattern(New Pen(Color.Black, 1), New Pen(Color.Black, 1), New Pen(Color.Black, 1), Brushes.Black, Brushes.Black, Brushes.Black)

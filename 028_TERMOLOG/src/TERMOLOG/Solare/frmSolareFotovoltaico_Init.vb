@@ -143,7 +143,7 @@ Partial Public Class frmSolareFotovoltaico
 
         btnCartaSolare_Pan.Image = Global.My.Resources.Resources._16_pan
         btnCartaSolare_Proprieta.Image = Global.My.Resources.Resources.modifica_16
-        btncartaSolare_Stampa.Image = Global.My.Resources.Resources.stampa_relazione
+        btncartaSolare_Stampa.Image = Archivi.My.Resources.Resources.stampa_relazione
         btnCartaSolare_ZoomFinestra.Image = Global.My.Resources.Resources.zoom_finestra_16___Copia
         btnCartaSolare_ZoomTutto.Image = Global.My.Resources.Resources.zoom_24
         btnCartaSolare_Undo.Image = Global.My.Resources.Resources.undo_24

@@ -65,7 +65,7 @@ Partial Public Class frmSolareTermico_11328_11300
 		TabPannello.Tooltip = "Pannelli e fabbisogno"
 		TabCalcolo.Tooltip = "Risultati del calcolo"
 		btnHelp.Tooltip = "Aiuto"
-		btnDati_Archivio.Image = My.Resources.Resources.anagrafica
+		btnDati_Archivio.Image = Archivi.My.Resources.Resources.anagrafica
 
 
 	End Sub
