@@ -92,7 +92,7 @@ Namespace DevComponents.AdvTree
             End Get
             Set(value As Boolean)
                 If Not value AndAlso _hiddenFrom Is Nothing AndAlso TreeView IsNot Nothing Then
-                    _hiddenFrom = If(Parent Is Nothing, TreeView.Nodes, Parent.Nodes)
+                    _hiddenFrom = If(MyBase.Parent Is Nothing, TreeView.Nodes, MyBase.Parent.Nodes)
                     _hiddenAt = Index
                     Remove()
                 ElseIf value AndAlso _hiddenFrom IsNot Nothing Then
@@ -174,5 +174,12 @@ Namespace DevComponents.AdvTree
         Public Sub Dispose()
             Remove()
         End Sub
+
+        ' named by part 028 (solar): the parent node, as an AdvTree node
+        Public Shadows ReadOnly Property Parent As Node
+            Get
+                Return TryCast(MyBase.Parent, Node)
+            End Get
+        End Property
     End Class
 End Namespace

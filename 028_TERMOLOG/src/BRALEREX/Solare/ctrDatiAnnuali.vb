@@ -144,8 +144,8 @@ Public Class ctrDatiAnnuali
         Dim Colonna As Integer
 
         'inizializzazione grid
-        Call initGriglia(gridDati, BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
-        Call PulisciGriglia(gridDati)
+        Call TERMOLOG.Strumenti.Griglia.initGriglia(gridDati, BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
+        Call TERMOLOG.Strumenti.Griglia.PulisciGriglia(gridDati)
         Call GrigliaDefaultAlignRight(gridDati)
         With gridDati
             .RowCount = 2

@@ -55,7 +55,7 @@ Public Class ctrFabbisognoElettrico
         pStileCentro.Font = Programma.fontNuovoPiccolo
         pStileCentro.TextAlignment = DevComponents.DotNetBar.eStyleTextAlignment.Center
 
-        helper.advTree_SistemaColori(AdvTree1, True, True, 3)
+        Archivi.helper.advTree_SistemaColori(AdvTree1, True, True, 3)
 
         SuperToolTip1 = New DevComponents.DotNetBar.SuperTooltip
         SuperToolTip1.DefaultFont = Programma.fontNuovo

@@ -68,7 +68,7 @@ Partial Public Class frmSolareFotovoltaico
 
         CtrDatiProgetto1.New_Load(AvviatoDa)
 
-        Me.ctrWizardFotovoltaico_Passo2.SettaCombo(Me.cmbCollettore, Me.istanzaPhv.IdCollettore)
+        ctrWizardFotovoltaico_Passo2.SettaCombo(Me.cmbCollettore, Me.istanzaPhv.IdCollettore)
         ' Index 1 stands for True here and in cmbEfficienza. Registra reads both back the same
         ' way.
         Me.cmbAreaPannello.SelectedIndex = IIf(Me.istanzaPhv.boolCalcolaAreaMinimaNecessaria, 1, 0)

@@ -64,7 +64,7 @@ Public Class ctrAlberoPannelli
         txtCercaGenerale.WatermarkImage = My.Resources.Resources.find
 
         AdvTree1.ContextMenuStrip = ContextMenuStrip1
-        helper.advTree_SistemaColori(AdvTree1, True, False, 3)
+        Archivi.helper.advTree_SistemaColori(AdvTree1, True, False, 3)
         ' An empty style class removes the tree border.
         AdvTree1.BackgroundStyle.Class = "" 'bordo disattivato
         AdvTree1.ColumnsBackgroundStyle.MarginTop = 0
@@ -721,17 +721,17 @@ Public Class ctrAlberoPannelli
                 ' The current search text is passed to the database read, so the cached collection
                 ' reflects the filter in place when it was loaded. Later typing only filters that
                 ' collection in memory.
-                iPannelliSolariT.readFromDB(Nothing, txtCercaGenerale.Text)
+                iPannelliSolariT.readFromDB(Nothing, txtCercaGenerale.Text, False, False, 0, 0)
 
             Case ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO
                 iPannelliSolariF = New clCollezione_PannelliFotovoltaici
                 iPannelliSolariF.OrdinaMarcaModello = True
-                iPannelliSolariF.readFromDB(Nothing, txtCercaGenerale.Text)
+                iPannelliSolariF.readFromDB(Nothing, txtCercaGenerale.Text, False, False, 0, 0)
 
             Case ETIPOSTRUTTURA.BATTERIEACCUMULO
                 leBatterie = New clCollezione_BatterieAccumulo
                 leBatterie.OrdinaMarcaModello = True
-                leBatterie.readFromDB(Nothing, txtCercaGenerale.Text)
+                leBatterie.readFromDB(Nothing, txtCercaGenerale.Text, False, False, 0, 0)
 
         End Select
         e.Result = _mostraInseriti

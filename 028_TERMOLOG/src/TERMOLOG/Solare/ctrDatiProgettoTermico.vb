@@ -457,7 +457,7 @@ Public Class ctrDatiProgettoTermico
     Private Sub ButtonItem37_Click(sender As System.Object, e As System.EventArgs) Handles btnComandiMappa_LeggiCoordinate.Click
         On Error Resume Next
 
-        Dim comune As New Elementi.Comune
+        Dim comune As New Archivi.Elementi.Comune
         comune.RetrieveFromDbSqlCE(cmbComune.Text, Strumenti.Programma.Nome_db())
 
         ' The values are rounded to 6 decimals, as in New_Load.

@@ -278,7 +278,7 @@ Public Class ctrWizardFotovoltaico_Passo2
     Private Sub btnArchivio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchivio.Click
         On Error Resume Next
         Dim idstruttura As Integer = CType(cmbCollettore.SelectedItem, clElementoCombo).Id
-        Dim f As New frmView(ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO, folderTemp, True)
+        Dim f As New frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO, folderTemp, True)
         f.idSelezionato = idstruttura
         f.marcaSelezionata = CType(cmbCollettore.SelectedItem, clElementoCombo).Campo3
         f.Seleziona()
@@ -316,7 +316,7 @@ Public Class ctrWizardFotovoltaico_Passo2
     Private Sub btnArchivioBatterie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchivioBatterie.Click
         On Error Resume Next
         Dim idstruttura As Integer = CType(cmbBatteria.SelectedItem, clElementoCombo).Id
-        Dim f As New frmView(ETIPOSTRUTTURA.BATTERIEACCUMULO, folderTemp, True)
+        Dim f As New frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.BATTERIEACCUMULO, folderTemp, True)
         f.idSelezionato = idstruttura
         f.marcaSelezionata = CType(cmbBatteria.SelectedItem, clElementoCombo).Campo3
         f.Seleziona()

@@ -109,7 +109,7 @@ Partial Public Class frmSolareFotovoltaico
 
         ' The archive browser opens with the current combo item's make and id preselected, so the
         ' combo must have a selected item.
-        Dim frm As New Archivi.frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO, foldertemp, True)
+        Dim frm As New frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO, foldertemp, True)
 
         frm.Seleziona()
 

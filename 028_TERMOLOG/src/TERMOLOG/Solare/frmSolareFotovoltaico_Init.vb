@@ -59,7 +59,7 @@ Partial Public Class frmSolareFotovoltaico
         'Aggiunge eventuali inizializzazioni dopo la chiamata a InitializeComponent()
         ' Barra degli strumenti Termolog
         RibbonControl1.BackgroundImage = Global.My.Resources.Resources.top_interfaccia_TRM
-        ImpostaColori(superTabControl1)
+        TERMOLOG.Strumenti.RibbonControl.ImpostaColori(superTabControl1)
         ApplicationButton1.Cursor = Cursors.Hand
         Me.Cursor = Cursors.WaitCursor
 

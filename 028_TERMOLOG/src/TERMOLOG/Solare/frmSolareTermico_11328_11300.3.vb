@@ -62,7 +62,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
         ' SistemaSuperTAB is called after the status strip colour is set, so it receives the strip
         ' already in its final colour.
-        SistemaSuperTAB(superTabControl1, panelEx1, panelEx2, labelX1, labelX2, ApplicationButton1, StatusStrip1)
+        TERMOLOG.Strumenti.RibbonControl.SistemaSuperTAB(superTabControl1, panelEx1, panelEx2, labelX1, labelX2, ApplicationButton1, StatusStrip1)
 
 
         ' Every ToolTipInfo below follows the same layout: Tahoma 8 pt bold header, italic footer,

@@ -130,10 +130,10 @@ Public Class clBatteriaAccumulo_Stampa
     ''' </summary>
     Public Shared Sub ApriStampa(apriDOCAllaFine As Boolean, NomeFileFinale As String)
         If apriDOCAllaFine Then
-            If Programma.UsaWpSistema_WORD() = False Then
+            If Strumenti.Programma.UsaWpSistema_WORD() = False Then
                 Dim frm As New Termolog.WordProcessor.frmMain
                 frm.Nome = NomeFileFinale
-                frm.NonStampare = Programma.IsProva
+                frm.NonStampare = Strumenti.Programma.IsProva
                 frm.ShowDialog()
                 frm = Nothing
             Else
