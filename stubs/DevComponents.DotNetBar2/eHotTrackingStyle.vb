@@ -7,5 +7,7 @@ Namespace DevComponents.DotNetBar
         Glow
         ' named by part 007 (Antincendio)
         Underline = 4
+        ' named by part 028 (solar)
+        Border = 5
     End Enum
 End Namespace

@@ -55,6 +55,9 @@ Partial Class Designer2D
         FILO_ESTERNO = 6
         FILO_INTERNO = 7
         FILO_MEZZERIA = 8
+        ' named by part 028 (solar)
+        Inferiore = 9
+        Punteggiata = 10
     End Enum
 
     Public Delegate Sub InputTastieraEventHandler(ByVal Testo As String)

@@ -41,6 +41,8 @@ Namespace Entities
 			Rectangle = 25
 			SplinePoint
 			MagneticLine
+			' named by part 028 (solar): a click on no shape
+			Background = 28
 		End Enum
 
 #End Region

@@ -33,7 +33,7 @@ Public Class ctrFabbisognoElettrico
     Private ReadOnly Property PermettiModificaCarichi() As Boolean
         Get
             Select Case AvviatoDa
-                Case frmSolareFotovoltaico.eAvvio.DA_LEGGE10, frmSolareFotovoltaico.eAvvio.DA_CERTIFICAZIONE
+                Case frmSolareFotovoltaico.eAvvio.EsternoRelx, frmSolareFotovoltaico.eAvvio.EsternoCerx
                     Return False
             End Select
             Return True

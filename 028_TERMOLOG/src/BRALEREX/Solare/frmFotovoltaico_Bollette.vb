@@ -10,7 +10,7 @@ Public Class frmFotovoltaico_Bollette
         ' electricity in kWh.
         If clGlobal.impiantoSolareF.Bollette.Count = 0 Then
             clGlobal.impiantoSolareF.Bollette.Add(New clBollette)
-            clGlobal.impiantoSolareF.Bollette(0).Categoria = clCombustibile.E_CATEGORIA.EnergiaElettrica
+            clGlobal.impiantoSolareF.Bollette(0).Categoria = clCombustibile.E_CATEGORIA.Energia_elettrica
             clGlobal.impiantoSolareF.Bollette(0).Combustibile = "Energia elettrica"
             clGlobal.impiantoSolareF.Bollette(0).UMConsumo = "kWh"
         End If

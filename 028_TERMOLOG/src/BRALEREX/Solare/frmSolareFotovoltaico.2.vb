@@ -404,7 +404,7 @@ Partial Public Class frmSolareFotovoltaico
             If Programma.IsProva Then
                 Programma.MessaggioDEMO("")
             Else
-                Return AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_FV, True)
+                Return AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, True)
             End If
             Return False
         Else

@@ -393,7 +393,7 @@ Partial Public Class frmSolareFotovoltaico
 
     Private Sub TabBonus_Click(sender As Object, e As EventArgs) Handles TabBonus.Click
         ' Without the incentives module, the user is sent back to the panel tab.
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_Incentivi_Star, False) Then
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
             TabPannello.RaiseClick()
             Exit Sub
         End If
@@ -415,7 +415,7 @@ Partial Public Class frmSolareFotovoltaico
         ' The module check is made only in demo mode. Licensed copies go straight to the key check
         ' and the calculation.
         If Demo() Then
-            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_calcolo, False) Then
+            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
                 TabPannello.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
                 Exit Sub
             End If
@@ -520,7 +520,7 @@ Partial Public Class frmSolareFotovoltaico
         On Error Resume Next
 
         'siccome sarà aggiunto messaggio pubblicità e non deve toccare altre area (già riempire Public Variables) non controllo anche il messaggio dalla routine interna  (next 3 lines)
-        If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_Incentivi_Star, False) Then
+        If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
             Exit Sub
         End If
 

@@ -20,7 +20,7 @@ Partial Public Class frmSolareTermico_11328_11300
         If (sender Is RadioButtonSunChart_3D) Then
             ' 3D falls back to the cylindrical chart unless one of these two checks passes.
             If Not Strumenti.Abilitazione.AbilitatoComunitaEnergetiche(True) Then
-                If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Sunplano, True) Then
+                If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Solare, True) Then
                     RadioButtonSunChart_Cilindrica.Checked = True
                     ' Setting Checked from code does not raise Click, so the handler is called
                     ' directly to reset the flags and redraw. The sender is no longer the 3D

@@ -1328,7 +1328,7 @@ Namespace TERMOLOG.Solare
                                            CDbl(data1.Rows(0).Item(12)).ToString("N2"), val1.ToString("N2"),
                                            pIstanzaSolare.ComunitaEnergetica.CUAfm, pIstanzaSolare.ComunitaEnergetica.Trase,
                                            pIstanzaSolare.ComunitaEnergetica.Btau,
-                                           IIf(pIstanzaSolare.TensioneImpianto = clSolarePhv.ETENSIONEIMPIANTO.BT_Monofase, "Bassa", "Media"))
+                                           IIf(pIstanzaSolare.TensioneImpianto = clSolarePhv.ETENSIONEIMPIANTO.BASSATENSIONE, "Bassa", "Media"))
 
             doc.MailMerge.ExecuteNestedGroup(data20, FieldNames)
         End Sub

@@ -234,7 +234,7 @@ Partial Public Class ctrCartaSolare
             Case SelectedObjectEventArgs.nmObjectType.Background
                 D2DF.SetToolTip("")
 
-            Case SelectedObjectEventArgs.nmObjectType.eShape
+            Case SelectedObjectEventArgs.nmObjectType.Shape
                 ' The lookup uses the guid stored at the end of the previous call, not
                 ' e.ObjectGuid.
                 If p_LastShape <> "" Then

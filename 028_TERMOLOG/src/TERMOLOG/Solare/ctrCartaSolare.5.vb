@@ -24,7 +24,7 @@ Partial Public Class ctrCartaSolare
 
 
         Me.mDefaultConfiguration.ScaleFactor = 1
-        Me.mDefaultConfiguration.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.unMil_1t0
+        Me.mDefaultConfiguration.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.mm
         Me.mDefaultConfiguration.ScrollFactor = 1
         Me.mDefaultConfiguration.MarginX = 0
         Me.mDefaultConfiguration.MarginY = 0

@@ -314,7 +314,7 @@ Namespace TERMOLOG.Solare
         Private Sub D2DF_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
             Handles D2DF.DragDrop
 
-            If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettazione_solare, True) = False Then Exit Sub
+            If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Solare, True) = False Then Exit Sub
             Dim info As String() = Split(e.Data.GetData(DataFormats.Text).ToString, "|")
             'tento l'apertura del file
             'identificare che tipo di oggetto è: foto, immagine, ragnatela, arco....

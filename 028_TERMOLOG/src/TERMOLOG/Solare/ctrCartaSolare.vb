@@ -241,11 +241,11 @@ Partial Public Class ctrCartaSolare
         Me.D2DF.PuntiCollegatiPoligono = False
         Me.D2DF.RighelloHPStart = 0!
         Me.D2DF.ScaleFactor = 1!
-        Me.D2DF.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.centimeter
+        Me.D2DF.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.cm
         Me.D2DF.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.D2DF.ScrollFactor = 0.1!
         Me.D2DF.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.FocusOnMouse
-        Me.D2DF.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.Nothing
+        Me.D2DF.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.Normal
         Me.D2DF.ShowCrossHair = False
         Me.D2DF.ShowFps = False
         Me.D2DF.ShowGrid = False

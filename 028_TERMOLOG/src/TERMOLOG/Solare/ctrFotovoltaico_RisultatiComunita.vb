@@ -469,7 +469,7 @@ Public Class ctrFotovoltaico_RisultatiComunita
 
 
         ' This is the loss factor as a fraction: 2.6% for Bassa, 1.2% for any other voltage.
-        Dim fT As Double = CDbl(IIf(impiantoSolareF.TensioneImpianto = TERMOLOG.Archivi.Solare.clSolarePhv.ETENSIONEIMPIANTO.Bassa, 2.6, 1.2)) / 100
+        Dim fT As Double = CDbl(IIf(impiantoSolareF.TensioneImpianto = TERMOLOG.Archivi.Solare.clSolarePhv.ETENSIONEIMPIANTO.BASSATENSIONE, 2.6, 1.2)) / 100
         Dim sum As Double = 0
         For i As Integer = 1 To 12
 

@@ -284,7 +284,7 @@ Partial Public Class frmSolareFotovoltaico
 
     Private Sub btnDati_Wizard_Click(sender As System.Object, e As System.EventArgs) Handles btnDati_Wizard.Click
         ' The wizard opens only if the annual-load wizard module is enabled.
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.SOLARE_caricoANNUO_WIZARD, False) = False Then Exit Sub
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) = False Then Exit Sub
         Wizardone()
     End Sub
 

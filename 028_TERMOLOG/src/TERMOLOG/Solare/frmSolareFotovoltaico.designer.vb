@@ -1524,7 +1524,7 @@ Partial Class frmSolareFotovoltaico
         Me.D2DF.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.D2DF.ScrollFactor = 0.1!
         Me.D2DF.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.Factor
-        Me.D2DF.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.None
+        Me.D2DF.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.Normal
         Me.D2DF.ShowCrossHair = False
         Me.D2DF.ShowFps = False
         Me.D2DF.ShowGrid = False

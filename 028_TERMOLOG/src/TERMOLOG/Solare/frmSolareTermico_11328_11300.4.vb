@@ -546,7 +546,7 @@ Partial Public Class frmSolareTermico_11328_11300
     Sub Archivio()
         On Error Resume Next
 
-        If Demo() AndAlso Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_SOLARE, True) Then
+        If Demo() AndAlso Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Solare, True) Then
             TabPannello.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
             Exit Sub
         End If

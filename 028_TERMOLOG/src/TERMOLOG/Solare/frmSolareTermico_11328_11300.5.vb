@@ -461,7 +461,7 @@ Namespace TERMOLOG.Solare
                     MessaggioDEMO("")
                     Return False
                 Else
-                    Return Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.WINTERMOLOG_COMPLETO, True)
+                    Return Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettista, True)
                 End If
             Else
                 Return True
