@@ -44,5 +44,10 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property MultiColumnDisplayControl As AdvTree.AdvTree
         Public Property DropDownColumnsHeaders As String
         Public Property EnablePopupResize As Boolean = True
+
+        ' named by part 028 (solar): gives the focus back to the form
+        Public Sub ReleaseFocus()
+            If Focused AndAlso Parent IsNot Nothing Then Parent.SelectNextControl(Me, True, True, True, True)
+        End Sub
     End Class
 End Namespace

@@ -32,5 +32,8 @@ Namespace DevComponents.DotNetBar.Controls
             If index = 1 Then AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
             Return New InputButtonSettings(Me, b)
         End Function
+
+        ' named by part 028 (solar)
+        Public Property WatermarkImageAlignment As System.Drawing.ContentAlignment
     End Class
 End Namespace

@@ -9,5 +9,7 @@ Namespace DevComponents.DotNetBar
         BottomLeft
         BottomRight
         Left
+        ' named by part 028 (solar)
+        MiddleRight = 8
     End Enum
 End Namespace

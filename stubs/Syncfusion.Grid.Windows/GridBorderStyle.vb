@@ -22,5 +22,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         FrameBarsVariable
         ' named by part 024 (PDC)
         Office2016DarkGray = 19
+        ' named by part 028 (solar)
+        [Double] = 20
     End Enum
 End Namespace

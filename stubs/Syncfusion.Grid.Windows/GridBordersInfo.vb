@@ -30,5 +30,16 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Right IsNot Nothing
             End Get
         End Property
+
+        ' named by part 028 (solar)
+        Public Sub ResetLeft()
+            Left = Nothing
+        End Sub
+        Public Sub ResetRight()
+            Right = Nothing
+        End Sub
+        Public Sub ResetAll()
+            Left = Nothing : Right = Nothing : Top = Nothing : Bottom = Nothing
+        End Sub
     End Class
 End Namespace

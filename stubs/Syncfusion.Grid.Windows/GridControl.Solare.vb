@@ -22,5 +22,18 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         ' Whether the frozen rows and columns scroll with the others (kept; the frozen ones stay in view).
         Public Property ScrollFrozen As Boolean = True
+
+        ' Whether code may change read-only cells (kept; the stand-in's cells take code changes anyway).
+        Public Property IgnoreReadOnly As Boolean
+        ' Whether control keys reach the current cell's editor (kept).
+        Public Property ForwardCurrentCellControlKeyMessages As Boolean
+        Public Sub EnableForwardCurrentCellControlKeyMessages(enable As Boolean)
+            ForwardCurrentCellControlKeyMessages = enable
+        End Sub
+
+        ' The renderer of a cell, which gives its bounds.
+        Public Function GetCellRenderer(rowIndex As Integer, colIndex As Integer) As GridTextBoxCellRenderer
+            Return New GridTextBoxCellRenderer(Me, CurrentCell) With {.RowIndex = rowIndex, .ColIndex = colIndex}
+        End Function
     End Class
 End Namespace

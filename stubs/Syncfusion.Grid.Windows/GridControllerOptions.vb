@@ -12,5 +12,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         ExcelLikeSelection = 64
         All = 127
         DragColumnHeader = 128
+        ' named by part 028 (solar)
+        SetCurrentCell = 256
+        Operations = 512
     End Enum
 End Namespace

@@ -17,5 +17,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         LastnNext = 12
         GoToNextCellExpandRows = 13
         GoToNextCellAppendRows = 14
+        ' named by part 028 (solar)
+        _Next = 15
     End Enum
 End Namespace

@@ -8,5 +8,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Always = 4
         Normal = 5
         Standard = 6
+        ' named by part 028 (solar)
+        ThumbTrack = 7
     End Enum
 End Namespace

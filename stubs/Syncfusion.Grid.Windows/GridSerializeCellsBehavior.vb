@@ -22,5 +22,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeValues
         ' named by part 024 (PDC)
         IncludeDefault = 19
+        ' named by part 028 (solar)
+        SerializeCellsAndProperties = 20
+        ExcludeHidden = 21
     End Enum
 End Namespace

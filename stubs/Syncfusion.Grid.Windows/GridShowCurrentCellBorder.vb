@@ -9,5 +9,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' named by part 024 (PDC)
         AlwaysVisible = 5
         GrayAlways = 6
+        ' named by part 028 (solar)
+        [On] = 7
+        Office2007GradientColor = 8
     End Enum
 End Namespace

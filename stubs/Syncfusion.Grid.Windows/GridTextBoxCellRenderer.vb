@@ -42,5 +42,13 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return If(grid Is Nothing, New GridStyleInfo, grid.Model(cell.RowIndex, cell.ColIndex))
             End Get
         End Property
+
+        ' named by part 028 (solar): the cell the renderer draws, and its area in the grid
+        Public Property RowIndex As Integer
+        Public Property ColIndex As Integer
+        Public Function GetCellBoundsCore(rowIndex As Integer, colIndex As Integer, margins As Boolean) As System.Drawing.Rectangle
+            If grid Is Nothing OrElse rowIndex < 1 OrElse colIndex < 1 OrElse rowIndex > DirectCast(grid, System.Windows.Forms.DataGridView).Rows.Count OrElse colIndex > DirectCast(grid, System.Windows.Forms.DataGridView).Columns.Count Then Return System.Drawing.Rectangle.Empty
+            Return grid.GetCellDisplayRectangle(colIndex - 1, rowIndex - 1, False)
+        End Function
     End Class
 End Namespace

@@ -8,5 +8,9 @@ Namespace Syncfusion.Windows.Forms
         Low
         ' named by part 024 (PDC)
         ClickAndScroll = 5
+        ' named by part 028 (solar)
+        VerticalAndHorizontal = 6
+        Enabled = 7
+        OnMouseMove = 8
     End Enum
 End Namespace

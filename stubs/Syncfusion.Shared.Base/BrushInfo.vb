@@ -13,5 +13,10 @@ Namespace Syncfusion.Drawing
         Public Sub New(style As GradientStyle, color As System.Drawing.Color, color2 As System.Drawing.Color)
             BackColor = color
         End Sub
+
+        ' named by part 028 (solar): a hatch of foreColor over backColor, kept as its back colour
+        Public Sub New(style As PatternStyle, foreColor As System.Drawing.Color, backColor As System.Drawing.Color)
+            Me.BackColor = backColor
+        End Sub
     End Class
 End Namespace

@@ -3,5 +3,7 @@ Namespace DevComponents.AdvTree
     Public Class ColumnWidth
         Public Property Absolute As Integer
         Public Property AutoSize As Boolean
+        ' named by part 028 (solar): the width as a share of the tree's
+        Public Property Relative As Integer
     End Class
 End Namespace

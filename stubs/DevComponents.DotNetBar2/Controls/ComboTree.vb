@@ -85,5 +85,10 @@ Namespace DevComponents.DotNetBar.Controls
 
         ' The drop-down arrow is the list's own: this setting is kept and shows no second button.
         Public ReadOnly Property ButtonDropDown As InputButtonSettings = New InputButtonSettings(Me, New System.Windows.Forms.Button With {.Visible = False, .Width = 0})
+
+        ' named by part 028 (solar): whether choosing a node closes the list, the text shown while empty
+        Public Property SelectionClosesPopup As Boolean = True
+        Public Property WatermarkFont As System.Drawing.Font
+        Public Property WatermarkText As String = ""
     End Class
 End Namespace
