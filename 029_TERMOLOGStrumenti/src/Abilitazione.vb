@@ -252,6 +252,8 @@ Public Class Abilitazione
         CICLOTERMICO
         ' named by part 007 (Antincendio)
         ANTINCENDIO = 27
+        ' named by part 028 (solar)
+        SOLAREPRO = 28
     End Enum
     Public Shared Function E_BUNDLE_ToString(ByVal cosa As Abilitazione.E_BUNDLE) As String
         Dim ris As String = String.Empty

@@ -10,5 +10,7 @@ Namespace DevComponents.DotNetBar
         ' named by part 014 (SOSTENIBILITA)
         HideNonMatching = 6
         AlwaysVisible = 7
+        ' named by part 028 (solar)
+        HideNonSelected = 8
     End Enum
 End Namespace

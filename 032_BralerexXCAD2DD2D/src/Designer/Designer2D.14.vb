@@ -39,6 +39,8 @@ Partial Class Designer2D
         ORTOGONALE_Y = 12
         STDPUNTO = 13
         VICINO_ORTOGONALE = 14
+        ' named by part 028 (solar)
+        GRID = 15
     End Enum
 
     ''' <summary>

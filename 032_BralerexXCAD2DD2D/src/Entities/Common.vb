@@ -67,6 +67,9 @@ Public Class Common
         Pan
         ' named by part 016 (IG)
         PageToPage = 2
+        ' named by part 028 (solar)
+        FocusOnMouse = 3
+        Factor = 4
     End Enum
 
     Public Enum nmGroupMode As Byte

@@ -915,6 +915,8 @@ Namespace Printing
             SouthWest
             West
             NorthWest
+            ' named by part 028 (solar): the added shapes wait (none is placed)
+            AllWait = 8
 
         End Enum
 

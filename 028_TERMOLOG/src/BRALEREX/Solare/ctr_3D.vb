@@ -683,11 +683,11 @@ Public Class ctr_3D
 
             ' Electric panels count only when solareTermico is False and thermal panels only when
             ' it is True. GENERICO solids become obstacles, and every other type is ignored.
-            If Not solareTermico AndAlso datiStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOLAREELETTRICO Then
+            If Not solareTermico AndAlso datiStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_FOTOVOLTAICO Then
                 lStrutturePerimetrali.Add(CType(ent, Entities.Solid))
-            ElseIf solareTermico AndAlso datiStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOLARETERMICO Then
+            ElseIf solareTermico AndAlso datiStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_TERMICO Then
                 lStrutturePerimetrali.Add(CType(ent, Entities.Solid))
-            ElseIf datiStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.GENERICO Then
+            ElseIf datiStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.POLIGONOGENERICO Then
                 lOstacoli.Add(CType(ent, Entities.Solid))
             End If
 

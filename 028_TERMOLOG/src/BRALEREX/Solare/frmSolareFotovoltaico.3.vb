@@ -106,7 +106,7 @@ Partial Public Class frmSolareFotovoltaico
             If Programma.IsProva AndAlso Not Programma.VersioneDEMO Then
                 Err.Clear()
                 Dim frm As New WebServiceRalvaLin.frmLogin
-                frm.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.BRALEREX_SOLARE)
+                frm.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.Termolog)
                 frm.Owner = Me
                 frm.ChiudiProva(Abilitazione.CodiceClienteStrongAncheInTrial)
                 If frm.RichiestaOfferta Then
@@ -225,7 +225,7 @@ Partial Public Class frmSolareFotovoltaico
             Programma.ControllaTicket()
 
             If Not Programma.IsProva AndAlso Programma.VersioneDEMO Then
-                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.BRALEREX_SOLARE, Me, "")
+                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.SOLAREPRO, Me, "")
             End If
         End If
     End Sub

@@ -3834,5 +3834,17 @@ Namespace My.Resources
             End Get
         End Property
         
+        Friend ReadOnly Property Inserisci_una_nuova_batteria_di_accumul() As String
+            Get
+                Return ResourceManager.GetString("Inserisci_una_nuova_batteria_di_accumul", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property Vuoi_aprire_il_file_appena_esp() As String
+            Get
+                Return ResourceManager.GetString("Vuoi_aprire_il_file_appena_esp", resourceCulture)
+            End Get
+        End Property
+        
     End Module
 End Namespace

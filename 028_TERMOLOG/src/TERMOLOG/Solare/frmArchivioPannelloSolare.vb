@@ -70,7 +70,7 @@ Public Class frmArchivioPannelloSolare
         cmbTipo.Items.Add(My.Resources.Collettore_piano_non_vetrato)
 
 
-        txtMarca.AutoCompleteCustomSource = helper.AutoCompleta()
+        txtMarca.AutoCompleteCustomSource = Archivi.helper.AutoCompleta()
         txtMarca.AutoCompleteSource = AutoCompleteSource.CustomSource
         txtMarca.AutoCompleteMode = AutoCompleteMode.SuggestAppend
 

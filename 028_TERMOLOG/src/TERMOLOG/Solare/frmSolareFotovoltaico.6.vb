@@ -14,6 +14,11 @@ Partial Public Class frmSolareFotovoltaico
         EsternoCerx
         EsternoRelx
         EsternoDiagnosi
+        ' named by the form's other pieces
+        EsternoSlry = 4
+        EsternoAPP = 5
+        DaConcorso_Fotovoltaici_ = 6
+        DaConcorso_FotovoltaiciENergiaPulita_ = 7
     End Enum
 #End Region
 
