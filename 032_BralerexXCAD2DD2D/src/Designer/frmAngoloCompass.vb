@@ -23,5 +23,14 @@ Namespace Designer
             AcceptButton = btnOK
             CancelButton = btnAnnulla
         End Sub
+
+        ' named by part 028 (solar): the angle shown when the dialog opens, and the one chosen
+        Public Sub SetAngolo(angolo As Double)
+            ComboBox1.Text = angolo.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        End Sub
+
+        Public Function GetAngolo() As Double
+            Return Val(ComboBox1.Text)
+        End Function
     End Class
 End Namespace

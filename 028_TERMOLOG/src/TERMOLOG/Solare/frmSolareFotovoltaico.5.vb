@@ -455,7 +455,7 @@ Partial Public Class frmSolareFotovoltaico
     End Sub
 
     Private Sub btnCartaSolare_Ruota_Click(sender As Object, e As EventArgs) Handles btnCartaSolare_Ruota.Click
-        Dim frm As New Bralerex.XCAD2D.frmAngoloCompass
+        Dim frm As New Bralerex.XCAD2D.D2D.Designer.frmAngoloCompass
 
         ' The previous angle is saved before it is overwritten because Sfondo_Ruota takes both the
         ' new and the old angle.

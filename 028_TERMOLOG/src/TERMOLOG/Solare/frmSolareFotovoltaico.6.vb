@@ -206,7 +206,7 @@ Partial Public Class frmSolareFotovoltaico
         Dim usaproxy As Boolean
         If Strumenti.Programma.ConnessoInternet(connesso, risult) Then
             If Strumenti.Programma.IsProva = False Then
-                Dim istanza As New Archivi.it.logical.www.Service1
+                Dim istanza As New Strumenti.it.logical.www4.Service1
                 Dim serverproxy As String = ""
                 Dim portaproxy As String = ""
                 Dim loginproxy As String = ""

@@ -359,7 +359,7 @@ Partial Public Class frmSolareTermico_11328_11300
             'Cerco se ci sono ticket ancora aperti
             If Not Strumenti.Programma.IsProva Then
 
-                Dim wsa As New Archivi.it.logical.www.Service1
+                Dim wsa As New Strumenti.it.logical.www4.Service1
 
                 Dim usaProxy As Boolean
                 Dim indirizzoProxy As String = ""

@@ -131,7 +131,7 @@ Public Class clBatteriaAccumulo_Stampa
     Public Shared Sub ApriStampa(apriDOCAllaFine As Boolean, NomeFileFinale As String)
         If apriDOCAllaFine Then
             If Strumenti.Programma.UsaWpSistema_WORD() = False Then
-                Dim frm As New Termolog.WordProcessor.frmMain
+                Dim frm As New Bralerex.WordProcessor.frmMain
                 frm.Nome = NomeFileFinale
                 frm.NonStampare = Strumenti.Programma.IsProva
                 frm.ShowDialog()
