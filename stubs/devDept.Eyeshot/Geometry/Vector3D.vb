@@ -127,5 +127,12 @@ Namespace devDept.Geometry
             Dim l = Math.Sqrt(X * X + Y * Y + Z * Z)
             If l > 0 Then X /= l : Y /= l : Z /= l
         End Sub
+
+        ' named by part 028 (solar): the angle of the vector's projection on XY from the X axis, in radians
+        Public ReadOnly Property AngleInXY As Double
+            Get
+                Return Math.Atan2(Y, X)
+            End Get
+        End Property
     End Class
 End Namespace

@@ -146,7 +146,7 @@ Public Class ctrDatiAnnuali
         'inizializzazione grid
         Call TERMOLOG.Strumenti.Griglia.initGriglia(gridDati, BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
         Call TERMOLOG.Strumenti.Griglia.PulisciGriglia(gridDati)
-        Call GrigliaDefaultAlignRight(gridDati)
+        Call TERMOLOG.Strumenti.Griglia.GrigliaDefaultAlignRight(gridDati)
         With gridDati
             .RowCount = 2
             .Font = fontNuovo

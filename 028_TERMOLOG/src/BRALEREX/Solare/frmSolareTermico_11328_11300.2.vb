@@ -348,7 +348,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
         txtVnom.Text = Format(pIstanzaSolare.Acc_Vnom, "0.0")
         txtVbu.Text = Format(pIstanzaSolare.Acc_Vbu, "0.0")
-        cmbUbicazioneAccumulo.SelectedIndex = CType(pIstanzaSolare.Acc_cmbUbicazioneAccumulo, Strumenti.clEnum.enum_ubicazione)
+        cmbUbicazioneAccumulo.SelectedIndex = CType(pIstanzaSolare.Acc_cmbUbicazioneAccumulo, Integer)
 
         txtKboll.Text = Format(pIstanzaSolare.Acc_Kboll, "0.0")
         txtTeta_s.Text = Format(pIstanzaSolare.Acc_Tetas, "0.0")

@@ -279,10 +279,10 @@ Partial Public Class frmSolareTermico_11328_11300
 
         ' Items follow this fixed order, so each ubicazione's list position depends on it.
         cmbUbicazioneAccumulo.Items.Clear()
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.AscisePositive))
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.AsceNegative))
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE._2Dimensioni))
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE._3Dimensioni))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Esterno))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Centrale_Termica))
 
     End Sub
 
