@@ -1,0 +1,38 @@
+Namespace Chart
+Partial Public Class ctrChartJS
+
+    ''' <summary>
+    ''' Writes a half-pie chart page (named by the solar program, 028) with one slice per pair of valori (name, value),
+    ''' coloured by colori (name to a quoted colour) where given; NomeFile gets a temporary page when empty. Call
+    ''' CaricaGrafico afterwards to show it.
+    ''' </summary>
+    Public Sub SetGrafico_SemiPie(titolo As String, sottotitolo As String, unitàMisura As String, valori As List(Of KeyValuePair(Of String, Double)), colori As Dictionary(Of String, String))
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In valori
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', y: " & Str(kv.Value).Trim())
+            If colori IsNot Nothing AndAlso colori.ContainsKey(kv.Key) Then sb.Append(", color: " & colori(kv.Key))
+            sb.Append(" }, ")
+        Next
+        ChartHelper.GeneraChart_SemiPie(NomeFile, Width, Height, titolo, sottotitolo, unitàMisura, sb.ToString())
+    End Sub
+
+    ''' <summary>
+    ''' Writes a line chart page (named by the solar program, 028): one series per key of valori over the labels
+    ''' etichette, in the colour colori gives for the key (a quoted CSS colour) where given, testoAsseY as the unit;
+    ''' legenda is not drawn. NomeFile gets a temporary page when empty. Call CaricaGrafico afterwards to show it.
+    ''' </summary>
+    Public Sub SetGrafico_LineElettrico(titolo As String, sottotitolo As String, testoAsseY As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), colori As Dictionary(Of String, String), legenda As Dictionary(Of String, String))
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim categorie As String = String.Join(", ", etichette.Select(Function(e) "'" & If(e, "").Replace("'", "\'") & "'"))
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In valori
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', data: [" & String.Join(", ", kv.Value.Select(Function(v) Str(v).Trim())) & "]")
+            If colori IsNot Nothing AndAlso colori.ContainsKey(kv.Key) Then sb.Append(", color: " & colori(kv.Key))
+            sb.Append(" }, ")
+        Next
+        ChartHelper.GeneraChart_Line(NomeFile, Width, Height, titolo, sottotitolo, testoAsseY, categorie, sb.ToString(), "null", False)
+    End Sub
+
+End Class
+End Namespace
