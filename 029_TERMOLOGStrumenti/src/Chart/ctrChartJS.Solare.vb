@@ -34,5 +34,43 @@ Partial Public Class ctrChartJS
         ChartHelper.GeneraChart_Line(NomeFile, Width, Height, titolo, sottotitolo, testoAsseY, categorie, sb.ToString(), "null", False)
     End Sub
 
+    ''' <summary>
+    ''' Writes a column chart page of the bills (named by the solar program, 028): one series per key of valori over the
+    ''' labels etichette, coloured by colori (key to a quoted colour) where given, unitàMisura as the unit.
+    ''' </summary>
+    Public Sub SetGrafico_Bollette(titolo As String, sottotitolo As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), colori As Dictionary(Of String, String), unitàMisura As String)
+        ScriviColonne(titolo, sottotitolo, unitàMisura, etichette, valori, Nothing, colori)
+    End Sub
+
+    ''' <summary>As SetGrafico_Bollette, for the yearly totals (the unit comes before the labels).</summary>
+    Public Sub SetGrafico_Bollette_Annuali(titolo As String, sottotitolo As String, unitàMisura As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), colori As Dictionary(Of String, String))
+        ScriviColonne(titolo, sottotitolo, unitàMisura, etichette, valori, Nothing, colori)
+    End Sub
+
+    ''' <summary>
+    ''' Writes a stacked column chart page whose series are grouped in the stacks gruppi gives for each key (series of the
+    ''' same group pile up, the groups stand side by side), coloured by colori where given.
+    ''' </summary>
+    Public Sub SetGrafico_StackedGroupedColumnWide(titolo As String, sottotitolo As String, testoAsseY As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), gruppi As Dictionary(Of String, String), colori As Dictionary(Of String, String))
+        ScriviColonne(titolo, sottotitolo, testoAsseY, etichette, valori, gruppi, colori)
+    End Sub
+
+    Private Sub ScriviColonne(titolo As String, sottotitolo As String, unitàMisura As String, etichette As String(), valori As Dictionary(Of String, List(Of Double)), gruppi As Dictionary(Of String, String), colori As Dictionary(Of String, String))
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim categorie As String = String.Join(", ", etichette.Select(Function(e) "'" & If(e, "").Replace("'", "\'") & "'"))
+        Dim sb As New System.Text.StringBuilder
+        For Each kv In valori
+            sb.Append("{ name: '" & kv.Key.Replace("'", "\'") & "', data: [" & String.Join(", ", kv.Value.Select(Function(v) Str(v).Trim())) & "]")
+            If colori IsNot Nothing AndAlso colori.ContainsKey(kv.Key) Then sb.Append(", color: " & colori(kv.Key))
+            If gruppi IsNot Nothing AndAlso gruppi.ContainsKey(kv.Key) Then sb.Append(", stack: '" & gruppi(kv.Key).Replace("'", "\'") & "'")
+            sb.Append(" }, ")
+        Next
+        If gruppi Is Nothing Then
+            ChartHelper.GeneraChart_Column(NomeFile, Width, Height, titolo, sottotitolo, unitàMisura, categorie, sb.ToString())
+        Else
+            ChartHelper.GeneraChart_StackedColumn(NomeFile, Width, Height, titolo, sottotitolo, unitàMisura, categorie, sb.ToString())
+        End If
+    End Sub
+
 End Class
 End Namespace

@@ -230,7 +230,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
                 ' participating.
                 aTx.Ambienti.Add(New TERMOLOG.Archivi.Contabilizzazione.Ambiente())
                 aTx.Ambienti.Item(0).Nome = "Ambiente unico"
-                aTx.Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Si
+                aTx.Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Partecipa
                 eT.Appartamenti.Add(aTx)
             Next
         ElseIf nAttuale > nUnita Then
@@ -254,7 +254,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
             ' Every apartment is reset to Si first, so marks from an earlier call do not survive
             ' when the counts shrink.
             For I As Integer = 0 To nAttuale
-                eT.Appartamenti(I).Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Si
+                eT.Appartamenti(I).Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Partecipa
             Next
             If NUnitaNonAutorizza > 0 Then
                 ' Indices are marked from the end backwards. Example: 10 apartments,

@@ -56,7 +56,7 @@ Partial Public Class frmSolareFotovoltaico
         ' The subscription entry is hidden for trial and Academy licences. Otherwise a symbol is
         ' shown only when the expiry text contains "scaduto".
         If Not (IsProva() OrElse AbilitazioneCache.Cache.Academy) Then
-            btnHelp_Abbonamento.Text = String.Format(My.Resources.Il_mio_abbonamento_font_color_, Abbonamento_Scadenza(ABBONAMENTO_PACCHETTI.PACCHETTO_STANDARD))
+            btnHelp_Abbonamento.Text = String.Format(My.Resources.Il_mio_abbonamento_font_color_, Abbonamento_Scadenza(ABBONAMENTO_PACCHETTI.TERMOLOG))
             If btnHelp_Abbonamento.Text.Contains("scaduto") Then btnHelp_Abbonamento.Symbol = "57393" Else btnHelp_Abbonamento.Symbol = ""
         Else
             btnHelp_Abbonamento.Visible = False
