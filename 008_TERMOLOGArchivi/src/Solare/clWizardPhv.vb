@@ -19,6 +19,9 @@ Namespace Solare
             NuovaCostruzione = 0
             Riqualificazione = 1
             Comunita = 2
+            ' named by the solar program (028): the check of an electric load and the quick PV calculation
+            ELETTRICO_VERIFICA = 3
+            SOLARE_FV_RAPIDA = 4
         End Enum
         Public Tipo As ETIPO
 
@@ -33,6 +36,8 @@ Namespace Solare
             Pannelli = 0
             Potenza = 1
             Falda = 2
+            ' named by the solar program (028): no choice made yet
+            Nessuno = 3
         End Enum
         Public Collettore_Potenza As ETIPOCALCOLOPOTENZA
         Public Collettore_Potenza_ValoreUtente As Double = 3

@@ -39,6 +39,8 @@ Partial Class Designer2D
         ORTOGONALE_Y = 12
         STDPUNTO = 13
         VICINO_ORTOGONALE = 14
+        ' named by part 028 (solar)
+        GRID = 15
     End Enum
 
     ''' <summary>
@@ -55,6 +57,9 @@ Partial Class Designer2D
         FILO_ESTERNO = 6
         FILO_INTERNO = 7
         FILO_MEZZERIA = 8
+        ' named by part 028 (solar)
+        Inferiore = 9
+        Punteggiata = 10
     End Enum
 
     Public Delegate Sub InputTastieraEventHandler(ByVal Testo As String)

@@ -144,9 +144,9 @@ Public Class ctrDatiAnnuali
         Dim Colonna As Integer
 
         'inizializzazione grid
-        Call initGriglia(gridDati, BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
-        Call PulisciGriglia(gridDati)
-        Call GrigliaDefaultAlignRight(gridDati)
+        Call TERMOLOG.Strumenti.Griglia.initGriglia(gridDati, BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
+        Call TERMOLOG.Strumenti.Griglia.PulisciGriglia(gridDati)
+        Call TERMOLOG.Strumenti.Griglia.GrigliaDefaultAlignRight(gridDati)
         With gridDati
             .RowCount = 2
             .Font = fontNuovo

@@ -68,7 +68,7 @@ Partial Public Class frmSolareFotovoltaico
 
         CtrDatiProgetto1.New_Load(AvviatoDa)
 
-        Me.ctrWizardFotovoltaico_Passo2.SettaCombo(Me.cmbCollettore, Me.istanzaPhv.IdCollettore)
+        ctrWizardFotovoltaico_Passo2.SettaCombo(Me.cmbCollettore, Me.istanzaPhv.IdCollettore)
         ' Index 1 stands for True here and in cmbEfficienza. Registra reads both back the same
         ' way.
         Me.cmbAreaPannello.SelectedIndex = IIf(Me.istanzaPhv.boolCalcolaAreaMinimaNecessaria, 1, 0)
@@ -116,8 +116,8 @@ Partial Public Class frmSolareFotovoltaico
         CtrFabbisognoElettrico1.New_Load(Me.AvviatoDa)
 
         'BATTERIE
-        If Me.cmbBatteria.Items.Count = 0 Then Elementi.clBatteriaAccumulo.RiempiComboBatterie(Me.cmbBatteria, True)
-        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.ACCUMULO Then
+        If Me.cmbBatteria.Items.Count = 0 Then Archivi.Elementi.clBatteriaAccumulo.RiempiComboBatterie(Me.cmbBatteria, True)
+        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.Storage Then
             If Not Me.istanzaPhv.Accumulo Is Nothing Then
                 Me.txtNumAcc.Value = Me.istanzaPhv.Accumulo.Numero
                 Me.txtEffAcc.Value = Me.istanzaPhv.Accumulo.Efficienza
@@ -245,7 +245,7 @@ Partial Public Class frmSolareFotovoltaico
 
         ' A new storage system is built on each save and holds exactly one battery entry, taken
         ' from the form fields.
-        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.ACCUMULO Then
+        If Me.istanzaPhv.TipoImpianto = Archivi.Solare.clSolarePhv.E_TIPO_IMPIANTO.Storage Then
             Me.istanzaPhv.ImpiantoAccumulo = New Archivi.Solare.clImpiantoAccumuloFotovoltaico
             Dim accumulo As New Archivi.Solare.clAccumuloFotovoltaico
             accumulo.Capacita = Me.txtCap.Text
@@ -404,7 +404,7 @@ Partial Public Class frmSolareFotovoltaico
             If Programma.IsProva Then
                 Programma.MessaggioDEMO("")
             Else
-                Return AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_FV, True)
+                Return AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, True)
             End If
             Return False
         Else

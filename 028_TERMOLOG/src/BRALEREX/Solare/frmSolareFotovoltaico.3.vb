@@ -106,7 +106,7 @@ Partial Public Class frmSolareFotovoltaico
             If Programma.IsProva AndAlso Not Programma.VersioneDEMO Then
                 Err.Clear()
                 Dim frm As New WebServiceRalvaLin.frmLogin
-                frm.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.BRALEREX_SOLARE)
+                frm.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.Termolog)
                 frm.Owner = Me
                 frm.ChiudiProva(Abilitazione.CodiceClienteStrongAncheInTrial)
                 If frm.RichiestaOfferta Then
@@ -220,12 +220,12 @@ Partial Public Class frmSolareFotovoltaico
 
             interfaccia_AggiornaCaptionConPannelloSolare()
 
-            Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
+            Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
 
             Programma.ControllaTicket()
 
             If Not Programma.IsProva AndAlso Programma.VersioneDEMO Then
-                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.BRALEREX_SOLARE, Me, "")
+                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.SOLAREPRO, Me, "")
             End If
         End If
     End Sub
@@ -244,10 +244,10 @@ Partial Public Class frmSolareFotovoltaico
         If aggiorna Then
             frec.DataModifica = Now
             frec.Indirizzo = FileRecenti.GetIndirizzoFormattato(istanzaPhv.Comune, istanzaPhv.Provincia, istanzaPhv.Indirizzo, istanzaPhv.Civico)
-            frec.Tipo = TIPO_FILE.BRALEREX_PannelloFV
+            frec.Tipo = TIPO_FILE.SolFoto
             ' A rapid-design project overrides the default file type.
             If istanzaPhv.Intervento = Archivi.Solare.clWizardPhv.ETIPO.SOLARE_FV_RAPIDA Then
-                frec.Tipo = TIPO_FILE.BRALEREX_PannelloFV_Rapido
+                frec.Tipo = TIPO_FILE.SolFoto
             End If
         Else
             frec.RecuperaInfoDaFile()
@@ -288,7 +288,7 @@ Partial Public Class frmSolareFotovoltaico
         CtrFabbisognoElettrico1.New_Load(AvviatoDa)
 
         Me.TABDatiGenerali.RaiseClick(DevComponents.DotNetBar.eEventSource.Keyboard)
-        If Not pSkippaStat Then Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
+        If Not pSkippaStat Then Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_SOLARE, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
     End Sub
     Private Function IO_ChiediNomeFile() As String
         Using d1 = New SaveFileDialog

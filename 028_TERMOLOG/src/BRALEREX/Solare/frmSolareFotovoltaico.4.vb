@@ -97,7 +97,7 @@ Partial Public Class frmSolareFotovoltaico
             ' units give Condominio.
             istanzaPhv.TipoEdificio = CInt(IIf(myEdificio.UnitàImmobiliari.Count > 1,
                                                clWizardPhv.ETIPOEDIFICIO.Condominio,
-                                               clWizardPhv.ETIPOEDIFICIO.Mono_Bi))
+                                               clWizardPhv.ETIPOEDIFICIO.Villetta))
             ' qui inserire dati del condominio quali
             istanzaPhv.NumUnita = myEdificio.UnitàImmobiliari.Count
             istanzaPhv.Condominio = New TERMOLOG.Archivi.Contabilizzazione.Condominio
@@ -393,7 +393,7 @@ Partial Public Class frmSolareFotovoltaico
 
     Private Sub TabBonus_Click(sender As Object, e As EventArgs) Handles TabBonus.Click
         ' Without the incentives module, the user is sent back to the panel tab.
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_Incentivi_Star, False) Then
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
             TabPannello.RaiseClick()
             Exit Sub
         End If
@@ -403,7 +403,7 @@ Partial Public Class frmSolareFotovoltaico
         ' Data is registered before ctrBonus1 reloads, so the bonus view reads current values.
         Registra()
         ' The CER bar is shown only for collective installations.
-        RibbonBarBonus_CER.Visible = (clGlobal.impiantoSolareF.Intervento = clWizardPhv.ETIPO.Collettivo)
+        RibbonBarBonus_CER.Visible = (clGlobal.impiantoSolareF.Intervento = clWizardPhv.ETIPO.Comunita)
         ctrBonus1.NewLoad()
     End Sub
 
@@ -415,7 +415,7 @@ Partial Public Class frmSolareFotovoltaico
         ' The module check is made only in demo mode. Licensed copies go straight to the key check
         ' and the calculation.
         If Demo() Then
-            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_calcolo, False) Then
+            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
                 TabPannello.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
                 Exit Sub
             End If
@@ -520,7 +520,7 @@ Partial Public Class frmSolareFotovoltaico
         On Error Resume Next
 
         'siccome sarà aggiunto messaggio pubblicità e non deve toccare altre area (già riempire Public Variables) non controllo anche il messaggio dalla routine interna  (next 3 lines)
-        If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare_Incentivi_Star, False) Then
+        If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
             Exit Sub
         End If
 

@@ -226,7 +226,7 @@ Partial Public Class frmSolareTermico_11328_11300
             AggiornaCaption_ConPannelloSolare()
 
             ' Statistica
-            TERMOLOG.Strumenti.Statistica.generaStatisticheAsync(TERMOLOG.Strumenti.Statistica.E_STATISTICA.SOLARE, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
+            TERMOLOG.Strumenti.Statistica.generaStatisticheAsync(TERMOLOG.Strumenti.Statistica.E_STATISTICA.TERMOLOG_SOLARE, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
 
 
             ' Controllo Solare Ticket
@@ -258,12 +258,12 @@ Partial Public Class frmSolareTermico_11328_11300
         '*******************************************************************
         On Error Resume Next
         cmbACS_Riscaldamento.Items.Clear()
-        cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.ACS_FV))
+        cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.W))
 
         ' Without the solar licence only the ACS_FV service is offered.
         If (TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoSolare(True)) Then
-            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.Risc_Acs))
-            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.RISC_FV))
+            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.HW))
+            cmbACS_Riscaldamento.Items.Add(TERMOLOG.Archivi.Solare.clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.H))
 
         End If
 
@@ -279,10 +279,10 @@ Partial Public Class frmSolareTermico_11328_11300
 
         ' Items follow this fixed order, so each ubicazione's list position depends on it.
         cmbUbicazioneAccumulo.Items.Clear()
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.AscisePositive))
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.AsceNegative))
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE._2Dimensioni))
-        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE._3Dimensioni))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Esterno))
+        cmbUbicazioneAccumulo.Items.Add(cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Centrale_Termica))
 
     End Sub
 
@@ -469,7 +469,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
         Me.btnCartaSolare_Modifica.Image = My.Resources.modifica_16
 
-        Me.btnCartaSolare_Stampa.Image = My.Resources.stampa_relazione
+        Me.btnCartaSolare_Stampa.Image = Archivi.My.Resources.Resources.stampa_relazione
 
 
         Me.btnCartaSolare_ZoomFinestra.Image = My.Resources.zoom_finestra_16___Copia

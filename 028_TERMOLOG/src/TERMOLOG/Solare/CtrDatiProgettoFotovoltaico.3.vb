@@ -49,7 +49,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         btnCondo.Visible = (cmbTipoDiEdificio.SelectedIndex = 1 AndAlso AvviatoDa = TERMOLOG.Solare.frmSolareFotovoltaico.eAvvio.Interno)
 
         Select Case impiantoSolareF.Intervento
-            Case clWizardPhv.ETIPO.NuovoEdificio
+            Case clWizardPhv.ETIPO.NuovaCostruzione
                 btnNuovoEdificio.Checked = True
             Case clWizardPhv.ETIPO.Riqualificazione
                 btnRiqualificazione.Checked = True
@@ -149,7 +149,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         ' The first checked button wins; with none checked, Intervento keeps its previous value.
         Select Case True
             Case btnNuovoEdificio.Checked
-                impiantoSolareF.Intervento = clWizardPhv.ETIPO.NuovoEdificio
+                impiantoSolareF.Intervento = clWizardPhv.ETIPO.NuovaCostruzione
             Case btnRiqualificazione.Checked
                 impiantoSolareF.Intervento = clWizardPhv.ETIPO.Riqualificazione
             Case btnComunita.Checked
@@ -230,7 +230,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
                 ' participating.
                 aTx.Ambienti.Add(New TERMOLOG.Archivi.Contabilizzazione.Ambiente())
                 aTx.Ambienti.Item(0).Nome = "Ambiente unico"
-                aTx.Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Si
+                aTx.Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Partecipa
                 eT.Appartamenti.Add(aTx)
             Next
         ElseIf nAttuale > nUnita Then
@@ -254,7 +254,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
             ' Every apartment is reset to Si first, so marks from an earlier call do not survive
             ' when the counts shrink.
             For I As Integer = 0 To nAttuale
-                eT.Appartamenti(I).Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Si
+                eT.Appartamenti(I).Partecipante = TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_PARTECIPANTE.Partecipa
             Next
             If NUnitaNonAutorizza > 0 Then
                 ' Indices are marked from the end backwards. Example: 10 apartments,

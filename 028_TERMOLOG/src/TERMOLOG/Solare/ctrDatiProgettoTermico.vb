@@ -135,9 +135,9 @@ Public Class ctrDatiProgettoTermico
         tt = New DevComponents.DotNetBar.SuperTooltipInfo("PROPRIETARIO", "", "Dati del proprietario dell'impianto", Nothing, Nothing, DevComponents.DotNetBar.eTooltipColor.Office2007Yellow)
         SuperTooltip1.SetSuperTooltip(Me.CtrElementoAnagrafico3, tt)
 
-        RibbonControl.initExpandable(Me.ExpandablePanelIntervento, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelIndirizzo, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelPersone, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelIntervento, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelIndirizzo, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelPersone, True, False, True)
 
 #Region "tipologie sistema"
         cmbTipoImipanto.Items.Clear()
@@ -149,13 +149,13 @@ Public Class ctrDatiProgettoTermico
         ' produced by SERVIZIO_DaEnumAString, which SERVIZIO_DaStringAEnum maps back.
         cmbTipoImipanto.Items.Clear()
 
-        cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.FOTOVOLTAICO))
+        cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.W))
 
         ' Without the solar feature enabled, only FOTOVOLTAICO is listed, and accumulo can never
         ' be True.
         If TERMOLOG.Strumenti.AbilitazioneCache.Cache.AbilitatoSolare(True) Then
-            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.STORAGE))
-            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.GRID))
+            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.H))
+            cmbTipoImipanto.Items.Add(clSolare.SERVIZIO_DaEnumAString(clSolare.E_SERVIZIO.HW))
         End If
 
         ' Selecting index 0 fires cmbACS_Riscaldamento_SelectedIndexChanged, which sets and locks
@@ -457,7 +457,7 @@ Public Class ctrDatiProgettoTermico
     Private Sub ButtonItem37_Click(sender As System.Object, e As System.EventArgs) Handles btnComandiMappa_LeggiCoordinate.Click
         On Error Resume Next
 
-        Dim comune As New Elementi.Comune
+        Dim comune As New Archivi.Elementi.Comune
         comune.RetrieveFromDbSqlCE(cmbComune.Text, Strumenti.Programma.Nome_db())
 
         ' The values are rounded to 6 decimals, as in New_Load.
@@ -543,13 +543,13 @@ Public Class ctrDatiProgettoTermico
         ' Setting index 0 also runs cmbTipoDiEdificio_SelectedIndexChanged, which hides the unit
         ' and classification fields.
         Select Case clSolare.SERVIZIO_DaStringAEnum(cmbTipoImipanto.Text)
-            Case clSolare.E_SERVIZIO.FOTOVOLTAICO
+            Case clSolare.E_SERVIZIO.W
                 cmbTipoSistema.SelectedIndex = 0
                 cmbTipoSistema.Enabled = False
-            Case clSolare.E_SERVIZIO.STORAGE
+            Case clSolare.E_SERVIZIO.H
                 cmbTipoSistema.SelectedIndex = 0
                 cmbTipoSistema.Enabled = True
-            Case clSolare.E_SERVIZIO.GRID
+            Case clSolare.E_SERVIZIO.HW
                 cmbTipoSistema.SelectedIndex = 0
                 cmbTipoSistema.Enabled = False
 

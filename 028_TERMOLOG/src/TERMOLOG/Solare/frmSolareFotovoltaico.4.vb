@@ -109,7 +109,7 @@ Partial Public Class frmSolareFotovoltaico
 
         ' The archive browser opens with the current combo item's make and id preselected, so the
         ' combo must have a selected item.
-        Dim frm As New Archivi.frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO, foldertemp, True)
+        Dim frm As New frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOFOTOVOLTAICO, foldertemp, True)
 
         frm.Seleziona()
 
@@ -122,9 +122,9 @@ Partial Public Class frmSolareFotovoltaico
         ' The archive may have been edited in the dialog, so the combo is refilled and the
         ' project's local panel is added back. The selection is restored only when the dialog
         ' returned a positive id.
-        Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
+        Archivi.Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
 
-        Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
+        Archivi.Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
 
         If frm.idSelezionato > 0 Then
 
@@ -284,7 +284,7 @@ Partial Public Class frmSolareFotovoltaico
 
     Private Sub btnDati_Wizard_Click(sender As System.Object, e As System.EventArgs) Handles btnDati_Wizard.Click
         ' The wizard opens only if the annual-load wizard module is enabled.
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.SOLARE_caricoANNUO_WIZARD, False) = False Then Exit Sub
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) = False Then Exit Sub
         Wizardone()
     End Sub
 
@@ -313,9 +313,9 @@ Partial Public Class frmSolareFotovoltaico
 
                 ' The same refill runs here. The combo is then reselected on the id that was just
                 ' edited, because refilling loses the selection.
-                Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
+                Archivi.Elementi.clPannelloFotovoltaico.RiempiComboCollettori(cmbCollettore, True)
 
-                Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
+                Archivi.Elementi.clPannelloFotovoltaico.aggiungiPannelloLocale(istanzaPhv, cmbCollettore)
 
                 ctrWizardFotovoltaico_Passo2.SettaCombo(cmbCollettore, id)
 

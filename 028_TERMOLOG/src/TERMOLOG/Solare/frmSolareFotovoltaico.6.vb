@@ -14,6 +14,11 @@ Partial Public Class frmSolareFotovoltaico
         EsternoCerx
         EsternoRelx
         EsternoDiagnosi
+        ' named by the form's other pieces
+        EsternoSlry = 4
+        EsternoAPP = 5
+        DaConcorso_Fotovoltaici_ = 6
+        DaConcorso_FotovoltaiciENergiaPulita_ = 7
     End Enum
 #End Region
 
@@ -113,13 +118,13 @@ Partial Public Class frmSolareFotovoltaico
 
         Dim btnLocalHelp As DevComponents.DotNetBar.ButtonItem
         btnLocalHelp = Strumenti.clStrumenti.creaPulsante("", "btnHelp_SelfService_relazione", Archivi.My.Resources.Resources.assistenza2, False, False, String.Empty, Me.RibbonBarDati_Last, Nothing, Nothing)
-        btnLocalHelp.Tag = Strumenti.frmFAQnew.E_COSA_ESPONGO.RelazioneClimatizzazione
+        btnLocalHelp.Tag = Strumenti.frmFAQnew.E_COSA_ESPONGO.Relazione
         btnLocalHelp.Cursor = Cursors.Hand
         Strumenti.Tooltip.Tooltip_CreaSuper(btnLocalHelp, "Assistenza tecnica", "Le risposte alle domande più richieste", Nothing)
         AddHandler btnLocalHelp.Click, AddressOf Me.help_MostraPannelloADestra
         DizioPulsanti.Add("btnHelp_SelfService_relazione", btnLocalHelp)
 
-        Interfaccia_CreaHelpSelfService_SottoMenu2("btnHelp_SelfService_relazione", Strumenti.frmFAQnew.E_COSA_ESPONGO.RelazioneClimatizzazione)
+        Interfaccia_CreaHelpSelfService_SottoMenu2("btnHelp_SelfService_relazione", Strumenti.frmFAQnew.E_COSA_ESPONGO.Relazione)
 
         'Disposi il multiopzione PER TUTTI I PULSANTI HELP aggiunti
         btnHelp.SubItems.Clear()
@@ -201,7 +206,7 @@ Partial Public Class frmSolareFotovoltaico
         Dim usaproxy As Boolean
         If Strumenti.Programma.ConnessoInternet(connesso, risult) Then
             If Strumenti.Programma.IsProva = False Then
-                Dim istanza As New Archivi.it.logical.www.Service1
+                Dim istanza As New Strumenti.it.logical.www4.Service1
                 Dim serverproxy As String = ""
                 Dim portaproxy As String = ""
                 Dim loginproxy As String = ""

@@ -59,7 +59,7 @@ Partial Public Class frmSolareFotovoltaico
         'Aggiunge eventuali inizializzazioni dopo la chiamata a InitializeComponent()
         ' Barra degli strumenti Termolog
         RibbonControl1.BackgroundImage = Global.My.Resources.Resources.top_interfaccia_TRM
-        ImpostaColori(superTabControl1)
+        TERMOLOG.Strumenti.RibbonControl.ImpostaColori(superTabControl1)
         ApplicationButton1.Cursor = Cursors.Hand
         Me.Cursor = Cursors.WaitCursor
 
@@ -143,7 +143,7 @@ Partial Public Class frmSolareFotovoltaico
 
         btnCartaSolare_Pan.Image = Global.My.Resources.Resources._16_pan
         btnCartaSolare_Proprieta.Image = Global.My.Resources.Resources.modifica_16
-        btncartaSolare_Stampa.Image = Global.My.Resources.Resources.stampa_relazione
+        btncartaSolare_Stampa.Image = Archivi.My.Resources.Resources.stampa_relazione
         btnCartaSolare_ZoomFinestra.Image = Global.My.Resources.Resources.zoom_finestra_16___Copia
         btnCartaSolare_ZoomTutto.Image = Global.My.Resources.Resources.zoom_24
         btnCartaSolare_Undo.Image = Global.My.Resources.Resources.undo_24
@@ -365,7 +365,7 @@ Fine:
             ' The wizard is created on first use. Any panel change switches power calculation to
             ' manual.
             If .wizard Is Nothing Then .wizard = New clWizardPhv
-            .wizard.Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.Manuale
+            .wizard.Collettore_Potenza = clWizardPhv.ETIPOCALCOLOPOTENZA.Pannelli
         End With
     End Sub
 

@@ -107,10 +107,10 @@ Public Class clBatteriaAccumulo_Stampa
         sp.PageSize = tx.PageSize
 
         Dim NomeFile As String = ""
-        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Programma.Folder_My(False) & "\Temp\BatteriaAccumulo.doc"
+        NomeFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Strumenti.Programma.Folder_My(False) & "\Temp\BatteriaAccumulo.doc"
 
         ' Adding "x" to ".doc" gives ".docx".
-        If Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
+        If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
         GestoreTxtControl.SalvaFile(tx, NomeFile)
 
@@ -130,10 +130,10 @@ Public Class clBatteriaAccumulo_Stampa
     ''' </summary>
     Public Shared Sub ApriStampa(apriDOCAllaFine As Boolean, NomeFileFinale As String)
         If apriDOCAllaFine Then
-            If Programma.UsaWpSistema_WORD() = False Then
-                Dim frm As New Termolog.WordProcessor.frmMain
+            If Strumenti.Programma.UsaWpSistema_WORD() = False Then
+                Dim frm As New Bralerex.WordProcessor.frmMain
                 frm.Nome = NomeFileFinale
-                frm.NonStampare = Programma.IsProva
+                frm.NonStampare = Strumenti.Programma.IsProva
                 frm.ShowDialog()
                 frm = Nothing
             Else
