@@ -189,10 +189,10 @@ Public Class ctrWizard_cc
         SuperTooltip1 = New DevComponents.DotNetBar.SuperTooltip
 
         SuperTooltip1.DefaultFont = New System.Drawing.Font("segoe ui", 10)
-        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, cmbTipoCalcolo, "Tipo di calcolo|Per le verifiche di legge è richiesto il metodo per Classi di concentrazione. Per lavorare ad umidità relativa costante selezionare la seconda voce del menù", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, cmbTipoCalcolo, "Tipo di calcolo|Per le verifiche di legge è richiesto il metodo per Classi di concentrazione. Per lavorare ad umidità relativa costante selezionare la seconda voce del menù")
 
-        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtG, "Produzione di vapore|Vapore prodotto in un'ora. Il dato è utilizzato per ambienti fortemente umidi", Nothing)
-        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtV, "Volume interno|Volume netto della stanza adiacente al nodo. Il dato non è utilizzato per il metodo con classi di concentrazione", Nothing)
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtG, "Produzione di vapore|Vapore prodotto in un'ora. Il dato è utilizzato per ambienti fortemente umidi")
+        TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, txtV, "Volume interno|Volume netto della stanza adiacente al nodo. Il dato non è utilizzato per il metodo con classi di concentrazione")
 
         ' Index 0 (concentration classes) also disables txtG and txtV through the
         ' SelectedIndexChanged handler.

@@ -148,47 +148,47 @@ Partial Public Class frmMain
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Modifica, "Modifica", My.Resources.Modifica_l_elemento_selezionat, Nothing)
         ' Four-argument form: a single '|'-separated string. Some strings (Wizard, PSI, Muffa)
         ' carry a third segment after the body.
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona, "Seleziona(Esc)|Passa alla modalità di selezione. Per selezionare fai click con il tasto sinistro del mouse oppure crea un rettangolo di selezione", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona_Tutto, "Seleziona tutto(Ctrl + A)|Seleziona l'intero modello di ponte termico", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona_Rettangolo, "Selezione a finestra|Traccia una finestra di selezione sull'area di disegno. La selezione interessa tutti gli elementi intersecati dalla finestra", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona_Uno, "Selezione a rettangolo|Avvicina il cursore al poligono per selezionare un intero rettangolo con il click sinistro del mouse", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Ruota, "Ruota|Ruota tutto il modello o solo gli elementi selezionati", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Specchia, "Specchia|Specchia tutto il modello o solo gli elementi selezionati", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Trasla, "Trasla|Trasla tutto il modello o solo gli elementi selezionati", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Estendi, "Estendi|Sposta un segmento o estendi una linea: per spostare un segmento e allargare il poligono clicca il centro del segmento; per estendere una linea clicca uno degli estremi", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona, "Seleziona(Esc)|Passa alla modalità di selezione. Per selezionare fai click con il tasto sinistro del mouse oppure crea un rettangolo di selezione")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona_Tutto, "Seleziona tutto(Ctrl + A)|Seleziona l'intero modello di ponte termico")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona_Rettangolo, "Selezione a finestra|Traccia una finestra di selezione sull'area di disegno. La selezione interessa tutti gli elementi intersecati dalla finestra")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Seleziona_Uno, "Selezione a rettangolo|Avvicina il cursore al poligono per selezionare un intero rettangolo con il click sinistro del mouse")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Ruota, "Ruota|Ruota tutto il modello o solo gli elementi selezionati")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Specchia, "Specchia|Specchia tutto il modello o solo gli elementi selezionati")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Trasla, "Trasla|Trasla tutto il modello o solo gli elementi selezionati")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Estendi, "Estendi|Sposta un segmento o estendi una linea: per spostare un segmento e allargare il poligono clicca il centro del segmento; per estendere una linea clicca uno degli estremi")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_disegna_Poligono, "Disegna|Disegna un poligono o una linea di costruzione", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_disegna_Poligono, "Disegna|Disegna un poligono o una linea di costruzione")
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Ruota_90, "Ruota +90", My.Resources.Ruota_gli_elementi_selezionati0, Nothing)
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Ruota_meno90, "Ruota -90", My.Resources.Ruota_gli_elementi_selezionati1, Nothing)
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Ruota_Angolo, "Ruota angolo", My.Resources.Ruota_gli_elementi_selezionati2, Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Disegna_LCalcolo, "Segmento di calcolo|Aggiungi un segmento di calcolo per valutare la trasmittanza lineica del ponte termico. Insieme al segmento di calcolo viene inserita anche la linea di trasmittanza", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Disegna_CC, "Condizione al contorno|Aggiungi le linee per le condizioni al contorno. Devi specificare la temperatura e la resistenza superficiale", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Disegna_LCalcolo, "Segmento di calcolo|Aggiungi un segmento di calcolo per valutare la trasmittanza lineica del ponte termico. Insieme al segmento di calcolo viene inserita anche la linea di trasmittanza")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Disegna_CC, "Condizione al contorno|Aggiungi le linee per le condizioni al contorno. Devi specificare la temperatura e la resistenza superficiale")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Callout, "Callout|Aggiungi un callout al disegno. Puoi scegliere dimensione e colore del testo", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Testo, "Testo|Aggiungi una nota testuale. Puoi scegliere dimensione e colore del testo", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Callout, "Callout|Aggiungi un callout al disegno. Puoi scegliere dimensione e colore del testo")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Testo, "Testo|Aggiungi una nota testuale. Puoi scegliere dimensione e colore del testo")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Strumenti_Unisci, "Unisci|Unisci in un unico poligono gli strati selezionati", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Strumenti_Taglia, "Taglia|Taglia lungo una linea i poligoni del disegno", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Strumenti_Unisci, "Unisci|Unisci in un unico poligono gli strati selezionati")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Strumenti_Taglia, "Taglia|Taglia lungo una linea i poligoni del disegno")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Misura, "Misura L|Misura la lunghezza di una linea o di una polilinea", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_MisuraU, "Misura U|Misura la trasmittanza di una struttura. Traccia una linea di sezione perpendicolare alla struttura per ottenere il valore di trasmittanza", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Misura, "Misura L|Misura la lunghezza di una linea o di una polilinea")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_MisuraU, "Misura U|Misura la trasmittanza di una struttura. Traccia una linea di sezione perpendicolare alla struttura per ottenere il valore di trasmittanza")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Snap, "Snap|Attiva disattiva gli snap al disegno", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_CC, "Condizioni|Visualizza e modifica le condizioni al contorno per il calcolo della trasmittanza e la verifica di muffa", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Analizza, "Analizza|Analizza il modello e risolvi gli eventuali errori", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Snap, "Snap|Attiva disattiva gli snap al disegno")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_CC, "Condizioni|Visualizza e modifica le condizioni al contorno per il calcolo della trasmittanza e la verifica di muffa")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Analizza, "Analizza|Analizza il modello e risolvi gli eventuali errori")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Importa, "Importa|Importa il modello di ponte termico da un file XLS", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Importa, "Importa|Importa il modello di ponte termico da un file XLS")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia, "Copia|Attiva i comandi di copia: puoi copiare un elemento oppure applicare le stesse proprietà ai materiali", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia_Attributi, "Copia proprietà del materiale|Copia le caratteristiche del materiale selezionato", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia_Strati, "Copia strato di materiale (Ctrl+C)|Copia uno o più strati di materiale che hai già selezionato. Poi clicca Incolla (Ctrl+V)", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia, "Copia|Attiva i comandi di copia: puoi copiare un elemento oppure applicare le stesse proprietà ai materiali")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia_Attributi, "Copia proprietà del materiale|Copia le caratteristiche del materiale selezionato")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia_Strati, "Copia strato di materiale (Ctrl+C)|Copia uno o più strati di materiale che hai già selezionato. Poi clicca Incolla (Ctrl+V)")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla, "Incolla|Attiva i comandi per incollare gli strati o le proprietà dei materiali che hai copiato", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla, "Incolla|Attiva i comandi per incollare gli strati o le proprietà dei materiali che hai copiato")
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla_Proprietà, "Incolla strato di materiale (Ctrl+V)|Incolla gli strati appena copiati. Poi utilizza Trasla per spostare", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla_Elemento, "Incolla proprietà del materiale|Seleziona lo strato a cui attribuire le proprietà che hai copiato", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla_Elemento, "Incolla proprietà del materiale|Seleziona lo strato a cui attribuire le proprietà che hai copiato")
 
 
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Visualizza, "Stile|Modifica lo stile di visualizzazione per controllare i materiali del modello", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Visualizza, "Stile|Modifica lo stile di visualizzazione per controllare i materiali del modello")
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Visualizza_ColoriLambda, "Stile", My.Resources.Riempie_gli_strati_di_un_color, Nothing)
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Visualizza_ColoriMu, "Stile", My.Resources.Riempie_gli_strati_di_un_color0, Nothing)
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Visualizza_ColoriReali, "Stile", My.Resources.Riempie_gli_strati_del_colore_, Nothing)
@@ -196,14 +196,14 @@ Partial Public Class frmMain
 
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Stampa_Raster, "Stampa", My.Resources.Stampa_l_immagine_corrente_in_, Nothing)
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Stampa_Vector, "Stampa", My.Resources.Stampa_l_immagine_corrente_in_0, Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Archivio, "Archivio|Accedi agli archivi delle strutture e dei materiali", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Stampa, "Stampa|Stampa la relazione o esporta il disegno", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Archivio, "Archivio|Accedi agli archivi delle strutture e dei materiali")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Stampa, "Stampa|Stampa la relazione o esporta il disegno")
 
 
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Redo, "Ripeti comando", My.Resources.Ripete_l_ultimo_comando, Nothing)
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Redo, "Ripeti comando", My.Resources.Ripete_l_ultimo_comando, Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Wizard, "WIZARD (Ctrl+W)|Scegli tra le tipologie di ponte termico disponibili e crea il modello attraverso la procedura guidata|Crea un nuovo ponte termico", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_SalvaImg, "Foto|Scatta un'istantanea del modello. Il file viene archiviato tra gli alleganti nel menù Dati generali", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Wizard, "WIZARD (Ctrl+W)|Scegli tra le tipologie di ponte termico disponibili e crea il modello attraverso la procedura guidata|Crea un nuovo ponte termico")
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_SalvaImg, "Foto|Scatta un'istantanea del modello. Il file viene archiviato tra gli alleganti nel menù Dati generali")
 
         Tooltip_CreaSuper(SuperTooltip1, btnRelazione_Filmato, "VideoTUTORIAL", "Introduzione all'uso del Modulo PONTI TERMICI FEM", Nothing)
 
@@ -282,26 +282,26 @@ Partial Public Class frmMain
         btnCalcolo_Calcolo_PSI.Text = "Ψ"
 
         Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Relazione, "Relazione", My.Resources.String23, Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Condizioni, "Condizioni|Visualizza e modifica le condizioni al contorno per il calcolo della trasmittanza e la verifica di muffa", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Calcolo, "Calcola|Calcola la distribuzione di temperature nel nodo ed esegui la verifica di muffa", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Calcolo_PSI, "Risultati PSI|Visualizza i risultati ottenuti con le condizioni al contorno per la trasmittanza lineica|Scopri di più", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Calcolo_Muffa, "Risultati Muffa|Visualizza i risultati ottenuti con le condizioni al contorno per verifica di formazione di muffa|Scopri di più", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Condizioni, "Condizioni|Visualizza e modifica le condizioni al contorno per il calcolo della trasmittanza e la verifica di muffa")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Calcolo, "Calcola|Calcola la distribuzione di temperature nel nodo ed esegui la verifica di muffa")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Calcolo_PSI, "Risultati PSI|Visualizza i risultati ottenuti con le condizioni al contorno per la trasmittanza lineica|Scopri di più")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Calcolo_Muffa, "Risultati Muffa|Visualizza i risultati ottenuti con le condizioni al contorno per verifica di formazione di muffa|Scopri di più")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_T, "Temperature|Visualizza le isoterme di temperatura", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_T_FiX, "Flusso X|Visualizza la distribuzione della componente orizzontale del flusso termico", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_T_FiY, "Flusso Y|Visualizza la distribuzione della componente verticale del flusso termico", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_Mesh_T, "Aggiungi Mesh|Sovrapponi la Mesh di calcolo ai risultati di flusso e temperatura", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_Mesh, "Mesh|Visualizza la mesh di calcolo triangolare", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_Frecce, "Flusso|Visualizza le frecce che rappresentano la direzione del flusso nel ponte termico", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_T, "Temperature|Visualizza le isoterme di temperatura")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_T_FiX, "Flusso X|Visualizza la distribuzione della componente orizzontale del flusso termico")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_T_FiY, "Flusso Y|Visualizza la distribuzione della componente verticale del flusso termico")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_Mesh_T, "Aggiungi Mesh|Sovrapponi la Mesh di calcolo ai risultati di flusso e temperatura")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_Mesh, "Mesh|Visualizza la mesh di calcolo triangolare")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Visualizza_Frecce, "Flusso|Visualizza le frecce che rappresentano la direzione del flusso nel ponte termico")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Analizza, "Analizza|Analizza il modello e risolvi gli eventuali errori", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Analizza, "Analizza|Analizza il modello e risolvi gli eventuali errori")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Esporta, "Esporta|Esporta il modello in formato XLS, DWG-DXF o EMF", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Esporta, "Esporta|Esporta il modello in formato XLS, DWG-DXF o EMF")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Relazione, "Relazione|Compila la relazione completa di calcolo del ponte termico", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Relazione, "Relazione|Compila la relazione completa di calcolo del ponte termico")
 
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Stampa, "Stampa|Produci la stampa vettoriale o in formato immagine, completa di descrizione delle caratteristiche del ponte termico", Nothing)
-        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Img, "Foto|Scatta un'istantanea del modello. Il file viene archiviato tra gli alleganti nel menù Dati generali", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Stampa, "Stampa|Produci la stampa vettoriale o in formato immagine, completa di descrizione delle caratteristiche del ponte termico")
+        Tooltip_CreaSuper(SuperTooltip1, btnCalcolo_Img, "Foto|Scatta un'istantanea del modello. Il file viene archiviato tra gli alleganti nel menù Dati generali")
 
 
         '******RECENTI LAST********

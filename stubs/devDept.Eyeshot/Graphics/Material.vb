@@ -7,5 +7,14 @@ Namespace devDept.Graphics
         Public Sub New(name As String)
             Me.Name = name
         End Sub
+
+        ' The FEM analysis's material data: plate thickness, the coefficient the heat elements read as conductivity,
+        ' the element kind its region is meshed with, and a free description.
+        Public Sub New()
+        End Sub
+        Public Property ElementThickness As Double
+        Public Property CoeffOfThermalExp As Double
+        Public Property ElementType As devDept.Eyeshot.Fem.elementType
+        Public Property Description As String
     End Class
 End Namespace
