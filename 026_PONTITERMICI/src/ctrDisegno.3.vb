@@ -475,14 +475,14 @@ Partial Public Class ctrDisegno
             txtTextInput.Width = 60
             txtTextInput.Location = ViewportLayout1.PointToClient(MousePosition)
             ' The box is placed 20 px right of the cursor and centred vertically on it.
-            txtTextInput.Location = New Point(CInt(txtTextInput.Location.X + 20), CInt(txtTextInput.Location.Y - (txtTextInput.Height / 2)))
+            txtTextInput.Location = New System.Drawing.Point(CInt(txtTextInput.Location.X + 20), CInt(txtTextInput.Location.Y - (txtTextInput.Height / 2)))
             Dim x = txtTextInput.Location.X
             Dim y = txtTextInput.Location.Y
             ' The box is pulled back inside the viewport with a 20 px margin. With width 800 and
             ' the box at x = 780, 780 + 60 > 800, so x becomes 800 − 60 − 20 = 720.
             If txtTextInput.Location.X + txtTextInput.Width > ViewportLayout1.Width Then x = ViewportLayout1.Width - txtTextInput.Width - 20
             If txtTextInput.Location.Y + txtTextInput.Height > ViewportLayout1.Height Then y = ViewportLayout1.Height - txtTextInput.Height - 20
-            txtTextInput.Location = New Point(x, y)
+            txtTextInput.Location = New System.Drawing.Point(x, y)
             txtTextInput.Visible = True
 
             If e.KeyCode = Keys.Oemtilde Then

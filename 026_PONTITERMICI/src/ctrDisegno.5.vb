@@ -19,8 +19,8 @@ Partial Public Class ctrDisegno
         ' Any error skips to the next statement, so the press position below is still stored.
         On Error Resume Next
         Dim t As E_EDITING = Editing
-        Dim mX As New List(Of Point)
-        mX.Add(New Point(e.X, e.Y))
+        Dim mX As New List(Of System.Drawing.Point)
+        mX.Add(New System.Drawing.Point(e.X, e.Y))
         ' Cleared on every press; it stays Nothing unless a hit is found with no editing active.
         pEntitàSelezionata = Nothing
 
@@ -39,7 +39,7 @@ Partial Public Class ctrDisegno
         End Select
 
         ' Stored in every editing mode.
-        p_xmid = New Point(e.X, e.Y)
+        p_xmid = New System.Drawing.Point(e.X, e.Y)
     End Sub
 #End Region
 

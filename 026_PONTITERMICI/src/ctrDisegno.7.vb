@@ -19,15 +19,15 @@ Partial Public Class ctrDisegno
         ' continues with the next one.
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Middle Then
-            Dim t As New Point(e.X, e.Y)
+            Dim t As New System.Drawing.Point(e.X, e.Y)
             ' The camera pans from the last anchor to the current point. The anchor is then moved
             ' here, so each event pans only by the latest step.
             ViewportLayout1.PanCamera(p_xmid, t)
             ViewportLayout1.Invalidate()
-            p_xmid = New Point(e.X, e.Y)
+            p_xmid = New System.Drawing.Point(e.X, e.Y)
         Else
             Dim wpnt As devDept.Geometry.Point3D
-            Dim scrpnt As New List(Of Point)
+            Dim scrpnt As New List(Of System.Drawing.Point)
             Dim pnt4D As devDept.Geometry.Point3D()
             Dim snapTrovato As Boolean
             Dim postoString As String

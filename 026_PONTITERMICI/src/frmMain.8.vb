@@ -604,7 +604,7 @@ Partial Public Class frmMain
         NavigazioneCheckPulsante()
         ' The panel is inset by 100 px on every side. For example, a 1200×800 form gives a
         ' 1000×600 panel at (100,100).
-        PanelNavMain.Location = New Point(100, 100)
+        PanelNavMain.Location = New System.Drawing.Point(100, 100)
         PanelNavMain.Width = Me.Width - 200
         PanelNavMain.Height = Me.Height - 200
         PanelNavMain.BringToFront()
