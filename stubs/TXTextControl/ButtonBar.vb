@@ -37,4 +37,8 @@ Namespace TXTextControl
             t.SelectionFont = New System.Drawing.Font(f, f.Style Xor style)
         End Sub
     End Class
+    ' The buttons' drawing style the designer sets.
+    Partial Public Class ButtonBar
+        Public Property ButtonStyle As ButtonStyle
+    End Class
 End Namespace

@@ -47,4 +47,8 @@ Namespace TXTextControl
             End While
         End Sub
     End Class
+    ' The border the designer sets.
+    Partial Public Class RulerBar
+        Public Shadows Property BorderStyle As RulerBarBorderStyle
+    End Class
 End Namespace
