@@ -213,8 +213,8 @@ Partial Public Class ctrDisegno
         ViewportLayout1.ActiveViewport.Grids(0).FillColor = Color.Transparent
         ViewportLayout1.ActiveViewport.Grids(0).Visible = False
         ViewportLayout1.ActiveViewport.Grids(0).AlwaysBehind = True
-        ViewportLayout1.ActiveViewport.Grids(0).Max = New Geometry.Point2D(ilPonte.Griglia.L, ilPonte.Griglia.H)
-        ViewportLayout1.ActiveViewport.Grids(0).Min = New Geometry.Point2D(-ilPonte.Griglia.L, -ilPonte.Griglia.H)
+        ViewportLayout1.ActiveViewport.Grids(0).Max = New devDept.Geometry.Point2D(ilPonte.Griglia.L, ilPonte.Griglia.H)
+        ViewportLayout1.ActiveViewport.Grids(0).Min = New devDept.Geometry.Point2D(-ilPonte.Griglia.L, -ilPonte.Griglia.H)
         ViewportLayout1.ActiveViewport.Grids(0).Step = ilPonte.Griglia.Passo
         ViewportLayout1.ActiveViewport.Grids(0).MajorLinesEvery = 0
         ViewportLayout1.ActiveViewport.Grids(0).MaxNumberOfLines = 100
@@ -434,8 +434,8 @@ Partial Public Class ctrDisegno
                 ViewportLayout1.ActiveViewport.Grid.MajorLinesEvery = ilPonte.Griglia.DxPrimario
                 ' The grid is symmetric about the origin, for example L = 200 and H = 100 give
                 ' corners (-200, -100) and (200, 100).
-                ViewportLayout1.ActiveViewport.Grid.Max = New Geometry.Point2D(ilPonte.Griglia.L, ilPonte.Griglia.H)
-                ViewportLayout1.ActiveViewport.Grid.Min = New Geometry.Point2D(-ilPonte.Griglia.L, -ilPonte.Griglia.H)
+                ViewportLayout1.ActiveViewport.Grid.Max = New devDept.Geometry.Point2D(ilPonte.Griglia.L, ilPonte.Griglia.H)
+                ViewportLayout1.ActiveViewport.Grid.Min = New devDept.Geometry.Point2D(-ilPonte.Griglia.L, -ilPonte.Griglia.H)
                 ViewportLayout1.ZoomFit(50)
             End If
         End If

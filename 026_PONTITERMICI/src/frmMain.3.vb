@@ -390,13 +390,13 @@ Partial Public Class frmMain
         ToolStripStatusLabel1.Text = Programma.VersioneStatusBar("")
 
         Me.Modo_AggiornaCaption()
-        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.Apri_PontiTermici_FEM, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
+        Statistica.generaStatisticheAsync(Statistica.E_STATISTICA.TERMOLOG_PONTI_TERMICI_FEM, Abilitazione.EmailCliente(), Abilitazione.CodiceClienteStrong().ToString())
 
         Programma.ControllaTicket()
 
         If Not Programma.IsProva Then
             If Programma.VersioneDEMO Then
-                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.Bundle_Ponti_Term, Me, "scegli il modulo dalla piastrella 'Ponti termici' del main di BRALEREX")
+                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.PONTI_FEM, Me, "scegli il modulo dalla piastrella 'Ponti termici' del main di BRALEREX")
 
             End If
 

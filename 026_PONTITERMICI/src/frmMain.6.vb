@@ -184,7 +184,7 @@ Partial Public Class frmMain
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Copia_Strati, "Copia strato di materiale (Ctrl+C)|Copia uno o più strati di materiale che hai già selezionato. Poi clicca Incolla (Ctrl+V)")
 
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla, "Incolla|Attiva i comandi per incollare gli strati o le proprietà dei materiali che hai copiato")
-        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla_Proprietà, "Incolla strato di materiale (Ctrl+V)|Incolla gli strati appena copiati. Poi utilizza Trasla per spostare", Nothing)
+        Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla_Proprietà, "Incolla strato di materiale (Ctrl+V)|Incolla gli strati appena copiati. Poi utilizza Trasla per spostare")
         Tooltip_CreaSuper(SuperTooltip1, btnDisegno_Incolla_Elemento, "Incolla proprietà del materiale|Seleziona lo strato a cui attribuire le proprietà che hai copiato")
 
 

@@ -212,7 +212,7 @@ Partial Public Class frmMain
         If aggiorna Then
             fileRecente.DataModifica = Now
             fileRecente.Indirizzo = TERMOLOG.Strumenti.Archivi.FileRecenti.GetIndirizzoFormattato(Globale.ilPonte.Città.Nome, Globale.ilPonte.Città.Provincia, Globale.ilPonte.Città.Indirizzo, Globale.ilPonte.Città.NCivico)
-            fileRecente.Tipo = TERMOLOG.Strumenti.Archivi.FileRecenti.TIPO_FILE.XML_PontiTermiciFEM
+            fileRecente.Tipo = TERMOLOG.Strumenti.Archivi.FileRecenti.TIPO_FILE.Ponti
 
         Else
             fileRecente.RecuperaInfoDaFile()
@@ -315,7 +315,7 @@ Partial Public Class frmMain
         End If
         IO_ApriDaDB(_guiddb)
 
-        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Globale.ilPonte)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Globale.ilPonte, False)
 
         ' The recent-files entry is refreshed from the file itself, and only when questions were
         ' not skipped.
@@ -379,11 +379,11 @@ Partial Public Class frmMain
             Dim provincia As Boolean = False
 
             Dim ilComune As String = clProgetto.getComune(pNomeDB, pathdb, provincia)
-            Globale.ilPonte.AggiornaDatiClimatici(provincia)
+            TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.AggiornaDatiClimatici(Globale.ilPonte, provincia)
 
         Else
 
-            Globale.ilPonte.AggiornaDatiClimatici()
+            TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.AggiornaDatiClimatici(Globale.ilPonte)
 
         End If
 

@@ -287,7 +287,7 @@ Partial Public Class frmMain
         dbfile.FEM = True
         dbfile.FEM_nomeFile = nomefile
 
-        dbfile.MetodoCalcolo = PonteTermico.TIPO_CALCOLO.PonteFem
+        dbfile.MetodoCalcolo = PonteTermico.TIPO_CALCOLO.FEM
         dbfile.StrutturaOggettoIntervento = Globale.ilPonte.VerificaHPRIMOT
         dbfile.VerificaCAM = Globale.ilPonte.VerificaCAM
         dbfile.VerificaDetrazioni = Globale.ilPonte.VerificaDetrazioni

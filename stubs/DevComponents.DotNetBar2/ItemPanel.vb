@@ -69,5 +69,16 @@ Namespace DevComponents.DotNetBar
 
         Public Property FadeEffect As Boolean
         Public Property TouchEnabled As Boolean
+
+        ' Kept as set: whether items stretch to the panel's width.
+        Public Property ResizeItemsToFit As Boolean
+
+        ' Scrolls the panel so the control of the item (or of the top-level item holding it) shows.
+        Public Sub EnsureVisible(item As BaseItem)
+            For k = 0 To Math.Min(Items.Count, Controls.Count) - 1
+                Dim top As BaseItem = Items(k)
+                If top Is item OrElse top.SubItems.Contains(item) Then ScrollControlIntoView(Controls(k)) : Exit For
+            Next
+        End Sub
     End Class
 End Namespace

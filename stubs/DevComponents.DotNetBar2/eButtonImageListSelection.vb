@@ -2,5 +2,6 @@
 Namespace DevComponents.DotNetBar
     Public Enum eButtonImageListSelection
         NotSet
+        [Default] = 1
     End Enum
 End Namespace

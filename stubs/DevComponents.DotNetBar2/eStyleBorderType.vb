@@ -8,5 +8,6 @@ Namespace DevComponents.DotNetBar
         Dash
         Etch
         [Single] = 6
+        Dotted = 7
     End Enum
 End Namespace

@@ -86,5 +86,10 @@ Namespace WW.Math.Geometry
         Public Function GetCenter() As WW.Math.Point2D
             Return New WW.Math.Point2D((Start.X + [End].X) / 2, (Start.Y + [End].Y) / 2)
         End Function
+
+        ' Whether p lies on the segment, within the given distance.
+        Public Function Contains(p As WW.Math.Point2D, tolerance As Double) As Boolean
+            Return GetDistance(p) <= tolerance
+        End Function
     End Class
 End Namespace

@@ -56,5 +56,9 @@ Namespace devDept.Eyeshot
         Public Function ScreenToPlane(mousePos As IList(Of System.Drawing.Point), plane As Plane) As Point3D()
             Return mousePos.Select(Function(p) ScreenToPlane(p, plane)).ToArray()
         End Function
+
+        ' The mouse action the viewport is in (selection, zoom, pan ...): on the Environment, so code holding the
+        ' viewport as an Environment sets it too.
+        Public Property ActionMode As actionType = actionType.None
     End Class
 End Namespace

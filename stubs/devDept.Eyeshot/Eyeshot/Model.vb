@@ -14,7 +14,6 @@ Namespace devDept.Eyeshot
         Public ReadOnly Property Layers As New LayerKeyedCollection()
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
         Public ReadOnly Property Viewports As New List(Of Viewport) From {New Viewport()}
-        Public Property ActionMode As actionType = actionType.None
 
         Public Sub New()
             Layers.Add(New Layer("Default"))

@@ -69,5 +69,12 @@ Namespace devDept.Geometry
         Public Overrides Function ToString() As String
             Return X & ", " & Y
         End Function
+
+        ' The angle from the X axis, in radians (-pi to pi).
+        Public ReadOnly Property Angle As Double
+            Get
+                Return Math.Atan2(Y, X)
+            End Get
+        End Property
     End Class
 End Namespace
