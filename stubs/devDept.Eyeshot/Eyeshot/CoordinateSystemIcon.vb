@@ -2,6 +2,7 @@
 Namespace devDept.Eyeshot
     Public Class CoordinateSystemIcon
         Public Property Visible As Boolean = True
+        Public Property Lighting As Boolean
         Public Sub New(ParamArray settings As Object())
         End Sub
     End Class

@@ -13,5 +13,6 @@ Namespace devDept.Eyeshot
         Public Property PlanarReflectionsIntensity As Single
         Public Property EnvironmentMapping As Boolean
         Public Property DashedHiddenLines As Boolean
+        Public Property SilhouetteThickness As Single = 1
     End Class
 End Namespace

@@ -47,6 +47,10 @@ Namespace devDept.Eyeshot
             Return New Point3D(p.X, p.Y, 0)
         End Function
 
+        Public Function WorldToScreen(x As Double, y As Double, z As Double) As Point3D
+            Return WorldToScreen(New Point3D(x, y, z))
+        End Function
+
         Public Function ScreenToPlane(mousePos As System.Drawing.Point, plane As Plane) As Point3D
             Dim pt As Point3D = Nothing
             ScreenToPlane(mousePos, plane, pt)

@@ -2,7 +2,7 @@
 Namespace devDept.Eyeshot
     Partial Public Class Model
         Public ReadOnly Property Shaded As New DisplayModeSettings()
-        Public ReadOnly Property Rendered As New DisplayModeSettings()
+        Public Property Rendered As New DisplayModeSettings()
         Public ReadOnly Property Light1 As New devDept.Graphics.LightSettings()
         Public ReadOnly Property Light2 As New devDept.Graphics.LightSettings()
         Public ReadOnly Property Light3 As New devDept.Graphics.LightSettings()

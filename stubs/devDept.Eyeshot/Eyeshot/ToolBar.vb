@@ -17,5 +17,10 @@ Namespace devDept.Eyeshot
             Me.Visible = visible
             Me.Buttons.AddRange(buttons)
         End Sub
+
+        ' Whether the screen point falls on the bar: the stand-in draws no bar.
+        Public Function Contains(p As System.Drawing.Point) As Boolean
+            Return False
+        End Function
     End Class
 End Namespace
