@@ -52,8 +52,10 @@ Namespace Syncfusion.Windows.Forms.Tools
             For Each i In Enumerable.Range(0, _selected + 1).Reverse().Concat(Enumerable.Range(_selected + 1, Math.Max(0, GroupBarItems.Count - _selected - 1)))
                 If i < 0 OrElse i >= GroupBarItems.Count Then Continue For
                 Dim it = GroupBarItems(i), n = i
+                If Not it.Visible Then Continue For
                 Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = GroupBarItemHeight, .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
                 If it.Font IsNot Nothing Then b.Font = it.Font
+                If GroupBarItemCursor IsNot Nothing Then b.Cursor = GroupBarItemCursor
                 AddHandler b.Click, Sub() SelectedItem = n
                 Dim pb As New ProvideGroupBarItemBrushEventArgs(n)
                 RaiseEvent ProvideGroupBarItemBrush(Me, pb)
@@ -62,5 +64,19 @@ Namespace Syncfusion.Windows.Forms.Tools
             Next
             ResumeLayout()
         End Sub
+
+        ' The cursor over the item headers; the rest is kept as set (images, tooltips, touch size, splitter colour ...).
+        Public Property GroupBarItemCursor As System.Windows.Forms.Cursor
+        Public Property BeforeTouchSize As System.Drawing.Size
+        Public Property CollapseImage As System.Drawing.Image
+        Public Property ExpandImage As System.Drawing.Image
+        Public Property ExpandButtonToolTip As String
+        Public Property GroupBarDropDownToolTip As String
+        Public Property MinimizeButtonToolTip As String
+        Public Property NavigationPaneTooltip As String
+        Public Property IndexOnVisibleItems As Boolean
+        Public Property SmartSizeBox As Boolean
+        Public Property Splittercolor As System.Drawing.Color
+        Public Property Office2007Theme As Syncfusion.Windows.Forms.Office2007Theme
     End Class
 End Namespace

@@ -7,5 +7,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property Client As System.Windows.Forms.Control
         Public Property Font As System.Drawing.Font
         Public Property BackColor As System.Drawing.Color
+        ' A hidden item gets no header in its bar.
+        Public Property Visible As Boolean = True
     End Class
 End Namespace

@@ -4,5 +4,11 @@ Namespace devDept.Eyeshot.Entities
         Public Sub UpdateBoundingBox(Optional data As Object = Nothing)
             Regen(0)
         End Sub
+
+        ' How the line type is chosen (kept as set), and the release of the entity's drawing data (the stand-in holds none).
+        Public Property LineTypeMethod As colorMethodType = colorMethodType.byLayer
+
+        Public Sub Dispose()
+        End Sub
     End Class
 End Namespace

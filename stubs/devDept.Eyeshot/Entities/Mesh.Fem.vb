@@ -13,5 +13,8 @@ Namespace devDept.Eyeshot.Entities
             Dim el As devDept.Eyeshot.Fem.Element() = Triangles.Select(Function(t) CType(New devDept.Eyeshot.Fem.Tria3({t.V1, t.V2, t.V3}, material), devDept.Eyeshot.Fem.Element)).ToArray()
             Return New FemMesh(nodi, el)
         End Function
+
+        ' Whether the mesh is kept light (no per-face data for picking); kept as set.
+        Public Property LightWeight As Boolean
     End Class
 End Namespace

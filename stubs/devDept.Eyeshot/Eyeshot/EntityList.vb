@@ -53,5 +53,16 @@ Namespace devDept.Eyeshot
         Public Overloads Sub Add(item As Entity, layerIndex As Integer)
             Add(item)
         End Sub
+
+        Public Sub SelectAll()
+            For Each e As Entity In Me
+                e.Selected = True
+            Next
+        End Sub
+
+        ' Adds the entities on the layer of that position in the model's layers, as Add(item, layerIndex) does.
+        Public Overloads Sub AddRange(collection As IEnumerable(Of Entity), layerIndex As Integer)
+            AddRange(collection)
+        End Sub
     End Class
 End Namespace

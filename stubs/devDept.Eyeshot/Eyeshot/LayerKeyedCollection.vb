@@ -12,5 +12,17 @@ Namespace devDept.Eyeshot
         Public Overloads Function Contains(name As String) As Boolean
             Return Item(name) IsNot Nothing
         End Function
+
+        Public Sub TurnAllOn()
+            For Each l As Layer In Me
+                l.Visible = True
+            Next
+        End Sub
+
+        Public Sub TurnAllOff()
+            For Each l As Layer In Me
+                l.Visible = False
+            Next
+        End Sub
     End Class
 End Namespace

@@ -4,7 +4,7 @@ Imports devDept.Geometry
 
 Namespace devDept.Eyeshot
     Partial Public Class Model
-        Public ReadOnly Property Materials As New List(Of devDept.Graphics.Material)
+        Public ReadOnly Property Materials As New MaterialKeyedCollection()
         Public ReadOnly Property Blocks As New List(Of Block)
         Public ReadOnly Property Wireframe As New DisplayModeSettings()
         Public ReadOnly Property HiddenLines As New DisplayModeSettings()

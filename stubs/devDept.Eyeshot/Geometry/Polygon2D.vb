@@ -37,5 +37,10 @@ Namespace devDept.Geometry
             Next
             Return inside
         End Function
+
+        ' Whether p lies inside the outline.
+        Public Function IsPointInside(p As Point2D) As Boolean
+            Return IsInside(p)
+        End Function
     End Class
 End Namespace

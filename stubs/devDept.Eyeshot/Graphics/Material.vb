@@ -16,5 +16,18 @@ Namespace devDept.Graphics
         Public Property CoeffOfThermalExp As Double
         Public Property ElementType As devDept.Eyeshot.Fem.elementType
         Public Property Description As String
+
+        ' A material from its ambient, diffuse and specular colours, shininess and reflection (the rest kept out).
+        Public Sub New(ambient As Color, diffuse As Color, specular As Color, shininess As Single, reflection As Single, ParamArray settings As Object())
+            Me.Diffuse = diffuse
+            Me.Ambient = ambient
+            Me.Specular = specular
+            Me.Shininess = shininess
+            Me.Reflection = reflection
+        End Sub
+        Public Property Ambient As Color
+        Public Property Specular As Color
+        Public Property Shininess As Single
+        Public Property Reflection As Single
     End Class
 End Namespace

@@ -4,5 +4,7 @@ Namespace devDept.Eyeshot.Labels
     Partial Public Class LeaderAndText
         Public Property Selectable As Boolean = True
         Public Property LabelData As Object
+
+        Public Property FillColor As System.Drawing.Color = System.Drawing.Color.Transparent
     End Class
 End Namespace
