@@ -247,7 +247,7 @@ Partial Public Class ctrCalcolo
                 ' # layers
                 For i As Integer = 0 To ViewportLayout1.Layers.Count() - 1
                     Dim l As New WW.Cad.Model.Tables.DxfLayer(ViewportLayout1.Layers(i).Name)
-                    l.Color = WW.Cad.Model.Color.CreateFrom(ViewportLayout1.Layers(i).Color)
+                    l.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(ViewportLayout1.Layers(i).Color)
                     dxf.Layers.Add(l)
                 Next
 

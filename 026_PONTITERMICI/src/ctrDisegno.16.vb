@@ -372,15 +372,15 @@ Partial Public Class ctrDisegno
         If filename <> "" OrElse SaveFileDialog.ShowDialog() = DialogResult.OK Then
 
             Dim dxfModel As New WW.Cad.Model.DxfModel(WW.Cad.Model.DxfVersion.Dxf15)
-            Dim ll As DxfLayer = New DxfLayer("contorni") With {.Color = WW.Cad.Model.Color.CreateFrom(Color.Black)}
+            Dim ll As DxfLayer = New DxfLayer("contorni") With {.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(Color.Black)}
             dxfModel.Layers.Add(ll)
-            ll = New DxfLayer("esterno") With {.Color = WW.Cad.Model.Color.CreateFrom(Color.Blue)}
+            ll = New DxfLayer("esterno") With {.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(Color.Blue)}
             dxfModel.Layers.Add(ll)
-            ll = New DxfLayer("interno") With {.Color = WW.Cad.Model.Color.CreateFrom(Color.Red)}
+            ll = New DxfLayer("interno") With {.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(Color.Red)}
             dxfModel.Layers.Add(ll)
-            ll = New DxfLayer("terreno") With {.Color = WW.Cad.Model.Color.CreateFrom(Color.Red)}
+            ll = New DxfLayer("terreno") With {.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(Color.Red)}
             dxfModel.Layers.Add(ll)
-            ll = New DxfLayer("quote") With {.Color = WW.Cad.Model.Color.CreateFrom(Color.Black)}
+            ll = New DxfLayer("quote") With {.Color = WW.Cad.Model.Entities.EntityColor.CreateFrom(Color.Black)}
             dxfModel.Layers.Add(ll)
 
             Dim dxfTextStyle As New DxfTextStyle("MYSTYLE", "arial.ttf") With {.FixedHeight = 0.01}

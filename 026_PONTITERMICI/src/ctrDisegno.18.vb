@@ -41,7 +41,7 @@ Partial Public Class ctrDisegno
         Clipboard.Clear()
 
         Dim allegato As TERMOLOG.Archivi.Allegati.clAllegato
-        allegato = TERMOLOG.Archivi.ctrAllegati.NuovoAllegato(TERMOLOG.Archivi.Globale.folderTemp, iFileName:=fileImmagine, iDescrizione:="Dettaglio di disegno")
+        allegato = TERMOLOG.Archivi.ctrAllegati.NuovoAllegato(TERMOLOG.Archivi.Globale.folderTemp, fileImmagine, "Dettaglio di disegno")
         If allegato IsNot Nothing Then
             allegati.Add(allegato)
             allegati.Salva(fileAllegato)
@@ -163,7 +163,7 @@ Partial Public Class ctrDisegno
         Else
             ' Clears the selection flag on every polygon so the redraw shows no layer as selected.
             TERMOLOG.Archivi.Globale.ilPonte.Poligoni.ForEach(Sub(p) p.Selezionato = False)
-            Disegna()
+            Disegna(True)
             Albero_Aggiorna()
             ' A layer change affects the thermal model, so listeners must discard the last
             ' calculation.
@@ -180,8 +180,8 @@ Partial Public Class ctrDisegno
         If frmCO.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
-            Disegna()
-            Albero_Aggiorna(iSelect:=True)
+            Disegna(True)
+            Albero_Aggiorna(TieniSelezione:=True)
             ViewportLayout1.Entities.ClearSelection()
             ViewportLayout1.Invalidate()
 
@@ -196,8 +196,8 @@ Partial Public Class ctrDisegno
         If frmLC.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
-            Disegna()
-            Albero_Aggiorna(iSelect:=True)
+            Disegna(True)
+            Albero_Aggiorna(TieniSelezione:=True)
             ViewportLayout1.Entities.ClearSelection()
             ViewportLayout1.Invalidate()
 
@@ -212,8 +212,8 @@ Partial Public Class ctrDisegno
         If frmQ.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
-            Disegna()
-            Albero_Aggiorna(iSelect:=True)
+            Disegna(True)
+            Albero_Aggiorna(TieniSelezione:=True)
             ViewportLayout1.Entities.ClearSelection()
             ViewportLayout1.Invalidate()
 
@@ -228,8 +228,8 @@ Partial Public Class ctrDisegno
         If frmM.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
-            Disegna()
-            Albero_Aggiorna(iSelect:=True)
+            Disegna(True)
+            Albero_Aggiorna(TieniSelezione:=True)
             ViewportLayout1.Entities.ClearSelection()
             ViewportLayout1.Invalidate()
         End If
@@ -257,7 +257,7 @@ Partial Public Class ctrDisegno
                         _CC.Temperatura = frmCC.CC.Temperatura
                 Next
             End If
-            Albero_Aggiorna(iSelect:=True)
+            Albero_Aggiorna(TieniSelezione:=True)
             ViewportLayout1.Entities.ClearSelection()
             ViewportLayout1.Invalidate()
         End If
@@ -282,7 +282,7 @@ Partial Public Class ctrDisegno
 
             Dim frmMt As New TERMOLOG.Archivi.frm_Materiale(Nothing, NomeDB, id, TERMOLOG.Archivi.Globale.folderTemp)
             If frmMt.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Albero_Aggiorna(iSelect:=True)
+                Albero_Aggiorna(TieniSelezione:=True)
                 ViewportLayout1.Entities.ClearSelection()
                 ViewportLayout1.Invalidate()
 

@@ -56,7 +56,7 @@ Partial Public Class ctrDisegno
     End Sub
 
     Private Sub ctrDisegno_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        DxfViewer1.Applicazione = TERMOLOG.DXF_Viewer.DXFViewer.E_APPLICAZIONE.PONTI
+        DxfViewer1.Applicazione = TERMOLOG.DXF_Viewer.DXFViewer.E_APPLICAZIONE.PontiFEM
 
         DxfViewer1.soloDWGDXF()
     End Sub

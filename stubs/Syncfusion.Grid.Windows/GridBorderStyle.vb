@@ -22,5 +22,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         FrameBarsVariable
         ' named by part 024 (PDC)
         Office2016DarkGray = 19
+        ' named by part 026 (FEM results grid)
+        Flat3D = 20
     End Enum
 End Namespace

@@ -22,5 +22,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeValues
         ' named by part 024 (PDC)
         IncludeDefault = 19
+        ' named by part 026 (FEM results grid)
+        UnformattedText = 20
     End Enum
 End Namespace

@@ -15,5 +15,7 @@ Namespace Syncfusion.Windows.Forms
         Office2010Silver
         Office2003 = 12
         Office2007Custom = 13
+        ' named by part 026 (FEM results grid)
+        Office2007 = 14
     End Enum
 End Namespace

@@ -6,5 +6,7 @@ Namespace Syncfusion.GridExcelConverter
         RowHeaders = 1
         ColumnHeaders = 2
         Visible = 4
+        ' named by part 026 (FEM results export)
+        OptionsFormatWithoutIndent = 8
     End Enum
 End Namespace

@@ -94,7 +94,19 @@ Namespace WW.Cad.Model.Entities
                 If d.GetLength() = 0 Then Return
                 DrawLinear(c, ExtensionLine1StartPoint, ExtensionLine2StartPoint, DimensionLineLocation, d.GetUnit())
             End Sub
-        End Class
+    
+        ' Settings of this dimension only: the first use gives it its own copy of its style.
+        Private _overrides As WW.Cad.Model.Tables.DxfDimensionStyle
+        Public ReadOnly Property DimensionStyleOverrides As WW.Cad.Model.Tables.DxfDimensionStyle
+            Get
+                If _overrides Is Nothing Then
+                    _overrides = DimensionStyle.Copia()
+                    DimensionStyle = _overrides
+                End If
+                Return _overrides
+            End Get
+        End Property
+    End Class
 
         ''' <summary>Dimension of the distance between the two points measured along Rotation (degrees; 0 is horizontal).</summary>
         Public Class Linear

@@ -1,5 +1,5 @@
-' Stand-in for WW.Cad.Model.EntityColors: named entity colours, as true colours where a plain black or grey is meant.
-Namespace WW.Cad.Model
+' Stand-in for WW.Cad.Model.Entities.EntityColors: named entity colours, as true colours where a plain black or grey is meant.
+Namespace WW.Cad.Model.Entities
     Public NotInheritable Class EntityColors
         Private Sub New()
         End Sub

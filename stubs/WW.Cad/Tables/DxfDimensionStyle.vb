@@ -38,5 +38,12 @@ Namespace WW.Cad.Model.Tables
             End Select
             Return FormatLength(v) & If(AngularUnit = AngularUnit.Gradians, "g", If(AngularUnit = AngularUnit.Radians, "r", "°"))
         End Function
+
+        Public Property ZeroHandling As WW.Cad.Model.ZeroHandling
+
+        ' A copy of the style, for settings one dimension changes without touching the shared style.
+        Public Function Copia() As DxfDimensionStyle
+            Return DirectCast(MemberwiseClone(), DxfDimensionStyle)
+        End Function
     End Class
 End Namespace

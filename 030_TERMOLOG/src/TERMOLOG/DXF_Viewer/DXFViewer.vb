@@ -1028,6 +1028,8 @@ Public Class DXFViewer
         PontiFEM = 1
         ' named by part 016 (IG)
         Standard = 2
+        ' named by part 026 (its drawing's designer)
+        Editor_di_Materiali = 3
     End Enum
 
     Public Enum E_VIEW As Integer
@@ -1038,6 +1040,8 @@ Public Class DXFViewer
         gbXML = 4
         ' named by part 016 (IG)
         Preview = 5
+        ' named by part 026 (its drawing's designer)
+        strutture = 6
     End Enum
 
     Delegate Sub Invisibile()
