@@ -50,6 +50,8 @@ Public Class frmLogin
         Termolog_Impianti = _TERMOLOG_EPIX15_1
         ' the heat-accounting program (v9) logs in as TERMOLOG EpiX 9
         TERMOLOG_v9_contabilizzazione = _TERMOLOG_EPIX9
+        ' named by the thermal-bridge program when it closes a trial
+        FronteDiStato = 16
     End Enum
 
     Private Property programmaSettato As _QualeProgramma = _QualeProgramma._TERMOLOG_EPIX15_1

@@ -524,6 +524,18 @@ Partial Public Class ctrDisegno
         disegnaU
         disegnaCerchio
         LineaCostruzione
+        ' named by the drawing's mouse handlers (ctrDisegno.5, ctrDisegno.10)
+        Snap = 34
+        RigaR1 = 35
+        RigaR2 = 36
+        RigaR3 = 37
+        RigaR4 = 38
+        Move_AttacoRigaR1 = 39
+        Move_AttacoRigaR2 = 40
+        Move_AttacoRigaR3 = 41
+        Move_AttacoRigaR4 = 42
+        RigaMisura = 43
+        Nessuno = 44
     End Enum
 
 End Class

@@ -37,7 +37,7 @@ Partial Public Class frmMain
                 Application.Exit()
                 End
             End If
-            OBJ.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.TERMOLOG_WIN)
+            OBJ.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.Termolog)
             OBJ.TopMost = True
             Dim scaduto As Boolean
             Dim NGN As Integer
@@ -334,7 +334,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Help_VideoCORSO(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Strumenti.Supporto.AvviaFilmato(Strumenti.frmFilmato.E_FILMATO.VideoCorsoCompleto)
+        Strumenti.Supporto.AvviaFilmato(Strumenti.frmFilmato.E_FILMATO.VIDEOCORSO)
     End Sub
 
     Private Sub help_MostraPannelloADestra(sender As Object, e As EventArgs)

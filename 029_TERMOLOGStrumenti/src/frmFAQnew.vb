@@ -23,6 +23,9 @@ Public Class frmFAQnew
         ' named by the heat-accounting program
         vuoto = SELF_SERVICE + 1
         SELFSERVICE_RELAZIONE = SELF_SERVICE + 2
+        ' named by the thermal-bridge program (its help buttons)
+        FAQ = 15
+        tutto = 16
     End Enum
 
     Private pCosa As E_COSA_ESPONGO
