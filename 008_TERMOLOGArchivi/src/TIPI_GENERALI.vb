@@ -66,6 +66,17 @@ Namespace PontiTermici
         Esterno
         Terreno
         Znr
+        ' named by the thermal-bridge program (its drawing and FEM calculation)
+        ILeft_C = 4
+        IRight_C = 5
+        L = 6
+        R = 7
+        T = 8
+        B = 9
+        Sinistra = 10
+        Destra = 11
+        Sopra = 12
+        Sotto = 13
     End Enum
 
     Public Enum E_TIPO_CONDIZIONE_AL_CONTORNO
@@ -77,6 +88,20 @@ Namespace PontiTermici
         INTERNO
         ESTERNO
         TERRENO
+        ' named by the thermal-bridge program (its drawing, FEM calculation and Excel import)
+        Perimetrale = 3
+        di_Interpiano = 4
+        di_Fondazione = 5
+        E_Temp_Int = 6
+        Finestra = 7
+        Isoterma = 8
+        LineaDiCalcolo = 9
+        Muro = 10
+        PARZIALE = 11
+        Pavimento = 12
+        SEGMENTO = 13
+        SuperficieEsterna = 14
+        SuperficieInterna = 15
     End Enum
 
     Public Enum E_TIPO_FONDAZIONE
@@ -129,6 +154,9 @@ Namespace PontiTermici
         <Description("Non selezionato")>
         nessuno
 
+        ' named by the thermal-bridge program (its FEM calculation)
+        Solaio_Lineare_locale_non_riscaldato = 17
+        Stellata_Ponti_Interni_2 = 18
     End Enum
 
     Public Enum E_ALLINEAMENTO
@@ -140,6 +168,8 @@ Namespace PontiTermici
     Public Enum E_DIREZIONE_PESO
         Z
         Y
+        ' named by the thermal-bridge program (boundary conditions)
+        Orizzontale = 2
     End Enum
 
     Public Enum E_DIREZIONE_FLUSSO
@@ -147,6 +177,10 @@ Namespace PontiTermici
         ASCENDENTE
         DISCENDENTE
         NON_SPECIFICATO
+        ' named by the thermal-bridge program (its drawing)
+        Entrante = 4
+        Uscente = 5
+        Automatica = 6
     End Enum
 #End Region
 

@@ -18,6 +18,8 @@ Public Class ctrElencoMateriali
         TUTTO = 0
         SOLO_ADDUTTANZE = 2
         SOLO_MATERIALI = 4
+        ' named by the thermal-bridge program (its drawing)
+        NESSUNO = 8
     End Enum
 
     Public Enum E_ORDINE
@@ -27,6 +29,8 @@ Public Class ctrElencoMateriali
         DESCRIZIONE_DESC
         MODIFICA_ASC
         MODIFICA_DESC
+        ' named by the thermal-bridge program (its drawing)
+        Percentuale = 6
     End Enum
 
     Public Property Filtro As E_COSA_MOSTRO = E_COSA_MOSTRO.SOLO_MATERIALI

@@ -19,6 +19,8 @@ Public Class ctrElencoStrutture
         MODIFICA_ASC = 4
         MODIFICA_DESC = 5
         Alfabetico = DESCRIZIONE_ASC
+        ' named by the thermal-bridge program (its drawing)
+        Tipologia = 6
     End Enum
 
     Public Event Selected(ByVal sender As Object, ByVal e As EventArgs)

@@ -238,7 +238,7 @@ Partial Public Class ctrDisegno
         ' nomeDB must be set before Aggiorna, so that the list loads from this database.
         ' AggiornaFont follows the Font change so that the new font is applied.
         CtrElencoMateriali1.nomeDB = NomeDB
-        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.Tutti_i_materiali
+        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.TUTTO
         CtrElencoMateriali1.Aggiorna()
         CtrElencoMateriali1.Font = New Font("Segoe UI", 10)
         CtrElencoMateriali1.AggiornaFont()

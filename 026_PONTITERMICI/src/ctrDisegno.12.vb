@@ -330,9 +330,9 @@ Partial Public Class ctrDisegno
 
         ' Any other position sets no colour here.
         Select Case posizione
-            Case E_POSIZIONE.Esterno_C
+            Case E_POSIZIONE.Esterno
                 l2.Color = Color.Blue
-            Case E_POSIZIONE.Interno_C
+            Case E_POSIZIONE.Interno
                 l2.Color = Color.Red
 
             Case E_POSIZIONE.ILeft_C

@@ -115,8 +115,8 @@ Partial Public Class ctrDisegno
       Dlg.CC = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_CondizioneAlContorno
 
       For i As Integer = 0 To ilPonte.CondizioniAlContorno.Count - 1
-         to_insert_a = ilPonte.CondizioniAlContorno(i).Posizione = E_POSIZIONE.Esterna '1
-         to_insert_b = ilPonte.CondizioniAlContorno(i).Posizione = E_POSIZIONE.Interna '0
+         to_insert_a = ilPonte.CondizioniAlContorno(i).Posizione = E_POSIZIONE.Esterno '1
+         to_insert_b = ilPonte.CondizioniAlContorno(i).Posizione = E_POSIZIONE.Interno '0
       Next
 
       ' "=" binds tighter than "And", so this reads a And (b = False). When the flags show an
@@ -126,17 +126,17 @@ Partial Public Class ctrDisegno
       If to_insert_a And to_insert_b = False Then
          Dlg.CC.RSuperficiale = 0.13
          Dlg.CC.Temperatura = 20
-         Dlg.CC.Posizione = E_POSIZIONE.Interna
+         Dlg.CC.Posizione = E_POSIZIONE.Interno
       Else
          If to_insert_a = False And to_insert_b Then
             Dlg.CC.RSuperficiale = 0.13
             '***troppo spesso mi capita che la condizione esterna sia errata....
             Dlg.CC.Temperatura = ilPonte.VerificaSuperficiale.Tmin
-            Dlg.CC.Posizione = E_POSIZIONE.Esterna
+            Dlg.CC.Posizione = E_POSIZIONE.Esterno
          Else
             Dlg.CC.RSuperficiale = 0.13
             Dlg.CC.Temperatura = 20
-            Dlg.CC.Posizione = E_POSIZIONE.Interna
+            Dlg.CC.Posizione = E_POSIZIONE.Interno
          End If
       End If
 

@@ -248,7 +248,7 @@ Partial Public Class ctrDisegno
 
                 ' inserisco per default questi poligoni come poligoni costruiti
                 If pd.Punti.Count >= 3 Then
-                    pd.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Costruito
+                    pd.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.DISEGNO_A_MANO
 
                     ilPonte.Poligoni.Add(pd)
                 End If

@@ -644,7 +644,7 @@ Partial Public Class ctrDisegno
             ' model without the rectangle.
             Me.Undo_Push(True)
 
-            p.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Nessuna
+            p.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.DISEGNO_A_MANO
 
             p.Nome = "Rettangolo"
             p.Codice = "Rettangolo"

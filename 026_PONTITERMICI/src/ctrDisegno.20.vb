@@ -47,7 +47,7 @@ Partial Public Class ctrDisegno
             ' The snapshot is taken only on OK and before the Add, so undo brings back the model
             ' without the new polygon.
             Undo_Push(True)
-            pPonte.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.DISEGNATO
+            pPonte.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.DISEGNO_A_MANO
             ilPonte.Poligoni.Add(pPonte)
             Modificato = True
         End If

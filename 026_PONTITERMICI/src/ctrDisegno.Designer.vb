@@ -459,7 +459,7 @@ Partial Public Class ctrDisegno
         '
         'CtrElencoStrutture1
         '
-        Me.CtrElencoStrutture1.CosaMostro = TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.NESSUNO
+        Me.CtrElencoStrutture1.CosaMostro = TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.QUALSIASI
         Me.CtrElencoStrutture1.IDMateriale = 0
         resources.ApplyResources(Me.CtrElencoStrutture1, "CtrElencoStrutture1")
         Me.CtrElencoStrutture1.Name = "CtrElencoStrutture1"

@@ -653,12 +653,12 @@ Partial Class frmImportaDXF
         'CtrElencoMateriali1
         '
         Me.CtrElencoMateriali1.BackColor = System.Drawing.Color.White
-        Me.CtrElencoMateriali1.Filtro = TERMOLOG.Archivi.ctrElencoMateriali.E_COSA_MOSTRO.Materiali
+        Me.CtrElencoMateriali1.Filtro = TERMOLOG.Archivi.ctrElencoMateriali.E_COSA_MOSTRO.SOLO_MATERIALI
         resources.ApplyResources(Me.CtrElencoMateriali1, "CtrElencoMateriali1")
         Me.CtrElencoMateriali1.IDMateriale = 0
         Me.CtrElencoMateriali1.Name = "CtrElencoMateriali1"
         Me.CtrElencoMateriali1.nomeDB = Nothing
-        Me.CtrElencoMateriali1.Ordine = TERMOLOG.Archivi.ctrElencoMateriali.E_ORDINE.Nome
+        Me.CtrElencoMateriali1.Ordine = TERMOLOG.Archivi.ctrElencoMateriali.E_ORDINE.DESCRIZIONE_ASC
         '
         'LabelX4
         '

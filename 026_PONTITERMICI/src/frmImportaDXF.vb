@@ -392,7 +392,7 @@ Public Class frmImportaDXF
         Mostra_Comune()
 
         CtrElencoMateriali1.nomeDB = Programma.Nome_db
-        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.Materiali
+        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.SOLO_MATERIALI
         CtrElencoMateriali1.Aggiorna()
 
         CaricaDizionarioMateriali()
@@ -727,7 +727,7 @@ Public Class frmImportaDXF
                     puntiP.Materiale = New TERMOLOG.Archivi.Elementi.Materiale
                     ' The entity handle names the polygon, one per polyline.
                     puntiP.Nome = ep.Handle.ToString
-                    puntiP.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Importato
+                    puntiP.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.IMPORTATO_DWG_DXF
                     TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Add(puntiP)
 
                 End If
@@ -762,7 +762,7 @@ Public Class frmImportaDXF
 
                     puntiP.Materiale = New TERMOLOG.Archivi.Elementi.Materiale
                     puntiP.Nome = ep.Handle.ToString
-                    puntiP.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.Importato
+                    puntiP.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.IMPORTATO_DWG_DXF
                     TERMOLOG.Archivi.Globale.ilPonte.Poligoni.Add(puntiP)
 
 

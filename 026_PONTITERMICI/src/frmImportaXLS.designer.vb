@@ -258,11 +258,11 @@ Partial Class frmImportaXLS
         '
         resources.ApplyResources(Me.CtrElencoMateriali1, "CtrElencoMateriali1")
         Me.CtrElencoMateriali1.BackColor = System.Drawing.Color.White
-        Me.CtrElencoMateriali1.Filtro = TERMOLOG.Archivi.ctrElencoMateriali.E_COSA_MOSTRO.TUTTI
+        Me.CtrElencoMateriali1.Filtro = TERMOLOG.Archivi.ctrElencoMateriali.E_COSA_MOSTRO.TUTTO
         Me.CtrElencoMateriali1.IDMateriale = 0
         Me.CtrElencoMateriali1.Name = "CtrElencoMateriali1"
         Me.CtrElencoMateriali1.nomeDB = Nothing
-        Me.CtrElencoMateriali1.Ordine = TERMOLOG.Archivi.ctrElencoMateriali.E_ORDINE.Nome
+        Me.CtrElencoMateriali1.Ordine = TERMOLOG.Archivi.ctrElencoMateriali.E_ORDINE.DESCRIZIONE_ASC
         '
         'LabelX4
         '

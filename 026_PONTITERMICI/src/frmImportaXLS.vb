@@ -194,7 +194,7 @@ Public Class frmImportaXLS
         txtRse.Value = 0.04
         Me.Mostra_Comune()
         Me.CtrElencoMateriali1.nomeDB = Strumenti.Programma.Nome_db
-        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.TUTTI
+        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.TUTTO
         CtrElencoMateriali1.Aggiorna()
 
         Me.CaricaDizionarioMateriali()
@@ -542,7 +542,7 @@ Public Class frmImportaXLS
                 End If
             Next
             poligono.Nome = poligono.Materiale.Nome
-            poligono.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.IMPORTATO
+            poligono.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.XLS
             ' The first column triple with no coordinate pair ends the scan, so any polygons after
             ' a blank triple are never read.
             If poligono.Punti.Count = 0 Then Exit For

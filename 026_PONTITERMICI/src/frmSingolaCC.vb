@@ -79,7 +79,7 @@ Public Class frmSingolaCC
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.Registra()
         'controllo sul valore di r se la CC è esterna o interna
-        If Me.CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_esterno Or Me.CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_interno Then
+        If Me.CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Esterno Or Me.CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Interno Then
             ' Registra has already written the dialog values into CC. CC keeps them even when this
             ' check stops the close.
             If CC.RSuperficiale = 0 Then
@@ -121,13 +121,13 @@ Public Class frmSingolaCC
     Private Sub Mostra()
         On Error Resume Next
         Select Case Me.CC.Posizione
-            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_esterno
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Esterno
                 Me.cmbDove.SelectedIndex = 0
-            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_interno
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Interno
                 Me.cmbDove.SelectedIndex = 1
-            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_terreno
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Terreno
                 Me.cmbDove.SelectedIndex = 2
-            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_zonanr
+            Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Znr
                 Me.cmbDove.SelectedIndex = 3
         End Select
         Me.txtDescrizione.Text = CC.NomeCondizione
@@ -156,13 +156,13 @@ Public Class frmSingolaCC
 
         Select Case Me.cmbDove.SelectedIndex
             Case 0
-                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_esterno
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Esterno
             Case 1
-                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_interno
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Interno
             Case 2
-                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_terreno
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Terreno
             Case 3
-                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.pt_zonanr
+                CC.Posizione = TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.Znr
         End Select
 
         CC.NomeCondizione = Me.txtDescrizione.Text
