@@ -416,7 +416,7 @@ Public Class frmImportaXLS
         'Pulisco il ponte e glielo rinomino
         TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Ponte, True)
 
-        Ponte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.CUSTOM
+        Ponte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.nessuno
         Ponte.Nome = "Ponte termico"
         Ponte.IdStrutturaPrincipale = 0
         Ponte.Autore = Strumenti.Abilitazione.CodiceClienteStrong

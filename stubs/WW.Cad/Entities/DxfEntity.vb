@@ -21,5 +21,9 @@ Namespace WW.Cad.Model.Entities
 
         ''' <summary>Adds the entity's lines and texts to a drawing being built.</summary>
         Friend MustOverride Sub Collect(c As WW.Cad.Drawing.DrawingCollector)
+
+        ' The entity's handle: a number no other entity of the session has.
+        Private Shared _ultimoHandle As Long = &H100
+        Public Property Handle As ULong = CULng(System.Threading.Interlocked.Increment(_ultimoHandle))
     End Class
 End Namespace

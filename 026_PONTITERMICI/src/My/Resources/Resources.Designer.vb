@@ -1243,6 +1243,12 @@ Namespace My.Resources
             End Get
         End Property
         
+        Public ReadOnly Property T_0_C() As String
+            Get
+                Return ResourceManager.GetString("T_0_C", resourceCulture)
+            End Get
+        End Property
+        
         Public ReadOnly Property Distanza_misurata_Ltot_0_m() As String
             Get
                 Return ResourceManager.GetString("Distanza_misurata_Ltot_0_m", resourceCulture)
