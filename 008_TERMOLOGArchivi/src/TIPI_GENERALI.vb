@@ -170,6 +170,9 @@ Namespace PontiTermici
         Y
         ' named by the thermal-bridge program (boundary conditions)
         Orizzontale = 2
+        dp_unidireevlarix = 3
+        dp_bidireevlarix = 4
+        X_POSITIVO = 5
     End Enum
 
     Public Enum E_DIREZIONE_FLUSSO

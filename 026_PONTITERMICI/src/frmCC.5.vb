@@ -215,7 +215,7 @@ Partial Public Class frmCC
 
 
         ' Aggiorna anche il campo delle temperature interna ed esterna del ponte
-        Globale.ilPonte.AggiornaTemperatureCC(Me.txtTEst.Value, Me.txtTInt.Value, Me.txtTTerra.Value)
+        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.AggiornaTemperatureCC(Globale.ilPonte, Me.txtTEst.Value, Me.txtTInt.Value, Me.txtTTerra.Value)
 
         ' All numeric segments are first collected, then removed. Removing them while indexing
         ' SegmentiDiMisura would shift the list and skip entries.

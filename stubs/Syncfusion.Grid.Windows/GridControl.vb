@@ -1,7 +1,7 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridControl: a DataGridView showing the cells of its GridModel (row 0 and column 0 as headers) and writing edits back to it.
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridControl
-        Inherits System.Windows.Forms.DataGridView
+        Inherits GridControlBaseImp
 
         Public ReadOnly Property Model As New GridModel
 
@@ -103,7 +103,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property SmartSizeBox As Boolean
         Public Property UseRightToLeftCompatibleTextBox As Boolean
         Public Property OptimizeInsertRemoveCells As Boolean
-        Public Property AccessibilityEnabled As Boolean
         Public Property SmoothMouseWheelScrolling As Boolean
         Public Property ThemeName As String = ""
         Public Property MetroScrollBars As Boolean

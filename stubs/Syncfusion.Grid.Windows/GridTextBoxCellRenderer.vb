@@ -42,5 +42,15 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return If(grid Is Nothing, New GridStyleInfo, grid.Model(cell.RowIndex, cell.ColIndex))
             End Get
         End Property
+
+        ' The value in the editor: its text (the cell's text when it is not being edited).
+        Public Property ControlValue As Object
+            Get
+                Return ControlText
+            End Get
+            Set(value As Object)
+                ControlText = If(value Is Nothing, "", value.ToString())
+            End Set
+        End Property
     End Class
 End Namespace
