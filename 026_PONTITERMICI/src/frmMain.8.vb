@@ -470,7 +470,7 @@ Partial Public Class frmMain
         Dim datauscenza As String = ""
         ' Polling is skipped in trial mode and when offline.
         If Strumenti.Programma.ConnessoInternet(connesso, datauscenza) AndAlso Not Strumenti.Programma.IsProva Then
-            Dim logi As New TERMOLOG.Archivi.it.logical.www.Service1
+            Dim logi As New TERMOLOG.Strumenti.it.logical.www4.Service1
             Dim ilproxy As String = ""
             Dim usaproxy As Boolean
             Dim portaproxy As String = ""
