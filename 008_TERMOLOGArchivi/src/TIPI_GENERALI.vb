@@ -109,6 +109,10 @@ Namespace PontiTermici
         TRAVE
         T
         PLATEA
+        ' named by the thermal-bridge program's archetype wizard
+        AppoggiataConVespaio = 4
+        ElevataConVespaio = 5
+        ElevataSenzaVespaio = 6
     End Enum
 
 #Region "Archetipo"
@@ -157,6 +161,14 @@ Namespace PontiTermici
         ' named by the thermal-bridge program (its FEM calculation)
         Solaio_Lineare_locale_non_riscaldato = 17
         Stellata_Ponti_Interni_2 = 18
+        ' named by the thermal-bridge program's archetype wizard
+        WPT_WALL_RECESSED_VENTILATED = 19
+        SoloaioBalcone = 20
+        Ruota_180 = 21
+        Parete_SegnapassoMuretto_balconeciglio = 22
+        Pareti_Balcone_mensola = 23
+        Pareti_Serramento = 24
+        Pareti_Serramento_velux = 25
     End Enum
 
     Public Enum E_ALLINEAMENTO

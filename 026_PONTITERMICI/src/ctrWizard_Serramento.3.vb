@@ -386,7 +386,7 @@ Partial Public Class ctrWizard_Serramento
 
     Public Sub MostraVetri()
 
-        ctrWizard_Strutture.MostraOpache(cmbVetroSerramento, Opaca.E_TIPO.FINESTRA, pOpache, False, False, False)
+        ctrWizard_Strutture.MostraOpache(cmbVetroSerramento, Opaca.E_TIPO.VETRO, pOpache, False, False, False)
 
     End Sub
 

@@ -354,7 +354,7 @@ Public Class ctrWizard_Strutture
         Me.CtrView_Opaca1.StrutturaDaDisegnare = New OpacaPerDisegno(Globale.getOpaca(id, ""))
         Dim tipoStruttura As Opaca.E_TIPO = CType(Me.CtrView_Opaca1.StrutturaDaDisegnare, Opaca).TipoOpaca
         ' Every type other than Orizzontale or Pavimento, walls included, is drawn inverted.
-        Me.CtrView_Opaca1.Inverti = Not (tipoStruttura = Opaca.E_TIPO.Orizzontale Or tipoStruttura = Opaca.E_TIPO.Pavimento)
+        Me.CtrView_Opaca1.Inverti = Not (tipoStruttura = Opaca.E_TIPO.COPERTURA Or tipoStruttura = Opaca.E_TIPO.Pavimento)
         Me.CtrView_Opaca1.AnteprimaStruttura()
     End Sub
 
@@ -455,14 +455,14 @@ Public Class ctrWizard_Strutture
         ' mostra selezione di parete, pavimento, copertura.
         On Error Resume Next
         cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.PARETE, pOpache)
         ' pTipo values follow the list kind: 0 for walls, 1 for roofs and ceilings, 2 for ground
         ' floors. They are sent to the archive as CosaMostro when a structure is created.
         pTipo1() = 0
 
         Me.cmbStrutturaSecondaria.Nodes.Clear()
         If Not soloCoperture Then MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.Pavimento, pOpache)
-        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.Orizzontale, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.COPERTURA, pOpache)
         pTipo2() = 1
 
         ' Only sets the row layout. Making the second and third combos visible is left to
@@ -476,17 +476,17 @@ Public Class ctrWizard_Strutture
         ' mostra solo la selezione di Pavimento e parete esterna
         On Error Resume Next
         cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo1() = 0
 
         Me.cmbStrutturaSecondaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.PavimentoTerra, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.CONTROTERRA, pOpache)
         MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.Pavimento, pOpache)
         pTipo2() = 2
         Me.cmbStrutturaTerziaria.Nodes.Clear()
         ' The third list starts with "Le pareti sono uguali" (Tag 0), for when the third wall
         ' matches the first.
-        MostraOpache(cmbStrutturaTerziaria, Opaca.E_TIPO.Verticale, pOpache, True)
+        MostraOpache(cmbStrutturaTerziaria, Opaca.E_TIPO.PARETE, pOpache, True)
         pTipo3() = 0
 
         Me.pNumStrutture = 3
@@ -497,14 +497,14 @@ Public Class ctrWizard_Strutture
     Public Sub MostraOpache_PavimentiSuTerreno()
         On Error Resume Next
         cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo1() = 0
 
         Me.cmbStrutturaSecondaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.PavimentoTerra, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.CONTROTERRA, pOpache)
         pTipo2() = 2
         Me.cmbStrutturaTerziaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaTerziaria, Opaca.E_TIPO.Verticale, pOpache, True)
+        MostraOpache(cmbStrutturaTerziaria, Opaca.E_TIPO.PARETE, pOpache, True)
         pTipo3() = 0
 
         Me.pNumStrutture = 3
@@ -516,7 +516,7 @@ Public Class ctrWizard_Strutture
         On Error Resume Next
 
         Me.cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo1() = 0
 
         Me.pNumStrutture = 1
@@ -528,11 +528,11 @@ Public Class ctrWizard_Strutture
         On Error Resume Next
 
         Me.cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo1() = 0
 
         Me.cmbStrutturaSecondaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo2() = 0
 
         Me.pNumStrutture = 2
@@ -544,7 +544,7 @@ Public Class ctrWizard_Strutture
         On Error Resume Next
 
         Me.cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Orizzontale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.COPERTURA, pOpache)
         MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Pavimento, pOpache)
         pTipo1 = 1
 
@@ -558,11 +558,11 @@ Public Class ctrWizard_Strutture
         On Error Resume Next
 
         cmbStrutturaPrimaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo1() = 0
 
         Me.cmbStrutturaSecondaria.Nodes.Clear()
-        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.Verticale, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, Opaca.E_TIPO.PARETE, pOpache)
         pTipo2() = 0
 
         Me.pNumStrutture = 2

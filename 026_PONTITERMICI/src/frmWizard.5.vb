@@ -65,7 +65,7 @@ Partial Public Class frmWizard
 500:        ctrWizard_Isolamento1.Tipo = ctrWizard_Isolamento.E_TIPO.PareteConPilastro
 510:        Wizard1.WizardPages.Add(WizardPageDimensioniStruttura)
 520:        Wizard1.WizardPages.Add(WizardPageIsolamentoStruttura)
-530:        iBase = E_ARCHETIPO_PONTE_TERMICO.ParetePilastro
+530:        iBase = E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro
 540:    ElseIf btnAngoloSporgente.Checked Then
 550:        Call creaControllo_Pilastro()
 560:        Call creaControllo_Isolamento()
@@ -85,7 +85,7 @@ Partial Public Class frmWizard
 680:        Wizard1.WizardPages.Add(WizardPageDimensioniStruttura)
 690:        Wizard1.WizardPages.Add(WizardPageIsolamentoStruttura)
 
-700:        iBase = E_ARCHETIPO_PONTE_TERMICO.AngoloSporgente
+700:        iBase = E_ARCHETIPO_PONTE_TERMICO.Angolo_sporgente
 
 710:    ElseIf btnPareteInterna.Checked Then
 720:        Me.Text = My.Resources.Creazione_guidata_di_un_ponte_1
@@ -98,7 +98,7 @@ Partial Public Class frmWizard
 790:        Call creaControllo_ZNR()
 800:        ctrWizard_ZNR1.PareteInterna()
 810:        Wizard1.WizardPages.Add(WizardPageZNR)
-820:        iBase = E_ARCHETIPO_PONTE_TERMICO.PareteInterna
+820:        iBase = E_ARCHETIPO_PONTE_TERMICO.Parete_esterna_con_parete_interna
 830:    ElseIf btnPareteConSolaio.Checked Then
 840:        Call creaControllo_Trave()
 850:        Call creaControllo_ZNR()
@@ -117,7 +117,7 @@ Partial Public Class frmWizard
 980:        ctrWizard_Strutture1.MostraOpache_PareteConPavimento()
 990:        ctrWizard_Trave1.MostraMaterialiTrave(iMateriali)
 1000:        Call ctrWizard_Strutture1_AggiornaIntonaci(Me, Nothing)
-1010:        iBase = E_ARCHETIPO_PONTE_TERMICO.ParetePavimento
+1010:        iBase = E_ARCHETIPO_PONTE_TERMICO.Parete_solaio
 1020:    ElseIf btnSolaioBalcone.Checked Then
 1030:        Me.Text = My.Resources.Creazione_guidata_di_un_ponte_4
 1040:        Call creaControllo_Balcone()
@@ -183,7 +183,7 @@ Partial Public Class frmWizard
 1360:        ctrWizard_Strutture1.SecondaStrutturaVisibile(True)
 1370:        ctrWizard_Strutture1.MostraOpache_PareteConCoperturaPiana(False)
 1380:        ctrWizard_Copertura1.MostraMaterialiTrave(iMateriali)
-1390:        iBase = E_ARCHETIPO_PONTE_TERMICO.SolaioCopertura
+1390:        iBase = E_ARCHETIPO_PONTE_TERMICO.Parete_con_copertura_inclinata
 
 1400:    ElseIf btnCompluvioDispluvio.Checked Then
 1410:        Me.Text = My.Resources.Creazione_guidata_di_un_ponte_5
@@ -193,7 +193,7 @@ Partial Public Class frmWizard
 1450:        Wizard1.WizardPages.Add(WizardPageAngolo)
 1460:        ctrWizard_Angolo1.AngoloVisibile = True
 1470:        ctrWizard_Angolo1.CheckAngoloVisibile = False
-1480:        iBase = E_ARCHETIPO_PONTE_TERMICO.CompluvioDispluvio
+1480:        iBase = E_ARCHETIPO_PONTE_TERMICO.Compluvi_e_displuvi
 
 1500:    ElseIf btnPareteSerramento.Checked Then
 1501:        ctrWizard_cc1.Muffa_ApplicaRs = False
@@ -212,7 +212,7 @@ Partial Public Class frmWizard
 1600:        ctrWizard_Strutture1.MostraOpache_SoloPareti()
 1610:        Wizard1.WizardPages.Insert(1, WizardPageSerramentoScelta)
 1620:        Wizard1.WizardPages.Add(WizardPageSerramento)
-1630:        iBase = E_ARCHETIPO_PONTE_TERMICO.Serramento
+1630:        iBase = E_ARCHETIPO_PONTE_TERMICO.Parete_con_serramento
 
 1640:    ElseIf btnVelux.Checked Then
 1641:        ctrWizard_cc1.Muffa_ApplicaRs = False
@@ -250,7 +250,7 @@ Partial Public Class frmWizard
 1960:        ctrWizard_Strutture1.LabelStruttura1 = My.Resources.Parete
 1970:        ctrWizard_Strutture1.MostraOpache_SoloPareti()
 1980:        Wizard1.WizardPages.Add(WizardPageSerramento)
-1990:        iBase = E_ARCHETIPO_PONTE_TERMICO.SerramentoSuCassonetto
+1990:        iBase = E_ARCHETIPO_PONTE_TERMICO.Parete_cassonetto
 2000:    ElseIf btnPavimentoSuTerreno.Checked Then
 2010:        Call creaControllo_Terreno()
 2020:        Me.Text = My.Resources.Creazione_guidata_di_un_ponte_7
@@ -269,7 +269,7 @@ Partial Public Class frmWizard
 2130:        ctrWizard_Terreno1.MostraMaterialiFondazioneMagrone(iMateriali)
 2160:        ctrWizard_Terreno1.MostraMaterialiAria(iMateriali)
 2170:        Wizard1.WizardPages.Add(WizardPageTerreno)
-2180:        iBase = E_ARCHETIPO_PONTE_TERMICO.PavimentoTerreno
+2180:        iBase = E_ARCHETIPO_PONTE_TERMICO.Pavimento_su_terreno
 2190:    ElseIf btnPareteDiversa.Checked Then
 2200:        Me.Text = My.Resources.Creazione12
 2210:        ctrWizard_Strutture1.LabelStruttura1 = My.Resources.Parete_principale
@@ -287,7 +287,7 @@ Partial Public Class frmWizard
 2330:        Wizard1.WizardPages.Add(WizardPageAngolo)
 2340:        ctrWizard_Angolo1.AngoloVisibile = False
 2350:        ctrWizard_Angolo1.CheckAngoloVisibile = True
-2360:        iBase = E_ARCHETIPO_PONTE_TERMICO.AngoloDiverso
+2360:        iBase = E_ARCHETIPO_PONTE_TERMICO.angolo12
 2370:    End If
 
 
@@ -313,10 +313,10 @@ Partial Public Class frmWizard
                 If iIDStruttura1 > 0 Then ctrWizard_CoperturaPiana1.Id1 = iIDStruttura1
             ' The glass choice is kept in section E_VETRO and goes to IdVetro, using the same
             ' reused variable as the cases above.
-            Case E_ARCHETIPO_PONTE_TERMICO.SerramentoVelux
+            Case E_ARCHETIPO_PONTE_TERMICO.velux
                 Call LeggiUltimeScelte(iBase, E_SEZIONE.E_VETRO, iIDStruttura1)
                 If iIDStruttura1 > 0 Then ctrWizard_Serramento1.IdVetro = iIDStruttura1
-            Case E_ARCHETIPO_PONTE_TERMICO.Serramento
+            Case E_ARCHETIPO_PONTE_TERMICO.Parete_con_serramento
                 Call LeggiUltimeScelte(iBase, E_SEZIONE.E_VETRO, iIDStruttura1)
                 If iIDStruttura1 > 0 Then ctrWizard_Serramento1.IdVetro = iIDStruttura1
         End Select

@@ -690,7 +690,7 @@ Partial Public Class frmWizard
 
                 Select Case Me.ctrWizard_Terreno1.tipoFondazione
 
-                    Case E_TIPO_FONDAZIONE.appoggiata
+                    Case E_TIPO_FONDAZIONE.PAVIMENTO_APPOGGIATO
 
                         PonteTermico = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.Crea_PareteConPavimento_Appoggiato(lps, hps, chi, chd, che, smsi, mTerra, tint, test, tterra, rsiFin, rse, rsiFin, rseFin)
 

@@ -258,40 +258,40 @@ Partial Public Class frmWizard
 
         On Error Resume Next
         Select Case TERMOLOG.Archivi.Globale.ilPonte.Archetipo
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_COLUMN ' PARETE CON PILASTRO
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro ' PARETE CON PILASTRO
                 btnPareteConPilastro.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_ANGLE 'angolo sporgente
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Angolo_sporgente 'angolo sporgente
                 btnAngoloSporgente.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_INNER  'parete interna
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_esterna_con_parete_interna  'parete interna
 
                 btnPareteInterna.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_SLAB ' parete con solaio
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_solaio ' parete con solaio
                 btnPareteConSolaio.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_BALCONY  ' SOLAIO + BALCONE
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Balcone  ' SOLAIO + BALCONE
                 btnSolaioBalcone.Checked = True
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_FRAME  'parete e finestra
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_serramento  'parete e finestra
                 btnPareteSerramento.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_SKYLIGHT  'velux
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.velux  'velux
                 btnVelux.Checked = True
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_INVESTED  ' compluvio/displuvio
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Compluvi_e_displuvi  ' compluvio/displuvio
                 btnCompluvioDispluvio.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_ROOF  ' parete e copertura
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_copertura_inclinata  ' parete e copertura
                 btnPareteCopertura.Checked = True
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_FLAT_COVERED  ' parete e copertura piana
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_copertura_piana  ' parete e copertura piana
                 btnPareteCoperturaPiana.Checked = True
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_FLOOR  ' SOLAIO TERRA nodo 8 
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Pavimento_su_terreno  ' SOLAIO TERRA nodo 8 
                 btnPavimentoSuTerreno.Checked = True
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_DIFFERENT ' parete diversa
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.parete12 ' parete diversa
                 btnPareteDiversa.Checked = True
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_ANGLE_DIFFERENT ' angolo diverso
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.angolo12 ' angolo diverso
                 btnAngoloDiverso.Checked = True
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_FRAME_BOX ' parete e cass
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_cassonetto ' parete e cass
                 btnPareteSerramentoCassonetto.Checked = True
             ' This archetype returns before any control is created or filled, so the wizard keeps
             ' its current state.
@@ -308,45 +308,45 @@ Partial Public Class frmWizard
         ' SETTA SOLO LO STRUMENTO PER VISUALIZZAR FORM E NON COLORA BOTTONI E NON RICREA OGGETTI
 
         Select Case TERMOLOG.Archivi.Globale.ilPonte.Archetipo
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_COLUMN ' PARETE CON PILASTRO
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro ' PARETE CON PILASTRO
 
                 btnPareteConPilastro.RaiseClick()
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_ANGLE 'angolo sporgente
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Angolo_sporgente 'angolo sporgente
                 btnAngoloSporgente.RaiseClick()
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_INNER  'parete interna
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_esterna_con_parete_interna  'parete interna
 
                 btnPareteInterna.RaiseClick()
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_SLAB ' parete con solaio
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_solaio ' parete con solaio
                 btnPareteConSolaio.RaiseClick()
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_BALCONY  ' SOLAIO + BALCONE
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Balcone  ' SOLAIO + BALCONE
                 btnSolaioBalcone.RaiseClick()
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_FRAME  'parete e finestra
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_serramento  'parete e finestra
 
                 btnPareteSerramento.RaiseClick()
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_SKYLIGHT  'velux 
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.velux  'velux 
                 btnVelux.RaiseClick()
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_INVESTED  ' compluvio/displuvio
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Compluvi_e_displuvi  ' compluvio/displuvio
                 btnCompluvioDispluvio.RaiseClick()
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_ROOF  ' parete e copertura
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_copertura_inclinata  ' parete e copertura
                 btnPareteCopertura.RaiseClick()
 
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_FLAT_COVERED  ' parete e copertura piana
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_copertura_piana  ' parete e copertura piana
                 btnPareteCoperturaPiana.RaiseClick()
 
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_FLOOR  ' SOLAIO TERRA nodo 8 
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Pavimento_su_terreno  ' SOLAIO TERRA nodo 8 
                 btnPavimentoSuTerreno.RaiseClick()
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_DIFFERENT ' parete diversa
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.parete12 ' parete diversa
                 btnPareteDiversa.RaiseClick()
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_ANGLE_DIFFERENT ' angolo diverso
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.angolo12 ' angolo diverso
                 btnAngoloDiverso.RaiseClick()
 
-            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_FRAME_BOX ' parete e cass
+            Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_cassonetto ' parete e cass
                 btnPareteSerramentoCassonetto.RaiseClick()
             Case TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.WPT_WALL_RECESSED_VENTILATED 'parete senza tunnel
                 Return

@@ -75,5 +75,15 @@ Namespace DevComponents.DotNetBar.Controls
         Private Sub ShowState()
             Image = If(Checked, _imageChecked, _imageUnChecked)
         End Sub
+
+        ' Which side of its text the box stands on (right-to-left text puts it on the right).
+        Public Property CheckBoxPosition As eCheckBoxPosition
+            Get
+                Return If(CheckAlign = System.Drawing.ContentAlignment.MiddleRight, eCheckBoxPosition.Right, eCheckBoxPosition.Left)
+            End Get
+            Set(value As eCheckBoxPosition)
+                CheckAlign = If(value = eCheckBoxPosition.Right, System.Drawing.ContentAlignment.MiddleRight, System.Drawing.ContentAlignment.MiddleLeft)
+            End Set
+        End Property
     End Class
 End Namespace

@@ -93,5 +93,9 @@ Namespace DevComponents.DotNetBar
         Public Property BorderType As eBorderType
         Public Property ImagePosition As eImagePosition
         Public Property ImageTextSpacing As Integer
+
+        ' The text's direction and, when vertical, whether it reads bottom to top (kept as set; drawn horizontally).
+        Public Property TextOrientation As eOrientation
+        Public Property VerticalTextTopUp As Boolean = True
     End Class
 End Namespace

@@ -6,5 +6,6 @@ Namespace Syncfusion.Windows.Forms
         [Default]
         Metro
         Office2016Colorful
+        Office2016White = 5
     End Enum
 End Namespace

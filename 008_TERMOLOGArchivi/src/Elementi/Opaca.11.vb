@@ -45,6 +45,12 @@ Namespace Elementi
             uPavimento = 262144
             ' named by part 024 (PDC)
             CONTROTERRA = 524288
+            ' named by the thermal-bridge program's archetype wizard
+            Balcone = 1048576
+            Mensola = 2097152
+            Solaio = 4194304
+            Solaio_Industrializzato = 8388608
+            PannelloSandwich = 16777216
         End Enum
 
         Public Enum E_GAS

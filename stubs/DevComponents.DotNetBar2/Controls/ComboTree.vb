@@ -85,5 +85,8 @@ Namespace DevComponents.DotNetBar.Controls
 
         ' The drop-down arrow is the list's own: this setting is kept and shows no second button.
         Public ReadOnly Property ButtonDropDown As InputButtonSettings = New InputButtonSettings(Me, New System.Windows.Forms.Button With {.Visible = False, .Width = 0})
+
+        ' Whether the text is drawn smoothed (kept as set).
+        Public Property AntiAlias As Boolean
     End Class
 End Namespace
