@@ -66,6 +66,17 @@ Namespace PontiTermici
         Esterno
         Terreno
         Znr
+        ' named by the thermal-bridge program (its drawing and FEM calculation)
+        ILeft_C = 4
+        IRight_C = 5
+        L = 6
+        R = 7
+        T = 8
+        B = 9
+        Sinistra = 10
+        Destra = 11
+        Sopra = 12
+        Sotto = 13
     End Enum
 
     Public Enum E_TIPO_CONDIZIONE_AL_CONTORNO
@@ -77,6 +88,20 @@ Namespace PontiTermici
         INTERNO
         ESTERNO
         TERRENO
+        ' named by the thermal-bridge program (its drawing, FEM calculation and Excel import)
+        Perimetrale = 3
+        di_Interpiano = 4
+        di_Fondazione = 5
+        E_Temp_Int = 6
+        Finestra = 7
+        Isoterma = 8
+        LineaDiCalcolo = 9
+        Muro = 10
+        PARZIALE = 11
+        Pavimento = 12
+        SEGMENTO = 13
+        SuperficieEsterna = 14
+        SuperficieInterna = 15
     End Enum
 
     Public Enum E_TIPO_FONDAZIONE
@@ -84,6 +109,10 @@ Namespace PontiTermici
         TRAVE
         T
         PLATEA
+        ' named by the thermal-bridge program's archetype wizard
+        AppoggiataConVespaio = 4
+        ElevataConVespaio = 5
+        ElevataSenzaVespaio = 6
     End Enum
 
 #Region "Archetipo"
@@ -129,6 +158,17 @@ Namespace PontiTermici
         <Description("Non selezionato")>
         nessuno
 
+        ' named by the thermal-bridge program (its FEM calculation)
+        Solaio_Lineare_locale_non_riscaldato = 17
+        Stellata_Ponti_Interni_2 = 18
+        ' named by the thermal-bridge program's archetype wizard
+        WPT_WALL_RECESSED_VENTILATED = 19
+        SoloaioBalcone = 20
+        Ruota_180 = 21
+        Parete_SegnapassoMuretto_balconeciglio = 22
+        Pareti_Balcone_mensola = 23
+        Pareti_Serramento = 24
+        Pareti_Serramento_velux = 25
     End Enum
 
     Public Enum E_ALLINEAMENTO
@@ -140,6 +180,11 @@ Namespace PontiTermici
     Public Enum E_DIREZIONE_PESO
         Z
         Y
+        ' named by the thermal-bridge program (boundary conditions)
+        Orizzontale = 2
+        dp_unidireevlarix = 3
+        dp_bidireevlarix = 4
+        X_POSITIVO = 5
     End Enum
 
     Public Enum E_DIREZIONE_FLUSSO
@@ -147,6 +192,10 @@ Namespace PontiTermici
         ASCENDENTE
         DISCENDENTE
         NON_SPECIFICATO
+        ' named by the thermal-bridge program (its drawing)
+        Entrante = 4
+        Uscente = 5
+        Automatica = 6
     End Enum
 #End Region
 

@@ -194,7 +194,7 @@ Public Class frmImportaXLS
         txtRse.Value = 0.04
         Me.Mostra_Comune()
         Me.CtrElencoMateriali1.nomeDB = Strumenti.Programma.Nome_db
-        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.TUTTI
+        CtrElencoMateriali1.Filtro = ctrElencoMateriali.E_COSA_MOSTRO.TUTTO
         CtrElencoMateriali1.Aggiorna()
 
         Me.CaricaDizionarioMateriali()
@@ -416,7 +416,7 @@ Public Class frmImportaXLS
         'Pulisco il ponte e glielo rinomino
         TERMOLOG.Archivi.PontiTermici.PonteTermicoFEMHelper.NominaStrati(Ponte, True)
 
-        Ponte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.CUSTOM
+        Ponte.Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.nessuno
         Ponte.Nome = "Ponte termico"
         Ponte.IdStrutturaPrincipale = 0
         Ponte.Autore = Strumenti.Abilitazione.CodiceClienteStrong
@@ -542,7 +542,7 @@ Public Class frmImportaXLS
                 End If
             Next
             poligono.Nome = poligono.Materiale.Nome
-            poligono.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.IMPORTATO
+            poligono.Origine = TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.XLS
             ' The first column triple with no coordinate pair ends the scan, so any polygons after
             ' a blank triple are never read.
             If poligono.Punti.Count = 0 Then Exit For

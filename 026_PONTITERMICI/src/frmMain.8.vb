@@ -37,7 +37,7 @@ Partial Public Class frmMain
                 Application.Exit()
                 End
             End If
-            OBJ.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.TERMOLOG_WIN)
+            OBJ.SettaProgramma(WebServiceRalvaLin.frmLogin._QualeProgramma.Termolog)
             OBJ.TopMost = True
             Dim scaduto As Boolean
             Dim NGN As Integer
@@ -334,7 +334,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Help_VideoCORSO(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Strumenti.Supporto.AvviaFilmato(Strumenti.frmFilmato.E_FILMATO.VideoCorsoCompleto)
+        Strumenti.Supporto.AvviaFilmato(Strumenti.frmFilmato.E_FILMATO.VIDEOCORSO)
     End Sub
 
     Private Sub help_MostraPannelloADestra(sender As Object, e As EventArgs)
@@ -394,7 +394,7 @@ Partial Public Class frmMain
     Private Sub Interfaccia_CreaHelpSelfService_SottoMenu2(ByVal nome As String, _
                                                            ByVal i As Strumenti.frmFAQnew.E_COSA_ESPONGO)
         On Error Resume Next
-        Dim CTR As New TERMOLOG.Archivi.ctrAiuto
+        Dim CTR As New TERMOLOG.CanneFumarie.ctrAiuto
 
         CTR.modulo = "PONTI TERMICI FEM"
         CTR.Dock = DockStyle.Fill
@@ -470,7 +470,7 @@ Partial Public Class frmMain
         Dim datauscenza As String = ""
         ' Polling is skipped in trial mode and when offline.
         If Strumenti.Programma.ConnessoInternet(connesso, datauscenza) AndAlso Not Strumenti.Programma.IsProva Then
-            Dim logi As New TERMOLOG.Archivi.it.logical.www.Service1
+            Dim logi As New TERMOLOG.Strumenti.it.logical.www4.Service1
             Dim ilproxy As String = ""
             Dim usaproxy As Boolean
             Dim portaproxy As String = ""
@@ -604,7 +604,7 @@ Partial Public Class frmMain
         NavigazioneCheckPulsante()
         ' The panel is inset by 100 px on every side. For example, a 1200×800 form gives a
         ' 1000×600 panel at (100,100).
-        PanelNavMain.Location = New Point(100, 100)
+        PanelNavMain.Location = New System.Drawing.Point(100, 100)
         PanelNavMain.Width = Me.Width - 200
         PanelNavMain.Height = Me.Height - 200
         PanelNavMain.BringToFront()

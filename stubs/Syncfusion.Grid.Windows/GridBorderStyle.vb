@@ -24,5 +24,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Office2016DarkGray = 19
         ' named by part 028 (solar)
         [Double] = 20
+        ' named by part 026 (FEM results grid)
+        Flat3D = 21
     End Enum
 End Namespace

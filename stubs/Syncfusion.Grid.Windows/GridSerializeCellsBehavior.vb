@@ -25,5 +25,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' named by part 028 (solar)
         SerializeCellsAndProperties = 20
         ExcludeHidden = 21
+        ' named by part 026 (FEM results grid)
+        UnformattedText = 22
     End Enum
 End Namespace

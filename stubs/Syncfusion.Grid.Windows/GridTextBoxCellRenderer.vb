@@ -50,5 +50,14 @@ Namespace Syncfusion.Windows.Forms.Grid
             If grid Is Nothing OrElse rowIndex < 1 OrElse colIndex < 1 OrElse rowIndex > DirectCast(grid, System.Windows.Forms.DataGridView).Rows.Count OrElse colIndex > DirectCast(grid, System.Windows.Forms.DataGridView).Columns.Count Then Return System.Drawing.Rectangle.Empty
             Return grid.GetCellDisplayRectangle(colIndex - 1, rowIndex - 1, False)
         End Function
+        ' The value in the editor: its text (the cell's text when it is not being edited).
+        Public Property ControlValue As Object
+            Get
+                Return ControlText
+            End Get
+            Set(value As Object)
+                ControlText = If(value Is Nothing, "", value.ToString())
+            End Set
+        End Property
     End Class
 End Namespace

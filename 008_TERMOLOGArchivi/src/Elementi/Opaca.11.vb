@@ -47,6 +47,12 @@ Namespace Elementi
             CONTROTERRA = 524288
             ' named by the gbXML importer (016)
             Opaca = 1048576
+            ' named by the thermal-bridge program's archetype wizard
+            Balcone = 2097152
+            Mensola = 4194304
+            Solaio = 8388608
+            Solaio_Industrializzato = 16777216
+            PannelloSandwich = 33554432
         End Enum
 
         Public Enum E_GAS

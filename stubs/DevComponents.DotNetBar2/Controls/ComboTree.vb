@@ -90,5 +90,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property SelectionClosesPopup As Boolean = True
         Public Property WatermarkFont As System.Drawing.Font
         Public Property WatermarkText As String = ""
+        ' Whether the text is drawn smoothed (kept as set).
+        Public Property AntiAlias As Boolean
     End Class
 End Namespace

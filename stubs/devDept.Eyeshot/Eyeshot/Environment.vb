@@ -47,6 +47,10 @@ Namespace devDept.Eyeshot
             Return New Point3D(p.X, p.Y, 0)
         End Function
 
+        Public Function WorldToScreen(x As Double, y As Double, z As Double) As Point3D
+            Return WorldToScreen(New Point3D(x, y, z))
+        End Function
+
         Public Function ScreenToPlane(mousePos As System.Drawing.Point, plane As Plane) As Point3D
             Dim pt As Point3D = Nothing
             ScreenToPlane(mousePos, plane, pt)
@@ -56,5 +60,9 @@ Namespace devDept.Eyeshot
         Public Function ScreenToPlane(mousePos As IList(Of System.Drawing.Point), plane As Plane) As Point3D()
             Return mousePos.Select(Function(p) ScreenToPlane(p, plane)).ToArray()
         End Function
+
+        ' The mouse action the viewport is in (selection, zoom, pan ...): on the Environment, so code holding the
+        ' viewport as an Environment sets it too.
+        Public Property ActionMode As actionType = actionType.None
     End Class
 End Namespace
