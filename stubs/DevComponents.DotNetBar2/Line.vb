@@ -32,5 +32,10 @@ Namespace DevComponents.DotNetBar.Controls
             End Select
             Return System.Drawing.Drawing2D.LineCap.Flat
         End Function
+
+        ' the designers set a transparent BackColor, which a Control accepts only with this style
+        Public Sub New()
+            SetStyle(System.Windows.Forms.ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
     End Class
 End Namespace
