@@ -121,4 +121,28 @@ Public Class IGTests
         Assert.Equal(2, strutture.Single(Function(x) x.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE).Grafica.Punti.Count)
         Assert.Equal("Roma", TERMOLOG.Archivi.ClGlobal.prog.Comune)
     End Sub
+
+    ' The level and room panels as the IG shows them: the levels list has the building's level, the
+    ' plant's room panel the room's name.
+    <Fact>
+    Public Sub PannelliLivelliELocale()
+        Using ig As New TERMOLOG.IG.IG
+            ig.IO_Nuovo()
+            ig.progettoCorrente = New TERMOLOG.Archivi.clProgetto
+            ig.pEdificio.Livelli(0).Nome = "Terra"
+            ig.pEdificio.Livelli(0).Strutture.Add(New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE) With {.Nome = "Soggiorno"})
+            ig.Show()
+            ig.Livelli_CreaControllo()
+            ig.Livelli_Aggiorna()
+            Dim livelli = ig.Controls.Find("ctrLivelli", True).OfType(Of ctrLivelli).Single()
+            Dim albero = livelli.Controls.OfType(Of DevComponents.AdvTree.AdvTree).Single()
+            Assert.Equal("Terra", albero.Nodes.Cast(Of DevComponents.AdvTree.Node).Single().Text)
+        End Using
+        Using f As New Form, pannello As New ctrLocale With {.locale = New TERMOLOG.Archivi.clLocaleImpianti With {.NomeLocale = "Soggiorno"}}
+            f.Controls.Add(pannello)
+            f.Show()
+            pannello.New_Load()
+            Assert.Equal("Soggiorno", pannello.Controls.Find("txtLocale", True).Single().Text)
+        End Using
+    End Sub
 End Class
