@@ -1,0 +1,12 @@
+' Stand-in for Syncfusion.Windows.Forms.Tools.GradientPanel (continued): the designer brackets its settings with BeginInit/EndInit.
+Namespace Syncfusion.Windows.Forms.Tools
+    Partial Public Class GradientPanel
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
+    End Class
+End Namespace
