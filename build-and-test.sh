@@ -10,7 +10,13 @@ for proj in tests/*/*.vbproj tests/*/*.csproj; do
   [ -e "$proj" ] || continue
   name=$(basename "${proj%.*}")
   dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"
-  out=$(xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+  out=$(timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+  # Mono itself now and then aborts (a libgdiplus double free) or spins in its timer thread while unloading the
+  # tests' domain: a run that ends without its summary is run once more.
+  if ! echo "$out" | grep -qE "Total: [0-9]+"; then
+    echo "$out" | tail -5
+    out=$(timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+  fi
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then status=1; failed=$((failed+1)); continue; fi
