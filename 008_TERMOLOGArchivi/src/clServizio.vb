@@ -20,6 +20,8 @@ Public Module clServizio
         Altri_strati_di_film_sottile = -4
         Film_sottile_di_diseleniuro_di_indio_rame_gallio_CIGS = -5
         Film_sottile_di_telluro_di_cadmio_CdTe = -6
+        ' the generic panel 028's wizard falls back to; appended
+        FV_Generico = -7
     End Enum
 
     Public Function COLLETTORE_STANDARD_DaEnumAString(ByVal e As E_COLLETTORE_STANDARD) As String

@@ -113,7 +113,7 @@ Public Module ServerCPM
             Case "GetPreventivi"
                 Dim r As New EstimatesJSON
                 For Each x As Commessa In commesse.Where(Function(y) y.Progetto.ProjectId = CStr(a(0)))
-                    r.Preventivi.AddRange(x.Preventivi.Select(Function(p) p.Preventivo))
+                    r.Preventivi = r.Preventivi.Concat(x.Preventivi.Select(Function(p) p.Preventivo)).ToArray()
                 Next
                 Return r
             Case "GetEstimateProduct" : Return Preventivo(commesse, CStr(a(1))).Contenuto
@@ -211,7 +211,7 @@ Public Module ServerCPM
         End If
         Dim p As PreventivoCloud = x.Preventivi.Find(Function(y) y.Preventivo.MnemonicId = o.EstimateId)
         If p Is Nothing Then
-            p = New PreventivoCloud With {.Preventivo = New Estimate With {.EstimateId = Guid.NewGuid.ToString, .ProjectId = x.Progetto.ProjectId, .MnemonicId = o.EstimateId}}
+            p = New PreventivoCloud With {.Preventivo = New Estimate With {.id = x.Preventivi.Count + 1, .EstimateId = Guid.NewGuid.ToString, .ProjectId = x.Progetto.ProjectId, .MnemonicId = o.EstimateId}}
             x.Preventivi.Add(p)
         End If
         p.Preventivo.Description = o.EstimateDescription

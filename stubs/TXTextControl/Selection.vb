@@ -14,6 +14,15 @@ Namespace TXTextControl
             ParagraphFormat = New ParagraphFormat(Me)
         End Sub
 
+        ''' <summary>A range (start, length) to give to TextControl.Selection, which selects it.</summary>
+        Public Sub New(start As Integer, length As Integer)
+            RichiestoStart = start
+            RichiestoLength = length
+            ParagraphFormat = New ParagraphFormat(Me)
+        End Sub
+        Friend ReadOnly RichiestoStart As Integer
+        Friend ReadOnly RichiestoLength As Integer
+
         Public ReadOnly Property ParagraphFormat As ParagraphFormat
 
         ''' <summary>0-based caret position; setting it empties the selection.</summary>

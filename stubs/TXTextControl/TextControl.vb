@@ -24,7 +24,7 @@ Namespace TXTextControl
         Public Sub New()
             HideSelection = False
             AcceptsTab = True
-            Selection = New Selection(Me)
+            mSelection = New Selection(Me)
             ApplicationFields = New ApplicationFieldCollection(Me)
             TextFields = New TextFieldCollection(Me)
             Sections = New SectionCollection(Me)
@@ -34,7 +34,17 @@ Namespace TXTextControl
             ResetModel()
         End Sub
 
-        Public ReadOnly Property Selection As Selection
+        Private mSelection As Selection
+        ''' <summary>The control's selection; setting a new Selection(start, length) selects that range.</summary>
+        Public Property Selection As Selection
+            Get
+                Return mSelection
+            End Get
+            Set(value As Selection)
+                If value Is Nothing Then Return
+                Me.Select(System.Math.Max(0, System.Math.Min(value.RichiestoStart, TextLength)), System.Math.Max(0, value.RichiestoLength))
+            End Set
+        End Property
         Public ReadOnly Property ApplicationFields As ApplicationFieldCollection
         Public ReadOnly Property TextFields As TextFieldCollection
         Public ReadOnly Property Sections As SectionCollection

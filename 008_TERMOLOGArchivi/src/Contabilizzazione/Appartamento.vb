@@ -20,6 +20,9 @@ Namespace Contabilizzazione
 			Partecipa
 			NonPartecipa_Autorizza
 			NonPartecipa_NonAutorizza
+			' named by 028's project data (participates but does not authorise / does not participate); appended
+			Si_ma_non_Autorizza = 3
+			Non = 4
 		End Enum
 
 		''' <summary>

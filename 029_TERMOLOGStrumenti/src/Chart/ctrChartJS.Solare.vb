@@ -72,5 +72,19 @@ Partial Public Class ctrChartJS
         End If
     End Sub
 
+    ''' <summary>
+    ''' Writes the page of a probe's hourly readings (named by the solar program, 028, for the year's irradiance): one
+    ''' value of valori per hour from inizio on (up to fine's end of month), rounded to decimali places, as a line named
+    ''' serie. NomeFile gets a temporary page when empty. Call CaricaGrafico afterwards to show it.
+    ''' </summary>
+    Public Sub SetGrafico_Sonda(serie As String, inizio As Date, fine As Date, valori As List(Of Double), decimali As Integer)
+        If String.IsNullOrEmpty(NomeFile) Then NomeFile = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Name & "_" & Guid.NewGuid().ToString("N") & ".html")
+        Dim ultima As Date = fine.AddMonths(1)
+        Dim n As Integer = CInt(System.Math.Min(valori.Count, (ultima - inizio).TotalHours))
+        Dim categorie As String = String.Join(", ", Enumerable.Range(0, n).Select(Function(h) "'" & inizio.AddHours(h).ToString("dd/MM HH") & "'"))
+        Dim dati As String = String.Join(", ", valori.Take(n).Select(Function(v) Str(System.Math.Round(v, decimali)).Trim()))
+        ChartHelper.GeneraChart_Line(NomeFile, Width, Height, If(serie, ""), "", "", categorie, "{ name: '" & If(serie, "").Replace("'", "\'") & "', data: [" & dati & "] }, ", "null", False)
+    End Sub
+
 End Class
 End Namespace
