@@ -12,7 +12,7 @@ Namespace devDept.Eyeshot
             Me.Settings = settings
         End Sub
 
-        Protected Overrides Sub DoWork()
+        Public Overrides Sub DoWork()
         End Sub
 
         Public Sub Print(e As System.Drawing.Printing.PrintPageEventArgs)

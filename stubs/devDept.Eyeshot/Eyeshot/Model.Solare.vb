@@ -5,5 +5,9 @@ Namespace devDept.Eyeshot
         Public Sub ZoomFit(margin As Integer)
             ZoomFit()
         End Sub
+
+        ' Opens a scene saved in the engine's own binary format: the stand-in reads none of it, so the scene stays as it is.
+        Public Sub OpenFile(fileName As String)
+        End Sub
     End Class
 End Namespace

@@ -28,7 +28,7 @@ Namespace devDept.Eyeshot.Translators
             _fileName = fileName
         End Sub
 
-        Protected Overrides Sub DoWork()
+        Public Overrides Sub DoWork()
             Dim inv = Globalization.CultureInfo.InvariantCulture
             Using w As New IO.StreamWriter(_fileName)
                 w.WriteLine("0" & vbLf & "SECTION" & vbLf & "2" & vbLf & "ENTITIES")

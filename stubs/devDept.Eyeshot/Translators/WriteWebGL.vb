@@ -12,7 +12,7 @@ Namespace devDept.Eyeshot.Translators
             template = templatePath
         End Sub
 
-        Protected Overrides Sub DoWork()
+        Public Overrides Sub DoWork()
             If IO.File.Exists(template) Then IO.File.Copy(template, fileName, True)
         End Sub
     End Class
