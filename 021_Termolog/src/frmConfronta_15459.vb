@@ -65,17 +65,17 @@ Public Class frmConfronta_15459
             Dim descr As String = String.Empty
 
             Select Case TipoSelezionato
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali
                     descr = My.Resources.I_costi_di_investimento_inizia & vbCrLf & My.Resources.Per_ogni_voce_di_costo_è_possi
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Periodico
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici
                     descr = My.Resources.I_costi_periodici_comprendono_ & vbCrLf & My.Resources.Sono_costi_periodici_ad_esempi
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Beneficio
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici
                     descr = My.Resources.Il_beneficio_energetico_ottenu
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Tantum
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum
                     descr = My.Resources.Durante_la_vita_utile_dell_edi & vbCrLf & My.Resources.È_possibile_quindi_specificare
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento
                     descr = My.Resources.Al_termine_della_vita_utile_de & vbCrLf & My.Resources.Il_costo_di_smaltimento_viene_
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.IncentiviPrestiti
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi
                     descr = My.Resources.Il_progetto_può_essere_sostenu & My.Resources.Ciascun_flusso_di_cassa_defini & My.Resources.I_valori_inseriti_con_segno_po
             End Select
 
@@ -90,17 +90,17 @@ Public Class frmConfronta_15459
     Private ReadOnly Property GrigliaSelezionata As Syncfusion.Windows.Forms.Grid.GridControl
         Get
             Select Case TipoSelezionato
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali
                     Return gridCostiIniziali
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Periodico
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici
                     Return gridCostiPeriodici
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Beneficio
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici
                     Return gridRicavi
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Tantum
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum
                     Return gridCostiTantum
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento
                     Return gridCostiSmalt
-                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.IncentiviPrestiti
+                Case Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi
                     Return gridIncentiviPrestiti
                 Case Else
                     Return Nothing
@@ -445,16 +445,16 @@ Public Class frmConfronta_15459
         lblDescrizione.Text = Me.DescrizioneTipoSelezionato
 
         'toolstrip dei costi iniziali
-        btnImporta.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale)
+        btnImporta.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali)
         ' The bonus controls appear on the initial-cost tab, where deductible costs are entered,
         ' and on the incentives tab, where the resulting incentive is shown.
-        SeparatorBonus.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.IncentiviPrestiti)
-        lblBonus.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.IncentiviPrestiti)
-        cmbBonus.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.IncentiviPrestiti)
+        SeparatorBonus.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi)
+        lblBonus.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi)
+        cmbBonus.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Incentivi)
 
         'toolstrip dei costi periodici e ricavi periodici
-        SeparatorEstendi.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Periodico) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Beneficio)
-        chkEstendi.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Periodico) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Beneficio)
+        SeparatorEstendi.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
+        chkEstendi.Visible = (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici) OrElse (TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
 
         'messa a fuoco della griglia
         Me.GrigliaSelezionata.BringToFront()
@@ -752,15 +752,15 @@ Public Class frmConfronta_15459
 
         ' Checks stop at the first failing grid, so only one message appears and the user is taken
         ' to that cell.
-        If Not Me.ControllaQuantita(Me.gridCostiIniziali, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale) Then Return False
-        If Not Me.ControllaQuantita(Me.gridCostiPeriodici, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Periodico) Then Return False
-        If Not Me.ControllaQuantita(Me.gridRicavi, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Beneficio) Then Return False
-        If Not Me.ControllaQuantita(Me.gridCostiTantum, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Tantum) Then Return False
-        If Not Me.ControllaQuantita(Me.gridCostiSmalt, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento) Then Return False
+        If Not Me.ControllaQuantita(Me.gridCostiIniziali, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) Then Return False
+        If Not Me.ControllaQuantita(Me.gridCostiPeriodici, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici) Then Return False
+        If Not Me.ControllaQuantita(Me.gridRicavi, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici) Then Return False
+        If Not Me.ControllaQuantita(Me.gridCostiTantum, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum) Then Return False
+        If Not Me.ControllaQuantita(Me.gridCostiSmalt, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento) Then Return False
 
         ' i costi iniziali e quelli relativi allo smaltimento non possono avere vita utile zero
-        If Not Me.ControllaVitaUtile(Me.gridCostiIniziali, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale) Then Return False
-        If Not Me.ControllaVitaUtile(Me.gridCostiIniziali, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento) Then Return False
+        If Not Me.ControllaVitaUtile(Me.gridCostiIniziali, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali) Then Return False
+        If Not Me.ControllaVitaUtile(Me.gridCostiIniziali, Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento) Then Return False
 
         Return True
     End Function
@@ -793,9 +793,9 @@ Public Class frmConfronta_15459
             ' Zero or negative life is rejected. On failure the tab is switched and the cursor
             ' placed on the offending cell before returning False.
             If CDbl(grid(r, E_COLONNE.VitaAnno).CellValue) <= 0 Then
-                If tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale Then
+                If tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
                     MsgBox(My.Resources.Un_costo_iniziale_deve_avere_u, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
-                ElseIf tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Smaltimento Then
+                ElseIf tipo = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento Then
                     MsgBox(My.Resources.Un_costo_di_smaltimento_non_pu, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                 End If
                 Call Mostra(tipo)
@@ -972,12 +972,12 @@ Public Class frmConfronta_15459
         grid(rowIndex, E_COLONNE.Quantita).CellValue = 1
         ' This relies on the declared order of E_TIPO_COSTO. Types up to Beneficio get a default
         ' life of 20 years and later types get 0. Reordering the enum changes these defaults.
-        grid(rowIndex, E_COLONNE.VitaAnno).CellValue = IIf(TipoSelezionato <= Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Beneficio, 20, 0)
+        grid(rowIndex, E_COLONNE.VitaAnno).CellValue = IIf(TipoSelezionato <= Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici, 20, 0)
         ' Column 5 is the growth rate in the periodic, revenue, one-off and disposal grids, and
         ' the duration in the incentives grid. A zero here is the neutral default for all of them.
         grid(rowIndex, E_COLONNE.Manut_Perc).CellValue = 0
 
-        If TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale Then
+        If TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
             grid(rowIndex, E_COLONNE.Manut_Costo).CellValue = 0
             grid(rowIndex, E_COLONNE.Manut_Tasso).CellValue = 0
             grid(rowIndex, E_COLONNE.Smalt_Perc).CellValue = 0
@@ -991,7 +991,7 @@ Public Class frmConfronta_15459
         ' The current cell is moved along the new row before it settles on the description column.
         grid.CurrentCell.MoveTo(rowIndex, E_COLONNE.Manut_Perc, Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None)
 
-        If TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale Then
+        If TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
             grid.CurrentCell.MoveTo(rowIndex, E_COLONNE.Manut_Tasso, Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None)
             grid.CurrentCell.MoveTo(rowIndex, E_COLONNE.Smalt_Perc, Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None)
             grid.CurrentCell.MoveTo(rowIndex, E_COLONNE.Smalt_Tasso, Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None)
@@ -1051,7 +1051,7 @@ Public Class frmConfronta_15459
         grid(nuovaRiga, E_COLONNE.VitaAnno).CellValue = grid(rowIndex, E_COLONNE.VitaAnno).CellValue
         grid(nuovaRiga, E_COLONNE.Manut_Perc).CellValue = grid(rowIndex, E_COLONNE.Manut_Perc).CellValue
 
-        If TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale Then
+        If TipoSelezionato = Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
             grid(nuovaRiga, E_COLONNE.Manut_Costo).CellValue = grid(rowIndex, E_COLONNE.Manut_Costo).CellValue
             grid(nuovaRiga, E_COLONNE.Manut_Tasso).CellValue = grid(rowIndex, E_COLONNE.Manut_Tasso).CellValue
             grid(nuovaRiga, E_COLONNE.Smalt_Perc).CellValue = grid(rowIndex, E_COLONNE.Smalt_Perc).CellValue
@@ -1213,7 +1213,7 @@ Public Class frmConfronta_15459
         On Error Resume Next
 
         ' mostra griglia dei costi iniziali (default)
-        Call Mostra(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.Iniziale)
+        Call Mostra(Archivi.Certificazione.clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali)
 
         If Scenario Is Nothing Then
             Me.Close()

@@ -10,5 +10,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         SelectAll = 16
         ClickOnCellText = 32
         SingleClick = 64
+        ' the grid's usual way: a double click opens the editor with the caret where clicked
+        [Default] = 12
     End Enum
 End Namespace

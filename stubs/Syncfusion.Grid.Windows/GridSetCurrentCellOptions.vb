@@ -8,5 +8,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         SelectCurrentCellContent = 4
         SelectCurrentCell = 8
         MoveAcross = 16
+        ' moving may go into a cell whose editor then opens
+        AllowEnter = 32
     End Enum
 End Namespace
