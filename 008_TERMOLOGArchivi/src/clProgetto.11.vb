@@ -108,30 +108,6 @@ Partial Public Class clProgetto
         E_6_3
         E_7
         E_8
-        ' named by 028's project-data controls (another classification's codes); appended
-        ND = 14
-        E_1 = 15
-        E_4 = 16
-        E_6 = 17
-        E_9 = 18
-        E_10 = 19
-        E_11 = 20
-        E_12 = 21
-        ALTRO = 22
-        A = 23
-        B = 24
-        C = 25
-        D = 26
-        E = 27
-        F = 28
-        M = 29
-        R = 30
-        T = 31
-        S = 32
-        U = 33
-        V = 34
-        X = 35
-        ALLA_13 = 36
     End Enum
     ''' <summary>
     ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
