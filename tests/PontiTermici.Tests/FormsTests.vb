@@ -48,4 +48,14 @@ Public Class FormsTests
             Assert.Equal(0, c.Dove)
         End Using
     End Sub
+
+    ' drawing: frmMain's drawing control builds its whole designer, so its Load finds the DXF viewer
+    <Fact>
+    Public Sub DrawingLoadsViewer()
+        Using f As New Form(), c As New ctrDisegno()
+            f.Controls.Add(c) : f.Show() : Application.DoEvents()
+            Dim v = CType(GetType(ctrDisegno).GetProperty("DxfViewer1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c), TERMOLOG.DXF_Viewer.DXFViewer)
+            Assert.Equal(TERMOLOG.DXF_Viewer.DXFViewer.E_APPLICAZIONE.PontiFEM, v.Applicazione)
+        End Using
+    End Sub
 End Class
