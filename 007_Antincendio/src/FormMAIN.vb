@@ -1066,7 +1066,7 @@ Public Class FormMAIN
 
         On Error Resume Next
 
-        Dim myctrAiuto As New TERMOLOG.CanneFumarie.ctrAiuto
+        Dim myctrAiuto As New TERMOLOG.Archivi.ctrAiuto
         myctrAiuto.modulo = "ANTINCENDIO"
         myctrAiuto.Dock = DockStyle.Fill
         AddHandler myctrAiuto.apriFAQ, AddressOf Aiuto_FAQ

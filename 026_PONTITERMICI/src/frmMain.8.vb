@@ -394,7 +394,7 @@ Partial Public Class frmMain
     Private Sub Interfaccia_CreaHelpSelfService_SottoMenu2(ByVal nome As String, _
                                                            ByVal i As Strumenti.frmFAQnew.E_COSA_ESPONGO)
         On Error Resume Next
-        Dim CTR As New TERMOLOG.CanneFumarie.ctrAiuto
+        Dim CTR As New TERMOLOG.Archivi.ctrAiuto
 
         CTR.modulo = "PONTI TERMICI FEM"
         CTR.Dock = DockStyle.Fill

@@ -76,5 +76,12 @@ Namespace My.Resources
                 Return ResourceManager.GetString("Societa", resourceCulture)
             End Get
         End Property
+        ' an image of the help panel ctrAiuto (blank placeholder in Resources.g1.resx; faq_aiuto is declared in Resources.6)
+        Public ReadOnly Property aria_16() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("aria_16", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
     End Module
 End Namespace

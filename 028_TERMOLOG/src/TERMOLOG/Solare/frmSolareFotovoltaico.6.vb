@@ -137,7 +137,7 @@ Partial Public Class frmSolareFotovoltaico
         On Error Resume Next
         ' A single ctrAiuto fills the help panel and sends its FAQ, video, quick ticket and ticket
         ' requests to this form.
-        Dim utente As New CanneFumarie.ctrAiuto
+        Dim utente As New Archivi.ctrAiuto
         utente.modulo = "COMUNITÀ ENERGETICHE"
         utente.Dock = DockStyle.Fill
         AddHandler utente.apriFAQ, AddressOf Aiuto_FAQ

@@ -284,7 +284,7 @@ Partial Public Class frmSolareTermico_11328_11300
         'LOGICA DEL CONTROLLO MOSTRATO NEL PANNELLO A DESTRA DA ITEMHELP
         On Error Resume Next
         ' Each call adds one more container to ItemPanelHelp.
-        Dim ctrHOTANA As New CanneFumarie.ctrAiuto With {.modulo = "SOLARE"}
+        Dim ctrHOTANA As New Archivi.ctrAiuto With {.modulo = "SOLARE"}
         ctrHOTANA.Dock = DockStyle.Fill
         AddHandler ctrHOTANA.apriFAQ, AddressOf Aiuto_FAQ
         AddHandler ctrHOTANA.apriVideo, AddressOf Help_VideoCORSO

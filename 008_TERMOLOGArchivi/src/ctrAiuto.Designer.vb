@@ -1,4 +1,4 @@
-Namespace TERMOLOG.CanneFumarie
+Namespace Global.TERMOLOG.Archivi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrAiuto
     Inherits System.Windows.Forms.UserControl
@@ -204,7 +204,7 @@ Partial Class ctrAiuto
         Me.btnEbook.Dock = System.Windows.Forms.DockStyle.Fill
         Me.btnEbook.FocusCuesEnabled = False
         Me.btnEbook.Font = New System.Drawing.Font("Segoe UI", 10.0!)
-        Me.btnEbook.Image = Global.My.Resources.Resources.aria_16
+        Me.btnEbook.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.btnEbook.Location = New System.Drawing.Point(3, 603)
         Me.btnEbook.Name = "btnEbook"
         Me.btnEbook.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(3)
@@ -382,7 +382,7 @@ Partial Class ctrAiuto
         'PictureBox1
         '
         Me.PictureBox1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox1.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox1.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox1.Location = New System.Drawing.Point(11, 3)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(50, 50)
@@ -393,7 +393,7 @@ Partial Class ctrAiuto
         'PictureBox2
         '
         Me.PictureBox2.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox2.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox2.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox2.Location = New System.Drawing.Point(67, 3)
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.Size = New System.Drawing.Size(50, 50)
@@ -404,7 +404,7 @@ Partial Class ctrAiuto
         'PictureBox3
         '
         Me.PictureBox3.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox3.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox3.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox3.Location = New System.Drawing.Point(123, 3)
         Me.PictureBox3.Name = "PictureBox3"
         Me.PictureBox3.Size = New System.Drawing.Size(50, 50)
@@ -415,7 +415,7 @@ Partial Class ctrAiuto
         'PictureBox4
         '
         Me.PictureBox4.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox4.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox4.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox4.Location = New System.Drawing.Point(179, 3)
         Me.PictureBox4.Name = "PictureBox4"
         Me.PictureBox4.Size = New System.Drawing.Size(50, 50)
@@ -426,7 +426,7 @@ Partial Class ctrAiuto
         'PictureBox5
         '
         Me.PictureBox5.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox5.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox5.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox5.Location = New System.Drawing.Point(235, 3)
         Me.PictureBox5.Name = "PictureBox5"
         Me.PictureBox5.Size = New System.Drawing.Size(50, 50)
@@ -437,7 +437,7 @@ Partial Class ctrAiuto
         'PictureBox6
         '
         Me.PictureBox6.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox6.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox6.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox6.Location = New System.Drawing.Point(291, 3)
         Me.PictureBox6.Name = "PictureBox6"
         Me.PictureBox6.Size = New System.Drawing.Size(50, 50)
@@ -448,7 +448,7 @@ Partial Class ctrAiuto
         'PictureBox7
         '
         Me.PictureBox7.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox7.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox7.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox7.Location = New System.Drawing.Point(347, 3)
         Me.PictureBox7.Name = "PictureBox7"
         Me.PictureBox7.Size = New System.Drawing.Size(50, 50)
@@ -459,7 +459,7 @@ Partial Class ctrAiuto
         'PictureBox8
         '
         Me.PictureBox8.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox8.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox8.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox8.Location = New System.Drawing.Point(11, 59)
         Me.PictureBox8.Name = "PictureBox8"
         Me.PictureBox8.Size = New System.Drawing.Size(50, 50)
@@ -470,7 +470,7 @@ Partial Class ctrAiuto
         'PictureBox9
         '
         Me.PictureBox9.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox9.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox9.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox9.Location = New System.Drawing.Point(67, 59)
         Me.PictureBox9.Name = "PictureBox9"
         Me.PictureBox9.Size = New System.Drawing.Size(50, 50)
@@ -481,7 +481,7 @@ Partial Class ctrAiuto
         'PictureBox10
         '
         Me.PictureBox10.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox10.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox10.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox10.Location = New System.Drawing.Point(123, 59)
         Me.PictureBox10.Name = "PictureBox10"
         Me.PictureBox10.Size = New System.Drawing.Size(50, 50)
@@ -492,7 +492,7 @@ Partial Class ctrAiuto
         'PictureBox11
         '
         Me.PictureBox11.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox11.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox11.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox11.Location = New System.Drawing.Point(179, 59)
         Me.PictureBox11.Name = "PictureBox11"
         Me.PictureBox11.Size = New System.Drawing.Size(50, 50)
@@ -503,7 +503,7 @@ Partial Class ctrAiuto
         'PictureBox12
         '
         Me.PictureBox12.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox12.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox12.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox12.Location = New System.Drawing.Point(235, 59)
         Me.PictureBox12.Name = "PictureBox12"
         Me.PictureBox12.Size = New System.Drawing.Size(50, 50)
@@ -514,7 +514,7 @@ Partial Class ctrAiuto
         'PictureBox13
         '
         Me.PictureBox13.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox13.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox13.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox13.Location = New System.Drawing.Point(291, 59)
         Me.PictureBox13.Name = "PictureBox13"
         Me.PictureBox13.Size = New System.Drawing.Size(50, 50)
@@ -525,7 +525,7 @@ Partial Class ctrAiuto
         'PictureBox14
         '
         Me.PictureBox14.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox14.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox14.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox14.Location = New System.Drawing.Point(347, 59)
         Me.PictureBox14.Name = "PictureBox14"
         Me.PictureBox14.Size = New System.Drawing.Size(50, 50)
@@ -536,7 +536,7 @@ Partial Class ctrAiuto
         'PictureBox15
         '
         Me.PictureBox15.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox15.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox15.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox15.Location = New System.Drawing.Point(11, 115)
         Me.PictureBox15.Name = "PictureBox15"
         Me.PictureBox15.Size = New System.Drawing.Size(50, 50)
@@ -547,7 +547,7 @@ Partial Class ctrAiuto
         'PictureBox16
         '
         Me.PictureBox16.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox16.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox16.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox16.Location = New System.Drawing.Point(67, 115)
         Me.PictureBox16.Name = "PictureBox16"
         Me.PictureBox16.Size = New System.Drawing.Size(50, 50)
@@ -558,7 +558,7 @@ Partial Class ctrAiuto
         'PictureBox17
         '
         Me.PictureBox17.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox17.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox17.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox17.Location = New System.Drawing.Point(123, 115)
         Me.PictureBox17.Name = "PictureBox17"
         Me.PictureBox17.Size = New System.Drawing.Size(50, 50)
@@ -569,7 +569,7 @@ Partial Class ctrAiuto
         'PictureBox18
         '
         Me.PictureBox18.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox18.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox18.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox18.Location = New System.Drawing.Point(179, 115)
         Me.PictureBox18.Name = "PictureBox18"
         Me.PictureBox18.Size = New System.Drawing.Size(50, 50)
@@ -580,7 +580,7 @@ Partial Class ctrAiuto
         'PictureBox19
         '
         Me.PictureBox19.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox19.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox19.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox19.Location = New System.Drawing.Point(235, 115)
         Me.PictureBox19.Name = "PictureBox19"
         Me.PictureBox19.Size = New System.Drawing.Size(50, 50)
@@ -591,7 +591,7 @@ Partial Class ctrAiuto
         'PictureBox20
         '
         Me.PictureBox20.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox20.Image = Global.My.Resources.Resources.aria_16
+        Me.PictureBox20.Image = Global.TERMOLOG.Archivi.My.Resources.Resources.aria_16
         Me.PictureBox20.Location = New System.Drawing.Point(291, 115)
         Me.PictureBox20.Name = "PictureBox20"
         Me.PictureBox20.Size = New System.Drawing.Size(50, 50)

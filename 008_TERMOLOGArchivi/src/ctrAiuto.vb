@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 
 
-Namespace TERMOLOG.CanneFumarie
+Namespace Global.TERMOLOG.Archivi
     Public Class ctrAiuto
         Public Event apriFAQ(ByVal sender As Object, ByVal e As System.EventArgs)
         Public Event apriVideo(ByVal sender As Object, ByVal e As System.EventArgs)
