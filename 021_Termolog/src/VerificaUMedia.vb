@@ -180,7 +180,7 @@ Public Class VerificaUMedia
                 ' For an unheated-zone structure VersoDisp stays Nothing. VB string equality
                 ' treats Nothing as "", so the lookups below match it with verso "" or
                 ' Nothing.
-                If .versoEnum <> Archivi.ClGlobal.E_VERSO.ZNR Then
+                If .versoEnum <> Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                     VersoDisp = .verso
                 End If
                 U = .U
@@ -197,7 +197,7 @@ Public Class VerificaUMedia
         End Sub
         Public ReadOnly Property VersoZNR As Boolean
             Get
-                VersoZNR = Verso = Archivi.ClGlobal.E_VERSO.ZNR
+                VersoZNR = Verso = Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
             End Get
         End Property
 
