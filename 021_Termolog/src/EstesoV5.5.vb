@@ -10,7 +10,7 @@ Partial Public Class EstesoV5
 
 
 
-    Private Sub uta(ed As Edificio.Edificio, centr As cl_CentraleTermica, ByVal i As Integer, ByRef impianti() As Termolog.APEV5.documentoDatiCalcoloImpianto)
+    Private Sub uta(ed As Edificio.Edificio, centr As cl_CentraleTermica, ByVal i As Integer, ByRef impianti() As APEV5.documentoDatiCalcoloImpianto)
         ' Under On Error Resume Next, a failing statement is skipped and the loop goes on, so a
         ' missing item leaves its fields at their defaults instead of stopping the export.
         On Error Resume Next
@@ -24,19 +24,19 @@ Partial Public Class EstesoV5
         ReDim impianti(i).UTA(collezUTA.Count)
 
         For contaUTA = 0 To collezUTA.Count - 1
-            impianti(i).UTA(contaUTA) = New Termolog.APEV5.typeUTA
+            impianti(i).UTA(contaUTA) = New APEV5.typeUTA
             impianti(i).UTA(contaUTA).descrizione = collezUTA.Item(contaUTA).Nome
             impianti(i).UTA(contaUTA).deumidificatore = collezUTA.Item(contaUTA).boolDeUmidificazione
             impianti(i).UTA(contaUTA).umidificatore = collezUTA.Item(contaUTA).boolUmidificazione
             impianti(i).UTA(contaUTA).recuperatore = collezUTA.Item(contaUTA).boolRecuperoCalore
             impianti(i).UTA(contaUTA).efficienzaRecuperatore = collezUTA.Item(contaUTA).RecuperoCalore_PercEfficienzaNom
 
-            impianti(i).UTA(contaUTA).risultati = New Termolog.APEV5.typeUTARisultati
-            impianti(i).UTA(contaUTA).risultati.valoriAnnuali = New Termolog.APEV5.typeUTARisultatiValoriAnnuali
+            impianti(i).UTA(contaUTA).risultati = New APEV5.typeUTARisultati
+            impianti(i).UTA(contaUTA).risultati.valoriAnnuali = New APEV5.typeUTARisultatiValoriAnnuali
             ReDim impianti(i).UTA(contaUTA).risultati.valoriMensili(11)
 
             For x As Integer = 0 To 11
-                impianti(i).UTA(contaUTA).risultati.valoriMensili(x) = New Termolog.APEV5.typeUTARisultatiMese
+                impianti(i).UTA(contaUTA).risultati.valoriMensili(x) = New APEV5.typeUTARisultatiMese
                 ' DettagliImpianto.UTA is read with the same index as collezUTA, so both lists
                 ' must hold the active units in the same order. Each value is divided by 3.6
                 ' before storing, e.g. 36 + 18 gives 10 + 5 = 15.
@@ -53,7 +53,7 @@ Partial Public Class EstesoV5
     End Sub
 
 
-    Private Sub accumulo(acc As Archivi.cl_Accumulo, ByVal i As Integer, ByVal j As Integer, ByRef impianti() As Termolog.APEV5.documentoDatiCalcoloImpianto, servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica)
+    Private Sub accumulo(acc As Archivi.cl_Accumulo, ByVal i As Integer, ByVal j As Integer, ByRef impianti() As APEV5.documentoDatiCalcoloImpianto, servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica)
         On Error Resume Next
 
         'Collegamento agli accumuli Datistorici per gestire imppostazione volume e Ubicazione
@@ -71,7 +71,7 @@ Partial Public Class EstesoV5
 
         'Dimensionamento e ridimensionamento array
         ReDim Preserve impianti(i).accumulo(j)
-        impianti(i).accumulo(j) = New Termolog.APEV5.typeAccumulo
+        impianti(i).accumulo(j) = New APEV5.typeAccumulo
         impianti(i).accumulo(j).dispersioneTermica = acc.Kboll
         impianti(i).accumulo(j).volume = acc.VolumeAccumulo
         impianti(i).accumulo(j).temperaturaMedia = acc.Teta_s
@@ -92,8 +92,8 @@ Partial Public Class EstesoV5
                 impianti(i).accumulo(j).ubicazione = 2
         End Select
 
-        impianti(i).accumulo(j).risultati = New Termolog.APEV5.typeAccumuloRisultati
-        impianti(i).accumulo(j).risultati.perditeAccumulo = New Termolog.APEV5.typeValoriMensiliAnnuale
+        impianti(i).accumulo(j).risultati = New APEV5.typeAccumuloRisultati
+        impianti(i).accumulo(j).risultati.perditeAccumulo = New APEV5.typeValoriMensiliAnnuale
         ReDim impianti(i).accumulo(j).risultati.perditeAccumulo.valoriMensili(11)
         For x As Integer = 0 To 11
             ' The service picks which loss series to export. The combined service adds both, e.g.
@@ -117,14 +117,14 @@ Partial Public Class EstesoV5
     End Sub
 
 
-    Private Sub DistribuzioneAcqua(guid_si As String, distrib As cl_Distribuzione_SI_Acqua_H_C, i As Integer, ByRef distribuzione As Termolog.APEV5.documentoDatiCalcoloImpiantoCircuito, raffrescamento As Boolean)
+    Private Sub DistribuzioneAcqua(guid_si As String, distrib As cl_Distribuzione_SI_Acqua_H_C, i As Integer, ByRef distribuzione As APEV5.documentoDatiCalcoloImpiantoCircuito, raffrescamento As Boolean)
         On Error Resume Next
 
         Dim j As Integer
 
-        Dim distr As New Termolog.APEV5.typeCircuitoIdraulico
-        distr.risultati = New Termolog.APEV5.typeCircuitoIdraulicoRisultati
-        distr.risultati.valoriAnnuali = New Termolog.APEV5.typeRisultatiSottosistema
+        Dim distr As New APEV5.typeCircuitoIdraulico
+        distr.risultati = New APEV5.typeCircuitoIdraulicoRisultati
+        distr.risultati.valoriAnnuali = New APEV5.typeRisultatiSottosistema
         ' Everything is set to zero first so that the += sums and the month objects exist even
         ' when a later statement fails and is skipped.
         distr.risultati.valoriAnnuali.efficienza = 0
@@ -136,7 +136,7 @@ Partial Public Class EstesoV5
         ReDim distr.risultati.valoriMensili(11)
 
         For x As Integer = 0 To 11
-            distr.risultati.valoriMensili(x) = New Termolog.APEV5.typeRisultatiSottosistema
+            distr.risultati.valoriMensili(x) = New APEV5.typeRisultatiSottosistema
             distr.risultati.valoriMensili(x).efficienza = 0
             distr.risultati.valoriMensili(x).energiaElettrica = 0
             distr.risultati.valoriMensili(x).energiaInIngresso = 0
@@ -188,7 +188,7 @@ Partial Public Class EstesoV5
                     distr.temperaturaMediaFluido(x) = (ram_c.Teta_f_des + ram_c.Teta_r_des) / 2
                     ' A fresh month object replaces the zeroed one, so the += lines below start
                     ' from that object's defaults.
-                    distr.risultati.valoriMensili(x) = New Termolog.APEV5.typeRisultatiSottosistema
+                    distr.risultati.valoriMensili(x) = New APEV5.typeRisultatiSottosistema
                     distr.risultati.valoriMensili(x).fabbisogno += SI_C.outDISIdro.Qd_out(x) / 3.6
                     distr.risultati.valoriMensili(x).energiaInIngresso += SI_C.outDISIdro.Qd_in(x) / 3.6
                     distr.risultati.valoriMensili(x).perdite += SI_C.outDISIdro.Ql_d(x) / 3.6
@@ -209,7 +209,7 @@ Partial Public Class EstesoV5
                 For x = 0 To 11
                     ' The sum is converted to Single before halving, e.g. 70 + 50 gives 60.
                     distr.temperaturaMediaFluido(x) = CSng(ram_h.Teta_f_des + ram_h.Teta_r_des) / 2
-                    distr.risultati.valoriMensili(x) = New Termolog.APEV5.typeRisultatiSottosistema
+                    distr.risultati.valoriMensili(x) = New APEV5.typeRisultatiSottosistema
                     distr.risultati.valoriMensili(x).fabbisogno += SI_H.outDISIdro.Qd_out(x) / 3.6
                     distr.risultati.valoriMensili(x).energiaInIngresso += SI_H.outDISIdro.Qd_in(x) / 3.6
                     distr.risultati.valoriMensili(x).perdite += SI_H.outDISIdro.Ql_d(x) / 3.6
@@ -251,7 +251,7 @@ Partial Public Class EstesoV5
                 Next
                 Dim x As Integer
                 For x = 0 To 11
-                    distr.risultati.valoriMensili(x) = New Termolog.APEV5.typeRisultatiSottosistema
+                    distr.risultati.valoriMensili(x) = New APEV5.typeRisultatiSottosistema
                     ' Unlike the tabular method, Ql_d is not read here. Losses are derived further
                     ' down.
                     distr.risultati.valoriMensili(x).fabbisogno += SI_C.outDISIdro.Qd_out(x) / 3.6
@@ -272,7 +272,7 @@ Partial Public Class EstesoV5
 
                 Dim x As Integer
                 For x = 0 To 11
-                    distr.risultati.valoriMensili(x) = New Termolog.APEV5.typeRisultatiSottosistema
+                    distr.risultati.valoriMensili(x) = New APEV5.typeRisultatiSottosistema
                     distr.risultati.valoriMensili(x).fabbisogno += SI_H.outDISIdro.Qd_out(x) / 3.6
                     distr.risultati.valoriMensili(x).energiaInIngresso += SI_H.outDISIdro.Qd_in(x) / 3.6
                     distr.risultati.valoriMensili(x).energiaElettrica += SI_H.outDISIdro.Qaux_d(x) / 3.6
@@ -350,7 +350,7 @@ Partial Public Class EstesoV5
 
                 U_medio = U_medio / 12
 
-                distr.listaTubazioni(index) = New Termolog.APEV5.typeCircuitoIdraulicoTubazione
+                distr.listaTubazioni(index) = New APEV5.typeCircuitoIdraulicoTubazione
                 distr.listaTubazioni(index).lunghezza = distrib.Tubazioni(index).Lunghezza
 
                 ' The insulation flag depends only on pipe material. Types not listed keep the
@@ -381,7 +381,7 @@ Partial Public Class EstesoV5
             Next index
         End If
 
-        distribuzione.Item = New Termolog.APEV5.typeCircuitoIdraulico
+        distribuzione.Item = New APEV5.typeCircuitoIdraulico
         ' The circuit is assigned to the output only after all fields are filled, so the caller
         ' sees one finished object.
         distribuzione.Item = distr

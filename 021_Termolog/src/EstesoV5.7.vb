@@ -207,7 +207,7 @@ Partial Public Class EstesoV5
 
                     ReDim Preserve confineesterno.PonteTermico(iponte)
 
-                    confineesterno.PonteTermico(iponte) = New Termolog.APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineEsternoPonteTermico
+                    confineesterno.PonteTermico(iponte) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineEsternoPonteTermico
                     confineesterno.PonteTermico(iponte).descrizione = disp.nome
 
                     ' For thermal bridges U holds the linear transmittance and AreaNetta holds the

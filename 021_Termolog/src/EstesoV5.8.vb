@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Syncfusion.XlsIO
 Imports Syncfusion.Windows.Forms.Grid
-Imports Termolog.APEV5
+Imports ImportatoreXMLV5.APEV5
 Imports TERMOLOG.Computi
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports CHNM_Zone
@@ -50,7 +50,7 @@ Partial Public Class EstesoV5
                 ' Grows the array to ivetrata + 1 elements, keeping earlier entries. Slot ivetrata
                 ' is then filled and the counter advanced.
                 ReDim Preserve confineambienteclimatizzato.superficieVetrata(ivetrata)
-                confineambienteclimatizzato.superficieVetrata(ivetrata) = New Termolog.APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieVetrata
+                confineambienteclimatizzato.superficieVetrata(ivetrata) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieVetrata
                 confineambienteclimatizzato.superficieVetrata(ivetrata).descrizione = f.Nome
                 confineambienteclimatizzato.superficieVetrata(ivetrata).superficieDisperdente = GetCampoRound(disp.AreaNetta, 4)
                 confineambienteclimatizzato.superficieVetrata(ivetrata).perimetroVetro = f.primoGeometria.lg
@@ -72,7 +72,7 @@ Partial Public Class EstesoV5
             Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente
                 ' Opaque and precalculated elements share superficieOpaca and the iopaca counter.
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
-                confineambienteclimatizzato.superficieOpaca(iopaca) = New Termolog.APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
+                confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
 
                 Dim opaca As New Elementi.Opaca
                 opaca.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False)
@@ -102,7 +102,7 @@ Partial Public Class EstesoV5
 
             Case clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata_Delta
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
-                confineambienteclimatizzato.superficieOpaca(iopaca) = New Termolog.APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
+                confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
 
                 Dim prec As New Elementi.Precalcolata
                 prec.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura)
