@@ -1,0 +1,66 @@
+Imports System.IO
+Imports System.Xml.Serialization
+Imports Termolog
+Imports Xunit
+
+Public Class CertTests
+
+    Private Shared Function Scrivi(Of T)(o As T) As String
+        Using sw As New StringWriter
+            Call New XmlSerializer(GetType(T)).Serialize(sw, o)
+            Return sw.ToString
+        End Using
+    End Function
+
+    Private Shared Function Leggi(Of T)(xml As String) As T
+        Using sr As New StringReader(xml)
+            Return CType(New XmlSerializer(GetType(T)).Deserialize(sr), T)
+        End Using
+    End Function
+
+    ' National APE (v12): the global performance section is written with the energy class by name
+    ' and the EPgl,nren index, and reads back the same.
+    <Fact>
+    Public Sub APEv12_PrestazioneGlobaleScrittaERiletta()
+        Dim p As New APEV12.typePrestazioneGlobale With {
+            .prestazioneEnergeticaFabbricato = New APEV12.typePrestazioneGlobalePrestazioneEnergeticaFabbricato With {.inverno = 2, .estate = 1},
+            .prestazioneEnergeticaGlobale = New APEV12.typePrestazioneGlobalePrestazioneEnergeticaGlobale With {
+                .classificazione = New APEV12.typeClasseEnergetica With {.classeEnergetica = APEV12.typeClasseEnergeticaClasseEnergetica.B, .epglnren = 85.4D}},
+            .riferimenti = New APEV12.typePrestazioneGlobaleRiferimenti With {
+                .classificazioneNuovi = New APEV12.typeClasseEnergetica With {.classeEnergetica = APEV12.typeClasseEnergeticaClasseEnergetica.A4, .epglnren = 30D}}}
+        Dim xml = Scrivi(p)
+        Assert.Contains("<classeEnergetica>B</classeEnergetica>", xml)
+        Assert.Contains("<epglnren>85.4</epglnren>", xml)
+        Dim r = Leggi(Of APEV12.typePrestazioneGlobale)(xml)
+        Assert.Equal(APEV12.typeClasseEnergeticaClasseEnergetica.B, r.prestazioneEnergeticaGlobale.classificazione.classeEnergetica)
+        Assert.Equal(APEV12.typeClasseEnergeticaClasseEnergetica.A4, r.riferimenti.classificazioneNuovi.classeEnergetica)
+        Assert.Equal(CByte(2), r.prestazioneEnergeticaFabbricato.inverno)
+    End Sub
+
+    ' National APE (v12) cadastral record: the sub-unit ranges go out as subDA/subA pairs, at most four.
+    <Fact>
+    Public Sub APEv12_SubalterniAlPiuQuattroCoppie()
+        Dim c As New APEV12.typeDatiCatastali With {.foglio = "12", .particella = "345",
+            .subalterni = New APEV12.typeDatiCatastaliSubalterni With {
+                .subDA = {"1", "3", "5", "7", "9"}, .subA = {"2", "4", "6", "8", "10"}}}
+        Dim xml = Scrivi(c)
+        Dim doc = XDocument.Parse(xml)
+        Dim nomi = doc.Root.Element("subalterni").Elements().Select(Function(e) e.Name.LocalName & "=" & e.Value).ToArray()
+        Assert.Equal({"subDA=1", "subA=2", "subDA=3", "subA=4", "subDA=5", "subA=6", "subDA=7", "subA=8"}, nomi)
+    End Sub
+
+    ' SACE (Emilia-Romagna): the whole certificate document builds its serializer over all the schema
+    ' classes and the energy class code goes out and back in the SaCe namespace.
+    <Fact>
+    Public Sub SACE_CertificatoScrittoERiletto()
+        Dim c As New SACE2016.Cert2016 With {
+            .Certificato = New SACE2016.Cert2016Certificato With {.CodiceCertificato = "X-1", .IDClasseEnergetica = 5, .IDClasseEnergeticaSpecified = True},
+            .datiCalcolo = New SACE2016.Cert2016DatiCalcolo}
+        Dim xml = Scrivi(c)
+        Assert.Contains("http://simatica.it/SaCe", xml)
+        Dim r = Leggi(Of SACE2016.Cert2016)(xml)
+        Assert.Equal("X-1", r.Certificato.CodiceCertificato)
+        Assert.Equal(5, r.Certificato.IDClasseEnergetica)
+        Assert.NotNull(r.datiCalcolo)
+    End Sub
+End Class
