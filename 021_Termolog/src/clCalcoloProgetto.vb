@@ -78,12 +78,12 @@ Public Class clCalcoloProgetto
         ' The filter follows QuantoCalcolo; GUID selects the room or heated zone, and the whole
         ' building passes an empty filter.
         Select Case QuantoCalcolo
-            Case TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.TUTTO_L_EDIFICIO
-                ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.TUTTO_EDIFICIO, Edificio, "", True, True, True)
-            Case TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.SELEZIONE_LOCALE
-                ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SELEZIONE, Edificio, GUID, True, True, True)
-            Case TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.SELEZIONE_ZONA_RISCALDATA
-                ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SELEZIONE_ZR, Edificio, GUID, True, True, True)
+            Case TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto
+                ZoneRiscaldate.RetrieveFromDB(Nothing, [Archivi].Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, True, True)
+            Case TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+                ZoneRiscaldate.RetrieveFromDB(Nothing, [Archivi].Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, True)
+            Case TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
+                ZoneRiscaldate.RetrieveFromDB(Nothing, [Archivi].Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, Edificio, GUID, True, True, True)
         End Select
 
         ' DoEvents lets the window repaint during the long load, and other UI events can run
@@ -114,7 +114,7 @@ Public Class clCalcoloProgetto
                 For Each d2 In l.collDispersioni
                     ' Only elements with an undefined structure type take name, U and id from the
                     ' building dictionary; the others keep their own values.
-                    If d2.tipoStrutt <> clProprietaProgetto.E_TIPO_STRUTTURA.NON_DEFINITA Then Continue For
+                    If d2.tipoStrutt <> clProprietaProgetto.E_TIPO_STRUTTURA.NC Then Continue For
                     If Edificio.dizionarioStrutture.ContainsKey(d2.GUIDDispersione) Then
                         d2.nome = Edificio.dizionarioStrutture.Item(d2.GUIDDispersione).Nome
                         d2.Elemento_Disperdente = Edificio.dizionarioStrutture.Item(d2.GUIDDispersione).Nome
@@ -164,11 +164,11 @@ Public Class clCalcoloProgetto
             For Each l In z.collLocali
                 For Each d2 In l.collDispersioni
                     ' Verso is compared to the enum text ignoring case.
-                    If d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.DISPERSIONI_INTERNE).ToLower Then
+                    If d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower Then
                         If d2.EunaPrecalcolataUmensile Then
                             d2.outPRO_H.Hd = d2.Hix(d2.Uminore_Mensile(progettoCorrente)) * d2.e
                         Else
-                            If d2.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STR_FINESTRA Then
+                            If d2.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                                 Dim strutturaCollegata As clProprietaProgetto.STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.RecuperaStruttura(d2.tipoStrutt, d2.IDStruttura, False)
                                 d2.outPRO_H.Hd = d2.Hix(strutturaCollegata.Uw) * d2.e
                             Else
@@ -177,17 +177,17 @@ Public Class clCalcoloProgetto
                         End If
                         l.outPRO_H.Hd += d2.outPRO_H.Hd
 
-                    ElseIf d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.DISPERSIONI_INTERNE_GARAGE_cantine_e_non_riscaldati.DISPERSIONI_GARAGE_CANTINE_CON_APERTURA_PERMANENTE_SU_ESTERNO).ToLower Then
+                    ElseIf d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.TERRENO).ToLower Then
                         ' Garages and cellars open to the outside use the fixed 1.45 factor
                         ' together with fg2 and the U correction for btrg.
                         d2.outPRO_H.Hg = d2.Hix(d2.U) * 1.45 * l.fg2_CalcoloProgettoInvernale(progettoCorrente) * d2.cambiaU_per_Btrg(progettoCorrente)
                         l.outPRO_H.Hg += d2.outPRO_H.Hg
 
-                    ElseIf d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Disperdente_verso_ZonaNonResidenziale_OPPURE_SerraSolare).ToLower Then
+                    ElseIf d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO).ToLower Then
 
                     ElseIf d2.Verso_ZNR OrElse d2.Verso_SerraSolare Then
 
-                        If d2.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STR_FINESTRA Then
+                        If d2.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                             Dim strutturaCollegata As clProprietaProgetto.STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.RecuperaStruttura(d2.tipoStrutt, d2.IDStruttura, False)
                             d2.outPRO_H.Htiu = d2.Hix(strutturaCollegata.Uw)
                         Else
@@ -338,17 +338,17 @@ Public Class clCalcoloProgetto
 
                     Dim tabellaStruttura As clProprietaProgetto.STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.RecuperaStruttura(d.tipoStrutt, d.IDStruttura, False)
 
-                    If d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.DISPERSIONI_INTERNE).ToLower Then
+                    If d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower Then
                         d.outPRO_H.btrx = 1
 
-                    ElseIf d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.DISPERSIONI_INTERNE_GARAGE_cantine_e_non_riscaldati.DISPERSIONI_GARAGE_CANTINE_CON_APERTURA_PERMANENTE_SU_ESTERNO).ToLower Then
+                    ElseIf d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.TERRENO).ToLower Then
                         If progettoCorrente.boolAnalitico_StruttureVersoTerreno Then
                             d.outPRO_H.btrx = 1.45 * l.fg2_CalcoloProgettoInvernale(progettoCorrente)
                         Else
                             d.outPRO_H.btrx = d.Btrg
                         End If
 
-                    ElseIf d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Disperdente_verso_ZonaNonResidenziale_OPPURE_SerraSolare).ToLower Then
+                    ElseIf d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO).ToLower Then
                         d.outPRO_H.btrx = 0
 
                     ElseIf d.Verso_ZNR OrElse d.Verso_SerraSolare Then
@@ -377,7 +377,7 @@ Public Class clCalcoloProgetto
                         ' Hw equals H except for windows, where Uw replaces U; the total load
                         ' below uses Fiw, so window Uw is what reaches Fi_hl.
                         d.outPRO_H.Hw = d.outPRO_H.H
-                        If d.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STR_FINESTRA Then
+                        If d.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                             d.outPRO_H.Hw = d.Hix(tabellaStruttura.Uw) * d.e * d.outPRO_H.btrx
                         End If
                     End If

@@ -39,14 +39,14 @@ Public Class clSalvataggio_Progetto_H
     Public Shared Function RecuperaNomeXML(QuantoCalcolo As E_QUANTO_CALCOLO, FolderTemp As String, GUID As String) As String
         On Error Resume Next
         Select Case QuantoCalcolo
-            Case E_QUANTO_CALCOLO.E_PROGETTO
+            Case E_QUANTO_CALCOLO.Tutto
                 'File di calcolo progetto intero
                 RecuperaNomeXML = IO.Path.Combine(FolderTemp, "Risultati_Progetto" & ".xml")
 
-            Case E_QUANTO_CALCOLO.E_Progetto_UI
+            Case E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                 RecuperaNomeXML = IO.Path.Combine(FolderTemp, "Risultati_Progetto_UI_" & GUID & ".xml")
 
-            Case E_QUANTO_CALCOLO.E_ZONE_RISCALDATE
+            Case E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 RecuperaNomeXML = IO.Path.Combine(FolderTemp, "Risultati_Progetto_ZR_" & GUID & ".xml")
 
         End Select

@@ -124,8 +124,8 @@ Partial Public Class frmImpostazioniGenerali
 
         ' These lines only ever check the boxes. An unset flag leaves the designer state
         ' unchanged.
-        If Programma.GetOpzioniZone(Programma.E_OPZIONI_TERMOLOG.ZONA_FAST) Then chkZone_Fast.Checked = True
-        If Programma.GetOpzioniZone(Programma.E_OPZIONI_TERMOLOG.ZONA_IG) Then chkZone_IG.Checked = True
+        If Programma.GetOpzioniZone(Programma.E_OPZIONI_TERMOLOG.ZONE_FAST) Then chkZone_Fast.Checked = True
+        If Programma.GetOpzioniZone(Programma.E_OPZIONI_TERMOLOG.ZONE_IG) Then chkZone_IG.Checked = True
 
         txtAutoSaveMinuti.Value = Programma.opzioniGenerali.legge10.AutoSave_Minuti
         chkAutoSaveNAS.Checked = Programma.opzioniGenerali.legge10.WarningNAS
@@ -251,8 +251,8 @@ Partial Public Class frmImpostazioniGenerali
         Dim OpzioniZone As Integer
         ' Each checked box adds its flag with Or. Both unchecked gives 0, and Mostra tests each
         ' flag separately when reading it back.
-        If chkZone_Fast.Checked Then OpzioniZone = OpzioniZone Or Programma.E_OPZIONI_TERMOLOG.ZONA_FAST
-        If chkZone_IG.Checked Then OpzioniZone = OpzioniZone Or Programma.E_OPZIONI_TERMOLOG.ZONA_IG
+        If chkZone_Fast.Checked Then OpzioniZone = OpzioniZone Or Programma.E_OPZIONI_TERMOLOG.ZONE_FAST
+        If chkZone_IG.Checked Then OpzioniZone = OpzioniZone Or Programma.E_OPZIONI_TERMOLOG.ZONE_IG
 
         Programma.SetOpzioniZone(OpzioniZone)
 

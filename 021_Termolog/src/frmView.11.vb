@@ -7,7 +7,7 @@ Imports System.Windows.Forms
 Imports System.IO
 Imports Newtonsoft.Json
 Imports TERMOLOG.Archivi.Cloud
-Imports TERMOLOG.Archivi.it.logical.www
+Imports TERMOLOG.Strumenti.it.logical.www4
 
 Partial Public Class frmView
 

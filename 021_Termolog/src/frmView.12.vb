@@ -70,7 +70,7 @@ Partial Public Class frmView
     ''' IniettaElemento.
     ''' </summary>
     Public Shared Function Cloud_Download_Opaca(ByVal nomeDB As String, ByVal progettoCorrente As clProgetto, ByVal FolderTemp As String, _
-                                             ByVal Elemento As it.logical.www.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
 
         ' With On Error Resume Next, a failing read or insert does not stop the method, and the
         ' next statement still runs.
@@ -125,7 +125,7 @@ Partial Public Class frmView
     ''' Messages are collected and shown once at the end.
     ''' </summary>
     Public Shared Function Cloud_Download_PonteTermico(ByVal nomeDB As String, ByVal progettoCorrente As clProgetto, _
-                                             ByVal Elemento As it.logical.www.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
 
         On Error Resume Next
 
@@ -217,7 +217,7 @@ Partial Public Class frmView
     ''' archive was written.
     ''' </summary>
     Public Shared Function Cloud_Download_Generatore(ByVal nomeDB As String, _
-                                             ByVal Elemento As it.logical.www.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
 
         On Error Resume Next
 

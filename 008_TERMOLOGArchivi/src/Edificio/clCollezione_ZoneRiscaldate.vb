@@ -17,6 +17,8 @@ Namespace Edificio
             UI = 1
             ' named by part 012 (heat accounting)
             AttivatoH_2013 = 2
+            ' named by part 021 (the design calculation of one heated zone): only the zone whose GUID is given
+            ZR = 3
         End Enum
 
         Private progettocorrente As clProgetto
@@ -54,6 +56,9 @@ Namespace Edificio
                 cmd.CommandText = "SELECT * FROM ZoneRiscaldate"
                 If filtro = E_FILTRO.UI Then
                     cmd.CommandText &= " WHERE GUID_UI=@guid"
+                    cmd.Parameters.AddWithValue("@guid", guid & "")
+                ElseIf filtro = E_FILTRO.ZR Then
+                    cmd.CommandText &= " WHERE GUID=@guid"
                     cmd.Parameters.AddWithValue("@guid", guid & "")
                 End If
                 If ordina Then cmd.CommandText &= " ORDER BY IDZona ASC"
