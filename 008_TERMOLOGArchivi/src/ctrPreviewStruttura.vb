@@ -9,6 +9,8 @@ Public Class ctrPreviewStruttura
     Inherits UserControl
 
     Public Event disegnoCompletato()
+    ''' <summary>A layer's material changed from the preview (as ctrDisegnoOpaca's); this section drawing edits none, so it is never raised.</summary>
+    Public Event AggiornatoMateriale(sender As Object, e As TERMOLOG.Strumenti.EventArgsElementoSelezionato)
 
     ''' <summary>Only used to make an image for printing: no legend arrow, grey fill.</summary>
     Public Property soloStampa As Boolean

@@ -95,7 +95,7 @@ Partial Public Class frm_Ponte2
         Me.SuperTooltip = New DevComponents.DotNetBar.SuperTooltip
         Tooltip_InitSuperTooltip(Me.SuperTooltip)
         InitButton(Me.btnNuovo, My.Resources.Nuovo, My.Resources.nuovo_24, My.Resources.Crea_un_nuovo_ponte_termico_Ct)
-        InitButton(Me.cmdRegistra, My.Resources.Salva, My.Resources.salva, My.Resources.Salva_le_modifiche_effettuate_)
+        InitButton(Me.cmdRegistra, My.Resources.Salva, Archivi.My.Resources.salva, My.Resources.Salva_le_modifiche_effettuate_)
         InitButton(Me.butElimina, My.Resources.Elimina0, My.Resources.elimina_24, My.Resources.Elimina_il_ponte_termico_corre)
         InitButton(Me.butDuplica, My.Resources.Duplica, My.Resources.duplica_24, My.Resources.Duplica_il_ponte_termico_corre)
         InitButton(Me.btnCondividi, My.Resources.Condividi, My.Resources.salva_condividi24, My.Resources.Condividi_la_struttura_nella_c)
@@ -132,11 +132,11 @@ Partial Public Class frm_Ponte2
         On Error Resume Next
 
         Select Case Modulo
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.Normativa_ValorePredefinito
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.INPUT_DIRETTO
                 InitWizard_ValoreNoto()
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.AbaccoRegioneLombardia
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC
                 InitWizard_AbacoLombardia()
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.AbaccoIsolamentoSvizzera
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_SUISSE_ENERGIE
                 InitWizard_Suisse()
         End Select
 
@@ -146,7 +146,7 @@ Partial Public Class frm_Ponte2
 
         On Error Resume Next
 
-        Dim piastrella As PONTITERMICI.ctrWizard_Archetipo
+        Dim piastrella As ArchiviUI.ctrWizard_Archetipo
         ' Two columns: with width 1000 and padding 10+10, (980)/2-8 = 482. CInt rounds halves to
         ' even, so 482.5 becomes 482.
         Dim lunghezza As Integer = CInt((Me.FlowLayoutWizard.Width - Me.FlowLayoutWizard.Padding.Left - Me.FlowLayoutWizard.Padding.Right) / 2 - 8)
@@ -164,7 +164,7 @@ Partial Public Class frm_Ponte2
 
         On Error Resume Next
 
-        Dim piastrella As PONTITERMICI.ctrWizard_Archetipo
+        Dim piastrella As ArchiviUI.ctrWizard_Archetipo
         Dim lunghezza As Integer = CInt((Me.FlowLayoutWizard.Width - Me.FlowLayoutWizard.Padding.Left - Me.FlowLayoutWizard.Padding.Right) / 2 - 8)
         Dim categorie As List(Of TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA) = TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.GetCategorie()
 
@@ -180,7 +180,7 @@ Partial Public Class frm_Ponte2
 
         On Error Resume Next
 
-        Dim piastrella As PONTITERMICI.ctrWizard_Archetipo
+        Dim piastrella As ArchiviUI.ctrWizard_Archetipo
         ' Three columns: with width 1000 and padding 10+10, 980/3-8 = 318.67, which rounds to 319.
         Dim lunghezza As Integer = CInt((Me.FlowLayoutWizard.Width - Me.FlowLayoutWizard.Padding.Left - Me.FlowLayoutWizard.Padding.Right) / 3 - 8)
         Dim categorie As List(Of TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE) = TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.GetCategorie()
@@ -196,7 +196,7 @@ Partial Public Class frm_Ponte2
     ''' <summary>
     ''' A category with no Case keeps an empty subtitle and no image but still gets a tile.
     ''' </summary>
-    Private Function InitWizardArchetipo_ValoreNoto(ByVal categoria As TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683) As PONTITERMICI.ctrWizard_Archetipo
+    Private Function InitWizardArchetipo_ValoreNoto(ByVal categoria As TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683) As ArchiviUI.ctrWizard_Archetipo
 
         On Error Resume Next
 
@@ -205,31 +205,31 @@ Partial Public Class frm_Ponte2
         Dim immagine As Image = Nothing
 
         Select Case categoria
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_01_Copertura_Piana
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.COPERTURE
                 titolo = "Ponte fra parete e copertura piana"
                 immagine = My.Resources.copertura_piana
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_02_Solaio_Balcone
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.BALCONI
                 titolo = "Ponte fra parete e solaio con balcone"
                 immagine = My.Resources.solaio_balcone
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_03_Parete_pareteiverso
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.ANGOLI
                 titolo = "Ponte d'angolo fra pareti diverse"
                 immagine = My.Resources.parete_angolo_diverso
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_04_Parete_parete
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.PARETI_INTERNE
                 titolo = "Ponte fra parete interna e parete esterna"
                 immagine = My.Resources.parete_
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_05_Solaio
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.PAVIMENTI
                 titolo = "Ponte di giunzione fra parete e pavimento"
                 immagine = My.Resources.solaio
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_06_Terreno
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.PAVIMENTI_SU_TERRENO
                 titolo = "Ponte fra pavimento e terreno"
                 immagine = My.Resources.terreno_
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_07_TerrenoVespaio
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.PAVIMENTI_SU_VESPAIO
                 titolo = "Ponte di pavimento su vespaio"
                 immagine = My.Resources.terreno_
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_08_PilastroParete
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.PILASTRI
                 titolo = "Ponte fra pilastro e parete"
                 immagine = My.Resources.pilastro_parete
-            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.A_09_Serramento
+            Case TERMOLOG.Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.SERRAMENTI
                 titolo = "Ponte fra parete e serramento"
                 immagine = My.Resources.serramento_
         End Select
@@ -238,7 +238,7 @@ Partial Public Class frm_Ponte2
 
     End Function
 
-    Private Function InitWizardArchetipo_AbacoLombardia(ByVal categoria As TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA) As PONTITERMICI.ctrWizard_Archetipo
+    Private Function InitWizardArchetipo_AbacoLombardia(ByVal categoria As TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA) As ArchiviUI.ctrWizard_Archetipo
 
         On Error Resume Next
 
@@ -247,31 +247,31 @@ Partial Public Class frm_Ponte2
         Dim immagine As Image = Nothing
 
         Select Case categoria
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_01_PilastroParete
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Parete_con_pilastro
                 titolo = "Ponte fra pilastro e parete"
                 immagine = My.Resources.pilastro_parete
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_02_AngoloPilastro
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Angolo_sporgente
                 titolo = "Ponte d'angolo sporgente con o senza pilastro"
                 immagine = My.Resources.pilastro_angolo
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_03_AngoloPilastroRientrante
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Angolo_rientrante
                 titolo = "Ponte d'angolo rientrante con o senza pilastro"
                 immagine = My.Resources.pilastro_angolo
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_04_Solaio
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Parete_solaio
                 titolo = "Ponte di giunzione fra parete e solaio"
                 immagine = My.Resources.solaio
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_05_Parete
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Parete_esterna_con_parete_interna
                 titolo = "Ponte fra parete interna e parete esterna"
                 immagine = My.Resources.parete_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_06_SolaioBalcone
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Balcone
                 titolo = "Ponte fra parete e solaio con balcone"
                 immagine = My.Resources.solaio_balcone
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_07_Copertura
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Parete_con_copertura_piana
                 titolo = "Ponte fra parete e copertura piana"
                 immagine = My.Resources.copertura_piana
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_08_Serramento
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Parete_con_serramento
                 titolo = "Ponte fra parete e serramento"
                 immagine = My.Resources.serramento_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.A_09_Compluvio2Falde
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_CATEGORIA.Compluvi_e_displuvi
                 titolo = "Ponte di giunzione fra coperture"
                 immagine = My.Resources.compluvio
         End Select
@@ -280,7 +280,7 @@ Partial Public Class frm_Ponte2
 
     End Function
 
-    Private Function InitWizardArchetipo_Suisse(ByVal categoria As TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE) As PONTITERMICI.ctrWizard_Archetipo
+    Private Function InitWizardArchetipo_Suisse(ByVal categoria As TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE) As ArchiviUI.ctrWizard_Archetipo
 
         On Error Resume Next
 
@@ -289,51 +289,51 @@ Partial Public Class frm_Ponte2
         Dim immagine As Image = Nothing
 
         Select Case categoria
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_01_Solaio_Balcone
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1
                 titolo = "Ponte fra parete e solaio con balcone"
                 immagine = My.Resources.solaio_balcone
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_02_Copertura_Gronda
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_2
                 titolo = "Ponte fra parete e copertura piana con gronda"
                 immagine = My.Resources.copertura_piana
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_03_Copertura_Parapetto
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_3
                 titolo = "Ponte fra parete e copertura piana con parapetto"
                 immagine = My.Resources.copertura_piana
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_04_Solaio
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1
                 titolo = "Ponte di giunzione fra parete e solaio"
                 immagine = My.Resources.solaio
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_05_Solaio_Interrato_IN
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_2
                 titolo = "Ponte di giunzione fra parete e seminterrato"
                 immagine = My.Resources.solaio
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_06_EsternaInterna
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 ' For three Swiss categories a readable label replaces the code from GetCategoria
                 ' as the tile title.
                 codCategoria = "Parete esterna-interna"
                 titolo = "Ponte fra parete interna e parete esterna"
                 immagine = My.Resources.parete_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_07_Copertura_SenzaGronda
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_1
                 titolo = "Ponte fra parete e copertura piana senza gronda"
                 immagine = My.Resources.copertura_piana
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_08_CoperturaInclinata
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_2
                 titolo = "Ponte di giunzione fra parete e copertura"
                 immagine = My.Resources.parete_copertura_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_09_CoperturaInclinata_Timpano
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_3
                 codCategoria = "Tetto con timpano"
                 titolo = "Ponte di giunzione fra parete e copertura con timpano"
                 immagine = My.Resources.parete_copertura_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_10_SuSeminterrato
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_4
                 codCategoria = "Parete su seminterrato"
                 titolo = "Ponte di giunzione fra parete esterna e seminterrato"
                 immagine = My.Resources.solaio
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_11_Sbalzo
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_5
                 titolo = "Ponte di giunzione fra parete e solaio a sbalzo"
                 immagine = My.Resources.solaio
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_12_SerramentoIngrandito
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4
                 titolo = "Ponte fra parete e serramento (serramenti ingranditi)"
                 immagine = My.Resources.serramento_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_13_Serramento
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 titolo = "Ponte fra parete e serramento"
                 immagine = My.Resources.serramento_
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE.A_14_PilastroParete
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
                 titolo = "Ponte fra pilastro e parete"
                 immagine = My.Resources.pilastro_parete
         End Select
@@ -347,9 +347,9 @@ Partial Public Class frm_Ponte2
     ''' pass the category code first and the description second. Errors here fall through to the
     ''' caller's On Error Resume Next.
     ''' </summary>
-    Private Function InitWizardArchetipo(ByVal categoria As Integer, ByVal titolo As String, ByVal sottotitolo As String, ByVal immagine As Image) As PONTITERMICI.ctrWizard_Archetipo
+    Private Function InitWizardArchetipo(ByVal categoria As Integer, ByVal titolo As String, ByVal sottotitolo As String, ByVal immagine As Image) As ArchiviUI.ctrWizard_Archetipo
 
-        Dim piastrella As New PONTITERMICI.ctrWizard_Archetipo
+        Dim piastrella As New ArchiviUI.ctrWizard_Archetipo
         piastrella.Tag = categoria
         piastrella.Titolo = titolo.ToUpper()
         piastrella.SottoTitolo = sottotitolo
@@ -370,7 +370,7 @@ Partial Public Class frm_Ponte2
 
         On Error Resume Next
 
-        Dim piastrella As PONTITERMICI.ctrWizard_Archetipo = DirectCast(sender, PONTITERMICI.ctrWizard_Archetipo)
+        Dim piastrella As ArchiviUI.ctrWizard_Archetipo = DirectCast(sender, ArchiviUI.ctrWizard_Archetipo)
         If Not piastrella.Checked Then Exit Sub
         piastrella.Checked = False
         piastrella = Nothing
@@ -423,7 +423,7 @@ Partial Public Class frm_Ponte2
 
         Dim frmDupl = New frmArchiviDuplica
         With frmDupl
-            Call RiempiComboConVerso(.cmbVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PONTE_TERMICO, clProprietaProgetto.E_TIPO_OPACA.NESSUNA, clProprietaProgetto.E_TIPO_PRECALCOLATA.NESSUNA, False, False)
+            Call ClGlobal.RiempiComboConVerso(.cmbVerso, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, , , False, False)
 
             .txtCodice.AutoCompleteCustomSource = New AutoCompleteStringCollection
             .txtCodice.AutoCompleteCustomSource.AddRange(listaCodici.ToArray())

@@ -7,5 +7,8 @@ Namespace DevComponents.DotNetBar
         ChildControls = 2
         Font = 4
         All = 7
+        ' named by 021's designers (the thermal-bridge window, the archive viewer)
+        EnableStyles = 8
+        ColorScheme = 16
     End Enum
 End Namespace
