@@ -1,0 +1,51 @@
+Imports System.Reflection
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Edificio
+Imports Xunit
+
+Public Class PonteTests
+
+    Private Shared Function Controllo(Of T)(f As Object, nome As String) As T
+        Return CType(f.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), T)
+    End Function
+
+    <Fact> Sub Opzioni_generali_aperte_sulla_scheda_chiesta_e_registrate_con_OK()
+        Dim f As New Termolog.frmImpostazioniGenerali(Termolog.frmImpostazioniGenerali.E_TAB.Cloud)
+        Try
+            f.Show()
+            Dim schede = Controllo(Of System.Windows.Forms.TabControl)(f, "TabControl1")
+            Assert.Same(Controllo(Of System.Windows.Forms.TabPage)(f, "TabPageAccount"), schede.SelectedTab)
+            Controllo(Of System.Windows.Forms.CheckBox)(f, "chkZone_Fast").Checked = True
+            Controllo(Of System.Windows.Forms.CheckBox)(f, "chkZone_IG").Checked = False
+            Controllo(Of System.Windows.Forms.Button)(f, "OK_Button").PerformClick()
+            Assert.True(TERMOLOG.Strumenti.Programma.GetOpzioniZone(TERMOLOG.Strumenti.Programma.E_OPZIONI_TERMOLOG.ZONE_FAST))
+            Assert.False(TERMOLOG.Strumenti.Programma.GetOpzioniZone(TERMOLOG.Strumenti.Programma.E_OPZIONI_TERMOLOG.ZONE_IG))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact> Sub Risultati_del_calcolo_di_progetto_salvati_e_ricaricati_per_unita_immobiliare()
+        Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(d)
+        Dim calcolo As New Termolog.clCalcoloProgetto("UI1", Nothing, Nothing, d, ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare)
+        calcolo.outPRO_H.Fi_hl = 1234.5
+        calcolo.ZoneRiscaldate = New clCollezione_ZoneRiscaldate(Nothing, d, False)
+        Dim zona As New clZonaRiscaldata_11300(Nothing, d) With {.Id = 3, .Descrizione = "Appartamento", .GUID_UI = "UI1"}
+        zona.collLocali = New clCollezioneLocali_11300(Nothing, d)
+        zona.collLocali.Add(New clLocale_11300(Nothing, d) With {.Id = 7, .Descrizione = "Soggiorno"})
+        calcolo.ZoneRiscaldate.Add(zona)
+        calcolo.ZoneNON_SerreSolari = New clCollezione_ZoneConfinanti(Nothing, d)
+
+        Dim salva As New Termolog.clSalvataggio_Progetto_H(ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, Nothing, Nothing, d, "UI1")
+        salva.MettiDaParteRisultati(calcolo)
+        salva.SalvaXML()
+        Assert.True(IO.File.Exists(IO.Path.Combine(d, "Risultati_Progetto_UI_UI1.xml")))
+
+        Dim carica As New Termolog.clSalvataggio_Progetto_H(ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, Nothing, Nothing, d, "UI1")
+        carica.CaricaDaXML()
+        Assert.Equal(1234.5, carica.outPRO_H.Fi_hl)
+        Assert.Equal("Appartamento", carica.outPRO_H_ZoneRiscaldate.Single().Descrizione)
+        Assert.Equal("Soggiorno", carica.outPRO_H_ZoneRiscaldate.Single().collLocali.Cast(Of clLocale_11300).Single().Descrizione)
+    End Sub
+End Class
