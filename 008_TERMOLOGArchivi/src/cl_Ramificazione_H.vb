@@ -23,6 +23,17 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
 #Region "ENUM*******************************************************************************************************"
 
     ''' <summary>
+    ''' The stored cmbHLocale classes of rooms at least 4 m high, in the order New sets them (named by
+    ''' 021's UNI/TS 11300 emission efficiency tables).
+    ''' </summary>
+    Public Enum E_Locale
+        canalizzabile_200mc_piano_terra = 0
+        canalizzabile_200mc_piano_altro = 1
+        canalizzabile_200mc_piano_sottotetto = 2
+    End Enum
+
+
+    ''' <summary>
     ''' Terminal types for rooms at least 4 m high; the number of each member is what gets saved, so
     ''' append new members rather than renumber.
     ''' </summary>

@@ -325,7 +325,7 @@ Partial Public Class cl11300_2017
                 For Each rc As Archivi.cl_Ramificazione_C In ramificazioni_C_ATTIVE
                     If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 And rc.Fi_des = 0 Then 'FORSE MANCANO I LOCALI PER IL controllo logica sarebbe riscaldata e prgettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013
                         Dim Errorenew4 As New TERMOLOG.Strumenti.clErrore
-                        Errorenew4.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATO_MANCANTE
+                        Errorenew4.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                         Errorenew4.Descrizione = My.Resources.Non_sono_state_inserite_le_pot & IIf(primo_C, My.Resources.primo, My.Resources.secondo) & My.Resources._terminale_della_zona_raffresc & zr.Descrizione & My.Resources._per_il_sistema_impiantistico & sic_C.Nome & My.Resources._Il_valore_della_potenza_dei_t & _
         " Se hai indicato 'Ricava il dato dei parametri dei terminali di emissione' devi compilare la tabella sottostante con almeno un terminale di emissione; altrimenti puoi togliere la spunta e inserire direttamente il valore di ponteza nella casella accanto."
                         Errorenew4.Grave = True
@@ -356,7 +356,7 @@ Partial Public Class cl11300_2017
                         For Each rh As Archivi.cl_Ramificazione_H In ZR.Get_Ramificazioni_H_Attive_Di_Un_SI_H(sih.GUID, StatoIMPIANTO_H)
                             If rh.coll_TerminaliEmissione.Count = 0 Then
                                 Dim Errorenew34 As New TERMOLOG.Strumenti.clErrore
-                                Errorenew34.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATO_MANCANTE
+                                Errorenew34.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                                 Errorenew34.Descrizione = My.Resources.Resources.Per_valutare_correttamente_la_ & IIf(primo_H, My.Resources.primo, My.Resources.secondo) & My.Resources._terminale_della_zona_riscalda & ZR.Descrizione & My.Resources._per_il_sistema_impiantistico & sih.Nome & "]."
                                 Errorenew34.Grave = True
                                 Errorenew34.ErroreDiCalcolo = True
@@ -422,7 +422,7 @@ Partial Public Class cl11300_2017
                     ' at 0.
                     If Rh.Fi_des <= 0 Then
                         Dim Errorenew5 As New TERMOLOG.Strumenti.clErrore
-                        Errorenew5.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATO_MANCANTE
+                        Errorenew5.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                         Errorenew5.Descrizione = My.Resources.Non_sono_state_inserite_le_pot0 & IIf(primo_H, My.Resources.primo, My.Resources.secondo) & My.Resources._terminale_della_zona_riscalda & zr.Descrizione & My.Resources._per_il_sistema_impiantistico & sih.Nome & My.Resources._Il_valore_della_potenza_dei_t & _
                             " Se hai indicato 'Ricava il dato dei parametri dei terminali di emissione' devi compilare la tabella sottostante con almeno un terminale di emissione; altrimenti puoi togliere la spunta e inserire direttamente il valore di ponteza nella casella accanto."
                         Errorenew5.Grave = True

@@ -242,13 +242,13 @@ Public Class clInvolucro
         Select Case CosaCalcolo
             Case Archivi.ClGlobal.E_COSA_CALCOLO.STANDARD
                 Prefisso = "SDF_"
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.CERTIFICAZIONE
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 Prefisso = "CER_"
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO
                 Prefisso = "PRO_"
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.RINVIO_ORARIO
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.ORARIO
                 Prefisso = "ORA_"
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.VERIFICA_LIMITI_D199
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 ' This returns at once, so this kind of calculation never gets the EFF_ or
                 ' RIF_ part. CosaCalcolo values not listed start with an empty prefix.
                 Return "DLG199_"

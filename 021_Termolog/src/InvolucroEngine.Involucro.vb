@@ -178,7 +178,7 @@ Ese_Analisi:
         sb.AppendLine(String.Empty)
 
 
-        For Each loc In ZR.collLocali
+        For Each loc As Archivi.Edificio.clLocale_11300 In ZR.collLocali
 
             sb.Append("Locale: ")
             sb.AppendLine(loc.Descrizione)
@@ -277,7 +277,7 @@ Ese_Analisi:
         sb.AppendLine(String.Empty)
 
 
-        For Each loc In ZR.collLocali
+        For Each loc As Archivi.Edificio.clLocale_11300 In ZR.collLocali
 
             sb.Append("Locale: ")
             sb.AppendLine(loc.Descrizione)
@@ -359,7 +359,7 @@ Ese_Analisi:
         If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO_A_CONTATTO_SUOLO_TERRENO Then
 
             'Bisogna andare a prendere appropriate proprietà della struttura
-            Dim ProprietaPavimentoControterra As Archivi.Elementi.Pavimento = get_dict_STRUTTURE_VERSO_TERRENO(disp.IDStruttura)
+            Dim ProprietaPavimentoControterra As Archivi.Elementi.Pavimento = dict_STRUTTURE_VERSO_TERRENO(disp.IDStruttura)
             ' Zero means "no matching structure". If no name matches below, the sfasamento lookup
             ' is skipped and C1/C2 stay as they were.
             IDStrutturaUtilizzato = 0
@@ -385,7 +385,7 @@ Ese_Analisi:
         'Reperisco info anche per qualsiasi tipoProprieta (anche P_Controterra)
         If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
 
-            Dim x As Archivi.Elementi.Precalcolata = get_dict_PRECALCOLATE(disp.IDStruttura)
+            Dim x As Archivi.Elementi.Precalcolata = dict_PRECALCOLATE(disp.IDStruttura)
             ' A precalculated structure supplies one capacity value. It is used as C1, and also as
             ' C2 only when the element faces the ground.
             disp.OutINV.C1 = CSng(x.Capacita)
@@ -401,7 +401,7 @@ Ese_Analisi:
             ' Only a positive ID leads to a lookup.
             If IDStrutturaUtilizzato > 0 Then
 
-                Dim x As Archivi.Sfasamento.Sfasamento_Calcolo = get_dict_CALCOLO_SFASAMENTO(IDStrutturaUtilizzato)
+                Dim x As Archivi.Sfasamento.Sfasamento_Calcolo = dict_CALCOLO_SFASAMENTO(IDStrutturaUtilizzato)
                 disp.OutINV.C1 = x.Risultati.CapacitaTermica1
 
                 If disp.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Disperdente_verso_Terreno).ToLower Then
@@ -450,7 +450,7 @@ Ese_Analisi:
                     sb.AppendLine(MonthName(m + 1))
 
                     ' Months that are not heated or not cooled are left untouched in the arrays.
-                    If progettoCorrente.get_MeseRiscaldato(m) Then
+                    If progettoCorrente.MeseRiscaldato(m) Then
 
                         ' A zero or negative denominator gives Ba = 0, avoiding a division by zero
                         ' or a sign flip.
@@ -465,7 +465,7 @@ Ese_Analisi:
 
                     End If
 
-                    If progettoCorrente.get_MeseRaffrescato(m) Then
+                    If progettoCorrente.MeseRaffrescato(m) Then
 
                         ' Same form with cooling setpoints. Example: Ti 26, T_raff 24, Te 20 gives
                         ' 2 / 6 = 0.333. Ba is 0 unless the setpoint exceeds the monthly mean

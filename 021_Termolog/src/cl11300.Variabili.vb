@@ -156,7 +156,7 @@ Partial Public Class cl11300_2017
 
         Dim sb = New StringBuilder
         Dim sb_errori = New StringBuilder
-        Dim SoloW = CosaCalcolo = ClGlobal.E_COSA_CALCOLO.clima_invernale
+        Dim SoloW = CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
 
 
         For Each acc In Edificio.Get_Accumuli_Attivi(StatoIMPIANTO)
@@ -170,7 +170,7 @@ Partial Public Class cl11300_2017
                 sb.Append(" - Ubicazione: ")
                 sb.AppendLine(Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(.Ubicazione_2013))
                 Select Case .Ubicazione_2013
-                    Case cl_Accumulo.E_UBICAZIONE.All_interno_di_zona_riscaldata
+                    Case cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                         If .ID_ZR > 0 Then
                             sb.Append("Zona riscaldata: ")
                             sb.AppendLine(ZoneRiscaldate_Dict.Item(.ID_ZR).Descrizione)
@@ -180,7 +180,7 @@ Partial Public Class cl11300_2017
                                 sb.AppendLine(EdificiConfinanti_Dict.Item(.ID_ZonaConfinante_2013).Descrizione)
                             End If
                         End If
-                    Case cl_Accumulo.E_UBICAZIONE.In_ZNR_o_serra_solare
+                    Case cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato
                         sb.Append("ZNR/Serra solare: ")
                         sb.AppendLine(ZoneNON_e_SerreSolari_Dict.Item(.ID_ZonaConfinante_2013).Descrizione)
                 End Select
@@ -188,7 +188,7 @@ Partial Public Class cl11300_2017
                 For i = 0 To 11
 
                     Select Case .Ubicazione_2013
-                        Case cl_Accumulo.E_UBICAZIONE.All_interno_di_zona_riscaldata
+                        Case cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                             ' A heated-zone tank with neither a zone nor a bordering building
                             ' keeps its previous Teta_a.
                             If .ID_ZR > 0 Then
@@ -198,14 +198,14 @@ Partial Public Class cl11300_2017
                                     .outTETA.Teta_a(i) = EdificiConfinanti_Dict.Item(.ID_ZonaConfinante_2013).outINV_ED_CONF.Temperatura_MediaMensile_Interna(i)
                                 End If
                             End If
-                        Case cl_Accumulo.E_UBICAZIONE.In_ZNR_o_serra_solare
+                        Case cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato
                             .outTETA.Teta_a(i) = ZoneNON_e_SerreSolari_Dict.Item(.ID_ZonaConfinante_2013).outINV_ZNR_Serra.Temperatura_MediaMensile_Interna(i)
                         Case cl_Accumulo.E_UBICAZIONE.Esterno
                             ' A tank outside the building is taken as 5 degrees above the
                             ' monthly outdoor mean. Outside the external insulation (below) it
                             ' uses the outdoor mean unchanged.
                             .outTETA.Teta_a(i) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(i) + 5
-                        Case cl_Accumulo.E_UBICAZIONE.fuori_cappotto_esterno
+                        Case cl_Accumulo.E_UBICAZIONE.Esterno
                             .outTETA.Teta_a(i) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(i)
                     End Select
 
@@ -249,7 +249,7 @@ Partial Public Class cl11300_2017
 
                             ' Only tanks inside a heated zone with a zone id add their loss to
                             ' that zone's Qlrh_W_s. Tanks in a bordering building do not.
-                            If .Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.All_interno_di_zona_riscaldata And .ID_ZR > 0 Then
+                            If .Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato And .ID_ZR > 0 Then
 
 
                                 ZoneRiscaldate_Dict(.ID_ZR).outACC_W_2013.Qlrh_W_s(i) += .outW.Ql_W_s(i)
@@ -344,7 +344,7 @@ Partial Public Class cl11300_2017
 
 
                 For i = 0 To 11
-                    If progettoCorrente.get_MeseRiscaldato(i) Then
+                    If progettoCorrente.MeseRiscaldato(i) Then
                         ' When no zone serves this system, idZR stays 0 and the durations are
                         ' left unchanged.
                         If ZoneRiscaldate_Dict.ContainsKey(idZR) Then
@@ -428,7 +428,7 @@ Partial Public Class cl11300_2017
                     For Each sysHh In SistemiImpiantistici_H
                         For Each ramif In ZR.Get_Ramificazioni_H_Attive_Di_Un_SI_H(sysHh.GUID, StatoIMPIANTO_H)
                             For i = 0 To 11
-                                If progettoCorrente.get_MeseRaffrescato(i) Then
+                                If progettoCorrente.MeseRaffrescato(i) Then
                                     ' For each cooled month, this keeps the longest heating
                                     ' duration among the heating systems serving the chosen
                                     ' zone.
@@ -439,7 +439,7 @@ Partial Public Class cl11300_2017
                     Next
 
                     For i = 0 To 11
-                        If progettoCorrente.get_MeseRaffrescato(i) Then
+                        If progettoCorrente.MeseRaffrescato(i) Then
 
                             ' This is the time left in the month after the longest heating
                             ' duration. For 31 days, 2.6784 Ms minus 1.5 Ms of heating leaves
@@ -518,11 +518,11 @@ Partial Public Class cl11300_2017
         Epix5_W_Erogazione_Fabbisogno_Ingresso_Sistema()
         Epix5_W_Frazione_Di_Fabbisogno_Attribuita_Al_Sistema_Impiantistico()
         Select Case CosaCalcolo
-            Case ClGlobal.E_COSA_CALCOLO.clima_invernale
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                 Epix5_W_Distribuzione_Perdite_e_Recuperi()
                 Epix5_W_Distribuzione_ZR_Sommatorie()
 
-            Case ClGlobal.E_COSA_CALCOLO.certificazione, ClGlobal.E_COSA_CALCOLO.validazione, ClGlobal.E_COSA_CALCOLO.certificazione_energetica
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, ClGlobal.E_COSA_CALCOLO.validazione, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 Epix5_W_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO()
         End Select
 
@@ -531,14 +531,14 @@ Partial Public Class cl11300_2017
         Dim BoolueriEsci_SOLO_W_no_SOLARE As Boolean = False
 
         Select Case CosaCalcolo
-            Case ClGlobal.E_COSA_CALCOLO.clima_invernale
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                 Epix5_SolaW_SolareTermico(BoolueriEsci_SOLO_W_no_SOLARE)
                 ' The function returns True only in a clima_invernale run, when the solar step
                 ' gives the flag back set.
                 If BoolueriEsci_SOLO_W_no_SOLARE Then
                     Return True
                 End If
-            Case ClGlobal.E_COSA_CALCOLO.certificazione, ClGlobal.E_COSA_CALCOLO.certificazione_energetica
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 Epix5_SolaW_SolareTermico_EDIFICIO_RIFERIMENTO_PROGETTO()
         End Select
 

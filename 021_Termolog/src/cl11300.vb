@@ -37,6 +37,8 @@ Public Class cl11300
     Public Const CapacitaTermicaMassica_H2o = 4186.6                    'J/kg K
     Public Const CapacitaTermicaVolumica_Aria = 1200.0                  'J/(m3 K)
     Public Const PesoSpecificoAria = 1.293
+    ' MJ in one kWh: the generator tables are kept in MJ
+    Public Const MJ_su_kWh As Double = 3.6
 
     Protected p_idComune As Integer
     Protected p_idRegione As Integer
@@ -178,7 +180,7 @@ Public Class cl11300
     Private Function PrefissoTXT() As String
         On Error Resume Next
         Select Case CosaCalcolo
-            Case E_COSA_CALCOLO.StatoDiFatto
+            Case E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                 Return "SDF_"
             Case E_COSA_CALCOLO.ScenarioMigliorato
                 Return "CER_"
@@ -610,9 +612,9 @@ Public Class cl11300
         CosaCalcolo = _CosaCalcolo
         ' An hourly project is turned into StatoDiFatto here, so PrefissoTXT gives "SDF_" and
         ' later code sees the hourly case only through CalcoloOrario.
-        If CosaCalcolo = E_COSA_CALCOLO.ProgettoOrario Then
+        If CosaCalcolo = E_COSA_CALCOLO.ORARIO Then
             CalcoloOrario = True
-            CosaCalcolo = E_COSA_CALCOLO.StatoDiFatto
+            CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
         End If
 
 
@@ -678,12 +680,12 @@ Public Class cl11300
 
         ElseIf HoServizioH And Not HoServizioW Then
 
-            istanzaSolareTermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.Riscaldamento
+            istanzaSolareTermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.H
             caso123 = SolareTermico.boolHoAccumulo
 
             'solo acs
         Else
-            istanzaSolareTermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.ACS
+            istanzaSolareTermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.W
             caso123 = True
         End If
 

@@ -151,7 +151,7 @@ Partial Public Class cl11300_2017
                                 Dim err As New Strumenti.clErrore
 
                                 'Errore(s) di calcolo
-                                err.Categoria = Strumenti.clErrore.E_CATEGORIA.P_ErroriDiCalcolo
+                                err.Categoria = Strumenti.clErrore.E_CATEGORIA.ERRORE
                                 err.Descrizione = My.Resources.Resources.La_potenza_dei_terminali_di_em0 &
                                sistImp_X_g.Codice &
                                My.Resources.Resources._per_la_zona_riscaldata &
@@ -234,7 +234,7 @@ Partial Public Class cl11300_2017
                                 Dim err As New Strumenti.clErrore
 
                                 'Errore(s) di calcolo
-                                err.Categoria = Strumenti.clErrore.E_CATEGORIA.P_ErroriDiCalcolo
+                                err.Categoria = Strumenti.clErrore.E_CATEGORIA.ERRORE
                                 err.Descrizione = My.Resources.Resources.La_potenza_dei_terminali_di_em0 &
                                sistImp_X_g.Codice &
                                My.Resources.Resources._per_la_zona_riscaldata &

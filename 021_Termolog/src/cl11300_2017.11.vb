@@ -53,11 +53,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.98
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.97
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.95
 
             End Select
@@ -90,11 +90,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.96
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.95
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.92
 
             End Select
@@ -105,11 +105,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.96
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.95
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.94
 
             End Select
@@ -120,11 +120,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.94
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.93
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.92
 
             End Select
@@ -137,11 +137,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.94
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.92
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.9
 
             End Select
@@ -152,11 +152,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.99
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.98
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.97
 
             End Select
@@ -176,11 +176,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.97
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.95
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.93
 
             End Select
@@ -194,11 +194,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.99
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.98
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.97
 
             End Select
@@ -217,7 +217,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 ' A cmbHLocale value outside the three listed positions sets nothing, so
                 ' eta_da_prospetto keeps its 0.
@@ -233,7 +233,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -247,7 +247,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -288,7 +288,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -302,7 +302,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -316,7 +316,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -339,7 +339,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -353,7 +353,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -367,7 +367,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -393,7 +393,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -407,7 +407,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -421,7 +421,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -444,7 +444,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -458,7 +458,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -472,7 +472,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -495,7 +495,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -509,7 +509,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -523,7 +523,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -546,7 +546,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -560,7 +560,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -574,7 +574,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -596,7 +596,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -610,7 +610,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -624,7 +624,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -648,7 +648,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -662,7 +662,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -676,7 +676,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -703,7 +703,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -717,7 +717,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -731,7 +731,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra

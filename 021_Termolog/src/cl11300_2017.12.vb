@@ -78,7 +78,7 @@ Partial Public Class cl11300_2017
             ' grave calculation error. The structure is still processed afterwards.
             If st.ProfonditaPosa >= str_OPAC.Spessore Then
                 Dim er As New Strumenti.clErrore
-                er.Categoria = Strumenti.clErrore.E_CATEGORIA.idEmissione
+                er.Categoria = Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                 er.Descrizione = String.Format(My.Resources.La_profondità_di_posa_del_pann, Ram_H.Nome, str_OPAC.Nome)
                 er.Grave = True
                 er.ErroreDiCalcolo = True
@@ -88,7 +88,7 @@ Partial Public Class cl11300_2017
 
             If st.ProfonditaPosa <= 0 Then
                 Dim er As New Strumenti.clErrore
-                er.Categoria = Strumenti.clErrore.E_CATEGORIA.idEmissione
+                er.Categoria = Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                 er.Descrizione = String.Format(My.Resources.La_profondità_di_posa_del_pann0, Ram_H.Nome)
                 er.Grave = True
                 er.ErroreDiCalcolo = True
@@ -363,7 +363,7 @@ Partial Public Class cl11300_2017
                         Dim eC As New clErrore
                         ' A branch with no linked mechanical flow gets a grave schema error
                         ' instead of nozzle consumption.
-                        eC.Categoria = clErrore.E_CATEGORIA.idSchemaImpiantistico
+                        eC.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                         eC.Descrizione = String.Concat("Al sistema impiantistico '", SI.Codice, My.Resources._per_la_zona_riscaldata, ZR.Descrizione, "' non è collegata nessuna portata meccanica.")
                         eC.Suggerimento = String.Empty
                         eC.Grave = True

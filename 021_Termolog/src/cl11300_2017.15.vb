@@ -26,7 +26,7 @@ Partial Public Class cl11300_2017
                     SB.AppendLine("Sistema impiantistico: " & SIH.Nome & "Zona riscaldata: " & ZR.Descrizione & " - Ramificazione: " & RAM.Nome)
 
                     For m As Int16 = 0 To 11
-                        If progettoCorrente.get_MeseRiscaldato(m) Then
+                        If progettoCorrente.MeseRiscaldato(m) Then
                             SB.Append("Mese: ")
                             SB.AppendLine(MonthName(m + 1))
 
@@ -57,7 +57,7 @@ Partial Public Class cl11300_2017
             SB.Append("Sistema impiantistico: ")
             SB.AppendLine(SIH.Nome)
             For m As Integer = 0 To 11
-                If progettoCorrente.get_MeseRiscaldato(m) Then
+                If progettoCorrente.MeseRiscaldato(m) Then
 
                     SB.Append("Mese: ")
                     SB.AppendLine(MonthName(m + 1))
@@ -90,7 +90,7 @@ Partial Public Class cl11300_2017
             SB.Append("Sistema impiantistico: ")
             SB.AppendLine(SIH.Nome)
             For m As Integer = 0 To 11
-                If progettoCorrente.get_MeseRiscaldato(m) Then
+                If progettoCorrente.MeseRiscaldato(m) Then
                     SB.Append("Mese:")
                     SB.AppendLine(MonthName(m + 1))
 
@@ -158,7 +158,7 @@ Partial Public Class cl11300_2017
 
                     'ora cacolo Q_aux_d_sc
                     For m As Int16 = 0 To 11
-                        If progettoCorrente.get_MeseRiscaldato(m) Then
+                        If progettoCorrente.MeseRiscaldato(m) Then
                             SB.Append("Mese: ")
                             SB.AppendLine(MonthName(m + 1))
 
@@ -296,8 +296,8 @@ Partial Public Class cl11300_2017
         For Each SIH As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AERAULICO)
             ' Only systems with an air handling unit in the STATODIFATTO state are handled.
             ' Systems without one add nothing to any of the four reports.
-            If Not Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, SIH.GUID, "STATODIFATTO") Then Continue For
-            UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, SIH.GUID, "STATODIFATTO")
+            If Not Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.H, SIH.GUID, "STATODIFATTO") Then Continue For
+            UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.H, SIH.GUID, "STATODIFATTO")
             If UTA Is Nothing Then Continue For
 
             ' The argument picks the main extraction duct (False) or the main supply duct (True).
@@ -309,7 +309,7 @@ Partial Public Class cl11300_2017
                 'Ventilatore di ripresa
                 SB_aspirazione.AppendLine("Sistema impiantistico aeraulico: " & SIH.Nome & " - UTA: " & UTA.Nome)
                 For m As Integer = 0 To 11
-                    If progettoCorrente.get_MeseRiscaldato(m) Then
+                    If progettoCorrente.MeseRiscaldato(m) Then
 
                         SB_aspirazione.Append("Mese:")
                         SB_aspirazione.AppendLine(MonthName(m + 1))
@@ -342,7 +342,7 @@ Partial Public Class cl11300_2017
                 'Ventilatore di mandata
                 SB_Mandata.AppendLine("Sistema impiantistico aeraulico: " & SIH.Nome & " - UTA: " & UTA.Nome)
                 For m As Integer = 0 To 11
-                    If progettoCorrente.get_MeseRiscaldato(m) Then
+                    If progettoCorrente.MeseRiscaldato(m) Then
 
                         SB_Mandata.Append("Mese:")
                         SB_Mandata.AppendLine(MonthName(m + 1))
@@ -403,7 +403,7 @@ Partial Public Class cl11300_2017
                 SB_RecuperoCalore.AppendLine(String.Empty)
 
                 For m As Integer = 0 To 11
-                    If progettoCorrente.get_MeseRiscaldato(m) Then
+                    If progettoCorrente.MeseRiscaldato(m) Then
 
                         SB_RecuperoCalore.Append("Mese:")
                         SB_RecuperoCalore.AppendLine(MonthName(m + 1))
@@ -456,7 +456,7 @@ Partial Public Class cl11300_2017
                 End If
 
                 For m As Integer = 0 To 11
-                    If progettoCorrente.get_MeseRiscaldato(m) Then
+                    If progettoCorrente.MeseRiscaldato(m) Then
 
                         SB_Postriscaldamento_umidificazione.Append("Mese:")
                         SB_Postriscaldamento_umidificazione.AppendLine(MonthName(m + 1))
@@ -517,7 +517,7 @@ Partial Public Class cl11300_2017
 
 
                 For m As Integer = 0 To 11
-                    If progettoCorrente.get_MeseRiscaldato(m) Then
+                    If progettoCorrente.MeseRiscaldato(m) Then
 
                         SB_Postriscaldamento_umidificazione.Append("Mese:")
                         SB_Postriscaldamento_umidificazione.AppendLine(MonthName(m + 1))

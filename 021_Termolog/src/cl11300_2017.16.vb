@@ -76,7 +76,7 @@ Partial Public Class cl11300_2017
                             Next
 
                             'Valido per media annua
-                            TextLOG_Perdite_Recuperi.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(tub, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, False))
+                            TextLOG_Perdite_Recuperi.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(tub, clDati.E_SINGOLO_SERVIZIO.H, False))
                             For i As Integer = 0 To 11 Step 1
                                 If progettoCorrente.MeseRiscaldato(i) Then
 
@@ -123,14 +123,14 @@ Partial Public Class cl11300_2017
                             TextLOG_Consumi_Elettrici.Append("Mese: ") : TextLOG_Consumi_Elettrici.AppendLine(MonthName(j + 1))
 
                             ' A branch with no emission power is treated as running at full load.
-                            If Ramificazione.get_PotenzaEmissione(Edificio, progettoCorrente, True) = 0.0# Then
+                            If Ramificazione.PotenzaEmissione(Edificio, progettoCorrente, True) = 0.0# Then
                                 TextLOG_Consumi_Elettrici.AppendLine("N.B. potenza di emissione della ramificazione = 0")
                                 Ramificazione.outDISIdro_DETT_2013.FC_aux_d_tr(j) = 1.0!
                             Else
                                 ' Load factor = (Qhr / heating duration) / emission power, e.g.
                                 ' 3600 / 720 / 10 = 0.5. The duration here is the zone's, while
                                 ' the pipe losses use the system's duration.
-                                Ramificazione.outDISIdro_DETT_2013.FC_aux_d_tr(j) = CSng(Ramificazione.outFABB_EFF_H_2013.Qhr(j) / ZonaRiscaldata.outDURATE_2013.Durata_RISCALDAMENTO(j) / Ramificazione.get_PotenzaEmissione(Edificio, progettoCorrente, True))
+                                Ramificazione.outDISIdro_DETT_2013.FC_aux_d_tr(j) = CSng(Ramificazione.outFABB_EFF_H_2013.Qhr(j) / ZonaRiscaldata.outDURATE_2013.Durata_RISCALDAMENTO(j) / Ramificazione.PotenzaEmissione(Edificio, progettoCorrente, True))
                             End If
 
                             If Ramificazione.outDISIdro_DETT_2013.FC_aux_d_tr(j) > 1.0! Then Ramificazione.outDISIdro_DETT_2013.FC_aux_d_tr(j) = 1.0!

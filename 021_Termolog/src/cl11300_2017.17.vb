@@ -38,14 +38,14 @@ Partial Public Class cl11300_2017
                     ' This list only decides whether the zone has any secondary heating pipes at
                     ' all. With none, the pipe block is skipped, but auxiliary energy and Qd_in_sc
                     ' are still computed below for the branch.
-                    clTubazioniSecondarioDiZR_TutteRam_DETT = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.RISCALDAMENTO, ZoneRiscaldata.Id)
+                    clTubazioniSecondarioDiZR_TutteRam_DETT = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.H, ZoneRiscaldata.Id)
 
                     If clTubazioniSecondarioDiZR_TutteRam_DETT IsNot Nothing AndAlso clTubazioniSecondarioDiZR_TutteRam_DETT.Count > 0 Then
                         sbH_Distribuzione_Idronica_Secondaria_Perdite_e_Recuperi.AppendLine("Sistema impiantistico: " & oSistemaImpiantistico.Nome & "Zona riscaldata: " & ZoneRiscaldata.Descrizione & " - Ramificazione: " & ramificazione.Nome)
 
                         ' Only pipes of this branch contribute to its losses. The zone-wide list
                         ' above just gates the block.
-                        clTubazioniSecondarioDiRam_DETT = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.RISCALDAMENTO, ZoneRiscaldata.Id, ramificazione.GUID)
+                        clTubazioniSecondarioDiRam_DETT = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.H, ZoneRiscaldata.Id, ramificazione.GUID)
                         For Each tubazione In clTubazioniSecondarioDiRam_DETT
 
                             sbH_Distribuzione_Idronica_Secondaria_Perdite_e_Recuperi.AppendLine("TUBO: " & tubazione.Descrizione & " - disposizione: " & clTubazione.E_Disposizione_2013_DaEnum_aString(tubazione.Disposizione_2013) & " - L: " & tubazione.Lunghezza)
@@ -83,7 +83,7 @@ Partial Public Class cl11300_2017
                             'calcolo Ta Krh e U
 
                             '_______________________________________________________________________________________________________________________
-                            sbH_Distribuzione_Idronica_Secondaria_Perdite_e_Recuperi.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(tubazione, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, False))
+                            sbH_Distribuzione_Idronica_Secondaria_Perdite_e_Recuperi.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(tubazione, clDati.E_SINGOLO_SERVIZIO.H, False))
                             '___________________________________________________________________________________________________________________________
 
                             ' CALCOLO Qld e Qlrhd
@@ -163,11 +163,11 @@ Partial Public Class cl11300_2017
                             ' Load factor FC_aux_d_sc = Qd_in_tr / zone heating duration / branch
                             ' emission power. For example, 360000 / 720 / 1000 = 0.5. A zero
                             ' emission power forces the factor to 1.
-                            If ramificazione.get_PotenzaEmissione(Edificio, progettoCorrente, True) = 0 Then
+                            If ramificazione.PotenzaEmissione(Edificio, progettoCorrente, True) = 0 Then
                                 sbH_Distribuzione_Idronica_Secondaria_Consumi_Elettrici.AppendLine("N.B. potenza di emissione della ramificazione = 0")
                                 ramificazione.outDISIdro_DETT_2013.FC_aux_d_sc(index) = 1
                             Else
-                                ramificazione.outDISIdro_DETT_2013.FC_aux_d_sc(index) = ramificazione.outDISIdro_DETT_2013.Qd_in_tr(index) / ZoneRiscaldata.outDURATE_2013.Durata_RISCALDAMENTO(index) / ramificazione.get_PotenzaEmissione(Edificio, progettoCorrente, True)
+                                ramificazione.outDISIdro_DETT_2013.FC_aux_d_sc(index) = ramificazione.outDISIdro_DETT_2013.Qd_in_tr(index) / ZoneRiscaldata.outDURATE_2013.Durata_RISCALDAMENTO(index) / ramificazione.PotenzaEmissione(Edificio, progettoCorrente, True)
                             End If
 
                             ' The factor is capped at 1 so auxiliary energy never exceeds

@@ -303,7 +303,7 @@ Partial Public Class cl11300_2017
         Dim collZoneDaConsiderare As New List(Of String)
         Dim GUIDLocale_Single As String = ""
         Dim collZone As New TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        collZone.RetrieveFromDB(Nothing, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.PerEdificio, ClGlobal.edificio, "", True, False, False)
+        collZone.RetrieveFromDB(Nothing, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, False, False)
         ' This chooses which zones form the numerator. Any other value leaves the list empty,
         ' which gives a result of 0 when a serving zone exists.
         Select Case motoreh.CosaCalcolo

@@ -71,7 +71,7 @@ Partial Public Class cl11300_2017
                         ' The recovery is written only for a tank inside a heated zone with a
                         ' valid zone id. In that case the whole loss counts as recovered.
                         ' Otherwise Qlrh_s is not written here and keeps its previous value.
-                        If Accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.In_Zona_Riscaldata_INTERNA And Accumulo.ID_ZR > 0 Then
+                        If Accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato And Accumulo.ID_ZR > 0 Then
                             strBuilderLog.Append("Accumulo in zona riscaldata: ")
                             strBuilderLog.AppendLine(ZoneRiscaldate.Find(Accumulo.ID_ZR).Descrizione)
                             Accumulo.outH.Qlrh_s(index) = Accumulo.outH.Ql_s(index)
@@ -230,7 +230,7 @@ Partial Public Class cl11300_2017
                         ' The recovery is written only for a tank inside a heated zone with a
                         ' valid zone id. In every other case Qlrh_s is not touched here and keeps
                         ' whatever value it already had.
-                        If Accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.In_Zona_Riscaldata_INTERNA And Accumulo.ID_ZR > 0 Then
+                        If Accumulo.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato And Accumulo.ID_ZR > 0 Then
                             strBuilderLog.Append("Accumulo in zona riscaldata : ")
                             strBuilderLog.AppendLine(ZoneRiscaldate.Find(Accumulo.ID_ZR).Descrizione)
 
@@ -349,7 +349,7 @@ Partial Public Class cl11300_2017
 
         Dim strBuilderLog As New Text.StringBuilder()
         '***PAR 14.4  UNI TS 11300-2
-        Dim EDIFICIO_RIFERIMENTO_TipologieSI_PresentiNellaZonaRiscaldata As a.clDati.E_SINGOLO_SERVIZIO = clDati.E_SINGOLO_SERVIZIO.RIscaldamento
+        Dim EDIFICIO_RIFERIMENTO_TipologieSI_PresentiNellaZonaRiscaldata As a.clDati.E_SINGOLO_SERVIZIO = clDati.E_SINGOLO_SERVIZIO.H
         Dim collZR As a.Edificio.clCollezione_ZoneRiscaldate = Epix5_RestituisciZone_PerCertificazione_perServizio(GUID_UI, EDIFICIO_RIFERIMENTO_TipologieSI_PresentiNellaZonaRiscaldata)
         Dim Etau_SciroccoRaf As Boolean = False
 

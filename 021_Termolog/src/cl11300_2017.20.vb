@@ -92,10 +92,10 @@ Partial Public Class cl11300_2017
                 ' A centralised building runs once with an empty unit name and GUID. Otherwise the
                 ' step runs once per building unit.
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "", "")
+                    Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.C, "", "")
                 Else
                     For Each unit As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento, unit.Nome, unit.GUID)
+                        Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.C, unit.Nome, unit.GUID)
                     Next
                 End If
         End Select
@@ -395,7 +395,7 @@ Partial Public Class cl11300_2017
                 If Consider Then
                     ' Fi_n_i_tot is accumulated rather than assigned, so it relies on starting at
                     ' zero for each run.
-                    z.outSI_C_2013.Fi_n_i_tot += curSI_Idronico.get_PotenzaEmissione(Edificio)
+                    z.outSI_C_2013.Fi_n_i_tot += curSI_Idronico.PotenzaEmissione(Edificio)
                 End If
             Next
             outText.Append("Fi_n_i_tot: ")
@@ -421,7 +421,7 @@ Partial Public Class cl11300_2017
                     ' under the same type rule.
                     For Each curRamificazione As Archivi.cl_Ramificazione_C In z.Get_Ramificazioni_C_Attive(StatoIMPIANTO_C)
                         If curRamificazione.GUID_SI = SistemaImpiantistico_C.GUID Then
-                            curSI_Idronico.Fi_n_i_j += curRamificazione.get_PotenzaEmissione(Edificio)
+                            curSI_Idronico.Fi_n_i_j += curRamificazione.PotenzaEmissione(Edificio)
                         End If
                     Next
                     outText.Append("Fi_n_i_j per sistema impiantistico " & SistemaImpiantistico_C.Nome & ": ")

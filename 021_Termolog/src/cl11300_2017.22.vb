@@ -137,7 +137,7 @@ Partial Public Class cl11300_2017
 
                     ' Serves only as a check that the zone has any secondary cooling ducts across
                     ' all branches. Zones without any are skipped.
-                    arTube = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_TutteLeRam(Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, zona.Id)
+                    arTube = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_TutteLeRam(Archivi.ClGlobal.E_SERVIZIO.C, zona.Id)
                     '*****
                     If Not arTube.Count > 0 Then Continue For
 
@@ -149,7 +149,7 @@ Partial Public Class cl11300_2017
                         If AbilitaTXT Then
                             swrScrivi.WriteLine("Sistema impiantistico: " & SIMP.Nome & "Zona raffrescata: " & zona.Descrizione & " - Ramificazione: " & ram.Nome)
                         End If
-                        arSys = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, zona.Id, ram.GUID, False)
+                        arSys = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.C, zona.Id, ram.GUID, False)
                         For Each tubo As Archivi.clTubazione_Aria In arSys
                             If AbilitaTXT Then
                                 swrScrivi.WriteLine("Tubo: " & tubo.Descrizione & " - disposizione: " & Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(tubo.Disposizione) & " - L: " & tubo.Lunghezza)
@@ -241,7 +241,7 @@ Partial Public Class cl11300_2017
 
                     '*****
                     arTube = Nothing
-                    arTube = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_TutteLeRam(Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, zona.Id)
+                    arTube = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_TutteLeRam(Archivi.ClGlobal.E_SERVIZIO.C, zona.Id)
                     '*****
                     If Not arTube.Count > 0 Then Continue For
 
@@ -251,7 +251,7 @@ Partial Public Class cl11300_2017
                         If AbilitaTXT Then
                             swrScrivi.WriteLine("Sistema impiantistico: " & SIMP.Nome & "Zona raffrescata: " & zona.Descrizione & " - Ramificazione: " & ram.Nome)
                         End If
-                        arSys = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, zona.Id, ram.GUID, False)
+                        arSys = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.C, zona.Id, ram.GUID, False)
                         For Each tubo As Archivi.clTubazione_Aria In arSys
                             If AbilitaTXT Then
                                 swrScrivi.WriteLine("Tubo: " & tubo.Descrizione & " - disposizione: " & Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(tubo.Disposizione) & " - L: " & tubo.Lunghezza)

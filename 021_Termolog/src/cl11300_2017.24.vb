@@ -137,8 +137,8 @@ Partial Public Class cl11300_2017
         ' Only primary-air systems are handled, and only those whose as-built state has an
         ' air-handling unit.
         For Each item As cl_SistemaImpiantistico_C In SistemiImpiantistici_C.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA_Primaria)
-            If Not Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, item.GUID, "STATODIFATTO") Then Continue For
-            uta = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, item.GUID, "STATODIFATTO")
+            If Not Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.C, item.GUID, "STATODIFATTO") Then Continue For
+            uta = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.C, item.GUID, "STATODIFATTO")
 
             ' The first air duct of the system is taken as the primary one. Its minimum flow sets
             ' the fan flow ratios below.
@@ -150,7 +150,7 @@ Partial Public Class cl11300_2017
                 For i_mese As Integer = 0 To 11
                     ' Months are chosen by the project's cooled-month flag here, but by a positive
                     ' cooling duration in the enthalpy loop further down.
-                    If progettoCorrente.get_MeseRaffrescato(i_mese) Then
+                    If progettoCorrente.MeseRaffrescato(i_mese) Then
                         sbElettricoRiprese.Append("Mese:")
                         sbElettricoRiprese.AppendLine(MonthName(i_mese + 1))
                         ' Electricity is absorbed power times the effective percentage times
@@ -177,7 +177,7 @@ Partial Public Class cl11300_2017
             If uta.boolVentilatoreMandata Then
                 sbElettricoMandata.AppendLine($"Sistema impiantistico aeraulico: {item.Nome} - UTA: {uta.Nome}")
                 For i_mese As Integer = 0 To 11
-                    If progettoCorrente.get_MeseRaffrescato(i_mese) Then
+                    If progettoCorrente.MeseRaffrescato(i_mese) Then
                         sbElettricoMandata.Append("Mese:")
                         sbElettricoMandata.AppendLine(MonthName(i_mese + 1))
                         uta.OUT_C.Qve_el_Mandata(i_mese) = uta.VentilatoreRipresa_AssEle * (uta.VentilatoreRipresa_PercPotenzaEffettiva / 100#) * item.outDURATA.Durata_RAFFRESCAMENTO(i_mese)                        '[W]
@@ -268,7 +268,7 @@ Partial Public Class cl11300_2017
 
                 For Each zona As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRaffrescate
                     Dim collTubazioniDiZR As clCollezioneTubazioni = Nothing
-                    collTubazioniDiZR = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, zona.Id)
+                    collTubazioniDiZR = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.C, zona.Id)
                     ' Zones with no terminal water pipes for cooling are skipped entirely.
                     If collTubazioniDiZR.Count > 0 Then
                         For Each ramificazione As cl_Ramificazione_C In zona.Get_Ramificazioni_C_Attive(StatoIMPIANTO_C)
@@ -279,7 +279,7 @@ Partial Public Class cl11300_2017
                                                                        "Zona Raffrescata: " & zona.Descrizione & _
                                                                        " - Ramificazione: " & ramificazione.Nome)
 
-                                Dim collTubiDiRam As clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, zona.Id, ramificazione.GUID)
+                                Dim collTubiDiRam As clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, zona.Id, ramificazione.GUID)
                                 For Each tubo As clTubazione In collTubiDiRam
                                     If AbilitaTXT Then swrScrivi.WriteLine("TUBO: " & tubo.Descrizione & " - disposizione: " & clTubazione.E_Disposizione_2013_DaEnum_aString(tubo.Disposizione_2013) & " - L: " & tubo.Lunghezza)
                                     Dim TE As cl_Ramificazione_TerminaleEmissione = ramificazione.coll_TerminaliEmissione.FindBy_GUID(tubo.GUID_TerminaleEmissione_tr_2013)
@@ -289,7 +289,7 @@ Partial Public Class cl11300_2017
                                     If AbilitaTXT Then swrScrivi.WriteLine("")
 
                                     For i_mese_raff As Integer = 0 To 11
-                                        If progettoCorrente.get_MeseRaffrescato(i_mese_raff) Then
+                                        If progettoCorrente.MeseRaffrescato(i_mese_raff) Then
                                             If AbilitaTXT Then swrScrivi.WriteLine("Mese:" & MonthName(i_mese_raff + 1))
 
                                             ' The pipe temperature is the mean of the terminal's
@@ -305,11 +305,11 @@ Partial Public Class cl11300_2017
 
                                     ' This call has to come before the loss loop, which reads Ta,
                                     ' U and LunghezzaFinale from tubo.OUT.
-                                    Dim scrivi As String = Epix5_Calcola_TuboAcqua_Ta_Krh_U(tubo, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, False)
+                                    Dim scrivi As String = Epix5_Calcola_TuboAcqua_Ta_Krh_U(tubo, clDati.E_SINGOLO_SERVIZIO.C, False)
                                     If AbilitaTXT Then swrScrivi.WriteLine(scrivi)
 
                                     For i_mese_raff As Integer = 0 To 11
-                                        If progettoCorrente.get_MeseRaffrescato(i_mese_raff) Then
+                                        If progettoCorrente.MeseRaffrescato(i_mese_raff) Then
                                             If AbilitaTXT Then swrScrivi.WriteLine("Mese:" & MonthName(i_mese_raff + 1))
 
                                             ' Loss is length × U × (ambient − water temperature) ×

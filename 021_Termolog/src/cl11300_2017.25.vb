@@ -350,7 +350,7 @@ Partial Public Class cl11300_2017
                     Dim TubiMandata As clCollezioneTubazioni = Nothing
                     ' Pipes for the whole zone across all branches; a zone with none is skipped
                     ' entirely, whatever its branches hold.
-                    TubiMandata = edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.ACQUA_RAFFRESCAMENTO, ZR.Id)
+                    TubiMandata = edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_TutteLeRam(ClGlobal.E_SERVIZIO.C, ZR.Id)
                     '---> SOLO se la ZR ha tubi di mandata
                     If TubiMandata.Count > 0 Then
                         '***** x ogni ramificazione della zona *****
@@ -366,7 +366,7 @@ Partial Public Class cl11300_2017
                                 Dim TubiMandataR As clCollezioneTubazioni = Nothing
                                 ' Only the pipes attached to this branch, so each pipe is counted
                                 ' once under its own branch.
-                                TubiMandataR = edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.ACQUA_RAFFRESCAMENTO, ZR.Id, RAMI.GUID)
+                                TubiMandataR = edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, ZR.Id, RAMI.GUID)
 
                                 '----------------------VERIFICA TUBO DI MANDATA-----------------------------
                                 For Each tubo As clTubazione In TubiMandataR
@@ -404,7 +404,7 @@ Partial Public Class cl11300_2017
 
                                     ' Ta and U used in the loss formula are read only after this
                                     ' call, and its returned text goes to the log.
-                                    Dim Messaggio$ = Epix5_Calcola_TuboAcqua_Ta_Krh_U(tubo, clDati.E_SINGOLO_SERVIZIO.ACQUA, False)
+                                    Dim Messaggio$ = Epix5_Calcola_TuboAcqua_Ta_Krh_U(tubo, clDati.E_SINGOLO_SERVIZIO.W, False)
 
                                     If AbilitaTXT Then
                                         swrScrivi.WriteLine(Messaggio)

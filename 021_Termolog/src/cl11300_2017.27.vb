@@ -340,7 +340,7 @@ Partial Public Class cl11300_2017 : Inherits cl11300
 
                     ' T_InAria has already been filled for every cooled month of this pipe before
                     ' this call.
-                    Dim risCalcoli_Tubo As String = Epix5_Calcola_TuboAcqua_Ta_Krh_U(Tb, Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, False)
+                    Dim risCalcoli_Tubo As String = Epix5_Calcola_TuboAcqua_Ta_Krh_U(Tb, Archivi.clDati.E_SINGOLO_SERVIZIO.C, False)
                     If AbilitaTXT Then swrScrivi.WriteLine(risCalcoli_Tubo)
 
                     For MESE As Integer = 0 To 11

@@ -227,7 +227,7 @@ Partial Public Class cl11300_2017
 
         ' Only storages active for StatoIMPIANTO that serve cooling alone are handled.
         For Each cAccumulo As cl_Accumulo In Edificio.Get_Accumuli_Attivi(StatoIMPIANTO)
-            If cAccumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Accumulo_Solo_Raffrescamento Then
+            If cAccumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
 
                 Dim cSistema_Impiantistico_C As cl_SistemaImpiantistico_C = SistemiImpiantistici_C.Find(cAccumulo.GUID_SI_C)
 

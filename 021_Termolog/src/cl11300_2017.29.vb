@@ -111,7 +111,7 @@ Partial Public Class cl11300_2017
                                     ' r.Eta_rg on the branch itself, not a copy.
                                     If r.outREG.boolEtaRg12Valori Then
                                         Dim etarg_max As Double = 0.0#
-                                        For month = 0 To 11
+                                        For month As Integer = 0 To 11
                                             If etarg_max < r.outREG.Eta_rg_mensile(month) And r.outREG.Eta_rg_mensile(month) > 0.0F Then
                                                 etarg_max = r.outREG.Eta_rg_mensile(month)
                                             End If
@@ -177,7 +177,7 @@ Partial Public Class cl11300_2017
                                         SI.outDISDir.Qd_in(month) = vettore_qprimo_distribuzione(month) / eta_u / FattoriDiProporzionamento.Item(centrale_termica.GUID)
                                 End Select
 
-                                If AbilitaTXT Then swrScrivi.WriteLine("Qd_in: " & SI.get_out_Qd_in(month))
+                                If AbilitaTXT Then swrScrivi.WriteLine("Qd_in: " & SI.out_Qd_in(month))
                                 If AbilitaTXT Then swrScrivi.WriteLine("")
 
                             End If
@@ -279,7 +279,7 @@ Partial Public Class cl11300_2017
                                             SI.outDISDir.Qd_in(month) = vettore_qprimo_distribuzione(month) / eta_u / FattoriDiProporzionamento.Item(centrale_termica.GUID)
                                     End Select
 
-                                    If AbilitaTXT Then swrScrivi.WriteLine("Qd_in: " & SI.get_out_Qd_in(month))
+                                    If AbilitaTXT Then swrScrivi.WriteLine("Qd_in: " & SI.out_Qd_in(month))
                                     If AbilitaTXT Then swrScrivi.WriteLine("")
 
                                 End If
@@ -333,7 +333,7 @@ Partial Public Class cl11300_2017
                 ' below.
                 If ct.GUID_SI_C = uta.GUID_SI_C Then
                     If AbilitaTXT Then swrScrivi.WriteLine("Il sistema impiantistico C della UTA è lo stesso della centrale")
-                    For month = 0 To 11
+                    For month As Integer = 0 To 11
                         If progettoCorrente.MeseRaffrescato(month) Then
                             If AbilitaTXT Then swrScrivi.WriteLine("Mese:" & MonthName(month + 1, False))
                             'sommo Qs della UTA al carico Qs di CT stagionale:
@@ -347,7 +347,7 @@ Partial Public Class cl11300_2017
                     If AbilitaTXT Then swrScrivi.WriteLine("Il sistema impiantistico C della UTA è DIVERSO da quello della centrale")
                     If AbilitaTXT Then swrScrivi.WriteLine("SI C della CT: " & siC_CT.Nome)
                     If AbilitaTXT Then swrScrivi.WriteLine("SI C della UTA: " & siC_UTA.Nome)
-                    For month = 0 To 11
+                    For month As Integer = 0 To 11
                         If progettoCorrente.MeseRaffrescato(month) Then
                             If AbilitaTXT Then swrScrivi.WriteLine("Mese:" & MonthName(month + 1, False))
                             'sommo Qs della UTA al carico Qs di CT stagionale:

@@ -44,7 +44,7 @@ Partial Public Class cl11300_2017
                     ' The target string has the form name|STRU|id for structures and name|FIN|id
                     ' for windows.
                     oErr = New clErrore(My.Resources.La_struttura & oStruttura.Nome & My.Resources._non_è_stata_definita_corretta, oStruttura.Nome & "|STRU|" & oStruttura.Id, True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.AltroErroreDiModellazione
+                    oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                     pListaErrori_Strutture.Add(oErr)
                     ' Stops at the first undefined material of this structure, so each structure
                     ' gets at most one such error. It is also required because oMat is Nothing
@@ -58,7 +58,7 @@ Partial Public Class cl11300_2017
                     If oMat.Capacita = 0 Then
                         oErr = New clErrore(My.Resources.Il_materiale & oMat.Nome & My.Resources._della_struttura & oStruttura.Nome & My.Resources._presenta_capacità_termica_nul, oStruttura.Nome & "|STRU|" & oStruttura.Id, True)
                         oErr.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.Error_Capacita_termica_nulla)
-                        oErr.Categoria = clErrore.E_CATEGORIA.AltroErroreDiModellazione
+                        oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                         pListaErrori_Strutture.Add(oErr)
                     End If
                 End If
@@ -92,7 +92,7 @@ Partial Public Class cl11300_2017
                 If oVetro Is Nothing Then
                     'non trovato
                     oErr = New clErrore(My.Resources.Il_vetro & oFinestra.primoVetro.NomeOpaca_Vetro & My.Resources._della_finestra & oFinestra.Nome & My.Resources._non_è_stato_definito_Verifica, oFinestra.Nome & "|FIN|" & oFinestra.Id, True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.AltroErroreDiModellazione
+                    oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                     pListaErrori_Strutture.Add(oErr)
                 End If
 
@@ -103,7 +103,7 @@ Partial Public Class cl11300_2017
                     If oVetro Is Nothing Then
                         'non trovato 
                         oErr = New clErrore(My.Resources.Il_vetro & oFinestra.secondoVetro.NomeOpaca_Vetro & My.Resources._della_finestra & oFinestra.Nome & My.Resources._non_è_stato_definito_Verifica, oFinestra.Nome & "|FIN|" & oFinestra.Id, True)
-                        oErr.Categoria = clErrore.E_CATEGORIA.AltroErroreDiModellazione
+                        oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                         pListaErrori_Strutture.Add(oErr)
                     End If
                 End If
@@ -134,7 +134,7 @@ Partial Public Class cl11300_2017
                     If ggl_solare_cam_vt <= 0 Then
                         ' ERRORE NON bloccante
                         oErr = New clErrore(My.Resources.Le_caratteristiche_delle_scher & oFinestra.Nome & My.Resources._non_sono_definite_correttamen, oFinestra.Nome & "|FIN|" & oFinestra.Id, True)
-                        oErr.Categoria = clErrore.E_CATEGORIA.AltroErroreDiModellazione
+                        oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                         pListaErrori_Strutture.Add(oErr)
                     End If
                 End If
@@ -169,7 +169,7 @@ Partial Public Class cl11300_2017
 
                     End If
                     ' Every branch above assigns oErr, so it is never Nothing here.
-                    oErr.Categoria = clErrore.E_CATEGORIA.AltroErroreDiModellazione
+                    oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                     pListaErrori_Strutture.Add(oErr)
                 End If
             End If
@@ -198,7 +198,7 @@ Partial Public Class cl11300_2017
                     If N_Zone = 0 Then
                         oErr = New clErrore(String.Format(My.Resources.Le_dispersioni_termiche_della_0, _Zona.Descrizione), "", False)
 
-                        oErr.Categoria = clErrore.E_CATEGORIA.ErroreZoneConfinanti
+                        oErr.Categoria = clErrore.E_CATEGORIA.ZONE
                         oErr.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.Error_Schermature_solare_da_definire)
                         pListaErrori_Strutture.Add(oErr)
                     End If
@@ -222,7 +222,7 @@ Partial Public Class cl11300_2017
             ' reported.
             If Me.FattoriDiProporzionamento.Item(oCentrale.GUID) > 1 Then
                 oErr = New clErrore(String.Format(My.Resources.Centrale_0_il_valore_di_ripart, oCentrale.Nome), "Dati generali", True)
-                oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_Generatore.Add(oErr)
             End If
 
@@ -244,14 +244,14 @@ Partial Public Class cl11300_2017
                             ' most one of these branches applies.
                             If Not Edificio.CENTRALIZZATO_Riscaldamento Then
                                 oErr = New clErrore(String.Format(My.Resources.La_centrale_0_è_combinata_ma_h, Me.CentraliTermiche(index).Nome), "Dati generali", True)
-                                oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                                oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                                 pListaErrori_Generatore.Add(oErr)
                                 ' Only the first inconsistent combined plant is reported.
                                 Exit For
 
                             ElseIf Not Edificio.CENTRALIZZATO_ACS Then
                                 oErr = New clErrore(String.Format(My.Resources.La_centrale_0_è_combinata_ma_h0, Me.CentraliTermiche(index).Nome), "Dati generali", True)
-                                oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                                oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                                 pListaErrori_Generatore.Add(oErr)
                                 Exit For
 
@@ -275,7 +275,7 @@ Partial Public Class cl11300_2017
                 If Not almenocentrale Then
 
                     oErr = New clErrore("Servizio Riscaldamento: non ho trovato nessuna centrale termica", "Generazione", True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.Calcolo
+                    oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                     oErr.ErroreDiCalcolo = True
                     oErr.GoToDove = "Centrale||"
                     pListaErrori_Generatore.Add(oErr)
@@ -288,7 +288,7 @@ Partial Public Class cl11300_2017
                 If Not almenocentrale Then
 
                     oErr = New clErrore("Servizio ACS: non ho trovato nessuna centrale termica", "Generazione", True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.Calcolo
+                    oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                     oErr.ErroreDiCalcolo = True
                     oErr.GoToDove = "Centrale||"
                     pListaErrori_Generatore.Add(oErr)
@@ -301,7 +301,7 @@ Partial Public Class cl11300_2017
                 If Not almenocentrale Then
 
                     oErr = New clErrore("Servizio Raffrescamento: non ho trovato nessuna centrale termica", "Generazione", True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.Calcolo
+                    oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                     oErr.ErroreDiCalcolo = True
                     oErr.GoToDove = "Centrale||"
                     pListaErrori_Generatore.Add(oErr)
@@ -322,14 +322,14 @@ Partial Public Class cl11300_2017
 
                 If uniImmobiliare.VolumeLordo_H_2013 <= 0 Then
                     oErr = New clErrore("Hai impostato il calcolo S/V su manuale" & vbCrLf & My.Resources.Il_volume_lordo_riscaldato_tot & uniImmobiliare.Nome & My.Resources._è_nullo_o_negativo, "Dati generali", True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                    oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                     oErr.GoToDove = "Relazione|SV"
                     pListaErrori_DatiGenerali.Add(oErr)
                 End If
 
                 If uniImmobiliare.Superficie_2013 <= 0 Then
                     oErr = New clErrore("Hai impostato il calcolo S/V su manuale" & vbCrLf & My.Resources.La_superficie_disperdente_tota0 & uniImmobiliare.Nome & My.Resources._è_nulla_o_negativa, "Dati generali", True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                    oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                     oErr.GoToDove = "Relazione|SV"
                     pListaErrori_DatiGenerali.Add(oErr)
                 End If
@@ -340,14 +340,14 @@ Partial Public Class cl11300_2017
 
                     If uniImmobiliare.SsuV_2013 < 0.01 Then
                         oErr = New clErrore("Hai impostato il calcolo S/V su manuale" & vbCrLf & My.Resources.Il_valore_del_fattore_di_forma1 & uniImmobiliare.Nome & My.Resources._è_molto_piccolo_Verificare_i_, "Dati generali", True)
-                        oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                        oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                         oErr.GoToDove = "Relazione|SV"
                         pListaErrori_DatiGenerali.Add(oErr)
 
                     ElseIf uniImmobiliare.SsuV_2013 > 2 Then
 
                         oErr = New clErrore("Hai impostato il calcolo S/V su manuale" & vbCrLf & My.Resources.Il_valore_del_fattore_di_forma1 & uniImmobiliare.Nome & My.Resources._è_molto_elevato_Verificare_i_, "Dati generali", True)
-                        oErr.Categoria = clErrore.E_CATEGORIA.ErroreDATIGenerali
+                        oErr.Categoria = clErrore.E_CATEGORIA.DATI_GENERALI
                         oErr.GoToDove = "Relazione|SV"
                         pListaErrori_DatiGenerali.Add(oErr)
 
@@ -373,7 +373,7 @@ Partial Public Class cl11300_2017
 
         If nzero Then
             oErr = New clErrore(My.Resources.Mancano_i_dati_climatici_e_di_ & progettoCorrente.Comune & "].", "Dati generali", True)
-            oErr.Categoria = clErrore.E_CATEGORIA.ClimaOMostruosita
+            oErr.Categoria = clErrore.E_CATEGORIA.DATI_CLIMATICI
             pListaErrori_DatiGenerali.Add(oErr)
 
         Else
@@ -386,7 +386,7 @@ Partial Public Class cl11300_2017
                 If progettoCorrente.Comune_Irradiazione_Diffusa_H_CALCOLO(mese) < 0 Then presentanovaloriNaturaliNegativi = True
                 If presentanovaloriNaturaliNegativi Then
                     oErr = New clErrore(My.Resources.I_dati_delle_irradizione_solar & progettoCorrente.Comune & My.Resources._presentano_alcuni_valori_nega, "Dati generali", True)
-                    oErr.Categoria = clErrore.E_CATEGORIA.ClimaOMostruosita
+                    oErr.Categoria = clErrore.E_CATEGORIA.DATI_CLIMATICI
                     pListaErrori_DatiGenerali.Add(oErr)
 
                     ' Leaving the loop here also ends the temperature scan, so months after this
@@ -399,7 +399,7 @@ Partial Public Class cl11300_2017
             ' Raised only when no scanned month has a non-zero temperature, with the flag cleared.
             If presentanovaloritemperatureNull Then
                 oErr = New clErrore(My.Resources.I_dati_delle_temperature_mensi & progettoCorrente.Comune & My.Resources._presentano_alcuni_valori_null, "Dati generali", False)
-                oErr.Categoria = clErrore.E_CATEGORIA.ClimaOMostruosita
+                oErr.Categoria = clErrore.E_CATEGORIA.DATI_CLIMATICI
                 pListaErrori_DatiGenerali.Add(oErr)
 
             End If

@@ -25,7 +25,7 @@ Partial Public Class cl11300_2017
 
         ' The BACS correction is read only in CERTIFICAZIONE and only when the building has BACS
         ' systems. In every other case bacs keeps its initial 1.
-        If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.CERTIFICAZIONE AndAlso
+        If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE AndAlso
                 Not progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
             'Correzione per sistemi BACS installati, solo nel caso di CERTIFICAZIONE
             'nel caso di progettazione l'inserimento di sistemi BACS va effettuato manualmente
@@ -34,7 +34,7 @@ Partial Public Class cl11300_2017
             'Tabella E.12 - Fattori fbacs,w  *** Fattore di correzione dei sistemi di regolazione dei sottosistemi di distribuzione ***
             'Tabella E.13 - Fattori fbacs,C  *** Fattore di correzione dei sistemi di regolazione dei sottosistemi di emissione ***
             Dim Classificazione As clProgetto.E_CLASSIFICAZIONE = progettoCorrente.Classificazione
-            bacs = progettoCorrente.BACS.Output.FTermico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, Classificazione)
+            bacs = progettoCorrente.BACS.Output.FTermico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, Classificazione)
 
             sb.AppendLine("Correzione per sistemi BACS installati")
             sb.Append("- Destinazione prevalente: ")
@@ -58,7 +58,7 @@ Partial Public Class cl11300_2017
             sb.Append("Sistema impiantistico: ")
             sb.AppendLine(si.Nome)
 
-            If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE_E Then
+            If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
                 'TROVO IMPIANTO
                 ct = CentraliTermiche.Find_By_GUID_SI_H(si.GUID, "")
                 ' The proportioning factor divides the output. A factor of 1.25 gives FDP 0.8, so
@@ -86,7 +86,7 @@ Partial Public Class cl11300_2017
                         si.out_Qgn_out(i) *= bacs
                     End If
 
-                    If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE_E Then
+                    If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
                         ' Proportioning applies only in PROGETTAZIONE_E. It is applied after the
                         ' BACS factor, but both are plain multipliers, so their order does not
                         ' change the result.
@@ -143,7 +143,7 @@ Partial Public Class cl11300_2017
         ''ATTENZIONE!!!!!!! DA RISOLVERE ESTERNAMENTE!!!!!!!!
         Dim bacs As Single = 1.0!
 
-        If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.CERTIFICAZIONE AndAlso
+        If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE AndAlso
                 Not progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
             'Correzione per sistemi BACS installati, solo nel caso di CERTIFICAZIONE
             'nel caso di progettazione l'inserimento di sistemi BACS va effettuato manualmente
@@ -154,7 +154,7 @@ Partial Public Class cl11300_2017
             Dim Classificazione As clProgetto.E_CLASSIFICAZIONE = progettoCorrente.Classificazione
             ' The same BACS lookup as for heating, but with the domestic hot water service. The
             ' factor therefore comes from the hot water row of the table.
-            bacs = progettoCorrente.BACS.Output.FTermico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA, Classificazione)
+            bacs = progettoCorrente.BACS.Output.FTermico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, Classificazione)
 
             sb.AppendLine("Correzione per sistemi BACS installati")
             sb.Append("- Destinazione prevalente: ")
@@ -174,7 +174,7 @@ Partial Public Class cl11300_2017
             sb.Append("Sistema impiantistico: ")
             sb.AppendLine(si.Nome)
 
-            If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE_E Then
+            If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
                 'TROVO IMPIANTO
                 ct = CentraliTermiche.Find_By_GUID_SI_W(si.GUID, "")
                 If ct Is Nothing Then FDP = 1.0 Else FDP = 1.0 / FattoriDiProporzionamento.Item(ct.GUID)
@@ -197,7 +197,7 @@ Partial Public Class cl11300_2017
                     si.outDIS.Qgn_W_out(i) *= bacs
                 End If
 
-                If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE_E Then
+                If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
                     si.outDIS.Qgn_W_out(i) *= FDP
                 End If
 
@@ -245,7 +245,7 @@ Partial Public Class cl11300_2017
         Dim sb As New System.Text.StringBuilder()
         'ATTENZIONE!!!!!!! DA RISOLVERE ESTERNAMENTE!!!!!!!!
         Dim bacs As Single = 1.0!
-        If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.CERTIFICAZIONE AndAlso
+        If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE AndAlso
                 Not progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
             'Correzione per sistemi BACS installati, solo nel caso di CERTIFICAZIONE
             'nel caso di progettazione l'inserimento di sistemi BACS va effettuato manualmente
@@ -254,7 +254,7 @@ Partial Public Class cl11300_2017
             'Tabella E.12 - Fattori fbacs,w  *** Fattore di correzione dei sistemi di regolazione dei sottosistemi di distribuzione ***
             'Tabella E.13 - Fattori fbacs,C  *** Fattore di correzione dei sistemi di regolazione dei sottosistemi di emissione ***
             Dim Classificazione As clProgetto.E_CLASSIFICAZIONE = progettoCorrente.Classificazione
-            bacs = progettoCorrente.BACS.Output.FTermico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, Classificazione)
+            bacs = progettoCorrente.BACS.Output.FTermico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, Classificazione)
 
             sb.AppendLine("Correzione per sistemi BACS installati")
             sb.Append("- Destinazione prevalente: ")
@@ -276,7 +276,7 @@ Partial Public Class cl11300_2017
             sb.Append("Sistema impiantistico: ")
             sb.AppendLine(si.Nome)
 
-            If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE_E Then
+            If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
                 'TROVO IMPIANTO
                 ct = CentraliTermiche.Find_By_GUID_SI_C(si.GUID, "")
                 If ct Is Nothing Then FDP = 1.0 Else FDP = 1.0 / FattoriDiProporzionamento.Item(ct.GUID)
@@ -301,7 +301,7 @@ Partial Public Class cl11300_2017
                         si.out_Qgn_out(i) *= bacs
                     End If
 
-                    If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.PROGETTAZIONE_E Then
+                    If CosaCalcolo = ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
                         si.out_Qgn_out(i) *= FDP
                     End If
 
@@ -375,7 +375,7 @@ Partial Public Class cl11300_2017
 
             'Qui mi basterà calcolare che questa cosa ricada o in hw o in cw o in dhw Non ho caso ibrido
             '------------------5.9.2.1 Riscaldamento
-            If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RISCALDAMENTO _
+            If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H _
                                   And (Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW)) Then
 
                 'SommaPNmaxH somma PnMax delle CT di sola produzione di riscaldamento
@@ -392,7 +392,7 @@ Partial Public Class cl11300_2017
                 sb.Append("sommaPnMAX:")
                 sb.AppendLine(CT.outW.sommaPnMAX)
 
-            ElseIf CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RISCALDAMENTO _
+            ElseIf CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H _
                 And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
                 'SommaPNmaxH somma PnMax delle CT di sola produzione di riscaldamento
                 '------------------5.9.2.1 - sommaPnMAX  è la somma delle Prestazioni Nominali Ipotetiche al Carico Massimo
@@ -406,7 +406,7 @@ Partial Public Class cl11300_2017
                 sb.Append("sommaPnMAX W:")
                 sb.AppendLine(CT.outW.sommaPnMAX)
 
-            ElseIf CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RAFFRESCAMENTO Then
+            ElseIf CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                 '------------------5.9.2.3 - sommaPnMAX  è la somma delle Prestazioni Nominali Ipotetiche al Carico Massimo
 
                 CT.outC.sommaPnMAX = Epix5_CentraleTermica_SommaPNMax(CT, False)
@@ -611,7 +611,7 @@ Partial Public Class cl11300_2017
         'ricarico il salvataggio iniziale
         Dim sal_EpiX_LoadFromSaved As New clSalvataggio_Involucro_2013(clGlobal.E_QUANTO_CALCOLO.EpiX,
                                                                clGlobal.E_COSA_CALCOLO.CERTIFICAZIONE_QGn_OUT,
-                                                               ClGlobal.E_COME_CALCOLO_INVOLUCRO.LopCalcIni,
+                                                               ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO,
                                                                Edificio, progettoCorrente,
                                                                folderTemp, "",
                                                                StoCalcolandoScenario_Migliorato,
@@ -639,11 +639,11 @@ Partial Public Class cl11300_2017
             Edificio.out_Certificazione_2013.Classificazione = progettoCorrente.Classificazione
             Edificio.out_Certificazione_2013.SubClassificazione = progettoCorrente.GetClassCorrente
 
-            Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(Edificio.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, "", False)
+            Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(Edificio.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.H, "", False)
 
-            Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(Edificio.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA, "", False)
+            Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(Edificio.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.W, "", False)
 
-            Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(Edificio.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, "", False)
+            Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(Edificio.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.C, "", False)
 
             ' Each output is saved only after all three services have been added to it.
             Edificio.out_Certificazione_2013.SalvaXML()
@@ -664,13 +664,13 @@ Partial Public Class cl11300_2017
                 UI.out_Certificazione_2013.Classificazione = UI.function_DestinazioneUso(progettoCorrente)
                 UI.out_Certificazione_2013.SubClassificazione = UI.function_SubClassificazione(progettoCorrente)
 
-                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO,
+                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.H,
                                                                                        UI.Nome, False)
 
-                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA,
+                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.W,
                                                                                        UI.Nome, False)
 
-                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO,
+                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.C,
                                                                                        UI.Nome, False)
 
                 UI.out_Certificazione_2013.SalvaXML()
@@ -696,13 +696,13 @@ Partial Public Class cl11300_2017
                 UI.out_Certificazione_2013.Classificazione = UI.function_DestinazioneUso(progettoCorrente)
                 UI.out_Certificazione_2013.SubClassificazione = UI.function_SubClassificazione(progettoCorrente)
 
-                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO,
+                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.H,
                                                                                        UI.Nome, True)
 
-                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA,
+                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.W,
                                                                                        UI.Nome, True)
 
-                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO,
+                Epix5_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_dopo_Qgn_Out_SingoloServizio(UI.out_Certificazione_2013, sal_EpiX_LoadFromSaved, clDati.E_SINGOLO_SERVIZIO.C,
                                                                                        UI.Nome, True)
 
                 UI.out_Certificazione_2013.SalvaXML()

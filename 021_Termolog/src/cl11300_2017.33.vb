@@ -22,7 +22,7 @@ Partial Public Class cl11300_2017
 
         ' The surface is always summed over heating zones, whatever the service, so Ep for hot
         ' water and cooling is also per heated floor area.
-        For Each zona In Epix5_RestituisciZone_PerCertificazione_perServizio(guidCertificazione, E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+        For Each zona In Epix5_RestituisciZone_PerCertificazione_perServizio(guidCertificazione, E_SINGOLO_SERVIZIO.H)
             SUtile_Riscaldata += zona.SupUtile
         Next
 
@@ -39,16 +39,16 @@ Partial Public Class cl11300_2017
 
             ' Any other service leaves Qhnd and Qhnd_RIF at 0.
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
                     Qhnd += zona.outINV.Get_QH_nd_Stagionale_IMPIANTO(CosaCalcolo)
                     Qhnd_RIF += zona_RIF.outINV.Get_QH_nd_Stagionale_IMPIANTO(CosaCalcolo)
 
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     Qhnd += zona.outINV.Qhw_2013
                     Qhnd_RIF += zona_RIF.outINV.Qhw_2013
 
 
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
                     Qhnd += zona.outINV.Get_QC_nd_Stagionale_IMPIANTO(CosaCalcolo)
                     Qhnd_RIF += zona_RIF.outINV.Get_QC_nd_Stagionale_IMPIANTO(CosaCalcolo)
 
@@ -62,7 +62,7 @@ Partial Public Class cl11300_2017
             ' the zones that system serves. Example: output 1000, unit 300 of a 1200 total, share
             ' 250.
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
                     For Each SIH In SistemiImpiantistici_H
                         Dim outZR As Edificio.clZR_OUTPUT_PerOgni_SI_H_C_2013 = Nothing
                         Dim QH As Double = 0
@@ -83,7 +83,7 @@ Partial Public Class cl11300_2017
                             Qgn_out += SIH.out_Qgn_out_Stagionale * (QH / QH_Totale)
                         End If
                     Next
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     For Each SIW In SistemiImpiantistici_W
                         Dim QW As Double = 0
                         Dim QW_Totale As Double = 0
@@ -101,7 +101,7 @@ Partial Public Class cl11300_2017
                             Qgn_out += SIW.outDIS.Qgn_W_out_Stagionale * (QW / QW_Totale)
                         End If
                     Next
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
                     For Each SIC In SistemiImpiantistici_C
                         Dim outZR As Edificio.clZR_OUTPUT_PerOgni_SI_H_C_2013 = Nothing
                         Dim QC As Double = 0
@@ -123,18 +123,18 @@ Partial Public Class cl11300_2017
             ' centralised and a unit GUID is given. Hot water always sums all zones.
             Dim QND_Totale As Double = 0
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
                     For Each zona In ZoneRiscaldate
                         If Edificio.CENTRALIZZATO_Riscaldamento = False Then
                             If guidCertificazione <> "" AndAlso zona.GUID_UI <> guidCertificazione Then Continue For
                         End If
                         QND_Totale += zona.outINV.Get_QH_nd_Stagionale_IMPIANTO(CosaCalcolo)
                     Next
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     For Each zona In ZoneConACS
                         QND_Totale += zona.outINV.Qhw_2013
                     Next
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
                     For Each zona In ZoneRaffrescate
                         If Edificio.CENTRALIZZATO_Riscaldamento = False Then
                             If guidCertificazione <> "" AndAlso zona.GUID_UI <> guidCertificazione Then Continue For
@@ -144,7 +144,7 @@ Partial Public Class cl11300_2017
             End Select
 
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
                     For Each SIH In SistemiImpiantistici_H
                         Dim SI_utilizzatoDaZoneRiscaldateDellaUnitaImmobiliare As Boolean = False
 
@@ -169,7 +169,7 @@ Partial Public Class cl11300_2017
                             sb.AppendLine("SI H: " & SIH.Nome & " - Qgn,out: " & SIH.out_Qgn_out_Stagionale * (Qhnd / QND_Totale))
                         End If
                     Next
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     For Each SIW In SistemiImpiantistici_W
                         Dim SI_utilizzatoDaZoneAcsDellaUnitàImmobiliare As Boolean = False
 
@@ -192,7 +192,7 @@ Partial Public Class cl11300_2017
                             sb.AppendLine("SI W: " & SIW.Nome & " - Qgn,out: " & SIW.outDIS.Qgn_W_out_Stagionale * (Qhnd / QND_Totale))
                         End If
                     Next
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
                     For Each SIC In SistemiImpiantistici_C
                         Dim SI_utilizzatoDaZoneRaffrescateDellaUnitàImmomiliare As Boolean = False
 
@@ -242,13 +242,13 @@ Partial Public Class cl11300_2017
         ' These resets run only after every derived value is computed, so a NaN from an earlier
         ' step spreads into all later results and each one ends up 0. Moving a check above its
         ' formula would change which results survive.
-        If Not isNumero(Qgn_out) Then Qgn_out = 0
-        If Not isNumero(Eta_gn) Then Eta_gn = 0
-        If Not isNumero(fp_nren_lst) Then fp_nren_lst = 0
-        If Not isNumero(Qgn_in) Then Qgn_in = 0
-        If Not isNumero(Qp) Then Qp = 0
-        If Not isNumero(Ep_nren_lst_KWH) Then Ep_nren_lst_KWH = 0
-        If Not isNumero(Eta_g_nren_lst) Then Eta_g_nren_lst = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Qgn_out) Then Qgn_out = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Eta_gn) Then Eta_gn = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(fp_nren_lst) Then fp_nren_lst = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Qgn_in) Then Qgn_in = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Qp) Then Qp = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Ep_nren_lst_KWH) Then Ep_nren_lst_KWH = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Eta_g_nren_lst) Then Eta_g_nren_lst = 0
 
         sb.Append("SUtile_Riscaldata: ") : sb.AppendLine(SUtile_Riscaldata)
 
@@ -272,7 +272,7 @@ Partial Public Class cl11300_2017
         outCertificazione.SNetta_H = SUtile_Riscaldata 'Da mantenere - calcolo per le acs centralizzare
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 outCertificazione.Qhnd = Qhnd
                 ' Ep_invol is computed from the reference envelope's Qhnd_RIF, while the Qhnd
                 ' stored just above comes from the actual envelope.
@@ -285,7 +285,7 @@ Partial Public Class cl11300_2017
                 sb.Append("Ep_H_nren: ") : sb.AppendLine(outCertificazione.Ep_H_nren)
                 sb.Append("Eta_g_H_nren: ") : sb.AppendLine(outCertificazione.Eta_g_H_nren)
 
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 outCertificazione.Qhw = Qhnd
                 outCertificazione.Ep_invol_W = clInvolucro.Calcola_Ep_invol_W(CosaCalcolo, outCertificazione.Classificazione, Qhnd_RIF, outCertificazione.SNetta_H, outCertificazione.VLordo_H, True)
                 outCertificazione.Ep_W_nren = Ep_nren_lst_KWH
@@ -297,11 +297,11 @@ Partial Public Class cl11300_2017
                 sb.Append("Eta_g_W_nren: ") : sb.AppendLine(outCertificazione.Eta_g_W_nren)
 
 
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 outCertificazione.Qcnd = Qhnd
                 outCertificazione.Ep_invol_C = clInvolucro.Calcola_Ep_invol_C(CosaCalcolo, outCertificazione.Classificazione, Qhnd_RIF, outCertificazione.SNetta_H, outCertificazione.VLordo_H, True)
                 ' Only the cooling envelope index is reset when it is not a number.
-                If Not isNumero(outCertificazione.Ep_invol_C) Then outCertificazione.Ep_invol_C = 0
+                If Not TERMOLOG.Strumenti.Programma.isNumero(outCertificazione.Ep_invol_C) Then outCertificazione.Ep_invol_C = 0
 
                 ' Without a cooling system, the non-renewable values are forced to 0, but Qcnd and
                 ' Ep_invol_C are still stored.
@@ -324,17 +324,17 @@ Partial Public Class cl11300_2017
         Dim codService As String = ""
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 codService = "H_"
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 codService = "W_"
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 codService = "C_"
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE_CON_LED
+            Case E_SINGOLO_SERVIZIO.L
                 codService = "L_"
-            Case E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case E_SINGOLO_SERVIZIO.V
                 codService = "V_"
-            Case E_SINGOLO_SERVIZIO.TRASPORTO_PERSONE_COSE
+            Case E_SINGOLO_SERVIZIO.T
                 codService = "T_"
         End Select
 
@@ -373,12 +373,12 @@ Partial Public Class cl11300_2017
             ' Scores and classes must be calculated before the per-service text reads BACS.Output.
             progettoCorrente.BACS_Calcola()
 
-            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.RISCALDAMENTO))
-            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.ACS))
-            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.RAFFRESCAMENTO))
+            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.H))
+            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.W))
+            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.C))
             ' Transport of people and goods is not logged here.
-            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.VENTILAZIONE))
-            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.ILLUMINAZIONE_CON_LED))
+            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.V))
+            sb.AppendLine(Epix11_BACS_PerServizio(E_SINGOLO_SERVIZIO.L))
         End If
 
         Me.swrScriviTXT("BACS_Legge90", sb.ToString)
@@ -398,7 +398,7 @@ Partial Public Class cl11300_2017
         Dim bacs_output As BACS.BACS_Output = progettoCorrente.BACS.Output
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 If progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013 Then
                     sb.AppendLine("Non presente")
                 Else
@@ -406,28 +406,28 @@ Partial Public Class cl11300_2017
                     sb.Append("Punteggio: ") : sb.AppendLine(bacs_output.PunteggioH.ToString("N2"))
                     sb.Append("Classe: ") : sb.AppendLine(bacs_output.ClasseH.ToString())
                 End If
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 If progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 Then
                     sb.AppendLine("Non presente")
                 Else
                     sb.Append("Punteggio: ") : sb.AppendLine(bacs_output.PunteggioW.ToString("N2"))
                     sb.Append("Classe: ") : sb.AppendLine(bacs_output.ClasseW.ToString())
                 End If
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
                     sb.AppendLine("Non presente")
                 Else
                     sb.Append("Punteggio: ") : sb.AppendLine(bacs_output.PunteggioC.ToString("N2"))
                     sb.Append("Classe: ") : sb.AppendLine(bacs_output.ClasseC.ToString())
                 End If
-            Case E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case E_SINGOLO_SERVIZIO.V
                 If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then
                     sb.AppendLine("Non presente")
                 Else
                     sb.Append("Punteggio: ") : sb.AppendLine(bacs_output.PunteggioV.ToString("N2"))
                     sb.Append("Classe: ") : sb.AppendLine(bacs_output.ClasseV.ToString())
                 End If
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE_CON_LED
+            Case E_SINGOLO_SERVIZIO.L
                 If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then
                     sb.AppendLine("Non presente")
                 Else
@@ -453,14 +453,14 @@ Partial Public Class cl11300_2017
 
                 'Se qui si è in questa porzione di codice quiesto progetto è di potenziamento
                 '/Edificio non dotato di di impianto H/W/C --> fp=0, IdealeRisultatoRisc=0
-                If progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013 Then Epix5_Generazione_EdificioSenzaImpianto_H_W_Legge90(E_SINGOLO_SERVIZIO.RISCALDAMENTO)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 Then Epix5_Generazione_EdificioSenzaImpianto_H_W_Legge90(E_SINGOLO_SERVIZIO.ACS)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013 Then Epix5_Generazione_EdificioSenzaImpianto_H_W_Legge90(E_SINGOLO_SERVIZIO.H)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 Then Epix5_Generazione_EdificioSenzaImpianto_H_W_Legge90(E_SINGOLO_SERVIZIO.W)
                 ' The existing note places climate correction after the generator calculations, so
                 ' the durations and power limits above must run first.
                 Epix5_H_Generazione_FCClima() '-> porlo canonicamente dopo che il generatore ha effettuato tutti i calcoli
                 Epix5_Generazione_PrimaParte()
                 Epix5_Generazione_SecondaParte_H_W()
-            Case E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO, E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA
+            Case E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA
                 ' The reference conditions replace the whole analysis sequence with the
                 ' reference-building calculation.
                 Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO()
@@ -468,7 +468,7 @@ Partial Public Class cl11300_2017
 
         'la separazione non serve se il calcolo si fa direttamente sul generatore
 
-        If Not CosaCalcolo = E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO AndAlso Not CosaCalcolo = E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA Then
+        If Not CosaCalcolo = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90 AndAlso Not CosaCalcolo = E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA Then
             ' The hot-water factors are computed before the separation step that uses them.
             Epix5_CentraliTermiche_HW_ProduzioneSenzaPriorita_W_Fattori()
             Epix5_CentraliTermiche_HW_ProduzioneSenzaPriorita_W_Fattori_Separazione_H_W() 'contiene i rendimenti di produzione.

@@ -25,9 +25,9 @@ Partial Public Class cl11300_2017
             'controllo quale servizio bisogna calcolare
             Dim CONDIZIONE As Boolean = False
             Select Case singoloServizio
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_H
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     CONDIZIONE = CT.Serve_H
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_W
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     CONDIZIONE = CT.Serve_W
             End Select
             If CONDIZIONE Then
@@ -38,9 +38,9 @@ Partial Public Class cl11300_2017
                 relazione.AppendLine(String.Empty)
 
                 Select Case singoloServizio
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_H
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         genCALCOLO_OUT = CT.generatori_CALCOLO(0).outH
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_W
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         genCALCOLO_OUT = CT.generatori_CALCOLO(0).outW
                 End Select
 
@@ -53,25 +53,25 @@ Partial Public Class cl11300_2017
                     Dim CONDIZIONE2 As Boolean = False
                     ' For heating, unheated months are skipped. Hot water is computed in every
                     ' month with positive plant output.
-                    If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_H Then
-                        CONDIZIONE2 = progettoCorrente.get_MeseRiscaldato(i) = False
+                    If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
+                        CONDIZIONE2 = progettoCorrente.MeseRiscaldato(i) = False
                     End If
-                    If (CONDIZIONE2 = False) And CT.get_out_Qgn_out(i) > 0 Then
+                    If (CONDIZIONE2 = False) And CT.out_Qgn_out(i) > 0 Then
                         relazione.Append("Mese: ")
                         relazione.AppendLine(MonthName(i + 1, False))
 
                         ' The generator receives the whole plant output, so Percentuale_Qgn_out is
                         ' always 1. Months with zero output never get here, so that ratio never
                         ' divides by zero.
-                        genCALCOLO_OUT.Qgn_out(i) = CT.get_out_Qgn_out(i)
+                        genCALCOLO_OUT.Qgn_out(i) = CT.out_Qgn_out(i)
 
                         genCALCOLO_OUT.Etag_gn(i) = genCALCOLO_OUT.Eta_gn
                         ' Example: Qgn_out 1200 with Eta_gn 0.8 gives Qgn_in 1500.
                         genCALCOLO_OUT.Qgn_in(i) = genCALCOLO_OUT.Qgn_out(i) / genCALCOLO_OUT.Eta_gn
-                        genCALCOLO_OUT.Percentuale_Qgn_out(i) = genCALCOLO_OUT.Qgn_out(i) / CT.get_out_Qgn_out(i)
+                        genCALCOLO_OUT.Percentuale_Qgn_out(i) = genCALCOLO_OUT.Qgn_out(i) / CT.out_Qgn_out(i)
 
                         relazione.Append("QgnOut: ")
-                        relazione.AppendLine(CT.get_out_Qgn_out(i))
+                        relazione.AppendLine(CT.out_Qgn_out(i))
                         relazione.Append("Etag_gn: ")
                         relazione.AppendLine(genCALCOLO_OUT.Etag_gn(i))
                         relazione.Append("Qgn_in: ")
@@ -166,7 +166,7 @@ Partial Public Class cl11300_2017
 
         ' Results must be loaded before the loop. The lookups below find plants by GUID and
         ' generators by DB ID in this saved run.
-        Dim Risultati_Legge90_STATO_DI_FATTO As New clSalvataggio_DettagliImpianto_2013(TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.RIFERIMENTO_PROGETTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, Edificio, progettoCorrente, folderTemp, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        Dim Risultati_Legge90_STATO_DI_FATTO As New clSalvataggio_DettagliImpianto_2013(TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, Edificio, progettoCorrente, folderTemp, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         Risultati_Legge90_STATO_DI_FATTO.CaricaDaXML()
 
         Dim genXML As TERMOLOG.Archivi.clGeneratoreBase_XML
@@ -180,13 +180,13 @@ Partial Public Class cl11300_2017
                 ' cooling alone (uncooled months). Combined plants use every month with positive
                 ' total output.
                 If CT.Serve_SoloH Then
-                    CONDIZIONE = progettoCorrente.get_MeseRiscaldato(i) = False
+                    CONDIZIONE = progettoCorrente.MeseRiscaldato(i) = False
                 End If
 
                 If CT.Serve_SoloC Then
-                    CONDIZIONE = progettoCorrente.get_MeseRaffrescato(i) = False
+                    CONDIZIONE = progettoCorrente.MeseRaffrescato(i) = False
                 End If
-                If (CONDIZIONE = False) And CT.get_out_Qgn_out(i) > 0 Then
+                If (CONDIZIONE = False) And CT.out_Qgn_out(i) > 0 Then
                     relazione.Append("Mese: ")
                     relazione.AppendLine(MonthName(i + 1, False))
 
@@ -204,7 +204,7 @@ Partial Public Class cl11300_2017
                     End If
 
                     relazione.Append("QgnOut TOTALE da distribuire in questo mese: ")
-                    relazione.AppendLine(CT.get_out_Qgn_out(i))
+                    relazione.AppendLine(CT.out_Qgn_out(i))
                     relazione.AppendLine(String.Empty)
 
                     For Each gen As TERMOLOG.Archivi.clGeneratore_DB In CT.generatori_DB
@@ -218,13 +218,13 @@ Partial Public Class cl11300_2017
                         If CT.Serve_H Then
                             ' Each served service is computed separately for every generator in
                             ' the same month, with that service's plant output.
-                            relazione.AppendLine(Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO_SingoloServizio(Risultati_Legge90_STATO_DI_FATTO, CT, CT.outH.Qgn_out(i), genXML, genCALCOLO, genCALCOLO_Legge90_STATO_DI_FATTO, i, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_H))
+                            relazione.AppendLine(Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO_SingoloServizio(Risultati_Legge90_STATO_DI_FATTO, CT, CT.outH.Qgn_out(i), genXML, genCALCOLO, genCALCOLO_Legge90_STATO_DI_FATTO, i, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H))
                         End If
                         If CT.Serve_W Then
-                            relazione.AppendLine(Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO_SingoloServizio(Risultati_Legge90_STATO_DI_FATTO, CT, CT.outW.Qgn_out(i), genXML, genCALCOLO, genCALCOLO_Legge90_STATO_DI_FATTO, i, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_W))
+                            relazione.AppendLine(Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO_SingoloServizio(Risultati_Legge90_STATO_DI_FATTO, CT, CT.outW.Qgn_out(i), genXML, genCALCOLO, genCALCOLO_Legge90_STATO_DI_FATTO, i, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W))
                         End If
                         If CT.Serve_C Then
-                            relazione.AppendLine(Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO_SingoloServizio(Risultati_Legge90_STATO_DI_FATTO, CT, CT.outC.Qgn_out(i), genXML, genCALCOLO, genCALCOLO_Legge90_STATO_DI_FATTO, i, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_C))
+                            relazione.AppendLine(Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO_SingoloServizio(Risultati_Legge90_STATO_DI_FATTO, CT, CT.outC.Qgn_out(i), genXML, genCALCOLO, genCALCOLO_Legge90_STATO_DI_FATTO, i, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C))
                         End If
 
 
@@ -265,7 +265,7 @@ Partial Public Class cl11300_2017
         Dim genCALCOLO_OUT As TERMOLOG.Archivi.clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Dim fattoreIN As Double
         Select Case singoloServizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_H
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 genCALCOLO_OUT = gen_CALCOLO.outH
                 'Fattore in
                 fattoreIN = gen_CALCOLO_Legge90_STATO_DI_FATTO.outH.Percentuale_Qgn_out(nMese)
@@ -273,14 +273,14 @@ Partial Public Class cl11300_2017
                 If CT.Serve_SoloH = False Then
                     relazione.AppendLine("== H ==")
                 End If
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_W
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 genCALCOLO_OUT = gen_CALCOLO.outW
                 'Fattore in
                 fattoreIN = gen_CALCOLO_Legge90_STATO_DI_FATTO.outW.Percentuale_Qgn_out(nMese)
                 If CT.Serve_SoloW = False Then
                     relazione.AppendLine("== W ==")
                 End If
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.solo_C
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 genCALCOLO_OUT = gen_CALCOLO.outC
                 'Fattore in
                 fattoreIN = gen_CALCOLO_Legge90_STATO_DI_FATTO.outC.Percentuale_Qgn_out(nMese)
@@ -343,7 +343,7 @@ Partial Public Class cl11300_2017
         Dim genDB As TERMOLOG.Archivi.clGeneratore_DB
         Dim genXML As TERMOLOG.Archivi.clGeneratoreBase_XML
         For Each CT As TERMOLOG.Archivi.cl_CentraleTermica In CentraliTermiche
-            If CT.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then
+            If CT.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then
                 relazione.AppendLine("Centrale termica: " & CT.Nome & " - Servizio: " & CT.Servizio_Stringa)
                 For i As Integer = 0 To 11
                     'Qgn_out_H
@@ -358,7 +358,7 @@ Partial Public Class cl11300_2017
 
                         ' Combined generators are excluded here so that only dedicated generators
                         ' are subtracted.
-                        If genXML.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W Then
+                        If genXML.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                             Continue For
                         End If
 

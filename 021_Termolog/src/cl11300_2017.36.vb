@@ -64,15 +64,15 @@ Partial Public Class cl11300_2017
                         ' that serves only heating gets no hot-water block.
                         If c.Serve_H AndAlso g_XML.Serve_H Then
                             sb.AppendLine(Epix5_Generazione_Primario_Generatori_CentraliTermiche_SingoloServizio(
-                                          c, g_Calc, g_XML, g_DB, idMese, fattDiProp, clDati.E_SINGOLO_SERVIZIO.Riscaldamento))
+                                          c, g_Calc, g_XML, g_DB, idMese, fattDiProp, clDati.E_SINGOLO_SERVIZIO.H))
                         End If
                         If c.Serve_W AndAlso g_XML.Serve_W Then
                             sb.AppendLine(Epix5_Generazione_Primario_Generatori_CentraliTermiche_SingoloServizio(
-                                          c, g_Calc, g_XML, g_DB, idMese, fattDiProp, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA))
+                                          c, g_Calc, g_XML, g_DB, idMese, fattDiProp, clDati.E_SINGOLO_SERVIZIO.W))
                         End If
                         If c.Serve_C AndAlso g_XML.Serve_C Then
                             sb.AppendLine(Epix5_Generazione_Primario_Generatori_CentraliTermiche_SingoloServizio(
-                                  c, g_Calc, g_XML, g_DB, idMese, fattDiProp, clDati.E_SINGOLO_SERVIZIO.Raffrescamento))
+                                  c, g_Calc, g_XML, g_DB, idMese, fattDiProp, clDati.E_SINGOLO_SERVIZIO.C))
                         End If
                     End If
                     ' The blank separator is written even for skipped months, so each

@@ -129,7 +129,7 @@ Partial Public Class cl11300_2017
                         outCT.Qp_i_ren_BIOMASSA_SOLIDA += outGeneratore.Qgn_in_Primario_ren(nMese) * fattoreProporzionamento
                     ' Electricity still enters the plant's Qgn_in primary totals above; only the
                     ' per-fuel breakdown is skipped.
-                    Case clCombustibile.E_CATEGORIA.Elettricità
+                    Case clCombustibile.E_CATEGORIA.Energia_elettrica
                         'Non viene riportato da normativa prevedere il consumo di elettricità per ogni singolo generatore, in quanto la metodologia di calcolo indicata dalla norma UNI PDR 2015 utilizza i seguenti dati energetici:
                         'o fopn = media pesata rispetto all'energia richiesta durante ogni mese dei precedenti valori per tutti i mesi):
                         'fpnren[mese] =  SOMMA( EPren) /  SOMMA ( EPnren )
@@ -172,7 +172,7 @@ Partial Public Class cl11300_2017
                         outCT.Qdel_i_CARBONE(nMese) += Qgn_in * fattoreProporzionamento
                         outCT.Qp_i_nren_CARBONE += outGeneratore.Qgn_in_Primario_nren(nMese) * fattoreProporzionamento
                         outCT.Qp_i_ren_CARBONE += outGeneratore.Qgn_in_Primario_ren(nMese) * fattoreProporzionamento
-                    Case clCombustibile.E_CATEGORIA.Biomassa_Liquida_Gassosa
+                    Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                         outCT.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(nMese) += Qgn_in * fattoreProporzionamento
                         outCT.Qp_i_nren_BIOMASSA_LIQUIDA_GASSOSA += outGeneratore.Qgn_in_Primario_nren(nMese) * fattoreProporzionamento
                         outCT.Qp_i_ren_BIOMASSA_LIQUIDA_GASSOSA += outGeneratore.Qgn_in_Primario_ren(nMese) * fattoreProporzionamento

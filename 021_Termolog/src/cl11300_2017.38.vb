@@ -92,13 +92,13 @@ Partial Public Class cl11300_2017
 
                     Else
 
-                        If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_RAFF_SEPARATI And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False) Then
+                        If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False) Then
                             outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_SingoloServizio(CT, calc, pompa, boolPompaElettrica, ValoreMinimo, clDati.E_SINGOLO_SERVIZIO.H))
                         Else
                             If CT.Serve_SoloW Then
                                 outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_SingoloServizio(CT, calc, pompa, boolPompaElettrica, ValoreMinimo, clDati.E_SINGOLO_SERVIZIO.W))
                             Else
-                                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_RAFF_SEPARATI And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
+                                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
                                     outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_SingoloServizio(CT, calc, pompa, boolPompaElettrica, ValoreMinimo, clDati.E_SINGOLO_SERVIZIO.H))
                                     outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_SingoloServizio(CT, calc, pompa, boolPompaElettrica, ValoreMinimo, clDati.E_SINGOLO_SERVIZIO.W))
                                 End If
@@ -236,7 +236,7 @@ Partial Public Class cl11300_2017
                         End If
                     Else
 
-                        If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_RAFF_SEPARATI And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False) Then
+                        If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False) Then
                             If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H Then
                                 outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_Mensile_SingoloServizio(CT, gen_CALCOLO, boolPompaElettrica, nMese, clDati.E_SINGOLO_SERVIZIO.H))
                             End If
@@ -246,7 +246,7 @@ Partial Public Class cl11300_2017
                                     outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_Mensile_SingoloServizio(CT, gen_CALCOLO, boolPompaElettrica, nMese, clDati.E_SINGOLO_SERVIZIO.W))
                                 End If
                             Else
-                                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_RAFF_SEPARATI And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
+                                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
                                     If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H Then
                                         outstr.AppendLine(Epix5_genCALCOLO_Qos_POMPE_Mensile_SingoloServizio(CT, gen_CALCOLO, boolPompaElettrica, nMese, clDati.E_SINGOLO_SERVIZIO.H))
                                     End If
@@ -366,7 +366,7 @@ Partial Public Class cl11300_2017
 
             ' Centrals serving only hot water, or whose Stato is exactly "STATODIFATTO"
             ' (case-sensitive), contribute nothing.
-            If (ClGlobal.edificio.CentraliTermiche.Item(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_ACS) Or (ClGlobal.edificio.CentraliTermiche.Item(i).Stato = "STATODIFATTO") Then
+            If (ClGlobal.edificio.CentraliTermiche.Item(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W) Or (ClGlobal.edificio.CentraliTermiche.Item(i).Stato = "STATODIFATTO") Then
                 Continue For
             End If
 

@@ -198,7 +198,7 @@ Partial Public Class cl11300_2017
             If Me.CosaCalcolo = ClGlobal.E_COSA_CALCOLO.DOMANDASTANDARD_e_ECOBONUS Then
                 If Not Me.progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
                     Dim destinazioneUso_UI As Archivi.clProgetto.E_CLASSIFICAZIONE = UI.function_DestinazioneUso(progettoCorrente)
-                    correzioneBACS = Me.progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_e_or_ACQUA_CALDA_e_or_TRATTAMENTOARIA, destinazioneUso_UI)
+                    correzioneBACS = Me.progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.H, destinazioneUso_UI)
                     strb.AppendLine("Correzione per sistemi BACS installati")
                     strb.Append("- Destinazione prevalente: ")
                     strb.AppendLine(clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(destinazioneUso_UI))
@@ -248,8 +248,8 @@ Partial Public Class cl11300_2017
                         If SI_H.IsAeraulico Then
                             ' The air handling unit is fetched only after HaUTA confirms one
                             ' exists for this system.
-                            If Me.Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_e_or_ACQUA_CALDA_e_or_TRATTAMENTOARIA, SI_H.GUID, "STATODIFATTO") Then
-                                Dim UTA As cl_UTA = Me.Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_e_or_ACQUA_CALDA_e_or_TRATTAMENTOARIA, SI_H.GUID, "STATODIFATTO")
+                            If Me.Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.H, SI_H.GUID, "STATODIFATTO") Then
+                                Dim UTA As cl_UTA = Me.Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.H, SI_H.GUID, "STATODIFATTO")
                                 If UTA.boolUmidificazione Then
                                     Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Esclusa_Generazione += UTA.OUT_H.Qh_hum_el(mese) * outputSI.percentuale_el(mese)
                                     strb.Append("- Qh_hum_el UTA: ")

@@ -32,20 +32,20 @@ Partial Public Class cl11300_2017
 
             If pZonaRiscaldata.VolumeLordo <= 0 Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Il_volume_lordo_della_zona & pZonaRiscaldata.Descrizione & My.Resources._è_nullo_o_negativo, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|0", True)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
             If pZonaRiscaldata.VolumeNetto <= 0 Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Il_volume_netto_della_zona & pZonaRiscaldata.Descrizione & My.Resources._è_nullo_o_negativo, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|0", True)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
 
             If pZonaRiscaldata.SupUtile <= 0 Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.La_superficie_utile_della_zona & pZonaRiscaldata.Descrizione & My.Resources._è_nulla_o_negativa, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|0", True)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
@@ -64,14 +64,14 @@ Partial Public Class cl11300_2017
             ' any positive SupUtile above 0.1 is reported.
             If Math.Abs(pZonaRiscaldata.SupUtile - pValoreSUtileCalcolato) > 0.1 Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.La_somma_delle_superfici_nette & pZonaRiscaldata.Descrizione & My.Resources._non_corrisponde_al_valore_del, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|0", False)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
 
             If Math.Abs(pZonaRiscaldata.VolumeNetto - pValoreVNettaCalcolato) > 0.1 Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.La_somma_dei_volumi_netti_dei_ & pZonaRiscaldata.Descrizione & My.Resources._non_corrisponde_al_valore_del0, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|0", False)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
@@ -83,7 +83,7 @@ Partial Public Class cl11300_2017
                 'Verifico che la zona abbia la capacità termica
                 If (pZonaRiscaldata.CmTabellare_INPUT_kJ_m2K <= 0) Then
                     pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Il_valore_della_capacità_termi & pZonaRiscaldata.Descrizione & My.Resources._è_nullo_o_negativo, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|0", True)
-                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                     pListaErrori_ZoneRiscaldate.Add(pErrore)
                 End If
 
@@ -113,7 +113,7 @@ Partial Public Class cl11300_2017
 
                     If Not boolEsistoStruttura Then
                         pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Le_strutture_disperdenti_conte & pZonaRiscaldata.Descrizione & My.Resources._non_sono_state_definite_corre, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|1", False)
-                        pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                        pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                         pListaErrori_ZoneRiscaldate.Add(pErrore)
                         ' The check stops at the first unmatched structure, so a zone gets at most
                         ' one message from it.
@@ -128,7 +128,7 @@ Partial Public Class cl11300_2017
                 ' This warning for residential zones without hot water is skipped when the whole
                 ' building is declared to have no hot-water system or when SuperBonus is set.
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.La_zona_riscaldata & pZonaRiscaldata.Descrizione & My.Resources._ha_una_destinazione_d_uso_residenziale_, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|1", True)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pErrore.Suggerimento = TERMOLOG.Strumenti.clErrori11300.GetSuggerimento_FAQ(TERMOLOG.Strumenti.clErrori11300.E_SUGGERIMENTO.No_Sistema_acs)
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
@@ -140,7 +140,7 @@ Partial Public Class cl11300_2017
                 If (pZonaRiscaldata.outINV.Qhw_2013_Nu.Any(Function(x) x <= 0)) Then
                     ' C'è almeno un elemento <= 0
                     pErrore = New TERMOLOG.Strumenti.clErrore("Il parametro Nu per il calcolo del fabbisogno di ACS della zona [" & pZonaRiscaldata.Descrizione & My.Resources._è_nullo_o_negativo, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|1", True)
-                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                     pListaErrori_ZoneRiscaldate.Add(pErrore)
                 End If
             End If
@@ -151,7 +151,7 @@ Partial Public Class cl11300_2017
         ' This check runs after the loop because the loop does nothing when there are no zones.
         If ZoneRiscaldate.Count = 0 Then
             pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.L_edificio_è_privo_di_zone_ter, "", True)
-            pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_MANCANTI
+            pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
             pListaErrori_ZoneRiscaldate.Add(pErrore)
         End If
 
@@ -215,7 +215,7 @@ Partial Public Class cl11300_2017
                     ' is used by one of the services.
                     If boolServeComeServizio_Aeraz_O_Ricamb Then
                         pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Per_valutare_correttamente_la_0 & pLocale.Descrizione & My.Resources._per_la_zona & pZonaRiscaldata.Descrizione & "].", "", False)
-                        pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.AVVISO_DATI_MANCANTI
+                        pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                         pListaErrori_ZoneRiscaldate.Add(pErrore)
                     End If
                 End If
@@ -225,18 +225,18 @@ Partial Public Class cl11300_2017
             ' This warning is raised when no room in the zone has any structure.
             If boolStrutture_OK = False Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Non_hai_definito_le_strutture_ & pZonaRiscaldata.Descrizione & "].", "", False)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.AVVISO_DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
             If boolStrutture_ConAree_OK Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Alcune_strutture_disperdenti_a & pZonaRiscaldata.Descrizione & My.Resources._hanno_area_nulla_o_negativa, "", True)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.AVVISO_DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
             If boolStrutture_ConTrasmittanza_OK Then
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.Alcune_strutture_disperdenti_a & pZonaRiscaldata.Descrizione & My.Resources._hanno_trasmittanza_nulla, "", True)
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.AVVISO_DATI_MANCANTI
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
@@ -296,7 +296,7 @@ Partial Public Class cl11300_2017
         If HoDispersioni = False Then
             Dim pErrore As New TERMOLOG.Strumenti.clErrore
 
-            pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.AVVISO_DATI_MANCANTI
+            pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
             pErrore.Descrizione = My.Resources.Non_è_stata_assegnata_alcuna_d
 
             pErrore.Grave = True
@@ -323,7 +323,7 @@ Partial Public Class cl11300_2017
 
                 Dim pErrore As New TERMOLOG.Strumenti.clErrore
 
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                 pErrore.Descrizione = My.Resources.Hai_attivato_il_servizio_di_tr
 
                 pErrore.Grave = True
@@ -360,7 +360,7 @@ Partial Public Class cl11300_2017
             ' is also checked for a linked system.
             If zr.Get_Ramificazioni_H_Attive(StatoIMPIANTO_H).Count = 0 Then
                 pErrore = New TERMOLOG.Strumenti.clErrore
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                 pErrore.Descrizione = String.Format(testoErroreVuoto, zr.Descrizione)
                 pErrore.Grave = True
                 pErrore.ErroreDiCalcolo = True
@@ -371,7 +371,7 @@ Partial Public Class cl11300_2017
                 For Each r As Archivi.cl_Ramificazione_H In zr.Get_Ramificazioni_H_Attive(StatoIMPIANTO_H)
                     If r.GUID_SI = "" Then
                         pErrore = New TERMOLOG.Strumenti.clErrore
-                        pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                        pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                         pErrore.Descrizione = My.Resources.Almeno_una_delle_ramificazioni & zr.Descrizione & My.Resources._non_risulta_legata_ad_alcun_s
                         pErrore.Grave = True
                         pErrore.ErroreDiCalcolo = True
@@ -388,7 +388,7 @@ Partial Public Class cl11300_2017
         For Each zr As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneConACS
             If zr.Get_Ramificazione_W_Attiva(StatoIMPIANTO_W) Is Nothing Then
                 pErrore = New TERMOLOG.Strumenti.clErrore
-                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                 pErrore.Descrizione = String.Format(testoErroreRamificazione, zr.Descrizione, My.Resources.ACS)
                 pErrore.Grave = True
                 pErrore.ErroreDiCalcolo = True
@@ -398,7 +398,7 @@ Partial Public Class cl11300_2017
             Else
                 If zr.Get_Ramificazione_W_Attiva(StatoIMPIANTO_W).GUID_SI = "" Then
                     pErrore = New TERMOLOG.Strumenti.clErrore
-                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                     pErrore.Descrizione = My.Resources.La_ramificazione_attiva_della_ & zr.Descrizione & My.Resources._non_risulta_legata_ad_alcun_s0
                     pErrore.Grave = True
                     pErrore.ErroreDiCalcolo = True
@@ -414,7 +414,7 @@ Partial Public Class cl11300_2017
             For Each zr As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRaffrescate
                 If zr.Get_Ramificazioni_C_Attive(StatoIMPIANTO_C).Count = 0 Then
                     pErrore = New TERMOLOG.Strumenti.clErrore
-                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                    pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                     pErrore.Descrizione = String.Format(testoErroreRamificazione, zr.Descrizione, My.Resources.Raffrescamento)
                     pErrore.Grave = True
                     pErrore.ErroreDiCalcolo = True
@@ -425,7 +425,7 @@ Partial Public Class cl11300_2017
                     For Each r As Archivi.cl_Ramificazione_C In zr.Get_Ramificazioni_C_Attive(StatoIMPIANTO_C)
                         If r.GUID_SI = "" Then
                             pErrore = New TERMOLOG.Strumenti.clErrore
-                            pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO_DI_RISCALDAMENTO
+                            pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IMPIANTO
                             pErrore.Descrizione = My.Resources.Almeno_una_delle_ramificazioni0 & zr.Descrizione & My.Resources._non_risulta_legata_ad_alcun_s1
                             pErrore.Grave = True
                             pErrore.ErroreDiCalcolo = True

@@ -99,7 +99,7 @@ Partial Public Class cl11300_2017
 			If CosaCalcolo = E_COSA_CALCOLO.ASHRAE11300 AndAlso Not progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
 				Dim Classificazione As clProgetto.E_CLASSIFICAZIONE = ui.function_DestinazioneUso(progettoCorrente)
 
-				fBACS = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.ACS, Classificazione)
+				fBACS = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.W, Classificazione)
 
 				sb.AppendLine("Correzione per sistemi BACS installati")
 				sb.Append("- Destinazione prevalente: ")
@@ -246,7 +246,7 @@ Partial Public Class cl11300_2017
 			If CosaCalcolo = E_COSA_CALCOLO.ASHRAE11300 AndAlso Not progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
 				Dim Classificazione As clProgetto.E_CLASSIFICAZIONE = ui.function_DestinazioneUso(progettoCorrente)
 
-				fBACS = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Classificazione)
+				fBACS = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.C, Classificazione)
 
 				sb.AppendLine("Correzione per sistemi BACS installati")
 				sb.Append("- Destinazione prevalente: ")
@@ -407,7 +407,7 @@ Partial Public Class cl11300_2017
 			If CosaCalcolo = E_COSA_CALCOLO.ASHRAE11300 AndAlso Not progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
 				Dim Classificazione As clProgetto.E_CLASSIFICAZIONE = ui.function_DestinazioneUso(progettoCorrente)
 
-				fBACS = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.Illuminazione, Classificazione)
+				fBACS = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.L, Classificazione)
 
 				sb.AppendLine("Correzione per sistemi BACS installati")
 				sb.Append("- Destinazione prevalente: ")

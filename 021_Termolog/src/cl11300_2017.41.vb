@@ -41,7 +41,7 @@ Partial Public Class cl11300_2017
 
                 ' The factor depends on the unit's prevailing intended use, so each unit can get a
                 ' different one.
-                fbacs_el_RAFF_Illum_ACS_2013 = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.Vent_2013, destuso)
+                fbacs_el_RAFF_Illum_ACS_2013 = progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.V, destuso)
 
                 sb.AppendLine("Correzione per sistemi BACS installati")
                 sb.Append("- Destinazione prevalente: ")
@@ -88,11 +88,11 @@ Partial Public Class cl11300_2017
                     ' Systems without an air handling unit are skipped here, so the UTA lookup
                     ' below only runs for systems that have one. Both calls use the same service
                     ' and the same "STATODIFATTO" key.
-                    If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.Raff, SottoSist_C.GUID, "STATODIFATTO") = False Then Continue For
+                    If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.C, SottoSist_C.GUID, "STATODIFATTO") = False Then Continue For
 
                     sb.AppendLine("Elettrico da SI C: " & SottoSist_C.Nome & " - percentuale_el: " & SI_2013.percentuale_el(m))
 
-                    UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.Raff, SottoSist_C.GUID, "STATODIFATTO")
+                    UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.C, SottoSist_C.GUID, "STATODIFATTO")
 
                     If UTA.boolVentilatoreRipresa = True Then
                         ' Only this unit's share of the fan energy is added, e.g. 200 kWh ×
@@ -125,11 +125,11 @@ Partial Public Class cl11300_2017
                     If SottoSist_H Is Nothing Then Continue For
                     If SottoSist_H.IsAeraulico = False Then Continue For
 
-                    If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.Risc, SottoSist_H.GUID, "STATODIFATTO") = False Then Continue For
+                    If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.H, SottoSist_H.GUID, "STATODIFATTO") = False Then Continue For
 
                     sb.AppendLine("Elettrico da SI H: " & SottoSist_H.Nome & " - percentuale_el: " & SI_2013.percentuale_el(m))
 
-                    UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.Risc, SottoSist_H.GUID, "STATODIFATTO")
+                    UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.H, SottoSist_H.GUID, "STATODIFATTO")
 
                     If UTA.boolVentilatoreRipresa = True Then
                         Qel_Sum_RAFF_Illum_ACS += UTA.OUT_H.Qve_el_Ripresa(m) * SI_2013.percentuale_el(m)
@@ -269,93 +269,93 @@ Partial Public Class cl11300_2017
         ' Each stage is called for every applicable service before the next stage starts, and the
         ' stages run in this fixed order. Heating and hot water always run; the other services run
         ' only when the building has that plant.
-        Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Creazione(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Primario(clDati.E_SINGOLO_SERVIZIO.T)
 
         ' This stage runs only for heating, hot water and cooling, never for lighting, ventilation
         ' or transport.
-        Epix5_UnitaDiCalcolo_Q_sol_out_Primario(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Q_sol_out_Primario(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Q_sol_out_Primario(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Q_sol_out_Primario(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Q_sol_out_Primario(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Q_sol_out_Primario(clDati.E_SINGOLO_SERVIZIO.C)
 
-        Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG(clDati.E_SINGOLO_SERVIZIO.T)
 
-        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.Risc)
-        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.Acqua)
+        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.H)
+        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.Raff)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.C)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.Illum)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.Vent_2013)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.Trasp)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.L)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.V)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(clDati.E_SINGOLO_SERVIZIO.T)
     End Sub
 
 

@@ -12,13 +12,13 @@ Partial Public Class cl11300_2017
         ' The three envelope results are loaded only for global consumption. In every other case
         ' they stay Nothing and are never used.
         If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.CONSUMI_GLOBALI Then
-            istanzaINVOLUCRO_MIG = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.CONSUMI_GLOBALI, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.MIGLIORATO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            istanzaINVOLUCRO_MIG = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.CONSUMI_GLOBALI, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             istanzaINVOLUCRO_MIG.CaricaDaXML()
 
-            istanzaINVOLUCRO_STD = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione_Energetica_APE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.MIGLIORATO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            istanzaINVOLUCRO_STD = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             istanzaINVOLUCRO_STD.CaricaDaXML()
 
-            istanzaINVOLUCRO_TAIL = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione_Energetica_APE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.AbaccoTailored, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            istanzaINVOLUCRO_TAIL = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             istanzaINVOLUCRO_TAIL.CaricaDaXML()
         End If
 
@@ -48,7 +48,7 @@ Partial Public Class cl11300_2017
 
 
                             For Each zonaT In ZoneRiscaldate.Get_Zone_DiUI(Ui.GUID)
-                                For Each loc In zonaT.collLocali
+                                For Each loc As Archivi.Edificio.clLocale_11300 In zonaT.collLocali
                                     Ui.out_Certificazione_2013.PotIll += loc.PotenzaTotaleIlluminazioneArtificiale(zonaT.Classificazione)
                                     Ui.out_Certificazione_2013.PotVent += loc.collVentilazione_Servizi.WauxTot
                                 Next

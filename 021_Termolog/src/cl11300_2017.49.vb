@@ -56,7 +56,7 @@ Partial Public Class cl11300_2017
 
         ' The building envelope result, loaded once, is used for every unit's ASolEst_ASupUtile at
         ' 201.
-        istanzaINVOLUCRO_Edificio = New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.NUMERICO, E_COSA_CALCOLO.INVERNO, E_COME_CALCOLO_INVOLUCRO.VERIFICA_SOLO_DISPERSIONI, Edificio, progettoCorrente, folderTemp, Edificio.GUID, False, StoCalcolando_DIAGNOSI, "", StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        istanzaINVOLUCRO_Edificio = New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.NUMERICO, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, Edificio.GUID, False, StoCalcolando_DIAGNOSI, "", StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         istanzaINVOLUCRO_Edificio.CaricaDaXML()
 
 
@@ -84,7 +84,7 @@ Partial Public Class cl11300_2017
 
             ' The limit record is loaded per unit from folderTemp by the unit GUID. It is only
             ' read for the *_CER limit fields.
-            If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+            If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
 
                 out_Certificazione = New clCertificazione_OUTPUT("", folderTemp, uiM.GUID, False, False,
                                                              StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI,
@@ -277,7 +277,7 @@ Partial Public Class cl11300_2017
                 ' SNetta_C or VLordo_C.
                 .Ep_invol_H = clInvolucro.Calcola_Ep_invol_H(CosaCalcolo, .Classificazione, .Qhnd, .SNetta_H, .VLordo_H, True)
                 outTEXT.Append("Ep_invol_H: ") : outTEXT.AppendLine(.Ep_invol_H)
-                If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                     ' out_Certificazione is loaded only in the INVERNO branch at 68. Each read of
                     ' it sits under the same test.
                     .Ep_invol_H_limite_CER = out_Certificazione.Ep_invol_H
@@ -292,7 +292,7 @@ Partial Public Class cl11300_2017
 
                 .Ep_invol_C_PerClassificazione = clInvolucro.Calcola_Epe_invol_PerClassificazione(.Qcnd, .SNetta_H)
                 outTEXT.Append("Ep_invol_C_PerClassificazione: ") : outTEXT.AppendLine(.Ep_invol_C_PerClassificazione)
-                If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                     .Ep_invol_C_limite_CER = out_Certificazione.Ep_invol_C
                     outTEXT.Append("Ep_invol_C_limite_CER: ") : outTEXT.AppendLine(.Ep_invol_C_limite_CER)
                 End If
@@ -350,7 +350,7 @@ Partial Public Class cl11300_2017
                 outTEXT.Append("Ep_H_nren: ") : outTEXT.AppendLine(.Ep_H_nren)
                 outTEXT.Append("Ep_H_ren: ") : outTEXT.AppendLine(.Ep_H_ren)
                 outTEXT.Append("Ep_H_tot: ") : outTEXT.AppendLine(.Ep_H_tot)
-                If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                     .Ep_H_Limite_nren_CER = out_Certificazione.Ep_H_nren
                     outTEXT.Append("Ep_H_Limite_nren_CER: ") : outTEXT.AppendLine(.Ep_H_Limite_nren_CER)
                 End If
@@ -406,7 +406,7 @@ Partial Public Class cl11300_2017
                 outTEXT.Append("Ep_W_nren: ") : outTEXT.AppendLine(.Ep_W_nren)
                 outTEXT.Append("Ep_W_ren: ") : outTEXT.AppendLine(.Ep_W_ren)
                 outTEXT.Append("Ep_W_tot: ") : outTEXT.AppendLine(.Ep_W_tot)
-                If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                     .Ep_W_Limite_nren_CER = out_Certificazione.Ep_W_nren
                     outTEXT.Append("Ep_W_Limite_nren_CER: ") : outTEXT.AppendLine(.Ep_W_Limite_nren_CER)
                 End If
@@ -466,7 +466,7 @@ Partial Public Class cl11300_2017
                     outTEXT.Append("Ep_C_nren: ") : outTEXT.AppendLine(.Ep_C_nren)
                     outTEXT.Append("Ep_C_ren: ") : outTEXT.AppendLine(.Ep_C_ren)
                     outTEXT.Append("Ep_C_tot: ") : outTEXT.AppendLine(.Ep_C_tot)
-                    If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                    If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                         .Ep_C_Limite_nren_CER = out_Certificazione.Ep_C_nren
                         outTEXT.Append("Ep_C_Limite_nren_CER: ") : outTEXT.AppendLine(.Ep_C_Limite_nren_CER)
                     End If
@@ -504,7 +504,7 @@ Partial Public Class cl11300_2017
                     outTEXT.Append("Ep_V_nren: ") : outTEXT.AppendLine(.Ep_V_nren)
                     outTEXT.Append("Ep_V_ren: ") : outTEXT.AppendLine(.Ep_V_ren)
                     outTEXT.Append("Ep_V_tot: ") : outTEXT.AppendLine(.Ep_V_tot)
-                    If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                    If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                         ' Ventilation, lighting at 482 and transport at 516 take the limit from
                         ' the unit's own Ep, not from out_Certificazione.
                         .Ep_V_Limite_nren_CER = .Ep_V_nren
@@ -540,7 +540,7 @@ Partial Public Class cl11300_2017
                     outTEXT.Append("Ep_L_nren: ") : outTEXT.AppendLine(.Ep_L_nren)
                     outTEXT.Append("Ep_L_ren: ") : outTEXT.AppendLine(.Ep_L_ren)
                     outTEXT.Append("Ep_L_tot: ") : outTEXT.AppendLine(.Ep_L_tot)
-                    If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                    If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                         .Ep_L_Limite_nren_CER = .Ep_L_nren
                         outTEXT.Append("Ep_L_Limite_nren_CER: ") : outTEXT.AppendLine(.Ep_L_Limite_nren_CER)
                     End If
@@ -574,7 +574,7 @@ Partial Public Class cl11300_2017
                     outTEXT.Append("Ep_T_nren: ") : outTEXT.AppendLine(.Ep_T_nren)
                     outTEXT.Append("Ep_T_ren: ") : outTEXT.AppendLine(.Ep_T_ren)
                     outTEXT.Append("Ep_T_tot: ") : outTEXT.AppendLine(.Ep_T_tot)
-                    If CosaCalcolo = E_COSA_CALCOLO.INVERNO Then
+                    If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                         .Ep_T_limite_nren_CER = .Ep_T_nren
                         outTEXT.Append("Ep_T_Limite_nren_CER: ") : outTEXT.AppendLine(.Ep_T_limite_nren_CER)
                     End If
@@ -1028,59 +1028,59 @@ Partial Public Class cl11300_2017
                         co2_kg_kWh(combu.Value.Categoria) = combu.Value.CO2 / 3.6 / .SNetta_H
                     Next
 
-                    .CO2_H = .Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_H * cat_h_w_c(E_SCADENZA.BIOMASSA_LIQUIDA_GASSOSA) * co2_kg_kWh(E_SCADENZA.BIOMASSA_LIQUIDA_GASSOSA)
-                    .CO2_H += .Qdel_i_BIOMASSA_SOLIDA_H * cat_h_w_c(E_SCADENZA.BIOMASSA_SOLIDA) * co2_kg_kWh(E_SCADENZA.BIOMASSA_SOLIDA)
-                    .CO2_H += .Qdel_i_CARBONE_H * cat_h_w_c(E_SCADENZA.CARBONE) * co2_kg_kWh(E_SCADENZA.CARBONE)
-                    .CO2_H += .Qdel_i_GAS_NATURALE_H * cat_h_w_c(E_SCADENZA.GAS_NATURALE) * co2_kg_kWh(E_SCADENZA.GAS_NATURALE)
-                    .CO2_H += .Qdel_i_GASOLIO_H * cat_h_w_c(E_SCADENZA.GASOLIO) * co2_kg_kWh(E_SCADENZA.GASOLIO)
-                    .CO2_H += .Qdel_i_GPL_H * cat_h_w_c(E_SCADENZA.GPL) * co2_kg_kWh(E_SCADENZA.GPL)
-                    .CO2_H += .Qdel_i_OLIO_COMBUSTIBILE_H * cat_h_w_c(E_SCADENZA.OLIO_COMBUSTIBILE) * co2_kg_kWh(E_SCADENZA.OLIO_COMBUSTIBILE)
-                    .CO2_H += .Qdel_i_RIFIUTI_SOLIDI_URBANI_H * cat_h_w_c(E_SCADENZA.RIFIUTI_SOLIDI_URBANI) * co2_kg_kWh(E_SCADENZA.RIFIUTI_SOLIDI_URBANI)
-                    .CO2_H += .Qdel_i_TELERAFFRESCAMENTO_H * cat_h_w_c(E_SCADENZA.TELERAFFRESCAMENTO) * co2_kg_kWh(E_SCADENZA.TELERAFFRESCAMENTO)
-                    .CO2_H += .Qdel_i_TELERISCALDAMENTO_H * cat_h_w_c(E_SCADENZA.TELERISCALDAMENTO) * co2_kg_kWh(E_SCADENZA.TELERISCALDAMENTO)
-                    .CO2_H += .Qdel_i_ENERGIA_ELETTRICA_H * cat_h_w_c(E_SCADENZA.ENERGIA_ELETTRICA) * co2_kg_kWh(E_SCADENZA.ENERGIA_ELETTRICA)
+                    .CO2_H = .Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_H * cat_h_w_c(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa) * co2_kg_kWh(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
+                    .CO2_H += .Qdel_i_BIOMASSA_SOLIDA_H * cat_h_w_c(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA)
+                    .CO2_H += .Qdel_i_CARBONE_H * cat_h_w_c(clCombustibile.E_CATEGORIA.CARBONE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.CARBONE)
+                    .CO2_H += .Qdel_i_GAS_NATURALE_H * cat_h_w_c(clCombustibile.E_CATEGORIA.GAS_NATURALE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GAS_NATURALE)
+                    .CO2_H += .Qdel_i_GASOLIO_H * cat_h_w_c(clCombustibile.E_CATEGORIA.GASOLIO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GASOLIO)
+                    .CO2_H += .Qdel_i_GPL_H * cat_h_w_c(clCombustibile.E_CATEGORIA.GPL) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GPL)
+                    .CO2_H += .Qdel_i_OLIO_COMBUSTIBILE_H * cat_h_w_c(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE)
+                    .CO2_H += .Qdel_i_RIFIUTI_SOLIDI_URBANI_H * cat_h_w_c(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI) * co2_kg_kWh(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI)
+                    .CO2_H += .Qdel_i_TELERAFFRESCAMENTO_H * cat_h_w_c(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO)
+                    .CO2_H += .Qdel_i_TELERISCALDAMENTO_H * cat_h_w_c(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO)
+                    .CO2_H += .Qdel_i_ENERGIA_ELETTRICA_H * cat_h_w_c(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
 
                     'ACS
                     If .Qhw > 0 Then
-                        .CO2_W = .Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_W * cat_h_w_c(E_SCADENZA.BIOMASSA_LIQUIDA_GASSOSA) * co2_kg_kWh(E_SCADENZA.BIOMASSA_LIQUIDA_GASSOSA)
-                        .CO2_W += .Qdel_i_BIOMASSA_SOLIDA_W * cat_h_w_c(E_SCADENZA.BIOMASSA_SOLIDA) * co2_kg_kWh(E_SCADENZA.BIOMASSA_SOLIDA)
-                        .CO2_W += .Qdel_i_CARBONE_W * cat_h_w_c(E_SCADENZA.CARBONE) * co2_kg_kWh(E_SCADENZA.CARBONE)
-                        .CO2_W += .Qdel_i_GAS_NATURALE_W * cat_h_w_c(E_SCADENZA.GAS_NATURALE) * co2_kg_kWh(E_SCADENZA.GAS_NATURALE)
-                        .CO2_W += .Qdel_i_GASOLIO_W * cat_h_w_c(E_SCADENZA.GASOLIO) * co2_kg_kWh(E_SCADENZA.GASOLIO)
-                        .CO2_W += .Qdel_i_GPL_W * cat_h_w_c(E_SCADENZA.GPL) * co2_kg_kWh(E_SCADENZA.GPL)
-                        .CO2_W += .Qdel_i_OLIO_COMBUSTIBILE_W * cat_h_w_c(E_SCADENZA.OLIO_COMBUSTIBILE) * co2_kg_kWh(E_SCADENZA.OLIO_COMBUSTIBILE)
-                        .CO2_W += .Qdel_i_RIFIUTI_SOLIDI_URBANI_W * cat_h_w_c(E_SCADENZA.RIFIUTI_SOLIDI_URBANI) * co2_kg_kWh(E_SCADENZA.RIFIUTI_SOLIDI_URBANI)
-                        .CO2_W += .Qdel_i_TELERAFFRESCAMENTO_W * cat_h_w_c(E_SCADENZA.TELERAFFRESCAMENTO) * co2_kg_kWh(E_SCADENZA.TELERAFFRESCAMENTO)
-                        .CO2_W += .Qdel_i_TELERISCALDAMENTO_W * cat_h_w_c(E_SCADENZA.TELERISCALDAMENTO) * co2_kg_kWh(E_SCADENZA.TELERISCALDAMENTO)
-                        .CO2_W += .Qdel_i_ENERGIA_ELETTRICA_W * cat_h_w_c(E_SCADENZA.ENERGIA_ELETTRICA) * co2_kg_kWh(E_SCADENZA.ENERGIA_ELETTRICA)
+                        .CO2_W = .Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_W * cat_h_w_c(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa) * co2_kg_kWh(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
+                        .CO2_W += .Qdel_i_BIOMASSA_SOLIDA_W * cat_h_w_c(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA)
+                        .CO2_W += .Qdel_i_CARBONE_W * cat_h_w_c(clCombustibile.E_CATEGORIA.CARBONE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.CARBONE)
+                        .CO2_W += .Qdel_i_GAS_NATURALE_W * cat_h_w_c(clCombustibile.E_CATEGORIA.GAS_NATURALE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GAS_NATURALE)
+                        .CO2_W += .Qdel_i_GASOLIO_W * cat_h_w_c(clCombustibile.E_CATEGORIA.GASOLIO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GASOLIO)
+                        .CO2_W += .Qdel_i_GPL_W * cat_h_w_c(clCombustibile.E_CATEGORIA.GPL) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GPL)
+                        .CO2_W += .Qdel_i_OLIO_COMBUSTIBILE_W * cat_h_w_c(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE)
+                        .CO2_W += .Qdel_i_RIFIUTI_SOLIDI_URBANI_W * cat_h_w_c(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI) * co2_kg_kWh(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI)
+                        .CO2_W += .Qdel_i_TELERAFFRESCAMENTO_W * cat_h_w_c(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO)
+                        .CO2_W += .Qdel_i_TELERISCALDAMENTO_W * cat_h_w_c(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO)
+                        .CO2_W += .Qdel_i_ENERGIA_ELETTRICA_W * cat_h_w_c(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
                     End If
 
                     'RAFF
                     If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-                        .CO2_C = .Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_C * cat_h_w_c(E_SCADENZA.BIOMASSA_LIQUIDA_GASSOSA) * co2_kg_kWh(E_SCADENZA.BIOMASSA_LIQUIDA_GASSOSA)
-                        .CO2_C += .Qdel_i_BIOMASSA_SOLIDA_C * cat_h_w_c(E_SCADENZA.BIOMASSA_SOLIDA) * co2_kg_kWh(E_SCADENZA.BIOMASSA_SOLIDA)
-                        .CO2_C += .Qdel_i_CARBONE_C * cat_h_w_c(E_SCADENZA.CARBONE) * co2_kg_kWh(E_SCADENZA.CARBONE)
-                        .CO2_C += .Qdel_i_GAS_NATURALE_C * cat_h_w_c(E_SCADENZA.GAS_NATURALE) * co2_kg_kWh(E_SCADENZA.GAS_NATURALE)
-                        .CO2_C += .Qdel_i_GASOLIO_C * cat_h_w_c(E_SCADENZA.GASOLIO) * co2_kg_kWh(E_SCADENZA.GASOLIO)
-                        .CO2_C += .Qdel_i_GPL_C * cat_h_w_c(E_SCADENZA.GPL) * co2_kg_kWh(E_SCADENZA.GPL)
-                        .CO2_C += .Qdel_i_OLIO_COMBUSTIBILE_C * cat_h_w_c(E_SCADENZA.OLIO_COMBUSTIBILE) * co2_kg_kWh(E_SCADENZA.OLIO_COMBUSTIBILE)
-                        .CO2_C += .Qdel_i_RIFIUTI_SOLIDI_URBANI_C * cat_h_w_c(E_SCADENZA.RIFIUTI_SOLIDI_URBANI) * co2_kg_kWh(E_SCADENZA.RIFIUTI_SOLIDI_URBANI)
-                        .CO2_C += .Qdel_i_TELERAFFRESCAMENTO_C * cat_h_w_c(E_SCADENZA.TELERAFFRESCAMENTO) * co2_kg_kWh(E_SCADENZA.TELERAFFRESCAMENTO)
-                        .CO2_C += .Qdel_i_TELERISCALDAMENTO_C * cat_h_w_c(E_SCADENZA.TELERISCALDAMENTO) * co2_kg_kWh(E_SCADENZA.TELERISCALDAMENTO)
-                        .CO2_C += .Qdel_i_ENERGIA_ELETTRICA_C * cat_h_w_c(E_SCADENZA.ENERGIA_ELETTRICA) * co2_kg_kWh(E_SCADENZA.ENERGIA_ELETTRICA)
+                        .CO2_C = .Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_C * cat_h_w_c(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa) * co2_kg_kWh(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
+                        .CO2_C += .Qdel_i_BIOMASSA_SOLIDA_C * cat_h_w_c(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA)
+                        .CO2_C += .Qdel_i_CARBONE_C * cat_h_w_c(clCombustibile.E_CATEGORIA.CARBONE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.CARBONE)
+                        .CO2_C += .Qdel_i_GAS_NATURALE_C * cat_h_w_c(clCombustibile.E_CATEGORIA.GAS_NATURALE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GAS_NATURALE)
+                        .CO2_C += .Qdel_i_GASOLIO_C * cat_h_w_c(clCombustibile.E_CATEGORIA.GASOLIO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GASOLIO)
+                        .CO2_C += .Qdel_i_GPL_C * cat_h_w_c(clCombustibile.E_CATEGORIA.GPL) * co2_kg_kWh(clCombustibile.E_CATEGORIA.GPL)
+                        .CO2_C += .Qdel_i_OLIO_COMBUSTIBILE_C * cat_h_w_c(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE) * co2_kg_kWh(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE)
+                        .CO2_C += .Qdel_i_RIFIUTI_SOLIDI_URBANI_C * cat_h_w_c(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI) * co2_kg_kWh(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI)
+                        .CO2_C += .Qdel_i_TELERAFFRESCAMENTO_C * cat_h_w_c(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO)
+                        .CO2_C += .Qdel_i_TELERISCALDAMENTO_C * cat_h_w_c(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO) * co2_kg_kWh(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO)
+                        .CO2_C += .Qdel_i_ENERGIA_ELETTRICA_C * cat_h_w_c(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
 
                     End If
 
                     If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then
                         ' += adds to the value already in the record. The same applies to CO2_V
                         ' and CO2_T.
-                        .CO2_L += .Qdel_i_ENERGIA_ELETTRICA_L * cat_h_w_c(E_SCADENZA.ENERGIA_ELETTRICA) * co2_kg_kWh(E_SCADENZA.ENERGIA_ELETTRICA)
+                        .CO2_L += .Qdel_i_ENERGIA_ELETTRICA_L * cat_h_w_c(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
                     End If
                     If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                        .CO2_V += .Qdel_i_ENERGIA_ELETTRICA_V * cat_h_w_c(E_SCADENZA.ENERGIA_ELETTRICA) * co2_kg_kWh(E_SCADENZA.ENERGIA_ELETTRICA)
+                        .CO2_V += .Qdel_i_ENERGIA_ELETTRICA_V * cat_h_w_c(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
                     End If
                     If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                        .CO2_T += .Qdel_i_ENERGIA_ELETTRICA_T * cat_h_w_c(E_SCADENZA.ENERGIA_ELETTRICA) * co2_kg_kWh(E_SCADENZA.ENERGIA_ELETTRICA)
+                        .CO2_T += .Qdel_i_ENERGIA_ELETTRICA_T * cat_h_w_c(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA) * co2_kg_kWh(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
                     End If
 
                     ' Values below 0.0001, negatives included, are set to 0 before the report and
@@ -1113,7 +1113,7 @@ Partial Public Class cl11300_2017
                     outTEXT.Append("energiaElettricaProdotta_HW: ") : outTEXT.AppendLine(.energiaElettricaProdotta_HW)
 
                     'RELAZIONE LEGGE 90
-                    If CosaCalcolo <> E_COSA_CALCOLO.INVERNO Then
+                    If CosaCalcolo <> E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                     Else
                         ' Images are produced only in the INVERNO run, and only when the project
                         ' is not SuperBonus.

@@ -29,7 +29,7 @@ Partial Public Class cl11300_2017
                     For Each Ramificazione As cl_Ramificazione_H In ZonaRiscaldata.Get_Ramificazioni_H_Attive_Di_Un_SI_H(oSistemaImpiantistico.GUID, StatoIMPIANTO_H)
                         ' Fi_des is only ever added to here and never reset. It must be zero on
                         ' entry, and running this twice doubles it.
-                        oSistemaImpiantistico.outFI.Fi_des += Ramificazione.get_PotenzaEmissione(Edificio, progettoCorrente, True)
+                        oSistemaImpiantistico.outFI.Fi_des += Ramificazione.PotenzaEmissione(Edificio, progettoCorrente, True)
                     Next
                 Next
 

@@ -157,7 +157,7 @@ Partial Public Class cl11300_2017
                                                                              Me.StoCalcolandoScenario_Migliorato,
                                                                              Me.StoCalcolando_DIAGNOSI,
                                                                              Me.GUID_SCENARIO_2013,
-                                                                             TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.CERTIFICAZIONE,
+                                                                             TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE,
                                                                              Me.StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         ' The CER limit values below are not computed in this method. They are read back from the
         ' stored CERTIFICAZIONE result with the same GUID in folderTemp. If loading fails,

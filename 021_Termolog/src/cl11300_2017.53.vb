@@ -161,7 +161,7 @@ Partial Public Class cl11300_2017
                 Fi = salv.outPRO_H.Fi_hl
 
 
-            Case ClGlobal.E_QUANTO_CALCOLO.ZONA
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
 
 
                 For Each zona As Edificio.clZonaRiscaldata_11300 In salv.outPRO_H_ZoneRiscaldate
@@ -176,7 +176,7 @@ Partial Public Class cl11300_2017
                 Next
 
 
-            Case ClGlobal.E_QUANTO_CALCOLO.TOTALE
+            Case ClGlobal.E_QUANTO_CALCOLO.Tutto
 
 
                 For Each zona As Edificio.clZonaRiscaldata_11300 In salv.outPRO_H_ZoneRiscaldate
@@ -550,13 +550,13 @@ Partial Public Class cl11300_2017
             ' check wins because it assigns last.
             If CT.Serve_SoloH = True Then
 
-                skipMese = progettoCorrente.get_MeseRiscaldato(nMese) = False
+                skipMese = progettoCorrente.MeseRiscaldato(nMese) = False
 
             End If
 
             If CT.Serve_SoloC = True Then
 
-                skipMese = progettoCorrente.get_MeseRaffrescato(nMese) = False
+                skipMese = progettoCorrente.MeseRaffrescato(nMese) = False
 
             End If
 

@@ -63,7 +63,7 @@ Partial Public Class cl11300_2017
                 ' The Cp correction rescales the hot-water (outW) values already stored for
                 ' this month, so the hot-water calculation must have run first. Running this
                 ' block twice for the same month multiplies by Cp twice.
-                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NAZIONE_HW_con_accumulo Then
+                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                     ' Cp is computed from the clamped load factor, never from a value above 1.
                     Dim Cp As Double = PompaCorrente.CalcolaCp(FC_pompa)
@@ -274,7 +274,7 @@ Partial Public Class cl11300_2017
                         ' In an HW plant with storage and no priority for instant hot-water
                         ' production, both the space and the hot-water storage losses are
                         ' charged to H. The W case then adds them again only on its own path.
-                        If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NAZIONE_HW_con_accumulo And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
+                        If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
                             If AbilitaTXT Then swrScrivi.WriteLine("N.B. La Centrale è HW senza priorità [per la generazione ho tutto in H].")
                             If AbilitaTXT Then swrScrivi.WriteLine("Ql_s accumulo" & " [" & acc.Nome & "]" & " [MJ]: " & acc.outH.Ql_s(nMese))
                             If AbilitaTXT Then swrScrivi.WriteLine("Ql_W_s accumulo" & " [" & acc.Nome & "]" & " [MJ]: " & acc.outW.Ql_W_s(nMese))

@@ -85,7 +85,7 @@ Partial Public Class cl11300_2017
                         ' terminals.
                         HP.ZR_nZona(cont) = 1.3
                     End If
-                    HP.ZR_FiZona(cont) = ZR.Get_Ramificazioni_H_Attive(StatoIMPIANTO_H).item(0).get_PotenzaEmissione(Edificio, progettoCorrente, True)
+                    HP.ZR_FiZona(cont) = ZR.Get_Ramificazioni_H_Attive(StatoIMPIANTO_H).item(0).PotenzaEmissione(Edificio, progettoCorrente, True)
 
 
                     ' MJ to kWh, since 1 kWh = 3.6 MJ. For example, 360 MJ gives 100 kWh. The

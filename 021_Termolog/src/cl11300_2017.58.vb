@@ -47,11 +47,11 @@ Partial Public Class cl11300_2017
             ' CasoHW_ConPriorita_ProduzioneIstantaneaW). In HW without W priority the H array
             ' carries H and W together and the W array stays 0. For example, H 300 MJ and W 100 MJ
             ' give 400 MJ in the H array.
-            If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then 'solo H
+            If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then 'solo H
                 Qgn_Out_AncoraDaDistribuireTraGeneratori_H(i) = CT.outH.Qgn_out(i) + CT.outW.Qgn_out(i)
             ElseIf CT.Serve_SoloW Then 'solo W
                 Qgn_Out_AncoraDaDistribuireTraGeneratori_W(i) = CT.outW.Qgn_out(i)
-            ElseIf (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
+            ElseIf (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
                 Qgn_Out_AncoraDaDistribuireTraGeneratori_H(i) = CT.outH.Qgn_out(i)
                 Qgn_Out_AncoraDaDistribuireTraGeneratori_W(i) = CT.outW.Qgn_out(i)
             ElseIf CT.Serve_SoloC Then
@@ -88,11 +88,11 @@ Partial Public Class cl11300_2017
 
 #Region "Stampa come 2013 Visual Termolog"
 
-                If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then 'solo H
+                If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then 'solo H
                     If AbilitaTXT Then swrScrivi.WriteLine("QgnOut totale da distribuire H: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m))
                 ElseIf CT.Serve_SoloW Then 'solo W
                     If AbilitaTXT Then swrScrivi.WriteLine("QgnOut totale da distribuire W: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m))
-                ElseIf (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then 'H+W
+                ElseIf (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then 'H+W
                     If AbilitaTXT Then swrScrivi.WriteLine("QgnOut totale da distribuire H: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m))
                     If AbilitaTXT Then swrScrivi.WriteLine("QgnOut totale da distribuire W: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m))
                 ElseIf CT.Serve_SoloC Then 'solo C
@@ -108,7 +108,7 @@ Partial Public Class cl11300_2017
                 ' 0.25. Each heat pump, cogenerator or generic generator updates it for the one
                 ' after it.
                 Dim frazionePompaCoge As Double = 0
-                If ((CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False) Then 'H+W
+                If ((CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False) Then 'H+W
                     If (CT.outH.Qgn_out(m) + CT.outW.Qgn_out(m)) = 0 Then frazionePompaCoge = 0 Else frazionePompaCoge = CT.outW.Qgn_out(m) / (CT.outH.Qgn_out(m) + CT.outW.Qgn_out(m))
                     If AbilitaTXT Then swrScrivi.WriteLine("Qgn_out H della centrale: " & CT.outH.Qgn_out(m))
                     If AbilitaTXT Then swrScrivi.WriteLine("Qgn_out W della centrale: " & CT.outW.Qgn_out(m))
@@ -143,7 +143,7 @@ Partial Public Class cl11300_2017
                         boolServeW_CT = True
                         boolServeC_CT = True
 
-                        If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW Then
+                        If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                             ' In HW, the last generator in the list serves both H and W.
                             If iCont = CT.generatori_DB.Count Then
                                 boolServeRCH_CT = True
@@ -181,11 +181,11 @@ Partial Public Class cl11300_2017
                         End If
 
 
-                        If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then 'solo H
+                        If CT.Serve_SoloH Or (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False Then 'solo H
                             If AbilitaTXT Then swrScrivi.WriteLine("QgnOut ancora da distribuire H: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) * riduzi)
                         ElseIf CT.Serve_SoloW Then 'solo W
                             If AbilitaTXT Then swrScrivi.WriteLine("QgnOut ancora da distribuire W: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) * riduzi)
-                        ElseIf (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then 'H+W
+                        ElseIf (CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then 'H+W
                             If AbilitaTXT Then swrScrivi.WriteLine("QgnOut ancora da distribuire H: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) * riduzi)
                             If AbilitaTXT Then swrScrivi.WriteLine("QgnOut ancora da distribuire W: [MJ] " & Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) * riduzi)
                         ElseIf CT.Serve_SoloC Then 'solo C
@@ -244,13 +244,13 @@ Partial Public Class cl11300_2017
                                     ' Services with no case here, such as cooling, leave the heat
                                     ' pump uncomputed in this branch.
                                     Select Case CT.Servizio
-                                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                             Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) = Epix14_POMPA_RISCALDAMENTO_MULTIGENERAZIONE_CON_PRIORITA(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m), ultimoGeneratoreH, m, genCALCOLO_2013, genXML, swrScrivi, boolServeRCH_CT, boolMeseSucessivoSpentoPdcRiscGSHP, boolMeseSucessivoSpentoPdcCoolGSHP, boolGenerazioneTestImpostato)
 
-                                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                             Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) = Epix14_POMPA_ACS_MULTIGENERAZIONE_CON_PRIORITA(CT, Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m), ultimoGeneratoreW, m, genCALCOLO_2013, genXML, swrScrivi, boolServeW_CT, boolMeseSucessivoSpentoPdcACSGSHP, riscaldamentoimpostatoHtemp, boolGenerazioneTestImpostato)
 
-                                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW
+                                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                                             ' Caso HW
                                             '-----------------------
                                             'HW c/ acs prioritaria
@@ -351,19 +351,19 @@ Partial Public Class cl11300_2017
                             alfaCoge(m) = 0
                             Select Case CT.Servizio
                                 'CASO SERVIZI SINGOLI (H oppure W)
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                     Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) = Epix5_COGENERATORE_SingoloServizio(gen.GUID_XML, CT,
                                                                                                                        Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m), boolPrimoAncoraDaDistribuire,
                                                                                                                        genXML, genCALCOLO_2013, m,
-                                                                                                                       clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                                       clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                     Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) = Epix5_COGENERATORE_SingoloServizio(gen.GUID_XML, CT,
                                                                                                                        Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m), boolPrimoAncoraDaDistribuire,
                                                                                                                        genXML, genCALCOLO_2013, m,
-                                                                                                                       clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                                                       clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                                     '-----------------------
                                     'HW c/ acs prioritaria
                                     '-----------------------
@@ -376,11 +376,11 @@ Partial Public Class cl11300_2017
                                         If genXML.Serve_H Then Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) = Epix5_COGENERATORE_SingoloServizio(gen.GUID_XML, CT,
                                                                                                                                                   Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m), boolPrimoAncoraDaDistribuire,
                                                                                                                                                   genXML, genCALCOLO_2013, m,
-                                                                                                                                                  clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                                                                  clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                         If genXML.Serve_W Then Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) = Epix5_COGENERATORE_SingoloServizio(gen.GUID_XML, CT,
                                                                                                                                                   Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m), boolPrimoAncoraDaDistribuire,
                                                                                                                                                   genXML, genCALCOLO_2013, m,
-                                                                                                                                                  clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                                                                                  clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
                                         '-----------------------
                                         'HW c/ acs NON prioritaria
@@ -404,12 +404,12 @@ Partial Public Class cl11300_2017
                                         If genXML.Serve_H Then disavanzoH = Epix5_COGENERATORE_SingoloServizio(gen.GUID_XML, CT,
                                                                                                                Qgn_Out_Gen_H, Qgn_Out_CT_H, boolPrimoAncoraDaDistribuire,
                                                                                                                genXML, genCALCOLO_2013, m,
-                                                                                                               clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                               clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                         Dim disavanzoW As Double = Qgn_Out_CT_W
                                         If genXML.Serve_W Then disavanzoW = Epix5_COGENERATORE_SingoloServizio(gen.GUID_XML, CT,
                                                                                                                Qgn_Out_Gen_W, Qgn_Out_CT_W, boolPrimoAncoraDaDistribuire,
                                                                                                                genXML, genCALCOLO_2013, m,
-                                                                                                               clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                                               clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
                                         If (disavanzoH + disavanzoW) = 0 Then frazionePompaCoge = 0 Else frazionePompaCoge = disavanzoW / (disavanzoH + disavanzoW)
                                         If AbilitaTXT Then swrScrivi.WriteLine("disavanzoW: " & disavanzoW)
@@ -496,7 +496,7 @@ Partial Public Class cl11300_2017
                         ' cogenerators, and by simplified heat pumps.
                         If boolCalcoloGeneratoreGenerico Then
                             Select Case CT.Servizio
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                     If (Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) > 0) Then
 
                                         ' With one generator, the left amount is scaled by riduzi
@@ -505,31 +505,31 @@ Partial Public Class cl11300_2017
                                         If CT.generatori_DB.Count = 1 Then
                                             '////////////////////////////SINGOLO GENERATORE 
                                             Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) * riduzi, genCALCOLO_2013, gen, m,
-                                                                                     clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                     clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                         Else
                                             ' With several generators, the left amount and riduzi
                                             ' are passed separately, with ultimoGeneratoreH, for
                                             ' the leftover step after the loop.
                                             Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m), riduzi,
                                                                                                                    genCALCOLO_2013, gen, ultimoGeneratoreH, m, boolServeRCH_CT,
-                                                                                                                   clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                                   clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                         End If
                                     End If
 
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                     If (Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) > 0) Then
                                         If CT.generatori_DB.Count = 1 Then
                                             '////////////////////////////SINGOLO GENERATORE
                                             Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) * riduzi, genCALCOLO_2013, gen, m,
-                                                                                     clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                     clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                                         Else
                                             Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m), riduzi,
                                                                                                                    genCALCOLO_2013, gen, ultimoGeneratoreW, m, boolServeW_CT,
-                                                                                                                   clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                                                   clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                                         End If
                                     End If
 
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                                     If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
                                         ' With W priority, H and W are given out in turn. Each
                                         ' needs an amount left and the generator serving it.
@@ -537,11 +537,11 @@ Partial Public Class cl11300_2017
                                             If CT.generatori_DB.Count = 1 Then
                                                 '////////////////////////////SINGOLO GENERATORE
                                                 Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) * riduzi, genCALCOLO_2013, gen, m,
-                                                                                         clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                         clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                             Else
                                                 Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m), riduzi,
                                                                                                                        genCALCOLO_2013, gen, ultimoGeneratoreH, m, boolServeRCH_CT,
-                                                                                                                       clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                                       clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                             End If
 
                                         End If
@@ -550,11 +550,11 @@ Partial Public Class cl11300_2017
                                             If CT.generatori_DB.Count = 1 Then
                                                 '////////////////////////////SINGOLO GENERATORE
                                                 Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m) * riduzi, genCALCOLO_2013, gen, m,
-                                                                                         clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                         clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                                             Else
                                                 Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_W(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_W(m), riduzi,
                                                                                                                        genCALCOLO_2013, gen, ultimoGeneratoreW, m, boolServeW_CT,
-                                                                                                                       clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                                                       clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                                             End If
 
                                         End If
@@ -565,7 +565,7 @@ Partial Public Class cl11300_2017
                                         ' plant's. A generator set up for HW takes the combined
                                         ' amount directly, while others get it split into H and W
                                         ' below.
-                                        If genXML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_HW Then
+                                        If genXML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                                             ' This also guards the division by
                                             ' Qgn_Out_totaleGenerato_H at 477.
@@ -575,11 +575,11 @@ Partial Public Class cl11300_2017
                                                 If CT.generatori_DB.Count = 1 Then
                                                     '////////////////////////////SINGOLO GENERATORE
                                                     Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m) * riduzi, genCALCOLO_2013, gen, m,
-                                                                                             clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                             clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                                 Else
                                                     Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_AncoraDaDistribuire_H(m), Qgn_Out_AncoraDaDistribuireTraGeneratori_H(m), riduzi,
                                                                                                                            genCALCOLO_2013, gen, ultimoGeneratoreH, m, boolServeRCH_CT,
-                                                                                                                           clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                                           clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                                 End If
 
                                                 ' This is the W share of the plant's combined H+W
@@ -639,11 +639,11 @@ Partial Public Class cl11300_2017
                                                 If CT.generatori_DB.Count = 1 Then
                                                     '////////////////////////////SINGOLO GENERATORE
                                                     Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_Gen_H, disavanzoH * riduzi, genCALCOLO_2013, gen, m,
-                                                                                             clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                             clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                                 Else
                                                     Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_Gen_H, disavanzoH, riduzi,
                                                                                                                            genCALCOLO_2013, gen, ultimoGeneratoreH, m, boolServeRCH_CT,
-                                                                                                                           clDati.E_SINGOLO_SERVIZIO.Riscalda, swrScrivi)
+                                                                                                                           clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                                                 End If
 
                                             End If
@@ -653,11 +653,11 @@ Partial Public Class cl11300_2017
                                                 If CT.generatori_DB.Count = 1 Then
                                                     '////////////////////////////SINGOLO GENERATORE
                                                     Epix5_SINGOLO_GENERATORE_SingoloServizio(CT, Qgn_Out_Gen_W, disavanzoW * riduzi, genCALCOLO_2013, gen, m,
-                                                                                             clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                             clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                                                 Else
                                                     Epix5_MULTIGENERAZIONE_CON_PRIORITA_tra_generatori_SingoloServizio(CT, Qgn_Out_Gen_W, disavanzoW, riduzi,
                                                                                                                            genCALCOLO_2013, gen, ultimoGeneratoreW, m, boolServeW_CT,
-                                                                                                                           clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                                                                                                           clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                                                 End If
 
 

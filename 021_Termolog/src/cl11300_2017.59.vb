@@ -42,7 +42,7 @@ Partial Public Class cl11300_2017
 
         Dim SommaPnMAX_Servizio As Double
         Select Case singoloServizio
-            Case (clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+            Case (clDati.E_SINGOLO_SERVIZIO.H)
                 genOut_Calcolo_Mensile = gen_CALCOLO.outH
                 SommaPnMAX_Servizio = CT.outH.sommaPnMAX
                 ' The section header is written only when the plant serves more than this one
@@ -50,14 +50,14 @@ Partial Public Class cl11300_2017
                 If Not (CT.Serve_SoloH) Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case (clDati.E_SINGOLO_SERVIZIO.ACS)
+            Case (clDati.E_SINGOLO_SERVIZIO.W)
                 genOut_Calcolo_Mensile = gen_CALCOLO.outW
                 SommaPnMAX_Servizio = CT.outW.sommaPnMAX
 
                 If Not (CT.Serve_SoloW) Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case (clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+            Case (clDati.E_SINGOLO_SERVIZIO.C)
                 genOut_Calcolo_Mensile = gen_CALCOLO.outC
                 SommaPnMAX_Servizio = CT.outC.sommaPnMAX
                 If Not (CT.Serve_SoloC) Then
@@ -140,23 +140,23 @@ Partial Public Class cl11300_2017
                         ' VB evaluates And before Or, so this reads Serve_SoloH Or
                         ' (instantaneous-ACS plant And Not priority). In both cases the whole
                         ' plant total, heating plus ACS, is split as a single heating load.
-                        If CT.Serve_SoloH Or CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Riscald_e_ACS_Produzione_istantanea_ACS And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
-                            Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.out_Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.RISCALDAMENTO, swrScrivi)
+                        If CT.Serve_SoloH Or CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
+                            Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.out_Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.H, swrScrivi)
                         Else
                             If CT.Serve_SoloW Then
-                                Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.out_Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.out_Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.W, swrScrivi)
                             Else
-                                If CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Riscald_e_ACS_Produzione_istantanea_ACS And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
+                                If CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
                                     If gen_XML_IN_CALCOLO.Serve_H Then
-                                        Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.outH.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.RISCALDAMENTO, swrScrivi)
+                                        Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.outH.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.H, swrScrivi)
 
                                     End If
                                     If gen_XML_IN_CALCOLO.Serve_W Then
-                                        Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.outW.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                        Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.outW.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.W, swrScrivi)
                                     End If
                                 Else
                                     If CT.Serve_SoloC Then
-                                        Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.outC.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, swrScrivi)
+                                        Call Epix5_MULTIGENERAZIONE_SENZA_PRIORITA_tra_generatori_SingoloServizio(CT, CT.outC.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto, nMese, E_SINGOLO_SERVIZIO.C, swrScrivi)
                                     End If
                                 End If
 
@@ -205,13 +205,13 @@ Partial Public Class cl11300_2017
                                         Dim Hinstallazione_Coeff_Tendenza_pompaacs As Dictionary(Of Integer, Double) = Nothing
 
                                         Select Case CT.Servizio
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Riscaldamento
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                                 ' Only the generator share is divided by 3.6; the
                                                 ' plant total is passed as it stands.
                                                 Call Epix14_POMPA_RISCALDAMENTO(CT, CT.outH.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto.outH.Qgn_out(nMese) / 3.6, nMese, genCALC_In_CalcoloRiscIndiretto, gen_XML_IN_CALCOLO, swrScrivi, True, CasoRISC_usco_H_resto_W, CasoRISC_RaccoltoApartire_ACS, Hinstallazione_Coeff_Tendenza_pompaacs)
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_SoloACS
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                                 Call Epix14_POMPA_ACS(CT, CT.outW.Qgn_out(nMese), genCALC_In_CalcoloRiscIndiretto.outW.Qgn_out(nMese) / 3.6, nMese, genCALC_In_CalcoloRiscIndiretto, gen_XML_IN_CALCOLO, swrScrivi, True, CasoACS_TrasferisciFabbisognoSuRISC, RisCalcPompa_ACS, Hinstallazione_Coeff_Tendenza_pompaacs)
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Riscald_e_ACS_Produzione_istantanea_ACS
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                                                 ' The calls are the same as in the branch below, but
                                                 ' here the ACS and heating results stay separate.
@@ -366,27 +366,27 @@ Partial Public Class cl11300_2017
 
         'rilevo codice servizio
         Select Case singoloServizio
-            Case (clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+            Case (clDati.E_SINGOLO_SERVIZIO.H)
                 UI_out_Cogenerazione = UI.outCG_H_2013
                 UI_out_Potenza_elettrica_convenevlarix = UI.outPhv_H_2013
                 UC_out_Energia_elettrica = Edificio.out_UnitaCalcoloH_2013
-            Case (clDati.E_SINGOLO_SERVIZIO.ACS)
+            Case (clDati.E_SINGOLO_SERVIZIO.W)
                 UI_out_Cogenerazione = UI.outCG_W_2013
                 UI_out_Potenza_elettrica_convenevlarix = UI.outPhv_W_2013
                 UC_out_Energia_elettrica = Edificio.out_UnitaCalcoloW_2013
-            Case (clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+            Case (clDati.E_SINGOLO_SERVIZIO.C)
                 UI_out_Cogenerazione = UI.outCG_C_2013
                 UI_out_Potenza_elettrica_convenevlarix = UI.outPhv_C_2013
                 UC_out_Energia_elettrica = Edificio.out_UnitaCalcoloC_2013
-            Case (clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
+            Case (clDati.E_SINGOLO_SERVIZIO.L)
                 UI_out_Cogenerazione = UI.outCG_L_2013
                 UI_out_Potenza_elettrica_convenevlarix = UI.outPhv_L_2013
                 UC_out_Energia_elettrica = Edificio.out_UnitaCalcoloL_2013
-            Case (clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE)
+            Case (clDati.E_SINGOLO_SERVIZIO.V)
                 UI_out_Cogenerazione = UI.outCG_V_2013
                 UI_out_Potenza_elettrica_convenevlarix = UI.outPhv_V_2013
                 UC_out_Energia_elettrica = Edificio.out_UnitaCalcoloV_2013
-            Case (clDati.E_SINGOLO_SERVIZIO.TRASPORTO_PERSONE_COSE)
+            Case (clDati.E_SINGOLO_SERVIZIO.T)
                 UI_out_Cogenerazione = UI.outCG_T_2013
                 UI_out_Potenza_elettrica_convenevlarix = UI.outPhv_T_2013
                 UC_out_Energia_elettrica = Edificio.out_UnitaCalcoloT_2013
@@ -395,7 +395,7 @@ Partial Public Class cl11300_2017
         If AbilitaTXT Then
             ' The header is written only with the heating row; rows for other services follow
             ' without one.
-            If singoloServizio = (clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO) Then
+            If singoloServizio = (clDati.E_SINGOLO_SERVIZIO.H) Then
                 ' 50 dashes match the row width: 1 + 8 + 1 + 19 + 1 + 19 + 1.
                 swrScrivi.WriteLine(StrDup(50, "-"))
                 swrScrivi.WriteLine(String.Format("|{0}|{1}|{2}|", "Servizio", "fattore proporzione", "  Qel_CG_out [MJ]  "))

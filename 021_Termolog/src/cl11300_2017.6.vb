@@ -75,7 +75,7 @@ Partial Public Class cl11300_2017
                 Next
                 If n > 1 Then
                     Dim err As New clErrore
-                    err.Categoria = clErrore.E_CATEGORIA.Cat5_Solare_termico
+                    err.Categoria = clErrore.E_CATEGORIA.SOLARE_TERMICO
                     err.Descrizione = My.Resources.Resources.Il_pannello_Solare_termico & sol.Nome & My.Resources.Resources._risulta_connesso_a_più_di_un_
                     err.Grave = True
                     err.ErroreDiCalcolo = True
@@ -94,7 +94,7 @@ Partial Public Class cl11300_2017
                 Next
                 If n > 1 Then
                     Dim err As New clErrore
-                    err.Categoria = clErrore.E_CATEGORIA.Cat5_Solare_termico
+                    err.Categoria = clErrore.E_CATEGORIA.SOLARE_TERMICO
                     err.Descrizione = My.Resources.Resources.Il_pannello_Solare_termico & sol.Nome & My.Resources.Resources._risulta_connesso_a_più_di_un_0
                     err.Grave = True
                     err.ErroreDiCalcolo = True
@@ -129,7 +129,7 @@ Partial Public Class cl11300_2017
             ' critical error further down, so 0 itself is outside the accepted range.
             If a.Kboll > 10.0 Then
                 Dim err As New clErrore
-                err.Categoria = clErrore.E_CATEGORIA.Cat5_Accumulo_e_vaso_di_espansione
+                err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                 err.Descrizione = My.Resources.Resources.Accumulo & a.Nome & My.Resources.Resources._il_valore_del_coefficiente_di
                 err.Grave = False
                 err.ErroreDiCalcolo = True
@@ -139,7 +139,7 @@ Partial Public Class cl11300_2017
             ' A volume of zero or below is always critical.
             If a.VolumeAccumulo <= 0.0 Then
                 Dim err As New clErrore
-                err.Categoria = clErrore.E_CATEGORIA.Cat5_Accumulo_e_vaso_di_espansione
+                err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                 err.Descrizione = My.Resources.Resources.Accumulo & a.Nome & My.Resources.Resources._il_valore_del_volume_è_nullo_
                 err.Grave = True
                 err.ErroreDiCalcolo = True
@@ -153,7 +153,7 @@ Partial Public Class cl11300_2017
                 If a.Ss <= 0.0 Then
                     nessun_kboll_calcolato_per_la_procedura_di_Guida = True
                     Dim err As New clErrore
-                    err.Categoria = clErrore.E_CATEGORIA.Cat5_Accumulo_e_vaso_di_espansione
+                    err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                     err.Descrizione = My.Resources.Resources.Accumulo & a.Nome & My.Resources.Resources._il_valore_dello_spessore_dell
                     err.Grave = True
                     err.ErroreDiCalcolo = True
@@ -163,7 +163,7 @@ Partial Public Class cl11300_2017
                 If a.Lambda_s <= 0.0 Then
                     nessun_kboll_calcolato_per_la_procedura_di_Guida = True
                     Dim err As New clErrore
-                    err.Categoria = clErrore.E_CATEGORIA.Cat5_Accumulo_e_vaso_di_espansione
+                    err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                     err.Descrizione = My.Resources.Resources.Accumulo & a.Nome & My.Resources.Resources._il_valore_della_conducibilità
                     err.Grave = True
                     err.ErroreDiCalcolo = True
@@ -177,7 +177,7 @@ Partial Public Class cl11300_2017
             ' coefficient.
             If Not nessun_kboll_calcolato_per_la_procedura_di_Guida AndAlso a.Kboll <= 0.0 Then
                 Dim err As New clErrore
-                err.Categoria = clErrore.E_CATEGORIA.Cat5_Accumulo_e_vaso_di_espansione
+                err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                 err.Descrizione = My.Resources.Resources.Accumulo & a.Nome & My.Resources.Resources._il_valore_del_coefficiente_di0
                 err.Grave = True
                 err.ErroreDiCalcolo = True
@@ -216,7 +216,7 @@ Partial Public Class cl11300_2017
 
                     If err_grave Then
                         Dim err As New clErrore
-                        err.Categoria = clErrore.E_CATEGORIA.Cat9_Generatori
+                        err.Categoria = clErrore.E_CATEGORIA.GENERATORE
                         err.Descrizione = My.Resources.Resources.La_potenza_del_generatore & g.NomeGeneratore & My.Resources.Resources._relativo_al_sistema_di_genera & c.Nome & My.Resources.Resources._è_nulla
                         err.Grave = True
                         ' The jump target has the form "Generatori|<plant GUID>|<generator GUID>"
@@ -238,7 +238,7 @@ Partial Public Class cl11300_2017
                         ' being empty is a critical error.
                         If pdc_mf.TCalda.Count = 0 OrElse pdc_mf.TFredda.Count = 0 Then
                             Dim err As New clErrore
-                            err.Categoria = clErrore.E_CATEGORIA.Cat9_Generatori
+                            err.Categoria = clErrore.E_CATEGORIA.GENERATORE
                             err.Descrizione = "Le condizioni di funzionamento del generatore '" & pdc_mf.NomeGeneratore & My.Resources.Resources._relativo_al_sistema_di_genera & c.Nome & "' non sono state specificate."
                             err.GoToDove = "Generatori|" & c.GUID & "|" & g.GUID_XML
                             err.Grave = True
@@ -251,7 +251,7 @@ Partial Public Class cl11300_2017
                         ' warning (Grave False).
                         If pdc_mf.ThetaCutOff > 3 Then
                             Dim err As New clErrore
-                            err.Categoria = clErrore.E_CATEGORIA.Cat9_Generatori
+                            err.Categoria = clErrore.E_CATEGORIA.GENERATORE
                             err.Descrizione = String.Format("La temperatura Tcut-off,min di [{0}-{1}] è superiore a 3°C.", c.Nome, pdc_mf.NomeGeneratore)
                             err.GoToDove = "Generatori|" & c.GUID & "|" & g.GUID_XML
                             err.Grave = False
@@ -263,7 +263,7 @@ Partial Public Class cl11300_2017
 
                     ' The ground temperature is only handled for heat pumps whose service is not
                     ' combined heating and cooling.
-                    If pdc_mf.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.MIX_RISC_RAFF Then
+                    If pdc_mf.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC Then
                         'problematica della temperatura del terreno
                         If pdc_mf.FonteEnergia = clPompaDiCalore.E_FonteEnergia.GEOTERMICA_DA_SCAMBIO_VERTICALE OrElse
                             pdc_mf.FonteEnergia = clPompaDiCalore.E_FonteEnergia.GEOTERMICA_DA_SCAMBIO_ORIZZONTALE Then
@@ -294,7 +294,7 @@ Partial Public Class cl11300_2017
                 If si_h.DistribuzioneIdronica.Si_Distribuzione_Tabellare_2013 Then
                     If si_h.DistribuzioneIdronica.EtaD = 0.0 Then
                         Dim err As New clErrore
-                        err.Categoria = clErrore.E_CATEGORIA.Cat5_Distribuzione
+                        err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                         err.Descrizione = My.Resources.Resources.Il_rendimento_di_distribuzione & si_h.Nome & My.Resources.Resources._è_nullo_È_necessario_selezion
                         err.Grave = True
                         err.ErroreDiCalcolo = True
@@ -332,7 +332,7 @@ Partial Public Class cl11300_2017
 
                     'A valle di questa problematica non è possibile gestire questo collegamento come “in cascata”.
                     Dim err As New clErrore
-                    err.Categoria = clErrore.E_CATEGORIA.Cat5_Solare_termico
+                    err.Categoria = clErrore.E_CATEGORIA.SOLARE_TERMICO
                     err.Descrizione = My.Resources.Resources.Il_pannello_solare_termico0 & s.Nome & My.Resources.Resources._non_è_correttamente_collegato
                     err.Grave = True
                     err.ErroreDiCalcolo = True
@@ -396,7 +396,7 @@ Partial Public Class cl11300_2017
             Next
             If n_cui_connessa_H > 1 Then
                 Dim err As New clErrore
-                err.Categoria = clErrore.E_CATEGORIA.Cat5_UTA
+                err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                 err.Descrizione = My.Resources.Resources.La_UTA & uta.Nome & My.Resources.Resources._risulta_connessa_a_più_di_un_
                 err.Grave = True
                 err.ErroreDiCalcolo = True
@@ -405,7 +405,7 @@ Partial Public Class cl11300_2017
             End If
             If n_cui_connessa_C > 1 Then
                 Dim err As New clErrore
-                err.Categoria = clErrore.E_CATEGORIA.Cat5_UTA
+                err.Categoria = clErrore.E_CATEGORIA.IMPIANTO
                 err.Descrizione = My.Resources.Resources.La_UTA & uta.Nome & My.Resources.Resources._risulta_connessa_a_più_di_un_0
                 err.Grave = True
                 err.ErroreDiCalcolo = True
@@ -425,8 +425,8 @@ Partial Public Class cl11300_2017
             If si.IsAeraulico Then
                 'esploderanno gli emettitori ad aria che hanno
                 'una UTA tra gli input
-                If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, si.GUID, "STATODIFATTO") Then
-                    Dim uta As cl_UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, si.GUID, "STATODIFATTO")
+                If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.H, si.GUID, "STATODIFATTO") Then
+                    Dim uta As cl_UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.H, si.GUID, "STATODIFATTO")
                     Dim immissione As Boolean = False
                     Dim estrazione As Boolean = False
                     ' True selects the supply primary and False the extraction primary, matching
@@ -467,8 +467,8 @@ Partial Public Class cl11300_2017
             If si.IsAeraulico Then
                 'esploderanno gli emettitori ad aria che hanno
                 'una UTA tra gli input
-                If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, si.GUID, "STATODIFATTO") Then
-                    Dim uta As cl_UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, si.GUID, "STATODIFATTO")
+                If Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.C, si.GUID, "STATODIFATTO") Then
+                    Dim uta As cl_UTA = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.C, si.GUID, "STATODIFATTO")
                     Dim immissione As Boolean = False
                     Dim estrazione As Boolean = False
 

@@ -134,7 +134,7 @@ Partial Public Class cl11300_2017
 
                             ' Electricity as a fuel adds nothing to the per-fuel sums; its share
                             ' only reaches Qp_ren and Qp_nren above.
-                            Case Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA
+                            Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
 
                             Case Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
                                 uoutCalcolo_Servizio.Qdel_i_GAS_NATURALE(nMese) += Q_Phv_combustibile_Single_Gen_4EP2
@@ -166,7 +166,7 @@ Partial Public Class cl11300_2017
                                 uoutCalcolo_Servizio.Qp_i_nren_CARBONE += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPnren
                                 uoutCalcolo_Servizio.Qp_i_ren_CARBONE += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPren
 
-                            Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+                            Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                                 uoutCalcolo_Servizio.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(nMese) += Q_Phv_combustibile_Single_Gen_4EP2
                                 uoutCalcolo_Servizio.Qp_i_nren_BIOMASSA_LIQUIDA_GASSOSA += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPnren
                                 uoutCalcolo_Servizio.Qp_i_ren_BIOMASSA_LIQUIDA_GASSOSA += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPren

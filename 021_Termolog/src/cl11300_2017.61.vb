@@ -96,7 +96,7 @@ Partial Public Class cl11300_2017
         Dim genCalcOut_perServizio As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.SoloH
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 genCalcOut_perServizio = gen_CALCOLO.outH
 
                 ' The section header is written only when the plant serves more than one service.
@@ -104,12 +104,12 @@ Partial Public Class cl11300_2017
                 If Not CT.Serve_SoloH Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.SoloW
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 genCalcOut_perServizio = gen_CALCOLO.outW
                 If Not CT.Serve_SoloW Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.SoloC
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 genCalcOut_perServizio = gen_CALCOLO.outC
                 If Not CT.Serve_SoloC Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
@@ -168,22 +168,22 @@ Partial Public Class cl11300_2017
 
             If Not nonCalcolare Then
                 Select Case CT.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
-                        Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.SoloH, swrScrivi)
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.AcquaCalda
-                        Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.SoloW, swrScrivi)
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAcquaCalda
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                        Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                        Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         ' Without priority instantaneous hot-water production, a combined
                         ' generator is calculated only on its heating output. Otherwise each
                         ' service the generator serves is calculated separately.
-                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoAcquaCalda Then
-                            Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.SoloH, swrScrivi)
+                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
+                            Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                         Else
                             If gen_XML.Serve_H Then
-                                Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.SoloH, swrScrivi)
+                                Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                             End If
                             If gen_XML.Serve_W Then
-                                Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.SoloW, swrScrivi)
+                                Epix5_Generazione_Teleriscaldamento_SingoloServizio(CT, gen_CALCOLO, gen_XML, n, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                             End If
                         End If
                 End Select

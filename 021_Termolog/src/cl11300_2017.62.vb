@@ -78,10 +78,10 @@ Partial Public Class cl11300_2017
                                 Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
                                     Epix5_Generazione_Semplificato_CombustibileFossile(CT, swrScrivi, gen_CALCOLO, genXML)
 
-                                Case Archivi.clProgetto.METODO_DI_CALCOLO.B2
+                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                     Epix5_Generazione_B2_CombustibileFossile_o_Biomassa(CT, swrScrivi, gen_CALCOLO, genXML)
 
-                                Case Archivi.clProgetto.METODO_DI_CALCOLO.B3
+                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                                     Epix5_Generazione_B3_CombustibileFossile_o_Biomassa(CT, swrScrivi, gen_CALCOLO, genXML, genDB)
 
                             End Select
@@ -95,10 +95,10 @@ Partial Public Class cl11300_2017
                             Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
                                 Epix5_Generazione_Semplificato_Biomassa(CT, swrScrivi, gen_CALCOLO, genXML)
 
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.B2
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 Epix5_Generazione_B2_CombustibileFossile_o_Biomassa(CT, swrScrivi, gen_CALCOLO, genXML)
 
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.B3
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                                 Epix5_Generazione_B3_CombustibileFossile_o_Biomassa(CT, swrScrivi, gen_CALCOLO, genXML, genDB)
 
                         End Select
@@ -112,7 +112,7 @@ Partial Public Class cl11300_2017
                             If DirectCast(genXML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato Then
 
                                 Dim _err As New Strumenti.clErrore With {
-                                .Categoria = Strumenti.clErrore.E_CATEGORIA.Generatori,
+                                .Categoria = Strumenti.clErrore.E_CATEGORIA.GENERATORE,
                                 .Descrizione = String.Format("{0} - {1} - " & My.Resources.Resources.In_presenza_di_un_sistema_diretto, CT.Nome, genDB.NomeGeneratore),
                                 .Grave = True,
                                 .GoToDove = "Generatori|" & CT.GUID & "|" & genXML.GUID_XML,
@@ -196,19 +196,19 @@ Partial Public Class cl11300_2017
 
         Select Case CT.Servizio
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_H
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Epix5_Generazione_Semplificato_B2_Biomassa_B2_CombustibileFossile_SingoloServizio_Fcu_Pint(CT, gen_CALCOLO, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_W
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Epix5_Generazione_Semplificato_B2_Biomassa_B2_CombustibileFossile_SingoloServizio_Fcu_Pint(CT, gen_CALCOLO, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
 
                 ' On an H_W plant without priority to instantaneous W, a generator serving both
                 ' services is computed once, as H. Otherwise each service the generator serves is
                 ' computed separately.
-                If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W Then
+                If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                     Epix5_Generazione_Semplificato_B2_Biomassa_B2_CombustibileFossile_SingoloServizio_Fcu_Pint(CT, gen_CALCOLO, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                 Else
@@ -234,17 +234,17 @@ Partial Public Class cl11300_2017
 
                 Select Case CT.Servizio
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_H
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_W
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                         ' The service split must match the one used in the first stage, or later
                         ' stages read values that were never filled.
-                        If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W Then
+                        If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                             Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
 
@@ -263,17 +263,17 @@ Partial Public Class cl11300_2017
 
         Select Case CT.Servizio
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_H
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_W
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
 
                 ' Same split as in the first stage.
-                If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W Then
+                If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                     Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
@@ -298,20 +298,20 @@ Partial Public Class cl11300_2017
 
                 Select Case CT.Servizio
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_H
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                         Epix5_Generazione_Semplificato_Biomassa_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_W
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                         Epix5_Generazione_Semplificato_Biomassa_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
 
                         ' Same split as in the earlier stages. The third and fourth parts always
                         ' run together for a service and month.
-                        If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W Then
+                        If Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                             Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                             Epix5_Generazione_Semplificato_Biomassa_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
@@ -397,7 +397,7 @@ Partial Public Class cl11300_2017
 
                 If TypeOf gen_XML Is Archivi.clGeneratore_Gas_CombustibileFossile Then
                     'TEMP LATO H
-                    If CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
+                    If CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
 
                         ' On an H_W plant without W priority, a month with no heating time falls
                         ' back to the generator's W temperature. Condensing generators take
@@ -420,7 +420,7 @@ Partial Public Class cl11300_2017
                     End If
                 Else
                     'TEMP LATO H
-                    If CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
+                    If CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
                         If si_H.outDURATA.Durata_RISCALDAMENTO(nMese) > 0 Then
                             If eunGeneratoreACondensazione Then
                                 TEMP_RITORNO_GENERATORE = si_H.outDISIdro.T_r_av_pr(nMese)
@@ -465,11 +465,11 @@ Partial Public Class cl11300_2017
             ' into the output of the service being processed, so on an H_W generator each call
             ' rewrites that service's value for the month.
             Select Case gen_XML.Servizio
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_H
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     gen_CALCOLO_Output.Teta_gnUtilizzato(nMese) = TEMP_RITORNO_GENERATORE
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_W
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     gen_CALCOLO_Output.Teta_gnUtilizzato(nMese) = TEMP_RITORNO_BOLLITORE
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H_W
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                     ' If there is no W output, the H-side temperature is used.
                     If gen_CALCOLO.outW.Qgn_out(nMese) <= 0 Then

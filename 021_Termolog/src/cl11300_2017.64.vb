@@ -29,19 +29,19 @@ Partial Public Class cl11300_2017
         ' Any other service value leaves quale_out as Nothing. Every member access on it then
         ' raises an error, which On Error Resume Next swallows.
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 quale_out = gen_CALCOLO.outH
                 ' The section header is written only for plants serving more than one service, so
                 ' single-service traces carry no label.
                 If CT.Serve_SoloH = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 quale_out = gen_CALCOLO.outW
                 If CT.Serve_SoloW = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 quale_out = gen_CALCOLO.outC
                 If CT.Serve_SoloC = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
@@ -93,17 +93,17 @@ Partial Public Class cl11300_2017
 
         Dim quale_out As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 quale_out = gen_CALCOLO.outH
                 If CT.Serve_SoloH = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 quale_out = gen_CALCOLO.outW
                 If CT.Serve_SoloW = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 quale_out = gen_CALCOLO.outC
                 If CT.Serve_SoloC = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
@@ -142,17 +142,17 @@ Partial Public Class cl11300_2017
 
         Dim quale_out As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 quale_out = gen_CALCOLO.outH
                 If CT.Serve_SoloH = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 quale_out = gen_CALCOLO.outW
                 If CT.Serve_SoloW = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 quale_out = gen_CALCOLO.outC
                 If CT.Serve_SoloC = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
@@ -183,17 +183,17 @@ Partial Public Class cl11300_2017
 
         Dim quale_out As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 quale_out = gen_CALCOLO.outH
                 If CT.Serve_SoloH = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 quale_out = gen_CALCOLO.outW
                 If CT.Serve_SoloW = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 quale_out = gen_CALCOLO.outC
                 If CT.Serve_SoloC = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
@@ -208,12 +208,12 @@ Partial Public Class cl11300_2017
             If AbilitaTXT Then swrScrivi.WriteLine("Fi gn avg: " & quale_out.Fi_gn_avg(nMese))
 
             Select Case singoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     ' For heating, the average is divided by the plant's climate factor, which
                     ' comes from CT and not from this generator. For example, 1 / 0.4 = 2.5.
                     quale_out.Fi_gn(nMese) = quale_out.Fi_gn_avg(nMese) / CT.outH.FCclima_H
                     If AbilitaTXT Then swrScrivi.WriteLine("FCclima centrale: " & CT.outH.FCclima_H)
-                Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     quale_out.Fi_gn(nMese) = quale_out.PnMin
                     ' A non-positive PnMin is logged as a serious calculation error, but Fi_gn
                     ' keeps the value just assigned and the calculation goes on. GoToDove builds
@@ -229,7 +229,7 @@ Partial Public Class cl11300_2017
                         err0 = Nothing
                     End If
 
-                Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     quale_out.Fi_gn(nMese) = quale_out.PnMin
             End Select
             If AbilitaTXT Then swrScrivi.WriteLine("Fi gn: " & quale_out.Fi_gn(nMese))
@@ -251,17 +251,17 @@ Partial Public Class cl11300_2017
 
         Dim quale_out As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 quale_out = gen_CALCOLO.outH
                 If CT.Serve_SoloH = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 quale_out = gen_CALCOLO.outW
                 If CT.Serve_SoloW = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 quale_out = gen_CALCOLO.outC
                 If CT.Serve_SoloC = False Then
                     If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
@@ -271,7 +271,7 @@ Partial Public Class cl11300_2017
         'Calcolo F1
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.CALDAIA
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 'Caso multizona H
                 If progettoCorrente.HO_CalcoloProgetto_Invernale = False Then
                     ' Without the winter design calculation, F1 uses the seasonal generator power.
@@ -323,11 +323,11 @@ Partial Public Class cl11300_2017
                     If AbilitaTXT Then swrScrivi.WriteLine("FIhl come sommatoria ZR (Calcolo di progetto invernale) [kW]: " & sommatoria_Fihl_calcoloProgetto / 1000)
                     coll_IDzr_associate = Nothing
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 quale_out.F1 = quale_out.PnMin / quale_out.Fi_gn_Stagionale
                 If AbilitaTXT Then swrScrivi.WriteLine("Fi_gn_Stagionale: " & quale_out.Fi_gn_Stagionale)
                 If AbilitaTXT Then swrScrivi.WriteLine("PnMIN: " & quale_out.PnMin)
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 quale_out.F1 = quale_out.PnMin / quale_out.Fi_gn_Stagionale
                 If AbilitaTXT Then swrScrivi.WriteLine("Fi_gn_Stagionale: " & quale_out.Fi_gn_Stagionale)
                 If AbilitaTXT Then swrScrivi.WriteLine("PnMIN: " & quale_out.PnMin)
@@ -376,24 +376,24 @@ Partial Public Class cl11300_2017
 
             If NonPensoNemmenoDiCalcolareNulla = False Then
                 Select Case CT.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Caldaia
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.AcquaCalda
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CaldaiaEAcquaCalda
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         ' If the plant has no instantaneous hot-water priority and this generator
                         ' serves both services, only the heating output is computed for it.
                         ' Otherwise each service the generator serves gets its own output.
-                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CaldaiaEAcquaCalda Then
-                            Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
+                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
+                            Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
                         Else
                             If gen_XML.Serve_H = True Then
-                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
+                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
                             End If
                             If gen_XML.Serve_W = True Then
-                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
+                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_PrimaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi, gen_XML.NomeGeneratore, gen_XML.GUID_XML)
                             End If
                         End If
                 End Select
@@ -402,23 +402,23 @@ Partial Public Class cl11300_2017
 
         'Ad inizio anno calcolo F1
         Select Case CT.Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Caldaia
-                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.AcquaCalda
-                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi)
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CaldaiaEAcquaCalda
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 ' This condition must stay the same as in both month loops, so that every output
                 ' filled by PrimaParte also gets F1, Eta_gn and the later monthly steps.
-                If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CaldaiaEAcquaCalda Then
-                    Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
+                If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
+                    Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                 Else
                     If gen_XML.Serve_H = True Then
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                     End If
                     If gen_XML.Serve_W = True Then
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi)
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_SecondaParte(CT, gen_CALCOLO, gen_XML, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                     End If
                 End If
         End Select
@@ -437,28 +437,28 @@ Partial Public Class cl11300_2017
 
             If NonPensoNemmenoDiCalcolareNulla = False Then
                 Select Case CT.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Caldaia
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         ' TerzaParte must precede QuartaParte, because the electric and input
                         ' values computed there follow the losses and Qgn_in set here.
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.AcquaCalda
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi)
-                        Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                        Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CaldaiaEAcquaCalda
-                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CaldaiaEAcquaCalda Then
-                            Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
-                            Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
+                            Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                            Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                         Else
                             If gen_XML.Serve_H = True Then
-                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
-                                Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.CALDAIA, swrScrivi)
+                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                                Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                             End If
                             If gen_XML.Serve_W = True Then
-                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi)
-                                Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA, swrScrivi)
+                                Call Epix5_Generazione_Semplificato_CombustibileFossile_Biomassa_SingoloServizio_TerzaParte(CT, gen_CALCOLO, nMese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                                Call Epix5_Generazione_Semplificato_CombustibileFossile_SingoloServizio_QuartaParte(CT, gen_CALCOLO, gen_XML, nMese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                             End If
                         End If
                 End Select

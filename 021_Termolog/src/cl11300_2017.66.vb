@@ -35,37 +35,37 @@ Partial Public Class cl11300_2017
         Dim risultatiPhv As TERMOLOG.Archivi.Edificio.clUI_OUTPUT_Phv_PerServizio = Nothing
 
         Select Case singoloServizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
                 risultatiCG = UI.outCG_H_2013
                 risultatiPhv = UI.outPhv_H_2013
                 If AbilitaTXT Then swrScrivi.WriteLine("== H ==")
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
 
                 risultatiCG = UI.outCG_W_2013
                 risultatiPhv = UI.outPhv_W_2013
                 If AbilitaTXT Then swrScrivi.WriteLine("== W ==")
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
 
                 risultatiCG = UI.outCG_C_2013
                 risultatiPhv = UI.outPhv_C_2013
                 If AbilitaTXT Then swrScrivi.WriteLine("== C ==")
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
 
                 risultatiCG = UI.outCG_L_2013
                 risultatiPhv = UI.outPhv_L_2013
                 If AbilitaTXT Then swrScrivi.WriteLine("== L ==")
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
 
                 risultatiCG = UI.outCG_V_2013
                 risultatiPhv = UI.outPhv_V_2013
                 If AbilitaTXT Then swrScrivi.WriteLine("== V ==")
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                 risultatiCG = UI.outCG_T_2013
                 risultatiPhv = UI.outPhv_T_2013
                 If AbilitaTXT Then swrScrivi.WriteLine("== T ==")

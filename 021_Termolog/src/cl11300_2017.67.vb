@@ -24,7 +24,7 @@ Partial Public Class cl11300_2017
 
         Select Case singoloServizio
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 Centralizzato = Edificio.CENTRALIZZATO_Riscaldamento
                 If Centralizzato = True Then
                     ' The file name carries the service letter and, for autonomous units, the
@@ -34,7 +34,7 @@ Partial Public Class cl11300_2017
                     NameFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Creazione_Termoautonoma_" & UnitàImmobiliare_Autonoma.Nome, False)
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 Centralizzato = Edificio.CENTRALIZZATO_ACS
                 If Centralizzato = True Then
                     NameFileTXT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Creazione_Centralizzata", False)
@@ -42,7 +42,7 @@ Partial Public Class cl11300_2017
                     NameFileTXT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Creazione_Termoautonoma_" & UnitàImmobiliare_Autonoma.Nome, False)
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 Centralizzato = Edificio.CENTRALIZZATO_Raffrescamento
                 If Centralizzato = True Then
                     NameFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Creazione_Centralizzata", False)
@@ -50,7 +50,7 @@ Partial Public Class cl11300_2017
                     NameFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Creazione_Termoautonoma_" & UnitàImmobiliare_Autonoma.Nome, False)
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LIGHTING
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 ' Lighting, transport and ventilation take their centralized/autonomous choice
                 ' from the heating flag, not from a flag of their own.
                 Centralizzato = Edificio.CENTRALIZZATO_Riscaldamento
@@ -60,7 +60,7 @@ Partial Public Class cl11300_2017
                     NameFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Creazione_Termoautonoma_" & UnitàImmobiliare_Autonoma.Nome, False)
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.TRANSPORT
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                 Centralizzato = Edificio.CENTRALIZZATO_Riscaldamento
                 If Centralizzato = True Then
                     NameFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Creazione_Centralizzata", False)
@@ -68,7 +68,7 @@ Partial Public Class cl11300_2017
                     NameFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Creazione_Termoautonoma_" & UnitàImmobiliare_Autonoma.Nome, False)
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILATION
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 Centralizzato = Edificio.CENTRALIZZATO_Riscaldamento
                 If Centralizzato = True Then
                     NameFileTXT = CreaNomeTxt_2013("V_UnitaDiCalcolo_Creazione_Centralizzata", False)
@@ -124,27 +124,27 @@ Partial Public Class cl11300_2017
 
                 Select Case singoloServizio
 
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         out_Phv = UnitàImmobiliare.outPhv_H_2013
                         out_CG = UnitàImmobiliare.outCG_H_2013
 
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         out_Phv = UnitàImmobiliare.outPhv_W_2013
                         out_CG = UnitàImmobiliare.outCG_W_2013
 
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         out_Phv = UnitàImmobiliare.outPhv_C_2013
                         out_CG = UnitàImmobiliare.outCG_C_2013
 
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LIGHTING
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                         out_Phv = UnitàImmobiliare.outPhv_L_2013
                         out_CG = UnitàImmobiliare.outCG_L_2013
 
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.TRANSPORT
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                         out_Phv = UnitàImmobiliare.outPhv_T_2013
                         out_CG = UnitàImmobiliare.outCG_T_2013
 
-                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILATION
+                    Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                         out_Phv = UnitàImmobiliare.outPhv_V_2013
                         out_CG = UnitàImmobiliare.outCG_V_2013
                 End Select
@@ -157,8 +157,8 @@ Partial Public Class cl11300_2017
 
                     ' For heating and cooling, months outside the season are skipped. Every other
                     ' service keeps Eval False and uses all twelve months.
-                    If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING Then Eval = Not progettoCorrente.MeseRiscaldato(i)
-                    If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING Then Eval = Not progettoCorrente.MeseRaffrescato(i)
+                    If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H Then Eval = Not progettoCorrente.MeseRiscaldato(i)
+                    If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C Then Eval = Not progettoCorrente.MeseRaffrescato(i)
 
                     If Eval = False Then
 
@@ -239,9 +239,9 @@ Partial Public Class cl11300_2017
         'IMPIANTI
         '************************************************************************************
 
-        If singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LIGHTING And
-           singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILATION And
-           singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.TRANSPORT Then
+        If singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L And
+           singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V And
+           singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T Then
 
             'CENTRALI TERMICHE
             '----------------------------------------------------------------
@@ -260,15 +260,15 @@ Partial Public Class cl11300_2017
 
                     Select Case singoloServizio
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ' In a centralized unit, every plant that serves the service is
                             ' counted, whichever dwelling its zones belong to.
                             FlagCalcolo = CT.Serve_H
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             FlagCalcolo = CT.Serve_W
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             FlagCalcolo = CT.Serve_C
 
                     End Select
@@ -285,13 +285,13 @@ Partial Public Class cl11300_2017
 
                             Select Case singoloServizio
 
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     FlagCalcolo = CT.Serve_H AndAlso ZoneRiscaldata.Get_Utilizza_Una_CT_H(CT, StatoIMPIANTO_H)
 
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     FlagCalcolo = CT.Serve_W AndAlso ZoneRiscaldata.Get_Utilizza_Una_CT_W(CT, StatoIMPIANTO_W)
 
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     FlagCalcolo = CT.Serve_C AndAlso ZoneRiscaldata.Get_Utilizza_Una_CT_C(CT, StatoIMPIANTO_C)
 
                             End Select
@@ -317,13 +317,13 @@ Partial Public Class cl11300_2017
 
                     Select Case singoloServizio
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             outCT = CT.outH
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             outCT = CT.outW
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             outCT = CT.outC
 
                     End Select
@@ -335,7 +335,7 @@ Partial Public Class cl11300_2017
                     'SOLARE
                     Select Case singoloServizio
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
                             If AbilitaTXT Then swrScrivi.WriteLine("- Sistema impiantistico della prima Centrale termica " & CT.Nome & ": " & SistemiImpiantistici_H.Find(CT.GUID_SI_H).Nome & " -")
 
@@ -354,7 +354,7 @@ Partial Public Class cl11300_2017
                             If qTot <> 0 Then outUnitaCalcolo.Percentuale_SolareTermico += SistemiImpiantistici_H.Find(CT.GUID_SI_H).out_PercentualeSolare_H * SistemiImpiantistici_H.Find(CT.GUID_SI_H).outSOL.Q_sol_out_Stagionale / qTot
 
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
 
                             If AbilitaTXT Then swrScrivi.WriteLine("- Sistema impiantistico della prima Centrale termica " & CT.Nome & ": " & SistemiImpiantistici_W.Find(CT.GUID_SI_W).Nome & " -")
 
@@ -372,7 +372,7 @@ Partial Public Class cl11300_2017
                             ' skips the division.
                             If qTot <> 0 Then outUnitaCalcolo.Percentuale_SolareTermico += SistemiImpiantistici_W.Find(CT.GUID_SI_W).out_PercentualeSolare_W * SistemiImpiantistici_W.Find(CT.GUID_SI_W).out_Qhw_Solare / qTot
 
-                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+                        Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
 
                             If AbilitaTXT Then swrScrivi.WriteLine("- Sistema impiantistico della prima Centrale termica " & CT.Nome & ": " & SistemiImpiantistici_C.Find(CT.GUID_SI_C).Nome & " -")
 
@@ -390,13 +390,13 @@ Partial Public Class cl11300_2017
 
                         Select Case singoloServizio
 
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 out = SistemiImpiantistici_H.Find(CT.GUID_SI_H).outETA
 
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 out = SistemiImpiantistici_W.Find(CT.GUID_SI_W).outETA
 
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 out = SistemiImpiantistici_C.Find(CT.GUID_SI_C).outETA
 
                         End Select
@@ -411,14 +411,14 @@ Partial Public Class cl11300_2017
                         If AbilitaTXT Then swrScrivi.WriteLine("Eta_g_s: " & outUnitaCalcolo.Eta_g_s)
                         If AbilitaTXT Then swrScrivi.WriteLine("Eta_g_gn: " & outUnitaCalcolo.Eta_g_gn)
 
-                        If singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING Then
+                        If singoloServizio <> TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C Then
                             ' Percentuale_SolareTermico is written at this point, so the report
                             ' shows only the first plant's contribution. The later additions are
                             ' not included.
                             If AbilitaTXT Then swrScrivi.WriteLine("Percentuale_SolareTermico: " & outUnitaCalcolo.Percentuale_SolareTermico)
                         End If
 
-                        If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW Then
+                        If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W Then
                             If AbilitaTXT Then swrScrivi.WriteLine("QhW_Solare: " & outUnitaCalcolo.Qhw_Solare)
                         End If
 
@@ -518,8 +518,8 @@ Partial Public Class cl11300_2017
 
                         Dim Eval As Boolean = False
 
-                        If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING Then Eval = Not progettoCorrente.MeseRiscaldato(i)
-                        If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING Then Eval = Not progettoCorrente.MeseRaffrescato(i)
+                        If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H Then Eval = Not progettoCorrente.MeseRiscaldato(i)
+                        If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C Then Eval = Not progettoCorrente.MeseRaffrescato(i)
 
                         If Eval = False Then
 
@@ -628,8 +628,8 @@ Partial Public Class cl11300_2017
 
             Dim Eval As Boolean = False
 
-            If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING Then Eval = Not progettoCorrente.MeseRiscaldato(i)
-            If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING Then Eval = Not progettoCorrente.MeseRaffrescato(i)
+            If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H Then Eval = Not progettoCorrente.MeseRiscaldato(i)
+            If singoloServizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C Then Eval = Not progettoCorrente.MeseRaffrescato(i)
 
             If Eval = False Then
 

@@ -31,7 +31,7 @@ Partial Public Class cl11300_2017
 
         Select Case singoloServizio
 
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Centralizzata")
@@ -39,7 +39,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS = True Then
                     nomefiltxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Centralizzata")
@@ -47,7 +47,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
 
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Centralizzata")
@@ -55,7 +55,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case E_SINGOLO_SERVIZIO.L
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Centralizzata")
@@ -63,7 +63,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.TRASPORTO
+            Case E_SINGOLO_SERVIZIO.T
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Centralizzata")
@@ -71,7 +71,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case E_SINGOLO_SERVIZIO.V
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("V_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_Centralizzata")
@@ -97,7 +97,7 @@ Partial Public Class cl11300_2017
             ' its values unchanged and writes nothing to the file.
             Select Case singoloServizio
 
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
 
                     If progettoCorrente.MeseRiscaldato(mese) = False Then
 
@@ -105,7 +105,7 @@ Partial Public Class cl11300_2017
 
                     End If
 
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
 
                     If progettoCorrente.MeseRaffrescato(mese) = False Then
 
@@ -171,7 +171,7 @@ Partial Public Class cl11300_2017
 
         Select Case singoloServizio
 
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Centralizzata")
@@ -179,7 +179,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS = True Then
                     nomefiltxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Centralizzata")
@@ -187,7 +187,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
 
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Centralizzata")
@@ -195,7 +195,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case E_SINGOLO_SERVIZIO.L
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Centralizzata")
@@ -203,7 +203,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.TRASPORTO
+            Case E_SINGOLO_SERVIZIO.T
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Centralizzata")
@@ -211,7 +211,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case E_SINGOLO_SERVIZIO.V
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("V_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_Centralizzata")
@@ -229,7 +229,7 @@ Partial Public Class cl11300_2017
 
             Select Case singoloServizio
 
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
 
                     If progettoCorrente.MeseRiscaldato(mese) = False Then
 
@@ -237,7 +237,7 @@ Partial Public Class cl11300_2017
 
                     End If
 
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
 
                     If progettoCorrente.MeseRaffrescato(mese) = False Then
 
@@ -329,7 +329,7 @@ Partial Public Class cl11300_2017
 
         Select Case singoloServizio
 
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_Phv_Centralizzata")
@@ -337,7 +337,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_Phv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS = True Then
                     nomefiltxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_Al_Netto_Phv_Centralizzata")
@@ -345,7 +345,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_Al_Netto_Phv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
 
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_Phv_Centralizzata")
@@ -353,7 +353,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_Phv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case E_SINGOLO_SERVIZIO.L
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_Phv_Centralizzata")
@@ -361,7 +361,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_Phv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.TRASPORTO
+            Case E_SINGOLO_SERVIZIO.T
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_Phv_Centralizzata")
@@ -369,7 +369,7 @@ Partial Public Class cl11300_2017
                     nomefiltxt = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_Phv_Termoautonoma_" & nomeUI_Termoautonoma)
                 End If
 
-            Case E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case E_SINGOLO_SERVIZIO.V
 
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomefiltxt = CreaNomeTxt_2013("V_UnitaDiCalcolo_Qp_Al_Netto_Phv_Centralizzata")
@@ -387,7 +387,7 @@ Partial Public Class cl11300_2017
 
             Select Case singoloServizio
 
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
 
                     If progettoCorrente.MeseRiscaldato(mese) = False Then
 
@@ -395,7 +395,7 @@ Partial Public Class cl11300_2017
 
                     End If
 
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
 
                     If progettoCorrente.MeseRaffrescato(mese) = False Then
 

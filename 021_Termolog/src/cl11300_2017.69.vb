@@ -22,7 +22,7 @@ Partial Public Class cl11300_2017
         ' If singoloServizio matches none of the cases below, the name stays empty and the log
         ' is opened as ".txt".
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
                 Else
@@ -32,7 +32,7 @@ Partial Public Class cl11300_2017
                     nomeFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS Then
                     nomeFileTXT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
@@ -41,21 +41,21 @@ Partial Public Class cl11300_2017
                 End If
 
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     nomeFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
@@ -63,7 +63,7 @@ Partial Public Class cl11300_2017
                     nomeFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("V_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
@@ -92,12 +92,12 @@ Partial Public Class cl11300_2017
             Dim dontConsider As Boolean = False
 
             'Riscaldamento: Select Case int_mese_inizio_Risc To int_mese_fine_Risc
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento AndAlso Not progettoCorrente.MeseRiscaldato(i) Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H AndAlso Not progettoCorrente.MeseRiscaldato(i) Then
                 dontConsider = True
             End If
 
             'Raffrescamento: Select Case int_mese_inizio_Raffr To int_mese_fine_Raffr
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento AndAlso Not progettoCorrente.MeseRaffrescato(i) Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.C AndAlso Not progettoCorrente.MeseRaffrescato(i) Then
                 dontConsider = True
             End If
 
@@ -174,14 +174,14 @@ Partial Public Class cl11300_2017
         ' If singoloServizio matches none of the cases below, the name stays empty and the log
         ' is opened as ".txt".
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS Then
                     nomeFileTXT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Centralizzata", False)
@@ -190,21 +190,21 @@ Partial Public Class cl11300_2017
                 End If
 
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     nomeFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Centralizzata", False)
@@ -212,7 +212,7 @@ Partial Public Class cl11300_2017
                     nomeFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("V_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_Centralizzata", False)
@@ -235,12 +235,12 @@ Partial Public Class cl11300_2017
             Dim dontConsider As Boolean = False
 
             'Riscaldamento: Select Case int_mese_inizio_Risc To int_mese_fine_Risc
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento AndAlso Not progettoCorrente.MeseRiscaldato(i) Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H AndAlso Not progettoCorrente.MeseRiscaldato(i) Then
                 dontConsider = True
             End If
 
             'Raffrescamento: Select Case int_mese_inizio_Raffr To int_mese_fine_Raffr
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento AndAlso Not progettoCorrente.MeseRaffrescato(i) Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.C AndAlso Not progettoCorrente.MeseRaffrescato(i) Then
                 dontConsider = True
             End If
 
@@ -307,14 +307,14 @@ Partial Public Class cl11300_2017
         ' If singoloServizio matches none of the cases below, the name stays empty and the log
         ' is opened as ".txt".
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS Then
                     nomeFileTXT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
@@ -323,21 +323,21 @@ Partial Public Class cl11300_2017
                 End If
 
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     nomeFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
                 Else
                     nomeFileTXT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
@@ -345,7 +345,7 @@ Partial Public Class cl11300_2017
                     nomeFileTXT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Qp_Al_Netto_CG_Termoautonoma" & "_" & nomeUI_Termoautonoma, False)
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     nomeFileTXT = CreaNomeTxt_2013("V_UnitaDiCalcolo_Qp_Al_Netto_CG_Centralizzata", False)
@@ -370,12 +370,12 @@ Partial Public Class cl11300_2017
             Dim dontConsider As Boolean = False
 
             'Riscaldamento: Select Case int_mese_inizio_Risc To int_mese_fine_Risc
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento AndAlso Not progettoCorrente.MeseRiscaldato(i) Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H AndAlso Not progettoCorrente.MeseRiscaldato(i) Then
                 dontConsider = True
             End If
 
             'Raffrescamento: Select Case int_mese_inizio_Raffr To int_mese_fine_Raffr
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento AndAlso Not progettoCorrente.MeseRaffrescato(i) Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.C AndAlso Not progettoCorrente.MeseRaffrescato(i) Then
                 dontConsider = True
             End If
 

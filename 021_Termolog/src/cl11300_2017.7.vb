@@ -125,7 +125,7 @@ Partial Public Class cl11300_2017
             ' per plant.
             If contaCT > 1 Then
                 Dim errore As New clErrore
-                errore.Categoria = clErrore.E_CATEGORIA.ERRORE_GRAVE
+                errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                 errore.Descrizione = My.Resources.Il_sistema_impiantistico_per_R &
                                      si.Nome &
                                      My.Resources._risulta_connesso_a_più_di_un_1
@@ -146,7 +146,7 @@ Partial Public Class cl11300_2017
             Next
             If contaCT > 1 Then
                 Dim errore As New clErrore
-                errore.Categoria = clErrore.E_CATEGORIA.ERRORE_GRAVE
+                errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                 errore.Descrizione = My.Resources.Il_sistema_impiantistico_per_A &
                                      si.Nome &
                                      My.Resources._risulta_connesso_a_più_di_un_2
@@ -168,7 +168,7 @@ Partial Public Class cl11300_2017
                 Next
                 If contaCT > 1 Then
                     Dim errore As New clErrore
-                    errore.Categoria = clErrore.E_CATEGORIA.ERRORE_GRAVE
+                    errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                     errore.Descrizione = My.Resources.Il_sistema_impiantistico_per_R0 &
                                          si.Nome &
                                          My.Resources._risulta_connesso_a_più_di_un_3
@@ -205,7 +205,7 @@ Partial Public Class cl11300_2017
                 ' And evaluates both lookups even when the first already finds a plant room.
                 If Not si.Utilizzato_Da_Qualche_CT(Edificio, "") And Not si.Utilizzato_Da_Qualche_UTA(Edificio, "") Then
                     Dim errore As New clErrore
-                    errore.Categoria = clErrore.E_CATEGORIA.ERRORE_GRAVE
+                    errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                     errore.Descrizione = My.Resources.Il_sistema_impiantistico_per_R &
                                          si.Nome &
                                          My.Resources._non_risulta_connesso_ad_alcun
@@ -236,7 +236,7 @@ Partial Public Class cl11300_2017
                 ' accepted for them.
                 If Not si.Utilizzato_Da_Qualche_CT(Edificio, "") Then
                     Dim errore As New clErrore
-                    errore.Categoria = clErrore.E_CATEGORIA.ERRORE_GRAVE
+                    errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                     errore.Descrizione = My.Resources.Il_sistema_impiantistico_per_A &
                                          si.Nome &
                                          My.Resources._non_risulta_connesso_ad_alcun0
@@ -266,7 +266,7 @@ Partial Public Class cl11300_2017
                 If utilizzato Then
                     If Not si.Utilizzato_Da_Qualche_CT(Edificio, "") And Not si.Utilizzato_Da_Qualche_UTA(Edificio, "") Then
                         Dim errore As New clErrore
-                        errore.Categoria = clErrore.E_CATEGORIA.ERRORE_GRAVE
+                        errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                         errore.Descrizione = My.Resources.Il_sistema_impiantistico_per_R0 &
                                              si.Nome &
                                              My.Resources._non_risulta_connesso_ad_alcun
@@ -329,7 +329,7 @@ Partial Public Class cl11300_2017
                 '---------------------
                 If CT.generatori_DB.Count = 0 Then
                     Dim errore As New clErrore
-                    errore.Categoria = clErrore.E_CATEGORIA.CENTRALE_TERMICA
+                    errore.Categoria = clErrore.E_CATEGORIA.CENTRALE
                     ' The service name is lowercased into the message. GoToDove is built below as
                     ' "Centrale|" plus the same GUID twice.
                     errore.Descrizione = String.Format("Manca il generatore per il servizio di [{0}] nel [{1}]", CT.Servizio_StringaSemplice.ToLower, CT.Nome)
@@ -375,22 +375,22 @@ Partial Public Class cl11300_2017
                     If CT.Serve_H AndAlso CT.Serve_W AndAlso contaHW = 0 Then
                         ' This error has no navigation target of its own unless it is the last one
                         ' created in this block.
-                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format("Centrale [{0}]: manca almeno un generatore combinato HW", CT.Nome), "Centrali", True)
+                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format("Centrale [{0}]: manca almeno un generatore combinato HW", CT.Nome), "Centrali", True)
                         err.ErroreDiCalcolo = True
                         gestioneProblematiche.Add(err)
                     End If
                     If CT.Serve_H AndAlso contaH = 0 Then
-                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format(str11, CT.Nome, "H"), "Centrali", True)
+                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, "H"), "Centrali", True)
                         err.ErroreDiCalcolo = True
                         gestioneProblematiche.Add(err)
                     End If
                     If CT.Serve_W AndAlso contaW = 0 Then
-                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format(str11, CT.Nome, "W"), "Centrali", True)
+                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, "W"), "Centrali", True)
                         err.ErroreDiCalcolo = True
                         gestioneProblematiche.Add(err)
                     End If
                     If CT.Serve_C AndAlso contaC = 0 Then
-                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format(str11, CT.Nome, "C"), "Centrali", True)
+                        err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, "C"), "Centrali", True)
                         err.ErroreDiCalcolo = True
                         gestioneProblematiche.Add(err)
                     End If
@@ -427,14 +427,14 @@ Partial Public Class cl11300_2017
                         If CType(SI_H_Dict(CT.GUID_SI_H), cl_SistemaImpiantistico_H).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA Then
                             ' {1} is the generator count. With 3 generators, the message suggests
                             ' 3 systems and 3 plants.
-                            err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format(str11, CT.Nome, contaH), "Centrali", True)
+                            err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, contaH), "Centrali", True)
                             err.ErroreDiCalcolo = True
                             gestioneProblematiche.Add(err)
                         End If
                     End If
                     If CT.Serve_C AndAlso contaC > 1 Then
                         If CType(SI_C_Dict(CT.GUID_SI_C), cl_SistemaImpiantistico_C).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA Then
-                            err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format(str11, CT.Nome, contaC), "Centrali", True)
+                            err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, contaC), "Centrali", True)
                             err.ErroreDiCalcolo = True
                             gestioneProblematiche.Add(err)
                         End If
@@ -465,7 +465,7 @@ Partial Public Class cl11300_2017
                             ' CT.GUID even for a hybrid plant.
                             If Not CT.generatori_XML.Item(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchinaFrigorifera AndAlso
                                Not CT.generatori_XML.Item(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.RecuperoTermodinamico Then
-                                err = New clErrore(clErrore.E_CATEGORIA.ERRORE_GRAVE, String.Format(str11, CT.Nome), "Centrali", True)
+                                err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome), "Centrali", True)
                                 err.GoToDove = "Centrale|" & CT.GUID & "|" & CT.GUID
                                 err.ErroreDiCalcolo = True
                                 gestioneProblematiche.Add(err)

@@ -23,63 +23,63 @@ Partial Public Class cl11300_2017
         On Error Resume Next
 
         Select Case singoloServizio
-            Case Is = clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case Is = clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
-                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, "")
+                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, "")
                 Else
                     'Conto ogni singola Unità immobiliare
                     For Each ui In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, ui.Nome)
+                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, ui.Nome)
                     Next
                 End If
                 '--------------------------------------
-            Case Is = clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case Is = clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS = True Then
-                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA, "")
+                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, "")
                 Else
                     For Each ui In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA, ui.Nome)
+                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, ui.Nome)
                     Next
                 End If
                 '--------------------------------------
-            Case Is = clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case Is = clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
-                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, "")
+                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, "")
                 Else
                     For Each ui In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, ui.Nome)
+                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, ui.Nome)
                     Next
                 End If
                 '--------------------------------------
-            Case Is = clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case Is = clDati.E_SINGOLO_SERVIZIO.L
                 ' Lighting is split by the heating flag, not a flag of its own. When heating is
                 ' centralised, lighting is computed once on the building result; otherwise it is
                 ' computed once per unit.
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
-                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, "")
+                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, "")
                 Else
                     For Each ui In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, ui.Nome)
+                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, ui.Nome)
                     Next
                 End If
                 '--------------------------------------
-            Case Is = clDati.E_SINGOLO_SERVIZIO.TRASPORTO_PERSONE
+            Case Is = clDati.E_SINGOLO_SERVIZIO.T
                 ' Lifts also follow the heating centralisation flag, so they are computed per unit
                 ' exactly when heating is.
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
-                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.TRASPORTO_PERSONE, "")
+                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, "")
                 Else
                     For Each ui In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.TRASPORTO_PERSONE, ui.Nome)
+                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, ui.Nome)
                     Next
                 End If
-            Case Is = clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case Is = clDati.E_SINGOLO_SERVIZIO.V
                 ' Ventilation follows the heating flag in the same way as lighting and lifts.
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
-                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, "")
+                    Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, "")
                 Else
                     For Each ui In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, ui.Nome)
+                        Epix5_UnitaDiCalcolo_Qel_Qp_Al_Netto_CG_SingoloServizio(ui.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, ui.Nome)
                     Next
                 End If
                 '--------------------------------------

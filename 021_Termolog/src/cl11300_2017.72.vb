@@ -27,19 +27,19 @@ Partial Public Class cl11300_2017
         ' One trace file is shared when the service is centralised; otherwise each dwelling unit
         ' gets its own file, suffixed with its name, so units do not overwrite each other's trace.
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     vNomeTxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Q_sol_out_Primario_Centralizzata", False)
                 Else
                     vNomeTxt = CreaNomeTxt_2013("H_UnitaDiCalcolo_Q_sol_out_Primario_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS Then
                     vNomeTxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Q_sol_out_Primario_Centralizzata", False)
                 Else
                     vNomeTxt = CreaNomeTxt_2013("W_UnitaDiCalcolo_Q_sol_out_Primario_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     vNomeTxt = CreaNomeTxt_2013("C_UnitaDiCalcolo_Q_sol_out_Primario_Centralizzata", False)
                 Else
@@ -66,10 +66,10 @@ Partial Public Class cl11300_2017
             ' season are skipped, while hot water runs all twelve months. A skipped month is never
             ' assigned, so its primary entries keep whatever they held before this call.
             Dim vSkip As Boolean = False
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H Then
                 If Not progettoCorrente.MeseRiscaldato(vMese) Then vSkip = True
             End If
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.C Then
                 If Not progettoCorrente.MeseRaffrescato(vMese) Then vSkip = True
             End If
 
@@ -107,30 +107,30 @@ Partial Public Class cl11300_2017
         On Error Resume Next
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "")
+                    Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS Then
-                    Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, "")
+                    Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
-                    Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "")
+                    Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Q_sol_out_Primario_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, UI.Nome)
                     Next
                 End If
         End Select
@@ -160,62 +160,62 @@ Partial Public Class cl11300_2017
         On Error Resume Next
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
 
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, UI.Nome)
                     Next
                 End If
 
 
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_SingoloServizio(UI.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, UI.Nome)
                     Next
                 End If
         End Select
@@ -241,62 +241,62 @@ Partial Public Class cl11300_2017
         On Error Resume Next
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 If Edificio.CENTRALIZZATO_ACS Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
 
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
 
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, UI.Nome)
                     Next
                 End If
 
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, UI.Nome)
                     Next
                 End If
 
 
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, "")
+                    Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, "")
                 Else
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, UI.Nome)
+                        Epix5_UnitaDiCalcolo_Qp_Al_Netto_CG_SingoloServizio(UI.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, UI.Nome)
                     Next
                 End If
         End Select

@@ -21,7 +21,7 @@ Partial Public Class cl11300_2017
         ' unset without any visible sign.
         On Error Resume Next
         Select Case singoloServizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 ' Heating, hot water and cooling each check their own centralised flag.
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, singoloServizio, "")
@@ -32,7 +32,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, singoloServizio, "")
                 Else
@@ -41,7 +41,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, singoloServizio, "")
                 Else
@@ -50,7 +50,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 ' Lighting, transport and ventilation are routed by the heating flag, so switching
                 ' heating between centralised and per-dwelling also changes where these three
                 ' services are computed.
@@ -62,7 +62,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, singoloServizio, "")
                 Else
@@ -71,7 +71,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Qel_AlLordo_Phv_EsclusaGenerazione_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, singoloServizio, "")
                 Else
@@ -93,7 +93,7 @@ Partial Public Class cl11300_2017
         ' others.
         On Error Resume Next
         Select Case singoloServizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, singoloServizio, "")
                 Else
@@ -102,7 +102,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, singoloServizio, "")
                 Else
@@ -111,7 +111,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, singoloServizio, "")
                 Else
@@ -120,7 +120,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, singoloServizio, "")
                 Else
@@ -129,7 +129,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, singoloServizio, "")
                 Else
@@ -138,7 +138,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_piu_Sol_CopertoDaPhv_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, singoloServizio, "")
                 Else
@@ -158,7 +158,7 @@ Partial Public Class cl11300_2017
     Private Sub Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp(ByVal singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO)
         On Error Resume Next
         Select Case singoloServizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloH_2013, singoloServizio, "")
                 Else
@@ -167,7 +167,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloW_2013, singoloServizio, "")
                 Else
@@ -176,7 +176,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloC_2013, singoloServizio, "")
                 Else
@@ -185,7 +185,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloL_2013, singoloServizio, "")
                 Else
@@ -194,7 +194,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloT_2013, singoloServizio, "")
                 Else
@@ -203,7 +203,7 @@ Partial Public Class cl11300_2017
                     Next
                 End If
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     Epix5_UnitaDiCalcolo_Qp_Al_Netto_Phv_CG_Exp_SingoloServizio(Edificio.out_UnitaCalcoloV_2013, singoloServizio, "")
                 Else

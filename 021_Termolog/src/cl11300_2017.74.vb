@@ -28,79 +28,79 @@ Partial Public Class cl11300_2017
         ' Each service is handled once for the whole building when it is centralised, or else once
         ' for each dwelling, and each dwelling uses its own output unit.
         Select Case singoloServizio 'EpiX
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
                         ' Passing Nothing as the dwelling marks the building-level unit used for a
                         ' centralised service.
-                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloH_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloH_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.H)
                     End With
                 Else
                     ' With no dwellings in the list nothing is created for this service, but the
                     ' progress bar still advances.
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloH_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloH_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.H)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloW_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.ACS)
+                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloW_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.W)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloW_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.ACS)
+                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloW_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.W)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloC_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloC_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.C)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloC_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloC_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.C)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloL_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.Illuminazione)
+                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloL_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.L)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloL_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.Illuminazione)
+                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloL_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.L)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloV_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.Ventilazione)
+                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloV_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.V)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloV_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.Ventilazione)
+                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloV_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.V)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloT_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                        Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloT_2013, Nothing, clDati.E_SINGOLO_SERVIZIO.T)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloT_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                            Epix5_UnitaDiCalcolo_Creazione_SingoloServizio(.out_UnitaCalcoloT_2013, uiItem, clDati.E_SINGOLO_SERVIZIO.T)
                         End With
                     Next
                 End If
@@ -141,7 +141,7 @@ Partial Public Class cl11300_2017
         Dim nomeTxT As String = ""
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomeTxT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Centralizzata", False)
                 Else
@@ -149,31 +149,31 @@ Partial Public Class cl11300_2017
                     ' is opened without append.
                     nomeTxT = CreaNomeTxt_2013("H_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS = True Then
                     nomeTxT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Centralizzata", False)
                 Else
                     nomeTxT = CreaNomeTxt_2013("W_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
                     nomeTxT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Centralizzata", False)
                 Else
                     nomeTxT = CreaNomeTxt_2013("C_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomeTxT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Centralizzata", False)
                 Else
                     nomeTxT = CreaNomeTxt_2013("L_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomeTxT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Centralizzata", False)
                 Else
                     nomeTxT = CreaNomeTxt_2013("T_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Termoautonoma_" & nomeUI_Termoautonoma, False)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     nomeTxT = CreaNomeTxt_2013("V_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_Centralizzata", False)
                 Else
@@ -199,11 +199,11 @@ Partial Public Class cl11300_2017
 
             ' Only heating and cooling skip the months outside their season. Every other service
             ' is calculated for all 12 months.
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.H Then
                 spento = Not (progettoCorrente.MeseRiscaldato(mese))
             End If
 
-            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento Then
+            If singoloServizio = clDati.E_SINGOLO_SERVIZIO.C Then
                 spento = Not (progettoCorrente.MeseRaffrescato(mese))
             End If
 
@@ -282,75 +282,75 @@ Partial Public Class cl11300_2017
         On Error Resume Next
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, uiItem.Nome)
+                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloH_2013, clDati.E_SINGOLO_SERVIZIO.H, uiItem.Nome)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Edificio.CENTRALIZZATO_ACS = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS)
+                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.ACS, uiItem.Nome)
+                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloW_2013, clDati.E_SINGOLO_SERVIZIO.W, uiItem.Nome)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Edificio.CENTRALIZZATO_Raffrescamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, uiItem.Nome)
+                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloC_2013, clDati.E_SINGOLO_SERVIZIO.C, uiItem.Nome)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione)
+                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.Illuminazione, uiItem.Nome)
+                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloL_2013, clDati.E_SINGOLO_SERVIZIO.L, uiItem.Nome)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporto
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.Trasporto, uiItem.Nome)
+                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloT_2013, clDati.E_SINGOLO_SERVIZIO.T, uiItem.Nome)
                         End With
                     Next
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 If Edificio.CENTRALIZZATO_Riscaldamento = True Then
                     With Edificio
-                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione)
+                        Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V)
                     End With
                 Else
                     For Each uiItem As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         With uiItem
-                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.Ventilazione, uiItem.Nome)
+                            Epix5_UnitaDiCalcolo_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(.out_UnitaCalcoloV_2013, clDati.E_SINGOLO_SERVIZIO.V, uiItem.Nome)
                         End With
                     Next
                 End If

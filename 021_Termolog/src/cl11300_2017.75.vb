@@ -57,14 +57,14 @@ Partial Public Class cl11300_2017
             For mese As Short = 0 To 11
 
                 If progettoCorrente.MeseRiscaldato(mese) = True Then
-                    Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.HEATING, swrScrivi)
+                    Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                 End If
 
-                Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.DHW, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.COOLING, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.TRASPORTO, swrScrivi)
+                Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.C, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.L, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.V, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.T, swrScrivi)
 
             Next
             If AbilitaTXT Then swrScrivi.WriteLine("")
@@ -121,14 +121,14 @@ Partial Public Class cl11300_2017
             For mese As Short = 0 To 11
 
                 If progettoCorrente.MeseRiscaldato(mese) = True Then
-                    Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.HEATING, swrScrivi)
+                    Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                 End If
 
-                Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.DHW, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.COOLING, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.TRASPORTO, swrScrivi)
+                Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.C, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.L, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.V, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.T, swrScrivi)
 
             Next
             If AbilitaTXT Then swrScrivi.WriteLine("")

@@ -374,7 +374,7 @@ Partial Public Class cl11300_2017
         ' goes on. The corrections then drive Eta_gn to zero or below.
         If Valore1 = 0 Then
             Dim problemaRisc As New Strumenti.clErrore
-            problemaRisc.Categoria = Strumenti.clErrore.E_CATEGORIA.GenerazioneCalore
+            problemaRisc.Categoria = Strumenti.clErrore.E_CATEGORIA.GENERATORE
             problemaRisc.Descrizione = String.Format("{0} - {1} - Rendimento a potenza nominale = 0", CT.Nome, gen_XML.NomeGeneratore)
             problemaRisc.Grave = True
             ' GoToDove is "Generatori|" plus the plant GUID and the generator GUID, separated by

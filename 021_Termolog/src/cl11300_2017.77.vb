@@ -40,13 +40,13 @@ Partial Public Class cl11300_2017
             'inizializzazione generale del rendimento di distribuzione
             cSI_H.outETA.Eta_g_d = cSI_H.outFABB.Qhr_Stagionale / (cSI_H.out_Qd_in_Stagionale + cSI_H.out_Qaux_d_Stagionale * progettoCorrente.fp_EnEl_Off)
             ' A result that isNumero rejects, such as one from a zero denominator, is set to 1.
-            If Not isNumero(cSI_H.outETA.Eta_g_d) Then cSI_H.outETA.Eta_g_d = 1
+            If Not TERMOLOG.Strumenti.Programma.isNumero(cSI_H.outETA.Eta_g_d) Then cSI_H.outETA.Eta_g_d = 1
 
 
             '..............................................................................................................................................................
             'inizializzazione generale del rendimento di accumulo
             cSI_H.outETA.Eta_g_s = cSI_H.out_Qd_in_Stagionale / cSI_H.outACC.Qs_in_Stagionale
-            If Not isNumero(cSI_H.outETA.Eta_g_s) Then cSI_H.outETA.Eta_g_s = 1
+            If Not TERMOLOG.Strumenti.Programma.isNumero(cSI_H.outETA.Eta_g_s) Then cSI_H.outETA.Eta_g_s = 1
 
             If AbilitaTXT Then swrScrivi.WriteLine("Eta_g_d: " & cSI_H.outETA.Eta_g_d)
             If AbilitaTXT Then swrScrivi.WriteLine("Eta_g_s: " & cSI_H.outETA.Eta_g_s)

@@ -26,33 +26,33 @@ Partial Public Class cl11300_2017
 
                 'A) PER RISCALDAMENTO/ACS-----------------------------------------------------
                 Select Case CT.Servizio
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         ' In every branch, the average-temperature step is called immediately
                         ' before the generation step for the same month and service.
-                        Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, swrScrivi)
-                        Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, swrScrivi)
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                        Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
-                        Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_ACS
+                        Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                        Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                        Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                        Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                         ' When there is no instantaneous-priority production and the generator
                         ' serves both services, only the heating calculation runs. The separate
                         ' ACS calculation below runs only when priority applies or the generator
                         ' serves just one service.
-                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_ACS Then
-                            Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, swrScrivi)
-                            Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, swrScrivi)
+                        If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = False AndAlso gen_XML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
+                            Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                            Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                         Else
                             'A.H2) PER RISCALDAMENTO---------------------------------------
                             If gen_XML.Serve_H Then
-                                Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, swrScrivi)
-                                Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, swrScrivi)
+                                Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
+                                Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                             End If
                             'A.w2) PER ACS---------------------------------------
                             If gen_XML.Serve_W Then
-                                Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
-                                Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, swrScrivi)
+                                Epix5_Generazione_B2_B3_CombustibileFossile_o_Biomassa_TemperaturaMedia_SingoloServizio(CT, gen_CALCOLO, gen_XML, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                                Epix5_Generazione_B3_CombustibileFossile_o_Biomassa_SingoloServizio(CT, gen_CALCOLO, gen_XML, gen_DB, gg, Archivi.clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
                             End If
                         End If
                 End Select
@@ -115,12 +115,12 @@ Partial Public Class cl11300_2017
                         Select Case CType(gen_XML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione
                             ' Biomass boilers use the simplified B2 Pint for both the simplified
                             ' and the detailed B2 methods.
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 gen_CALCOLO.outH.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Biomassa).Pint_Semplificato_B2(False)
                                 If AbilitaTXT Then swrScrivi.WriteLine("Pint H:" & gen_CALCOLO.outH.Pint_Biomassa_Caldaia)
                             ' No Pint is computed for this method, so Pint_Biomassa_Caldaia keeps
                             ' whatever it already held.
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                         End Select
                     ElseIf TypeOf gen_XML Is Archivi.clGeneratore_Gas_CombustibileFossile Then
                         'Pint----------------------------------------------------------------------
@@ -128,8 +128,8 @@ Partial Public Class cl11300_2017
                             ' For fossil-fuel generators, only the detailed B2 method yields a
                             ' Pint, stored in the same Pint_Biomassa_Caldaia field used for
                             ' biomass. The simplified methods leave it unchanged.
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 gen_CALCOLO.outH.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).Pint_B2(False)
                                 If AbilitaTXT Then swrScrivi.WriteLine("Pint H:" & gen_CALCOLO.outH.Pint_Biomassa_Caldaia)
                         End Select
@@ -144,22 +144,22 @@ Partial Public Class cl11300_2017
                     If TypeOf gen_XML Is Archivi.clGeneratore_Biomassa Then
                         'Pint----------------------------------------------------------------------
                         Select Case CType(gen_XML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 gen_CALCOLO.outW.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Biomassa).Pint_Semplificato_B2(False)
                                 If AbilitaTXT Then swrScrivi.WriteLine("Pint W:" & gen_CALCOLO.outW.Pint_Biomassa_Caldaia)
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                         End Select
                     ElseIf TypeOf gen_XML Is Archivi.clGeneratore_Gas_CombustibileFossile Then
                         'Pint----------------------------------------------------------------------
                         Select Case CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
-                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
+                            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 gen_CALCOLO.outW.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).Pint_B2(False)
                                 If AbilitaTXT Then swrScrivi.WriteLine("Pint W:" & gen_CALCOLO.outW.Pint_Biomassa_Caldaia)
                         End Select
                     End If
 
-                ElseIf CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_ACS Then
+                ElseIf CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                     If gen_XML.Serve_H Then
                         gen_CALCOLO.outH.PnMax = gen_XML.Pn(False, False)
@@ -170,16 +170,16 @@ Partial Public Class cl11300_2017
                         If TypeOf gen_XML Is Archivi.clGeneratore_Biomassa Then
                             'Pint----------------------------------------------------------------------
                             Select Case CType(gen_XML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione
-                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                     gen_CALCOLO.outH.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Biomassa).Pint_Semplificato_B2(False)
                                     If AbilitaTXT Then swrScrivi.WriteLine("Pint H:" & gen_CALCOLO.outH.Pint_Biomassa_Caldaia)
-                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
+                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                             End Select
                         ElseIf TypeOf gen_XML Is Archivi.clGeneratore_Gas_CombustibileFossile Then
                             'Pint----------------------------------------------------------------------
                             Select Case CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione
-                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
-                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
+                                Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                     gen_CALCOLO.outH.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).Pint_B2(False)
                                     If AbilitaTXT Then swrScrivi.WriteLine("Pint H:" & gen_CALCOLO.outH.Pint_Biomassa_Caldaia)
                             End Select
@@ -198,16 +198,16 @@ Partial Public Class cl11300_2017
                             If TypeOf gen_XML Is Archivi.clGeneratore_Biomassa Then
                                 'Pint----------------------------------------------------------------------
                                 Select Case CType(gen_XML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                         gen_CALCOLO.outW.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Biomassa).Pint_Semplificato_B2(True)
                                         If AbilitaTXT Then swrScrivi.WriteLine("Pint W:" & gen_CALCOLO.outW.Pint_Biomassa_Caldaia)
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                                 End Select
                             ElseIf TypeOf gen_XML Is Archivi.clGeneratore_Gas_CombustibileFossile Then
                                 'Pint----------------------------------------------------------------------
                                 Select Case CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                         gen_CALCOLO.outW.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).Pint_B2(True)
                                         If AbilitaTXT Then swrScrivi.WriteLine("Pint W:" & gen_CALCOLO.outW.Pint_Biomassa_Caldaia)
                                 End Select
@@ -222,16 +222,16 @@ Partial Public Class cl11300_2017
                             If TypeOf gen_XML Is Archivi.clGeneratore_Biomassa Then
                                 'Pint----------------------------------------------------------------------
                                 Select Case CType(gen_XML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                         gen_CALCOLO.outW.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Biomassa).Pint_Semplificato_B2(False)
                                         If AbilitaTXT Then swrScrivi.WriteLine("Pint W:" & gen_CALCOLO.outW.Pint_Biomassa_Caldaia)
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                                 End Select
                             ElseIf TypeOf gen_XML Is Archivi.clGeneratore_Gas_CombustibileFossile Then
                                 'Pint----------------------------------------------------------------------
                                 Select Case CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B2, Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato_B3
-                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Dettagliato_B2
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato, Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
+                                    Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                         gen_CALCOLO.outW.Pint_Biomassa_Caldaia = CType(gen_XML, Archivi.clGeneratore_Gas_CombustibileFossile).Pint_B2(False)
                                         If AbilitaTXT Then swrScrivi.WriteLine("Pint W:" & gen_CALCOLO.outW.Pint_Biomassa_Caldaia)
                                 End Select
@@ -257,7 +257,7 @@ Partial Public Class cl11300_2017
 
                     If AbilitaTXT Then swrScrivi.WriteLine("Mese:" & MonthName(i + 1, False))
                     Select Case CT.Servizio
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
 
                             ' Only heated months are assigned. Other months keep their existing
                             ' heating duration.
@@ -267,12 +267,12 @@ Partial Public Class cl11300_2017
                             End If
 
 
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             ' Water-heating durations are assigned in every month, with no
                             ' seasonal check.
                             gen_CALCOLO.outW.Durata(i) = Durata_ACS(i)
                             If AbilitaTXT Then swrScrivi.WriteLine("Durata W generatore [Ms]:" & gen_CALCOLO.outW.Durata(i))
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             If CT.CasoHW_ConPriorita_ProduzioneIstantaneaW = True Then
                                 If gen_XML.Serve_W Then
                                     ' This is the month's plant output divided by PnMax × 1000,
@@ -308,7 +308,7 @@ Partial Public Class cl11300_2017
                                 End If
                             End If
 
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                             ' Only cooled months are assigned. Other months keep their existing
                             ' cooling duration.

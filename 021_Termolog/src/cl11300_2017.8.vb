@@ -183,12 +183,12 @@ Partial Public Class cl11300_2017
     Private Sub Epix5_Cancella_CT_SI(ByVal STATO As String, ByVal Servizio As TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica)
         On Error Resume Next
         Select Case Servizio
-            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_RISCALDAMENTO
+            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Me.Edificio.Remove_SistemiImpiantistici_H(STATO)
-                Me.Edificio.Remove_CentraliTermiche(STATO, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_RISCALDAMENTO)
-            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_ACS
+                Me.Edificio.Remove_CentraliTermiche(STATO, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Me.Edificio.Remove_SistemiImpiantistici_W(STATO)
-                Me.Edificio.Remove_CentraliTermiche(STATO, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_ACS)
+                Me.Edificio.Remove_CentraliTermiche(STATO, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
         End Select
     End Sub
     ''' <summary>
@@ -198,11 +198,11 @@ Partial Public Class cl11300_2017
     Private Sub Epix5_Cancella_Ramificazioni(ByVal STATO As String, ByVal Servizio As TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica)
         On Error Resume Next
         Select Case Servizio
-            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_RISCALDAMENTO
+            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 For Each oZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Me.ZoneRiscaldate
                     oZR.Remove_Ramificazioni_H(STATO)
                 Next
-            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_ACS
+            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 For Each oZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Me.ZoneRiscaldate
                     oZR.Remove_Ramificazioni_W(STATO)
                 Next
@@ -218,19 +218,19 @@ Partial Public Class cl11300_2017
         On Error Resume Next
         If senzaH = True Then
             If soloRamificazioni = False Then
-                Epix5_Cancella_CT_SI(Me.StatoIMPIANTO_H, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_RISCALDAMENTO)
+                Epix5_Cancella_CT_SI(Me.StatoIMPIANTO_H, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                 Epix5_CONFIGURA_H_Legge90_EdificioSenzaImpianto_Creazione_CT_SI()
             End If
-            Epix5_Cancella_Ramificazioni(Me.StatoIMPIANTO_H, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_RISCALDAMENTO)
+            Epix5_Cancella_Ramificazioni(Me.StatoIMPIANTO_H, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
             Epix5_CONFIGURA_H_Legge90_EdificioSenzaImpianto_Creazione_Ramificazioni()
         End If
 
         If senzaW = True Then
             If soloRamificazioni = False Then
-                Epix5_Cancella_CT_SI(Me.StatoIMPIANTO_W, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_ACS)
+                Epix5_Cancella_CT_SI(Me.StatoIMPIANTO_W, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
                 Epix5_CONFIGURA_W_Legge90_EdificioSenzaImpianto_Creazione_CT_SI()
             End If
-            Epix5_Cancella_Ramificazioni(Me.StatoIMPIANTO_W, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_ACS)
+            Epix5_Cancella_Ramificazioni(Me.StatoIMPIANTO_W, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
             Epix5_CONFIGURA_W_Legge90_EdificioSenzaImpianto_Creazione_Ramificazioni()
         End If
 
@@ -348,13 +348,13 @@ Partial Public Class cl11300_2017
         Edificio.SistemiImpiantistici_W.Add(oSI)
 
         Dim oCT As New Archivi.cl_CentraleTermica
-        oCT.Configura_EdificioSenzaImpianto(Edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, oSI.GUID)
+        oCT.Configura_EdificioSenzaImpianto(Edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, oSI.GUID)
         Edificio.CentraliTermiche.Add(oCT)
 
         ' Factor 1: the default plant is counted in full for its own GUID.
         Me.FattoriDiProporzionamento.Add(oCT.GUID, 1)
 
-        Dim oGEN As New TERMOLOG.Archivi.clGeneratore_Legge90_SenzaImpianto(folderTemp, oCT.GUID, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_ACS)
+        Dim oGEN As New TERMOLOG.Archivi.clGeneratore_Legge90_SenzaImpianto(folderTemp, oCT.GUID, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
         Dim clDB As New TERMOLOG.Archivi.clGeneratore_DB(folderTemp)
         clDB.Configura_EdificioSenzaImpianto(oCT.GUID, oGEN.NomeGeneratore)
         ' SalvaXML runs after writeOnDB and uses the GUID_XML of that same record.
@@ -375,12 +375,12 @@ Partial Public Class cl11300_2017
         Edificio.SistemiImpiantistici_H.Add(oSI)
 
         Dim oCT As New Archivi.cl_CentraleTermica
-        oCT.Configura_EdificioSenzaImpianto(Edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO, oSI.GUID)
+        oCT.Configura_EdificioSenzaImpianto(Edificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, oSI.GUID)
         Edificio.CentraliTermiche.Add(oCT)
 
         Me.FattoriDiProporzionamento.Add(oCT.GUID, 1)
 
-        Dim oGEN As New TERMOLOG.Archivi.clGeneratore_Legge90_SenzaImpianto(folderTemp, oCT.GUID, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.cl_CentraleTermica_RISCALDAMENTO)
+        Dim oGEN As New TERMOLOG.Archivi.clGeneratore_Legge90_SenzaImpianto(folderTemp, oCT.GUID, TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
         Dim clDB As New TERMOLOG.Archivi.clGeneratore_DB(folderTemp)
         clDB.Configura_EdificioSenzaImpianto(oCT.GUID, oGEN.NomeGeneratore)
         clDB.writeOnDB(Nothing)

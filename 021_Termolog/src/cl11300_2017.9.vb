@@ -23,7 +23,7 @@ Partial Public Class cl11300_2017
                     ' above zero, Ta is left untouched.
                     If .IDZR > 0 Then
                         Select Case singoloServizio
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.raffrescamento
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 For mese As Int16 = 0 To 12 - 1
                                     .outTa.Ta(mese) = ZoneRiscaldate_Dict(.IDZR).TempIntRaffrescamento
                                 Next
@@ -218,13 +218,13 @@ Partial Public Class cl11300_2017
                                     End If
 
                                     Select Case singoloServizio
-                                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.riscaldamento
+                                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                             ' Outer diameter goes from mm to m. Example: 22 mm and
                                             ' DT 40 give 10.1788 × 0.022 × 40^0.3 ≈ 0.677 W/(mK).
                                             .outU.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * (DT) ^ (0.3R)
-                                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.acs
+                                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                             .outU.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * (DT) ^ (0.3R)
-                                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.raffrescamento
+                                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                             ' For cooling the difference is taken as ambient minus
                                             ' pipe temperature. Services not listed leave U
                                             ' unchanged.
@@ -464,7 +464,7 @@ Partial Public Class cl11300_2017
                     .outDIS.Qd_W_in(mese) = .outERO.Q_w_er_in(mese) + .outDIS.Ql_W_d(mese)
                     ' The proportioning multiplier applies only to assessments other than
                     ' Certificazione. With multiplier 2.5, 100 + 20 becomes 300.
-                    If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione Then
+                    If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
                         .outDIS.Qd_W_in(mese) *= sorgente_CoefficientiDiProporzionamento
                     End If
                     risultato.Append("Mese: ")
@@ -542,7 +542,7 @@ Partial Public Class cl11300_2017
 
         ' Recoveries from hot water are taken only in Certificazione, and before the ideal net
         ' need is computed.
-        If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione Then
+        If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
             Epix5_H_Recuperi_da_W()
         End If
         Epix5_H_FabbisognoIdealeNetto()
@@ -557,7 +557,7 @@ Partial Public Class cl11300_2017
         ' The other listed kinds use one reference-building distribution step. Any other kind runs
         ' neither.
         Select Case CosaCalcolo
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
 
                 Epix8_H_Suddivisione_FabbisognoIdealeNetto_PerRamificazione()
                 Epix5_H_Emissione_Regolazione_CaricoTermico_Ramificazioni()
@@ -610,7 +610,7 @@ Partial Public Class cl11300_2017
 
         ' The extra load from air handling units on thermal plants is added only in
         ' Certificazione, and as the last step.
-        If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione Then Exit Sub
+        If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then Exit Sub
         Epix5_H_CentraliTermiche_CaricoAggiuntivo_daUta()
     End Sub
 End Class

@@ -130,7 +130,7 @@ Partial Public Class cl11300_2017
         End If
 
         ' This needs ZoneRiscaldate, which is assigned just above.
-        Me.FattoriDiProporzionamento = Me.progettoCorrente.get_FattoriDiProporzionamento(Me.Edificio, Me.ZoneRiscaldate)
+        Me.FattoriDiProporzionamento = Me.progettoCorrente.FattoriDiProporzionamento(Me.Edificio, Me.ZoneRiscaldate)
         fattoreDiProporzionamento_sistema = New Dictionary(Of String, Double)
 
         ' In a diagnosis every zone counts in full, so all proportioning factors become 1.0.

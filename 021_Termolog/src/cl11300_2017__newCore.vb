@@ -271,7 +271,7 @@ Partial Public Class cl11300_2017
                             txt_Tab.AppendLine(String.Empty)
 
                             Dim listaTubazioni As clCollezioneTubazioni
-                            listaTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.ACS, Z_W.Id, Ram_W.GUID)
+                            listaTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.W, Z_W.Id, Ram_W.GUID)
 
                             For Each t_W As TERMOLOG.Archivi.clTubazione In listaTubazioni
 
@@ -285,7 +285,7 @@ Partial Public Class cl11300_2017
                                     txt_Dett.Append(" - L: ")
                                     txt_Dett.AppendLine(.Lunghezza)
 
-                                    txt_Tab.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(t_W, E_SINGOLO_SERVIZIO.ACS, True))
+                                    txt_Tab.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(t_W, E_SINGOLO_SERVIZIO.W, True))
 
                                     For m As Integer = 0 To 11
 
@@ -448,7 +448,7 @@ Partial Public Class cl11300_2017
                                     txt_Tab.AppendLine(String.Empty)
                                 Next
 
-                                txt_Rcr.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(t_W, E_SINGOLO_SERVIZIO.ACS, False))
+                                txt_Rcr.AppendLine(Epix5_Calcola_TuboAcqua_Ta_Krh_U(t_W, E_SINGOLO_SERVIZIO.W, False))
 
                                 For m As Integer = 0 To 11
 

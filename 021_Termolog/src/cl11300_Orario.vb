@@ -152,7 +152,7 @@ Public Class cl11300_Orario
     Private Sub IMPIANTO_CalcolaRisultati_Orari_SI(si As clEN_ISO_DIS_52016_SistemaImpiantistico, nMese As Integer)
         On Error Resume Next
         Select Case si.Servizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' A system whose GUID is not in the heating dictionary adds nothing for this hour.
                 If Not SI_H_Dict.ContainsKey(si.GUID) Then Return
                 With SI_H_Dict(si.GUID)
@@ -180,7 +180,7 @@ Public Class cl11300_Orario
                     ' into a single total for the system.
                     .outFI.Fi_des += si.Fi_des
                 End With
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Not SI_C_Dict.ContainsKey(si.GUID) Then Return
                 With SI_C_Dict(si.GUID)
 
@@ -203,7 +203,7 @@ Public Class cl11300_Orario
 
                     .outFI.Fi_des += si.Fi_des
                 End With
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Not SI_W_Dict.ContainsKey(si.GUID) Then Return
                 With SI_W_Dict(si.GUID)
                     ' For domestic hot water, the engine's distribution auxiliary energy goes into

@@ -397,11 +397,11 @@ Partial Public Module clFunzioni_11300
 
         ' If isNumero rejects an intermediate, it becomes 0, so the final value is built from a
         ' zero corner instead of failing.
-        If Not isNumero(y1) Then
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y1) Then
             y1 = 0
         End If
 
-        If Not isNumero(y2) Then
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y2) Then
             y2 = 0
         End If
 
@@ -410,7 +410,7 @@ Partial Public Module clFunzioni_11300
         Risultato = (y2 - y1) / (x1 - x0) * (TAcquaUscita - x0) + y1
 
         ' A rejected result is returned as 0, so callers get 0 rather than NaN or an error.
-        If Not isNumero(Risultato) Then
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Risultato) Then
             Risultato = 0
         End If
 
@@ -619,17 +619,17 @@ Partial Public Module clFunzioni_11300
         y1 = y1 - (y1 - y0) * (TBulboSeccoAriaEsterna - x2) / (x3 - x2)
         y2 = y2 - (y2 - y3) * (TBulboSeccoAriaEsterna - x2) / (x3 - x2)
 
-        If Not isNumero(y1) Then
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y1) Then
             y1 = 0
         End If
 
-        If Not isNumero(y2) Then
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y2) Then
             y2 = 0
         End If
 
         Risultato = (y2 - y1) / (x1 - x0) * (TAcquaUscita - x0) + y1
 
-        If Not isNumero(Risultato) Then
+        If Not TERMOLOG.Strumenti.Programma.isNumero(Risultato) Then
             Risultato = 0
         End If
 

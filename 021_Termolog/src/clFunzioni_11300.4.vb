@@ -333,11 +333,11 @@ Partial Public Module clFunzioni_11300
         ' Any partial result that isNumero rejects becomes 0, and that 0 still enters the blend
         ' below. After the Select Case matches, both divisors are non-zero, so a rejection here
         ' comes from NaN inputs or from a Case that did not match.
-        If (isNumero(diffinterpolazione) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione) = False) Then
             diffinterpolazione = 0
         End If
 
-        If (isNumero(diffinterpolazione1) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione1) = False) Then
             diffinterpolazione1 = 0
         End If
 
@@ -345,7 +345,7 @@ Partial Public Module clFunzioni_11300
         ' the example: (1.288 - 1.2575) / (10 - 9) × (9.5 - 9) + 1.2575 ≈ 1.2728.
         diffinterpolazioneTot = ((diffinterpolazione1 - diffinterpolazione) / (TAcquaUscitaalta - TAcquaUscitabassa) * (TAcquaUscita - TAcquaUscitabassa)) + diffinterpolazione
 
-        If (isNumero(diffinterpolazioneTot) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazioneTot) = False) Then
             diffinterpolazioneTot = 0
         End If
 
@@ -652,11 +652,11 @@ Partial Public Module clFunzioni_11300
         diffinterpolazione = diffTextbassa - ((diffTextbassa - diffTextalta) * (TIngressoAcquaCondensatore - TIngressobassaAcqua) / (TIngressoaltaAcqua - TIngressobassaAcqua))
         diffinterpolazione1 = diffUscitabassa - ((diffUscitabassa - diffUscitaalta) * (TIngressoAcquaCondensatore - TIngressobassaAcqua) / (TIngressoaltaAcqua - TIngressobassaAcqua))
 
-        If (isNumero(diffinterpolazione) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione) = False) Then
             diffinterpolazione = 0
         End If
 
-        If (isNumero(diffinterpolazione1) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione1) = False) Then
             diffinterpolazione1 = 0
         End If
 
@@ -665,7 +665,7 @@ Partial Public Module clFunzioni_11300
         ' - 1.1095) × 0.5 + 1.1095 = 1.12075.
         diffinterpolazioneTot = ((diffinterpolazione1 - diffinterpolazione) / (TAcquaUscitaalta - TAcquaUscitabassa) * (TAcquaUscita - TAcquaUscitabassa)) + diffinterpolazione
 
-        If (isNumero(diffinterpolazioneTot) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazioneTot) = False) Then
             diffinterpolazioneTot = 0
         End If
 
@@ -971,11 +971,11 @@ Partial Public Module clFunzioni_11300
         diffinterpolazione = diffTextbassa - ((diffTextbassa - diffTextalta) * (TIngressoAcquaCondensatore - TIngressobassaAcqua) / (TIngressoaltaAcqua - TIngressobassaAcqua))
         diffinterpolazione1 = diffUscitabassa - ((diffUscitabassa - diffUscitaalta) * (TIngressoAcquaCondensatore - TIngressobassaAcqua) / (TIngressoaltaAcqua - TIngressobassaAcqua))
 
-        If (isNumero(diffinterpolazione) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione) = False) Then
             diffinterpolazione = 0
         End If
 
-        If (isNumero(diffinterpolazione1) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione1) = False) Then
             diffinterpolazione1 = 0
         End If
 
@@ -984,7 +984,7 @@ Partial Public Module clFunzioni_11300
         ' 0.7 = 0.7085.
         diffinterpolazioneTot = ((diffinterpolazione1 - diffinterpolazione) / (TAcquaUscitaalta - TAcquaUscitabassa) * (TAcquaUscita - TAcquaUscitabassa)) + diffinterpolazione
 
-        If (isNumero(diffinterpolazioneTot) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazioneTot) = False) Then
             diffinterpolazioneTot = 0
         End If
 
@@ -1322,11 +1322,11 @@ Partial Public Module clFunzioni_11300
         diffinterpolazione = diffTextbassa - ((diffTextbassa - diffTextalta) * (TBulboSeccoAriaEsterna - TIngressobassaAcqua) / (TIngressoaltaAcqua - TIngressobassaAcqua))
         diffinterpolazione1 = diffUscitabassa - ((diffUscitabassa - diffUscitaalta) * (TBulboSeccoAriaEsterna - TIngressobassaAcqua) / (TIngressoaltaAcqua - TIngressobassaAcqua))
 
-        If (isNumero(diffinterpolazione) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione) = False) Then
             diffinterpolazione = 0
         End If
 
-        If (isNumero(diffinterpolazione1) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazione1) = False) Then
             diffinterpolazione1 = 0
         End If
 
@@ -1338,7 +1338,7 @@ Partial Public Module clFunzioni_11300
         diffinterpolazioneTot = ((diffinterpolazione1 - diffinterpolazione) / (TAcquaUscitaalta - TAcquaUscitabassa) * (TAriaAmbienteInterno - TAcquaUscitabassa)) + diffinterpolazione
 
         ' A rejected total returns 0 instead of propagating NaN or Infinity to the caller.
-        If (isNumero(diffinterpolazioneTot) = False) Then
+        If (TERMOLOG.Strumenti.Programma.isNumero(diffinterpolazioneTot) = False) Then
             diffinterpolazioneTot = 0
         End If
 

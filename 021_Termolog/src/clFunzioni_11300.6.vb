@@ -187,14 +187,14 @@ Partial Public Module clFunzioni_11300
         ' A value that isNumero rejects becomes 0 instead of stopping the calculation. A NaN
         ' temperature matches no Case, so every bound stays 0 and both bands above have zero
         ' width; the result then rests on these guards.
-        If Not isNumero(y) Then y = 0
-        If Not isNumero(yy) Then yy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y) Then y = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yy) Then yy = 0
 
         ' This is the second pass, along the air band. With the numbers above, (1.1855 - 1.14) / 2
         ' * (17 - 16) + 1.14 = 1.16275. Nothing clamps the weight, so air below 16 or above 22
         ' extrapolates along the outer band's slope.
         yyy = ((yy - y) / (yy1 - yy0)) * (TAriaAmbienteInterno - yy0) + y
-        If Not isNumero(yyy) Then yyy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yyy) Then yyy = 0
 
         RAFFRESCAMENTO_ProspettoC14_eta1 = yyy
 
@@ -370,11 +370,11 @@ Partial Public Module clFunzioni_11300
         yy = y1 - ((y1 - y2) * (TIngressoAcquaCondensatore - xx0)) / (xx1 - xx0)
 
 
-        If Not isNumero(y) Then y = 0
-        If Not isNumero(yy) Then yy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y) Then y = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yy) Then yy = 0
 
         yyy = ((yy - y) / (yy1 - yy0)) * (TAriaAmbienteInterno - yy0) + y
-        If Not isNumero(yyy) Then yyy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yyy) Then yyy = 0
 
         RAFFRESCAMENTO_ProspettoC15_eta1 = yyy
 
@@ -550,11 +550,11 @@ Partial Public Module clFunzioni_11300
         yy = y1 - ((y1 - y2) * (TIngressoAcquaCondensatore - xx0)) / (xx1 - xx0)
 
 
-        If Not isNumero(y) Then y = 0
-        If Not isNumero(yy) Then yy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y) Then y = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yy) Then yy = 0
 
         yyy = ((yy - y) / (yy1 - yy0)) * (TAriaAmbienteInterno - yy0) + y
-        If Not isNumero(yyy) Then yyy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yyy) Then yyy = 0
 
         RAFFRESCAMENTO_ProspettoC16_eta1 = yyy
 
@@ -815,11 +815,11 @@ Partial Public Module clFunzioni_11300
         yy = y1 - ((y1 - y2) * (TAcquaUscita - xx0)) / (xx1 - xx0)
 
 
-        If Not isNumero(y) Then y = 0
-        If Not isNumero(yy) Then yy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(y) Then y = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yy) Then yy = 0
 
         yyy = ((yy - y) / (yy1 - yy0)) * (TAriaEsterna - yy0) + y
-        If Not isNumero(yyy) Then yyy = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(yyy) Then yyy = 0
 
         RAFFRESCAMENTO_ProspettoC17_eta1 = yyy
 
@@ -895,7 +895,7 @@ Partial Public Module clFunzioni_11300
         ' result.
         YYY = (YYYY1 - YYYY0) * (Fk - XXXX0) / (XXXX1 - XXXX0) + YYYY0
 
-        If Not isNumero(YYY) Then YYY = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(YYY) Then YYY = 0
 
         RAFFRESCAMENTO_ProspettoC18_Cd = YYY
 
@@ -968,7 +968,7 @@ Partial Public Module clFunzioni_11300
         ' A NaN Fk matches no Case, so this is a division by zero width and the guard on the next
         ' line decides the result.
         YYY = (YYYY1 - YYYY0) * (Fk - XXXX0) / (XXXX1 - XXXX0) + YYYY0
-        If Not isNumero(YYY) Then YYY = 0
+        If Not TERMOLOG.Strumenti.Programma.isNumero(YYY) Then YYY = 0
         RAFFRESCAMENTO_ProspettoC19_Cd = YYY
     End Function
 End Module

@@ -99,7 +99,7 @@ Partial Public Module clFunzioni_11300
 
       ' Applichiamo l'interpolazione lineare
       fw_mensile = ((Fw_a - Fw_da) * (gammaGradi - gamma_da)) / (gamma_a - gamma_da) + Fw_da
-      If Not isNumero(fw_mensile) Then fw_mensile = 0
+      If Not TERMOLOG.Strumenti.Programma.isNumero(fw_mensile) Then fw_mensile = 0
 
       Return fw_mensile
 End Function

@@ -28,7 +28,7 @@ Public Module clFunzioni_11300
         Select Case CosaCalcolo
             Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.CERT_AMB
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_fp_nren_lst(singoloServizio)
-            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Dlgs_199
+            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199_fp_nren_lst(singoloServizio)
             Case Else
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = 0
@@ -178,7 +178,7 @@ Public Module clFunzioni_11300
 
         Select Case Classificazione
 
-            Case Archivi.clProgetto.E_CLASSIFICAZIONE.E1_1, Archivi.clProgetto.E_CLASSIFICAZIONE.E1_2
+            Case Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1, Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_2
                 Return 0.03
             Case Else
                 Return 0.04
@@ -284,7 +284,7 @@ Public Module clFunzioni_11300
         Select Case CosaCalcolo
             Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.CERT_AMB
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_Eta_gn(singoloServizio)
-            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Dlgs_199
+            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199_Eta_gn(singoloServizio)
             Case Else
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = 0
@@ -624,7 +624,7 @@ Public Module clFunzioni_11300
 
         ' The neighbour check reads the global project Archivi.ClGlobal.prog, not a project passed
         ' in.
-        If disp.get_Verso_Edificio_Confinante_Riscaldato(Archivi.ClGlobal.prog) Then Return False
+        If disp.Verso_Edificio_Confinante_Riscaldato(Archivi.ClGlobal.prog) Then Return False
 
         ''Problema 2336
         If Archivi.ClGlobal.VERSO_DaStringaAEnum(disp.Verso) = Archivi.ClGlobal.E_VERSO.SCALA_CONDOMINIALE Then Return False

@@ -87,7 +87,7 @@ Public Class clIlluminazione
             ' Infinity, which is why the result is checked. For example, 1.2 m2 of glass in 1.5 m2
             ' of frames gives 0.8.
             K1 = AreaTotaleVetri / AreaTotaleSerramenti
-            If Not isNumero(K1) Then K1 = 0
+            If Not TERMOLOG.Strumenti.Programma.isNumero(K1) Then K1 = 0
         End Get
     End Property
 
@@ -424,7 +424,7 @@ Public Class clIlluminazione
         ' RecuperaLastGUID runs before the flag and UI GUID are read; with EsportaSoloUI only the
         ' zones of that GUID are loaded, otherwise all zones are loaded.
         If ClCENED_Plus_2_0.EsportaSoloUI = False Then
-            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Tutti, Edificio, "", True, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, False, False)
         Else
             ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.GUIDEdificio, Edificio, ClCENED_Plus_2_0.UI.GUID, True, False, False)
         End If

@@ -456,7 +456,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                 If AbilitaTXT Then swrScrivi.WriteLine("tN: " & Ambiente.outILL_Interna.tN(MeseCorrente))
                 'Costante durante l'anno, la faccio dipendere da Fo
                 'Attenzione, scalare il Wn come da relamping interno
-                New_W_n_Punto = Ambiente.inpILL.get_Wn_punto(Ambiente.SUtile, Ambiente.Classificazione)
+                New_W_n_Punto = Ambiente.inpILL.Wn_punto(Ambiente.SUtile, Ambiente.Classificazione)
                 ' New_W_n_Punto is fetched fresh each month, so this scaling does not compound
                 ' across months.
                 If CONFRONTA And CONFRONTA_RelampingInterno Then
@@ -511,7 +511,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
 
             ' Parasitic use is counted only when the zone has installed lighting power.
             ' Otherwise Qill_int_p is not written here.
-            If Ambiente.inpILL.get_Wn_punto(Ambiente.SUtile, Ambiente.Classificazione) > 0 Then
+            If Ambiente.inpILL.Wn_punto(Ambiente.SUtile, Ambiente.Classificazione) > 0 Then
                 For MeseCorrente As Integer = 0 To 11
                     If AbilitaTXT Then swrScrivi.WriteLine("Mese: " & MonthName(MeseCorrente + 1))
                     ' 3.6 is the number of MJ in a kWh. Example: Wp 5, SUtile 100, January
@@ -606,7 +606,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
             ' message.
             Select Case Me.QuantoCalcolo
 
-                Case E_QUANTO_CALCOLO.EDIFICIO
+                Case E_QUANTO_CALCOLO.Tutto
                     aggiunto = True
 
                 Case E_QUANTO_CALCOLO.AMBIENTE_MULTIPLO

@@ -261,7 +261,7 @@ Public Class clIlluminazione_Locali
                                     '-----------------------------------------------------------
                                     ' STAMPA TXT
                                     '-----------------------------------------------------------
-                                    For ms = 0 To 11 ' -> indice del mese
+                                    For ms As Integer = 0 To 11 ' -> indice del mese
                                         If AbilitaTXT Then
                                             strPRINT.AppendLine("Mese: " & MonthName(ms + 1))
                                             strPRINT.AppendLine("Fhor: " & disperd.OutINV.Fhor(ms))
@@ -295,7 +295,7 @@ Public Class clIlluminazione_Locali
                         ' STAMPA TXT
                         '-----------------------------------------------------------
                         If AbilitaTXT Then
-                            For ms = 0 To 11 ' -> indice del mese
+                            For ms As Integer = 0 To 11 ' -> indice del mese
                                 strPRINT.AppendLine("Mese: " & MonthName(ms + 1))
                                 strPRINT.AppendLine("prodotto_Fshob_per_AreaNetta: " & LOCALE.outILL.prodotto_Fshob_per_AreaNetta(ms))
                                 strPRINT.AppendLine("")
@@ -772,7 +772,7 @@ Public Class clIlluminazione_Locali
                                 '-----------------------------------------------------------
                                 ' STAMPA TXT
                                 '-----------------------------------------------------------
-                                For ms = 0 To 11 ' -> indice del mese
+                                For ms As Integer = 0 To 11 ' -> indice del mese
                                     If AbilitaTXT Then swrScrivi.WriteLine("Mese: " & MonthName(ms + 1))
                                     If AbilitaTXT Then swrScrivi.WriteLine("Fhor: " & disperd.OutINV.Fhor(ms))
                                     If AbilitaTXT Then swrScrivi.WriteLine("Fov: " & disperd.OutINV.Fov(ms))
@@ -795,7 +795,7 @@ Public Class clIlluminazione_Locali
                     '-----------------------------------------------------------
                     ' STAMPA TXT
                     '-----------------------------------------------------------
-                    For ms = 0 To 11 ' -> indice del mese
+                    For ms As Integer = 0 To 11 ' -> indice del mese
                         If AbilitaTXT Then swrScrivi.WriteLine("Mese: " & MonthName(ms + 1))
                         If AbilitaTXT Then swrScrivi.WriteLine("prodotto_Fshob_per_AreaNetta: " & ZoneNONRisc.outILL.prodotto_Fshob_per_AreaNetta(ms))
                         If AbilitaTXT Then swrScrivi.WriteLine("")
@@ -1539,11 +1539,11 @@ Public Class clIlluminazione_Locali
             Case E_QUANTO_CALCOLO.edificio
                 ' Loads from the database only when the collection is empty. A collection passed
                 ' in already filled is used as is, whatever QuantoCalcolo says.
-                If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.tutte, Edificio, "", True, True, False)
+                If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, True, False)
             Case E_QUANTO_CALCOLO.zona
                 If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO._1GUID, Edificio, GUID, True, True, False)
             Case E_QUANTO_CALCOLO.appartamento
-                If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO._UnitàImmobiliare, Edificio, GUID, True, True, False)
+                If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, False)
         End Select
         ' Uses boolIlluminazionePresente_DiZona, while the calculation steps test
         ' boolIlluminazionePresente.

@@ -154,7 +154,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                 ' A generator whose service is domestic hot water, in a plant that serves only hot
                 ' water, is read from the Pre file. Every other generator is read from the Post
                 ' file.
-                If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_Calda_Sanitaria AndAlso ct.Serve_SoloW) Then
+                If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso ct.Serve_SoloW) Then
 
                   g_CALCOLI.outW.Qgn_out = GetValori(DATATABLE_Generatori_PRE,
                                                  g.IDGruppo_Cened, g.ID_Cened, True,
@@ -226,7 +226,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                     ' Auxiliary energy for hot water is read only when the generator's own service
                     ' is domestic hot water. Otherwise Qaux_gn keeps whatever the new object
                     ' starts with.
-                    If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_Calda_Sanitaria) Then
+                    If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W) Then
                       g_CALCOLI.outW.Qaux_gn = GetValori(DATATABLE_Generatori,
                                                      g.IDGruppo_Cened, g.ID_Cened, True,
                                                      "wgn_aux_w", "wgn_aux")
@@ -283,7 +283,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
                 ' Same split as the POST_RENDIMENTO section: a hot-water-only plant with a
                 ' hot-water generator reads the Pre table, and all others read the Post table.
-                If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_Calda_Sanitaria AndAlso ct.Serve_SoloW) Then
+                If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso ct.Serve_SoloW) Then
 
                   ' In this file the output, losses and input for hot water may appear under
                   ' different column names, so several names are passed.
@@ -389,7 +389,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
           Dim g As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(g_db.GUID_XML)
           ' Unlike the other sections, this one filters on a heating service rather than on the
           ' Serve_H and Serve_W flags.
-          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA AndAlso g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento) Then
+          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA AndAlso g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H) Then
             'CARICA VALORI:
             Dim caldaia As clGeneratore_Biomassa = g
             If (caldaia.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.POST) Then
@@ -464,7 +464,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                   Dim g_CALCOLI As New clGeneratore_Calcolo_2013(g_db.ID)
                   ' Hot-water-only generators in hot-water-only plants take their values from the
                   ' Pre table. All other biomass generators take them from the Post table.
-                  If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_Calda_Sanitaria AndAlso ct.Serve_SoloW) Then
+                  If (g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso ct.Serve_SoloW) Then
                     g_CALCOLI.outW.Qgn_out = GetValori(DATATABLE_Generatori_PRE,
                                                    g.IDGruppo_Cened, g.ID_Cened, True,
                                                    "qw_g_out", "qw_g_out_ist")

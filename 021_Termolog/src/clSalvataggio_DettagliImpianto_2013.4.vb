@@ -64,17 +64,17 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             Dim risultato As Boolean = False
             For Each accumulo As cl_Accumulo In Accumuli
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         If accumulo.Serve_H = True Then
                             risultato = True
                             Exit For
                         End If
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         If accumulo.Serve_W = True Then
                             risultato = True
                             Exit For
                         End If
-                    Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         If accumulo.Serve_C = True Then
                             risultato = True
                             Exit For
@@ -94,12 +94,12 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             Dim risultato As Boolean = False
             For Each solare As cl_SolareTermico In SolariTermici
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         If solare.boolServoH = True Then
                             risultato = True
                             Exit For
                         End If
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         If solare.boolServoW = True Then
                             risultato = True
                             Exit For
@@ -120,21 +120,21 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             Dim risultato As Boolean = False
 
             Select Case singoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     For Each si As cl_SistemaImpiantistico_H In SistemiImpiantistici_H
                         If si.Tipologia = Tipologia Then
                             risultato = True
                             Exit For
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.ACS
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     For Each si As cl_SistemaImpiantistico_W In SistemiImpiantistici_W
                         If si.Tipologia = Tipologia Then
                             risultato = True
                             Exit For
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     For Each si As cl_SistemaImpiantistico_C In SistemiImpiantistici_C
                         If si.Tipologia = Tipologia Then
                             risultato = True
@@ -155,7 +155,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             Dim risultato As Boolean = False
 
             Select Case singoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     For Each si As cl_SistemaImpiantistico_H In SistemiImpiantistici_H
                         If si.Tipologia = Tipologia Then
                             ' The distribution flag is read from the building's own system found
@@ -167,7 +167,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                             End If
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.ACS
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     For Each si As cl_SistemaImpiantistico_W In SistemiImpiantistici_W
                         If si.Tipologia = Tipologia Then
                             If Not Edificio.SistemiImpiantistici_W.Find(si.GUID).Distribuzione_E_Analitica Then
@@ -176,7 +176,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                             End If
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     For Each si As cl_SistemaImpiantistico_C In SistemiImpiantistici_C
                         If si.Tipologia = Tipologia Then
                             If Not Edificio.SistemiImpiantistici_C.Find(si.GUID).Distribuzione_E_Analitica Then
@@ -195,7 +195,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             Dim risultato As Boolean = False
 
             Select Case singoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     For Each si As cl_SistemaImpiantistico_H In SistemiImpiantistici_H
                         If si.Tipologia = Tipologia Then
 
@@ -205,7 +205,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                             End If
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.ACS
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     For Each si As cl_SistemaImpiantistico_W In SistemiImpiantistici_W
                         If si.Tipologia = Tipologia Then
                             If Edificio.SistemiImpiantistici_W.Find(si.GUID).Distribuzione_E_Analitica Then
@@ -214,7 +214,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                             End If
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     For Each si As cl_SistemaImpiantistico_C In SistemiImpiantistici_C
                         If si.Tipologia = Tipologia Then
                             If Edificio.SistemiImpiantistici_C.Find(si.GUID).Distribuzione_E_Analitica Then

@@ -135,7 +135,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
                 ' A hot-water generator in a plant that serves only W reads the pre log. Every
                 ' other generator of this method reads the post log.
-                If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS AndAlso ct.Serve_SoloW Then
+                If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso ct.Serve_SoloW Then
                   gen_cal.outW.Qgn_out = GetValori(tabPre, gene_xml.IDGruppo_Cened, gene_xml.ID_Cened, True, {"qw_gs_out", "qw_g_out_ist"})
 
                   gen_cal.outW.Fc_gn = GetValori(tabPre, gene_xml.IDGruppo_Cened, gene_xml.ID_Cened, False, {"fcw_gn_ist", "fcw_gn"})
@@ -179,7 +179,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                     gen_cal.outW.Qgn_in = GetValori(tab, gene_xml.IDGruppo_Cened, gene_xml.ID_Cened, True, {"qw_gn_in_i"}) 'qw_g_in + qhw_g_in + qw_s_ls + qhw_g_in ???
                     ' Auxiliary energy for W is loaded only when the generator's service is ACS.
                     ' Otherwise outW.Qaux_gn keeps its constructed value.
-                    If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
+                    If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                       gen_cal.outW.Qaux_gn = GetValori(tab, gene_xml.IDGruppo_Cened, gene_xml.ID_Cened, True, {"wgn_aux_w", "wgn_aux"}) 'Qaux_gn
                     End If
                     For i = 0 To 11
@@ -227,7 +227,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
                 ' The losses method follows the same split as the yield method. Only-W hot-water
                 ' generators read the pre log, and all others read the post log.
-                If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS AndAlso ct.Serve_SoloW Then
+                If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso ct.Serve_SoloW Then
                   gen_cal.outW.Qgn_out = GetValori(tabPre, gene_xml.IDGruppo_Cened, gene_xml.ID_Cened, True, {"qw_gn_out", "q_gn_out_w", "q_gn_out"})
                   ' The losses method uses the single column fcf for both H and W.
                   gen_cal.outW.Fc_gn = GetValori(tabPre, gene_xml.IDGruppo_Cened, gene_xml.ID_Cened, False, {"fcf"})
@@ -296,7 +296,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
           If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.E_CATEGORIA_GENERATORE_GAS_O_COMBUSTIBILI_FOSSILI Then
             ' Warm-air generators are chosen by service type rather than by Serve_H, and only outH
             ' is filled for them.
-            If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ARIA_CALDA Then
+            If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
               Dim gene_xml_g As clGeneratore_Gas_CombustibileFossile = gene_xml
               If gene_xml_g.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.METODO_DI_CALCOLO_COMPLETO Then
                 ' This takes types 4 and up, the complement of the gate in the first

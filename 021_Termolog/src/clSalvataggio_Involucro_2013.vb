@@ -106,11 +106,11 @@ Public Class clSalvataggio_Involucro_2013
         ' The zone and UI cases also add GUID. Any other QuantoCalcolo value leaves file as
         ' Nothing.
         Select Case QuantoCalcolo
-            Case ClGlobal.E_QUANTO_CALCOLO.Edificio
+            Case ClGlobal.E_QUANTO_CALCOLO.Tutto
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_" & (AppoggioNome_STR) & ".xml")
-            Case ClGlobal.E_QUANTO_CALCOLO.ZONA_RISCALDATA_SingoloDaUI
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_UI_" & GUID & "_" & (AppoggioNome_STR) & ".xml")
-            Case ClGlobal.E_QUANTO_CALCOLO.ZONA_RISCALDATA
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_ZR_" & GUID & "_" & (AppoggioNome_STR) & ".xml")
         End Select
         RecuperaNomeXML = file

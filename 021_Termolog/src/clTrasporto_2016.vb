@@ -70,9 +70,9 @@ Public Class clTrasporto_2016
         For Each zRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             If zRiscaldata.E_Residenziale = False Then
                 Select Case QuantoCalcolo
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.EDIFICIO_COMPLETO, Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         SupUtileTotale += zRiscaldata.SupUtile
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         If zRiscaldata.GUID_UI = GUID Then SupUtileTotale += zRiscaldata.SupUtile
                 End Select
             End If
@@ -295,9 +295,9 @@ Public Class clTrasporto_2016
         For Each zRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             If zRiscaldata.E_Residenziale = False Then
                 Select Case QuantoCalcolo
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.EDIFICIO_COMPLETO, Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         SupUtileTotale += zRiscaldata.SupUtile
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         If zRiscaldata.GUID_UI = GUID Then SupUtileTotale += zRiscaldata.SupUtile
                 End Select
             End If
@@ -482,9 +482,9 @@ Public Class clTrasporto_2016
         For Each zRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             If zRiscaldata.E_Residenziale = False Then
                 Select Case QuantoCalcolo
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.EDIFICIO_COMPLETO, Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         SupUtileTotale += zRiscaldata.SupUtile
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         If zRiscaldata.GUID_UI = GUID Then SupUtileTotale += zRiscaldata.SupUtile
                 End Select
             End If
@@ -675,13 +675,13 @@ Public Class clTrasporto_2016
         ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
 
         Select Case QuantoCalcolo
-            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.EDIFICIO_COMPLETO
+            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto
                 ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.EDIFICIO_NO_LOCALE_RESIDENZIALE, Edificio, "", False, False, False)
 
-            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI
-                ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.PER_UI, Edificio, GUID, False, False, False)
+            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+                ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, False, False, False)
 
-            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
+            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                 ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.PER_UI_NO_LOCALE_RESIDENZIALE, Edificio, GUID, False, False, False)
         End Select
 

@@ -31,7 +31,7 @@ Module mdRisultati11300
         Dim CosaCalcolo As E_COSA_CALCOLO
         Dim Involucro As E_COME_CALCOLO_INVOLUCRO
 
-        CosaCalcolo = E_COSA_CALCOLO.STATO_DI_FATTO
+        CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
         Involucro = E_COME_CALCOLO_INVOLUCRO.EFFETTIVO
 
         istanza = New clInvolucro_2017(Edificio, progettoCorrente, folderTemp, Edificio.GUID, E_QUANTO_CALCOLO.LEGGE_90, CosaCalcolo, Involucro)
@@ -60,7 +60,7 @@ Module mdRisultati11300
         Dim CosaCalcolo As E_COSA_CALCOLO
         Dim Involucro As E_COME_CALCOLO_INVOLUCRO
 
-        CosaCalcolo = E_COSA_CALCOLO.STATO_DI_FATTO
+        CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
         Involucro = E_COME_CALCOLO_INVOLUCRO.EFFETTIVO
 
 
@@ -203,7 +203,7 @@ Module mdRisultati11300
             GG(i) = prog.ggMeseRiscaldamento(i)
         Next
 
-        Dim VV As New clInvolucro_2017(TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, String.Empty, E_QUANTO_CALCOLO.LEGGE_90, E_COSA_CALCOLO.STATO_DI_FATTO, CosaCalcoloInvolucro)
+        Dim VV As New clInvolucro_2017(TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, String.Empty, E_QUANTO_CALCOLO.LEGGE_90, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, CosaCalcoloInvolucro)
         VV.MostraStato = (progressBar IsNot Nothing) AndAlso (lblStato IsNot Nothing)
 
         VV.progressBar = progressBar
@@ -346,7 +346,7 @@ Module mdRisultati11300
         End If
 
         ' StatoIMPIANTO selects the plant state, while the second state stays STATODIFATTO.
-        v = New cl11300_2017(String.Empty, TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, E_COSA_CALCOLO.STATO_DI_FATTO, StatoIMPIANTO, "STATODIFATTO", True)
+        v = New cl11300_2017(String.Empty, TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, StatoIMPIANTO, "STATODIFATTO", True)
 
         ' Each solar GUID is assigned only when the matching caller flag is set.
         If CalcoloChiamatoDaSolareFotovoltaico Then
@@ -381,7 +381,7 @@ Module mdRisultati11300
         Application.DoEvents()
 
         If (Not CalcoloChiamatoDaSolareFotovoltaico) And (Not CalcoloChiamatoDaSolareTermico) Then
-            v = New cl11300_2017(String.Empty, TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, E_COSA_CALCOLO.RIFERIMENTO, StatoIMPIANTO, "STATODIFATTO", True)
+            v = New cl11300_2017(String.Empty, TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, StatoIMPIANTO, "STATODIFATTO", True)
 
             frmStatus_APPOGGIO = New frmStatus           'se lo faccio in caso di solare e poi lo chiudo arriva anche la calcolatrice in primo piano..
             frmStatus_APPOGGIO.Text = My.Resources.Calcolo_EDIFICIO_DI_RIFERIMENT0
