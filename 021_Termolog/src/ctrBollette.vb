@@ -102,7 +102,7 @@ Public Class ctrBollette
         pDizioColori.Add("V", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V)))
         pDizioColori.Add("L", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L)))
         pDizioColori.Add("T", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.T)))
-        pDizioColori.Add("A", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.A)))
+        pDizioColori.Add("A", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ALTRO)))
 
         btnAggiungi.Image = Archivi.My.Resources.aggiungi_16
         btnNuovo.Image = Archivi.My.Resources.nuovo_

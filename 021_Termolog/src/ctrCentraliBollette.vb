@@ -144,7 +144,7 @@ Public Class ctrCentraliBollette
         AdvTree1.ClearAndDisposeAllNodes()
 
         Dim sensus As New clCollezioneCombustibili
-        sensus.CaricaCombustibiliUsati(edificio, True, False, False)
+        sensus.CaricaCombustibiliUsati(ClGlobal.edificio, True, False, False)
         Dim categorie As List(Of clCombustibile.E_CATEGORIA) = New List(Of clCombustibile.E_CATEGORIA)
         Dim elettricitaPresente As Boolean
 
@@ -170,7 +170,7 @@ Public Class ctrCentraliBollette
                     unitaMisura = "m³"
                 Case 1
                     oNodo.Text = "Biomassa"
-                    categoria = E_CATEGORIA.BIOMASSA_LEGNA
+                    categoria = E_CATEGORIA.BIOMASSA_SOLIDA
                     unitaMisura = "kg"
                 Case 2
                     oNodo.Text = "Energia elettrica"
@@ -200,7 +200,7 @@ Public Class ctrCentraliBollette
                     unitaMisura = "kg"
                 Case 9
                     oNodo.Text = "RSU"
-                    categoria = E_CATEGORIA.RSU
+                    categoria = E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                     unitaMisura = "kg"
                 Case 10
                     oNodo.Text = "Teleraffrescamento"
@@ -238,7 +238,7 @@ Public Class ctrCentraliBollette
             If i = 11 Then
                 oNodo.Tooltip = "Clicca per visualizzare l'inventario energetico"
             Else
-                bolletta = edificio.GetBolletta(categoria, guidUI)
+                bolletta = ClGlobal.edificio.GetBolletta(categoria, guidUI)
                 oNodo.Tooltip = "Clicca per visualizzare le bollette e i grafici di questo combustibile"
                 ' AdvTree markup. The second line shows yearly consumption and, unless simplified,
                 ' cost.
@@ -469,7 +469,7 @@ Public Class ctrCentraliBollette
             ' Saves the edits of the carrier shown before, before the grid is pointed at another
             ' category.
             CtrBollette1.Registra()
-            CtrBollette1.Bollette = edificio.GetBolletta(CType(pIdSel2014, Archivi.clCombustibile.E_CATEGORIA), guidUI)
+            CtrBollette1.Bollette = ClGlobal.edificio.GetBolletta(CType(pIdSel2014, Archivi.clCombustibile.E_CATEGORIA), guidUI)
             CtrBollette1.guidUI = guidUI
 
             CtrBollette1.New_Load(ClGlobal.folderTemp)
@@ -484,7 +484,7 @@ Public Class ctrCentraliBollette
             ' The inventory gets the bills both by fuel name and by category, together with the
             ' useful floor area.
             CtrInventario1.DizionarioBollette = getDizionarioCombustibili()
-            CtrInventario1.SupUtile = edificio.Superficie_2013
+            CtrInventario1.SupUtile = ClGlobal.edificio.Superficie_2013
 
             CtrInventario1.DizionarioBollettePerCategoria = getDizionarioCombustibiliPerCategoria()
             CtrInventario1.New_Load()
@@ -502,7 +502,7 @@ Public Class ctrCentraliBollette
         End If
         ' The node's Tag holds the category as an integer.
         Dim inx As Integer = nodo.Tag
-        Dim bolletta As clBollette = edificio.GetBolletta(inx, guidUI)
+        Dim bolletta As clBollette = ClGlobal.edificio.GetBolletta(inx, guidUI)
         Dim unitaMisura As String = "kWh"
 
         ' Only nodes that carry the consumption summary are rewritten. The inventory node has no
@@ -515,7 +515,7 @@ Public Class ctrCentraliBollette
             Select Case CType(nodo.Tag, Archivi.clCombustibile.E_CATEGORIA)
                 Case E_CATEGORIA.GAS_NATURALE
                     unitaMisura = "m³"
-                Case E_CATEGORIA.BIOMASSA_LEGNA
+                Case E_CATEGORIA.BIOMASSA_SOLIDA
                     unitaMisura = "kg"
                 Case E_CATEGORIA.ENERGIA_ELETTRICA
                 Case E_CATEGORIA.GASOLIO
@@ -529,7 +529,7 @@ Public Class ctrCentraliBollette
                     unitaMisura = "kg"
                 Case E_CATEGORIA.BIOMASSA_LIQUIDA_O_GASSOSA
                     unitaMisura = "kg"
-                Case E_CATEGORIA.RSU
+                Case E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                     unitaMisura = "kg"
             End Select
 
@@ -558,12 +558,12 @@ Public Class ctrCentraliBollette
         On Error Resume Next
         Dim dic = New Dictionary(Of String, clBollette)
         Dim sensus As New clCollezioneCombustibili
-        sensus.CaricaCombustibiliUsati(edificio, True, True, False)
+        sensus.CaricaCombustibiliUsati(ClGlobal.edificio, True, True, False)
 
         For i As Integer = 0 To sensus.Count - 1
             ' A repeated fuel name makes Add throw. On Error Resume Next skips that entry, so only
             ' the first bill set for each name is kept.
-            dic.Add(sensus(i).NomeCombustibile, edificio.GetBolletta(sensus(i).Categoria, guidUI))
+            dic.Add(sensus(i).NomeCombustibile, ClGlobal.edificio.GetBolletta(sensus(i).Categoria, guidUI))
         Next
 
         Return dic
@@ -573,11 +573,11 @@ Public Class ctrCentraliBollette
         On Error Resume Next
         Dim dic = New Dictionary(Of clCombustibile.E_CATEGORIA, clBollette)
         Dim sensus As New clCollezioneCombustibili
-        sensus.CaricaCombustibiliUsati(edificio, True, True, False)
+        sensus.CaricaCombustibiliUsati(ClGlobal.edificio, True, True, False)
 
         For i As Integer = 0 To sensus.Count - 1
             ' Same as above for a repeated category: the first entry wins.
-            dic.Add(sensus(i).Categoria, edificio.GetBolletta(sensus(i).Categoria, guidUI))
+            dic.Add(sensus(i).Categoria, ClGlobal.edificio.GetBolletta(sensus(i).Categoria, guidUI))
         Next
 
         Return dic

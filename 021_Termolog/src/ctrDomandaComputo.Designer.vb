@@ -107,11 +107,11 @@ Partial Class ctrDomandaComputo
         Me.TextBox.Location = New System.Drawing.Point(3, 5)
         Me.TextBox.Name = "TextBox"
         Me.TextBox.Size = New System.Drawing.Size(116, 25)
-        Me.TextBox.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimali
+        Me.TextBox.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.TextBox.TabIndex = 3
         Me.TextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.TextBox.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Decimale
-        Me.TextBox.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TeglibereNonConLimiti
+        Me.TextBox.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoLibero
         Me.TextBox.ValoreMaxValidazione = 0.0R
         Me.TextBox.ValoreMinValidazione = 0.0R
         '

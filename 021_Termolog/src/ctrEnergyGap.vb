@@ -92,7 +92,7 @@ Public Class ctrEnergyGap
         Me.EpglNrenReale = 0
         '        ' carica la lista di combustibili usati dall'edificio, dagli isolati e dalla rete
         Dim listaComb As New clCollezioneCombustibili()
-        listaComb.CaricaCombustibiliUsati(edificio, True, False, False)
+        listaComb.CaricaCombustibiliUsati(ClGlobal.edificio, True, False, False)
 
         ' e vado a costruire la sezione RiepilogoConsumi in modo dinamico
         '        ' scrivo il combustibile
@@ -215,7 +215,7 @@ Public Class ctrEnergyGap
             End If
 
             ' reale
-            Row("reale") = edificio.GetBolletta(vettore, guid).consumoMedioAnnuo * Me.listaCombustibiliPCI(k) * Me.listaCombustibiliKem(k)
+            Row("reale") = ClGlobal.edificio.GetBolletta(vettore, guid).consumoMedioAnnuo * Me.listaCombustibiliPCI(k) * Me.listaCombustibiliKem(k)
             If Row("reale") = 0 Then
                 Row("reale") = Row("teorico")
             End If
@@ -300,7 +300,7 @@ Public Class ctrEnergyGap
             End If
 
             ' reale
-            Row("reale") = edificio.GetBolletta(vettore, guid).consumoMedioAnnuo
+            Row("reale") = ClGlobal.edificio.GetBolletta(vettore, guid).consumoMedioAnnuo
             ' With no bill the calculated value stands in, so the change is 0% and that carrier
             ' still counts towards the real index.
             If Row("reale") = 0 Then
@@ -391,7 +391,7 @@ Public Class ctrEnergyGap
         Dim cosaCalcolo As ClGlobal.E_COSA_CALCOLO
         ' Nothing also equals "" in VB, so an unset guid falls back to the building's GUID too;
         ' cosaCalcolo is passed at its default value.
-        risCalcolo = New clCertificazione_OUTPUT("", folderTemp, IIf(guid = "", edificio.GUID, guid), False, False, False, False, "", cosaCalcolo, False)
+        risCalcolo = New clCertificazione_OUTPUT("", folderTemp, IIf(guid = "", ClGlobal.edificio.GUID, guid), False, False, False, False, "", cosaCalcolo, False)
 
         risCalcolo.CaricaDaXML()
 

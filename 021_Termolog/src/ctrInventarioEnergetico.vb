@@ -194,7 +194,7 @@ Public Class ctrInventarioEnergetico
 
         graficojs.SvuotaGrafico()
 
-        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.H)
         unitaMisura = bollette.UMConsumo
 
         tot += consumo
@@ -208,52 +208,52 @@ Public Class ctrInventarioEnergetico
         If consumo > 0 Then
             GrafListToChart.Add(New KeyValuePair(Of String, Double)("Risc", consumo))
             ' Colour values carry their own single quotes around the hex code.
-            colors.Add("Risc", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.RISCALDAMENTO)}'")
+            colors.Add("Risc", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.H)}'")
         End If
 
-        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.ACQUA_CALDA)
+        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.W)
         tot += consumo
         indi.W = consumo > 0
         indi.Wind = consumo / supUtileLocale
         If consumo > 0 Then
             GrafListToChart.Add(New KeyValuePair(Of String, Double)("ACS", consumo))
-            colors.Add("ACS", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.ACQUA_CALDA)}'")
+            colors.Add("ACS", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.W)}'")
         End If
 
-        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.CLIMATIZZAZIONE)
+        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.C)
         tot += consumo
         indi.C = consumo > 0
         indi.Cind = consumo / supUtileLocale
         If consumo > 0 Then
             GrafListToChart.Add(New KeyValuePair(Of String, Double)("Raff", consumo))
-            colors.Add("Raff", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.CLIMATIZZAZIONE)}'")
+            colors.Add("Raff", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.C)}'")
         End If
 
-        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.VENTILAZIONE)
+        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.V)
         tot += consumo
         indi.V = consumo > 0
         indi.Vind = consumo / supUtileLocale
         If consumo > 0 Then
             GrafListToChart.Add(New KeyValuePair(Of String, Double)("Vent", consumo))
-            colors.Add("Vent", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.VENTILAZIONE)}'")
+            colors.Add("Vent", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.V)}'")
         End If
 
-        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
+        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.L)
         tot += consumo
         indi.I = consumo > 0
         indi.Iind = consumo / supUtileLocale
         If consumo > 0 Then
             GrafListToChart.Add(New KeyValuePair(Of String, Double)("Ill", consumo))
-            colors.Add("Ill", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.ILLUMINAZIONE)}'")
+            colors.Add("Ill", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.L)}'")
         End If
 
-        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.TRASPORTO)
+        consumo = bollette.ConsumoServizio(E_SINGOLO_SERVIZIO.T)
         tot += consumo
         indi.T = consumo > 0
         indi.Tind = consumo / supUtileLocale
         If consumo > 0 Then
             GrafListToChart.Add(New KeyValuePair(Of String, Double)("Trasp", consumo))
-            colors.Add("Trasp", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.TRASPORTO)}'")
+            colors.Add("Trasp", $"'{getColoreServizio_HEX(E_SINGOLO_SERVIZIO.T)}'")
         End If
 
 

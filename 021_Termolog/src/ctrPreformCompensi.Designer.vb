@@ -178,7 +178,7 @@ Partial Class ctrPreformCompensi
         Me.txtValoreMQ.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         Me.txtValoreMQ.Name = "txtValoreMQ"
         Me.txtValoreMQ.Size = New System.Drawing.Size(116, 25)
-        Me.txtValoreMQ.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Solo_Numeri_Interi
+        Me.txtValoreMQ.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtValoreMQ.TabIndex = 6
         Me.txtValoreMQ.Text = "0"
         Me.txtValoreMQ.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -196,7 +196,7 @@ Partial Class ctrPreformCompensi
         Me.txtSupLorda.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         Me.txtSupLorda.Name = "txtSupLorda"
         Me.txtSupLorda.Size = New System.Drawing.Size(116, 25)
-        Me.txtSupLorda.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Solo_Numeri_Interi
+        Me.txtSupLorda.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtSupLorda.TabIndex = 0
         Me.txtSupLorda.Text = "0"
         Me.txtSupLorda.TextAlign = System.Windows.Forms.HorizontalAlignment.Right

@@ -19,9 +19,9 @@ Public Class ctrPreformCompensi
         Dim guidUnità As String = String.Empty
 
         ' If several units share the name, the last match's GUID wins.
-        For n = 0 To edificio.UnitàImmobiliari.Count - 1
-            If edificio.UnitàImmobiliari.Item(n).Nome = nomeUnità Then
-                guidUnità = edificio.UnitàImmobiliari.Item(n).GUID
+        For n = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
+            If ClGlobal.edificio.UnitàImmobiliari.Item(n).Nome = nomeUnità Then
+                guidUnità = ClGlobal.edificio.UnitàImmobiliari.Item(n).GUID
             End If
         Next
 

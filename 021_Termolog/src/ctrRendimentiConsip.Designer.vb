@@ -140,7 +140,7 @@ Partial Class ctrRendimentiConsip
         resources.ApplyResources(Me.txtGenerazione, "txtGenerazione")
         Me.txtGenerazione.Name = "txtGenerazione"
         Me.txtGenerazione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
-        Me.txtGenerazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.TIPO_DEFAULT
+        Me.txtGenerazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtGenerazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtGenerazione.ValoreMaxValidazione = CType(0.0R, Double)
         Me.txtGenerazione.ValoreMinValidazione = CType(0.0R, Double)

@@ -87,7 +87,7 @@ Public Class ctrRiepilogoEdifici
         ' Both sections below read the same zone collection, loaded once, so the per-zone rows and
         ' the per-unit aggregates come from the same data.
         Dim _collezZoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        _collezZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, "", False, False, False)
+        _collezZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, "", False, False, False)
 
 
         ' Dimensioni della tabella

@@ -74,8 +74,8 @@ Partial Class ctrVAN
         resources.ApplyResources(Me.txtComb, "txtComb")
         Me.txtComb.Name = "txtComb"
         Me.txtComb.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
-        Me.txtComb.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intelligente
-        Me.txtComb.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Solo_Numeri
+        Me.txtComb.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtComb.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtComb.ValoreMaxValidazione = 0.0R
         Me.txtComb.ValoreMinValidazione = 0.0R
         '
@@ -94,8 +94,8 @@ Partial Class ctrVAN
         resources.ApplyResources(Me.txtIncentivo, "txtIncentivo")
         Me.txtIncentivo.Name = "txtIncentivo"
         Me.txtIncentivo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
-        Me.txtIncentivo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intelligente
-        Me.txtIncentivo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Solo_Numeri
+        Me.txtIncentivo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtIncentivo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtIncentivo.ValoreMaxValidazione = 0.0R
         Me.txtIncentivo.ValoreMinValidazione = 0.0R
         '

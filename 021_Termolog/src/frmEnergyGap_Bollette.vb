@@ -247,7 +247,7 @@ Public Class frmEnergyGap_Bollette
 
         If CtrCentraliBollette1.Controllo IsNot Nothing Then
             With CtrCentraliBollette1.Controllo
-                If .Bollette.Categoria <> clCombustibile.E_CATEGORIA.ELETTRICO Then
+                If .Bollette.Categoria <> clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA Then
                     MsgBox("La tariffa bioraria è disponibile solo per l'energia elettrica", MsgBoxStyle.Information, "Attenzione")
                     Exit Sub
                 End If

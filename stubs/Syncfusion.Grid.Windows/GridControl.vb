@@ -493,6 +493,10 @@ Namespace Syncfusion.Windows.Forms.Grid
                 e.Handled = True
                 Return
             End If
+            If e.Control AndAlso (e.KeyCode = System.Windows.Forms.Keys.C OrElse e.KeyCode = System.Windows.Forms.Keys.X) AndAlso Not IsCurrentCellInEditMode AndAlso CopiaTaglia(e.KeyCode = System.Windows.Forms.Keys.X) Then
+                e.Handled = True
+                Return
+            End If
             If MyBase.CurrentCell IsNot Nothing Then RaiseEvent CurrentCellKeyDown(Me, e)
             If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub

@@ -27,5 +27,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         ExcludeHidden = 21
         ' named by part 026 (FEM results grid)
         UnformattedText = 22
+        ' named by 021 (the buildings' summary grid)
+        [Default] = 23
     End Enum
 End Namespace

@@ -149,10 +149,10 @@ Public Class clBollette
     End Property
 
     ''' <summary>
-    ''' Default indexer. anno = 0 sums every year. A bill counts wholly in the year of its Dal date,
+    ''' anno = 0 sums every year. A bill counts wholly in the year of its Dal date,
     ''' even if it runs into the next year. Excluded bills are added only when AncheEscluse is True.
     ''' </summary>
-    Default Public ReadOnly Property Costo(anno As Integer, Optional AncheEscluse As Boolean = False) As Double
+    Public ReadOnly Property Costo(anno As Integer, Optional AncheEscluse As Boolean = False) As Double
         Get
             Dim _Costo As Double = 0
             Dim Count As Integer = Me.Count - 1

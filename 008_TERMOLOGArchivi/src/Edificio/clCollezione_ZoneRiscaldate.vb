@@ -17,6 +17,8 @@ Namespace Edificio
             UI = 1
             ' named by part 012 (heat accounting)
             AttivatoH_2013 = 2
+            ' named by part 021 (the buildings' summary): the zones of the building given; the project's database holds that one building, so every zone
+            per_EDIFICIO = 4
         End Enum
 
         Private progettocorrente As clProgetto

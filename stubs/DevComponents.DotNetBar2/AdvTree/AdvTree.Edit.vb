@@ -36,6 +36,10 @@ Namespace DevComponents.AdvTree
             MyBase.OnBeforeLabelEdit(e)
             Dim n = TryCast(e.Node, Node)
             If n Is Nothing Then Return
+            If Columns.Count > 0 AndAlso Not Columns(0).Editable Then
+                e.CancelEdit = True
+                Return
+            End If
             Dim a As New CellEditEventArgs(n.Cells(0), eTreeAction.Mouse, n.Text)
             RaiseEvent BeforeCellEdit(Me, a)
             e.CancelEdit = a.Cancel
