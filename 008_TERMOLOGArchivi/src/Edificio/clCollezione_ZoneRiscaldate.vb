@@ -19,6 +19,8 @@ Namespace Edificio
             AttivatoH_2013 = 2
             ' named by part 021 (the design calculation of one heated zone): only the zone whose GUID is given
             ZR = 3
+            ' named by part 021 (the buildings' summary): the zones of the building given; the project's database holds that one building, so every zone
+            per_EDIFICIO = 4
         End Enum
 
         Private progettocorrente As clProgetto
