@@ -62,7 +62,7 @@ RIPROVA:
         pGUIDElementoDaMostrare = GUIDElemento
     End Sub
 
-    Private Sub CtrCloud1_DownloadElemento(Elemento As Archivi.it.logical.www.ElementoCommunity) Handles CtrCloud1.DownloadElemento
+    Private Sub CtrCloud1_DownloadElemento(Elemento As Strumenti.it.logical.www4.ElementoCommunity) Handles CtrCloud1.DownloadElemento
         ' If a download routine raises an error, execution still reaches the completion call and
         ' the cursor reset below.
         On Error Resume Next

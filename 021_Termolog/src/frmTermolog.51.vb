@@ -50,8 +50,6 @@ Imports System.Text
 Partial Public Class frmTermolog
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private Property NewTABStampa As DevComponents.DotNetBar.RibbonTabItem
-    Public Property ctrHOME_Stampa1 As ctrHOME_Stampa
 
 #Region "STAMPE"
 

@@ -6,6 +6,8 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property OldChecked As CheckBoxItem
         Public ReadOnly Property NewCheckState As System.Windows.Forms.CheckState
         Public ReadOnly Property EventSource As eEventSource
+        ''' <summary>Set by a CheckedChanging handler to keep the old state.</summary>
+        Public Property Cancel As Boolean
 
         Public Sub New(oldChecked As CheckBoxItem, newCheckState As System.Windows.Forms.CheckState, eventSource As eEventSource)
             Me.OldChecked = oldChecked

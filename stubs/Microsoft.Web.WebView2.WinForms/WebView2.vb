@@ -10,6 +10,9 @@ Namespace Microsoft.Web.WebView2.WinForms
         Private _core As CoreWebView2
 
         Public Event CoreWebView2InitializationCompleted As EventHandler(Of CoreWebView2InitializationCompletedEventArgs)
+        Public Event NavigationStarting As EventHandler(Of CoreWebView2NavigationStartingEventArgs)
+        Public Event NavigationCompleted As EventHandler(Of CoreWebView2NavigationCompletedEventArgs)
+        Public Event WebMessageReceived As EventHandler(Of CoreWebView2WebMessageReceivedEventArgs)
 
         Public Sub New()
             Controls.Add(link)
@@ -49,6 +52,9 @@ Namespace Microsoft.Web.WebView2.WinForms
             If _core Is Nothing Then
                 _core = New CoreWebView2(environment)
                 AddHandler _core.SourceChanged, Sub(s, e) link.Text = _core.Source
+                AddHandler _core.NavigationStarting, Sub(s, e) RaiseEvent NavigationStarting(Me, e)
+                AddHandler _core.NavigationCompleted, Sub(s, e) RaiseEvent NavigationCompleted(Me, e)
+                AddHandler _core.WebMessageReceived, Sub(s, e) RaiseEvent WebMessageReceived(Me, e)
                 RaiseEvent CoreWebView2InitializationCompleted(Me, New CoreWebView2InitializationCompletedEventArgs(True, Nothing))
             End If
             Return Task.FromResult(True)
