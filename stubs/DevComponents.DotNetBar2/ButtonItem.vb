@@ -37,8 +37,6 @@ Namespace DevComponents.DotNetBar
         Public Property ButtonStyle As eButtonStyle
         Public Property Cursor As System.Windows.Forms.Cursor
         Public Property SubItemsExpandWidth As Integer
-        Public Property ShowSubItems As Boolean = True
-        Public Property BeginGroup As Boolean
         Public Property AutoCheckOnClick As Boolean
         Public Property PopupSide As ePopupSide
 

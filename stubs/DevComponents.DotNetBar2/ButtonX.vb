@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.ButtonX: a Windows Forms Button.
 Namespace DevComponents.DotNetBar
-    Public Class ButtonX
+    Partial Public Class ButtonX
         Inherits System.Windows.Forms.Button
 
         Public Property Symbol As String = ""

@@ -27,6 +27,7 @@ Namespace DevComponents.DotNetBar
         Public Property [Class] As String
         Public Property CornerType As eCornerType
         Public Property CornerDiameter As Integer
+        Public Property MaximumHeight As Integer
         Public Property BackColor As System.Drawing.Color
         Public Property BackColor2 As System.Drawing.Color
         Public Property TextColor As System.Drawing.Color

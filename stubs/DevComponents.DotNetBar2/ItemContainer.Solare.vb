@@ -2,7 +2,6 @@
 Namespace DevComponents.DotNetBar
     Partial Public Class ItemContainer
         Public Property Expanded As Boolean = True
-        Public Property ShowSubItems As Boolean = True
         Public Property AutoExpand As Boolean
         Public Property TitlePosition As eTitlePosition
         Public Event DoubleClick As EventHandler

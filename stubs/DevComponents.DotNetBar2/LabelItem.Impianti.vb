@@ -1,7 +1,6 @@
-' Stand-in for DevComponents.DotNetBar.LabelItem (continued): group start, colours, border, padding and image
+' Stand-in for DevComponents.DotNetBar.LabelItem (continued): colours, border, padding and image
 Namespace DevComponents.DotNetBar
     Partial Public Class LabelItem
-        Public Property BeginGroup As Boolean
         Public Property PaddingBottom As Integer
         Public Property FontBold As Boolean
         Public Property BackColor As System.Drawing.Color

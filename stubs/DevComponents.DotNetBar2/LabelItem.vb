@@ -10,7 +10,6 @@ Namespace DevComponents.DotNetBar
         Public Property Height As Integer
         Public Property PaddingLeft As Integer
         Public Property PaddingTop As Integer
-        Public Property ShowSubItems As Boolean
         Public Property Symbol As String
         Public Property SymbolColor As System.Drawing.Color
         Public Property SymbolSet As eSymbolSet

@@ -8,5 +8,6 @@ Namespace DevComponents.DotNetBar
         Public Property TopLeftCornerSize As Integer
         Public Property TopRightCornerSize As Integer
         Public Property EnableGlass As Boolean
+        Public Property FlattenMDIBorder As Boolean = True
     End Class
 End Namespace

@@ -22,6 +22,15 @@ Namespace DevComponents.DotNetBar
             Me.Color = color
         End Sub
 
+        Public Property CustomSize As System.Drawing.Size
+
+        Public Sub New(headerText As String, footerText As String, bodyText As String, bodyImage As System.Drawing.Image, footerImage As System.Drawing.Image, color As eTooltipColor, headerVisible As Boolean, footerVisible As Boolean, customSize As System.Drawing.Size)
+            Me.New(headerText, footerText, bodyText, bodyImage, footerImage, color)
+            Me.HeaderVisible = headerVisible
+            Me.FooterVisible = footerVisible
+            Me.CustomSize = customSize
+        End Sub
+
         ' The plain text a Windows Forms tooltip shows: the visible header, body and footer, one to a line.
         Public Overrides Function ToString() As String
             Return String.Join(vbCrLf, {If(HeaderVisible, HeaderText, ""), BodyText, If(FooterVisible, FooterText, "")}.Where(Function(s) Not String.IsNullOrEmpty(s)))

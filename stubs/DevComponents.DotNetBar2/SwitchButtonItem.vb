@@ -11,6 +11,7 @@ Namespace DevComponents.DotNetBar
         Public Property SwitchBackColor As System.Drawing.Color
         Public Property SwitchBorderColor As System.Drawing.Color
         Public Property TextColor As System.Drawing.Color
+        Public Property ButtonHeight As Integer
         Public Event ValueChanged As EventHandler
         Private _value As Boolean
 

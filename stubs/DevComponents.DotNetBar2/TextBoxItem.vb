@@ -12,6 +12,7 @@ Namespace DevComponents.DotNetBar
             AddHandler TextBox.KeyDown, Sub(s, e) RaiseEvent KeyDown(Me, e)
         End Sub
         Public Property WatermarkColor As System.Drawing.Color
+        Public Property WatermarkBehavior As eWatermarkBehavior
 
         Public ReadOnly Property ButtonCustom As Controls.InputButtonSettings
             Get

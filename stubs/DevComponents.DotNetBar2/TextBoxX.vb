@@ -5,6 +5,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property WatermarkBehavior As eWatermarkBehavior
         Public Property WatermarkText As String = ""
+        Public Property WatermarkColor As System.Drawing.Color
 
         Public Event ButtonCustomClick As EventHandler
         Public Event ButtonCustom2Click As EventHandler

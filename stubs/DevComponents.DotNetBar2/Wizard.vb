@@ -180,5 +180,32 @@ Namespace DevComponents.DotNetBar
                 _cancel.Text = value
             End Set
         End Property
+        Public Property NextButtonCausesValidation As Boolean
+            Get
+                Return _next.CausesValidation
+            End Get
+            Set(value As Boolean)
+                _next.CausesValidation = value
+            End Set
+        End Property
+        Public Property NextButtonTabStop As Boolean
+            Get
+                Return _next.TabStop
+            End Get
+            Set(value As Boolean)
+                _next.TabStop = value
+            End Set
+        End Property
+        ''' <summary>The height of the footer's buttons.</summary>
+        Public Property ButtonHeight As Integer
+            Get
+                Return _next.Height
+            End Get
+            Set(value As Integer)
+                For Each b In {_back, _next, _finish, _cancel, _help}
+                    b.Height = value
+                Next
+            End Set
+        End Property
     End Class
 End Namespace

@@ -7,5 +7,9 @@ Namespace DevComponents.DotNetBar
         ChildControls = 2
         Font = 4
         All = 7
+        ' named by part 021 (Termolog)
+        BackColor = 8
+        ForeColor = 16
+        Colors = 24
     End Enum
 End Namespace

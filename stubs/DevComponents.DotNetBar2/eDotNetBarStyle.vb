@@ -20,5 +20,7 @@ Namespace DevComponents.DotNetBar
         [Default] = 15
         ' named by part 024 (PDC)
         VS2012 = 16
+        ' named by part 021 (Termolog)
+        Office2019 = 17
     End Enum
 End Namespace

@@ -5,5 +5,7 @@ Namespace DevComponents.DotNetBar
         FinishAndNext
         FinishButton
         NextButton
+        ' named by part 021 (Termolog)
+        Finish = 4
     End Enum
 End Namespace

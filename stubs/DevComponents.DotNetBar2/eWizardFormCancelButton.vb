@@ -3,5 +3,7 @@ Namespace DevComponents.DotNetBar
     Public Enum eWizardFormCancelButton
         None
         CancelButton
+        ' named by part 021 (Termolog)
+        Cancel = 2
     End Enum
 End Namespace

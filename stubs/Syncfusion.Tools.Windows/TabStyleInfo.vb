@@ -2,5 +2,7 @@
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class TabStyleInfo
         Public Property ActiveBorderColor As System.Drawing.Color
+        Public Property ActiveFont As System.Drawing.Font
+        Public Property InactiveFont As System.Drawing.Font
     End Class
 End Namespace

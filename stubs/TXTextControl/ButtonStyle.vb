@@ -2,5 +2,7 @@
 Namespace TXTextControl
     Public Enum ButtonStyle
         Standard
+        ' named by part 021 (Termolog)
+        MaterialFlat = 1
     End Enum
 End Namespace

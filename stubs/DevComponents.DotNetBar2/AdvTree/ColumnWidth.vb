@@ -5,5 +5,7 @@ Namespace DevComponents.AdvTree
         Public Property AutoSize As Boolean
         ' named by part 028 (solar): the width as a share of the tree's
         Public Property Relative As Integer
+        ' named by part 021: with AutoSize, the column is at least as wide as its header (kept as set)
+        Public Property AutoSizeMinHeader As Boolean
     End Class
 End Namespace

@@ -13,6 +13,8 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property ProgressBarType As DevComponents.DotNetBar.eCircularProgressType
         Public Property ProgressColor As System.Drawing.Color = System.Drawing.Color.DarkGray
         Public Property ProgressTextColor As System.Drawing.Color
+        Public Property ProgressText As String = ""
+        Public Property ProgressTextVisible As Boolean
 
         Public Sub New()
             DoubleBuffered = True
@@ -68,6 +70,9 @@ Namespace DevComponents.DotNetBar.Controls
                     e.Graphics.DrawArc(p, r, -90, 360 * _value \ Math.Max(1, Maximum))
                 End If
             End Using
+            If ProgressTextVisible AndAlso Not String.IsNullOrEmpty(ProgressText) Then
+                System.Windows.Forms.TextRenderer.DrawText(e.Graphics, ProgressText, Font, ClientRectangle, If(ProgressTextColor.IsEmpty, ForeColor, ProgressTextColor), System.Windows.Forms.TextFormatFlags.HorizontalCenter Or System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.WordBreak)
+            End If
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)

@@ -9,6 +9,8 @@ Public Class frmUAC
     Public Enum E_TIPODIERRORE
         UAC_ON = 0
         AUTOUPDATE_MALFUNZIONANTE = 1
+        ' named by 021's MyApplication (a missing method or member: the crash warning)
+        Crash = 2
     End Enum
 
 
