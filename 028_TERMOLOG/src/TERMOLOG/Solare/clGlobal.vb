@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports TERMOLOG.Archivi.Solare
 Namespace TERMOLOG.Solare
-Public Class clGlobal
+Friend Class clGlobal
 
     Public Shared impiantoSolareF As clSolarePhv
 
