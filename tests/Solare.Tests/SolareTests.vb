@@ -58,4 +58,82 @@ Public Class SolareTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub NewProjectOpensTheMainWindow()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        ' a UI timer closes the messages the window shows (no municipality in the archive)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Using f As New frmSolareFotovoltaico("*.slry", "", cartella, cartella)
+            f.Show()
+            Application.DoEvents()
+            Assert.True(f.Visible)
+            Assert.NotNull(clGlobal.impiantoSolareF)
+            f.Close()
+        End Using
+        t.Dispose()
+    End Sub
+
+    ' A photovoltaic project in a temporary folder: one group of panels on a municipality's monthly irradiation.
+    Private Function Progetto(cartella As String) As TERMOLOG.Archivi.Solare.clSolarePhv
+        Dim p As New TERMOLOG.Archivi.Solare.clSolarePhv(IO.Path.Combine(cartella, "datipannellofotovoltaico.xml"), "", cartella, False, False)
+        Dim c As New TERMOLOG.Archivi.Elementi.Comune With {.LatitudineG = 45}
+        For m = 0 To 11
+            c.Irradiazione_Diretta_H_2013(m) = 2 + 12 * Math.Sin(Math.PI * m / 11)
+            c.Irradiazione_Diffusa_H_2013(m) = 4
+            c.Temperatura_MediaMensile_2013(m) = 5 + m
+        Next
+        p.RecuperoDatiComune(c)
+        p.Pannelli = New List(Of TERMOLOG.Archivi.Solare.clSolare.SingoloPannello) From {New TERMOLOG.Archivi.Solare.clSolare.SingoloPannello With {.Area = 20, .Numero = 1, .Azimut = 0, .Inclinazione = 30}}
+        p.Ostacoli = New TERMOLOG.Archivi.Solare.clOstacoli
+        p.boolCalcoloAutomaticoEfficienza = True
+        p.dblEffPannello = 0.15
+        p.Descrizione = "Tetto sud"
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub CalculationGivesMonthlyProduction()
+        Dim p = Progetto(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName)
+        p.Calcola()
+        Dim annua = p.EnergiaCaptataConvertitaAnnuale
+        Assert.True(annua > 0)
+        Assert.Equal(Enumerable.Range(1, 12).Sum(Function(m) p.EnergiaCaptataConvertita(m)), annua, 0)
+        ' twice the panels of the group, twice the energy
+        p.Pannelli(0).Numero = 2
+        p.Calcola()
+        Assert.Equal(2 * annua, p.EnergiaCaptataConvertitaAnnuale, 0)
+    End Sub
+
+    <Fact>
+    Public Sub ProjectSavedAndReadBack()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim p = Progetto(cartella)
+        p.Salva()
+        Dim letto As New TERMOLOG.Archivi.Solare.clSolarePhv(IO.Path.Combine(cartella, "datipannellofotovoltaico.xml"), "", cartella, False, False)
+        Assert.True(letto.Carica())
+        Assert.Equal("Tetto sud", letto.Descrizione)
+        Assert.Equal(20.0, letto.AreaTotaleCaptazione, 3)
+    End Sub
+
+    <Fact>
+    Public Sub ReportHoldsTheChosenSections()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim p = Progetto(cartella)
+        p.Calcola()
+        p.chkStampa_CopDatiGen = True
+        p.chkStampa_Calcoli = True
+        p.Stampa(False, False)
+        Dim testo = IO.File.ReadAllText(p.NomeFileFinale)
+        Assert.StartsWith(IO.Path.Combine(cartella, "Relazione_SolareFotovoltaico"), p.NomeFileFinale)
+        Assert.Contains("Tetto sud", testo)
+        Assert.Contains("CALCOLI", testo)
+        Assert.DoesNotContain("RIASSUNTO", testo)
+    End Sub
+
 End Class
