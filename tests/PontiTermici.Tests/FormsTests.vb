@@ -58,4 +58,41 @@ Public Class FormsTests
             Assert.Equal(TERMOLOG.DXF_Viewer.DXFViewer.E_APPLICAZIONE.PontiFEM, v.Applicazione)
         End Using
     End Sub
+    ' new project (without the wizard, as frmMain's IO_Nuovo(True)): an empty bridge with the default materials, open
+    <Fact>
+    Public Sub NewProjectFromMainWindow()
+        ' the archive the installation puts in the user's folder (the drawing's materials list reads it)
+        Dim archivio = IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi()).FullName, "archiviogenerale.sdf")
+        If Not IO.File.Exists(archivio) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), archivio)
+        ' a UI timer closes the messages it shows (the licence check refuses)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Using f As New frmMain()
+            Dim nuovo = GetType(frmMain).GetMethod("IO_Nuovo", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.True(CBool(nuovo.Invoke(f, New Object() {True})))
+            Assert.NotNull(TERMOLOG.Archivi.Globale.ilPonte)
+            Assert.Equal("", TERMOLOG.Archivi.Globale.nomeFilePontiTermici)
+        End Using
+        t.Dispose()
+    End Sub
+
+    ' save and reopen: the drawing writes the bridge into the project's XML and reads it back as a new model
+    <Fact>
+    Public Sub BridgeSavedAndReopened()
+        Dim nome = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
+        TERMOLOG.Archivi.Globale.ilPonte = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM With {.Nome = "Pilastro nord", .Archetipo = TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro}
+        Dim prima = TERMOLOG.Archivi.Globale.ilPonte
+        Using c As New ctrDisegno()
+            c.IO_SalvaFast(nome)
+            c.IO_CaricaFast(nome)
+        End Using
+        Assert.NotSame(prima, TERMOLOG.Archivi.Globale.ilPonte)
+        Assert.Equal("Pilastro nord", TERMOLOG.Archivi.Globale.ilPonte.Nome)
+        Assert.Equal(TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro, TERMOLOG.Archivi.Globale.ilPonte.Archetipo)
+    End Sub
 End Class
