@@ -157,4 +157,67 @@ Public Class VerifTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A set of checks run on structures already prepared (as 008's ElencoStrutturePerVerifica
+    ''' leaves them), without the report database.
+    ''' </summary>
+    Private Class VerificheSuStrutture
+        Inherits clCalcolaVerificheDiLegge
+        Public Elenco As ElencoStrutturePerVerifica
+        Public ReadOnly Risultato As New clVerificheLegge90
+        Public Sub New()
+            MyBase.New(ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+        End Sub
+        Protected Overrides Sub PreparaStrutturePerVerifica()
+            Verifiche_STRUTTURE = Elenco
+        End Sub
+        Protected Overrides Sub CalcolaVerifiche()
+            Risultato.TrasmittanzaStrutture.VerificaRichiesta = True
+            Risultato.TrasmittanzaStrutture.ElementiVerificati = CalcolaVerifica_TrasmittanzaMedia()
+            Risultato.InerziaTermica.VerificaRichiesta = True
+            Risultato.InerziaTermica.ElementiVerificati = CalcolaVerifica_InerziaTermica()
+        End Sub
+    End Class
+
+    Private Shared Function UMedia(u As Double, limite As Double, esito As String) As clElementoVerifica_UMedia
+        Return New clElementoVerifica_UMedia With {.Descrizione = "Strutture", .Ucorretta_dbl = u, .Ulimite_dbl = limite, .Verifica = esito}
+    End Function
+
+    <Fact>
+    Public Sub Strutture_TrasmittanzaMediaEInerziaDiventanoVerifiche()
+        Dim cartella = NuovoProgetto()
+        Try
+            Dim elenco As New ElencoStrutturePerVerifica
+            elenco.VerificaU_Media_Strutture_Verticali_Opache = UMedia(0.31, 0.28, "NO")
+            elenco.VerificaU_Media_Strutture_Orizzontali_Opache_Pavimento = UMedia(0.25, 0.29, "SI")
+            elenco.VerificaU_Media_Strutture_Orizzontali_Opache_Copertura = UMedia(0.22, 0.24, "SI")
+            elenco.VerificaU_Media_Serramenti = UMedia(0, 0, "-")
+            ' a wall too light but with a low periodic transmittance passes on the second condition
+            elenco.VerificaInerziaTermica_Opache = New List(Of clElementoVerifica_InerziaTermica) From {
+                New clElementoVerifica_InerziaTermica With {.Descrizione = "Parete", .Massa = Format(180.5, "0.00"), .MassaLimite = Format(230, "0.00"), .VerificaMassa = "NO", .Y = Format(0.08, "0.00"), .Ylimite = Format(0.1, "0.00"), .VerificaY = "SI"}}
+
+            Dim calcolo As New VerificheSuStrutture With {.Elenco = elenco}
+            calcolo.CalcolaVerificheDiLegge("CERT", "", False)
+
+            Dim t = calcolo.Risultato.TrasmittanzaStrutture
+            Assert.Equal(4, t.ElementiVerificati.Count)
+            Assert.Equal(0.31, t.ElementiVerificati(0).Valore)
+            ' windows not required: not counted
+            Assert.Equal(3, t.NrVerifiche)
+            Assert.Equal(2, t.NrVerificati)
+            Assert.False(calcolo.Risultato.Verificato)
+
+            Dim inerzia = calcolo.Risultato.InerziaTermica.ElementiVerificati.Single
+            Assert.Equal(180.5, inerzia.Valore)
+            Assert.Equal(0.1, inerzia.Limite2)
+            Assert.True(calcolo.Risultato.InerziaTermica.Verificata)
+
+            elenco.VerificaU_Media_Strutture_Verticali_Opache = UMedia(0.27, 0.28, "SI")
+            calcolo.CalcolaVerificheDiLegge("CERT", "", False)
+            Assert.True(calcolo.Risultato.Verificato)
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
 End Class
