@@ -220,4 +220,30 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CAM_MaterialiAggiuntiviModificatiERegistratiConOK()
+        Dim lista As New List(Of Termolog.CAM.MaterialeCAM) From {
+            New Termolog.CAM.MaterialeCAM With {.ID = 5, .Nome = "Pannello in lana", .CategoriaCAM = 3, .Peso = 120.5, .IndiceRiciclo = 40, .IndiceRiciclabilità = 80, .Strutturale = False},
+            New Termolog.CAM.MaterialeCAM With {.ID = 6, .Nome = "Acciaio", .CategoriaCAM = 1, .Peso = 800, .IndiceRiciclo = 0, .IndiceRiciclabilità = 100, .Strutturale = True}}
+        Dim f As New Termolog.CAM.frmMaterialiCAM With {.Materiali = lista}
+        Try
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            CType(f.Controls.Find("OK_Button", True).Single, Windows.Forms.Button).PerformClick()
+
+            Assert.Equal(Windows.Forms.DialogResult.OK, f.DialogResult)
+            Assert.Equal(2, lista.Count)
+            ' the rows are read back from the grid and numbered as new entries
+            Assert.Equal({-1, -2}, lista.Select(Function(m) m.ID).ToArray)
+            Assert.Equal("Pannello in lana", lista(0).Nome)
+            Assert.Equal(120.5F, lista(0).Peso)
+            Assert.Equal(40.0F, lista(0).IndiceRiciclo)
+            Assert.True(lista(0).Riciclato)
+            Assert.False(lista(1).Riciclato)
+            Assert.True(lista(1).Strutturale)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class
