@@ -138,7 +138,7 @@ Public Class VerificaHprimoT
                             ' Structures of type Sconosciuta are left out of the net area but
                             ' still add to H_Zona, so a zone's area and H can cover different
                             ' elements.
-                            If Not .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Sconosciuta Then Somma += .AreaNetta
+                            If Not .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.NC Then Somma += .AreaNetta
                         End With
                     Next
                 End If

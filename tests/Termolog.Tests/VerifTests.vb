@@ -246,4 +246,57 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HprimoT_StruttureNonClassificateFuoriDallAreaEVerificaStretta()
+        Dim parete As New Edificio.clDispersione_11300 With {.AreaNetta = 10, .moltiplicaHprimoT = 0.5}
+        Dim ignota As New Edificio.clDispersione_11300 With {.AreaNetta = 3, .moltiplicaHprimoT = 1}
+        Dim zona As New VerificaHprimoT.ZR_VerificaHprimoT With {.Dispersioni = New List(Of VerificaHprimoT.Disp_VerificaHprimoT) From {
+            New VerificaHprimoT.Disp_VerificaHprimoT With {.Dispersione = parete, .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA},
+            New VerificaHprimoT.Disp_VerificaHprimoT With {.Dispersione = ignota, .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.NC}}}
+        Dim v As New VerificaHprimoT With {.Verifica_UI = New List(Of VerificaHprimoT.UI_VerificaHprimoT) From {
+            New VerificaHprimoT.UI_VerificaHprimoT With {.Zone = New List(Of VerificaHprimoT.ZR_VerificaHprimoT) From {zona}}}}
+        ' the wall counts for half its area, the unclassified element not at all
+        Assert.Equal(5.0F, v.A_Netta)
+        Assert.Equal(1, v.CountZone)
+        v.HprimoT = 0.5
+        v.H_Limite = 0.5
+        Assert.False(v.Verifica)
+        v.HprimoT = 0.49
+        Assert.True(v.Verifica)
+    End Sub
+
+    <Fact>
+    Public Sub HprimoT_AvvisoRendeTutteLeStruttureOggettoDiIntervento()
+        Dim cartella = NuovoProgetto()
+        Dim db = IO.Path.Combine(cartella, "relazione.sdf")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Termolog.frmAlertHprimoT).Assembly.Location), "Archivi", "ArchivioGenerale.sdf"), db)
+        Dim cnn = clHelperDBSqlCE.getConnectionWrite(db)
+        Using cmd = cnn.CreateCommand
+            cmd.CommandText = "INSERT INTO Struttura (descrizione, OggettoIntervento) VALUES ('Parete', 0)"
+            cmd.ExecuteNonQuery()
+        End Using
+        cnn.Close()
+
+        Dim f As New Termolog.frmAlertHprimoT(db)
+        Try
+            f.Show()
+            Dim link = CType(f.Controls.Find("LinkAbilita", True).Single, Windows.Forms.LinkLabel)
+            GetType(Windows.Forms.LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(link, {New Windows.Forms.LinkLabelLinkClickedEventArgs(New Windows.Forms.LinkLabel.Link())})
+            Assert.Equal(Windows.Forms.DialogResult.No, f.DialogResult)
+        Finally
+            f.Dispose()
+        End Try
+
+        cnn = clHelperDBSqlCE.getConnectionWrite(db)
+        Using cmd = cnn.CreateCommand
+            cmd.CommandText = "SELECT COUNT(*) FROM Struttura WHERE descrizione = 'Parete' AND OggettoIntervento = 1"
+            Assert.Equal(1, CInt(cmd.ExecuteScalar()))
+            cmd.CommandText = "SELECT COUNT(*) FROM Struttura WHERE OggettoIntervento = 0"
+            Assert.Equal(0, CInt(cmd.ExecuteScalar()))
+        End Using
+        cnn.Close()
+        IO.Directory.Delete(cartella, True)
+    End Sub
+
 End Class
