@@ -299,4 +299,30 @@ Public Class VerifTests
         IO.Directory.Delete(cartella, True)
     End Sub
 
+    <Fact>
+    Public Sub ContributoRicostruzione_MostratoERegistratoZeroSeNonRichiesto()
+        NuovoProgetto()
+        ClGlobal.prog.ContributoRicostruzioneRichiesto = True
+        ClGlobal.prog.ContributoRicostruzioneErogato = 5000
+        Dim f As New Termolog.BonusFiscali.frmContributoRicostruzione
+        Try
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim chk = CType(f.Controls.Find("chkContributo", True).Single, Windows.Forms.CheckBox)
+            Dim txt = CType(f.Controls.Find("txtContributo", True).Single, RensaTra.Controlli.LogicalTextBox)
+            Assert.True(chk.Checked)
+            Assert.Equal(5000.0, CDbl(txt.Value))
+            Assert.True(txt.Enabled)
+
+            chk.Checked = False
+            Assert.False(txt.Enabled)
+            CType(f.Controls.Find("OK_Button", True).Single, Windows.Forms.Button).PerformClick()
+            Assert.False(ClGlobal.prog.ContributoRicostruzioneRichiesto)
+            ' an amount left in the box is not kept once the contribution is not asked for
+            Assert.Equal(0.0F, ClGlobal.prog.ContributoRicostruzioneErogato)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class

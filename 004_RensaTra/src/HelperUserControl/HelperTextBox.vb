@@ -27,7 +27,7 @@ Public Module HelperTextBox
     ''' numerici e decimali, il controllo deve essere un LogicalTextBox che supporta questo
     ''' tipo di funzionalità
     ''' </remarks>
-    Public Sub InitNumericTextbox(ByVal txtbox As Controlli.LogicalTextBox, ByVal maxValue As Double, Optional ByVal nrDecimali As Integer = 2, Optional ByVal minValue As Double = 0)
+    Public Sub InitNumericTextbox(ByVal txtbox As Controlli.LogicalTextBox, Optional ByVal maxValue As Double = Double.MaxValue, Optional ByVal nrDecimali As Integer = 2, Optional ByVal minValue As Double = 0)
         ' Any property the control rejects is skipped and the rest are still set, so a partial
         ' setup raises no error.
         On Error Resume Next

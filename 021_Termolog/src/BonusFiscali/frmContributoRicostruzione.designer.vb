@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Namespace BonusFiscali
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmContributoRicostruzione
-    Inherits System.Windows.Forms.Form
+    Inherits RensaTra.LogicalForm
 
     'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()>
