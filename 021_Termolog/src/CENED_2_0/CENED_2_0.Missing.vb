@@ -1,0 +1,195 @@
+Imports System.Xml.Serialization
+
+Namespace CENED_2_0
+' Classes of the CENED+2.0 calculation schema (input, output and results) that the schema files name but
+' no file holds, written plain with the members their callers use.
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class ambienteConfinanteNonRiscaldatoType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class amministratoreType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class centraliElettricheType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class datiClimaticiServiceType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class datiEdificioTypeNote
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class datiInput
+End Class
+
+<System.SerializableAttribute(), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Enum emoticonIndicatorePrestazione
+    faccinaContenta
+    faccinaSeria
+    faccinaTriste
+End Enum
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class eolicoType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class generatoriCentraleElettricaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class licenzaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class materialeServiceType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class ponteTermicoType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class precalcolataServiceType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class proprietarioType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class quotaOutputType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class responsabileType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiCentraleElettricaTypeGeneratori
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiGeneratoriType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiSerraSolareType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiZonaAltraClimatizzazioneType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiZonaNonClimatizzataType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiZonaUtaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Enum tagTypeLivello
+    nonDefinito
+End Enum
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class terminaliServiceType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class tubiServiceRafType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class tubiServiceType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class tuboPrimarioType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class tuboSecondarioType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class tuboTerziarioType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Class tuboUtenzaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+Public Enum versoDispersione
+    nonDefinito
+End Enum
+
+End Namespace

@@ -1,0 +1,133 @@
+Imports System.Xml.Serialization
+
+Namespace CENED_2_0_Report
+' Classes of the CENED+2.0 engine report schema that the report files name but no file holds, written
+' plain with the members their callers use.
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiAmbientiConfinantiType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiCaldaiePerditeType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiCentraleFrigoriferaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiDispersioniType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiEffettoJouleType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiGruppoAriaCaldaMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiGruppoCaldaiePerditeMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiGruppoCombustioneMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiMacchinaUtaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiRaggruppamentoType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiReteTerziariaMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiScaldaAcquaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiSubalternoMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiTerminaleMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiTerminaleType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiTuboPrimarioType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiTuboRicircoloType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiTuboSecondarioType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiTuboUtenzaType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiZonaMensiliType
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class risultatiZonaSistemaRiscMensiliType
+End Class
+
+End Namespace
