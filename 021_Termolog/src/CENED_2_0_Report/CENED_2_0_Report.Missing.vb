@@ -130,4 +130,22 @@ End Class
 Public Class risultatiZonaSistemaRiscMensiliType
 End Class
 
+' The report document of the engine (root report): its intermediate values hold the global results
+' (subalterni, zones) and the plant results (thermal plants, systems).
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml"), _
+ System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml", IsNullable:=False)> _
+Public Class report
+    Public Property valoriIntermedi As reportValoriIntermedi
+End Class
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
+Public Class reportValoriIntermedi
+    Public Property risultati As risultatiGlobaliType
+    Public Property risultatiImpianto As risultatiImpiantoType
+End Class
+
 End Namespace
