@@ -80,6 +80,9 @@ End Class
  System.ComponentModel.DesignerCategory("code"), _
  System.Xml.Serialization.XmlType(AnonymousType:=True)> _
 Public Class dati_subalterno
+    Public Property subalterno As String
+    <System.Xml.Serialization.XmlElementAttribute("zone_termiche")> _
+    Public Property zone_termiche As dati_zona_termica()
 End Class
 
 <System.Serializable(), _

@@ -38,6 +38,7 @@ End Class
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
 Public Class datiInput
+    Public Property certificazione As certificazione
 End Class
 
 <System.SerializableAttribute(), _
@@ -106,12 +107,15 @@ End Class
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
 Public Class risultatiCentraleElettricaTypeGeneratori
+    <System.Xml.Serialization.XmlElementAttribute("gruppoFotovoltaico")> _
+    Public Property gruppoFotovoltaico As risultatiFotovoltaicoType()
 End Class
 
 <System.SerializableAttribute(), _
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
 Public Class risultatiGeneratoriType
+    Public Property risultatiGruppoSolareTermico As risultatiGruppoSolareTermicoType
 End Class
 
 <System.SerializableAttribute(), _
@@ -190,6 +194,74 @@ End Class
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
 Public Enum versoDispersione
     nonDefinito
+End Enum
+
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiGruppoSolareTermicoType
+    <System.Xml.Serialization.XmlElementAttribute("risultatiMensili")> _
+    Public Property risultatiMensili As risultatiGruppoSolareTermicoMensiliType()
+End Class
+
+' The calculation schema's wrapper of the electric plant results (its centraleElettrica is this schema's
+' fuller risultatiCentraleElettricaType, with generators and exported energy).
+<System.SerializableAttribute(), _
+ System.ComponentModel.DesignerCategoryAttribute("code"), _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo")> _
+Public Class risultatiCentraliElettricheType
+    Public Property centraleElettrica As risultatiCentraleElettricaType
+End Class
+
+' How a generator group works in a combined plant (the funzionaInCombinato / modalitaCombinato codes,
+' written as whole numbers).
+Public Enum gruppoSolareTermicoTypefunzionaInCombinato
+    nonSpecificato = 0
+    risc = 1
+    ACS = 2
+    riscACS = 3
+End Enum
+
+Public Enum gruppoCogeneratoriTypefunzionaInCombinato
+    nonSpecificato = 0
+    risc = 1
+    ACS = 2
+    riscACS = 3
+End Enum
+
+Public Enum gruppoPompeCaloreTypefunzionaInCombinato
+    nonSpecificato = 0
+    risc = 1
+    ACS = 2
+    riscACS = 3
+End Enum
+
+Public Enum gruppoRetiTeleriscaldamentotypemodalitaCombinato
+    nonSpecificato = 0
+    risc = 1
+    ACS = 2
+    riscACS = 3
+End Enum
+
+Public Enum gruppoGeneratoriEffettoJouletypemodalitaCombinato
+    nonSpecificato = 0
+    risc = 1
+    ACS = 2
+    riscACS = 3
+End Enum
+
+' The evaluation classes of a plant's results (valutazione_h/_w/_c, whole numbers); the callers name the
+' top one.
+Public Enum risultatiGenericoTypevalutazione_h
+    <System.Xml.Serialization.XmlEnumAttribute("5")> ITEM5 = 5
+End Enum
+
+Public Enum risultatiGenericoTypevalutazione_w
+    <System.Xml.Serialization.XmlEnumAttribute("5")> ITEM5 = 5
+End Enum
+
+Public Enum risultatiGenericoTypevalutazione_c
+    <System.Xml.Serialization.XmlEnumAttribute("5")> ITEM5 = 5
 End Enum
 
 End Namespace

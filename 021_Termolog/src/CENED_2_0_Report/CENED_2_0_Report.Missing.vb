@@ -20,6 +20,11 @@ End Class
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.finlombarda.it/cened2/engine/report/xml")> _
 Public Class risultatiCentraleFrigoriferaType
+    ' The evaluation class of the cooling plant (compared with risultatiGenericoTypevalutazione_c), written only when Specified.
+    <System.Xml.Serialization.XmlAttributeAttribute()> _
+    Public Property valutazione_c As Integer
+    <System.Xml.Serialization.XmlIgnoreAttribute()> _
+    Public Property valutazione_cSpecified As Boolean
 End Class
 
 <System.SerializableAttribute(), _
