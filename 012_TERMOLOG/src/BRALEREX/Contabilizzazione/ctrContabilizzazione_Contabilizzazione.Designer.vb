@@ -82,7 +82,7 @@ Partial Class ctrContabilizzazione_Contabilizzazione
         '
         'PictureBox1
         '
-        Me.PictureBox1.Image = Global.My.Resources.Resources.DISPERSIONI
+        Me.PictureBox1.Image = Global.TERMOLOG.My.Resources.Resources.DISPERSIONI
         Me.PictureBox1.Location = New System.Drawing.Point(507, 12)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(300, 300)
@@ -301,7 +301,7 @@ Partial Class ctrContabilizzazione_Contabilizzazione
         '
         'PictureBox2
         '
-        Me.PictureBox2.Image = Global.My.Resources.Resources.flat_ripartizione3
+        Me.PictureBox2.Image = Global.TERMOLOG.My.Resources.Resources.flat_ripartizione3
         Me.PictureBox2.Location = New System.Drawing.Point(12, 159)
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.Size = New System.Drawing.Size(651, 238)

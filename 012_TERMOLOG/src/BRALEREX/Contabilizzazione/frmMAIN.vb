@@ -25,14 +25,14 @@ Partial Public Class frmMAIN
 
         Dim progetto As String
         Dim lingua As String
-        If My.Application.CommandLineArgs.Count > 0 Then
-            If My.Application.CommandLineArgs.Count > 2 Then
-                lingua = My.Application.CommandLineArgs(2)
+        If Global.My.Application.CommandLineArgs.Count > 0 Then
+            If Global.My.Application.CommandLineArgs.Count > 2 Then
+                lingua = Global.My.Application.CommandLineArgs(2)
             End If
-            progetto = My.Application.CommandLineArgs(0)
+            progetto = Global.My.Application.CommandLineArgs(0)
             ' A single argument means the program was started without the launcher, so the temp
             ' folder and lingua are set here instead of coming from the arguments.
-            If My.Application.CommandLineArgs.Count = 1 Then
+            If Global.My.Application.CommandLineArgs.Count = 1 Then
                 ' The temp folder is created below if it does not exist yet.
                 FolderTemp = Programma.GetTempFolder()
                 'modifica 12/12/2011 controllo anche la scadenza nel caso di lancio da start
@@ -43,7 +43,7 @@ Partial Public Class frmMAIN
                 End If
 
             Else
-                FolderTemp = My.Application.CommandLineArgs(1)
+                FolderTemp = Global.My.Application.CommandLineArgs(1)
             End If
 
 
@@ -51,7 +51,7 @@ Partial Public Class frmMAIN
             ' The last argument decides the wizard flag, by exact, case-sensitive match. With the
             ' three arguments file, folder, "wizard", the count is 3, lingua also gets "wizard"
             ' and pWizardone is True. With one argument the file path itself is tested.
-            pWizardone = My.Application.CommandLineArgs(My.Application.CommandLineArgs.Count - 1).Equals("wizard")
+            pWizardone = Global.My.Application.CommandLineArgs(Global.My.Application.CommandLineArgs.Count - 1).Equals("wizard")
             pVersioneDEMO = False
 
             If Not Directory.Exists(FolderTemp) Then

@@ -61,7 +61,7 @@ Public Class HelperStampa
           txtext.InputPosition = New TXTextControl.InputPosition(campo.Start)
           ' Every call writes to the same file name in the temp folder, overwriting the previous
           ' photo.
-          Dim nomeTemp As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "temp.jpg")
+          Dim nomeTemp As String = IO.Path.Combine(Global.My.Computer.FileSystem.SpecialDirectories.Temp, "temp.jpg")
           Dim imm As System.Drawing.Image = Strumenti.Immagini.DecodeImage(condo.Immagine)
           imm.Save(nomeTemp)
           ' The image is inserted only if saving actually produced the file.

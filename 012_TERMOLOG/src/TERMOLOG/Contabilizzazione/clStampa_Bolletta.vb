@@ -155,7 +155,7 @@ Public Class clStampa_Bolletta
         On Error Resume Next
         Call AvanzaProgress("Bollette " & edificio.Nome & " - " & ui.Nome)
 
-        Dim specificPathForThis = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, $"Bolletta_UI_{ui.GUID}.doc")
+        Dim specificPathForThis = IO.Path.Combine(Global.My.Computer.FileSystem.SpecialDirectories.Temp, $"Bolletta_UI_{ui.GUID}.doc")
 
         Using tx As New TXTextControl.TextControl
 
@@ -438,7 +438,7 @@ Public Class clStampa_Bolletta
 
         ' This uses a fixed name, unlike the unit bills, because there is one cover per run and it
         ' is deleted once appended.
-        Dim fpath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "Contabilizzazione_copertina_bollette.doc")
+        Dim fpath As String = IO.Path.Combine(Global.My.Computer.FileSystem.SpecialDirectories.Temp, "Contabilizzazione_copertina_bollette.doc")
         Dim fTemplate As String = IO.Path.Combine(Programma.Folder_Templates, "Contabilizzazione_copertina_bollette.doc")
         Dim doc As New WordDocument
         doc.Open(fTemplate, FormatType.Doc)
@@ -522,7 +522,7 @@ Public Class clStampa_Bolletta
 
         ' There is one temp file per unit, named by its GUID, so bills of different units do not
         ' overwrite each other before they are appended.
-        Dim fpath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, $"Bolletta_UI_{ui.GUID}.doc")
+        Dim fpath As String = IO.Path.Combine(Global.My.Computer.FileSystem.SpecialDirectories.Temp, $"Bolletta_UI_{ui.GUID}.doc")
         Dim doc As New WordDocument
 
 

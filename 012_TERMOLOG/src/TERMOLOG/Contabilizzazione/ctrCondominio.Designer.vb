@@ -238,7 +238,7 @@ Partial Class ctrCondominio
         Me.btnArchivioAnagrafico1.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.btnArchivioAnagrafico1.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.btnArchivioAnagrafico1.ContextMenuStrip = Me.ContextMenuStrip1
-        Me.btnArchivioAnagrafico1.Image = Global.My.Resources.Resources.search_glyph
+        Me.btnArchivioAnagrafico1.Image = Global.TERMOLOG.My.Resources.Resources.search_glyph
         resources.ApplyResources(Me.btnArchivioAnagrafico1, "btnArchivioAnagrafico1")
         Me.btnArchivioAnagrafico1.Name = "btnArchivioAnagrafico1"
         Me.btnArchivioAnagrafico1.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
@@ -254,7 +254,7 @@ Partial Class ctrCondominio
         Me.btnArchivioAnagrafico2.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
         Me.btnArchivioAnagrafico2.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         Me.btnArchivioAnagrafico2.ContextMenuStrip = Me.ContextMenuStrip1
-        Me.btnArchivioAnagrafico2.Image = Global.My.Resources.Resources.search_glyph
+        Me.btnArchivioAnagrafico2.Image = Global.TERMOLOG.My.Resources.Resources.search_glyph
         resources.ApplyResources(Me.btnArchivioAnagrafico2, "btnArchivioAnagrafico2")
         Me.btnArchivioAnagrafico2.Name = "btnArchivioAnagrafico2"
         Me.btnArchivioAnagrafico2.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled

@@ -190,7 +190,7 @@ Public Class ctrImage
             Dim posto As String = e.Data.GetData(DataFormats.Text)
             If posto <> "" Then
                 If posto.ToLower.Contains("http://") Then
-                    My.Computer.Network.DownloadFile(posto, Path.Combine(Me.CartellaImmagine, Path.GetFileName(posto)))
+                    Global.My.Computer.Network.DownloadFile(posto, Path.Combine(Me.CartellaImmagine, Path.GetFileName(posto)))
                 Else
                     MsgBox("Rilasci qui un'immagine", MsgBoxStyle.Information, "Attenzione")
                 End If

@@ -226,8 +226,8 @@ Partial Public Class ctrPersona
 
         dataListener.AttivaListener()
 
-        Me.txtNome.ButtonCustom.Image = Global.My.Resources.Resources.chiudi_ricerca
-        Me.txtCognome.ButtonCustom.Image = Global.My.Resources.Resources.chiudi_ricerca
+        Me.txtNome.ButtonCustom.Image = Global.TERMOLOG.My.Resources.Resources.chiudi_ricerca
+        Me.txtCognome.ButtonCustom.Image = Global.TERMOLOG.My.Resources.Resources.chiudi_ricerca
     End Sub
 
     Public Sub New_Load()

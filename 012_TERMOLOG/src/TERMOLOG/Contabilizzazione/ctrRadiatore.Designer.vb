@@ -1464,7 +1464,7 @@ Partial Class ctrRadiatore
         'pctTipologia
         '
         Me.pctTipologia.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.pctTipologia.Image = Global.My.Resources.Resources.ABCD
+        Me.pctTipologia.Image = Global.TERMOLOG.My.Resources.Resources.ABCD
         Me.pctTipologia.Location = New System.Drawing.Point(528, 25)
         Me.pctTipologia.Name = "pctTipologia"
         Me.pctTipologia.Size = New System.Drawing.Size(164, 112)

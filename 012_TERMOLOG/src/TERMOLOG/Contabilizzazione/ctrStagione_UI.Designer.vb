@@ -334,7 +334,7 @@ Partial Class ctrStagione_UI
         '
         'PanelInfo
         '
-        Me.PanelInfo.BackgroundImage = Global.My.Resources.Resources.info_pdf_16
+        Me.PanelInfo.BackgroundImage = Global.TERMOLOG.My.Resources.Resources.info_pdf_16
         resources.ApplyResources(Me.PanelInfo, "PanelInfo")
         Me.PanelInfo.Name = "PanelInfo"
         '

@@ -243,7 +243,7 @@ Public Class ctrStagione_UI
         ' The listener is suspended so that building the grids is not recorded as a change.
         dataListener.SospendiListener()
         Me.BackColor = Color.White
-        PanelInfo.BackgroundImage = Global.My.Resources.Resources.info_pdf_16
+        PanelInfo.BackgroundImage = Global.TERMOLOG.My.Resources.Resources.info_pdf_16
 
         RibbonControl.initExpandable(ExpandablePanelContatori, True, False, True)
         RibbonControl.initExpandable(ExpandablePanelInv, True, False, True)

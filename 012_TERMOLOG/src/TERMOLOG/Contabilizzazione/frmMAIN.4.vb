@@ -60,7 +60,7 @@ Partial Public Class frmMAIN
 
         '' -- Creiamo il thumbnail!! e il file del Progetto
         Dim FileThumb As String = Path.Combine(Folder_Thumb, Path.GetFileName(nomeFileCondo) & ".jpg")
-        Dim TempImmagine As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "temp.jpg")
+        Dim TempImmagine As String = Path.Combine(Global.My.Computer.FileSystem.SpecialDirectories.Temp, "temp.jpg")
         Dim imm As Image = Immagini.DecodeImage(ilCondo.Immagine)
         imm.Save(TempImmagine)
         Immagini.CreaThumbNail(TempImmagine, DimensioneThumb(), FileThumb, 0)

@@ -637,7 +637,7 @@ Partial Public Class frmMAIN
         End If
     End Sub
     Private Sub linkFolderProgramma_Click(sender As Object, e As EventArgs) Handles linkFolderProgramma.Click
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath)
+        System.Diagnostics.Process.Start(Global.My.Application.Info.DirectoryPath)
     End Sub
     Private Sub linkFolderTutorials_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles linkFolderTutorials.Click
         System.Diagnostics.Process.Start(Programma.Folder_Tutorials)

@@ -51,7 +51,7 @@ Partial Public Class frmMAIN
                     If IO.File.Exists(nomeFileCondo) Then
                         ' Collects every screenshot_*.jpg under FolderTemp, including subfolders,
                         ' to ship together with the project.
-                        Dim files As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(FolderTemp, FileIO.SearchOption.SearchAllSubDirectories, "screenshot_*.jpg")
+                        Dim files As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = Global.My.Computer.FileSystem.GetFiles(FolderTemp, FileIO.SearchOption.SearchAllSubDirectories, "screenshot_*.jpg")
                         ' The zip is tagged with the ticket id so the project file and screenshots
                         ' reach the ticket they belong to.
                         Dim risIDTicket = Strumenti.Supporto.CreaFileZIPPerAssistenza(nomeFileCondo, True, True, f.IDTicket, f.Archivi, files)

@@ -108,7 +108,7 @@ Public Class frmPreStampa
         Dim NomeImmagine As String = " "
         Dim dlgFile As OpenFileDialog = New OpenFileDialog()
         dlgFile.Title = "Seleziona l'immagine del timbro"
-        dlgFile.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
+        dlgFile.InitialDirectory = Global.My.Computer.FileSystem.SpecialDirectories.MyPictures
         dlgFile.Filter = Programma.FiltroImmagini("File immagine", True)
         If dlgFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
             NomeImmagine = dlgFile.FileName

@@ -1,4 +1,4 @@
-Namespace My.Resources
+Namespace Global.TERMOLOG.My.Resources
 
     '''<summary>
     '''  Classe di risorse fortemente tipizzata per la ricerca di stringhe localizzate e così via.

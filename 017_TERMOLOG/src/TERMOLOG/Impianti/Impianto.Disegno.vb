@@ -295,8 +295,8 @@ Partial Public Class frmDefaultGrafico
 
         ' Velocities are shown from the user settings, not from Impianto. Registra_DefaultCalcolo
         ' writes the same value to both.
-        txtCircuitoPrinc.Text = Format$(My.Settings.Vmedia1, "#,##0.00")
-        txtAnelli.Text = Format$(My.Settings.Vmedia2, "#,##0.00")
+        txtCircuitoPrinc.Text = Format$(Global.My.Settings.Vmedia1, "#,##0.00")
+        txtAnelli.Text = Format$(Global.My.Settings.Vmedia2, "#,##0.00")
         chkVelocita.Checked = Impianto.VerificaV
         txtMin.Text = Format$(Impianto.VelocitaMin, "#,##0.00")
         txtMax.Text = Format$(Impianto.VelocitaMax, "#,##0.00")
@@ -314,9 +314,9 @@ Partial Public Class frmDefaultGrafico
         Impianto.VmediaPrincipale = CSng(txtCircuitoPrinc.Text)
         Impianto.VmediaAnelli = CSng(txtAnelli.Text)
 
-        My.Settings.Vmedia1 = CSng(txtCircuitoPrinc.Text)
-        My.Settings.Vmedia2 = CSng(txtAnelli.Text)
-        My.Settings.Vmedia3 = 0
+        Global.My.Settings.Vmedia1 = CSng(txtCircuitoPrinc.Text)
+        Global.My.Settings.Vmedia2 = CSng(txtAnelli.Text)
+        Global.My.Settings.Vmedia3 = 0
         Impianto.TMandata = CSng(txtTempMandata.Text)
         Impianto.DeltaT = CSng(txtSaltoTermico.Text)
         Impianto.CapacitaAggiuntive = CSng(txtCapacitaAggiuntive.Text)

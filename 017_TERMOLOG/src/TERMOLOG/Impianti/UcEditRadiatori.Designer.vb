@@ -316,7 +316,7 @@ Partial Class UcEditRadiatori
         '
         'PictureBox1
         '
-        Me.PictureBox1.Image = Global.My.Resources.Resources.Radiatori
+        Me.PictureBox1.Image = Global.TERMOLOG.My.Resources.Resources.Radiatori
         resources.ApplyResources(Me.PictureBox1, "PictureBox1")
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.TabStop = False

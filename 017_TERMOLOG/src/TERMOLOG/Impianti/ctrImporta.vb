@@ -30,7 +30,7 @@ Public Class ctrImporta
         ' changes which column feeds which field. "-" marks a column that is not imported.
         pColonne.AddRange(New String() {"-", "UI", "Locale", "Zona", "Wtr", "Wv", "Wrip", "n", "V", "S"})
 
-        OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        OpenFileDialog1.InitialDirectory = Global.My.Computer.FileSystem.SpecialDirectories.MyDocuments
 
         TableLayoutPanel2.Dock = DockStyle.Fill
 

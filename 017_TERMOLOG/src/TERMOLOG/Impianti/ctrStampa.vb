@@ -92,7 +92,7 @@ Public Class ctrStampa
         End If
         AdvTree1.BeginUpdate()
         AdvTree1.Nodes.Clear()
-        fileList = My.Computer.FileSystem.GetFiles(ClGlobal.folderTemp, Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Relazione_Impianto*.doc")
+        fileList = Global.My.Computer.FileSystem.GetFiles(ClGlobal.folderTemp, Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Relazione_Impianto*.doc")
         nodoRel = New DevComponents.AdvTree.Node("Relazione di calcolo")
         ' An empty Tag marks a group node. The document commands reject it and act only on nodes
         ' whose Tag holds a file path.
@@ -113,7 +113,7 @@ Public Class ctrStampa
             nodoRel.Nodes.Add(nodoFileIn)
         Next i
         '***************************************************************************
-        fileList = My.Computer.FileSystem.GetFiles(ClGlobal.folderTemp, Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Impianti_Retrofit*.docx")
+        fileList = Global.My.Computer.FileSystem.GetFiles(ClGlobal.folderTemp, Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Impianti_Retrofit*.docx")
         nodoRel = New DevComponents.AdvTree.Node("Relazione di retrofit")
         nodoRel.Tag = ""
         nodoRel.Name = "B"
@@ -164,7 +164,7 @@ Public Class ctrStampa
             SaveFileDialog1.FileName = pLastFile.Split("^")(2)
         End If
         If SaveFileDialog1.InitialDirectory = "" Then
-            SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+            SaveFileDialog1.InitialDirectory = Global.My.Computer.FileSystem.SpecialDirectories.MyDocuments
         End If
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim estensione As String

@@ -122,8 +122,8 @@ Partial Public Class ctrVerificaPannelli
         foglio.BaseStylesMap("Standard").StyleInfo.Trimming = StringTrimming.Character
         foglio.Font = Programma.fontNuovo12
         Dim imgL As New ImageList
-        imgL.Images.Add(Global.My.Resources.Resources.unlock_16)
-        imgL.Images.Add(Global.My.Resources.Resources.lock_16)
+        imgL.Images.Add(Global.TERMOLOG.My.Resources.Resources.unlock_16)
+        imgL.Images.Add(Global.TERMOLOG.My.Resources.Resources.lock_16)
         foglio.TableStyle.ImageList = imgL
         foglio.EndUpdate()
         foglio.ResumeLayout()

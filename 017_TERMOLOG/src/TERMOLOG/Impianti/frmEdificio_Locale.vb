@@ -180,7 +180,7 @@ Public Class frmEdificio_Locale
         istanzaLocale.TempInterna = CSng(txtTInterna.Text)
         istanzaLocale.Volume = CSng(txtVolume.Text)
         ' salva l'ultimo valore impostato per l'altezza
-        My.Settings.AtezzaMedia = txtVolume.Text
+        Global.My.Settings.AtezzaMedia = txtVolume.Text
 
         istanzaLocale.Importato = chkImportato.Checked
         Return True

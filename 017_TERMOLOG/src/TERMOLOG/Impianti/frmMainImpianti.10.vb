@@ -315,7 +315,7 @@ Partial Public Class frmMainImpianti
     Private Sub homeApriFile(ByVal nomefile As String)
         On Error Resume Next
 
-        If My.Computer.Keyboard.ShiftKeyDown Then
+        If Global.My.Computer.Keyboard.ShiftKeyDown Then
             Dim pathFolderName As String = Path.GetDirectoryName(nomefile)
             Dim pathFileName As String = Path.GetFileName(nomefile)
             System.Diagnostics.Process.Start("Explorer.exe", String.Format("/select,{0}", Path.Combine(pathFolderName, pathFileName)))
@@ -430,7 +430,7 @@ Partial Public Class frmMainImpianti
         On Error Resume Next
 
         'BACK UP FILES
-        Dim NewFilethatHasToBeSaved As String = My.Computer.FileSystem.GetTempFileName()
+        Dim NewFilethatHasToBeSaved As String = Global.My.Computer.FileSystem.GetTempFileName()
         Dim strErrori As String = ""
 
         'CREO BACK UP FILES

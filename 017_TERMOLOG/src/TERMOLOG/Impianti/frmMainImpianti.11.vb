@@ -331,7 +331,7 @@ Partial Public Class frmMainImpianti
                         Exit For
                     End If
                 Next
-                For Each loc In zr.collLocali
+                For Each loc As clLocale_11300 In zr.collLocali
                     Dim L As New Archivi.clLocaleImpianti
                     Dim VNetto As Double = 0
                     Dim SUtile As Double = 0

@@ -605,7 +605,7 @@ Partial Public Class frmMainImpianti
     End Sub
 
     Private Sub linkFolderProgramma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles linkFolderProgramma.Click
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath)
+        System.Diagnostics.Process.Start(Global.My.Application.Info.DirectoryPath)
     End Sub
 
     Private Sub linkFolderTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -707,7 +707,7 @@ Partial Public Class frmMainImpianti
                     If System.IO.File.Exists(pNomeImpiantoCorrente) Then
                         ' Screenshots are collected from every subfolder of FolderTemp, including
                         ' the one just taken.
-                        Dim screenshot = My.Computer.FileSystem.GetFiles(FolderTemp, FileIO.SearchOption.SearchAllSubDirectories, "screenshot_*.jpg")
+                        Dim screenshot = Global.My.Computer.FileSystem.GetFiles(FolderTemp, FileIO.SearchOption.SearchAllSubDirectories, "screenshot_*.jpg")
                         Dim perror As String = Supporto.CreaFileZIPPerAssistenza(pNomeImpiantoCorrente, True, True, f.IDTicket, f.Archivi, screenshot)
                     Else
                         MsgBox(My.Resources.Per_inviare_il_file_all_assist, MsgBoxStyle.Information, My.Resources.Attenzione0)

@@ -238,7 +238,7 @@ Partial Public Class frmMainImpianti
             ' In trial mode no query is made and Tag keeps its previous value.
             If Programma.IsProva() = True Then Exit Sub
 
-            Dim Servizio As New it.logical.www.Service1
+            Dim Servizio As New Strumenti.it.logical.www4.Service1
             Dim ProxyHost As String = ""
             Dim ProxyPorta As String = ""
             Dim ProxyUser As String = ""

@@ -372,7 +372,7 @@ Partial Public Class frmMainImpianti
         Me.WindowState = FormWindowState.Maximized
 
         ' Holding Shift at startup opens a normal 950x675 window instead of a maximised one.
-        If My.Computer.Keyboard.ShiftKeyDown Then
+        If Global.My.Computer.Keyboard.ShiftKeyDown Then
             Me.WindowState = FormWindowState.Normal
             Me.Width = 950
             Me.Height = 675
@@ -392,18 +392,18 @@ Partial Public Class frmMainImpianti
         Me.BringToFront()
 
         'solo iniziale
-        If (My.Application.CommandLineArgs.Count > 0) Then
+        If (Global.My.Application.CommandLineArgs.Count > 0) Then
             Dim nomefile As String
             Dim Flag As String
             ' Arguments are read as 0 = project file, 1 = temp folder, 2 = flag. A single argument
             ' means a manual open with a temp folder from the program settings.
-            If My.Application.CommandLineArgs.Count > 2 Then
-                Flag = My.Application.CommandLineArgs(2)
+            If Global.My.Application.CommandLineArgs.Count > 2 Then
+                Flag = Global.My.Application.CommandLineArgs(2)
             End If
 
-            nomefile = My.Application.CommandLineArgs(0)
+            nomefile = Global.My.Application.CommandLineArgs(0)
 
-            If My.Application.CommandLineArgs.Count = 1 Then 'apertura manuale
+            If Global.My.Application.CommandLineArgs.Count = 1 Then 'apertura manuale
                 FolderTemp = Programma.GetTempFolder
 
                 'imposta la varaibile VersioneDemo in modo che non prompti
@@ -415,8 +415,8 @@ Partial Public Class frmMainImpianti
                 End If
 
             Else
-                Flag = My.Application.CommandLineArgs(2)
-                FolderTemp = My.Application.CommandLineArgs(1)
+                Flag = Global.My.Application.CommandLineArgs(2)
+                FolderTemp = Global.My.Application.CommandLineArgs(1)
             End If
 
 

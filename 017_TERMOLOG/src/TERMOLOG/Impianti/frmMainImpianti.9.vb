@@ -199,7 +199,7 @@ Partial Public Class frmMainImpianti
                 Next
             Next
             Ig1.Edificio_AggiornaControlli()
-            Dim ipr = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "My termolog 2\Archivi")
+            Dim ipr = Path.Combine(Global.My.Computer.FileSystem.SpecialDirectories.MyDocuments, "My termolog 2\Archivi")
             ipr = Path.Combine(ipr, "impianti.mdb")
 
         End If
@@ -247,7 +247,7 @@ Partial Public Class frmMainImpianti
                     File.Delete(nomeFileOK)
                 End If
                 Dim p As New Process
-                p.StartInfo.FileName = Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.OnBoardingFile.exe")
+                p.StartInfo.FileName = Path.Combine(Global.My.Application.Info.DirectoryPath, "TERMOLOG.OnBoardingFile.exe")
                 ' The converter receives the temp folder, the original project path and the
                 ' argument 1, each quoted so paths with spaces stay single arguments.
                 p.StartInfo.Arguments = """" & FolderTemp & """ """ & oldname & """ 1"""

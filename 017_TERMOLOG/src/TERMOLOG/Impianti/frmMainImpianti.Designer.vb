@@ -465,7 +465,7 @@ Partial Class frmMainImpianti
         'btnImpianto_Generatore
         '
         Me.btnImpianto_Generatore.BeginGroup = True
-        Me.btnImpianto_Generatore.Image = Global.My.Resources.Resources.POMPA
+        Me.btnImpianto_Generatore.Image = Global.TERMOLOG.My.Resources.Resources.POMPA
         Me.btnImpianto_Generatore.ImagePaddingVertical = 0
         Me.btnImpianto_Generatore.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Generatore.Name = "btnImpianto_Generatore"
@@ -475,7 +475,7 @@ Partial Class frmMainImpianti
         'btnImpianto_Tubo
         '
         Me.btnImpianto_Tubo.AutoExpandOnClick = True
-        Me.btnImpianto_Tubo.Image = Global.My.Resources.Resources.TUBO_
+        Me.btnImpianto_Tubo.Image = Global.TERMOLOG.My.Resources.Resources.TUBO_
         Me.btnImpianto_Tubo.ImagePaddingVertical = 0
         Me.btnImpianto_Tubo.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Tubo.Name = "btnImpianto_Tubo"
@@ -486,7 +486,7 @@ Partial Class frmMainImpianti
         '
         'btnImpianto_Tubo_Normale
         '
-        Me.btnImpianto_Tubo_Normale.Image = Global.My.Resources.Resources.TUBO_
+        Me.btnImpianto_Tubo_Normale.Image = Global.TERMOLOG.My.Resources.Resources.TUBO_
         Me.btnImpianto_Tubo_Normale.Name = "btnImpianto_Tubo_Normale"
         resources.ApplyResources(Me.btnImpianto_Tubo_Normale, "btnImpianto_Tubo_Normale")
         '
@@ -498,7 +498,7 @@ Partial Class frmMainImpianti
         'btnImpianto_Tubo_Adduzione
         '
         Me.btnImpianto_Tubo_Adduzione.BeginGroup = True
-        Me.btnImpianto_Tubo_Adduzione.Image = Global.My.Resources.Resources.ADDUZIONE
+        Me.btnImpianto_Tubo_Adduzione.Image = Global.TERMOLOG.My.Resources.Resources.ADDUZIONE
         Me.btnImpianto_Tubo_Adduzione.Name = "btnImpianto_Tubo_Adduzione"
         resources.ApplyResources(Me.btnImpianto_Tubo_Adduzione, "btnImpianto_Tubo_Adduzione")
         '
@@ -511,7 +511,7 @@ Partial Class frmMainImpianti
         'btnImpianto_Collega
         '
         Me.btnImpianto_Collega.AutoExpandOnClick = True
-        Me.btnImpianto_Collega.Image = Global.My.Resources.Resources.montante_giu_24
+        Me.btnImpianto_Collega.Image = Global.TERMOLOG.My.Resources.Resources.montante_giu_24
         Me.btnImpianto_Collega.ImagePaddingVertical = 0
         Me.btnImpianto_Collega.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Collega.Name = "btnImpianto_Collega"
@@ -522,19 +522,19 @@ Partial Class frmMainImpianti
         '
         'btnImpianto_Montante_Collega
         '
-        Me.btnImpianto_Montante_Collega.Image = Global.My.Resources.Resources.montante_24
+        Me.btnImpianto_Montante_Collega.Image = Global.TERMOLOG.My.Resources.Resources.montante_24
         Me.btnImpianto_Montante_Collega.Name = "btnImpianto_Montante_Collega"
         resources.ApplyResources(Me.btnImpianto_Montante_Collega, "btnImpianto_Montante_Collega")
         '
         'btnImpianto_Montante_Proviene
         '
-        Me.btnImpianto_Montante_Proviene.Image = Global.My.Resources.Resources.montante_giu_24
+        Me.btnImpianto_Montante_Proviene.Image = Global.TERMOLOG.My.Resources.Resources.montante_giu_24
         Me.btnImpianto_Montante_Proviene.Name = "btnImpianto_Montante_Proviene"
         resources.ApplyResources(Me.btnImpianto_Montante_Proviene, "btnImpianto_Montante_Proviene")
         '
         'btnImpianto_Collettore
         '
-        Me.btnImpianto_Collettore.Image = Global.My.Resources.Resources.COLLETTORE_
+        Me.btnImpianto_Collettore.Image = Global.TERMOLOG.My.Resources.Resources.COLLETTORE_
         Me.btnImpianto_Collettore.ImagePaddingVertical = 0
         Me.btnImpianto_Collettore.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Collettore.Name = "btnImpianto_Collettore"
@@ -544,7 +544,7 @@ Partial Class frmMainImpianti
         'btnImpianto_Radiatore
         '
         Me.btnImpianto_Radiatore.AutoExpandOnClick = True
-        Me.btnImpianto_Radiatore.Image = Global.My.Resources.Resources.RADIATORE_
+        Me.btnImpianto_Radiatore.Image = Global.TERMOLOG.My.Resources.Resources.RADIATORE_
         Me.btnImpianto_Radiatore.ImagePaddingVertical = 0
         Me.btnImpianto_Radiatore.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Radiatore.Name = "btnImpianto_Radiatore"
@@ -571,7 +571,7 @@ Partial Class frmMainImpianti
         'btnImpianto_Tee
         '
         Me.btnImpianto_Tee.AutoExpandOnClick = True
-        Me.btnImpianto_Tee.Image = Global.My.Resources.Resources.T_
+        Me.btnImpianto_Tee.Image = Global.TERMOLOG.My.Resources.Resources.T_
         Me.btnImpianto_Tee.ImagePaddingVertical = 0
         Me.btnImpianto_Tee.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Tee.Name = "btnImpianto_Tee"
@@ -604,7 +604,7 @@ Partial Class frmMainImpianti
         '
         Me.btnImpianto_Emettitori.BeginGroup = True
         Me.btnImpianto_Emettitori.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.btnImpianto_Emettitori.Image = Global.My.Resources.Resources.radiatore_impianto_24
+        Me.btnImpianto_Emettitori.Image = Global.TERMOLOG.My.Resources.Resources.radiatore_impianto_24
         Me.btnImpianto_Emettitori.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
         Me.btnImpianto_Emettitori.Name = "btnImpianto_Emettitori"
         resources.ApplyResources(Me.btnImpianto_Emettitori, "btnImpianto_Emettitori")
@@ -613,7 +613,7 @@ Partial Class frmMainImpianti
         '
         Me.btnImpianto_Locale.AutoExpandOnClick = True
         Me.btnImpianto_Locale.BeginGroup = True
-        Me.btnImpianto_Locale.Image = Global.My.Resources.Resources.A16locale
+        Me.btnImpianto_Locale.Image = Global.TERMOLOG.My.Resources.Resources.A16locale
         Me.btnImpianto_Locale.ImagePaddingVertical = 0
         Me.btnImpianto_Locale.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnImpianto_Locale.Name = "btnImpianto_Locale"
@@ -1209,7 +1209,7 @@ Partial Class frmMainImpianti
         '
         'btnHome_Nuovo
         '
-        Me.btnHome_Nuovo.Image = Global.My.Resources.Resources.radiatore_impianto_24
+        Me.btnHome_Nuovo.Image = Global.TERMOLOG.My.Resources.Resources.radiatore_impianto_24
         Me.btnHome_Nuovo.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
         Me.btnHome_Nuovo.Name = "btnHome_Nuovo"
         Me.btnHome_Nuovo.SubItemsExpandWidth = 14
@@ -1326,7 +1326,7 @@ Partial Class frmMainImpianti
         Me.ApplicationButton2.ForeColor = System.Drawing.Color.Black
         Me.ApplicationButton2.HotFontBold = True
         Me.ApplicationButton2.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
-        Me.ApplicationButton2.Image = Global.My.Resources.Resources.A16locale
+        Me.ApplicationButton2.Image = Global.TERMOLOG.My.Resources.Resources.A16locale
         Me.ApplicationButton2.ImageFixedSize = New System.Drawing.Size(16, 16)
         Me.ApplicationButton2.ImagePaddingHorizontal = 0
         Me.ApplicationButton2.ImagePaddingVertical = 1

@@ -239,8 +239,8 @@ Namespace TERMOLOG.Impianti.Elementi
                         ' loaded from the combined path. Path.Combine returns the setting
                         ' unchanged when it is an absolute path, and only then are both the same
                         ' file.
-                        If System.IO.File.Exists(My.Settings.gb_AnagraficaLogoGrafico) Then
-                            Dim logo As String = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_ArchiviImmagini, My.Settings.gb_AnagraficaLogoGrafico)
+                        If System.IO.File.Exists(Global.My.Settings.gb_AnagraficaLogoGrafico) Then
+                            Dim logo As String = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_ArchiviImmagini, Global.My.Settings.gb_AnagraficaLogoGrafico)
                             Dim w As Integer
                             Dim MyImageLogo As New TXTextControl.Image(logo, w)
                             MyImageLogo.Sizeable = False
