@@ -10,5 +10,9 @@ Namespace DevComponents.DotNetBar
         ' named by 021's designers (the thermal-bridge window, the archive viewer)
         EnableStyles = 8
         ColorScheme = 16
+        ' named by part 021 (Termolog)
+        BackColor = 32
+        ForeColor = 64
+        Colors = 96
     End Enum
 End Namespace
