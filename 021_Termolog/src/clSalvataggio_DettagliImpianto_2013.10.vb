@@ -42,7 +42,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
           ' The DB and XML generator lists are linked through GUID_XML. The XML object supplies
           ' the category, services and ids used to look up CSV rows.
           Dim g As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(g_db.GUID_XML)
-          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA) Then
+          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
             If (g.Serve_H) Then
               'CARICA VALORI:
               Dim caldaia As clGeneratore_Biomassa = g
@@ -142,7 +142,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
       For Each ct As cl_CentraleTermica In Me.CentraliTermiche
         For Each g_db As clGeneratore_DB In ct.generatori_DB
           Dim g As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(g_db.GUID_XML)
-          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA) Then
+          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
             If (g.Serve_H OrElse g.Serve_W) Then
               'CARICA VALORI:
               Dim caldaia As clGeneratore_Biomassa = g
@@ -273,7 +273,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
       For Each ct As cl_CentraleTermica In Me.CentraliTermiche
         For Each g_db As clGeneratore_DB In ct.generatori_DB
           Dim g As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(g_db.GUID_XML)
-          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA) Then
+          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
             If (g.Serve_H OrElse g.Serve_W) Then
               'CARICA VALORI:
               Dim caldaia As clGeneratore_Biomassa = g
@@ -389,7 +389,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
           Dim g As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(g_db.GUID_XML)
           ' Unlike the other sections, this one filters on a heating service rather than on the
           ' Serve_H and Serve_W flags.
-          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA AndAlso g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H) Then
+          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA AndAlso g.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H) Then
             'CARICA VALORI:
             Dim caldaia As clGeneratore_Biomassa = g
             If (caldaia.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.POST) Then
@@ -448,7 +448,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
       For Each ct As cl_CentraleTermica In Me.CentraliTermiche
         For Each g_db As clGeneratore_DB In ct.generatori_DB
           Dim g As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(g_db.GUID_XML)
-          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA) Then
+          If (g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
             If (g.Serve_H OrElse g.Serve_W) Then
               'CARICA VALORI:
               Dim caldaia As clGeneratore_Biomassa = g

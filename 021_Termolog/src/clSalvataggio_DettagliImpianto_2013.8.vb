@@ -52,7 +52,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
                         ' Only the two electric compression heat pump categories are processed.
                         ' Every other generator is skipped.
-                        If g_xml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_elettrico_a_compressione_DX OrElse g_xml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_elettrico_a_compressione_SOLOH Then
+                        If g_xml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse g_xml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
 
                             Dim g_cal As New clGeneratore_Calcolo_2013(g_xml.ID)
 

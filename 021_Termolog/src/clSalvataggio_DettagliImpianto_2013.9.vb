@@ -36,7 +36,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
           Dim gene_xml As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(gen_db.GUID_XML)
           ' Only gas and fossil-fuel generators are filled here. Other categories stay out of
           ' generatori_CALCOLO.
-          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.E_CATEGORIA_GENERATORE_GAS_O_COMBUSTIBILI_FOSSILI Then
+          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             If gene_xml.Serve_H Then
               ' This implicit narrowing relies on the category check above, which means the object
               ' is a clGeneratore_Gas_CombustibileFossile.
@@ -125,7 +125,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
       For Each ct As cl_CentraleTermica In CentraliTermiche
         For Each gen_db As clGeneratore_DB In ct.generatori_DB
           Dim gene_xml As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(gen_db.GUID_XML)
-          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.E_CATEGORIA_GENERATORE_GAS_O_COMBUSTIBILI_FOSSILI Then
+          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             ' This block accepts generators that serve H or W, unlike the complete-method block,
             ' which needs H.
             If gene_xml.Serve_H OrElse gene_xml.Serve_W Then
@@ -219,7 +219,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
       For Each ct As cl_CentraleTermica In CentraliTermiche
         For Each gen_db As clGeneratore_DB In ct.generatori_DB
           Dim gene_xml As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(gen_db.GUID_XML)
-          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.E_CATEGORIA_GENERATORE_GAS_O_COMBUSTIBILI_FOSSILI Then
+          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             If gene_xml.Serve_H OrElse gene_xml.Serve_W Then
               Dim gene_xml_g As clGeneratore_Gas_CombustibileFossile = gene_xml
               If gene_xml_g.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.METODO_DI_CALCOLO_PERDITE Then
@@ -293,7 +293,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
       For Each ct As cl_CentraleTermica In CentraliTermiche
         For Each gen_db As clGeneratore_DB In ct.generatori_DB
           Dim gene_xml As clGeneratoreBase_XML = ct.generatori_XML.FindByGUID_XML(gen_db.GUID_XML)
-          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.E_CATEGORIA_GENERATORE_GAS_O_COMBUSTIBILI_FOSSILI Then
+          If gene_xml.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             ' Warm-air generators are chosen by service type rather than by Serve_H, and only outH
             ' is filled for them.
             If gene_xml.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
