@@ -248,7 +248,7 @@ Partial Public Class frm_Progetta
         If TabControlAdvMain.SelectedTab Is TabPageAdvRC Then
             ' The calculation scheme is regenerated automatically unless the user-defined scheme
             ' is ticked.
-            If chkOrario_SchemaUtente.Checked = False Then MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.automatico)
+            If chkOrario_SchemaUtente.Checked = False Then MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO)
             generaNodiDiCalcolo()
         End If
         ' The material tree is filled lazily on the first visit to index 1, then glass-specific

@@ -128,13 +128,13 @@ Partial Public Class frm_Progetta
         ' outside 0 to 2, including -1 when nothing is selected, gives downward flow.
         Select Case cmbDisposizione.SelectedIndex
             Case 0
-                If cmbTipo.Text = "Copertura" Then Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Ascendente Else Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Orizzontale
+                If cmbTipo.Text = "Copertura" Then Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.ASCENDENTE Else Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.ORIZZONTALE
             Case 1
-                Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Discendente
+                Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.DISCENDENTE
             Case 2
-                Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Ascendente
+                Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.ASCENDENTE
             Case Else
-                Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Discendente
+                Return Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.DISCENDENTE
         End Select
 
     End Function
@@ -198,14 +198,14 @@ Partial Public Class frm_Progetta
                     Dim Ri As Double
 
                     Select Case dirFlusso
-                        Case Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Ascendente
+                        Case Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.ASCENDENTE
                             Ri = Math.Max(1.95, 0.025 / d)
 
-                        Case Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Orizzontale
+                        Case Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.ORIZZONTALE
 
                             Ri = Math.Max(CDbl(0.12 * d ^ -0.44), 0.025 / d)
 
-                        Case Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.Verso_Discendente
+                        Case Archivi.Elementi.Opaca.E_DIREZIONE_FLUSSO.DISCENDENTE
                             Ri = Math.Max(1.25, 0.025 / d)
 
                     End Select
@@ -385,11 +385,11 @@ Partial Public Class frm_Progetta
 
         Select Case cmbDisposizione.Text.ToLower
             Case "Verticale".ToLower
-                p_DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale
+                p_DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
             Case Else
                 ' Here any disposition other than "Verticale" maps to orizzontale, including
                 ' "Inclinata".
-                p_DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.orizzontale
+                p_DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
         End Select
 
         Dim vuoti As Integer
@@ -422,11 +422,11 @@ Partial Public Class frm_Progetta
         ' unchanged.
         Select Case cmbDisposizione.Text
             Case "Orizzontale"
-                p_Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.orizzontale
+                p_Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
             Case "Verticale"
-                p_Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale
+                p_Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
             Case "Inclinata"
-                p_Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Inclinata
+                p_Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA
         End Select
 
     End Sub

@@ -64,11 +64,11 @@ Private Sub Calcolo_VerificaGlaser()
     ' If the text matches none of these cases, Orientamento keeps its previous value.
     Select Case cmbDisposizione.Text
       Case "Orizzontale"
-        .Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Orizzontale
+        .Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
       Case "Verticale"
-        .Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Verticale
+        .Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
       Case "Inclinata"
-        .Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Inclinata
+        .Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA
     End Select
   End With
 
@@ -148,7 +148,7 @@ Private Sub Calcolo_VerificaGlaser()
     Dim Formato As StringFormat
     ' And binds tighter than Or, so this reads (Parete And Orizzontale) Or Pilastro Or Trave. In
     ' those cases the layers are listed in reverse, from the last interface back to interface 0.
-    If p_Struttura.Tipo.ToLower = "Parete".ToLower And p_Struttura.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Orizzontale Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Pilastro Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Trave Then
+    If p_Struttura.Tipo.ToLower = "Parete".ToLower And p_Struttura.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Pilastro Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Trave Then
       Dim stratoT As New DrawTemperatura.Strato(p_VerificaDiGlaser.TemperaturaStrato(MeseSelezionato, p_DisegnoOpaca.Materiali.Count), 0)
       stratoT.SpessoreInmm = 0
       DrawTemperaturaOpaca.Strati.Add(stratoT)
@@ -178,7 +178,7 @@ Private Sub Calcolo_VerificaGlaser()
     End If
     ' Evaluated as Verticale Or (Inclinata And Not (Parete Or Copertura)). In that case the
     ' profile runs along the box height, with a 10% margin at each end for the arrows.
-    If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Verticale Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Inclinata And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
+    If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
       WidthFreccia = p_DisegnoOpaca.BoxDisegno.Height * 0.1
       DrawTemperaturaOpaca.Disegna(contesto.Graphics, p_DisegnoOpaca.BoxDisegno.Left, p_DisegnoOpaca.BoxDisegno.Top + WidthFreccia, p_DisegnoOpaca.BoxDisegno.Height - 2 * WidthFreccia, scalaplot, False)
     Else
@@ -199,7 +199,7 @@ Private Sub Calcolo_VerificaGlaser()
     ' Tab 2 shows both profiles. The pressure scale is drawn at the same coordinates, so the
     ' temperature scale is skipped there to avoid overlap.
     If Not Me.TabControlAdvGlaser.SelectedIndex = 2 Then
-      If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Verticale Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Inclinata And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
+      If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
         ' Demo builds draw the profiles without the numeric scale.
         If Not Programma.VersioneDEMO Then Temperatura.Disegna(contesto.Graphics, (p_DisegnoOpaca.BoxDisegno.Left / 2 - 7), p_DisegnoOpaca.BoxDisegno.Top + WidthFreccia, WidthTemperature, p_DisegnoOpaca.BoxDisegno.Height - 2 * WidthFreccia, scalaplot, True)
       Else
@@ -227,7 +227,7 @@ Private Sub Calcolo_VerificaGlaser()
       If .PVapMax < .PVapMin Then .PVapMax = .PVapMin + 500
       Dim dt As Single = .TMax - .TMin
     End With
-    If p_Struttura.Tipo.ToLower = "Parete".ToLower And p_Struttura.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Orizzontale Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Pilastro Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Trave Then
+    If p_Struttura.Tipo.ToLower = "Parete".ToLower And p_Struttura.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Pilastro Or p_Struttura.TipoOpaca = Opaca.E_TIPO.Trave Then
       Dim strato As New DrawPressione.Strato
       strato.PressioneVapore = p_VerificaDiGlaser.PressioneVaporeStrato(MeseSelezionato, p_DisegnoOpaca.Materiali.Count)
       strato.PressioneSaturazione = p_VerificaDiGlaser.PressioneSaturazioneStrato(MeseSelezionato, p_DisegnoOpaca.Materiali.Count)
@@ -260,7 +260,7 @@ Private Sub Calcolo_VerificaGlaser()
       DiPressioneOpaca.Strati.Add(strato2)
     End If
 
-    If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Verticale Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Inclinata And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
+    If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
       WidthFreccia = p_DisegnoOpaca.BoxDisegno.Height * 0.1
       DiPressioneOpaca.Disegna(contesto.Graphics, p_DisegnoOpaca.BoxDisegno.Left, p_DisegnoOpaca.BoxDisegno.Top + WidthFreccia, p_DisegnoOpaca.BoxDisegno.Height - 2 * WidthFreccia, scalaplot, False)
     Else
@@ -281,7 +281,7 @@ Private Sub Calcolo_VerificaGlaser()
       .FormatoTesto = "#,##0"
       .Colore = Color.FromArgb(64, 64, 64)
     End With
-    If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Verticale Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Inclinata And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
+    If p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And Not (p_DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or p_DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower) Then
       If Not Programma.VersioneDEMO Then pressione.Disegna(contesto.Graphics, (p_DisegnoOpaca.BoxDisegno.Left / 2 - 7), p_DisegnoOpaca.BoxDisegno.Top + WidthFreccia, WidthTemperature, p_DisegnoOpaca.BoxDisegno.Height - 2 * WidthFreccia, scalaplot, True)
     Else
       If Not Programma.VersioneDEMO Then pressione.DisegnaOrizzontale(contesto.Graphics, p_DisegnoOpaca.BoxDisegno.Left + WidthFreccia, p_DisegnoOpaca.BoxDisegno.Top - WidthFreccia - 14, p_DisegnoOpaca.BoxDisegno.Width - 2 * WidthFreccia, WidthTemperature, scalaplot, False)

@@ -182,19 +182,19 @@ Partial Public Class frm_Progetta
     ''' </summary>
     Private Sub btnCalcolaRC_Interna_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalcolaRC_Interna.Click
 
-        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.INTERNA)
+        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.INTERNO)
 
     End Sub
 
     Private Sub btnCalcolaRC_esterna_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalcolaRC_esterna.Click
 
-        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.ESTERNA)
+        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.ESTERNO)
 
     End Sub
 
     Private Sub btnCalcolaRC_distribuita_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalcolaRC_distribuita.Click
 
-        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.DISTRIBUITO)
+        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.NONISOLATA)
 
     End Sub
 
@@ -206,7 +206,7 @@ Partial Public Class frm_Progetta
 
     Private Sub btnCalcolaRC_ie_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalcolaRC_ie.Click
 
-        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.INTERCAPEDINE)
+        MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.IE)
 
     End Sub
 
@@ -319,9 +319,9 @@ Partial Public Class frm_Progetta
         ' Any disposition other than "verticale", empty included, draws as horizontal.
         Select Case cmbDisposizione.Text.ToLower
             Case "verticale"
-                p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.VERTICALE
+                p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
             Case Else
-                p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.ORIZZONTALE
+                p_DisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
         End Select
         p_DisegnoOpaca.Materiali = p_Struttura.Materiali
 
