@@ -49,6 +49,8 @@ Public Class frmView
         VENTILOCONVETTORI = 11
         RIPARTITORI = 12
         VALVOLE_TERMOSTATICHE = 13
+        ' named by part 012 (the condominium's archive button): no category chosen, as PAVIMENTO
+        LIBERO = 14
     End Enum
 
 #Region "Oggetti"
