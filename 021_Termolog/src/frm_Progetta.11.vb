@@ -158,7 +158,7 @@ Partial Public Class frm_Progetta
             Case "Vetro"
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.vetro)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE)
             Case "Pavimento", "Soffitto"
                 cmbDisposizione.SelectedIndex = 0
                 cmbColore.SelectedIndex = -1
@@ -259,7 +259,7 @@ Partial Public Class frm_Progetta
         End If
         If TabControlAdvMain.SelectedTab Is TabPageAdvDocumenti Then
             Interfaccia_CreaDocumentiAssociati()
-            CtrDocs1.Mostra(IDStruttura, nomeDb, Documenti.E_ELEMENTO.struttura_pacchetto)
+            CtrDocs1.Mostra(IDStruttura, nomeDb, Documenti.E_ELEMENTO.E_OPACHE)
         End If
         If TabControlAdvMain.SelectedTab Is TabPageAdvCAM Then
             Struttura_SistemaRighe()

@@ -98,7 +98,7 @@ Partial Public Class frm_Progetta
         canvas.Clear(Color.White)
 
         ' Structures in contact with the ground get no checks.
-        If VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = E_VERSO.Aderente_a_terra Then
+        If VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = E_VERSO.TERRENO Then
             Exit Sub
         End If
 

@@ -379,7 +379,7 @@ Partial Public Class frm_Progetta
                 ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Cassonetto, , False, False)
 
             Case "Vetro"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Vetro, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.E_ELEMENTOTRASPARENTE, , False, False)
             Case "Pavimento"
                 ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Pavimento, , False, False)
             Case "Soffitto"

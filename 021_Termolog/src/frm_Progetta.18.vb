@@ -383,19 +383,19 @@ Partial Public Class frm_Progetta
         ' category as horizontal or inclined walls.
         Select Case cmbTipo.Text
             Case "Vetro"
-                Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.VETRO
+                Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Vetro_Legge192
             Case "Parete"
                 If cmbDisposizione.Text.ToLower() = "orizzontale" Or cmbDisposizione.Text.ToLower() = "inclinata" Then
-                    Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PARETE_ORIZZONTALE
+                    Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                 Else
-                    Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PARETE_VERTICALE
+                    Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                 End If
             Case "Pavimento"
                 Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTO
             Case "Soffitto"
-                Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.SOFFITTO_Piano
+                Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
             Case "Copertura"
-                Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PARETE_ORIZZONTALE
+                Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
             Case "Porta"
                 Categoria = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PORTA
             Case "Cassonetto"

@@ -33,25 +33,25 @@ Partial Public Class frm_Progetta
         ' Any other type leaves _cat at the enum's zero value.
         Select Case cmbTipo.Text
             Case "Vetro"
-                _cat = ULimiteStruttura.Enum_CategoriaStruttura.Vetro
+                _cat = ULimiteStruttura.Enum_CategoriaStruttura.Vetro_Legge192
 
             Case "Parete"
                 ' Horizontal or sloped walls are checked against the roof limit; every other wall
                 ' uses the wall limit.
                 If cmbDisposizione.Text.ToLower = "orizzontale" Or cmbDisposizione.Text.ToLower = "inclinata" Then
-                    _cat = ULimiteStruttura.Enum_CategoriaStruttura.Coperture
+                    _cat = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                 Else
-                    _cat = ULimiteStruttura.Enum_CategoriaStruttura.MuriScaleCantine
+                    _cat = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                 End If
 
             Case "Pavimento"
-                _cat = ULimiteStruttura.Enum_CategoriaStruttura.PavimentoSuSpazioNonRiscaldato
+                _cat = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
 
             Case "Soffitto"
-                _cat = ULimiteStruttura.Enum_CategoriaStruttura.SoffittoSottoTerrazzo
+                _cat = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
 
             Case "Copertura"
-                _cat = ULimiteStruttura.Enum_CategoriaStruttura.Coperture
+                _cat = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
 
             Case "Porta"
                 _cat = ULimiteStruttura.Enum_CategoriaStruttura.Porta
@@ -67,7 +67,7 @@ Partial Public Class frm_Progetta
 
         'Verso
         _limite.Verso = ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text)
-        If _limite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Coperture OrElse _limite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SoffittoSottoTerrazzo Then
+        If _limite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura OrElse _limite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto Then
             If _limite.Verso = ClGlobal.E_VERSO.ZNR_Riscaldata Then
                 'in questi casi è uguale a zona NON riscaldata perchè sopra alla zona non riscaldata c'è sempre e comunque un ambiente generico
                 _limite.Verso = 0

@@ -238,7 +238,7 @@ Partial Public Class frm_Progetta
         If CtrDocs1 IsNot Nothing Then Exit Sub
         Me.CtrDocs1 = New ctrDocs
         Me.CtrDocs1.BackColor = System.Drawing.Color.White
-        Me.CtrDocs1.Elemento = Documenti.E_ELEMENTO.Opache
+        Me.CtrDocs1.Elemento = Documenti.E_ELEMENTO.E_OPACHE
         Me.CtrDocs1.IdElemento = 0
         Me.CtrDocs1.Name = "CtrDocs1"
         Me.CtrDocs1.NomeDB = Nothing

@@ -75,11 +75,11 @@ Partial Public Class frm_Progetta
         ' colour.
         Select Case cmbColore.SelectedIndex
             Case 0
-                mio.Colore = Sfasamento_Calcolo.E_COLORE.CHIARO
+                mio.Colore = Sfasamento_Calcolo.E_COLORE.E_CHIARO
             Case 1
-                mio.Colore = Sfasamento_Calcolo.E_COLORE.MEDIO
+                mio.Colore = Sfasamento_Calcolo.E_COLORE.E_MEDIO
             Case 2
-                mio.Colore = Sfasamento_Calcolo.E_COLORE.SCURO
+                mio.Colore = Sfasamento_Calcolo.E_COLORE.E_SCURO
         End Select
 
         'boolcalcolairraggiamento

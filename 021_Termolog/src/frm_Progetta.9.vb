@@ -752,7 +752,7 @@ Partial Public Class frm_Progetta
             'Allego il documento+
             If Not CtrDocs1 Is Nothing Then
                 CtrDocs1.NomeDB = nomeDb
-                CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.OPACA
+                CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.E_OPACHE
                 CtrDocs1.IdElemento = IDStruttura
                 CtrDocs1.Registra()
 

@@ -1754,7 +1754,7 @@ Partial Class frm_Progetta
         resources.ApplyResources(Me.txtCostoIVA, "txtCostoIVA")
         Me.txtCostoIVA.Name = "txtCostoIVA"
         Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.SenzaDecimali
+        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
         Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoIVA.ValoreMaxValidazione = 0
         Me.txtCostoIVA.ValoreMinValidazione = 0
@@ -1781,7 +1781,7 @@ Partial Class frm_Progetta
         resources.ApplyResources(Me.txtCostoNonMite, "txtCostoNonMite")
         Me.txtCostoNonMite.Name = "txtCostoNonMite"
         Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.SenzaDecimali
+        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
         Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoNonMite.ValoreMaxValidazione = 0
         Me.txtCostoNonMite.ValoreMinValidazione = 0
@@ -1808,7 +1808,7 @@ Partial Class frm_Progetta
         resources.ApplyResources(Me.txtCostoMite, "txtCostoMite")
         Me.txtCostoMite.Name = "txtCostoMite"
         Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.SenzaDecimali
+        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
         Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoMite.ValoreMaxValidazione = 0
         Me.txtCostoMite.ValoreMinValidazione = 0
@@ -1882,7 +1882,7 @@ Partial Class frm_Progetta
         resources.ApplyResources(Me.txtCip, "txtCip")
         Me.txtCip.Name = "txtCip"
         Me.txtCip.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtCip.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.SenzaDecimali
+        Me.txtCip.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
         Me.txtCip.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCip.ValoreMaxValidazione = 0
         Me.txtCip.ValoreMinValidazione = 0
