@@ -25,6 +25,20 @@ Public Class PonteTests
         End Try
     End Sub
 
+    <Fact> Sub Visualizzatore_elenca_i_progetti_e_certificati_della_cartella()
+        Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(d)
+        For Each nome In {"casa.relx", "ufficio.cerx", "note.txt"}
+            IO.File.WriteAllText(IO.Path.Combine(d, nome), "")
+        Next
+        Using f As New Termolog.frmViewr With {.Folder = d}
+            f.Show()
+            Dim elenco = Controllo(Of System.Windows.Forms.ListView)(f, "ListView1")
+            Assert.Equal({"casa.relx", "ufficio.cerx"}, elenco.Items.Cast(Of System.Windows.Forms.ListViewItem).Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+            Assert.Equal(1, elenco.SelectedItems.Count)
+        End Using
+    End Sub
+
     <Fact> Sub Risultati_del_calcolo_di_progetto_salvati_e_ricaricati_per_unita_immobiliare()
         Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(d)
