@@ -29,6 +29,48 @@ Public Class ClGlobal
         Legge90_EDIFICIO_RIFERIMENTO_Legge90 = 3
         ' named by part 012 (heat accounting)
         PREVENTIVO = 6
+        ' named by 021's UNI/TS 11300 calculation
+        STANDARD = 7
+        validazione = 8
+        ScenarioMigliorato = 9
+        verifiche = 10
+        DlgRegionale199Calabria = 11
+        energetico = 12
+        richiestaflusso = 13
+        richiestaservizio = 14
+        eseguiCalcolo_libero = 15
+        AREA_MINIMA_NECESSARIA = 16
+        SOLO_INVOLUCRO = 17
+        CERTIFICAZIONE_QGn_OUT = 18
+        ANALISI = 19
+        CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA = 20
+        CLIMATIZZAZIONE_ESTIVA_CERTIFICAZIONE = 21
+        CLIMATIZZAZIONE_ESTIVA = 22
+        DOMANDASTANDARD_e_ECOBONUS = 23
+        ASHRAE11300 = 24
+        _0_Verifica = 25
+        CONSUMI_GLOBALI = 26
+        INIZIALIZZA = 27
+        SOLO_ED_RIFERIMENTO = 28
+        SOLO_ED_PROGETTO = 29
+        INVOLUCRO_2013 = 30
+        NienteDasaCalcolare = 31
+        RELAMPING_DI_ILLUMINAZIONE = 32
+        DIAGNOSI = 33
+        NeutraAgnostica = 34
+        ClasseProgetto = 35
+        Certificazione_AE = 36
+        Certificazione_Conforme = 37
+        Certificazione_Statico = 38
+        RelazioneTecnica = 39
+        PianoManutenzione = 40
+        immobile_ambiente = 41
+        Tutto = 42
+        CERT_AMB = 43
+        CALCOLO_DI_VERIFICA = 44
+        CALCOLO_DI_PROGETTO = 45
+        CERTIFICAZIONE_ENERGETICA_CLIMA = 46
+        DIAGNOSI_ENERGETICA = 47
     End Enum
 
     Public Enum E_QUANTO_CALCOLO
@@ -37,6 +79,15 @@ Public Class ClGlobal
         Una_Unita_Immobiliare
         ' named by part 017 (the plant window)
         invernale = 3
+        ' named by 021's UNI/TS 11300 calculation
+        EpiX = 4
+        INVOLUCRO = 5
+        NUMERICO = 6
+        RESIDENZIALE = 7
+        CERTIFICAZIONE = 8
+        None = 9
+        AMBIENTE_MULTIPLO = 10
+        LEGGE_90 = 11
     End Enum
 
 
@@ -73,6 +124,9 @@ Public Class ClGlobal
         OVEST = 22
         SUD = 23
         ORIZZONTALE = 24
+        ' named by 021's UNI/TS 11300 calculation
+        SCALA_CONDOMINIALE = 25
+        GARAGE = 26
     End Enum
 
     Public Enum E_SERVIZIO

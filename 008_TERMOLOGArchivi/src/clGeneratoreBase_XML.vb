@@ -95,6 +95,10 @@ Public Class clGeneratoreBase_XML
         Utenze_non_termiche = 20
         ' named by part 024 (PDC)
         MacchineFrigorifere = 21
+        ' named by 021's UNI/TS 11300 calculation
+        SCAMBIATORE_DI_CALORE = 22
+        RecuperoTermodinamico = 23
+        SCAMBIO_TERMICO_PER_USI_PRODUTTIVI = 24
     End Enum
 
     ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>

@@ -305,6 +305,9 @@ Partial Public Class clPompaDiCalore
         Terreno = 8
         ' named by part 014 (SOSTENIBILITA)
         Elettrica = 9
+        ' named by 021's UNI/TS 11300 calculation
+        GPL_Elettrica = 10
+        Gas_Metano_Elettrica = 11
     End Enum
 
     Public Enum E_FonteEnergia_Fluido
@@ -355,6 +358,11 @@ Partial Public Class clPompaDiCalore
         A_carichi_parziali = 1
         On_off = 2
         Modulante = 3
+        ' named by 021's UNI/TS 11300 calculation
+        RAFF_MULTISPLIT_INVERT = 4
+        RAFF_MONOSPLIT_INVERTER = 5
+        A_velocita_singola = 6
+        A_2_velocita = 7
     End Enum
 
     Public Enum E_ScopoPompa

@@ -221,6 +221,10 @@ Partial Public Class clProgetto
         manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro
         ' named by part 014 (SOSTENIBILITA)
         Nessuno = 24
+        ' named by 021's UNI/TS 11300 calculation
+        Riqualificazione_a_2_stelle = 25
+        Riqualificazione_a_3_stelle = 26
+        AttoEdilizio = 27
     End Enum
 
     ''' <summary>

@@ -459,6 +459,10 @@ Public Class clProprietaProgetto
         PAV_STRUT = 51
         PORT = 52
         FIN = 53
+        ' named by 021's UNI/TS 11300 calculation
+        STRUTTURA_TRASPARENTE_O_OPACA = 54
+        L_Disperdente = 55
+        L_Generico = 56
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

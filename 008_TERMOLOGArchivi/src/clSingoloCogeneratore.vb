@@ -768,6 +768,8 @@ Public Class clSingoloCogeneratore
     Public Enum E_ModoFunzionamento As Integer
         OnOff = 0
         Modulante = 1
+        ' named by 021's UNI/TS 11300 calculation
+        SINGOLO_COMPONENTE = 2
     End Enum
 
     Public Enum E_TipoAccumulo As Integer

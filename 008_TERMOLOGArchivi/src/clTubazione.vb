@@ -17,6 +17,16 @@ Public Class clTubazione
 		Tubazione_singola_incassata_nella_muratura_o_interrata = 4
 		Tubazione_in_coppia_incassata_nella_muratura_o_interrata = 5
 		Isolata_precalcolata = 6
+		' named by 021's UNI/TS 11300 calculation
+		Rame = 7
+		Inox = 8
+		StratoIsolanteIsolato = 9
+		StratoIsolanteNudo = 10
+		InterratoIsolato = 11
+		InterratoNudo = 12
+		InterratoNudoPonderaMagnetiche = 13
+		InterratoIsolatoPondereMagnetiche = 14
+		PrecalcolateIsolate = 15
 	End Enum
 
 	Public Enum E_Disposizione_2013
@@ -32,6 +42,20 @@ Public Class clTubazione
 		In_centrale_termica = 9
 		Incassata_isolata_esterno_ambienti_non_climatizzati = 10
 		Incassata_non_isolata_esterno_ambienti_non_climatizzati = 11
+		' named by 021's UNI/TS 11300 calculation
+		Interno = 12
+		Sotterraneo = 13
+		Parete_Fredda = 14
+		Intercapedine = 15
+		Esterno_Non_Isolato = 16
+		Sospeso = 17
+		Tipo1 = 18
+		Tipo2 = 19
+		Tipo3 = 20
+		Esterno_Isolato = 21
+		ControTerra = 22
+		Esterno_Isolato_limitazione_Krh = 23
+		Esterno_Non_Isolato_limitazione_Krh = 24
 	End Enum
 
 	Public Enum E_CALCOLO_TETA_ATTRAVERSO
@@ -39,6 +63,11 @@ Public Class clTubazione
 		Zone_non_Riscaldate_Serre = 1
 		Esterno = 2
 		Esterno_piu_5 = 3
+		' named by 021's UNI/TS 11300 calculation
+		TipoA = 4
+		TipoB = 5
+		TipoC = 6
+		TipoD = 7
 	End Enum
 
 	Public Enum E_APPARTENENZA_2013

@@ -654,11 +654,16 @@ Public Class clTubazione_Aria
 	Public Enum E_APPARTENENZA
 		Di_Utenza_Secondario = 0
 		Di_SI = 1
+		' named by 021's UNI/TS 11300 calculation
+		NON_DEFINITA = 2
 	End Enum
 
 	Public Enum E_Tipologia
 		Condotta_di_estrazione = 0
 		Condotta_di_immissione = 1
+		' named by 021's UNI/TS 11300 calculation
+		PrimarioRamificato = 2
+		PrimarioAnulare = 3
 	End Enum
 
 	Public Enum E_Applicazioni
@@ -668,6 +673,9 @@ Public Class clTubazione_Aria
 		Uffici_aperti_ristoranti_e_banche = 3 '5.5
 		Bar_e_magazzini = 4
 		Industrie = 5
+		' named by 021's UNI/TS 11300 calculation
+		ALTRO = 6
+		Manuale = 7
 	End Enum
 
 	''' <summary>
@@ -681,12 +689,22 @@ Public Class clTubazione_Aria
 		Locale_interno_non_climatizzato_H = 3							'Se l'aria è in movimento dentro la condotta
 		Locale_interno_non_climatizzato_3m_C = 4
 		Locale_interno_non_climatizzato_6m_C = 5                        'Se l'aria è resa immobile dentro la condotta
+		' named by 021's UNI/TS 11300 calculation
+		INCASSATA_PARETE = 6
+		Parallelo = 7
+		a_vista = 8
+		su_tetto = 9
+		in_traccia_in_aderenza_su_superficie_controterra = 10
+		in_traccia_all_interno_di_superficie_controterra = 11
 	End Enum
 
 	Public Enum E_Colorazione_Canale
 		Chiaro = 0
 		Medio = 1
 		Scuro = 2
+		' named by 021's UNI/TS 11300 calculation
+		SENZA_CLASSIFICAZIONE = 3
+		[Default] = 4
 	End Enum
 
 

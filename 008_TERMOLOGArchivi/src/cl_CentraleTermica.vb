@@ -13,6 +13,8 @@ Public Class cl_CentraleTermica
         HC = 4
         HCW = 5
         NC = 6
+        ' named by 021's UNI/TS 11300 calculation
+        COGENERATORE = 7
     End Enum
 
     Public Sub New(ByVal _Servizio As E_SERVIZIO_Centrale_Termica)

@@ -56,6 +56,12 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
         Ventilconvettori_2013 = 9
         Bocchette_in_sistemi_ad_aria_calda_2013 = 10
 
+        ' named by 021's UNI/TS 11300 calculation
+        Trave_attiva = 11
+        finestraDiImpianto = 12
+        sottofinestraDiImpianto = 13
+        Pannello_radiante_su_SOFFITTO_Presenza_mobilio_VENTILATO = 14
+        Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato = 15
     End Enum
     ''' <summary>
     ''' Terminal types for rooms under 4 m; saved by number, like the enum above.
@@ -83,6 +89,10 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
         Riscaldatori_ad_infrarossi_2013 = 10
         Bocchette_in_sistemi_ad_aria_calda_Diretto = 11
 
+        ' named by 021's UNI/TS 11300 calculation
+        finestraDiImpianto = 12
+        sottofinestraDiImpianto = 13
+        Trave_attiva = 14
     End Enum
 
 #End Region

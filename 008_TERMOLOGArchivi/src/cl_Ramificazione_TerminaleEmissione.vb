@@ -165,6 +165,11 @@ Public Class cl_Ramificazione_TerminaleEmissione
     Valvola_modulante_con_circuito_di_bypass
     Valvola_miscelatrice_sulla_mandata
     Valvola_deviatrice_sul_ritorno
+      ' named by 021's UNI/TS 11300 calculation
+      SIMMETRICA = 6
+      LINEARE = 7
+      EQUI_PERCENTUALE = 8
+      PROPOREVLARIX = 9
   End Enum
   Public Shared Function MODULANTE_CARATTERISTICA_VALVOLA_DaStringAEnum(ByVal E As String) As E_MODULANTE_CARATTERISTICA_VALVOLA
         On Error Resume Next
@@ -249,6 +254,9 @@ Public Class cl_Ramificazione_TerminaleEmissione
     ON_OFF
     MODULANTE_SU_VENTILATORE
     PORTATA_TEMPERATURA_COSTANTI
+      ' named by 021's UNI/TS 11300 calculation
+      PRESCRITTA = 4
+      TERMOSTATO_PWM = 5
   End Enum
   Public Shared Function REGOLAZIONE_DaStringAEnum(ByVal E As String) As E_REGOLAZIONE
         On Error Resume Next

@@ -129,6 +129,11 @@ Public MustInherit Class cl_SistemaImpiantistico
 		' named by part 014 (SOSTENIBILITA)
 		CentraleTermica = 6
 		PompaDiCalore = 7
+		' named by 021's UNI/TS 11300 calculation
+		Riscaldamento = 8
+		raff_immersioni = 9
+		Misto = 10
+		Dissipativo = 11
 	End Enum
 
 	Public Shared Function CreaNome_Default(Edificio As Edificio.Edificio, singoloServizio As clDati.E_SINGOLO_SERVIZIO, Tipologia As E_TIPOLOGIA_Sistema_Impiantistico) As String

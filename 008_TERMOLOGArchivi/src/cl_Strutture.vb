@@ -281,6 +281,9 @@ Public Class cl_MiniEolico
     Public Enum E_TIPO
         MINIEOLICO
         FOTOVOLTAICO
+        ' named by 021's UNI/TS 11300 calculation
+        Wind = 2
+        Tutti = 3
     End Enum
     <XmlAttribute("x1")>
     Public Property Nome As String = ""

@@ -428,6 +428,8 @@ Public Class cl_Accumulo
 		Accumulo_di_sistema_solare_termico = 5
 		' named by part 024 (PDC)
 		REALE = 6
+		' named by 021's UNI/TS 11300 calculation
+		STANDARD = 7
 	End Enum
 
 End Class

@@ -673,7 +673,7 @@ Partial Public Class cl11300_2017
                         'PRIMO ALGORITMO - FUNZIONAMENTO CON DATO PUNTUALE DI UTILIZZO EVENTUALE COIL NON A TUTTA ARIA ESTERNA
 
                         'SEMPRE VERDE - solo il primo e uso uhr
-                        PortataAria = ZR.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riciclo, RAMI.listaGUID_PortateAriaMeccaniche(0), IDAT_VentilazioneDAL)
+                        PortataAria = ZR.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, RAMI.listaGUID_PortateAriaMeccaniche(0), IDAT_VentilazioneDAL)
 
                         ' Only the first linked flow is read, as the Riciclo service. Its fc_ve is
                         ' one value for all months, so the monthly change comes only from the

@@ -356,7 +356,7 @@ Ese_Analisi:
         Dim IDStrutturaUtilizzato As Integer = disp.IDStruttura
 
         'Capacita PROPRIETA CERTIFICATA 11079-2 2017 - pavimento a contatto col terreno
-        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO_A_CONTATTO_SUOLO_TERRENO Then
+        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
 
             'Bisogna andare a prendere appropriate proprietà della struttura
             Dim ProprietaPavimentoControterra As Archivi.Elementi.Pavimento = dict_STRUTTURE_VERSO_TERRENO(disp.IDStruttura)
@@ -368,7 +368,7 @@ Ese_Analisi:
 
                 With progettoCorrente.IstanzaProprieta.gb_Strutture(i)
 
-                    If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_TRASPARENTE_O_OPACA And (.TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Struttura_P Or .TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Struttura_V_ContattoSuoloTerreno) Then
+                    If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_TRASPARENTE_O_OPACA And (.TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO Or .TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Contro_Terra) Then
                         ' Case-insensitive name match. The first matching structure wins.
                         If .Nome.ToLower = ProprietaPavimentoControterra.PavimentoControterra.ToLower Then
                             IDStrutturaUtilizzato = .id
@@ -390,7 +390,7 @@ Ese_Analisi:
             ' C2 only when the element faces the ground.
             disp.OutINV.C1 = CSng(x.Capacita)
 
-            If disp.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Disperdente_verso_Terreno).ToLower Then
+            If disp.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.TERRENO).ToLower Then
                 disp.OutINV.C2 = CSng(x.Capacita)
             Else
                 disp.OutINV.C2 = 0
@@ -404,7 +404,7 @@ Ese_Analisi:
                 Dim x As Archivi.Sfasamento.Sfasamento_Calcolo = dict_CALCOLO_SFASAMENTO(IDStrutturaUtilizzato)
                 disp.OutINV.C1 = x.Risultati.CapacitaTermica1
 
-                If disp.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Disperdente_verso_Terreno).ToLower Then
+                If disp.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.TERRENO).ToLower Then
                     disp.OutINV.C2 = x.Risultati.CapacitaTermica2
                 Else
                     disp.OutINV.C2 = 0

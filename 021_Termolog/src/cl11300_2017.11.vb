@@ -49,7 +49,7 @@ Partial Public Class cl11300_2017
 
         Select Case Ram_H.enum_Descrizione_Minore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatoriSuParetiInterne
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -86,7 +86,7 @@ Partial Public Class cl11300_2017
             sb.Append("Correzione 'radiatori su parete esterna isolata' rispetto alla T mandata al terminale: ")
             sb.AppendLine(Ram_H.outEMI.correzione_Tmandata)
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatoriSuPareteEsternaIsolata
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -132,8 +132,8 @@ Partial Public Class cl11300_2017
             eta = eta_da_prospetto
 
           ' aria and Convettore share one table row, so changing a value here changes both.
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.aria, _
-            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Convettore
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico, _
+            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -148,7 +148,7 @@ Partial Public Class cl11300_2017
 
             eta = eta_da_prospetto
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.convettoreVentilato
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -172,7 +172,7 @@ Partial Public Class cl11300_2017
           ' Trave_attiva and idroconvettore share one row in this table. In the other table they
           ' have separate rows.
           Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Trave_attiva, _
-            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.idroconvettore
+            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -213,7 +213,7 @@ Partial Public Class cl11300_2017
         ' position is one of three: piano_terra, piano_altro or piano_sottotetto.
         Select Case Ram_H.enum_Descrizione_Maggiore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.radiatori
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -284,7 +284,7 @@ Partial Public Class cl11300_2017
             sb.Append("Correzione 'radiatori su parete esterna isolata' rispetto alla T mandata al terminale: ")
             sb.AppendLine(Ram_H.outEMI.correzione_Tmandata)
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pavimento_BT
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -335,7 +335,7 @@ Partial Public Class cl11300_2017
 
             eta = eta_da_prospetto
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pavimento_AT
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_isolati
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -388,8 +388,8 @@ Partial Public Class cl11300_2017
 
           ' Ventilconvettori and aria share one row. Ventilconvettori has a separate row in the
           ' other table.
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori, _
-            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.aria
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013, _
+            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -491,7 +491,7 @@ Partial Public Class cl11300_2017
 
             eta = eta_da_prospetto
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.idroconvettore
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 

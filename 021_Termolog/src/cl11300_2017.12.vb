@@ -336,7 +336,7 @@ Partial Public Class cl11300_2017
                     ' applies to every month.
                     If Ram_H.listaGUID_PortateAriaMeccaniche.Count > 0 Then
                         'Presa la prima portata servita dal SI
-                        portataMeccanica = ZR.Get_PortataMeccanicaByGUID(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ventilazioneInvernale, Ram_H.listaGUID_PortateAriaMeccaniche(0), stringaGuid)
+                        portataMeccanica = ZR.Get_PortataMeccanicaByGUID(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, Ram_H.listaGUID_PortateAriaMeccaniche(0), stringaGuid)
                         ' If the flow cannot be found under winter ventilation, no Qaux_Wv is
                         ' written and no error is raised.
                         If portataMeccanica IsNot Nothing Then

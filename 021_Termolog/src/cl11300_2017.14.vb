@@ -124,7 +124,7 @@ Partial Public Class cl11300_2017
         Dim Tubazioni As Archivi.clCollezioneTubazioni_Aria
         Dim TubazioneSecondaria As Archivi.clCollezioneTubazioni_Aria
 
-        For Each SI In Me.SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_ARIA)
+        For Each SI In Me.SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
 
             For Each ZR In Me.ZoneRiscaldate
 
@@ -211,7 +211,7 @@ Partial Public Class cl11300_2017
 
                                 ' Duct types other than these two match neither case and get no
                                 ' temperatures this month.
-                                Case Archivi.clTubazione_Aria.E_Tipologia.MANDATA_entrante
+                                Case Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_immissione
                                     '
                                     ' il dato in entrata è il teta out
                                     ' la teta in la trovo dalle perdite
@@ -224,7 +224,7 @@ Partial Public Class cl11300_2017
                                     t.OUT.Teta_in(mese) = (t.OUT.Teta_out(mese) - t.OUT.Teta_Surduct(mese) * (1 - fTET)) / fTET
 
 
-                                Case Archivi.clTubazione_Aria.E_Tipologia.RITORNO_uscente
+                                Case Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione
                                     '
                                     ' il dato in entrata è il teta in
                                     ' la teta out la trovo dalle perdite
@@ -259,7 +259,7 @@ Partial Public Class cl11300_2017
                             '
                             ' DEVO PER FORZA USARRE DeltaTeta(mese)-1 nel caso io non abbia calcolato tutto l'anno. Nel caso in cui parta da settembre non bisogna usare il valore all'inizio dell'anno.
                             '
-                            If t.Tipologia = Archivi.clTubazione_Aria.E_Tipologia.RITORNO_uscente Then
+                            If t.Tipologia = Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione Then
 
                                 ' qua avevo usato la montante, o la densità del fluido aria, prendendola da UNI15316
                                 '                        Formula di riferimento descritta in 07.02
@@ -335,7 +335,7 @@ Partial Public Class cl11300_2017
 
         Dim Tubazioni As Archivi.clCollezioneTubazioni_Aria
 
-        For Each SI In Me.SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_ARIA)
+        For Each SI In Me.SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
 
             StringBuilder.Append("Sistema impiantistico: ")
             StringBuilder.AppendLine(SI.Nome)
@@ -529,7 +529,7 @@ Partial Public Class cl11300_2017
 
                     Select Case t.Tipologia
 
-                        Case Archivi.clTubazione_Aria.E_Tipologia.MANDATA_entrante
+                        Case Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_immissione
 
                             'calcolo teta_surduct
                             TetaMinimaTubazioniCollegate = 0
@@ -560,7 +560,7 @@ Partial Public Class cl11300_2017
                                 t.OUT.Teta_in(mese) = (t.OUT.Teta_out(mese) - t.OUT.Teta_Surduct(mese) * (1 - FET)) / FET
                             End If
 
-                        Case Archivi.clTubazione_Aria.E_Tipologia.RITORNO_uscente
+                        Case Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione
 
                             ' teta in: media pesata sulla portata minima delle teta out delle condotte di distribuzione collegate
                             Numeratore_TetaMediaCollegate = 0
@@ -599,7 +599,7 @@ Partial Public Class cl11300_2017
 
                     Select Case t.Tipologia
 
-                        Case Archivi.clTubazione_Aria.E_Tipologia.MANDATA_entrante
+                        Case Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_immissione
                             '
                             ' il dato in entrata è il teta out
                             ' la teta in la trovo dalle perdite
@@ -607,7 +607,7 @@ Partial Public Class cl11300_2017
                             t.OUT.Teta_out(mese) = SI_H.Aeraulico_TemperaturaImmissioneAria
                             t.OUT.Teta_in(mese) = (t.OUT.Teta_out(mese) - t.OUT.Teta_Surduct(mese) * (1 - FET)) / FET
 
-                        Case Archivi.clTubazione_Aria.E_Tipologia.RITORNO_uscente
+                        Case Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione
                             '
                             ' il dato in entrata è il teta in
                             ' la teta out la trovo dalle perdite
@@ -630,7 +630,7 @@ Partial Public Class cl11300_2017
                 '
 
                 ' calcolo perdite di TRASMISSIONE delle condotte principali di distribuzione
-                If t.Tipologia = Archivi.clTubazione_Aria.E_Tipologia.RITORNO_uscente Then
+                If t.Tipologia = Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione Then
 
 
                     ' qua avevo usato la montante, o la densità del fluido aria, prendendola da UNI15316
@@ -758,14 +758,14 @@ Partial Public Class cl11300_2017
             ' disposition keeps whatever Teta_Surduct already held for that month.
             Select Case tubo.Disposizione
 
-                Case Archivi.clTubazione_Aria.E_Disposizione.ARIA_ESTERNA
+                Case Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_H
                     ' la teta_surduct per definizione della euristica è pari alla temperatura media mensile esterna
                     tubo.OUT.Teta_Surduct(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese)
 
 
                     ' 10/09/2015. collegomento alle serre
                     ' questo codice viene eseguito anche per tubi utenza di condotta di collegamento alle serre
-                Case Archivi.clTubazione_Aria.E_Disposizione.ARIA_VARIANTE_SERRA_SOLARE
+                Case Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_H
                     ' If ID_ZNR_Serra does not match a zone in ZoneNON_e_SerreSolari, this
                     ' assignment fails, is skipped, and the previous value stays.
                     tubo.OUT.Teta_Surduct(mese) = ZoneNON_e_SerreSolari.Find(tubo.ID_ZNR_Serra).outINV_ZNR_Serra.Temperatura_MediaMensile_Interna(mese)

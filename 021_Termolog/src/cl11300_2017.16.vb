@@ -33,7 +33,7 @@ Partial Public Class cl11300_2017
         Dim Terminale As Archivi.cl_Ramificazione_TerminaleEmissione
 
 
-        For Each SI As Archivi.cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Impianto_Idraulico_caldaia)
+        For Each SI As Archivi.cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
             If Not SI.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then Continue For
 
@@ -204,7 +204,7 @@ Partial Public Class cl11300_2017
 
         ' This second pass must follow the branch loop, because Qd_in_tr is complete only after
         ' every zone and branch has added to it.
-        For Each SI As Archivi.cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Impianto_Idraulico_caldaia)
+        For Each SI As Archivi.cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
             If Not SI.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then Continue For
 
@@ -248,7 +248,7 @@ Partial Public Class cl11300_2017
         Dim SommaT_emt_r_av_per_Fi_em_av, SommaFi_em_av, SommaM_emt_av As Double
 
 
-        For Each SI As Archivi.cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Impianto_Idraulico_caldaia)
+        For Each SI As Archivi.cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
             If Not SI.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then Continue For
 

@@ -403,7 +403,7 @@ Partial Public Class cl11300_2017
                         EtaU = clFunzioni_11300.Legge90_EDIFICIO_RIFERIMENTO_Eta_u(clFunzioni_11300.E_EDIFICIO_RIFERIMENTO_Tipologia_SI_per_Etau.Idronico, EDIFICIO_RIFERIMENTO_TipologieSI_PresentiNellaZonaRiscaldata)
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         EtaU = clFunzioni_11300.Legge90_EDIFICIO_RIFERIMENTO_Eta_u(clFunzioni_11300.E_EDIFICIO_RIFERIMENTO_Tipologia_SI_per_Etau.Aeraulico, EDIFICIO_RIFERIMENTO_TipologieSI_PresentiNellaZonaRiscaldata)
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Elettrico_Diretto
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                         'RAMIFICAZIONI IN BUS O STUBE 1 RADIANTE PARETE X ZONA
 
                         'Discorso 1 ZR => un solo EtaU per tutti i SI di una UI.
@@ -439,7 +439,7 @@ Partial Public Class cl11300_2017
 
                     ' A VRF system leaves EtaU at zero. The month loop below assigns nothing for
                     ' VRF, so no division by this zero takes place.
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.VRF
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                 End Select
             End If
 
@@ -479,9 +479,9 @@ Partial Public Class cl11300_2017
                             SI_H.outDISIdro.Qd_in(index) = Q1_H(index) / EtaU
                         Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                             SI_H.outDISAria.Qd_in(index) = Q1_H(index) / EtaU
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Elettrico_Diretto
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                             SI_H.outDISDir.Qd_in(index) = Q1_H(index) / EtaU
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.VRF
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     End Select
 
                     strBuilderLog.Append("Qd_in: ")
@@ -641,7 +641,7 @@ Partial Public Class cl11300_2017
                 End If
 
                 'FACCIO UN RAFFRESCAMENTO => RISCALDO L'ARIA
-                Ventilazione_Servizi_zona = Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RaffrescamentoEstivo)
+                Ventilazione_Servizi_zona = Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
 
                 'SIAMO INTERESSATI SOLO A DELLE PORTATE MECCANICHE! 
                 If Ventilazione_Servizi_zona.boolHoPortataDiretta Then

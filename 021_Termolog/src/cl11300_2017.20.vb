@@ -188,7 +188,7 @@ Partial Public Class cl11300_2017
                             qve_f_aria = 0
 
                             For Each GUID_PortataMeccanica As String In ramificazione.listaGUID_PortateAriaMeccaniche
-                                curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immisione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
+                                curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
 
                                 ' Flows that cannot be resolved for supply are left out of the
                                 ' sum, and they do not appear in the report either.
@@ -260,7 +260,7 @@ Partial Public Class cl11300_2017
                                 qve_f_aria = 0
 
                                 For Each GUID_PortataMeccanica As String In ramificazione.listaGUID_PortateAriaMeccaniche
-                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immisione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
+                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
 
                                     If curPortata_Ventilazione Is Nothing Then Continue For
                                     outSI_C_Aeraulico_ImpiantoSoloAria.AppendLine("Portata meccanica servita da questo SI [" & FriendlyNameSistemaImpiantisticoSenzaLocale & "] - qve_f: " & curPortata_Ventilazione.outVENT.qve_f & " - fc_ve: " & curPortata_Ventilazione.outVENT.fc_ve)
@@ -275,7 +275,7 @@ Partial Public Class cl11300_2017
                                 qve_sup_Max = 0
 
                                 For Each GUID_PortataMeccanica As String In ramificazione.listaGUID_PortateAriaMeccaniche
-                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immisione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
+                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
 
                                     If curPortata_Ventilazione Is Nothing Then Continue For
                                     outSI_C_Aeraulico_ImpiantoSoloAria.AppendLine("Portata meccanica servita da questo SI [" & FriendlyNameSistemaImpiantisticoSenzaLocale & "] - qve_sup: " & curPortata_Ventilazione.qve_sup)
@@ -384,11 +384,11 @@ Partial Public Class cl11300_2017
                 ' Aeraulic and immersion systems always count. Hydronic systems count only when
                 ' the mixed air-water flag is off, and any other type is left out.
                 Select Case SistemaImpiantistico_C.Tipologia
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_aeraulico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         Consider = True
                     Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_immersioni
                         Consider = True
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_idronico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         Consider = Not (SistemaImpiantistico_C.Aeraulico_bool_ImpiantoMistoAriaAcqua)
                 End Select
 
@@ -407,11 +407,11 @@ Partial Public Class cl11300_2017
                 SistemaImpiantistico_C = SistemiImpiantistici_C.Find(curSI_Idronico.GUID_SI_H_C)
                 Dim Consider As Boolean = False
                 Select Case SistemaImpiantistico_C.Tipologia
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_aeraulico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         Consider = True
                     Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_immersioni
                         Consider = True
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_idronico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         Consider = Not (SistemaImpiantistico_C.Aeraulico_bool_ImpiantoMistoAriaAcqua)
                 End Select
 

@@ -136,7 +136,7 @@ Partial Public Class cl11300_2017
 
         ' Only primary-air systems are handled, and only those whose as-built state has an
         ' air-handling unit.
-        For Each item As cl_SistemaImpiantistico_C In SistemiImpiantistici_C.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA_Primaria)
+        For Each item As cl_SistemaImpiantistico_C In SistemiImpiantistici_C.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
             If Not Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.C, item.GUID, "STATODIFATTO") Then Continue For
             uta = Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.C, item.GUID, "STATODIFATTO")
 

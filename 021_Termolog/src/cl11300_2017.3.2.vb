@@ -104,7 +104,7 @@ Partial Public Class cl11300_2017
 
                     ' Qd_in is overwritten only for TABELLARE or IDRONICA_E_TABELLARE. Any other
                     ' result keeps the Qd_in set by the detailed calculation.
-                    If oSistemaImpiantistico.DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.H, progettoCorrente) = cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.TABELLARE Or oSistemaImpiantistico.DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.H, progettoCorrente) = cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.IDRONICA_E_TABELLARE Then
+                    If oSistemaImpiantistico.DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.H, progettoCorrente) = cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare Or oSistemaImpiantistico.DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.H, progettoCorrente) = cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare_piu_Dettagliata Then
                         oSistemaImpiantistico.outDISIdro.Qd_in(index) = oSistemaImpiantistico.outDISIdro.Qd_in_Tab(index)
 
                         sbH_Distribuzione_Idronica_Tabellare_Fabbisogno_Ingresso_Sistema.Append("Distribuzione SOLO TABELLARE, Qd in: ")

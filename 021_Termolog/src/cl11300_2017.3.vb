@@ -57,7 +57,7 @@ Partial Public Class cl11300_2017
                 If progettoCorrente.boolAnalitico_CapacitaTermica AndAlso oMat.Tipo <> 0 Then
                     If oMat.Capacita = 0 Then
                         oErr = New clErrore(My.Resources.Il_materiale & oMat.Nome & My.Resources._della_struttura & oStruttura.Nome & My.Resources._presenta_capacità_termica_nul, oStruttura.Nome & "|STRU|" & oStruttura.Id, True)
-                        oErr.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.Error_Capacita_termica_nulla)
+                        oErr.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.CAPACITA_TERMICA_NULLA)
                         oErr.Categoria = clErrore.E_CATEGORIA.ERRORE
                         pListaErrori_Strutture.Add(oErr)
                     End If

@@ -37,7 +37,7 @@ Partial Public Class cl11300_2017
 
             ' Only ElettricoTermico plants without priority are processed. Every other plant is
             ' left untouched and gets no report.
-            If CentraleTermica.Servizio = E_SERVIZIO_Centrale_Termica.ElettricoTermico And
+            If CentraleTermica.Servizio = E_SERVIZIO_Centrale_Termica.HW And
                     Not CentraleTermica.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
 
                 sb_CalcoloCentraleTermica.AppendLine("Centrale termica: " & CentraleTermica.Nome & " - Servizio: " & CentraleTermica.Servizio_Stringa)
@@ -88,16 +88,16 @@ Partial Public Class cl11300_2017
                             sb_CalcoloCentraleTermica.AppendLine(qgn_out)
 
                             Select Case gen_xml.Servizio
-                                Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                Case E_SERVIZIO_Centrale_Termica.HW
                                     ' Worked example: qgn_out 1000 with fattoreH 0.7 and fattoreW
                                     ' 0.3 gives H 700 and W 300. The same factors split every
                                     ' quantity below.
                                     genCalcolo.outH.Qgn_out(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreH_HW_ProduzioneSenzaPriorita_W(k)
                                     genCalcolo.outW.Qgn_out(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreW_HW_ProduzioneSenzaPriorita_W(k)
-                                Case E_SERVIZIO_Centrale_Termica.Termico
+                                Case E_SERVIZIO_Centrale_Termica.H
                                     genCalcolo.outH.Qgn_out(k) = qgn_out
                                     genCalcolo.outW.Qgn_out(k) = 0
-                                Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                Case E_SERVIZIO_Centrale_Termica.W
                                     genCalcolo.outH.Qgn_out(k) = 0
                                     genCalcolo.outW.Qgn_out(k) = qgn_out
                             End Select
@@ -118,8 +118,8 @@ Partial Public Class cl11300_2017
 
                         ' The Qos_POMPE split is applied only to condensing and traditional
                         ' boilers. For these the pump loss is the boiler's own.
-                        If gen_db.Categoria = E_CATEGORIA_GENERATORE.caldaiaCondensazione Or
-                        gen_db.Categoria = E_CATEGORIA_GENERATORE.caldaiaTradievlarix Then
+                        If gen_db.Categoria = E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE Or
+                        gen_db.Categoria = E_CATEGORIA_GENERATORE.CALDAIA_TRADIEVLARIX Then
 
                             '15.05.2020
                             'parzializzazione perdita pompa xml/db, qui pompa = caldaia
@@ -134,13 +134,13 @@ Partial Public Class cl11300_2017
                                 sb_CalcoloCentraleTermica.AppendLine(qgn_out)
 
                                 Select Case gen_xml.Servizio
-                                    Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                    Case E_SERVIZIO_Centrale_Termica.HW
                                         genCalcolo.outH.Qos_POMPE(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreH_HW_ProduzioneSenzaPriorita_W(k)
                                         genCalcolo.outW.Qos_POMPE(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreW_HW_ProduzioneSenzaPriorita_W(k)
-                                    Case E_SERVIZIO_Centrale_Termica.Termico
+                                    Case E_SERVIZIO_Centrale_Termica.H
                                         genCalcolo.outH.Qos_POMPE(k) = qgn_out
                                         genCalcolo.outW.Qos_POMPE(k) = 0
-                                    Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                    Case E_SERVIZIO_Centrale_Termica.W
                                         genCalcolo.outH.Qos_POMPE(k) = 0
                                         genCalcolo.outW.Qos_POMPE(k) = qgn_out
                                 End Select
@@ -169,13 +169,13 @@ Partial Public Class cl11300_2017
                                 sb_CalcoloCentraleTermica.AppendLine(qgn_out)
 
                                 Select Case gen_xml.Servizio
-                                    Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                    Case E_SERVIZIO_Centrale_Termica.HW
                                         genCalcolo.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreH_HW_ProduzioneSenzaPriorita_W(k)
                                         genCalcolo.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreW_HW_ProduzioneSenzaPriorita_W(k)
-                                    Case E_SERVIZIO_Centrale_Termica.Termico
+                                    Case E_SERVIZIO_Centrale_Termica.H
                                         genCalcolo.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(k) = qgn_out
                                         genCalcolo.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(k) = 0
-                                    Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                    Case E_SERVIZIO_Centrale_Termica.W
                                         genCalcolo.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(k) = 0
                                         genCalcolo.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(k) = qgn_out
                                 End Select
@@ -201,13 +201,13 @@ Partial Public Class cl11300_2017
                                 sb_CalcoloCentraleTermica.AppendLine(qgn_out)
 
                                 Select Case gen_xml.Servizio
-                                    Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                    Case E_SERVIZIO_Centrale_Termica.HW
                                         genCalcolo.outH.Qgn_in(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreH_HW_ProduzioneSenzaPriorita_W(k)
                                         genCalcolo.outW.Qgn_in(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreW_HW_ProduzioneSenzaPriorita_W(k)
-                                    Case E_SERVIZIO_Centrale_Termica.Termico
+                                    Case E_SERVIZIO_Centrale_Termica.H
                                         genCalcolo.outH.Qgn_in(k) = qgn_out
                                         genCalcolo.outW.Qgn_in(k) = 0
-                                    Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                    Case E_SERVIZIO_Centrale_Termica.W
                                         genCalcolo.outH.Qgn_in(k) = 0
                                         genCalcolo.outW.Qgn_in(k) = qgn_out
                                 End Select
@@ -233,13 +233,13 @@ Partial Public Class cl11300_2017
                             sb_CalcoloCentraleTermica.AppendLine(qgn_out)
 
                             Select Case gen_xml.Servizio
-                                Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                Case E_SERVIZIO_Centrale_Termica.HW
                                     genCalcolo.outH.Qaux_gn(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreH_HW_ProduzioneSenzaPriorita_W(k)
                                     genCalcolo.outW.Qaux_gn(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreW_HW_ProduzioneSenzaPriorita_W(k)
-                                Case E_SERVIZIO_Centrale_Termica.Termico
+                                Case E_SERVIZIO_Centrale_Termica.H
                                     genCalcolo.outH.Qaux_gn(k) = qgn_out
                                     genCalcolo.outW.Qaux_gn(k) = 0
-                                Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                Case E_SERVIZIO_Centrale_Termica.W
                                     genCalcolo.outH.Qaux_gn(k) = 0
                                     genCalcolo.outW.Qaux_gn(k) = qgn_out
                             End Select
@@ -266,11 +266,11 @@ Partial Public Class cl11300_2017
                             'relazione art 80 - pag 20
 
                             Select Case gen_xml.Servizio
-                                Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                Case E_SERVIZIO_Centrale_Termica.HW
                                     genCalcolo.outH.Qaux_GU(k) = qgn_out * CentraleTermica.outHW_SenzaPriorita.fattoreH_HW_ProduzioneSenzaPriorita_W(k)
-                                Case E_SERVIZIO_Centrale_Termica.Termico
+                                Case E_SERVIZIO_Centrale_Termica.H
                                     genCalcolo.outH.Qaux_GU(k) = qgn_out
-                                Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                Case E_SERVIZIO_Centrale_Termica.W
                                     genCalcolo.outH.Qgn_out(k) = 0
                             End Select
 
@@ -315,25 +315,25 @@ Partial Public Class cl11300_2017
                                 ' the plant factors are.
                                 Select Case accumulo.Servizio
 
-                                    Case E_SERVIZIO_Centrale_Termica.Termico
+                                    Case E_SERVIZIO_Centrale_Termica.H
                                         fattoreW = 0
-                                    Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                    Case E_SERVIZIO_Centrale_Termica.W
                                         fattoreH = 0
 
                                 End Select
 
                                 Select Case gen_xml.Servizio
-                                    Case E_SERVIZIO_Centrale_Termica.ElettricoTermico
+                                    Case E_SERVIZIO_Centrale_Termica.HW
                                         ' These are the factors possibly changed by the storage,
                                         ' not the plant factors read directly. If the storage and
                                         ' the generator serve different services, both results can
                                         ' be zero.
                                         genCalcolo.outH.Qaux_GS(k) = postQgn_out * fattoreH
                                         genCalcolo.outW.Qaux_GS(k) = postQgn_out * fattoreW
-                                    Case E_SERVIZIO_Centrale_Termica.Termico
+                                    Case E_SERVIZIO_Centrale_Termica.H
                                         genCalcolo.outH.Qaux_GS(k) = postQgn_out * fattoreH
                                         genCalcolo.outW.Qaux_GS(k) = 0
-                                    Case E_SERVIZIO_Centrale_Termica.Elettrico
+                                    Case E_SERVIZIO_Centrale_Termica.W
                                         genCalcolo.outH.Qaux_GS(k) = 0
                                         genCalcolo.outW.Qaux_GS(k) = postQgn_out * fattoreW
                                 End Select

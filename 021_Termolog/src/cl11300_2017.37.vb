@@ -55,7 +55,7 @@ Partial Public Class cl11300_2017
         ' Only heat pumps convert Qos_POMPE with the ambient factors. For other categories the Qos
         ' primary values are not written here, and whatever they hold still enters the Qp sums
         ' below.
-        If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore_Hydro Or gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_aria Then
+        If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
             outGeneratore.Qos_POMPE_Primario_ren(nMese) = outGeneratore.Qos_POMPE(nMese) * progettoCorrente.fpren_Amb_Pompa_On
             outGeneratore.Qos_POMPE_Primario_nren(nMese) = outGeneratore.Qos_POMPE(nMese) * progettoCorrente.fpnren_Amb_Pompa_On
             sb.Append("fpren_Amb_On: ") : sb.AppendLine(progettoCorrente.fpren_Amb_Pompa_On)
@@ -72,7 +72,7 @@ Partial Public Class cl11300_2017
 
         ' Pompa_Elettrica does not get its Qel primary values written here, yet those values still
         ' enter the Qp sums below.
-        If gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Elettrica Then
+        If gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
             outGeneratore.Qel_Primario_ren(nMese) = outGeneratore.Qel(nMese) * progettoCorrente.fpren_EnEl_Off
             outGeneratore.Qel_Primario_nren(nMese) = outGeneratore.Qel(nMese) * progettoCorrente.fpnren_EnEl_Off
             sb.Append("fpren_EnEl_Off: ") : sb.AppendLine(progettoCorrente.fpren_EnEl_Off)
@@ -87,24 +87,24 @@ Partial Public Class cl11300_2017
 
             ' An electric generator's Qel is added both to the plant's Qel and to its separate
             ' Qel_GeneratoreElettrico total.
-            If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+            If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                 outCT.Qel_GeneratoreElettrico(nMese) += outGeneratore.Qel(nMese) * fattoreProporzionamento
             End If
         End If
 
         Dim PompaElettrica As Boolean = False
-        If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_aria Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore_Hydro Then
+        If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
             PompaElettrica = CType(gen_XML, clPompaDiCalore).PompaElettrica
         End If
 
         ' Electric heat pumps and electric generators get no fuel-based primary energy here,
         ' because their input is already counted through Qel.
-        If Not PompaElettrica And gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+        If Not PompaElettrica And gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
 
             ' A condensing boiler referred to the PCI uses the thermal input Qgn_in_th, and every
             ' other generator uses Qgn_in. The result is narrowed to Single. For example, Qgn_in
             ' 1000 with FPren 0.05 and FPnren 1.05 gives 50 renewable and 1050 non-renewable.
-            Dim Qgn_in As Single = IIf(gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia_a_Condensazione_riferita_al_PCI, outGeneratore.Qgn_in_th(nMese), outGeneratore.Qgn_in(nMese))
+            Dim Qgn_in As Single = IIf(gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE, outGeneratore.Qgn_in_th(nMese), outGeneratore.Qgn_in(nMese))
 
             outGeneratore.Qgn_in_Primario_ren(nMese) = CSng(Qgn_in * gen_CALCOLO.FPren)
             outGeneratore.Qgn_in_Primario_nren(nMese) = CSng(Qgn_in * gen_CALCOLO.FPnren)
@@ -287,19 +287,19 @@ Partial Public Class cl11300_2017
 
 
         Dim PompaElettrica As Boolean = False
-        If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_aria Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore_Hydro Then
+        If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
             PompaElettrica = CType(gen_XML, clPompaDiCalore).PompaElettrica
         End If
 
         ' The same exclusion as for primary energy applies: electric heat pumps and electric
         ' generators produce no combustion CO2 here.
-        If Not PompaElettrica And gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+        If Not PompaElettrica And gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
 
             Dim fem As Double = cl11300.Recupera_FEM_Combustibile(gen_XML.Combustibile, iCombustibili)
 
             ' For Pompa_Elettrica a non-zero project kem replaces the fuel's factor, and kem 0
             ' keeps the fuel's value.
-            If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Elettrica Then
+            If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
                 If progettoCorrente.kem <> 0 Then fem = progettoCorrente.kem
             End If
 

@@ -169,7 +169,7 @@ Partial Public Class cl11300_2017
                 Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_H(SI_H.GUID, "")
                 If CT Is Nothing Then Continue For
                 For Each generatore As Archivi.clGeneratore_DB In CT.generatori_DB
-                    If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratorePdC_o_BoilerElettrico Then
+                    If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
                         HaImpiantoElettrico = True
                         ' Exit For leaves only the generator loop. The flag stays true for the
                         ' remaining systems.
@@ -184,7 +184,7 @@ Partial Public Class cl11300_2017
                     Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_W(SI_W.GUID, "")
                     If CT Is Nothing Then Continue For
                     For Each generatore As Archivi.clGeneratore_DB In CT.generatori_DB
-                        If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratorePdC_o_BoilerElettrico Then
+                        If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
                             HaImpiantoElettrico = True
                             Exit For
                         End If
@@ -257,7 +257,7 @@ Partial Public Class cl11300_2017
                                     strb.Append("- Qh_hum_el spettante alla UI: ")
                                     strb.AppendLine(UTA.OUT_H.Qh_hum_el(mese) * outputSI.percentuale_el(mese))
                                 End If
-                                If UTA.boolPrePostRiscaldamento And UTA.PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.GENERATORE_ELETTRICO Then
+                                If UTA.boolPrePostRiscaldamento And UTA.PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.ELETTRICA Then
                                     Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Esclusa_Generazione += UTA.OUT_H.Qh_risc_nd(mese) * outputSI.percentuale_el(mese)
                                     strb.Append("- Qh_risc_nd UTA: ")
                                     strb.AppendLine(UTA.OUT_H.Qh_risc_nd(mese))

@@ -19,7 +19,7 @@ Partial Public Class cl11300_2017
 
         Dim sbH_Distribuzione_Diretta_Fabbisogno_Ingresso_Sistema As New StringBuilder
 
-        For Each oSistema As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA_CALDA)
+        For Each oSistema As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
 
             sbH_Distribuzione_Diretta_Fabbisogno_Ingresso_Sistema.Append("Sistema impiantistico: ")
             sbH_Distribuzione_Diretta_Fabbisogno_Ingresso_Sistema.AppendLine(oSistema.Nome)

@@ -129,7 +129,7 @@ Partial Public Class cl11300_2017
                 ' building is declared to have no hot-water system or when SuperBonus is set.
                 pErrore = New TERMOLOG.Strumenti.clErrore(My.Resources.La_zona_riscaldata & pZonaRiscaldata.Descrizione & My.Resources._ha_una_destinazione_d_uso_residenziale_, pZonaRiscaldata.Descrizione & "|ZR|" & CStr(pZonaRiscaldata.Id) & "|1", True)
                 pErrore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
-                pErrore.Suggerimento = TERMOLOG.Strumenti.clErrori11300.GetSuggerimento_FAQ(TERMOLOG.Strumenti.clErrori11300.E_SUGGERIMENTO.No_Sistema_acs)
+                pErrore.Suggerimento = TERMOLOG.Strumenti.clErrori11300.GetSuggerimento_FAQ(TERMOLOG.Strumenti.clErrori11300.E_SUGGERIMENTO.ZONA_RESIDENZIALE_SENZA_ACS)
                 pListaErrori_ZoneRiscaldate.Add(pErrore)
             End If
 
@@ -203,12 +203,12 @@ Partial Public Class cl11300_2017
                 If pLocale.A_Finestre < 0.1 Then
                     'Verifica presenza portata ricambio
 
-                    boolServeComeServizio_Aeraz_O_Ricamb = Errori_Rileva_Necessita_Aw_Locale_Per_Servizio(pLocale, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Aerazione)
+                    boolServeComeServizio_Aeraz_O_Ricamb = Errori_Rileva_Necessita_Aw_Locale_Per_Servizio(pLocale, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione)
                     If Not boolServeComeServizio_Aeraz_O_Ricamb Then
-                        boolServeComeServizio_Aeraz_O_Ricamb = Errori_Rileva_Necessita_Aw_Locale_Per_Servizio(pLocale, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_possibile_riscaldamento)
+                        boolServeComeServizio_Aeraz_O_Ricamb = Errori_Rileva_Necessita_Aw_Locale_Per_Servizio(pLocale, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     End If
                     If Not boolServeComeServizio_Aeraz_O_Ricamb Then
-                        boolServeComeServizio_Aeraz_O_Ricamb = Errori_Rileva_Necessita_Aw_Locale_Per_Servizio(pLocale, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Presidio_Estiva)
+                        boolServeComeServizio_Aeraz_O_Ricamb = Errori_Rileva_Necessita_Aw_Locale_Per_Servizio(pLocale, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                     End If
 
                     ' This is raised only for a room with almost no windows whose air-change flow

@@ -58,7 +58,7 @@ Partial Public Class cl11300_2017
 				End If
 
 				For Each generatore As clGeneratore_DB In ct.generatori_DB
-					If generatore.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+					If generatore.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
 						BDC_Elettrica = True
 						Exit For
 					End If
@@ -81,7 +81,7 @@ Partial Public Class cl11300_2017
 					End If
 
 					For Each generatore As clGeneratore_DB In ct.generatori_DB
-						If generatore.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+						If generatore.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
 							BDC_Elettrica = True
 							Exit For
 						End If
@@ -316,7 +316,7 @@ Partial Public Class cl11300_2017
 					' Only ducted hydronic and ducted air systems add distribution auxiliaries.
 					' Other types add only the plant share.
 					Select Case si_C.Tipologia
-						Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Canalizzati_Idronici
+						Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
 							QAux_Tot_C_elettrico += (si_C.outDISIdro.Qaux_d_Tab(m) + si_C.outDISIdro.Qaux_d_pr(m)) * sysC.percentuale_el(m)
 							sb.Append("- Qaux_d Tabellare SI C: ")
 							sb.AppendLine(CStr(si_C.outDISIdro.Qaux_d_Tab(m)))
@@ -325,7 +325,7 @@ Partial Public Class cl11300_2017
 							sb.Append("- Qaux_d spettante alla UI: ")
 							sb.AppendLine(CStr((si_C.outDISIdro.Qaux_d_Tab(m) + si_C.outDISIdro.Qaux_d_pr(m)) * sysC.percentuale_el(m)))
 
-						Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Canalizzati_Aeraulici
+						Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
 							QAux_Tot_C_elettrico += si_C.outDISAria.Qaux_d_pr(m) * sysC.percentuale_el(m)
 							sb.Append("- Qaux_d Primario SI C: ")
 							sb.AppendLine(CStr(si_C.outDISAria.Qaux_d_pr(m)))

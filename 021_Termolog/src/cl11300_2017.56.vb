@@ -57,7 +57,7 @@ Partial Public Class cl11300_2017
 
         'Verifico se la pompa è endotermica e, nel caso, scalo i calori sviluppati per la quota di capacità termica perduta per raggiungere la stessa temperatura di partenza
         'Devo correggere Qgn_in e Qgn_out che sono i valori con ACS (qualora essa sia presente)
-        If PompaCorrente.TipoPompa <> clPompaDiCalore.E_TipoPompa.MB_SorgenteAcqua Then
+        If PompaCorrente.TipoPompa <> clPompaDiCalore.E_TipoPompa.ACQUA Then
             If PompaCorrente.boolEndotermico Then
 
                 ' The Cp correction rescales the hot-water (outW) values already stored for
@@ -145,7 +145,7 @@ Partial Public Class cl11300_2017
                         errore.Grave = True
                         errore.ErroreDiCalcolo = True
 
-                        errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.DISAVANZO_CUT_OFF)
+                        errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.TEMPERATURA_CUT_OFF)
 
                         gestioneProblematiche.Add(errore)
                         errore = Nothing

@@ -171,7 +171,7 @@ Partial Public Class cl11300_2017
                             boolServeW_CT = (iCont = CT.generatori_DB.Count)
                         End If
 
-                        If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa Then
+                        If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                             ' The biomass reduction scales the left amount handed to this
                             ' generator. It depends on the building and project.
                             riduzi = CType(genXML, Archivi.clGeneratore_Biomassa).RiduzioneBiomassaPolivalente(Edificio, progettoCorrente)
@@ -197,7 +197,7 @@ Partial Public Class cl11300_2017
                         Dim boolCalcoloGeneratoreGenerico As Boolean = False
 
                         ' Both heat pump kinds are handled here, heat-only, DHW, HW or cooling.
-                        If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_Assorbimento Then
+                        If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 #Region "Calcolo Pompa di calore o cogeneratore (con parte di bollitore)"
 
                             ' In a cooling-only plant both heat pump kinds go only to the cooling
@@ -206,7 +206,7 @@ Partial Public Class cl11300_2017
                                 ' pompe di calore solo raffrescamento
                                 Select Case genXML.categoria
                                     Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore,
-                                         clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_Assorbimento
+                                         clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                                         ' Solo Raffrescamento
 
@@ -340,7 +340,7 @@ Partial Public Class cl11300_2017
 
                             End If
 #End Region 'Calcolo Pompa di calore o cogeneratore (con parte di bollitore)
-                        ElseIf genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore Then
+                        ElseIf genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then
 #Region "Calcolo cogeneratore (con escluso bollitore)"
 
                             ' Data is passed to the cogenerator before its calculation for the
@@ -747,7 +747,7 @@ Partial Public Class cl11300_2017
         ' After all months, a Qos check runs when any heat pump of either kind is present. Its
         ' text only goes to the log.
         If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore) Or
-            CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_Assorbimento) Then
+            CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then
 
             Dim TestoPompe As String = Epix5_genCALCOLO_Qos_POMPE(cl11300_2017.E_CONTROLLO_QOS.POMPA_NORMALE, CT)
             If AbilitaTXT Then swrScrivi.WriteLine(TestoPompe)

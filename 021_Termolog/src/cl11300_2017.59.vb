@@ -168,11 +168,11 @@ Partial Public Class cl11300_2017
                         ' POMPA_DI_CALORE_ACQUA_A and all other categories keep just the
                         ' proportional split above.
                         Select Case gen_XML_IN_CALCOLO.categoria
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_A, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_TERRA_A
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 If CT.Serve_SoloC Then 'HVR
 
                                     Select Case gen_XML_IN_CALCOLO.categoria
-                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_A, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_TERRA_A
+                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                             Call Epix14_POMPA_RAFFRESCAMENTO(CT, nMese, genCALC_In_CalcoloRiscIndiretto, gen_XML_IN_CALCOLO, gen_IN_CALCOLO, swrScrivi)
                                         Case Else
                                             'niente o solo generatore classico
@@ -264,7 +264,7 @@ Partial Public Class cl11300_2017
                                     End If
 
                                 End If
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ACQUA_A
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         End Select
 
                         If AbilitaTXT Then swrScrivi.WriteLine("")

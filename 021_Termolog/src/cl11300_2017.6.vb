@@ -229,7 +229,7 @@ Partial Public Class cl11300_2017
                 End If
 
                 'controllo tcut off T per pdc all acqua
-                If g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE OrElse g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MACCHINA_FRIGORIFERA Then
+                If g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE OrElse g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchineFrigorifere Then
                     ' The cast relies on every generator in the heat pump or chiller category
                     ' being a clPompaDiCalore.
                     Dim pdc_mf As clPompaDiCalore = DirectCast(g, clPompaDiCalore)
@@ -265,8 +265,8 @@ Partial Public Class cl11300_2017
                     ' combined heating and cooling.
                     If pdc_mf.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC Then
                         'problematica della temperatura del terreno
-                        If pdc_mf.FonteEnergia = clPompaDiCalore.E_FonteEnergia.GEOTERMICA_DA_SCAMBIO_VERTICALE OrElse
-                            pdc_mf.FonteEnergia = clPompaDiCalore.E_FonteEnergia.GEOTERMICA_DA_SCAMBIO_ORIZZONTALE Then
+                        If pdc_mf.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Terreno OrElse
+                            pdc_mf.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Terreno Then
 
                             ' When the ground temperature is not known, or the Lombardy decree
                             ' option is set, it is computed from the municipality's monthly mean
@@ -531,7 +531,7 @@ Partial Public Class cl11300_2017
                             t_in.Descrizione = My.Resources.Resources.Canale_fittizio_di_distribuzio
                             t_in.boolCondottaRettangolare = True
                             t_in.boolCondutturaIsolata = False
-                            t_in.Tipologia = clTubazione_Aria.E_Tipologia.MANDATA
+                            t_in.Tipologia = clTubazione_Aria.E_Tipologia.Condotta_di_immissione
                             t_in.Disposizione = clTubazione_Aria.E_Disposizione.INCASSATA_PARETE
                             t_in.cmbColorazioneCanale = clTubazione_Aria.E_Colorazione_Canale.SENZA_CLASSIFICAZIONE
                             ' Length, base, height and diameter are kept tiny but nonzero, so the
@@ -568,7 +568,7 @@ Partial Public Class cl11300_2017
                         t_out.Descrizione = My.Resources.Resources.Canale_fittizio_di_distribuzio
                         t_out.boolCondottaRettangolare = True
                         t_out.boolCondutturaIsolata = False
-                        t_out.Tipologia = clTubazione_Aria.E_Tipologia.ESTRAZIONE
+                        t_out.Tipologia = clTubazione_Aria.E_Tipologia.Condotta_di_estrazione
                         t_out.Disposizione = clTubazione_Aria.E_Disposizione.INCASSATA_PARETE
                         t_out.cmbColorazioneCanale = clTubazione_Aria.E_Colorazione_Canale.SENZA_CLASSIFICAZIONE
                         t_out.Lunghezza = 0.001

@@ -86,7 +86,7 @@ Partial Public Class cl11300_2017
             Dim generatoreXML As Archivi.clGeneratoreBase_XML = CT.generatori_XML.FindByGUID_XML(generatore_DB.GUID_XML)
             Dim genCalcolo As Archivi.clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(generatore_DB.ID)
 
-            If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE Then
+            If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then
 
                 ' Fuel input of this generator for the month, summed over heating, hot water and
                 ' cooling. For example, 400 + 100 + 0 = 500.
@@ -97,7 +97,7 @@ Partial Public Class cl11300_2017
                 ' between generators.
                 Q_Phv_combustibile_Single_Gen_4EP2 = Q_Phv_combustibile_Single_Gen_4EP2 * rapportoCorrettivo_Cogenerazione_Mese
 
-                If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE Then
+                If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then
 
                     'Se è congeneratore riproporziono anche il quantitativo di combustibile rispetto a quanto ne cede
                     'in funzione della parte Phv per i servizi elettrici associati a tale Cogeneratore (in produzione)

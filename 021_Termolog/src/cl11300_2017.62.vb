@@ -59,7 +59,7 @@ Partial Public Class cl11300_2017
 
                 Select Case genDB.Categoria
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas_CombustibileFossile
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
 
 
                         ' Prospetto31_W takes precedence over the method chosen on a fossil fuel
@@ -88,7 +88,7 @@ Partial Public Class cl11300_2017
 
                         End If
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
 
                         Select Case DirectCast(genXML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione
 
@@ -126,12 +126,12 @@ Partial Public Class cl11300_2017
                         End If
 
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Rinnovabile_teleriscaldamento
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                         'teleriscaldamento
                         Epix5_Generazione_Teleriscaldamento(CT, swrScrivi, gen_CALCOLO, genXML)
 
                     Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_Elettrica,
-                         Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_GAS
+                         Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_A_METANO
 
                         ' Only the simplified heat pump is computed here. Other heat pumps get
                         ' just a note in the report.
@@ -146,11 +146,11 @@ Partial Public Class cl11300_2017
 
                         End If
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Rinnovabile_cogeneratore_micro
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         If AbilitaTXT Then swrScrivi.WriteLine("E' un cogeneratore, non viene gestito in questa routine.")
                         If AbilitaTXT Then swrScrivi.WriteLine("")
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generatoreElettrico
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                         Epix5_Generazione_GeneratoreElettrico(CT, swrScrivi, gen_CALCOLO, genXML)
 
                 End Select
@@ -167,7 +167,7 @@ Partial Public Class cl11300_2017
 
             'se ci sono delle pompe di calore, calcolo il contributo solare
 
-            If CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_Elettrica) Or CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_GAS) Then
+            If CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_Elettrica) Or CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_A_METANO) Then
 
                 ' Solar Qos for heat pumps is computed once per plant, after every generator has
                 ' been processed. It runs whenever the plant has an electric or gas heat pump,

@@ -33,7 +33,7 @@ Partial Public Class cl11300_2017
                     If immissione And Not SI_C.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(True) Then
                         Dim canaleFittizio As New clTubazione_Aria
                         canaleFittizio.bool_Canale_Di_SI_Principale = False
-                        canaleFittizio.Appartenenza = clTubazione_Aria.E_APPARTENENZA.SI
+                        canaleFittizio.Appartenenza = clTubazione_Aria.E_APPARTENENZA.Di_SI
                         canaleFittizio.GUID_appartenenza = SI_C.GUID
                         canaleFittizio.Descrizione = My.Resources.Canale_fittizio_di_distribuzio
                         canaleFittizio.boolCondottaRettangolare = True
@@ -71,7 +71,7 @@ Partial Public Class cl11300_2017
                     If estrazione And Not SI_C.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(False) Then
                         Dim canaleFittizio As New clTubazione_Aria
                         canaleFittizio.bool_Canale_Di_SI_Principale = False
-                        canaleFittizio.Appartenenza = clTubazione_Aria.E_APPARTENENZA.SI
+                        canaleFittizio.Appartenenza = clTubazione_Aria.E_APPARTENENZA.Di_SI
                         canaleFittizio.GUID_appartenenza = SI_C.GUID
                         canaleFittizio.Descrizione = My.Resources.Canale_fittizio_di_distribuzio
                         canaleFittizio.boolCondottaRettangolare = True
@@ -424,7 +424,7 @@ Partial Public Class cl11300_2017
                     ' Multiple generators are reported only for H and C plants linked to an ARIA
                     ' system. W is not checked here.
                     If CT.Serve_H AndAlso contaH > 1 Then
-                        If CType(SI_H_Dict(CT.GUID_SI_H), cl_SistemaImpiantistico_H).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA Then
+                        If CType(SI_H_Dict(CT.GUID_SI_H), cl_SistemaImpiantistico_H).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
                             ' {1} is the generator count. With 3 generators, the message suggests
                             ' 3 systems and 3 plants.
                             err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, contaH), "Centrali", True)
@@ -433,7 +433,7 @@ Partial Public Class cl11300_2017
                         End If
                     End If
                     If CT.Serve_C AndAlso contaC > 1 Then
-                        If CType(SI_C_Dict(CT.GUID_SI_C), cl_SistemaImpiantistico_C).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA Then
+                        If CType(SI_C_Dict(CT.GUID_SI_C), cl_SistemaImpiantistico_C).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
                             err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome, contaC), "Centrali", True)
                             err.ErroreDiCalcolo = True
                             gestioneProblematiche.Add(err)
@@ -442,7 +442,7 @@ Partial Public Class cl11300_2017
                     If Not err Is Nothing Then
                         ' The suggestion goes only on the last air-system error created. If both H
                         ' and C fire, the H error gets none.
-                        err.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.FAQ20_split_piu_impianti)
+                        err.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.DIRETTO_MULTISPLIT)
                         err.GoToDove = "Centrale|"
                         If CT.Ibrida Then
                             If dctCT.Item(CT.GUID) < dctCT.Item(CT.GuidIbrida) Then
@@ -463,7 +463,7 @@ Partial Public Class cl11300_2017
                             ' Both refrigerating machines and thermodynamic recovery units are
                             ' accepted. Exit For limits this to one error per plant. The target is
                             ' CT.GUID even for a hybrid plant.
-                            If Not CT.generatori_XML.Item(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchinaFrigorifera AndAlso
+                            If Not CT.generatori_XML.Item(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchineFrigorifere AndAlso
                                Not CT.generatori_XML.Item(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.RecuperoTermodinamico Then
                                 err = New clErrore(clErrore.E_CATEGORIA.ERRORE, String.Format(str11, CT.Nome), "Centrali", True)
                                 err.GoToDove = "Centrale|" & CT.GUID & "|" & CT.GUID

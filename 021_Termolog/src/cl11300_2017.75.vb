@@ -312,8 +312,8 @@ Partial Public Class cl11300_2017
         Dim dictControlla As New Dictionary(Of String, Integer)
         Dim listaTotaleLHtr As New List(Of KeyValuePair(Of String, Double))
         Dim listaTotaleATot As New List(Of KeyValuePair(Of String, Double))
-        Dim is_NZEB As Boolean = progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NUOVO_EDIFICIO _
-                                    OrElse progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPORTANTE
+        Dim is_NZEB As Boolean = progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione _
+                                    OrElse progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
         Dim strutt As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
 
         Dim dictControllaHprimoT As New Dictionary(Of String, Boolean)
@@ -334,7 +334,7 @@ Partial Public Class cl11300_2017
                     For Each Dis In locale.collDispersioni
                         ' Dispersions toward non-conditioned spaces are not counted here. Only
                         ' other structure types sharing the same layers feed the ratio.
-                        If Dis.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_AMBIENTI_NON_CLIMATIZZATI Then Continue For
+                        If Dis.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI Then Continue For
                         If String.IsNullOrEmpty(Dis.GUIDStrutturaAssociata) Then Continue For
 
                         chiaveStruttura = Dis.tipoStrutt.ToString & "-" & Dis.IDStruttura.ToString
@@ -437,7 +437,7 @@ Partial Public Class cl11300_2017
                     ' Otherwise the structure must be flagged for H'T.
                     If is_NZEB OrElse (Not strutt Is Nothing AndAlso strutt.boolxHprimoT) Then
                         If Not is_NZEB Then
-                            If Dis.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_AMBIENTI_NON_CLIMATIZZATI Then
+                            If Dis.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI Then
                                 If String.IsNullOrEmpty(Dis.GUIDStrutturaAssociata) Then
                                     If strutt.boolxHprimoT = False Then Continue For
                                 Else
@@ -484,7 +484,7 @@ Partial Public Class cl11300_2017
                             LHtr = LHtr + (.Hix(CDbl(.U)) * .OutINV.btrx_Risc_2013 * Dis.moltiplicaHprimoT)
                             ' Dispersions toward non-conditioned spaces, or whose structure was
                             ' not found, add to H but not to the area.
-                            If Not strutt Is Nothing AndAlso Not strutt.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_AMBIENTI_NON_CLIMATIZZATI Then
+                            If Not strutt Is Nothing AndAlso Not strutt.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI Then
                                 ATot = ATot + .AreaNetta
                             End If
                             Htr = Htr + (.Hix(CDbl(.U)) * .OutINV.btrx_Risc_2013 * Dis.moltiplicaHprimoT)

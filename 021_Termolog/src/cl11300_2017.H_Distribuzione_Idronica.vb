@@ -24,7 +24,7 @@ Partial Public Class cl11300_2017
 
         Dim Tmax_Rad_E_Terminali_Mensile(11) As Double
 
-        For Each objSIH As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.DISTRIBUZIONE)
+        For Each objSIH As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
             If objSIH.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then
 
@@ -246,7 +246,7 @@ Partial Public Class cl11300_2017
         AggiornaStato(My.Resources.Calcolo_temperature_e_portate_0)
         Dim txwLog As New System.Text.StringBuilder
 
-        For Each objSIH As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.DISTRIBUZIONE)
+        For Each objSIH As cl_SistemaImpiantistico_H In SistemiImpiantistici_H.PerTipologia(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
             If objSIH.DistribuzioneIdronica.Si_Distribuzione_Dettagliata_2013 Then
 

@@ -63,7 +63,7 @@ Partial Public Class cl11300_2017
                                     ' PRESCRITTA, TERMOSTATO_ON_OFF and TERMOSTATO_PWM add nothing
                                     ' to the header beyond the control name printed above.
                                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.PRESCRITTA
-                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.TERMOSTATO_ON_OFF
+                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.ON_OFF
                                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.TERMOSTATO_PWM
                                 End Select
                             End If
@@ -142,7 +142,7 @@ Partial Public Class cl11300_2017
                                                     ' 10 with a thermostatic valve, or plus 5 without
                                                     ' one. For non-climatic control the supply is the
                                                     ' design supply.
-                                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.TEMPERATURA
+                                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_temperatura_di_mandata_per_miscela
 0300:                                                   If Archivi.cl_Ramificazione_H.boolRegolazione_Climatica(progettoCorrente, Ramificazione_H.cmbTipoRegolazione) Then
 0310:                                                       If TerminaleEmissione.boolConValvolaTermostatica Then
 0320:                                                           TerminaleEmissione.outEMI_H.T_em_f_av(i_mese_em) = TerminaleEmissione.outEMI_H.T_em_av(i_mese_em) + 10
@@ -196,7 +196,7 @@ Partial Public Class cl11300_2017
                                                         If Not isNumero(TerminaleEmissione.outEMI_H.MR(i_mese_em)) Then TerminaleEmissione.outEMI_H.MR(i_mese_em) = 0
                                                         If Not isNumero(TerminaleEmissione.outEMI_H.T_emt_r_av(i_mese_em)) Then TerminaleEmissione.outEMI_H.T_emt_r_av(i_mese_em) = 0
 
-0510:                                               Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.POTENZA_TERMICA
+0510:                                               Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_di_portata
 0520:                                                   TerminaleEmissione.outEMI_H.M_em_av(i_mese_em) = TerminaleEmissione.Portata_massica_progetto
                                                         ' Thermal-power modulation keeps the design flow.
                                                         ' Supply and return sit symmetrically about the
@@ -243,7 +243,7 @@ Partial Public Class cl11300_2017
 0620:                                           TerminaleEmissione.outEMI_H.FC_em(i_mese_em) = TerminaleEmissione.outEMI_H.Fi_em_av(i_mese_em) / TerminaleEmissione.Fi_des
                                                 If Not isNumero(TerminaleEmissione.outEMI_H.FC_em(i_mese_em)) Then TerminaleEmissione.outEMI_H.FC_em(i_mese_em) = 0
 0630:                                           Select Case TerminaleEmissione.cmbOnOff_CaratteristicaValvola
-                                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.DEVIATORE_A_TRE_VIE
+                                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_a_tre_vie
 0640:                                                   Select Case TerminaleEmissione.cmbOnOff_CircuitoByPass
                                                             ' With a bypass, temperatures are time-weighted
                                                             ' between room temperature (off) and the on-state
@@ -251,7 +251,7 @@ Partial Public Class cl11300_2017
                                                             ' T_ritorno 35. The on-state mean is 45, so the mean
                                                             ' is 0.25·20 + 0.75·45 = 38.75. Circuit and emitter
                                                             ' flows are both FC times the design flow.
-                                                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.CON_BYPASS
+                                                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Circuito_di_bypass_sulla_mandata
 0650:                                                           TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em) = (1 - TerminaleEmissione.outEMI_H.FC_em(i_mese_em)) * ZonaRiscaldata.TempIntRiscaldamento + TerminaleEmissione.outEMI_H.FC_em(i_mese_em) * (TerminaleEmissione.outEMI_H.T_star(i_mese_em) + TerminaleEmissione.T_ritorno) / 2
                                                                 If Not isNumero(TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em)) Then TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em) = 0
 0660:                                                           TerminaleEmissione.outEMI_H.T_em_av(i_mese_em) = TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em)
@@ -272,7 +272,7 @@ Partial Public Class cl11300_2017
                                                             ' 0.75, T_star 55, T_ritorno 35 gives return 40 and
                                                             ' mean 47.5. The ON_OFF valve and TERMOSTATO_ON_OFF
                                                             ' cases below use the same formulas.
-                                                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.SENZA_BYPASS
+                                                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Senza_circuito_di_bypass
 0710:                                                           TerminaleEmissione.outEMI_H.T_em_av(i_mese_em) = TerminaleEmissione.outEMI_H.FC_em(i_mese_em) * (TerminaleEmissione.outEMI_H.T_star(i_mese_em) + TerminaleEmissione.T_ritorno) / 2 + (1 - TerminaleEmissione.outEMI_H.FC_em(i_mese_em)) * ZonaRiscaldata.TempIntRiscaldamento
                                                                 If Not isNumero(TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em)) Then TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em) = 0
 0720:                                                           TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em) = (1 - TerminaleEmissione.outEMI_H.FC_em(i_mese_em) / 2) * TerminaleEmissione.outEMI_H.T_star(i_mese_em) + TerminaleEmissione.outEMI_H.FC_em(i_mese_em) / 2 * TerminaleEmissione.T_ritorno
@@ -286,7 +286,7 @@ Partial Public Class cl11300_2017
 0760:                                                           TerminaleEmissione.outEMI_H.M_em_av(i_mese_em) = TerminaleEmissione.outEMI_H.M_emt_av(i_mese_em)
                                                                 If Not isNumero(TerminaleEmissione.outEMI_H.M_em_av(i_mese_em)) Then TerminaleEmissione.outEMI_H.M_em_av(i_mese_em) = 0
                                                         End Select
-0770:                                               Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.ON_OFF
+0770:                                               Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_di_intecettazione
 0780:                                                   TerminaleEmissione.outEMI_H.T_em_av(i_mese_em) = TerminaleEmissione.outEMI_H.FC_em(i_mese_em) * (TerminaleEmissione.outEMI_H.T_star(i_mese_em) + TerminaleEmissione.T_ritorno) / 2 + (1 - TerminaleEmissione.outEMI_H.FC_em(i_mese_em)) * ZonaRiscaldata.TempIntRiscaldamento
                                                         If Not isNumero(TerminaleEmissione.outEMI_H.T_em_av(i_mese_em)) Then TerminaleEmissione.outEMI_H.T_em_av(i_mese_em) = 0
 0790:                                                   TerminaleEmissione.outEMI_H.T_emt_av(i_mese_em) = (1 - TerminaleEmissione.outEMI_H.FC_em(i_mese_em) / 2) * TerminaleEmissione.outEMI_H.T_star(i_mese_em) + TerminaleEmissione.outEMI_H.FC_em(i_mese_em) / 2 * TerminaleEmissione.T_ritorno
@@ -335,7 +335,7 @@ Partial Public Class cl11300_2017
                                             End If
 0950:                                   Next
 
-0960:                               Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.TERMOSTATO_ON_OFF
+0960:                               Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.ON_OFF
 0970:                                   For i_mese_em As Integer = 0 To 11
                                             ' The same on/off time-weighting as the ON_OFF valve
                                             ' without bypass, driven by FC_em = Fi_em_av / Fi_des.

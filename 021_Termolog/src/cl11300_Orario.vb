@@ -160,7 +160,7 @@ Public Class cl11300_Orario
                     ' Only these three types add to distribution totals. Any other type still adds
                     ' Qhr and Fi_des.
                     Select Case CType(SI_H_Dict(si.GUID), cl_SistemaImpiantistico).Tipologia
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                             .outDISAria.Qd_in(nMese) += si.Qd_in
                             .outDISAria.Qgn_out(nMese) += si.Qgn_out
                             .outDISAria.Qaux_d_pr(nMese) += si.Qaux_d
@@ -185,7 +185,7 @@ Public Class cl11300_Orario
                 With SI_C_Dict(si.GUID)
 
                     Select Case CType(SI_C_Dict(si.GUID), cl_SistemaImpiantistico).Tipologia
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
 
                             .outDISAria.Qd_in(nMese) += si.Qd_in
                             .outDISAria.Qgn_out(nMese) += si.Qgn_out

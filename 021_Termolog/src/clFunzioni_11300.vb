@@ -147,20 +147,20 @@ Public Module clFunzioni_11300
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.C : Return 2.5
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_ARIA_CALDA
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 Select Case singoloServizio
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.H : Return 1.2
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.W : Return 1.1
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.C : Return 0.6
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.STUFA_ELETTRICA
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                 Select Case singoloServizio
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.H : Return 0.97
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.W : Return 0.97
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.NESSUNO
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
                 ' NESSUNO uses the no-system table, which has no value for C and so returns 0.
                 Return Legge90_SENZA_IMPIANTO_H_W_Eta_gn(singoloServizio)
 
@@ -202,12 +202,12 @@ Public Module clFunzioni_11300
                 ' In the Trento branch these interventions get 0.62 in every climate zone.
                 ' Ampliamento is listed here but not in the other branch, where it falls to the
                 ' SsuV bands.
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.DemoliEdificio,
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
                      Archivi.clProgetto.E_INTERVENTI_LEGGE90.AttoEdilizio,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.AumentoCubatura,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione_DemoliEBA
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.ampliamenti_con_nuovo_volume_climatizzato,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                     Return 0.62
                 Case Else
                     Select Case SsuV
@@ -219,11 +219,11 @@ Public Module clFunzioni_11300
         Else
             Select Case progettoCorrente.TipoIntervento_Legge90
 
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.DemoliEdificio,
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
                      Archivi.clProgetto.E_INTERVENTI_LEGGE90.AttoEdilizio,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.AumentoCubatura,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione_DemoliEBA
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.ampliamenti_con_nuovo_volume_climatizzato,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
 
                     ' The zone letter comes from DaIndexAZona, uppercased. Any letter other than A
                     ' to E gets the last value.

@@ -426,7 +426,7 @@ Public Class clIlluminazione
         If ClCENED_Plus_2_0.EsportaSoloUI = False Then
             ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, False, False)
         Else
-            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.GUIDEdificio, Edificio, ClCENED_Plus_2_0.UI.GUID, True, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, ClCENED_Plus_2_0.UI.GUID, True, False, False)
         End If
 
         CaricaDaCSV_EnergiaIlluminazione()

@@ -299,13 +299,13 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                 ' MEDIO_ALTO, 3 and above ALTO. A NaN value fails every test and falls into
                 ' ALTO.
                 If Ambiente.outILL_Interna.D_percentuale(MeseCorrente) < 1 Then
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.BASSO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._1
                 ElseIf Ambiente.outILL_Interna.D_percentuale(MeseCorrente) >= 1 And Ambiente.outILL_Interna.D_percentuale(MeseCorrente) < 2 Then
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.MEDIO_BASSO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._2
                 ElseIf Ambiente.outILL_Interna.D_percentuale(MeseCorrente) >= 2 And Ambiente.outILL_Interna.D_percentuale(MeseCorrente) < 3 Then
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.MEDIO_ALTO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._3
                 Else
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.ALTO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._4
                 End If
                 If AbilitaTXT Then swrScrivi.WriteLine("D: " & Ambiente.outILL_Interna.D(MeseCorrente))
                 Ambiente.outILL_Interna.a(MeseCorrente) = cl_INPUT_Illuminazione.function_a(Ambiente.inpILL.TipoIlluminamentoAmbiente, Ambiente.outILL_Interna.D(MeseCorrente))

@@ -385,13 +385,13 @@ Public Class clIlluminazione_Locali
                             ' medio di luce diurna previsto al paragrafo 6.5.2.1.2.6, evidenziando le categorie di ambiente di cui al paragrafo 6.5.2.1.2.1.
                             '-------------------------------------------------------------
                             If LOCALE.outILL.D_percentuale(m) < 1 Then
-                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D.poco_profondo
+                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D._1
                             ElseIf LOCALE.outILL.D_percentuale(m) >= 1 And LOCALE.outILL.D_percentuale(m) < 2 Then
-                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D.profondo
+                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D._2
                             ElseIf LOCALE.outILL.D_percentuale(m) >= 2 And LOCALE.outILL.D_percentuale(m) < 3 Then
-                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D.molto_profondo
+                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D._3
                             Else
-                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D.fortemente_profondo
+                                LOCALE.outILL.D(m) = cl_INPUT_Illuminazione.E_D._4
                             End If
 
                             '-------------------------------------------------------------
@@ -902,13 +902,13 @@ Public Class clIlluminazione_Locali
                         '-------------------------------------------------------------
 
                         If ZoneNONRisc.outILL.D_percentuale(m) < 1 Then
-                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D.poco_profondo
+                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D._1
                         ElseIf ZoneNONRisc.outILL.D_percentuale(m) >= 1 And ZoneNONRisc.outILL.D_percentuale(m) < 2 Then
-                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D.profondo
+                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D._2
                         ElseIf ZoneNONRisc.outILL.D_percentuale(m) >= 2 And ZoneNONRisc.outILL.D_percentuale(m) < 3 Then
-                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D.molto_profondo
+                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D._3
                         Else
-                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D.fortemente_profondo
+                            ZoneNONRisc.outILL.D(m) = cl_INPUT_Illuminazione.E_D._4
                         End If
                         ' ===============================
                         ' STAMPA TXT
@@ -1078,7 +1078,7 @@ Public Class clIlluminazione_Locali
                         ' In UNI/TS 11300:2014 i parametri 𝑓 per le zone confinanti non sono chiaramente definiti.
                         ' Per metterci al pari con le zone riscaldate si 
                         ' settano il Sapore, il Grandezza riferiti all'intero immobile; per il Tipo di ambiente si prendono tutti gli ambienti secondo l'ordine predefinito
-                        ZoneNONRisc.outILL.Fa = cl_INPUT_Illuminazione.function_Fa(ZoneNONRisc.Classificazione, clProgetto.E_SUBCLASSIFICAZIONE.Immobile, ZoneNONRisc.tipoAmbiente)
+                        ZoneNONRisc.outILL.Fa = cl_INPUT_Illuminazione.function_Fa(ZoneNONRisc.Classificazione, clProgetto.E_SUBCLASSIFICAZIONE.Nessuna, ZoneNONRisc.tipoAmbiente)
                         ' ===============================
                         ' STAMPA TXT
                         ' ===============================
@@ -1541,7 +1541,7 @@ Public Class clIlluminazione_Locali
                 ' in already filled is used as is, whatever QuantoCalcolo says.
                 If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, True, False)
             Case E_QUANTO_CALCOLO.zona
-                If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO._1GUID, Edificio, GUID, True, True, False)
+                If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, False)
             Case E_QUANTO_CALCOLO.appartamento
                 If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, False)
         End Select

@@ -729,9 +729,9 @@ Public Class clSalvataggio_Involucro_2013
         ' This must run before EsportaSoloUI and UI.GUID are read.
         CENED20.ClCENED_Plus_2_0.RecuperaLastGUID()
         If CENED20.ClCENED_Plus_2_0.EsportaSoloUI = False Then
-            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ALLE_ZONE_RISCALDATE_LAVORO_NON_ANCORA_CALCOLATE, Edificio, "", True, False, False)
+            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, False, False)
         Else
-            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ALLE_ZONE_RISCALDATE_LAVORO_DA_SINGOLA_UI_NON_ANCORA_CALCOLATE, Edificio, CENED20.ClCENED_Plus_2_0.UI.GUID, True, False, False)
+            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, CENED20.ClCENED_Plus_2_0.UI.GUID, True, False, False)
         End If
 
 

@@ -97,11 +97,11 @@ Public Class clTrasporto_2016
             ' N_stop 2 give "1.3". The table lookup depends on that exact text.
             FrazCorsa = Archivi.Ascensore.GetFrazioneCorsa(ClasCarico)
 
-            P = IIf(Elem.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.IDRAULICO, 0, Elem.P)
+            P = IIf(Elem.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.IMPIANTI_IDRAULICI, 0, Elem.P)
 
             ' Hydraulic lifts take 1, lifts without a counterweight take 0.3, and all others take
             ' 0. The value is subtracted from 1 in En.
-            Bil = IIf(Elem.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.IDRAULICO, 1, IIf(Elem.PresenzaMassaBilanciamento = Archivi.Ascensore.E_MASSA_BILANCIAMENTO.NO, 0.3, 0))
+            Bil = IIf(Elem.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.IMPIANTI_IDRAULICI, 1, IIf(Elem.PresenzaMassaBilanciamento = Archivi.Ascensore.E_MASSA_BILANCIAMENTO.SENZA_MASSA, 0.3, 0))
 
             Npers = Archivi.Ascensore.GetClassificazionePerPortata(Elem.P)
 
@@ -351,7 +351,7 @@ Public Class clTrasporto_2016
             ' IIf is an ordinary function, so all three expressions, including both Math.Tan
             ' divisions, are worked out for every element before one is picked. alfa is in degrees
             ' and is turned into radians here, and dividing by 3600000 turns joules into kWh.
-            Ef_En = IIf(Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.TAPIS_ROULANT_CON_PENDIO Or Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.TAPIS_ROULANT_SU_PIANO, IIf(Elem.TipoFunzionamento = Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.MODALITA_1, Ef_Arr * Elem.h * (1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / Hamm / 3600000, Ef_Arr * Elem.h * Hamm * ScontoUtentiNonTrascurabiliScaleMobili * (-1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / 3600000), Ef_Arr * Elem.l * gammas / Hamm / 3600000)
+            Ef_En = IIf(Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO Or Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, IIf(Elem.TipoFunzionamento = Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_SALITA, Ef_Arr * Elem.h * (1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / Hamm / 3600000, Ef_Arr * Elem.h * Hamm * ScontoUtentiNonTrascurabiliScaleMobili * (-1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / 3600000), Ef_Arr * Elem.l * gammas / Hamm / 3600000)
 
             Fabb_Tot = EpS_Arr + Ef_Aut + SconUtenteS + Ef_E_altri_d + Ef_En + Elem.E_altri_d
 
@@ -508,9 +508,9 @@ Public Class clTrasporto_2016
             ClasCarico = String.Format("{0}.{1}", (CInt(Elem.DestinazioneUso) + 1).ToString, (CInt(Elem.N_stop) + 1).ToString)
             FrazCorsa = Archivi.MontaCarico.GetFrazioneCorsa(ClasCarico)
 
-            P = IIf(Elem.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.IDRAULICO, 0, Elem.P)
+            P = IIf(Elem.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.IMPIANTI_IDRAULICI, 0, Elem.P)
 
-            Bil = IIf(Elem.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.IDRAULICO, 1, IIf(Elem.PresenzaMassaBilanciamento = Archivi.MontaCarico.E_MASSA_BILANCIAMENTO_MONTACARICO.NO, 0.3, 0))
+            Bil = IIf(Elem.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.IMPIANTI_IDRAULICI, 1, IIf(Elem.PresenzaMassaBilanciamento = Archivi.MontaCarico.E_MASSA_BILANCIAMENTO_MONTACARICO.SENZA_MASSA, 0.3, 0))
 
             Npers = Archivi.MontaCarico.GetClassificazionePerPortata(Elem.P)
 
@@ -676,13 +676,13 @@ Public Class clTrasporto_2016
 
         Select Case QuantoCalcolo
             Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto
-                ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.EDIFICIO_NO_LOCALE_RESIDENZIALE, Edificio, "", False, False, False)
+                ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", False, False, False)
 
             Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                 ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, False, False, False)
 
             Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
-                ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.PER_UI_NO_LOCALE_RESIDENZIALE, Edificio, GUID, False, False, False)
+                ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, False, False, False)
         End Select
 
     End Sub

@@ -25,6 +25,18 @@ Public Class clErrore
         GENERATORE = 9
         CENTRALE = 10
         ERRORE = 13
+        ' named by 021's UNI/TS 11300 calculation
+        Info = 14
+        EPIX = 15
+        AVVISO = 16
+        NON_PREVISTO = 17
+        E = 18
+        C = 19
+        Prestazioni_Energetiche_Requisiti_Minimi = 20
+        Controllo_DEBUG = 21
+        WARNING = 22
+        Calcolo_Parametri = 23
+        Correttore_Errore_Dichiarazione = 24
     End Enum
 
     Public Property ErroreDiCalcolo As Boolean

@@ -27,6 +27,15 @@ Public Class clErrori11300
         DIRETTO_MULTISPLIT = 20
         SUGG_SOLARE_10 = 21
 
+        ' named by 021's UNI/TS 11300 calculation
+        TRASMITTANZA_TERMICA_VUOTO = 22
+        Verifica_dimensionamento_Qrest_PromozioneKyotoClima_Art28_DLgs28_29 = 23
+        Error_Schermature_solare_da_definire = 24
+        No_Impianto_Invernale_per_zona = 25
+        No_Sistema_emissivo_per_ramificazione = 26
+        PDC_NO_CONVERGENZA_TCALDA = 27
+        Temp_pozzo_caldo_di_solito_minore_55_C = 28
+        UTA_connessa_a_piu_di_un_impianto = 29
     End Enum
 
     ''' <summary>

@@ -77,6 +77,8 @@ Namespace Edificio
         Public Enum E_Tipologia
             ZNR_SERRA = 0
             MURO_TROMBE = 1
+            ' named by 021's UNI/TS 11300 calculation
+            L_RicambioAria = 2
         End Enum
 
         <Xml.Serialization.XmlAttributeAttribute("pi1")> _

@@ -19,6 +19,8 @@ Namespace Elementi
             data_desc = 7
             CODICE = 8
             PerNOME = 9
+            ' named by 021's UNI/TS 11300 calculation
+            Not_Specified = 10
         End Enum
 
         ''' <summary>
@@ -35,6 +37,8 @@ Namespace Elementi
             VETRO = Opaca.E_TIPO.VETRO
             SOFFITTO = Opaca.E_TIPO.SOFFITTO
             OGGETTO = Opaca.E_TIPO.CASSONETTO
+            ' named by 021's UNI/TS 11300 calculation
+            Trasparenti = 8
         End Enum
 
         Public Overloads Function Find(GUID As String) As Opaca
