@@ -88,6 +88,7 @@ Public Class ClGlobal
         None = 9
         AMBIENTE_MULTIPLO = 10
         LEGGE_90 = 11
+        PER_UI_NO_LOCALE_RESIDENZIALE = 12
     End Enum
 
 

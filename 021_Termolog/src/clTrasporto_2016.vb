@@ -70,7 +70,7 @@ Public Class clTrasporto_2016
         For Each zRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             If zRiscaldata.E_Residenziale = False Then
                 Select Case QuantoCalcolo
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
                         SupUtileTotale += zRiscaldata.SupUtile
                     Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         If zRiscaldata.GUID_UI = GUID Then SupUtileTotale += zRiscaldata.SupUtile
@@ -295,7 +295,7 @@ Public Class clTrasporto_2016
         For Each zRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             If zRiscaldata.E_Residenziale = False Then
                 Select Case QuantoCalcolo
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
                         SupUtileTotale += zRiscaldata.SupUtile
                     Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         If zRiscaldata.GUID_UI = GUID Then SupUtileTotale += zRiscaldata.SupUtile
@@ -482,7 +482,7 @@ Public Class clTrasporto_2016
         For Each zRiscaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             If zRiscaldata.E_Residenziale = False Then
                 Select Case QuantoCalcolo
-                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+                    Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
                         SupUtileTotale += zRiscaldata.SupUtile
                     Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         If zRiscaldata.GUID_UI = GUID Then SupUtileTotale += zRiscaldata.SupUtile
@@ -681,7 +681,7 @@ Public Class clTrasporto_2016
             Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                 ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, False, False, False)
 
-            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+            Case Archivi.ClGlobal.E_QUANTO_CALCOLO.PER_UI_NO_LOCALE_RESIDENZIALE
                 ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, False, False, False)
         End Select
 

@@ -1,0 +1,64 @@
+Imports System.IO
+Imports TERMOLOG.Archivi
+Imports Xunit
+
+Public Class CalcTests
+
+    Private Shared Function Cartella() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "calc_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    Private Shared Function Zona(p As clProgetto, d As String, ui As String, sup As Double, cl As clProgetto.E_CLASSIFICAZIONE) As Edificio.clZonaRiscaldata_11300
+        Return New Edificio.clZonaRiscaldata_11300(p, d) With {.GUID_UI = ui, .SupUtile = sup, .Classificazione = cl}
+    End Function
+
+    ''' <summary>The lift need (UNI/TS 11300-6) shared out by area among the unit's non-residential zones.</summary>
+    <Fact> Sub Trasporto_ascensore_ripartito_per_superficie_sulle_zone_non_residenziali()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        Dim edi As New Edificio.Edificio(True)
+        Dim ui = edi.UnitàImmobiliari(0).GUID
+        Dim ufficio = Zona(p, d, ui, 100, clProgetto.E_CLASSIFICAZIONE.E_2)
+        Dim negozio = Zona(p, d, ui, 300, clProgetto.E_CLASSIFICAZIONE.E_5)
+        Dim casa = Zona(p, d, ui, 200, clProgetto.E_CLASSIFICAZIONE.E_1_1)
+        Dim asc As New Ascensore With {.GUID_UI = ui}
+        edi.Trasporto_Ascensori.Add(asc)
+
+        Dim t As New clTrasporto_2016(edi, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto)
+        t.ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(p, d)
+        t.ZoneRiscaldate.AddRange({ufficio, negozio, casa})
+        t.CalcolaTutto()
+
+        Dim anno = asc.Fabb.Sum()
+        Assert.True(anno > 0)
+        ' the unit's whole area (residential zone included) divides the share: 100/600, 300/600
+        Assert.Equal(0.167, ufficio.outTRA.frazioneZona, 3)
+        Assert.Equal(0.167 * anno * 31 / 365, ufficio.outTRA.QTrasp(0), 2)
+        Assert.Equal(0.5 * anno, negozio.outTRA.QTrasp_Stagionale, 2)
+        Assert.Equal(0.0, casa.outTRA.QTrasp_Stagionale)
+    End Sub
+
+    ''' <summary>A lift listed for two units ("A|B") gives each of them its whole yearly need.</summary>
+    <Fact> Sub Trasporto_elemento_di_piu_unita_conta_intero_per_ciascuna()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        Dim edi As New Edificio.Edificio(True)
+        Dim secondo As New Edificio.UnitàImmobiliare With {.GUID = Guid.NewGuid().ToString()}
+        edi.UnitàImmobiliari.Add(secondo)
+        Dim a = Zona(p, d, edi.UnitàImmobiliari(0).GUID, 50, clProgetto.E_CLASSIFICAZIONE.E_2)
+        Dim b = Zona(p, d, secondo.GUID, 80, clProgetto.E_CLASSIFICAZIONE.E_2)
+        Dim asc As New Ascensore With {.GUID_UI = a.GUID_UI & "|" & b.GUID_UI & "|"}
+        edi.Trasporto_Ascensori.Add(asc)
+
+        Dim t As New clTrasporto_2016(edi, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto)
+        t.ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(p, d)
+        t.ZoneRiscaldate.AddRange({a, b})
+        t.CalcolaTutto()
+
+        Assert.Equal(asc.Fabb.Sum(), a.outTRA.QTrasp_Stagionale, 2)
+        Assert.Equal(asc.Fabb.Sum(), b.outTRA.QTrasp_Stagionale, 2)
+    End Sub
+
+End Class
