@@ -22,7 +22,7 @@ Partial Public Class cl11300_2017
         ' skipped and the loop goes on.
         On Error Resume Next
 
-        Dim Err As clErrore
+        Dim Err As TERMOLOG.Strumenti.clErrore
 
         Dim PCI_ As Double = 0
 
@@ -87,8 +87,8 @@ Partial Public Class cl11300_2017
                         ' but the generator is still added below.
                         g.FPnren = 0
                         g.FPren = 0
-                        Err = New clErrore
-                        Err.Categoria = clErrore.E_CATEGORIA.dati_mancati
+                        Err = New TERMOLOG.Strumenti.clErrore
+                        Err.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.dati_mancati
                         Err.Descrizione = My.Resources.Il_combustibile & nomeCombustibile & My.Resources._utlizzato_dal_generatore & gene_xml.NomeGeneratore & My.Resources._della_centrale_termica & CT.Nome & My.Resources._non_è_stato_trovato_in_archiv
                         Err.Grave = True
                         Err.ErroreDiCalcolo = True

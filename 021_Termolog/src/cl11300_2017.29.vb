@@ -30,9 +30,9 @@ Partial Public Class cl11300_2017
 
             Dim nome_txt = ""
             Select Case singoloServizio
-                Case ENUM_SERVIZI.H
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     nome_txt = CreaNomeTxt_2013("H_Distribuzione" & IIf(nomeUI_Termoautonoma = "", "", "_" & nomeUI_Termoautonoma), False)
-                Case ENUM_SERVIZI.C
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     nome_txt = CreaNomeTxt_2013("C_Distribuzione" & IIf(nomeUI_Termoautonoma = "", "", "_" & nomeUI_Termoautonoma), False)
             End Select
             ' Append is False, so each run overwrites the log file of the same name.
@@ -58,7 +58,7 @@ Partial Public Class cl11300_2017
 
         Select Case singoloServizio
 
-            Case ENUM_SERVIZI.H
+            Case clDati.E_SINGOLO_SERVIZIO.H
 
                 Dim zona As Archivi.Edificio.clZonaRiscaldata_11300 = Nothing
 
@@ -188,7 +188,7 @@ Partial Public Class cl11300_2017
                     End If
                 Next
 
-            Case ENUM_SERVIZI.C
+            Case clDati.E_SINGOLO_SERVIZIO.C
 
                 Dim zona As Archivi.Edificio.clZonaRiscaldata_11300 = Nothing
 

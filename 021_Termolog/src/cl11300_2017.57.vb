@@ -45,7 +45,7 @@ Partial Public Class cl11300_2017
         ' The listed regions get climatic zone E; every other region gets B.
         CType(gen_XML, clPompaDiCalore).ThetaHOff = ThetaHoff : Select Case p_idRegione
             'ValleAosta
-            Case enumTermolog.ValleAosta, enumTermolog.LombardiaA, enumTermolog.LombardiaB, enumTermolog.PAtrente, enumTermolog.Veneto, enumTermolog.Friuli, enumTermolog.EmiliaRomagna, enumTermolog.Toscana, enumTermolog.Marche
+            Case Archivi.Elementi.Comune.E_ID_REGIONE.Valle_D_Aosta, Archivi.Elementi.Comune.E_ID_REGIONE.Lombardia, Archivi.Elementi.Comune.E_ID_REGIONE.Trentino_Alto_Adige, Archivi.Elementi.Comune.E_ID_REGIONE.Veneto, Archivi.Elementi.Comune.E_ID_REGIONE.Friuli_Venezia_Giulia, Archivi.Elementi.Comune.E_ID_REGIONE.Emilia_Romagna, Archivi.Elementi.Comune.E_ID_REGIONE.Toscana, Archivi.Elementi.Comune.E_ID_REGIONE.Marche
                 HP.ZonaClimatica = C_Bin.E_ZonaClimatica.E
             Case Else
                 HP.ZonaClimatica = C_Bin.E_ZonaClimatica.B

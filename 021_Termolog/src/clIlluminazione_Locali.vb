@@ -72,9 +72,9 @@ Public Class clIlluminazione_Locali
             If ZONA.E_Residenziale = False Then
                 If ZONA.boolIlluminazionePresente = True Then
                     Select Case QuantoCalcolo
-                        Case E_QUANTO_CALCOLO.edificio, E_QUANTO_CALCOLO.appartamento
+                        Case E_QUANTO_CALCOLO.Tutto, E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                             SupUtileTotale += ZONA.SupUtile
-                        Case E_QUANTO_CALCOLO.zona
+                        Case E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                             If ZONA.GUID_UI = GUID Then
                                 SupUtileTotale += ZONA.SupUtile
                             End If
@@ -1536,13 +1536,13 @@ Public Class clIlluminazione_Locali
             ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
         End If
         Select Case QuantoCalcolo
-            Case E_QUANTO_CALCOLO.edificio
+            Case E_QUANTO_CALCOLO.Tutto
                 ' Loads from the database only when the collection is empty. A collection passed
                 ' in already filled is used as is, whatever QuantoCalcolo says.
                 If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, True, False)
-            Case E_QUANTO_CALCOLO.zona
+            Case E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, False)
-            Case E_QUANTO_CALCOLO.appartamento
+            Case E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                 If ZoneRiscaldate.Count = 0 Then ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, False)
         End Select
         ' Uses boolIlluminazionePresente_DiZona, while the calculation steps test
