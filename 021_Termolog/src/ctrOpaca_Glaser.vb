@@ -6,7 +6,7 @@ Public Class ctrOpaca_Glaser
 	Public Property condizioniAlContorno As Glaser.CondizioniAlContorno
 	Public Property VerificaDiGlaser As Glaser.VerificaGlaser
 	Public Property DisegnoOpaca As Draw.DrawOpaca
-	Public Property Struttura As Elementi.Opaca 'del calcolo selezionato
+	Public Property Struttura As Archivi.Elementi.Opaca 'del calcolo selezionato
 	Sub New()
 
 		' Chiamata richiesta da Progettazione Windows Form.
@@ -141,7 +141,7 @@ Public Class ctrOpaca_Glaser
 			' For these types the layers are listed from the last material back to the first.
 			' Layer K takes the value at its far face, K+1, and a zero-thickness point is added at
 			' each end, giving Count+2 entries.
-			If (Struttura.Tipo.ToLower = "Parete".ToLower And Struttura.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale) Or (Struttura.TipoOpaca = Elementi.Opaca.E_TIPO.SuoloSemplice) Or (Struttura.TipoOpaca = Elementi.Opaca.E_TIPO.Astratta) Then
+			If (Struttura.Tipo.ToLower = "Parete".ToLower And Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE) Or (Struttura.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SuoloSemplice) Or (Struttura.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.Astratta) Then
 				strati = New Draw.DrawTemperatura.Strato(VerificaDiGlaser.TemperaturaStrato(iCombo, DisegnoOpaca.Materiali.Count), 0)
 				strati.SpessoreInmm = 0
 				Disegno_TemperaturaGlaser.Strati.Add(strati)
@@ -171,7 +171,7 @@ Public Class ctrOpaca_Glaser
 
 			' Drawn with a vertical thickness axis, with 10% trimmed at each end. For example, a
 			' box 200 high gives Sposta 20 and a span of 160.
-			If DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale Or (DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Inclinata And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
+			If DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or (DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
 				Sposta = DisegnoOpaca.BoxDisegno.Height * 0.1
 				Disegno_TemperaturaGlaser.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left, DisegnoOpaca.BoxDisegno.Top + Sposta, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, False)
 			Else
@@ -191,12 +191,12 @@ Public Class ctrOpaca_Glaser
 			' The temperature gauge is drawn only when it is shown alone. When both profiles are
 			' on, only the pressure gauge is drawn, so the two never overlap.
 			If Not (btnGlaserP.Checked And btnGlaserT.Checked) Then
-				If DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale Or (DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Inclinata And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
+				If DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or (DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
 					Space = 7
-					If Not VersioneDEMO Then StrutValue.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left / 2 - 7, DisegnoOpaca.BoxDisegno.Top + Sposta, Space, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, True)
+					If Not Programma.VersioneDEMO Then StrutValue.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left / 2 - 7, DisegnoOpaca.BoxDisegno.Top + Sposta, Space, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, True)
 				Else
 					Space = 7
-					If Not VersioneDEMO Then StrutValue.DisegnaOrizzontale(canvas, DisegnoOpaca.BoxDisegno.Left + Sposta, DisegnoOpaca.BoxDisegno.Top - Sposta - 14, DisegnoOpaca.BoxDisegno.Width - (2 * Sposta), Space, ScalaPlot, False)
+					If Not Programma.VersioneDEMO Then StrutValue.DisegnaOrizzontale(canvas, DisegnoOpaca.BoxDisegno.Left + Sposta, DisegnoOpaca.BoxDisegno.Top - Sposta - 14, DisegnoOpaca.BoxDisegno.Width - (2 * Sposta), Space, ScalaPlot, False)
 				End If
 			End If
 
@@ -230,7 +230,7 @@ Public Class ctrOpaca_Glaser
 
 			' In this order no zero-thickness point is appended for face 0, so the list has
 			' Count+1 entries.
-			If (Struttura.Tipo.ToLower = "Parete".ToLower And Struttura.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale) Or (Struttura.TipoOpaca = Elementi.Opaca.E_TIPO.SuoloSemplice) Or (Struttura.TipoOpaca = Elementi.Opaca.E_TIPO.Astratta) Then
+			If (Struttura.Tipo.ToLower = "Parete".ToLower And Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE) Or (Struttura.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SuoloSemplice) Or (Struttura.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.Astratta) Then
 				Strato = New Draw.DrawPressione.Strato
 				Strato.PressioneVapore = VerificaDiGlaser.PressioneVaporeStrato(iCombo, DisegnoOpaca.Materiali.Count)
 				Strato.PressioneSaturazione = VerificaDiGlaser.PressioneSaturazioneStrato(iCombo, DisegnoOpaca.Materiali.Count)
@@ -268,7 +268,7 @@ Public Class ctrOpaca_Glaser
 			End If
 
 
-			If DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale Or (DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Inclinata And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
+			If DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or (DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
 				Sposta = DisegnoOpaca.BoxDisegno.Height * 0.1
 				Disegno_Pressione.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left, DisegnoOpaca.BoxDisegno.Top + Sposta, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, False)
 			Else
@@ -287,12 +287,12 @@ Public Class ctrOpaca_Glaser
 			' Whole pascals with a thousands separator.
 			StrutValue.FormatoTesto = "#,##0"
 			StrutValue.Colore = Color.FromArgb(64, 64, 64)
-			If DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale Or (DisegnoOpaca.Orientamento = Elementi.Opaca.E_ORIENTAMENTO_OPACA.Inclinata And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
+			If DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE Or (DisegnoOpaca.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA And (DisegnoOpaca.Tipo.ToLower = "Parete".ToLower Or DisegnoOpaca.Tipo.ToLower = "Copertura".ToLower)) Then
 				Space = 7
-				If Not VersioneDEMO Then StrutValue.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left / 2 - 7, DisegnoOpaca.BoxDisegno.Top + Sposta, Space, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, True)
+				If Not Programma.VersioneDEMO Then StrutValue.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left / 2 - 7, DisegnoOpaca.BoxDisegno.Top + Sposta, Space, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, True)
 			Else
 				Space = 7
-				If Not VersioneDEMO Then StrutValue.DisegnaOrizzontale(canvas, DisegnoOpaca.BoxDisegno.Left + Sposta, DisegnoOpaca.BoxDisegno.Top - Sposta - 14, DisegnoOpaca.BoxDisegno.Width - (2 * Sposta), Space, ScalaPlot, False)
+				If Not Programma.VersioneDEMO Then StrutValue.DisegnaOrizzontale(canvas, DisegnoOpaca.BoxDisegno.Left + Sposta, DisegnoOpaca.BoxDisegno.Top - Sposta - 14, DisegnoOpaca.BoxDisegno.Width - (2 * Sposta), Space, ScalaPlot, False)
 			End If
 
 

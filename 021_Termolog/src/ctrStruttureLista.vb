@@ -238,19 +238,19 @@ Public Class ctrStruttureLista
         Select Case Me.cmbStrutture.SelectedIndex
             Case 0
                 newCodice = "Struttura"
-                Elementi.clCollezioneOpache.AggiornaBatch(dbname, listStrutture)
+                Archivi.Elementi.clCollezioneOpache.AggiornaBatch(dbname, listStrutture)
             Case 1
                 newCodice = "Precalcolate"
-                Elementi.clCollezionePrecalcolate.AggionaBatch(dbname, listStrutture)
+                Archivi.Elementi.clCollezionePrecalcolate.AggionaBatch(dbname, listStrutture)
             Case 2
                 newCodice = "Finestre"
-                Elementi.clCollezioneFinestre.AggionaBatch(dbname, listStrutture)
+                Archivi.Elementi.clCollezioneFinestre.AggionaBatch(dbname, listStrutture)
             Case 3
                 newCodice = "PontiTermici"
-                Elementi.clCollezionePontiTermici.AggionaBatch(dbname, listStrutture)
+                Archivi.Elementi.clCollezionePontiTermici.AggionaBatch(dbname, listStrutture)
             Case 4
                 newCodice = "Pavimenti"
-                Elementi.clCollezionePavimenti.AggionaBatch(dbname, listStrutture)
+                Archivi.Elementi.clCollezionePavimenti.AggionaBatch(dbname, listStrutture)
         End Select
 
         clDati.AggiornaStrutture(ClGlobal.folderTemp, ClGlobal.prog, Nothing)

@@ -382,6 +382,27 @@ Partial Public Class frmInserisciStruttura
         Me.Cursor = Cursors.Default
     End Sub
 
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        On Error Resume Next
+        ' The intervention tab builds its content only when it is selected.
+        If Me.TabControl1.SelectedTab Is Me.TabPageIntervento Then
+            Intervento_creaControllo()
+            BonusFiscali_Mostra()
+        End If
+    End Sub
+
+    Private Sub chkNonSostituibile_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNonSostituibile.CheckedChanged
+        On Error Resume Next
+        ' Only in bonus-only mode does this box show or hide the intervention tab (as in frmInserisciStrutturaIG).
+        If Archivi.ClGlobal.prog.SoloBonusFiscali Then
+            If chkNonSostituibile.Checked = False Then
+                TabControl1.TabPages.Remove(TabPageIntervento)
+            Else
+                TabControl1.TabPages.Add(TabPageIntervento)
+            End If
+        End If
+    End Sub
+
     Private Sub BonusFiscali_CaricaScenari()
         On Error Resume Next
         ' Scenarios are read once per form and reused by later calls.

@@ -60,6 +60,7 @@ Namespace DevComponents.DotNetBar
             If AutoCheckOnClick Then Checked = Not Checked
             MyBase.OnClick(e)
             If Not AutoExpandOnClick OrElse SubItems.Count = 0 Then Return
+            RaiseEvent PopupShowing(Me, EventArgs.Empty)
             Dim menu As New System.Windows.Forms.ContextMenuStrip()
             For Each item As BaseItem In SubItems
                 Dim it As BaseItem = item
@@ -67,6 +68,9 @@ Namespace DevComponents.DotNetBar
             Next
             menu.Show(Me, 0, Height)
         End Sub
+
+        ' Raised as the sub-items' menu is about to drop down (handlers may hide items).
+        Public Event PopupShowing As EventHandler
 
     End Class
 End Namespace

@@ -451,6 +451,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New GridCurrentCellActivatingEventArgs(e.RowIndex + 1, e.ColumnIndex + 1)
             RaiseEvent CurrentCellActivating(Me, a)
             e.Cancel = e.Cancel OrElse a.Cancel
+            If Not e.Cancel Then e.Cancel = AvviaModifica()
             MyBase.OnCellBeginEdit(e)
         End Sub
 

@@ -12,5 +12,7 @@ Namespace Syncfusion.Windows.Forms
         VerticalAndHorizontal = 6
         Enabled = 7
         OnMouseMove = 8
+        ' named by 021's structure list
+        Immediate = 9
     End Enum
 End Namespace

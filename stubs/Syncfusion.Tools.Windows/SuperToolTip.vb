@@ -57,5 +57,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Sub SetToolTip(item As Object, info As ToolTipInfo)
             tipsAltri(item) = info
         End Sub
+
+        ' The wait before a tip shows (kept; the stand-in shows on the system's hover).
+        Public Property InitialDelay As Integer
     End Class
 End Namespace

@@ -53,6 +53,9 @@ Namespace Elementi
             Solaio = 8388608
             Solaio_Industrializzato = 16777216
             PannelloSandwich = 33554432
+            ' named by the Glaser panel (021): ground and abstract layers are listed from the last material back
+            SuoloSemplice = 67108864
+            Astratta = 134217728
         End Enum
 
         Public Enum E_GAS
