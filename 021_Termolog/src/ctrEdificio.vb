@@ -233,8 +233,8 @@ Public Class ctrEdificio
             If ClGlobal.prog.SuperBonus AndAlso Not sa.Dati_Aggiuntivi.InterventoSuperBonus Then Continue For
 
             If IsNumeric(sa.Dati_Aggiuntivi.Subalterno) Then
-                smin = Math.Min(sa.Dati_Aggiuntivi.Subalterno, smin)
-                smax = Math.Max(sa.Dati_Aggiuntivi.Subalterno, smax)
+                smin = Math.Min(CInt(sa.Dati_Aggiuntivi.Subalterno), smin)
+                smax = Math.Max(CInt(sa.Dati_Aggiuntivi.Subalterno), smax)
                 ' Keys are the numbers themselves, so a number repeated across units is kept once
                 ' and the keys come out in ascending order.
                 If Not sdlDaA.ContainsKey(sa.Dati_Aggiuntivi.Subalterno) Then sdlDaA.Add(sa.Dati_Aggiuntivi.Subalterno, sa.Dati_Aggiuntivi.Subalterno)
@@ -258,8 +258,8 @@ Public Class ctrEdificio
                                         ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni.AltriSub.Add(sa11(c2))
                                     End If
                                 Else
-                                    smin = Math.Min(sa11(c2), smin)
-                                    smax = Math.Max(sa11(c2), smax)
+                                    smin = Math.Min(CInt(sa11(c2)), smin)
+                                    smax = Math.Max(CInt(sa11(c2)), smax)
                                     If Not sdlDaA.ContainsKey(sa11(c2)) Then sdlDaA.Add(sa11(c2), sa11(c2))
 
                                 End If
@@ -272,8 +272,8 @@ Public Class ctrEdificio
                                     ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni.AltriSub.Add(sa1(c1))
                                 End If
                             Else
-                                smin = Math.Min(sa1(c1), smin)
-                                smax = Math.Max(sa1(c1), smax)
+                                smin = Math.Min(CInt(sa1(c1)), smin)
+                                smax = Math.Max(CInt(sa1(c1)), smax)
                                 If Not sdlDaA.ContainsKey(sa1(c1)) Then sdlDaA.Add(sa1(c1), sa1(c1))
                             End If
                         End If
@@ -292,8 +292,8 @@ Public Class ctrEdificio
                                     ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni.AltriSub.Add(sa1(c1))
                                 End If
                             Else
-                                smin = Math.Min(sa1(c1), smin)
-                                smax = Math.Max(sa1(c1), smax)
+                                smin = Math.Min(CInt(sa1(c1)), smin)
+                                smax = Math.Max(CInt(sa1(c1)), smax)
                                 If Not sdlDaA.ContainsKey(sa1(c1)) Then sdlDaA.Add(sa1(c1), sa1(c1))
 
                             End If

@@ -29,6 +29,7 @@ Namespace DevComponents.DotNetBar.Controls
                 Return
             End If
             MyBase.OnDropDown(e)
+            RaiseEvent DropDownChange(Me, True)
         End Sub
 
         Public Property WatermarkBehavior As eWatermarkBehavior
@@ -48,6 +49,14 @@ Namespace DevComponents.DotNetBar.Controls
         ' named by part 028 (solar): gives the focus back to the form
         Public Sub ReleaseFocus()
             If Focused AndAlso Parent IsNot Nothing Then Parent.SelectNextControl(Me, True, True, True, True)
+        End Sub
+
+        ''' <summary>Raised as the list drops down (True) and closes (False).</summary>
+        Public Event DropDownChange(sender As Object, Expanded As Boolean)
+
+        Protected Overrides Sub OnDropDownClosed(e As EventArgs)
+            MyBase.OnDropDownClosed(e)
+            RaiseEvent DropDownChange(Me, False)
         End Sub
     End Class
 End Namespace
