@@ -313,7 +313,7 @@ Partial Public Class clProgetto
     <System.Xml.Serialization.XmlAttribute("r17")>
     Public Property StoVerificandoCAM As Boolean
     <System.Xml.Serialization.XmlElement("r18")>
-    Public Property IstanzaProprieta As clProprietaProgetto
+    Public Property IstanzaProprieta As New clProprietaProgetto
     <System.Xml.Serialization.XmlAttribute("r19")>
     Public Property NuovaRelazione As Boolean
     <System.Xml.Serialization.XmlAttribute("r21")>
