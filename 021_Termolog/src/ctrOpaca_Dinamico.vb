@@ -33,15 +33,15 @@ Public Class ctrOpaca_Dinamico
     End Sub
 
     Private Sub btnCalcolaRC_Interna_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_Interna.Click
-        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO)
     End Sub
 
     Private Sub btnCalcolaRC_esterna_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_esterna.Click
-        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO)
     End Sub
 
     Private Sub btnCalcolaRC_distribuita_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_distribuita.Click
-        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.DISTRIBUITA)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.NONISOLATA)
     End Sub
 
     Private Sub btnCalcolaRC_centrale_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_centrale.Click
@@ -49,7 +49,7 @@ Public Class ctrOpaca_Dinamico
     End Sub
 
     Private Sub btnCalcolaRC_ie_Click(sender As Object, e As System.EventArgs) Handles btnCalcolaRC_ie.Click
-        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.InternaESterna)
+        Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IE)
     End Sub
 
     Private Sub PanelMotoreOrario_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
@@ -227,7 +227,7 @@ Public Class ctrOpaca_Dinamico
         ' In user mode the entered node values are kept; otherwise they are recomputed with no
         ' insulation position. The nodes grid is rebuilt in both cases.
         If Me.chkOrario_SchemaUtente.Checked = False Then
-            Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.nessuna)
+            Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO)
         End If
 
         Me.generaNodiDiCalcolo()
@@ -240,8 +240,8 @@ Public Class ctrOpaca_Dinamico
         ' the nodes grid. p_Struttura must be set before calling.
         On Error Resume Next
 
-        Dim Struttura As EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Structure
-        Struttura = EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Helper.modelloOpaca(p_Struttura, 0, 0, 0, "N", pos)
+        Dim Struttura As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Structure
+        Struttura = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Helper.modelloOpaca(p_Struttura, 0, 0, 0, "N", pos)
 
         txtKEli5.Text = Struttura.kpli_1_eli.ToString(TERMOLOG.Strumenti.Formattazione.FormatCapacita)
         txtKEli4.Text = Struttura.kpli_2_eli.ToString(TERMOLOG.Strumenti.Formattazione.FormatCapacita)

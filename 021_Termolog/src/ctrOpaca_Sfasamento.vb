@@ -806,10 +806,10 @@ Public Class ctrOpaca_Sfasamento
         ' draws a roof.
         Select Case Struttura.Disposizione.ToLower
             Case "verticale"
-                disegnatore.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.PARETE
+                disegnatore.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
 
             Case Else
-                disegnatore.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.COPERTURA
+                disegnatore.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
 
         End Select
 

@@ -56,7 +56,7 @@ Public Class ctrOpaca_Verifica
         canvas.Clear(Color.White)
 
         ' For the Infinito direction the panel is only cleared.
-        If Archivi.ClGlobal.VERSO_DaStringaAEnum(Me.VersoDispersione) = ClGlobal.E_VERSO.Infinito Then Exit Sub
+        If Archivi.ClGlobal.VERSO_DaStringaAEnum(Me.VersoDispersione) = ClGlobal.E_VERSO.NON_DEFINITO Then Exit Sub
 
         Const sngPadding As Single = 6
         Dim sngTop As Single
@@ -445,29 +445,29 @@ itsOver:
         ' A Tipo not listed here leaves CategoriaStruttura at its default value.
         Select Case Me.Tipo
             Case "Vetro"
-                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Vetro
+                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Finestra
             Case "Parete"
                 If Me.Disposizione.ToLower = "orizzontale" Or Me.Disposizione.ToLower = "inclinata" Then
                     ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                 Else
-                    ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Parete
+                    ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                 End If
             Case "Pavimento"
                 ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
             Case "Soffitto"
-                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Interpiano
+                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
             Case "Copertura"
                 'non si applica più detto che copertura la codifico come struttura verticale (in realtà è verticale??)
                 ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
             Case "Porta"
-                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Portone
+                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
             Case "Cassonetto"
                 ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
         End Select
 
         ulim.Verso = Archivi.ClGlobal.VERSO_DaStringaAEnum(Me.VersoDispersione)
-        If ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura Or ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Interpiano Then
-            If ulim.Verso = ClGlobal.E_VERSO.Locale Then ulim.Verso = ClGlobal.E_VERSO.Esterno
+        If ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura Or ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto Then
+            If ulim.Verso = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then ulim.Verso = ClGlobal.E_VERSO.Esterno
         End If
 
         If LavoroSuArchivioGenerale Then
@@ -479,7 +479,7 @@ itsOver:
             Call ulim.E_UnaStruttura_Relazione(Archivi.ClGlobal.prog, Archivi.ClGlobal.prog.DataDIA, "Detrazioni superbonus")
         End If
 
-        Calcolo_CalcolaULimiteRispettoAllaFormSB = ulim.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+        Calcolo_CalcolaULimiteRispettoAllaFormSB = ulim.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         ulim = Nothing
     End Function
 
@@ -492,22 +492,22 @@ itsOver:
         Dim ulim As New ULimiteStruttura(Archivi.ClGlobal.folderTemp)
         Select Case Me.Tipo
             Case "Vetro"
-                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Vetro
+                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Finestra
             Case "Parete"
                 If Me.Disposizione.ToLower = "orizzontale" Or Me.Disposizione.ToLower = "inclinata" Then
                     ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                 Else
-                    ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Parete
+                    ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                 End If
             Case "Pavimento"
                 ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
             Case "Soffitto"
-                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Interpiano
+                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
             Case "Copertura"
                 'non si applica più detto che copertura la codifico come struttura verticale (in realtà è verticale??)
                 ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
             Case "Porta"
-                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Portone
+                ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
             Case "Cassonetto"
                 ulim.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
         End Select
@@ -520,7 +520,7 @@ itsOver:
             Call ulim.E_UnaStruttura_Relazione(Archivi.ClGlobal.prog, Archivi.ClGlobal.prog.DataDIA, "")
         End If
 
-        Calcolo_CalcolaULimiteRispettoAllaForm = ulim.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+        Calcolo_CalcolaULimiteRispettoAllaForm = ulim.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         ' Combo index 2 or 3 raises the limit by 30%: 0.30 becomes 0.39.
         If CmbIsolamento_SelectedIndex = 2 OrElse CmbIsolamento_SelectedIndex = 3 Then

@@ -81,7 +81,7 @@ Partial Public Class ctrZONA_Emissione_2013
         End If
     End Sub
 
-    Private Sub GridStrutturePavimento_CurrentCellCloseDropDown(sender As Object, e As PopupClosedEventArgs) Handles GridStrutture.CurrentCellCloseDropDown
+    Private Sub GridStrutturePavimento_CurrentCellCloseDropDown(sender As Object, e As Syncfusion.Windows.Forms.PopupClosedEventArgs) Handles GridStrutture.CurrentCellCloseDropDown
         On Error Resume Next
         FlipModificato(True)
         Dim cella As Syncfusion.Windows.Forms.Grid.GridCurrentCell = GridStrutture.CurrentCell

@@ -19,5 +19,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         GoToNextCellAppendRows = 14
         ' named by part 028 (solar)
         _Next = 15
+        ' named by 021's structure panels
+        NextCellInRow = 16
     End Enum
 End Namespace

@@ -5,5 +5,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Property NumberedRowHeaders As Boolean = True
         Public Property NumberedColHeaders As Boolean = True
+        ' named by 021's structure panels: the cells' border style and the controller settings (kept as set)
+        Public Property DefaultGridBorderStyle As GridBorderStyle
     End Class
 End Namespace
