@@ -240,7 +240,7 @@ Public Class clInvolucro
         Dim Prefisso As String = ""
 
         Select Case CosaCalcolo
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.STANDARD
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                 Prefisso = "SDF_"
             Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 Prefisso = "CER_"
