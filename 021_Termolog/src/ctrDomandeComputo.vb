@@ -20,7 +20,7 @@ Public Class ctrDomandeComputo
     ''' </summary>
     Private dizionarioProprietà As Dictionary(Of String, Single)
 
-    Public Property categoriaMite As BonusFiscali.clCategoriaMiTE
+    Public Property categoriaMite As Archivi.BonusFiscali.clCategoriaMiTE
 
     Public Property GUIDStruttureIntervento As List(Of String)
         Get
@@ -566,7 +566,7 @@ Public Class ctrDomandeComputo
     ''' earlier file is removed first, even when categoriaMite is Nothing. Passing Nothing therefore
     ''' just clears the file.
     ''' </summary>
-    Public Shared Sub generaIstruzioniCiCMite(ByVal categoriaMite As BonusFiscali.clCategoriaMiTE, ByVal quantità As Double, ByVal append As Boolean)
+    Public Shared Sub generaIstruzioniCiCMite(ByVal categoriaMite As Archivi.BonusFiscali.clCategoriaMiTE, ByVal quantità As Double, ByVal append As Boolean)
 
 
         Dim fileTXT As String = IO.Path.Combine(ClGlobal.folderTemp, "Computo_CIC_Mite.txt")
@@ -997,15 +997,15 @@ Public Class ctrDomandeComputo
                 For Each el In files
 
                     Select Case sostituzione.TipoStruttura
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete_esterna
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                             If el.Contains("REN1_Isolamento pareti_") Then Return True
                         Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
                             If el.Contains("REN2_Sostituzione serramenti_") Then Return True
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                             If el.Contains("REN1_Isolamento coperture_") Then Return True
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                             If el.Contains("REN1_Isolamento pavimenti_") Then Return True
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                             If el.Contains("REN1_Isolamento soffitti_") Then Return True
                         Case Else
                             Return False 'struttura non ammessa
@@ -1017,7 +1017,7 @@ Public Class ctrDomandeComputo
                 'solo coperture permesso
                 For Each el In files
                     Select Case sostituzione.TipoStruttura
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                             If el.Contains("REN1_Isolamento coperture_") Then Return True
                         Case Else
                             Return False 'struttura non ammessa
@@ -1036,22 +1036,22 @@ Public Class ctrDomandeComputo
     ''' </summary>
     Public Shared Function codificaMitePerCiC(ByVal cat As Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE, ByVal zonaClimatica As Integer) As String
         Select Case cat
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.solareTermico
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.solareTermico
                 Return "CM3"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.solarefotovoltaico
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.solarefotovoltaico
                 Return "CM4"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.colonnineRicarica
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.colonnineRicarica
                 Return "CM5"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.accumuli
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.accumuli
                 Return "CM6"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.batterie
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.batterie
                 Return "CM7"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaAcqua
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaAcqua
                 Select Case zonaClimatica
                     Case 0, 1, 2
                         Return "CM8"
@@ -1059,7 +1059,7 @@ Public Class ctrDomandeComputo
                         Return "CM11"
                 End Select
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcSanitario
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcSanitario
                 Select Case zonaClimatica
                     Case 0, 1, 2
                         Return "CM9"
@@ -1067,7 +1067,7 @@ Public Class ctrDomandeComputo
                         Return "CM12"
                 End Select
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaSanitarioIbrido
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaSanitarioIbrido
                 Select Case zonaClimatica
                     Case 0, 1, 2
                         Return "CM10"
@@ -1075,7 +1075,7 @@ Public Class ctrDomandeComputo
                         Return "CM13"
                 End Select
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.generatoreBiomassa
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.generatoreBiomassa
                 Select Case zonaClimatica
                     Case 0, 1, 2
                         Return "CM14"
@@ -1083,7 +1083,7 @@ Public Class ctrDomandeComputo
                         Return "CM16"
                 End Select
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcIbrido
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcIbrido
                 Select Case zonaClimatica
                     Case 0, 1, 2
                         Return "CM15"
@@ -1091,55 +1091,55 @@ Public Class ctrDomandeComputo
                         Return "CM17"
                 End Select
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.generatoreGasCondensazione
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.generatoreGasCondensazione
                 Return "CM18"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcCompleto
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcCompleto
                 Return "CM19"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcSaltoTermico
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcSaltoTermico
                 Return "CM20"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcSorgenteAcqua
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcSorgenteAcqua
                 Return "CM21"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcAssorbimento
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcAssorbimento
                 Return "CM22"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaImmediato
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaImmediato
                 Return "CM23"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.registri
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.registri
                 Return "CM24"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.terminaleDiffusione
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.terminaleDiffusione
                 Return "CM25"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.treniteValvole
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.treniteValvole
                 Return "CM26"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pompe
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pompe
                 Return "CM27"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.BACTST
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.BACTST
                 Return "CM28"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.BACRVD
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.BACRVD
                 Return "CM29"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.ripresaUTA
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.ripresaUTA
                 Return "CM30"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcBweAcqua
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcBweAcqua
                 Return "CM31"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcTermodinamico
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.pdcTermodinamico
                 Return "CM32"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.batteriaVentilConvettori
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.batteriaVentilConvettori
                 Return "CM33"
 
-            Case BonusFiscali.MiTE.E_CATEGORIA_MITE.PDCcombiMultisplit
+            Case Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.PDCcombiMultisplit
                 Return "CM34"
 
         End Select

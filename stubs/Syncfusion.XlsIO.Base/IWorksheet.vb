@@ -2,7 +2,7 @@
 Namespace Syncfusion.XlsIO
     Public Interface IWorksheet
         ReadOnly Property Range(address As String) As IRange
-        ReadOnly Property Item(row As Integer, column As Integer) As IRange
+        Default ReadOnly Property Item(row As Integer, column As Integer) As IRange
         ReadOnly Property Pictures As IPictures
         Property Name As String
         Sub AutofitColumn(column As Integer)

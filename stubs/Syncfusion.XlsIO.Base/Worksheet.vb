@@ -54,7 +54,7 @@ Namespace Syncfusion.XlsIO
         End Property
 
         ' The cell at row and column, both 1-based.
-        Public ReadOnly Property Item(row As Integer, column As Integer) As IRange Implements IWorksheet.Item
+        Default Public ReadOnly Property Item(row As Integer, column As Integer) As IRange Implements IWorksheet.Item
             Get
                 Return New CellRange(Sheet, row - 1, column - 1)
             End Get

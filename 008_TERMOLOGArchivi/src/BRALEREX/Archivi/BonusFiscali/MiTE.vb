@@ -141,6 +141,35 @@ Namespace Global.TERMOLOG.Archivi.BonusFiscali
       ' SERRAMENTI
       Serramento_Schermatura  ' Sostituzione di serramento + installazione di sistemi di schermatura solari e/o ombreggiamenti mobili
       Serramento_Chiusura_Schermatura ' Sostituzione di serramento + chiusura oscurante + installazione di sistemi di schermatura solari e/o ombreggiamenti mobili
+
+      ' named by part 021 (the bill-of-quantities questionnaire codes them CM3 ... for the price list): the categories of the later decree
+      solareTermico = 53
+      solarefotovoltaico = 54
+      colonnineRicarica = 55
+      accumuli = 56
+      batterie = 57
+      scaldaAcqua = 58
+      pdcSanitario = 59
+      scaldaSanitarioIbrido = 60
+      generatoreBiomassa = 61
+      pdcIbrido = 62
+      generatoreGasCondensazione = 63
+      pdcCompleto = 64
+      pdcSaltoTermico = 65
+      pdcSorgenteAcqua = 66
+      pdcAssorbimento = 67
+      scaldaImmediato = 68
+      registri = 69
+      terminaleDiffusione = 70
+      treniteValvole = 71
+      pompe = 72
+      BACTST = 73
+      BACRVD = 74
+      ripresaUTA = 75
+      pdcBweAcqua = 76
+      pdcTermodinamico = 77
+      batteriaVentilConvettori = 78
+      PDCcombiMultisplit = 79
     End Enum
 
     ''' <summary>
