@@ -1,0 +1,75 @@
+Imports System.Reflection
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Edificio
+Imports Xunit
+
+Public Class DiagTests
+
+    Private Shared Function Campo(Of T)(o As Object, nome As String) As T
+        Dim f = o.GetType().GetField("_" & nome, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+        Return CType(o.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o), T)
+    End Function
+
+    Private Shared Function Zona(guidUI As String, sLorda As Double) As clProprietaProgetto.TIPO_ZONE
+        Return New clProprietaProgetto.TIPO_ZONE With {.GUIDUI_ZR = guidUI, .SLorda = sLorda}
+    End Function
+
+    ' Two units: "Piano terra" with two zones (100 + 50 m²), "Primo piano" with one (70 m²).
+    Private Shared Sub EdificioDueUnita()
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        ClGlobal.edificio.UnitàImmobiliari = New clCollezioneUnitàImmobiliari
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Piano terra") With {.GUID = "u1"})
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Primo piano") With {.GUID = "u2"})
+        ClGlobal.prog = New clProgetto With {.IstanzaProprieta = New clProprietaProgetto With {.gb_numZone = 3}}
+        ClGlobal.prog.IstanzaProprieta.gb_Zone = {Nothing, Zona("u1", 100), Zona("u2", 70), Zona("u1", 50)}
+    End Sub
+
+    Private Shared Function Compenso(cosa As Termolog.ctrPreformCompensi.PreformCompensi_COSA, diagnosi As Boolean, unita As String) As Object()
+        Dim r As Object() = Nothing
+        Using c As New Termolog.ctrPreformCompensi
+            AddHandler c.avviaCompensi, Sub(sup, costo, sel, salva, nome) r = {sup, costo, sel, nome}
+            c.new_load(cosa, diagnosi, unita)
+            Campo(Of Button)(c, "Button1").PerformClick()
+        End Using
+        Return r
+    End Function
+
+    <Fact> Sub Compenso_APE_sulla_superficie_lorda_delle_zone_dell_unita()
+        EdificioDueUnita()
+        Assert.Equal(New Object() {150.0F, 1500.0F, "ape", "Piano terra"}, Compenso(Termolog.ctrPreformCompensi.PreformCompensi_COSA.APE, False, "Piano terra"))
+    End Sub
+
+    <Fact> Sub Compenso_della_diagnosi_sull_intero_edificio()
+        EdificioDueUnita()
+        Dim r = Compenso(Termolog.ctrPreformCompensi.PreformCompensi_COSA.APE, True, "INTERO EDIFICIO")
+        Assert.Equal(220.0F, r(0))
+        Assert.Equal("Diagnosi", r(2))
+    End Sub
+
+    <Fact> Sub Rendimenti_Consip_delle_unita_autonome_mostrati_e_registrati()
+        EdificioDueUnita()
+        ClGlobal.edificio.CENTRALIZZATO_Riscaldamento = False
+        ClGlobal.edificio.UnitàImmobiliari(1).Generazione = 0.85F
+        Using c As New Termolog.ctrRendimentiConsip
+            c.New_Load()
+            Dim g = Campo(Of Syncfusion.Windows.Forms.Grid.GridControl)(c, "Grid_Autonomo")
+            Assert.Equal(2, g.RowCount)
+            Assert.Equal("Primo piano", g(2, 1).Text)
+            Assert.Equal(0.85F, CSng(g(2, 3).CellValue))
+            g(1, 2).CellValue = 3
+            g(1, 3).CellValue = 0.92
+            c.Registra()
+        End Using
+        Assert.Equal(3, CInt(ClGlobal.edificio.UnitàImmobiliari(0).GradoIsolamento))
+        Assert.Equal(0.92F, ClGlobal.edificio.UnitàImmobiliari(0).Generazione)
+        Assert.Equal(0.85F, ClGlobal.edificio.UnitàImmobiliari(1).Generazione)
+    End Sub
+
+    <Fact> Sub Codice_del_prezzario_per_categoria_e_zona_climatica()
+        Dim scaldaAcqua = TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.scaldaAcqua
+        Assert.Equal("CM8", Termolog.ctrDomandeComputo.codificaMitePerCiC(scaldaAcqua, 2))
+        Assert.Equal("CM11", Termolog.ctrDomandeComputo.codificaMitePerCiC(scaldaAcqua, 3))
+        Assert.Equal("CM3", Termolog.ctrDomandeComputo.codificaMitePerCiC(TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.solareTermico, 5))
+    End Sub
+End Class
