@@ -122,8 +122,8 @@ Public Class frmFoglioElettronico
         printDoc.ScaleColumnsToFitPage = True
         Using printPreDlg As New Strumenti.PrintPreviewDialogSelectPrinter
             printPreDlg.Document = printDoc
-            printPreDlg.OrientamentoDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Orientamento.Landscape
-            printPreDlg.MarginiDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Margini.Stretti
+            printPreDlg.OrientamentoDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Orientamento.Orizzontale
+            printPreDlg.MarginiDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Margini.Stretto
             printPreDlg.ShowDialog()
         End Using
     End Sub

@@ -1,4 +1,4 @@
-' Stand-in for Syncfusion.GridExcelConverter.GridExcelConverterControl: reads the first sheet of a workbook (through ClosedXML) into a grid model, cell (1,1) being A1, and writes a grid model to a sheet (through the XlsIO stand-in).
+' Stand-in for Syncfusion.GridExcelConverter.GridExcelConverterControl: reads the first sheet of a workbook (through ClosedXML), or an open XlsIO sheet, into a grid model, cell (1,1) being A1, and writes a grid model to a sheet (through the XlsIO stand-in).
 Namespace Syncfusion.GridExcelConverter
     Public Class GridExcelConverterControl
         Public Property ExportStyle As Boolean
@@ -7,7 +7,7 @@ Namespace Syncfusion.GridExcelConverter
         Public Property AutoFitColumns As Boolean
 
         ' Writes the model to a new workbook file (first sheet).
-        Public Sub GridToExcel(model As Syncfusion.Windows.Forms.Grid.GridModel, fileName As String, options As ConverterOptions)
+        Public Sub GridToExcel(model As Syncfusion.Windows.Forms.Grid.GridModel, fileName As String, Optional options As ConverterOptions = ConverterOptions.Default)
             Using engine As New Syncfusion.XlsIO.ExcelEngine()
                 Dim wb = engine.Excel.Workbooks.Create(1)
                 GridToExcel(model, wb.Worksheets(0), options)
@@ -64,6 +64,19 @@ Namespace Syncfusion.GridExcelConverter
                 model.ColCount = cols
                 model.RowCount = rows
             End Using
+        End Sub
+
+        ' Reads the used cells of an open sheet (its text as shown) into the model, cell (1,1) being A1.
+        Public Sub ExcelToGrid(sheet As Syncfusion.XlsIO.IWorksheet, model As Syncfusion.Windows.Forms.Grid.GridModel)
+            Dim rows As Integer = sheet.Rows.Length
+            Dim cols As Integer = sheet.Columns.Length
+            model.RowCount = rows
+            model.ColCount = cols
+            For r As Integer = 1 To rows
+                For c As Integer = 1 To cols
+                    model(r, c).Text = sheet(r, c).Text
+                Next
+            Next
         End Sub
     End Class
 End Namespace

@@ -10,6 +10,9 @@ Namespace Syncfusion.GridHelperClasses
         Private nextRow As Integer
 
         Public Property ScaleColumnsToFitPage As Boolean
+        ' Room kept empty above and below the cells of each page.
+        Public Property HeaderHeight As Integer
+        Public Property FooterHeight As Integer
 
         Public Sub New(grid As Syncfusion.Windows.Forms.Grid.GridControl)
             Me.grid = grid
@@ -24,6 +27,7 @@ Namespace Syncfusion.GridHelperClasses
             MyBase.OnPrintPage(e)
             Dim m = grid.Model
             Dim area As Rectangle = e.MarginBounds
+            area = New Rectangle(area.Left, area.Top + HeaderHeight, area.Width, Math.Max(1, area.Height - HeaderHeight - FooterHeight))
             Dim widths As New List(Of Single)
             For c As Integer = 1 To m.ColCount
                 widths.Add(If(m.HideCols(c), 0, m.ColWidths(c)))

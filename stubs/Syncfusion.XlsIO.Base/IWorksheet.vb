@@ -1,4 +1,4 @@
-' Stand-in for Syncfusion.XlsIO.IWorksheet: a sheet, its name, its cells by "A1" address, its pictures, tables written in.
+' Stand-in for Syncfusion.XlsIO.IWorksheet: a sheet, its name, its cells by "A1" address or (row, column), its used rows and columns, its pictures, tables written in.
 Namespace Syncfusion.XlsIO
     Public Interface IWorksheet
         ReadOnly Property Range(address As String) As IRange
@@ -7,6 +7,7 @@ Namespace Syncfusion.XlsIO
         Property Name As String
         Sub AutofitColumn(column As Integer)
         ReadOnly Property Rows As IRange()
+        ReadOnly Property Columns As IRange()
         Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer
     End Interface
 End Namespace

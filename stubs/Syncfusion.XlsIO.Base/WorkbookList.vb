@@ -10,6 +10,10 @@ Namespace Syncfusion.XlsIO
             Return wb
         End Function
 
+        Public Function Open(fileName As String) As IWorkbook Implements IWorkbooks.Open
+            Return Open(fileName, ExcelOpenType.Automatic)
+        End Function
+
         Public Function Open(stream As System.IO.Stream, openType As ExcelOpenType) As IWorkbook Implements IWorkbooks.Open
             Dim wb As New Workbook(stream)
             Add(wb)

@@ -77,5 +77,21 @@ Namespace Syncfusion.XlsIO
                 Return r
             End Get
         End Property
+
+        ' the used columns, from column 1 to the last one written in any row
+        Public ReadOnly Property Columns As IRange() Implements IWorksheet.Columns
+            Get
+                Dim n As Integer = 0
+                For i As Integer = 0 To If(Sheet.PhysicalNumberOfRows = 0, -1, Sheet.LastRowNum)
+                    Dim riga = Sheet.GetRow(i)
+                    If riga IsNot Nothing Then n = Math.Max(n, CInt(riga.LastCellNum))
+                Next
+                Dim c(n - 1) As IRange
+                For i As Integer = 0 To n - 1
+                    c(i) = New CellRange(Sheet, 0, i)
+                Next
+                Return c
+            End Get
+        End Property
     End Class
 End Namespace

@@ -72,4 +72,26 @@ Public Class DiagTests
         Assert.Equal("CM11", Termolog.ctrDomandeComputo.codificaMitePerCiC(scaldaAcqua, 3))
         Assert.Equal("CM3", Termolog.ctrDomandeComputo.codificaMitePerCiC(TERMOLOG.Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE.solareTermico, 5))
     End Sub
+    <Fact> Sub Foglio_elettronico_un_tab_per_foglio_con_le_sue_celle()
+        Dim nome = IO.Path.Combine(IO.Path.GetTempPath(), "diag_" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Using engine As New Syncfusion.XlsIO.ExcelEngine()
+            Dim wb = engine.Excel.Workbooks.Create(2)
+            wb.Worksheets(0).Name = "Consumi"
+            wb.Worksheets(0)(1, 1).Text = "Gas"
+            wb.Worksheets(0)(2, 3).Number = 1250
+            wb.Worksheets(1).Name = "Costi"
+            wb.Worksheets(1)(1, 2).Text = "Totale"
+            wb.SaveAs(nome)
+        End Using
+        Using f As New Termolog.frmFoglioElettronico(True)
+            f.ApriFile(nome)
+            Dim tab = Campo(Of Syncfusion.Windows.Forms.TabBarSplitterControl)(f, "tabBarSplitterControl")
+            Assert.Equal({"Consumi", "Costi"}, tab.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+            Dim g1 = CType(tab.TabPages(0).Controls(0), Syncfusion.Windows.Forms.Grid.GridControl)
+            Assert.Equal("Gas", g1(1, 1).Text)
+            Assert.Equal("1250", g1(2, 3).Text)
+            Assert.True(g1.ReadOnly)
+            Assert.Equal("Totale", CType(tab.TabPages(1).Controls(0), Syncfusion.Windows.Forms.Grid.GridControl)(1, 2).Text)
+        End Using
+    End Sub
 End Class
