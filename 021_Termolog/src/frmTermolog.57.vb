@@ -1,0 +1,73 @@
+' Handlers of ribbon and menu buttons that the designer declares and no piece joined, written from their names and from
+' the neighbouring handlers that do the same for their sibling buttons.
+Partial Public Class frmTermolog
+
+#Region "BARRA APPLICATION"
+
+    Private Sub btnSuperTab_Esci_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSuperTab_Esci.Click
+        ApplicationButton1.Expanded = False
+        ' Closing the main window ends the program (ShutdownMode AfterMainFormCloses); the form's own closing code asks
+        ' about unsaved work.
+        Me.Close()
+    End Sub
+
+    Private Sub btnSuperTab_Opzioni_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSuperTab_Opzioni.Click
+        ApplicationButton1.Expanded = False
+        btnHome_Opzioni_Click(sender, e)
+    End Sub
+
+#End Region
+
+#Region "HOME"
+
+    ''' <summary>The general options, on their first tab (the quick bar's autosave label opens them too).</summary>
+    Private Sub btnHome_Opzioni_Click(ByVal sender As Object, ByVal e As EventArgs)
+        On Error Resume Next
+        Using form As New frmImpostazioniGenerali()
+            form.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>Opens a project chosen by the user, as the application menu's Apri.</summary>
+    Private Sub btnHome_Apri_Click(ByVal sender As Object, ByVal e As EventArgs)
+        IO_ApriFile("")
+    End Sub
+
+#End Region
+
+#Region "TRASPORTO"
+
+    Private Sub btnTrasporto_Nuovo_Ascen_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_Ascen.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Nuovo_Ascensore()
+    End Sub
+
+    Private Sub btnTrasporto_Nuovo_MontaC_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_MontaC.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Nuovo_Montacarico()
+    End Sub
+
+    Private Sub btnTrasporto_Nuovo_MontaS_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_MontaS.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Nuovo_Montascale()
+    End Sub
+
+    ''' <summary>Deletes the lift, goods lift or escalator selected in the transport tree (or all of a group).</summary>
+    Private Sub btnTrasporto_Elimina_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Elimina.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.Elimina()
+    End Sub
+
+#End Region
+
+#Region "BACS"
+
+    ''' <summary>Saves the transport/BACS data and, when saved, shows and runs the BACS calculation.</summary>
+    Private Sub btnBACS_Calcolo_Click(sender As Object, e As EventArgs) Handles btnBACS_Calcolo.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Calcola_BACS()
+    End Sub
+
+#End Region
+
+End Class
