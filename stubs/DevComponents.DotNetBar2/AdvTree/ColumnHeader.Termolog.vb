@@ -1,7 +1,6 @@
-' Stand-in for DevComponents.AdvTree.ColumnHeader (continued): whether a double click on its edge sizes it, whether its cells can be edited; kept as set.
+' Stand-in for DevComponents.AdvTree.ColumnHeader (continued): whether a double click on its edge sizes it; kept as set.
 Namespace DevComponents.AdvTree
     Partial Public Class ColumnHeader
         Public Property DoubleClickAutoSize As Boolean = True
-        Public Property Editable As Boolean = True
     End Class
 End Namespace
