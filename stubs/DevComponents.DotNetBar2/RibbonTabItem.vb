@@ -43,5 +43,22 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>The outline the tab is drawn with (kept as set).</summary>
         Public Property Shape As RoundRectangleShapeDescriptor
+        ''' <summary>While True the tab's panel does not lay itself out (set around bulk changes of its bars).</summary>
+        Public Property SuspendLayout As Boolean
+            Get
+                Return _layoutSospeso
+            End Get
+            Set(value As Boolean)
+                _layoutSospeso = value
+                If _panel Is Nothing Then Return
+                If value Then _panel.SuspendLayout() Else _panel.ResumeLayout(True)
+            End Set
+        End Property
+        Private _layoutSospeso As Boolean
+
+        ''' <summary>Redraws the tab's panel.</summary>
+        Public Sub Refresh()
+            If _panel IsNot Nothing Then _panel.Refresh()
+        End Sub
     End Class
 End Namespace

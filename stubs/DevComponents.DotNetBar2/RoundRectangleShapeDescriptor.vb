@@ -1,6 +1,8 @@
 ' Stand-in for DevComponents.DotNetBar.RoundRectangleShapeDescriptor: a rounded rectangle outline for a button.
 Namespace DevComponents.DotNetBar
     Public Class RoundRectangleShapeDescriptor
+        Inherits ShapeDescriptor
+
         Public Property CornerSize As Integer
 
         Public Sub New(cornerSize As Integer)
@@ -8,7 +10,7 @@ Namespace DevComponents.DotNetBar
         End Sub
 
         ' The outline of a rectangle with corners rounded by CornerSize.
-        Public Function GetShape(r As System.Drawing.Rectangle) As System.Drawing.Drawing2D.GraphicsPath
+        Public Overrides Function GetShape(r As System.Drawing.Rectangle) As System.Drawing.Drawing2D.GraphicsPath
             Dim p As New System.Drawing.Drawing2D.GraphicsPath
             Dim d = Math.Max(1, Math.Min(CornerSize * 2, Math.Min(r.Width, r.Height)))
             p.AddArc(r.Left, r.Top, d, d, 180, 90)

@@ -12,6 +12,19 @@ Namespace DevComponents.DotNetBar
         Public Property SwitchBorderColor As System.Drawing.Color
         Public Property TextColor As System.Drawing.Color
         Public Property ButtonHeight As Integer
+        Public Property ButtonWidth As Integer
+        Public Property SwitchWidth As Integer
+        Public Property SwitchFont As System.Drawing.Font
+        ''' <summary>The space around the text (a class, so the designer sets its sides one by one).</summary>
+        Public ReadOnly Property TextPadding As New Margini
+
+        ''' <summary>The four sides of a space (the library's Padding class; nested here so it does not clash with the Windows Forms Padding in files importing both namespaces).</summary>
+        Public Class Margini
+            Public Property Left As Integer
+            Public Property Right As Integer
+            Public Property Top As Integer
+            Public Property Bottom As Integer
+        End Class
         Public Event ValueChanged As EventHandler
         Private _value As Boolean
 

@@ -47,7 +47,8 @@ Namespace DevComponents.DotNetBar
             Controls.Add(_header)
             AddHandler _back.Click, Sub()
                                         Dim c As New System.ComponentModel.CancelEventArgs()
-                                        RaiseEvent BackButtonClick(Me, c)
+                                        If _selected IsNot Nothing Then _selected.RaiseBackButtonClick(c)
+                                        If Not c.Cancel Then RaiseEvent BackButtonClick(Me, c)
                                         If Not c.Cancel Then Move(-1, eWizardPageChangeSource.BackButton)
                                     End Sub
             AddHandler _next.Click, Sub()
@@ -196,6 +197,8 @@ Namespace DevComponents.DotNetBar
                 _next.TabStop = value
             End Set
         End Property
+        ''' <summary>The side of the header the image sits on (kept as set; the stand-in's header draws no image).</summary>
+        Public Property HeaderImageAlignment As eWizardTitleImageAlignment = eWizardTitleImageAlignment.Right
         ''' <summary>The height of the footer's buttons.</summary>
         Public Property ButtonHeight As Integer
             Get

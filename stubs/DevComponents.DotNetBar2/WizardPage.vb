@@ -25,6 +25,13 @@ Namespace DevComponents.DotNetBar
             RaiseEvent HelpButtonClick(Me, e)
         End Sub
 
+        ' The wizard's Back button pressed while this page is shown (a handler may cancel the move).
+        Public Event BackButtonClick As System.ComponentModel.CancelEventHandler
+
+        Friend Sub RaiseBackButtonClick(e As System.ComponentModel.CancelEventArgs)
+            RaiseEvent BackButtonClick(Me, e)
+        End Sub
+
         ' Before the wizard shows this page (a handler may cancel the change) and after it has.
         Public Event BeforePageDisplayed As EventHandler(Of WizardCancelPageChangeEventArgs)
         Public Event AfterPageDisplayed As EventHandler(Of WizardPageChangeEventArgs)

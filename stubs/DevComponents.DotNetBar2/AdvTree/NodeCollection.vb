@@ -36,6 +36,10 @@ Namespace DevComponents.AdvTree
             _inner.Remove(n)
         End Sub
 
+        Public Function IndexOf(n As Node) As Integer
+            Return _inner.IndexOf(n)
+        End Function
+
         Public Sub Insert(index As Integer, n As Node)
             _inner.Insert(index, n)
         End Sub
