@@ -3,7 +3,7 @@
 Imports PdfSharp.Drawing
 
 Namespace Syncfusion.Pdf
-    Public Class PdfGraphics
+    Partial Public Class PdfGraphics
         ' One drawing surface per page: PDFsharp allows a single XGraphics on a page at a time.
         Private Shared ReadOnly aperti As New System.Runtime.CompilerServices.ConditionalWeakTable(Of PdfSharp.Pdf.PdfPage, PdfGraphics)
 

@@ -3,13 +3,14 @@ Imports PdfSharp.Pdf
 
 Namespace Syncfusion.Pdf
     Public Class PdfLoadedPage
+        Inherits PdfPageBase
         Private ReadOnly page As PdfPage
 
         Public Sub New(p As PdfPage)
             page = p
         End Sub
 
-        Public ReadOnly Property Graphics As Syncfusion.Pdf.PdfGraphics
+        Public Overrides ReadOnly Property Graphics As Syncfusion.Pdf.PdfGraphics
             Get
                 Return Syncfusion.Pdf.PdfGraphics.DellaPagina(page)
             End Get
