@@ -771,7 +771,7 @@ Module StampaGenerica
         ' in Programma.
         If ForzaAperturaSuWPInterno Then
 
-            Dim wpL As New WordProcessor.frmMain
+            Dim wpL As New Bralerex.WordProcessor.frmMain
             ' Read-only mode together with NonStampare blocks both editing and printing.
             If (BloccaStampa) Then
 
@@ -795,7 +795,7 @@ Module StampaGenerica
 
         Else
             If Not Programma.UsaWpSistema_WORD Then
-                Dim wpL As New WordProcessor.frmMain
+                Dim wpL As New Bralerex.WordProcessor.frmMain
                 ' Applies the same editing and printing lock as BloccaStampa when
                 ' Programma.IsProva is set and Programma.NGP is at most 10. Both operands are
                 ' always evaluated, because And does not short-circuit.
