@@ -19,7 +19,7 @@ Namespace Elementi
 
         Public Function daIdGeneratoreCenedAGeneratoreBase(id_cened As String, riscRaff As Boolean, listaGUIDSI As List(Of String)) As clGeneratoreBase_XML
             '21/01/2019 ritorna il generatore XML associato a un Cened
-            For Each c In Archivi.ClGlobal.edificio.CentraliTermiche
+            For Each c In ClGlobal.edificio.CentraliTermiche
                 ' Plants without a generator list are skipped rather than failing.
                 If IsNothing(c.generatori_XML) Then Continue For
                 ' A plant is searched only if at least one of its heating, hot-water or cooling
