@@ -1,6 +1,16 @@
-' Handlers of ribbon and menu buttons that the designer declares and no piece joined, written from their names and from
-' the neighbouring handlers that do the same for their sibling buttons.
+' Members of the main window that the pieces call or the designer declares and no piece holds: the building the pieces read,
+' handlers of ribbon and menu buttons, written from their names and from the neighbouring handlers of their sibling buttons.
 Partial Public Class frmTermolog
+
+    ''' <summary>
+    ''' The project's building, read by the pieces as pEdificio and never assigned by them: the one 008 keeps in
+    ''' ClGlobal.edificio, which opening or creating a project sets.
+    ''' </summary>
+    Private ReadOnly Property pEdificio As TERMOLOG.Archivi.Edificio.Edificio
+        Get
+            Return TERMOLOG.Archivi.ClGlobal.edificio
+        End Get
+    End Property
 
 #Region "BARRA APPLICATION"
 
