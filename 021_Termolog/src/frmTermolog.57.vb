@@ -1,5 +1,6 @@
 ' Members of the main window that the pieces call or the designer declares and no piece holds: the building the pieces read,
-' handlers of ribbon and menu buttons, written from their names and from the neighbouring handlers of their sibling buttons.
+' the ribbon-button maker they call, handlers of ribbon and menu buttons; written from their callers and names and from the
+' neighbouring code that does the same for sibling buttons.
 Partial Public Class frmTermolog
 
     ''' <summary>
@@ -11,6 +12,37 @@ Partial Public Class frmTermolog
             Return TERMOLOG.Archivi.ClGlobal.edificio
         End Get
     End Property
+
+#Region "PULSANTI"
+
+    ''' <summary>A ribbon button made as 029's clStrumenti.creaPulsante makes it, its tooltip on the form's SuperTooltip1.</summary>
+    Private Function creaPulsante(testo As String, name As String, img As Image, autocheck As Boolean, begingroup As Boolean, tooltip As String) As DevComponents.DotNetBar.ButtonItem
+        Return TERMOLOG.Strumenti.clStrumenti.creaPulsante(testo, name, img, autocheck, begingroup, tooltip, SuperTooltip1)
+    End Function
+
+    ''' <summary>The same button, put into the ribbon bar at the given place (-1: at the end).</summary>
+    Private Function creaPulsante(testo As String, name As String, img As Image, autocheck As Boolean, begingroup As Boolean, tooltip As String, ribbonBar As DevComponents.DotNetBar.RibbonBar, posizione As Integer) As DevComponents.DotNetBar.ButtonItem
+        Dim b = creaPulsante(testo, name, img, autocheck, begingroup, tooltip)
+        Inserisci(ribbonBar.Items, b, posizione)
+        Return b
+    End Function
+
+    ''' <summary>The same button, put among the sub-items of a button at the given place (-1: at the end).</summary>
+    Private Function creaPulsante(testo As String, name As String, img As Image, autocheck As Boolean, begingroup As Boolean, tooltip As String, bottone As DevComponents.DotNetBar.ButtonItem, posizione As Integer) As DevComponents.DotNetBar.ButtonItem
+        Dim b = creaPulsante(testo, name, img, autocheck, begingroup, tooltip)
+        Inserisci(bottone.SubItems, b, posizione)
+        Return b
+    End Function
+
+    Private Shared Sub Inserisci(elementi As DevComponents.DotNetBar.SubItemsCollection, b As DevComponents.DotNetBar.BaseItem, posizione As Integer)
+        If posizione < 0 OrElse posizione > elementi.Count Then
+            elementi.Add(b)
+        Else
+            elementi.Insert(posizione, b)
+        End If
+    End Sub
+
+#End Region
 
 #Region "BARRA APPLICATION"
 
