@@ -317,7 +317,7 @@ Partial Public Class frmTermolog
         btnInvolucro_CalcoloCaricoEstivo.Enabled = Not progettoCorrente.SoloCERTIFICAZIONE
 
         btnInvolucro_Disegna_UnaSonda.Visible = Not progettoCorrente.SoloCERTIFICAZIONE AndAlso
-                                                AbilitatoMotoreDinamico
+                                                Abilitazione.AbilitatoMotoreDinamico
 
         btnInvolucro_Disegna_BonusFiscali.Visible = (progettoCorrente.SoloBonusFiscali OrElse progettoCorrente.SuperBonusCertificatore)
 

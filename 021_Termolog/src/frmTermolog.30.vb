@@ -835,7 +835,7 @@ Partial Public Class frmTermolog
                 Dim ColImg2 As Integer = cMinutiUpdateTicketRapidi
                 Grid90.CoveredRanges.Add(GridRangeInfo.Cells(rowMinImg, ColMinImg, rowImg2, ColImg2)) 'Sembra che gli indici 0 siano troppi...?
                 Grid90.Item(rowMinImg, ColMinImg).Borders.All = bordoGrigio
-                Dim OImmaginerisp As Image = CaricaImmagineInFrame2(File2, 500)
+                Dim OImmaginerisp As Image = Strumenti.Immagini.CaricaImmagineInFrame2(File2, 500)
                 Dim stileCella As GridStyleInfo = Grid90(rowMinImg, ColMinImg)
                 With stileCella
                     .CellType = "PictureBox"

@@ -88,7 +88,7 @@ Partial Public Class frmTermolog
         ' stores the room and sets its Id.
         ID_Locale = L_nuovo.Id
         'vado ad aggiornare progettoCorrente che mi serve successivamente nel codice di cui all'IF
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
 
 
         ' The presence check uses the source room and the last heated zone, because the new room
@@ -153,7 +153,7 @@ Partial Public Class frmTermolog
         End If
         CtrHOME_Zone1.CtrLeZone1.ricalcolaSUVN()
         'ora che ho salvato ciò che mi serve, devo  ricalcolare ciò che mi serve:
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
         CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(False)
         CtrHOME_Zone1.CtrLeZone1.Seleziona_Primo(ctrLeZone.E_COSA_STO_FACENDO.E_LOCALE_2013)
 
@@ -198,7 +198,7 @@ Partial Public Class frmTermolog
         CtrHOME_Zone1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
         CtrHOME_Zone1.CtrLeZone1.Nuova_Zona()
         ' When the auto-save option is on, the new zone is saved at once by clicking Registra.
-        If Programma.GetOpzioniZone(Strumenti.Programma.E_OPZIONI_TERMOLOG.REGISTRA_TORNA_AUTOMATICAMENTE) Then
+        If Strumenti.Programma.GetOpzioniZone(Strumenti.Programma.E_OPZIONI_TERMOLOG.REGISTRA_TORNA_AUTOMATICAMENTE) Then
             CtrHOME_Zone1.CtrLeZone1.butREGISTRA.PerformClick()
         End If
     End Sub
@@ -273,7 +273,7 @@ Partial Public Class frmTermolog
 
         'forse gia qui potrei caricare la griglia
         'ho inserito l' AggiornaDati qui perchè ho bisogno che la 'CtrHOME_Zone1.CtrLeZone1.ctrZona_ZR_Nuova(ZR_nuova, nome_nuova_zona, True, True, True)'  abbia aggiornato 
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
 
 
         Dim esiste As Boolean = DISPERSIONI_ZonaRisc_GiaPresente(ID_Zr)
@@ -335,7 +335,7 @@ Partial Public Class frmTermolog
         End If
 
         'ora che ho salvato ciò che mi serve, devo  ricalcolare ciò che mi serve:
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
         CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(False)
         CtrHOME_Zone1.CtrLeZone1.Seleziona_Primo(ctrLeZone.E_COSA_STO_FACENDO.E_ZONA)
         ' Deleting a zone may leave none, which must disable New room.
@@ -405,41 +405,41 @@ Partial Public Class frmTermolog
     ''' </summary>
     Private Sub CtrHOME_Impianto1_Aggiorna()
         On Error Resume Next
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Carica_Griglia(True)
         Wizard_AggiornaCheck()
     End Sub
     Private Sub CtrHOME_ImpiantoC1_Aggiorna()
         On Error Resume Next
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_ImpiantoC1.CtrLeZone1.Carica_Griglia(True)
         Wizard_AggiornaCheck()
 
     End Sub
     Private Sub CtrHOME_ACS1_Aggiorna()
         On Error Resume Next
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_ACS1.CtrLeZone_Servizio_W1.Carica_Griglia(True)
         Wizard_AggiornaCheck()
 
     End Sub
     Private Sub CtrHOME_Servizio_T1_Aggiorna()
         On Error Resume Next
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.Carica_Griglia(True)
         Wizard_AggiornaCheck()
     End Sub
 
     Private Sub CtrHOME_Centrali1_Aggiorna()
         On Error Resume Next
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_Centrali1.CtrLeZone1.Carica_Griglia(True)
         Wizard_AggiornaCheck()
 
     End Sub
     Private Sub CtrHOME_Centrali1_NuovaCentrale(GUID As String)
         On Error Resume Next
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_Centrali1.CtrLeZone1.Carica_Griglia(True)
         ' The new plant is selected by GUID only after the grid has been reloaded, so the
         ' selection lands on a row that exists.
@@ -456,7 +456,7 @@ Partial Public Class frmTermolog
     Private Sub CtrHOME_Zone1_Aggiorna()
         On Error Resume Next
 
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
         Abilita_Bottone_NuovoLocale()
         ' After a save, the grid is rebuilt and the element just created is selected.
         CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(False, True)
@@ -465,7 +465,7 @@ Partial Public Class frmTermolog
 
     End Sub
     Private Sub CtrHOME_Zone1_Annulla()
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
         CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(True)
         Wizard_AggiornaCheck()
 
@@ -663,7 +663,7 @@ Partial Public Class frmTermolog
 
         'ora che ho salvato ciò che mi serve, devo  ricalcolare ciò che mi serve:
 
-        AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
         CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(False)
         CtrHOME_Zone1.CtrLeZone1.Seleziona_Primo(ctrLeZone.E_COSA_STO_FACENDO.E_ZONANON)
 

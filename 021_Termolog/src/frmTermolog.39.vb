@@ -192,7 +192,7 @@ Partial Public Class frmTermolog
                     If IO_AutoSave_CanEnable() Then
                         btnQuickAutosave.Value = True
                     Else
-                        MyLogWriter.Log.WriteMessage("Non posso abilitare AUTOSAVE, perché il file è READONLY (sola lettura)", TraceEventType.Information)
+                        Obrerel.Abilitazione32.MyLogWriter.Log.WriteMessage("Non posso abilitare AUTOSAVE, perché il file è READONLY (sola lettura)", TraceEventType.Information)
                     End If
                 End If
             End If

@@ -181,7 +181,7 @@ Partial Public Class frmTermolog
 
             If avviaModulo Then
 
-                ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
+                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
 
             End If
 
@@ -295,7 +295,7 @@ Partial Public Class frmTermolog
 
             If avviaModulo Then
 
-                ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
+                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
 
             End If
 
@@ -404,7 +404,7 @@ Partial Public Class frmTermolog
 
         If avviaModulo Then
 
-            ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
+            Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
 
         End If
 
