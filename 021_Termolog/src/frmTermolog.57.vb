@@ -77,6 +77,90 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STRUTTURE"
+    ' The structure tab's buttons act on the structure selection (ctrSELEZIONE_Strutture) of its page: "Gen" ones on the
+    ' general archive, "Rel" ones on the project's (report's) structures.
+
+    Private ReadOnly Property SelezioneStrutture As ctrSELEZIONE_Strutture
+        Get
+            Return CtrHOME_DatiGenerali_Strutture1.CtrSELEZIONE_Strutture1
+        End Get
+    End Property
+
+    Private Sub btnStrutture_Gen_Nuova_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Parete.Click, btnStrutture_Gen_Pavimento.Click, btnStrutture_Gen_Copertura.Click, btnStrutture_Gen_Porta.Click, btnStrutture_Gen_Serramento.Click, btnStrutture_Gen_Vetro.Click, btnStrutture_Gen_Cassonetto.Click
+        On Error Resume Next
+        SelezioneStrutture.NuovaStruttura(True, StrutturaDelPulsante(sender))
+    End Sub
+
+    Private Sub btnStrutture_Rel_Nuova_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Parete.Click, btnStrutture_Rel_Pavimento.Click, btnStrutture_Rel_Copertura.Click, btnStrutture_Rel_Porta.Click, btnStrutture_Rel_Serramento.Click, btnStrutture_Rel_Vetro.Click, btnStrutture_Rel_Cassonetto.Click, btnStrutture_Rel_SuTerreno.Click
+        On Error Resume Next
+        SelezioneStrutture.NuovaStruttura(False, StrutturaDelPulsante(sender))
+    End Sub
+
+    ''' <summary>The kind of structure a "new" button of the tab makes, from the end of its name.</summary>
+    Private Shared Function StrutturaDelPulsante(sender As Object) As E_QUALE_STRUTTURA
+        Dim nome As String = CType(sender, DevComponents.DotNetBar.BaseItem).Name
+        Select Case nome.Substring(nome.LastIndexOf("_"c) + 1)
+            Case "Pavimento" : Return E_QUALE_STRUTTURA.E_PAVIMENTO
+            Case "Copertura" : Return E_QUALE_STRUTTURA.E_COPERTURA
+            Case "Porta" : Return E_QUALE_STRUTTURA.E_PORTA
+            Case "Serramento" : Return E_QUALE_STRUTTURA.E_FINESTRA
+            Case "Vetro" : Return E_QUALE_STRUTTURA.E_ELEMENTO_TRASPARENTE
+            Case "Cassonetto" : Return E_QUALE_STRUTTURA.E_CASSONETTO
+            Case "SuTerreno" : Return E_QUALE_STRUTTURA.E_STRU_VS_TERRENO
+            Case Else : Return E_QUALE_STRUTTURA.E_PARETE
+        End Select
+    End Function
+
+    Private Sub btnStrutture_Gen_Modifica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Modifica.Click
+        On Error Resume Next
+        SelezioneStrutture.Modifica_Elemento_Archivio()
+    End Sub
+
+    Private Sub btnStrutture_Rel_Modifica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Modifica.Click
+        On Error Resume Next
+        SelezioneStrutture.Modifica_Elemento_Relazione()
+    End Sub
+
+    Private Sub btnStrutture_Gen_Elimina_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Elimina.Click
+        On Error Resume Next
+        SelezioneStrutture.Elimina_Elementi_ArchivioGenerale()
+    End Sub
+
+    Private Sub btnStrutture_Rel_Elimina_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Elimina.Click
+        On Error Resume Next
+        SelezioneStrutture.Elimina_Elementi_Relazione()
+    End Sub
+
+    Private Sub btnStrutture_Gen_Duplica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Duplica.Click
+        On Error Resume Next
+        Dim id As Integer
+        Dim cosa As E_QUALE_STRUTTURA
+        SelezioneStrutture.GetInfoSelezione_Archivio(id, cosa)
+        If id > 0 Then SelezioneStrutture.DuplicaStruttura(True, cosa, id)
+    End Sub
+
+    Private Sub btnStrutture_Rel_Duplica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Duplica.Click
+        On Error Resume Next
+        Dim id As Integer
+        Dim cosa As E_QUALE_STRUTTURA
+        SelezioneStrutture.GetInfoSelezione_Relazione(id, cosa)
+        If id > 0 Then SelezioneStrutture.DuplicaStruttura(False, cosa, id)
+    End Sub
+
+    Private Sub btnStrutture_Rel_Importa_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Importa.Click
+        On Error Resume Next
+        SelezioneStrutture.Importa()
+    End Sub
+
+    ''' <summary>The button checks itself on click: checked, the general archive shows only the favourite structures.</summary>
+    Private Sub btnStrutture_Gen_Preferite_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Preferite.Click
+        On Error Resume Next
+        SelezioneStrutture.Preferite(btnStrutture_Gen_Preferite.Checked)
+    End Sub
+
+#End Region
+
 #Region "TRASPORTO"
 
     Private Sub btnTrasporto_Nuovo_Ascen_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_Ascen.Click
