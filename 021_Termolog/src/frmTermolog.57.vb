@@ -161,6 +161,17 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CENTRALI"
+
+    ''' <summary>A new mini wind turbine in the selected plant, as the photovoltaic and solar thermal buttons make their panels.</summary>
+    Private Sub btnCentrali_Pannelli_Nuovo_MiniEolico_Click(sender As Object, e As EventArgs) Handles btnCentrali_Pannelli_Nuovo_MiniEolico.Click
+        If CtrHOME_Centrali1.CtrLeZone1.isLocked Then Exit Sub
+        CtrHOME_Centrali1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
+        CtrHOME_Centrali1.CtrLeZone1.PannelloNuovo(False, False, True)
+    End Sub
+
+#End Region
+
 #Region "TRASPORTO"
 
     Private Sub btnTrasporto_Nuovo_Ascen_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_Ascen.Click
