@@ -1572,7 +1572,7 @@ Public Class ctrHOME_Stampa
 
         pctImmagine.Image = Archivi.My.Resources.Resources.stampa_relazione
 
-        RibbonControl.initExpandable2(ExpandablePanelDocumenti, True, False, False)
+        Strumenti.RibbonControl.initExpandable2(ExpandablePanelDocumenti, True, False, False)
 
         ExpandablePanelDocumenti.TitleText = "Documenti e relazioni"
 

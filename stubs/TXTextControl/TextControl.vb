@@ -140,6 +140,7 @@ Namespace TXTextControl
             TableList.Clear()
             ImageList.Clear()
             tracked.Clear()
+            _targets = Nothing
             SectionList.Clear()
             AddSection(0)
         End Sub
