@@ -22,8 +22,9 @@ Namespace TXTextControl
             Return True
         End Function
 
+        ''' <summary>The header/footer of the kind; for a combined kind (FooterAll), the first one it includes.</summary>
         Public Function GetItem(kind As HeaderFooterType) As HeaderFooter
-            Return items.FirstOrDefault(Function(h) h.Type = kind)
+            Return If(items.FirstOrDefault(Function(h) h.Type = kind), items.FirstOrDefault(Function(h) (kind And h.Type) = h.Type))
         End Function
 
         Public Sub Remove(kind As HeaderFooterType)

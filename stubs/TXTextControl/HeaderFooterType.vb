@@ -8,5 +8,7 @@ Namespace TXTextControl
         FirstPageFooter = 8
         Even = 16
         FirstPage = 32
+        ' named by part 021: every footer (the plain and the first page's)
+        FooterAll = Footer Or FirstPageFooter
     End Enum
 End Namespace
