@@ -172,6 +172,109 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "DISEGNO (IG)"
+    ' Handlers that the envelope tab's drawing buttons are given (frmTermolog.20), and the codes' recount .48 calls: each runs
+    ' the drawing control's command of the same name.
+
+    Private Sub IG_Falda_SpostaPunto(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_SpostaPunto()
+    End Sub
+
+    Private Sub IG_Falda_Allinea(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_Allinea()
+    End Sub
+
+    Private Sub IG_Falda_Trasla(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_Trasla()
+    End Sub
+
+    Private Sub IG_Falda_TraslaTutte(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Coperture_TraslaTutte()
+    End Sub
+
+    Private Sub IG_Falda_Inclina(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_Inclina()
+    End Sub
+
+    Private Sub IG_Falda_TagliaPareti(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_TagliaPareti()
+    End Sub
+
+    Private Sub IG_SpostaSfondoOrigine(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_SpostaNellOrigine(False)
+    End Sub
+
+    Private Sub IG_SpostaSfondoOrigineCorrente(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_SpostaNellOrigine(True)
+    End Sub
+
+    Private Sub IG_EliminaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Elimina()
+    End Sub
+
+    ''' <summary>The "Elimina sfondo" sub-buttons: Tag "V" the vector background, "I" the image one.</summary>
+    Private Sub IG_EliminasfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Dim tipo As String = CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag)
+        CtrDispersioni1.Ig1.Sfondo_Elimina(tipo = "V", tipo = "I")
+    End Sub
+
+    Private Sub IG_raccordaPareti(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Pareti_Raccorda_FromSelezione()
+    End Sub
+
+    Private Sub IG_UnisciPareti(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_UnisciParetiFromSelezione()
+    End Sub
+
+    Private Sub IG_Pareti_H(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_AllineaParetiSelezionateInOrizzontale()
+    End Sub
+
+    Private Sub IG_Pareti_V(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_AllineaParetiSelezionateInVerticale()
+    End Sub
+
+    Private Sub IG_Pareti_Alfa(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_AllineaParetiSelezionate()
+    End Sub
+
+    Private Sub IG_Pareti_TrasformaInAggettoV(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Trasforma_Parete_In_Aggetto_Verticale()
+    End Sub
+
+    Private Sub IG_Slab_TrasformaInAggettoH(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Trasforma_Slab_In_Aggetto_Orizzontale()
+    End Sub
+
+    Private Sub IG_UnisciPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Poligono_UnisciPoligoniStruttureSuperficiali()
+    End Sub
+
+    Private Sub IG_RicalcolaCodici()
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Ricalcola_Codici_Strutture()
+    End Sub
+
+#End Region
+
 #Region "TRASPORTO"
 
     Private Sub btnTrasporto_Nuovo_Ascen_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_Ascen.Click
