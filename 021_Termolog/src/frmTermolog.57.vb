@@ -273,6 +273,137 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modifica_Ricalcola_Codici_Strutture()
     End Sub
 
+    ' The drawing buttons that put the drawing control in a mode (the user then clicks in the drawing), as 014's window, on
+    ' the same control, does for its menu.
+
+    Private Sub IG_Pan(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_PAN)
+    End Sub
+
+    Private Sub IG_Copia(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
+    End Sub
+
+    ''' <summary>Cut, which is also the "move selection" command.</summary>
+    Private Sub IG_Taglia(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TAGLIA)
+    End Sub
+
+    Private Sub IG_Ruota(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_RUOTA)
+    End Sub
+
+    Private Sub IG_Specchia(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIA)
+    End Sub
+
+    Private Sub IG_SpostaLivelloSup(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Selezione_SpostaCopia_Oggetti_In_Su_Giu(True)
+    End Sub
+
+    Private Sub IG_SpostaLivelloInf(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Selezione_SpostaCopia_Oggetti_In_Su_Giu(False)
+    End Sub
+
+    Private Sub IG_LineaGUIDa(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_GUIDA_G)
+    End Sub
+
+    Private Sub IG_SpezzaMuro(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPEZZA_MURO)
+    End Sub
+
+    Private Sub IG_AggiungiPuntoPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_POLIGONO_INSERT_PUNTO)
+    End Sub
+
+    Private Sub IG_EliminaPuntoPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_POLIGONO_ERASE_PUNTO)
+    End Sub
+
+    Private Sub IG_EliminaAreaPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_POLIGONO_ERASE_AREA)
+    End Sub
+
+    Private Sub IG_DividiPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_DIVIDI_AREA)
+    End Sub
+
+    Private Sub IG_ImportaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_ImportaGenerico()
+    End Sub
+
+    Private Sub IG_SpostaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Sposta()
+    End Sub
+
+    Private Sub IG_SpostaSfondo2(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Sposta2()
+    End Sub
+
+    Private Sub IG_AllineaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Allinea()
+    End Sub
+
+    ''' <summary>Copying works on vector backgrounds only; with an image background the user is told so.</summary>
+    Private Sub IG_CopiaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        If CtrDispersioni1.Ig1.Sfondo_CanCopy Then
+            CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA_SFONDODXF)
+        ElseIf CtrDispersioni1.Ig1.Sfondo_HaSfondo Then
+            MsgBox("Il comando copia sfondo è attivo solo per gli sfondi vettoriali (dxf, dwg)", MsgBoxStyle.Information, My.Resources.Attenzione)
+        End If
+    End Sub
+
+    Private Sub IG_RuotaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXF)
+    End Sub
+
+    Private Sub IG_Specchiasfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXF)
+    End Sub
+
+    Private Sub IG_TraslaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXF)
+    End Sub
+
+    ' The background sub-buttons: Tag "V" acts on the vector background, "I" on the image one.
+
+    Private Sub IG_RuotaSfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXFVETT))
+    End Sub
+
+    Private Sub IG_SpecchiasfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXFVETT))
+    End Sub
+
+    Private Sub IG_TraslaSfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXFVETT))
+    End Sub
+
 #End Region
 
 #Region "TRASPORTO"
