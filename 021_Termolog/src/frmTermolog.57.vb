@@ -404,6 +404,18 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXFVETT))
     End Sub
 
+    ' The 3D tab's photo button: share the current picture of the drawing, or save it among the project's attachments.
+
+    Private Sub Tred_Condividi(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Immagine_Condividi()
+    End Sub
+
+    Private Sub Tred_SalvaFoto(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Immagine_Salva()
+    End Sub
+
 #End Region
 
 #Region "TRASPORTO"
