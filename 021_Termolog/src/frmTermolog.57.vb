@@ -418,6 +418,16 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "AIUTO"
+
+    ''' <summary>The help panel's video-course button: 029's support opens the video courses page (or says a connection is needed).</summary>
+    Private Sub AvviaVideoCORSO(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Strumenti.Supporto.AvviaVideoCorso()
+    End Sub
+
+#End Region
+
 #Region "TRASPORTO"
 
     Private Sub btnTrasporto_Nuovo_Ascen_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_Ascen.Click
