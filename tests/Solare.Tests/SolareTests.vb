@@ -73,7 +73,7 @@ Public Class SolareTests
             f.Show()
             Application.DoEvents()
             Assert.True(f.Visible)
-            Assert.NotNull(clGlobal.impiantoSolareF)
+            Assert.NotNull(f.NomeFile) ' the form's project is made (NomeFile reads it)
             f.Close()
         End Using
         t.Dispose()
