@@ -463,4 +463,93 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "ZONE NON RISCALDATE"
+
+    ''' <summary>
+    ''' A new unheated (bordering) zone of the kind the button names: the zone tree opens its editor for a new one
+    ''' (ctrLeZone.Nuova_ZonaNON) and the editor is preset by its own SettaComeSerra/SettaComeAPPCONF/SettaComeZNR.
+    ''' </summary>
+    Private Sub btnZonaConf_Nuova_Click(sender As Object, e As EventArgs) Handles btnZonaConf_Nuova_SerraSolare.Click, btnZonaConf_Nuova_AppConf.Click, btnZonaConf_Nuova_Cantina.Click, btnZonaConf_Nuova_Garage.Click, btnZonaConf_Nuova_VanoScale.Click, btnZonaConf_Nuova_Sottotetto.Click, btnZonaConf_Nuova_Altro.Click
+        On Error Resume Next
+        If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
+
+        CtrHOME_Zone1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
+        CtrHOME_Zone1.CtrLeZone1.Nuova_ZonaNON()
+
+        Dim editor As ctrZONENON = CtrHOME_Zone1.CtrLeZone1.CtrZONENON1
+        If sender Is btnZonaConf_Nuova_SerraSolare Then
+            editor.SettaComeSerra()
+        ElseIf sender Is btnZonaConf_Nuova_AppConf Then
+            editor.SettaComeAPPCONF()
+        ElseIf sender Is btnZonaConf_Nuova_Cantina Then
+            editor.SettaComeZNR(My.Resources.Cantina)
+        ElseIf sender Is btnZonaConf_Nuova_Garage Then
+            editor.SettaComeZNR(My.Resources.Garage)
+        ElseIf sender Is btnZonaConf_Nuova_VanoScale Then
+            editor.SettaComeZNR(My.Resources.VanoScale)
+        ElseIf sender Is btnZonaConf_Nuova_Sottotetto Then
+            editor.SettaComeZNR(My.Resources.Sottotetto)
+        Else
+            editor.SettaComeZNR(My.Resources.Zona_non_riscaldata0)
+        End If
+    End Sub
+
+#End Region
+
+#Region "BACS (classi e stampa)"
+
+    ''' <summary>
+    ''' Sets the chosen BACS class on every subsystem of the project (as the result panel's own class buttons do) and
+    ''' shows the BACS calculation again with it.
+    ''' </summary>
+    Private Sub btnBACS_Classe_Click(sender As Object, e As EventArgs) Handles btnBACS_ClasseA.Click, btnBACS_ClasseB.Click, btnBACS_ClasseC.Click, btnBACS_ClasseD.Click
+        On Error Resume Next
+        Dim classe As Archivi.BACS.BACS.E_CLASSE_BACS
+        If sender Is btnBACS_ClasseA Then
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.A
+        ElseIf sender Is btnBACS_ClasseB Then
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.B
+        ElseIf sender Is btnBACS_ClasseC Then
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.C
+        Else
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.D
+        End If
+        ClGlobal.prog.BACS.ImpostaClasse(classe)
+        CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.Mostra_BACS_Calcolo_E_Calcola()
+    End Sub
+
+    ''' <summary>Prints the BACS result grid (the result panel's own print).</summary>
+    Private Sub btnBACS_Stampa_Click(sender As Object, e As EventArgs) Handles btnBACS_Stampa.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.CtrBACS_Calcolo1.Stampa()
+    End Sub
+
+#End Region
+
+#Region "BARRA APPLICATION (sistema, licenza, ripristino)"
+
+    ''' <summary>The program's information window (version, system), as 029's home button opens it.</summary>
+    Private Sub btnSuperTAB_Sistema_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_Sistema.Click
+        ApplicationButton1.Expanded = False
+        Programma.Home_LanciaInfoProgramma(Programma.VersioneDEMO)
+    End Sub
+
+    ''' <summary>The licence program beside the program, started with the key's serial and code as the start-up starts it.</summary>
+    Private Sub btnSuperTAB_Licenza_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_Licenza.Click
+        ApplicationButton1.Expanded = False
+        Abilitazione.AvviaLicenza(True, True)
+    End Sub
+
+    Private Sub btnSuperTAB_VideoCorso_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_VideoCorso.Click
+        ApplicationButton1.Expanded = False
+        AvviaVideoCORSO(sender, e)
+    End Sub
+
+    ''' <summary>Restores the current project's database (frmTermolog.45's RipristinaRelazione, which nothing else calls).</summary>
+    Private Sub btnSuperTAB_RipristinaFile_File_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_RipristinaFile_File.Click
+        RipristinaRelazione()
+    End Sub
+
+#End Region
+
 End Class
