@@ -117,6 +117,7 @@ Public Class ArchiviUITests
         Dim d = Path.Combine(Path.GetTempPath(), "archui_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
         ClGlobal.prog = New clProgetto(d, True)
+        ClGlobal.prog.IstanzaProprieta.gb_numZone = 1 ' a building of one zone: the plant serves it
         ClGlobal.edificio = New Edificio.Edificio(True)
         ArchivioDelProgramma()
         Dim imp As New ArchiviUI.clWizardImpianti()
