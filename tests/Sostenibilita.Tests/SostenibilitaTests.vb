@@ -104,4 +104,29 @@ Public Class SostenibilitaTests
             Assert.Equal("Bolzano", frmMain.ilProgetto.Comune)
         End Using
     End Sub
+    ' report: the cover template's fields filled from the project (the building's address), cover and body joined
+    <Fact>
+    Public Sub Relazione_DaTemplate()
+        ' the cover template as the installation puts it in the user's templates folder: the cover group with the address field
+        Dim t As New Syncfusion.DocIO.DLS.WordDocument
+        Dim sezione = t.AddSection()
+        sezione.AddParagraph().AppendField("BeginGroup:copertina", Syncfusion.DocIO.FieldType.FieldMergeField)
+        Dim par = sezione.AddParagraph()
+        par.AppendText("Edificio in ")
+        par.AppendField("indirizzoEdificio", Syncfusion.DocIO.FieldType.FieldMergeField)
+        sezione.AddParagraph().AppendField("EndGroup:copertina", Syncfusion.DocIO.FieldType.FieldMergeField)
+        t.Save(IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates()).FullName, "Green_copertina_sf.docx"), Syncfusion.DocIO.FormatType.Docx)
+        Using f As New frmMain
+            GetType(frmMain).GetMethod("IO_Nuovo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {True})
+            TERMOLOG.Archivi.ClGlobal.prog.Indirizzo = "Via Roma"
+            TERMOLOG.Archivi.ClGlobal.prog.NCivico = "3"
+            ' the municipality the data entry loads into the project
+            TERMOLOG.Archivi.ClGlobal.prog.istanzaComune = New TERMOLOG.Archivi.Elementi.Comune
+            Dim relazione = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".docx")
+            Call New clStampaRelazione().stampa(relazione)
+            Dim letta As New Syncfusion.DocIO.DLS.WordDocument
+            letta.Open(relazione, Syncfusion.DocIO.FormatType.Docx)
+            Assert.Contains("Edificio in Via Roma 3", letta.GetText())
+        End Using
+    End Sub
 End Class
