@@ -73,7 +73,8 @@ Public Class SolareTests
             f.Show()
             Application.DoEvents()
             Assert.True(f.Visible)
-            Assert.NotNull(clGlobal.impiantoSolareF)
+            Assert.NotNull(GetType(frmSolareFotovoltaico).GetProperty("istanzaPhv", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+            Assert.Equal("", f.NomeFile)
             f.Close()
         End Using
         t.Dispose()

@@ -1,7 +1,8 @@
 Imports System.Threading
 Imports TERMOLOG.Archivi.Solare
 Namespace TERMOLOG.Solare
-Public Class clGlobal
+' Friend: 021 imports TERMOLOG.Solare beside TERMOLOG.Archivi and names 008's ClGlobal bare (ambiguous with a Public one); this one serves 028 only
+Friend Class clGlobal
 
     Public Shared impiantoSolareF As clSolarePhv
 
