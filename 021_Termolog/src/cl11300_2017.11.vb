@@ -49,15 +49,15 @@ Partial Public Class cl11300_2017
 
         Select Case Ram_H.enum_Descrizione_Minore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatoriSuParetiInterne
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.98
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.97
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.95
 
             End Select
@@ -86,15 +86,15 @@ Partial Public Class cl11300_2017
             sb.Append("Correzione 'radiatori su parete esterna isolata' rispetto alla T mandata al terminale: ")
             sb.AppendLine(Ram_H.outEMI.correzione_Tmandata)
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatoriSuPareteEsternaIsolata
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.96
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.95
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.92
 
             End Select
@@ -105,11 +105,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.96
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.95
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.94
 
             End Select
@@ -120,11 +120,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.94
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.93
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.92
 
             End Select
@@ -132,31 +132,31 @@ Partial Public Class cl11300_2017
             eta = eta_da_prospetto
 
           ' aria and Convettore share one table row, so changing a value here changes both.
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.aria, _
-            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Convettore
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico, _
+            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.94
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.92
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.9
 
             End Select
 
             eta = eta_da_prospetto
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.convettoreVentilato
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.99
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.98
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.97
 
             End Select
@@ -172,15 +172,15 @@ Partial Public Class cl11300_2017
           ' Trave_attiva and idroconvettore share one row in this table. In the other table they
           ' have separate rows.
           Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Trave_attiva, _
-            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.idroconvettore
+            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.97
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.95
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.93
 
             End Select
@@ -194,11 +194,11 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
                 eta_da_prospetto = 0.99
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
                 eta_da_prospetto = 0.98
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
                 eta_da_prospetto = 0.97
 
             End Select
@@ -213,11 +213,11 @@ Partial Public Class cl11300_2017
         ' position is one of three: piano_terra, piano_altro or piano_sottotetto.
         Select Case Ram_H.enum_Descrizione_Maggiore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.radiatori
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 ' A cmbHLocale value outside the three listed positions sets nothing, so
                 ' eta_da_prospetto keeps its 0.
@@ -233,7 +233,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -247,7 +247,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -284,11 +284,11 @@ Partial Public Class cl11300_2017
             sb.Append("Correzione 'radiatori su parete esterna isolata' rispetto alla T mandata al terminale: ")
             sb.AppendLine(Ram_H.outEMI.correzione_Tmandata)
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pavimento_BT
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -302,7 +302,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -316,7 +316,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -335,11 +335,11 @@ Partial Public Class cl11300_2017
 
             eta = eta_da_prospetto
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pavimento_AT
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_isolati
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -353,7 +353,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -367,7 +367,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -388,12 +388,12 @@ Partial Public Class cl11300_2017
 
           ' Ventilconvettori and aria share one row. Ventilconvettori has a separate row in the
           ' other table.
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori, _
-            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.aria
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013, _
+            Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -407,7 +407,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -421,7 +421,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -444,7 +444,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -458,7 +458,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -472,7 +472,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -491,11 +491,11 @@ Partial Public Class cl11300_2017
 
             eta = eta_da_prospetto
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.idroconvettore
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -509,7 +509,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -523,7 +523,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -546,7 +546,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -560,7 +560,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -574,7 +574,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -596,7 +596,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -610,7 +610,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -624,7 +624,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -648,7 +648,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -662,7 +662,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -676,7 +676,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -703,7 +703,7 @@ Partial Public Class cl11300_2017
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Pcalcolo
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Minore4
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -717,7 +717,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P2
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Tra4e10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra
@@ -731,7 +731,7 @@ Partial Public Class cl11300_2017
 
                 End Select
 
-              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.P3
+              Case Archivi.cl_Ramificazione_H_OUTPUT_CaricoTermico_2013.E_indexCaricoTermico.Maggiore10
 
                 Select Case Ram_H.cmbHLocale
                   Case Archivi.cl_Ramificazione_H.E_Locale.canalizzabile_200mc_piano_terra

@@ -92,10 +92,10 @@ Partial Public Class cl11300_2017
                 ' A centralised building runs once with an empty unit name and GUID. Otherwise the
                 ' step runs once per building unit.
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
-                    Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento, "", "")
+                    Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.C, "", "")
                 Else
                     For Each unit As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-                        Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento, unit.Nome, unit.GUID)
+                        Epix5_H_o_C_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO(Archivi.clDati.E_SINGOLO_SERVIZIO.C, unit.Nome, unit.GUID)
                     Next
                 End If
         End Select
@@ -188,7 +188,7 @@ Partial Public Class cl11300_2017
                             qve_f_aria = 0
 
                             For Each GUID_PortataMeccanica As String In ramificazione.listaGUID_PortateAriaMeccaniche
-                                curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immisione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
+                                curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
 
                                 ' Flows that cannot be resolved for supply are left out of the
                                 ' sum, and they do not appear in the report either.
@@ -260,7 +260,7 @@ Partial Public Class cl11300_2017
                                 qve_f_aria = 0
 
                                 For Each GUID_PortataMeccanica As String In ramificazione.listaGUID_PortateAriaMeccaniche
-                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immisione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
+                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
 
                                     If curPortata_Ventilazione Is Nothing Then Continue For
                                     outSI_C_Aeraulico_ImpiantoSoloAria.AppendLine("Portata meccanica servita da questo SI [" & FriendlyNameSistemaImpiantisticoSenzaLocale & "] - qve_f: " & curPortata_Ventilazione.outVENT.qve_f & " - fc_ve: " & curPortata_Ventilazione.outVENT.fc_ve)
@@ -275,7 +275,7 @@ Partial Public Class cl11300_2017
                                 qve_sup_Max = 0
 
                                 For Each GUID_PortataMeccanica As String In ramificazione.listaGUID_PortateAriaMeccaniche
-                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immisione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
+                                    curPortata_Ventilazione = z.Get_PortataMeccanicaByGUID(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, GUID_PortataMeccanica, FriendlyNameSistemaImpiantisticoSenzaLocale)
 
                                     If curPortata_Ventilazione Is Nothing Then Continue For
                                     outSI_C_Aeraulico_ImpiantoSoloAria.AppendLine("Portata meccanica servita da questo SI [" & FriendlyNameSistemaImpiantisticoSenzaLocale & "] - qve_sup: " & curPortata_Ventilazione.qve_sup)
@@ -384,18 +384,18 @@ Partial Public Class cl11300_2017
                 ' Aeraulic and immersion systems always count. Hydronic systems count only when
                 ' the mixed air-water flag is off, and any other type is left out.
                 Select Case SistemaImpiantistico_C.Tipologia
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_aeraulico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         Consider = True
                     Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_immersioni
                         Consider = True
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_idronico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         Consider = Not (SistemaImpiantistico_C.Aeraulico_bool_ImpiantoMistoAriaAcqua)
                 End Select
 
                 If Consider Then
                     ' Fi_n_i_tot is accumulated rather than assigned, so it relies on starting at
                     ' zero for each run.
-                    z.outSI_C_2013.Fi_n_i_tot += curSI_Idronico.get_PotenzaEmissione(Edificio)
+                    z.outSI_C_2013.Fi_n_i_tot += curSI_Idronico.PotenzaEmissione(Edificio)
                 End If
             Next
             outText.Append("Fi_n_i_tot: ")
@@ -407,11 +407,11 @@ Partial Public Class cl11300_2017
                 SistemaImpiantistico_C = SistemiImpiantistici_C.Find(curSI_Idronico.GUID_SI_H_C)
                 Dim Consider As Boolean = False
                 Select Case SistemaImpiantistico_C.Tipologia
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_aeraulico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         Consider = True
                     Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_immersioni
                         Consider = True
-                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.raff_idronico
+                    Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         Consider = Not (SistemaImpiantistico_C.Aeraulico_bool_ImpiantoMistoAriaAcqua)
                 End Select
 
@@ -421,7 +421,7 @@ Partial Public Class cl11300_2017
                     ' under the same type rule.
                     For Each curRamificazione As Archivi.cl_Ramificazione_C In z.Get_Ramificazioni_C_Attive(StatoIMPIANTO_C)
                         If curRamificazione.GUID_SI = SistemaImpiantistico_C.GUID Then
-                            curSI_Idronico.Fi_n_i_j += curRamificazione.get_PotenzaEmissione(Edificio)
+                            curSI_Idronico.Fi_n_i_j += curRamificazione.PotenzaEmissione(Edificio)
                         End If
                     Next
                     outText.Append("Fi_n_i_j per sistema impiantistico " & SistemaImpiantistico_C.Nome & ": ")

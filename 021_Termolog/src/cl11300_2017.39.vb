@@ -169,7 +169,7 @@ Partial Public Class cl11300_2017
                 Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_H(SI_H.GUID, "")
                 If CT Is Nothing Then Continue For
                 For Each generatore As Archivi.clGeneratore_DB In CT.generatori_DB
-                    If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratorePdC_o_BoilerElettrico Then
+                    If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
                         HaImpiantoElettrico = True
                         ' Exit For leaves only the generator loop. The flag stays true for the
                         ' remaining systems.
@@ -184,7 +184,7 @@ Partial Public Class cl11300_2017
                     Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_W(SI_W.GUID, "")
                     If CT Is Nothing Then Continue For
                     For Each generatore As Archivi.clGeneratore_DB In CT.generatori_DB
-                        If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratorePdC_o_BoilerElettrico Then
+                        If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
                             HaImpiantoElettrico = True
                             Exit For
                         End If
@@ -198,7 +198,7 @@ Partial Public Class cl11300_2017
             If Me.CosaCalcolo = ClGlobal.E_COSA_CALCOLO.DOMANDASTANDARD_e_ECOBONUS Then
                 If Not Me.progettoCorrente.EdificioNonDotatoDiSistemi_BACS Then
                     Dim destinazioneUso_UI As Archivi.clProgetto.E_CLASSIFICAZIONE = UI.function_DestinazioneUso(progettoCorrente)
-                    correzioneBACS = Me.progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_e_or_ACQUA_CALDA_e_or_TRATTAMENTOARIA, destinazioneUso_UI)
+                    correzioneBACS = Me.progettoCorrente.BACS.Output.FElettrico(clDati.E_SINGOLO_SERVIZIO.H, destinazioneUso_UI)
                     strb.AppendLine("Correzione per sistemi BACS installati")
                     strb.Append("- Destinazione prevalente: ")
                     strb.AppendLine(clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(destinazioneUso_UI))
@@ -248,8 +248,8 @@ Partial Public Class cl11300_2017
                         If SI_H.IsAeraulico Then
                             ' The air handling unit is fetched only after HaUTA confirms one
                             ' exists for this system.
-                            If Me.Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_e_or_ACQUA_CALDA_e_or_TRATTAMENTOARIA, SI_H.GUID, "STATODIFATTO") Then
-                                Dim UTA As cl_UTA = Me.Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_e_or_ACQUA_CALDA_e_or_TRATTAMENTOARIA, SI_H.GUID, "STATODIFATTO")
+                            If Me.Edificio.Get_SistemaImpiantistico_HaUTA(clDati.E_SINGOLO_SERVIZIO.H, SI_H.GUID, "STATODIFATTO") Then
+                                Dim UTA As cl_UTA = Me.Edificio.Get_UTA_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.H, SI_H.GUID, "STATODIFATTO")
                                 If UTA.boolUmidificazione Then
                                     Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Esclusa_Generazione += UTA.OUT_H.Qh_hum_el(mese) * outputSI.percentuale_el(mese)
                                     strb.Append("- Qh_hum_el UTA: ")
@@ -257,7 +257,7 @@ Partial Public Class cl11300_2017
                                     strb.Append("- Qh_hum_el spettante alla UI: ")
                                     strb.AppendLine(UTA.OUT_H.Qh_hum_el(mese) * outputSI.percentuale_el(mese))
                                 End If
-                                If UTA.boolPrePostRiscaldamento And UTA.PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.GENERATORE_ELETTRICO Then
+                                If UTA.boolPrePostRiscaldamento And UTA.PrePostRiscaldamento_Tipo = cl_UTA.E_TIPO_BATTERIA_RISC.ELETTRICA Then
                                     Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Esclusa_Generazione += UTA.OUT_H.Qh_risc_nd(mese) * outputSI.percentuale_el(mese)
                                     strb.Append("- Qh_risc_nd UTA: ")
                                     strb.AppendLine(UTA.OUT_H.Qh_risc_nd(mese))

@@ -57,13 +57,13 @@ Partial Public Class cl11300_2017
 
         'Verifico se la pompa è endotermica e, nel caso, scalo i calori sviluppati per la quota di capacità termica perduta per raggiungere la stessa temperatura di partenza
         'Devo correggere Qgn_in e Qgn_out che sono i valori con ACS (qualora essa sia presente)
-        If PompaCorrente.TipoPompa <> clPompaDiCalore.E_TipoPompa.MB_SorgenteAcqua Then
+        If PompaCorrente.TipoPompa <> clPompaDiCalore.E_TipoPompa.ACQUA Then
             If PompaCorrente.boolEndotermico Then
 
                 ' The Cp correction rescales the hot-water (outW) values already stored for
                 ' this month, so the hot-water calculation must have run first. Running this
                 ' block twice for the same month multiplies by Cp twice.
-                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NAZIONE_HW_con_accumulo Then
+                If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
 
                     ' Cp is computed from the clamped load factor, never from a value above 1.
                     Dim Cp As Double = PompaCorrente.CalcolaCp(FC_pompa)
@@ -140,12 +140,12 @@ Partial Public Class cl11300_2017
                         ' The ByRef flag belongs to the caller and persists across calls. The
                         ' cut-off warning is therefore added once, not once per month.
                         Dim errore As New Strumenti.clErrore
-                        errore.Categoria = clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                        errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
                         errore.Descrizione = My.Resources.La_pompa_di_calore & gen_XML.NomeGeneratore & "] " & "della centrale [" & CT.Nome & My.Resources._si_disattiva_per_alcuni_perio0
                         errore.Grave = True
                         errore.ErroreDiCalcolo = True
 
-                        errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.DISAVANZO_CUT_OFF)
+                        errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.TEMPERATURA_CUT_OFF)
 
                         gestioneProblematiche.Add(errore)
                         errore = Nothing
@@ -163,7 +163,7 @@ Partial Public Class cl11300_2017
                         ' flag. The month named in the message is the first month that
                         ' triggered it.
                         Dim errore As New Strumenti.clErrore
-                        errore.Categoria = clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                        errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
                         'su indicazione ANIT specificare nel messaggio il generatore e la centrale 2024.04
                         errore.Descrizione = My.Resources.La_pompa_di_calore & gen_XML.NomeGeneratore & "] " & "della centrale [" & CT.Nome & My.Resources._non_ha_una_potenza_sufficient1 & " nel mese di " & MonthName(nMese + 1, False) & ". Verifica la potenza termica indicata, la temperatura di cutoff impostata e le temperature di pozzo caldo fornite."
                         errore.Grave = True
@@ -195,7 +195,7 @@ Partial Public Class cl11300_2017
         If Not PompaCorrente.HoGiaScrittoErroreTemperatureCALDE_RISC Then
             If PompaCorrente.HoErroreTemperatureCALDE_RISC Then
                 Dim errore As New Strumenti.clErrore
-                errore.Categoria = clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
                 errore.Descrizione = My.Resources.Lo_scostamento_per_almeno_un_b & gen_XML.NomeGeneratore & My.Resources._è_superiore_a_5_C_i_risultati1
                 errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.PDC_NO_CONVERGENZA_TCALDA)
                 errore.Grave = False
@@ -208,7 +208,7 @@ Partial Public Class cl11300_2017
         If Not PompaCorrente.HoGiaScrittoErroreTemperatureFREDDE_RISC Then
             If PompaCorrente.HoErroreTemperatureFREDDE_RISC Then
                 Dim errore As New Strumenti.clErrore
-                errore.Categoria = clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
                 errore.Descrizione = My.Resources.Lo_scostamento_per_almeno_un_b0 & gen_XML.NomeGeneratore & My.Resources._è_superiore_a_5_C_i_risultati1
                 errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.PDC_NO_CONVERGENZA_TCALDA)
                 errore.Grave = False
@@ -274,7 +274,7 @@ Partial Public Class cl11300_2017
                         ' In an HW plant with storage and no priority for instant hot-water
                         ' production, both the space and the hot-water storage losses are
                         ' charged to H. The W case then adds them again only on its own path.
-                        If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NAZIONE_HW_con_accumulo And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
+                        If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW And Not CT.CasoHW_ConPriorita_ProduzioneIstantaneaW Then
                             If AbilitaTXT Then swrScrivi.WriteLine("N.B. La Centrale è HW senza priorità [per la generazione ho tutto in H].")
                             If AbilitaTXT Then swrScrivi.WriteLine("Ql_s accumulo" & " [" & acc.Nome & "]" & " [MJ]: " & acc.outH.Ql_s(nMese))
                             If AbilitaTXT Then swrScrivi.WriteLine("Ql_W_s accumulo" & " [" & acc.Nome & "]" & " [MJ]: " & acc.outW.Ql_W_s(nMese))

@@ -86,7 +86,7 @@ Partial Public Class cl11300_2017
             Dim generatoreXML As Archivi.clGeneratoreBase_XML = CT.generatori_XML.FindByGUID_XML(generatore_DB.GUID_XML)
             Dim genCalcolo As Archivi.clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(generatore_DB.ID)
 
-            If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE Then
+            If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then
 
                 ' Fuel input of this generator for the month, summed over heating, hot water and
                 ' cooling. For example, 400 + 100 + 0 = 500.
@@ -97,7 +97,7 @@ Partial Public Class cl11300_2017
                 ' between generators.
                 Q_Phv_combustibile_Single_Gen_4EP2 = Q_Phv_combustibile_Single_Gen_4EP2 * rapportoCorrettivo_Cogenerazione_Mese
 
-                If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE Then
+                If generatoreXML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then
 
                     'Se è congeneratore riproporziono anche il quantitativo di combustibile rispetto a quanto ne cede
                     'in funzione della parte Phv per i servizi elettrici associati a tale Cogeneratore (in produzione)
@@ -134,7 +134,7 @@ Partial Public Class cl11300_2017
 
                             ' Electricity as a fuel adds nothing to the per-fuel sums; its share
                             ' only reaches Qp_ren and Qp_nren above.
-                            Case Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA
+                            Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
 
                             Case Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
                                 uoutCalcolo_Servizio.Qdel_i_GAS_NATURALE(nMese) += Q_Phv_combustibile_Single_Gen_4EP2
@@ -166,7 +166,7 @@ Partial Public Class cl11300_2017
                                 uoutCalcolo_Servizio.Qp_i_nren_CARBONE += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPnren
                                 uoutCalcolo_Servizio.Qp_i_ren_CARBONE += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPren
 
-                            Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+                            Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                                 uoutCalcolo_Servizio.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(nMese) += Q_Phv_combustibile_Single_Gen_4EP2
                                 uoutCalcolo_Servizio.Qp_i_nren_BIOMASSA_LIQUIDA_GASSOSA += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPnren
                                 uoutCalcolo_Servizio.Qp_i_ren_BIOMASSA_LIQUIDA_GASSOSA += Q_Phv_combustibile_Single_Gen_4EP2 * genCalcolo.FPren

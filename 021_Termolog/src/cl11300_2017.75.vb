@@ -57,14 +57,14 @@ Partial Public Class cl11300_2017
             For mese As Short = 0 To 11
 
                 If progettoCorrente.MeseRiscaldato(mese) = True Then
-                    Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.HEATING, swrScrivi)
+                    Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                 End If
 
-                Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.DHW, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.COOLING, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.TRASPORTO, swrScrivi)
+                Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.C, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.L, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.V, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_Cogenerazione_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.T, swrScrivi)
 
             Next
             If AbilitaTXT Then swrScrivi.WriteLine("")
@@ -121,14 +121,14 @@ Partial Public Class cl11300_2017
             For mese As Short = 0 To 11
 
                 If progettoCorrente.MeseRiscaldato(mese) = True Then
-                    Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.HEATING, swrScrivi)
+                    Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.H, swrScrivi)
                 End If
 
-                Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.DHW, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.COOLING, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, swrScrivi)
-                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.TRASPORTO, swrScrivi)
+                Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.W, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False And progettoCorrente.MeseRaffrescato(mese) Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.C, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.L, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.V, swrScrivi)
+                If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Epix5_SolareFotovoltaico_Copertura_Eccedenza_e_Primari_SingoloServizio(Ui, mese, clDati.E_SINGOLO_SERVIZIO.T, swrScrivi)
 
             Next
             If AbilitaTXT Then swrScrivi.WriteLine("")
@@ -312,8 +312,8 @@ Partial Public Class cl11300_2017
         Dim dictControlla As New Dictionary(Of String, Integer)
         Dim listaTotaleLHtr As New List(Of KeyValuePair(Of String, Double))
         Dim listaTotaleATot As New List(Of KeyValuePair(Of String, Double))
-        Dim is_NZEB As Boolean = progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NUOVO_EDIFICIO _
-                                    OrElse progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPORTANTE
+        Dim is_NZEB As Boolean = progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione _
+                                    OrElse progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
         Dim strutt As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
 
         Dim dictControllaHprimoT As New Dictionary(Of String, Boolean)
@@ -334,7 +334,7 @@ Partial Public Class cl11300_2017
                     For Each Dis In locale.collDispersioni
                         ' Dispersions toward non-conditioned spaces are not counted here. Only
                         ' other structure types sharing the same layers feed the ratio.
-                        If Dis.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_AMBIENTI_NON_CLIMATIZZATI Then Continue For
+                        If Dis.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI Then Continue For
                         If String.IsNullOrEmpty(Dis.GUIDStrutturaAssociata) Then Continue For
 
                         chiaveStruttura = Dis.tipoStrutt.ToString & "-" & Dis.IDStruttura.ToString
@@ -437,7 +437,7 @@ Partial Public Class cl11300_2017
                     ' Otherwise the structure must be flagged for H'T.
                     If is_NZEB OrElse (Not strutt Is Nothing AndAlso strutt.boolxHprimoT) Then
                         If Not is_NZEB Then
-                            If Dis.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_AMBIENTI_NON_CLIMATIZZATI Then
+                            If Dis.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI Then
                                 If String.IsNullOrEmpty(Dis.GUIDStrutturaAssociata) Then
                                     If strutt.boolxHprimoT = False Then Continue For
                                 Else
@@ -484,7 +484,7 @@ Partial Public Class cl11300_2017
                             LHtr = LHtr + (.Hix(CDbl(.U)) * .OutINV.btrx_Risc_2013 * Dis.moltiplicaHprimoT)
                             ' Dispersions toward non-conditioned spaces, or whose structure was
                             ' not found, add to H but not to the area.
-                            If Not strutt Is Nothing AndAlso Not strutt.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_AMBIENTI_NON_CLIMATIZZATI Then
+                            If Not strutt Is Nothing AndAlso Not strutt.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI Then
                                 ATot = ATot + .AreaNetta
                             End If
                             Htr = Htr + (.Hix(CDbl(.U)) * .OutINV.btrx_Risc_2013 * Dis.moltiplicaHprimoT)

@@ -152,7 +152,7 @@ Public Class cl11300_Orario
     Private Sub IMPIANTO_CalcolaRisultati_Orari_SI(si As clEN_ISO_DIS_52016_SistemaImpiantistico, nMese As Integer)
         On Error Resume Next
         Select Case si.Servizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' A system whose GUID is not in the heating dictionary adds nothing for this hour.
                 If Not SI_H_Dict.ContainsKey(si.GUID) Then Return
                 With SI_H_Dict(si.GUID)
@@ -160,7 +160,7 @@ Public Class cl11300_Orario
                     ' Only these three types add to distribution totals. Any other type still adds
                     ' Qhr and Fi_des.
                     Select Case CType(SI_H_Dict(si.GUID), cl_SistemaImpiantistico).Tipologia
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                             .outDISAria.Qd_in(nMese) += si.Qd_in
                             .outDISAria.Qgn_out(nMese) += si.Qgn_out
                             .outDISAria.Qaux_d_pr(nMese) += si.Qaux_d
@@ -180,12 +180,12 @@ Public Class cl11300_Orario
                     ' into a single total for the system.
                     .outFI.Fi_des += si.Fi_des
                 End With
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Not SI_C_Dict.ContainsKey(si.GUID) Then Return
                 With SI_C_Dict(si.GUID)
 
                     Select Case CType(SI_C_Dict(si.GUID), cl_SistemaImpiantistico).Tipologia
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
 
                             .outDISAria.Qd_in(nMese) += si.Qd_in
                             .outDISAria.Qgn_out(nMese) += si.Qgn_out
@@ -203,7 +203,7 @@ Public Class cl11300_Orario
 
                     .outFI.Fi_des += si.Fi_des
                 End With
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If Not SI_W_Dict.ContainsKey(si.GUID) Then Return
                 With SI_W_Dict(si.GUID)
                     ' For domestic hot water, the engine's distribution auxiliary energy goes into

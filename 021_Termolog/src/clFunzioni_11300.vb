@@ -28,7 +28,7 @@ Public Module clFunzioni_11300
         Select Case CosaCalcolo
             Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.CERT_AMB
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_fp_nren_lst(singoloServizio)
-            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Dlgs_199
+            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199_fp_nren_lst(singoloServizio)
             Case Else
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = 0
@@ -147,20 +147,20 @@ Public Module clFunzioni_11300
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.C : Return 2.5
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_ARIA_CALDA
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 Select Case singoloServizio
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.H : Return 1.2
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.W : Return 1.1
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.C : Return 0.6
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.STUFA_ELETTRICA
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                 Select Case singoloServizio
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.H : Return 0.97
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.W : Return 0.97
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.NESSUNO
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
                 ' NESSUNO uses the no-system table, which has no value for C and so returns 0.
                 Return Legge90_SENZA_IMPIANTO_H_W_Eta_gn(singoloServizio)
 
@@ -178,7 +178,7 @@ Public Module clFunzioni_11300
 
         Select Case Classificazione
 
-            Case Archivi.clProgetto.E_CLASSIFICAZIONE.E1_1, Archivi.clProgetto.E_CLASSIFICAZIONE.E1_2
+            Case Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1, Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_2
                 Return 0.03
             Case Else
                 Return 0.04
@@ -202,12 +202,12 @@ Public Module clFunzioni_11300
                 ' In the Trento branch these interventions get 0.62 in every climate zone.
                 ' Ampliamento is listed here but not in the other branch, where it falls to the
                 ' SsuV bands.
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.DemoliEdificio,
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
                      Archivi.clProgetto.E_INTERVENTI_LEGGE90.AttoEdilizio,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.AumentoCubatura,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione_DemoliEBA
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.ampliamenti_con_nuovo_volume_climatizzato,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                     Return 0.62
                 Case Else
                     Select Case SsuV
@@ -219,11 +219,11 @@ Public Module clFunzioni_11300
         Else
             Select Case progettoCorrente.TipoIntervento_Legge90
 
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.DemoliEdificio,
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
                      Archivi.clProgetto.E_INTERVENTI_LEGGE90.AttoEdilizio,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.AumentoCubatura,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione,
-                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione_DemoliEBA
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.ampliamenti_con_nuovo_volume_climatizzato,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                     Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
 
                     ' The zone letter comes from DaIndexAZona, uppercased. Any letter other than A
                     ' to E gets the last value.
@@ -284,7 +284,7 @@ Public Module clFunzioni_11300
         Select Case CosaCalcolo
             Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.CERT_AMB
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_Eta_gn(singoloServizio)
-            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Dlgs_199
+            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199_Eta_gn(singoloServizio)
             Case Else
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = 0
@@ -624,7 +624,7 @@ Public Module clFunzioni_11300
 
         ' The neighbour check reads the global project Archivi.ClGlobal.prog, not a project passed
         ' in.
-        If disp.get_Verso_Edificio_Confinante_Riscaldato(Archivi.ClGlobal.prog) Then Return False
+        If disp.Verso_Edificio_Confinante_Riscaldato(Archivi.ClGlobal.prog) Then Return False
 
         ''Problema 2336
         If Archivi.ClGlobal.VERSO_DaStringaAEnum(disp.Verso) = Archivi.ClGlobal.E_VERSO.SCALA_CONDOMINIALE Then Return False

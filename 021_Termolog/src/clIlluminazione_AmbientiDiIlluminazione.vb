@@ -299,13 +299,13 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                 ' MEDIO_ALTO, 3 and above ALTO. A NaN value fails every test and falls into
                 ' ALTO.
                 If Ambiente.outILL_Interna.D_percentuale(MeseCorrente) < 1 Then
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.BASSO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._1
                 ElseIf Ambiente.outILL_Interna.D_percentuale(MeseCorrente) >= 1 And Ambiente.outILL_Interna.D_percentuale(MeseCorrente) < 2 Then
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.MEDIO_BASSO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._2
                 ElseIf Ambiente.outILL_Interna.D_percentuale(MeseCorrente) >= 2 And Ambiente.outILL_Interna.D_percentuale(MeseCorrente) < 3 Then
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.MEDIO_ALTO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._3
                 Else
-                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D.ALTO
+                    Ambiente.outILL_Interna.D(MeseCorrente) = cl_INPUT_Illuminazione.E_D._4
                 End If
                 If AbilitaTXT Then swrScrivi.WriteLine("D: " & Ambiente.outILL_Interna.D(MeseCorrente))
                 Ambiente.outILL_Interna.a(MeseCorrente) = cl_INPUT_Illuminazione.function_a(Ambiente.inpILL.TipoIlluminamentoAmbiente, Ambiente.outILL_Interna.D(MeseCorrente))
@@ -456,7 +456,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                 If AbilitaTXT Then swrScrivi.WriteLine("tN: " & Ambiente.outILL_Interna.tN(MeseCorrente))
                 'Costante durante l'anno, la faccio dipendere da Fo
                 'Attenzione, scalare il Wn come da relamping interno
-                New_W_n_Punto = Ambiente.inpILL.get_Wn_punto(Ambiente.SUtile, Ambiente.Classificazione)
+                New_W_n_Punto = Ambiente.inpILL.Wn_punto(Ambiente.SUtile, Ambiente.Classificazione)
                 ' New_W_n_Punto is fetched fresh each month, so this scaling does not compound
                 ' across months.
                 If CONFRONTA And CONFRONTA_RelampingInterno Then
@@ -511,7 +511,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
 
             ' Parasitic use is counted only when the zone has installed lighting power.
             ' Otherwise Qill_int_p is not written here.
-            If Ambiente.inpILL.get_Wn_punto(Ambiente.SUtile, Ambiente.Classificazione) > 0 Then
+            If Ambiente.inpILL.Wn_punto(Ambiente.SUtile, Ambiente.Classificazione) > 0 Then
                 For MeseCorrente As Integer = 0 To 11
                     If AbilitaTXT Then swrScrivi.WriteLine("Mese: " & MonthName(MeseCorrente + 1))
                     ' 3.6 is the number of MJ in a kWh. Example: Wp 5, SUtile 100, January
@@ -606,7 +606,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
             ' message.
             Select Case Me.QuantoCalcolo
 
-                Case E_QUANTO_CALCOLO.EDIFICIO
+                Case E_QUANTO_CALCOLO.Tutto
                     aggiunto = True
 
                 Case E_QUANTO_CALCOLO.AMBIENTE_MULTIPLO

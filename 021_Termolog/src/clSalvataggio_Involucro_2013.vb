@@ -106,11 +106,11 @@ Public Class clSalvataggio_Involucro_2013
         ' The zone and UI cases also add GUID. Any other QuantoCalcolo value leaves file as
         ' Nothing.
         Select Case QuantoCalcolo
-            Case ClGlobal.E_QUANTO_CALCOLO.Edificio
+            Case ClGlobal.E_QUANTO_CALCOLO.Tutto
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_" & (AppoggioNome_STR) & ".xml")
-            Case ClGlobal.E_QUANTO_CALCOLO.ZONA_RISCALDATA_SingoloDaUI
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_UI_" & GUID & "_" & (AppoggioNome_STR) & ".xml")
-            Case ClGlobal.E_QUANTO_CALCOLO.ZONA_RISCALDATA
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_ZR_" & GUID & "_" & (AppoggioNome_STR) & ".xml")
         End Select
         RecuperaNomeXML = file
@@ -729,9 +729,9 @@ Public Class clSalvataggio_Involucro_2013
         ' This must run before EsportaSoloUI and UI.GUID are read.
         CENED20.ClCENED_Plus_2_0.RecuperaLastGUID()
         If CENED20.ClCENED_Plus_2_0.EsportaSoloUI = False Then
-            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ALLE_ZONE_RISCALDATE_LAVORO_NON_ANCORA_CALCOLATE, Edificio, "", True, False, False)
+            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, False, False)
         Else
-            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ALLE_ZONE_RISCALDATE_LAVORO_DA_SINGOLA_UI_NON_ANCORA_CALCOLATE, Edificio, CENED20.ClCENED_Plus_2_0.UI.GUID, True, False, False)
+            outINV_ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, CENED20.ClCENED_Plus_2_0.UI.GUID, True, False, False)
         End If
 
 

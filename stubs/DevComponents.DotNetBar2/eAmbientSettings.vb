@@ -7,5 +7,12 @@ Namespace DevComponents.DotNetBar
         ChildControls = 2
         Font = 4
         All = 7
+        ' named by 021's designers (the thermal-bridge window, the archive viewer)
+        EnableStyles = 8
+        ColorScheme = 16
+        ' named by part 021 (Termolog)
+        BackColor = 32
+        ForeColor = 64
+        Colors = 96
     End Enum
 End Namespace

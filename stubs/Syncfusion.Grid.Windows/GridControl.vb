@@ -451,6 +451,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New GridCurrentCellActivatingEventArgs(e.RowIndex + 1, e.ColumnIndex + 1)
             RaiseEvent CurrentCellActivating(Me, a)
             e.Cancel = e.Cancel OrElse a.Cancel
+            If Not e.Cancel Then e.Cancel = AvviaModifica()
             MyBase.OnCellBeginEdit(e)
         End Sub
 
@@ -490,6 +491,10 @@ Namespace Syncfusion.Windows.Forms.Grid
                 End If
             End If
             If e.Control AndAlso e.KeyCode = System.Windows.Forms.Keys.V AndAlso Not IsCurrentCellInEditMode AndAlso IncollaDaAppunti() Then
+                e.Handled = True
+                Return
+            End If
+            If e.Control AndAlso (e.KeyCode = System.Windows.Forms.Keys.C OrElse e.KeyCode = System.Windows.Forms.Keys.X) AndAlso Not IsCurrentCellInEditMode AndAlso CopiaTaglia(e.KeyCode = System.Windows.Forms.Keys.X) Then
                 e.Handled = True
                 Return
             End If

@@ -12,5 +12,9 @@ Namespace Syncfusion.Windows.Forms
         VerticalAndHorizontal = 6
         Enabled = 7
         OnMouseMove = 8
+        ' named by 021 (the buildings' summary grid)
+        [Default] = 9
+        ' named by 021's structure list
+        Immediate = 10
     End Enum
 End Namespace

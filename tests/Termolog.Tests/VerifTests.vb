@@ -1,0 +1,328 @@
+Imports Xunit
+Imports Termolog.VerificheDiLegge
+Imports TERMOLOG.Archivi
+
+Public Class VerifTests
+
+    Private Shared Function Elemento(valore As Double, limite As Double, Optional tag As String = "") As clElementoVerificato
+        Dim e As New clElementoVerificato With {.Tag = tag, .Nome = "EPgl,tot", .Descrizione = "EPgl,tot", .Valore = valore, .Limite = limite, .Um = "kWh/m²a"}
+        e.Verificato = e.Valore <= e.Limite
+        e.VerificaOK = e.NotNaN
+        Return e
+    End Function
+
+    Private Shared Function NuovoProgetto() As String
+        ClGlobal.prog = New clProgetto
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "verif_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        ClGlobal.folderTemp = cartella
+        Return cartella
+    End Function
+
+    <Fact>
+    Public Sub Legge90_UnaVerificaRichiestaNonSuperataBocciaIlProgetto()
+        NuovoProgetto()
+        Dim v As New clVerificheLegge90
+        v.Ep.VerificaRichiesta = True
+        v.Ep.ElementiVerificati.Add(Elemento(42, 50))
+        Assert.True(v.Verificato)
+
+        v.Ep.ElementiVerificati.Add(Elemento(61.5, 50))
+        Assert.Equal(2, v.Ep.NrVerifiche)
+        Assert.Equal(1, v.Ep.NrVerificati)
+        Assert.False(v.Verificato)
+
+        ' a check that is not required never blocks
+        v.Ep.VerificaRichiesta = False
+        Assert.True(v.Verificato)
+    End Sub
+
+    <Fact>
+    Public Sub Legge90_ValoreNonCalcolabileNonContaTraLeVerifiche()
+        Dim v As New clVerifica With {.VerificaRichiesta = True}
+        v.ElementiVerificati.Add(Elemento(Double.NaN, 50))
+        Assert.False(v.ElementiVerificati(0).VerificaOK)
+        Assert.Equal(0, v.NrVerifiche)
+        Assert.True(v.Verificata)
+    End Sub
+
+    <Fact>
+    Public Sub Legge90_EpiRichiestoDecideDlgs28()
+        NuovoProgetto()
+        Dim v As New clVerificheLegge90
+        v.Dlgs_28_QrW.VerificaRichiesta = True
+        v.Dlgs_28_QrW.ElementiVerificati.Add(New clElementoVerificato With {.Valore = 30, .Limite = 50, .Verificato = False, .VerificaOK = True})
+        Assert.False(v.Verificato)
+
+        v.Dlgs_28_Epi.VerificaRichiesta = True
+        v.Dlgs_28_Epi.ElementiVerificati.Add(Elemento(80, 95))
+        Assert.True(v.Verificato)
+    End Sub
+
+    <Fact>
+    Public Sub Legge90_MuffaRichiestaSenzaElementiBoccia()
+        NuovoProgetto()
+        Dim v As New clVerificheLegge90
+        v.Muffa.VerificaRichiesta = True
+        Assert.True(v.Muffa.Verificata)
+        Assert.False(v.Verificato)
+    End Sub
+
+    <Fact>
+    Public Sub RendimentoImpianti_EtaRichiestaSostituisceCaldaiaEPompa()
+        Dim r As New clVerificaRendimentiImpianti With {.VerificaRichiesta = True}
+        r.RendimentoCaldaia.VerificaRichiesta = True
+        ' efficiencies pass at or above their limit
+        r.RendimentoCaldaia.ElementiVerificati.Add(New clElementoVerificato With {.Valore = 0.86, .Limite = 0.9, .Verificato = False, .VerificaOK = True})
+        r.EfficienzaPdc.ElementiVerificati.Add(New clElementoVerificato With {.Valore = 2.8, .Limite = 2.6, .Verificato = True, .VerificaOK = True})
+        Assert.Equal(2, r.NrVerifiche)
+        Assert.False(r.Verificata)
+
+        r.Eta.VerificaRichiesta = True
+        r.Eta.ElementiVerificati.Add(New clElementoVerificato With {.Valore = 0.8, .Limite = 0.75, .Verificato = True, .VerificaOK = True})
+        Assert.Equal(1, r.NrVerifiche)
+        Assert.True(r.Verificata)
+    End Sub
+
+    <Fact>
+    Public Sub IlluminamentoNaturale_QuotaDeiLocaliPerLimite()
+        Dim lux As New clVerificaDoppiaPercentuale With {.VerificaRichiesta = True}
+        For i = 1 To 4
+            lux.ElementiVerificati.Add(New clElementoVerificatoDoppio With {.VerificaOK = True, .Verificato = (i <= 2), .Verificato2 = (i <= 3)})
+        Next
+        ' 2 of 4 rooms over the upper limit (50% needed), 3 of 4 over the lower one (95% needed)
+        Assert.True(lux.Verificata)
+        Assert.False(lux.Verificata2)
+    End Sub
+
+    <Fact>
+    Public Sub Legge90_SalvataERiletta()
+        Dim cartella = NuovoProgetto()
+        Try
+            Dim v As New clVerificheLegge90
+            v.Ep.VerificaRichiesta = True
+            v.Ep.ElementiVerificati.Add(Elemento(61.5, 50, "-1"))
+            v.Ep.ElementiVerificati.Add(Elemento(Double.NaN, 20))
+            v.TrasmittanzaPartizioni.VerificaRichiesta = True
+            v.TrasmittanzaPartizioni.ElementiVerificati.Add(New clElementoVerificatoValorePrima With {.Descrizione = "Solaio", .ValorePrima = 1.2, .Valore = 0.7, .Limite = 0.8, .Verificato = True, .VerificaOK = True})
+            v.DGP_162.VerificaRichiesta = True
+            v.DGP_162.ElementiVerificati.Add(New clElementoVerificatoDoppio With {.Descrizione = "n50", .Valore = 1.5, .Limite = 1, .Limite2 = 2, .Verificato = False, .Verificato2 = True, .VerificaOK = True})
+            v.Serialize("CERT", "S1")
+
+            Assert.True(IO.File.Exists(IO.Path.Combine(cartella, "VerificheLegge90_CERT_S1.xml")))
+            Dim l = clVerificheLegge90.DeSerialize("CERT", "S1")
+            Assert.Equal(2, l.Ep.ElementiVerificati.Count)
+            Assert.Equal("-1", l.Ep.ElementiVerificati(0).Tag)
+            Assert.Equal(61.5, l.Ep.ElementiVerificati(0).Valore)
+            Assert.False(l.Ep.ElementiVerificati(0).Verificato)
+            Assert.True(Double.IsNaN(l.Ep.ElementiVerificati(1).Valore))
+            Assert.Equal(1.2, l.TrasmittanzaPartizioni.ElementiVerificati(0).ValorePrima)
+            Assert.True(l.DGP_162.ElementiVerificati(0).Verificato2)
+            Assert.Equal(2.0, l.DGP_162.ElementiVerificati(0).Limite2)
+            Assert.True(l.TrasmittanzaPartizioni.VerificaRichiesta)
+            Assert.False(l.Verificato)
+            Assert.Null(clVerificheLegge90.DeSerialize("ALTRA", "S1"))
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CAM_TemperaturaOperanteOrariaSalvataERiletta()
+        Dim cartella = NuovoProgetto()
+        Try
+            Dim cam As New clVerificheLeggeCAM
+            Dim locale As New clVerificaOraria With {.Tag = "ZR|LOC| 20| 25.4", .Nome = "UI - Zona - Soggiorno", .Descrizione = "UI - Zona - Soggiorno", .Data = New Date(2010, 7, 21), .VerificaRichiesta = True}
+            For ora = 0 To 2
+                Dim top As New clElementoVerificatoValorePrima With {.Tag = "7|21|" & ora + 1, .Um = "°C", .ValorePrima = 27 + ora, .Limite = 4}
+                top.Valore = Math.Abs(top.ValorePrima - 25.4)
+                top.Verificato = top.Valore < top.Limite
+                top.VerificaOK = top.NotNaN
+                locale.ElementiVerificati.Add(top)
+            Next
+            cam.TemperaturaOperanteLocali.Add(locale)
+            cam.Serialize("CERT")
+
+            Dim l = clVerificheLeggeCAM.DeSerialize("CERT")
+            Dim r = l.TemperaturaOperanteLocali.Single
+            Assert.Equal(locale.Tag, r.Tag)
+            Assert.Equal(locale.Nome, r.Nome)
+            Assert.Equal(locale.Data, r.Data)
+            Assert.Equal(3, r.NrVerifiche)
+            ' 29 °C is 3.6 from 25.4 (passes), the others pass too
+            Assert.Equal(3, r.NrVerificati)
+            Assert.Equal(29.0, r.ElementiVerificati(2).ValorePrima)
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A set of checks run on structures already prepared (as 008's ElencoStrutturePerVerifica
+    ''' leaves them), without the report database.
+    ''' </summary>
+    Private Class VerificheSuStrutture
+        Inherits clCalcolaVerificheDiLegge
+        Public Elenco As ElencoStrutturePerVerifica
+        Public ReadOnly Risultato As New clVerificheLegge90
+        Public Sub New()
+            MyBase.New(ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+        End Sub
+        Protected Overrides Sub PreparaStrutturePerVerifica()
+            Verifiche_STRUTTURE = Elenco
+        End Sub
+        Protected Overrides Sub CalcolaVerifiche()
+            Risultato.TrasmittanzaStrutture.VerificaRichiesta = True
+            Risultato.TrasmittanzaStrutture.ElementiVerificati = CalcolaVerifica_TrasmittanzaMedia()
+            Risultato.InerziaTermica.VerificaRichiesta = True
+            Risultato.InerziaTermica.ElementiVerificati = CalcolaVerifica_InerziaTermica()
+        End Sub
+    End Class
+
+    Private Shared Function UMedia(u As Double, limite As Double, esito As String) As clElementoVerifica_UMedia
+        Return New clElementoVerifica_UMedia With {.Descrizione = "Strutture", .Ucorretta_dbl = u, .Ulimite_dbl = limite, .Verifica = esito}
+    End Function
+
+    <Fact>
+    Public Sub Strutture_TrasmittanzaMediaEInerziaDiventanoVerifiche()
+        Dim cartella = NuovoProgetto()
+        Try
+            Dim elenco As New ElencoStrutturePerVerifica
+            elenco.VerificaU_Media_Strutture_Verticali_Opache = UMedia(0.31, 0.28, "NO")
+            elenco.VerificaU_Media_Strutture_Orizzontali_Opache_Pavimento = UMedia(0.25, 0.29, "SI")
+            elenco.VerificaU_Media_Strutture_Orizzontali_Opache_Copertura = UMedia(0.22, 0.24, "SI")
+            elenco.VerificaU_Media_Serramenti = UMedia(0, 0, "-")
+            ' a wall too light but with a low periodic transmittance passes on the second condition
+            elenco.VerificaInerziaTermica_Opache = New List(Of clElementoVerifica_InerziaTermica) From {
+                New clElementoVerifica_InerziaTermica With {.Descrizione = "Parete", .Massa = Format(180.5, "0.00"), .MassaLimite = Format(230, "0.00"), .VerificaMassa = "NO", .Y = Format(0.08, "0.00"), .Ylimite = Format(0.1, "0.00"), .VerificaY = "SI"}}
+
+            Dim calcolo As New VerificheSuStrutture With {.Elenco = elenco}
+            calcolo.CalcolaVerificheDiLegge("CERT", "", False)
+
+            Dim t = calcolo.Risultato.TrasmittanzaStrutture
+            Assert.Equal(4, t.ElementiVerificati.Count)
+            Assert.Equal(0.31, t.ElementiVerificati(0).Valore)
+            ' windows not required: not counted
+            Assert.Equal(3, t.NrVerifiche)
+            Assert.Equal(2, t.NrVerificati)
+            Assert.False(calcolo.Risultato.Verificato)
+
+            Dim inerzia = calcolo.Risultato.InerziaTermica.ElementiVerificati.Single
+            Assert.Equal(180.5, inerzia.Valore)
+            Assert.Equal(0.1, inerzia.Limite2)
+            Assert.True(calcolo.Risultato.InerziaTermica.Verificata)
+
+            elenco.VerificaU_Media_Strutture_Verticali_Opache = UMedia(0.27, 0.28, "SI")
+            calcolo.CalcolaVerificheDiLegge("CERT", "", False)
+            Assert.True(calcolo.Risultato.Verificato)
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CAM_MaterialiAggiuntiviModificatiERegistratiConOK()
+        Dim lista As New List(Of Termolog.CAM.MaterialeCAM) From {
+            New Termolog.CAM.MaterialeCAM With {.ID = 5, .Nome = "Pannello in lana", .CategoriaCAM = 3, .Peso = 120.5, .IndiceRiciclo = 40, .IndiceRiciclabilità = 80, .Strutturale = False},
+            New Termolog.CAM.MaterialeCAM With {.ID = 6, .Nome = "Acciaio", .CategoriaCAM = 1, .Peso = 800, .IndiceRiciclo = 0, .IndiceRiciclabilità = 100, .Strutturale = True}}
+        Dim f As New Termolog.CAM.frmMaterialiCAM With {.Materiali = lista}
+        Try
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            CType(f.Controls.Find("OK_Button", True).Single, Windows.Forms.Button).PerformClick()
+
+            Assert.Equal(Windows.Forms.DialogResult.OK, f.DialogResult)
+            Assert.Equal(2, lista.Count)
+            ' the rows are read back from the grid and numbered as new entries
+            Assert.Equal({-1, -2}, lista.Select(Function(m) m.ID).ToArray)
+            Assert.Equal("Pannello in lana", lista(0).Nome)
+            Assert.Equal(120.5F, lista(0).Peso)
+            Assert.Equal(40.0F, lista(0).IndiceRiciclo)
+            Assert.True(lista(0).Riciclato)
+            Assert.False(lista(1).Riciclato)
+            Assert.True(lista(1).Strutturale)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HprimoT_StruttureNonClassificateFuoriDallAreaEVerificaStretta()
+        Dim parete As New Edificio.clDispersione_11300 With {.AreaNetta = 10, .moltiplicaHprimoT = 0.5}
+        Dim ignota As New Edificio.clDispersione_11300 With {.AreaNetta = 3, .moltiplicaHprimoT = 1}
+        Dim zona As New VerificaHprimoT.ZR_VerificaHprimoT With {.Dispersioni = New List(Of VerificaHprimoT.Disp_VerificaHprimoT) From {
+            New VerificaHprimoT.Disp_VerificaHprimoT With {.Dispersione = parete, .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA},
+            New VerificaHprimoT.Disp_VerificaHprimoT With {.Dispersione = ignota, .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.NC}}}
+        Dim v As New VerificaHprimoT With {.Verifica_UI = New List(Of VerificaHprimoT.UI_VerificaHprimoT) From {
+            New VerificaHprimoT.UI_VerificaHprimoT With {.Zone = New List(Of VerificaHprimoT.ZR_VerificaHprimoT) From {zona}}}}
+        ' the wall counts for half its area, the unclassified element not at all
+        Assert.Equal(5.0F, v.A_Netta)
+        Assert.Equal(1, v.CountZone)
+        v.HprimoT = 0.5
+        v.H_Limite = 0.5
+        Assert.False(v.Verifica)
+        v.HprimoT = 0.49
+        Assert.True(v.Verifica)
+    End Sub
+
+    <Fact>
+    Public Sub HprimoT_AvvisoRendeTutteLeStruttureOggettoDiIntervento()
+        Dim cartella = NuovoProgetto()
+        Dim db = IO.Path.Combine(cartella, "relazione.sdf")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Termolog.frmAlertHprimoT).Assembly.Location), "Archivi", "ArchivioGenerale.sdf"), db)
+        Dim cnn = clHelperDBSqlCE.getConnectionWrite(db)
+        Using cmd = cnn.CreateCommand
+            cmd.CommandText = "INSERT INTO Struttura (descrizione, OggettoIntervento) VALUES ('Parete', 0)"
+            cmd.ExecuteNonQuery()
+        End Using
+        cnn.Close()
+
+        Dim f As New Termolog.frmAlertHprimoT(db)
+        Try
+            f.Show()
+            Dim link = CType(f.Controls.Find("LinkAbilita", True).Single, Windows.Forms.LinkLabel)
+            GetType(Windows.Forms.LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(link, {New Windows.Forms.LinkLabelLinkClickedEventArgs(New Windows.Forms.LinkLabel.Link())})
+            Assert.Equal(Windows.Forms.DialogResult.No, f.DialogResult)
+        Finally
+            f.Dispose()
+        End Try
+
+        cnn = clHelperDBSqlCE.getConnectionWrite(db)
+        Using cmd = cnn.CreateCommand
+            cmd.CommandText = "SELECT COUNT(*) FROM Struttura WHERE descrizione = 'Parete' AND OggettoIntervento = 1"
+            Assert.Equal(1, CInt(cmd.ExecuteScalar()))
+            cmd.CommandText = "SELECT COUNT(*) FROM Struttura WHERE OggettoIntervento = 0"
+            Assert.Equal(0, CInt(cmd.ExecuteScalar()))
+        End Using
+        cnn.Close()
+        IO.Directory.Delete(cartella, True)
+    End Sub
+
+    <Fact>
+    Public Sub ContributoRicostruzione_MostratoERegistratoZeroSeNonRichiesto()
+        NuovoProgetto()
+        ClGlobal.prog.ContributoRicostruzioneRichiesto = True
+        ClGlobal.prog.ContributoRicostruzioneErogato = 5000
+        Dim f As New Termolog.BonusFiscali.frmContributoRicostruzione
+        Try
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim chk = CType(f.Controls.Find("chkContributo", True).Single, Windows.Forms.CheckBox)
+            Dim txt = CType(f.Controls.Find("txtContributo", True).Single, RensaTra.Controlli.LogicalTextBox)
+            Assert.True(chk.Checked)
+            Assert.Equal(5000.0, CDbl(txt.Value))
+            Assert.True(txt.Enabled)
+
+            chk.Checked = False
+            Assert.False(txt.Enabled)
+            CType(f.Controls.Find("OK_Button", True).Single, Windows.Forms.Button).PerformClick()
+            Assert.False(ClGlobal.prog.ContributoRicostruzioneRichiesto)
+            ' an amount left in the box is not kept once the contribution is not asked for
+            Assert.Equal(0.0F, ClGlobal.prog.ContributoRicostruzioneErogato)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+End Class
