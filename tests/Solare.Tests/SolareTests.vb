@@ -137,4 +137,40 @@ Public Class SolareTests
         Assert.DoesNotContain("RIASSUNTO", testo)
     End Sub
 
+    <Fact>
+    Public Sub ThermalReportHoldsTheChosenSections()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim s As New TERMOLOG.Archivi.Solare.clSolare(IO.Path.Combine(cartella, "solare.slrx"), "", cartella, False, True)
+        s.Pannelli = New List(Of TERMOLOG.Archivi.Solare.clSolare.SingoloPannello) From {New TERMOLOG.Archivi.Solare.clSolare.SingoloPannello With {.Area = 2, .Numero = 3, .Azimut = 0, .Inclinazione = 45}}
+        s.p_chkStampa_Impianto = True
+        s.Stampa(False, False)
+        Dim testo = IO.File.ReadAllText(IO.Directory.GetFiles(cartella, "Relazione_SolareTermico.*").Single())
+        Assert.Contains("Collettori: 3 x", testo)
+        Assert.DoesNotContain("CALCOLI", testo)
+    End Sub
+
+    ' opened from a main-program project (.relx): the project's data and building come with the photovoltaic project chosen
+    <Fact>
+    Public Sub OpenedFromMainProgramProject()
+        Dim progetto = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "relx_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim p As New TERMOLOG.Archivi.clProgetto(progetto, True) With {.Descrizione = "Villetta Rossi"}
+        p.Salva()
+        Dim e As New TERMOLOG.Archivi.Edificio.Edificio(True)
+        e.UnitàImmobiliari(0).Nome = "Appartamento"
+        Using w As New Xml.XmlTextWriter(IO.Path.Combine(progetto, "ignew.xml"), Text.Encoding.UTF8)
+            w.WriteStartElement("Progetto") : w.WriteStartElement("Edificio") : e.WriteXml(w) : w.WriteEndElement() : w.WriteEndElement()
+        End Using
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim relx = IO.Path.Combine(cartella, "Villetta.RelX")
+        Assert.True(TERMOLOG.Strumenti.Zip.Comprimi(progetto, "*.*", relx, False))
+        IO.File.WriteAllText(IO.Path.Combine(cartella, "Tetto.SlrY"), "")
+        Using f As New frmApriDaRelxCerx With {.nomeFile = relx}
+            f.Show()
+            CType(f.AcceptButton, Button).PerformClick()
+            f.Close()
+            Assert.Equal(IO.Path.Combine(cartella, "Tetto.SlrY"), f.nomeFilePonte)
+            Assert.Equal("Villetta Rossi", f.pProgetto.Descrizione)
+            Assert.Equal("Appartamento", f.pEdificio.UnitàImmobiliari(0).Nome)
+        End Using
+    End Sub
 End Class
