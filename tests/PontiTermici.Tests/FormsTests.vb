@@ -95,4 +95,22 @@ Public Class FormsTests
         Assert.Equal("Pilastro nord", TERMOLOG.Archivi.Globale.ilPonte.Nome)
         Assert.Equal(TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro, TERMOLOG.Archivi.Globale.ilPonte.Archetipo)
     End Sub
+    ' report: the calculation report from its Word template in the user's templates folder, its fields filled from the bridge
+    <Fact>
+    Public Sub ReportFromTemplate()
+        Dim t As New Syncfusion.DocIO.DLS.WordDocument
+        Dim par = t.AddSection().AddParagraph()
+        par.AppendText("Ponte: ")
+        par.AppendField("DESCRIZIONEEDIFICIO", Syncfusion.DocIO.FieldType.FieldMergeField)
+        Dim ponte As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM With {.Note = "Pilastro d'angolo"}
+        ' the template of the bridge's mould-check kind (classes of concentration for a new bridge)
+        t.Save(IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates()).FullName, "FEM_ponte_classiConcentrazione.docx"), Syncfusion.DocIO.FormatType.Docx)
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Using tx As New TXTextControl.TextControl
+            tx.CreateControl()
+            Dim relazione = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa().Stampa(tx, cartella, ponte)
+            Assert.True(IO.File.Exists(relazione))
+            Assert.Contains("Ponte: Pilastro d'angolo", tx.Text)
+        End Using
+    End Sub
 End Class
