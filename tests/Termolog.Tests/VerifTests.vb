@@ -325,4 +325,25 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OsservatorioAdE_SuperficieRegistrataSoloConOK()
+        NuovoProgetto()
+        ClGlobal.prog.SupOsservatorioAdE = 120
+        For Each conferma In {"Cancel_Button", "OK_Button"}
+            Dim f As New Termolog.BonusFiscali.frmSupOsservatorioAdE
+            Try
+                f.Show()
+                Windows.Forms.Application.DoEvents()
+                Dim txt = CType(f.Controls.Find("txtSup", True).Single, RensaTra.Controlli.LogicalTextBox)
+                Assert.Equal(120.0, CDbl(txt.Value))
+                txt.Value = 95.5
+                CType(f.Controls.Find(conferma, True).Single, Windows.Forms.Button).PerformClick()
+            Finally
+                f.Dispose()
+            End Try
+            If conferma = "Cancel_Button" Then Assert.Equal(120.0F, ClGlobal.prog.SupOsservatorioAdE)
+        Next
+        Assert.Equal(95.5F, ClGlobal.prog.SupOsservatorioAdE)
+    End Sub
+
 End Class

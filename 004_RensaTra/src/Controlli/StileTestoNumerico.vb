@@ -53,6 +53,8 @@ Namespace Controlli
         ' named by part 019 (INAIL); LogicalTextBox shows them as Decimale
         PartiteDecimali = 22
         Senza_separatore_decimale = 23
+        ' named by part 021 (a box of the tax-bonus panels)
+        Scientifico = 24
     End Enum
 
 End Namespace
