@@ -346,4 +346,20 @@ Public Class VerifTests
         Assert.Equal(95.5F, ClGlobal.prog.SupOsservatorioAdE)
     End Sub
 
+    <Fact>
+    Public Sub TabellaCommi_DetrazioneOSpesaNellaColonnaGiusta()
+        Dim c As New Termolog.BonusFiscali.ctrViewTabellaCommi
+        Try
+            c.New_Load(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE)
+            Dim g = CType(c.Controls.Find("Grid_Commi", True).Single, Syncfusion.Windows.Forms.Grid.GridControl)
+            ' the valves' two paragraphs, each a cap on the deduction
+            Assert.Equal(2, g.RowCount)
+            Assert.Equal("Detrazione massima € 30.000 per UI", g(1, 3).Text)
+            Assert.Equal("-", g(1, 4).Text)
+            Assert.Contains("Non cumulabile con C344", g(1, 2).Text)
+        Finally
+            c.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -95,6 +95,8 @@ Public Class Sostituzione
         E_SOFFITTO
         ' named by part 016 (IG)
         Serramento = 11
+        ' named by part 021 (the tax-bonus table of the law paragraphs: no structure chosen)
+        Tutte = 12
     End Enum
 
     ''' <summary>
