@@ -325,4 +325,41 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OsservatorioAdE_SuperficieRegistrataSoloConOK()
+        NuovoProgetto()
+        ClGlobal.prog.SupOsservatorioAdE = 120
+        For Each conferma In {"Cancel_Button", "OK_Button"}
+            Dim f As New Termolog.BonusFiscali.frmSupOsservatorioAdE
+            Try
+                f.Show()
+                Windows.Forms.Application.DoEvents()
+                Dim txt = CType(f.Controls.Find("txtSup", True).Single, RensaTra.Controlli.LogicalTextBox)
+                Assert.Equal(120.0, CDbl(txt.Value))
+                txt.Value = 95.5
+                CType(f.Controls.Find(conferma, True).Single, Windows.Forms.Button).PerformClick()
+            Finally
+                f.Dispose()
+            End Try
+            If conferma = "Cancel_Button" Then Assert.Equal(120.0F, ClGlobal.prog.SupOsservatorioAdE)
+        Next
+        Assert.Equal(95.5F, ClGlobal.prog.SupOsservatorioAdE)
+    End Sub
+
+    <Fact>
+    Public Sub TabellaCommi_DetrazioneOSpesaNellaColonnaGiusta()
+        Dim c As New Termolog.BonusFiscali.ctrViewTabellaCommi
+        Try
+            c.New_Load(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE)
+            Dim g = CType(c.Controls.Find("Grid_Commi", True).Single, Syncfusion.Windows.Forms.Grid.GridControl)
+            ' the valves' two paragraphs, each a cap on the deduction
+            Assert.Equal(2, g.RowCount)
+            Assert.Equal("Detrazione massima € 30.000 per UI", g(1, 3).Text)
+            Assert.Equal("-", g(1, 4).Text)
+            Assert.Contains("Non cumulabile con C344", g(1, 2).Text)
+        Finally
+            c.Dispose()
+        End Try
+    End Sub
+
 End Class
