@@ -63,4 +63,18 @@ Public Class CertTests
         Assert.Equal(5, r.Certificato.IDClasseEnergetica)
         Assert.NotNull(r.datiCalcolo)
     End Sub
+    ' CENED+2.0 (Lombardy): the calculation document (input, intermediate results, output) and the engine
+    ' report build their serializers over both schemas and read back what they write.
+    <Fact>
+    Public Sub CENED2_CalcoloEReportScrittiERiletti()
+        Dim c As New CENED_2_0.calcolo With {.hash = "h1",
+            .datiInput = New CENED_2_0.datiInput With {.certificazione = New CENED_2_0.certificazione},
+            .valoriIntermedi = New CENED_2_0.valoriIntermedi}
+        Dim r = Leggi(Of CENED_2_0.calcolo)(Scrivi(c))
+        Assert.Equal("h1", r.hash)
+        Assert.NotNull(r.datiInput.certificazione)
+        Dim rep As New CENED_2_0_Report.report With {.valoriIntermedi = New CENED_2_0_Report.reportValoriIntermedi With {
+            .risultatiImpianto = New CENED_2_0_Report.risultatiImpiantoType}}
+        Assert.NotNull(Leggi(Of CENED_2_0_Report.report)(Scrivi(rep)).valoriIntermedi.risultatiImpianto)
+    End Sub
 End Class
