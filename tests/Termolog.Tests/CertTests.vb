@@ -77,4 +77,19 @@ Public Class CertTests
             .risultatiImpianto = New CENED_2_0_Report.risultatiImpiantoType}}
         Assert.NotNull(Leggi(Of CENED_2_0_Report.report)(Scrivi(rep)).valoriIntermedi.risultatiImpianto)
     End Sub
+    ' CENED+2.0 run of a project: the last unit sent is kept, and its calculation XML is read back from the
+    ' project's CENED folder for the certificate; a unit never calculated gives Nothing.
+    <Fact>
+    Public Sub CENED2_CalcoloDellUnitaRilettoDallaCartellaDelProgetto()
+        Dim tmp = Path.Combine(Path.GetTempPath(), "certtest_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(tmp)
+        TERMOLOG.Archivi.ClGlobal.folderTemp = tmp
+        CENED20.ClCENED_Plus_2_0.SetLastGUID("U1")
+        Assert.Equal("U1", CENED20.ClCENED_Plus_2_0.GetLastGUID())
+        Using fs As New FileStream(CENED20.ClCENED_Plus_2_0.FileXML_RELCALCOLO("U1"), FileMode.Create)
+            Call New XmlSerializer(GetType(CENED_2_0.calcolo)).Serialize(fs, New CENED_2_0.calcolo With {.hash = "abc"})
+        End Using
+        Assert.Equal("abc", CENED20.ClCENED_Plus_2_0.GetCalcoloRel("U1").hash)
+        Assert.Null(CENED20.ClCENED_Plus_2_0.GetCalcoloRel("U2"))
+    End Sub
 End Class
