@@ -92,4 +92,25 @@ Public Class CertTests
         Assert.Equal("abc", CENED20.ClCENED_Plus_2_0.GetCalcoloRel("U1").hash)
         Assert.Null(CENED20.ClCENED_Plus_2_0.GetCalcoloRel("U2"))
     End Sub
+    ' CENED+2.0 import: the program's importer reads the input data (datiInput) out of a calculation file.
+    <Fact>
+    Public Sub CENED2_ImportaDatiInputDalCalcolo()
+        Dim f = Path.Combine(Path.GetTempPath(), "certtest_" & Guid.NewGuid().ToString("N") & ".xml")
+        Using fs As New FileStream(f, FileMode.Create)
+            Call New XmlSerializer(GetType(CENED_2_0.calcolo)).Serialize(fs, New CENED_2_0.calcolo With {
+                .datiInput = New CENED_2_0.datiInput With {.certificazione = New CENED_2_0.certificazione}})
+        End Using
+        Dim imp As New CENED0_2.Importa_CENED2
+        Assert.NotNull(imp.Deserialize(f).certificazione)
+        Assert.Null(imp.Deserialize(f & ".manca"))
+    End Sub
+
+    ' The albedo sent to CENED is the most frequent code of the months; on a tie the later one wins, none gives 0.
+    <Fact>
+    Public Sub CENED2_AlbedoModa()
+        Dim imp As New CENED0_2.Importa_CENED2
+        Assert.Equal(5, imp.albedo(New List(Of Integer) From {3, 5, 5, 3}))
+        Assert.Equal(7, imp.albedo(New List(Of Integer) From {7, 7, 2}))
+        Assert.Equal(0, imp.albedo(New List(Of Integer)))
+    End Sub
 End Class

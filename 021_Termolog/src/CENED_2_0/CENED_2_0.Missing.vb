@@ -34,9 +34,12 @@ End Class
 Public Class datiEdificioTypeNote
 End Class
 
+' The input part of the calculation document, read on its own by the importer (as its sibling valoriIntermedi, an
+' element of the calcolo namespace that can be the root).
 <System.SerializableAttribute(), _
  System.ComponentModel.DesignerCategoryAttribute("code"), _
- System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
+ System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.cened.it/cenedplus2/calcolo"), _
+ System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://www.cened.it/cenedplus2/calcolo", IsNullable:=False)> _
 Public Class datiInput
     Public Property certificazione As certificazione
 End Class
