@@ -158,7 +158,7 @@ Partial Public Class frm_Progetta
             Case "Vetro"
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.vetro)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE)
             Case "Pavimento", "Soffitto"
                 cmbDisposizione.SelectedIndex = 0
                 cmbColore.SelectedIndex = -1
@@ -248,7 +248,7 @@ Partial Public Class frm_Progetta
         If TabControlAdvMain.SelectedTab Is TabPageAdvRC Then
             ' The calculation scheme is regenerated automatically unless the user-defined scheme
             ' is ticked.
-            If chkOrario_SchemaUtente.Checked = False Then MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.automatico)
+            If chkOrario_SchemaUtente.Checked = False Then MotoreOrario_SimulaStruttura(Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO)
             generaNodiDiCalcolo()
         End If
         ' The material tree is filled lazily on the first visit to index 1, then glass-specific
@@ -259,7 +259,7 @@ Partial Public Class frm_Progetta
         End If
         If TabControlAdvMain.SelectedTab Is TabPageAdvDocumenti Then
             Interfaccia_CreaDocumentiAssociati()
-            CtrDocs1.Mostra(IDStruttura, nomeDb, Documenti.E_ELEMENTO.struttura_pacchetto)
+            CtrDocs1.Mostra(IDStruttura, nomeDb, Documenti.E_ELEMENTO.E_OPACHE)
         End If
         If TabControlAdvMain.SelectedTab Is TabPageAdvCAM Then
             Struttura_SistemaRighe()

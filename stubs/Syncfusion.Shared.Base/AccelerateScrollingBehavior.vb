@@ -14,5 +14,7 @@ Namespace Syncfusion.Windows.Forms
         OnMouseMove = 8
         ' named by 021 (the buildings' summary grid)
         [Default] = 9
+        ' named by 021's structure list
+        Immediate = 10
     End Enum
 End Namespace
