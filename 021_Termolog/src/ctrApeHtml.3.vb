@@ -106,7 +106,7 @@ Partial Public Class ctrApeHtml
                                 ' Page "6" depends on the region: for Trentino_AA it loads entry 6
                                 ' and skips entry 5, otherwise it loads entry 5. pagineAPE
                                 ' therefore needs at least seven entries.
-                                If ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Trentino_AA Then
+                                If ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Trentino_Alto_Adige Then
                                     LoadURL(IO.Path.Combine(baseURL, pagineAPE(6)))
                                     paginaCorrente = 6
                                 Else
@@ -204,7 +204,7 @@ Partial Public Class ctrApeHtml
                                 LoadURL(IO.Path.Combine(baseURL, pagineAPE(4)))
                                 paginaCorrente = 4
                             Case "6"
-                                If ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Trentino_AA Then
+                                If ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Trentino_Alto_Adige Then
                                     LoadURL(IO.Path.Combine(baseURL, pagineAPE(6)))
                                     paginaCorrente = 6
                                 Else

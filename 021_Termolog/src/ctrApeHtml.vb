@@ -187,7 +187,7 @@ Partial Public Class ctrApeHtml
             Case E_QUALEMODELLO.APE
                 ' In Emilia-Romagna the APE set ends at index 6 (APE_EXTRA_SACE); elsewhere it
                 ' ends at index 5, so index 6 is never reached from here.
-                If ClGlobal.prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.EMILIAROMAGNA Then
+                If ClGlobal.prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.Emilia_Romagna Then
                     If paginaCorrente = 6 Then Exit Sub
                 Else
                     If paginaCorrente = 5 Then Exit Sub
@@ -208,7 +208,7 @@ Partial Public Class ctrApeHtml
 
         paginaCorrente += 1
 
-        If ClGlobal.prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.EMILIAROMAGNA Then
+        If ClGlobal.prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.Emilia_Romagna Then
             If qualeModello = E_QUALEMODELLO.APE Then
                 ' In Emilia-Romagna, index 5 (APE_EXTRA) is skipped, so going forward from 4 leads
                 ' to 6.
@@ -229,7 +229,7 @@ Partial Public Class ctrApeHtml
     Private Sub paginaPrecedente()
         If paginaCorrente = 0 Then Exit Sub
         paginaCorrente -= 1
-        If ClGlobal.prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.EMILIAROMAGNA Then
+        If ClGlobal.prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.Emilia_Romagna Then
             If qualeModello = E_QUALEMODELLO.APE Then
                 If paginaCorrente = 5 Then
                     paginaCorrente -= 1
@@ -376,7 +376,7 @@ Partial Public Class ctrApeHtml
     Private Function isEsteso() As Boolean
         Select Case ClGlobal.prog.istanzaComune.IDRegione
             ' Returns True only for these seven regions.
-            Case Archivi.Elementi.Comune.E_ID_REGIONE.PIEMONTE, Archivi.Elementi.Comune.E_ID_REGIONE.VALLEDAOSTA, Archivi.Elementi.Comune.E_ID_REGIONE.LOMBARDIA, Archivi.Elementi.Comune.E_ID_REGIONE.FRIULIVENEZIAGIULIA, Archivi.Elementi.Comune.E_ID_REGIONE.LAZIO, Archivi.Elementi.Comune.E_ID_REGIONE.ABRUZZO, Archivi.Elementi.Comune.E_ID_REGIONE.MOLISE
+            Case Archivi.Elementi.Comune.E_ID_REGIONE.PIEMONTE, Archivi.Elementi.Comune.E_ID_REGIONE.Valle_D_Aosta, Archivi.Elementi.Comune.E_ID_REGIONE.LOMBARDIA, Archivi.Elementi.Comune.E_ID_REGIONE.Friuli_Venezia_Giulia, Archivi.Elementi.Comune.E_ID_REGIONE.LAZIO, Archivi.Elementi.Comune.E_ID_REGIONE.ABRUZZO, Archivi.Elementi.Comune.E_ID_REGIONE.MOLISE
                 Return True
             Case Else
                 Return False
@@ -410,7 +410,7 @@ Partial Public Class ctrApeHtml
         ' created there.
         If Application.ExecutablePath.IndexOf("devenv.exe", StringComparison.OrdinalIgnoreCase) > -1 Then Exit Function
 
-        Dim udf As Object = TERMOLOG.Strumenti.Chart.ctrChartJS.dammiUDFWebWiew2()
+        Dim udf As Object = ctrHOME_Stampa.dammiUDFWebWiew2()
         ' For internal installs the user-data folder is LocalApplicationData instead of the shared
         ' WebView2 folder.
         If Programma.isLogicalInterno(False) Then udf = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)

@@ -65,5 +65,10 @@ Namespace Microsoft.Web.WebView2.WinForms
 
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
+
+        ' No page runs in the stand-in: a script gives the JSON of no value ("null"), as a page without that function would.
+        Public Function ExecuteScriptAsync(javaScript As String) As Task(Of String)
+            Return Task.FromResult("null")
+        End Function
     End Class
 End Namespace

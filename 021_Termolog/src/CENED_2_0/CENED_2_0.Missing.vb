@@ -20,6 +20,7 @@ End Class
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
 Public Class centraliElettricheType
+    Public Property centraleElettrica As centraleElettricaType
 End Class
 
 <System.SerializableAttribute(), _
@@ -56,6 +57,8 @@ End Enum
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
 Public Class eolicoType
+    <System.Xml.Serialization.XmlAttributeAttribute()> _
+    Public Property potenzaNominaleElettrica As Double
 End Class
 
 <System.SerializableAttribute(), _
@@ -265,6 +268,12 @@ End Enum
 
 Public Enum risultatiGenericoTypevalutazione_c
     <System.Xml.Serialization.XmlEnumAttribute("5")> ITEM5 = 5
+End Enum
+
+' The service a storage serves (accumulo's destinazioneServizio, a whole number): heating or hot water.
+Public Enum accumuloTypedestinazioneServizio
+    risc = 1
+    acs = 2
 End Enum
 
 End Namespace
