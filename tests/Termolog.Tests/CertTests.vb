@@ -113,4 +113,19 @@ Public Class CertTests
         Assert.Equal(7, imp.albedo(New List(Of Integer) From {7, 7, 2}))
         Assert.Equal(0, imp.albedo(New List(Of Integer)))
     End Sub
+    ' APE 2015 document (Veneto format, on the national v12 sections): root ape2015 with the format's info,
+    ' the certificate code and expiry (date only) and the energy class, read back the same.
+    <Fact>
+    Public Sub APE2015_DocumentoScrittoERiletto()
+        Dim a As New APE2015_Veneto.ape2015 With {.info = New APE2015_Veneto.typeInfo,
+            .datiAttestato = New APE2015_Veneto.typeDatiAttestato With {.codiceIdentificativo = "05012345", .dataScadenza = New Date(2036, 3, 1, 15, 30, 0)},
+            .prestazioneGlobale = New APEV12.typePrestazioneGlobale With {.prestazioneEnergeticaGlobale = New APEV12.typePrestazioneGlobalePrestazioneEnergeticaGlobale With {
+                .classificazione = New APEV12.typeClasseEnergetica With {.classeEnergetica = APEV12.typeClasseEnergeticaClasseEnergetica.D}}}}
+        Dim xml = Scrivi(a)
+        Assert.Contains("<dataScadenza>2036-03-01</dataScadenza>", xml)
+        Dim r = Leggi(Of APE2015_Veneto.ape2015)(xml)
+        Assert.Equal("7.00", r.info.versione)
+        Assert.Equal("05012345", r.datiAttestato.codiceIdentificativo)
+        Assert.Equal(APEV12.typeClasseEnergeticaClasseEnergetica.D, r.prestazioneGlobale.prestazioneEnergeticaGlobale.classificazione.classeEnergetica)
+    End Sub
 End Class

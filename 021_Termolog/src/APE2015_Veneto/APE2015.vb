@@ -21,21 +21,21 @@ Public Class ape2015
 
     Private datiGeneraliField As typeDatiGenerali
 
-    Private prestazioneGlobaleField As typePrestazioneGlobale
+    Private prestazioneGlobaleField As APEV12.typePrestazioneGlobale
 
-    Private prestazioneImpiantiField As typePrestazioneImpianti
+    Private prestazioneImpiantiField As APEV12.typePrestazioneImpianti
 
-    Private raccomandazioniField As typeRaccomandazioni
+    Private raccomandazioniField As APEV12.typeRaccomandazioni
 
-    Private datiEnergeticiField As typeDatiEnergetici
+    Private datiEnergeticiField As APEV12.typeDatiEnergetici
 
-    Private datiFabbricatoField As typeDatiFabbricato
+    Private datiFabbricatoField As APEV12.typeDatiFabbricato
 
-    Private datiImpiantiField As typeDatiImpianti
+    Private datiImpiantiField As APEV12.typeDatiImpianti
 
     Private informazioniMiglioramentoField As String
 
-    Private soggettoCertificatoreField As typeSoggettoCertificatore
+    Private soggettoCertificatoreField As APEV12.typeSoggettoCertificatore
 
     ''' <summary>
     ''' Starts as True, so a new certificate states that the site visit is mandatory until a caller
@@ -44,7 +44,7 @@ Public Class ape2015
     ''' </summary>
     Private sopralluogoObbligatorioField As Boolean = True
 
-    Private softwareUtilizzatoField As typeSoftwareUtilizzato
+    Private softwareUtilizzatoField As APEV12.typeSoftwareUtilizzato
 
     ''' <summary>
     ''' A Date is never Nothing. If it is not set, it holds Date.MinValue and is still written.
@@ -80,56 +80,56 @@ Public Class ape2015
         End Set
     End Property
 
-    Public Property prestazioneGlobale() As typePrestazioneGlobale
+    Public Property prestazioneGlobale() As APEV12.typePrestazioneGlobale
         Get
             Return Me.prestazioneGlobaleField
         End Get
-        Set(ByVal value As typePrestazioneGlobale)
+        Set(ByVal value As APEV12.typePrestazioneGlobale)
             Me.prestazioneGlobaleField = value
         End Set
     End Property
 
-    Public Property prestazioneImpianti() As typePrestazioneImpianti
+    Public Property prestazioneImpianti() As APEV12.typePrestazioneImpianti
         Get
             Return Me.prestazioneImpiantiField
         End Get
-        Set(ByVal value As typePrestazioneImpianti)
+        Set(ByVal value As APEV12.typePrestazioneImpianti)
             Me.prestazioneImpiantiField = value
         End Set
     End Property
 
-    Public Property raccomandazioni() As typeRaccomandazioni
+    Public Property raccomandazioni() As APEV12.typeRaccomandazioni
         Get
             Return Me.raccomandazioniField
         End Get
-        Set(ByVal value As typeRaccomandazioni)
+        Set(ByVal value As APEV12.typeRaccomandazioni)
             Me.raccomandazioniField = value
         End Set
     End Property
 
-    Public Property datiEnergetici() As typeDatiEnergetici
+    Public Property datiEnergetici() As APEV12.typeDatiEnergetici
         Get
             Return Me.datiEnergeticiField
         End Get
-        Set(ByVal value As typeDatiEnergetici)
+        Set(ByVal value As APEV12.typeDatiEnergetici)
             Me.datiEnergeticiField = value
         End Set
     End Property
 
-    Public Property datiFabbricato() As typeDatiFabbricato
+    Public Property datiFabbricato() As APEV12.typeDatiFabbricato
         Get
             Return Me.datiFabbricatoField
         End Get
-        Set(ByVal value As typeDatiFabbricato)
+        Set(ByVal value As APEV12.typeDatiFabbricato)
             Me.datiFabbricatoField = value
         End Set
     End Property
 
-    Public Property datiImpianti() As typeDatiImpianti
+    Public Property datiImpianti() As APEV12.typeDatiImpianti
         Get
             Return Me.datiImpiantiField
         End Get
-        Set(ByVal value As typeDatiImpianti)
+        Set(ByVal value As APEV12.typeDatiImpianti)
             Me.datiImpiantiField = value
         End Set
     End Property
@@ -143,11 +143,11 @@ Public Class ape2015
         End Set
     End Property
 
-    Public Property soggettoCertificatore() As typeSoggettoCertificatore
+    Public Property soggettoCertificatore() As APEV12.typeSoggettoCertificatore
         Get
             Return Me.soggettoCertificatoreField
         End Get
-        Set(ByVal value As typeSoggettoCertificatore)
+        Set(ByVal value As APEV12.typeSoggettoCertificatore)
             Me.soggettoCertificatoreField = value
         End Set
     End Property
@@ -161,11 +161,11 @@ Public Class ape2015
         End Set
     End Property
 
-    Public Property softwareUtilizzato() As typeSoftwareUtilizzato
+    Public Property softwareUtilizzato() As APEV12.typeSoftwareUtilizzato
         Get
             Return Me.softwareUtilizzatoField
         End Get
-        Set(ByVal value As typeSoftwareUtilizzato)
+        Set(ByVal value As APEV12.typeSoftwareUtilizzato)
             Me.softwareUtilizzatoField = value
         End Set
     End Property

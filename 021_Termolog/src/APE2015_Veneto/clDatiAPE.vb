@@ -63,7 +63,7 @@ Public Class typeDatiGeneraliDatiIdentificativi
     ''' writes no element for Nothing entries.
     ''' </summary>
     <System.Xml.Serialization.XmlArrayItemAttribute("datiCatastali", IsNullable:=False)>
-    Public Property catasto As typeDatiCatastali()
+    Public Property catasto As APEV12.typeDatiCatastali()
 End Class
 <System.Serializable(),
  System.CodeDom.Compiler.GeneratedCode("xsd", "4.0.30319.33440"),

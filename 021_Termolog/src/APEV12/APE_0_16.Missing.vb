@@ -155,4 +155,55 @@ Public Class typeDatiGeneraliDatiIdentificativiFotoEdificio
         End Set
     End Property
 End Class
+' One plant of the certificate's plant table (the members the plant table fills).
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+    System.SerializableAttribute(), _
+    System.Diagnostics.DebuggerStepThroughAttribute(), _
+    System.ComponentModel.DesignerCategoryAttribute("code")> _
+Public Class typeImpianto
+    Public Property tipoImpianto As Byte
+    Public Property descrizioneImpianto As String
+    Public Property annoInstallazione As UInteger
+    Public Property codiceCatastoRegionaleImpiantiTermici As String
+    <System.Xml.Serialization.XmlArrayAttribute(), _
+     System.Xml.Serialization.XmlArrayItemAttribute("vettore", IsNullable:=False)> _
+    Public Property vettoriEnergeticiUtilizzati As Byte()
+    Public Property potenzaNominale As Decimal
+End Class
+
+' The document sections that no caller fills yet (their writers are not in the repository): written bare.
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+    System.SerializableAttribute(), _
+    System.Diagnostics.DebuggerStepThroughAttribute(), _
+    System.ComponentModel.DesignerCategoryAttribute("code")> _
+Public Class typeDatiEnergetici
+End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+    System.SerializableAttribute(), _
+    System.Diagnostics.DebuggerStepThroughAttribute(), _
+    System.ComponentModel.DesignerCategoryAttribute("code")> _
+Public Class typeDatiFabbricato
+End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+    System.SerializableAttribute(), _
+    System.Diagnostics.DebuggerStepThroughAttribute(), _
+    System.ComponentModel.DesignerCategoryAttribute("code")> _
+Public Class typeDatiImpianti
+End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+    System.SerializableAttribute(), _
+    System.Diagnostics.DebuggerStepThroughAttribute(), _
+    System.ComponentModel.DesignerCategoryAttribute("code")> _
+Public Class typeSoggettoCertificatore
+End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+    System.SerializableAttribute(), _
+    System.Diagnostics.DebuggerStepThroughAttribute(), _
+    System.ComponentModel.DesignerCategoryAttribute("code")> _
+Public Class typeSoftwareUtilizzato
+End Class
 End Namespace
