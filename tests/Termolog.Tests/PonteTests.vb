@@ -39,6 +39,18 @@ Public Class PonteTests
         End Using
     End Sub
 
+    <Fact> Sub Struttura_dal_catalogo_CTI_R15_con_la_sua_trasmittanza()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Using f As New Termolog.frm_Progetta_CTIR15
+            ' the first type of the first category, solid brick plastered on both sides, 2-12-2 cm
+            Assert.Equal("Muratura in mattoni pieni s=16 cm", f.Struttura.Nome)
+            Assert.Equal(5, f.Struttura.Materiali.Count)
+            Assert.Equal(2.581, f.Struttura.U, 3)
+        End Using
+    End Sub
+
     <Fact> Sub Risultati_del_calcolo_di_progetto_salvati_e_ricaricati_per_unita_immobiliare()
         Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(d)
