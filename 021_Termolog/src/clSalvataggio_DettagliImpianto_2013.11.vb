@@ -26,7 +26,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         For Each Generatore As TERMOLOG.Archivi.clGeneratore_DB In CentraleTermica.generatori_DB
           Dim generatoreXML As TERMOLOG.Archivi.clGeneratoreBase_XML
           generatoreXML = CentraleTermica.generatori_XML.FindByGUID_XML(Generatore.GUID_XML)
-          If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTRICA AndAlso generatoreXML.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
+          If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA AndAlso generatoreXML.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
             Dim generatoreEE_XML As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica = generatoreXML
             ' Biomass electric generators take their hot-water figures only from this file.
             ' Every other electric generator is excluded here and read only from
@@ -71,7 +71,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         For Each Generatore As TERMOLOG.Archivi.clGeneratore_DB In CentraleTermica.generatori_DB
           Dim generatoreXML As TERMOLOG.Archivi.clGeneratoreBase_XML
           generatoreXML = CentraleTermica.generatori_XML.FindByGUID_XML(Generatore.GUID_XML)
-          If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTRICA AndAlso (generatoreXML.Serve_H OrElse generatoreXML.Serve_W) Then
+          If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA AndAlso (generatoreXML.Serve_H OrElse generatoreXML.Serve_W) Then
             Dim generatoreEE_XML As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica = generatoreXML
             If Not generatoreEE_XML.cmbTipoGeneratore = TERMOLOG.Archivi.clGeneratore_EnergiaElettrica.TIPO_GENERATORE_ENERGIA_ELETTRICA.A_BIOMASSA Then
               Dim generatoreCalcolo As New TERMOLOG.Archivi.clGeneratore_Calcolo_2013(Generatore.ID)
@@ -145,7 +145,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         For Each Generatore As TERMOLOG.Archivi.clGeneratore_DB In CentraleTermica.generatori_DB
           Dim generatoreXML As TERMOLOG.Archivi.clGeneratoreBase_XML
           generatoreXML = CentraleTermica.generatori_XML.FindByGUID_XML(Generatore.GUID_XML)
-          If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE_MCHP AndAlso (generatoreXML.Serve_H OrElse generatoreXML.Serve_W) Then
+          If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE AndAlso (generatoreXML.Serve_H OrElse generatoreXML.Serve_W) Then
             Dim generatoreCalcolo As New TERMOLOG.Archivi.clGeneratore_Calcolo_2013(Generatore.ID)
 
             If generatoreXML.Serve_H Then

@@ -246,9 +246,9 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
             ' With a single-unit export, only the zones of that unit are loaded, keyed by its
             ' GUID. Otherwise the zone filter uses no key.
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UnitàImmobiliare, Edificio, Termolog.CENED20.ClCENED_Plus_2_0.UI.GUID, False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, Termolog.CENED20.ClCENED_Plus_2_0.UI.GUID, False, False, False)
         Else
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZoneConsiderate, Edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", False, False, False)
         End If
 
         ' For the export, the systems come from the building rather than from a calculation

@@ -453,7 +453,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             Dim ZR As Archivi.Edificio.clZonaRiscaldata_11300 = ZoneRiscaldate.Find(ZonaDEF.id)
             If ZR Is Nothing Then Continue For
 
-            For iRR = 0 To ZonaDEF.sistemaAcs.Count - 1
+            For iRR As Integer = 0 To ZonaDEF.sistemaAcs.Count - 1
 
                 For Each RACS_C In ZR.Get_Ramificazioni_W_Attive("STATODIFATTO")
 

@@ -183,7 +183,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                                 ' are read.
                                 If ram.GUID_SI = sis.GUID Then
                                     'serve per retrocompatibilita 2013>2012 
-                                    Dim tubs As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, zr.Id, ram.GUID)
+                                    Dim tubs As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, zr.Id, ram.GUID)
                                     If tubs.Count > 0 Then
 
                                         For Each tub As TERMOLOG.Archivi.clTubazione In tubs

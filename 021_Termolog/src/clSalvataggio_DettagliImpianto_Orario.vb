@@ -6,7 +6,7 @@ Public Class clSalvataggio_DettagliImpianto_Orario
     ''' hourly method.
     ''' </summary>
     Public Sub New(ByVal _StoCalcolandoScenarioMigliorato As Boolean, ByVal _StoCalcolandoDiagnosi As Boolean, ByVal _GUID_SCENARIO_ As String, ByVal _Edificio As Archivi.Edificio.Edificio, ByVal _progettoCorrente As Archivi.clProgetto, ByVal _FolderTemp As String, ByVal tailored2 As Boolean)
-        MyBase.New(Archivi.ClGlobal.E_COSA_CALCOLO.ORARIA_52016, _StoCalcolandoScenarioMigliorato, _StoCalcolandoDiagnosi, _GUID_SCENARIO_, _Edificio, _progettoCorrente, _FolderTemp,
+        MyBase.New(Archivi.ClGlobal.E_COSA_CALCOLO.ORARIO, _StoCalcolandoScenarioMigliorato, _StoCalcolandoDiagnosi, _GUID_SCENARIO_, _Edificio, _progettoCorrente, _FolderTemp,
                    tailored2)
     End Sub
 
@@ -25,7 +25,7 @@ Public Class clSalvataggio_DettagliImpianto_Orario
         ' is shorter than four characters, Substring throws and the plain base name comes back.
         On Error Resume Next
 
-        Dim risposta As String = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(Archivi.ClGlobal.E_COSA_CALCOLO.ORARIA_52016, FolderTemp, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, _GUID_SCENARIO_, False)
+        Dim risposta As String = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(Archivi.ClGlobal.E_COSA_CALCOLO.ORARIO, FolderTemp, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, _GUID_SCENARIO_, False)
 
         Dim postFix As String = String.Empty
 
@@ -160,14 +160,14 @@ Public Class clSalvataggio_DettagliImpianto_Orario
         Dim risposta As New Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_SistemaImpiantistico
         With risposta
             .GUID = SI_H.GUID
-            .Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING
+            .Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H
             Select Case SI_H.Tipologia
-                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                     .Qd_in = SI_H.outDISAria.Qd_in(nMese)
                     .Qgn_out = SI_H.outDISAria.Qgn_out(nMese)
                     .Qaux_d = SI_H.outDISAria.Qaux_d(nMese)
 
-                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Radiante
+                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     .Qd_in = SI_H.outDISDir.Qd_in(nMese)
                     .Qgn_out = SI_H.outDISDir.Qgn_out(nMese)
                     ' The radiant case has no auxiliary distribution energy, so it is set to 0.
@@ -195,14 +195,14 @@ Public Class clSalvataggio_DettagliImpianto_Orario
         Dim risposta As New Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_SistemaImpiantistico
         With risposta
             .GUID = SI_C.GUID
-            .Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING
+            .Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.C
             Select Case SI_C.Tipologia
-                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                     .Qd_in = SI_C.outDISAria.Qd_in(nMese)
                     .Qgn_out = SI_C.outDISAria.Qgn_out(nMese)
                     .Qaux_d = SI_C.outDISAria.Qaux_d(nMese)
 
-                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Radiante
+                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     .Qd_in = SI_C.outDISDir.Qd_in(nMese)
                     .Qgn_out = SI_C.outDISDir.Qgn_out(nMese)
                     .Qaux_d = 0
@@ -227,7 +227,7 @@ Public Class clSalvataggio_DettagliImpianto_Orario
             .GUID = SI_W.GUID
             ' For hot water the auxiliary energy is the recirculation one. There is no heat
             ' recovery or design load, so those two stay 0.
-            .Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+            .Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.W
             .Qd_in = SI_W.outDIS.Qd_W_in(nMese)
             .Qgn_out = SI_W.outDIS.Qgn_W_out(nMese)
             .Qaux_d = SI_W.outDIS.Qaux_W_d_ricircolo(nMese)
@@ -295,12 +295,12 @@ Public Class clSalvataggio_DettagliImpianto_Orario
         On Error Resume Next
         ' The per-service objects must be created here, before the loop below. The loop only adds
         ' the unit totals onto them, and new objects would discard those sums.
-        UDC.Servizio_H = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloH_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.HEATING)
-        UDC.Servizio_W = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloW_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.DHW)
-        UDC.Servizio_C = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloC_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.COOLING)
-        UDC.Servizio_L = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloL_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.LIGHTING)
-        UDC.Servizio_V = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloV_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILATION)
-        UDC.Servizio_T = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloT_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.AUXILIARY)
+        UDC.Servizio_H = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloH_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
+        UDC.Servizio_W = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloW_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.W)
+        UDC.Servizio_C = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloC_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.C)
+        UDC.Servizio_L = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloL_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.L)
+        UDC.Servizio_V = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloV_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.V)
+        UDC.Servizio_T = Me.MettiDaParteRisultati_UDC(Me.UnitaCalcoloT_CENTRALIZZATA, nMese, Archivi.clDati.E_SINGOLO_SERVIZIO.T)
 
         ' Sums each unit's monthly values into the matching service. With two units giving 3 and 5
         ' for heating, Servizio_H ends at its starting value plus 8.
