@@ -183,7 +183,7 @@ Public Class clCalcoloProgetto
                         d2.outPRO_H.Hg = d2.Hix(d2.U) * 1.45 * l.fg2_CalcoloProgettoInvernale(progettoCorrente) * d2.cambiaU_per_Btrg(progettoCorrente)
                         l.outPRO_H.Hg += d2.outPRO_H.Hg
 
-                    ElseIf d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO).ToLower Then
+                    ElseIf d2.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToLower Then
 
                     ElseIf d2.Verso_ZNR OrElse d2.Verso_SerraSolare Then
 
@@ -348,7 +348,7 @@ Public Class clCalcoloProgetto
                             d.outPRO_H.btrx = d.Btrg
                         End If
 
-                    ElseIf d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO).ToLower Then
+                    ElseIf d.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToLower Then
                         d.outPRO_H.btrx = 0
 
                     ElseIf d.Verso_ZNR OrElse d.Verso_SerraSolare Then
