@@ -463,6 +463,8 @@ Public Class clProprietaProgetto
         STRUTTURA_TRASPARENTE_O_OPACA = 54
         L_Disperdente = 55
         L_Generico = 56
+        ' named by 021's design-load report
+        Pareti_Miste = 57
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

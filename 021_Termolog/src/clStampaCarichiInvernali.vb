@@ -11,7 +11,7 @@ Public Class clStampaCarichiInvernali
 
     Private istanzaProgetto_Calcolate As Boolean = False
 
-    Private Cosa_S_V As Archivi.clProprietaProgetto.E_COSA_S_V = Archivi.clProprietaProgetto.E_COSA_S_V.si
+    Private Cosa_S_V As Archivi.clProprietaProgetto.E_COSA_S_V = Archivi.clProprietaProgetto.E_COSA_S_V.TUTTO
 
     Private dictThread As Dictionary(Of String, System.Threading.Thread)
 

@@ -102,7 +102,7 @@ Partial Public Class clStampa_Progetto
                     nRiga = 3
                     Dim numLocali As Integer = ZR.collLocali.Count
 
-                    If numLocali > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.Behind, numLocali - 1)
+                    If numLocali > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.After, numLocali - 1)
                     ' With no rooms, no rows are added and the template row stays blank. The
                     ' three totals then print 0.0.
                     If numLocali > 0 Then
@@ -111,7 +111,7 @@ Partial Public Class clStampa_Progetto
 
                             ' The gross dispersing surface is computed per room. It feeds both
                             ' its row and the totale_Sd sum.
-                            supDisp = clDati.SVAUTO_CalcolaSuperficieLordaDisperdente(clDati.E_CalcolaSLordaDisperdente.ImpiantoTermico, Me.Edificio, locale.Id.ToString, Me.FolderTemp, Me.progettoCorrente, Nothing)
+                            supDisp = clDati.SVAUTO_CalcolaSuperficieLordaDisperdente(clDati.E_CalcolaSLordaDisperdente.SingoloLOCALE, Me.Edificio, locale.Id.ToString, Me.FolderTemp, Me.progettoCorrente, Nothing)
 
                             PortataMin_AggiungiRiga(txtText2, tabella, nRiga, locale, supDisp)
                             totaleSdProg += supDisp
@@ -147,7 +147,7 @@ Partial Public Class clStampa_Progetto
                     nRiga = 3
                     Dim numLocali As Integer = ZR.collLocali.Count
 
-                    If numLocali > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.Behind, numLocali - 1)
+                    If numLocali > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.After, numLocali - 1)
                     If numLocali > 0 Then
 
                         For Each locale As Archivi.Edificio.clLocale_11300 In ZR.collLocali
@@ -175,7 +175,7 @@ Partial Public Class clStampa_Progetto
                     ' below use the same filter, so the rows added match the rows written.
                     Dim numLocali As Integer = (From x In ZR.collLocali Where x.VentNaturale = False).Count
 
-                    If numLocali > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.Behind, numLocali - 1)
+                    If numLocali > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.After, numLocali - 1)
                     If numLocali > 0 Then
 
                         For Each locale As Archivi.Edificio.clLocale_11300 In (From x In ZR.collLocali Where x.VentNaturale = False)
@@ -222,7 +222,7 @@ Partial Public Class clStampa_Progetto
                     ' The counting loop above and the filling loop below must use the same
                     ' condition. Otherwise the number of rows added differs from the number
                     ' written.
-                    If numVN > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.Behind, numVN - 1)
+                    If numVN > 1 Then tabella.Rows.Add(TXTextControl.TableAddPosition.After, numVN - 1)
 
                     If numVN > 0 Then
 

@@ -106,8 +106,8 @@ Partial Public Class clStampa_Progetto
                             ' standard) OrElse (roller-box And standard roller-box). The rows
                             ' added above assume that this filter selects exactly as many
                             ' structures as ContaPareti(False) counted.
-                            If s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Parete AndAlso s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.standard OrElse
-                                s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto And s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.standard_cassonetto Then
+                            If s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Parete AndAlso s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PARETE OrElse
+                                s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto And s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE Then
                                 Strutture_AggiungiRiga(txText, tabella, iRiga, s)
                                 iRiga += 1
                             End If
@@ -142,9 +142,9 @@ Partial Public Class clStampa_Progetto
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.Porta
                                     presenta = True
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.Parete
-                                    presenta = s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.porta_esterna OrElse s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.porta_finestra
+                                    presenta = s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PORTE OrElse s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto
-                                    presenta = s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.porta_garage_cassonetto OrElse s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.serranda_cassonetto
+                                    presenta = s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE OrElse s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
 
 
                             End Select
@@ -179,8 +179,8 @@ Partial Public Class clStampa_Progetto
                             ' (roller-box And roof roller-box). The loop must write exactly as
                             ' many rows as ContaCoperture(False) returned, because the table was
                             ' sized to that count.
-                            If s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Parete AndAlso s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.standard_copertura OrElse
-                               s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto And s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.copertura_cassonetto Then
+                            If s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Parete AndAlso s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA OrElse
+                               s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto And s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA Then
                                 Strutture_AggiungiRiga(txText, tabella, iRiga, s)
                                 iRiga += 1
                             End If
@@ -214,11 +214,11 @@ Partial Public Class clStampa_Progetto
                             Dim verso As Boolean = False
                             Select Case s.Tipo
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.Parete
-                                    verso = s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.standard_pavimento OrElse
-                                            s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.standard_soffitto
+                                    verso = s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO OrElse
+                                            s.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto
-                                    verso = s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.copertura_piana_cassonetto OrElse
-                                            s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.soffitto_cassonetto
+                                    verso = s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO OrElse
+                                            s.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
                             End Select
 
 
@@ -274,7 +274,7 @@ Partial Public Class clStampa_Progetto
                     If num > 0 Then
                         ' The row count comes from ContaStruttureVersoTerreno, and the rows
                         ' written are the structures of type StrutturaVSTerreno.
-                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.StrutturaVSTerreno)
+                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_VS_TERRENO)
                             StruttureVsTerreno_AggiungiRiga(txText, tabella, iRiga, s)
                             iRiga += 1
 
@@ -297,7 +297,7 @@ Partial Public Class clStampa_Progetto
                     If num > 0 Then
                         ' The row count comes from ContaPonti, and the rows written are the
                         ' structures of type PonteTermico.
-                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico)
+                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO)
                             StrutturePT_AggiungiRiga(txText, tabella, iRiga, s)
                             iRiga += 1
                         Next

@@ -66,7 +66,7 @@ Partial Public Class clStampa_Progetto
                     contatoreZone += 1
                     ' nrZone is only used for the progress text and is not set here.
                     AvanzaProgress(String.Format("Dispersioni di picco [{0}/{1}]", contatoreZone, nrZone))
-                    StampaDispersioniPicco = Me(zona.GUID)
+                    StampaDispersioniPicco = Me.StampaDispersioniPicco(zona.GUID)
                     If System.IO.File.Exists(StampaDispersioniPicco) Then
                         txText.Selection.Load(StampaDispersioniPicco, TXTextControl.StreamType.MSWord, ls)
                         ' Collapse the selection after each load so the next zone's file is
@@ -257,7 +257,7 @@ Partial Public Class clStampa_Progetto
 
                                         ' Windows show Uw from the structure record; every other
                                         ' element shows its own U.
-                                        If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestre Then
+                                        If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                                             Dim win As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
                                             win = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(disp.tipoStrutt, disp.IDStruttura, False)
                                             TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txtText2, tbStrutture, rowCorrente, 9, Format(win.Uw, "#,##0.000"))
@@ -395,7 +395,7 @@ Partial Public Class clStampa_Progetto
                                         TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txtText2, tbStrutture, rowCorrente, 7, Format(disp.AreaNetta, "#,##0.00"))
                                         txtText2.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
-                                        If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestre Then
+                                        If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                                             Dim win As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
                                             win = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(disp.tipoStrutt, disp.IDStruttura, False)
                                             TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txtText2, tbStrutture, rowCorrente, 8, Format(win.Uw, "#,##0.000"))
@@ -425,7 +425,7 @@ Partial Public Class clStampa_Progetto
                                         TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txtText2, tbStrutture, rowCorrente, 14, Format(disp.outPRO_H.Hg, "#,##0.000"))
                                         txtText2.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
-                                        If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestre Then
+                                        If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                                             ' Windows take Fiw, all other elements Fi.
                                             TERMOLOG.Strumenti.GestoreTxtControl.ScriviCella_TabelleVariabili(txtText2, tbStrutture, rowCorrente, 15, Format(disp.outPRO_H.Fiw, "#,##0.000"))
                                         Else

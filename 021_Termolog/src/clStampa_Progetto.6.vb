@@ -305,7 +305,7 @@ Partial Public Class clStampa_Progetto
         ' Building totals are summed before the template is loaded, so they are ready whatever
         ' position their fields have in the template.
         For Each ZR In IstanzaProgetto.ZoneRiscaldate
-            For Each loc In ZR.collLocali
+            For Each loc As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                 ' The variable names do not follow their sources. totale_VPrimoInf sums Vprimo_ex
                 ' and prints in EdVexTot, totale_VPrimoEx sums Vprimo_su for EdVsuTot, and
                 ' totale_VPrimoSu sums Vprimo_mec_inf for EdVmechTot.
@@ -479,7 +479,7 @@ Partial Public Class clStampa_Progetto
 
                         ' No count check is needed here: with no rooms the loop does nothing and
                         ' the template row stays empty.
-                        For Each Loc In ZR.collLocali
+                        For Each Loc As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCorrente, 1, Loc.Descrizione)
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             ' Format uses the current culture: 1234.56 prints "1,234.6" with

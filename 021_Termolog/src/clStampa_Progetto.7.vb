@@ -22,7 +22,7 @@ Partial Public Class clStampa_Progetto
         ' A .docx template is loaded as Office Open XML; any other extension is read as the
         ' internal Unicode format.
         If TemplateFile.ToLower.EndsWith(".docx") Then
-            txText.Selection.Load(TemplateFile, TXTextControl.StreamType.OfficeOpenXML)
+            txText.Selection.Load(TemplateFile, TXTextControl.StreamType.WordprocessingML)
         Else
             txText.Selection.Load(TemplateFile, TXTextControl.StreamType.InternalUnicodeFormat)
         End If
@@ -152,7 +152,7 @@ Partial Public Class clStampa_Progetto
         If Not IO.File.Exists(TemplateFile) Then Exit Sub
         Dim posizioneCorrente As Integer = txText.Selection.Start
         If TemplateFile.ToLower.EndsWith(".docx") Then
-            txText.Selection.Load(TemplateFile, TXTextControl.StreamType.OfficeOpenXML)
+            txText.Selection.Load(TemplateFile, TXTextControl.StreamType.WordprocessingML)
         Else
             txText.Selection.Load(TemplateFile, TXTextControl.StreamType.InternalUnicodeFormat)
         End If

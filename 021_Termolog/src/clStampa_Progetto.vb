@@ -140,10 +140,10 @@ Partial Public Class clStampa_Progetto
         istanzaProgetto_Calcolate = False
         ' The calculation always covers the whole building, so the report fields take the Edificio
         ' branch unless the instance reports otherwise.
-        _istanzaProgetto = New clCalcoloProgetto(GUID, Edificio, progettoCorrente, FolderTemp, ClGlobal.E_QUANTO_CALCOLO.Edificio, Nothing, Nothing)
+        _istanzaProgetto = New clCalcoloProgetto(GUID, Edificio, progettoCorrente, FolderTemp, ClGlobal.E_QUANTO_CALCOLO.Tutto, Nothing, Nothing)
 
         ' Net surface and volume are requested for the total volume.
-        Cosa_S_V = clProprietaProgetto.E_COSA_S_V.V_Totale
+        Cosa_S_V = clProprietaProgetto.E_COSA_S_V.TUTTO
 
 
         If Not ThreadIstanzaProgetto Is Nothing Then ThreadIstanzaProgetto.Abort()
@@ -327,21 +327,21 @@ Partial Public Class clStampa_Progetto
                 ' Reading IstanzaProgetto here can block until the background calculation ends. A
                 ' QuantoCalcolo value other than the two listed leaves the field text unchanged.
                 Case "EdSdisp".ToUpper : Select Case IstanzaProgetto.QuantoCalcolo
-                    Case ClGlobal.E_QUANTO_CALCOLO.Edificio : campo.Text = Format(Edificio.Superficie_2013, "#,##0.0")
-                    Case ClGlobal.E_QUANTO_CALCOLO.UnitàImmobiliare : campo.Text = Format(Edificio.GetUnitàImmobiliare(IstanzaProgetto.GUID).Superficie_2013, "#,##0.0")
+                    Case ClGlobal.E_QUANTO_CALCOLO.Tutto : campo.Text = Format(Edificio.Superficie_2013, "#,##0.0")
+                    Case ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare : campo.Text = Format(Edificio.GetUnitàImmobiliare(IstanzaProgetto.GUID).Superficie_2013, "#,##0.0")
 
                 End Select
                 Case "EdVlordo".ToUpper : Select Case IstanzaProgetto.QuantoCalcolo
-                    Case ClGlobal.E_QUANTO_CALCOLO.Edificio : campo.Text = Format(Edificio.VolumeLordo_H_2013, "#,##0.0")
-                    Case ClGlobal.E_QUANTO_CALCOLO.UnitàImmobiliare : campo.Text = Format(Edificio.GetUnitàImmobiliare(IstanzaProgetto.GUID).VolumeLordo_H_2013, "#,##0.0")
+                    Case ClGlobal.E_QUANTO_CALCOLO.Tutto : campo.Text = Format(Edificio.VolumeLordo_H_2013, "#,##0.0")
+                    Case ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare : campo.Text = Format(Edificio.GetUnitàImmobiliare(IstanzaProgetto.GUID).VolumeLordo_H_2013, "#,##0.0")
                 End Select
                 Case "EdSutile".ToUpper : campo.Text = Format(progettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(Cosa_S_V, IstanzaProgetto.GUID, Edificio), "#,##0.0")
                 Case "EdVnetto".ToUpper : campo.Text = Format(progettoCorrente.IstanzaProprieta.Calcola_VolumeNetto(Cosa_S_V, IstanzaProgetto.GUID, Edificio), "#,##0.0")
 
                 ' calcolo del fattore di forma
                 Case "EdFforma".ToUpper : Select Case IstanzaProgetto.QuantoCalcolo
-                    Case ClGlobal.E_QUANTO_CALCOLO.Edificio : campo.Text = Format(Edificio.SsuV_2013, "#,##0.000")
-                    Case ClGlobal.E_QUANTO_CALCOLO.UnitàImmobiliare : campo.Text = Format(Edificio.GetUnitàImmobiliare(IstanzaProgetto.GUID).SsuV_2013, "#,##0.000")
+                    Case ClGlobal.E_QUANTO_CALCOLO.Tutto : campo.Text = Format(Edificio.SsuV_2013, "#,##0.000")
+                    Case ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare : campo.Text = Format(Edificio.GetUnitàImmobiliare(IstanzaProgetto.GUID).SsuV_2013, "#,##0.000")
                 End Select
 
                 Case "TabelleDatiZR".ToUpper
@@ -395,7 +395,7 @@ Partial Public Class clStampa_Progetto
 
                     ' This filter must match the loop below, since the rows added here are exactly
                     ' the rows that loop fills.
-                    Dim numSedi = progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) x.TipoZNR = clProprietaProgetto.E_TIPO_ZNR.Perimetrali_inCalcolo OrElse x.TipoZNR = clProprietaProgetto.E_TIPO_ZNR.Perimetrali_NonInCalcolo).Count
+                    Dim numSedi = progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) x.TipoZNR = clProprietaProgetto.TIPO_ZONE.AMBIENTE_NON_RISCALDATO OrElse x.TipoZNR = clProprietaProgetto.TIPO_ZONE.AMBIENTE_NON_RISCALDATO).Count
 
                     If numSedi > 1 Then
                         ' The template table has one data row at row 3, so 3 zones add 2 rows and
@@ -405,7 +405,7 @@ Partial Public Class clStampa_Progetto
 
                     If numSedi > 0 Then
 
-                        For Each zone In progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) (x.TipoZNR = clProprietaProgetto.E_TIPO_ZNR.Perimetrali_inCalcolo OrElse x.TipoZNR = clProprietaProgetto.E_TIPO_ZNR.Perimetrali_NonInCalcolo))     'riscontro
+                        For Each zone In progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) (x.TipoZNR = clProprietaProgetto.TIPO_ZONE.AMBIENTE_NON_RISCALDATO OrElse x.TipoZNR = clProprietaProgetto.TIPO_ZONE.AMBIENTE_NON_RISCALDATO))     'riscontro
                             DatiGeneraliZNR_AggiungiRiga(txText, tbl, rw, zone)
                             ' The sum of VNetto over the listed zones, printed by totale_Vn. Both
                             ' totals are read in field order, so a total field visited before this
@@ -444,7 +444,7 @@ Partial Public Class clStampa_Progetto
 
                     ' The count must use the same filter as the loop below so that the added rows
                     ' match the rows written.
-                    Dim numSedi = progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) x.TipoZNR = clProprietaProgetto.E_TIPO_ZNR.Confinanti).Count
+                    Dim numSedi = progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) x.TipoZNR = clProprietaProgetto.TIPO_ZONE.EDIFICIO_CONFINANTE_RISCALDATO).Count
 
                     If numSedi > 1 Then
                         tbl.Rows.Add(TXTextControl.TableAddPosition.After, numSedi - 1)
@@ -453,7 +453,7 @@ Partial Public Class clStampa_Progetto
 
                     If numSedi > 0 Then
 
-                        For Each zone In progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) x.TipoZNR = clProprietaProgetto.E_TIPO_ZNR.Confinanti)     'riscontro
+                        For Each zone In progettoCorrente.IstanzaProprieta.gb_ZoneNon.Where(Function(x) x.TipoZNR = clProprietaProgetto.TIPO_ZONE.EDIFICIO_CONFINANTE_RISCALDATO)     'riscontro
                             DatiGeneraliZConf_AggiungiRiga(txText, tbl, rw, zone)
                             rw += 1
                         Next
