@@ -88,7 +88,7 @@ Partial Public Class cl11300_2017
                         g.FPnren = 0
                         g.FPren = 0
                         Err = New TERMOLOG.Strumenti.clErrore
-                        Err.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.dati_mancati
+                        Err.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.DATI_GENERALI
                         Err.Descrizione = My.Resources.Il_combustibile & nomeCombustibile & My.Resources._utlizzato_dal_generatore & gene_xml.NomeGeneratore & My.Resources._della_centrale_termica & CT.Nome & My.Resources._non_è_stato_trovato_in_archiv
                         Err.Grave = True
                         Err.ErroreDiCalcolo = True

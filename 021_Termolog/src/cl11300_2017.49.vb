@@ -619,40 +619,40 @@ Partial Public Class cl11300_2017
                         qpSI_tot = 0
                         For Each zonaH As clZonaRiscaldata_11300 In ZoneRiscaldate
 
-                            If Not zonaH.Get_Utilizza_Un_SI_H(Edificio.SistemiImpiantistici_H(nSI).GUID, StatoIMPIANTO_H) Then Continue For
+                            If Not zonaH.Get_Utilizza_Un_SI_H(Edificio.SistemiImpiantistici_H.Item(nSI).GUID, StatoIMPIANTO_H) Then Continue For
                             qpSI_zona = 0
                             For Each zonaINV As clZonaRiscaldata_11300 In istanzaINVOLUCRO.ZoneRiscaldate_INV
                                 If zonaINV.GUID = zonaH.GUID Then
                                     ' No Nothing check here, unlike cooling at 831. A missing
                                     ' entry makes the line fail, and qpSI_zona keeps the 0 set
                                     ' above.
-                                    qpSI_zona = zonaINV.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C(Edificio.SistemiImpiantistici_H(nSI).GUID).Qprimo_Stagionale
+                                    qpSI_zona = zonaINV.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C(Edificio.SistemiImpiantistici_H.Item(nSI).GUID).Qprimo_Stagionale
                                     Exit For
                                 End If
                             Next
                             ' The key joins the zone GUID and the system GUID with no separator.
                             ' Under On Error Resume Next, a second Add with an existing key fails,
                             ' and the first value stays.
-                            dizioQhZoneRiscaldata_x_QH_nd_SI.Add(zonaH.GUID & Edificio.SistemiImpiantistici_H(nSI).GUID, qpSI_zona) 'qui raggruppo qp per zona per SI! 
+                            dizioQhZoneRiscaldata_x_QH_nd_SI.Add(zonaH.GUID & Edificio.SistemiImpiantistici_H.Item(nSI).GUID, qpSI_zona) 'qui raggruppo qp per zona per SI! 
                             qpSI_tot += qpSI_zona
                         Next
-                        dizioQp_per_ogni_zona_e_SI.Add(Edificio.SistemiImpiantistici_H(nSI).GUID, qpSI_tot)
+                        dizioQp_per_ogni_zona_e_SI.Add(Edificio.SistemiImpiantistici_H.Item(nSI).GUID, qpSI_tot)
                     Next
 
 
                     For nSI As Integer = 0 To Edificio.SistemiImpiantistici_H.Count - 1
                         For Each zonaH As clZonaRiscaldata_11300 In ZoneRiscaldate.Get_Zone_DiUI(uiM.GUID)
-                            If zonaH.Get_Utilizza_Un_SI_H(Edificio.SistemiImpiantistici_H(nSI).GUID, StatoIMPIANTO_H) Then
+                            If zonaH.Get_Utilizza_Un_SI_H(Edificio.SistemiImpiantistici_H.Item(nSI).GUID, StatoIMPIANTO_H) Then
                                 ' A zone's share of its system equals the zone's Qprimo over the
                                 ' sum for all zones on that system. Example: 3000 / 12000 = 0.25.
                                 ' A 0/0 share becomes 0. A missing key is skipped by the error
                                 ' handler, so no share is added for that zone.
-                                qpSI_tot = dizioQhZoneRiscaldata_x_QH_nd_SI(zonaH.GUID & Edificio.SistemiImpiantistici_H(nSI).GUID) / dizioQp_per_ogni_zona_e_SI(Edificio.SistemiImpiantistici_H(nSI).GUID)
+                                qpSI_tot = dizioQhZoneRiscaldata_x_QH_nd_SI(zonaH.GUID & Edificio.SistemiImpiantistici_H.Item(nSI).GUID) / dizioQp_per_ogni_zona_e_SI(Edificio.SistemiImpiantistici_H.Item(nSI).GUID)
                                 If Double.IsNaN(qpSI_tot) Then qpSI_tot = 0
-                                dizioQp_per_ogni_SI_e_UI.Add(Edificio.SistemiImpiantistici_H(nSI).GUID & "|" & zonaH.Id.ToString, qpSI_tot)
+                                dizioQp_per_ogni_SI_e_UI.Add(Edificio.SistemiImpiantistici_H.Item(nSI).GUID & "|" & zonaH.Id.ToString, qpSI_tot)
 
                                 For Each CT As cl_CentraleTermica In Edificio.Get_CentraliTermiche_Attive(progettoCorrente, StatoIMPIANTO_H, "STATODIFATTO", "STATODIFATTO", Nothing)
-                                    If CT.Serve_H AndAlso CT.GUID_SI_H = Edificio.SistemiImpiantistici_H(nSI).GUID Then
+                                    If CT.Serve_H AndAlso CT.GUID_SI_H = Edificio.SistemiImpiantistici_H.Item(nSI).GUID Then
                                         If Not dizioSI_e_Centrale.ContainsKey(CT.GUID) Then
                                             'in questo dizionario solo SI_H e carichi di combustibili che servono per fotovoltaico
                                             Dim array(9) As Double
@@ -673,7 +673,7 @@ Partial Public Class cl11300_2017
                                             ' central serving the same system fails this Add. The
                                             ' next line still marks it as seen, so its deliveries
                                             ' are never counted.
-                                            dizioQp_per_ogni_SI.Add(Edificio.SistemiImpiantistici_H(nSI).GUID, array)
+                                            dizioQp_per_ogni_SI.Add(Edificio.SistemiImpiantistici_H.Item(nSI).GUID, array)
                                             dizioSI_e_Centrale.Add(CT.GUID, CT.GUID)
                                         End If
                                     End If
@@ -686,14 +686,14 @@ Partial Public Class cl11300_2017
                     Dim qpArray0(9) As Double
                     Dim qpArray(9) As Double
                     For nSI As Integer = 0 To Edificio.SistemiImpiantistici_H.Count - 1
-                        If Not dizioQp_per_ogni_SI.ContainsKey(Edificio.SistemiImpiantistici_H(nSI).GUID) Then Continue For
-                        qpArray = dizioQp_per_ogni_SI(Edificio.SistemiImpiantistici_H(nSI).GUID)
+                        If Not dizioQp_per_ogni_SI.ContainsKey(Edificio.SistemiImpiantistici_H.Item(nSI).GUID) Then Continue For
+                        qpArray = dizioQp_per_ogni_SI(Edificio.SistemiImpiantistici_H.Item(nSI).GUID)
 
                         For Each pair As KeyValuePair(Of String, Double) In dizioQp_per_ogni_SI_e_UI
                             ' Keys have the form "system GUID|zone Id". The prefix test picks this
                             ' system's shares for the current unit only, because the dictionary is
                             ' rebuilt for each unit.
-                            If pair.Key.StartsWith(Edificio.SistemiImpiantistici_H(nSI).GUID) Then
+                            If pair.Key.StartsWith(Edificio.SistemiImpiantistici_H.Item(nSI).GUID) Then
                                 For kk As Integer = 0 To 9
                                     qpArray0(kk) += qpArray(kk) * pair.Value
                                 Next

@@ -140,7 +140,7 @@ Partial Public Class cl11300_2017
                         ' The ByRef flag belongs to the caller and persists across calls. The
                         ' cut-off warning is therefore added once, not once per month.
                         Dim errore As New Strumenti.clErrore
-                        errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                        errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.CENTRALE
                         errore.Descrizione = My.Resources.La_pompa_di_calore & gen_XML.NomeGeneratore & "] " & "della centrale [" & CT.Nome & My.Resources._si_disattiva_per_alcuni_perio0
                         errore.Grave = True
                         errore.ErroreDiCalcolo = True
@@ -163,7 +163,7 @@ Partial Public Class cl11300_2017
                         ' flag. The month named in the message is the first month that
                         ' triggered it.
                         Dim errore As New Strumenti.clErrore
-                        errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                        errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.CENTRALE
                         'su indicazione ANIT specificare nel messaggio il generatore e la centrale 2024.04
                         errore.Descrizione = My.Resources.La_pompa_di_calore & gen_XML.NomeGeneratore & "] " & "della centrale [" & CT.Nome & My.Resources._non_ha_una_potenza_sufficient1 & " nel mese di " & MonthName(nMese + 1, False) & ". Verifica la potenza termica indicata, la temperatura di cutoff impostata e le temperature di pozzo caldo fornite."
                         errore.Grave = True
@@ -195,7 +195,7 @@ Partial Public Class cl11300_2017
         If Not PompaCorrente.HoGiaScrittoErroreTemperatureCALDE_RISC Then
             If PompaCorrente.HoErroreTemperatureCALDE_RISC Then
                 Dim errore As New Strumenti.clErrore
-                errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.CENTRALE
                 errore.Descrizione = My.Resources.Lo_scostamento_per_almeno_un_b & gen_XML.NomeGeneratore & My.Resources._è_superiore_a_5_C_i_risultati1
                 errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.PDC_NO_CONVERGENZA_TCALDA)
                 errore.Grave = False
@@ -208,7 +208,7 @@ Partial Public Class cl11300_2017
         If Not PompaCorrente.HoGiaScrittoErroreTemperatureFREDDE_RISC Then
             If PompaCorrente.HoErroreTemperatureFREDDE_RISC Then
                 Dim errore As New Strumenti.clErrore
-                errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.IN_ARCHIVIO_CENTRALE_TERMICA
+                errore.Categoria = TERMOLOG.Strumenti.clErrore.E_CATEGORIA.CENTRALE
                 errore.Descrizione = My.Resources.Lo_scostamento_per_almeno_un_b0 & gen_XML.NomeGeneratore & My.Resources._è_superiore_a_5_C_i_risultati1
                 errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.PDC_NO_CONVERGENZA_TCALDA)
                 errore.Grave = False

@@ -283,7 +283,7 @@ Partial Public Class cl11300_2017
                 ' example, an efficiency of 0.85 on 100 gives Ql_gn 17.65 and Qgn_in 117.65.
                 Dim EtaGnACS_31 As Double = DirectCast(gen_XML, TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile).etaGnACS_31 'Prospetto 31
                 If AbilitaTXT Then
-                    swrScrivi.WriteLine("Etagn w: " & Format(EtaGnACS_31, "#,##0.000"))
+                    swrScrivi.WriteLine("Etagn w: " & Strings.Format(EtaGnACS_31, "#,##0.000"))
                 End If
 
                 gen_CALCOLO.outW.Ql_gn(nMese) = gen_CALCOLO.outW.Qgn_out(nMese) * ((1 - EtaGnACS_31) / EtaGnACS_31)

@@ -408,7 +408,7 @@ Partial Public Class cl11300_2017
                 N50Media = 0
             Else
                 ' Math.Round uses round-half-to-even by default, so 2.25 becomes 2.2.
-                N50Media = Math.Round(N50Media / totVolume, 1)
+                N50Media = System.Math.Round(N50Media / totVolume, 1)
             End If
 
 

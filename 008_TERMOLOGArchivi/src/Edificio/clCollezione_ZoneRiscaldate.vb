@@ -88,6 +88,16 @@ Namespace Edificio
         End Sub
 
         ''' <summary>
+        ''' The first loaded zone with this Id, or Nothing (as clCollezione_ZoneConfinanti.Find; List.Find(Predicate) stays).
+        ''' </summary>
+        Public Overloads Function Find(ByVal Id As Integer) As clZonaRiscaldata_11300
+            For i = 0 To Me.Count - 1
+                If Me(i).Id = Id Then Return Me(i)
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>
         ''' The loaded zones that belong to the real-estate unit with this GUID.
         ''' </summary>
         Public Function Get_Zone_DiUI(ByVal guidUI As String) As List(Of clZonaRiscaldata_11300)
