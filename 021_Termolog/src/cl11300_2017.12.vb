@@ -42,7 +42,7 @@ Partial Public Class cl11300_2017
                 str_OPAC = dictionaryOPACHE(st.IDStruttura)
             Else
                 str_OPAC = New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
-                str_OPAC.RetrieveFromId(Strumenti.Database.nomeDB_RELAZIONE, st.IDStruttura, False, Nothing)
+                str_OPAC.RetrieveFromId(Me.nomeDB_RELAZIONE, st.IDStruttura, False, Nothing)
                 dictionaryOPACHE.Add(st.IDStruttura, str_OPAC)
             End If
 

@@ -313,13 +313,13 @@ Partial Public Class cl11300_2017
                     collZoneDaConsiderare.Add(zz.GUID)
                 Next
 
-            Case TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI_corrente
+            Case TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI
                 For Each zz As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In collZone
                     If zz.GUID_UI = motoreh.GUID_UI Then
                         collZoneDaConsiderare.Add(zz.GUID)
                     End If
                 Next
-            Case TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.CalcoloSulleZoneCorrenti
+            Case TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR
 
                 If motoreh.LastGUIDLocale = "" Then
                     'se non ho locale allora ho solo le zone

@@ -618,7 +618,7 @@ Partial Public Class cl11300_2017
         For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
             For Each Locale As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                 'RISCALDIAMO => ABBIAMO UNA VENTILAZIONE PER RISCALDAMENTO
-                Ventilazione_Servizi_zona = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Risc)
+                Ventilazione_Servizi_zona = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
 
                 'SIAMO INTERESSATI SOLO A DELLE PORTATE MECCANICHE! 
                 If Ventilazione_Servizi_zona.boolHoPortataDiretta Then

@@ -18,7 +18,7 @@ Partial Public Class cl11300_2017
 
         ' A new output object replaces the building's previous one, so every += below accumulates
         ' from the values this constructor sets.
-        Edificio.out_Certificazione_2013 = New TERMOLOG.Archivi.clCertificazione_OUTPUT(Me.Edificio.Nome _
+        Edificio.out_Certificazione_2013 = New TERMOLOG.Archivi.clCertificazione_OUTPUT(Me.Edificio.Descrizione _
                                                                                     , Me.folderTemp _
                                                                                     , Edificio.GUID _
                                                                                     , Me.StoCalcolandoConComuneTORINO _
