@@ -157,4 +157,172 @@ Public Class VerifTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A set of checks run on structures already prepared (as 008's ElencoStrutturePerVerifica
+    ''' leaves them), without the report database.
+    ''' </summary>
+    Private Class VerificheSuStrutture
+        Inherits clCalcolaVerificheDiLegge
+        Public Elenco As ElencoStrutturePerVerifica
+        Public ReadOnly Risultato As New clVerificheLegge90
+        Public Sub New()
+            MyBase.New(ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+        End Sub
+        Protected Overrides Sub PreparaStrutturePerVerifica()
+            Verifiche_STRUTTURE = Elenco
+        End Sub
+        Protected Overrides Sub CalcolaVerifiche()
+            Risultato.TrasmittanzaStrutture.VerificaRichiesta = True
+            Risultato.TrasmittanzaStrutture.ElementiVerificati = CalcolaVerifica_TrasmittanzaMedia()
+            Risultato.InerziaTermica.VerificaRichiesta = True
+            Risultato.InerziaTermica.ElementiVerificati = CalcolaVerifica_InerziaTermica()
+        End Sub
+    End Class
+
+    Private Shared Function UMedia(u As Double, limite As Double, esito As String) As clElementoVerifica_UMedia
+        Return New clElementoVerifica_UMedia With {.Descrizione = "Strutture", .Ucorretta_dbl = u, .Ulimite_dbl = limite, .Verifica = esito}
+    End Function
+
+    <Fact>
+    Public Sub Strutture_TrasmittanzaMediaEInerziaDiventanoVerifiche()
+        Dim cartella = NuovoProgetto()
+        Try
+            Dim elenco As New ElencoStrutturePerVerifica
+            elenco.VerificaU_Media_Strutture_Verticali_Opache = UMedia(0.31, 0.28, "NO")
+            elenco.VerificaU_Media_Strutture_Orizzontali_Opache_Pavimento = UMedia(0.25, 0.29, "SI")
+            elenco.VerificaU_Media_Strutture_Orizzontali_Opache_Copertura = UMedia(0.22, 0.24, "SI")
+            elenco.VerificaU_Media_Serramenti = UMedia(0, 0, "-")
+            ' a wall too light but with a low periodic transmittance passes on the second condition
+            elenco.VerificaInerziaTermica_Opache = New List(Of clElementoVerifica_InerziaTermica) From {
+                New clElementoVerifica_InerziaTermica With {.Descrizione = "Parete", .Massa = Format(180.5, "0.00"), .MassaLimite = Format(230, "0.00"), .VerificaMassa = "NO", .Y = Format(0.08, "0.00"), .Ylimite = Format(0.1, "0.00"), .VerificaY = "SI"}}
+
+            Dim calcolo As New VerificheSuStrutture With {.Elenco = elenco}
+            calcolo.CalcolaVerificheDiLegge("CERT", "", False)
+
+            Dim t = calcolo.Risultato.TrasmittanzaStrutture
+            Assert.Equal(4, t.ElementiVerificati.Count)
+            Assert.Equal(0.31, t.ElementiVerificati(0).Valore)
+            ' windows not required: not counted
+            Assert.Equal(3, t.NrVerifiche)
+            Assert.Equal(2, t.NrVerificati)
+            Assert.False(calcolo.Risultato.Verificato)
+
+            Dim inerzia = calcolo.Risultato.InerziaTermica.ElementiVerificati.Single
+            Assert.Equal(180.5, inerzia.Valore)
+            Assert.Equal(0.1, inerzia.Limite2)
+            Assert.True(calcolo.Risultato.InerziaTermica.Verificata)
+
+            elenco.VerificaU_Media_Strutture_Verticali_Opache = UMedia(0.27, 0.28, "SI")
+            calcolo.CalcolaVerificheDiLegge("CERT", "", False)
+            Assert.True(calcolo.Risultato.Verificato)
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CAM_MaterialiAggiuntiviModificatiERegistratiConOK()
+        Dim lista As New List(Of Termolog.CAM.MaterialeCAM) From {
+            New Termolog.CAM.MaterialeCAM With {.ID = 5, .Nome = "Pannello in lana", .CategoriaCAM = 3, .Peso = 120.5, .IndiceRiciclo = 40, .IndiceRiciclabilità = 80, .Strutturale = False},
+            New Termolog.CAM.MaterialeCAM With {.ID = 6, .Nome = "Acciaio", .CategoriaCAM = 1, .Peso = 800, .IndiceRiciclo = 0, .IndiceRiciclabilità = 100, .Strutturale = True}}
+        Dim f As New Termolog.CAM.frmMaterialiCAM With {.Materiali = lista}
+        Try
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            CType(f.Controls.Find("OK_Button", True).Single, Windows.Forms.Button).PerformClick()
+
+            Assert.Equal(Windows.Forms.DialogResult.OK, f.DialogResult)
+            Assert.Equal(2, lista.Count)
+            ' the rows are read back from the grid and numbered as new entries
+            Assert.Equal({-1, -2}, lista.Select(Function(m) m.ID).ToArray)
+            Assert.Equal("Pannello in lana", lista(0).Nome)
+            Assert.Equal(120.5F, lista(0).Peso)
+            Assert.Equal(40.0F, lista(0).IndiceRiciclo)
+            Assert.True(lista(0).Riciclato)
+            Assert.False(lista(1).Riciclato)
+            Assert.True(lista(1).Strutturale)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HprimoT_StruttureNonClassificateFuoriDallAreaEVerificaStretta()
+        Dim parete As New Edificio.clDispersione_11300 With {.AreaNetta = 10, .moltiplicaHprimoT = 0.5}
+        Dim ignota As New Edificio.clDispersione_11300 With {.AreaNetta = 3, .moltiplicaHprimoT = 1}
+        Dim zona As New VerificaHprimoT.ZR_VerificaHprimoT With {.Dispersioni = New List(Of VerificaHprimoT.Disp_VerificaHprimoT) From {
+            New VerificaHprimoT.Disp_VerificaHprimoT With {.Dispersione = parete, .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA},
+            New VerificaHprimoT.Disp_VerificaHprimoT With {.Dispersione = ignota, .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.NC}}}
+        Dim v As New VerificaHprimoT With {.Verifica_UI = New List(Of VerificaHprimoT.UI_VerificaHprimoT) From {
+            New VerificaHprimoT.UI_VerificaHprimoT With {.Zone = New List(Of VerificaHprimoT.ZR_VerificaHprimoT) From {zona}}}}
+        ' the wall counts for half its area, the unclassified element not at all
+        Assert.Equal(5.0F, v.A_Netta)
+        Assert.Equal(1, v.CountZone)
+        v.HprimoT = 0.5
+        v.H_Limite = 0.5
+        Assert.False(v.Verifica)
+        v.HprimoT = 0.49
+        Assert.True(v.Verifica)
+    End Sub
+
+    <Fact>
+    Public Sub HprimoT_AvvisoRendeTutteLeStruttureOggettoDiIntervento()
+        Dim cartella = NuovoProgetto()
+        Dim db = IO.Path.Combine(cartella, "relazione.sdf")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Termolog.frmAlertHprimoT).Assembly.Location), "Archivi", "ArchivioGenerale.sdf"), db)
+        Dim cnn = clHelperDBSqlCE.getConnectionWrite(db)
+        Using cmd = cnn.CreateCommand
+            cmd.CommandText = "INSERT INTO Struttura (descrizione, OggettoIntervento) VALUES ('Parete', 0)"
+            cmd.ExecuteNonQuery()
+        End Using
+        cnn.Close()
+
+        Dim f As New Termolog.frmAlertHprimoT(db)
+        Try
+            f.Show()
+            Dim link = CType(f.Controls.Find("LinkAbilita", True).Single, Windows.Forms.LinkLabel)
+            GetType(Windows.Forms.LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(link, {New Windows.Forms.LinkLabelLinkClickedEventArgs(New Windows.Forms.LinkLabel.Link())})
+            Assert.Equal(Windows.Forms.DialogResult.No, f.DialogResult)
+        Finally
+            f.Dispose()
+        End Try
+
+        cnn = clHelperDBSqlCE.getConnectionWrite(db)
+        Using cmd = cnn.CreateCommand
+            cmd.CommandText = "SELECT COUNT(*) FROM Struttura WHERE descrizione = 'Parete' AND OggettoIntervento = 1"
+            Assert.Equal(1, CInt(cmd.ExecuteScalar()))
+            cmd.CommandText = "SELECT COUNT(*) FROM Struttura WHERE OggettoIntervento = 0"
+            Assert.Equal(0, CInt(cmd.ExecuteScalar()))
+        End Using
+        cnn.Close()
+        IO.Directory.Delete(cartella, True)
+    End Sub
+
+    <Fact>
+    Public Sub ContributoRicostruzione_MostratoERegistratoZeroSeNonRichiesto()
+        NuovoProgetto()
+        ClGlobal.prog.ContributoRicostruzioneRichiesto = True
+        ClGlobal.prog.ContributoRicostruzioneErogato = 5000
+        Dim f As New Termolog.BonusFiscali.frmContributoRicostruzione
+        Try
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim chk = CType(f.Controls.Find("chkContributo", True).Single, Windows.Forms.CheckBox)
+            Dim txt = CType(f.Controls.Find("txtContributo", True).Single, RensaTra.Controlli.LogicalTextBox)
+            Assert.True(chk.Checked)
+            Assert.Equal(5000.0, CDbl(txt.Value))
+            Assert.True(txt.Enabled)
+
+            chk.Checked = False
+            Assert.False(txt.Enabled)
+            CType(f.Controls.Find("OK_Button", True).Single, Windows.Forms.Button).PerformClick()
+            Assert.False(ClGlobal.prog.ContributoRicostruzioneRichiesto)
+            ' an amount left in the box is not kept once the contribution is not asked for
+            Assert.Equal(0.0F, ClGlobal.prog.ContributoRicostruzioneErogato)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -1,0 +1,466 @@
+' Members of the main window that the pieces call or the designer declares and no piece holds: the building the pieces read,
+' the ribbon-button maker they call, handlers of ribbon and menu buttons; written from their callers and names and from the
+' neighbouring code that does the same for sibling buttons.
+Partial Public Class frmTermolog
+
+    ''' <summary>
+    ''' The project's building, read by the pieces as pEdificio and never assigned by them: the one 008 keeps in
+    ''' ClGlobal.edificio, which opening or creating a project sets.
+    ''' </summary>
+    Private ReadOnly Property pEdificio As TERMOLOG.Archivi.Edificio.Edificio
+        Get
+            Return TERMOLOG.Archivi.ClGlobal.edificio
+        End Get
+    End Property
+
+#Region "PULSANTI"
+
+    ''' <summary>A ribbon button made as 029's clStrumenti.creaPulsante makes it, its tooltip on the form's SuperTooltip1.</summary>
+    Private Function creaPulsante(testo As String, name As String, img As Image, autocheck As Boolean, begingroup As Boolean, tooltip As String) As DevComponents.DotNetBar.ButtonItem
+        Return TERMOLOG.Strumenti.clStrumenti.creaPulsante(testo, name, img, autocheck, begingroup, tooltip, SuperTooltip1)
+    End Function
+
+    ''' <summary>The same button, put into the ribbon bar at the given place (-1: at the end).</summary>
+    Private Function creaPulsante(testo As String, name As String, img As Image, autocheck As Boolean, begingroup As Boolean, tooltip As String, ribbonBar As DevComponents.DotNetBar.RibbonBar, posizione As Integer) As DevComponents.DotNetBar.ButtonItem
+        Dim b = creaPulsante(testo, name, img, autocheck, begingroup, tooltip)
+        Inserisci(ribbonBar.Items, b, posizione)
+        Return b
+    End Function
+
+    ''' <summary>The same button, put among the sub-items of a button at the given place (-1: at the end).</summary>
+    Private Function creaPulsante(testo As String, name As String, img As Image, autocheck As Boolean, begingroup As Boolean, tooltip As String, bottone As DevComponents.DotNetBar.ButtonItem, posizione As Integer) As DevComponents.DotNetBar.ButtonItem
+        Dim b = creaPulsante(testo, name, img, autocheck, begingroup, tooltip)
+        Inserisci(bottone.SubItems, b, posizione)
+        Return b
+    End Function
+
+    Private Shared Sub Inserisci(elementi As DevComponents.DotNetBar.SubItemsCollection, b As DevComponents.DotNetBar.BaseItem, posizione As Integer)
+        If posizione < 0 OrElse posizione > elementi.Count Then
+            elementi.Add(b)
+        Else
+            elementi.Insert(posizione, b)
+        End If
+    End Sub
+
+#End Region
+
+#Region "BARRA APPLICATION"
+
+    Private Sub btnSuperTab_Esci_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSuperTab_Esci.Click
+        ApplicationButton1.Expanded = False
+        ' Closing the main window ends the program (ShutdownMode AfterMainFormCloses); the form's own closing code asks
+        ' about unsaved work.
+        Me.Close()
+    End Sub
+
+    Private Sub btnSuperTab_Opzioni_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSuperTab_Opzioni.Click
+        ApplicationButton1.Expanded = False
+        btnHome_Opzioni_Click(sender, e)
+    End Sub
+
+#End Region
+
+#Region "HOME"
+
+    ''' <summary>The general options, on their first tab (the quick bar's autosave label opens them too).</summary>
+    Private Sub btnHome_Opzioni_Click(ByVal sender As Object, ByVal e As EventArgs)
+        On Error Resume Next
+        Using form As New frmImpostazioniGenerali()
+            form.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>Opens a project chosen by the user, as the application menu's Apri.</summary>
+    Private Sub btnHome_Apri_Click(ByVal sender As Object, ByVal e As EventArgs)
+        IO_ApriFile("")
+    End Sub
+
+#End Region
+
+#Region "STRUTTURE"
+    ' The structure tab's buttons act on the structure selection (ctrSELEZIONE_Strutture) of its page: "Gen" ones on the
+    ' general archive, "Rel" ones on the project's (report's) structures.
+
+    Private ReadOnly Property SelezioneStrutture As ctrSELEZIONE_Strutture
+        Get
+            Return CtrHOME_DatiGenerali_Strutture1.CtrSELEZIONE_Strutture1
+        End Get
+    End Property
+
+    Private Sub btnStrutture_Gen_Nuova_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Parete.Click, btnStrutture_Gen_Pavimento.Click, btnStrutture_Gen_Copertura.Click, btnStrutture_Gen_Porta.Click, btnStrutture_Gen_Serramento.Click, btnStrutture_Gen_Vetro.Click, btnStrutture_Gen_Cassonetto.Click
+        On Error Resume Next
+        SelezioneStrutture.NuovaStruttura(True, StrutturaDelPulsante(sender))
+    End Sub
+
+    Private Sub btnStrutture_Rel_Nuova_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Parete.Click, btnStrutture_Rel_Pavimento.Click, btnStrutture_Rel_Copertura.Click, btnStrutture_Rel_Porta.Click, btnStrutture_Rel_Serramento.Click, btnStrutture_Rel_Vetro.Click, btnStrutture_Rel_Cassonetto.Click, btnStrutture_Rel_SuTerreno.Click
+        On Error Resume Next
+        SelezioneStrutture.NuovaStruttura(False, StrutturaDelPulsante(sender))
+    End Sub
+
+    ''' <summary>The kind of structure a "new" button of the tab makes, from the end of its name.</summary>
+    Private Shared Function StrutturaDelPulsante(sender As Object) As E_QUALE_STRUTTURA
+        Dim nome As String = CType(sender, DevComponents.DotNetBar.BaseItem).Name
+        Select Case nome.Substring(nome.LastIndexOf("_"c) + 1)
+            Case "Pavimento" : Return E_QUALE_STRUTTURA.E_PAVIMENTO
+            Case "Copertura" : Return E_QUALE_STRUTTURA.E_COPERTURA
+            Case "Porta" : Return E_QUALE_STRUTTURA.E_PORTA
+            Case "Serramento" : Return E_QUALE_STRUTTURA.E_FINESTRA
+            Case "Vetro" : Return E_QUALE_STRUTTURA.E_ELEMENTO_TRASPARENTE
+            Case "Cassonetto" : Return E_QUALE_STRUTTURA.E_CASSONETTO
+            Case "SuTerreno" : Return E_QUALE_STRUTTURA.E_STRU_VS_TERRENO
+            Case Else : Return E_QUALE_STRUTTURA.E_PARETE
+        End Select
+    End Function
+
+    Private Sub btnStrutture_Gen_Modifica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Modifica.Click
+        On Error Resume Next
+        SelezioneStrutture.Modifica_Elemento_Archivio()
+    End Sub
+
+    Private Sub btnStrutture_Rel_Modifica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Modifica.Click
+        On Error Resume Next
+        SelezioneStrutture.Modifica_Elemento_Relazione()
+    End Sub
+
+    Private Sub btnStrutture_Gen_Elimina_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Elimina.Click
+        On Error Resume Next
+        SelezioneStrutture.Elimina_Elementi_ArchivioGenerale()
+    End Sub
+
+    Private Sub btnStrutture_Rel_Elimina_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Elimina.Click
+        On Error Resume Next
+        SelezioneStrutture.Elimina_Elementi_Relazione()
+    End Sub
+
+    Private Sub btnStrutture_Gen_Duplica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Duplica.Click
+        On Error Resume Next
+        Dim id As Integer
+        Dim cosa As E_QUALE_STRUTTURA
+        SelezioneStrutture.GetInfoSelezione_Archivio(id, cosa)
+        If id > 0 Then SelezioneStrutture.DuplicaStruttura(True, cosa, id)
+    End Sub
+
+    Private Sub btnStrutture_Rel_Duplica_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Duplica.Click
+        On Error Resume Next
+        Dim id As Integer
+        Dim cosa As E_QUALE_STRUTTURA
+        SelezioneStrutture.GetInfoSelezione_Relazione(id, cosa)
+        If id > 0 Then SelezioneStrutture.DuplicaStruttura(False, cosa, id)
+    End Sub
+
+    Private Sub btnStrutture_Rel_Importa_Click(sender As Object, e As EventArgs) Handles btnStrutture_Rel_Importa.Click
+        On Error Resume Next
+        SelezioneStrutture.Importa()
+    End Sub
+
+    ''' <summary>The button checks itself on click: checked, the general archive shows only the favourite structures.</summary>
+    Private Sub btnStrutture_Gen_Preferite_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Preferite.Click
+        On Error Resume Next
+        SelezioneStrutture.Preferite(btnStrutture_Gen_Preferite.Checked)
+    End Sub
+
+#End Region
+
+#Region "CENTRALI"
+
+    ''' <summary>A new mini wind turbine in the selected plant, as the photovoltaic and solar thermal buttons make their panels.</summary>
+    Private Sub btnCentrali_Pannelli_Nuovo_MiniEolico_Click(sender As Object, e As EventArgs) Handles btnCentrali_Pannelli_Nuovo_MiniEolico.Click
+        If CtrHOME_Centrali1.CtrLeZone1.isLocked Then Exit Sub
+        CtrHOME_Centrali1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
+        CtrHOME_Centrali1.CtrLeZone1.PannelloNuovo(False, False, True)
+    End Sub
+
+#End Region
+
+#Region "DISEGNO (IG)"
+    ' Handlers that the envelope tab's drawing buttons are given (frmTermolog.20), and the codes' recount .48 calls: each runs
+    ' the drawing control's command of the same name.
+
+    Private Sub IG_Falda_SpostaPunto(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_SpostaPunto()
+    End Sub
+
+    Private Sub IG_Falda_Allinea(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_Allinea()
+    End Sub
+
+    Private Sub IG_Falda_Trasla(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_Trasla()
+    End Sub
+
+    Private Sub IG_Falda_TraslaTutte(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Coperture_TraslaTutte()
+    End Sub
+
+    Private Sub IG_Falda_Inclina(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_Inclina()
+    End Sub
+
+    Private Sub IG_Falda_TagliaPareti(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Falda_TagliaPareti()
+    End Sub
+
+    Private Sub IG_SpostaSfondoOrigine(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_SpostaNellOrigine(False)
+    End Sub
+
+    Private Sub IG_SpostaSfondoOrigineCorrente(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_SpostaNellOrigine(True)
+    End Sub
+
+    Private Sub IG_EliminaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Elimina()
+    End Sub
+
+    ''' <summary>The "Elimina sfondo" sub-buttons: Tag "V" the vector background, "I" the image one.</summary>
+    Private Sub IG_EliminasfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Dim tipo As String = CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag)
+        CtrDispersioni1.Ig1.Sfondo_Elimina(tipo = "V", tipo = "I")
+    End Sub
+
+    Private Sub IG_raccordaPareti(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Pareti_Raccorda_FromSelezione()
+    End Sub
+
+    Private Sub IG_UnisciPareti(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_UnisciParetiFromSelezione()
+    End Sub
+
+    Private Sub IG_Pareti_H(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_AllineaParetiSelezionateInOrizzontale()
+    End Sub
+
+    Private Sub IG_Pareti_V(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_AllineaParetiSelezionateInVerticale()
+    End Sub
+
+    Private Sub IG_Pareti_Alfa(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_AllineaParetiSelezionate()
+    End Sub
+
+    Private Sub IG_Pareti_TrasformaInAggettoV(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Trasforma_Parete_In_Aggetto_Verticale()
+    End Sub
+
+    Private Sub IG_Slab_TrasformaInAggettoH(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Trasforma_Slab_In_Aggetto_Orizzontale()
+    End Sub
+
+    Private Sub IG_UnisciPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Poligono_UnisciPoligoniStruttureSuperficiali()
+    End Sub
+
+    Private Sub IG_RicalcolaCodici()
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Ricalcola_Codici_Strutture()
+    End Sub
+
+    ' The drawing buttons that put the drawing control in a mode (the user then clicks in the drawing), as 014's window, on
+    ' the same control, does for its menu.
+
+    Private Sub IG_Pan(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_PAN)
+    End Sub
+
+    Private Sub IG_Copia(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
+    End Sub
+
+    ''' <summary>Cut, which is also the "move selection" command.</summary>
+    Private Sub IG_Taglia(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TAGLIA)
+    End Sub
+
+    Private Sub IG_Ruota(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_RUOTA)
+    End Sub
+
+    Private Sub IG_Specchia(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIA)
+    End Sub
+
+    Private Sub IG_SpostaLivelloSup(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Selezione_SpostaCopia_Oggetti_In_Su_Giu(True)
+    End Sub
+
+    Private Sub IG_SpostaLivelloInf(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Selezione_SpostaCopia_Oggetti_In_Su_Giu(False)
+    End Sub
+
+    Private Sub IG_LineaGUIDa(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_GUIDA_G)
+    End Sub
+
+    Private Sub IG_SpezzaMuro(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPEZZA_MURO)
+    End Sub
+
+    Private Sub IG_AggiungiPuntoPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_POLIGONO_INSERT_PUNTO)
+    End Sub
+
+    Private Sub IG_EliminaPuntoPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_POLIGONO_ERASE_PUNTO)
+    End Sub
+
+    Private Sub IG_EliminaAreaPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_POLIGONO_ERASE_AREA)
+    End Sub
+
+    Private Sub IG_DividiPoligono(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_DIVIDI_AREA)
+    End Sub
+
+    Private Sub IG_ImportaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_ImportaGenerico()
+    End Sub
+
+    Private Sub IG_SpostaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Sposta()
+    End Sub
+
+    Private Sub IG_SpostaSfondo2(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Sposta2()
+    End Sub
+
+    Private Sub IG_AllineaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Sfondo_Allinea()
+    End Sub
+
+    ''' <summary>Copying works on vector backgrounds only; with an image background the user is told so.</summary>
+    Private Sub IG_CopiaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        If CtrDispersioni1.Ig1.Sfondo_CanCopy Then
+            CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA_SFONDODXF)
+        ElseIf CtrDispersioni1.Ig1.Sfondo_HaSfondo Then
+            MsgBox("Il comando copia sfondo è attivo solo per gli sfondi vettoriali (dxf, dwg)", MsgBoxStyle.Information, My.Resources.Attenzione)
+        End If
+    End Sub
+
+    Private Sub IG_RuotaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXF)
+    End Sub
+
+    Private Sub IG_Specchiasfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXF)
+    End Sub
+
+    Private Sub IG_TraslaSfondo(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXF)
+    End Sub
+
+    ' The background sub-buttons: Tag "V" acts on the vector background, "I" on the image one.
+
+    Private Sub IG_RuotaSfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_RUOTA_SFONDODXFVETT))
+    End Sub
+
+    Private Sub IG_SpecchiasfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_SPECCHIA_SFONDODXFVETT))
+    End Sub
+
+    Private Sub IG_TraslaSfondoSottobottone(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(If(CStr(CType(sender, DevComponents.DotNetBar.BaseItem).Tag) = "I", TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXFIMG, TERMOLOG.IG.IG.E_MODO.E_TRASLA_SFONDODXFVETT))
+    End Sub
+
+    ' The 3D tab's photo button: share the current picture of the drawing, or save it among the project's attachments.
+
+    Private Sub Tred_Condividi(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Immagine_Condividi()
+    End Sub
+
+    Private Sub Tred_SalvaFoto(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Immagine_Salva()
+    End Sub
+
+#End Region
+
+#Region "AIUTO"
+
+    ''' <summary>The help panel's video-course button: 029's support opens the video courses page (or says a connection is needed).</summary>
+    Private Sub AvviaVideoCORSO(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Strumenti.Supporto.AvviaVideoCorso()
+    End Sub
+
+#End Region
+
+#Region "TRASPORTO"
+
+    Private Sub btnTrasporto_Nuovo_Ascen_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_Ascen.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Nuovo_Ascensore()
+    End Sub
+
+    Private Sub btnTrasporto_Nuovo_MontaC_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_MontaC.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Nuovo_Montacarico()
+    End Sub
+
+    Private Sub btnTrasporto_Nuovo_MontaS_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Nuovo_MontaS.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Nuovo_Montascale()
+    End Sub
+
+    ''' <summary>Deletes the lift, goods lift or escalator selected in the transport tree (or all of a group).</summary>
+    Private Sub btnTrasporto_Elimina_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Elimina.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.Elimina()
+    End Sub
+
+#End Region
+
+#Region "BACS"
+
+    ''' <summary>Saves the transport/BACS data and, when saved, shows and runs the BACS calculation.</summary>
+    Private Sub btnBACS_Calcolo_Click(sender As Object, e As EventArgs) Handles btnBACS_Calcolo.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.Calcola_BACS()
+    End Sub
+
+#End Region
+
+End Class
