@@ -281,9 +281,8 @@ Public Class cl_MiniEolico
     Public Enum E_TIPO
         MINIEOLICO
         FOTOVOLTAICO
-        ' named by 021's UNI/TS 11300 calculation
-        Wind = 2
-        Tutti = 3
+        ' named by 021's UNI/TS 11300 calculation: no type filter (Edificio.Get_MiniEolici_Attivi's -1)
+        Tutti = -1
     End Enum
     <XmlAttribute("x1")>
     Public Property Nome As String = ""

@@ -675,7 +675,7 @@ Public Class cl11300
         ' caso123 is true for heating plus hot water, for hot water alone, and for heating alone
         ' only when the system has storage. Only then are the storage data copied.
         If HoServizioH And HoServizioW Then
-            istanzaSolareTermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.Entrambi
+            istanzaSolareTermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.HW
             caso123 = True
 
         ElseIf HoServizioH And Not HoServizioW Then

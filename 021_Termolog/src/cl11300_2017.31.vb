@@ -525,7 +525,7 @@ Partial Public Class cl11300_2017
 
             Fotovoltaico.Qel_Phv_out(nMese) += MiniEol.out.Q_Phv_el_out(nMese) * fattoreProporzione
 
-            If MiniEol.Tipo = cl_MiniEolico.E_TIPO.Wind Then
+            If MiniEol.Tipo = cl_MiniEolico.E_TIPO.MINIEOLICO Then
                 ' Only wind-type systems also record their share in Qel_Eol_out, and this value is
                 ' assigned rather than added.
                 Fotovoltaico.Qel_Eol_out(nMese) = MiniEol.out.Q_Phv_el_out(nMese) * fattoreProporzione

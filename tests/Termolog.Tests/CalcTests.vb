@@ -61,4 +61,24 @@ Public Class CalcTests
         Assert.Equal(asc.Fabb.Sum(), b.outTRA.QTrasp_Stagionale, 2)
     End Sub
 
+    ''' <summary>The 11300 calculation sets up a solar thermal plant serving heating and hot water for both services, with its storage; heating alone without storage gets none.</summary>
+    <Fact> Sub Solare_termico_di_riscaldamento_e_acs_serve_entrambi_con_il_suo_accumulo()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        Dim edi As New Edificio.Edificio(True)
+        edi.Accumuli.Add(New cl_Accumulo With {.GUID = "A1", .VolumeAccumulo = 300})
+        Dim calc As New cl11300(edi, p, d, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
+
+        Dim entrambi As New TERMOLOG.Archivi.Solare.clSolare("", "", d, False, True)
+        calc.Setta_istanzaSolareTermico_2013(entrambi, New cl_SolareTermico With {.boolServoH = True, .boolServoW = True, .GUID_ACCUMULO = "A1"})
+        Assert.Equal(TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.HW, entrambi.cmbACS_Riscaldamento)
+        Assert.Equal(0, entrambi.cmbTipoDiSistema)
+        Assert.Equal(300.0, CDbl(entrambi.Acc_Vnom))
+
+        Dim soloH As New TERMOLOG.Archivi.Solare.clSolare("", "", d, False, True)
+        calc.Setta_istanzaSolareTermico_2013(soloH, New cl_SolareTermico With {.boolServoH = True, .boolServoW = False})
+        Assert.Equal(TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.H, soloH.cmbACS_Riscaldamento)
+        Assert.Equal(1, soloH.cmbTipoDiSistema)
+    End Sub
+
 End Class

@@ -7,8 +7,6 @@ Namespace Solare
             W
             H
             HW
-            ' named by 021's UNI/TS 11300 calculation
-            Entrambi = 3
         End Enum
 
 
