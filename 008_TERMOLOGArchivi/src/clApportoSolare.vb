@@ -35,8 +35,6 @@ Public Class clApportoSolare
         AGGETTO_VERTICALE_SINISTRO = 2
         AGGETTO_VERTICALE_DESTRO = 3
         ALBERO = 4
-        ' named by 021's UNI/TS 11300 calculation
-        AGGETTO_VERTICALE_DESTRA = 5
     End Enum
 
 #Region "Proprieta"

@@ -63,11 +63,6 @@ Public Class clTubazione
 		Zone_non_Riscaldate_Serre = 1
 		Esterno = 2
 		Esterno_piu_5 = 3
-		' named by 021's UNI/TS 11300 calculation
-		TipoA = 4
-		TipoB = 5
-		TipoC = 6
-		TipoD = 7
 	End Enum
 
 	Public Enum E_APPARTENENZA_2013

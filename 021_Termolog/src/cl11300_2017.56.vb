@@ -559,10 +559,10 @@ Partial Public Class cl11300_2017
             ' p_idRegione 11 to 19 selects ZonaClimtica1; every other value, including unknown
             ' ones, selects ZonaClimatica2.
             Case 11 To 19
-                CType(gen_XML, clCogeneratori).ZonaClimatica = clCogeneratori.E_ZonaClimatica.ZonaClimtica1
+                CType(gen_XML, clCogeneratori).ZonaClimatica = clCogeneratori.E_ZonaClimatica.Zona_A
 
             Case Else
-                CType(gen_XML, clCogeneratori).ZonaClimatica = clCogeneratori.E_ZonaClimatica.ZonaClimatica2
+                CType(gen_XML, clCogeneratori).ZonaClimatica = clCogeneratori.E_ZonaClimatica.Zona_B
 
         End Select
 

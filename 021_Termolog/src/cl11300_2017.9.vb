@@ -17,7 +17,7 @@ Partial Public Class cl11300_2017
             ' Ta follows the group the disposition maps to, but Krh further down is chosen on the
             ' disposition itself.
             Select Case Archivi.clTubazione.E_Disposizione_2013_ComeCalcoloTa(.Disposizione_2013)
-                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.TipoA
+                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_Riscaldate_Edifici_Confinanti_Riscaldati
                     ' A heated zone wins over a bordering zone. Cooling uses the zone's cooling
                     ' temperature, and every other service uses the heating one. If neither ID is
                     ' above zero, Ta is left untouched.
@@ -40,16 +40,16 @@ Partial Public Class cl11300_2017
                             Next
                         End If
                     End If
-                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.TipoB
+                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
                     For mese As Int16 = 0 To 12 - 1
                         .outTa.Ta(mese) = ZoneNON_e_SerreSolari_Dict(.ID_ZonaConfinante_2013).outINV_ZNR_Serra.Temperatura_MediaMensile_Interna(mese)
                     Next
-                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.TipoC
+                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Esterno
                     For mese As Int16 = 0 To 12 - 1
                         .outTa.Ta(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese)
                     Next
                 ' Outdoor monthly temperature plus 5 °C, e.g. 3.0 °C becomes 8.0 °C.
-                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.TipoD
+                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Esterno_piu_5
                     For mese As Int16 = 0 To 12 - 1
                         .outTa.Ta(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese) + 5
                     Next

@@ -178,7 +178,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                             End If
 
 
-                        Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRA
+                        Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                             If objAppotoSolare.Angolo > angHAggV_SX Then
                                 'Trovo il drizzone peggiore
                                 objContribuente.OUT.AggettoV_SX_Peggiore_ID = objAppotoSolare.Id

@@ -110,9 +110,6 @@ Namespace Global.TERMOLOG.Archivi
     Public Enum E_ZonaClimatica
         Zona_A = 0
         Zona_B = 1
-        ' named by 021's UNI/TS 11300 calculation
-        ZonaClimtica1 = 2
-        ZonaClimatica2 = 3
     End Enum
 
     ''' <summary>
