@@ -22,5 +22,6 @@ Namespace DevComponents.DotNetBar
         VS2012 = 16
         ' named by part 021 (Termolog)
         Office2019 = 17
+        VisualStudio2015 = 18
     End Enum
 End Namespace

@@ -21,5 +21,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         _Next = 15
         ' named by 021's structure panels
         NextCellInRow = 16
+        Tab = 17
     End Enum
 End Namespace

@@ -57,6 +57,8 @@ Namespace Controlli
         NoRounding = 26
         MatematicaClassica = 27
         NoArrotondamento = 28
+        ' named by part 021's plant panels: Default is the default rounding, Automatico (as Predefinito)
+        [Default] = Automatico
     End Enum
 
 End Namespace

@@ -62,6 +62,8 @@ Namespace Controlli
         Decimale1 = 37
         Qualsiasi = 38
         Nessuno = 39
+        ' named by part 021's plant panels: Misura, a measure (a number with decimals)
+        Misura = NUMERICO_DECIMALI
     End Enum
 
 End Namespace
