@@ -78,4 +78,26 @@ Public Class InvolucroTests
         Assert.Equal(prima, Descrizioni(db))
     End Sub
 
+    ' The hourly-model panel of a structure splits its areal heat capacity over the five nodes as the insulation
+    ' position chosen with its buttons asks: distributed mass on three nodes, external insulation on one.
+    <Fact>
+    Public Sub PannelloDinamico_NodiSecondoPosizioneIsolante()
+        Dim db = ProgettoConDueStrutture()
+        Dim parete As New TERMOLOG.Archivi.Elementi.Opaca()
+        parete.RetrieveFromId(db, 1)
+        Using pannello As New Termolog.ctrOpaca_Dinamico
+            pannello.p_Struttura = parete
+            Dim nodi = Function() Enumerable.Range(1, 5).Select(Function(n) CDbl(Campo(Of TextBox)(pannello, "txtKEli" & n).Text)).ToList()
+            Campo(Of DevComponents.DotNetBar.ButtonItem)(pannello, "btnCalcolaRC_distribuita").RaiseClick()
+            Dim distribuita = nodi()
+            Campo(Of DevComponents.DotNetBar.ButtonItem)(pannello, "btnCalcolaRC_esterna").RaiseClick()
+            Dim esterna = nodi()
+            ' the same capacity: spread over the five nodes, or held by one
+            Assert.True(esterna.Sum() > 0)
+            Assert.Equal(esterna.Sum(), distribuita.Sum(), 3)
+            Assert.Equal(5, distribuita.Where(Function(k) k > 0).Count())
+            Assert.Equal(1, esterna.Where(Function(k) k > 0).Count())
+        End Using
+    End Sub
+
 End Class
