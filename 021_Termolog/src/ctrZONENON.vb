@@ -216,7 +216,7 @@ Partial Public Class ctrZONENON
         ' For AppartamentoConfinante the classification comes from cmbClassificazione; for other
         ' types it is taken from cmbClassificazioneIll further down. Both combos hold the same
         ' list, filled in CaricaCombo.
-        If LaZona.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante Then
+        If LaZona.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
             LaZona.Classificazione = Archivi.clDati.CLASSIFICAZIONE_Da_String_a_Enum(cmbClassificazione.Text)
         End If
 
@@ -229,7 +229,7 @@ Partial Public Class ctrZONENON
 
         ' The internal temperature comes from a different pair of controls for each type.
         ' MostraZona fills both pairs from the same fields, so either pair shows the stored value.
-        If LaZona.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante Then
+        If LaZona.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
 
             LaZona.boolT_intNota = chkT_interna.Checked
             LaZona.T_int = txtT_interna.Value
@@ -249,7 +249,7 @@ Partial Public Class ctrZONENON
 
         LaZona.CalcolaIlluminazione = chkIll.Checked
 
-        If LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante Then
+        If LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
 
 
             LaZona.Classificazione = Archivi.clDati.CLASSIFICAZIONE_Da_String_a_Enum(cmbClassificazioneIll.Text)
@@ -466,7 +466,7 @@ Partial Public Class ctrZONENON
 
         chkClassificazioneNonNota.Checked = LaZona.boolClassificazioneNonNota
        
-        If LaZona.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante Then
+        If LaZona.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
             cmbClassificazione.Text = Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(LaZona.Classificazione)
         End If
 
@@ -493,7 +493,7 @@ Partial Public Class ctrZONENON
         CtrIlluminazioneLocale1.Classificazione = cmbClassificazione.SelectedIndex
 
         chkIll.Checked = LaZona.CalcolaIlluminazione
-        If LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante Then
+        If LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
 
 
             ' Setting this text refills cmbTipologiaAmbiente through its change handler.
@@ -532,7 +532,7 @@ Partial Public Class ctrZONENON
         ' True shows the surface field and its labels. That needs
         ' EdificioNonDotatoDiImpianto_ILL_2013 false, a type other than AppartamentoConfinante,
         ' and lighting computed for the zone.
-        Dim NonVisibile As Boolean = (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) And (LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante)
+        Dim NonVisibile As Boolean = (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) And (LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE)
 
 
         NonVisibile = NonVisibile And LaZona.CalcolaIlluminazione
@@ -783,7 +783,7 @@ Partial Public Class ctrZONENON
 
         ' The lighting section is shown only when EdificioNonDotatoDiImpianto_ILL_2013 is false
         ' and LaZona's type is not AppartamentoConfinante.
-        ExpandablePanel_LOCALE_Illuminazione.Visible = (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) And (LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante)
+        ExpandablePanel_LOCALE_Illuminazione.Visible = (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) And (LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE)
 
 
         SistemaSpaziVerticali()
@@ -906,7 +906,7 @@ Partial Public Class ctrZONENON
             ZonaHaGiaDispersioni_OppurePresenteNelVerso = oggettoDispersioni.TabellaDispersioni_ZonaNONGiàPresente_ContemplaVERSO((-1) * id, LaZona.Descrizione)
         End If
 
-        ExpandablePanel_LOCALE_Illuminazione.Visible = (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) And (LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.AppartamentoConfinante)
+        ExpandablePanel_LOCALE_Illuminazione.Visible = (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) And (LaZona.TipoZNRindex <> clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE)
 
         MostraZona()
 

@@ -64,6 +64,7 @@ Namespace Controlli
         Nessuno = 39
         ' named by part 021's plant panels: Misura, a measure (a number with decimals)
         Misura = NUMERICO_DECIMALI
+        Numero_positivo_decimale = NUMERICO_DECIMALI
     End Enum
 
 End Namespace
