@@ -100,4 +100,23 @@ Public Class InvolucroTests
         End Using
     End Sub
 
+    ' The building panel turns the units' cadastral sub-numbers (one each, or lists split on "," and ";") into runs
+    ' of consecutive numbers; what is not a number goes to the other sub-numbers.
+    <Fact>
+    Public Sub Edificio_SubalterniInIntervalli()
+        ClGlobal.prog = New clProgetto With {.Dati_Aggiuntivi_Edificio = New cl_Dati_Aggiuntivi_Edificio()}
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        ClGlobal.edificio.UnitàImmobiliari.Clear()
+        For Each subalterno In {"3", "1, 2", "5;7", "A;8"}
+            Dim ui As New TERMOLOG.Archivi.Edificio.UnitàImmobiliare("UI " & subalterno)
+            ui.Dati_Aggiuntivi.Subalterno = subalterno
+            ClGlobal.edificio.UnitàImmobiliari.Add(ui)
+        Next
+        Termolog.ctrEdificio.ScomponiSubalterni()
+        Dim s = ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni
+        Assert.Equal({"1", "5", "7"}, s.DaSub)
+        Assert.Equal({"3", "5", "8"}, s.ASub)
+        Assert.Equal({"A"}, s.AltriSub)
+    End Sub
+
 End Class
