@@ -688,7 +688,7 @@ Public Class CTIR15_bis
         ' ground and with "Zona non riscaldata" for the cellar, predalles and unheated-space
         ' types. The other three types keep "Esterno".
         CreaPrecalcolata.DisperdeVerso = "Esterno"
-        CreaPrecalcolata.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Solaio
+        CreaPrecalcolata.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
         Select Case tipo
             Case E_TIPO_PROSPETTO4.BASAMENTO_IN_CLS_SU_TERRENO                          ' Basamento in cls su terreno
                 CreaPrecalcolata.Nome = "Basamento in cls su terreno"

@@ -131,7 +131,7 @@ Public Class CalcoloSupDisp
 
         Public ReadOnly Property VersoZNR As Boolean
             Get
-                Return Verso = ClGlobal.E_VERSO.ZNR
+                Return Verso = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
             End Get
         End Property
 

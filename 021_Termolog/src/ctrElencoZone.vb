@@ -151,15 +151,15 @@ Public Class ctrElencoZone
 	''' </summary>
 	Private Sub btnRipristina_Click(sender As Object, e As EventArgs) Handles btnRipristina.Click
 		Select Case Servizio
-			Case Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+			Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
 				For i = 1 To Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone
 					Me.ListView1.Items(i - 1).Checked = True
 				Next
-			Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+			Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
 				For i = 1 To Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone
 					Me.ListView1.Items(i - 1).Checked = Not Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i).ACSassente
 				Next
-			Case Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+			Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
 				For i = 1 To Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone
 					Me.ListView1.Items(i - 1).Checked = Not Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i).RAFFassente
 				Next

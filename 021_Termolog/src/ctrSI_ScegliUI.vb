@@ -189,7 +189,7 @@ Public Class ctrSI_ScegliUI
             '-------------------------------------------------------------------
             If Not noSI Then
                 Select Case Servizio
-                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         ' For heating, systems must match both tipoSI and the Analitico flag.
                         Dim SIList = (From p As cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H Where (p.Tipologia = tipoSI _
                                                                                                                             And p.Distribuzione_E_Analitica = Analitico)).ToList
@@ -219,7 +219,7 @@ Public Class ctrSI_ScegliUI
                             Next
                         Next
                         '----------------------------------------------------------
-                    Case clDati.E_SINGOLO_SERVIZIO.AcquaCalda
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         Dim si
 
                         si = ClGlobal.edificio.SistemiImpiantistici_W
@@ -254,7 +254,7 @@ Public Class ctrSI_ScegliUI
                             Next
                         Next
                         '----------------------------------------------------------
-                    Case clDati.E_SINGOLO_SERVIZIO.Condizionamento
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         ' For cooling, systems must match both tipoSI and the Analitico flag, as
                         ' for heating.
                         Dim SIList = (From p As cl_SistemaImpiantistico_C In ClGlobal.edificio.SistemiImpiantistici_C Where (p.Tipologia = tipoSI _

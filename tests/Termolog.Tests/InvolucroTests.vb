@@ -119,4 +119,30 @@ Public Class InvolucroTests
         Assert.Equal({"A"}, s.AltriSub)
     End Sub
 
+    ' The zones list of the plant wizards shows the project's zones; "restore" for hot water or cooling leaves
+    ' out the zones without that service.
+    <Fact>
+    Public Sub ElencoZone_RipristinaSecondoIlServizio()
+        ClGlobal.prog = New clProgetto
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        With ClGlobal.prog.IstanzaProprieta
+            .gb_numZone = 2
+            ReDim .gb_Zone(2)
+            .gb_Zone(1) = New clProprietaProgetto.TIPO_ZONE With {.id = 11, .Nome = "Alloggio", .GUIDZona = "z1", .RAFFassente = True}
+            .gb_Zone(2) = New clProprietaProgetto.TIPO_ZONE With {.id = 12, .Nome = "Negozio", .GUIDZona = "z2", .ACSassente = True}
+        End With
+        Using elenco As New Termolog.ctrElencoZone
+            elenco.New_Load()
+            Assert.Equal({11L, 12L}, elenco.Attive().Select(Function(x) CLng(x)))
+            Dim ripristina = Campo(Of ToolStripButton)(elenco, "btnRipristina")
+            elenco.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
+            ripristina.PerformClick()
+            Assert.Equal({12}, elenco.Attive())
+            Assert.Equal("01", elenco.Valori)
+            elenco.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
+            ripristina.PerformClick()
+            Assert.Equal({11}, elenco.Attive())
+        End Using
+    End Sub
+
 End Class
