@@ -104,7 +104,7 @@ Public Class frmImportaExcel
             End Using
         Else
             Dim gridExcelConv As Syncfusion.GridExcelConverter.GridExcelConverterControl
-            gridExcelConv = New GridExcelConverter.GridExcelConverterControl()
+            gridExcelConv = New Syncfusion.GridExcelConverter.GridExcelConverterControl()
             gridExcelConv.ExcelToGrid(Me.NomeFile, gridCondominio.Model)
 
         End If

@@ -59,6 +59,9 @@ Namespace Controlli
         NoArrotondamento = 28
         ' named by part 021's plant panels: Default is the default rounding, Automatico (as Predefinito)
         [Default] = Automatico
+        ' named by part 021's plant panels: the normal (mathematical) rounding
+        Normale_round = Matematico
+        MatematicoPerEccesso = Matematico
     End Enum
 
 End Namespace

@@ -65,6 +65,7 @@ Namespace Controlli
         ' named by part 021's plant panels: Misura, a measure (a number with decimals)
         Misura = NUMERICO_DECIMALI
         Numero_positivo_decimale = NUMERICO_DECIMALI
+        FormattatoRealtime = NUMERICO_DECIMALI
     End Enum
 
 End Namespace
