@@ -57,6 +57,11 @@ Namespace Controlli
         NoRounding = 26
         MatematicaClassica = 27
         NoArrotondamento = 28
+        ' named by part 021's plant panels: Default is the default rounding, Automatico (as Predefinito)
+        [Default] = Automatico
+        ' named by part 021's plant panels: the normal (mathematical) rounding
+        Normale_round = Matematico
+        MatematicoPerEccesso = Matematico
     End Enum
 
 End Namespace

@@ -62,6 +62,10 @@ Namespace Controlli
         Decimale1 = 37
         Qualsiasi = 38
         Nessuno = 39
+        ' named by part 021's plant panels: Misura, a measure (a number with decimals)
+        Misura = NUMERICO_DECIMALI
+        Numero_positivo_decimale = NUMERICO_DECIMALI
+        FormattatoRealtime = NUMERICO_DECIMALI
     End Enum
 
 End Namespace
