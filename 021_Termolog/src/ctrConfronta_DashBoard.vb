@@ -207,8 +207,9 @@ Public Class ctrConfronta_DashBoard
                         Me.gridRisultati(row, col).Text = .CostoDif.ToString("N0") : Me.gridRisultati(row, col).Tag = .CostoDif : col += 1
                         Me.gridRisultati(row, col).Text = .EpglNRen2.ToString("N2") : col += 1
                         If .ClasseGLOBALE2 <> "" Then
-                            Me.gridRisultati(row, col).Text = .ClasseGLOBALE2 : col += 1
+                            Me.gridRisultati(row, col).Text = .ClasseGLOBALE2
                         End If
+                        col += 1
                         Dim reduz As Double
                         If .CO2_1 <> 0 Then
                             ' This is the percentage change from CO2_1 to CO2_2, negative when

@@ -65,7 +65,7 @@ Public Class ctrConfronta_Schermature
 
         cmbSchedule_ControlloSchermature.Items.Clear()
 
-        Globale.FillComboWithEnum(cmbSchedule_ControlloSchermature, clSchedulingCalcolo.E_TIPO_CONTROLLO.non_selezionato)
+        Globale.FillComboWithEnum(cmbSchedule_ControlloSchermature, clSchedulingCalcolo.E_TIPO_CONTROLLO.Orario)
         ' Item 5 is removed before item 0 so both indexes still refer to the list as filled.
         ' Removing 0 first would shift the rest and drop the wrong entry.
         cmbSchedule_ControlloSchermature.Items.RemoveAt(5)

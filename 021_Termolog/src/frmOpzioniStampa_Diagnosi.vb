@@ -38,7 +38,7 @@ Public Class frmOpzioniStampa_Diagnosi
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         On Error Resume Next
 
-        Dim oFrm As New TERMOLOG.Archivi.frmImpostazioniGenerali(TERMOLOG.Archivi.frmImpostazioniGenerali.E_TAB.Stampa)
+        Dim oFrm As New frmImpostazioniGenerali(frmImpostazioniGenerali.E_TAB.Stampa)
         oFrm.ShowDialog()
 
     End Sub

@@ -543,6 +543,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 RaiseEvent DrawCurrentCellBorder(Me, b)
                 If b.Cancel Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.Focus
             End If
+            parts = ChiediDisegno(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1, parts)
             e.Paint(e.ClipBounds, parts)
             e.Handled = True
             RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))

@@ -94,4 +94,25 @@ Public Class DiagTests
             Assert.Equal("Totale", CType(tab.TabPages(1).Controls(0), Syncfusion.Windows.Forms.Grid.GridControl)(1, 2).Text)
         End Using
     End Sub
+    <Fact> Sub Cruscotto_una_riga_per_scenario_colonne_al_loro_posto_anche_senza_classe()
+        ClGlobal.prog = New clProgetto
+        Dim scenari As New TERMOLOG.Archivi.Certificazione.Scenari("", "")
+        scenari.Add(New TERMOLOG.Archivi.Certificazione.Scenario("s1", "") With {.Descrizione = "Cappotto", .Costo = 1000, .CostoDif = 250, .CO2_1 = 200, .CO2_2 = 150, .ClasseGLOBALE2 = "", .Note = "n1"})
+        scenari.Add(New TERMOLOG.Archivi.Certificazione.Scenario("s2", "") With {.Descrizione = "Da prezzario", .PrecalcolatoPerVAN = True, .CostoDif = 99})
+        Using c As New Termolog.ctrConfronta_DashBoard With {.Scenari = scenari, .SpesaBollette = 1000, .Mostra_15459 = True}
+            c.New_Load()
+            Dim g = Campo(Of Syncfusion.Windows.Forms.Grid.GridControl)(c, "gridRisultati")
+            Dim riga = Function(nome As String) Enumerable.Range(1, 12).Select(Function(k) g(Enumerable.Range(1, g.RowCount).First(Function(r) g(r, 1).Text = nome), k).Text).ToArray()
+            ' Cappotto: costo, risparmio, EPgl, classe (none), CO2 -25%, ..., risparmio sul 25% della bolletta, note
+            Dim r2 = riga("Cappotto")
+            Assert.Equal("", r2(4))
+            Assert.Equal((-25.0).ToString("N2"), r2(5))
+            Assert.Equal((25.0).ToString("N2"), r2(10))
+            Assert.Equal("n1", r2(11))
+            ' The precalculated one: blank costs, "-" for the payback, no saving on the bill.
+            Dim r3 = riga("Da prezzario")
+            Assert.Equal("-", r3(7))
+            Assert.Equal((0.0).ToString("N2"), r3(10))
+        End Using
+    End Sub
 End Class

@@ -16,10 +16,10 @@ Namespace Certificazione
         Private folderTemp As String = ""
 
         ''' <summary>
-        ''' Default indexer. Types with no description here, such as COLLETTIVO, return an empty
+        ''' Types with no description here, such as COLLETTIVO, return an empty
         ''' string.
         ''' </summary>
-        Default Public ReadOnly Property Get_DescrizioneDefault_REN_Legge90(tipoREN As Scenario.E_TIPO_REN) As String
+        Public ReadOnly Property Get_DescrizioneDefault_REN_Legge90(tipoREN As Scenario.E_TIPO_REN) As String
             Get
                 Select Case tipoREN
                     Case Scenario.E_TIPO_REN.REN1
