@@ -15,5 +15,12 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' named by part 028 (solar)
         SetCurrentCell = 256
         Operations = 512
+        ' named by 021 (the diagnosis fuel grid)
+        MouseLeftDown = 1024
+        SelectRange = 2048
+        MoveCells = 4096
+        DragDropCells = 8192
+        ProcessEnterKey = 16384
+        MouseWheel = 32768
     End Enum
 End Namespace

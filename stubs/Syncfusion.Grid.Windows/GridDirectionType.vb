@@ -19,5 +19,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         GoToNextCellAppendRows = 14
         ' named by part 028 (solar)
         _Next = 15
+        ' named by 021 (the diagnosis fuel grid)
+        NotDefined = 16
     End Enum
 End Namespace

@@ -12,5 +12,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' named by part 028 (solar)
         [On] = 7
         Office2007GradientColor = 8
+        ' named by 021 (the diagnosis fuel grid)
+        Office2003 = 9
     End Enum
 End Namespace

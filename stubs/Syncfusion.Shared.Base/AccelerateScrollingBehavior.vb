@@ -12,7 +12,8 @@ Namespace Syncfusion.Windows.Forms
         VerticalAndHorizontal = 6
         Enabled = 7
         OnMouseMove = 8
-        ' named by 021 (the buildings' summary grid)
+        ' named by 021 (the buildings' summary grid, the diagnosis fuel grid)
         [Default] = 9
+        UseFixedLines = 10
     End Enum
 End Namespace

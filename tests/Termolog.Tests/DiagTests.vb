@@ -115,4 +115,22 @@ Public Class DiagTests
             Assert.Equal((0.0).ToString("N2"), r3(10))
         End Using
     End Sub
+    <Fact> Sub VAN_spesa_anno_per_anno_dello_stato_di_fatto_e_dell_intervento()
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim sc As New TERMOLOG.Archivi.Certificazione.Scenario("van", "") With {.Costo1 = 1000, .Costo2 = 600, .Costo = 3000}
+        Using c As New Termolog.ctrVAN With {.Scenario = sc}
+            c.AnniAmmortamento = 5
+            c.Incentivo = 50
+            c.PercCombustibile = 0
+            c.RisultatiSpesa()
+            Dim g = Campo(Of Syncfusion.Windows.Forms.Grid.GridControl)(c, "gridRis")
+            ' rows: 2 fuel of the actual state, 5 fuel after, 6 instalments, 7 tax recovery, 8 expense; columns 5.. years 1..
+            Assert.Equal((1000.0).ToString("N2"), g(2, 5).Text)
+            Assert.Equal((600.0).ToString("N2"), g(6, 5).Text)
+            Assert.Equal((0.0).ToString("N2"), g(6, 10).Text)
+            Assert.Equal((150.0).ToString("N2"), g(7, 14).Text)
+            Assert.Equal((1050.0).ToString("N2"), g(8, 5).Text)
+            Assert.Equal((450.0).ToString("N2"), g(8, 10).Text)
+        End Using
+    End Sub
 End Class
