@@ -19,7 +19,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         GoToNextCellAppendRows = 14
         ' named by part 028 (solar)
         _Next = 15
+        ' named by 021's structure panels
+        NextCellInRow = 16
         ' named by 021 (the diagnosis fuel grid)
-        NotDefined = 16
+        NotDefined = 17
     End Enum
 End Namespace

@@ -12,8 +12,11 @@ Namespace Syncfusion.Windows.Forms
         VerticalAndHorizontal = 6
         Enabled = 7
         OnMouseMove = 8
-        ' named by 021 (the buildings' summary grid, the diagnosis fuel grid)
+        ' named by 021 (the buildings' summary grid)
         [Default] = 9
-        UseFixedLines = 10
+        ' named by 021's structure list
+        Immediate = 10
+        ' named by 021 (the diagnosis fuel grid)
+        UseFixedLines = 11
     End Enum
 End Namespace
