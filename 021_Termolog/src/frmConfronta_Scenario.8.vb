@@ -272,6 +272,14 @@ Partial Public Class frmConfronta_Scenario
         e.Graphics.DrawRectangle(p, 0, 0, sender.Width - 1, sender.Height - 1)
     End Sub
 
+    Private Sub SplitContainerMain_Paint(sender As Object, e As PaintEventArgs) Handles SplitContainerMain.Paint
+        ' The splitter between the list of changes and the detail panel is drawn as a silver line,
+        ' as the edges of the panels beside it are; with one panel collapsed there is none.
+        If SplitContainerMain.Panel1Collapsed OrElse SplitContainerMain.Panel2Collapsed Then Return
+        Dim x As Integer = SplitContainerMain.SplitterDistance + SplitContainerMain.SplitterWidth \ 2
+        e.Graphics.DrawLine(Pens.Silver, x, 0, x, SplitContainerMain.Height - 1)
+    End Sub
+
     Private Sub btnAggiungiIntervento_Click(sender As Object, e As EventArgs) Handles btnAggiungiIntervento.Click
         btnNuovo_Click(btnAggiungiIntervento, EventArgs.Empty)
     End Sub
