@@ -133,4 +133,21 @@ Public Class DiagTests
             Assert.Equal((450.0).ToString("N2"), g(8, 10).Text)
         End Using
     End Sub
+    <Fact> Sub Inventario_consumi_per_servizio_sulla_superficie_utile()
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim gas As New TERMOLOG.Archivi.DIAGNOSI.clBollette
+        gas.Add(New TERMOLOG.Archivi.DIAGNOSI.clBolletta With {.Dal = #1/1/2023#, .Al = #12/31/2023#, .Consumo1 = 1000, .PercRISC = 70, .PercACS = 30})
+        ' an excluded bill does not count
+        gas.Add(New TERMOLOG.Archivi.DIAGNOSI.clBolletta With {.Dal = #1/1/2024#, .Al = #12/31/2024#, .Consumo1 = 5000, .PercRISC = 100, .Esclusa = True})
+        Using c As New Termolog.ctrInventarioEnergetico With {.SupUtile = 100}
+            c.DizionarioBollette = New Dictionary(Of String, TERMOLOG.Archivi.DIAGNOSI.clBollette) From {{"Metano", gas}}
+            c.DizionarioBollettePerCategoria = New Dictionary(Of clCombustibile.E_CATEGORIA, TERMOLOG.Archivi.DIAGNOSI.clBollette) From {{clCombustibile.E_CATEGORIA.Gas_naturale, gas}}
+            c.New_Load()
+            Dim indi = Campo(Of Termolog.ctrIndicatoreConsumoEffettivo)(c, "CtrIndicatoreConsumoEffettivo1")
+            Assert.True(indi.H)
+            Assert.Equal(7.0, indi.Hind, 6)
+            Assert.Equal(3.0, indi.Wind, 6)
+            Assert.False(indi.C)
+        End Using
+    End Sub
 End Class
