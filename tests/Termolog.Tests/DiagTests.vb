@@ -150,4 +150,27 @@ Public Class DiagTests
             Assert.False(indi.C)
         End Using
     End Sub
+    <Fact> Sub Questionario_del_computo_sezioni_e_domande_dal_foglio()
+        Dim nome = IO.Path.Combine(IO.Path.GetTempPath(), "diag_" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Using engine As New Syncfusion.XlsIO.ExcelEngine()
+            Dim wb = engine.Excel.Workbooks.Create(2)
+            Dim ws = wb.Worksheets(0)
+            ws(1, 1).Text = "Sezione"
+            ws(2, 1).Text = "S1" : ws(2, 4).Text = "Pareti"
+            ws(3, 2).Text = "Q1" : ws(3, 4).Text = "Spessore" : ws(3, 5).Text = "Text/Combo" : ws(3, 10).Text = "Prezzo massimo"
+            ws(4, 2).Text = "Q2" : ws(4, 4).Text = "Ponteggio" : ws(4, 5).Text = "check" : ws(4, 10).Text = "1"
+            wb.Worksheets(1)(1, 1).Text = "Direttiva"
+            wb.SaveAs(nome)
+        End Using
+        Dim q As New Termolog.clQuestionarioComputo
+        q.carica(nome)
+        Dim sez = q.sezioni.Single()
+        Assert.Equal("Pareti", sez.descrizione)
+        Assert.Equal(Termolog.clDomandaComputo.E_tipoDomanda.TESTO Or Termolog.clDomandaComputo.E_tipoDomanda.COMBO, sez.domande(0).tipo)
+        Assert.Equal("Prezzo massimo", sez.domande(0).testoTooltip)
+        Assert.Equal(Termolog.clDomandaComputo.E_tipoDomanda.CHECK, sez.domande(1).tipo)
+        Assert.True(sez.domande(1).isMite)
+        Assert.Equal("", sez.domande(1).testoTooltip)
+        Assert.Empty(q.direttive)
+    End Sub
 End Class
