@@ -173,4 +173,20 @@ Public Class DiagTests
         Assert.Equal("", sez.domande(1).testoTooltip)
         Assert.Empty(q.direttive)
     End Sub
+    <Fact> Sub Opzioni_del_confronto_registrano_la_cartella_delle_strutture()
+        Dim prima = TERMOLOG.Strumenti.Programma.Get_PercorsoStruttureConfronta()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "strutture_confronto")
+        Try
+            Using f As New Termolog.frmConfronta_Opzioni
+                f.Show()
+                Application.DoEvents()
+                Campo(Of Control)(f, "txtPercorso").Text = cartella
+                Campo(Of Button)(f, "OK_Button").PerformClick()
+                Assert.Equal(DialogResult.OK, f.DialogResult)
+            End Using
+            Assert.Equal(cartella, TERMOLOG.Strumenti.Programma.Get_PercorsoStruttureConfronta())
+        Finally
+            TERMOLOG.Strumenti.Programma.Set_PercorsoStruttureConfronta(prima)
+        End Try
+    End Sub
 End Class
