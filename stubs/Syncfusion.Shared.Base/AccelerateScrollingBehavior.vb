@@ -16,5 +16,7 @@ Namespace Syncfusion.Windows.Forms
         [Default] = 9
         ' named by 021's structure list
         Immediate = 10
+        ' named by 021 (the diagnosis fuel grid)
+        UseFixedLines = 11
     End Enum
 End Namespace

@@ -63,4 +63,69 @@ Public Class CertTests
         Assert.Equal(5, r.Certificato.IDClasseEnergetica)
         Assert.NotNull(r.datiCalcolo)
     End Sub
+    ' CENED+2.0 (Lombardy): the calculation document (input, intermediate results, output) and the engine
+    ' report build their serializers over both schemas and read back what they write.
+    <Fact>
+    Public Sub CENED2_CalcoloEReportScrittiERiletti()
+        Dim c As New CENED_2_0.calcolo With {.hash = "h1",
+            .datiInput = New CENED_2_0.datiInput With {.certificazione = New CENED_2_0.certificazione},
+            .valoriIntermedi = New CENED_2_0.valoriIntermedi}
+        Dim r = Leggi(Of CENED_2_0.calcolo)(Scrivi(c))
+        Assert.Equal("h1", r.hash)
+        Assert.NotNull(r.datiInput.certificazione)
+        Dim rep As New CENED_2_0_Report.report With {.valoriIntermedi = New CENED_2_0_Report.reportValoriIntermedi With {
+            .risultatiImpianto = New CENED_2_0_Report.risultatiImpiantoType}}
+        Assert.NotNull(Leggi(Of CENED_2_0_Report.report)(Scrivi(rep)).valoriIntermedi.risultatiImpianto)
+    End Sub
+    ' CENED+2.0 run of a project: the last unit sent is kept, and its calculation XML is read back from the
+    ' project's CENED folder for the certificate; a unit never calculated gives Nothing.
+    <Fact>
+    Public Sub CENED2_CalcoloDellUnitaRilettoDallaCartellaDelProgetto()
+        Dim tmp = Path.Combine(Path.GetTempPath(), "certtest_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(tmp)
+        TERMOLOG.Archivi.ClGlobal.folderTemp = tmp
+        CENED20.ClCENED_Plus_2_0.SetLastGUID("U1")
+        Assert.Equal("U1", CENED20.ClCENED_Plus_2_0.GetLastGUID())
+        Using fs As New FileStream(CENED20.ClCENED_Plus_2_0.FileXML_RELCALCOLO("U1"), FileMode.Create)
+            Call New XmlSerializer(GetType(CENED_2_0.calcolo)).Serialize(fs, New CENED_2_0.calcolo With {.hash = "abc"})
+        End Using
+        Assert.Equal("abc", CENED20.ClCENED_Plus_2_0.GetCalcoloRel("U1").hash)
+        Assert.Null(CENED20.ClCENED_Plus_2_0.GetCalcoloRel("U2"))
+    End Sub
+    ' CENED+2.0 import: the program's importer reads the input data (datiInput) out of a calculation file.
+    <Fact>
+    Public Sub CENED2_ImportaDatiInputDalCalcolo()
+        Dim f = Path.Combine(Path.GetTempPath(), "certtest_" & Guid.NewGuid().ToString("N") & ".xml")
+        Using fs As New FileStream(f, FileMode.Create)
+            Call New XmlSerializer(GetType(CENED_2_0.calcolo)).Serialize(fs, New CENED_2_0.calcolo With {
+                .datiInput = New CENED_2_0.datiInput With {.certificazione = New CENED_2_0.certificazione}})
+        End Using
+        Dim imp As New CENED0_2.Importa_CENED2
+        Assert.NotNull(imp.Deserialize(f).certificazione)
+        Assert.Null(imp.Deserialize(f & ".manca"))
+    End Sub
+
+    ' The albedo sent to CENED is the most frequent code of the months; on a tie the later one wins, none gives 0.
+    <Fact>
+    Public Sub CENED2_AlbedoModa()
+        Dim imp As New CENED0_2.Importa_CENED2
+        Assert.Equal(5, imp.albedo(New List(Of Integer) From {3, 5, 5, 3}))
+        Assert.Equal(7, imp.albedo(New List(Of Integer) From {7, 7, 2}))
+        Assert.Equal(0, imp.albedo(New List(Of Integer)))
+    End Sub
+    ' APE 2015 document (Veneto format, on the national v12 sections): root ape2015 with the format's info,
+    ' the certificate code and expiry (date only) and the energy class, read back the same.
+    <Fact>
+    Public Sub APE2015_DocumentoScrittoERiletto()
+        Dim a As New APE2015_Veneto.ape2015 With {.info = New APE2015_Veneto.typeInfo,
+            .datiAttestato = New APE2015_Veneto.typeDatiAttestato With {.codiceIdentificativo = "05012345", .dataScadenza = New Date(2036, 3, 1, 15, 30, 0)},
+            .prestazioneGlobale = New APEV12.typePrestazioneGlobale With {.prestazioneEnergeticaGlobale = New APEV12.typePrestazioneGlobalePrestazioneEnergeticaGlobale With {
+                .classificazione = New APEV12.typeClasseEnergetica With {.classeEnergetica = APEV12.typeClasseEnergeticaClasseEnergetica.D}}}}
+        Dim xml = Scrivi(a)
+        Assert.Contains("<dataScadenza>2036-03-01</dataScadenza>", xml)
+        Dim r = Leggi(Of APE2015_Veneto.ape2015)(xml)
+        Assert.Equal("7.00", r.info.versione)
+        Assert.Equal("05012345", r.datiAttestato.codiceIdentificativo)
+        Assert.Equal(APEV12.typeClasseEnergeticaClasseEnergetica.D, r.prestazioneGlobale.prestazioneEnergeticaGlobale.classificazione.classeEnergetica)
+    End Sub
 End Class

@@ -78,4 +78,71 @@ Public Class InvolucroTests
         Assert.Equal(prima, Descrizioni(db))
     End Sub
 
+    ' The hourly-model panel of a structure splits its areal heat capacity over the five nodes as the insulation
+    ' position chosen with its buttons asks: distributed mass on three nodes, external insulation on one.
+    <Fact>
+    Public Sub PannelloDinamico_NodiSecondoPosizioneIsolante()
+        Dim db = ProgettoConDueStrutture()
+        Dim parete As New TERMOLOG.Archivi.Elementi.Opaca()
+        parete.RetrieveFromId(db, 1)
+        Using pannello As New Termolog.ctrOpaca_Dinamico
+            pannello.p_Struttura = parete
+            Dim nodi = Function() Enumerable.Range(1, 5).Select(Function(n) CDbl(Campo(Of TextBox)(pannello, "txtKEli" & n).Text)).ToList()
+            Campo(Of DevComponents.DotNetBar.ButtonItem)(pannello, "btnCalcolaRC_distribuita").RaiseClick()
+            Dim distribuita = nodi()
+            Campo(Of DevComponents.DotNetBar.ButtonItem)(pannello, "btnCalcolaRC_esterna").RaiseClick()
+            Dim esterna = nodi()
+            ' the same capacity: spread over the five nodes, or held by one
+            Assert.True(esterna.Sum() > 0)
+            Assert.Equal(esterna.Sum(), distribuita.Sum(), 3)
+            Assert.Equal(5, distribuita.Where(Function(k) k > 0).Count())
+            Assert.Equal(1, esterna.Where(Function(k) k > 0).Count())
+        End Using
+    End Sub
+
+    ' The building panel turns the units' cadastral sub-numbers (one each, or lists split on "," and ";") into runs
+    ' of consecutive numbers; what is not a number goes to the other sub-numbers.
+    <Fact>
+    Public Sub Edificio_SubalterniInIntervalli()
+        ClGlobal.prog = New clProgetto With {.Dati_Aggiuntivi_Edificio = New cl_Dati_Aggiuntivi_Edificio()}
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        ClGlobal.edificio.UnitàImmobiliari.Clear()
+        For Each subalterno In {"3", "1, 2", "5;7", "A;8"}
+            Dim ui As New TERMOLOG.Archivi.Edificio.UnitàImmobiliare("UI " & subalterno)
+            ui.Dati_Aggiuntivi.Subalterno = subalterno
+            ClGlobal.edificio.UnitàImmobiliari.Add(ui)
+        Next
+        Termolog.ctrEdificio.ScomponiSubalterni()
+        Dim s = ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni
+        Assert.Equal({"1", "5", "7"}, s.DaSub)
+        Assert.Equal({"3", "5", "8"}, s.ASub)
+        Assert.Equal({"A"}, s.AltriSub)
+    End Sub
+
+    ' The zones list of the plant wizards shows the project's zones; "restore" for hot water or cooling leaves
+    ' out the zones without that service.
+    <Fact>
+    Public Sub ElencoZone_RipristinaSecondoIlServizio()
+        ClGlobal.prog = New clProgetto
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        With ClGlobal.prog.IstanzaProprieta
+            .gb_numZone = 2
+            ReDim .gb_Zone(2)
+            .gb_Zone(1) = New clProprietaProgetto.TIPO_ZONE With {.id = 11, .Nome = "Alloggio", .GUIDZona = "z1", .RAFFassente = True}
+            .gb_Zone(2) = New clProprietaProgetto.TIPO_ZONE With {.id = 12, .Nome = "Negozio", .GUIDZona = "z2", .ACSassente = True}
+        End With
+        Using elenco As New Termolog.ctrElencoZone
+            elenco.New_Load()
+            Assert.Equal({11L, 12L}, elenco.Attive().Select(Function(x) CLng(x)))
+            Dim ripristina = Campo(Of ToolStripButton)(elenco, "btnRipristina")
+            elenco.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
+            ripristina.PerformClick()
+            Assert.Equal({12}, elenco.Attive())
+            Assert.Equal("01", elenco.Valori)
+            elenco.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
+            ripristina.PerformClick()
+            Assert.Equal({11}, elenco.Attive())
+        End Using
+    End Sub
+
 End Class
