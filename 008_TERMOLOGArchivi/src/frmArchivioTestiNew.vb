@@ -36,6 +36,7 @@ Public Class frmArchivioTestiNew
         CONTVOL
         CONTVOLACS
         NESSUNA = 99
+        FRAS = 100
     End Enum
     Property Modificato As Boolean
 

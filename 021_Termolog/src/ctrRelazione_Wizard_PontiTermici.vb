@@ -170,7 +170,7 @@ ERR_Controlla:
         Dim l2 As Integer
         ' The existing thermal bridges in File_DB are cleared before the chosen ones are copied in
         ' again.
-        TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.Elimina(TERMOLOG.Archivi.ClGlobal.File_DB)
+        TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.Elimina(TERMOLOG.Archivi.ClGlobal.File_DB, -1, False)
 
         ' Only enabled lists are copied. l2 receives the Id of the local copy.
         If cmbSerramenti.Enabled Then

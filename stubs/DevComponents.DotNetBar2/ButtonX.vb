@@ -30,14 +30,14 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>A checked button shows pressed (flat, highlighted).</summary>
         Public Property FocusOnLeftMouseButtonDown As Boolean = True
-        Private _shape As RoundRectangleShapeDescriptor
+        Private _shape As ShapeDescriptor
 
         ' The button takes the shape's outline as its region.
-        Public Property Shape As RoundRectangleShapeDescriptor
+        Public Property Shape As ShapeDescriptor
             Get
                 Return _shape
             End Get
-            Set(value As RoundRectangleShapeDescriptor)
+            Set(value As ShapeDescriptor)
                 _shape = value
                 Region = If(value Is Nothing, Nothing, New System.Drawing.Region(value.GetShape(New System.Drawing.Rectangle(0, 0, Width, Height))))
             End Set
@@ -60,6 +60,10 @@ Namespace DevComponents.DotNetBar
             If AutoCheckOnClick Then Checked = Not Checked
             MyBase.OnClick(e)
             If Not AutoExpandOnClick OrElse SubItems.Count = 0 Then Return
+            MostraSottoElementi()
+        End Sub
+
+        Private Sub MostraSottoElementi()
             RaiseEvent PopupShowing(Me, EventArgs.Empty)
             Dim menu As New System.Windows.Forms.ContextMenuStrip()
             For Each item As BaseItem In SubItems
@@ -71,6 +75,19 @@ Namespace DevComponents.DotNetBar
 
         ' Raised as the sub-items' menu is about to drop down (handlers may hide items).
         Public Event PopupShowing As EventHandler
+
+        ''' <summary>A split button: the arrow part drops the sub-items down (here the whole button does, as on a click).</summary>
+        Public Property SplitButton As Boolean
+
+        ''' <summary>Set to True, the sub-items drop down as on a click (when there are any).</summary>
+        Public Property Expanded As Boolean
+            Get
+                Return False
+            End Get
+            Set(value As Boolean)
+                If value AndAlso SubItems.Count > 0 Then MostraSottoElementi()
+            End Set
+        End Property
 
     End Class
 End Namespace

@@ -12,6 +12,11 @@ Namespace DevComponents.AdvTree
             ParentNode = parent
         End Sub
 
+        ''' <summary>A collection of its own, in no tree (nodes kept for a list).</summary>
+        Public Sub New()
+            Me.New(New System.Windows.Forms.TreeView().Nodes, Nothing)
+        End Sub
+
         Public ReadOnly Property Count As Integer
             Get
                 Return _inner.Count
