@@ -46,4 +46,53 @@ Public Class ZipSystem
         End Try
     End Function
 
+    ''' <summary>Opens the archive to add, replace and delete entries (made when missing); the caller disposes it to write it.</summary>
+    Public Shared Function Aggiorna(ByVal fileZip As String) As ZipArchive
+        Return ZipFile.Open(fileZip, ZipArchiveMode.Update)
+    End Function
+
+    ''' <summary>Opens the archive to read its entries.</summary>
+    Public Shared Function Apri(ByVal fileZip As String) As ZipArchive
+        Return ZipFile.OpenRead(fileZip)
+    End Function
+
+    ''' <summary>The entry name of a file put in the archive's sub-folder ("" for the root), with the archive's "/" separators.</summary>
+    Private Shared Function NomeVoce(ByVal file As String, ByVal subFolder As String) As String
+        Dim nome As String = Path.GetFileName(file)
+        If Not String.IsNullOrEmpty(subFolder) Then nome = subFolder.Replace("\"c, "/"c).TrimEnd("/"c) & "/" & nome
+        Return nome
+    End Function
+
+    ''' <summary>
+    ''' Puts the file in the archive's sub-folder, replacing an entry of the same name. The archive is locked while it
+    ''' changes, as callers add files to one archive from several tasks at once.
+    ''' </summary>
+    Public Shared Sub ComprimiSingoloFile(ByVal archive As ZipArchive, ByVal file As String, ByVal subFolder As String)
+        Dim nome As String = NomeVoce(file, subFolder)
+        SyncLock archive
+            Dim vecchia As ZipArchiveEntry = archive.GetEntry(nome)
+            If vecchia IsNot Nothing Then vecchia.Delete()
+            archive.CreateEntryFromFile(file, nome, CompressionLevel.Optimal)
+        End SyncLock
+    End Sub
+
+    ''' <summary>Whether the archive holds the file (by its name) in the sub-folder.</summary>
+    Public Shared Function ControllaEsistenzaFile(ByVal archive As ZipArchive, ByVal file As String, ByVal subFolder As String) As Boolean
+        SyncLock archive
+            Return archive.GetEntry(NomeVoce(file, subFolder)) IsNot Nothing
+        End SyncLock
+    End Function
+
+    ''' <summary>Unpacks the entry into the folder under its path in the archive (folders made as needed), replacing a file already there.</summary>
+    Public Shared Sub DecomprimiSingoloFile(ByVal entry As ZipArchiveEntry, ByVal cartella As String)
+        Dim dest As String = Path.GetFullPath(Path.Combine(cartella, entry.FullName))
+        If Not dest.StartsWith(Path.GetFullPath(cartella), StringComparison.OrdinalIgnoreCase) Then Return
+        If entry.Name = "" Then
+            Directory.CreateDirectory(dest)
+        Else
+            Directory.CreateDirectory(Path.GetDirectoryName(dest))
+            entry.ExtractToFile(dest, True)
+        End If
+    End Sub
+
 End Class
