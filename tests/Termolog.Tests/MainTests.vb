@@ -28,4 +28,24 @@ Public Class MainTests
         Assert.True(pannello.CiSonoErrori)
     End Sub
 
+    <Fact>
+    Public Sub ComboStrutture_ElencaPerNome_EScegliendoRendeIlNodo()
+        Dim combo As New ctrSuperCombo
+        combo.Nodes = New DevComponents.AdvTree.NodeCollection()
+        For Each nome In {"Parete B", "Parete A", "Parete C"}
+            Dim n As New DevComponents.AdvTree.Node(nome)
+            n.Cells.Add(New DevComponents.AdvTree.Cell("U=0.3"))
+            n.Cells.Add(New DevComponents.AdvTree.Cell("s=30"))
+            combo.Nodes.Add(n)
+        Next
+        combo.New_Load()
+        Dim tendina = CType(combo.Controls.Find("cmbCombo", True)(0), DevComponents.DotNetBar.ButtonX)
+        ' after the sort header, the items by name: their tags are the nodes' places
+        Assert.Equal({1, 0, 2}, Enumerable.Range(1, 3).Select(Function(i) CInt(tendina.SubItems(i).Tag)).ToArray())
+        Assert.Equal(-1, combo.selectedIndex)
+        combo.selectedIndex = 2
+        Assert.Equal("Parete C", combo.selectedNode.Text)
+        Assert.StartsWith("Parete C<br/><font size=""8"" color=""Gray"">U=0.3 s=30 mm", tendina.Text)
+    End Sub
+
 End Class
