@@ -552,4 +552,38 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STAMPA (documento)"
+    ' The print tab's buttons act on the document shown in its viewer (ctrHOME_Stampa2, the one the edit toggle
+    ' btnStampa_Modifica switches), through the viewer's own commands.
+
+    ''' <summary>Saves the edited document over its file (the button is enabled only while editing).</summary>
+    Private Sub btnStampa_Salva_Click(sender As Object, e As EventArgs) Handles btnStampa_Salva.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.SalvaDocumento(ctrHOME_Stampa2.nomeFileCorrente)
+    End Sub
+
+    Private Sub btnStampa_Elimina_Click(sender As Object, e As EventArgs) Handles btnStampa_Elimina.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.EliminaFileSelezionato()
+    End Sub
+
+    Private Sub btnStampa_Stampa_Click(sender As Object, e As EventArgs) Handles btnStampa_Stampa.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.StampaDocumento()
+    End Sub
+
+    ''' <summary>Exports the document as a Word file the user names (the viewer's save with its Word filter).</summary>
+    Private Sub btnStampa_Esporta_DOC_Click(sender As Object, e As EventArgs) Handles btnStampa_Esporta_DOC.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.SalvaDocumento()
+    End Sub
+
+    ''' <summary>Exports the document as a PDF the user names (the viewer's export).</summary>
+    Private Sub btnStampa_Esporta_PDF_Click(sender As Object, e As EventArgs) Handles btnStampa_Esporta_PDF.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.EsportaDocumento()
+    End Sub
+
+#End Region
+
 End Class
