@@ -586,4 +586,28 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STRUTTURE (opzioni e materiali)"
+
+    ''' <summary>Checked, the project's structures that nothing uses show in blue in the structure list.</summary>
+    Private Sub chkStrutture_Blu_CheckedChanged(sender As Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles chkStrutture_Blu.CheckedChanged
+        On Error Resume Next
+        SelezioneStrutture.EvidenziaInutilizzate(chkStrutture_Blu.Checked)
+    End Sub
+
+    ''' <summary>Checked, every structure is included (the selection tree's "---" node checked).</summary>
+    Private Sub chkStrutture_Copia_CheckedChanged(sender As Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles chkStrutture_Copia.CheckedChanged
+        On Error Resume Next
+        SelezioneStrutture.IncludiTutteStrutture(chkStrutture_Copia.Checked)
+    End Sub
+
+    ''' <summary>The materials archive, as the other windows open the archive viewer on one kind of element.</summary>
+    Private Sub btnStrutture_Materiali_Materiali_Click(sender As Object, e As EventArgs) Handles btnStrutture_Materiali_Materiali.Click
+        On Error Resume Next
+        Using f As New frmView(Strumenti.Programma.Nome_db, pEdificio, progettoCorrente, frmView.ETIPOSTRUTTURA.MATERIALI, Me, FolderTemp)
+            f.ShowDialog()
+        End Using
+    End Sub
+
+#End Region
+
 End Class
