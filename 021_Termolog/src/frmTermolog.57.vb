@@ -610,4 +610,47 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "ZONARISCNONRISCALDATA (duplica)"
+
+    ''' <summary>
+    ''' Duplicates the selected unheated zone under a name the user gives (as the heated zone's duplicate asks it): the
+    ''' copy (the zone's own Clone) is written as a new row with a new GUID, the project data are brought up to date and
+    ''' the zone tree is reloaded on the copy. An empty or cancelled name leaves everything as it was.
+    ''' </summary>
+    Public Sub ZNR_Duplica()
+        On Error Resume Next
+
+        If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
+
+        Dim ZNR As New clZonaConfinante(progettoCorrente, FolderTemp)
+        ZNR.readFromDB(Nothing, CtrHOME_Zone1.CtrLeZone1.Id_ElementoSelezionato, False, False)
+        If ZNR.Id <= 0 Then Exit Sub
+
+        Dim nome_nuova_zona As String = InputBox(My.Resources.Digita_il_nome_della_nuova_zon, My.Resources.Duplica_la_zona & ZNR.Descrizione & "]", ClGlobal.prog.IstanzaProprieta.GetNomeNuovaZonaNon(ZNR.Descrizione), -1, -1).Trim
+        If nome_nuova_zona = "" Then Exit Sub
+
+        '''salvo la TabellaDispersioni
+        CtrDispersioni1.TabellaDispersioni_Salva(True)
+
+        Dim ZNR_nuova As clZonaConfinante = CType(ZNR.Clone, clZonaConfinante)
+        ZNR_nuova.Id = 0
+        ZNR_nuova.GUID = Guid.NewGuid.ToString
+        ZNR_nuova.Descrizione = nome_nuova_zona
+        ZNR_nuova.WriteOnDB(Nothing, ClGlobal.File_DB)
+        If ZNR_nuova.Id <= 0 Then Exit Sub
+
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(False)
+
+        ' the copy's node, found by its GUID as the zone tree names unheated zones
+        Dim alberoZone As DevComponents.AdvTree.AdvTree = CtrHOME_Zone1.CtrLeZone1.AdvTree1
+        Dim trovati As DevComponents.AdvTree.Node() = alberoZone.Nodes.Find(String.Format("ZN|{0}|{1}|{2}|", "", "", ZNR_nuova.GUID), True)
+        If trovati IsNot Nothing AndAlso trovati.Length > 0 Then
+            alberoZone.SelectedNode = trovati(0)
+            alberoZone.SelectedNode.EnsureVisible()
+        End If
+    End Sub
+
+#End Region
+
 End Class
