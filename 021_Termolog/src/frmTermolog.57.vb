@@ -653,4 +653,55 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "IO (salva)"
+
+    ''' <summary>The application menu's save: the project saved and packed by the user (named first when it has no name yet).</summary>
+    Public Function IO_Salva() As Boolean
+        Return IO_SalvaEComprimi_Relazione(True)
+    End Function
+
+    ''' <summary>The application menu's save as: the project saved and packed under a name the user chooses.</summary>
+    Public Function IO_SalvaConNome() As Boolean
+        Return IO_SalvaEComprimi_Relazione(True, True)
+    End Function
+
+    ''' <summary>Whether the project still has no file of its own (a new project, never saved: no path yet).</summary>
+    Private Function IO_IlNomeDiDefault_Relazione() As Boolean
+        Return Strumenti.Programma.PathRelXCorrente = ""
+    End Function
+
+    ''' <summary>
+    ''' Asks the file the project is saved as, of the project's kind (as the open dialog lists them), in the projects'
+    ''' folder; the chosen file becomes the current project's path. False when the user cancels.
+    ''' </summary>
+    Private Function IO_CambiaNomeProgetto_Relazione() As Boolean
+        Using dlgSalva As New SaveFileDialog
+            dlgSalva.Title = My.Resources.Salva_il_documento_selezionato
+            If progettoCorrente IsNot Nothing AndAlso progettoCorrente.SoloCERTIFICAZIONE Then
+                dlgSalva.Filter = "CERTIFICAZIONE (*.CerX)|*.CerX"
+                dlgSalva.DefaultExt = ".CerX"
+            ElseIf progettoCorrente IsNot Nothing AndAlso progettoCorrente.SoloBonusFiscali Then
+                dlgSalva.Filter = "BONUS FISCALI (*.BonX)|*.BonX"
+                dlgSalva.DefaultExt = ".BonX"
+            ElseIf progettoCorrente IsNot Nothing AndAlso progettoCorrente.SoloProgettoPDC Then
+                dlgSalva.Filter = "POMPA DI CALORE (*.PdcY)|*.PdcY"
+                dlgSalva.DefaultExt = ".PdcY"
+            Else
+                dlgSalva.Filter = "PROGETTO (*.RelX)|*.RelX"
+                dlgSalva.DefaultExt = ".RelX"
+            End If
+            If Strumenti.Programma.PathRelXCorrente <> "" Then
+                dlgSalva.InitialDirectory = IO.Path.GetDirectoryName(Strumenti.Programma.PathRelXCorrente)
+                dlgSalva.FileName = IO.Path.GetFileName(Strumenti.Programma.PathRelXCorrente)
+            Else
+                dlgSalva.InitialDirectory = Folder_Progetti()
+            End If
+            If dlgSalva.ShowDialog() <> DialogResult.OK Then Return False
+            Strumenti.Programma.PathRelXCorrente = dlgSalva.FileName
+        End Using
+        Return True
+    End Function
+
+#End Region
+
 End Class
