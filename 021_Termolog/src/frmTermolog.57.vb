@@ -531,13 +531,13 @@ Partial Public Class frmTermolog
     ''' <summary>The program's information window (version, system), as 029's home button opens it.</summary>
     Private Sub btnSuperTAB_Sistema_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_Sistema.Click
         ApplicationButton1.Expanded = False
-        Programma.Home_LanciaInfoProgramma(Programma.VersioneDEMO)
+        Strumenti.Programma.Home_LanciaInfoProgramma(Strumenti.Programma.VersioneDEMO)
     End Sub
 
     ''' <summary>The licence program beside the program, started with the key's serial and code as the start-up starts it.</summary>
     Private Sub btnSuperTAB_Licenza_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_Licenza.Click
         ApplicationButton1.Expanded = False
-        Abilitazione.AvviaLicenza(True, True)
+        Strumenti.Abilitazione.AvviaLicenza(True, True)
     End Sub
 
     Private Sub btnSuperTAB_VideoCorso_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_VideoCorso.Click
@@ -622,7 +622,7 @@ Partial Public Class frmTermolog
 
         If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
 
-        Dim ZNR As New clZonaConfinante(progettoCorrente, FolderTemp)
+        Dim ZNR As New Archivi.Edificio.clZonaConfinante(progettoCorrente, FolderTemp)
         ZNR.readFromDB(Nothing, CtrHOME_Zone1.CtrLeZone1.Id_ElementoSelezionato, False, False)
         If ZNR.Id <= 0 Then Exit Sub
 
@@ -632,7 +632,7 @@ Partial Public Class frmTermolog
         '''salvo la TabellaDispersioni
         CtrDispersioni1.TabellaDispersioni_Salva(True)
 
-        Dim ZNR_nuova As clZonaConfinante = CType(ZNR.Clone, clZonaConfinante)
+        Dim ZNR_nuova As Archivi.Edificio.clZonaConfinante = CType(ZNR.Clone, Archivi.Edificio.clZonaConfinante)
         ZNR_nuova.Id = 0
         ZNR_nuova.GUID = Guid.NewGuid.ToString
         ZNR_nuova.Descrizione = nome_nuova_zona
