@@ -81,4 +81,28 @@ Public Class CalcTests
         Assert.Equal(1, soloH.cmbTipoDiSistema)
     End Sub
 
+    ''' <summary>The lighting calculation (UNI/TS 11300-2) gives each room of a lit zone the zone's installed power by its share of the area.</summary>
+    <Fact> Sub Illuminazione_potenza_della_zona_ripartita_sui_locali_per_superficie()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        Dim edi As New Edificio.Edificio(True)
+        Dim z = Zona(p, d, edi.UnitàImmobiliari(0).GUID, 40, clProgetto.E_CLASSIFICAZIONE.E_2)
+        z.boolIlluminazionePresente_DiZona = True
+        z.Illuminazione = New cl_INPUT_Illuminazione With {.PotenzaTotaleIlluminazioneArtificiale = 800}
+        Dim grande As New Edificio.clLocale_11300(p, d) With {.SUtile = 30}
+        Dim piccolo As New Edificio.clLocale_11300(p, d) With {.SUtile = 10}
+        z.collLocali.Add(grande)
+        z.collLocali.Add(piccolo)
+
+        Dim ill As New clIlluminazione_Locali(edi, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
+        ill.ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(p, d)
+        ill.ZoneRiscaldate.Add(z)
+        ill.CaricaDati_e_Calcola()
+
+        Dim totale = z.PotenzaTotaleIlluminazioneArtificiale
+        Assert.Equal(800.0, CDbl(totale))
+        Assert.Equal(totale * 0.75, grande.inpILL.PotenzaTotaleIlluminazioneArtificiale, 2)
+        Assert.Equal(totale * 0.25, piccolo.inpILL.PotenzaTotaleIlluminazioneArtificiale, 2)
+    End Sub
+
 End Class
