@@ -74,20 +74,20 @@ Public Class clStampaStrutture
                     If X.StrutturaDaStampare.ContainsKey(kvp.Value.Tipo) Then
                         If X.StrutturaDaStampare(kvp.Value.Tipo).Contains(kvp.Value.id) Then
                             Select Case kvp.Value.Tipo
-                                Case E_TIPO_STRUTTURA.E_OPACA,
-                                     E_TIPO_STRUTTURA.E_OPACA_ARIA
+                                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA,
+                                     E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                                     Lista_Opache.Add(Stampa_Opaca(kvp.Value.id))
 
-                                Case E_TIPO_STRUTTURA.E_PRECALCOLATA
+                                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                                     Lista_Precalcolate.Add(Stampa_Precalcolata(kvp.Value.id))
 
-                                Case E_TIPO_STRUTTURA.E_FINESTRA
+                                Case E_TIPO_STRUTTURA.FINESTRA
                                     Lista_Finestre.Add(Stampa_Finestra(kvp.Value.id))
 
-                                Case E_TIPO_STRUTTURA.E_TERRA
+                                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                                     Lista_VsTerreno.Add(Stampa_StrutturaVersoTerreno(kvp.Value.id))
 
-                                Case E_TIPO_STRUTTURA.E_PONTE_TERMICO
+                                Case E_TIPO_STRUTTURA.PONTE
                                     Lista_Ponti.Add(Stampa_PontiTermici(kvp.Value.id))
                             End Select
                             pre_Stato = kvp.Value.Nome
@@ -223,7 +223,7 @@ Public Class clStampaStrutture
                     End If
                     ' Only window structures are printed. Each one also prints its glazing
                     ' materials through Stampa_Finestra.
-                    If kvp.Value.Tipo = E_TIPO_STRUTTURA.E_FINESTRA Then
+                    If kvp.Value.Tipo = E_TIPO_STRUTTURA.FINESTRA Then
                         Lista.Add(Stampa_Finestra(kvp.Value.id))
                         fst.Stato = kvp.Value.Nome
                         fst.Avanza(1)
@@ -341,7 +341,7 @@ Public Class clStampaStrutture
 
                     ' Only precalculated structures are printed, each into its own file, then all
                     ' are merged.
-                    If kvp.Value.Tipo = E_TIPO_STRUTTURA.E_PRECALCOLATA Then
+                    If kvp.Value.Tipo = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                         Lista.Add(Stampa_Precalcolata(kvp.Value.id))
                         fst.Stato = kvp.Value.Nome
                         fst.Avanza(1)
@@ -462,7 +462,7 @@ Public Class clStampaStrutture
                     End If
                     ' Only ground-contact structures are printed, each into its own file, then all
                     ' are merged.
-                    If kvp.Value.Tipo = E_TIPO_STRUTTURA.E_TERRA Then
+                    If kvp.Value.Tipo = E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
                         Lista.Add(Stampa_StrutturaVersoTerreno(kvp.Value.id))
                         fst.Stato = kvp.Value.Nome
                         fst.Avanza(1)
@@ -564,7 +564,7 @@ Public Class clStampaStrutture
                     ' Both the opaque subtype and the structure type must match, so air-layer
                     ' opaque structures of the requested subtype are included too.
                     If kvp.Value.TipoOpaca = tipoopaca Then
-                        If kvp.Value.Tipo = E_TIPO_STRUTTURA.E_OPACA OrElse kvp.Value.Tipo = E_TIPO_STRUTTURA.E_OPACA_ARIA Then
+                        If kvp.Value.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA OrElse kvp.Value.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
                             Lista.Add(Stampa_Opaca(kvp.Value.id))
                         End If
                     End If
