@@ -128,4 +128,16 @@ Public Class CertTests
         Assert.Equal("05012345", r.datiAttestato.codiceIdentificativo)
         Assert.Equal(APEV12.typeClasseEnergeticaClasseEnergetica.D, r.prestazioneGlobale.prestazioneEnergeticaGlobale.classificazione.classeEnergetica)
     End Sub
+    ' CasaClima Open: the project's export file (root casaclimaopen) is saved and loaded back by the program's own Salva/Carica.
+    <Fact>
+    Public Sub CasaClima_SalvaECarica()
+        Dim f = Path.Combine(Path.GetTempPath(), "certtest_" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim c As New CASACLIMA.clCASACLIMA
+        c.datiOggetto.su = 120.5
+        c.Salva(f)
+        Assert.Contains("<casaclimaopen", File.ReadAllText(f))
+        Dim r As New CASACLIMA.clCASACLIMA
+        r.Carica(f)
+        Assert.Equal(120.5, r.datiOggetto.su)
+    End Sub
 End Class

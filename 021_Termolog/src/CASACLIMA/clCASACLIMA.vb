@@ -142,6 +142,8 @@ Namespace CASACLIMA
             reader = New XmlTextReader(nostreamReader)
             ' With no resolver, external entities and DTDs referenced by the file are not fetched.
             reader.XmlResolver = Nothing
+            reader.WhitespaceHandling = WhitespaceHandling.None
+            reader.MoveToContent()
             Me.ReadXml(reader)
             reader.Close()
             nostreamReader.Close()
