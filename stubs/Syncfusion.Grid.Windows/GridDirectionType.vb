@@ -21,5 +21,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         _Next = 15
         ' named by 021's structure panels
         NextCellInRow = 16
+        Tab = 17
+        ' named by 021 (the diagnosis fuel grid)
+        NotDefined = 18
     End Enum
 End Namespace

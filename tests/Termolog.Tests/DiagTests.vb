@@ -94,4 +94,99 @@ Public Class DiagTests
             Assert.Equal("Totale", CType(tab.TabPages(1).Controls(0), Syncfusion.Windows.Forms.Grid.GridControl)(1, 2).Text)
         End Using
     End Sub
+    <Fact> Sub Cruscotto_una_riga_per_scenario_colonne_al_loro_posto_anche_senza_classe()
+        ClGlobal.prog = New clProgetto
+        Dim scenari As New TERMOLOG.Archivi.Certificazione.Scenari("", "")
+        scenari.Add(New TERMOLOG.Archivi.Certificazione.Scenario("s1", "") With {.Descrizione = "Cappotto", .Costo = 1000, .CostoDif = 250, .CO2_1 = 200, .CO2_2 = 150, .ClasseGLOBALE2 = "", .Note = "n1"})
+        scenari.Add(New TERMOLOG.Archivi.Certificazione.Scenario("s2", "") With {.Descrizione = "Da prezzario", .PrecalcolatoPerVAN = True, .CostoDif = 99})
+        Using c As New Termolog.ctrConfronta_DashBoard With {.Scenari = scenari, .SpesaBollette = 1000, .Mostra_15459 = True}
+            c.New_Load()
+            Dim g = Campo(Of Syncfusion.Windows.Forms.Grid.GridControl)(c, "gridRisultati")
+            Dim riga = Function(nome As String) Enumerable.Range(1, 12).Select(Function(k) g(Enumerable.Range(1, g.RowCount).First(Function(r) g(r, 1).Text = nome), k).Text).ToArray()
+            ' Cappotto: costo, risparmio, EPgl, classe (none), CO2 -25%, ..., risparmio sul 25% della bolletta, note
+            Dim r2 = riga("Cappotto")
+            Assert.Equal("", r2(4))
+            Assert.Equal((-25.0).ToString("N2"), r2(5))
+            Assert.Equal((25.0).ToString("N2"), r2(10))
+            Assert.Equal("n1", r2(11))
+            ' The precalculated one: blank costs, "-" for the payback, no saving on the bill.
+            Dim r3 = riga("Da prezzario")
+            Assert.Equal("-", r3(7))
+            Assert.Equal((0.0).ToString("N2"), r3(10))
+        End Using
+    End Sub
+    <Fact> Sub VAN_spesa_anno_per_anno_dello_stato_di_fatto_e_dell_intervento()
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim sc As New TERMOLOG.Archivi.Certificazione.Scenario("van", "") With {.Costo1 = 1000, .Costo2 = 600, .Costo = 3000}
+        Using c As New Termolog.ctrVAN With {.Scenario = sc}
+            c.AnniAmmortamento = 5
+            c.Incentivo = 50
+            c.PercCombustibile = 0
+            c.RisultatiSpesa()
+            Dim g = Campo(Of Syncfusion.Windows.Forms.Grid.GridControl)(c, "gridRis")
+            ' rows: 2 fuel of the actual state, 5 fuel after, 6 instalments, 7 tax recovery, 8 expense; columns 5.. years 1..
+            Assert.Equal((1000.0).ToString("N2"), g(2, 5).Text)
+            Assert.Equal((600.0).ToString("N2"), g(6, 5).Text)
+            Assert.Equal((0.0).ToString("N2"), g(6, 10).Text)
+            Assert.Equal((150.0).ToString("N2"), g(7, 14).Text)
+            Assert.Equal((1050.0).ToString("N2"), g(8, 5).Text)
+            Assert.Equal((450.0).ToString("N2"), g(8, 10).Text)
+        End Using
+    End Sub
+    <Fact> Sub Inventario_consumi_per_servizio_sulla_superficie_utile()
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim gas As New TERMOLOG.Archivi.DIAGNOSI.clBollette
+        gas.Add(New TERMOLOG.Archivi.DIAGNOSI.clBolletta With {.Dal = #1/1/2023#, .Al = #12/31/2023#, .Consumo1 = 1000, .PercRISC = 70, .PercACS = 30})
+        ' an excluded bill does not count
+        gas.Add(New TERMOLOG.Archivi.DIAGNOSI.clBolletta With {.Dal = #1/1/2024#, .Al = #12/31/2024#, .Consumo1 = 5000, .PercRISC = 100, .Esclusa = True})
+        Using c As New Termolog.ctrInventarioEnergetico With {.SupUtile = 100}
+            c.DizionarioBollette = New Dictionary(Of String, TERMOLOG.Archivi.DIAGNOSI.clBollette) From {{"Metano", gas}}
+            c.DizionarioBollettePerCategoria = New Dictionary(Of clCombustibile.E_CATEGORIA, TERMOLOG.Archivi.DIAGNOSI.clBollette) From {{clCombustibile.E_CATEGORIA.Gas_naturale, gas}}
+            c.New_Load()
+            Dim indi = Campo(Of Termolog.ctrIndicatoreConsumoEffettivo)(c, "CtrIndicatoreConsumoEffettivo1")
+            Assert.True(indi.H)
+            Assert.Equal(7.0, indi.Hind, 6)
+            Assert.Equal(3.0, indi.Wind, 6)
+            Assert.False(indi.C)
+        End Using
+    End Sub
+    <Fact> Sub Questionario_del_computo_sezioni_e_domande_dal_foglio()
+        Dim nome = IO.Path.Combine(IO.Path.GetTempPath(), "diag_" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Using engine As New Syncfusion.XlsIO.ExcelEngine()
+            Dim wb = engine.Excel.Workbooks.Create(2)
+            Dim ws = wb.Worksheets(0)
+            ws(1, 1).Text = "Sezione"
+            ws(2, 1).Text = "S1" : ws(2, 4).Text = "Pareti"
+            ws(3, 2).Text = "Q1" : ws(3, 4).Text = "Spessore" : ws(3, 5).Text = "Text/Combo" : ws(3, 10).Text = "Prezzo massimo"
+            ws(4, 2).Text = "Q2" : ws(4, 4).Text = "Ponteggio" : ws(4, 5).Text = "check" : ws(4, 10).Text = "1"
+            wb.Worksheets(1)(1, 1).Text = "Direttiva"
+            wb.SaveAs(nome)
+        End Using
+        Dim q As New Termolog.clQuestionarioComputo
+        q.carica(nome)
+        Dim sez = q.sezioni.Single()
+        Assert.Equal("Pareti", sez.descrizione)
+        Assert.Equal(Termolog.clDomandaComputo.E_tipoDomanda.TESTO Or Termolog.clDomandaComputo.E_tipoDomanda.COMBO, sez.domande(0).tipo)
+        Assert.Equal("Prezzo massimo", sez.domande(0).testoTooltip)
+        Assert.Equal(Termolog.clDomandaComputo.E_tipoDomanda.CHECK, sez.domande(1).tipo)
+        Assert.True(sez.domande(1).isMite)
+        Assert.Equal("", sez.domande(1).testoTooltip)
+        Assert.Empty(q.direttive)
+    End Sub
+    <Fact> Sub Opzioni_del_confronto_registrano_la_cartella_delle_strutture()
+        Dim prima = TERMOLOG.Strumenti.Programma.Get_PercorsoStruttureConfronta()
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "strutture_confronto")
+        Try
+            Using f As New Termolog.frmConfronta_Opzioni
+                f.Show()
+                Application.DoEvents()
+                Campo(Of Control)(f, "txtPercorso").Text = cartella
+                Campo(Of Button)(f, "OK_Button").PerformClick()
+                Assert.Equal(DialogResult.OK, f.DialogResult)
+            End Using
+            Assert.Equal(cartella, TERMOLOG.Strumenti.Programma.Get_PercorsoStruttureConfronta())
+        Finally
+            TERMOLOG.Strumenti.Programma.Set_PercorsoStruttureConfronta(prima)
+        End Try
+    End Sub
 End Class
