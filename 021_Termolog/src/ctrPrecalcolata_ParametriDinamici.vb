@@ -26,27 +26,27 @@ Public Class ctrPrecalcolata_ParametriDinamici
     Public Classe As Archivi.Elementi.Base.E_CLASS2
 
     Private Sub btnCalcolaRC_Interna_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_Interna.Click
-        Classe = Archivi.Elementi.Base.E_CLASS2.CLS_I
+        Classe = Archivi.Elementi.Base.E_CLASS2.CLASSI_I
         RaiseEvent Calcola(Me, New EventArgs())
     End Sub
 
     Private Sub btnCalcolaRC_esterna_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_esterna.Click
-        Classe = Archivi.Elementi.Base.E_CLASS2.CLS_E
+        Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_E
         RaiseEvent Calcola(Me, New EventArgs())
     End Sub
 
     Private Sub btnCalcolaRC_distribuita_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_distribuita.Click
-        Classe = Archivi.Elementi.Base.E_CLASS2.CLS_D
+        Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_D
         RaiseEvent Calcola(Me, New EventArgs())
     End Sub
 
     Private Sub btnCalcolaRC_centrale_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_centrale.Click
-        Classe = Archivi.Elementi.Base.E_CLASS2.CLS_M
+        Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_M
         RaiseEvent Calcola(Me, New EventArgs())
     End Sub
 
     Private Sub btnCalcolaRC_ie_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_ie.Click
-        Classe = Archivi.Elementi.Base.E_CLASS2.CLS_IE
+        Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_IE
         RaiseEvent Calcola(Me, New EventArgs())
     End Sub
 

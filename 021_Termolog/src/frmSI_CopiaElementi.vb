@@ -328,7 +328,7 @@ Partial Public Class frmSI_CopiaElementi
                                 ' recomputes the terminal with them.
                                 new_TermH.T_mandata = Ramificazione_H_Target.Teta_f_des
                                 new_TermH.T_ritorno = Ramificazione_H_Target.Teta_r_des
-                                new_TermH.Calcola(ClGlobal.E_SERVIZIO.riscaldamento, zona.TempIntRiscaldamento)
+                                new_TermH.Calcola(ClGlobal.E_SERVIZIO.H, zona.TempIntRiscaldamento)
                                 zona.Ramificazioni_H(i).coll_TerminaliEmissione.Add(new_TermH)
                             Next
                             ' Prima di uscire dal ciclo eseguiamo la verifica dei fi.
@@ -358,7 +358,7 @@ Partial Public Class frmSI_CopiaElementi
                                 new_TermH.GUID = System.Guid.NewGuid.ToString
                                 new_TermH.T_mandata = Ramificazione_H_Target.Teta_f_des
                                 new_TermH.T_ritorno = Ramificazione_H_Target.Teta_r_des
-                                new_TermH.Calcola(ClGlobal.E_SERVIZIO.riscaldamento, zona.TempIntRiscaldamento)
+                                new_TermH.Calcola(ClGlobal.E_SERVIZIO.H, zona.TempIntRiscaldamento)
                                 zona.Ramificazioni_H(i).coll_TerminaliEmissione.Add(new_TermH)
                             Next
                             ' Prima di uscire dal ciclo eseguiamo la verifica dei fi.
@@ -405,7 +405,7 @@ Partial Public Class frmSI_CopiaElementi
                                 ' Cooling targets are computed for the climatizzazione service at
                                 ' the zone's cooling internal temperature, whichever radio picked
                                 ' the source.
-                                new_TermC.Calcola(ClGlobal.E_SERVIZIO.climatizzazione, zona.TempIntRaffrescamento)
+                                new_TermC.Calcola(ClGlobal.E_SERVIZIO.C, zona.TempIntRaffrescamento)
                                 zona.Ramificazioni_C(i).coll_TerminaliEmissione.Add(new_TermC)
                             Next
                             ' Prima di uscire dal ciclo eseguiamo la verifica dei fi.
@@ -426,7 +426,7 @@ Partial Public Class frmSI_CopiaElementi
                                 new_TermC.GUID = System.Guid.NewGuid.ToString
                                 new_TermC.T_mandata = Ramificazione_C_Target.Teta_f_des
                                 new_TermC.T_ritorno = Ramificazione_C_Target.Teta_r_des
-                                new_TermC.Calcola(ClGlobal.E_SERVIZIO.climatizzazione, zona.TempIntRaffrescamento)
+                                new_TermC.Calcola(ClGlobal.E_SERVIZIO.C, zona.TempIntRaffrescamento)
                                 zona.Ramificazioni_C(i).coll_TerminaliEmissione.Add(new_TermC)
                             Next
                             ' Prima di uscire dal ciclo eseguiamo la verifica dei fi.

@@ -73,10 +73,10 @@ Public Class frmWizard_Impianto_New
         Me.CtrImpianto_Wizard1.NonEliminareInterventi = Calcola
 
         ' Every heating, cooling and hot-water page starts from the project's construction year.
-        CtrImpianto_Wizard1.CtrImpianto_Wizard_H1.txtAnnoH.Text = TERMOLOG.Archivi.prog.AnnoCostruzione
-        CtrImpianto_Wizard1.CtrImpianto_Wizard_H2.txtAnnoH.Text = TERMOLOG.Archivi.prog.AnnoCostruzione
-        CtrImpianto_Wizard1.CtrImpianto_Wizard_C1.txtAnnoC.Text = TERMOLOG.Archivi.prog.AnnoCostruzione
-        CtrImpianto_Wizard1.CtrImpianto_Wizard_W1.txtAnnoW.Text = TERMOLOG.Archivi.prog.AnnoCostruzione
+        CtrImpianto_Wizard1.CtrImpianto_Wizard_H1.txtAnnoH.Text = TERMOLOG.Archivi.ClGlobal.prog.AnnoCostruzione
+        CtrImpianto_Wizard1.CtrImpianto_Wizard_H2.txtAnnoH.Text = TERMOLOG.Archivi.ClGlobal.prog.AnnoCostruzione
+        CtrImpianto_Wizard1.CtrImpianto_Wizard_C1.txtAnnoC.Text = TERMOLOG.Archivi.ClGlobal.prog.AnnoCostruzione
+        CtrImpianto_Wizard1.CtrImpianto_Wizard_W1.txtAnnoW.Text = TERMOLOG.Archivi.ClGlobal.prog.AnnoCostruzione
 
         ' In calculation mode the exclude options and the system tips are hidden.
         If Calcola Then
