@@ -35,6 +35,8 @@ Public Class clApportoSolare
         AGGETTO_VERTICALE_SINISTRO = 2
         AGGETTO_VERTICALE_DESTRO = 3
         ALBERO = 4
+        ' named by 021's overhang panel: the external obstruction of a photovoltaic field
+        OstruzioneEsternaPV = 5
     End Enum
 
 #Region "Proprieta"

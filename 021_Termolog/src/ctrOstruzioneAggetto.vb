@@ -92,7 +92,7 @@ Public Class ctrOstruzioneAggetto
 
         If Not Aggetto Is Nothing Then
             Select Case Aggetto.tipoAggetto
-                Case CLS.e_TIPOAGGETTO.OstruzioneEsterna, CLS.e_TIPOAGGETTO.OstruzioneEsternaPV
+                Case CLS.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, CLS.e_TIPOAGGETTO.OstruzioneEsternaPV
                     PictureOstruzioneEsterna.Visible = True
                     ' "N2" gives two decimals with culture-dependent separators, for example
                     ' 1234.5 becomes "1.234,50" under Italian settings.
@@ -108,19 +108,19 @@ Public Class ctrOstruzioneAggetto
 
                     lblUMOstruzioneEsterna_Angolo.Visible = Not (Aggetto.OstruzioneEsterna_d > 0)
 
-                Case CLS.e_TIPOAGGETTO.AggettoOrizzontale
+                Case CLS.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                     PictureAggettoOrizzontale.Visible = True
                     txtAggettoOrizzontale_a.Text = Aggetto.AggettoOrizzontale_a.ToString("N2")
                     txtAggettoOrizzontale_b.Text = Aggetto.AggettoOrizzontale_b.ToString("N2")
                     txtAggettoOrizzontale_H.Text = Aggetto.AggettoOrizzontale_H.ToString("N2")
 
-                Case CLS.e_TIPOAGGETTO.AggettoVerticale_SX
+                Case CLS.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                     PictureAggettoVerticale_SX.Visible = True
                     txtAggettoVerticale_SX_B.Text = Aggetto.AggettoVerticale_B.ToString("N2")
                     txtAggettoVerticale_SX_c.Text = Aggetto.AggettoVerticale_c.ToString("N2")
                     txtAggettoVerticale_SX_d.Text = Aggetto.AggettoVerticale_d.ToString("N2")
 
-                Case CLS.e_TIPOAGGETTO.AggettoVerticale_DX
+                Case CLS.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
                     PictureAggettoVerticale_DX.Visible = True
                     txtAggettoVerticale_DX_B.Text = Aggetto.AggettoVerticale_B.ToString("N2")
                     txtAggettoVerticale_DX_c.Text = Aggetto.AggettoVerticale_c.ToString("N2")
@@ -130,7 +130,7 @@ Public Class ctrOstruzioneAggetto
         Else
 
             Select Case Apporto.tipoApporto
-                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OstruzioneEsterna, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OstruzioneEsternaPV
+                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OstruzioneEsternaPV
                     PictureOstruzioneEsterna.Visible = True
                     txtOstruzioneEsterna_d.Visible = (Apporto.OstruzioneEsterna_d > 0)
                     txtOstruzioneEsterna_h.Visible = (Apporto.OstruzioneEsterna_d > 0)
@@ -146,7 +146,7 @@ Public Class ctrOstruzioneAggetto
                     ' The h unit label follows h itself, while the h field follows d.
                     lblUMOstruzioneEsterna_h.Visible = (Apporto.OstruzioneEsterna_h > 0)
 
-                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                     PictureAggettoOrizzontale.Visible = True
                     ' A positive a selects the drawing that includes the window, and the a field
                     ' is hidden otherwise.
@@ -165,7 +165,7 @@ Public Class ctrOstruzioneAggetto
                     lblUMAggettoOrizzontale_H.Visible = txtAggettoOrizzontale_H.Visible
                     lblUMAggettoOrizzontale_b.Visible = txtAggettoOrizzontale_b.Visible
 
-                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale_SX
+                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                     PictureAggettoVerticale_SX.Visible = True
                     ' A positive c selects the drawing that includes the window, and c's field and
                     ' label are hidden otherwise.
@@ -183,7 +183,7 @@ Public Class ctrOstruzioneAggetto
                     lblUMAggettoVerticale_SX_B.Visible = txtAggettoVerticale_SX_B.Visible
                     lblUMAggettoVerticale_SX_d.Visible = txtAggettoVerticale_SX_d.Visible
 
-                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale_DX
+                Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                     PictureAggettoVerticale_DX.Visible = True
                     If Apporto.AggettoVerticale_c > 0 Then
                         PictureAggettoVerticale_DX.BackgroundImage = My.Resources.vert_finestra_dx

@@ -145,4 +145,22 @@ Public Class InvolucroTests
         End Using
     End Sub
 
+    ' The overhang/obstruction panel of a window shows the picture of the kind; for an external obstruction it
+    ' offers the angle only when no distance is given, and distance and height otherwise.
+    <Fact>
+    Public Sub OstruzioneAggetto_AngoloSoloSenzaDistanza()
+        Using pannello As New Termolog.ctrOstruzioneAggetto
+            pannello.Aggetto = New TERMOLOG.Archivi.Edificio.clAggetto With {.tipoAggetto = TERMOLOG.Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, .OstruzioneEsterna_Angolo = 20}
+            pannello.New_Load()
+            Assert.True(Campo(Of PictureBox)(pannello, "PictureOstruzioneEsterna").Visible)
+            Assert.False(Campo(Of PictureBox)(pannello, "PictureAggettoOrizzontale").Visible)
+            Assert.True(Campo(Of Control)(pannello, "txtOstruzioneEsterna_Angolo").Visible)
+            Assert.False(Campo(Of Control)(pannello, "txtOstruzioneEsterna_d").Visible)
+            pannello.Aggetto.OstruzioneEsterna_d = 6
+            pannello.New_Load()
+            Assert.False(Campo(Of Control)(pannello, "txtOstruzioneEsterna_Angolo").Visible)
+            Assert.True(Campo(Of Control)(pannello, "txtOstruzioneEsterna_h").Visible)
+        End Using
+    End Sub
+
 End Class

@@ -127,6 +127,8 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             AGGETTO_VERTICALE_SINISTRO = 3
             AGGETTO_VERTICALE_DESTRO = 4
             ALBERO = 5
+            ' named by 021's overhang panel: the external obstruction of a photovoltaic field
+            OstruzioneEsternaPV = 6
         End Enum
 
         Public Id As Integer = 0
