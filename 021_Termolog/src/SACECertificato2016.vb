@@ -11,7 +11,7 @@ Imports TERMOLOG.Archivi.Edificio
 ''' <remarks></remarks>
 Partial Public Class SACECertificato2016
 
-	Private UIImpianto As Edificio.UnitàImmobiliare
+	Private UIImpianto As Archivi.Edificio.UnitàImmobiliare
 
 
 	Private listaramH As New cl_Collezione_Ramificazioni_H
@@ -83,9 +83,9 @@ Partial Public Class SACECertificato2016
 	Private foldertemp As String
 	Private GUID_UI As String = ""
 
-	Dim ed As Edificio.Edificio
+	Dim ed As Archivi.Edificio.Edificio
 	Dim nomeFile As String = ""
-	Dim ui As Edificio.UnitàImmobiliare
+	Dim ui As Archivi.Edificio.UnitàImmobiliare
 	Dim prg As clProgetto
 	Dim cnn As New SqlCeConnection()
 
@@ -100,9 +100,9 @@ Partial Public Class SACECertificato2016
 	Private CentraliDellaUnità_W As New Dictionary(Of String, Archivi.cl_CentraleTermica) 'Key=ID centrale termica wc
 	Private CentraliDellaUnità_C As New Dictionary(Of String, Archivi.cl_CentraleTermica) 'Key=ID centrale termica raffrescamento
 
-	Private ZoneRiscaldate As Edificio.clCollezione_ZoneRiscaldate
-	Private ZoneRiscaldateCalcolate As Edificio.clCollezione_ZoneRiscaldate
-	Private ZoneRiscaldateReali As Edificio.clCollezione_ZoneRiscaldate
+	Private ZoneRiscaldate As Archivi.Edificio.clCollezione_ZoneRiscaldate
+	Private ZoneRiscaldateCalcolate As Archivi.Edificio.clCollezione_ZoneRiscaldate
+	Private ZoneRiscaldateReali As Archivi.Edificio.clCollezione_ZoneRiscaldate
 
 	Private FattoriRiproporzionamento As Dictionary(Of String, Double)
 
@@ -360,7 +360,7 @@ Partial Public Class SACECertificato2016
 	End Property
 
 
-	Sub New(ByVal _Edificio As Edificio.Edificio, ByVal _GUID As String, ByVal _foldertemp As String, ByVal _progettocorrente As clProgetto, Optional ByVal _intero As Boolean = False)
+	Sub New(ByVal _Edificio As Archivi.Edificio.Edificio, ByVal _GUID As String, ByVal _foldertemp As String, ByVal _progettocorrente As clProgetto, Optional ByVal _intero As Boolean = False)
 
 		' These values are only stored here; an empty _GUID makes the export check use the first
 		' unit of the building.
