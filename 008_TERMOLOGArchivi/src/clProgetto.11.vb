@@ -167,6 +167,14 @@ Partial Public Class clProgetto
         NAEVLARIX
         LOMBARDIA
         NormaUNI_TS_11300_2014
+        ' the generator methods of the CENED+ results 021's clSalvataggio_DettagliImpianto_2013 reads back (gas: complete,
+        ' efficiencies, losses; biomass: POST ...), which none of the methods above stands for
+        METODO_DI_CALCOLO_COMPLETO = 7
+        METODO_DI_CALCOLO_RENDIMENTI = 8
+        METODO_DI_CALCOLO_PERDITE = 9
+        POST = 10
+        POST_RENDIMENTO = 11
+        POST_GENERATORE = 12
     End Enum
 
 

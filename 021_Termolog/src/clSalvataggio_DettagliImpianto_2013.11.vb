@@ -31,7 +31,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
             ' Biomass electric generators take their hot-water figures only from this file.
             ' Every other electric generator is excluded here and read only from
             ' EffettoJoule3Generatore.csv, so no generator gets entries from both files.
-            If generatoreEE_XML.cmbTipoGeneratore = TERMOLOG.Archivi.clGeneratore_EnergiaElettrica.TIPO_GENERATORE_ENERGIA_ELETTRICA.A_BIOMASSA Then
+            If generatoreEE_XML.cmbTipoGeneratore = TERMOLOG.Archivi.clGeneratore_EnergiaElettrica.E_TIPO_GENERATORE.BOLLITORE Then
               Dim generatoreCalcolo As New TERMOLOG.Archivi.clGeneratore_Calcolo_2013(Generatore.ID)
               generatoreCalcolo.outW.Qgn_out = GetValori(dt, generatoreXML.IDGruppo_Cened, generatoreXML.ID_Cened, True, "qw_g_out")
 
@@ -73,7 +73,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
           generatoreXML = CentraleTermica.generatori_XML.FindByGUID_XML(Generatore.GUID_XML)
           If generatoreXML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA AndAlso (generatoreXML.Serve_H OrElse generatoreXML.Serve_W) Then
             Dim generatoreEE_XML As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica = generatoreXML
-            If Not generatoreEE_XML.cmbTipoGeneratore = TERMOLOG.Archivi.clGeneratore_EnergiaElettrica.TIPO_GENERATORE_ENERGIA_ELETTRICA.A_BIOMASSA Then
+            If Not generatoreEE_XML.cmbTipoGeneratore = TERMOLOG.Archivi.clGeneratore_EnergiaElettrica.E_TIPO_GENERATORE.BOLLITORE Then
               Dim generatoreCalcolo As New TERMOLOG.Archivi.clGeneratore_Calcolo_2013(Generatore.ID)
               If generatoreXML.Serve_H Then
                 ' Group-level columns are looked up with an empty generator ID, while Fc_gn on

@@ -322,7 +322,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         If report.valoriIntermedi.risultatiImpianto Is Nothing Then Exit Sub
 
         For indCT = 0 To report.valoriIntermedi.risultatiImpianto.centraliTermiche.Count - 1
-            Dim CentraleCENED As CENED_2_0_Report.risultatiCentraleTermicaType = report.valoriIntermedi.risultatiImpianto.centraliTermiche(indCT)
+            Dim CentraleCENED As CENED_2_0.risultatiCentraleTermicaType = report.valoriIntermedi.risultatiImpianto.centraliTermiche(indCT)
             Dim central = CentraliTermiche.Find_By_IDCened(CentraleCENED.id)
             ' Thermal plants in the report that have no local plant with the same ID are ignored.
             If central Is Nothing Then Continue For

@@ -104,7 +104,7 @@ Public Class clSalvataggio_DettagliImpianto_Orario
     ''' </summary>
     Sub MettiDaParteRisultati(ByVal istanza11300 As cl11300, ByRef motoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016, ByVal TimeStep As Integer)
         On Error Resume Next
-        Me.MettiDaParteRisultati(istanza11300)
+        MyBase.MettiDaParteRisultati(istanza11300)
 
         If motoreOrario Is Nothing Then Exit Sub
         ' TimeStep must be a valid index into output_t, otherwise nothing hourly is written.
