@@ -51,6 +51,22 @@ Public Class PonteTests
         End Using
     End Sub
 
+    <Fact> Sub Dettagli_di_impianto_del_calcolo_salvati_e_ricaricati()
+        Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(d)
+        Dim salva As New Termolog.clSalvataggio_DettagliImpianto_2013(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False, False, "", Nothing, Nothing, d)
+        salva.SistemiImpiantistici_H = New cl_Collezione_SistemaImpiantistico_H
+        salva.SistemiImpiantistici_H.Add(New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico) With {.Nome = "Radiatori", .Codice = "SI1"})
+        salva.SalvaXML()
+        Assert.True(IO.File.Exists(IO.Path.Combine(d, "DettagliCalcolo_0_.xml")))
+
+        Dim carica As New Termolog.clSalvataggio_DettagliImpianto_2013(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False, False, "", Nothing, Nothing, d)
+        Assert.True(carica.CaricaDaXML())
+        Dim si = carica.SistemiImpiantistici_H.Cast(Of cl_SistemaImpiantistico_H).Single()
+        Assert.Equal("Radiatori", si.Nome)
+        Assert.Equal("SI1", si.Codice)
+    End Sub
+
     <Fact> Sub Risultati_del_calcolo_di_progetto_salvati_e_ricaricati_per_unita_immobiliare()
         Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(d)
