@@ -60,4 +60,13 @@ Partial Public Class ClGestioneAbi32
         End Using
     End Sub
 
+    ''' <summary>Scadenza della licenza letta (confermata dal server come in LeggiRegistry); senza licenza valida Date.MinValue.</summary>
+    Public ReadOnly Property datascadenza As Date
+        Get
+            If licenza = "" Then Return Date.MinValue
+            Dim r As cl_Record = Soft_Activate.Valida(fingerPrint, licenza, True)
+            Return If(r Is Nothing, Date.MinValue, r.scadenza)
+        End Get
+    End Property
+
 End Class

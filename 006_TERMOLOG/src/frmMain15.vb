@@ -1,4 +1,4 @@
-Imports Obrerel.Abilitazione32
+﻿Imports Obrerel.Abilitazione32
 Imports System.IO
 Imports System.Text
 Imports TERMOLOG.frm_Ponte2
@@ -28,7 +28,7 @@ Public Class frmMain15
     Private Const nomeZIP As String = "TERMOLOG_15_UPDATE.zip"
 #End Region
 #Region "Dichiarazioni"
-    Private SuperTooltip As New ToolTip
+    Private SuperTooltip As New System.Windows.Forms.ToolTip
     Private WithEvents ctrMain As ctrMain
     Private WithEvents ctrSpot As LibraryEvidenzia.ctrSpotLight
     Private WithEvents WorkerAbilitazione As ComponentModel.BackgroundWorker
@@ -171,7 +171,7 @@ Public Class frmMain15
         If File.Exists(NomeFileUpdatePlugin) Then
             File.Delete(NomeFileUpdatePlugin)
         End If
-        WriteChiusura()
+        LogWriter.Log.WriteChiusura()
 
 
         If WorkerUtente IsNot Nothing AndAlso WorkerUtente.IsBusy AndAlso Not WorkerUtente.CancellationPending Then
@@ -215,7 +215,7 @@ Public Class frmMain15
 
         'AVVIO FILES PASSATI
         If My.Application.CommandLineArgs.Count > 0 Then
-            WriteMessage("MAIN: Evento Shown, apertura file [" & My.Application.CommandLineArgs(0) & "]", TraceEventType.Information)
+            LogWriter.Log.WriteMessage("MAIN: Evento Shown, apertura file [" & My.Application.CommandLineArgs(0) & "]", TraceEventType.Information)
             If Not IsProva() Then
                 IO_ApriFileDaNome(My.Application.CommandLineArgs(0), True)
                 Me.SendToBack()
@@ -297,7 +297,7 @@ Public Class frmMain15
 
         'evento all'avvio del programma in worker asincrono
         'test picco di database
-        If TestaArchivioSDF(Nome_db) = False Then WriteMessage("MAIN: ARCHIVIO GENERALE KO! l'archivio risulta non leggibile", TraceEventType.Error)
+        If TestaArchivioSDF(Nome_db) = False Then LogWriter.Log.WriteMessage("MAIN: ARCHIVIO GENERALE KO! l'archivio risulta non leggibile", TraceEventType.Error)
 
         WorkerPulizia = New ComponentModel.BackgroundWorker()
         WorkerPulizia.RunWorkerAsync()
@@ -427,7 +427,7 @@ Public Class frmMain15
             APRI.CheckFileExists = True
             APRI.CheckPathExists = True
             If APRI.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                WriteMessage("MAIN: CommonDialog, apertura file [" & APRI.FileName & "]", TraceEventType.Information)
+                LogWriter.Log.WriteMessage("MAIN: CommonDialog, apertura file [" & APRI.FileName & "]", TraceEventType.Information)
                 IO_ApriFileDaNome(APRI.FileName, True)
             End If
             APRI.Dispose()
@@ -468,7 +468,7 @@ Public Class frmMain15
         If WorkerUtente.IsBusy AndAlso Not WorkerUtente.CancellationPending Then
             WorkerUtente.CancelAsync()
         End If
-        Using OPZ As New frmImpostazioniGenerali(E_TAB.TAB_progetto)
+        Using OPZ As New frmImpostazioniGenerali(E_TAB.Calcolo)
             OPZ.ShowDialog(Me)
         End Using
         WorkerUtente.RunWorkerAsync()
@@ -670,7 +670,7 @@ Public Class frmMain15
     End Sub
     'CAMINETTI LOGICAL TOOL
     Private Sub ctrMain_AvviaToolCamino() Handles ctrMain.AvviaToolCamino
-        home_AvviaTool(LogicalTool.Main.ToolType.CAMINI)
+        home_AvviaTool(LogicalTool.Main.ToolType.Camino)
     End Sub
 #End Region
 #End Region
@@ -839,9 +839,9 @@ Public Class frmMain15
                     AggiornaProgressDownload(e.Job.Progress)
                     Exit Try
             End Select
-            WriteMessage("Stato autoupdate: " & e.Job.State.ToString(), "JobAutoupdate", "Autoupdate", System.Diagnostics.TraceEventType.Information)
+            LogWriter.Log.WriteMessage("Stato autoupdate: " & e.Job.State.ToString(), "JobAutoupdate", "Autoupdate", System.Diagnostics.TraceEventType.Information)
         Catch ex As Exception
-            WriteException(ex)
+            LogWriter.Log.WriteException(ex)
         End Try
     End Sub
     Private Sub JobAutoupdate_Transferred(sender As Object, e As Vanara.IO.BackgroundCopyJobEventArgs)
@@ -861,14 +861,14 @@ Public Class frmMain15
             MostraPromemoriaAutoupdate()
 
         Catch ex As Exception
-            WriteException(ex)
+            LogWriter.Log.WriteException(ex)
         End Try
     End Sub
     Private Sub JobAutoupdate_Error(sender As Object, e As Vanara.IO.BackgroundCopyJobEventArgs)
         '-----------------------------------------------------------------
         Try
             If e.Job Is Nothing Then Exit Sub
-            WriteMessage("Code: " & e.Job.LastError.ErrorCode.ToString() & " - " & e.Job.LastError.Message, "JobAutoupdate", "Autoupdate", System.Diagnostics.TraceEventType.Error)
+            LogWriter.Log.WriteMessage("Code: " & e.Job.LastError.ErrorCode.ToString() & " - " & e.Job.LastError.Message, "JobAutoupdate", "Autoupdate", System.Diagnostics.TraceEventType.Error)
             JobAutoupdate.Cancel()
             JobAutoupdate = Nothing
             EliminaVersioneInDownload()
@@ -878,7 +878,7 @@ Public Class frmMain15
                 Supporto_ScaricaPacchetto(False)
             End If
         Catch ex As Exception
-            WriteException(ex)
+            LogWriter.Log.WriteException(ex)
         End Try
     End Sub
     Private Sub ctrDownload_Sospendi(sender As Object, e As EventArgs) Handles ctrDownload.Sospendi
@@ -1398,9 +1398,9 @@ Public Class frmMain15
             Exit Sub
         End If
 
-        Dim wsLS As New Archivi.it.logical.www.Service1
+        Dim wsLS As New Strumenti.it.logical.www4.Service1
         wsLS.Proxy = Cloud_GetProxy()
-        Dim notifichePresenti As Archivi.it.logical.www.Notifica() = wsLS.Notifiche_GetElenco(WebServiceRalvaLin.clWS.Crittografa(Utente.Email),
+        Dim notifichePresenti As Strumenti.it.logical.www4.Notifica() = wsLS.Notifiche_GetElenco(WebServiceRalvaLin.clWS.Crittografa(Utente.Email),
                                       WebServiceRalvaLin.clWS.Crittografa(Utente.Password),
                                       Now(), "termolog", Abilitazione.CodiceClienteStrong)
         If notifiche Is Nothing Then
@@ -1409,7 +1409,7 @@ Public Class frmMain15
             notifiche = New Archivi.Notifiche(notifichePresenti)
         Else
             'aggiornamento notifiche preesistenti
-            For Each n As Archivi.it.logical.www.Notifica In notifichePresenti
+            For Each n As Strumenti.it.logical.www4.Notifica In notifichePresenti
                 Dim elem As New Archivi.Notifica(n)
                 'ricerca elemento key se non esiste aggiunge
                 If notifiche.Find(elem.Key) Is Nothing Then

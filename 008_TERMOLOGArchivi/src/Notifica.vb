@@ -28,6 +28,9 @@ Public Class Notifica
         Update
         Pubblicità
         Videotutorial
+        ' the event and test notices for which the home window (006 frmMain15) shows its reminder
+        EVENTO = 7
+        TEST = 8
     End Enum
 
     ''' <summary>

@@ -97,6 +97,8 @@ Public Class Statistica
         Impianti_Avvio = TERMOLOG_IMPIANTI
         ' the heat-accounting program's start
         ContabilizzazioneAvvio = TERMOLOG_CONTABILIZZAZIONE
+        ' a tile of the home window's large menu (006 ctrPiastrellaMain)
+        MENU_GRANDE = 64
   End Enum
 
 

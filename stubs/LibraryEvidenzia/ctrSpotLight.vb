@@ -29,6 +29,7 @@ Namespace LibraryEvidenzia
         Public Sub Chiudi()
             Visible = False
             If Parent IsNot Nothing Then Parent.Controls.Remove(Me)
+            RaiseEvent Closed(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
@@ -40,6 +41,18 @@ Namespace LibraryEvidenzia
                     e.Graphics.FillRegion(b, r)
                 End Using
             End Using
+        End Sub
+
+        ' Raised when Chiudi takes the layer away.
+        Public Event Closed As EventHandler
+
+        ' The spot areas given one by one, shown by New_Load().
+        Public Sub Add(spot As SpotLight)
+            _spots.Add(spot)
+        End Sub
+
+        Public Sub New_Load()
+            New_Load(_spots)
         End Sub
     End Class
 End Namespace

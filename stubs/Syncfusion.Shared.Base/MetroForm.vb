@@ -45,5 +45,8 @@ Namespace Syncfusion.Windows.Forms
                 MinimizeBox = value
             End Set
         End Property
+
+        ' The caption images (the caption is the window's own: they are kept, not drawn).
+        Public ReadOnly Property CaptionImages As New CaptionImageCollection
     End Class
 End Namespace

@@ -4,5 +4,7 @@ Namespace Syncfusion.Windows.Forms
         Top
         Middle
         Bottom
+        ' 006's home window names the middle Center
+        Center = 3
     End Enum
 End Namespace

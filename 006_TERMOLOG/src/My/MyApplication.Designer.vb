@@ -22,7 +22,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.TERMOLOG.frmSplash
+            Me.SplashScreen = New Global.TERMOLOG.frmSplash()
         End Sub
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _

@@ -43,7 +43,7 @@ Namespace My
                 ' Missing method or member errors show frmUAC and keep the program running.
                 If TypeOf e.Exception Is MissingMethodException _
                 Or TypeOf e.Exception Is MissingMemberException Then
-                    Dim UACForm As New TERMOLOG.Strumenti.frmUAC(TERMOLOG.Strumenti.frmUAC.E_TIPODIERRORE.NumeroErrore0)
+                    Dim UACForm As New TERMOLOG.Strumenti.frmUAC(TERMOLOG.Strumenti.frmUAC.E_TIPODIERRORE.Crash)
                     UACForm.ShowDialog()
                     e.ExitApplication = False
                 ElseIf TypeOf e.Exception Is System.Configuration.ConfigurationException Then

@@ -15,5 +15,8 @@ Public Enum TipoIntervento
     Acustilog
     Antincendio
     Cic
+    ' the home window's tiles (006 ctrPiastrelleMain: a missing licence marks these two as new)
+    Bypass = 12
+    DotazioneAusiliare = 13
 End Enum
 End Namespace

@@ -1,4 +1,4 @@
-Option Strict On
+﻿Option Strict On
 Option Explicit On
 
 
@@ -1399,6 +1399,53 @@ Namespace My.Resources
             Get
                 Dim obj As Object = ResourceManager.GetObject("wireframe", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        ' images the home window and its tiles read (blank placeholders in Resources.resx)
+        Friend ReadOnly Property Prova_Footer() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Prova_Footer", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Arrow_right() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Arrow_right", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Novita_Footer() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Novita_Footer", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property User_icon() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("User_icon", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property User_icon_over() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("User_icon_over", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon_over() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon_over", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon_on() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon_on", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon_on_over() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon_on_over", resourceCulture), System.Drawing.Bitmap)
             End Get
         End Property
     End Module
