@@ -277,36 +277,36 @@ Public Class ctrPulsantiLaterali
         PanelModuli.Tag = 0
 
         ' An explicit title replaces the uppercase module name.
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.TERMOLOG, "APE in tutta Italia")
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Certificatore, "APE in tutta Italia")
 
         Add_Line(PanelModuli)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.ENEA, "Pratiche ENEA")
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.LEGGE10, "Legge 10")
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.DINAMICO2)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.PONTITERMICI)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.SuperBonus, "Pratiche ENEA")
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Progettista, "Legge 10")
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.DinamicoOrario)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.PontiFem)
         Add_Button_Modulo(Strumenti.Moduli.Modulo.ESTIVO)
         Add_Button_Modulo(Strumenti.Moduli.Modulo.CAM)
 
         Add_Line(PanelModuli)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.SOLARE_TERMICO)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.SOLARE_FOTOVOLTAICO)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.SolareTerm)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.SolareFoto)
 
         Add_Line(PanelModuli)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.DIAGNOSI_ENERGETICA)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.DIAGNOSI_ENERGETICA_DINAMICA)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.CONDOMINIALE)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Diagnosi)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.DiagnosiDinamica)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Contabilizzazione)
 
         Add_Line(PanelModuli)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.POMPA_DI_CALORE_SMART, "POMPE DI CALORE Smart")
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.POMPA_DI_CALORE)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.IMPIANTI_TERMICI)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.PdcSmart, "POMPE DI CALORE Smart")
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Pdc)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Impianti)
         Add_Button_Modulo(Strumenti.Moduli.Modulo.INAIL)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.RETE_DI_DISTRIBUZIONE_ACQUA)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.RETE_DI_DISTRIBUZIONE_VAPORE)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.NORMA_ANTINCENDIO)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Gas)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Camini)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Antincendio)
 
         Add_Line(PanelModuli)
-        Add_Button_Modulo(Strumenti.Moduli.Modulo.SOSTENIBILITA)
+        Add_Button_Modulo(Strumenti.Moduli.Modulo.Green)
 
         ' Width 300. The height is the sum collected in Tag: the button heights plus 5 × 2 px for
         ' the five lines.
@@ -347,31 +347,31 @@ Public Class ctrPulsantiLaterali
 
         Select Case m
 
-            Case Strumenti.Moduli.Modulo.TERMOLOG
+            Case Strumenti.Moduli.Modulo.Certificatore
                 tooltip = Archivi.My.Resources.Inizia_una_nuova_certificazion
 
-            Case Strumenti.Moduli.Modulo.ENEA
+            Case Strumenti.Moduli.Modulo.SuperBonus
                 tooltip = Archivi.My.Resources.Inizia_una_nuova_relazione_di_ & " per gli incentivi fiscali"
 
-            Case Strumenti.Moduli.Modulo.LEGGE10
+            Case Strumenti.Moduli.Modulo.Progettista
                 tooltip = Archivi.My.Resources.Inizia_una_nuova_relazione_di_
 
-            Case Strumenti.Moduli.Modulo.DINAMICO2
+            Case Strumenti.Moduli.Modulo.DinamicoOrario
                 tooltip = "Inizia una nuova relazione di calcolo dinamico orario"
 
             Case Strumenti.Moduli.Modulo.ESTIVO
                 tooltip = Archivi.My.Resources.Inizia_un_nuovo_progetto_estiv
 
-            Case Strumenti.Moduli.Modulo.PONTITERMICI
+            Case Strumenti.Moduli.Modulo.PontiFem
                 tooltip = Archivi.My.Resources.Calcola_un_nuovo_ponte_termico
 
             Case Strumenti.Moduli.Modulo.CAM
                 tooltip = "Inizia una nuova relazione sui Criteri Ambientali Minimi"
 
-            Case Strumenti.Moduli.Modulo.SOLARE_TERMICO
+            Case Strumenti.Moduli.Modulo.SolareTerm
                 tooltip = Archivi.My.Resources.Progetta_un_impianto_solare_te
 
-            Case Strumenti.Moduli.Modulo.SOLARE_FOTOVOLTAICO
+            Case Strumenti.Moduli.Modulo.SolareFoto
                 tooltip = Archivi.My.Resources.Progetta_un_impianto_solare_fo
 
                 'Modifica per COMUNITA ENERGETICHE
@@ -381,37 +381,37 @@ Public Class ctrPulsantiLaterali
                     btn.Text = "COMUNITÀ ENERGETICHE"
                 End If
 
-            Case Strumenti.Moduli.Modulo.DIAGNOSI_ENERGETICA
+            Case Strumenti.Moduli.Modulo.Diagnosi
                 tooltip = Archivi.My.Resources.Inizia_una_nuova_diagnosi_ener
 
-            Case Strumenti.Moduli.Modulo.DIAGNOSI_ENERGETICA_DINAMICA
+            Case Strumenti.Moduli.Modulo.DiagnosiDinamica
                 tooltip = Archivi.My.Resources.Inizia_una_nuova_diagnosi_ener & " dinamica"
 
-            Case Strumenti.Moduli.Modulo.CONDOMINIALE
+            Case Strumenti.Moduli.Modulo.Contabilizzazione
                 tooltip = Archivi.My.Resources.Inizia_un_nuovo_progetto_di_co
 
-            Case Strumenti.Moduli.Modulo.POMPA_DI_CALORE_SMART
+            Case Strumenti.Moduli.Modulo.PdcSmart
                 tooltip = "Inizia il progetto di una pompa di calore per un appartamento con Pompe di calore Smart"
 
-            Case Strumenti.Moduli.Modulo.POMPA_DI_CALORE
+            Case Strumenti.Moduli.Modulo.Pdc
                 tooltip = "Inizia il progetto di un impianto in pompa di calore"
 
-            Case Strumenti.Moduli.Modulo.IMPIANTI_TERMICI
+            Case Strumenti.Moduli.Modulo.Impianti
                 tooltip = Archivi.My.Resources.Inizia_un_nuovo_impianto
 
             Case Strumenti.Moduli.Modulo.INAIL
                 tooltip = Archivi.My.Resources.Inizia_un_nuovo_progetto_INAIL
 
-            Case Strumenti.Moduli.Modulo.RETE_DI_DISTRIBUZIONE_ACQUA
+            Case Strumenti.Moduli.Modulo.Gas
                 tooltip = Archivi.My.Resources.Inizia_un_nuovo_progetto_di_re
 
-            Case Strumenti.Moduli.Modulo.RETE_DI_DISTRIBUZIONE_VAPORE
+            Case Strumenti.Moduli.Modulo.Camini
                 tooltip = Archivi.My.Resources.Inizia_un_nuovo_progetto_di_ca
 
-            Case Strumenti.Moduli.Modulo.NORMA_ANTINCENDIO
+            Case Strumenti.Moduli.Modulo.Antincendio
                 tooltip = "Inizia una nuova pratica antincendio"
 
-            Case Strumenti.Moduli.Modulo.SOSTENIBILITA 'Modifica del 05/05/2025
+            Case Strumenti.Moduli.Modulo.Green 'Modifica del 05/05/2025
                 tooltip = "Inizia un progetto di sostenibilità"
 
         End Select
@@ -435,31 +435,31 @@ Public Class ctrPulsantiLaterali
 
         ' POMPA_DI_CALORE never starts as itself. If the message returns True the request goes on
         ' as POMPA_DI_CALORE_SMART and meets the Smart check below; otherwise nothing starts.
-        If m = Strumenti.Moduli.Modulo.POMPA_DI_CALORE Then
+        If m = Strumenti.Moduli.Modulo.Pdc Then
             If Strumenti.Programma.MessaggioPDCnonDisponibile(Me.ParentForm) Then
-                m = Strumenti.Moduli.Modulo.POMPA_DI_CALORE_SMART
+                m = Strumenti.Moduli.Modulo.PdcSmart
             Else
                 Exit Sub
             End If
         End If
 
         '18/11/2013
-        If m = Strumenti.Moduli.Modulo.PONTITERMICI AndAlso Not Strumenti.AbilitazioneCache.Cache.AbilitatoPontiTermiciFEM(True) Then
-            RaiseEvent AvviaPonti(Archivi.Elementi.PonteTermico.TIPO_CALCOLO.TOGNONI)
+        If m = Strumenti.Moduli.Modulo.PontiFem AndAlso Not Strumenti.AbilitazioneCache.Cache.AbilitatoPontiTermiciFEM(True) Then
+            RaiseEvent AvviaPonti(Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC)
             Exit Sub
         End If
 
         '19/10/2015
-        If m = Strumenti.Moduli.Modulo.DIAGNOSI_ENERGETICA_DINAMICA AndAlso Not Strumenti.AbilitazioneCache.Cache.AbilitatoMotoreDinamico(True) Then
+        If m = Strumenti.Moduli.Modulo.DiagnosiDinamica AndAlso Not Strumenti.AbilitazioneCache.Cache.AbilitatoMotoreDinamico(True) Then
             If Strumenti.Abilitazione.AbilitatoDiagnosi(False) Then
-                If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.DIAGNOSI_ENERGETICA_DINAMICA, True) Then
+                If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.MotoreDinamico, True) Then
                     Strumenti.Moduli.ModuloAvvia(m, "", False)
                     RaiseEvent AvviatoModulo()
                 End If
                 Exit Sub
             Else
                 'NB questo è usato anche in ostellionline
-                If Strumenti.AbilitazioneCache.Cache.BundleAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_BUNDLE.PACCHETTO_AVANZATO_IN_CLOUD, True) Then
+                If Strumenti.AbilitazioneCache.Cache.BundleAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_BUNDLE.DIAGNOSI_DINAMICA, True) Then
                     Strumenti.Moduli.ModuloAvvia(m, "", False)
                     RaiseEvent AvviatoModulo()
                 End If
@@ -468,8 +468,8 @@ Public Class ctrPulsantiLaterali
             End If
         End If
 
-        If m = Strumenti.Moduli.Modulo.POMPA_DI_CALORE_SMART AndAlso Not Strumenti.AbilitazioneCache.Cache.AbilitatoPDCSmart(True) Then
-            Strumenti.Programma.MessaggioGOPRO_ONLINE_MancaAbilitazionePacchetto(Strumenti.Abilitazione.E_BUNDLE.POMPA_DI_CACLOR_SMART)
+        If m = Strumenti.Moduli.Modulo.PdcSmart AndAlso Not Strumenti.AbilitazioneCache.Cache.AbilitatoPDCSmart(True) Then
+            Strumenti.Programma.MessaggioGOPRO_ONLINE_MancaAbilitazionePacchetto(Strumenti.Abilitazione.E_BUNDLE.PDC_SMART)
             Exit Sub
         End If
 
@@ -706,7 +706,7 @@ Public Class ctrPulsantiLaterali
 
             Case 10, 11
 
-                Dim vw As New frmViewNew(Strumenti.Programma.Nome_db(), Nothing, prog, cosa, Me.ParentForm, "")
+                Dim vw As New frmView(Strumenti.Programma.Nome_db(), Nothing, prog, cosa, Me.ParentForm, "")
 
                 vw.Owner = Me.ParentForm()
                 vw.NuovaSubito = Control.ModifierKeys = Keys.Control Or nuovo
@@ -727,7 +727,7 @@ Public Class ctrPulsantiLaterali
 
             Case 5
 
-                Dim vw As New frmViewNew(Strumenti.Programma.Nome_db(), Nothing, prog, cosa, Me.ParentForm, temp)
+                Dim vw As New frmView(Strumenti.Programma.Nome_db(), Nothing, prog, cosa, Me.ParentForm, temp)
                 vw.Owner = Me.ParentForm()
                 vw.Abaco = Abaco
                 vw.Suisse = Suisse
@@ -740,7 +740,7 @@ Public Class ctrPulsantiLaterali
 
             Case Else
 
-                Dim vw As New frmViewNew(Strumenti.Programma.Nome_db(), Nothing, prog, cosa, Me.ParentForm, temp)
+                Dim vw As New frmView(Strumenti.Programma.Nome_db(), Nothing, prog, cosa, Me.ParentForm, temp)
 
                 vw.Owner = Me.ParentForm()
                 vw.NuovaSubito = Control.ModifierKeys = Keys.Control Or nuovo
@@ -758,7 +758,7 @@ Public Class ctrPulsantiLaterali
 
         On Error Resume Next
 
-        Dim vw As New TERMOLOG.Solare.frmView(TERMOLOG.Solare.ctrAlberoPannelli.ETIPOSTRUTTURA.ELEMENTO_1, Strumenti.Programma.Folder_Temp2(), False)
+        Dim vw As New TERMOLOG.Solare.frmView(TERMOLOG.Solare.ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOSOLARE, Strumenti.Programma.Folder_Temp2(), False)
 
         ' Here only Ctrl opens a new item directly.
         vw.NuovaSubito = Control.ModifierKeys = Keys.Control
@@ -772,7 +772,7 @@ Public Class ctrPulsantiLaterali
     Private Sub ArchivioImpianti_View()
         On Error Resume Next
 
-        Dim vw As New TERMOLOG.Impianti.frmView(Termolog.Impianti.frmView.E_VIEW.CENTRALI_TERMICHE)
+        Dim vw As New TERMOLOG.Impianti.frmView(Termolog.Impianti.frmView.E_VIEW.GENERATORI)
         vw.ShowDialog(Me)
         vw = Nothing
     End Sub
@@ -781,7 +781,7 @@ Public Class ctrPulsantiLaterali
 
         On Error Resume Next
 
-        Dim vw As New frmViewNew(Strumenti.Programma.Nome_db(), Nothing, Nothing, frmViewNew.ETIPOSTRUTTURA.DATI_GRAFICO_COMBUSTIBILE, Me.ParentForm, "")
+        Dim vw As New frmView(Strumenti.Programma.Nome_db(), Nothing, Nothing, frmView.ETIPOSTRUTTURA.DATI_GRAFICO_COMBUSTIBILE, Me.ParentForm, "")
 
         vw.Owner = Me.ParentForm()
         vw.nomeDB = Strumenti.Programma.Nome_db()
@@ -1207,7 +1207,7 @@ Public Class ctrPulsantiLaterali
         'SEGNALO O AVVISAVO DI ENTRARE ONLINE???
         If Strumenti.Programma.ConnessoInternet(error1, comp) AndAlso Not Strumenti.Programma.IsProva() Then
 
-            Dim ws As New Archivi.it.logical.www.Service1
+            Dim ws As New Strumenti.it.logical.www4.Service1
 
             Dim servername As String = ""
             Dim porta As String = ""

@@ -1448,5 +1448,51 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("Alert_icon_on_over", resourceCulture), System.Drawing.Bitmap)
             End Get
         End Property
+        ' the side buttons' images and the video-course tip (006 ctrPulsantiLaterali)
+        Friend ReadOnly Property start_nuovo() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_nuovo", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_apri() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_apri", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_archivio() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_archivio", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_licenza() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_licenza", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property gear_solid_23() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("gear_solid_23", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_videocorso() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_videocorso", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_help() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_help", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_cti() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_cti", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property intervento_videocorso_tooltip() As String
+            Get
+                Return ResourceManager.GetString("intervento_videocorso_tooltip", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace
