@@ -74,11 +74,11 @@ Public Class frmConfronta_ScenarioProgettista
         For i = 0 To Me.Scenari.Count - 1
             Dim Sc As Scenario = Me.Scenari.Item(i)
             ' Collective scenarios are not offered, so one collective cannot contain another.
-            If Sc.TipoDiIntervento = Scenario.E_TIPO_REN.REN_SostituzioneImpiantoDH OrElse Sc.TipoDiIntervento = Scenario.E_TIPO_REN.REN_Coattivo Then Continue For
+            If Sc.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO OrElse Sc.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then Continue For
             ' Only scenarios of the project's own simulation type, dynamic or not, are listed.
             If ClGlobal.prog.isDinamico = False AndAlso Sc.Dinamico = True Then Continue For
             If ClGlobal.prog.isDinamico = True AndAlso Sc.Dinamico = False Then Continue For
-            If Sc.TipoDiIntervento = Scenario.E_TIPO_REN.REN_Unita_Immobiliari_di_nuova_costruzione Then Continue For
+            If Sc.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then Continue For
 
             Dim Elemento As New ListViewItem(Sc.Descrizione)
             Elemento.Name = Sc.GUID
@@ -117,7 +117,7 @@ Public Class frmConfronta_ScenarioProgettista
             Dim Sc As Scenario
             For Each Elemento As ListViewItem In ListView1.CheckedItems
                 Sc = Me.Scenari.Find(Elemento.Name)
-                If Sc.TipoDiIntervento = Scenario.E_TIPO_REN.REN_SostituzioneSchedule Then
+                If Sc.TipoDiIntervento = Scenario.E_TIPO_REN.DINAMICO Then
                     Verificati += 1
                 End If
                 ' A count of 2 is already enough to reject, so the loop stops there.
@@ -140,7 +140,7 @@ Public Class frmConfronta_ScenarioProgettista
         ' name because the name was assigned to the previous object.
         If Not (ClGlobal.prog.SuperBonusCertificatore AndAlso VerificaDoppione()) Then
             Me.ScenarioInsieme.Dinamico = ClGlobal.prog.isDinamico
-            Me.ScenarioInsieme.TipoDiIntervento = Scenario.E_TIPO_REN.REN_Coattivo
+            Me.ScenarioInsieme.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA
             ' Replacements are rebuilt from scratch, so unticking a scenario drops its copies.
             Me.ScenarioInsieme.Sostituzioni.Clear()
             Dim Sx As Scenario
@@ -186,7 +186,7 @@ Public Class frmConfronta_ScenarioProgettista
         If ListaGUid.Count > 0 Then
             'Doppione se sono presenti tutte le sostituzioni in Coattivo
             For i = 0 To Me.Scenari.Count - 1
-                If Me.Scenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN_Coattivo Then
+                If Me.Scenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then
                     'Pulisco la lista degli elementi e riporto quelli iniziali
                     ListaGUid.Clear()
                     ListaGUid.AddRange(ref.ToArray)

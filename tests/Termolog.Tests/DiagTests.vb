@@ -189,4 +189,30 @@ Public Class DiagTests
             TERMOLOG.Strumenti.Programma.Set_PercorsoStruttureConfronta(prima)
         End Try
     End Sub
+    <Fact> Sub Scenario_d_insieme_copia_le_sostituzioni_dei_due_scenari_spuntati()
+        ClGlobal.prog = New clProgetto
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim scenari As New TERMOLOG.Archivi.Certificazione.Scenari("", "")
+        For Each d In {"Cappotto", "Caldaia", "Collettivo"}
+            Dim sc As New TERMOLOG.Archivi.Certificazione.Scenario(d, "") With {.Descrizione = d}
+            sc.Sostituzioni.Add(New TERMOLOG.Archivi.Certificazione.Sostituzione With {.Descrizione = d})
+            scenari.Add(sc)
+        Next
+        scenari(2).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO
+        Using f As New Termolog.frmConfronta_ScenarioProgettista With {.Scenari = scenari}
+            f.Show()
+            Application.DoEvents()
+            Dim lista = Campo(Of ListView)(f, "ListView1")
+            ' a collective scenario is not offered
+            Assert.Equal({"Cappotto", "Caldaia"}, lista.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            For Each i As ListViewItem In lista.Items
+                i.Checked = True
+            Next
+            Campo(Of Button)(f, "OK_Button").PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Assert.Equal(TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA, f.ScenarioInsieme.TipoDiIntervento)
+            Assert.Equal({"Cappotto", "Caldaia"}, f.ScenarioInsieme.Sostituzioni.Select(Function(x) x.GUID_Madre).ToArray())
+            Assert.Equal(scenari(0).Sostituzioni(0).GUID, f.ScenarioInsieme.Sostituzioni(0).GUID)
+        End Using
+    End Sub
 End Class
