@@ -6,7 +6,6 @@ Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Computi
 Imports TERMOLOG.Computi.ClGlobal
 Imports TERMOLOG.IG.Helper_gbXML
-Imports TERMOLOG.Solare.ClGlobal
 Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Strumenti.Abilitazione
 Imports TERMOLOG.Strumenti.ClMacros
