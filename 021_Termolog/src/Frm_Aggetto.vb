@@ -43,7 +43,7 @@ Public Class frm_Aggetto
     txtOstruzioneEsterna_Angolo.KeyPress, txtAggettoVerticale_DX_c.KeyPress, txtAggettoVerticale_DX_B.KeyPress, txtAggettoVerticale_DX_d.KeyPress,
     txtAggettoVerticale_SX_B.KeyPress, txtAggettoVerticale_SX_d.KeyPress, txtAggettoOrizzontale_a.KeyPress, txtAggettoOrizzontale_b.KeyPress, txtAggettoOrizzontale_H.KeyPress
         ' When the helper returns True, the key is discarded.
-        e.Handled = txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, Trim(Sep_Dec))
+        e.Handled = Decimali.txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, Trim(Sep_Dec))
     End Sub
 
     ''' <summary>
@@ -117,7 +117,7 @@ Public Class frm_Aggetto
             Aggetto.AggettoOrizzontale_a = CDbl(txtAggettoOrizzontale_a.Text)
         End If
 
-        If Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleSX Then
+        If Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO Then
             Aggetto.AggettoVerticale_B = CDbl(txtAggettoVerticale_SX_B.Text)
             Aggetto.AggettoVerticale_d = CDbl(txtAggettoVerticale_SX_d.Text)
 
@@ -126,7 +126,7 @@ Public Class frm_Aggetto
             Else
                 Aggetto.AggettoVerticale_c = CDbl(txtAggettoVerticale_SX_c.Text)
             End If
-        ElseIf Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleDX Then
+        ElseIf Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO Then
             Aggetto.AggettoVerticale_B = CDbl(txtAggettoVerticale_DX_B.Text)
             Aggetto.AggettoVerticale_d = CDbl(txtAggettoVerticale_DX_d.Text)
 
@@ -142,7 +142,7 @@ Public Class frm_Aggetto
         ' described by d and h. For an overhang, True means it sits on the wall (cmbSu index 0).
         ' Mostra reads it back with the same meanings.
         Select Case Aggetto.tipoAggetto
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.ostruzione
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                 Aggetto.bool_AggettiSuParete_OstruzioneDatiGeo = Not chkOstruzioneEsterna_SpecificaAngolo.Checked
             Case Else
                 Aggetto.bool_AggettiSuParete_OstruzioneDatiGeo = (cmbSu.SelectedIndex = 0)
@@ -166,12 +166,12 @@ Public Class frm_Aggetto
         ' loaded. For example, with a left vertical overhang, cmbCosa = 1 first defaults cmbCome
         ' to 0, which sets the type to horizontal, and cmbCome = 1 then restores it.
         Select Case Aggetto.tipoAggetto
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.ostruzione
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                 cmbCosa.SelectedIndex = 0
                 cmbScelta.SelectedIndex = 0
                 chkOstruzioneEsterna_SpecificaAngolo.Checked = Not Aggetto.bool_AggettiSuParete_OstruzioneDatiGeo
                 Sistema_OstruzioneEsterna()
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoOrizzontale
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                 cmbCosa.SelectedIndex = 1
                 cmbCome.SelectedIndex = 0
                 If Aggetto.bool_AggettiSuParete_OstruzioneDatiGeo Then
@@ -182,7 +182,7 @@ Public Class frm_Aggetto
                     cmbScelta.SelectedIndex = 2
                 End If
                 Sistema_AggettoOrizzontale()
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleSX
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                 cmbCosa.SelectedIndex = 1
                 cmbCome.SelectedIndex = 1
                 If Aggetto.bool_AggettiSuParete_OstruzioneDatiGeo Then
@@ -193,7 +193,7 @@ Public Class frm_Aggetto
                     cmbScelta.SelectedIndex = 4
                 End If
                 Sistema_AggettoVerticale_Sinistro()
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleDX
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
                 cmbCosa.SelectedIndex = 1
                 cmbCome.SelectedIndex = 2
                 If Aggetto.bool_AggettiSuParete_OstruzioneDatiGeo Then
@@ -264,7 +264,7 @@ Public Class frm_Aggetto
         End If
 
         Select Case Aggetto.tipoAggetto
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.ostruzione
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                 If Not chkOstruzioneEsterna_SpecificaAngolo.Checked Then
                     Dim d As Single, h As Single
                     d = txtOstruzioneEsterna_d.Text
@@ -291,7 +291,7 @@ Public Class frm_Aggetto
                 ' applies to the overhang dimensions below.
                 txtOstruzioneEsterna_Angolo.Text = Math.Abs(CDbl(txtOstruzioneEsterna_Angolo.Text))
 
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoOrizzontale
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                 Dim a As Double, H As Double, b As Double
                 a = txtAggettoOrizzontale_a.Text
                 H = txtAggettoOrizzontale_H.Text
@@ -309,7 +309,7 @@ Public Class frm_Aggetto
                 txtAggettoOrizzontale_H.Text = Math.Abs(CDbl(txtAggettoOrizzontale_H.Text))
                 txtAggettoOrizzontale_b.Text = Math.Abs(CDbl(txtAggettoOrizzontale_b.Text))
 
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleSX
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                 Dim c As Double, B As Double, d As Double
                 c = txtAggettoVerticale_SX_c.Text
                 B = txtAggettoVerticale_SX_B.Text
@@ -483,23 +483,23 @@ Public Class frm_Aggetto
 
         Select Case cmbCosa.SelectedIndex
             Case = 0
-                Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.ostruzione
+                Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
             Case = 1
                 Select Case cmbCome.SelectedIndex
                     Case = 0
-                        Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoOrizzontale
+                        Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                         Sistema_AggettoOrizzontale()
                     Case = 1
-                        Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleSX
+                        Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                         Sistema_AggettoVerticale_Sinistro()
                     Case = 2
-                        Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleDX
+                        Aggetto.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
                         Sistema_AggettoVerticale_Destro()
                 End Select
         End Select
 
         Select Case Aggetto.tipoAggetto
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.ostruzione
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                 PictureOstruzioneEsterna.Visible = True
                 If Aggetto.Id = 0 Then
                     ' New items get a default description for the chosen type unless the user has
@@ -511,7 +511,7 @@ Public Class frm_Aggetto
                 End If
                 txtDescrizione.Focus()
 
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoOrizzontale
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                 ' GESTISCE L'AGGETTO ORIZZONTALE 
                 PictureAggettoOrizzontale.Visible = True
                 If Aggetto.Id = 0 Then
@@ -521,7 +521,7 @@ Public Class frm_Aggetto
                 End If
                 txtDescrizione.Focus()
 
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleSX
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                 ' GESTISCE L'AGGETTO VERTICALE SINISTRO 
                 PictureAggettoVerticale_SX.Visible = True
                 If Aggetto.Id = 0 Then
@@ -531,7 +531,7 @@ Public Class frm_Aggetto
                 End If
                 txtDescrizione.Focus()
 
-            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.aggettoVerticaleDX
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
                 ' GESTISCE L'AGGETTO VERTICALE DESTRO 
                 PictureAggettoVerticale_DX.Visible = True
                 If Aggetto.Id = 0 Then
