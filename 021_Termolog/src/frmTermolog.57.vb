@@ -704,4 +704,25 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CALCOLO AUTOMATICO"
+
+    ''' <summary>
+    ''' The status strip's automatic-calculation button and the calculation tab's switch show one setting: a change of
+    ''' the button is copied to the switch, its Tag "A" meanwhile so that the switch's handler does not copy it back.
+    ''' </summary>
+    Private Sub btnStatusStrip_CalcoloAutomatico_CheckedChanged(sender As Object, e As EventArgs) Handles btnStatusStrip_CalcoloAutomatico.CheckedChanged
+        On Error Resume Next
+        SwitchButtonItem2.Tag = "A"
+        SwitchButtonItem2.Value = btnStatusStrip_CalcoloAutomatico.Checked
+        SwitchButtonItem2.Tag = ""
+    End Sub
+
+    ''' <summary>The calculation tab's automatic-calculation button turns the setting on or off.</summary>
+    Private Sub butCalcoloAutomatico_Click(sender As Object, e As EventArgs) Handles butCalcoloAutomatico.Click
+        On Error Resume Next
+        btnStatusStrip_CalcoloAutomatico.Checked = Not btnStatusStrip_CalcoloAutomatico.Checked
+    End Sub
+
+#End Region
+
 End Class
