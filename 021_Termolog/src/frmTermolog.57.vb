@@ -725,4 +725,34 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CAM"
+
+    ''' <summary>
+    ''' A criterion button of the CAM tab computes its criterion on the CAM page: each button carries its criterion in
+    ''' its Tag (InitTAB_CAM_BtnCalcolo sets it by the project's decree).
+    ''' </summary>
+    Private Sub btnCAM_Criterio_Click(sender As Object, e As EventArgs) Handles btnCAM_232.Click, btnCAM_232_Top.Click, btnCAM_233.Click, btnCAM_2351.Click, btnCAM_2352.Click, btnCAM_2353.Click, btnCAM_2356.Click, btnCAM_2357.Click, btnCAM_241.Click, btnCAM_263.Click
+        On Error Resume Next
+        ctrCAM.Calcola(CType(CType(sender, DevComponents.DotNetBar.BaseItem).Tag, Termolog.CAM.clCAM.CRITERI_CAM))
+    End Sub
+
+    Private Sub btnCAM_CalcolaTutto_Click(sender As Object, e As EventArgs) Handles btnCAM_CalcolaTutto.Click
+        On Error Resume Next
+        ctrCAM.CalcolaTutto()
+    End Sub
+
+    ''' <summary>The decree's text (the CAM page shows its PDF).</summary>
+    Private Sub btnCAM_Decreto_Click(sender As Object, e As EventArgs) Handles btnCAM_Decreto.Click
+        On Error Resume Next
+        ctrCAM.VisualizzaPDFDecretoCAM()
+    End Sub
+
+    ''' <summary>The materials' recyclability (the CAM page's view of it).</summary>
+    Private Sub btnCAM_Riciclabilita_Click(sender As Object, e As EventArgs) Handles btnCAM_Riciclabilita.Click
+        On Error Resume Next
+        ctrCAM.VisualizzaRiciclabilitàMateriali()
+    End Sub
+
+#End Region
+
 End Class
