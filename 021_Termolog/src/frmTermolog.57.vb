@@ -755,4 +755,48 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CAM (tab)"
+
+    ''' <summary>The CAM tab's criterion buttons: their criteria and titles (InitTAB_CAM_BtnCalcolo, which only this calls).</summary>
+    Private Sub InitTAB_CAM()
+        On Error Resume Next
+        InitTAB_CAM_BtnCalcolo()
+    End Sub
+
+    ''' <summary>
+    ''' The CAM tab, as the other tabs open their page: the current tab's data registered first (refused: the tab
+    ''' stays), the other pages hidden, the CAM page made once and shown over the window's body and loaded; the
+    ''' criterion buttons take again the codes of the project's decree.
+    ''' </summary>
+    Private Sub newTABCam_Click(sender As Object, e As EventArgs) Handles newTABCam.Click
+        On Error Resume Next
+
+        If cambioTABchiamato Then
+            cambioTABchiamato = False
+            Exit Sub
+        End If
+
+        If Not RegistraAutomatico_CambiataTAB() Then Exit Sub
+
+        SpegniPagine()
+        help_NascondiPannelloADestra()
+
+        Controlli_Istanzia_CAM()
+
+        RibbonControl1.Enabled = False
+        InitTAB_CAM_BtnCalcolo()
+        Wizard_SistemaPulsanti(newTABCam)
+
+        ctrCAM.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrCAM.BringToFront()
+        ctrCAM.Dock = DockStyle.Fill
+        ctrCAM.Visible = True
+        Application.DoEvents()
+        ctrCAM.New_Load()
+
+        RibbonControl1.Enabled = True
+    End Sub
+
+#End Region
+
 End Class
