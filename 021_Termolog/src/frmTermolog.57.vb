@@ -799,4 +799,42 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CONFRONTA (tab)"
+
+    ''' <summary>
+    ''' The compare tab, as the other tabs open their page: the current tab's data registered first (refused: the tab
+    ''' stays), the other pages hidden, the compare page made once (and loaded then, as the dynamic diagnosis print
+    ''' makes it) and shown over the window's body.
+    ''' </summary>
+    Private Sub newTABConfronta_Click(sender As Object, e As EventArgs) Handles newTABConfronta.Click
+        On Error Resume Next
+
+        If cambioTABchiamato Then
+            cambioTABchiamato = False
+            Exit Sub
+        End If
+
+        If Not RegistraAutomatico_CambiataTAB() Then Exit Sub
+
+        SpegniPagine()
+        help_NascondiPannelloADestra()
+
+        RibbonControl1.Enabled = False
+        If ctrConfronta1 Is Nothing Then
+            Controlli_Istanzia_CONFRONTA("")
+            ctrConfronta1.New_Load()
+        End If
+        Wizard_SistemaPulsanti(newTABConfronta)
+
+        ctrConfronta1.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrConfronta1.BringToFront()
+        ctrConfronta1.Dock = DockStyle.Fill
+        ctrConfronta1.Visible = True
+        Application.DoEvents()
+
+        RibbonControl1.Enabled = True
+    End Sub
+
+#End Region
+
 End Class
