@@ -317,6 +317,12 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_GUIDA_G)
     End Sub
 
+    ''' <summary>A comment (callout) drawn on the plan, as 014's window draws it on the same control.</summary>
+    Private Sub IG_Commento(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_CALLOUT)
+    End Sub
+
     Private Sub IG_SpezzaMuro(sender As Object, e As EventArgs)
         On Error Resume Next
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPEZZA_MURO)
