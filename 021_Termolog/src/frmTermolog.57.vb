@@ -843,4 +843,16 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CALCOLO (stato)"
+
+    ''' <summary>
+    ''' Whether the unit (or building) with this GUID has been calculated already: its results file (the standard
+    ''' calculation's output XML, as the results pages read it) is in the project's folder.
+    ''' </summary>
+    Private Function HoGiaCalcolato_Legge90(ByVal guid As String) As Boolean
+        Return IO.File.Exists(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, guid))
+    End Function
+
+#End Region
+
 End Class
