@@ -317,6 +317,18 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_GUIDA_G)
     End Sub
 
+    ''' <summary>The measure button: a length measured on the plan (the drawing control's measure mode, as 014's menu sets it).</summary>
+    Private Sub btnInvolucro_Misura_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Misura.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_MISURA_L)
+    End Sub
+
+    ''' <summary>A probe placed on the plan (the drawing control's probe mode).</summary>
+    Private Sub btnInvolucro_Disegna_UnaSonda_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegna_UnaSonda.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERISCI_SONDA)
+    End Sub
+
     ''' <summary>A comment (callout) drawn on the plan, as 014's window draws it on the same control.</summary>
     Private Sub IG_Commento(sender As Object, e As EventArgs)
         On Error Resume Next
