@@ -209,7 +209,7 @@ Partial Class frmInserisciStrutturaIG
         Me.cmbLocaleUtente = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.TabPageCopertura = New Syncfusion.Windows.Forms.Tools.TabPageAdv()
         Me.Panel4 = New System.Windows.Forms.Panel()
-        Me.Designer2D1 = New Termolog.XCAD2D.D2D.Designer.Designer2D()
+        Me.Designer2D1 = New Bralerex.XCAD2D.D2D.Designer.Designer2D()
         Me.TabPagePontiAssociati = New Syncfusion.Windows.Forms.Tools.TabPageAdv()
         Me.TabPageIntervento = New Syncfusion.Windows.Forms.Tools.TabPageAdv()
         Me.chkComplicato = New DevComponents.DotNetBar.Controls.CheckBoxX()
@@ -1848,7 +1848,7 @@ Partial Class frmInserisciStrutturaIG
         Me.Designer2D1.Linea2 = CType(resources.GetObject("Designer2D1.Linea2"), System.Drawing.PointF)
         Me.Designer2D1.LineaCostruzione_Stringa = Nothing
         Me.Designer2D1.LineaCostruzione2_Stringa = Nothing
-        Me.Designer2D1.LineaCostruzioneAllineamento = TERMOLOG.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.No
+        Me.Designer2D1.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.No
         Me.Designer2D1.LineaCostruzioneSpessore = 0!
         Me.Designer2D1.ListaPunti = CType(resources.GetObject("Designer2D1.ListaPunti"), System.Collections.Generic.List(Of System.Drawing.PointF))
         Me.Designer2D1.ListaPuntiCollegati = CType(resources.GetObject("Designer2D1.ListaPuntiCollegati"), System.Collections.Generic.List(Of System.Drawing.PointF))
@@ -1902,7 +1902,7 @@ Partial Class frmInserisciStrutturaIG
         Me.Designer2D1.PosizioneMouse_LCroce = 0!
         Me.Designer2D1.PosizioneMouse_Mostra = False
         Me.Designer2D1.PosizioneMouse_Snappato_Mostra = False
-        Me.Designer2D1.PosizioneMouse_Snappato_MostraSimbolo = TERMOLOG.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.VERTICE
+        Me.Designer2D1.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.VERTICE
         Me.Designer2D1.PosizioneMouse_Snappato_x = 0!
         Me.Designer2D1.PosizioneMouse_Snappato_y = 0!
         Me.Designer2D1.PosizioneMouse_Testo = Nothing

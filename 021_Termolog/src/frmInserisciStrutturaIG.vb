@@ -34,7 +34,7 @@ Partial Public Class frmInserisciStrutturaIG
     ''' Visual Basic resolves names without regard to case, so the Termolog and TERMOLOG prefixes in
     ''' these type names are not distinct identifiers.
     ''' </summary>
-    Friend WithEvents Designer2D1 As Termolog.XCAD2D.D2D.Designer.Designer2D
+    Friend WithEvents Designer2D1 As Bralerex.XCAD2D.D2D.Designer.Designer2D
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip

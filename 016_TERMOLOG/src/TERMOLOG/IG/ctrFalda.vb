@@ -17,7 +17,19 @@ Namespace TERMOLOG.IG
         Public Property altezzaDefault As Double
         Public Property altezzaMinima As Single
         Public Property Pendenza As Single
+        ''' <summary>Whether the pitch's points are the user's own; a change is told with CoordinateManualiCambiate.</summary>
         Public Property coordinateUtente As Boolean
+            Get
+                Return pCoordinateUtente
+            End Get
+            Set(value As Boolean)
+                If value = pCoordinateUtente Then Return
+                pCoordinateUtente = value
+                RaiseEvent CoordinateManualiCambiate(Me, EventArgs.Empty)
+            End Set
+        End Property
+        Private pCoordinateUtente As Boolean
+        Public Event CoordinateManualiCambiate(ByVal sender As Object, ByVal e As EventArgs)
 
         Friend ReadOnly txtSpessore As New TextBox With {.Width = 80, .Text = "0.30"}
         Private ReadOnly txtPendenza As New TextBox With {.Width = 80, .Text = "0"}
