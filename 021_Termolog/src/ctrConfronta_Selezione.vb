@@ -28,69 +28,69 @@ Public Class ctrConfronta_Selezione
     Default Public ReadOnly Property Bottone(ByVal scenario As Archivi.Certificazione.Scenario.E_TIPO_REN, ByVal sostituzione As Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES) As DevComponents.DotNetBar.ButtonX
         Get
             Select Case scenario
-                Case E_TIPO_REN.RistrutturazioneImportante1Livello
+                Case E_TIPO_REN.REN1
                     Select Case sostituzione
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneOpacaEsistente
+                        Case E_TIPO_SOSTITUZIONES.E_STRUTTURA
                             Return Me.btnSostOpaca
-                        Case E_TIPO_SOSTITUZIONES.Riqualificazione
+                        Case E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
                             Return Me.btnRiqualificazione
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneCoperturaSottotetto
+                        Case E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                             Return Me.btnSostCopertura
                     End Select
-                Case E_TIPO_REN.SostituzioneSerramenti
+                Case E_TIPO_REN.REN2
                     Select Case sostituzione
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneTrasparenteEsistente
+                        Case E_TIPO_SOSTITUZIONES.E_STRUTTURA
                             Return Me.btnSostFinestra
-                        Case E_TIPO_SOSTITUZIONES.InstallazionePellicolaSolare
+                        Case E_TIPO_SOSTITUZIONES.E_PELLICOLE
                             Return Me.btnPellicole
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneSchermatureMobiliEsterne
+                        Case E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                             Return Me.btnSchermature
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneChiusureOscuranti
+                        Case E_TIPO_SOSTITUZIONES.E_CHIUSURE
                             Return Me.btnChiusure
                     End Select
 
-                Case E_TIPO_REN.RiquafificazioneHvac_Inv
+                Case E_TIPO_REN.REN3
                     Select Case sostituzione
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                        Case E_TIPO_SOSTITUZIONES.E_GENERATORE
                             Return Me.btnSostGenH
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneValvoleTermoregolazione
+                        Case E_TIPO_SOSTITUZIONES.E_VALVOLE
                             Return Me.btnRegolatore
-                        Case E_TIPO_SOSTITUZIONES.SostituzionePompeCircolazioneImpiantoTermico
+                        Case E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                             Return Me.btnSostPompeH
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneUTAInvernale
+                        Case E_TIPO_SOSTITUZIONES.E_UTA
                             Return Me.btnSostUtaH
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneSistemiContabilizzazioneECondizionamento
+                        Case E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                             Return Me.btnContabilizzazione
                     End Select
-                Case E_TIPO_REN.RiquafificazioneHvac_Est
+                Case E_TIPO_REN.REN4
                     Select Case sostituzione
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                        Case E_TIPO_SOSTITUZIONES.E_GENERATORE
                             Return Me.btnSostGenC
-                        Case E_TIPO_SOSTITUZIONES.SostituzionePompeCircolazioneImpiantoTermico
+                        Case E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                             Return Me.btnSostPompeC
-                        Case E_TIPO_SOSTITUZIONES.SostituzioneUTAEstivaOInvernale
+                        Case E_TIPO_SOSTITUZIONES.E_UTA
                             Return Me.btnSostUtaC
                     End Select
-                Case E_TIPO_REN.Illuminazione
+                Case E_TIPO_REN.REN5
                     Select Case sostituzione
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneVentilazioneMeccanicaControllata
+                        Case E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                             Return Me.btnVentilazione
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneRelampingIllumTerziario
+                        Case E_TIPO_SOSTITUZIONES.RELAMPING
                             Return Me.btnRelamping
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneSistemiBACS
+                        Case E_TIPO_SOSTITUZIONES.E_BACS
                             Return Me.btnBACS
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneColonninaRicarica
+                        Case E_TIPO_SOSTITUZIONES.E_COLONNINA
                             Return Me.btnColonnina
-                        Case E_TIPO_SOSTITUZIONES.InstallazioneEliminazioneBarriereArchitettoniche
+                        Case E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                             Return Me.btnBarriere
                     End Select
                 ' For these last three scenarios the measure argument is ignored, and one fixed
                 ' button is returned.
-                Case E_TIPO_REN.Fotovoltaico
+                Case E_TIPO_REN.REN6
                     Return Me.btnSolare
-                Case E_TIPO_REN.SostituzionePompeCircolazione
+                Case E_TIPO_REN.DINAMICO
                     Return Me.btnOrario
-                Case E_TIPO_REN.AltroProgetto
+                Case E_TIPO_REN.PROGETTO
                     Return Me.btnCentralizzato
             End Select
 
@@ -104,21 +104,21 @@ Public Class ctrConfronta_Selezione
     Public ReadOnly Property Pannello(ByVal scenario As Archivi.Certificazione.Scenario.E_TIPO_REN) As Panel
         Get
             Select Case scenario
-                Case E_TIPO_REN.RistrutturazioneImportante1Livello
+                Case E_TIPO_REN.REN1
                     Return Me.PanelREN1
-                Case E_TIPO_REN.SostituzioneSerramenti
+                Case E_TIPO_REN.REN2
                     Return Me.PanelREN2
-                Case E_TIPO_REN.RiquafificazioneHvac_Inv
+                Case E_TIPO_REN.REN3
                     Return Me.PanelREN3
-                Case E_TIPO_REN.RiquafificazioneHvac_Est
+                Case E_TIPO_REN.REN4
                     Return Me.PanelREN4
-                Case E_TIPO_REN.Illuminazione
+                Case E_TIPO_REN.REN5
                     Return Me.PanelREN5
-                Case E_TIPO_REN.Fotovoltaico
+                Case E_TIPO_REN.REN6
                     Return Me.PanelREN6
-                Case E_TIPO_REN.SostituzionePompeCircolazione
+                Case E_TIPO_REN.DINAMICO
                     Return Me.PanelREN9
-                Case E_TIPO_REN.AltroProgetto
+                Case E_TIPO_REN.PROGETTO
                     Return Me.PanelREN10
             End Select
             Return Nothing

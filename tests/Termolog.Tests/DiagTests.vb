@@ -215,4 +215,17 @@ Public Class DiagTests
             Assert.Equal(scenari(0).Sostituzioni(0).GUID, f.ScenarioInsieme.Sostituzioni(0).GUID)
         End Using
     End Sub
+    <Fact> Sub Scelta_dell_intervento_il_bottone_dice_gruppo_REN_e_tipo_di_sostituzione()
+        ClGlobal.prog = New clProgetto
+        Using c As New Termolog.ctrConfronta_Selezione
+            Dim scelto As Object() = Nothing
+            AddHandler c.ScenarioSelezionato, Sub(ren, sost) scelto = {ren, sost}
+            Dim R = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
+            Dim G = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
+            c(R, G).PerformClick()
+            Assert.Equal(New Object() {R, G}, scelto)
+            Assert.Equal("Sostituzione dei generatori di calore", c(R, G).Text)
+            Assert.Same(Campo(Of Control)(c, "btnSostUtaC"), c(TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4, TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA))
+        End Using
+    End Sub
 End Class
