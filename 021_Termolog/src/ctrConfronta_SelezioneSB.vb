@@ -43,40 +43,40 @@ Public Class ctrConfronta_SelezioneSB
         PanelNoScrollOnFocus3.BackColor = Color.FromArgb(150, 195, 124)
 
         'riassegno il Tag del pannello
-        pnlDemolizioneRicostruzione.Tag = E_TIPO_REN.DEMOLIZIONE_E_RICOSTRUZIONE & "|" & 16 & "|" & "Demolizione e Ricostruzione" & "|" & "Demolizione e Ricostruzione"
+        pnlDemolizioneRicostruzione.Tag = E_TIPO_REN.PROGETTO & "|" & 16 & "|" & "Demolizione e Ricostruzione" & "|" & "Demolizione e Ricostruzione"
         ' The four sub-scenario tags share the same scenario and replacement value. Only fields 2
         ' and 3 tell them apart, and these become the text and tag of SottoScenarioSelezionato.
         ' Neither field may contain "|", or Split would cut it short.
-        pnlTrasformazioneCentralizzato.Tag = E_TIPO_REN.DEMOLIZIONE_E_RICOSTRUZIONE & "|" & 16 & "|" & "Trasformazione impianto centralizzato" & "|" & "Trasformazione impianto centralizzato"
-        pnlRistrutturazione1L.Tag = E_TIPO_REN.DEMOLIZIONE_E_RICOSTRUZIONE & "|" & 16 & "|" & "Ristrutturazione importante di 1° livello" & "|" & "Ristrutturazione importante di 1° livello"
-        pnlRiqualificazioneImpianto.Tag = E_TIPO_REN.DEMOLIZIONE_E_RICOSTRUZIONE & "|" & 16 & "|" & "Ristrutturazione completa dell'impianto" & "|" & "Ristrutturazione completa dell'impianto"
-        pnlIsolamentoOpache.Tag = E_TIPO_REN.RIQUALIFICAZIONE_ENERGETICA & "|" & 0
-        pnlIsolamentoCoperture.Tag = E_TIPO_REN.RIQUALIFICAZIONE_ENERGETICA & "|" & E_TIPO_SOSTITUZIONES.ISOLAMENTO_COPERTURE
-        pnlSostituzioneSerramenti.Tag = E_TIPO_REN.INFISSI & "|" & 0
-        pnlPellicoleSolari.Tag = E_TIPO_REN.INFISSI & "|" & E_TIPO_SOSTITUZIONES.PELLICOLE_SOLARI
-        pnlSchermatureMobili.Tag = E_TIPO_REN.INFISSI & "|" & E_TIPO_SOSTITUZIONES.SCHERMATURE
-        pnlChiusureOscuranti.Tag = E_TIPO_REN.INFISSI & "|" & E_TIPO_SOSTITUZIONES.CHIUSURE_OSCURANTI
+        pnlTrasformazioneCentralizzato.Tag = E_TIPO_REN.PROGETTO & "|" & 16 & "|" & "Trasformazione impianto centralizzato" & "|" & "Trasformazione impianto centralizzato"
+        pnlRistrutturazione1L.Tag = E_TIPO_REN.PROGETTO & "|" & 16 & "|" & "Ristrutturazione importante di 1° livello" & "|" & "Ristrutturazione importante di 1° livello"
+        pnlRiqualificazioneImpianto.Tag = E_TIPO_REN.PROGETTO & "|" & 16 & "|" & "Ristrutturazione completa dell'impianto" & "|" & "Ristrutturazione completa dell'impianto"
+        pnlIsolamentoOpache.Tag = E_TIPO_REN.REN1 & "|" & 0
+        pnlIsolamentoCoperture.Tag = E_TIPO_REN.REN1 & "|" & E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
+        pnlSostituzioneSerramenti.Tag = E_TIPO_REN.REN2 & "|" & 0
+        pnlPellicoleSolari.Tag = E_TIPO_REN.REN2 & "|" & E_TIPO_SOSTITUZIONES.E_PELLICOLE
+        pnlSchermatureMobili.Tag = E_TIPO_REN.REN2 & "|" & E_TIPO_SOSTITUZIONES.E_SCHERMATURE
+        pnlChiusureOscuranti.Tag = E_TIPO_REN.REN2 & "|" & E_TIPO_SOSTITUZIONES.E_CHIUSURE
         ' btnSostituzioneGen copies this tag now. Later lines copy it on to btnSostituzioneGen2
         ' and then btnSostituzioneGenGR, so the order of these copies matters.
-        pnlSostituzioneGen.Tag = E_TIPO_REN.GENERATORE_H_ALTRI & "|" & 1
+        pnlSostituzioneGen.Tag = E_TIPO_REN.REN3 & "|" & 1
         btnSostituzioneGen.Tag = pnlSostituzioneGen.Tag
-        pnlValvoleRegolazione.Tag = E_TIPO_REN.GENERATORE_H_ALTRI & "|" & E_TIPO_SOSTITUZIONES.SOSTUTUZIONE_GENERATORE_H_VALVOLE_REG
+        pnlValvoleRegolazione.Tag = E_TIPO_REN.REN3 & "|" & E_TIPO_SOSTITUZIONES.E_VALVOLE
         ' Both map areas raise the same event, because they share one tag.
         pnlValvoleRegolazione2.Tag = pnlValvoleRegolazione.Tag
-        pnlPompeH.Tag = E_TIPO_REN.GENERATORE_H_ALTRI & "|" & 8
+        pnlPompeH.Tag = E_TIPO_REN.REN3 & "|" & 8
         btnPompeH.Tag = pnlPompeH.Tag
-        pnlUTA.Tag = E_TIPO_REN.GENERATORE_H_ALTRI & "|" & E_TIPO_SOSTITUZIONES.SOSTUTUZIONE_GENERATORE_H_PDC_H
+        pnlUTA.Tag = E_TIPO_REN.REN3 & "|" & E_TIPO_SOSTITUZIONES.E_UTA
         btnUTA.Tag = pnlUTA.Tag
-        pnlContabilizzazione.Tag = E_TIPO_REN.GENERATORE_H_ALTRI & "|" & E_TIPO_SOSTITUZIONES.SOSTUTUZIONE_GENERATORE_H_SOLARE
-        pnlVMC.Tag = E_TIPO_REN.ALTRI & "|" & E_TIPO_SOSTITUZIONES.ALTRI_POMPE
-        pnlRelamping.Tag = E_TIPO_REN.ALTRI & "|" & E_TIPO_SOSTITUZIONES.ALTRO_GENERATORE_C
-        pnlBACS.Tag = E_TIPO_REN.ALTRI & "|" & E_TIPO_SOSTITUZIONES.ALTRI_ISOLAMENTO
-        pnlColonnineRicarica.Tag = E_TIPO_REN.ALTRI & "|" & E_TIPO_SOSTITUZIONES.COLONNINE_RICARICA
-        pnlBarriereArchitettoniche.Tag = E_TIPO_REN.ALTRI & "|" & E_TIPO_SOSTITUZIONES.BARRIERE_ARCHITETTONICHE
-        pnlPannelliFoto.Tag = E_TIPO_REN.ELETTRICITA_H_C & "|" & E_TIPO_SOSTITUZIONES.FOTOVOLTAICO
+        pnlContabilizzazione.Tag = E_TIPO_REN.REN3 & "|" & E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
+        pnlVMC.Tag = E_TIPO_REN.REN5 & "|" & E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
+        pnlRelamping.Tag = E_TIPO_REN.REN5 & "|" & E_TIPO_SOSTITUZIONES.RELAMPING
+        pnlBACS.Tag = E_TIPO_REN.REN5 & "|" & E_TIPO_SOSTITUZIONES.E_BACS
+        pnlColonnineRicarica.Tag = E_TIPO_REN.REN5 & "|" & E_TIPO_SOSTITUZIONES.E_COLONNINA
+        pnlBarriereArchitettoniche.Tag = E_TIPO_REN.REN5 & "|" & E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
+        pnlPannelliFoto.Tag = E_TIPO_REN.REN6 & "|" & E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
         ' Same tag as pnlPannelliFoto. The two are told apart only by the negation in the handlers
         ' for photovoltaic clicks.
-        pnlCollettoriSolari.Tag = E_TIPO_REN.ELETTRICITA_H_C & "|" & E_TIPO_SOSTITUZIONES.FOTOVOLTAICO
+        pnlCollettoriSolari.Tag = E_TIPO_REN.REN6 & "|" & E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
 
         'e allineo i tag delle sottoselezioni
         btnDemolizioneRicostruzione.Tag = pnlDemolizioneRicostruzione.Tag
@@ -113,11 +113,11 @@ Public Class ctrConfronta_SelezioneSB
 
         btnContabilizzazione.Tag = pnlContabilizzazione.Tag
 
-        pnlMacchineFrigo.Tag = E_TIPO_REN.GENERATORE_C & "|" & 1
+        pnlMacchineFrigo.Tag = E_TIPO_REN.REN4 & "|" & 1
         btnMacchineFrigo.Tag = pnlMacchineFrigo.Tag
         btnMacchineFrigoGR.Tag = btnMacchineFrigo.Tag
 
-        pnlPompeC.Tag = E_TIPO_REN.GENERATORE_C & "|" & 8
+        pnlPompeC.Tag = E_TIPO_REN.REN4 & "|" & 8
         pnlPompeC2.Tag = pnlPompeC.Tag
         btnPompeC.Tag = pnlPompeC.Tag
         btnPompeCGR.Tag = btnPompeC.Tag

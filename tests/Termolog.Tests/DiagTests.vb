@@ -228,4 +228,17 @@ Public Class DiagTests
             Assert.Same(Campo(Of Control)(c, "btnSostUtaC"), c(TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4, TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA))
         End Using
     End Sub
+    <Fact> Sub Mappa_degli_interventi_pannelli_solari_termici_o_fotovoltaici()
+        ClGlobal.prog = New clProgetto
+        Using c As New Termolog.ctrConfronta_SelezioneSB
+            Dim scelti As New List(Of Object)
+            AddHandler c.ScenarioSelezionato, Sub(ren, sost, mappa) scelti.Add(New Object() {ren, CInt(sost)})
+            For Each b In {"btnCollettoriSolari", "btnPannelliFotovoltaici", "btnPellicole"}
+                Campo(Of DevComponents.DotNetBar.BaseItem)(c, b).RaiseClick()
+            Next
+            ' the photovoltaic one is the thermal-solar measure negated, as in the other chooser
+            Dim R6 = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
+            Assert.Equal(New Object() {New Object() {R6, 2}, New Object() {R6, -2}, New Object() {TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2, 9}}, scelti.ToArray())
+        End Using
+    End Sub
 End Class
