@@ -70,7 +70,7 @@ Partial Public Class ctrTabConfronta
 
         Dim s As String = NomeUI & My.Resources._Nuovo_scenario_precalcolato
 
-        Using frm As New frmConfronta_15459
+        Using frm As New UNI15459.frmConfronta_15459
             frm.Text = s
             frm.Scenario = New Archivi.Certificazione.Scenario(GUID_Selezionata, pFoldertemp)
             frm.Scenario.PrecalcolatoPerVAN = True
@@ -90,7 +90,7 @@ Partial Public Class ctrTabConfronta
         Dim Id As Integer = Scenario_GetID()
         If Id >= 0 Then
             Dim s As String = NomeUI & " - " & Archivi.Globale.GetEnumDescription(pScenari(Id).TipoDiIntervento).Split(":"c)(0)
-            Using frm As New frmConfronta_15459
+            Using frm As New UNI15459.frmConfronta_15459
                 frm.Text = s
                 frm.Scenario = pScenari(Id)
                 ' The evaluation is refreshed before the dialog edits it. On OK the tree keeps its
