@@ -241,4 +241,28 @@ Public Class DiagTests
             Assert.Equal(New Object() {New Object() {R6, 2}, New Object() {R6, -2}, New Object() {TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2, 9}}, scelti.ToArray())
         End Using
     End Sub
+    <Fact> Sub Scenario_d_insieme_gia_presente_con_le_stesse_sostituzioni_non_si_duplica()
+        ClGlobal.prog = New clProgetto With {.SuperBonus = True, .SoloCERTIFICAZIONE = True}
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim scenari As New TERMOLOG.Archivi.Certificazione.Scenari("", "")
+        Dim vecchio As New TERMOLOG.Archivi.Certificazione.Scenario("v", "") With {.TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA}
+        For Each d In {"a", "b"}
+            Dim sc As New TERMOLOG.Archivi.Certificazione.Scenario(d, "") With {.Descrizione = d}
+            sc.Sostituzioni.Add(New TERMOLOG.Archivi.Certificazione.Sostituzione)
+            vecchio.Sostituzioni.Add(CType(sc.Sostituzioni(0).Clone, TERMOLOG.Archivi.Certificazione.Sostituzione))
+            scenari.Add(sc)
+        Next
+        scenari.Add(vecchio)
+        Using f As New Termolog.frmConfronta_ScenarioProgettista With {.Scenari = scenari}
+            f.Show()
+            Application.DoEvents()
+            For Each i As ListViewItem In Campo(Of ListView)(f, "ListView1").Items
+                i.Checked = True
+            Next
+            Campo(Of Button)(f, "OK_Button").PerformClick()
+            Assert.True(f.Duplicato)
+            Assert.Same(vecchio, f.ScenarioInsieme)
+            Assert.Equal(2, vecchio.Sostituzioni.Count)
+        End Using
+    End Sub
 End Class
