@@ -225,6 +225,14 @@ Partial Public Class clProgetto
         Riqualificazione_a_2_stelle = 25
         Riqualificazione_a_3_stelle = 26
         AttoEdilizio = 27
+        ' named by 021's CAM criteria (clCAM)
+        Ampliamento_volumetrico = 28
+        Ristrutturazione_totale = 29
+        Ristruttuazoine_parziale_con_ampliamento = 30
+        Rinnovo_Impianto_termico_con_Impianto_ibrido = 31
+        Sostituzione_infissi_1000_100 = 32
+        Intervento_su_pareti_orizzontali = 33
+        INCENTIVO_PNRR_MOVIMENTO = 34
     End Enum
 
     ''' <summary>

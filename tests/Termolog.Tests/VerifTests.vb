@@ -362,4 +362,14 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CAM_IlLimiteDiRiciclatoSegueIlDecretoDellaDataDIA()
+        NuovoProgetto()
+        ClGlobal.prog.DataDIA = New Date(2022, 12, 3)
+        Assert.Equal(10.0, CAM.clCAM.Limite_Categoria(Archivi.Elementi.Materiale.CATEGORIA_CAM.Rigenerati_2022))
+        ClGlobal.prog.DataDIA = New Date(2022, 12, 4)
+        Assert.Equal(12.0, CAM.clCAM.Limite_Categoria(Archivi.Elementi.Materiale.CATEGORIA_CAM.Rigenerati_2022))
+        Assert.Equal(25.0, CAM.clCAM.Limite_Categoria(Archivi.Elementi.Materiale.CATEGORIA_CAM.Legno))
+    End Sub
+
 End Class

@@ -92,6 +92,45 @@ Namespace Elementi
             Vernici = 22
             Serramenti_PVC = 38
             Altro = 23
+            ' named by 021's CAM recycled-content limits (clCAM.Limite_Categoria)
+            Acciaio_riciclato = 40
+            Acciaio_zincato_preverniciato_di_riciclo = 41
+            Alluminio_estruso = 42
+            Alluminio_fogli_e_nastri = 43
+            Alluminio_riciclato = 44
+            Altre_sabbie = 45
+            Bio_based_chimico = 46
+            Bio_based_vegetale___minerale___animale_2022 = 47
+            Ceramica_recuperata = 48
+            Ferro = 49
+            Gesso = 50
+            Gesso_FGD_1 = 51
+            Gesso_FGD_2 = 52
+            Ghiaietto = 53
+            Isolante_fibra_di_canapa_2022 = 54
+            Isolante_fibra_di_cellulosa_2022 = 55
+            Isolante_fibra_di_legno__sughero_2022 = 56
+            Isolante_lana_2022 = 57
+            Latta_stagno_piombo_di_riciclo = 58
+            Leganti_con_riuso_del_macinato_di_laterizi = 59
+            Legno_certificato_FSC_PEFC = 60
+            Legno_innovativo = 61
+            Legno_recuperato_oriFSC_PEFC = 62
+            Plastica_riciclata_proveniente_da_contenitori_usati = 63
+            Polietilene__alta_densita___alta_densita_bassa_pressione_LDPE_LLDPE_HDPE = 64
+            Polietilene_espanso_per_imballaggio = 65
+            Polipropilene_2022 = 66
+            Polistirene_espanso_2022 = 67
+            Polistirene_estruso_2022 = 68
+            Polvere_Nominale = 69
+            Prodotti_multimateriale = 70
+            Rame_inox_ottone_1_componenti_riciclato = 71
+            Rame_inox_ottone_2_semilavorati_riciclati = 72
+            Rigenerati_2022 = 73
+            Sabbia = 74
+            Sabbie_e_ghiaie_artificiali_di_Primo_riutilizzo = 75
+            Sabbie_e_ghiaie_naturali = 76
+            Vetro_vetro_cellularo = 77
         End Enum
 
         <System.ComponentModel.Browsable(False)>

@@ -434,6 +434,8 @@ Namespace Elementi
         Public Shared Function GetListaCategorieCAM() As List(Of Strumenti.clElementoCombo)
             Dim l As New List(Of Strumenti.clElementoCombo)
             For Each c As Materiale.CATEGORIA_CAM In [Enum].GetValues(GetType(Materiale.CATEGORIA_CAM))
+                ' the categories appended for 021's CAM limits have no label here: not offered
+                If Materiale.CategoriaCAM_ToString(c) = "" Then Continue For
                 l.Add(New Strumenti.clElementoCombo With {.Text = Materiale.CategoriaCAM_ToString(c), .Id = c})
             Next
             Return l

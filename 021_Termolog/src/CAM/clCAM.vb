@@ -169,14 +169,14 @@ Public Module clCAM
         ' Intervention types not listed in an inner Select leave it without a return, so they end
         ' at the final False.
         Select Case ClGlobal.prog.TipoIntervento_Legge90
-          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione : Return True
+          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_volumetrico : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristruttuazoine_parziale_con_ampliamento : Return True
         End Select
       Case CRITERI_CAM.Approvvigionamento_2_3_3, CRITERI_CAM.Approvvigionamento_2_3_7
         Select Case ClGlobal.prog.TipoIntervento_Legge90
-          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione : Return True
+          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione : Return True
           ' For these intervention types the criterion depends on the project being flagged as a
           ' significant renovation. Only a new construction requires it unconditionally.
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_volumetrico : Return ClGlobal.prog.boolRistrutturazione_Rilevante
@@ -189,7 +189,7 @@ Public Module clCAM
         End Select
       Case CRITERI_CAM.Illuminazione_2_3_5_1, CRITERI_CAM.Ventilazione_2_3_5_2, CRITERI_CAM.Acustica_2_3_5_6, CRITERI_CAM.Illuminazione_2_4_7, CRITERI_CAM.Acustica_2_4_11
         Select Case ClGlobal.prog.TipoIntervento_Legge90
-          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione : Return True
+          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_volumetrico : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Rinnovo_Impianto_termico_con_Impianto_ibrido : Return True
@@ -197,7 +197,7 @@ Public Module clCAM
         End Select
       Case CRITERI_CAM.Solare_2_3_5_3
         Select Case ClGlobal.prog.TipoIntervento_Legge90
-          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione : Return True
+          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristruttuazoine_parziale_con_ampliamento : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Sostituzione_infissi_1000_100 : Return True
@@ -215,12 +215,12 @@ Public Module clCAM
 
       Case CRITERI_CAM.Prestazione_Top_2_4_2
         Select Case ClGlobal.prog.TipoIntervento_Legge90
-          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione : Return True
+          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale : Return True
         End Select
       Case CRITERI_CAM.Ventilazione_2_4_5
         Select Case ClGlobal.prog.TipoIntervento_Legge90
-          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione : Return True
+          Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_volumetrico : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale : Return True
           Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Rinnovo_Impianto_termico_con_Impianto_ibrido : Return True
