@@ -463,4 +463,245 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "ZONE NON RISCALDATE"
+
+    ''' <summary>
+    ''' A new unheated (bordering) zone of the kind the button names: the zone tree opens its editor for a new one
+    ''' (ctrLeZone.Nuova_ZonaNON) and the editor is preset by its own SettaComeSerra/SettaComeAPPCONF/SettaComeZNR.
+    ''' </summary>
+    Private Sub btnZonaConf_Nuova_Click(sender As Object, e As EventArgs) Handles btnZonaConf_Nuova_SerraSolare.Click, btnZonaConf_Nuova_AppConf.Click, btnZonaConf_Nuova_Cantina.Click, btnZonaConf_Nuova_Garage.Click, btnZonaConf_Nuova_VanoScale.Click, btnZonaConf_Nuova_Sottotetto.Click, btnZonaConf_Nuova_Altro.Click
+        On Error Resume Next
+        If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
+
+        CtrHOME_Zone1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
+        CtrHOME_Zone1.CtrLeZone1.Nuova_ZonaNON()
+
+        Dim editor As ctrZONENON = CtrHOME_Zone1.CtrLeZone1.CtrZONENON1
+        If sender Is btnZonaConf_Nuova_SerraSolare Then
+            editor.SettaComeSerra()
+        ElseIf sender Is btnZonaConf_Nuova_AppConf Then
+            editor.SettaComeAPPCONF()
+        ElseIf sender Is btnZonaConf_Nuova_Cantina Then
+            editor.SettaComeZNR(My.Resources.Cantina)
+        ElseIf sender Is btnZonaConf_Nuova_Garage Then
+            editor.SettaComeZNR(My.Resources.Garage)
+        ElseIf sender Is btnZonaConf_Nuova_VanoScale Then
+            editor.SettaComeZNR(My.Resources.VanoScale)
+        ElseIf sender Is btnZonaConf_Nuova_Sottotetto Then
+            editor.SettaComeZNR(My.Resources.Sottotetto)
+        Else
+            editor.SettaComeZNR(My.Resources.Zona_non_riscaldata0)
+        End If
+    End Sub
+
+#End Region
+
+#Region "BACS (classi e stampa)"
+
+    ''' <summary>
+    ''' Sets the chosen BACS class on every subsystem of the project (as the result panel's own class buttons do) and
+    ''' shows the BACS calculation again with it.
+    ''' </summary>
+    Private Sub btnBACS_Classe_Click(sender As Object, e As EventArgs) Handles btnBACS_ClasseA.Click, btnBACS_ClasseB.Click, btnBACS_ClasseC.Click, btnBACS_ClasseD.Click
+        On Error Resume Next
+        Dim classe As Archivi.BACS.BACS.E_CLASSE_BACS
+        If sender Is btnBACS_ClasseA Then
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.A
+        ElseIf sender Is btnBACS_ClasseB Then
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.B
+        ElseIf sender Is btnBACS_ClasseC Then
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.C
+        Else
+            classe = Archivi.BACS.BACS.E_CLASSE_BACS.D
+        End If
+        ClGlobal.prog.BACS.ImpostaClasse(classe)
+        CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.Mostra_BACS_Calcolo_E_Calcola()
+    End Sub
+
+    ''' <summary>Prints the BACS result grid (the result panel's own print).</summary>
+    Private Sub btnBACS_Stampa_Click(sender As Object, e As EventArgs) Handles btnBACS_Stampa.Click
+        On Error Resume Next
+        CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.CtrBACS_Calcolo1.Stampa()
+    End Sub
+
+#End Region
+
+#Region "BARRA APPLICATION (sistema, licenza, ripristino)"
+
+    ''' <summary>The program's information window (version, system), as 029's home button opens it.</summary>
+    Private Sub btnSuperTAB_Sistema_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_Sistema.Click
+        ApplicationButton1.Expanded = False
+        Strumenti.Programma.Home_LanciaInfoProgramma(Strumenti.Programma.VersioneDEMO)
+    End Sub
+
+    ''' <summary>The licence program beside the program, started with the key's serial and code as the start-up starts it.</summary>
+    Private Sub btnSuperTAB_Licenza_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_Licenza.Click
+        ApplicationButton1.Expanded = False
+        Strumenti.Abilitazione.AvviaLicenza(True, True)
+    End Sub
+
+    Private Sub btnSuperTAB_VideoCorso_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_VideoCorso.Click
+        ApplicationButton1.Expanded = False
+        AvviaVideoCORSO(sender, e)
+    End Sub
+
+    ''' <summary>Restores the current project's database (frmTermolog.45's RipristinaRelazione, which nothing else calls).</summary>
+    Private Sub btnSuperTAB_RipristinaFile_File_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_RipristinaFile_File.Click
+        RipristinaRelazione()
+    End Sub
+
+#End Region
+
+#Region "STAMPA (documento)"
+    ' The print tab's buttons act on the document shown in its viewer (ctrHOME_Stampa2, the one the edit toggle
+    ' btnStampa_Modifica switches), through the viewer's own commands.
+
+    ''' <summary>Saves the edited document over its file (the button is enabled only while editing).</summary>
+    Private Sub btnStampa_Salva_Click(sender As Object, e As EventArgs) Handles btnStampa_Salva.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.SalvaDocumento(ctrHOME_Stampa2.nomeFileCorrente)
+    End Sub
+
+    Private Sub btnStampa_Elimina_Click(sender As Object, e As EventArgs) Handles btnStampa_Elimina.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.EliminaFileSelezionato()
+    End Sub
+
+    Private Sub btnStampa_Stampa_Click(sender As Object, e As EventArgs) Handles btnStampa_Stampa.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.StampaDocumento()
+    End Sub
+
+    ''' <summary>Exports the document as a Word file the user names (the viewer's save with its Word filter).</summary>
+    Private Sub btnStampa_Esporta_DOC_Click(sender As Object, e As EventArgs) Handles btnStampa_Esporta_DOC.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.SalvaDocumento()
+    End Sub
+
+    ''' <summary>Exports the document as a PDF the user names (the viewer's export).</summary>
+    Private Sub btnStampa_Esporta_PDF_Click(sender As Object, e As EventArgs) Handles btnStampa_Esporta_PDF.Click
+        On Error Resume Next
+        ctrHOME_Stampa2.EsportaDocumento()
+    End Sub
+
+#End Region
+
+#Region "STRUTTURE (opzioni e materiali)"
+
+    ''' <summary>Checked, the project's structures that nothing uses show in blue in the structure list.</summary>
+    Private Sub chkStrutture_Blu_CheckedChanged(sender As Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles chkStrutture_Blu.CheckedChanged
+        On Error Resume Next
+        SelezioneStrutture.EvidenziaInutilizzate(chkStrutture_Blu.Checked)
+    End Sub
+
+    ''' <summary>Checked, every structure is included (the selection tree's "---" node checked).</summary>
+    Private Sub chkStrutture_Copia_CheckedChanged(sender As Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles chkStrutture_Copia.CheckedChanged
+        On Error Resume Next
+        SelezioneStrutture.IncludiTutteStrutture(chkStrutture_Copia.Checked)
+    End Sub
+
+    ''' <summary>The materials archive, as the other windows open the archive viewer on one kind of element.</summary>
+    Private Sub btnStrutture_Materiali_Materiali_Click(sender As Object, e As EventArgs) Handles btnStrutture_Materiali_Materiali.Click
+        On Error Resume Next
+        Using f As New frmView(Strumenti.Programma.Nome_db, pEdificio, progettoCorrente, frmView.ETIPOSTRUTTURA.MATERIALI, Me, FolderTemp)
+            f.ShowDialog()
+        End Using
+    End Sub
+
+#End Region
+
+#Region "ZONARISCNONRISCALDATA (duplica)"
+
+    ''' <summary>
+    ''' Duplicates the selected unheated zone under a name the user gives (as the heated zone's duplicate asks it): the
+    ''' copy (the zone's own Clone) is written as a new row with a new GUID, the project data are brought up to date and
+    ''' the zone tree is reloaded on the copy. An empty or cancelled name leaves everything as it was.
+    ''' </summary>
+    Public Sub ZNR_Duplica()
+        On Error Resume Next
+
+        If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
+
+        Dim ZNR As New Archivi.Edificio.clZonaConfinante(progettoCorrente, FolderTemp)
+        ZNR.readFromDB(Nothing, CtrHOME_Zone1.CtrLeZone1.Id_ElementoSelezionato, False, False)
+        If ZNR.Id <= 0 Then Exit Sub
+
+        Dim nome_nuova_zona As String = InputBox(My.Resources.Digita_il_nome_della_nuova_zon, My.Resources.Duplica_la_zona & ZNR.Descrizione & "]", ClGlobal.prog.IstanzaProprieta.GetNomeNuovaZonaNon(ZNR.Descrizione), -1, -1).Trim
+        If nome_nuova_zona = "" Then Exit Sub
+
+        '''salvo la TabellaDispersioni
+        CtrDispersioni1.TabellaDispersioni_Salva(True)
+
+        Dim ZNR_nuova As Archivi.Edificio.clZonaConfinante = CType(ZNR.Clone, Archivi.Edificio.clZonaConfinante)
+        ZNR_nuova.Id = 0
+        ZNR_nuova.GUID = Guid.NewGuid.ToString
+        ZNR_nuova.Descrizione = nome_nuova_zona
+        ZNR_nuova.WriteOnDB(Nothing, ClGlobal.File_DB)
+        If ZNR_nuova.Id <= 0 Then Exit Sub
+
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+        CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(False)
+
+        ' the copy's node, found by its GUID as the zone tree names unheated zones
+        Dim alberoZone As DevComponents.AdvTree.AdvTree = CtrHOME_Zone1.CtrLeZone1.AdvTree1
+        Dim trovati As DevComponents.AdvTree.Node() = alberoZone.Nodes.Find(String.Format("ZN|{0}|{1}|{2}|", "", "", ZNR_nuova.GUID), True)
+        If trovati IsNot Nothing AndAlso trovati.Length > 0 Then
+            alberoZone.SelectedNode = trovati(0)
+            alberoZone.SelectedNode.EnsureVisible()
+        End If
+    End Sub
+
+#End Region
+
+#Region "IO (salva)"
+
+    ''' <summary>The application menu's save: the project saved and packed by the user (named first when it has no name yet).</summary>
+    Public Function IO_Salva() As Boolean
+        Return IO_SalvaEComprimi_Relazione(True)
+    End Function
+
+    ''' <summary>The application menu's save as: the project saved and packed under a name the user chooses.</summary>
+    Public Function IO_SalvaConNome() As Boolean
+        Return IO_SalvaEComprimi_Relazione(True, True)
+    End Function
+
+    ''' <summary>Whether the project still has no file of its own (a new project, never saved: no path yet).</summary>
+    Private Function IO_IlNomeDiDefault_Relazione() As Boolean
+        Return Strumenti.Programma.PathRelXCorrente = ""
+    End Function
+
+    ''' <summary>
+    ''' Asks the file the project is saved as, of the project's kind (as the open dialog lists them), in the projects'
+    ''' folder; the chosen file becomes the current project's path. False when the user cancels.
+    ''' </summary>
+    Private Function IO_CambiaNomeProgetto_Relazione() As Boolean
+        Using dlgSalva As New SaveFileDialog
+            dlgSalva.Title = My.Resources.Salva_il_documento_selezionato
+            If progettoCorrente IsNot Nothing AndAlso progettoCorrente.SoloCERTIFICAZIONE Then
+                dlgSalva.Filter = "CERTIFICAZIONE (*.CerX)|*.CerX"
+                dlgSalva.DefaultExt = ".CerX"
+            ElseIf progettoCorrente IsNot Nothing AndAlso progettoCorrente.SoloBonusFiscali Then
+                dlgSalva.Filter = "BONUS FISCALI (*.BonX)|*.BonX"
+                dlgSalva.DefaultExt = ".BonX"
+            ElseIf progettoCorrente IsNot Nothing AndAlso progettoCorrente.SoloProgettoPDC Then
+                dlgSalva.Filter = "POMPA DI CALORE (*.PdcY)|*.PdcY"
+                dlgSalva.DefaultExt = ".PdcY"
+            Else
+                dlgSalva.Filter = "PROGETTO (*.RelX)|*.RelX"
+                dlgSalva.DefaultExt = ".RelX"
+            End If
+            If Strumenti.Programma.PathRelXCorrente <> "" Then
+                dlgSalva.InitialDirectory = IO.Path.GetDirectoryName(Strumenti.Programma.PathRelXCorrente)
+                dlgSalva.FileName = IO.Path.GetFileName(Strumenti.Programma.PathRelXCorrente)
+            Else
+                dlgSalva.InitialDirectory = Folder_Progetti()
+            End If
+            If dlgSalva.ShowDialog() <> DialogResult.OK Then Return False
+            Strumenti.Programma.PathRelXCorrente = dlgSalva.FileName
+        End Using
+        Return True
+    End Function
+
+#End Region
+
 End Class

@@ -189,4 +189,56 @@ Public Class DiagTests
             TERMOLOG.Strumenti.Programma.Set_PercorsoStruttureConfronta(prima)
         End Try
     End Sub
+    <Fact> Sub Scenario_d_insieme_copia_le_sostituzioni_dei_due_scenari_spuntati()
+        ClGlobal.prog = New clProgetto
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Dim scenari As New TERMOLOG.Archivi.Certificazione.Scenari("", "")
+        For Each d In {"Cappotto", "Caldaia", "Collettivo"}
+            Dim sc As New TERMOLOG.Archivi.Certificazione.Scenario(d, "") With {.Descrizione = d}
+            sc.Sostituzioni.Add(New TERMOLOG.Archivi.Certificazione.Sostituzione With {.Descrizione = d})
+            scenari.Add(sc)
+        Next
+        scenari(2).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO
+        Using f As New Termolog.frmConfronta_ScenarioProgettista With {.Scenari = scenari}
+            f.Show()
+            Application.DoEvents()
+            Dim lista = Campo(Of ListView)(f, "ListView1")
+            ' a collective scenario is not offered
+            Assert.Equal({"Cappotto", "Caldaia"}, lista.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            For Each i As ListViewItem In lista.Items
+                i.Checked = True
+            Next
+            Campo(Of Button)(f, "OK_Button").PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Assert.Equal(TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA, f.ScenarioInsieme.TipoDiIntervento)
+            Assert.Equal({"Cappotto", "Caldaia"}, f.ScenarioInsieme.Sostituzioni.Select(Function(x) x.GUID_Madre).ToArray())
+            Assert.Equal(scenari(0).Sostituzioni(0).GUID, f.ScenarioInsieme.Sostituzioni(0).GUID)
+        End Using
+    End Sub
+    <Fact> Sub Scelta_dell_intervento_il_bottone_dice_gruppo_REN_e_tipo_di_sostituzione()
+        ClGlobal.prog = New clProgetto
+        Using c As New Termolog.ctrConfronta_Selezione
+            Dim scelto As Object() = Nothing
+            AddHandler c.ScenarioSelezionato, Sub(ren, sost) scelto = {ren, sost}
+            Dim R = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
+            Dim G = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
+            c(R, G).PerformClick()
+            Assert.Equal(New Object() {R, G}, scelto)
+            Assert.Equal("Sostituzione dei generatori di calore", c(R, G).Text)
+            Assert.Same(Campo(Of Control)(c, "btnSostUtaC"), c(TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN4, TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA))
+        End Using
+    End Sub
+    <Fact> Sub Mappa_degli_interventi_pannelli_solari_termici_o_fotovoltaici()
+        ClGlobal.prog = New clProgetto
+        Using c As New Termolog.ctrConfronta_SelezioneSB
+            Dim scelti As New List(Of Object)
+            AddHandler c.ScenarioSelezionato, Sub(ren, sost, mappa) scelti.Add(New Object() {ren, CInt(sost)})
+            For Each b In {"btnCollettoriSolari", "btnPannelliFotovoltaici", "btnPellicole"}
+                Campo(Of DevComponents.DotNetBar.BaseItem)(c, b).RaiseClick()
+            Next
+            ' the photovoltaic one is the thermal-solar measure negated, as in the other chooser
+            Dim R6 = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
+            Assert.Equal(New Object() {New Object() {R6, 2}, New Object() {R6, -2}, New Object() {TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2, 9}}, scelti.ToArray())
+        End Using
+    End Sub
 End Class

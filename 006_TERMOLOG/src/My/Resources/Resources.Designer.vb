@@ -1,4 +1,4 @@
-Option Strict On
+﻿Option Strict On
 Option Explicit On
 
 
@@ -1399,6 +1399,99 @@ Namespace My.Resources
             Get
                 Dim obj As Object = ResourceManager.GetObject("wireframe", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        ' images the home window and its tiles read (blank placeholders in Resources.resx)
+        Friend ReadOnly Property Prova_Footer() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Prova_Footer", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Arrow_right() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Arrow_right", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Novita_Footer() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Novita_Footer", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property User_icon() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("User_icon", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property User_icon_over() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("User_icon_over", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon_over() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon_over", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon_on() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon_on", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Alert_icon_on_over() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Alert_icon_on_over", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        ' the side buttons' images and the video-course tip (006 ctrPulsantiLaterali)
+        Friend ReadOnly Property start_nuovo() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_nuovo", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_apri() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_apri", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_archivio() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_archivio", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_licenza() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_licenza", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property gear_solid_23() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("gear_solid_23", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_videocorso() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_videocorso", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_help() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_help", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property start_cti() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("start_cti", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property intervento_videocorso_tooltip() As String
+            Get
+                Return ResourceManager.GetString("intervento_videocorso_tooltip", resourceCulture)
             End Get
         End Property
     End Module
