@@ -79,15 +79,6 @@ Namespace DevComponents.DotNetBar
         ''' <summary>A split button: the arrow part drops the sub-items down (here the whole button does, as on a click).</summary>
         Public Property SplitButton As Boolean
 
-        ''' <summary>Set to True, the sub-items drop down as on a click (when there are any).</summary>
-        Public Property Expanded As Boolean
-            Get
-                Return False
-            End Get
-            Set(value As Boolean)
-                If value AndAlso SubItems.Count > 0 Then MostraSottoElementi()
-            End Set
-        End Property
 
     End Class
 End Namespace
