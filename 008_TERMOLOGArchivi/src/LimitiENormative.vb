@@ -11,6 +11,8 @@ Public Class LimitiENormative
     Public Enum E_QUALI_LIMITI
         Limiti_90 = 1
         Tutti = 2
+        ' named by 021's user-limits window (frmLimitiPersonalizzati)
+        Utente = 3
     End Enum
 
     Public Enum U_QUALE_STRUTTURA_Legge90

@@ -107,6 +107,8 @@ Public Class clFileXML_ULimite_Legge90
         Pavimenti = 2
         ChiusureTraspComprensiveInfissi = 3
         ChiusureTecniche = 4
+        ' named by 021's user-limits window (frmLimitiPersonalizzati)
+        OpacheOrizzontali = 5
     End Enum
 
     Public Property TipologiaRelazione() As ENUM_TIPOLOGIARELAZIONE

@@ -53,7 +53,7 @@ Public Class frmLimitiPersonalizzati
 
         progettoCorrente = _progettoCorrente
 
-        OK_Button.Image = My.Resources.Resources.salva
+        OK_Button.Image = Archivi.My.Resources.salva
         butElimina.Image = My.Resources.Resources.elimina_24
         butCreaNuovo_Legge90.Image = My.Resources.Resources.nuovo_24
         butOkLimitiPerProgettoCorrente.Image = My.Resources.Resources.ok_24
@@ -369,11 +369,11 @@ Public Class frmLimitiPersonalizzati
 
         'Recupera il valore del limite
         Select Case _Anno_
-            Case clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015
+            Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015
                 griglia_Nuovo = GridControl_U_2015_Nuovo
                 griglia_Riqua = GridControl_U_2015_Riqua
 
-            Case clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019
+            Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021
                 griglia_Nuovo = GridControl_U_2019_Nuovo
                 griglia_Riqua = GridControl_U_2019_Riqua
 
@@ -391,7 +391,7 @@ Public Class frmLimitiPersonalizzati
             If griglia_Nuovo.Item(i, colonna).Text = "" Then griglia_Nuovo.Item(i, colonna).CellValue = 0
 
             'Costruisco un'istanza di norma singola e la affodo alla lista norme
-            U_Limite_Legge90 = New clFileXML_ULimite_Legge90(clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuovo, _Anno_, CType(i, clFileXML_ULimite_Legge90.ENUM_ZONACLIMATICA), _TipoStruttura_, CSng(griglia_Nuovo.Item(i, colonna).CellValue))
+            U_Limite_Legge90 = New clFileXML_ULimite_Legge90(clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione, _Anno_, CType(i, clFileXML_ULimite_Legge90.ENUM_ZONACLIMATICA), _TipoStruttura_, CSng(griglia_Nuovo.Item(i, colonna).CellValue))
             istanzaLimitiLegge90.collULimite.Add(U_Limite_Legge90)
         Next
 
@@ -399,7 +399,7 @@ Public Class frmLimitiPersonalizzati
             'Se nella cella non c'è nulla lo imposto a 0
             If griglia_Riqua.Item(i, colonna).Text = "" Then griglia_Riqua.Item(i, colonna).CellValue = 0
 
-            U_Limite_Legge90 = New clFileXML_ULimite_Legge90(clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Riqualificazione, _Anno_, CType(i, clFileXML_ULimite_Legge90.ENUM_ZONACLIMATICA), _TipoStruttura_, CSng(griglia_Riqua.Item(i, colonna).CellValue))
+            U_Limite_Legge90 = New clFileXML_ULimite_Legge90(clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Riqualificazione_energetica, _Anno_, CType(i, clFileXML_ULimite_Legge90.ENUM_ZONACLIMATICA), _TipoStruttura_, CSng(griglia_Riqua.Item(i, colonna).CellValue))
             istanzaLimitiLegge90.collULimite.Add(U_Limite_Legge90)
         Next
 
@@ -414,16 +414,16 @@ Public Class frmLimitiPersonalizzati
     ''' </summary>
     Private Sub Registra_U_Legge90()
         On Error Resume Next
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheVerticali)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.CHIUSURETRASPARENTI)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheVerticali)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI)
-        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.CHIUSURETRASPARENTI)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI)
+        Registra_U_Legge90_Singolo(clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021, clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi)
     End Sub
     Private Sub CaricaLista()
         'Carica la lista dei limiti
@@ -506,11 +506,11 @@ Public Class frmLimitiPersonalizzati
         Do While i.MoveNext
             With i.Current
                 Select Case .TipologiaRelazione
-                    Case clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuovo
+                    Case clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione
                         Select Case .Anno
-                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015
+                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015
                                 Select Case .TipoStruttura
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheVerticali
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali
                                         GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 1).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
@@ -518,12 +518,12 @@ Public Class frmLimitiPersonalizzati
                                         GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
                                         GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.CHIUSURETRASPARENTI
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
                                         GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
                                 End Select
-                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019
+                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021
                                 Select Case .TipoStruttura
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheVerticali
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali
                                         GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 1).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
@@ -531,16 +531,16 @@ Public Class frmLimitiPersonalizzati
                                         GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
                                         GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.CHIUSURETRASPARENTI
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
                                         GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
                                 End Select
 
                         End Select
-                    Case clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Riqualificazione
+                    Case clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Riqualificazione_energetica
                         Select Case .Anno
-                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.U_2015
+                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015
                                 Select Case .TipoStruttura
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheVerticali
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali
                                         GridControl_U_2015_Riqua.Item(.ZonaClimatica, 1).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2015_Riqua.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
@@ -548,12 +548,12 @@ Public Class frmLimitiPersonalizzati
                                         GridControl_U_2015_Riqua.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
                                         GridControl_U_2015_Riqua.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.CHIUSURETRASPARENTI
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
                                         GridControl_U_2015_Riqua.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
                                 End Select
-                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.U_2019
+                            Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021
                                 Select Case .TipoStruttura
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheVerticali
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali
                                         GridControl_U_2019_Riqua.Item(.ZonaClimatica, 1).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2019_Riqua.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
@@ -561,7 +561,7 @@ Public Class frmLimitiPersonalizzati
                                         GridControl_U_2019_Riqua.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
                                         GridControl_U_2019_Riqua.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
-                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.CHIUSURETRASPARENTI
+                                    Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
                                         GridControl_U_2019_Riqua.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
                                 End Select
                         End Select

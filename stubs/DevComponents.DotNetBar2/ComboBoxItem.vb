@@ -48,5 +48,24 @@ Namespace DevComponents.DotNetBar
                 ComboBoxEx.SelectedIndex = value
             End Set
         End Property
+
+        ' The hosted list's display member and selection.
+        Public Property DisplayMember As String
+            Get
+                Return ComboBoxEx.DisplayMember
+            End Get
+            Set(value As String)
+                ComboBoxEx.DisplayMember = value
+            End Set
+        End Property
+
+        Public Property SelectedItem As Object
+            Get
+                Return ComboBoxEx.SelectedItem
+            End Get
+            Set(value As Object)
+                ComboBoxEx.SelectedItem = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -372,4 +372,35 @@ Public Class VerifTests
         Assert.Equal(25.0, CAM.clCAM.Limite_Categoria(Archivi.Elementi.Materiale.CATEGORIA_CAM.Legno))
     End Sub
 
+    <Fact>
+    Public Sub LimitiUtente_UnNuovoInsiemeSalvaOgniCellaSottoLaSuaStruttura()
+        NuovoProgetto()
+        Dim nome = "verif_" & Guid.NewGuid.ToString("N")
+        Dim file = IO.Path.Combine(Strumenti.Programma.Folder_LimitiXML(), "Limiti90." & nome & ".xml")
+        ' the window opens on a set already in the folder
+        Dim baseLimiti As New clLimiti_Legge90(nome & "_base", True)
+        baseLimiti.Salva()
+        Dim f As New frmLimitiPersonalizzati(ClGlobal.prog)
+        Dim campo = Function(n As String) GetType(frmLimitiPersonalizzati).GetField("_" & n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+        Dim chiama = Sub(n As String, a As Object()) GetType(frmLimitiPersonalizzati).GetMethod(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, a)
+        Try
+            chiama("Nuovo", Nothing)
+            CType(campo("txtNome"), TextBox).Text = nome
+            Dim g = CType(campo("GridControl_U_2015_Nuovo"), Syncfusion.Windows.Forms.Grid.GridControl)
+            g(5, 1).CellValue = 0.43
+            g(5, 2).CellValue = 0.35
+            chiama("OK_Button_Click", {Nothing, EventArgs.Empty})
+
+            Dim l As New clLimiti_Legge90(nome)
+            l.Apri()
+            Dim u = Function(t As clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA) l.DammiULimite(clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione, clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_ZONACLIMATICA.A, t)
+            Assert.Equal(0.43F, u(clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali))
+            Assert.Equal(0.35F, u(clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Coperture))
+        Finally
+            f.Dispose()
+            IO.File.Delete(file)
+            IO.File.Delete(IO.Path.Combine(Strumenti.Programma.Folder_LimitiXML(), "Limiti90." & nome & "_base.xml"))
+        End Try
+    End Sub
+
 End Class
