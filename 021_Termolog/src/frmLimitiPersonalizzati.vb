@@ -515,11 +515,11 @@ Public Class frmLimitiPersonalizzati
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE
-                                        GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
+                                        GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
-                                        GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
+                                        GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
-                                        GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
+                                        GridControl_U_2015_Nuovo.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
                                 End Select
                             Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021
                                 Select Case .TipoStruttura
@@ -528,11 +528,11 @@ Public Class frmLimitiPersonalizzati
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE
-                                        GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
+                                        GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
-                                        GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
+                                        GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
-                                        GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
+                                        GridControl_U_2019_Nuovo.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
                                 End Select
 
                         End Select
@@ -545,11 +545,11 @@ Public Class frmLimitiPersonalizzati
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2015_Riqua.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE
-                                        GridControl_U_2015_Riqua.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
+                                        GridControl_U_2015_Riqua.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
-                                        GridControl_U_2015_Riqua.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
+                                        GridControl_U_2015_Riqua.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
-                                        GridControl_U_2015_Riqua.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
+                                        GridControl_U_2015_Riqua.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
                                 End Select
                             Case clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2019_2021
                                 Select Case .TipoStruttura
@@ -558,11 +558,11 @@ Public Class frmLimitiPersonalizzati
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.OpacheOrizzontali
                                         GridControl_U_2019_Riqua.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.COPERTURE
-                                        GridControl_U_2019_Riqua.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
+                                        GridControl_U_2019_Riqua.Item(.ZonaClimatica, 2).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.PAVIMENTI
-                                        GridControl_U_2019_Riqua.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
+                                        GridControl_U_2019_Riqua.Item(.ZonaClimatica, 3).CellValue = .ValoreLimite
                                     Case clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.ChiusureTraspComprensiveInfissi
-                                        GridControl_U_2019_Riqua.Item(.ZonaClimatica, 5).CellValue = .ValoreLimite
+                                        GridControl_U_2019_Riqua.Item(.ZonaClimatica, 4).CellValue = .ValoreLimite
                                 End Select
                         End Select
                 End Select

@@ -396,6 +396,11 @@ Public Class VerifTests
             Dim u = Function(t As clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA) l.DammiULimite(clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione, clFileXML_ULimite_Legge90.ENUM_ANNO.Dal1Gennaio2015, clFileXML_ULimite_Legge90.ENUM_ZONACLIMATICA.A, t)
             Assert.Equal(0.43F, u(clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Opache_Verticali))
             Assert.Equal(0.35F, u(clFileXML_ULimite_Legge90.ENUM_TIPOSTRUTTURA.Coperture))
+
+            ' shown again, each value goes back under the heading it was typed in
+            g(5, 2).CellValue = Nothing
+            chiama("VisualizzaLimiti_Legge90", Nothing)
+            Assert.Equal(0.35, CDbl(g(5, 2).CellValue), 3)
         Finally
             f.Dispose()
             IO.File.Delete(file)
