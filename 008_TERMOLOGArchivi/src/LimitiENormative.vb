@@ -168,7 +168,7 @@ Public Class LimitiENormative
     Public Shared Function NOMI_XML_LimitiNormativeELimitiUtente(ByVal qualiLimiti As E_QUALI_LIMITI) As List(Of String)
         On Error Resume Next
         Dim l As New List(Of String)
-        If qualiLimiti = E_QUALI_LIMITI.Limiti_90 Or qualiLimiti = E_QUALI_LIMITI.Tutti Then
+        If qualiLimiti = E_QUALI_LIMITI.Limiti_90 Or qualiLimiti = E_QUALI_LIMITI.Tutti Or qualiLimiti = E_QUALI_LIMITI.Utente Then
             Dim limitiNormativi As List(Of String) = LimitiENormative.NOMI_XML_SoloLimitiNormative(E_QUALI_LIMITI.Limiti_90)
 
             For Each nomeLimiteNorm As String In limitiNormativi

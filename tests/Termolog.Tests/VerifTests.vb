@@ -401,6 +401,8 @@ Public Class VerifTests
             g(5, 2).CellValue = Nothing
             chiama("VisualizzaLimiti_Legge90", Nothing)
             Assert.Equal(0.35, CDbl(g(5, 2).CellValue), 3)
+            ' the name is now taken for the next new set
+            Assert.Contains(nome, LimitiENormative.NOMI_XML_LimitiNormativeELimitiUtente(LimitiENormative.E_QUALI_LIMITI.Utente))
         Finally
             f.Dispose()
             IO.File.Delete(file)
