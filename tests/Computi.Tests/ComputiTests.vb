@@ -60,6 +60,7 @@ Public Class ComputiTests
 
     <Fact> Sub Computo_salvato_sul_cloud_e_reimportato()
         Dim d = Cartella(), guid = System.Guid.NewGuid().ToString()
+        Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Log()) ' made at the program's start (its log), where the upload logs
         Dim c As New ctrCompilaComputo("Casa Bianchi.trm", "Scenario 2|Finestre", d, guid, "", "", False) With {.noUI = True}
         c.generaComputoDaTXT(Path.Combine(d, "Computo_CIC.txt"))
         c.registraESincronizza(False)
