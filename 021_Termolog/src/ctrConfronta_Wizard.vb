@@ -242,7 +242,7 @@ Public Class ctrConfronta_Wizard
         Dim elencoLimiti_GUID As New List(Of String)
         Dim elencoLimiti_TESTO As New List(Of String)
 
-        elencoLimiti_GUID = LimitiENormative.NOMI_XML_SoloLimitiNormative(LimitiENormative.E_QUALI_LIMITI._4_DECRETI)
+        elencoLimiti_GUID = LimitiENormative.NOMI_XML_SoloLimitiNormative(LimitiENormative.E_QUALI_LIMITI.Limiti_90)
         elencoLimiti_TESTO = LimitiENormative.NomeLimitiDefaultRispettoDecreto(prog.DecretoUltimoCalcolo)
         For Each kvp As String In elencoLimiti_TESTO
             cmbLimiti.Items.Add(LimitiENormative.GETTesto_DaNomeXML(kvp))
@@ -315,11 +315,11 @@ Public Class ctrConfronta_Wizard
         Dim finto_finestra As Finestra
         Dim ok As Integer
         Dim newItm As ListViewItem
-        Dim mat_cappotto As Elementi.Materiale = Nothing
+        Dim mat_cappotto As Archivi.Elementi.Materiale = Nothing
         ' The insulation material is read once here and cloned for each structure below.
         If chkOpaca.Checked Then
             Dim nome_materiale As String = Strumenti.Programma.Get_MaterialeCappottoConfronta
-            mat_cappotto = New Elementi.Materiale
+            mat_cappotto = New Archivi.Elementi.Materiale
             mat_cappotto.RetrieveFromName(ClGlobal.File_DB, nome_materiale.ToLower, "", Nothing)
         End If
         lblWarning.Visible = False
@@ -339,7 +339,7 @@ Public Class ctrConfronta_Wizard
         Dim sca As New Certificazione.Scenario(GUID_UI, ClGlobal.folderTemp)
 
         sca.Descrizione = Archivi.My.Resources.Resources.Intervento_sulle_strutture_opa
-        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_1
+        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN1
 
         For Each kvp As KeyValuePair(Of String, Certificazione.Sostituzione) In hashTable
             ' Precalculated ids are stored negated (see IdDopo below), so the absolute value is
@@ -349,72 +349,72 @@ Public Class ctrConfronta_Wizard
 
             Select Case kvp.Value.TipoStru
                 ' Windows and bridges are handled in the two later passes.
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     Continue For
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.PORTA
-                    kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.STRUTTURA_CONTATTO_TERRENO
-                    S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PAV_NON_RISCALDATO
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
+                    kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
+                    S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     ' TipoStruttura set here also chooses the type text shown in the list below.
                     Select Case Stru.TipoPrecalcolata
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE_VERTICALE
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE
-                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PARETE_VERTICALE
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PARETE
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PAV_NON_RISCALDATO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
+                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                             TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PAV_NON_RISCALDATO
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                         Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO_NON_RISCALDATO
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                             TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.COPERTURA_PIANA
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO_NON_RISCALDATO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PORTA
-                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO_NON_RISCALDATO
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SOFFITTO_NON_RISCALDATO
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.TETTO_FALDA
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA_INCLINATA
-                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.TETTO_FALDA
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SOLAIO_INCLINATO
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
+                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PORTA
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
+                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                         Case clProprietaProgetto.E_TIPO_PRECALCOLATA.CASSONETTO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CASSONETTO
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                             TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                             S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.CASSONETTO
                         ' Unhandled subtypes are neither listed nor put in the scenario.
                         Case Else : Continue For
                     End Select
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_TERRENO
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     Select Case Stru.TipoOpaca
-                        Case clProprietaProgetto.E_TIPO_OPACA.PARETE_VERTICALE
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                             ' TipoPrecalcolata is set for opaque structures too, because without
                             ' insulation they are replaced by a precalculated element.
-                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PARETE_VERTICALE
+                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                             TipoOpaca = Opaca.E_TIPO.PARETE
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PARETE
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                         Case clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                             TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                             TipoOpaca = Opaca.E_TIPO.PAVIMENTO
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PAV_NON_RISCALDATO
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                         Case clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO_NON_RISCALDATO
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                             TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
-                            TipoOpaca = Opaca.E_TIPO.COPERTURA_PIANA
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.COPERTURA_PIANA
-                        Case clProprietaProgetto.E_TIPO_OPACA.SOFFITTO_NON_RISCALDATO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PORTA
-                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO_NON_RISCALDATO
                             TipoOpaca = Opaca.E_TIPO.SOFFITTO
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SOFFITTO_NON_RISCALDATO
-                        Case clProprietaProgetto.E_TIPO_OPACA.TETTO_FALDA
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA_INCLINATA
-                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.TETTO_FALDA
-                            TipoOpaca = Opaca.E_TIPO.SOLAIO_INCLINATO
-                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SOLAIO_INCLINATO
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
+                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.PORTA
+                            TipoOpaca = Opaca.E_TIPO.PORTA
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
+                            TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
+                            TipoOpaca = Opaca.E_TIPO.COPERTURA
+                            S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                         Case clProprietaProgetto.E_TIPO_OPACA.CASSONETTO
-                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CASSONETTO
+                            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                             TipoPrecalcolata = Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                             TipoOpaca = Opaca.E_TIPO.CASSONETTO
                             S.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.CASSONETTO
@@ -424,7 +424,7 @@ Public Class ctrConfronta_Wizard
                     Continue For
             End Select
 
-            S.Verso = ClGlobal.E_VERSO.INTERNO
+            S.Verso = ClGlobal.E_VERSO.ESTERNO
             ' In certification-only mode without SuperBonus, limits are taken at a fixed date
             ' instead of prog.DataDIA.
             Dim data As Date = prog.DataDIA
@@ -441,7 +441,7 @@ Public Class ctrConfronta_Wizard
             ' Only layered structures with the insulation option get a layered copy. Precalculated
             ' structures, and every structure when the option is off, get a precalculated element
             ' with U equal to the limit.
-            If (chkOpaca.Checked) And Stru.Tipo <> clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA Then
+            If (chkOpaca.Checked) And Stru.Tipo <> clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                 ' ok gets the id of an existing element with that name, or 0. An existing element
                 ' is reused, so running the wizard again adds no duplicates.
                 clCollezioneOpache.EsisteElemento(ClGlobal.File_DB, lunghezza, ok, Nothing)
@@ -493,7 +493,7 @@ Public Class ctrConfronta_Wizard
                     finto_opaca.Note = Stru.note
                     finto_opaca.Codice = "N" & Stru.Codice
                     finto_opaca.Percorso = Strumenti.Programma.Get_PercorsoStruttureConfronta
-                    finto_opaca.Normalizza(CodiceClienteStrong)
+                    finto_opaca.Normalizza(Strumenti.Abilitazione.CodiceClienteStrong)
                     finto_opaca.CalcolaU()
                     pDizionarioOpache.Add(kvp.Value.GUID, finto_opaca)
                 Else
@@ -525,7 +525,7 @@ Public Class ctrConfronta_Wizard
                     finto_precalcolata.Note = Stru.note
                     finto_precalcolata.Codice = "N" & Stru.Codice
                     finto_precalcolata.Percorso = Strumenti.Programma.Get_PercorsoStruttureConfronta
-                    finto_precalcolata.Normalizza(CodiceClienteStrong)
+                    finto_precalcolata.Normalizza(Strumenti.Abilitazione.CodiceClienteStrong)
                     pDizionarioPrecalcolate.Add(kvp.Value.GUID, finto_precalcolata)
                 Else
                     finto_precalcolata.RetrieveFromId(ClGlobal.File_DB, ok, Nothing)
@@ -546,15 +546,15 @@ Public Class ctrConfronta_Wizard
             newItm = New ListViewItem()
             newItm.Text = kvp.Value.DescPrima
             Select Case kvp.Value.TipoStruttura
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CASSONETTO : newItm.SubItems.Add("cassonetto")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA_INCLINATA : newItm.SubItems.Add("copertura")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA : newItm.SubItems.Add("serramento")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE : newItm.SubItems.Add("parete")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO : newItm.SubItems.Add("pavimento")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO_NON_RISCALDATO : newItm.SubItems.Add("soffitto")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PONTE_TERMICO : newItm.SubItems.Add("ponte termico")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PORTA : newItm.SubItems.Add("porta")
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.STRUTTURA_CONTATTO_TERRENO : newItm.SubItems.Add("struttura verso terreno")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO : newItm.SubItems.Add("cassonetto")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA : newItm.SubItems.Add("copertura")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA : newItm.SubItems.Add("serramento")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE : newItm.SubItems.Add("parete")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO : newItm.SubItems.Add("pavimento")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO : newItm.SubItems.Add("soffitto")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE : newItm.SubItems.Add("ponte termico")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA : newItm.SubItems.Add("porta")
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO : newItm.SubItems.Add("struttura verso terreno")
             End Select
             ' Tag is the index of this row's scenario in pScenari.
             newItm.Tag = 0
@@ -578,13 +578,13 @@ Public Class ctrConfronta_Wizard
 
         sca = New Certificazione.Scenario(GUID_UI, ClGlobal.folderTemp)
         sca.Descrizione = "Intervento sui serramenti"
-        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_2
+        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN2
         For Each kvp As KeyValuePair(Of String, Certificazione.Sostituzione) In hashTable
             If kvp.Value.TipoStru <> clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then Continue For
-            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA
+            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
             Dim Stru As clProprietaProgetto.STRUTTURA_STRUTTURE = prog.IstanzaProprieta.RecuperaStruttura(kvp.Value.TipoStru, kvp.Value.IdPrima, False)
             S = New ULimiteStruttura(ClGlobal.folderTemp)
-            S.Verso = ClGlobal.E_VERSO.INTERNO
+            S.Verso = ClGlobal.E_VERSO.ESTERNO
             S.E_UnaStruttura_Relazione(prog, prog.DataDIA, "")
             Ulimite = S.CalcolaULimite_Finestra
             lunghezza = String.Format(" (U={0})", Ulimite.ToString(Formattazione.FormatU))
@@ -650,12 +650,12 @@ Public Class ctrConfronta_Wizard
 
         sca = New Certificazione.Scenario(GUID_UI, ClGlobal.folderTemp)
         sca.Descrizione = My.Resources.Intervento_sui_ponti_termici
-        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_1
+        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN1
         For Each kvp As KeyValuePair(Of String, Certificazione.Sostituzione) In hashTable
-            If kvp.Value.TipoStru <> clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then Continue For
+            If kvp.Value.TipoStru <> clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Continue For
             Dim Stru As clProprietaProgetto.STRUTTURA_STRUTTURE = prog.IstanzaProprieta.RecuperaStruttura(kvp.Value.TipoStru, kvp.Value.IdPrima, False)
 
-            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PONTE_TERMICO
+            kvp.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
             ' Removing a bridge is saved as IdDopo 0 and Udopo 0. The bridge rows in Registra do
             ' not check Udopo, so these rows are still saved.
             kvp.Value.IdDopo = 0
@@ -741,21 +741,21 @@ Public Class ctrConfronta_Wizard
         Dim sca As New Certificazione.Scenario(guid_ui, ClGlobal.folderTemp)
 
         sca.Descrizione = Archivi.My.Resources.Resources.Intervento_sulle_strutture_opa
-        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_1
+        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN1
         sca.ScenarioScelto192_IncludiAPE90 = True
         sca.Dinamico = prog.IsDinamicoOrario
         Scenari.Add(sca)
 
         sca = New Certificazione.Scenario(guid_ui, ClGlobal.folderTemp)
         sca.Descrizione = Archivi.My.Resources.Resources.Intervento_sui_serramenti
-        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_2
+        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN2
         sca.ScenarioScelto192_IncludiAPE90 = True
         sca.Dinamico = prog.IsDinamicoOrario
         Scenari.Add(sca)
 
         sca = New Certificazione.Scenario(guid_ui, ClGlobal.folderTemp)
         sca.Descrizione = My.Resources.Eliminazione_dei_ponti_termici
-        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_1
+        sca.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN1
         sca.ScenarioScelto192_IncludiAPE90 = True
         sca.Dinamico = prog.IsDinamicoOrario
         Scenari.Add(sca)
@@ -787,7 +787,7 @@ Public Class ctrConfronta_Wizard
                                 End If
                                 sss.Sostituzioni(j).IdDopo = pDizionarioFinestre.Item(sss.Sostituzioni(j).GUID).Id
 
-                            Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+                            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                                 If pDizionarioPrecalcolate.Item(sss.Sostituzioni(j).GUID).Id = 0 Then
                                     pDizionarioPrecalcolate.Item(sss.Sostituzioni(j).GUID).writeOnDB(ClGlobal.File_DB, False, False, Nothing)
                                     writeDB = True
@@ -795,7 +795,7 @@ Public Class ctrConfronta_Wizard
                                 ' Precalculated ids go in IdDopo negated, as in Mostra.
                                 sss.Sostituzioni(j).IdDopo = 0 - pDizionarioPrecalcolate.Item(sss.Sostituzioni(j).GUID).Id
 
-                            Case clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_TERRENO
+                            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                                 If chkOpaca.Checked Then
                                     If pDizionarioOpache.Item(sss.Sostituzioni(j).GUID).Id = 0 Then
                                         pDizionarioOpache.Item(sss.Sostituzioni(j).GUID).writeOnDB(ClGlobal.File_DB, True, False, False, Nothing)
@@ -809,9 +809,9 @@ Public Class ctrConfronta_Wizard
                                     End If
                                     sss.Sostituzioni(j).IdDopo = 0 - pDizionarioPrecalcolate.Item(sss.Sostituzioni(j).GUID).Id
                                 End If
-                            Case clProprietaProgetto.E_TIPO_STRUTTURA.ETICHETTA
+                            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
 
-                            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
 
                         End Select
                     End If
@@ -826,7 +826,7 @@ Public Class ctrConfronta_Wizard
                         risultato.CostoIntervento.Quantita = Area
                         risultato.CostoIntervento.NrElementi = 1
                         ' Windows are counted by number of elements, other structures as one.
-                        If risultato.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA Then
+                        If risultato.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                             risultato.CostoIntervento.NrElementi = Num
                         End If
                         Scenari(Tipo).Sostituzioni.Add(risultato)

@@ -265,4 +265,16 @@ Public Class DiagTests
             Assert.Equal(2, vecchio.Sostituzioni.Count)
         End Using
     End Sub
+    <Fact> Sub Wizard_del_confronto_chiuso_rimette_i_limiti_del_progetto()
+        ClGlobal.prog = New clProgetto With {.Limiti = "limiti del progetto"}
+        ClGlobal.folderTemp = IO.Path.GetTempPath()
+        Using f As New Termolog.frmWizard_Confronta
+            f.Show()
+            Application.DoEvents()
+            ' the wizard stores the limits chosen on its first page in the project before listing the structures
+            ClGlobal.prog.Limiti = "limiti scelti nel wizard"
+            f.Close()
+        End Using
+        Assert.Equal("limiti del progetto", ClGlobal.prog.Limiti)
+    End Sub
 End Class
