@@ -317,6 +317,24 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_GUIDA_G)
     End Sub
 
+    ''' <summary>The measure button: a length measured on the plan (the drawing control's measure mode, as 014's menu sets it).</summary>
+    Private Sub btnInvolucro_Misura_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Misura.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_MISURA_L)
+    End Sub
+
+    ''' <summary>A probe placed on the plan (the drawing control's probe mode).</summary>
+    Private Sub btnInvolucro_Disegna_UnaSonda_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegna_UnaSonda.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERISCI_SONDA)
+    End Sub
+
+    ''' <summary>A comment (callout) drawn on the plan, as 014's window draws it on the same control.</summary>
+    Private Sub IG_Commento(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_CALLOUT)
+    End Sub
+
     Private Sub IG_SpezzaMuro(sender As Object, e As EventArgs)
         On Error Resume Next
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SPEZZA_MURO)
@@ -700,6 +718,151 @@ Partial Public Class frmTermolog
             Strumenti.Programma.PathRelXCorrente = dlgSalva.FileName
         End Using
         Return True
+    End Function
+
+#End Region
+
+#Region "CALCOLO AUTOMATICO"
+
+    ''' <summary>
+    ''' The status strip's automatic-calculation button and the calculation tab's switch show one setting: a change of
+    ''' the button is copied to the switch, its Tag "A" meanwhile so that the switch's handler does not copy it back.
+    ''' </summary>
+    Private Sub btnStatusStrip_CalcoloAutomatico_CheckedChanged(sender As Object, e As EventArgs) Handles btnStatusStrip_CalcoloAutomatico.CheckedChanged
+        On Error Resume Next
+        SwitchButtonItem2.Tag = "A"
+        SwitchButtonItem2.Value = btnStatusStrip_CalcoloAutomatico.Checked
+        SwitchButtonItem2.Tag = ""
+    End Sub
+
+    ''' <summary>The calculation tab's automatic-calculation button turns the setting on or off.</summary>
+    Private Sub butCalcoloAutomatico_Click(sender As Object, e As EventArgs) Handles butCalcoloAutomatico.Click
+        On Error Resume Next
+        btnStatusStrip_CalcoloAutomatico.Checked = Not btnStatusStrip_CalcoloAutomatico.Checked
+    End Sub
+
+#End Region
+
+#Region "CAM"
+
+    ''' <summary>
+    ''' A criterion button of the CAM tab computes its criterion on the CAM page: each button carries its criterion in
+    ''' its Tag (InitTAB_CAM_BtnCalcolo sets it by the project's decree).
+    ''' </summary>
+    Private Sub btnCAM_Criterio_Click(sender As Object, e As EventArgs) Handles btnCAM_232.Click, btnCAM_232_Top.Click, btnCAM_233.Click, btnCAM_2351.Click, btnCAM_2352.Click, btnCAM_2353.Click, btnCAM_2356.Click, btnCAM_2357.Click, btnCAM_241.Click, btnCAM_263.Click
+        On Error Resume Next
+        ctrCAM.Calcola(CType(CType(sender, DevComponents.DotNetBar.BaseItem).Tag, Termolog.CAM.clCAM.CRITERI_CAM))
+    End Sub
+
+    Private Sub btnCAM_CalcolaTutto_Click(sender As Object, e As EventArgs) Handles btnCAM_CalcolaTutto.Click
+        On Error Resume Next
+        ctrCAM.CalcolaTutto()
+    End Sub
+
+    ''' <summary>The decree's text (the CAM page shows its PDF).</summary>
+    Private Sub btnCAM_Decreto_Click(sender As Object, e As EventArgs) Handles btnCAM_Decreto.Click
+        On Error Resume Next
+        ctrCAM.VisualizzaPDFDecretoCAM()
+    End Sub
+
+    ''' <summary>The materials' recyclability (the CAM page's view of it).</summary>
+    Private Sub btnCAM_Riciclabilita_Click(sender As Object, e As EventArgs) Handles btnCAM_Riciclabilita.Click
+        On Error Resume Next
+        ctrCAM.VisualizzaRiciclabilitàMateriali()
+    End Sub
+
+#End Region
+
+#Region "CAM (tab)"
+
+    ''' <summary>The CAM tab's criterion buttons: their criteria and titles (InitTAB_CAM_BtnCalcolo, which only this calls).</summary>
+    Private Sub InitTAB_CAM()
+        On Error Resume Next
+        InitTAB_CAM_BtnCalcolo()
+    End Sub
+
+    ''' <summary>
+    ''' The CAM tab, as the other tabs open their page: the current tab's data registered first (refused: the tab
+    ''' stays), the other pages hidden, the CAM page made once and shown over the window's body and loaded; the
+    ''' criterion buttons take again the codes of the project's decree.
+    ''' </summary>
+    Private Sub newTABCam_Click(sender As Object, e As EventArgs) Handles newTABCam.Click
+        On Error Resume Next
+
+        If cambioTABchiamato Then
+            cambioTABchiamato = False
+            Exit Sub
+        End If
+
+        If Not RegistraAutomatico_CambiataTAB() Then Exit Sub
+
+        SpegniPagine()
+        help_NascondiPannelloADestra()
+
+        Controlli_Istanzia_CAM()
+
+        RibbonControl1.Enabled = False
+        InitTAB_CAM_BtnCalcolo()
+        Wizard_SistemaPulsanti(newTABCam)
+
+        ctrCAM.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrCAM.BringToFront()
+        ctrCAM.Dock = DockStyle.Fill
+        ctrCAM.Visible = True
+        Application.DoEvents()
+        ctrCAM.New_Load()
+
+        RibbonControl1.Enabled = True
+    End Sub
+
+#End Region
+
+#Region "CONFRONTA (tab)"
+
+    ''' <summary>
+    ''' The compare tab, as the other tabs open their page: the current tab's data registered first (refused: the tab
+    ''' stays), the other pages hidden, the compare page made once (and loaded then, as the dynamic diagnosis print
+    ''' makes it) and shown over the window's body.
+    ''' </summary>
+    Private Sub newTABConfronta_Click(sender As Object, e As EventArgs) Handles newTABConfronta.Click
+        On Error Resume Next
+
+        If cambioTABchiamato Then
+            cambioTABchiamato = False
+            Exit Sub
+        End If
+
+        If Not RegistraAutomatico_CambiataTAB() Then Exit Sub
+
+        SpegniPagine()
+        help_NascondiPannelloADestra()
+
+        RibbonControl1.Enabled = False
+        If ctrConfronta1 Is Nothing Then
+            Controlli_Istanzia_CONFRONTA("")
+            ctrConfronta1.New_Load()
+        End If
+        Wizard_SistemaPulsanti(newTABConfronta)
+
+        ctrConfronta1.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrConfronta1.BringToFront()
+        ctrConfronta1.Dock = DockStyle.Fill
+        ctrConfronta1.Visible = True
+        Application.DoEvents()
+
+        RibbonControl1.Enabled = True
+    End Sub
+
+#End Region
+
+#Region "CALCOLO (stato)"
+
+    ''' <summary>
+    ''' Whether the unit (or building) with this GUID has been calculated already: its results file (the standard
+    ''' calculation's output XML, as the results pages read it) is in the project's folder.
+    ''' </summary>
+    Private Function HoGiaCalcolato_Legge90(ByVal guid As String) As Boolean
+        Return IO.File.Exists(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, guid))
     End Function
 
 #End Region
