@@ -410,4 +410,16 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CAM_IlCriterioMostraIlSuoCodiceEChiedeIlCalcoloDiSeStesso()
+        Using c As New CAM.ctrCriterioCAM
+            c.CriterioCAM = CAM.clCAM.CRITERI_CAM.Solare_2_3_5_3
+            Assert.Equal("2.3.5.3", c.Codice)
+            Dim chiesto As CAM.clCAM.CRITERI_CAM = CAM.clCAM.CRITERI_CAM.NC
+            AddHandler c.Calcola, Sub(s, criterio) chiesto = criterio
+            CType(c.Controls.Find("btnCalcola", True)(0), Button).PerformClick()
+            Assert.Equal(CAM.clCAM.CRITERI_CAM.Solare_2_3_5_3, chiesto)
+        End Using
+    End Sub
+
 End Class
