@@ -384,7 +384,7 @@ Partial Public Class SACECertificato2016
 
 		' The proportioning factors are computed once here from the building passed in, so prg
 		' must not be Nothing when the object is built.
-		FattoriRiproporzionamento = prg.get_FattoriDiProporzionamento(ed, Nothing)
+		FattoriRiproporzionamento = prg.FattoriDiProporzionamento(ed, Nothing)
 
 	End Sub
 

@@ -37,8 +37,8 @@ Namespace Elementi
                     Dim gc As clGeneratore_Calcolo_2013 = ct.generatori_CALCOLO.FindBy_ID_DB(g.ID)
 
                     Select Case ct.generatori_XML(i).categoria
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
-                            SostituisciCampi_BIOMASSA(clDati.E_SINGOLO_SERVIZIO.Riscaldamento,
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
+                            SostituisciCampi_BIOMASSA(clDati.E_SINGOLO_SERVIZIO.H,
                                                           "", risultati, CType(ct.generatori_XML(i), Archivi.clGeneratore_Biomassa), gc, ct.GUID)
                             trovato = False
                     End Select
