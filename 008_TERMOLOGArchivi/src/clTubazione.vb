@@ -27,6 +27,9 @@ Public Class clTubazione
 		InterratoNudoPonderaMagnetiche = 13
 		InterratoIsolatoPondereMagnetiche = 14
 		PrecalcolateIsolate = 15
+		' the pipe kinds 021's SaCe certificate export names (corrugated multilayer and smooth pipes)
+		MULTISTRATO_CORRUGATO = 16
+		LISCIO = 17
 	End Enum
 
 	Public Enum E_Disposizione_2013

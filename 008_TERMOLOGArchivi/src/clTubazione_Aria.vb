@@ -664,6 +664,9 @@ Public Class clTubazione_Aria
 		' named by 021's UNI/TS 11300 calculation
 		PrimarioRamificato = 2
 		PrimarioAnulare = 3
+		' the duct kinds 021's SaCe certificate export names (straight ducts and registers)
+		RETTILINEO = 4
+		REGISTRO_DI_TIPO_RETTOLINEO_CIRCOLARE_CON_PRESA_RETTANGOLARE = 5
 	End Enum
 
 	Public Enum E_Applicazioni

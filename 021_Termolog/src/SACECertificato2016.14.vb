@@ -18,12 +18,12 @@ Partial Public Class SACECertificato2016
         On Error Resume Next
 
         Select Case rama.cmbTerminaleErogazione
-            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchetta_aria : Return 52
-            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Fan_coils : Return 44
-            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Condizionatori_mono_e_multisplit : Return 40
-            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Condizionatori_a_cassetta : Return 42
-            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_radianti : Return 48
-            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Travi_fredde : Return 35
+            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette : Return 52
+            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici : Return 44
+            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Terminali_ad_espansione_diretta : Return 40
+            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Terminali_ad_espansione_diretta : Return 42
+            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_pavimento, cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_soffitto : Return 48
+            Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Armadi_autonomi : Return 35
 
             Case Else : Return ""
         End Select
@@ -410,20 +410,20 @@ Partial Public Class SACECertificato2016
             End If
 
             Select Case servizio
-                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.integrazione_rinnovabili
+                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     ' Renewable support counts the heating and hot-water outputs of the same
                     ' generator together.
                     Qpcfl += c.generatori_CALCOLO(ngen).outH.Qgn_out_Stagionale
 
                     Qpcfl += c.generatori_CALCOLO(ngen).outW.Qgn_out_Stagionale
 
-                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento
+                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     Qphw += c.generatori_CALCOLO(ngen).outH.Qgn_out_Stagionale
 
-                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acqua_calda_sanitaria
+                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     Qpcw += c.generatori_CALCOLO(ngen).outW.Qgn_out_Stagionale
 
-                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.raffrescamento
+                Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     Qpcc += c.generatori_CALCOLO(ngen).outC.Qgn_out_Stagionale
 
             End Select
@@ -432,14 +432,14 @@ Partial Public Class SACECertificato2016
         Next
 
         Select Case servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 ' The total is divided by 3.6, the factor between MJ and kWh, so 360 becomes 100.
                 Return Qphw / 3.6
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acqua_calda_sanitaria
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Return Qpcw / 3.6
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.raffrescamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Return Qpcc / 3.6
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.integrazione_rinnovabili
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 Return Qpcfl / 3.6
             Case Else
                 Return 0
@@ -466,36 +466,36 @@ Partial Public Class SACECertificato2016
 
             If elettrico Then
                 Select Case servizio
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.integrazione_rinnovabili
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         Qcfl += c.generatori_CALCOLO(ngen).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
 
                         Qcfl += c.generatori_CALCOLO(ngen).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
 
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         Qhw += c.generatori_CALCOLO(ngen).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
 
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acqua_calda_sanitaria
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         Qcw += c.generatori_CALCOLO(ngen).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
 
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.raffrescamento
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         Qcc += c.generatori_CALCOLO(ngen).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
 
                 End Select
             Else
                 Select Case servizio
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.integrazione_rinnovabili
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         ' As with output, renewable support adds the heating and hot-water inputs.
                         Qcfl += c.generatori_CALCOLO(ngen).outH.Qgn_in_Stagionale
 
                         Qcfl += c.generatori_CALCOLO(ngen).outW.Qgn_in_Stagionale
 
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         Qhw += c.generatori_CALCOLO(ngen).outH.Qgn_in_Stagionale
 
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acqua_calda_sanitaria
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         Qcw += c.generatori_CALCOLO(ngen).outW.Qgn_in_Stagionale
 
-                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.raffrescamento
+                    Case = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         Qcc += c.generatori_CALCOLO(ngen).outC.Qgn_in_Stagionale
 
                 End Select
@@ -505,13 +505,13 @@ Partial Public Class SACECertificato2016
         Next
 
         Select Case servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Return Qhw / 3.6
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.acqua_calda_sanitaria
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Return Qcw / 3.6
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.raffrescamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Return Qcc / 3.6
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.integrazione_rinnovabili
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 Return Qcfl / 3.6
             Case Else
                 Return 0

@@ -52,11 +52,11 @@ Partial Public Class SACECertificato2016
         ' The location is written as a numeric code 0, 1 or 2. Any other location leaves
         ' ubicazione at its default.
         Select Case (acc.Ubicazione_2013)
-            Case Archivi.cl_Accumulo.E_UBICAZIONE.AMBIENTI_NON_RISCALDATI
+            Case Archivi.cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato
                 impianti(i).accumulo(j).ubicazione = 0
-            Case Archivi.cl_Accumulo.E_UBICAZIONE.AMBIENTE_ESTERNO
+            Case Archivi.cl_Accumulo.E_UBICAZIONE.Esterno
                 impianti(i).accumulo(j).ubicazione = 1
-            Case Archivi.cl_Accumulo.E_UBICAZIONE.AMBIENTE_RISCALDATO
+            Case Archivi.cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                 impianti(i).accumulo(j).ubicazione = 2
         End Select
 
@@ -340,7 +340,7 @@ Partial Public Class SACECertificato2016
                 ' Pipe types not listed here leave presenzaIsolamento at its default.
                 Select Case (distrib.Tubazioni(i).Tipo)
                     'non isolato:
-                    Case Archivi.clTubazione.E_TIPO_TUBAZ.NON_ISOLATO
+                    Case Archivi.clTubazione.E_TIPO_TUBAZ.Tubazione_non_isolata_corrente_in_aria_all_interno_dell_edificio, Archivi.clTubazione.E_TIPO_TUBAZ.Tubazione_non_isolata_corrente_in_aria_all_esterno_dell_edificio
                         ret.listaTubazioni(i).presenzaIsolamento = False
                         'Corrugato
                     Case Archivi.clTubazione.E_TIPO_TUBAZ.MULTISTRATO_CORRUGATO, Archivi.clTubazione.E_TIPO_TUBAZ.LISCIO
