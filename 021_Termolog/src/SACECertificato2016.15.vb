@@ -17,11 +17,11 @@ Partial Public Class SACECertificato2016
                 Select Case servizio
                     ' The combined service uses the heating routine, the same as plain
                     ' heating.
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO_E_RISCALDAMENTO
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                         tot += CalcolaQgnIn_EL_H(cen, i, False, cen.generatori_XML(i).PompaElettrica)
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         tot += CalcolaQgnIn_EL_W(cen, i, False, cen.generatori_XML(i).PompaElettrica)
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         tot += CalcolaQgnIn_EL_C(cen, i, False, cen.generatori_XML(i).PompaElettrica)
                 End Select
             Next
@@ -48,28 +48,28 @@ Partial Public Class SACECertificato2016
 
                 ' For the combined service, both the outH and the outW seasonal totals go into
                 ' a single sum.
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO_E_RISCALDAMENTO
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     QauxH_raff_H += c.generatori_CALCOLO(ngen).outH.Qaux_Stagionale
                     QauxH_raff_H += c.generatori_CALCOLO(ngen).outW.Qaux_Stagionale
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     QauxH += c.generatori_CALCOLO(ngen).outH.Qaux_Stagionale
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     QauxW += c.generatori_CALCOLO(ngen).outW.Qaux_Stagionale
 
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     QauxC += c.generatori_CALCOLO(ngen).outC.Qaux_Stagionale
             End Select
 
         Next
         ' Every service total is scaled by 1/3.6, so a sum of 72 returns 20.
         Select Case servizio
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Return QauxH / 3.6
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Return QauxW / 3.6
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Return QauxC / 3.6
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO_E_RISCALDAMENTO
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 Return QauxH_raff_H / 3.6
             ' Services not listed above return 0.
             Case Else
@@ -91,7 +91,7 @@ Partial Public Class SACECertificato2016
                     ' every other case ui is queried, so ui must be set.
                     Return Not prg.EdificioNonDotatoDiImpianto_VENT_2013
                 Else
-                    Return ui.get_VentilazioneMeccanica(prg)
+                    Return ui.VentilazioneMeccanica(prg)
                 End If
             End If
         End Get
@@ -111,7 +111,7 @@ Partial Public Class SACECertificato2016
                 Else
                     ' A residential unit counts as having hot water even when it reports hot
                     ' water absent.
-                    Return Not ui.get_ACSassente(ClGlobal.prog) OrElse ui.get_E_Residenziale(ClGlobal.prog)
+                    Return Not ui.ACSassente(ClGlobal.prog) OrElse ui.E_Residenziale(ClGlobal.prog)
                 End If
             End If
         End Get
@@ -126,7 +126,7 @@ Partial Public Class SACECertificato2016
                 If intero AndAlso ClGlobal.edificio.UnitàImmobiliari.Count <> 1 Then
                     Return Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013
                 Else
-                    Return Not ui.get_RAFFassente(ClGlobal.prog)
+                    Return Not ui.RAFFassente(ClGlobal.prog)
                 End If
             End If
         End Get
@@ -144,7 +144,7 @@ Partial Public Class SACECertificato2016
                 Else
                     ' Lighting counts only for a non-residential unit that does not report it
                     ' absent.
-                    Return Not ui.get_ILLAssente(ClGlobal.prog) AndAlso Not ui.get_E_Residenziale(ClGlobal.prog)
+                    Return Not ui.ILLAssente(ClGlobal.prog) AndAlso Not ui.E_Residenziale(ClGlobal.prog)
                 End If
             End If
         End Get
@@ -162,7 +162,7 @@ Partial Public Class SACECertificato2016
                 Else
                     ' Unlike the other unit checks, this one also takes the building,
                     ' ClGlobal.edificio.
-                    Return Not ui.get_TRAAssente(ClGlobal.edificio, ClGlobal.prog) AndAlso Not ui.get_E_Residenziale(ClGlobal.prog)
+                    Return Not ui.TRAAssente(ClGlobal.edificio, ClGlobal.prog) AndAlso Not ui.E_Residenziale(ClGlobal.prog)
                 End If
             End If
         End Get

@@ -83,40 +83,40 @@ Partial Public Class SACECertificato2016
 
             Select Case rama.enum_Descrizione_Minore4
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_0
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
                     Function_Emissione_Invernale = 13
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_1
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
                     Function_Emissione_Invernale = 14
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_2
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
                     Function_Emissione_Invernale = 15
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_3
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
                     Function_Emissione_Invernale = 16
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_4
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico
                     Function_Emissione_Invernale = 17
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_5
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_isolati_annegati_a_pavimento_2012
                     Function_Emissione_Invernale = 21
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_6
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_non_isolati_annegati_a_pavimento_2012
                     Function_Emissione_Invernale = 20
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_7
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto
                     Function_Emissione_Invernale = 22
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_8
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete
                     Function_Emissione_Invernale = 23
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_9
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
                     Function_Emissione_Invernale = 20
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_11
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto
                     Function_Emissione_Invernale = 24
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.emissione_Hminore4_10
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Riscaldatori_ad_infrarossi_2013
                     altro = "Riscaldatori a infrarossi"
                     Function_Emissione_Invernale = 19
 
@@ -128,39 +128,39 @@ Partial Public Class SACECertificato2016
         Else
 
             Select Case rama.enum_Descrizione_Maggiore4
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_0
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                     Function_Emissione_Invernale = 25
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_1
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                     Function_Emissione_Invernale = 17
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_2
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_pensile_a_condensazione
                     Function_Emissione_Invernale = 26
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_3
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Striscie_radianti_ad_acqua_a_vapore_a_fuoco_diretto
                     altro = "Strisce radianti ad acqua, a vapore, a fuoco diretto"
                     Function_Emissione_Invernale = 18
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_4
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Riscaldatori_ad_infrarossi
                     altro = "Riscaldatori a infrarossi"
                     Function_Emissione_Invernale = 19
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_5
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                     Function_Emissione_Invernale = 20
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_6
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_isolati
                     Function_Emissione_Invernale = 21
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_7
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                     Function_Emissione_Invernale = 13
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_8
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
                     Function_Emissione_Invernale = 14
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_9
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                     Function_Emissione_Invernale = 15
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.emissione_Hmaggiore4_10
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013
                     Function_Emissione_Invernale = 24
 
                 Case Else

@@ -140,4 +140,13 @@ Public Class CertTests
         r.Carica(f)
         Assert.Equal(120.5, r.datiOggetto.su)
     End Sub
+    ' SaCe 2016 (Emilia-Romagna) export check: a unit whose owner is not on record is listed before the XML is written.
+    <Fact>
+    Public Sub SACE2016_ControlloSegnalaIlProprietarioMancante()
+        Dim ed As New TERMOLOG.Archivi.Edificio.Edificio
+        ed.UnitàImmobiliari = New TERMOLOG.Archivi.Edificio.clCollezioneUnitàImmobiliari
+        ed.UnitàImmobiliari.Add(New TERMOLOG.Archivi.Edificio.UnitàImmobiliare("Appartamento") With {.GUID = "u1"})
+        Dim sace As New SACECertificato2016(ed, "u1", Path.GetTempPath(), New TERMOLOG.Archivi.clProgetto)
+        Assert.Contains("manca il proprietario", sace.EsportaCertificatoXML_Controllo())
+    End Sub
 End Class
