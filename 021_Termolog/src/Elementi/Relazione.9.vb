@@ -62,13 +62,13 @@ Partial Public Class Relazione
                 Case "UtilizzoGen".ToUpper
                     ' Any other service value leaves the field with its template text.
                     Select Case gen_XML.Servizio
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                             t.Text = "Riscaldamento"
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             t.Text = "Riscaldamento ed acqua calda sanitaria"
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             t.Text = "Acqua calda sanitaria"
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                             t.Text = "Raffrescamento"
                     End Select
 
@@ -160,7 +160,7 @@ Partial Public Class Relazione
                 Case "TmaSottostaz".ToUpper
                     ' For an outdoor substation, the text "T est." is printed instead of a
                     ' temperature.
-                    If gen.UbicazioneSottostazione = clTeleriscaldamento.E_UbicazioneSottostazione.ALL_ESTERNO Then
+                    If gen.UbicazioneSottostazione = clTeleriscaldamento.E_UbicazioneSottostazione.Esterno Then
                         t.Text = "T est."
                     Else
                         t.Text = gen.Theta_a_ss.ToString("0.0")
