@@ -25,33 +25,33 @@ Partial Public Class cl11300_2017
                         Select Case singoloServizio
                             Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 For mese As Int16 = 0 To 12 - 1
-                                    .outTa.Ta(mese) = ZoneRiscaldate_Dict(.IDZR).TempIntRaffrescamento
+                                    .OUT.Ta(mese) = ZoneRiscaldate_Dict(.IDZR).TempIntRaffrescamento
                                 Next
                             Case Else
                                 For mese As Int16 = 0 To 12 - 1
-                                    .outTa.Ta(mese) = ZoneRiscaldate_Dict(.IDZR).TempIntRiscaldamento
+                                    .OUT.Ta(mese) = ZoneRiscaldate_Dict(.IDZR).TempIntRiscaldamento
                                 Next
                         End Select
                     Else
                         If .ID_ZonaConfinante_2013 > 0 Then
                             ' temperature dei vani vicini
                             For mese As Int16 = 0 To 12 - 1
-                                .outTa.Ta(mese) = EdificiConfinanti_Dict(.ID_ZonaConfinante_2013).outINV_ED_CONF.Temperatura_MediaMensile_Interna(mese)
+                                .OUT.Ta(mese) = EdificiConfinanti_Dict(.ID_ZonaConfinante_2013).outINV_ED_CONF.Temperatura_MediaMensile_Interna(mese)
                             Next
                         End If
                     End If
                 Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
                     For mese As Int16 = 0 To 12 - 1
-                        .outTa.Ta(mese) = ZoneNON_e_SerreSolari_Dict(.ID_ZonaConfinante_2013).outINV_ZNR_Serra.Temperatura_MediaMensile_Interna(mese)
+                        .OUT.Ta(mese) = ZoneNON_e_SerreSolari_Dict(.ID_ZonaConfinante_2013).outINV_ZNR_Serra.Temperatura_MediaMensile_Interna(mese)
                     Next
                 Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Esterno
                     For mese As Int16 = 0 To 12 - 1
-                        .outTa.Ta(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese)
+                        .OUT.Ta(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese)
                     Next
                 ' Outdoor monthly temperature plus 5 °C, e.g. 3.0 °C becomes 8.0 °C.
                 Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Esterno_piu_5
                     For mese As Int16 = 0 To 12 - 1
-                        .outTa.Ta(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese) + 5
+                        .OUT.Ta(mese) = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese) + 5
                     Next
             End Select
             For mese As Int16 = 0 To 12 - 1
@@ -59,23 +59,23 @@ Partial Public Class cl11300_2017
                 ' current UI culture.
                 risultato.Append(System.Globalization.CultureInfo.CurrentUICulture.DateTimeFormat.GetMonthName(mese + 1))
                 risultato.Append(" - Ta [°C]: ")
-                risultato.AppendLine(Format(.outTa.Ta(mese), "#,##0.00"))
+                risultato.AppendLine(Format(.OUT.Ta(mese), "#,##0.00"))
             Next
             ' The user's exclusion forces Krh to 0 whatever the disposition. Dispositions not
             ' listed below leave Krh unchanged.
             If .boolEscludiRecupero_2013 Then
                 risultato.AppendLine("-Recupero volutamente escluso dall'utente-")
-                .outKrh.Krh = 0
+                .OUT.Krh = 0
             Else
                 Select Case .Disposizione_2013
                     Case Archivi.clTubazione.E_Disposizione_2013.Interno
-                        .outKrh.Krh = 1
+                        .OUT.Krh = 1
                     Case Archivi.clTubazione.E_Disposizione_2013.Parete_Fredda, Archivi.clTubazione.E_Disposizione_2013.Intercapedine, Archivi.clTubazione.E_Disposizione_2013.Sotterraneo
-                        .outKrh.Krh = 0.95
+                        .OUT.Krh = 0.95
                     Case Archivi.clTubazione.E_Disposizione_2013.Esterno_Non_Isolato, Archivi.clTubazione.E_Disposizione_2013.Sospeso
-                        .outKrh.Krh = 0.05
+                        .OUT.Krh = 0.05
                     Case Archivi.clTubazione.E_Disposizione_2013.Esterno_Isolato, Archivi.clTubazione.E_Disposizione_2013.ControTerra, Archivi.clTubazione.E_Disposizione_2013.Tipo1, Archivi.clTubazione.E_Disposizione_2013.Tipo2, Archivi.clTubazione.E_Disposizione_2013.Tipo3
-                        .outKrh.Krh = 0
+                        .OUT.Krh = 0
                     Case Archivi.clTubazione.E_Disposizione_2013.Esterno_Non_Isolato_limitazione_Krh, Archivi.clTubazione.E_Disposizione_2013.Esterno_Isolato_limitazione_Krh
                         ' Krh comes from the conductances on either side of the pipe within the
                         ' wall, on the inner side (Ui) and the outer side (Ue).
@@ -189,11 +189,11 @@ Partial Public Class cl11300_2017
 
                         ' Share of the heat flow that goes inward, between 0 and 1 when both
                         ' conductances are positive. Example: Ui 3 and Ue 1 give 0.75.
-                        .outKrh.Krh = Ui / (Ue + Ui)
+                        .OUT.Krh = Ui / (Ue + Ui)
                 End Select
             End If
             risultato.Append("Krh: ")
-            risultato.AppendLine(.outKrh.Krh)
+            risultato.AppendLine(.OUT.Krh)
             risultato.AppendLine(String.Empty)
             risultato.Append("Diametro esterno [mm]: ")
             risultato.AppendLine(Format(.Diametro_est, "#,##0"))
@@ -212,7 +212,7 @@ Partial Public Class cl11300_2017
                                     Dim DT As Double
                                     ' For heating and hot water the difference is clamped at zero,
                                     ' so a pipe colder than its surroundings gets U = 0.
-                                    DT = .outInARIA.T_InAria(mese) - .outTa.Ta(mese)
+                                    DT = .OUT.T_InAria(mese) - .OUT.Ta(mese)
                                     If DT < 0 Then
                                         DT = 0
                                     End If
@@ -221,14 +221,14 @@ Partial Public Class cl11300_2017
                                         Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                             ' Outer diameter goes from mm to m. Example: 22 mm and
                                             ' DT 40 give 10.1788 × 0.022 × 40^0.3 ≈ 0.677 W/(mK).
-                                            .outU.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * (DT) ^ (0.3R)
+                                            .OUT.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * (DT) ^ (0.3R)
                                         Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
-                                            .outU.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * (DT) ^ (0.3R)
+                                            .OUT.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * (DT) ^ (0.3R)
                                         Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                             ' For cooling the difference is taken as ambient minus
                                             ' pipe temperature. Services not listed leave U
                                             ' unchanged.
-                                            .outU.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * ((.outTa.Ta(mese) - .outInARIA.T_InAria(mese)) ^ (0.3R))
+                                            .OUT.U(mese) = 10.17876019763093R * (.Diametro_est / 1000) * ((.OUT.Ta(mese) - .OUT.T_InAria(mese)) ^ (0.3R))
                                     End Select
                                 Next
 
@@ -236,7 +236,7 @@ Partial Public Class cl11300_2017
                                 For mese As Int16 = 0 To 12 - 1
                                     ' U does not change with temperature or month. Example: 22 mm
                                     ' gives 51.836 × 0.022 ≈ 1.140 W/(mK).
-                                    .outU.U(mese) = 51.83627878423159R * (.Diametro_est / 1000)
+                                    .OUT.U(mese) = 51.83627878423159R * (.Diametro_est / 1000)
                                 Next
 
                             Case Archivi.clTubazione.E_TIPO_TUBAZ.StratoIsolanteIsolato, Archivi.clTubazione.E_TIPO_TUBAZ.StratoIsolanteNudo
@@ -262,7 +262,7 @@ Partial Public Class cl11300_2017
                                 For mese As Int16 = 0 To 12 - 1
                                     ' One U for all twelve months: π divided by the summed
                                     ' resistance.
-                                    .outU.U(mese) = (Math.PI / (sommatoria))
+                                    .OUT.U(mese) = (Math.PI / (sommatoria))
                                 Next
 
                             Case Archivi.clTubazione.E_TIPO_TUBAZ.InterratoIsolato, Archivi.clTubazione.E_TIPO_TUBAZ.InterratoNudo
@@ -285,7 +285,7 @@ Partial Public Class cl11300_2017
                                 Next
 
                                 For mese As Int16 = 0 To 12 - 1
-                                    .outU.U(mese) = (Math.PI / (sommatoria))
+                                    .OUT.U(mese) = (Math.PI / (sommatoria))
                                 Next
 
                             Case Archivi.clTubazione.E_TIPO_TUBAZ.InterratoIsolatoPondereMagnetiche, Archivi.clTubazione.E_TIPO_TUBAZ.InterratoNudoPonderaMagnetiche
@@ -310,7 +310,7 @@ Partial Public Class cl11300_2017
                                 Next
 
                                 For mese As Int16 = 0 To 12 - 1
-                                    .outU.U(mese) = (Math.PI / (sommatoria))
+                                    .OUT.U(mese) = (Math.PI / (sommatoria))
                                 Next
 
                             Case Archivi.clTubazione.E_TIPO_TUBAZ.PrecalcolateIsolate
@@ -319,15 +319,15 @@ Partial Public Class cl11300_2017
                                 Select Case .cmbPrecalcolateIndex
                                     Case 0
                                         For mese As Int16 = 0 To 12 - 1
-                                            .outU.U(mese) = 0.225 + 0.00532 * .Diametro_est
+                                            .OUT.U(mese) = 0.225 + 0.00532 * .Diametro_est
                                         Next
                                     Case 1
                                         For mese As Int16 = 0 To 12 - 1
-                                            .outU.U(mese) = 0.19 + 0.0034 * .Diametro_est
+                                            .OUT.U(mese) = 0.19 + 0.0034 * .Diametro_est
                                         Next
                                     Case 2
                                         For mese As Int16 = 0 To 12 - 1
-                                            .outU.U(mese) = 0.143 + 0.0018 * .Diametro_est
+                                            .OUT.U(mese) = 0.143 + 0.0018 * .Diametro_est
                                         Next
                                 End Select
                         End Select
@@ -335,14 +335,14 @@ Partial Public Class cl11300_2017
                     Case False
                         ' uso valore utente
                         For mese As Int16 = 0 To 12 - 1
-                            .outU.U(mese) = .Uutente
+                            .OUT.U(mese) = .Uutente
                         Next
                 End Select
 
                 For mese As Int16 = 0 To 12 - 1
                     risultato.Append(System.Globalization.CultureInfo.CurrentUICulture.DateTimeFormat.GetMonthName(mese + 1))
                     risultato.Append(" - U [W/(mK)]: ")
-                    risultato.AppendLine(Format(.outU.U(mese), "0.0000"))
+                    risultato.AppendLine(Format(.OUT.U(mese), "0.0000"))
                 Next
 
                 Select Case .Tipo
@@ -362,11 +362,11 @@ Partial Public Class cl11300_2017
 
             risultato.AppendLine(String.Empty)
             ' The final length is recomputed on every call, even when U is skipped.
-            .outLunghezzaFinale.LunghezzaFinale = .Calcola_LunghezzaFinaleTubo
+            .OUT.LunghezzaFinale = .Calcola_LunghezzaFinaleTubo
             risultato.Append("L: ")
             risultato.AppendLine(.Lunghezza)
             risultato.Append("L finale: ")
-            risultato.AppendLine(.outLunghezzaFinale.LunghezzaFinale)
+            risultato.AppendLine(.OUT.LunghezzaFinale)
             risultato.AppendLine(String.Empty)
 
         End With

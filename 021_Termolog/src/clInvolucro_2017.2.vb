@@ -319,19 +319,19 @@ Partial Public Class clInvolucro_2017
 objZRiscaldata.Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, objZC.Id) Then
                     str.AppendLine("Ventilazione, servizio RISCALDAMENTO")
                     Select Case objZRiscaldata.Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, objZC.Id)
-                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_A
+                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.A
                             str.AppendLine("Caso A")
                             ' Cases A and B both take the indirect flow with bve = 1, and case C
                             ' adds no ventilation exchange with this space. Hviu = capacity per
                             ' m³/s × Qve, e.g. 1200 × 0.05 = 60.
                             OZ.Qve_Risc_2013 = objZRiscaldata.Ventilazione2013_Servizio_qvekmn_effettivo_bve1_PortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, objZC.Id)
                             OZ.Hviu_Risc_2013 = Me.function_CapacitaTermicaAria_per_m3s * OZ.Qve_Risc_2013
-                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_B
+                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B
 
                             str.AppendLine("Caso B")
                             OZ.Qve_Risc_2013 = objZRiscaldata.Ventilazione2013_Servizio_qvekmn_effettivo_bve1_PortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, objZC.Id)
                             OZ.Hviu_Risc_2013 = Me.function_CapacitaTermicaAria_per_m3s * OZ.Qve_Risc_2013
-                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_C
+                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.C
 
                             str.AppendLine("Caso C")
                             OZ.Qve_Risc_2013 = 0
@@ -348,15 +348,15 @@ objZRiscaldata.Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_Se
 objZRiscaldata.Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, objZC.Id) Then
                     str.AppendLine("Ventilazione, servizio RAFFRESCAMENTO")
                     Select Case objZRiscaldata.Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, objZC.Id)
-                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_A
+                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.A
                             str.AppendLine("Caso A")
                             OZ.Qve_Raff_2013 = objZRiscaldata.Ventilazione2013_Servizio_qvekmn_effettivo_bve1_PortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, objZC.Id)
                             OZ.Hviu_Raff_2013 = Me.function_CapacitaTermicaAria_per_m3s * OZ.Qve_Raff_2013
-                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_B
+                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B
                             str.AppendLine("Caso B")
                             OZ.Qve_Raff_2013 = objZRiscaldata.Ventilazione2013_Servizio_qvekmn_effettivo_bve1_PortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, objZC.Id)
                             OZ.Hviu_Raff_2013 = Me.function_CapacitaTermicaAria_per_m3s * OZ.Qve_Raff_2013
-                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_C
+                        Case clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.C
                             str.AppendLine("Caso C")
                             OZ.Qve_Raff_2013 = 0
                             OZ.Hviu_Raff_2013 = 0

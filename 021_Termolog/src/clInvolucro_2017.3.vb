@@ -162,7 +162,7 @@ Partial Public Class clInvolucro_2017
                     If zr.get_Ventilazione2013_Servizio_HaPortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) OrElse
                         zr.get_Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) Then
 
-                        If zr.get_Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_B Then
+                        If zr.get_Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B Then
                             isPortateIndiretteRiscaldamento_BIS = True
                         End If
 
@@ -172,7 +172,7 @@ Partial Public Class clInvolucro_2017
                     If zr.get_Ventilazione2013_Servizio_HaPortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) OrElse
                         zr.get_Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) Then
 
-                        If zr.get_Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.CASO_B Then
+                        If zr.get_Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B Then
                             isPortateIndiretteRAFFRESCAMENTO_BIS = True
                         End If
 

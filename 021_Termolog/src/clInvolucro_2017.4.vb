@@ -65,12 +65,12 @@ Partial Public Class clInvolucro_2017
 
                 If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.ESEGUI_CALCOLO_DI_RIFERIMENTO Then
 
-                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Riscaldamento)
-                    Qve_RIF = INVOLUCRO_Qve(True, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Riscaldamento)
+                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
+                    Qve_RIF = INVOLUCRO_Qve(True, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
 
                 ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.CALCOLO_RAPIDO Then
 
-                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Riscaldamento)
+                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     ' In the quick calculation, reference equals effective, as the log note above
                     ' states.
                     Qve_RIF = Qve_EFF
@@ -105,12 +105,12 @@ Partial Public Class clInvolucro_2017
 
                 If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.ESEGUI_CALCOLO_DI_RIFERIMENTO Then
 
-                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Raffrescamento)
-                    Qve_RIF = INVOLUCRO_Qve(True, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Raffrescamento)
+                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
+                    Qve_RIF = INVOLUCRO_Qve(True, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
 
                 ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.CALCOLO_RAPIDO Then
 
-                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Raffrescamento)
+                    Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                     Qve_RIF = Qve_EFF
 
                 End If
@@ -448,16 +448,16 @@ Partial Public Class clInvolucro_2017
 
                             Select Case QualeServizio
 
-                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Riscaldamento
+                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
 
                                     Qve += PORI.outVENT.qvekmn_riferimento * ZoneNON_e_SerreSolari_INV.Find(PORI.ID).outINV_ZNR_Serra.Btr_x_Risc_2013
 
-                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Raffrescamento
+                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
 
                                     Qve += PORI.outVENT.qvekmn_riferimento * ZoneNON_e_SerreSolari_INV.Find(PORI.ID).outINV_ZNR_Serra.Btr_x_Raff_2013
 
                                 ' Indirect flows add nothing for the ACS service.
-                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_ACS
+                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ACS
 
                             End Select
 
@@ -481,15 +481,15 @@ Partial Public Class clInvolucro_2017
 
                             Select Case QualeServizio
 
-                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Riscaldamento
+                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
 
                                     Qve += PORI.outVENT.qvekmn_effettivo(nMese) * ZoneNON_e_SerreSolari_INV.Find(PORI.ID).outINV_ZNR_Serra.Btr_x_Risc_2013
 
-                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_Raffrescamento
+                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
 
                                     Qve += PORI.outVENT.qvekmn_effettivo(nMese) * ZoneNON_e_SerreSolari_INV.Find(PORI.ID).outINV_ZNR_Serra.Btr_x_Raff_2013
 
-                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.E_SV_ACS
+                                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ACS
 
                             End Select
 

@@ -37,6 +37,7 @@ Public Class clErrore
         WARNING = 22
         Calcolo_Parametri = 23
         Correttore_Errore_Dichiarazione = 24
+        Tecnico = 25
     End Enum
 
     Public Property ErroreDiCalcolo As Boolean

@@ -208,6 +208,8 @@ Namespace Edificio
             Riscaldamento = 0
             Raffrescamento = 1
             Ventilazione = 2
+            ' named by 021's envelope calculation (indirect flows add nothing for it)
+            ACS = 3
         End Enum
 
 
