@@ -105,5 +105,66 @@ Public Class BACS_Output
         Next
     End Sub
 
+    ''' <summary>
+    ''' fBAC,th (EN 15232, thermal energy): the class of the service's controls (H, W, C, V, L; the
+    ''' global class otherwise) against the building's intended use. NC (nothing assessed) gives 1.
+    ''' </summary>
+    Public Function FTermico(servizio As clDati.E_SINGOLO_SERVIZIO, classificazione As clProgetto.E_CLASSIFICAZIONE) As Single
+        '                                A     B     C  D
+        Dim residenziale() As Single = {0.81, 0.88, 1, 1.1}
+        Dim uffici() As Single = {0.7, 0.8, 1, 1.51}
+        Dim sale() As Single = {0.5, 0.75, 1, 1.24}
+        Dim scuole() As Single = {0.8, 0.88, 1, 1.2}
+        Dim ospedali() As Single = {0.86, 0.91, 1, 1.31}
+        Dim alberghi() As Single = {0.68, 0.85, 1, 1.31}
+        Dim ristoranti() As Single = {0.69, 0.77, 1, 1.23}
+        Dim commercio() As Single = {0.6, 0.73, 1, 1.56}
+        Return FattoreBACS(servizio, classificazione, residenziale, uffici, sale, scuole, ospedali, alberghi, ristoranti, commercio)
+    End Function
+
+    ''' <summary>
+    ''' fBAC,el (EN 15232, electric energy), as FTermico.
+    ''' </summary>
+    Public Function FElettrico(servizio As clDati.E_SINGOLO_SERVIZIO, classificazione As clProgetto.E_CLASSIFICAZIONE) As Single
+        '                                A     B     C  D
+        Dim residenziale() As Single = {0.92, 0.93, 1, 1.08}
+        Dim uffici() As Single = {0.87, 0.93, 1, 1.1}
+        Dim sale() As Single = {0.89, 0.93, 1, 1.06}
+        Dim scuole() As Single = {0.86, 0.93, 1, 1.07}
+        Dim ospedali() As Single = {0.96, 0.98, 1, 1.05}
+        Dim alberghi() As Single = {0.9, 0.95, 1, 1.07}
+        Dim ristoranti() As Single = {0.92, 0.96, 1, 1.04}
+        Dim commercio() As Single = {0.91, 0.95, 1, 1.08}
+        Return FattoreBACS(servizio, classificazione, residenziale, uffici, sale, scuole, ospedali, alberghi, ristoranti, commercio)
+    End Function
+
+    Private Function FattoreBACS(servizio As clDati.E_SINGOLO_SERVIZIO, classificazione As clProgetto.E_CLASSIFICAZIONE,
+                                 residenziale() As Single, uffici() As Single, sale() As Single, scuole() As Single,
+                                 ospedali() As Single, alberghi() As Single, ristoranti() As Single, commercio() As Single) As Single
+        Dim classe As BACS.E_CLASSE_BACS
+        Select Case servizio
+            Case clDati.E_SINGOLO_SERVIZIO.H : classe = ClasseH
+            Case clDati.E_SINGOLO_SERVIZIO.W : classe = ClasseW
+            Case clDati.E_SINGOLO_SERVIZIO.C : classe = ClasseC
+            Case clDati.E_SINGOLO_SERVIZIO.V : classe = ClasseV
+            Case clDati.E_SINGOLO_SERVIZIO.L : classe = ClasseL
+            Case Else : classe = BACS.Punteggio_ToCLASSE_BACS(PunteggioGlobale)
+        End Select
+        If classe = BACS.E_CLASSE_BACS.NC Then Return 1
+
+        Dim tabella() As Single
+        Select Case classificazione
+            Case clProgetto.E_CLASSIFICAZIONE.E_1_1, clProgetto.E_CLASSIFICAZIONE.E_1_2 : tabella = residenziale
+            Case clProgetto.E_CLASSIFICAZIONE.E_1_3 : tabella = alberghi
+            Case clProgetto.E_CLASSIFICAZIONE.E_3 : tabella = ospedali
+            Case clProgetto.E_CLASSIFICAZIONE.E_4_1, clProgetto.E_CLASSIFICAZIONE.E_4_2 : tabella = sale
+            Case clProgetto.E_CLASSIFICAZIONE.E_4_3 : tabella = ristoranti
+            Case clProgetto.E_CLASSIFICAZIONE.E_5 : tabella = commercio
+            Case clProgetto.E_CLASSIFICAZIONE.E_7 : tabella = scuole
+            Case Else : tabella = uffici
+        End Select
+        Return tabella(classe - BACS.E_CLASSE_BACS.A)
+    End Function
+
 End Class
 End Namespace
