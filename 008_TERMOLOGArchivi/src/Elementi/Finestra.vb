@@ -798,5 +798,13 @@ Partial Public Class Finestra
     End Function
 
 
+    ''' <summary>
+    ''' The window's shading type as its combo lists it (cmbTipoSchermaturaSolare holds the index):
+    ''' 6 is the last entry, no shading.
+    ''' </summary>
+    Public Enum E_SCHERMATURA_SOLARE_TIPO
+        senzaSchermatura = 6
+    End Enum
+
 End Class
 End Namespace
