@@ -105,4 +105,15 @@ Public Class CalcTests
         Assert.Equal(totale * 0.25, piccolo.inpILL.PotenzaTotaleIlluminazioneArtificiale, 2)
     End Sub
 
+    ''' <summary>The movable shading's factor (UNI/TS 11300-1): beam and diffuse shaded values weighted by the month's direct share; the "no shading" entry takes the stored ratio.</summary>
+    <Fact> Sub Schermatura_mobile_pesata_sulla_quota_diretta_del_mese()
+        Dim p As New clProgetto(Cartella(), True)
+        p.Comune_Irradiazione_Diretta_H_CALCOLO(0) = 60
+        p.Comune_Irradiazione_Diffusa_H_CALCOLO(0) = 40
+        Dim f As New TERMOLOG.Archivi.Elementi.Finestra With {.cmbTipoSchermaturaSolare = 0, .ggl_sh_d = 0.3, .ggl_sh_b = 0.2, .ggl_sh_su_ggl = 0.7}
+        Assert.Equal(0.4, Termolog.clFunzioni_11300.ApportiSolari_fcDaSchermo_Finestra(0, 0.6, p, f), 4)
+        f.cmbTipoSchermaturaSolare = TERMOLOG.Archivi.Elementi.Finestra.E_SCHERMATURA_SOLARE_TIPO.senzaSchermatura
+        Assert.Equal(0.7, Termolog.clFunzioni_11300.ApportiSolari_fcDaSchermo_Finestra(0, 0.6, p, f), 4)
+    End Sub
+
 End Class
