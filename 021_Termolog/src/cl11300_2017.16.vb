@@ -143,9 +143,9 @@ Partial Public Class cl11300_2017
                             ' Any other flow type has no case, so FV_tr keeps whatever value it
                             ' already had.
                             Select Case Ramificazione.cmbTipoVelocita_tr
-                                Case clTubazione.E_TIPOLOGIA_PORTATA.portata_nominale
+                                Case E_TipoVelocita.VelocitaCostante
                                     Ramificazione.outDISIdro_DETT_2013.FV_tr(j) = 1.0!
-                                Case clTubazione.E_TIPOLOGIA_PORTATA.portata_variabile
+                                Case E_TipoVelocita.VelocitaVariabile
                                     Ramificazione.outDISIdro_DETT_2013.FV_tr(j) = Ramificazione.outDISIdro_DETT_2013.FC_aux_d_tr(j)
                             End Select
                             TextLOG_Consumi_Elettrici.Append("FV_tr: ") : TextLOG_Consumi_Elettrici.AppendLine(Ramificazione.outDISIdro_DETT_2013.FV_tr(j))

@@ -43,8 +43,8 @@ Partial Public Class cl11300_2017
                         ' Constant speed pumps run at full flow. Variable speed pumps follow the
                         ' load factor. Any other value leaves FV_Tab as it was.
                         Select Case si.DistribuzioneIdronica.cmbTipoVelocita
-                            Case clDistribuzioneIdronica_H.E_TipoVelocita.Costante : si.outDISIdro.FV_Tab(t) = 1
-                            Case clDistribuzioneIdronica_H.E_TipoVelocita.Variabile : si.outDISIdro.FV_Tab(t) = si.outDISIdro.FC_aux_d_Tab(t)
+                            Case E_TipoVelocita.VelocitaCostante : si.outDISIdro.FV_Tab(t) = 1
+                            Case E_TipoVelocita.VelocitaVariabile : si.outDISIdro.FV_Tab(t) = si.outDISIdro.FC_aux_d_Tab(t)
                         End Select
 
                         sb.Append("FV Tabellare: ") : sb.AppendLine(si.outDISIdro.FV_Tab(t))
@@ -207,8 +207,8 @@ Partial Public Class cl11300_2017
                         sb_ele.Append("FC_aux_d_pr: ") : sb_ele.AppendLine(si.outDISIdro.FC_aux_d_pr(t))
 
                         Select Case si.DistribuzioneIdronica.cmbTipoVelocita
-                            Case clDistribuzioneIdronica_H.E_TipoVelocita.Costante : si.outDISIdro.FV_pr(t) = 1
-                            Case clDistribuzioneIdronica_H.E_TipoVelocita.Variabile : si.outDISIdro.FV_pr(t) = si.outDISIdro.FC_aux_d_pr(t)
+                            Case E_TipoVelocita.VelocitaCostante : si.outDISIdro.FV_pr(t) = 1
+                            Case E_TipoVelocita.VelocitaVariabile : si.outDISIdro.FV_pr(t) = si.outDISIdro.FC_aux_d_pr(t)
                         End Select
 
 

@@ -75,11 +75,11 @@ Partial Public Class cl11300_2017
                                         Select Case OgniRamificazione_C.cmbTipoVelocita_tr
                                             ' At constant speed the auxiliaries always run at full
                                             ' rate.
-                                            Case TipologiaVelocita.Costante
+                                            Case E_TipoVelocita.VelocitaCostante
                                                 OgniRamificazione_C.outDISIdro_DETT_2013.FV_sc(wMESE) = 1
                                             ' With discrete speed steps, the auxiliary share
                                             ' follows the load factor worked out above.
-                                            Case TipologiaVelocita.Variazione_discreta
+                                            Case E_TipoVelocita.VelocitaVariabile
                                                 OgniRamificazione_C.outDISIdro_DETT_2013.FV_sc(wMESE) = OgniRamificazione_C.outDISIdro_DETT_2013.FC_aux_d_sc(wMESE)
                                         End Select
                                         If AbilitaTXT Then

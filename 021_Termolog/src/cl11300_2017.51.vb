@@ -26,8 +26,8 @@ Partial Public Class cl11300_2017
 
         'Qhnd_PRO_RIF e Qcnd_PRO_RIF dell'EDIFICIO DI RIFERIMENTO - PROGETTO
         If Me.Edificio.CENTRALIZZATO_Riscaldamento = True Then
-            outCertificazione.Qhnd_PRO_RIF = risultati_INV_RIF_SDF.outINV_H.Get_QH_nd_Stagionale_IMPIANTO(Me.CosaCalcolo)
-            outCertificazione.Qcnd_PRO_RIF = risultati_INV_RIF_SDF.outINV_C.Get_QC_nd_Stagionale_IMPIANTO(Me.CosaCalcolo)
+            outCertificazione.Qhnd_PRO_RIF = risultati_INV_RIF_SDF.outINV_H.Get_QH_nd_sc_Stagionale(Me.CosaCalcolo)
+            outCertificazione.Qcnd_PRO_RIF = risultati_INV_RIF_SDF.outINV_C.Get_QC_nd_sc_Stagionale(Me.CosaCalcolo)
             Dim QC_nd_CtrlLocaleRaffrTot As Double = 0
             For Each ZR In risultati_INV_RIF_SDF.outINV_ZoneRiscaldate
                 ' Only zones with cooling present add to QcndZoneRaf, while Qcnd_PRO_RIF covers
