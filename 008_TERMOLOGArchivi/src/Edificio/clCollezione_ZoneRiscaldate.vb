@@ -154,6 +154,24 @@ Namespace Edificio
             connection.Close()
         End Sub
 
+        ''' <summary>
+        ''' The loaded zones with hot water (boolACSassente not set), as a collection of the same project.
+        ''' </summary>
+        Public Function Get_Zone_conACS() As clCollezione_ZoneRiscaldate
+            Dim coll As New clCollezione_ZoneRiscaldate(progettocorrente, folderTemp, StoCalcolando_DIAGNOSI)
+            coll.AddRange(Me.FindAll(Function(z) Not z.boolACSassente))
+            Return coll
+        End Function
+
+        ''' <summary>
+        ''' The loaded zones with cooling (boolRaffrescamentoPresente), as a collection of the same project.
+        ''' </summary>
+        Public Function Get_Zone_conRaffrescamento() As clCollezione_ZoneRiscaldate
+            Dim coll As New clCollezione_ZoneRiscaldate(progettocorrente, folderTemp, StoCalcolando_DIAGNOSI)
+            coll.AddRange(Me.FindAll(Function(z) z.boolRaffrescamentoPresente))
+            Return coll
+        End Function
+
     End Class
 
 End Namespace
