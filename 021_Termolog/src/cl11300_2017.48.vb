@@ -160,4 +160,8 @@ Partial Public Class cl11300_2017
 #End Region
 
 
+    ' The GUID under which the UNI/TS 11300 run saves its envelope results (CalcoloINVOLUCRO creates
+    ' clInvolucro_2017 with an empty GUID, and clInvolucro_2017 saves under its own GUID).
+    Private Const strUNI11300 As String = ""
+
 End Class

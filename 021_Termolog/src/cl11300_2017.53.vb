@@ -106,7 +106,7 @@ Partial Public Class cl11300_2017
 
         On Error Resume Next
 
-        Dim invol_2017 As New clInvolucro_2017(Edificio, progettoCorrente, folderTemp, "", QuantoCalcolo, CosaCalcolo)
+        Dim invol_2017 As New clInvolucro_2017(Edificio, progettoCorrente, folderTemp, "", QuantoCalcolo, CosaCalcolo, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO)
 
         ' Structure problems are gathered before any data is loaded, and only when checks are not
         ' skipped.
