@@ -38,7 +38,7 @@ Partial Public Class clInvolucro_2017
             arrMeseRisc_Local = ZR.outINV.ggMeseRiscaldamento
         End If
 
-        For Each loc In ZR.collLocali
+        For Each loc As Archivi.Edificio.clLocale_11300 In ZR.collLocali
             For Each disp In loc.collDispersioni
 
                 sbReportCalcolo.AppendLine("Dispersione: " & disp.Elemento_Disperdente & " - Area dispersione: " & Format(disp.AreaNetta, "#,##0.00"))

@@ -558,6 +558,9 @@ Partial Public Class clInvolucro_2017
 
         Public listaStratiOpaco_Reset As List(Of Archivi.Edificio.clStrato_11300)
         Public R_TOT_opaco_Iniziale As Double
+        ' the cached U limit of the windows facing Verso (clInvolucro_2017.17 fills and reads them)
+        Public Verso As ClGlobal.E_VERSO
+        Public ULimite As Double
 
     End Structure
 
@@ -566,6 +569,10 @@ Partial Public Class clInvolucro_2017
 
         Public listaStratiOpaco_Reset As List(Of Archivi.Edificio.clStrato_11300)
         Public cp_Attuale As Double
+        ' the cached U limit of the structures of CategoriaStruttura facing Verso (clInvolucro_2017.17)
+        Public CategoriaStruttura As Archivi.ULimiteStruttura.Enum_CategoriaStruttura
+        Public Verso As ClGlobal.E_VERSO
+        Public ULimite As Double
 
     End Structure
 

@@ -147,7 +147,7 @@ Public Class clInvolucro_Orario
         'On Error Resume Next
 
         For Each ZR In ZoneRiscaldate_INV
-            For Each loc In ZR.collLocali
+            For Each loc As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                 loc.outINV.Azzero()
                 For Each disp In loc.collDispersioni
                     disp.OutINV.Azzero()
