@@ -190,7 +190,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
         ' category matches no case and leaves psi at 0.
         Select Case pPonteSvizzero.Categoria
 
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Ponti_interni
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1
                 ' tableau 1.1
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
@@ -218,7 +218,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                         psi = pPonteSvizzero._1_1_Z3(cUMax)
 
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interpiano
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_2
                 ' tableau 1.2
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
@@ -273,7 +273,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                 End Select
 
 
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Bramezza
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_3
                 ' Tableau 1.3
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
@@ -312,7 +312,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                 End Select
 
 
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1
                 ' Tabelau 2.1
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
@@ -328,7 +328,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                         psi = pPonteSvizzero._2_1_I2(cUMax)
 
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Soletta
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_2
                 ' Tabelau 2.2
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_soletta & cUMU
@@ -342,7 +342,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
 
                 End Select
 
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Balcone
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 ' Tabelau 2.3
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
@@ -353,7 +353,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                 End Select
 
 
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_superiori
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_1
                 ' tableau 3.1
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
@@ -380,7 +380,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._3_1_Z4
                         psi = pPonteSvizzero._3_1_Z4(cUMax, cUSol)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_intermedie
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_2
                 ' tableau 3.2
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
@@ -403,7 +403,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._3_2_Z2
                         psi = pPonteSvizzero._3_2_Z2(cUMax, cUSol)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_inferiori
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_3
                 ' tableau 3.3
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
@@ -426,7 +426,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._3_3_Z2
                         psi = pPonteSvizzero._3_3_Z2(cUMax, cUSol)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Muro_Semi_Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_4
                 ' tableau 3.4
                 lblTabX.Text = My.Resources.U_muro_seminterrato & cUMU
                 lblTabY.Text = My.Resources.U_facciata & cUMU
@@ -511,7 +511,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._3_4_Z11
                         psi = pPonteSvizzero._3_4_Z11(cUMax, cUSol)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Solette_intermedie ' e marginali
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_5 ' e marginali
                 ' tableau 3.5
                 lblTabX.Text = My.Resources.U_soletta & cUMU
                 lblTabY.Text = My.Resources.U_facciata & cUMU
@@ -528,7 +528,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._3_5_Z5
                         psi = pPonteSvizzero._3_5_Z5(cUMax, cUSol)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Fenestre_rettangolare
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4
                 ' tableau 4.1
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete & cUMU
@@ -573,7 +573,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._4_2_A2
                         psi = pPonteSvizzero._4_2_A2(cUMax, Me.cmbMateriale.SelectedIndex)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Finestra_rotonda
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 ' tableau 5.1
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete & cUMU
@@ -676,7 +676,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._5_3_Z1
                         psi = pPonteSvizzero._5_3_Z1(cUMax, Me.cmbMateriale.SelectedIndex)
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Alzata
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
                 ' Tableau 6.1
                 lblTabX.Text = My.Resources.Diametro_del_pilastro_cm
                 lblTabY.Text = My.Resources.U_soletta & cUMU
@@ -685,15 +685,15 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                 Me.txtUSol.Enabled = True
 
                 Select Case pPonteSvizzero.TipoPonte
-                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U_1
+                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U1
                         ' Argument order is reversed compared with the other categories. The
                         ' txtUSol value comes first and the diameter from txtUPar second.
                         psi = pPonteSvizzero._6_1_U_1(cUSol, cURe)
-                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U_2
+                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U2
                         psi = pPonteSvizzero._6_1_U_2(cUSol, cURe)
-                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U_3
+                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U3
                         psi = pPonteSvizzero._6_1_U_3(cUSol, cURe)
-                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U_4
+                    Case PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U4
                         psi = pPonteSvizzero._6_1_U_4(cUSol, cURe)
                 End Select
 
@@ -735,7 +735,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
         Select Case pPonteSvizzero.Categoria
             ' One-dimensional tables: one row per Uy value, with its ψ taken from the same index
             ' of U_riga_1. U_riga_1 must have at least Uy.Length entries.
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Ponti_interni, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interrato, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Soletta, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Balcone
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_2, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 gridPsi(0, 1).Text = "ψ [W/mK]"
                 gridPsi.ColCount = 1
                 gridPsi.RowCount = pPonteSvizzero.Uy.Length
@@ -755,7 +755,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                 gridPsi.ColWidths(1) = 90
             ' Two-dimensional tables: columns are the Ux values and rows are the Uy values. Row n
             ' of the table comes from U_riga_(n+1).
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interpiano, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Bramezza, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_superiori, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_intermedie, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_inferiori, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Muro_Semi_Interrato, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Solette_intermedie, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Alzata
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_2, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_3, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_1, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_2, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_3, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_4, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_5, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
                 gridPsi.ColCount = pPonteSvizzero.Ux.Length
                 gridPsi.RowCount = pPonteSvizzero.Uy.Length
                 Dim x As Integer
@@ -800,7 +800,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     y += 1
                 Next
                 gridPsi(0, 0).Borders.Left = New GridBorder(GridBorderStyle.Standard, Color.Silver)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Fenestre_rettangolare, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Finestra_rotonda
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 gridPsi(0, 1).Text = "ψ [W/mK]"
                 gridPsi.ColCount = 1
                 gridPsi.RowCount = pPonteSvizzero.Uy.Length
@@ -855,7 +855,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
         Select Case pPonteSvizzero.Categoria
 
             ' Single line: Uy on the X axis and ψ on the Y axis, the same pairs as in the table.
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Ponti_interni, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interrato, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Soletta, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Balcone
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_2, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 Dim s As ChartSeries
                 Dim x As Integer
                 s = New ChartSeries
@@ -871,7 +871,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     s.Styles(x).Symbol.Size = New Size(8, 8)
                 Next
                 ChartControl1.Series.Add(s)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interpiano, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Bramezza, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_superiori, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_intermedie, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_inferiori, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Muro_Semi_Interrato, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Solette_intermedie, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Alzata
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_2, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_3, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_1, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_2, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_3, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_4, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_5, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
                 Dim s As ChartSeries
                 Dim x As Integer
                 ' y is reused as the series index, one line per Uy row, after its use as a grid
@@ -906,7 +906,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Next
                     ChartControl1.Series.Add(s)
                 Next
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Fenestre_rettangolare, PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Finestra_rotonda
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4, PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 Dim s As ChartSeries
                 Dim x As Integer
 
@@ -959,14 +959,14 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
 
         Me.cmbMateriale.Enabled = False
         Select Case pPonteSvizzero.Categoria
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Ponti_interni
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1
                 Me.cmbMateriale.Items.Add("Muro di mattoni")
                 Me.cmbMateriale.Items.Add("Muro cemento armato")
                 ' Defaults to the second item. Calcola passes SelectedIndex = 0 to the tables, so
                 ' this default selects the False branch.
                 Me.cmbMateriale.SelectedIndex = 1
                 Me.cmbMateriale.Enabled = True
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1
                 Me.cmbMateriale.Enabled = True
 
                 Me.cmbMateriale.Items.Clear()
@@ -984,106 +984,106 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
                     Case Else
                         Me.cmbMateriale.Enabled = False
                 End Select
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Balcone
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 Me.cmbMateriale.Items.Add("Muro di mattoni")
                 Me.cmbMateriale.Items.Add("Muro cemento armato")
                 Me.cmbMateriale.SelectedIndex = 1
                 Me.cmbMateriale.Enabled = True
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Fenestre_rettangolare
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4
                 Me.cmbMateriale.Items.Add("Legno")
                 Me.cmbMateriale.Items.Add("Legno-metallo")
                 Me.cmbMateriale.Items.Add("Plastica")
                 Me.cmbMateriale.SelectedIndex = 0
                 Me.cmbMateriale.Enabled = True
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Finestra_rotonda
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 Me.cmbMateriale.Items.Add("Legno")
                 Me.cmbMateriale.Items.Add("Legno-metallo")
                 Me.cmbMateriale.Items.Add("Plastica")
                 Me.cmbMateriale.SelectedIndex = 0
                 Me.cmbMateriale.Enabled = True
             ' Alzata has no material choice: the combo stays cleared and disabled.
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Alzata
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
 
         End Select
 
         Label1.Text = My.Resources.Trasmittanza_parete_Upar
         Label7.Text = "W/(m²K)"
         Select Case pPonteSvizzero.Categoria
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Ponti_interni
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
                 Me.txtUSol.Enabled = False
                 ' Lists the structures of the given type from NomeDB. NomeDB must be set before
                 ' New_Load.
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interpiano
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_2
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Solaio_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Bramezza
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_3
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Solaio_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete_di_facciata & cUMU
                 Me.txtUSol.Enabled = False
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Soletta
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_2
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_soletta & cUMU
                 Me.txtUSol.Enabled = False
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Solaio_area_ristretta, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Balcone
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
                 Me.txtUSol.Enabled = False
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_superiori
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_1
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Solaio_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_intermedie
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_2
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Solaio_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_inferiori
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_3
                 lblTabX.Text = My.Resources.U_tetto & cUMU
                 lblTabY.Text = My.Resources.U_parete_esterna & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Solaio_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Muro_Semi_Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_4
                 lblTabX.Text = My.Resources.U_muro_seminterrato & cUMU
                 lblTabY.Text = My.Resources.U_facciata & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Solaio_area_ristretta, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Solette_intermedie
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_5
                 lblTabX.Text = My.Resources.U_soletta & cUMU
                 lblTabY.Text = My.Resources.U_facciata & cUMU
                 Me.txtUSol.Enabled = True
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Solaio_area_ristretta, "N3")
                 clCollezioneOpache.FillCombo(cmbStru2, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Fenestre_rettangolare
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete & cUMU
                 Me.txtUSol.Enabled = False
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Finestra_rotonda
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 lblTabX.Text = "ψ [W/mK]"
                 lblTabY.Text = My.Resources.U_parete & cUMU
                 Me.txtUSol.Enabled = False
                 clCollezioneOpache.FillCombo(cmbStru1, NomeDB, Opaca.E_TIPO.Muro_interno, "N3")
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Alzata
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
                 lblTabX.Text = My.Resources.Diametro_del_pilastro_cm
                 lblTabY.Text = My.Resources.U_soletta & cUMU
                 Label1.Text = My.Resources.Diametro_pilastro
@@ -1111,33 +1111,33 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
         ' The row header column is hidden, so column 1 (the checkbox) is the first visible column.
         Me.gridMagg.Properties.RowHeaders = False
         Select Case pPonteSvizzero.Categoria
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Ponti_interni
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_1
                 arr = pPonteSvizzero._1_1_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interpiano
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_2
                 arr = pPonteSvizzero._1_2_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Bramezza
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._1_3
                 arr = pPonteSvizzero._1_3_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_1
                 arr = pPonteSvizzero._2_1_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Soletta
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_2
                 arr = pPonteSvizzero._2_2_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Balcone
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._2_3
                 arr = pPonteSvizzero._2_3_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_superiori
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_1
                 arr = pPonteSvizzero._3_1_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_intermedie
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_2
                 arr = pPonteSvizzero._3_2_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Giunzioni_inferiori
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_3
                 arr = pPonteSvizzero._3_3_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Muro_Semi_Interrato
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_4
                 arr = pPonteSvizzero._3_4_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Solette_intermedie
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._3_5
                 arr = pPonteSvizzero._3_5_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Fenestre_rettangolare
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._4
                 arr = pPonteSvizzero._4_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Finestra_rotonda
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._5
                 arr = pPonteSvizzero._5_Maggiorazioni(pPonteSvizzero.TipoPonte)
-            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE.Alzata
+            Case PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6
                 arr = pPonteSvizzero._6_Maggiorazioni(pPonteSvizzero.TipoPonte)
         End Select
         Dim i As Integer = 1
@@ -1364,7 +1364,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
 
         Dim P As Pen
         P = New Pen(Color.Black, 2)
-        P.DashStyle = Drawing.Drawing2D.DashStyle.Solid
+        P.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
         Dim stringFormat As StringFormat = New StringFormat
         stringFormat.LineAlignment = StringAlignment.Center
         ' A vertical arm and then a horizontal arm, each vole pixels on either side of the point.

@@ -79,5 +79,21 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
 
+        ' Where the text sits: Left/Center/Right set HorizontalAlignment, Default leaves it.
+        Public Property TextAlign As GridTextAlign
+            Get
+                Return _textAlign
+            End Get
+            Set(value As GridTextAlign)
+                _textAlign = value
+                Select Case value
+                    Case GridTextAlign.Left : HorizontalAlignment = GridHorizontalAlignment.Left
+                    Case GridTextAlign.Center : HorizontalAlignment = GridHorizontalAlignment.Center
+                    Case GridTextAlign.Right : HorizontalAlignment = GridHorizontalAlignment.Right
+                End Select
+            End Set
+        End Property
+        Private _textAlign As GridTextAlign
+
     End Class
 End Namespace

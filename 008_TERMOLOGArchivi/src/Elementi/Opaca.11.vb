@@ -56,6 +56,10 @@ Namespace Elementi
             ' named by the Glaser panel (021): ground and abstract layers are listed from the last material back
             SuoloSemplice = 67108864
             Astratta = 134217728
+            ' named by the Swiss thermal-bridge catalogue (021): structures offered beside each bridge
+            Muro_interno = 268435456
+            Solaio_interno = 536870912
+            Solaio_area_ristretta = 1073741824
         End Enum
 
         Public Enum E_GAS

@@ -27,5 +27,18 @@ Namespace Elementi
             cnn.Close()
         End Sub
 
+        ''' <summary>
+        ''' Fills cmb with the structures of kind tipo, by name; the items are the Opaca objects.
+        ''' formato is the number format the caller shows their U with.
+        ''' </summary>
+        Public Shared Sub FillCombo(cmb As System.Windows.Forms.ComboBox, nomeDB As String, tipo As Opaca.E_TIPO, formato As String)
+            Dim coll As New clCollezioneOpache
+            coll.RetrieveFromDBFast(nomeDB, CType(tipo, ETIPOSTRUTTURA), E_ORDINAOPACHE.Descrizione_asc)
+            cmb.Items.Clear()
+            For Each o As Opaca In coll
+                cmb.Items.Add(o)
+            Next
+        End Sub
+
     End Class
 End Namespace
