@@ -90,4 +90,18 @@ Public Class PonteTests
         Assert.Equal("Appartamento", carica.outPRO_H_ZoneRiscaldate.Single().Descrizione)
         Assert.Equal("Soggiorno", carica.outPRO_H_ZoneRiscaldate.Single().collLocali.Cast(Of clLocale_11300).Single().Descrizione)
     End Sub
+    <Fact> Sub Abaco_svizzero_pilastro_psi_dalla_tabella_6_1()
+        Using c As New Termolog.ctrAbacoPonti_SuisseEnergie
+            Dim psi As Double = -1
+            AddHandler c.Calcolato, Sub(u) psi = u
+            c.New_Load(Global.TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6, Global.TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U2)
+            Controllo(Of System.Windows.Forms.TextBox)(c, "txtUSol").Text = "0.2"
+            Controllo(Of System.Windows.Forms.TextBox)(c, "txtUPar").Text = "12"
+            ' the table 6.1 U2 is shown (floor U 0.2, pillar 12 cm: 0.07); without a licence the psi given on is 0
+            Dim tabella As Object = c.GetType().GetField("_gridPsi", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(c)
+            Assert.Equal(0.2.ToString("N3"), tabella(2, 0).Text)
+            Assert.Equal(0.07.ToString("N3"), tabella(2, 2).Text)
+            Assert.Equal(0.0, psi)
+        End Using
+    End Sub
 End Class
