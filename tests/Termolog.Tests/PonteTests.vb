@@ -104,4 +104,26 @@ Public Class PonteTests
             Assert.Equal(0.0, psi)
         End Using
     End Sub
+    <Fact> Sub Resistenza_superficiale_esterna_calcolata_registrata_e_riletta()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim id As Integer
+        Using f As New Termolog.frm_ResistenzaSuperficiale With {.nomeDB = db, .Tint = 20, .Test = 0, .VelocitàImposta = 4}
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Controllo(Of System.Windows.Forms.CheckBox)(f, "chkEsterna").Checked = True
+            Controllo(Of System.Windows.Forms.Button)(f, "OK_Button").PerformClick()
+            ' wind 4 m/s: he = 20; epsilon 0.9 at 0 °C: hr = 4.16
+            Assert.Equal(1 / 24.16, f.rse, 3)
+            id = f.idMaterialeE
+        End Using
+        Assert.True(id > 0)
+        Using f As New Termolog.frm_ResistenzaSuperficiale With {.nomeDB = db, .idMaterialeE = id, .Tint = 20, .Test = 10, .VelocitàImposta = 1}
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.True(Controllo(Of System.Windows.Forms.CheckBox)(f, "chkEsterna").Checked)
+            Assert.Equal(4.0, CDbl(Controllo(Of System.Windows.Forms.TextBox)(f, "txtV").Text))
+        End Using
+    End Sub
 End Class
