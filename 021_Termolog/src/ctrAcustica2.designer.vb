@@ -474,7 +474,7 @@ Partial Class ctrAcustica2
         Me.cmbMetodoLnw.BackColor = System.Drawing.Color.White
         Me.TableLayoutPanel3.SetColumnSpan(Me.cmbMetodoLnw, 3)
         Me.cmbMetodoLnw.Highlighted = False
-        Me.cmbMetodoLnw.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.ListaSenzaInserimento
+        Me.cmbMetodoLnw.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Combo
         Me.cmbMetodoLnw.Name = "cmbMetodoLnw"
         Me.cmbMetodoLnw.TipVisibile = False
         '
@@ -822,7 +822,7 @@ Partial Class ctrAcustica2
         Me.TableLayoutPanel2.SetColumnSpan(Me.cmbMetodoRw, 4)
         resources.ApplyResources(Me.cmbMetodoRw, "cmbMetodoRw")
         Me.cmbMetodoRw.Highlighted = False
-        Me.cmbMetodoRw.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.ListaSenzaInserimento
+        Me.cmbMetodoRw.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Combo
         Me.cmbMetodoRw.Name = "cmbMetodoRw"
         Me.cmbMetodoRw.TipDistanza = 5
         Me.cmbMetodoRw.TipVisibile = False

@@ -39,7 +39,7 @@ Public Class ctrAcustica2
                 ' kg/m², layers of 100 mm at 30 kg/m³ and 10 mm at 1500 kg/m³ give c = 3 + 15 =
                 ' 18, so Massa = 282.
                 Dim NR1 As Integer = CType(cmbResiliente.SelectedItem, Materiale).Tag
-                For it = NR1 To Struttura.Materiali.Count - 1
+                For it As Integer = NR1 To Struttura.Materiali.Count - 1
                     ' Gestita la massa considerando lo spessore
                     c += Struttura.Materiali(it).Ro * (Struttura.Materiali(it).Spessore / 1000)
                 Next
@@ -76,23 +76,23 @@ Public Class ctrAcustica2
             ' An empty or unknown selection reads as Spettro.
             Select Case cmbMetodoRw.ComboBox.SelectedIndex
                 Case 0
-                    Return BaseAcustica.ETIPOCALCOLO.Indice
+                    Return BaseAcustica.ETIPOCALCOLO.UTENTE
                 Case 1
-                    Return BaseAcustica.ETIPOCALCOLO.Relazione
+                    Return BaseAcustica.ETIPOCALCOLO.CORRELAZIONI
                 Case 2
-                    Return BaseAcustica.ETIPOCALCOLO.Spettro
+                    Return BaseAcustica.ETIPOCALCOLO.FREQUENZE
                 Case Else
-                    Return BaseAcustica.ETIPOCALCOLO.Spettro
+                    Return BaseAcustica.ETIPOCALCOLO.FREQUENZE
             End Select
         End Get
         Set(value As BaseAcustica.ETIPOCALCOLO)
             ' Any other value leaves the selection as it is.
             Select Case value
-                Case BaseAcustica.ETIPOCALCOLO.Indice
+                Case BaseAcustica.ETIPOCALCOLO.UTENTE
                     cmbMetodoRw.ComboBox.SelectedIndex = 0
-                Case BaseAcustica.ETIPOCALCOLO.Relazione
+                Case BaseAcustica.ETIPOCALCOLO.CORRELAZIONI
                     cmbMetodoRw.ComboBox.SelectedIndex = 1
-                Case BaseAcustica.ETIPOCALCOLO.Spettro
+                Case BaseAcustica.ETIPOCALCOLO.FREQUENZE
                     cmbMetodoRw.ComboBox.SelectedIndex = 2
             End Select
 
@@ -106,23 +106,23 @@ Public Class ctrAcustica2
         Get
             Select Case cmbMetodoLnw.ComboBox.SelectedIndex
                 Case 0
-                    Return BaseAcustica.ETIPOCALCOLO.Indice
+                    Return BaseAcustica.ETIPOCALCOLO.UTENTE
                 Case 1
-                    Return BaseAcustica.ETIPOCALCOLO.Relazione
+                    Return BaseAcustica.ETIPOCALCOLO.CORRELAZIONI
                 Case 2
-                    Return BaseAcustica.ETIPOCALCOLO.Spettro
+                    Return BaseAcustica.ETIPOCALCOLO.FREQUENZE
                 Case Else
-                    Return BaseAcustica.ETIPOCALCOLO.Spettro
+                    Return BaseAcustica.ETIPOCALCOLO.FREQUENZE
             End Select
 
         End Get
         Set(value As BaseAcustica.ETIPOCALCOLO)
             Select Case value
-                Case BaseAcustica.ETIPOCALCOLO.Indice
+                Case BaseAcustica.ETIPOCALCOLO.UTENTE
                     cmbMetodoLnw.ComboBox.SelectedIndex = 0
-                Case BaseAcustica.ETIPOCALCOLO.Relazione
+                Case BaseAcustica.ETIPOCALCOLO.CORRELAZIONI
                     cmbMetodoLnw.ComboBox.SelectedIndex = 1
-                Case BaseAcustica.ETIPOCALCOLO.Spettro
+                Case BaseAcustica.ETIPOCALCOLO.FREQUENZE
                     cmbMetodoLnw.ComboBox.SelectedIndex = 2
             End Select
 
@@ -1138,7 +1138,7 @@ Public Class ctrAcustica2
         DatiAcustici = New BaseAcustica
         ' Only a spectrum method keeps CtrFrequenze1's data. Otherwise a fresh BaseAcustica is
         ' filled, so earlier spectrum data are not carried over.
-        If TipoDiCalcoloRw = BaseAcustica.ETIPOCALCOLO.Spettro Or TipoDiCalcoloLnw = BaseAcustica.ETIPOCALCOLO.Spettro Then
+        If TipoDiCalcoloRw = BaseAcustica.ETIPOCALCOLO.FREQUENZE Or TipoDiCalcoloLnw = BaseAcustica.ETIPOCALCOLO.FREQUENZE Then
             CtrFrequenze1.Registra()
             DatiAcustici = CtrFrequenze1.DatiAcustici
         End If

@@ -52,3 +52,18 @@ Namespace Elementi
 
     End Class
 End Namespace
+
+Namespace Elementi
+    Partial Public Class clCollezioneMateriali
+        ''' <summary>Writes the dynamic stiffness (MN/m³) the acoustic panel computed into a material of the archive.</summary>
+        Public Shared Sub AggiornaRigiditàDinamicaRelazione(nomeDB As String, id As Integer, rigidita As Double)
+            Dim cnn As SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
+            Dim cmd As SqlCeCommand = cnn.CreateCommand
+            cmd.CommandText = "UPDATE Materiali SET Rigidita=@rigidita WHERE IdMateriale=@id"
+            cmd.Parameters.AddWithValue("@rigidita", rigidita)
+            cmd.Parameters.AddWithValue("@id", id)
+            cmd.ExecuteNonQuery()
+            cnn.Close()
+        End Sub
+    End Class
+End Namespace
