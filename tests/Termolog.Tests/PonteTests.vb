@@ -126,4 +126,19 @@ Public Class PonteTests
             Assert.Equal(4.0, CDbl(Controllo(Of System.Windows.Forms.TextBox)(f, "txtV").Text))
         End Using
     End Sub
+    <Fact> Sub Acustica_massa_senza_il_rivestimento_dal_resiliente_in_poi()
+        Dim s As New Global.TERMOLOG.Archivi.Elementi.Opaca
+        ' brick 250 mm, mineral wool 100 mm at 30 kg/m3, plaster 10 mm at 1500 kg/m3, surface film
+        For Each l In {(2, 250.0F, 1800.0F), (1, 100.0F, 30.0F), (1, 10.0F, 1500.0F), (0, 0F, 0F)}
+            s.Materiali.Add(New Global.TERMOLOG.Archivi.Elementi.Materiale With {.Tipo = l.Item1, .Spessore = l.Item2, .Ro = l.Item3})
+        Next
+        Using c As New Termolog.ctrAcustica2
+            c.New_Load(s, False)
+            c.Massa = 300
+            Assert.Equal(1, Controllo(Of System.Windows.Forms.ComboBox)(c, "cmbRivestimento").Items.Count)
+            Controllo(Of System.Windows.Forms.CheckBox)(c, "chkRivestimento").Checked = True
+            Controllo(Of System.Windows.Forms.ComboBox)(c, "cmbResiliente").SelectedIndex = 1
+            Assert.Equal(282.0, c.Massa, 3)
+        End Using
+    End Sub
 End Class
