@@ -664,17 +664,17 @@ Partial Public Class frm_Progetta
                     ' acoustic control was never opened.
                     Dim objAcu As New Archivi.Elementi.BaseAcustica
                     'Scrivo comunque il nuovo oggetto con valori di default
-                    objAcu.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio, Archivi.Elementi.BaseAcustica.ETIPO.Solaio, Archivi.Elementi.BaseAcustica.ETIPO.Muro), IDStruttura)
+                    objAcu.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio, Archivi.Elementi.BaseAcustica.ETIPO.Solaio, Archivi.Elementi.BaseAcustica.ETIPO.OPACA), IDStruttura)
                 Else
                     Acustica_Calcola()
                     ctrAcustica1.Registra()
-                    ctrAcustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio, Archivi.Elementi.BaseAcustica.ETIPO.Solaio, Archivi.Elementi.BaseAcustica.ETIPO.Muro), IDStruttura)
+                    ctrAcustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio, Archivi.Elementi.BaseAcustica.ETIPO.Solaio, Archivi.Elementi.BaseAcustica.ETIPO.OPACA), IDStruttura)
                 End If
             Else
                 ' An existing record rewrites its acoustic data only when acoustics are
                 ' computable.
                 If AcusticaCalcolabile Then
-                    ctrAcustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio, Archivi.Elementi.BaseAcustica.ETIPO.Solaio, Archivi.Elementi.BaseAcustica.ETIPO.Muro), IDStruttura)
+                    ctrAcustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio, Archivi.Elementi.BaseAcustica.ETIPO.Solaio, Archivi.Elementi.BaseAcustica.ETIPO.OPACA), IDStruttura)
                 Else
                     ' Non scrivo nulla
                 End If
