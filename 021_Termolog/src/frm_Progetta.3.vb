@@ -505,8 +505,8 @@ Partial Public Class frm_Progetta
     Friend WithEvents BackgroundWorker1 As New BackgroundWorker
 
 
-    Private bordoscuro As New GridBorder(GridBorderStyle.Solid, Color.FromArgb(208, 208, 208))
-    Private bordoChiusura As New GridBorder(GridBorderStyle.Solid, Color.FromArgb(64, 64, 64), GridBorderWeight.Medium)
+    Private bordoscuro As New GridBorder(GridBorderStyle.Solid, System.Drawing.Color.FromArgb(208, 208, 208))
+    Private bordoChiusura As New GridBorder(GridBorderStyle.Solid, System.Drawing.Color.FromArgb(64, 64, 64), GridBorderWeight.Medium)
 
     Private nomeOpacaAlCaricamento As String = ""
     Public p_IndiceZonaComune As Integer = -1
