@@ -90,4 +90,55 @@ Public Class PonteTests
         Assert.Equal("Appartamento", carica.outPRO_H_ZoneRiscaldate.Single().Descrizione)
         Assert.Equal("Soggiorno", carica.outPRO_H_ZoneRiscaldate.Single().collLocali.Cast(Of clLocale_11300).Single().Descrizione)
     End Sub
+    <Fact> Sub Abaco_svizzero_pilastro_psi_dalla_tabella_6_1()
+        Using c As New Termolog.ctrAbacoPonti_SuisseEnergie
+            Dim psi As Double = -1
+            AddHandler c.Calcolato, Sub(u) psi = u
+            c.New_Load(Global.TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_CATEGORIA_SUISSE._6, Global.TERMOLOG.Archivi.Elementi.PonteTermicoSvizzero.E_TIPO_PONTE_SUISSE._6_1_U2)
+            Controllo(Of System.Windows.Forms.TextBox)(c, "txtUSol").Text = "0.2"
+            Controllo(Of System.Windows.Forms.TextBox)(c, "txtUPar").Text = "12"
+            ' the table 6.1 U2 is shown (floor U 0.2, pillar 12 cm: 0.07); without a licence the psi given on is 0
+            Dim tabella As Object = c.GetType().GetField("_gridPsi", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(c)
+            Assert.Equal(0.2.ToString("N3"), tabella(2, 0).Text)
+            Assert.Equal(0.07.ToString("N3"), tabella(2, 2).Text)
+            Assert.Equal(0.0, psi)
+        End Using
+    End Sub
+    <Fact> Sub Resistenza_superficiale_esterna_calcolata_registrata_e_riletta()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim id As Integer
+        Using f As New Termolog.frm_ResistenzaSuperficiale With {.nomeDB = db, .Tint = 20, .Test = 0, .VelocitàImposta = 4}
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Controllo(Of System.Windows.Forms.CheckBox)(f, "chkEsterna").Checked = True
+            Controllo(Of System.Windows.Forms.Button)(f, "OK_Button").PerformClick()
+            ' wind 4 m/s: he = 20; epsilon 0.9 at 0 °C: hr = 4.16
+            Assert.Equal(1 / 24.16, f.rse, 3)
+            id = f.idMaterialeE
+        End Using
+        Assert.True(id > 0)
+        Using f As New Termolog.frm_ResistenzaSuperficiale With {.nomeDB = db, .idMaterialeE = id, .Tint = 20, .Test = 10, .VelocitàImposta = 1}
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.True(Controllo(Of System.Windows.Forms.CheckBox)(f, "chkEsterna").Checked)
+            Assert.Equal(4.0, CDbl(Controllo(Of System.Windows.Forms.TextBox)(f, "txtV").Text))
+        End Using
+    End Sub
+    <Fact> Sub Acustica_massa_senza_il_rivestimento_dal_resiliente_in_poi()
+        Dim s As New Global.TERMOLOG.Archivi.Elementi.Opaca
+        ' brick 250 mm, mineral wool 100 mm at 30 kg/m3, plaster 10 mm at 1500 kg/m3, surface film
+        For Each l In {(2, 250.0F, 1800.0F), (1, 100.0F, 30.0F), (1, 10.0F, 1500.0F), (0, 0F, 0F)}
+            s.Materiali.Add(New Global.TERMOLOG.Archivi.Elementi.Materiale With {.Tipo = l.Item1, .Spessore = l.Item2, .Ro = l.Item3})
+        Next
+        Using c As New Termolog.ctrAcustica2
+            c.New_Load(s, False)
+            c.Massa = 300
+            Assert.Equal(1, Controllo(Of System.Windows.Forms.ComboBox)(c, "cmbRivestimento").Items.Count)
+            Controllo(Of System.Windows.Forms.CheckBox)(c, "chkRivestimento").Checked = True
+            Controllo(Of System.Windows.Forms.ComboBox)(c, "cmbResiliente").SelectedIndex = 1
+            Assert.Equal(282.0, c.Massa, 3)
+        End Using
+    End Sub
 End Class
