@@ -143,7 +143,7 @@ Public Module clBonusFiscali
                     Else
                         ' HaSostituzioneDiOpache is called here with False, while the other checks
                         ' pass True.
-                        Return ScenarioCollettivo.HaSostituzioneDiOpache(False) OrElse (ScenarioCollettivo.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Insideways AndAlso (progetto.InterventiProgetto.IsolamentoOpachePiu25 OrElse progetto.InterventiProgetto.IsolamentoOpacheMeno25))     'la metto di iso interno nella classe non è fontaevlarix come soluzione 
+                        Return ScenarioCollettivo.HaSostituzioneDiOpache(False) OrElse (ScenarioCollettivo.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA AndAlso (progetto.InterventiProgetto.IsolamentoOpachePiu25 OrElse progetto.InterventiProgetto.IsolamentoOpacheMeno25))     'la metto di iso interno nella classe non è fontaevlarix come soluzione 
                     End If
                 End If
 
@@ -152,13 +152,13 @@ Public Module clBonusFiscali
                     Return progetto.InterventiProgetto.Finestre AndAlso Edificio.clCollezioneDispersioni_11300.UsoSerramenti(ClGlobal.File_DB)
                 Else
                     Return ScenarioCollettivo IsNot Nothing AndAlso (ScenarioCollettivo.HaSostituzioneDiSerramenti OrElse
-                                                                        ScenarioCollettivo.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VetroCameraSemplice) OrElse
-                                                                        ScenarioCollettivo.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.LucernAriSerrSem))
+                                                                        ScenarioCollettivo.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE) OrElse
+                                                                        ScenarioCollettivo.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE))
                 End If
 
             Case VERIFICHE_DETRAZIONE.Detrazioni
                 If progetto.SuperBonusCertificatore Then
-                    Return ScenarioCollettivo IsNot Nothing AndAlso (ScenarioCollettivo.HaSostituzioneDiOpache(True) OrElse ScenarioCollettivo.HaSostituzioneDiSerramenti OrElse ScenarioCollettivo.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Insideways)
+                    Return ScenarioCollettivo IsNot Nothing AndAlso (ScenarioCollettivo.HaSostituzioneDiOpache(True) OrElse ScenarioCollettivo.HaSostituzioneDiSerramenti OrElse ScenarioCollettivo.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA)
                 Else
                     Return Not TipoIntervento_SoloImpianto(progetto)
                 End If

@@ -37,11 +37,11 @@ Public Class ctrMassimaliSuperbonus
     ''' other bonus adds "_" and its enum value as an integer. For GUID "abc" and a bonus whose
     ''' value is 3 the result is MASSIMALI_SCENARI_abc_3.htm.
     ''' </summary>
-    Public Shared Function RecuperaNomeHTML(ByVal FolderTemp As String, Optional ByVal guidScenario As String = "", Optional ByVal bonus As clSingoloBonus.E_TIPO_BONUS = TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPER_ECO) As String
+    Public Shared Function RecuperaNomeHTML(ByVal FolderTemp As String, Optional ByVal guidScenario As String = "", Optional ByVal bonus As clSingoloBonus.E_TIPO_BONUS = TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS) As String
         On Error Resume Next
         'ricerca file html da aprire
         'valore di default Bonus
-        If bonus = TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPER_ECO Then
+        If bonus = TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS Then
             RecuperaNomeHTML = System.IO.Path.Combine(FolderTemp, "MASSIMALI_SCENARI_" & guidScenario & ".htm")
         Else
             RecuperaNomeHTML = System.IO.Path.Combine(FolderTemp, "MASSIMALI_SCENARI_" & guidScenario & "_" & CInt(bonus) & ".htm")
@@ -67,13 +67,13 @@ Public Class ctrMassimaliSuperbonus
     Public ReadOnly Property BonusSelezionato As Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS
         Get
             If ListaLink Is Nothing Then
-                Return clSingoloBonus.E_TIPO_BONUS.SUPER_ECO
+                Return clSingoloBonus.E_TIPO_BONUS.SUPERBONUS
             Else
                 'Link in grassetto = bonus selezionato
                 For Each tipo As clSingoloBonus.E_TIPO_BONUS In ListaLink.Keys
                     If ListaLink(tipo).Font Is FontTabBold Then Return tipo
                 Next
-                Return clSingoloBonus.E_TIPO_BONUS.SUPER_ECO
+                Return clSingoloBonus.E_TIPO_BONUS.SUPERBONUS
             End If
         End Get
     End Property
@@ -105,7 +105,7 @@ Public Class ctrMassimaliSuperbonus
     Public Sub MostraScenario(ByVal GUID As String)
         On Error Resume Next
         GuidScenario = GUID
-        MostraScenario(GUID, clSingoloBonus.E_TIPO_BONUS.SUPER_ECO)
+        MostraScenario(GUID, clSingoloBonus.E_TIPO_BONUS.SUPERBONUS)
         MostraLink(GUID)
     End Sub
 
@@ -119,7 +119,7 @@ Public Class ctrMassimaliSuperbonus
         'ricerca file html da aprire
         Dim fileScenari As String
         'valore di default Bonus
-        If bonus = TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPER_ECO Then
+        If bonus = TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS Then
             fileScenari = String.Format(pFileHTML_BONUS_SCENARI, GUID)
         Else
             fileScenari = String.Format(pFileHTML_BONUS_SCENARI_ALTRI, GUID, CInt(bonus))
@@ -242,7 +242,7 @@ Public Class ctrMassimaliSuperbonus
                              Sostituzione.E_TIPO_SOSTITUZIONES.RINNOVO_POMPE_CALORE,
                              Sostituzione.E_TIPO_SOSTITUZIONES.INTERVENTI_CIVILI,
                              Sostituzione.E_TIPO_SOSTITUZIONES.SICUREZZA,
-                             Sostituzione.E_TIPO_SOSTITUZIONES.RIQUALIFICAZIONE
+                             Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
 
                             'Interventi Bonus Ristruttura
                             If ClGlobal.prog.SuperBonus Then
@@ -360,25 +360,25 @@ Public Class ctrMassimaliSuperbonus
         HTML_RigaVuota(fileWriter, 1)
 
         'Bonus TRAINANTI (Superbonus)
-        Dim accDetr As AccessoDetrazione = pScenarioSelezionatoDallUtente.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(clSingoloBonus.E_TIPO_BONUS.SUPER_ECO)
+        Dim accDetr As AccessoDetrazione = pScenarioSelezionatoDallUtente.ValutazioneDetrazioni.DatiOutput.AccessoDetrazioni(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS)
         ' Unlike the other bonuses, the Superbonus page is written even when the bonus is not
         ' accessible. It then holds only the reason from Note, so its tab always has a page.
         If accDetr.Accessibile Then
             'Interventi Trainanti per intero edificio
             HTML_Titolo(fileWriter, "Interventi trainanti per intero edificio", "", WIDTH_HTML)
-            HTML_ScriviTabellaEdificioSuperbonus(fileWriter, pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(E_TIPO_BONUS.SUPER_ECO), True)
+            HTML_ScriviTabellaEdificioSuperbonus(fileWriter, pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(E_TIPO_BONUS.SUPERBONUS), True)
             HTML_RigaVuota(fileWriter, 1)
 
             'Interventi Trainati per intero edificio
-            If EdificioHaTrainati(pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPER_ECO).MassimaliEdificio) Then
+            If EdificioHaTrainati(pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).MassimaliEdificio) Then
                 HTML_Titolo(fileWriter, "Interventi trainati per intero edificio", "", WIDTH_HTML)
-                HTML_ScriviTabellaEdificioSuperbonus(fileWriter, pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(E_TIPO_BONUS.SUPER_ECO), False)
+                HTML_ScriviTabellaEdificioSuperbonus(fileWriter, pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(E_TIPO_BONUS.SUPERBONUS), False)
                 HTML_RigaVuota(fileWriter, 1)
             End If
 
             'Interventi Trainati per singola unità immobiliare
             HTML_Titolo(fileWriter, "Interventi trainati per singola unità immobiliare", "", WIDTH_HTML)
-            HTML_ScriviTabellaUI(fileWriter, pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPER_ECO))
+            HTML_ScriviTabellaUI(fileWriter, pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS))
             HTML_RigaVuota(fileWriter, 1)
 
             'Nota
@@ -404,7 +404,7 @@ Public Class ctrMassimaliSuperbonus
             ' Superbonus layout; every other bonus uses the per-type layout. Both paths skip a
             ' bonus that is not accessible or has expired, so it gets neither a page nor a tab.
             Select Case tipo
-                Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPER_ECO
+                Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS
                     'Superbonus lo escludo perchè già stampato
                 Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_ALTRO,
                      TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ALTRO,
@@ -1037,7 +1037,7 @@ Public Class ctrMassimaliSuperbonus
             ' enumerated here.
             ListaLink = New Dictionary(Of TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS, LinkLabel)
 
-            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.SUPER_ECO, CreaLink(clSingoloBonus.E_TIPO_BONUS.SUPER_ECO))
+            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS, CreaLink(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS))
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.ECOBONUS_ALTRO, CreaLink(clSingoloBonus.E_TIPO_BONUS.ECOBONUS_ALTRO))
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ALTRO, CreaLink(clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ALTRO))
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.CONDOMIO_IDRICO_SUPERCONDOMINIO, CreaLink(clSingoloBonus.E_TIPO_BONUS.CONDOMIO_IDRICO_SUPERCONDOMINIO))
@@ -1071,7 +1071,7 @@ Public Class ctrMassimaliSuperbonus
         TERMOLOG.Strumenti.Tooltip.Tooltip_CreaSuper(Link, HED, HTE, Nothing)
 
         'Testo
-        If tipo = clSingoloBonus.E_TIPO_BONUS.SUPER_ECO Then
+        If tipo = clSingoloBonus.E_TIPO_BONUS.SUPERBONUS Then
             Link.Text = HED
         Else
             ' Tabs other than Superbonus show the short name; the tooltip keeps the full name.
@@ -1132,7 +1132,7 @@ Public Class ctrMassimaliSuperbonus
         For Each tipoBonus As clSingoloBonus.E_TIPO_BONUS In ListaLink.Keys
             Dim link As LinkLabel = ListaLink(tipoBonus)
             'SUPER BONUS SEMPRE TRUE 
-            If tipoBonus = clSingoloBonus.E_TIPO_BONUS.SUPER_ECO Then
+            If tipoBonus = clSingoloBonus.E_TIPO_BONUS.SUPERBONUS Then
                 link.Visible = True
                 link.Location = New Point(left, top)
                 ' Each tab starts 20 pixels after the right edge of the previous one. A first tab
