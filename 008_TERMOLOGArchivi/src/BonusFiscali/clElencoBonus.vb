@@ -12,6 +12,7 @@ Public Class clElencoBonus
     Inherits List(Of clSingoloBonus)
     Public Sub New()
         For Each Valore As clSingoloBonus.E_TIPO_BONUS In System.Enum.GetValues(GetType(clSingoloBonus.E_TIPO_BONUS))
+            If Valore > clSingoloBonus.ultimoBonus Then Continue For
             Dim bonus As clSingoloBonus = New clSingoloBonus(Valore)
             Me.Add(bonus)
         Next

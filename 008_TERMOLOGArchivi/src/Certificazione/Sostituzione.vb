@@ -69,6 +69,17 @@ Public Class Sostituzione
         NESSUNO = 20
         ' named by part 016 (IG)
         CAMBIO_REGIME = 21
+        ' named by part 021 (the spending-cap page lists these works: building-wide Superbonus works, and the
+        ' renovation-bonus works shown only with the Superbonus option)
+        SUPERBONUS = 22
+        SUPERBONUS_CHANGE = 23
+        SUPERBONUS_CONDOMINIALE = 24
+        SUPERBONUS_MONO = 25
+        SUPERBONUS_SISMA = 26
+        AMMODERNAMENTO = 27
+        RINNOVO_POMPE_CALORE = 28
+        INTERVENTI_CIVILI = 29
+        SICUREZZA = 30
     End Enum
 
     ''' <summary>

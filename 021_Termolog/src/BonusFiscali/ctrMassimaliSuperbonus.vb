@@ -406,9 +406,9 @@ Public Class ctrMassimaliSuperbonus
             Select Case tipo
                 Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS
                     'Superbonus lo escludo perchè già stampato
-                Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_ALTRO,
-                     TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ALTRO,
-                     TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.CONDOMIO_IDRICO_SUPERCONDOMINIO
+                Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90,
+                     TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70,
+                     TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65
 
                     'altre varianti del Superbonus
                     HTML_CreaSuperBonus(pScenarioSelezionatoDallUtente, tipo)
@@ -571,9 +571,9 @@ Public Class ctrMassimaliSuperbonus
 
             Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_DL_GRANDI_RISCHI
 
-            Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_SISMA_BONUS
+            Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SISMABONUS
 
-            Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_BARRIERE_ARCHITETTONICHE
+            Case TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_BARRIERE
         End Select
 
         Select Case tipo
@@ -1038,9 +1038,9 @@ Public Class ctrMassimaliSuperbonus
             ListaLink = New Dictionary(Of TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS, LinkLabel)
 
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS, CreaLink(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS))
-            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.ECOBONUS_ALTRO, CreaLink(clSingoloBonus.E_TIPO_BONUS.ECOBONUS_ALTRO))
-            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ALTRO, CreaLink(clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ALTRO))
-            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.CONDOMIO_IDRICO_SUPERCONDOMINIO, CreaLink(clSingoloBonus.E_TIPO_BONUS.CONDOMIO_IDRICO_SUPERCONDOMINIO))
+            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90, CreaLink(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90))
+            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70, CreaLink(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70))
+            ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65, CreaLink(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65))
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ACCESSIBILITA, CreaLink(clSingoloBonus.E_TIPO_BONUS.BONUS_CASA_ACCESSIBILITA))
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.MOBILI_ELETTRODOMESTICI_ALTRO, CreaLink(clSingoloBonus.E_TIPO_BONUS.MOBILI_ELETTRODOMESTICI_ALTRO))
             ListaLink.Add(clSingoloBonus.E_TIPO_BONUS.ECOBONUS_SCHERMATURE_MOBILI, CreaLink(clSingoloBonus.E_TIPO_BONUS.ECOBONUS_SCHERMATURE_MOBILI))

@@ -48,6 +48,16 @@ Namespace Global.TERMOLOG.Archivi.BonusFiscali
 			SUPERBONUS_70
 
 			SUPERBONUS_65
+			' named by part 021 (the tabs of the spending-cap page); after ultimoBonus, so the bonus list leaves them out
+			BONUS_CASA_ACCESSIBILITA = 19
+			MOBILI_ELETTRODOMESTICI_ALTRO = 20
+			ECOBONUS_SCHERMATURE_MOBILI = 21
+			ECOBONUS_INVISIBILE = 22
+			ECOBONUS_SERRAMENTI = 23
+			ECOBONUS_FRV_BIOMASSA = 24
+			BONUS_CASA_STRUTTURE = 25
+			BONUS_CASA_VERDE = 26
+			BONUS_DL_GRANDI_RISCHI = 27
 		End Enum
 
 		''' <summary>

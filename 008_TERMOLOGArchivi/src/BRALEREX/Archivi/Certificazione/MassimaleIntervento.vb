@@ -29,6 +29,10 @@ Public Class MassimaleIntervento
         Illuminazione
         StruttureZNR
         Totale
+        ' named by part 021 (the spending-cap page: the building's driving Superbonus work, the building's and the unit's other works)
+        SUPER_EDIFICIO = 15
+        SDF_EDIFICIO = 16
+        SDF_UI = 17
     End Enum
 
     ''' <summary>
