@@ -422,4 +422,31 @@ Public Class VerifTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MassimaliSuperbonus_PaginaElencaILavoriDiRistrutturazioneSoloColSuperbonus()
+        Dim cartella = NuovoProgetto()
+        Dim scenario As New Certificazione.Scenario("s1", "")
+        scenario.Sostituzioni = New List(Of Certificazione.Sostituzione) From {
+            New Certificazione.Sostituzione With {.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE, .IdDopo = 7, .DescPrima = "Muro pieno", .DescDopo = "Muro con cappotto"},
+            New Certificazione.Sostituzione With {.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE}}
+        Dim c As New Termolog.BonusFiscali.ctrMassimaliSuperbonus
+        Try
+            c.NewLoad()
+            Dim pagina = Function(superbonus As Boolean)
+                             ClGlobal.prog.SuperBonus = superbonus
+                             ClGlobal.prog.SoloCERTIFICAZIONE = True
+                             c.HTML_CreaPrincipale(scenario)
+                             Return IO.File.ReadAllText(IO.Path.Combine(cartella, "MASSIMALI_HOME.htm"))
+                         End Function
+            ' the renovation work is listed only with the Superbonus option; the valves never
+            Assert.DoesNotContain("Muro pieno", pagina(False))
+            Dim html = pagina(True)
+            Assert.Contains("[Muro pieno] " & ChrW(8594) & " [Muro con cappotto]", html)
+            Assert.DoesNotContain("valvole", html)
+        Finally
+            c.Dispose()
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
 End Class
