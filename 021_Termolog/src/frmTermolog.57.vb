@@ -867,4 +867,71 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "INVOLUCRO (vista)"
+
+    ''' <summary>
+    ''' The envelope's drawing area (the graphic input). From another tab (the zones' "go to the drawing", the quick
+    ''' bar's button) the envelope tab is opened with the drawing chosen: its click ends by coming back here.
+    ''' </summary>
+    Private Sub GotoIG()
+        On Error Resume Next
+        Static inCorso As Boolean
+        If TABAttuale IsNot newTabInvolucro AndAlso Not inCorso Then
+            inCorso = True
+            pInvolucroGraficoScelto = True
+            newTabInvolucro.RaiseClick(eEventSource.Code)
+            inCorso = False
+            Exit Sub
+        End If
+        btnInvolucro_Disegno_checked = True
+        btnInvolucro_Disegno_CheckedChanged()
+    End Sub
+
+    ''' <summary>The envelope's table of structures instead of the drawing, as the drawing button's second state.</summary>
+    Private Sub GotoTabellare()
+        On Error Resume Next
+        btnInvolucro_Disegno_checked = False
+        btnInvolucro_Disegno_CheckedChanged()
+    End Sub
+
+    Private Sub btnQuick_IG_Click(sender As Object, e As EventArgs) Handles btnQuick_IG.Click
+        ' The quick bar's "Passa all'input grafico".
+        GotoIG()
+    End Sub
+
+    Private Sub btnInvolucro_3D2D_CheckedChanged(sender As Object, e As EventArgs) Handles btnInvolucro_3D2D.CheckedChanged
+        On Error Resume Next
+        ' The drawing shown in 3D while the button is checked, in 2D otherwise, as the 3D view buttons redraw it.
+        CtrDispersioni1.Ig1.TRED_Visualizza_3D(btnInvolucro_3D2D.Checked)
+        CtrDispersioni1.Ig1.Layers_Mostra()
+    End Sub
+
+    ''' <summary>
+    ''' The "Sfondo vettoriale" / "Sfondo immagine" sub-buttons (Tag "V" / "I") under the background buttons: they are
+    ''' there to choose which of the two backgrounds a command acts on, so they show only when the current level's
+    ''' background holds both an image and vector lines; mostra False hides them (as the ribbon is built).
+    ''' </summary>
+    Private Sub mostraNascondiSottobottoniSfondo(Optional ByVal mostra As Boolean = True)
+        On Error Resume Next
+        Dim entrambi As Boolean = False
+        If mostra AndAlso CtrDispersioni1 IsNot Nothing AndAlso pEdificio IsNot Nothing Then
+            Dim sfondo As TERMOLOG.Archivi.DXF.SfondoDXF = pEdificio.Livelli.Item(CtrDispersioni1.Ig1.Livelli_LivelloCorrente).SfondoDXF
+            entrambi = sfondo IsNot Nothing AndAlso sfondo.IsBMP AndAlso sfondo.ListaLinee IsNot Nothing AndAlso sfondo.ListaLinee.Length > 0
+        End If
+        For Each b As DevComponents.DotNetBar.BaseItem In btnInvolucro_SpezzaMuro.SubItems
+            Dim sotto As Integer = 0
+            For Each s As DevComponents.DotNetBar.BaseItem In b.SubItems
+                If CStr(s.Tag) = "V" OrElse CStr(s.Tag) = "I" Then
+                    s.Visible = entrambi
+                    sotto += 1
+                End If
+            Next
+            If sotto > 0 AndAlso sotto = b.SubItems.Count AndAlso TypeOf b Is DevComponents.DotNetBar.ButtonItem Then
+                CType(b, DevComponents.DotNetBar.ButtonItem).ShowSubItems = entrambi
+            End If
+        Next
+    End Sub
+
+#End Region
+
 End Class
