@@ -934,4 +934,48 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "INVOLUCRO (calcoli)"
+
+    Private Sub btnInvolucro_EliminaOmbre_Click(sender As Object, e As EventArgs) Handles btnInvolucro_EliminaOmbre.Click
+        On Error Resume Next
+        ' "Elimina tutti gli aggetti calcolati": the overhangs the automatic calculation made go, the manual ones stay.
+        CtrDispersioni1.Ig1.Aggetti_EliminaAutomatici()
+        CtrDispersioni1.Ig1.Aggiorna(True)
+    End Sub
+
+    ' The envelope's check windows, opened as the verification pages open them (modal, owned by the main window, the
+    ' autosave held while they are up); given no zones, each reads the building's heated zones itself.
+
+    Private Sub btnInvolucro_Calcolo_HPrimoT_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_HPrimoT.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New FrmHprimoT(Nothing, Nothing)
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+    Private Sub btnInvolucro_Calcolo_Sdisp_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_Sdisp.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmSupDisp
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+    Private Sub btnInvolucro_Calcolo_AssPonti_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_AssPonti.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmAssociazioniPonti
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
 End Class
