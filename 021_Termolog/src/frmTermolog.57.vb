@@ -281,9 +281,10 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_PAN)
     End Sub
 
+    ''' <summary>"Copia selezione (Ctrl+C)", the notes copy: the selection written to the notes file, as the drawing's Ctrl+C does.</summary>
     Private Sub IG_Copia(sender As Object, e As EventArgs)
         On Error Resume Next
-        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
+        CtrDispersioni1.Ig1.Selezione_SalvaStruttureSelezionate()
     End Sub
 
     ''' <summary>Cut, which is also the "move selection" command.</summary>
@@ -879,7 +880,7 @@ Partial Public Class frmTermolog
         If TABAttuale IsNot newTabInvolucro AndAlso Not inCorso Then
             inCorso = True
             pInvolucroGraficoScelto = True
-            newTabInvolucro.RaiseClick(eEventSource.Code)
+            newTabInvolucro.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
             inCorso = False
             Exit Sub
         End If
@@ -974,6 +975,40 @@ Partial Public Class frmTermolog
             f.ShowDialog()
         End Using
         IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
+#Region "PULSANTI IG (strumenti)"
+
+    ''' <summary>Copy with a base point: the drawing's copy mode, the selection placed again from a picked point.</summary>
+    Private Sub IG_CopiaRif(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
+    End Sub
+
+    ''' <summary>"Incolla (Ctrl+V)": the structures the copy wrote to the notes file added to the drawing, as the drawing's Ctrl+V does.</summary>
+    Private Sub IG_Incolla(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.incolla_DaEsterno()
+    End Sub
+
+    ''' <summary>Splits the selected wall where the other selected wall meets it (with fewer than two selected: the split mode).</summary>
+    Private Sub IG_SpezzaMuro2(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Pareti_SpezzaMuroFromSelezione()
+    End Sub
+
+    ' Floors and ceilings evened out (matching floor/ceiling pairs added between levels): the current level, or every level.
+
+    Private Sub IG_Slab_PareggiaPavSof1(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Aggiungi_Involucro_PareggiaPavimentiSoffittiLivello()
+    End Sub
+
+    Private Sub IG_Slab_PareggiaPavSof2(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Aggiungi_Involucro_PareggiaPavimentiSoffitti(-1, False)
     End Sub
 
 #End Region
