@@ -863,7 +863,7 @@ Partial Public Class frmTermolog
     ''' calculation's output XML, as the results pages read it) is in the project's folder.
     ''' </summary>
     Private Function HoGiaCalcolato_Legge90(ByVal guid As String) As Boolean
-        Return IO.File.Exists(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, guid))
+        Return IO.File.Exists(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, guid, False, False, False, False, String.Empty, Archivi.ClGlobal.E_COSA_CALCOLO.STANDARD))
     End Function
 
 #End Region
