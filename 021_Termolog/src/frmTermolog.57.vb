@@ -1013,4 +1013,46 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "BOLLETTE (tab)"
+
+    ''' <summary>
+    ''' The bills tab, as the other tabs open their page: the current tab's data registered first (refused: the tab
+    ''' stays), the other pages hidden, the bills page made once, shown over the window's body and loaded (leaving the
+    ''' tab registers it, SpegniPagine hides it).
+    ''' </summary>
+    Private Sub NewTABBolletteN_Click(sender As Object, e As EventArgs) Handles NewTABBolletteN.Click
+        On Error Resume Next
+
+        If cambioTABchiamato Then
+            cambioTABchiamato = False
+            Exit Sub
+        End If
+
+        If Not RegistraAutomatico_CambiataTAB() Then Exit Sub
+
+        SpegniPagine()
+        help_NascondiPannelloADestra()
+
+        RibbonControl1.Enabled = False
+        If ctrBollette1 Is Nothing Then
+            ctrBollette1 = New ctrCentraliBollette
+            ctrBollette1.Visible = False
+            ctrBollette1.Name = "ctrBollette1"
+            ctrBollette1.TabIndex = 0
+            Controls.Add(ctrBollette1)
+        End If
+        Wizard_SistemaPulsanti(NewTABBolletteN)
+
+        ctrBollette1.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrBollette1.BringToFront()
+        ctrBollette1.Dock = DockStyle.Fill
+        ctrBollette1.Visible = True
+        Application.DoEvents()
+        ctrBollette1.New_Load()
+
+        RibbonControl1.Enabled = True
+    End Sub
+
+#End Region
+
 End Class
