@@ -1055,4 +1055,23 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "IO (cartella temporanea)"
+
+    ''' <summary>
+    ''' Empties the project's temp folder (its files and subfolders: input, attachments, scenarios ...) and keeps the
+    ''' folder, as the other modules' IO_SvuotaTemp do; a file that cannot go (locked) is skipped.
+    ''' </summary>
+    Private Sub IO_SvuotaTemp()
+        On Error Resume Next
+        If FolderTemp = "" OrElse Not IO.Directory.Exists(FolderTemp) Then Exit Sub
+        For Each f As String In IO.Directory.GetFiles(FolderTemp)
+            IO.File.Delete(f)
+        Next
+        For Each d As String In IO.Directory.GetDirectories(FolderTemp)
+            IO.Directory.Delete(d, True)
+        Next
+    End Sub
+
+#End Region
+
 End Class
