@@ -1074,4 +1074,22 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "GENERALE (titolo)"
+
+    ''' <summary>
+    ''' The window's title: the program's name, the demo marker while the program runs as a demo, and the open
+    ''' project's file name once it has one, as the other modules' main windows write their caption.
+    ''' </summary>
+    Private Sub Generale_AggiornaCaptionMDI_ConRelazione()
+        On Error Resume Next
+        Dim titolo As String = TERMOLOG.Strumenti.Programma.NomeProgrammaLite("") & If(pVersioneDEMO, " (VERSIONE DIMOSTRATIVA)", "")
+        If TERMOLOG.Strumenti.Programma.PathRelXCorrente <> "" Then
+            titolo &= " - " & IO.Path.GetFileName(TERMOLOG.Strumenti.Programma.PathRelXCorrente)
+        End If
+        Me.Text = titolo
+        RibbonControl1.TitleText = titolo
+    End Sub
+
+#End Region
+
 End Class
