@@ -1092,4 +1092,27 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CALCOLO (esportazioni XML)"
+
+    ' The certificate's XML for the national land registry and for Emilia-Romagna's SACE: the export windows, the unit
+    ' picked beforehand when the caller hands its GUID as sender (the print's APE export does so).
+
+    Private Sub btnCalcolo_Esportare_Catasto_Click(sender As Object, e As EventArgs) Handles btnCalcolo_Esportare_Catasto.Click
+        On Error Resume Next
+        Using frm As New frmAPE2015_EsportaXML(False, False)
+            If TypeOf sender Is String Then frm.preselezionaUI(CStr(sender))
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub btnCalcolo_Esportare_SACE_Click(sender As Object, e As EventArgs) Handles btnCalcolo_Esportare_SACE.Click
+        On Error Resume Next
+        Using frm As New frmSACE_ER_2016()
+            If TypeOf sender Is String Then frm.preselezionaUI(CStr(sender))
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+#End Region
+
 End Class
