@@ -1115,4 +1115,18 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STAMPA (estivo)"
+
+    ''' <summary>The summer-load report: written, then loaded and selected on the print page as the print list's documents are.</summary>
+    Private Sub btnStampeEstivo_Relazione_Click(sender As Object, e As EventArgs) Handles btnStampeEstivo_Relazione.Click
+        On Error Resume Next
+        Dim nomeFile As String = Stampa_CarichiEstivi()
+        If nomeFile <> "" AndAlso IO.File.Exists(nomeFile) Then
+            ctrHOME_Stampa1.CaricaDocumento(nomeFile)
+            ctrHOME_Stampa1.SelezionaDocumento(My.Computer.FileSystem.GetName(nomeFile))
+        End If
+    End Sub
+
+#End Region
+
 End Class
