@@ -1129,4 +1129,15 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CALCOLO (schema impianto)"
+
+    ''' <summary>The plant schema: the plants tab opened on its schema page, which loads the diagram when selected.</summary>
+    Private Sub btnCalcolo_SchemaImpianto_Click(sender As Object, e As EventArgs) Handles btnCalcolo_SchemaImpianto.Click
+        On Error Resume Next
+        NewTABImpianti.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+        TabControlImpianti.SelectedTab = TabS
+    End Sub
+
+#End Region
+
 End Class
