@@ -1140,4 +1140,17 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STRUTTURE (reset)"
+
+    ''' <summary>
+    ''' A project opened or made: the structure page's tree of the project's structures emptied, so the page builds it
+    ''' again from the new project when shown (the general archive's tree stays, as closing the project leaves it).
+    ''' </summary>
+    Private Sub Strutture_Reset()
+        On Error Resume Next
+        If CtrHOME_DatiGenerali_Strutture1 IsNot Nothing Then SelezioneStrutture.Reset(False)
+    End Sub
+
+#End Region
+
 End Class
