@@ -1153,4 +1153,42 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "HOME (apri file)"
+
+    ''' <summary>
+    ''' Opens the given project file as the open dialog's path of IO_ApriFile opens the file picked: autosave held,
+    ''' the write check, the current project closed (refused: nothing opens), the file opened, its contacts and
+    ''' beneficiaries read. daHome: the user picked it from the home page or a file list; the application menu folds,
+    ''' and with Shift held the file is shown in Explorer instead, as the other modules' home lists do.
+    ''' </summary>
+    Private Sub homeApriFile(ByVal nomeFile As String, Optional ByVal daHome As Boolean = False)
+        On Error Resume Next
+
+        If daHome Then
+            ApplicationButton1.Expanded = False
+            If My.Computer.Keyboard.ShiftKeyDown Then
+                Process.Start("Explorer.exe", String.Format("/select,{0}", nomeFile))
+                Exit Sub
+            End If
+            Application.DoEvents()
+        End If
+
+        IO_AutoSave_InibisciTemporaneo(True)
+
+        If Not IO_CheckPermessiIniziale() OrElse Not IO_Chiudi(False, True) Then
+            IO_AutoSave_InibisciTemporaneo(False)
+            Exit Sub
+        End If
+
+        IO_ApriRelazione(nomeFile, False, "")
+        If TERMOLOG.Strumenti.Programma.ImportaAnagraficheinDB Then
+            leggiAnagraficheRelazione()
+        End If
+        leggiBeneficiari()
+
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
 End Class
