@@ -1191,4 +1191,29 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "IO (chiudi)"
+
+    ''' <summary>
+    ''' Closes the open project; True when the caller may go on (open another, make a new one, quit). Nothing open:
+    ''' True. Unless saltaDomanda, pending changes (ClGlobal.ProgettoModificato) are offered for saving as
+    ''' IO_SalvaEComprimi_Relazione offers them when the program saves on its own (No: closed unsaved; Cancel or a
+    ''' failed save: False, the project stays open). liberaFile: the lock this program holds on the project file is
+    ''' removed (one found there at opening stays), so others may open it.
+    ''' </summary>
+    Private Function IO_Chiudi(Optional ByVal saltaDomanda As Boolean = False, Optional ByVal liberaFile As Boolean = False) As Boolean
+        On Error Resume Next
+
+        If Not IO_QualcosaAperto() Then Return True
+
+        If Not saltaDomanda AndAlso TERMOLOG.Archivi.ClGlobal.ProgettoModificato Then
+            If Not IO_SalvaEComprimi_Relazione(False) Then Return False
+        End If
+
+        If liberaFile Then TERMOLOG.Strumenti.Programma.GestioneFileReadOnly.EliminaFileLock()
+
+        Return True
+    End Function
+
+#End Region
+
 End Class
