@@ -1216,4 +1216,19 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STRUTTURE (sincronizza materiali)"
+
+    ''' <summary>
+    ''' The structure tab's "sync materials": the materials archive synchronised with the online archive as the archive
+    ''' window's sync does it, the general archive's tree rebuilt when anything came or went.
+    ''' </summary>
+    Private Sub btnStrutture_SincroMateriali_Click(sender As Object, e As EventArgs) Handles btnStrutture_SincroMateriali.Click
+        On Error Resume Next
+        Cursor = Cursors.WaitCursor
+        If TERMOLOG.Archivi.ctrCloud.Sincronizza_Materiali() > 0 Then SelezioneStrutture.AggiornaArchivioGenerale()
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
 End Class
