@@ -1231,4 +1231,27 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "BARRA APPLICATION (ripristina archivio)"
+
+    ''' <summary>
+    ''' "Ripristina archivio": the general archive's database brought up again from its first version (008's
+    ''' AggiornaDBPartendoDaVersione1, which updates the archives), as the file's restore does for the project's database.
+    ''' </summary>
+    Private Sub btnSuperTAB_RipristinaFile_Archivio_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_RipristinaFile_Archivio.Click
+        On Error Resume Next
+        Using f As New TERMOLOG.Strumenti.frmStatus
+            f.Text = My.Resources.Aggiornamento_database_in_cors
+            f.lblStato.Visible = True
+            f.lblStato.Text = "Archivio generale"
+            f.Refresh()
+            Application.DoEvents()
+            TERMOLOG.Archivi.AggiornaDB.AggiornaDBPartendoDaVersione1()
+            f.Close()
+        End Using
+        MsgBox(My.Resources.Database_ripristinato_corretta, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TERMOLOG")
+        ApplicationButton1.Expanded = False
+    End Sub
+
+#End Region
+
 End Class
