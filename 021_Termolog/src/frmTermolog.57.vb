@@ -1254,4 +1254,34 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "INVOLUCRO (esporta IFC)"
+
+    Private Sub btnInvolucro_EsportaDisegno_IFC_Click(sender As Object, e As EventArgs) Handles btnInvolucro_EsportaDisegno_IFC.Click
+        esportaIFC("")
+    End Sub
+
+    ''' <summary>
+    ''' The building drawn written as an IFC model (015's cl_creaIFC) to a file the user names; the diagnosis window
+    ''' asks for it with its certificate's GUID.
+    ''' </summary>
+    Private Sub esportaIFC(ByVal GUID_CERTIFICAZIONE As String)
+        On Error Resume Next
+        Using dlg As New SaveFileDialog
+            dlg.Filter = "IFC (*.ifc)|*.ifc"
+            dlg.DefaultExt = ".ifc"
+            dlg.InitialDirectory = TERMOLOG.Strumenti.Programma.Folder_Progetti()
+            dlg.FileName = progettoCorrente.NomeProgetto & ".ifc"
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+
+            Cursor = Cursors.WaitCursor
+            Dim ifc As New IFC_Export.cl_creaIFC(progettoCorrente.NomeProgetto, progettoCorrente.NomeProgetto, progettoCorrente, pEdificio, FolderTemp, GUID_CERTIFICAZIONE, 0, 0)
+            ifc.NomeDBRelazione = TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(FolderTemp)
+            ifc.FileName = dlg.FileName
+            ifc.creaIFC(pEdificio, False)
+            Cursor = Cursors.Default
+        End Using
+    End Sub
+
+#End Region
+
 End Class
