@@ -1284,4 +1284,20 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "INVOLUCRO (stampa / esporta disegno)"
+
+    ''' <summary>"Stampa il disegno corrente": the drawing's own print (its preview; the 3D view prints directly).</summary>
+    Private Sub btnInvolucro_Stampa_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Stampa.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Stampa()
+    End Sub
+
+    ''' <summary>The drawing exported as DWG/DXF through the drawing's own export (its preview, then the file).</summary>
+    Private Sub btnInvolucro_EsportaDisegno_DWG_Click(sender As Object, e As EventArgs) Handles btnInvolucro_EsportaDisegno_DWG.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.DXF_EsportaDXF()
+    End Sub
+
+#End Region
+
 End Class
