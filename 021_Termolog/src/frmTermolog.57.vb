@@ -1300,4 +1300,20 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "INVOLUCRO (verifica U)"
+
+    ''' <summary>"Calcola e verifica di U": the structures' transmittance check, opened as the law checks' structures detail opens it.</summary>
+    Private Sub btnInvolucro_Calcolo_U_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_U.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmUmedia(Nothing)
+            f.Owner = Me
+            f.VerificaPerDetrazioni = False
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
 End Class
