@@ -1316,4 +1316,19 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CALCOLO (energy gap)"
+
+    ''' <summary>The calculation tab's Energy Gap: the bills against the calculated need, in its own window (frmEnergyGap_Bollette).</summary>
+    Private Sub btnCalcolo_EnergyGap_Click(sender As Object, e As EventArgs) Handles btnCalcolo_EnergyGap.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmEnergyGap_Bollette
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
 End Class
