@@ -1331,4 +1331,13 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CALCOLO (dinamico)"
+
+    ''' <summary>The hourly dynamic calculation (001's engine), as the calculation tab runs it for hourly projects.</summary>
+    Private Sub btnCalcoloDinamico_Calcolo_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Calcolo.Click
+        Orario_Calcolo()
+    End Sub
+
+#End Region
+
 End Class
