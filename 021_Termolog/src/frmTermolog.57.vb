@@ -1338,6 +1338,28 @@ Partial Public Class frmTermolog
         Orario_Calcolo()
     End Sub
 
+    ' The hourly results' commands, on the results page's hourly view (which does nothing while it has none).
+
+    Private Sub btnCalcoloDinamico_Stampa_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Stampa.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Stampa()
+    End Sub
+
+    Private Sub btnCalcoloDinamico_Esporta_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Esporta.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Esporta()
+    End Sub
+
+    Private Sub btnCalcoloDinamico_Relazione_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Relazione.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Relazione()
+    End Sub
+
+    Private Sub btnCalcoloDinamico_Risultati_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Risultati.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Risultati()
+    End Sub
+
 #End Region
 
 End Class
