@@ -1362,4 +1362,15 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "BARRA QUICK (dati studio)"
+
+    ''' <summary>The quick bar's studio data: the studio's contact edited (008's AnagraficaStudio), the button's text renewed.</summary>
+    Private Sub btnQuickDatiStudio_Click(sender As Object, e As EventArgs) Handles btnQuickDatiStudio.Click
+        On Error Resume Next
+        TERMOLOG.Archivi.AnagraficaStudio.ModificaDati()
+        AggiornaDatiStudio()
+    End Sub
+
+#End Region
+
 End Class
