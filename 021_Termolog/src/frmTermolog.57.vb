@@ -1373,4 +1373,23 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STAMPA (3D)"
+
+    ''' <summary>
+    ''' "Visualizza edificio in 3D" (dynamic projects): the building's 3D model in the 3D window where the report's
+    ''' snapshots are taken, its entity list compiled first when the drawing has none yet (as the diagnosis window gets it).
+    ''' </summary>
+    Private Sub btnStampa_3D_Click(sender As Object, e As EventArgs) Handles btnStampa_3D.Click
+        On Error Resume Next
+        If CtrDispersioni1.Ig1.Get3dìDEntities Is Nothing OrElse CtrDispersioni1.Ig1.Get3dìDEntities.Count = 0 Then
+            CtrDispersioni1.Ig1.TRED_CompilaLista()
+        End If
+        Using f As New TERMOLOG.IG.frmDiagnosi_3D
+            f.Disegno3D = CtrDispersioni1.Ig1.Get3dìDEntities()
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+#End Region
+
 End Class
