@@ -1392,4 +1392,45 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "IMPIANTI (raffrescamento: ramificazioni)"
+
+    ''' <summary>
+    ''' Links a new cooling system to every zone, as the heating and hot-water ones are linked: each zone's branches
+    ''' are made again with the new cooling system (heating and hot water take their first system), the new system's
+    ''' branches switched on or off as asked, and saved.
+    ''' </summary>
+    Private Sub SI_AggiungiRamificazioniAlleZone_C(GUID_SI_C As String, Attiva As Boolean)
+        On Error Resume Next
+        Dim Zona As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300, ID_Zona As Integer
+
+        For i = 1 To progettoCorrente.IstanzaProprieta.gb_numZone
+
+            ID_Zona = progettoCorrente.IstanzaProprieta.gb_Zone(i).id
+
+            Zona = New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(progettoCorrente, FolderTemp)
+            Zona.readFromDB(Nothing, ID_Zona, True, False)
+
+            Dim GUID_SI_H As String = ""
+            If pEdificio.SistemiImpiantistici_H.Count > 0 Then
+                GUID_SI_H = pEdificio.SistemiImpiantistici_H.Item(0).GUID
+            End If
+            Dim GUID_SI_W As String = ""
+            If pEdificio.SistemiImpiantistici_W.Count > 0 Then
+                GUID_SI_W = pEdificio.SistemiImpiantistici_W(0).GUID
+            End If
+            Zona.InizializzaRamificazioni(pEdificio(), GUID_SI_H, GUID_SI_W, GUID_SI_C, True)
+
+            For indiceRHC As Integer = 0 To Zona.Ramificazioni_C.Count - 1
+                If Zona.Ramificazioni_C.Item(indiceRHC).GUID_SI = GUID_SI_C Then
+                    Zona.Ramificazioni_C.Item(indiceRHC).boolAttiva_2013 = Attiva
+                End If
+            Next
+            Zona.Salva_Ramificazioni_2013()
+
+            Zona = Nothing
+        Next
+    End Sub
+
+#End Region
+
 End Class
