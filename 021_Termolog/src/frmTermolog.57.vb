@@ -281,9 +281,10 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_PAN)
     End Sub
 
+    ''' <summary>"Copia selezione (Ctrl+C)", the notes copy: the selection written to the notes file, as the drawing's Ctrl+C does.</summary>
     Private Sub IG_Copia(sender As Object, e As EventArgs)
         On Error Resume Next
-        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
+        CtrDispersioni1.Ig1.Selezione_SalvaStruttureSelezionate()
     End Sub
 
     ''' <summary>Cut, which is also the "move selection" command.</summary>
@@ -862,8 +863,573 @@ Partial Public Class frmTermolog
     ''' calculation's output XML, as the results pages read it) is in the project's folder.
     ''' </summary>
     Private Function HoGiaCalcolato_Legge90(ByVal guid As String) As Boolean
-        Return IO.File.Exists(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, guid))
+        Return IO.File.Exists(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, guid, False, False, False, False, String.Empty, Archivi.ClGlobal.E_COSA_CALCOLO.STANDARD))
     End Function
+
+#End Region
+
+#Region "INVOLUCRO (vista)"
+
+    ''' <summary>
+    ''' The envelope's drawing area (the graphic input). From another tab (the zones' "go to the drawing", the quick
+    ''' bar's button) the envelope tab is opened with the drawing chosen: its click ends by coming back here.
+    ''' </summary>
+    Private Sub GotoIG()
+        On Error Resume Next
+        Static inCorso As Boolean
+        If TABAttuale IsNot newTabInvolucro AndAlso Not inCorso Then
+            inCorso = True
+            pInvolucroGraficoScelto = True
+            newTabInvolucro.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+            inCorso = False
+            Exit Sub
+        End If
+        btnInvolucro_Disegno_checked = True
+        btnInvolucro_Disegno_CheckedChanged()
+    End Sub
+
+    ''' <summary>The envelope's table of structures instead of the drawing, as the drawing button's second state.</summary>
+    Private Sub GotoTabellare()
+        On Error Resume Next
+        btnInvolucro_Disegno_checked = False
+        btnInvolucro_Disegno_CheckedChanged()
+    End Sub
+
+    Private Sub btnQuick_IG_Click(sender As Object, e As EventArgs) Handles btnQuick_IG.Click
+        ' The quick bar's "Passa all'input grafico".
+        GotoIG()
+    End Sub
+
+    Private Sub btnInvolucro_3D2D_CheckedChanged(sender As Object, e As EventArgs) Handles btnInvolucro_3D2D.CheckedChanged
+        On Error Resume Next
+        ' The drawing shown in 3D while the button is checked, in 2D otherwise, as the 3D view buttons redraw it.
+        CtrDispersioni1.Ig1.TRED_Visualizza_3D(btnInvolucro_3D2D.Checked)
+        CtrDispersioni1.Ig1.Layers_Mostra()
+    End Sub
+
+    ''' <summary>
+    ''' The "Sfondo vettoriale" / "Sfondo immagine" sub-buttons (Tag "V" / "I") under the background buttons: they are
+    ''' there to choose which of the two backgrounds a command acts on, so they show only when the current level's
+    ''' background holds both an image and vector lines; mostra False hides them (as the ribbon is built).
+    ''' </summary>
+    Private Sub mostraNascondiSottobottoniSfondo(Optional ByVal mostra As Boolean = True)
+        On Error Resume Next
+        Dim entrambi As Boolean = False
+        If mostra AndAlso CtrDispersioni1 IsNot Nothing AndAlso pEdificio IsNot Nothing Then
+            Dim sfondo As TERMOLOG.Archivi.DXF.SfondoDXF = pEdificio.Livelli.Item(CtrDispersioni1.Ig1.Livelli_LivelloCorrente).SfondoDXF
+            entrambi = sfondo IsNot Nothing AndAlso sfondo.IsBMP AndAlso sfondo.ListaLinee IsNot Nothing AndAlso sfondo.ListaLinee.Length > 0
+        End If
+        For Each b As DevComponents.DotNetBar.BaseItem In btnInvolucro_SpezzaMuro.SubItems
+            Dim sotto As Integer = 0
+            For Each s As DevComponents.DotNetBar.BaseItem In b.SubItems
+                If CStr(s.Tag) = "V" OrElse CStr(s.Tag) = "I" Then
+                    s.Visible = entrambi
+                    sotto += 1
+                End If
+            Next
+            If sotto > 0 AndAlso sotto = b.SubItems.Count AndAlso TypeOf b Is DevComponents.DotNetBar.ButtonItem Then
+                CType(b, DevComponents.DotNetBar.ButtonItem).ShowSubItems = entrambi
+            End If
+        Next
+    End Sub
+
+#End Region
+
+#Region "INVOLUCRO (calcoli)"
+
+    Private Sub btnInvolucro_EliminaOmbre_Click(sender As Object, e As EventArgs) Handles btnInvolucro_EliminaOmbre.Click
+        On Error Resume Next
+        ' "Elimina tutti gli aggetti calcolati": the overhangs the automatic calculation made go, the manual ones stay.
+        CtrDispersioni1.Ig1.Aggetti_EliminaAutomatici()
+        CtrDispersioni1.Ig1.Aggiorna(True)
+    End Sub
+
+    ' The envelope's check windows, opened as the verification pages open them (modal, owned by the main window, the
+    ' autosave held while they are up); given no zones, each reads the building's heated zones itself.
+
+    Private Sub btnInvolucro_Calcolo_HPrimoT_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_HPrimoT.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New FrmHprimoT(Nothing, Nothing)
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+    Private Sub btnInvolucro_Calcolo_Sdisp_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_Sdisp.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmSupDisp
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+    Private Sub btnInvolucro_Calcolo_AssPonti_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_AssPonti.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmAssociazioniPonti
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
+#Region "PULSANTI IG (strumenti)"
+
+    ''' <summary>Copy with a base point: the drawing's copy mode, the selection placed again from a picked point.</summary>
+    Private Sub IG_CopiaRif(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COPIA)
+    End Sub
+
+    ''' <summary>"Incolla (Ctrl+V)": the structures the copy wrote to the notes file added to the drawing, as the drawing's Ctrl+V does.</summary>
+    Private Sub IG_Incolla(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.incolla_DaEsterno()
+    End Sub
+
+    ''' <summary>Splits the selected wall where the other selected wall meets it (with fewer than two selected: the split mode).</summary>
+    Private Sub IG_SpezzaMuro2(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Modifica_Pareti_SpezzaMuroFromSelezione()
+    End Sub
+
+    ' Floors and ceilings evened out (matching floor/ceiling pairs added between levels): the current level, or every level.
+
+    Private Sub IG_Slab_PareggiaPavSof1(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Aggiungi_Involucro_PareggiaPavimentiSoffittiLivello()
+    End Sub
+
+    Private Sub IG_Slab_PareggiaPavSof2(sender As Object, e As EventArgs)
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Aggiungi_Involucro_PareggiaPavimentiSoffitti(-1, False)
+    End Sub
+
+#End Region
+
+#Region "BOLLETTE (tab)"
+
+    ''' <summary>
+    ''' The bills tab, as the other tabs open their page: the current tab's data registered first (refused: the tab
+    ''' stays), the other pages hidden, the bills page made once, shown over the window's body and loaded (leaving the
+    ''' tab registers it, SpegniPagine hides it).
+    ''' </summary>
+    Private Sub NewTABBolletteN_Click(sender As Object, e As EventArgs) Handles NewTABBolletteN.Click
+        On Error Resume Next
+
+        If cambioTABchiamato Then
+            cambioTABchiamato = False
+            Exit Sub
+        End If
+
+        If Not RegistraAutomatico_CambiataTAB() Then Exit Sub
+
+        SpegniPagine()
+        help_NascondiPannelloADestra()
+
+        RibbonControl1.Enabled = False
+        If ctrBollette1 Is Nothing Then
+            ctrBollette1 = New ctrCentraliBollette
+            ctrBollette1.Visible = False
+            ctrBollette1.Name = "ctrBollette1"
+            ctrBollette1.TabIndex = 0
+            Controls.Add(ctrBollette1)
+        End If
+        Wizard_SistemaPulsanti(NewTABBolletteN)
+
+        ctrBollette1.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrBollette1.BringToFront()
+        ctrBollette1.Dock = DockStyle.Fill
+        ctrBollette1.Visible = True
+        Application.DoEvents()
+        ctrBollette1.New_Load()
+
+        RibbonControl1.Enabled = True
+    End Sub
+
+#End Region
+
+#Region "IO (cartella temporanea)"
+
+    ''' <summary>
+    ''' Empties the project's temp folder (its files and subfolders: input, attachments, scenarios ...) and keeps the
+    ''' folder, as the other modules' IO_SvuotaTemp do; a file that cannot go (locked) is skipped.
+    ''' </summary>
+    Private Sub IO_SvuotaTemp()
+        On Error Resume Next
+        If FolderTemp = "" OrElse Not IO.Directory.Exists(FolderTemp) Then Exit Sub
+        For Each f As String In IO.Directory.GetFiles(FolderTemp)
+            IO.File.Delete(f)
+        Next
+        For Each d As String In IO.Directory.GetDirectories(FolderTemp)
+            IO.Directory.Delete(d, True)
+        Next
+    End Sub
+
+#End Region
+
+#Region "GENERALE (titolo)"
+
+    ''' <summary>
+    ''' The window's title: the program's name, the demo marker while the program runs as a demo, and the open
+    ''' project's file name once it has one, as the other modules' main windows write their caption.
+    ''' </summary>
+    Private Sub Generale_AggiornaCaptionMDI_ConRelazione()
+        On Error Resume Next
+        Dim titolo As String = TERMOLOG.Strumenti.Programma.NomeProgrammaLite("") & If(pVersioneDEMO, " (VERSIONE DIMOSTRATIVA)", "")
+        If TERMOLOG.Strumenti.Programma.PathRelXCorrente <> "" Then
+            titolo &= " - " & IO.Path.GetFileName(TERMOLOG.Strumenti.Programma.PathRelXCorrente)
+        End If
+        Me.Text = titolo
+        RibbonControl1.TitleText = titolo
+    End Sub
+
+#End Region
+
+#Region "CALCOLO (esportazioni XML)"
+
+    ' The certificate's XML for the national land registry and for Emilia-Romagna's SACE: the export windows, the unit
+    ' picked beforehand when the caller hands its GUID as sender (the print's APE export does so).
+
+    Private Sub btnCalcolo_Esportare_Catasto_Click(sender As Object, e As EventArgs) Handles btnCalcolo_Esportare_Catasto.Click
+        On Error Resume Next
+        Using frm As New frmAPE2015_EsportaXML(False, False)
+            If TypeOf sender Is String Then frm.preselezionaUI(CStr(sender))
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub btnCalcolo_Esportare_SACE_Click(sender As Object, e As EventArgs) Handles btnCalcolo_Esportare_SACE.Click
+        On Error Resume Next
+        Using frm As New frmSACE_ER_2016()
+            If TypeOf sender Is String Then frm.preselezionaUI(CStr(sender))
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+#End Region
+
+#Region "STAMPA (estivo)"
+
+    ''' <summary>The summer-load report: written, then loaded and selected on the print page as the print list's documents are.</summary>
+    Private Sub btnStampeEstivo_Relazione_Click(sender As Object, e As EventArgs) Handles btnStampeEstivo_Relazione.Click
+        On Error Resume Next
+        Dim nomeFile As String = Stampa_CarichiEstivi()
+        If nomeFile <> "" AndAlso IO.File.Exists(nomeFile) Then
+            ctrHOME_Stampa1.CaricaDocumento(nomeFile)
+            ctrHOME_Stampa1.SelezionaDocumento(My.Computer.FileSystem.GetName(nomeFile))
+        End If
+    End Sub
+
+#End Region
+
+#Region "CALCOLO (schema impianto)"
+
+    ''' <summary>The plant schema: the plants tab opened on its schema page, which loads the diagram when selected.</summary>
+    Private Sub btnCalcolo_SchemaImpianto_Click(sender As Object, e As EventArgs) Handles btnCalcolo_SchemaImpianto.Click
+        On Error Resume Next
+        NewTABImpianti.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+        TabControlImpianti.SelectedTab = TabS
+    End Sub
+
+#End Region
+
+#Region "STRUTTURE (reset)"
+
+    ''' <summary>
+    ''' A project opened or made: the structure page's tree of the project's structures emptied, so the page builds it
+    ''' again from the new project when shown (the general archive's tree stays, as closing the project leaves it).
+    ''' </summary>
+    Private Sub Strutture_Reset()
+        On Error Resume Next
+        If CtrHOME_DatiGenerali_Strutture1 IsNot Nothing Then SelezioneStrutture.Reset(False)
+    End Sub
+
+#End Region
+
+#Region "HOME (apri file)"
+
+    ''' <summary>
+    ''' Opens the given project file as the open dialog's path of IO_ApriFile opens the file picked: autosave held,
+    ''' the write check, the current project closed (refused: nothing opens), the file opened, its contacts and
+    ''' beneficiaries read. daHome: the user picked it from the home page or a file list; the application menu folds,
+    ''' and with Shift held the file is shown in Explorer instead, as the other modules' home lists do.
+    ''' </summary>
+    Private Sub homeApriFile(ByVal nomeFile As String, Optional ByVal daHome As Boolean = False)
+        On Error Resume Next
+
+        If daHome Then
+            ApplicationButton1.Expanded = False
+            If My.Computer.Keyboard.ShiftKeyDown Then
+                Process.Start("Explorer.exe", String.Format("/select,{0}", nomeFile))
+                Exit Sub
+            End If
+            Application.DoEvents()
+        End If
+
+        IO_AutoSave_InibisciTemporaneo(True)
+
+        If Not IO_CheckPermessiIniziale() OrElse Not IO_Chiudi(False, True) Then
+            IO_AutoSave_InibisciTemporaneo(False)
+            Exit Sub
+        End If
+
+        IO_ApriRelazione(nomeFile, False, "")
+        If TERMOLOG.Strumenti.Programma.ImportaAnagraficheinDB Then
+            leggiAnagraficheRelazione()
+        End If
+        leggiBeneficiari()
+
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
+#Region "IO (chiudi)"
+
+    ''' <summary>
+    ''' Closes the open project; True when the caller may go on (open another, make a new one, quit). Nothing open:
+    ''' True. Unless saltaDomanda, pending changes (ClGlobal.ProgettoModificato) are offered for saving as
+    ''' IO_SalvaEComprimi_Relazione offers them when the program saves on its own (No: closed unsaved; Cancel or a
+    ''' failed save: False, the project stays open). liberaFile: the lock this program holds on the project file is
+    ''' removed (one found there at opening stays), so others may open it.
+    ''' </summary>
+    Private Function IO_Chiudi(Optional ByVal saltaDomanda As Boolean = False, Optional ByVal liberaFile As Boolean = False) As Boolean
+        On Error Resume Next
+
+        If Not IO_QualcosaAperto() Then Return True
+
+        If Not saltaDomanda AndAlso TERMOLOG.Archivi.ClGlobal.ProgettoModificato Then
+            If Not IO_SalvaEComprimi_Relazione(False) Then Return False
+        End If
+
+        If liberaFile Then TERMOLOG.Strumenti.Programma.GestioneFileReadOnly.EliminaFileLock()
+
+        Return True
+    End Function
+
+#End Region
+
+#Region "STRUTTURE (sincronizza materiali)"
+
+    ''' <summary>
+    ''' The structure tab's "sync materials": the materials archive synchronised with the online archive as the archive
+    ''' window's sync does it, the general archive's tree rebuilt when anything came or went.
+    ''' </summary>
+    Private Sub btnStrutture_SincroMateriali_Click(sender As Object, e As EventArgs) Handles btnStrutture_SincroMateriali.Click
+        On Error Resume Next
+        Cursor = Cursors.WaitCursor
+        If TERMOLOG.Archivi.ctrCloud.Sincronizza_Materiali() > 0 Then SelezioneStrutture.AggiornaArchivioGenerale()
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+#Region "BARRA APPLICATION (ripristina archivio)"
+
+    ''' <summary>
+    ''' "Ripristina archivio": the general archive's database brought up again from its first version (008's
+    ''' AggiornaDBPartendoDaVersione1, which updates the archives), as the file's restore does for the project's database.
+    ''' </summary>
+    Private Sub btnSuperTAB_RipristinaFile_Archivio_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_RipristinaFile_Archivio.Click
+        On Error Resume Next
+        Using f As New TERMOLOG.Strumenti.frmStatus
+            f.Text = My.Resources.Aggiornamento_database_in_cors
+            f.lblStato.Visible = True
+            f.lblStato.Text = "Archivio generale"
+            f.Refresh()
+            Application.DoEvents()
+            TERMOLOG.Archivi.AggiornaDB.AggiornaDBPartendoDaVersione1()
+            f.Close()
+        End Using
+        MsgBox(My.Resources.Database_ripristinato_corretta, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TERMOLOG")
+        ApplicationButton1.Expanded = False
+    End Sub
+
+#End Region
+
+#Region "INVOLUCRO (esporta IFC)"
+
+    Private Sub btnInvolucro_EsportaDisegno_IFC_Click(sender As Object, e As EventArgs) Handles btnInvolucro_EsportaDisegno_IFC.Click
+        esportaIFC("")
+    End Sub
+
+    ''' <summary>
+    ''' The building drawn written as an IFC model (015's cl_creaIFC) to a file the user names; the diagnosis window
+    ''' asks for it with its certificate's GUID.
+    ''' </summary>
+    Private Sub esportaIFC(ByVal GUID_CERTIFICAZIONE As String)
+        On Error Resume Next
+        Using dlg As New SaveFileDialog
+            dlg.Filter = "IFC (*.ifc)|*.ifc"
+            dlg.DefaultExt = ".ifc"
+            dlg.InitialDirectory = TERMOLOG.Strumenti.Programma.Folder_Progetti()
+            dlg.FileName = progettoCorrente.NomeProgetto & ".ifc"
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+
+            Cursor = Cursors.WaitCursor
+            Dim ifc As New IFC_Export.cl_creaIFC(progettoCorrente.NomeProgetto, progettoCorrente.NomeProgetto, progettoCorrente, pEdificio, FolderTemp, GUID_CERTIFICAZIONE, 0, 0)
+            ifc.NomeDBRelazione = TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(FolderTemp)
+            ifc.FileName = dlg.FileName
+            ifc.creaIFC(pEdificio, False)
+            Cursor = Cursors.Default
+        End Using
+    End Sub
+
+#End Region
+
+#Region "INVOLUCRO (stampa / esporta disegno)"
+
+    ''' <summary>"Stampa il disegno corrente": the drawing's own print (its preview; the 3D view prints directly).</summary>
+    Private Sub btnInvolucro_Stampa_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Stampa.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.Stampa()
+    End Sub
+
+    ''' <summary>The drawing exported as DWG/DXF through the drawing's own export (its preview, then the file).</summary>
+    Private Sub btnInvolucro_EsportaDisegno_DWG_Click(sender As Object, e As EventArgs) Handles btnInvolucro_EsportaDisegno_DWG.Click
+        On Error Resume Next
+        CtrDispersioni1.Ig1.DXF_EsportaDXF()
+    End Sub
+
+#End Region
+
+#Region "INVOLUCRO (verifica U)"
+
+    ''' <summary>"Calcola e verifica di U": the structures' transmittance check, opened as the law checks' structures detail opens it.</summary>
+    Private Sub btnInvolucro_Calcolo_U_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_U.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmUmedia(Nothing)
+            f.Owner = Me
+            f.VerificaPerDetrazioni = False
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
+#Region "CALCOLO (energy gap)"
+
+    ''' <summary>The calculation tab's Energy Gap: the bills against the calculated need, in its own window (frmEnergyGap_Bollette).</summary>
+    Private Sub btnCalcolo_EnergyGap_Click(sender As Object, e As EventArgs) Handles btnCalcolo_EnergyGap.Click
+        On Error Resume Next
+        IO_AutoSave_InibisciTemporaneo(True)
+        Using f As New frmEnergyGap_Bollette
+            f.Owner = Me
+            f.ShowDialog()
+        End Using
+        IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+#End Region
+
+#Region "CALCOLO (dinamico)"
+
+    ''' <summary>The hourly dynamic calculation (001's engine), as the calculation tab runs it for hourly projects.</summary>
+    Private Sub btnCalcoloDinamico_Calcolo_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Calcolo.Click
+        Orario_Calcolo()
+    End Sub
+
+    ' The hourly results' commands, on the results page's hourly view (which does nothing while it has none).
+
+    Private Sub btnCalcoloDinamico_Stampa_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Stampa.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Stampa()
+    End Sub
+
+    Private Sub btnCalcoloDinamico_Esporta_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Esporta.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Esporta()
+    End Sub
+
+    Private Sub btnCalcoloDinamico_Relazione_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Relazione.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Relazione()
+    End Sub
+
+    Private Sub btnCalcoloDinamico_Risultati_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_Risultati.Click
+        On Error Resume Next
+        CtrHOME_Risultati1.Risultati()
+    End Sub
+
+#End Region
+
+#Region "BARRA QUICK (dati studio)"
+
+    ''' <summary>The quick bar's studio data: the studio's contact edited (008's AnagraficaStudio), the button's text renewed.</summary>
+    Private Sub btnQuickDatiStudio_Click(sender As Object, e As EventArgs) Handles btnQuickDatiStudio.Click
+        On Error Resume Next
+        TERMOLOG.Archivi.AnagraficaStudio.ModificaDati()
+        AggiornaDatiStudio()
+    End Sub
+
+#End Region
+
+#Region "STAMPA (3D)"
+
+    ''' <summary>
+    ''' "Visualizza edificio in 3D" (dynamic projects): the building's 3D model in the 3D window where the report's
+    ''' snapshots are taken, its entity list compiled first when the drawing has none yet (as the diagnosis window gets it).
+    ''' </summary>
+    Private Sub btnStampa_3D_Click(sender As Object, e As EventArgs) Handles btnStampa_3D.Click
+        On Error Resume Next
+        If CtrDispersioni1.Ig1.Get3dìDEntities Is Nothing OrElse CtrDispersioni1.Ig1.Get3dìDEntities.Count = 0 Then
+            CtrDispersioni1.Ig1.TRED_CompilaLista()
+        End If
+        Using f As New TERMOLOG.IG.frmDiagnosi_3D
+            f.Disegno3D = CtrDispersioni1.Ig1.Get3dìDEntities()
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+#End Region
+
+#Region "IMPIANTI (raffrescamento: ramificazioni)"
+
+    ''' <summary>
+    ''' Links a new cooling system to every zone, as the heating and hot-water ones are linked: each zone's branches
+    ''' are made again with the new cooling system (heating and hot water take their first system), the new system's
+    ''' branches switched on or off as asked, and saved.
+    ''' </summary>
+    Private Sub SI_AggiungiRamificazioniAlleZone_C(GUID_SI_C As String, Attiva As Boolean)
+        On Error Resume Next
+        Dim Zona As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300, ID_Zona As Integer
+
+        For i = 1 To progettoCorrente.IstanzaProprieta.gb_numZone
+
+            ID_Zona = progettoCorrente.IstanzaProprieta.gb_Zone(i).id
+
+            Zona = New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(progettoCorrente, FolderTemp)
+            Zona.readFromDB(Nothing, ID_Zona, True, False)
+
+            Dim GUID_SI_H As String = ""
+            If pEdificio.SistemiImpiantistici_H.Count > 0 Then
+                GUID_SI_H = pEdificio.SistemiImpiantistici_H.Item(0).GUID
+            End If
+            Dim GUID_SI_W As String = ""
+            If pEdificio.SistemiImpiantistici_W.Count > 0 Then
+                GUID_SI_W = pEdificio.SistemiImpiantistici_W(0).GUID
+            End If
+            Zona.InizializzaRamificazioni(pEdificio(), GUID_SI_H, GUID_SI_W, GUID_SI_C, True)
+
+            For indiceRHC As Integer = 0 To Zona.Ramificazioni_C.Count - 1
+                If Zona.Ramificazioni_C.Item(indiceRHC).GUID_SI = GUID_SI_C Then
+                    Zona.Ramificazioni_C.Item(indiceRHC).boolAttiva_2013 = Attiva
+                End If
+            Next
+            Zona.Salva_Ramificazioni_2013()
+
+            Zona = Nothing
+        Next
+    End Sub
 
 #End Region
 
