@@ -241,6 +241,17 @@ Partial Public Class clProgetto
         Sostituzione_infissi_1000_100 = 32
         Intervento_su_pareti_orizzontali = 33
         INCENTIVO_PNRR_MOVIMENTO = 34
+        ' named by 021's print helper (StampaGenerica: the schemas of the technical report)
+        ImpiantoTermico_con_Nuova_Demolizione_Ricostruzione = 35
+        ImpiantoTermico_STRUTTURA_Esistente = 36
+        Nuova_Costruzione__UNA_sola_UI = 37
+        DemolizioneCostruzione_UNA_sola_UI = 38
+        ImpiantoTermico = 39
+        Nuova_Costruzione = 40
+        Ristrutturazione_importante_Ampliamento = 41
+        nuovaPompaCaloreCoatricante = 42
+        sostituzioneGeneratoreCalore = 43
+        Ampliamento_UNA_SOLA_UNITA_IMMOBILIARE = 44
     End Enum
 
     ''' <summary>
@@ -260,6 +271,8 @@ Partial Public Class clProgetto
         legge90_VALLE_AOSTA = 24
         legge90_PROVINCIA_TRENTO = 25
         Iso52016 = 30
+        ' named by 021's print helper (StampaGenerica)
+        NZEB = 31
     End Enum
 
     ''' <summary>

@@ -308,7 +308,7 @@ Module StampaGenerica
 
                 ' These four decrees share the national template set. They differ only in the _RL
                 ' chapter VI files chosen when IsLombardia is set.
-                Case clProgetto.eDECRETO.Requisiti_Minimi, clProgetto.eDECRETO.LOMBARDIA, clProgetto.eDECRETO.TRENTO, clProgetto.eDECRETO.NZEB
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Legge90_LOMBARDIA, clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO, clProgetto.eDECRETO.NZEB
                     NomiDOC_RelazioneTecnica_TESTATA.Add("Relazione_energetica_90_copertina.doc")
 
                     If RelazioneTecnica_Legge90_Schema1() Then
@@ -377,7 +377,7 @@ Module StampaGenerica
 
                 ' Emilia Romagna splits only on schema 2 (single unit new build or rebuild). Every
                 ' other intervention gets the schema 1 set, including those in no schema.
-                Case clProgetto.eDECRETO.EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     If RelazioneTecnica_Legge90_ER_Schema2 Then
 
                         NomiDOC_RelazioneTecnica_TESTATA.Add("Relazione_energetica_90_EmiliaRomagna_copertina_schema2.doc")
@@ -392,7 +392,7 @@ Module StampaGenerica
 
                 ' Valle d'Aosta always adds the cover and chapters I, II and III. Schemas 2 and 3
                 ' share the same I_BIS file.
-                Case clProgetto.eDECRETO.ValleAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     NomiDOC_RelazioneTecnica_TESTATA.Add("Relazione_energetica_90_ValleAosta_copertina.doc")
                     NomiDOC_RelazioneTecnica_TESTATA.Add("Relazione_energetica_90_ValleAosta_I.doc")
                     If RelazioneTecnica_Legge90_Schema1() Then NomiDOC_RelazioneTecnica_TESTATA.Add("Relazione_energetica_90_ValleAosta_I_BIS_1.doc")
@@ -428,15 +428,15 @@ Module StampaGenerica
     Public ReadOnly Property Ha_AQE() As Boolean
         Get
             Select Case ClGlobal.prog.Decreto
-                Case clProgetto.eDECRETO.Requisiti_Minimi
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Return True
-                Case clProgetto.eDECRETO.EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     Return True
-                Case clProgetto.eDECRETO.ValleAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Return True
-                Case clProgetto.eDECRETO.LOMBARDIA
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     Return True
-                Case clProgetto.eDECRETO.TRENTO
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                     Return True
                 Case clProgetto.eDECRETO.NZEB
                     Return True
@@ -455,15 +455,15 @@ Module StampaGenerica
     Public ReadOnly Property NomeDOC_AQE_INPUT() As String
         Get
             Select Case ClGlobal.prog.Decreto
-                Case clProgetto.eDECRETO.Requisiti_Minimi
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Return "Attestato di qualificazione energetica degli edifici.doc"
-                Case clProgetto.eDECRETO.EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     Return "AQE Emilia Romagna.doc"
-                Case clProgetto.eDECRETO.ValleAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Return "Attestato di qualificazione energetica degli edifici.doc"
-                Case clProgetto.eDECRETO.LOMBARDIA
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     Return "Attestato di qualificazione energetica degli edifici.doc"
-                Case clProgetto.eDECRETO.TRENTO
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                     Return "Attestato di qualificazione energetica degli edifici.doc"
                 Case clProgetto.eDECRETO.NZEB
                     Return "Attestato di qualificazione energetica degli edifici.doc"
@@ -496,13 +496,13 @@ Module StampaGenerica
         Get
 
             Select Case progettoCorrente.Decreto
-                Case clProgetto.eDECRETO.Requisiti_Minimi
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Return True
-                Case clProgetto.eDECRETO.ValleAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Return True
-                Case clProgetto.eDECRETO.TRENTO
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                     Return True
-                Case clProgetto.eDECRETO.EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     Return True
                 Case clProgetto.eDECRETO.NZEB
                     Return True
@@ -520,15 +520,15 @@ Module StampaGenerica
     Public ReadOnly Property Ha_ACE() As Boolean
         Get
             Select Case ClGlobal.prog.Decreto
-                Case clProgetto.eDECRETO.Requisiti_Minimi
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Return True
-                Case clProgetto.eDECRETO.EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     Return True
-                Case clProgetto.eDECRETO.ValleAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Return True
-                Case clProgetto.eDECRETO.LOMBARDIA
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     Return True
-                Case clProgetto.eDECRETO.TRENTO
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                     Return True
                 Case clProgetto.eDECRETO.NZEB
                     Return True
@@ -552,22 +552,22 @@ Module StampaGenerica
 
             Select Case ClGlobal.prog.Decreto
 
-                Case clProgetto.eDECRETO.Requisiti_Minimi
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Return "Attestato di prestazione energetica degli edifici.doc"
 
-                Case clProgetto.eDECRETO.EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     Return "Attestato di prestazione energetica degli edifici.doc"
 
-                Case clProgetto.eDECRETO.ValleAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Return "Attestato di prestazione energetica degli edifici.doc"
 
-                Case clProgetto.eDECRETO.LOMBARDIA
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     Return "Attestato di prestazione energetica degli edifici.doc"
 
                 Case clProgetto.eDECRETO.NZEB
                     Return "Attestato di prestazione energetica degli edifici.doc"
 
-                Case clProgetto.eDECRETO.TRENTO
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
 
                     Dim E1_oppureAltro As Boolean
                     ' An empty GUID, or the GUID of the whole building, reads the flag from the
@@ -890,22 +890,22 @@ Module StampaGenerica
         On Error Resume Next
 
         Select Case decreto
-            Case clProgetto.eDECRETO.TRENTO
+            Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                 Return "con riferimento a: D.P.R. n° 412 del 26 agosto 1993, D.P.R. n°551 del dicembre 1999, Decreto Legislativo n° 192 del 19 agosto 2005, " &
                                 "Decreto Legislativo n° 311 del 29 dicembre 2006, Legge 90 del 3 agosto 2013, Delibera della Giunta regionale n. X/3868 del 17 luglio 2015"
 
-            Case clProgetto.eDECRETO.LOMBARDIA
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                 Return "con riferimento a: D.P.R. n° 412 del 26 agosto 1993, D.P.R. n°551 del dicembre 1999, Decreto Legislativo n° 192 del 19 agosto 2005, " &
                                 "Decreto Legislativo n° 311 del 29 dicembre 2006, Legge 90 del 3 agosto 2013, Delibera della Giunta regionale n. X/3868 del 17 luglio 2015"
-            Case clProgetto.eDECRETO.ValleAosta
+            Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                 Return "con riferimento a: D.P.R. n° 412 del 26 agosto 1993, D.P.R. n°551 del dicembre 1999, Decreto Legislativo n° 192 del 19 agosto 2005, " &
                                 "Decreto Legislativo n° 311 del 29 dicembre 2006, Legge 90 del 3 agosto 2013, Delibera della Giunta regionale n. 272 del 2016"
 
-            Case clProgetto.eDECRETO.EmiliaRomagna
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                 Return "con riferimento a: D.P.R. n° 412 del 26 agosto 1993, D.P.R. n°551 del dicembre 1999, Decreto Legislativo n° 192 del 19 agosto 2005, " &
                                 "Decreto Legislativo n° 311 del 29 dicembre 2006, Legge 90 del 3 agosto 2013, Delibera della Giunta regionale n. 967 del 20 luglio 2015"
 
-            Case clProgetto.eDECRETO.Requisiti_Minimi
+            Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                 Return "con riferimento a: D.P.R. n° 412 del 26 agosto 1993, D.P.R. n°551 del dicembre 1999, Decreto Legislativo n° 192 del 19 agosto 2005, " &
                                 "Decreto Legislativo n° 311 del 29 dicembre 2006, Legge 90 del 3 agosto 2013, " &
                                 "DM Requisiti Minimi, UNI TS 11300 parti 1, 2, 3 e 4."
@@ -926,7 +926,7 @@ Module StampaGenerica
         On Error Resume Next
 
         Select Case decreto
-            Case clProgetto.eDECRETO.LOMBARDIA, clProgetto.eDECRETO.Requisiti_Minimi, clProgetto.eDECRETO.EmiliaRomagna, clProgetto.eDECRETO.TRENTO, clProgetto.eDECRETO.NZEB
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA, clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA, clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO, clProgetto.eDECRETO.NZEB
                 Return "L’edificio rientra tra quelli di proprietà pubblica o adibiti ad uso pubblico ai fini dell’articolo 5, comma 15, del DPR n. 412/93 (utilizzo delle fonti rinnovabili di energia) e dell’articolo 2, comma 1 della Legge 90 del 3 agosto 2013."
 
 
@@ -948,26 +948,26 @@ Module StampaGenerica
         End If
 
         Select Case progettoCorrente.Decreto
-            Case clProgetto.eDECRETO.Requisiti_Minimi, clProgetto.eDECRETO.NZEB
+            Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.NZEB
                 metodologia = "Il calcolo degli indici di prestazione e dei fabbisogni di energia è stato eseguito secondo le norme tecniche italiane e comunitarie attualmente in vigore, con particolare riferimenti alla normativa UNI TS 11300." & vbCr
 
                 Return metodologia
 
-            Case clProgetto.eDECRETO.EmiliaRomagna
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                 metodologia = "Il calcolo degli indici di prestazione e dei fabbisogni di energia è stato eseguito secondo le norme tecniche italiane e comunitarie attualmente in vigore, con particolare riferimenti alla normativa UNI TS 11300." & vbCr
 
                 Return metodologia
 
-            Case clProgetto.eDECRETO.ValleAosta
+            Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                 metodologia = "Il calcolo degli indici di prestazione e dei fabbisogni di energia è stato eseguito secondo le norme tecniche italiane e comunitarie attualmente in vigore, con particolare riferimenti alla normativa UNI TS 11300." & vbCr
 
                 Return metodologia
-            Case clProgetto.eDECRETO.TRENTO
+            Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                 metodologia = "Il calcolo degli indici di prestazione e dei fabbisogni di energia è stato eseguito secondo le norme tecniche italiane e comunitarie attualmente in vigore, con particolare riferimenti alla normativa UNI TS 11300." & vbCr
 
                 Return metodologia
 
-            Case clProgetto.eDECRETO.LOMBARDIA
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA
 
 
         End Select
