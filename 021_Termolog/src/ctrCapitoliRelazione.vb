@@ -111,11 +111,11 @@ Public Class ctrCapitoliRelazione
 
         Dim fileCapitoli, file As String
         Select Case cosastampo
-            Case Archivi.ClGlobal.E_COSA_STAMPO.ST_RELAZIONE_MODELLO
+            Case Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO
                 fileCapitoli = "RelazioneModello_Capitoli.txt"
-            Case Archivi.ClGlobal.E_COSA_STAMPO.ST_DIAGNOSI
+            Case Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA
                 fileCapitoli = "Diagnosi_Capitoli.txt"
-            Case Archivi.ClGlobal.E_COSA_STAMPO.ST_ADEMPIMENTI
+            Case Archivi.ClGlobal.E_COSA_STAMPO.ADEMPIMENTI
                 fileCapitoli = "Adempimenti_Capitoli.txt"
             Case Else
                 Exit Sub
@@ -154,11 +154,11 @@ Public Class ctrCapitoliRelazione
         ' Must match the file names in SalvaCapitoli. Any other print kind loads nothing and
         ' leaves the list empty.
         Select Case cosastampo
-            Case Archivi.ClGlobal.E_COSA_STAMPO.ST_RELAZIONE_MODELLO
+            Case Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO
                 fileCapitoli = "RelazioneModello_Capitoli.txt"
-            Case Archivi.ClGlobal.E_COSA_STAMPO.ST_DIAGNOSI
+            Case Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA
                 fileCapitoli = "Diagnosi_Capitoli.txt"
-            Case Archivi.ClGlobal.E_COSA_STAMPO.ST_ADEMPIMENTI
+            Case Archivi.ClGlobal.E_COSA_STAMPO.ADEMPIMENTI
                 fileCapitoli = "Adempimenti_Capitoli.txt"
             Case Else
                 Exit Sub
