@@ -48,4 +48,18 @@ Public Class MainTests
         Assert.StartsWith("Parete C<br/><font size=""8"" color=""Gray"">U=0.3 s=30 mm", tendina.Text)
     End Sub
 
+    <Fact>
+    Public Sub RelazioneTecnica_Lombardia_NuovaUnaSolaUI_SceglieLoSchema2ConICapitoliRL()
+        Dim prog As New TERMOLOG.Archivi.clProgetto
+        prog.Decreto = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
+        prog.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione__UNA_sola_UI
+        TERMOLOG.Archivi.ClGlobal.prog = prog
+        ' the print helper is a Friend module: read its properties as the forms do, by name
+        Dim stampa = GetType(frmTermolog).Assembly.GetType("Termolog.StampaGenerica")
+        Assert.True(CBool(stampa.GetProperty("Ha_AQE").GetValue(Nothing)))
+        Assert.Equal({"Relazione_energetica_90_copertina.doc", "Relazione_energetica_90_I_A.doc", "Relazione_energetica_90_I_BIS_2_3_A.doc",
+                      "Relazione_energetica_90_II_A.doc", "Relazione_energetica_90_III_A.doc", "Relazione_energetica_90_V_2_A.doc",
+                      "Relazione_energetica_90_VI_2_RL.doc"}, CType(stampa.GetProperty("NomiDOC_RelazioneTecnica_INPUT").GetValue(Nothing), List(Of String)).ToArray())
+    End Sub
+
 End Class
