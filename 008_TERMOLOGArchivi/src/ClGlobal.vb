@@ -150,6 +150,12 @@ Public Class ClGlobal
         PONTETERMICO
         DIAGNOSI_DINAMICA
         ADEMPIMENTI
+        ' named by 021's automatic print (CtrStampaAutomatica)
+        AllegatoI_Modello_6 = 8
+        RelazioneEN = 9
+        RelazioneENREAL = 10
+        RelazioneENAlt = 11
+        InvioMail = 12
     End Enum
 
 

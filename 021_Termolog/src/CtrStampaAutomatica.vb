@@ -1416,25 +1416,25 @@ Public Class CtrStampaAutomatica
             If ed.Prescrizioni.Count > 0 Then
                 ' Each line stands alone under On Error Resume Next. If Find yields Nothing for a
                 ' type, only that line's key is lost.
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Presente Then dict1.Add("RIFLCOP".ToUpper, "X")
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Testo <> "" Then dict1.Add("DESCRIFL".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Testo)
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Valore1 <> 0 Then dict1.Add("RIFLCOP_PIANE".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Valore1.ToString("N2"))
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Presente Then dict1.Add("RIFLCOP".ToUpper, "X")
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Testo <> "" Then dict1.Add("DESCRIFL".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Testo)
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Valore1 <> 0 Then dict1.Add("RIFLCOP_PIANE".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Valore1.ToString("N2"))
 
 
                 ' The test is strictly greater, so exactly 0.65 is written as "Non Verificato".
                 ' The key is added whenever prescriptions exist, and a missing reflectance value
                 ' of 0 also gives "Non Verificato".
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Valore1 > 0.65 Then
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Valore1 > 0.65 Then
                     dict1.Add("RiflCOP_piane_Verifica".ToUpper, "Verificato")
                 Else
                     dict1.Add("RiflCOP_piane_Verifica".ToUpper, "Non Verificato")
                 End If
 
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Valore2 <> 0 Then dict1.Add("RIFLCOP_FALDA".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.RiflettentiCOP).Valore2.ToString("N2"))
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Valore2 <> 0 Then dict1.Add("RIFLCOP_FALDA".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.MaterialiElevataRiflettanza).Valore2.ToString("N2"))
 
 
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.TecnologiaPassiva).Presente Then dict1.Add("TECNPASS".ToUpper, "X")
-                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.TecnologiaPassiva).Testo <> "" Then dict1.Add("DESCTECNPASS".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.TecnologiaPassiva).Testo)
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.tecPassivaCop).Presente Then dict1.Add("TECNPASS".ToUpper, "X")
+                If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.tecPassivaCop).Testo <> "" Then dict1.Add("DESCTECNPASS".ToUpper, ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.tecPassivaCop).Testo)
                 If ed.Prescrizioni.Find(Archivi.Edificio.Prescrizione.E_TIPO.SistemiMecc).Presente Then dict1.Add("SISTREG".ToUpper, "X")
             End If
         End If

@@ -337,9 +337,9 @@ Public Class ctrGridStampaAutomatica
         Dim guidUI As String = edificio.GUID
         Dim tipo_certificazione As Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE
         If edificio.CENTRALIZZATO_Riscaldamento Then
-            tipo_certificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Centralizzato
+            tipo_certificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
         Else
-            tipo_certificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Autonomo
+            tipo_certificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
             For Each ui As Archivi.Edificio.UnitàImmobiliare In edificio.UnitàImmobiliari
                 If ui.Nome = nomeUI Then
                     guidUI = ui.GUID
@@ -347,7 +347,7 @@ Public Class ctrGridStampaAutomatica
                 End If
             Next
         End If
-        Dim Strutture_di_Intervento As New Archivi.ElencoStrutturePerVerifica(tipo_certificazione, guidUI, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.Struttura, edificio, progettoCorrente, Archivi.ClGlobal.folderTemp)
+        Dim Strutture_di_Intervento As New Archivi.ElencoStrutturePerVerifica(tipo_certificazione, guidUI, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, edificio, progettoCorrente, Archivi.ClGlobal.folderTemp)
         Strutture_di_Intervento.StoCompilandoRelazioneIsolamento = True
         Strutture_di_Intervento.PreparaPerVerifica()
 

@@ -19,6 +19,8 @@ Namespace Edificio
         Regolazione1
         Regolazione2
         ValvoleTermostatiche
+        ' named by 021's automatic print (CtrStampaAutomatica, key SISTREG)
+        SistemiMecc = 9
     End Enum
     Sub New()
         Tipo = E_TIPO.TeleriscaldamentoTeleraffrescamento
