@@ -95,7 +95,7 @@ Public Class clExport
 
                 Dim guid_SiH_loc As String
                 For k As Integer = 0 To edificioLoc.SistemiImpiantistici_H.Count - 1
-                    guid_SiH_loc = edificioLoc.SistemiImpiantistici_H(k).GUID
+                    guid_SiH_loc = edificioLoc.SistemiImpiantistici_H.Item(k).GUID
 
                     If zonaTemp.Get_Utilizza_Un_SI_H(guid_SiH_loc, "STATODIFATTO") Then
                         ' A system serving several kept zones is added once per zone. The
@@ -134,14 +134,14 @@ Public Class clExport
         ' A system used by no kept zone is marked for removal. When no zone is kept, every heating
         ' system is marked.
         For j As Integer = 0 To edificioLoc.SistemiImpiantistici_H.Count - 1
-            If Not listaSiServeHlocale.Contains(edificioLoc.SistemiImpiantistici_H(j).GUID) Then
-                listaSiToRemove.Add(edificioLoc.SistemiImpiantistici_H(j).GUID)
+            If Not listaSiServeHlocale.Contains(edificioLoc.SistemiImpiantistici_H.Item(j).GUID) Then
+                listaSiToRemove.Add(edificioLoc.SistemiImpiantistici_H.Item(j).GUID)
             End If
         Next
 
         For i As Integer = 0 To listaSiToRemove.Count - 1
             For j As Integer = 0 To edificioLoc.SistemiImpiantistici_H.Count - 1
-                If edificioLoc.SistemiImpiantistici_H(j).GUID = listaSiToRemove(i) Then
+                If edificioLoc.SistemiImpiantistici_H.Item(j).GUID = listaSiToRemove(i) Then
                     edificioLoc.SistemiImpiantistici_H.RemoveAt(j)
                     Exit For
                 End If
@@ -293,19 +293,19 @@ Public Class clExport
                 Select Case edificioLoc.Livelli(i).Strutture(j).Tipo
                     ' Room polygons, windows, openings and pillars are never removed here. Neither
                     ' are types not listed (Case Else).
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.POLIGONO_LOCALE,
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_LOCALE,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.FINESTRA,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ASOLA,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO
                         Continue For
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.MURO_PARETE,
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOTTOTETTO,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOPPALCO,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.VERANDA,
-                         ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TERRAZZA,
+                         ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_TERRAZZA,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SERRA,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOLAIO,
                          ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA,

@@ -810,6 +810,13 @@ Namespace ElementiGrafici
             Apertura_Verso_Soffitto = 350
             Pavimento_Controterra = 351
             Tetto_Abburrata = 352
+            ' named by 021's export of a project cut to one unit (clExport)
+            ASOLA = 353
+            SOTTOTETTO = 354
+            SOPPALCO = 355
+            LOGGIA = 356
+            PORTICO = 357
+            VANO_SCALA = 358
         End Enum
 
     End Class
