@@ -108,6 +108,20 @@ Partial Public Class clProgetto
         E_6_3
         E_7
         E_8
+        ' the structural-check classes that 021's export to the structural program (gestioneFileTitanium) reads
+        AGIBILITA = 14
+        AMPLIAMENTO = 15
+        ATTESTATO_IDONEITA_ABITATIVA = 16
+        CAMBIO_DESTINAZIONE_USO = 17
+        COPERTURA_PALO_SOLARE = 18
+        PRATICA_DEPOSITO_STRUTTURA = 19
+        RISTRUTTURAZIONE1 = 20
+        SOPRAELEVAZIONE1 = 21
+        STRUTTURA_MILITARE = 22
+        PONTE_STRADALE = 23
+        OPERE_IDRAULICHE = 24
+        RISTRUTTURAZIONE2 = 25
+        SOPRAELEVAZIONE2 = 26
     End Enum
     ''' <summary>
     ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
