@@ -62,4 +62,23 @@ Public Class MainTests
                       "Relazione_energetica_90_VI_2_RL.doc"}, CType(stampa.GetProperty("NomiDOC_RelazioneTecnica_INPUT").GetValue(Nothing), List(Of String)).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub CapitoliDiagnosi_LettiDalModello_ESalvatiComeSpuntati()
+        Dim file = IO.Path.Combine(IO.Directory.CreateDirectory(Programma.Folder_Templates()).FullName, "Diagnosi_Capitoli.txt")
+        IO.File.WriteAllLines(file, {"Premessa|Dati generali|True", "Involucro|Le strutture|False"})
+        Try
+            Dim capitoli As New ctrCapitoliRelazione(TERMOLOG.Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA)
+            Assert.Equal({True, False}, capitoli.GetCapitoliSelezionati().ToArray())
+            Dim lista = CType(capitoli.Controls.Find("ListViewCapitoli", True)(0), ListView)
+            lista.Items(0).Checked = False
+            lista.Items(1).Checked = True
+            capitoli.SalvaCapitoli()
+            Assert.Equal({False, True}, New ctrCapitoliRelazione(TERMOLOG.Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA).GetCapitoliSelezionati().ToArray())
+            ' another print kind has no chapter file of its own
+            Assert.Empty(New ctrCapitoliRelazione(TERMOLOG.Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE).GetCapitoliSelezionati())
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
