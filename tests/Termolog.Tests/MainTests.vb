@@ -81,4 +81,25 @@ Public Class MainTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub StampaAutomatica_ValoriSalvatiPerUnitaOUnicoPerIlModello2_SiRileggono()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "main_" & Guid.NewGuid.ToString("N"))).FullName
+        TERMOLOG.Archivi.ClGlobal.folderTemp = cartella
+        Dim stampa As New CtrStampaAutomatica
+        stampa.cosastampo = TERMOLOG.Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN
+        stampa.SalvaXML("Unità 1/A", New Dictionary(Of String, String) From {{"COMMITTENTE", "Rossi"}, {"PIANI", "3"}})
+        stampa.cosastampo = TERMOLOG.Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL
+        stampa.SalvaXML("Unità 2", New Dictionary(Of String, String) From {{"COMMITTENTE", "Bianchi"}})
+        Assert.True(IO.File.Exists(IO.Path.Combine(cartella, "StampaAutomatica_Unit_ 1_A.xml")))
+        Assert.True(IO.File.Exists(IO.Path.Combine(cartella, "StampaModello2_15459.xml")))
+
+        Dim letti As New Dictionary(Of String, String)
+        stampa.CaricaDaXML("un'altra unità", letti)
+        Assert.Equal("Bianchi", letti("COMMITTENTE"))
+        stampa.cosastampo = TERMOLOG.Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN
+        letti = New Dictionary(Of String, String)
+        stampa.CaricaDaXML("Unità 1/A", letti)
+        Assert.Equal({"Rossi", "3"}, {letti("COMMITTENTE"), letti("PIANI")})
+    End Sub
+
 End Class
