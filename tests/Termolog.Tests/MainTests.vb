@@ -102,4 +102,22 @@ Public Class MainTests
         Assert.Equal({"Rossi", "3"}, {letti("COMMITTENTE"), letti("PIANI")})
     End Sub
 
+    <Fact>
+    Public Sub Titanium_Classificazione_LaSopraelevazioneDiClasseIVScriveVn100()
+        Dim modelli = IO.Path.Combine(Programma.Folder_My(True), "Travilog_Templates", "Classificazione")
+        Dim giaCera = IO.Directory.Exists(IO.Path.GetDirectoryName(modelli))
+        IO.Directory.CreateDirectory(modelli)
+        IO.File.WriteAllText(IO.Path.Combine(modelli, "Classificazione.xml"), "<Classificazione><Tipo_calcolo/><pClasse>I</pClasse><pVn>10</pVn><pindirizzo_edificio/></Classificazione>")
+        Try
+            Dim prog As New TERMOLOG.Archivi.clProgetto
+            prog.Classificazione = TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.SOPRAELEVAZIONE2
+            prog.Indirizzo = "Via Roma"
+            Call New gestioneFileTitanium().crea(gestioneFileTitanium.E_MODULO_TRAVILOG.CLASSIFICAZIONE_SEMPLIFICATO, prog, "", False)
+            Dim scritto = XDocument.Load(IO.Path.Combine(Programma.Folder_My(True), "Travilog", "Temp", "Classificazione.xml")).Root
+            Assert.Equal({"Semplificato", "IV", "100", "Via Roma"}, {scritto.Element("Tipo_calcolo").Value, scritto.Element("pClasse").Value, scritto.Element("pVn").Value, scritto.Element("pindirizzo_edificio").Value})
+        Finally
+            If Not giaCera Then IO.Directory.Delete(IO.Path.GetDirectoryName(modelli), True)
+        End Try
+    End Sub
+
 End Class
