@@ -120,4 +120,18 @@ Public Class MainTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PannelloStampe_Diagnosi_ElencaIPontiFEMConLaComplessivaInTesta()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "main_" & Guid.NewGuid.ToString("N"))).FullName
+        For Each nome In {"Relazione_ponte_termico A.doc", "Relazione_ponte_termico complessiva.doc", "altro.doc"}
+            IO.File.WriteAllText(IO.Path.Combine(cartella, nome), "")
+        Next
+        TERMOLOG.Archivi.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto
+        Dim pannello As New ctrHOME_Stampa
+        pannello.New_Load(cartella, isDiagnosi:=True)
+        Dim albero = CType(pannello.Controls.Find("trv", True)(0), DevComponents.AdvTree.AdvTree)
+        Dim ponti = albero.Nodes.Cast(Of DevComponents.AdvTree.Node).First(Function(n) n.Text = "Ponti termici FEM")
+        Assert.Equal({"Relazione_ponte_termico complessiva.doc", "Relazione_ponte_termico A.doc"}, ponti.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
+    End Sub
+
 End Class
