@@ -108,6 +108,20 @@ Partial Public Class clProgetto
         E_6_3
         E_7
         E_8
+        ' the structural-check classes that 021's export to the structural program (gestioneFileTitanium) reads
+        AGIBILITA = 14
+        AMPLIAMENTO = 15
+        ATTESTATO_IDONEITA_ABITATIVA = 16
+        CAMBIO_DESTINAZIONE_USO = 17
+        COPERTURA_PALO_SOLARE = 18
+        PRATICA_DEPOSITO_STRUTTURA = 19
+        RISTRUTTURAZIONE1 = 20
+        SOPRAELEVAZIONE1 = 21
+        STRUTTURA_MILITARE = 22
+        PONTE_STRADALE = 23
+        OPERE_IDRAULICHE = 24
+        RISTRUTTURAZIONE2 = 25
+        SOPRAELEVAZIONE2 = 26
     End Enum
     ''' <summary>
     ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
@@ -241,6 +255,17 @@ Partial Public Class clProgetto
         Sostituzione_infissi_1000_100 = 32
         Intervento_su_pareti_orizzontali = 33
         INCENTIVO_PNRR_MOVIMENTO = 34
+        ' named by 021's print helper (StampaGenerica: the schemas of the technical report)
+        ImpiantoTermico_con_Nuova_Demolizione_Ricostruzione = 35
+        ImpiantoTermico_STRUTTURA_Esistente = 36
+        Nuova_Costruzione__UNA_sola_UI = 37
+        DemolizioneCostruzione_UNA_sola_UI = 38
+        ImpiantoTermico = 39
+        Nuova_Costruzione = 40
+        Ristrutturazione_importante_Ampliamento = 41
+        nuovaPompaCaloreCoatricante = 42
+        sostituzioneGeneratoreCalore = 43
+        Ampliamento_UNA_SOLA_UNITA_IMMOBILIARE = 44
     End Enum
 
     ''' <summary>
@@ -260,6 +285,8 @@ Partial Public Class clProgetto
         legge90_VALLE_AOSTA = 24
         legge90_PROVINCIA_TRENTO = 25
         Iso52016 = 30
+        ' named by 021's print helper (StampaGenerica)
+        NZEB = 31
     End Enum
 
     ''' <summary>
