@@ -158,14 +158,14 @@ Partial Public Class ctrHOME_DatiGenerali
 
             If Not UI Is Nothing Then
                 With UI.Superfici
-                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE) = txtS_Parete_Esterno.Value
+                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Parete_Esterno) = txtS_Parete_Esterno.Value
                     .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ZNR) = txtS_Parete_ZNR.Value
 
-                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO) = txtS_Pavimento_Esterno.Value
+                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_Esterno) = txtS_Pavimento_Esterno.Value
                     .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_ZNR) = txtS_Pavimento_ZNR.Value
 
-                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.COPERTURA) = txtS_Coperture_Esterno.Value
-                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.COPERTURA_ZNR) = txtS_Coperture_ZNR.Value
+                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_Esterno) = txtS_Coperture_Esterno.Value
+                    .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_ZNR) = txtS_Coperture_ZNR.Value
 
                     ' The total must be read after all six surface types are set.
                     UI.Superficie_2013 = .SuperficieTotale
@@ -271,12 +271,12 @@ Partial Public Class ctrHOME_DatiGenerali
             ' unit they are copied.
             For Each UI As Archivi.Edificio.UnitàImmobiliare In edificio.UnitàImmobiliari
                 With UI.Superfici
-                    Me.txtS_Parete_Esterno.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE)
+                    Me.txtS_Parete_Esterno.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Parete_Esterno)
                     Me.txtS_Parete_ZNR.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ZNR)
-                    Me.txtS_Pavimento_Esterno.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO)
+                    Me.txtS_Pavimento_Esterno.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_Esterno)
                     Me.txtS_Pavimento_ZNR.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_ZNR)
-                    Me.txtS_Coperture_Esterno.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.COPERTURA)
-                    Me.txtS_Coperture_ZNR.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.COPERTURA_ZNR)
+                    Me.txtS_Coperture_Esterno.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_Esterno)
+                    Me.txtS_Coperture_ZNR.Value += .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_ZNR)
                 End With
                 ' The total shown is the sum of the stored Superficie_2013 values, not the sum of
                 ' the six fields.
@@ -286,12 +286,12 @@ Partial Public Class ctrHOME_DatiGenerali
             Dim UI As Archivi.Edificio.UnitàImmobiliare = edificio.GetUnitàImmobiliare(guidUI)
 
             With UI.Superfici
-                Me.txtS_Parete_Esterno.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE)
+                Me.txtS_Parete_Esterno.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Parete_Esterno)
                 Me.txtS_Parete_ZNR.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ZNR)
-                Me.txtS_Pavimento_Esterno.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO)
+                Me.txtS_Pavimento_Esterno.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_Esterno)
                 Me.txtS_Pavimento_ZNR.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_ZNR)
-                Me.txtS_Coperture_Esterno.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.COPERTURA)
-                Me.txtS_Coperture_ZNR.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.COPERTURA_ZNR)
+                Me.txtS_Coperture_Esterno.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_Esterno)
+                Me.txtS_Coperture_ZNR.Value = .Superfici(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_ZNR)
             End With
             supDisperdente = UI.Superficie_2013
         End If
