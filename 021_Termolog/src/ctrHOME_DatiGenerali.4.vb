@@ -21,7 +21,7 @@ Partial Public Class ctrHOME_DatiGenerali
             ' With a single unit there is no combo. Save then stores the building GUID and uses
             ' the typed text as the name of Edifici(0).
             If ClGlobal.edificio.UnitàImmobiliari.Count = 1 Then
-                txtImmobile.Modalita = LogicalHighlighted.Modalità.Visualizza
+                txtImmobile.Modalita = LogicalHighlighted.Modalità.Label
             Else
                 txtImmobile.Modalita = LogicalHighlighted.Modalità.ComboBox
                 txtImmobile.ComboBox.BeginUpdate()
@@ -229,7 +229,7 @@ Partial Public Class ctrHOME_DatiGenerali
         If ClGlobal.prog.SoloBonusFiscali Then
 
             ' Display mode means the building has a single unit, as set when the combo is filled.
-            If txtImmobile.Modalita = LogicalHighlighted.Modalità.Visualizza Then
+            If txtImmobile.Modalita = LogicalHighlighted.Modalità.Label Then
                 ClGlobal.prog.UIBonusFiscali = ClGlobal.edificio.GUID
                 ClGlobal.edificio.Edifici(0).Nome = ControlliStringhe.controlloStringaDaRegistrare(txtImmobile.Text, False)
 

@@ -21,7 +21,7 @@ Partial Public Class ctrHOME_DatiGenerali
         ' leaves no empty rows.
         tblIntervento.AutoSizeMode = Windows.Forms.AutoSizeMode.GrowAndShrink
 
-        txtComune.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.RICERCA_DINAMICA
+        txtComune.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Testo
 
         ' RunWorkerAsync throws if the worker is already running, so a repeated init does not
         ' start a second run.

@@ -1506,7 +1506,7 @@ Partial Class ctrHOME_DatiGenerali
         Me.StyleManagerAmbient1.SetEnableAmbientSettings(Me.cmbTipoSuperBonus, DevComponents.DotNetBar.eAmbientSettings.Colors)
         resources.ApplyResources(Me.cmbTipoSuperBonus, "cmbTipoSuperBonus")
         Me.cmbTipoSuperBonus.ForeColor = System.Drawing.Color.Black
-        Me.cmbTipoSuperBonus.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.DATAGRIDVIEW_COMBO
+        Me.cmbTipoSuperBonus.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Combo
         Me.cmbTipoSuperBonus.Name = "cmbTipoSuperBonus"
         Me.cmbTipoSuperBonus.TipDistanza = 5
         Me.cmbTipoSuperBonus.TipVisibile = False
@@ -1531,7 +1531,7 @@ Partial Class ctrHOME_DatiGenerali
         Me.StyleManagerAmbient1.SetEnableAmbientSettings(Me.cmbClassificazione, DevComponents.DotNetBar.eAmbientSettings.Colors)
         resources.ApplyResources(Me.cmbClassificazione, "cmbClassificazione")
         Me.cmbClassificazione.ForeColor = System.Drawing.Color.Black
-        Me.cmbClassificazione.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.DATAGRIDVIEW_COMBO
+        Me.cmbClassificazione.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Combo
         Me.cmbClassificazione.Name = "cmbClassificazione"
         Me.cmbClassificazione.TipDistanza = 5
         Me.cmbClassificazione.TipVisibile = False
@@ -1543,7 +1543,7 @@ Partial Class ctrHOME_DatiGenerali
         Me.StyleManagerAmbient1.SetEnableAmbientSettings(Me.cmbIntervento, DevComponents.DotNetBar.eAmbientSettings.Colors)
         resources.ApplyResources(Me.cmbIntervento, "cmbIntervento")
         Me.cmbIntervento.ForeColor = System.Drawing.Color.Black
-        Me.cmbIntervento.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.DATAGRIDVIEW_COMBO
+        Me.cmbIntervento.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Combo
         Me.cmbIntervento.Name = "cmbIntervento"
         Me.cmbIntervento.TipDistanza = 5
         Me.cmbIntervento.TipVisibile = False

@@ -64,7 +64,7 @@ Partial Public Class ctrHOME_DatiGenerali
 
             ' In listing mode there is no combo, so the main building is always used and its GUID
             ' is stored.
-            If txtImmobile.Modalita = Modalità.Listing Then
+            If txtImmobile.Modalita = Modalità.Label Then
                 txtImmobile.Text = ClGlobal.edificio.Edifici(0).Nome
                 Mostra_InfoImmobile(ClGlobal.edificio.GUID)
                 ClGlobal.prog.UIBonusFiscali = ClGlobal.edificio.GUID
