@@ -74,7 +74,7 @@ Partial Public Class ctrHOME_DatiGenerali
 
 
         ' The postcode field accepts only digits, at most 5 characters.
-        txtCAP.TipoInputTestuale = TipoInputTesto.Testo_Personalizzato
+        txtCAP.TipoInputTestuale = TipoInputTesto.Personalizzato
         txtCAP.TestoPersonalizzato = "0123456789"
         txtCAP.MaxLength = 5
         txtCAP.BackColorReadOnly = Color.White

@@ -444,8 +444,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtS_Coperture_ZNR.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtS_Coperture_ZNR, "txtS_Coperture_ZNR")
         Me.txtS_Coperture_ZNR.Name = "txtS_Coperture_ZNR"
-        Me.txtS_Coperture_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtS_Coperture_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtS_Coperture_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtS_Coperture_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtS_Coperture_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Coperture_ZNR.ValoreMaxValidazione = 0R
         Me.txtS_Coperture_ZNR.ValoreMinValidazione = 0R
@@ -455,8 +455,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtS_Pavimento_ZNR.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtS_Pavimento_ZNR, "txtS_Pavimento_ZNR")
         Me.txtS_Pavimento_ZNR.Name = "txtS_Pavimento_ZNR"
-        Me.txtS_Pavimento_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtS_Pavimento_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtS_Pavimento_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtS_Pavimento_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtS_Pavimento_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Pavimento_ZNR.ValoreMaxValidazione = 0R
         Me.txtS_Pavimento_ZNR.ValoreMinValidazione = 0R
@@ -466,8 +466,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtS_Parete_ZNR.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtS_Parete_ZNR, "txtS_Parete_ZNR")
         Me.txtS_Parete_ZNR.Name = "txtS_Parete_ZNR"
-        Me.txtS_Parete_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtS_Parete_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtS_Parete_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtS_Parete_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtS_Parete_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Parete_ZNR.ValoreMaxValidazione = 0R
         Me.txtS_Parete_ZNR.ValoreMinValidazione = 0R
@@ -493,8 +493,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtS_Coperture_Esterno.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtS_Coperture_Esterno, "txtS_Coperture_Esterno")
         Me.txtS_Coperture_Esterno.Name = "txtS_Coperture_Esterno"
-        Me.txtS_Coperture_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtS_Coperture_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtS_Coperture_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtS_Coperture_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtS_Coperture_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Coperture_Esterno.ValoreMaxValidazione = 0R
         Me.txtS_Coperture_Esterno.ValoreMinValidazione = 0R
@@ -520,8 +520,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtS_Pavimento_Esterno.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtS_Pavimento_Esterno, "txtS_Pavimento_Esterno")
         Me.txtS_Pavimento_Esterno.Name = "txtS_Pavimento_Esterno"
-        Me.txtS_Pavimento_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtS_Pavimento_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtS_Pavimento_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtS_Pavimento_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtS_Pavimento_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Pavimento_Esterno.ValoreMaxValidazione = 0R
         Me.txtS_Pavimento_Esterno.ValoreMinValidazione = 0R
@@ -547,8 +547,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtS_Parete_Esterno.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtS_Parete_Esterno, "txtS_Parete_Esterno")
         Me.txtS_Parete_Esterno.Name = "txtS_Parete_Esterno"
-        Me.txtS_Parete_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtS_Parete_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtS_Parete_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtS_Parete_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtS_Parete_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Parete_Esterno.ValoreMaxValidazione = 0R
         Me.txtS_Parete_Esterno.ValoreMinValidazione = 0R
@@ -1924,8 +1924,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.tblComune.SetColumnSpan(Me.txtCAP, 2)
         Me.txtCAP.Name = "txtCAP"
         Me.txtCAP.NumeroDecimali = 0
-        Me.txtCAP.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnIntero
-        Me.txtCAP.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtCAP.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtCAP.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtCAP.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.ToolTip1.SetToolTip(Me.txtCAP, resources.GetString("txtCAP.ToolTip"))
         Me.txtCAP.ValoreMaxValidazione = 0R
@@ -1999,8 +1999,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtCoordinateGISLon.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCoordinateGISLon, "txtCoordinateGISLon")
         Me.txtCoordinateGISLon.Name = "txtCoordinateGISLon"
-        Me.txtCoordinateGISLon.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtCoordinateGISLon.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtCoordinateGISLon.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtCoordinateGISLon.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtCoordinateGISLon.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCoordinateGISLon.ValoreMaxValidazione = 0R
         Me.txtCoordinateGISLon.ValoreMinValidazione = 0R
@@ -2010,8 +2010,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtCoordinateGISLat.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCoordinateGISLat, "txtCoordinateGISLat")
         Me.txtCoordinateGISLat.Name = "txtCoordinateGISLat"
-        Me.txtCoordinateGISLat.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtCoordinateGISLat.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtCoordinateGISLat.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtCoordinateGISLat.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtCoordinateGISLat.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCoordinateGISLat.ValoreMaxValidazione = 0R
         Me.txtCoordinateGISLat.ValoreMinValidazione = 0R
@@ -2464,8 +2464,8 @@ Partial Class ctrHOME_DatiGenerali
         Me.txtAnnoCostruzione.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtAnnoCostruzione, "txtAnnoCostruzione")
         Me.txtAnnoCostruzione.Name = "txtAnnoCostruzione"
-        Me.txtAnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.tpnDistribuzione3
-        Me.txtAnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Scientifica
+        Me.txtAnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtAnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
         Me.txtAnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAnnoCostruzione.ValoreMaxValidazione = 0R
         Me.txtAnnoCostruzione.ValoreMinValidazione = 0R
