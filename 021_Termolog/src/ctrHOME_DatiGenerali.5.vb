@@ -78,7 +78,7 @@ Partial Public Class ctrHOME_DatiGenerali
         'READ ALL ZONE
         Dim colZoneRisc As New Archivi.Edificio.clCollezione_ZoneRiscaldate(prog, folderTemp, False)
         If guidUI = edificio.GUID Then
-            colZoneRisc.RetrieveFromDB(c, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.Edificio, edificio, guidUI, False, False, False)
+            colZoneRisc.RetrieveFromDB(c, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, edificio, guidUI, False, False, False)
         Else
             colZoneRisc.RetrieveFromDB(c, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, edificio, guidUI, False, False, False)
         End If

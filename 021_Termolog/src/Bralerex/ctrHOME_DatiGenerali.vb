@@ -169,7 +169,7 @@ Partial Public Class ctrHOME_DatiGenerali
         ' ''-----SEZIONE CERTIFICAZIONE-----
         Mostra_MotivazioneRilascio()
         LookupCertificatore.ID = ClGlobal.prog.IDTecnicoCertificatore
-        LookupCertificatore.SoggettoSuggerito = clAnagrafica.E_TIPO_SOGGETTO.TecniciCertificazione
+        LookupCertificatore.SoggettoSuggerito = clAnagrafica.E_TIPO_SOGGETTO.Certificatore
         cmbTipoCertificatore.Text = clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(ClGlobal.prog.TipoCertificatore)
         DTRilascioCertificato.Value = ClGlobal.prog.DataRilascioCertificato
 
