@@ -184,7 +184,7 @@ Public Class clStampaEnergyGAP
 
         For i = 0 To gc.Count - 1
             listaCategorieCombustibili.Add(gc(i).Categoria)
-            If gc(i).Categoria = clCombustibile.E_CATEGORIA.Elettricita Then
+            If gc(i).Categoria = clCombustibile.E_CATEGORIA.Energia_elettrica Then
                 ' A positive kem on the project overrides the fuel's own CO2 factor for
                 ' electricity.
                 If ClGlobal.prog.kem > 0 Then
@@ -208,7 +208,7 @@ Public Class clStampaEnergyGAP
             Else
                 listaPciRispettoAKWh.Add(1.0)
             End If
-            If gc(i).Categoria = clCombustibile.E_CATEGORIA.Elettricita Then
+            If gc(i).Categoria = clCombustibile.E_CATEGORIA.Energia_elettrica Then
                 elettrico_presente = True
             End If
         Next
@@ -218,7 +218,7 @@ Public Class clStampaEnergyGAP
         ' non-zero.
         If Not elettrico_presente Then
             'aggiungo elettrico 
-            listaCategorieCombustibili.Add(clCombustibile.E_CATEGORIA.Elettricita)
+            listaCategorieCombustibili.Add(clCombustibile.E_CATEGORIA.Energia_elettrica)
             listaCO2Relative_a_1_kWh.Add(0.46)
             listaPciRispettoAKWh.Add(1.0) 'energy gap lo usa direttamente in kWh
             listaUdMpcI.Add("kWh")
@@ -447,8 +447,8 @@ Public Class clStampaEnergyGAP
         Dim bolletteDaStampare As New List(Of clBollette)
 
         ' This fixed order of categories sets the order of the fuel sections in the report.
-        If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Metano, guidUI).Count > 0 Then
-            bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Metano, guidUI))
+        If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas_naturale, guidUI).Count > 0 Then
+            bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas_naturale, guidUI))
         End If
         If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gasolio, guidUI).Count > 0 Then
             bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gasolio, guidUI))
@@ -462,8 +462,8 @@ Public Class clStampaEnergyGAP
         If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Carbone, guidUI).Count > 0 Then
             bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Carbone, guidUI))
         End If
-        If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Elettricita, guidUI).Count > 0 Then
-            bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Elettricita, guidUI))
+        If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Energia_elettrica, guidUI).Count > 0 Then
+            bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Energia_elettrica, guidUI))
         End If
         If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Olio_Combustibile, guidUI).Count > 0 Then
             bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Olio_Combustibile, guidUI))
@@ -474,8 +474,8 @@ Public Class clStampaEnergyGAP
         If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GasDiCitta, guidUI).Count > 0 Then
             bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GasDiCitta, guidUI))
         End If
-        If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Legna, guidUI).Count > 0 Then
-            bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Legna, guidUI))
+        If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Biomassa_solida, guidUI).Count > 0 Then
+            bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Biomassa_solida, guidUI))
         End If
         If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Pellets, guidUI).Count > 0 Then
             bolletteDaStampare.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Pellets, guidUI))
@@ -511,13 +511,13 @@ Public Class clStampaEnergyGAP
 
             Dim elencoColoriPerChart2 As New Dictionary(Of String, String)
             ' The keys H, C, W, V, L, T and A must match the keys of cicliPerChart.
-            elencoColoriPerChart2.Add("H", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Riscaldamento)))
-            elencoColoriPerChart2.Add("C", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Raffrescamento)))
-            elencoColoriPerChart2.Add("W", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACS)))
-            elencoColoriPerChart2.Add("V", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Ventilazione)))
-            elencoColoriPerChart2.Add("L", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Illuminazione)))
-            elencoColoriPerChart2.Add("T", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Trasporti)))
-            elencoColoriPerChart2.Add("A", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Altro)))
+            elencoColoriPerChart2.Add("H", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H)))
+            elencoColoriPerChart2.Add("C", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C)))
+            elencoColoriPerChart2.Add("W", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W)))
+            elencoColoriPerChart2.Add("V", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V)))
+            elencoColoriPerChart2.Add("L", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L)))
+            elencoColoriPerChart2.Add("T", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.T)))
+            elencoColoriPerChart2.Add("A", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ALTRO)))
 
             cicliPerChart.Add("H", New List(Of Double))
             cicliPerChart.Add("C", New List(Of Double))

@@ -19,6 +19,8 @@ Partial Public Class LogicalHighlighted
         Label = 2
         ' named by part 012: the combo
         ComboBox = Combo
+        ' named by 021's ctrSopralluoghi designer; no layout of its own (the Select Case below keeps the last one)
+        Destro = 3
     End Enum
 
     Public Event Changed As System.EventHandler

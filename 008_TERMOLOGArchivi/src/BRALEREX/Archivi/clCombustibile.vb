@@ -37,6 +37,10 @@ Public Class clCombustibile
         Biomassa_liquida_o_gassosa = 8
         Rifiuti_solidi_urbani = 9
         Teleraffrescamento = 10
+        ' named by 021's energy-gap report (bill sections): fuels with no category above
+        Benzina = 11
+        GasDiCitta = 12
+        Pellets = 13
     End Enum
 
     ''' <summary>
