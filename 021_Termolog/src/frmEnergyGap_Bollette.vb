@@ -92,7 +92,7 @@ Public Class frmEnergyGap_Bollette
         ' Greys the symbol of any toolbar button when it is disabled and restores dark grey when
         ' it is enabled again.
         If sender.enabled Then
-            sender.SymbolColor = CostantiColori.NERO80
+            sender.SymbolColor = Strumenti.CostantiColori.NERO80
         Else
             sender.SymbolColor = Color.Silver
         End If
