@@ -277,4 +277,17 @@ Public Class DiagTests
         End Using
         Assert.Equal("limiti del progetto", ClGlobal.prog.Limiti)
     End Sub
+    <Fact> Sub Sopralluoghi_dell_unita_elencati()
+        ClGlobal.prog = New clProgetto
+        Dim u As New UnitàImmobiliare("Piano terra")
+        u.Dati_Aggiuntivi.Sopralluoghi.Add(New clSopralluogo With {.Nome = "Caldaia", .Note = "ok", .Data = New Date(2024, 3, 1)})
+        Using c As New Termolog.ctrSopralluoghi With {.Unità = u}
+            c.New_Load()
+            Dim l = Campo(Of ListView)(c, "ListViewEx1")
+            Assert.Equal(1, l.Items.Count)
+            Assert.Equal("Caldaia", l.Items(0).SubItems(2).Text)
+            Assert.Equal(0, l.Items(0).Tag)
+        End Using
+    End Sub
+
 End Class
