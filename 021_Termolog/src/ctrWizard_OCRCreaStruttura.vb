@@ -32,17 +32,17 @@ Public Class ctrWizard_OCRCreaStruttura
         Get
             Select Case Me.cmbTipo.SelectedIndex
                 Case 0
-                    Return Opaca.E_TIPO.PARETE_VERSO_ESTERNO_O_TERRENO
+                    Return Opaca.E_TIPO.PARETE
                 Case 1
                     Return Opaca.E_TIPO.PAVIMENTO
                 Case 2
-                    Return Opaca.E_TIPO.COPERTURA_IN_LEGNO
+                    Return Opaca.E_TIPO.COPERTURA
                 Case 3
-                    Return Opaca.E_TIPO.PORTA_O_FINESTRA
+                    Return Opaca.E_TIPO.PORTA
                 Case 4
                     Return Opaca.E_TIPO.SOFFITTO
                 Case Else
-                    Return Opaca.E_TIPO.PARETE_VERSO_ESTERNO_O_TERRENO
+                    Return Opaca.E_TIPO.PARETE
             End Select
         End Get
     End Property
@@ -368,7 +368,7 @@ Public Class ctrWizard_OCRCreaStruttura
     ''' </summary>
     Private Sub ComboCategoria_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTipo.SelectedIndexChanged
         On Error Resume Next
-        Archivi.ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Me.TipoOpacaSelezionata, Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.NO_PRECALCOLATA, False, False)
+        Archivi.ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Me.TipoOpacaSelezionata, Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE, False, False)
     End Sub
 
 End Class

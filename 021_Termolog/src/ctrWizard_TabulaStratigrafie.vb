@@ -49,17 +49,17 @@ Public Class ctrWizard_TabulaStratigrafie
         Get
             Select Case cmbTipo.SelectedIndex
                 Case 0
-                    Return clProprietaProgetto.E_TIPO_OPACA.E_pareteOmogenea
+                    Return clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                 Case 1
                     Return clProprietaProgetto.E_TIPO_OPACA.E_pavimento
                 Case 2
                     Return clProprietaProgetto.E_TIPO_OPACA.E_copertura
                 Case 3
-                    Return clProprietaProgetto.E_TIPO_OPACA.E_porta
+                    Return clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                 Case 4
                     Return clProprietaProgetto.E_TIPO_OPACA.E_soffitto
                 Case Else
-                    Return clProprietaProgetto.E_TIPO_OPACA.E_pareteOmogenea
+                    Return clProprietaProgetto.E_TIPO_OPACA.E_PARETE
             End Select
         End Get
     End Property
@@ -140,18 +140,18 @@ Public Class ctrWizard_TabulaStratigrafie
         ' used directly as an index into ssc when headers are applied, and an ssc index is stored
         ' back as the role key in salvaConfigurazioneColonne.
         ssc = New Specialized.StringCollection
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.ND))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.PROGRESSIVO))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.NOME))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_MM))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_CM))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_M))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.R))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.LAMBDA))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.RO))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.CAPACITA_KJ))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.CAPACITA_J))
-        ssc.Add(GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.MU))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.ND))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.PROGRESSIVO))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.NOME))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_MM))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_CM))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_M))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.R))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.LAMBDA))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.RO))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.CAPACITA_KJ))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.CAPACITA_J))
+        ssc.Add(Globale.GetEnumDescription(ctrWizard_OCRColonne.E_COLONNA_OCR.MU))
 
         RegisterCellModel.GridCellType(GridControl1, CustomCellTypes.Combobox)
     End Sub
@@ -163,7 +163,7 @@ Public Class ctrWizard_TabulaStratigrafie
         pDizNome = New Dictionary(Of Integer, String)
 
         For n As Integer = 0 To plistaDataTable.Count - 1
-            If Not pDizTipo.ContainsKey(n) Then pDizTipo.Add(n, Archivi.Elementi.Opaca.E_TIPO.E_PARETE)
+            If Not pDizTipo.ContainsKey(n) Then pDizTipo.Add(n, Archivi.Elementi.Opaca.E_TIPO.PARETE)
             ' A description column mentioning a slab makes the type E_PIANO. Otherwise the type
             ' comes from the constructor's structure type.
             If configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.NOME) Then pDizTipo(n) = inferisciTipo(plistaDataTable(n), configColonne(ctrWizard_OCRColonne.E_COLONNA_OCR.NOME) - 1)
@@ -200,7 +200,7 @@ Public Class ctrWizard_TabulaStratigrafie
 
     Private Sub salvaTabellaSuIndice(ByVal indice As Integer)
 
-        If Not pDizTipo.ContainsKey(indice) Then pDizTipo.Add(indice, Archivi.Elementi.Opaca.E_TIPO.E_PARETE)
+        If Not pDizTipo.ContainsKey(indice) Then pDizTipo.Add(indice, Archivi.Elementi.Opaca.E_TIPO.PARETE)
         pDizTipo(indice) = Archivi.Elementi.Opaca.FromStringToTipo(cmbTipo.Text)
 
         If Not pDizVerso.ContainsKey(indice) Then pDizVerso.Add(indice, "Esterno")
@@ -498,22 +498,22 @@ Public Class ctrWizard_TabulaStratigrafie
         For n As Integer = 0 To DT.Rows.Count - 1
             Select Case True
                 Case DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("predalle") OrElse DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("solaio") OrElse DT.Rows(n).ItemArray(colonnaDescrizione).ToString.ToLower.Contains("soletta")
-                    Return Archivi.Elementi.Opaca.E_TIPO.E_PIANO
+                    Return Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
             End Select
         Next
         Select Case pTipoStruttura
             Case frmTermolog.E_QUALE_STRUTTURA.E_PARETE
-                Return Archivi.Elementi.Opaca.E_TIPO.E_PARETE
+                Return Archivi.Elementi.Opaca.E_TIPO.PARETE
             Case frmTermolog.E_QUALE_STRUTTURA.E_PAVIMENTO
-                Return Archivi.Elementi.Opaca.E_TIPO.E_PIANO
+                Return Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
             Case frmTermolog.E_QUALE_STRUTTURA.E_SOFFITTO
-                Return Archivi.Elementi.Opaca.E_TIPO.E_SOFFITTO
+                Return Archivi.Elementi.Opaca.E_TIPO.SOFFITTO
             Case frmTermolog.E_QUALE_STRUTTURA.E_PORTA
-                Return Archivi.Elementi.Opaca.E_TIPO.E_PORTA
+                Return Archivi.Elementi.Opaca.E_TIPO.PORTA
             Case frmTermolog.E_QUALE_STRUTTURA.E_COPERTURA
-                Return Archivi.Elementi.Opaca.E_TIPO.E_COPERTURA
+                Return Archivi.Elementi.Opaca.E_TIPO.COPERTURA
         End Select
-        Return Archivi.Elementi.Opaca.E_TIPO.E_PARETE
+        Return Archivi.Elementi.Opaca.E_TIPO.PARETE
     End Function
 
     ''' <summary>
@@ -534,8 +534,8 @@ Public Class ctrWizard_TabulaStratigrafie
             moltiplicatore = 1.0
         End If
 
-        If somma > 2 * moltiplicatore Then Return clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.__NORD)
-        Return clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.__SUD)
+        If somma > 2 * moltiplicatore Then Return clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.NORD)
+        Return clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.SUD)
     End Function
 
     ''' <summary>
@@ -779,7 +779,7 @@ Public Class ctrWizard_TabulaStratigrafie
 
     Private Sub ComboCategoria_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbTipo.SelectedIndexChanged
         On Error Resume Next
-        clGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA_OPACA, TipoOpacaSelezionata, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_NON_PRECALCOLATA, False, False)
+        clGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, TipoOpacaSelezionata, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE, False, False)
     End Sub
 
     Private Sub ctrWizard_OCRColonne_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

@@ -210,5 +210,9 @@ Namespace DevComponents.DotNetBar
                 Next
             End Set
         End Property
+        ' As a click on Cancel.
+        Public Sub NavigateCancel()
+            _cancel.PerformClick()
+        End Sub
     End Class
 End Namespace

@@ -34,6 +34,8 @@ Namespace Elementi
 
         Public Enum E_TIPO
             camera_daria = 0
+            ' named by the OCR structure wizard (021): a layer read from a table, category "Varie", as the PDF table wizard stores it
+            [DEFAULT] = 99
         End Enum
 
         ''' <summary>Which property a layer is entered by: films (Tipo 0) by their conductance.</summary>
