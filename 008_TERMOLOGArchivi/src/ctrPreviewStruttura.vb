@@ -61,4 +61,33 @@ Public Class ctrPreviewStruttura
             bmp.Save(nomeFile, ImageFormat.Bmp)
         End Using
     End Sub
+    ''' <summary>Raised by the improve button the intervention panels show on the "after" preview (MostraPulsanteMigliora).</summary>
+    Public Event Migliora As EventHandler
+    Private WithEvents btnMigliora As Button
+
+    ''' <summary>Shows the improve button in the preview's corner; a click raises Migliora.</summary>
+    Public Property MostraPulsanteMigliora As Boolean
+        Get
+            Return btnMigliora IsNot Nothing AndAlso btnMigliora.Visible
+        End Get
+        Set(value As Boolean)
+            If btnMigliora Is Nothing Then
+                If Not value Then Exit Property
+                btnMigliora = New Button With {.Text = "Migliora", .AutoSize = True, .Anchor = AnchorStyles.Top Or AnchorStyles.Right}
+                btnMigliora.Location = New Point(Math.Max(0, Width - btnMigliora.PreferredSize.Width - 4), 4)
+                Controls.Add(btnMigliora)
+            End If
+            btnMigliora.Visible = value
+        End Set
+    End Property
+
+    Private Sub btnMigliora_Click(sender As Object, e As EventArgs) Handles btnMigliora.Click
+        RaiseEvent Migliora(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Lets go of the drawing of the structure (the control stays usable: the next New_Load draws again).</summary>
+    Public Sub RecuperaMemoria()
+        disegno = Nothing
+        Invalidate()
+    End Sub
 End Class

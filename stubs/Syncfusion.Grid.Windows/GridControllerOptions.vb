@@ -22,5 +22,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         DragDropCells = 8192
         ProcessEnterKey = 16384
         MouseWheel = 32768
+        ' named by 021's window dialog (shading grid)
+        MoveCurrentCell = 65536
+        MouseDownSelect = 131072
+        NativeDrag = 262144
     End Enum
 End Namespace

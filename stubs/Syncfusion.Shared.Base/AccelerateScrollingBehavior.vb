@@ -18,5 +18,8 @@ Namespace Syncfusion.Windows.Forms
         Immediate = 10
         ' named by 021 (the diagnosis fuel grid)
         UseFixedLines = 11
+        ' named by 021's window dialog (shading and scheduling grids)
+        Fast = 12
+        Medium = 13
     End Enum
 End Namespace
