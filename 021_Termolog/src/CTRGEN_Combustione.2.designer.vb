@@ -160,9 +160,9 @@ Partial Class ctrGEN_Combustione
         Me.txtPn_ACS_31.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtPn_ACS_31, "txtPn_ACS_31")
         Me.txtPn_ACS_31.Name = "txtPn_ACS_31"
-        Me.txtPn_ACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtPn_ACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtPn_ACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtPn_ACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtPn_ACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtPn_ACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtPn_ACS_31.ValoreMaxValidazione = 0R
         Me.txtPn_ACS_31.ValoreMinValidazione = 0R
         '
@@ -181,9 +181,9 @@ Partial Class ctrGEN_Combustione
         Me.txtRendimentoSistemaGenerazioneACS_31.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtRendimentoSistemaGenerazioneACS_31, "txtRendimentoSistemaGenerazioneACS_31")
         Me.txtRendimentoSistemaGenerazioneACS_31.Name = "txtRendimentoSistemaGenerazioneACS_31"
-        Me.txtRendimentoSistemaGenerazioneACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtRendimentoSistemaGenerazioneACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtRendimentoSistemaGenerazioneACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtRendimentoSistemaGenerazioneACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtRendimentoSistemaGenerazioneACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtRendimentoSistemaGenerazioneACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtRendimentoSistemaGenerazioneACS_31.ValoreMaxValidazione = 0R
         Me.txtRendimentoSistemaGenerazioneACS_31.ValoreMinValidazione = 0R
         '
@@ -223,9 +223,9 @@ Partial Class ctrGEN_Combustione
         Me.txtWgn_PoACS_31.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtWgn_PoACS_31, "txtWgn_PoACS_31")
         Me.txtWgn_PoACS_31.Name = "txtWgn_PoACS_31"
-        Me.txtWgn_PoACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtWgn_PoACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtWgn_PoACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtWgn_PoACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtWgn_PoACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtWgn_PoACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtWgn_PoACS_31.ValoreMaxValidazione = 0R
         Me.txtWgn_PoACS_31.ValoreMinValidazione = 0R
         '
@@ -245,9 +245,9 @@ Partial Class ctrGEN_Combustione
         Me.txtWaux_PnACS_31.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtWaux_PnACS_31, "txtWaux_PnACS_31")
         Me.txtWaux_PnACS_31.Name = "txtWaux_PnACS_31"
-        Me.txtWaux_PnACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtWaux_PnACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtWaux_PnACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtWaux_PnACS_31.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtWaux_PnACS_31.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtWaux_PnACS_31.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtWaux_PnACS_31.ValoreMaxValidazione = 0R
         Me.txtWaux_PnACS_31.ValoreMinValidazione = 0R
         '
@@ -334,9 +334,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_kaf.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_kaf, "txtB3_kaf")
         Me.txtB3_kaf.Name = "txtB3_kaf"
-        Me.txtB3_kaf.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_kaf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_kaf.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_kaf.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_kaf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_kaf.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_kaf.ValoreMaxValidazione = 0R
         Me.txtB3_kaf.ValoreMinValidazione = 0R
         '
@@ -350,9 +350,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_waf.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_waf, "txtB3_waf")
         Me.txtB3_waf.Name = "txtB3_waf"
-        Me.txtB3_waf.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_waf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_waf.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_waf.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_waf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_waf.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_waf.ValoreMaxValidazione = 0R
         Me.txtB3_waf.ValoreMinValidazione = 0R
         '
@@ -366,9 +366,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_kbr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_kbr, "txtB3_kbr")
         Me.txtB3_kbr.Name = "txtB3_kbr"
-        Me.txtB3_kbr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_kbr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_kbr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_kbr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_kbr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_kbr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_kbr.ValoreMaxValidazione = 0R
         Me.txtB3_kbr.ValoreMinValidazione = 0R
         '
@@ -441,9 +441,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_wbrmin.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_wbrmin, "txtB3_wbrmin")
         Me.txtB3_wbrmin.Name = "txtB3_wbrmin"
-        Me.txtB3_wbrmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_wbrmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_wbrmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_wbrmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_wbrmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_wbrmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_wbrmin.ValoreMaxValidazione = 0R
         Me.txtB3_wbrmin.ValoreMinValidazione = 0R
         '
@@ -473,9 +473,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_wbr.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_wbr, "txtB3_wbr")
         Me.txtB3_wbr.Name = "txtB3_wbr"
-        Me.txtB3_wbr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_wbr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_wbr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_wbr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_wbr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_wbr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_wbr.ValoreMaxValidazione = 0R
         Me.txtB3_wbr.ValoreMinValidazione = 0R
         '
@@ -502,9 +502,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_ficnminW.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_ficnminW, "txtB3_ficnminW")
         Me.txtB3_ficnminW.Name = "txtB3_ficnminW"
-        Me.txtB3_ficnminW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_ficnminW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_ficnminW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_ficnminW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_ficnminW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_ficnminW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_ficnminW.ValoreMaxValidazione = 0R
         Me.txtB3_ficnminW.ValoreMinValidazione = 0R
         '
@@ -521,9 +521,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_firefW.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_firefW, "txtB3_firefW")
         Me.txtB3_firefW.Name = "txtB3_firefW"
-        Me.txtB3_firefW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_firefW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_firefW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_firefW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_firefW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_firefW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_firefW.ValoreMaxValidazione = 0R
         Me.txtB3_firefW.ValoreMinValidazione = 0R
         '
@@ -553,9 +553,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_ficnmin.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_ficnmin, "txtB3_ficnmin")
         Me.txtB3_ficnmin.Name = "txtB3_ficnmin"
-        Me.txtB3_ficnmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_ficnmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_ficnmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_ficnmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_ficnmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_ficnmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_ficnmin.ValoreMaxValidazione = 0R
         Me.txtB3_ficnmin.ValoreMinValidazione = 0R
         '
@@ -624,9 +624,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_firef.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_firef, "txtB3_firef")
         Me.txtB3_firef.Name = "txtB3_firef"
-        Me.txtB3_firef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_firef.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_firef.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_firef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_firef.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_firef.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_firef.ValoreMaxValidazione = 0R
         Me.txtB3_firef.ValoreMinValidazione = 0R
         '
@@ -755,9 +755,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_HUMfl.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_HUMfl, "txtB3_HUMfl")
         Me.txtB3_HUMfl.Name = "txtB3_HUMfl"
-        Me.txtB3_HUMfl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_HUMfl.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_HUMfl.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_HUMfl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_HUMfl.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_HUMfl.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_HUMfl.ValoreMaxValidazione = 0R
         Me.txtB3_HUMfl.ValoreMinValidazione = 0R
         '
@@ -787,9 +787,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_HumAir.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_HumAir, "txtB3_HumAir")
         Me.txtB3_HumAir.Name = "txtB3_HumAir"
-        Me.txtB3_HumAir.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_HumAir.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_HumAir.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_HumAir.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_HumAir.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_HumAir.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_HumAir.ValoreMaxValidazione = 0R
         Me.txtB3_HumAir.ValoreMinValidazione = 0R
         '
@@ -878,9 +878,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_o2fldrymin.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_o2fldrymin, "txtB3_o2fldrymin")
         Me.txtB3_o2fldrymin.Name = "txtB3_o2fldrymin"
-        Me.txtB3_o2fldrymin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_o2fldrymin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_o2fldrymin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_o2fldrymin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_o2fldrymin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_o2fldrymin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_o2fldrymin.ValoreMaxValidazione = 0R
         Me.txtB3_o2fldrymin.ValoreMinValidazione = 0R
         '
@@ -889,9 +889,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_deltatwfl.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_deltatwfl, "txtB3_deltatwfl")
         Me.txtB3_deltatwfl.Name = "txtB3_deltatwfl"
-        Me.txtB3_deltatwfl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_deltatwfl.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_deltatwfl.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_deltatwfl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_deltatwfl.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_deltatwfl.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_deltatwfl.ValoreMaxValidazione = 0R
         Me.txtB3_deltatwfl.ValoreMinValidazione = 0R
         '
@@ -900,9 +900,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_deltatwflmin.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_deltatwflmin, "txtB3_deltatwflmin")
         Me.txtB3_deltatwflmin.Name = "txtB3_deltatwflmin"
-        Me.txtB3_deltatwflmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_deltatwflmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_deltatwflmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_deltatwflmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_deltatwflmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_deltatwflmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_deltatwflmin.ValoreMaxValidazione = 0R
         Me.txtB3_deltatwflmin.ValoreMinValidazione = 0R
         '
@@ -911,9 +911,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_o2fldry.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtB3_o2fldry, "txtB3_o2fldry")
         Me.txtB3_o2fldry.Name = "txtB3_o2fldry"
-        Me.txtB3_o2fldry.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtB3_o2fldry.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtB3_o2fldry.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtB3_o2fldry.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtB3_o2fldry.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtB3_o2fldry.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_o2fldry.ValoreMaxValidazione = 0R
         Me.txtB3_o2fldry.ValoreMinValidazione = 0R
         '
@@ -1067,9 +1067,9 @@ Partial Class ctrGEN_Combustione
         Me.txtW_aux_Pn.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtW_aux_Pn, "txtW_aux_Pn")
         Me.txtW_aux_Pn.Name = "txtW_aux_Pn"
-        Me.txtW_aux_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtW_aux_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtW_aux_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtW_aux_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtW_aux_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtW_aux_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtW_aux_Pn.ValoreMaxValidazione = 0R
         Me.txtW_aux_Pn.ValoreMinValidazione = 0R
         '
@@ -1111,10 +1111,10 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtf_cor_Pn, "txtf_cor_Pn")
         Me.txtf_cor_Pn.Name = "txtf_cor_Pn"
         Me.txtf_cor_Pn.ReadOnly = true
-        Me.txtf_cor_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
+        Me.txtf_cor_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtf_cor_Pn.TabStop = false
-        Me.txtf_cor_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtf_cor_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtf_cor_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtf_cor_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtf_cor_Pn.ValoreMaxValidazione = 0R
         Me.txtf_cor_Pn.ValoreMinValidazione = 0R
         '
@@ -1144,9 +1144,9 @@ Partial Class ctrGEN_Combustione
         Me.txtTeta_gn_test_Pn.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtTeta_gn_test_Pn, "txtTeta_gn_test_Pn")
         Me.txtTeta_gn_test_Pn.Name = "txtTeta_gn_test_Pn"
-        Me.txtTeta_gn_test_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtTeta_gn_test_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtTeta_gn_test_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtTeta_gn_test_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtTeta_gn_test_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtTeta_gn_test_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtTeta_gn_test_Pn.ValoreMaxValidazione = 0R
         Me.txtTeta_gn_test_Pn.ValoreMinValidazione = 0R
         '
@@ -1192,9 +1192,9 @@ Partial Class ctrGEN_Combustione
         Me.txtEta_gn_Pn.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtEta_gn_Pn, "txtEta_gn_Pn")
         Me.txtEta_gn_Pn.Name = "txtEta_gn_Pn"
-        Me.txtEta_gn_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtEta_gn_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtEta_gn_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtEta_gn_Pn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtEta_gn_Pn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtEta_gn_Pn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtEta_gn_Pn.ValoreMaxValidazione = 0R
         Me.txtEta_gn_Pn.ValoreMinValidazione = 0R
         '
@@ -1262,9 +1262,9 @@ Partial Class ctrGEN_Combustione
         Me.txtFi_gn_PintW.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtFi_gn_PintW, "txtFi_gn_PintW")
         Me.txtFi_gn_PintW.Name = "txtFi_gn_PintW"
-        Me.txtFi_gn_PintW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtFi_gn_PintW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtFi_gn_PintW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtFi_gn_PintW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtFi_gn_PintW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtFi_gn_PintW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtFi_gn_PintW.ValoreMaxValidazione = 0R
         Me.txtFi_gn_PintW.ValoreMinValidazione = 0R
         '
@@ -1295,9 +1295,9 @@ Partial Class ctrGEN_Combustione
         Me.txtW_aux_Pint.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtW_aux_Pint, "txtW_aux_Pint")
         Me.txtW_aux_Pint.Name = "txtW_aux_Pint"
-        Me.txtW_aux_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtW_aux_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtW_aux_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtW_aux_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtW_aux_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtW_aux_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtW_aux_Pint.ValoreMaxValidazione = 0R
         Me.txtW_aux_Pint.ValoreMinValidazione = 0R
         '
@@ -1339,10 +1339,10 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtf_cor_Pint, "txtf_cor_Pint")
         Me.txtf_cor_Pint.Name = "txtf_cor_Pint"
         Me.txtf_cor_Pint.ReadOnly = true
-        Me.txtf_cor_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
+        Me.txtf_cor_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtf_cor_Pint.TabStop = false
-        Me.txtf_cor_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtf_cor_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtf_cor_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtf_cor_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtf_cor_Pint.ValoreMaxValidazione = 0R
         Me.txtf_cor_Pint.ValoreMinValidazione = 0R
         '
@@ -1372,9 +1372,9 @@ Partial Class ctrGEN_Combustione
         Me.txtTeta_gn_test_Pint.BackColor = System.Drawing.Color.FromArgb(CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         resources.ApplyResources(Me.txtTeta_gn_test_Pint, "txtTeta_gn_test_Pint")
         Me.txtTeta_gn_test_Pint.Name = "txtTeta_gn_test_Pint"
-        Me.txtTeta_gn_test_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDecimali
-        Me.txtTeta_gn_test_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Troncamento
-        Me.txtTeta_gn_test_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerici
+        Me.txtTeta_gn_test_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
+        Me.txtTeta_gn_test_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tronca
+        Me.txtTeta_gn_test_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtTeta_gn_test_Pint.ValoreMaxValidazione = 0R
         Me.txtTeta_gn_test_Pint.ValoreMinValidazione = 0R
         '

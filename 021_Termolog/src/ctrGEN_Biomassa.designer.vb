@@ -593,7 +593,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtCENED2_AnnoCostruzione.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCENED2_AnnoCostruzione, "txtCENED2_AnnoCostruzione")
         Me.txtCENED2_AnnoCostruzione.Name = "txtCENED2_AnnoCostruzione"
-        Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtCENED2_AnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtCENED2_AnnoCostruzione.ValoreMaxValidazione = 0R
@@ -710,7 +710,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtValoreBase.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtValoreBase, "txtValoreBase")
         Me.txtValoreBase.Name = "txtValoreBase"
-        Me.txtValoreBase.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtValoreBase.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtValoreBase.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtValoreBase.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtValoreBase.ValoreMaxValidazione = 0R
@@ -721,7 +721,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtWaux_P0_Semp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtWaux_P0_Semp, "txtWaux_P0_Semp")
         Me.txtWaux_P0_Semp.Name = "txtWaux_P0_Semp"
-        Me.txtWaux_P0_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtWaux_P0_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtWaux_P0_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtWaux_P0_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtWaux_P0_Semp.ValoreMaxValidazione = 0R
@@ -732,7 +732,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtWaux_Pint_Semp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtWaux_Pint_Semp, "txtWaux_Pint_Semp")
         Me.txtWaux_Pint_Semp.Name = "txtWaux_Pint_Semp"
-        Me.txtWaux_Pint_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtWaux_Pint_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtWaux_Pint_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtWaux_Pint_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtWaux_Pint_Semp.ValoreMaxValidazione = 0R
@@ -743,7 +743,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtWaux_Pn_Semp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtWaux_Pn_Semp, "txtWaux_Pn_Semp")
         Me.txtWaux_Pn_Semp.Name = "txtWaux_Pn_Semp"
-        Me.txtWaux_Pn_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtWaux_Pn_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtWaux_Pn_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtWaux_Pn_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtWaux_Pn_Semp.ValoreMaxValidazione = 0R
@@ -882,7 +882,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtFi_gn_Pint_SempW.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtFi_gn_Pint_SempW, "txtFi_gn_Pint_SempW")
         Me.txtFi_gn_Pint_SempW.Name = "txtFi_gn_Pint_SempW"
-        Me.txtFi_gn_Pint_SempW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtFi_gn_Pint_SempW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtFi_gn_Pint_SempW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtFi_gn_Pint_SempW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtFi_gn_Pint_SempW.ValoreMaxValidazione = 0R
@@ -3355,7 +3355,7 @@ Partial Class ctrGEN_Biomassa
         Me.txtFi_gn_Pint_Semp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtFi_gn_Pint_Semp, "txtFi_gn_Pint_Semp")
         Me.txtFi_gn_Pint_Semp.Name = "txtFi_gn_Pint_Semp"
-        Me.txtFi_gn_Pint_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.txtFi_gn_Pint_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
         Me.txtFi_gn_Pint_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Predefinito
         Me.txtFi_gn_Pint_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Intero
         Me.txtFi_gn_Pint_Semp.ValoreMaxValidazione = 0R

@@ -26,7 +26,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtEta_gn_Pint, "txtEta_gn_Pint")
         Me.txtEta_gn_Pint.Name = "txtEta_gn_Pint"
         Me.txtEta_gn_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtEta_gn_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtEta_gn_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtEta_gn_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtEta_gn_Pint.ValoreMaxValidazione = 0.0R
         Me.txtEta_gn_Pint.ValoreMinValidazione = 0.0R
@@ -38,7 +38,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtFi_gn_Pint, "txtFi_gn_Pint")
         Me.txtFi_gn_Pint.Name = "txtFi_gn_Pint"
         Me.txtFi_gn_Pint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtFi_gn_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtFi_gn_Pint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtFi_gn_Pint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtFi_gn_Pint.ValoreMaxValidazione = 0.0R
         Me.txtFi_gn_Pint.ValoreMinValidazione = 0.0R
@@ -92,7 +92,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtTeta_a_gn, "txtTeta_a_gn")
         Me.txtTeta_a_gn.Name = "txtTeta_a_gn"
         Me.txtTeta_a_gn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtTeta_a_gn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtTeta_a_gn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtTeta_a_gn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtTeta_a_gn.ValoreMaxValidazione = 0.0R
         Me.txtTeta_a_gn.ValoreMinValidazione = 0.0R
@@ -121,7 +121,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtW_aux_Po, "txtW_aux_Po")
         Me.txtW_aux_Po.Name = "txtW_aux_Po"
         Me.txtW_aux_Po.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtW_aux_Po.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtW_aux_Po.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtW_aux_Po.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtW_aux_Po.ValoreMaxValidazione = 0.0R
         Me.txtW_aux_Po.ValoreMinValidazione = 0.0R
@@ -144,7 +144,7 @@ Partial Class ctrGEN_Combustione
         Me.txtb_gn.ReadOnly = True
         Me.txtb_gn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtb_gn.TabStop = False
-        Me.txtb_gn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtb_gn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtb_gn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtb_gn.ValoreMaxValidazione = 0.0R
         Me.txtb_gn.ValoreMinValidazione = 0.0R
@@ -169,7 +169,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtFi_gn_l_Po, "txtFi_gn_l_Po")
         Me.txtFi_gn_l_Po.Name = "txtFi_gn_l_Po"
         Me.txtFi_gn_l_Po.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtFi_gn_l_Po.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtFi_gn_l_Po.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtFi_gn_l_Po.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtFi_gn_l_Po.ValoreMaxValidazione = 0.0R
         Me.txtFi_gn_l_Po.ValoreMinValidazione = 0.0R
@@ -308,7 +308,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtB3_tetaagntest, "txtB3_tetaagntest")
         Me.txtB3_tetaagntest.Name = "txtB3_tetaagntest"
         Me.txtB3_tetaagntest.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtB3_tetaagntest.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_tetaagntest.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_tetaagntest.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_tetaagntest.ValoreMaxValidazione = 0.0R
         Me.txtB3_tetaagntest.ValoreMinValidazione = 0.0R
@@ -318,7 +318,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtB3_tetagnwtest, "txtB3_tetagnwtest")
         Me.txtB3_tetagnwtest.Name = "txtB3_tetagnwtest"
         Me.txtB3_tetagnwtest.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtB3_tetagnwtest.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_tetagnwtest.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_tetagnwtest.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_tetagnwtest.ValoreMaxValidazione = 0.0R
         Me.txtB3_tetagnwtest.ValoreMinValidazione = 0.0R
@@ -428,7 +428,7 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_PchonMin.Name = "txtB3_PchonMin"
         Me.txtB3_PchonMin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtB3_PchonMin.Tag = "-1"
-        Me.txtB3_PchonMin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_PchonMin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_PchonMin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_PchonMin.ValoreMaxValidazione = 0.0R
         Me.txtB3_PchonMin.ValoreMinValidazione = 0.0R
@@ -465,7 +465,7 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_pchon.Name = "txtB3_pchon"
         Me.txtB3_pchon.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtB3_pchon.Tag = "-1"
-        Me.txtB3_pchon.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_pchon.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_pchon.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_pchon.ValoreMaxValidazione = 0.0R
         Me.txtB3_pchon.ValoreMinValidazione = 0.0R
@@ -488,7 +488,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtB3_pgnenv, "txtB3_pgnenv")
         Me.txtB3_pgnenv.Name = "txtB3_pgnenv"
         Me.txtB3_pgnenv.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtB3_pgnenv.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_pgnenv.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_pgnenv.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_pgnenv.ValoreMaxValidazione = 0.0R
         Me.txtB3_pgnenv.ValoreMinValidazione = 0.0R
@@ -502,7 +502,7 @@ Partial Class ctrGEN_Combustione
         Me.txtB3_Pchoff.Name = "txtB3_Pchoff"
         Me.txtB3_Pchoff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtB3_Pchoff.Tag = "-1"
-        Me.txtB3_Pchoff.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_Pchoff.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_Pchoff.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_Pchoff.ValoreMaxValidazione = 0.0R
         Me.txtB3_Pchoff.ValoreMinValidazione = 0.0R
@@ -713,7 +713,7 @@ Partial Class ctrGEN_Combustione
         resources.ApplyResources(Me.txtB3_EtaS, "txtB3_EtaS")
         Me.txtB3_EtaS.Name = "txtB3_EtaS"
         Me.txtB3_EtaS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtB3_EtaS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondamentoMatematico
+        Me.txtB3_EtaS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaMatematico
         Me.txtB3_EtaS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtB3_EtaS.ValoreMaxValidazione = 0.0R
         Me.txtB3_EtaS.ValoreMinValidazione = 0.0R

@@ -598,7 +598,7 @@ Partial Class ctrGEN_Combustione
         Me.txtCENED2_AnnoCostruzione.Name = "txtCENED2_AnnoCostruzione"
         Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtCENED2_AnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCENED2_AnnoCostruzione.ValoreMaxValidazione = 0R
         Me.txtCENED2_AnnoCostruzione.ValoreMinValidazione = 0R
         'chk31
@@ -724,7 +724,7 @@ Partial Class ctrGEN_Combustione
         Me.txtKgn.Name = "txtKgn"
         Me.txtKgn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtKgn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtKgn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtKgn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtKgn.ValoreMaxValidazione = 0R
         Me.txtKgn.ValoreMinValidazione = 0R
         'txtP_gn_env
@@ -733,7 +733,7 @@ Partial Class ctrGEN_Combustione
         Me.txtP_gn_env.Name = "txtP_gn_env"
         Me.txtP_gn_env.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtP_gn_env.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtP_gn_env.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtP_gn_env.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtP_gn_env.ValoreMaxValidazione = 0R
         Me.txtP_gn_env.ValoreMinValidazione = 0R
         'Label216
@@ -781,7 +781,7 @@ Partial Class ctrGEN_Combustione
         Me.txtEtaS_Semp.Name = "txtEtaS_Semp"
         Me.txtEtaS_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtEtaS_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtEtaS_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtEtaS_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEtaS_Semp.ValoreMaxValidazione = 0R
         Me.txtEtaS_Semp.ValoreMinValidazione = 0R
         'PanelPnCasiPrioritaACS_SEMP
@@ -842,7 +842,7 @@ Partial Class ctrGEN_Combustione
         Me.txtWgn_Po_Semp.Name = "txtWgn_Po_Semp"
         Me.txtWgn_Po_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtWgn_Po_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtWgn_Po_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtWgn_Po_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWgn_Po_Semp.ValoreMaxValidazione = 0R
         Me.txtWgn_Po_Semp.ValoreMinValidazione = 0R
         'Label8
@@ -860,7 +860,7 @@ Partial Class ctrGEN_Combustione
         Me.txtWaux_Pn_Semp.Name = "txtWaux_Pn_Semp"
         Me.txtWaux_Pn_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtWaux_Pn_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtWaux_Pn_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtWaux_Pn_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWaux_Pn_Semp.ValoreMaxValidazione = 0R
         Me.txtWaux_Pn_Semp.ValoreMinValidazione = 0R
         'Label49
@@ -909,7 +909,7 @@ Partial Class ctrGEN_Combustione
         Me.txtEta30_Semp.Name = "txtEta30_Semp"
         Me.txtEta30_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtEta30_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtEta30_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtEta30_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEta30_Semp.ValoreMaxValidazione = 0R
         Me.txtEta30_Semp.ValoreMinValidazione = 0R
         'Label58
@@ -930,7 +930,7 @@ Partial Class ctrGEN_Combustione
         Me.txtEta100_Semp.Name = "txtEta100_Semp"
         Me.txtEta100_Semp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtEta100_Semp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtEta100_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtEta100_Semp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEta100_Semp.ValoreMaxValidazione = 0R
         Me.txtEta100_Semp.ValoreMinValidazione = 0R
         'Label59

@@ -123,10 +123,10 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
         ' These category tests must agree with the ones in RegistraGeneratore and
         ' VisualizzaGeneratore, otherwise a hidden panel's values would be saved or an empty one
         ' loaded.
-        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_BIOMASSA Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_CALDAIE Then
+        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             PanelBiomassaCaldaia.Visible = True
             PanelPDC.Visible = False
-        ElseIf istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_POMPE_DI_CALORE Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_PDC_ACQUA_ARIA Then
+        ElseIf istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
             PanelBiomassaCaldaia.Visible = False
             PanelPDC.Visible = True
         Else
@@ -140,10 +140,10 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
 
         ' These four intervention types alone show the "oggetto intervento" checkbox. The
         ' SuperBonusProgettista test below has the last word and hides it in every case.
-        If ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_SOSTITUZIONE _
-                Or ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_COMPLETA_RISTRUTTURAZIONE _
-                Or ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_PARZIALE_RISTRUTTURAZIONE _
-                Or ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_RIQUALIFICA_ENERGETICA Then
+        If ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore _
+                Or ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello _
+                Or ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello _
+                Or ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto Then
             PanelOggettointer.Visible = True
         Else
             PanelOggettointer.Visible = False
@@ -197,8 +197,8 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
 
         ' LatoEsterno and Emissione are stored as the item text, so renaming an item leaves
         ' earlier saved values unmatched when loading.
-        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_POMPE_DI_CALORE Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_PDC_ACQUA_ARIA Then istanzaGeneratore.LatoEsterno = cmbLatoEst.SelectedItem
-        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_BIOMASSA Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_CALDAIE Then
+        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then istanzaGeneratore.LatoEsterno = cmbLatoEst.SelectedItem
+        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             istanzaGeneratore.Emissione = cmbEmissione.SelectedItem
             istanzaGeneratore.PercUtilizzo = ListPercUtilizzo.Text
         End If
@@ -225,8 +225,8 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
 
             If Not ClGlobal.prog.SuperBonusProgettista Then istanzaGeneratoreRev.OggettoIntervento = Me.ChkOggetto.Checked
 
-            If istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_POMPE_DI_CALORE Or istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_PDC_ACQUA_ARIA Then istanzaGeneratoreRev.LatoEsterno = cmbLatoEst.SelectedItem
-            If istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_BIOMASSA Or istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_CALDAIE Then
+            If istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then istanzaGeneratoreRev.LatoEsterno = cmbLatoEst.SelectedItem
+            If istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Or istanzaGeneratoreRev.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                 istanzaGeneratoreRev.Emissione = cmbEmissione.SelectedItem
                 istanzaGeneratoreRev.PercUtilizzo = ListPercUtilizzo.Text
             End If
@@ -273,8 +273,8 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
 
         ChkOggetto.Checked = istanzaGeneratore.OggettoIntervento
 
-        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_POMPE_DI_CALORE Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_PDC_ACQUA_ARIA Then cmbLatoEst.SelectedItem = istanzaGeneratore.LatoEsterno
-        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_BIOMASSA Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GR_CALDAIE Then
+        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then cmbLatoEst.SelectedItem = istanzaGeneratore.LatoEsterno
+        If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Or istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
             cmbEmissione.SelectedItem = istanzaGeneratore.Emissione
             ListPercUtilizzo.Text = istanzaGeneratore.PercUtilizzo
         End If

@@ -224,7 +224,7 @@ Partial Class ctrGEN_Elettrico
         resources.ApplyResources(Me.txtWgnPo, "txtWgnPo")
         Me.txtWgnPo.Name = "txtWgnPo"
         Me.txtWgnPo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico
-        Me.txtWgnPo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UsaDecimaliDefault
+        Me.txtWgnPo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtWgnPo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWgnPo.ValoreMaxValidazione = 0R
         Me.txtWgnPo.ValoreMinValidazione = 0R
@@ -254,7 +254,7 @@ Partial Class ctrGEN_Elettrico
         resources.ApplyResources(Me.txtWauxPn, "txtWauxPn")
         Me.txtWauxPn.Name = "txtWauxPn"
         Me.txtWauxPn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico
-        Me.txtWauxPn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UsaDecimaliDefault
+        Me.txtWauxPn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtWauxPn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWauxPn.ValoreMaxValidazione = 0R
         Me.txtWauxPn.ValoreMinValidazione = 0R
@@ -340,7 +340,7 @@ Partial Class ctrGEN_Elettrico
         resources.ApplyResources(Me.txtCENED2_AnnoCostruzione, "txtCENED2_AnnoCostruzione")
         Me.txtCENED2_AnnoCostruzione.Name = "txtCENED2_AnnoCostruzione"
         Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico
-        Me.txtCENED2_AnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UsaDecimaliDefault
+        Me.txtCENED2_AnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCENED2_AnnoCostruzione.ValoreMaxValidazione = 0R
         Me.txtCENED2_AnnoCostruzione.ValoreMinValidazione = 0R
@@ -364,7 +364,7 @@ Partial Class ctrGEN_Elettrico
         resources.ApplyResources(Me.txtEtaGn, "txtEtaGn")
         Me.txtEtaGn.Name = "txtEtaGn"
         Me.txtEtaGn.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico
-        Me.txtEtaGn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UsaDecimaliDefault
+        Me.txtEtaGn.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtEtaGn.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEtaGn.ValoreMaxValidazione = 0R
         Me.txtEtaGn.ValoreMinValidazione = 0R

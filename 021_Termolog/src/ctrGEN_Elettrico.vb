@@ -27,8 +27,8 @@ Public Class ctrGEN_Elettrico
             ' once setup is done.
             dataListener.SospendiListener()
 
-            RibbonControl.initExpandable(Me.ExpandablePanelDati, True, False, True)
-            RibbonControl.initExpandable(Me.ExpandablePanelCircuiti, True, False, True)
+            Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelDati, True, False, True)
+            Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelCircuiti, True, False, True)
             Me.btnCircuitoAusiliarioGeneratore_GeneratoreAccumulo.Image = My.Resources.Resources.accumulo_16
             Me.btnCircuitoGeneratoreUTA.Image = My.Resources.Resources.uta_16
             Me.tipCombustibile.SetMsgTip(Programma.File_Tooltip, "000081_Generatori_Combustibili", Programma.Folder_ImmaginiHelp)
@@ -71,7 +71,7 @@ Public Class ctrGEN_Elettrico
         Me.cmbTipoGeneratore.Items.Clear()
         Me.cmbTipoGeneratore.Items.Add("Generatore elettrico generico (effetto Joule)")
 
-        If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ProduzioneACS Then
+        If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
             Me.cmbTipoGeneratore.Items.Add("Bollitore elettrico ad accumulo")
             Me.PanelTipoGeneratore.Enabled = True
         Else
@@ -251,7 +251,7 @@ Public Class ctrGEN_Elettrico
                 Me.PanelAccumulo.Visible = False
         End Select
 
-        Me.CaricaCombustibiliNellaCombo(E_QUALI_COMBUSTIBILI.SOLO_ELETTRICITA)
+        Me.CaricaCombustibiliNellaCombo(E_QUALI_COMBUSTIBILI.ENERGIA_ELETTRICA)
 
         SistemaPannelli()
     End Sub
@@ -284,7 +284,7 @@ Public Class ctrGEN_Elettrico
 
         Using frm As New frm_Combustibili(cmbTipoCombustibile.Text, Me.pProgettoCorrente)
             frm.ShowDialog()
-            Me.CaricaCombustibiliNellaCombo(E_QUALI_COMBUSTIBILI.SOLO_ELETTRICITA)
+            Me.CaricaCombustibiliNellaCombo(E_QUALI_COMBUSTIBILI.ENERGIA_ELETTRICA)
             ' Marked modified whatever the fuel dialog returned.
             Me.FlipModificato(True)
         End Using

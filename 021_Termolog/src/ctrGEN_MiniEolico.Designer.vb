@@ -94,7 +94,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_1.Name = "txtQEolico_1"
         Me.txtQEolico_1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_1.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_1.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_1.ValoreMinValidazione = 0.0R
         '
@@ -110,7 +110,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_2.Name = "txtQEolico_2"
         Me.txtQEolico_2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_2.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_2.ValoreMinValidazione = 0.0R
         '
@@ -126,7 +126,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_3.Name = "txtQEolico_3"
         Me.txtQEolico_3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_3.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_3.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_3.ValoreMinValidazione = 0.0R
         '
@@ -142,7 +142,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_4.Name = "txtQEolico_4"
         Me.txtQEolico_4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_4.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_4.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_4.ValoreMinValidazione = 0.0R
         '
@@ -158,7 +158,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_5.Name = "txtQEolico_5"
         Me.txtQEolico_5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_5.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_5.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_5.ValoreMinValidazione = 0.0R
         '
@@ -174,7 +174,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_6.Name = "txtQEolico_6"
         Me.txtQEolico_6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_6.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_6.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_6.ValoreMinValidazione = 0.0R
         '
@@ -190,7 +190,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_7.Name = "txtQEolico_7"
         Me.txtQEolico_7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_7.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_7.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_7.ValoreMinValidazione = 0.0R
         '
@@ -206,7 +206,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_8.Name = "txtQEolico_8"
         Me.txtQEolico_8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_8.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_8.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_8.ValoreMinValidazione = 0.0R
         '
@@ -222,7 +222,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_9.Name = "txtQEolico_9"
         Me.txtQEolico_9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_9.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_9.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_9.ValoreMinValidazione = 0.0R
         '
@@ -238,7 +238,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_10.Name = "txtQEolico_10"
         Me.txtQEolico_10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_10.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_10.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_10.ValoreMinValidazione = 0.0R
         '
@@ -248,7 +248,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_12.Name = "txtQEolico_12"
         Me.txtQEolico_12.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_12.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_12.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_12.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_12.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_12.ValoreMinValidazione = 0.0R
         '
@@ -264,7 +264,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtQEolico_11.Name = "txtQEolico_11"
         Me.txtQEolico_11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQEolico_11.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtQEolico_11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtQEolico_11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtQEolico_11.ValoreMaxValidazione = 0.0R
         Me.txtQEolico_11.ValoreMinValidazione = 0.0R
         '
@@ -358,7 +358,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtNomeGen.Name = "txtNomeGen"
         Me.txtNomeGen.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtNomeGen.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtNomeGen.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtNomeGen.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtNomeGen.ValoreMaxValidazione = 0.0R
         Me.txtNomeGen.ValoreMinValidazione = 0.0R
         '
@@ -474,7 +474,7 @@ Partial Class ctrGEN_MiniEolico
         Me.txtPot.Name = "txtPot"
         Me.txtPot.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPot.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtPot.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Any
+        Me.txtPot.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Qualsiasi
         Me.txtPot.ValoreMaxValidazione = 0.0R
         Me.txtPot.ValoreMinValidazione = 0.0R
         '

@@ -265,7 +265,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtfpnren.Name = "txtfpnren"
         Me.txtfpnren.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtfpnren.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtfpnren.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtfpnren.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtfpnren.ValoreMaxValidazione = 0R
         Me.txtfpnren.ValoreMinValidazione = 0R
         '
@@ -281,7 +281,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtfpren.Name = "txtfpren"
         Me.txtfpren.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtfpren.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtfpren.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtfpren.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtfpren.ValoreMaxValidazione = 0R
         Me.txtfpren.ValoreMinValidazione = 0R
         '
@@ -322,7 +322,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtkss.Name = "txtkss"
         Me.txtkss.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtkss.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtkss.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtkss.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtkss.ValoreMaxValidazione = 0R
         Me.txtkss.ValoreMinValidazione = 0R
         '
@@ -333,7 +333,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtPLss_env.Name = "txtPLss_env"
         Me.txtPLss_env.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtPLss_env.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtPLss_env.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtPLss_env.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPLss_env.ValoreMaxValidazione = 0R
         Me.txtPLss_env.ValoreMinValidazione = 0R
         '
@@ -435,7 +435,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtTetaAssAwg.Name = "txtTetaAssAwg"
         Me.txtTetaAssAwg.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTetaAssAwg.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtTetaAssAwg.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtTetaAssAwg.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTetaAssAwg.ValoreMaxValidazione = 0R
         Me.txtTetaAssAwg.ValoreMinValidazione = 0R
         '
@@ -451,7 +451,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtTetass.Name = "txtTetass"
         Me.txtTetass.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTetass.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtTetass.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtTetass.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTetass.ValoreMaxValidazione = 0R
         Me.txtTetass.ValoreMinValidazione = 0R
         '
@@ -482,7 +482,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtkssenv.Name = "txtkssenv"
         Me.txtkssenv.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtkssenv.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtkssenv.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtkssenv.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtkssenv.ValoreMaxValidazione = 0R
         Me.txtkssenv.ValoreMinValidazione = 0R
         '
@@ -569,7 +569,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtCENED2_AnnoCostruzione.Name = "txtCENED2_AnnoCostruzione"
         Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCENED2_AnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCENED2_AnnoCostruzione.ValoreMaxValidazione = 0R
         Me.txtCENED2_AnnoCostruzione.ValoreMinValidazione = 0R
         '
@@ -646,7 +646,7 @@ Partial Class ctrGEN_Teleriscaldamento
         Me.txtKem.NumeroDecimali = 5
         Me.txtKem.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtKem.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtKem.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.ValoreNumerico
+        Me.txtKem.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtKem.ValoreMaxValidazione = 0R
         Me.txtKem.ValoreMinValidazione = 0R
         '

@@ -156,7 +156,7 @@ Public Class ctrGEN_Teleriscaldamento
 
         'Riempio le combo
         CaricaCombo()
-        Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.sola_famiglia_RTE)
+        Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.TELERISCALDAMENTO)
 
         Mostra()
 
@@ -271,7 +271,7 @@ Public Class ctrGEN_Teleriscaldamento
             cmbTMedia.SelectedIndex = .tiporete
 
             ' For an outdoor substation the field shows the text "T est." instead of a number.
-            If .UbicazioneSottostazione = Archivi.clTeleriscaldamento.E_UbicazioneSottostazione.ALL_ESTERNO = True Then
+            If .UbicazioneSottostazione = Archivi.clTeleriscaldamento.E_UbicazioneSottostazione.Esterno = True Then
                 txtTetass.Text = "T est."
             Else
                 txtTetass.Value = .Theta_a_ss
@@ -455,6 +455,15 @@ Public Class ctrGEN_Teleriscaldamento
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The circuit dialog works on the generator as saved: changes still pending in the panel are
+    ''' registered first. True when they could not be registered, so the dialog is not opened.
+    ''' </summary>
+    Private Function NeedRegistraValueButton(ByVal pannello As ctrGEN_Teleriscaldamento) As Boolean
+        If Not pannello.Modificato Then Return False
+        Return Not pannello.Registra()
+    End Function
+
     Private Sub btnCircuitoGeneratoreUTA_Click(sender As Object, e As EventArgs) Handles btnCircuitoGeneratoreUTA.Click
         On Error Resume Next
         If NeedRegistraValueButton(Me) Then Exit Sub
@@ -474,7 +483,7 @@ Public Class ctrGEN_Teleriscaldamento
             form.ShowDialog()
             ' The combo is reloaded because the dialog may change the fuel list. The previous text
             ' is then restored, and the control is marked modified even if nothing changed.
-            Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.sola_famiglia_RTE)
+            Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.TELERISCALDAMENTO)
         End Using
         cmbTipoCombustibile.Text = Selezionato
         FlipModificato(True)

@@ -435,7 +435,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTCutOffmax.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTCutOffmax, "txtTCutOffmax")
         Me.txtTCutOffmax.Name = "txtTCutOffmax"
-        Me.txtTCutOffmax.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTCutOffmax.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTCutOffmax.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTCutOffmax.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTCutOffmax.ValoreMaxValidazione = 0.0R
@@ -475,7 +475,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTCutOffmin.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTCutOffmin, "txtTCutOffmin")
         Me.txtTCutOffmin.Name = "txtTCutOffmin"
-        Me.txtTCutOffmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTCutOffmin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTCutOffmin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTCutOffmin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTCutOffmin.ValoreMaxValidazione = 0.0R
@@ -506,7 +506,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTMin.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTMin, "txtTMin")
         Me.txtTMin.Name = "txtTMin"
-        Me.txtTMin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTMin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTMin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTMin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTMin.ValoreMaxValidazione = 0.0R
@@ -655,7 +655,7 @@ Partial Class ctrPompaDiCalore
         Me.txtCc.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCc, "txtCc")
         Me.txtCc.Name = "txtCc"
-        Me.txtCc.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtCc.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCc.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtCc.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtCc, resources.GetString("txtCc.ToolTip"))
@@ -794,7 +794,7 @@ Partial Class ctrPompaDiCalore
         Me.txtCENED2_AnnoCostruzione.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCENED2_AnnoCostruzione, "txtCENED2_AnnoCostruzione")
         Me.txtCENED2_AnnoCostruzione.Name = "txtCENED2_AnnoCostruzione"
-        Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtCENED2_AnnoCostruzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCENED2_AnnoCostruzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtCENED2_AnnoCostruzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCENED2_AnnoCostruzione.ValoreMaxValidazione = 0.0R
@@ -1030,7 +1030,7 @@ Partial Class ctrPompaDiCalore
         Me.txtAef.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtAef, "txtAef")
         Me.txtAef.Name = "txtAef"
-        Me.txtAef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtAef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtAef.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtAef.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtAef, resources.GetString("txtAef.ToolTip"))
@@ -1042,7 +1042,7 @@ Partial Class ctrPompaDiCalore
         Me.txtCOPRiscsempl.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCOPRiscsempl, "txtCOPRiscsempl")
         Me.txtCOPRiscsempl.Name = "txtCOPRiscsempl"
-        Me.txtCOPRiscsempl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtCOPRiscsempl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCOPRiscsempl.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtCOPRiscsempl.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCOPRiscsempl.ValoreMaxValidazione = 0.0R
@@ -1053,7 +1053,7 @@ Partial Class ctrPompaDiCalore
         Me.txtPsempl.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtPsempl, "txtPsempl")
         Me.txtPsempl.Name = "txtPsempl"
-        Me.txtPsempl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtPsempl.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtPsempl.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtPsempl.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPsempl.ValoreMaxValidazione = 0.0R
@@ -1222,7 +1222,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda11.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda11, "txtTProgettoSorgenteFredda11")
         Me.txtTProgettoSorgenteFredda11.Name = "txtTProgettoSorgenteFredda11"
-        Me.txtTProgettoSorgenteFredda11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda11.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda11.ValoreMaxValidazione = 0.0R
@@ -1233,7 +1233,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda10.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda10, "txtTProgettoSorgenteFredda10")
         Me.txtTProgettoSorgenteFredda10.Name = "txtTProgettoSorgenteFredda10"
-        Me.txtTProgettoSorgenteFredda10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda10.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda10.ValoreMaxValidazione = 0.0R
@@ -1244,7 +1244,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda9.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda9, "txtTProgettoSorgenteFredda9")
         Me.txtTProgettoSorgenteFredda9.Name = "txtTProgettoSorgenteFredda9"
-        Me.txtTProgettoSorgenteFredda9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda9.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda9.ValoreMaxValidazione = 0.0R
@@ -1255,7 +1255,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda8.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda8, "txtTProgettoSorgenteFredda8")
         Me.txtTProgettoSorgenteFredda8.Name = "txtTProgettoSorgenteFredda8"
-        Me.txtTProgettoSorgenteFredda8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda8.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda8.ValoreMaxValidazione = 0.0R
@@ -1266,7 +1266,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda7.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda7, "txtTProgettoSorgenteFredda7")
         Me.txtTProgettoSorgenteFredda7.Name = "txtTProgettoSorgenteFredda7"
-        Me.txtTProgettoSorgenteFredda7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda7.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda7.ValoreMaxValidazione = 0.0R
@@ -1277,7 +1277,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda6.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda6, "txtTProgettoSorgenteFredda6")
         Me.txtTProgettoSorgenteFredda6.Name = "txtTProgettoSorgenteFredda6"
-        Me.txtTProgettoSorgenteFredda6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda6.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda6.ValoreMaxValidazione = 0.0R
@@ -1288,7 +1288,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda5.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda5, "txtTProgettoSorgenteFredda5")
         Me.txtTProgettoSorgenteFredda5.Name = "txtTProgettoSorgenteFredda5"
-        Me.txtTProgettoSorgenteFredda5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda5.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda5.ValoreMaxValidazione = 0.0R
@@ -1299,7 +1299,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda4.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda4, "txtTProgettoSorgenteFredda4")
         Me.txtTProgettoSorgenteFredda4.Name = "txtTProgettoSorgenteFredda4"
-        Me.txtTProgettoSorgenteFredda4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda4.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda4.ValoreMaxValidazione = 0.0R
@@ -1310,7 +1310,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda3.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda3, "txtTProgettoSorgenteFredda3")
         Me.txtTProgettoSorgenteFredda3.Name = "txtTProgettoSorgenteFredda3"
-        Me.txtTProgettoSorgenteFredda3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda3.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda3.ValoreMaxValidazione = 0.0R
@@ -1326,7 +1326,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda0.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda0, "txtTProgettoSorgenteFredda0")
         Me.txtTProgettoSorgenteFredda0.Name = "txtTProgettoSorgenteFredda0"
-        Me.txtTProgettoSorgenteFredda0.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda0.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda0.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda0.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda0.ValoreMaxValidazione = 0.0R
@@ -1337,7 +1337,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda1.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda1, "txtTProgettoSorgenteFredda1")
         Me.txtTProgettoSorgenteFredda1.Name = "txtTProgettoSorgenteFredda1"
-        Me.txtTProgettoSorgenteFredda1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda1.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda1.ValoreMaxValidazione = 0.0R
@@ -1348,7 +1348,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTProgettoSorgenteFredda2.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTProgettoSorgenteFredda2, "txtTProgettoSorgenteFredda2")
         Me.txtTProgettoSorgenteFredda2.Name = "txtTProgettoSorgenteFredda2"
-        Me.txtTProgettoSorgenteFredda2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTProgettoSorgenteFredda2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTProgettoSorgenteFredda2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTProgettoSorgenteFredda2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgettoSorgenteFredda2.ValoreMaxValidazione = 0.0R
@@ -1393,7 +1393,7 @@ Partial Class ctrPompaDiCalore
         Me.txtPercentualeRecuperabile.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtPercentualeRecuperabile, "txtPercentualeRecuperabile")
         Me.txtPercentualeRecuperabile.Name = "txtPercentualeRecuperabile"
-        Me.txtPercentualeRecuperabile.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtPercentualeRecuperabile.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtPercentualeRecuperabile.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtPercentualeRecuperabile.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPercentualeRecuperabile.ValoreMaxValidazione = 0.0R
@@ -1446,7 +1446,7 @@ Partial Class ctrPompaDiCalore
         Me.txtCaricoMinimoMod.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtCaricoMinimoMod, "txtCaricoMinimoMod")
         Me.txtCaricoMinimoMod.Name = "txtCaricoMinimoMod"
-        Me.txtCaricoMinimoMod.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtCaricoMinimoMod.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCaricoMinimoMod.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtCaricoMinimoMod.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCaricoMinimoMod.ValoreMaxValidazione = 0.0R
@@ -1552,7 +1552,7 @@ Partial Class ctrPompaDiCalore
         Me.txtQuota.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtQuota, "txtQuota")
         Me.txtQuota.Name = "txtQuota"
-        Me.txtQuota.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtQuota.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQuota.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtQuota.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtQuota.ValoreMaxValidazione = 0.0R
@@ -1611,7 +1611,7 @@ Partial Class ctrPompaDiCalore
         Me.txtTGen.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTGen, "txtTGen")
         Me.txtTGen.Name = "txtTGen"
-        Me.txtTGen.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtTGen.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtTGen.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtTGen.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTGen.ValoreMaxValidazione = 0.0R
@@ -1997,7 +1997,7 @@ Partial Class ctrPompaDiCalore
         Me.txtWAux.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtWAux, "txtWAux")
         Me.txtWAux.Name = "txtWAux"
-        Me.txtWAux.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtWAux.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtWAux.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtWAux.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWAux.ValoreMaxValidazione = 0.0R
@@ -2665,7 +2665,7 @@ Partial Class ctrPompaDiCalore
         Me.txtCdRaff.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCdRaff, "txtCdRaff")
         Me.txtCdRaff.Name = "txtCdRaff"
-        Me.txtCdRaff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Default
+        Me.txtCdRaff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCdRaff.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Default
         Me.txtCdRaff.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCdRaff.ValoreMaxValidazione = 0.0R

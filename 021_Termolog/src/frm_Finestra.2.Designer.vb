@@ -877,7 +877,7 @@ Partial Class frm_Finestra
         Me.txtCostoSchermatura.Name = "txtCostoSchermatura"
         Me.txtCostoSchermatura.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCostoSchermatura.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtCostoSchermatura.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerico
+        Me.txtCostoSchermatura.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtCostoSchermatura.ValoreMaxValidazione = 0.0R
         Me.txtCostoSchermatura.ValoreMinValidazione = 0.0R
         '
@@ -928,7 +928,7 @@ Partial Class frm_Finestra
         Me.txtCostoIVA.Name = "txtCostoIVA"
         Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerico
+        Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtCostoIVA.ValoreMaxValidazione = 0.0R
         Me.txtCostoIVA.ValoreMinValidazione = 0.0R
         '
@@ -955,7 +955,7 @@ Partial Class frm_Finestra
         Me.txtCostoNonMite.Name = "txtCostoNonMite"
         Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerico
+        Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtCostoNonMite.ValoreMaxValidazione = 0.0R
         Me.txtCostoNonMite.ValoreMinValidazione = 0.0R
         '
@@ -982,7 +982,7 @@ Partial Class frm_Finestra
         Me.txtCostoMite.Name = "txtCostoMite"
         Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Normale
-        Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumerico
+        Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtCostoMite.ValoreMaxValidazione = 0.0R
         Me.txtCostoMite.ValoreMinValidazione = 0.0R
         '

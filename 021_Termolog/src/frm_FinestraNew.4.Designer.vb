@@ -706,10 +706,10 @@ Partial Class frm_FinestraNew
         Me.txtRiciclabile.Location = New System.Drawing.Point(111, 206)
         Me.txtRiciclabile.Name = "txtRiciclabile"
         Me.txtRiciclabile.Size = New System.Drawing.Size(50, 25)
-        Me.txtRiciclabile.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Integer
+        Me.txtRiciclabile.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtRiciclabile.TabIndex = 82
         Me.txtRiciclabile.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ByExcess
-        Me.txtRiciclabile.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Number
+        Me.txtRiciclabile.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtRiciclabile.ValoreMaxValidazione = 0.0R
         Me.txtRiciclabile.ValoreMinValidazione = 0.0R
         '
@@ -765,10 +765,10 @@ Partial Class frm_FinestraNew
         Me.txtRiciclo.Location = New System.Drawing.Point(111, 173)
         Me.txtRiciclo.Name = "txtRiciclo"
         Me.txtRiciclo.Size = New System.Drawing.Size(50, 25)
-        Me.txtRiciclo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Integer
+        Me.txtRiciclo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtRiciclo.TabIndex = 79
         Me.txtRiciclo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ByExcess
-        Me.txtRiciclo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Number
+        Me.txtRiciclo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtRiciclo.ValoreMaxValidazione = 0.0R
         Me.txtRiciclo.ValoreMinValidazione = 0.0R
         '
@@ -1028,10 +1028,10 @@ Partial Class frm_FinestraNew
         Me.txtCostoSchermatura.Location = New System.Drawing.Point(289, 125)
         Me.txtCostoSchermatura.Name = "txtCostoSchermatura"
         Me.txtCostoSchermatura.Size = New System.Drawing.Size(80, 25)
-        Me.txtCostoSchermatura.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Integer
+        Me.txtCostoSchermatura.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtCostoSchermatura.TabIndex = 16
         Me.txtCostoSchermatura.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ByExcess
-        Me.txtCostoSchermatura.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Number
+        Me.txtCostoSchermatura.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoSchermatura.ValoreMaxValidazione = 0.0R
         Me.txtCostoSchermatura.ValoreMinValidazione = 0.0R
         '
