@@ -48,7 +48,7 @@ Partial Public Class frmInserisciStruttura
 
         ' This direction is refused whenever a zone is selected, which the check above has already
         ' required.
-        If VERSO_DaStringaAEnum(cmbVerso.Text) = E_VERSO.VERSO_puntaID And pIdZona > 0 Then
+        If VERSO_DaStringaAEnum(cmbVerso.Text) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO And pIdZona > 0 Then
             MsgBox(My.Resources.Resources.Il_verso_di_dispersione_selezi0, MsgBoxStyle.Information, "TERMOLOG")
             cmbZona.Focus()
             Exit Sub
@@ -68,7 +68,7 @@ Partial Public Class frmInserisciStruttura
             If txtAreaSingola.TextBox.ReadOnly = False And txtAreaSingola.Visible = True Then
                 If txtAreaSingola.TextBox.Value <= 0 Then
                     'la complessità di simulazione porta a bloccare anche il caso in cui non esista una parte trasparente
-                    If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PontiEsterni Then
+                    If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PONTE Then
                         MsgBox(My.Resources.Resources.E_necessario_digitare_la_lungh, MsgBoxStyle.Information, "TERMOLOG")
 
                     Else
@@ -187,7 +187,7 @@ Partial Public Class frmInserisciStruttura
         ' The list is rebuilt from the grid on every OK, so a second click does not add the same
         ' bridge twice.
         ListaStrutAssociate.Clear()
-        If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PontiEsterni And p_disp_di_ZNR_generica = False And TabControl1.TabPages.Contains(TabPageAssociazioni) Then
+        If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PONTE And p_disp_di_ZNR_generica = False And TabControl1.TabPages.Contains(TabPageAssociazioni) Then
             Dim K As Integer
             Dim i As Integer
 
@@ -226,12 +226,12 @@ Partial Public Class frmInserisciStruttura
 
         On Error Resume Next
         Select Case strutturaAttuale.Tipo
-            Case E_TIPO_STRUTTURA.PontiEsterni
+            Case E_TIPO_STRUTTURA.PONTE
                 ' A thermal bridge has no tilt, so beta is fixed at 0 and its panel is locked.
                 PanelBeta.Enabled = False
                 txtbeta.Text = 0
             Case Else
-                txtbeta.Text = Edificio.clDispersione_11300.From_Struttura_To_Beta_Default(progettoCorrente, strutturaAttuale.Tipo, strutturaAttuale.id)
+                txtbeta.Text = Archivi.Edificio.clDispersione_11300.From_Struttura_To_Beta_Default(progettoCorrente, strutturaAttuale.Tipo, strutturaAttuale.id)
         End Select
 
     End Sub
@@ -245,12 +245,12 @@ Partial Public Class frmInserisciStruttura
         If progettoCorrente.HO_CalcoloProgetto_Estivo Then
 
             Select Case strutturaAttuale.Tipo
-                Case E_TIPO_STRUTTURA.ParetiOpache
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     Select Case strutturaAttuale.TipoOpaca
 
-                        Case E_TIPO_OPACA.Tetto
+                        Case E_TIPO_OPACA.E_COPERTURA
                             Show_combo_tetto = True
-                        Case E_TIPO_OPACA.ParetePerimetrale_TettoPiano
+                        Case E_TIPO_OPACA.E_COPERTURA
                             Show_combo_tetto = True
                         Case E_TIPO_OPACA.Soffitto
                             Show_combo_tetto = True
@@ -271,8 +271,8 @@ Partial Public Class frmInserisciStruttura
         GroupBoxPonte.Enabled = False
         GroupBoxMaggiorazionePT.Enabled = False
         GroupBoxPavimento_btrg.Enabled = False
-        If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PontiEsterni Then
-            If VERSO_DaStringaAEnum(Me.cmbVerso.Text) <> E_VERSO.VERSO_Orizzontale Then
+        If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PONTE Then
+            If VERSO_DaStringaAEnum(Me.cmbVerso.Text) <> E_VERSO.ORIZZONTALE Then
                 If p_disp_di_ZNR_generica = False Then
                     GroupBoxPonte.Enabled = True
                 End If
@@ -287,9 +287,9 @@ Partial Public Class frmInserisciStruttura
             If progettoCorrente.boolAnalitico_PontiTermici = False Then
                 ' And binds tighter than Or, so this reads as (opaque perimeter wall) or
                 ' (precalculated finite-height non-adjacent wall).
-                If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiOpache And strutturaAttuale.TipoOpaca = E_TIPO_OPACA.ParetePerimetrale Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiPrecalcolate And strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.parete_di_altezza_finita_non_attigua Then
+                If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA And strutturaAttuale.TipoOpaca = E_TIPO_OPACA.E_PARETE Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA And strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.E_PARETE Then
                     If Not (Me.cmbVerso.Text.ToLower() = "terreno") Then
-                        If VERSO_DaStringaAEnum(Me.cmbVerso.Text) <> E_VERSO.VERSO_Orizzontale Then
+                        If VERSO_DaStringaAEnum(Me.cmbVerso.Text) <> E_VERSO.ORIZZONTALE Then
                             GroupBoxMaggiorazionePT.Enabled = True
                         Else
                             GroupBoxMaggiorazionePT.Enabled = False
@@ -306,10 +306,10 @@ Partial Public Class frmInserisciStruttura
             If progettoCorrente.boolAnalitico_StruttureVersoTerreno = False Then
                 ' And binds tighter than Or. Each "Tipo And subtype" pair is one case, and any of
                 ' them qualifies.
-                If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiOpache And (strutturaAttuale.TipoOpaca = E_TIPO_OPACA.ParetePerimetrale Or strutturaAttuale.TipoOpaca = E_TIPO_OPACA.Tetto Or strutturaAttuale.TipoOpaca = E_TIPO_OPACA.Soffitto) Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiPrecalcolate And (strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.parete_di_altezza_finita_non_attigua Or strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.seminterrato_parete) Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiOpache And strutturaAttuale.TipoOpaca = E_TIPO_OPACA.ParetePerimetrale_TettoPiano Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiPrecalcolate And strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.pannello_prefabbricato_da_interna Or
-                 strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiPrecalcolate And strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.controterra_su_vespaio Then
+                If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA And (strutturaAttuale.TipoOpaca = E_TIPO_OPACA.E_PARETE Or strutturaAttuale.TipoOpaca = E_TIPO_OPACA.E_COPERTURA Or strutturaAttuale.TipoOpaca = E_TIPO_OPACA.Soffitto) Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA And (strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.E_PARETE Or strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.E_PARETE) Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA And strutturaAttuale.TipoOpaca = E_TIPO_OPACA.E_COPERTURA Or strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA And strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.E_PARETE Or
+                 strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA And strutturaAttuale.TipoPrecalcolata = E_TIPO_PRECALCOLATA.E_PAVIMENTO Then
                     If Me.cmbVerso.Text.ToLower() = "terreno" Then
-                        If VERSO_DaStringaAEnum(Me.cmbVerso.Text) <> E_VERSO.VERSO_Orizzontale Then
+                        If VERSO_DaStringaAEnum(Me.cmbVerso.Text) <> E_VERSO.ORIZZONTALE Then
                             GroupBoxPavimento_btrg.Enabled = True
                         Else
                             GroupBoxPavimento_btrg.Enabled = False
@@ -419,17 +419,17 @@ Partial Public Class frmInserisciStruttura
         On Error Resume Next
         Select Case strutturaAttuale.Tipo
 
-            Case E_TIPO_STRUTTURA.ParetiPrecalcolate
+            Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Me.Text = "Struttura precalcolata"
                 Me.optArea.Checked = True
                 Me.optArea.Enabled = True
                 Me.optDimensioni.Enabled = True
-            Case E_TIPO_STRUTTURA.ParetiOpache, E_TIPO_STRUTTURA.Verande
+            Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Me.Text = "Struttura opaca"
                 Me.optArea.Checked = True
                 Me.optArea.Enabled = True
                 Me.optDimensioni.Enabled = True
-            Case E_TIPO_STRUTTURA.PontiEsterni
+            Case E_TIPO_STRUTTURA.PONTE
                 ' For a bridge the area fields hold a length in metres, and only the single-value
                 ' mode is allowed.
                 Me.Text = "Ponte termico"
@@ -442,13 +442,13 @@ Partial Public Class frmInserisciStruttura
                 Me.lblUMArea.Text = "m"
                 Me.lblUMAreaTotale.Text = "m"
                 Me.txtAreaNetta.TextBox.ReadOnly = True
-            Case E_TIPO_STRUTTURA.ParetiVersoTerreno
+            Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 Me.Text = "Struttura verso terreno"
                 Me.optArea.Enabled = False
                 Me.optDimensioni.Enabled = False
                 Me.optArea.Checked = True
                 Me.PanelDimensioni.Visible = False
-            Case E_TIPO_STRUTTURA.Finestre
+            Case E_TIPO_STRUTTURA.FINESTRA
                 ' A window's dimensions are read-only here and area entry is disabled, so only the
                 ' dimension mode applies.
                 Me.Text = "Finestra"
@@ -470,9 +470,9 @@ Partial Public Class frmInserisciStruttura
     Private Sub ApportiSolari_PreparaSchermo()
 
         On Error Resume Next
-        If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiOpache Or
-                                 strutturaAttuale.Tipo = E_TIPO_STRUTTURA.Verande Or
-                                 strutturaAttuale.Tipo = E_TIPO_STRUTTURA.ParetiPrecalcolate Then
+        If strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA Or
+                                 strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA Or
+                                 strutturaAttuale.Tipo = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
             ' Structures facing the ground have no solar screen, so the combo is hidden.
             If Me.cmbVerso.Text.ToLower() = "terreno" Then
                 Me.lblSchermo.Visible = False
@@ -523,7 +523,7 @@ Partial Public Class frmInserisciStruttura
 
         Call RiempiComboSchermatura_Opaca(Me.cmbSchermo_11300)
 
-        Call Edificio.clDispersione_11300.CaricaCombo_Tetto(cmbTetto)
+        Call Archivi.Edificio.clDispersione_11300.CaricaCombo_Tetto(cmbTetto)
 
 
     End Sub

@@ -170,7 +170,7 @@ Partial Public Class frmInserisciStruttura
         On Error Resume Next
         ' Only a ground floor gets a paired opaque structure. The candidates must share the
         ' current zone and room, and the list is rebuilt on every call.
-        If strutturaAttuale.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PavimentoTerreno Then
+        If strutturaAttuale.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
             'In ogni caso pulisco l'elenco
             cmbStrutturaOpaca.Items.Clear()
             If ListStruttureOpache.Count > 0 Then
@@ -426,12 +426,12 @@ Partial Public Class frmInserisciStruttura
                         .Nodes.Item(1).Nodes.Add(NodoDaAggiungere)
                         tipoAggetto_iesimo = 2
 
-                    Case clAggetto.e_TIPOAGGETTO.Aggetto_verticale_Dx
+                    Case clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
 
                         .Nodes.Item(3).Nodes.Add(NodoDaAggiungere)
 
                         tipoAggetto_iesimo = 3
-                    Case clAggetto.e_TIPOAGGETTO.Aggetto_verticale_Sx
+                    Case clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                         .Nodes.Item(2).Nodes.Add(NodoDaAggiungere)
 
                         tipoAggetto_iesimo = 3
@@ -482,6 +482,60 @@ Partial Public Class frmInserisciStruttura
 
     End Sub
 
+    ''' <summary>
+    ''' A new overhang of the kind of the branch selected in the tree (0 obstructions, 1 horizontal, 2 left
+    ''' vertical, 3 right vertical; an obstruction when nothing is selected), edited in frm_Aggetto and
+    ''' written to the relation database on OK, as the main window's Aggetto_Nuovo does. The tree is then
+    ''' reloaded with the new overhang selected.
+    ''' </summary>
+    Private Sub Aggetto_Nuovo()
+        On Error Resume Next
+        If Programma.VersioneDEMO Then
+            Programma.MessaggioDEMO("")
+            Exit Sub
+        End If
+        Dim ramo As Integer = 0
+        If trvAlbero.SelectedNode IsNot Nothing Then
+            ramo = If(trvAlbero.SelectedNode.Parent Is Nothing, trvAlbero.SelectedNode, trvAlbero.SelectedNode.Parent).Index
+        End If
+        Dim nuovo As New clAggetto
+        Select Case ramo
+            Case 1 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
+            Case 2 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
+            Case 3 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
+            Case Else : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
+        End Select
+        Using frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(folderTemp), nuovo)
+            If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
+                frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp))
+                ' MostraArchivioAggetti groups the kinds as 1 obstruction, 2 horizontal, 3 vertical.
+                MostraArchivioAggetti(frmX.Aggetto.descrizione, CShort(Math.Min(ramo + 1, 3)))
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Edits the overhang selected in the tree (its node Name holds the archive Id) in frm_Aggetto and
+    ''' writes it back on OK, as the main window's Aggetto_Modifica does; the tree is then reloaded.
+    ''' </summary>
+    Private Sub ModificaAggetto()
+        On Error Resume Next
+        ' Root category nodes have no parent: only a single overhang can be edited.
+        If trvAlbero.SelectedNode Is Nothing OrElse trvAlbero.SelectedNode.Parent Is Nothing Then
+            MsgBox(My.Resources.Seleziona_un_aggetto_prima_di_, MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim ramo As Integer = trvAlbero.SelectedNode.Parent.Index
+        Dim esistente As New clAggetto
+        esistente.readFromDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp), CInt(trvAlbero.SelectedNode.Name))
+        Using frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(folderTemp), esistente)
+            If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
+                frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp))
+                MostraArchivioAggetti(frmX.Aggetto.descrizione, CShort(Math.Min(ramo + 1, 3)))
+            End If
+        End Using
+    End Sub
+
     Private Sub Aggetto_Elimina()
 
         On Error Resume Next
@@ -529,7 +583,7 @@ Partial Public Class frmInserisciStruttura
 
         Select Case GridApporti(rigaApporti, 4).CellValue
 
-            Case clApportoSolare.e_TIPOAPPORTO.OstruzioneEsternaSxDx, clApportoSolare.e_TIPOAPPORTO.Aggetto_orizzontale_Dxrsx
+            Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, clApportoSolare.e_TIPOAPPORTO.OstruzioneEsternaPV
                 df.OstruzioneEsterna_Angolo = GridApporti(rigaApporti, 5).CellValue
                 df.OstruzioneEsterna_d = GridApporti(rigaApporti, 6).CellValue
                 df.OstruzioneEsterna_h = GridApporti(rigaApporti, 7).CellValue
@@ -541,7 +595,7 @@ Partial Public Class frmInserisciStruttura
                 df.AggettoOrizzontale_b = GridApporti(rigaApporti, 6).CellValue
                 df.AggettoOrizzontale_H = GridApporti(rigaApporti, 7).CellValue
 
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetto_verticale_sx, clApportoSolare.e_TIPOAPPORTO.Aggetto_verticale_Dx
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                 df.AggettoVerticale_B = GridApporti(rigaApporti, 5).CellValue
                 df.AggettoVerticale_c = GridApporti(rigaApporti, 6).CellValue
                 df.AggettoVerticale_d = GridApporti(rigaApporti, 7).CellValue
@@ -669,18 +723,18 @@ Partial Public Class frmInserisciStruttura
             GridApporti.Item(rowadd, 3).CellValue = aggetto.Id
             Select Case aggetto.tipoAggetto
                 Case (clAggetto.e_TIPOAGGETTO.Ostruzione_esterna)
-                    GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.OstruzioneEsternaSxDx
+                    GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                 Case (clAggetto.e_TIPOAGGETTO.Aggetto_orizzontale)
                     GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.Aggetto_orizzontale
-                Case (clAggetto.e_TIPOAGGETTO.Aggetto_verticale_Sx)
-                    GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.Aggetto_verticale_sx
-                Case (clAggetto.e_TIPOAGGETTO.Aggetto_verticale_Dx)
-                    GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.Aggetto_verticale_Dx
+                Case (clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO)
+                    GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
+                Case (clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO)
+                    GridApporti.Item(rowadd, 4).CellValue = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
             End Select
 
             Select Case aggetto.tipoAggetto
 
-                Case clAggetto.e_TIPOAGGETTO.Ostruzione_esterna, clAggetto.e_TIPOAGGETTO.Ostruzione_esternaSxDx
+                Case clAggetto.e_TIPOAGGETTO.Ostruzione_esterna, clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                     GridApporti.Item(rowadd, 5).CellValue = aggetto.OstruzioneEsterna_Angolo
                     GridApporti.Item(rowadd, 6).CellValue = aggetto.OstruzioneEsterna_d
                     GridApporti.Item(rowadd, 7).CellValue = aggetto.OstruzioneEsterna_h
@@ -704,7 +758,7 @@ Partial Public Class frmInserisciStruttura
                     GridApporti.Item(rowadd, 14).CellValue = aggetto.Prefisso & "=" & aggetto.Angolo.ToString("N0") & "°"
 
 
-                Case clAggetto.e_TIPOAGGETTO.Aggetto_verticale_Sx, clAggetto.e_TIPOAGGETTO.Aggetto_verticale_Dx
+                Case clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO, clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
 
                     GridApporti.Item(rowadd, 5).CellValue = aggetto.AggettoVerticale_B
                     GridApporti.Item(rowadd, 6).CellValue = aggetto.AggettoVerticale_c

@@ -220,7 +220,7 @@ Partial Public Class frmInserisciStruttura
         On Error Resume Next
         Dim vVietato As Boolean = False
         Select Case strutturaAttuale_Tipo
-            Case E_TIPO_STRUTTURA.PONTE_TERMICO, clProprietaProgetto.E_TIPO_STRUTTURA.Pavimento_su_terreno
+            Case E_TIPO_STRUTTURA.PONTE_TERMICO, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 vVietato = True
             Case Else
                 If p_disp_di_EdificioConfinanteRiscaldato = True Then
@@ -245,13 +245,13 @@ Partial Public Class frmInserisciStruttura
                         Select Case vVersoEnum
                             Case ClGlobal.E_VERSO.est
                                 vVietato = True
-                            Case ClGlobal.E_VERSO.nord_est
+                            Case ClGlobal.E_VERSO.TERRENO
                                 vVietato = True
-                            Case ClGlobal.E_VERSO.nord_ovest
+                            Case ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                                 vVietato = True
                             Case ClGlobal.E_VERSO.ovest
                                 vVietato = True
-                            Case ClGlobal.E_VERSO.sud_est
+                            Case ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA
                                 vVietato = True
                         End Select
                     End If
@@ -381,12 +381,12 @@ Partial Public Class frmInserisciStruttura
         On Error Resume Next
 
         Select Case strutturaAttuale.Tipo
-            Case E_TIPO_STRUTTURA.Solaio, E_TIPO_STRUTTURA.Pavimento_su_terreno
+            Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 txtAreaSingola.TextBox.Value = strutturaAttuale.Area
                 txtAreaNetta.TextBox.Value = txtAreaSingola.TextBox.Value
                 Call SettaCmbSchermoDellaStrutturaComeDefault(strutturaAttuale.schermo_Opaca)
 
-            Case E_TIPO_STRUTTURA.Muro
+            Case E_TIPO_STRUTTURA.FINESTRA
                 ' Base and height are stored in centimetres and shown in metres, e.g. 350 becomes
                 ' 3.5.
                 txtBase.TextBox.Value = strutturaAttuale.base / 100
@@ -403,7 +403,7 @@ Partial Public Class frmInserisciStruttura
                 txtAltezza1Netta.TextBox.Value = txtAltezza1.TextBox.Value
                 txtAltezza2Netta.TextBox.Value = txtAltezza2.TextBox.Value
 
-            Case E_TIPO_STRUTTURA.Copertura, E_TIPO_STRUTTURA.Muro_dietro_radiatore
+            Case E_TIPO_STRUTTURA.Copertura, E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 txtAreaSingola.TextBox.Value = strutturaAttuale.Area
                 txtAreaNetta.TextBox.Value = txtAreaSingola.TextBox.Value
                 Call SettaCmbSchermoDellaStrutturaComeDefault(strutturaAttuale.schermo_Opaca)
@@ -412,7 +412,7 @@ Partial Public Class frmInserisciStruttura
 
             Case E_TIPO_STRUTTURA.PONTE_TERMICO
 
-            Case E_TIPO_STRUTTURA.Finestra_Solare
+            Case E_TIPO_STRUTTURA.FINESTRA
 
 
         End Select
@@ -512,7 +512,7 @@ Partial Public Class frmInserisciStruttura
         dataListener.SospendiListener()
 
         Select Case strutturaAttuale.Tipo
-            Case E_TIPO_STRUTTURA.Muro
+            Case E_TIPO_STRUTTURA.FINESTRA
                 If optDimensioni.Checked Then
                     vAreaSingola = CDbl(txtBase.TextBox.Value) * CDbl(txtAltezza1.TextBox.Value)
                     vAreaSingolaNetta = vAreaSingola
@@ -523,10 +523,10 @@ Partial Public Class frmInserisciStruttura
                     txtAreaSingola.TextBox.Value = vAreaSingolaNetta
 
                 End If
-            Case E_TIPO_STRUTTURA.PONTE_TERMICO, E_TIPO_STRUTTURA.Pavimento_su_terreno
+            Case E_TIPO_STRUTTURA.PONTE_TERMICO, E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 vAreaSingola = txtAreaSingola.TextBox.Value
                 vAreaSingolaNetta = txtAreaNetta.TextBox.Value
-            Case E_TIPO_STRUTTURA.Copertura, E_TIPO_STRUTTURA.Solaio, E_TIPO_STRUTTURA.Muro_dietro_radiatore
+            Case E_TIPO_STRUTTURA.Copertura, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 'SE RETTANGOLARE
                 If optDimensioni.Checked Then
                     ' Trapezoid area, base times the mean of the two heights. For example, 5 × (3
@@ -648,7 +648,7 @@ Partial Public Class frmInserisciStruttura
             cmbGruppo.SelectedIndex = 0
         End If
 
-        If strutturaAttuale.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Muro Then
+        If strutturaAttuale.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
             ' Net wall dimensions start equal to the gross ones before the area totals are
             ' computed below.
             txtAltezza1Netta.TextBox.Value = txtAltezza1.TextBox.Value

@@ -155,7 +155,7 @@ Partial Public Class frmInserisciStruttura
 
         ' The association tab is used only for an unheated space outside the generic project case.
         ' Otherwise the tab is removed.
-        If p_disp_di_ZNR_generica = False And strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SPAZIO_NON_RISCALDATO Then
+        If p_disp_di_ZNR_generica = False And strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             'qui interveniamo solo su progetto generale
             initGrid_Associazioni()
             i = 1
@@ -436,7 +436,7 @@ Partial Public Class frmInserisciStruttura
         ' Also loads the scenarios and sets pScenarioBF, which BonusFiscali_SalvaScenari relies on
         ' later.
         Me.ctrIntervento.Sostituzione = Intervento_Sostituzione()
-        Me.ctrIntervento.GruppiPresenti = frmInserisciStruttura.Gruppi
+        Me.ctrIntervento.GruppiPresenti = Me.Gruppi
 
         ' Loading runs only after GUID, renovation type, substitution and groups are assigned.
         Me.ctrIntervento.New_Load()
@@ -455,12 +455,12 @@ Partial Public Class frmInserisciStruttura
 
     Private Function Intervento_ScegliREN() As Archivi.Certificazione.Scenario.E_TIPO_REN
         Select Case strutturaAttuale.Tipo
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_TRASPARENTI
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 ' Transparent structures map to one renovation type. Every other structure type
                 ' maps to the wall type.
-                Return Archivi.Certificazione.Scenario.E_TIPO_REN.FiniteraPitch
+                Return Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
             Case Else
-                Return Archivi.Certificazione.Scenario.E_TIPO_REN.FiniteraParete
+                Return Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
         End Select
     End Function
 
@@ -474,49 +474,49 @@ Partial Public Class frmInserisciStruttura
         Dim exit_ As Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS
 
         Select Case strutturaAttuale.Tipo
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_TRASPARENTI
-                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TRASPARENTE
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.INFISSO
-                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.INFISSO
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PARETI_OPACHE, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SOLAI
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case strutturaAttuale.TipoOpaca
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA_CON_SOFFITTA
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CopVsSoff
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.SOLAIO_TETTO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PARETE_ESTERNA
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PARETE_MONTANTE
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareteventi
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.SOLAIO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.IntSol
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.EctSol
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                 End Select
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PARETI_DI_TERRA
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 ' Default when TipoPrecalcolata matches none of the cases below.
-                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CopVsSoff
+                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                 segno = -1
                 Select Case strutturaAttuale.TipoPrecalcolata
-                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOLAIO_A_COPERTURA_CON_SOFFITTA
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CopVsSoff
-                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOLAIO_A_TETTO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto
-                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE_ESTERNA
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
-                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE_MONTANTE
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareteventi
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                     Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
-                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOLAIO_A_SOLAIO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.IntSol
-                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOLAIO_A_SOFFITTO
-                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.EctSol
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
+                        exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                 End Select
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.GRUPPO_AGGREGATO_POST_SCHEDATURA_RESIDENZIALE
-                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Gruppo
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.NC
+                exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tutte
         End Select
 
         Return exit_
@@ -531,10 +531,10 @@ Partial Public Class frmInserisciStruttura
             If Me.pScenariBF.Count > 0 Then
                 Dim scenari As List(Of Archivi.Certificazione.Scenario) = Me.pScenariBF.FindAll(Function(ByVal scenario As Archivi.Certificazione.Scenario) scenario.ScenarioScelto192_IncludiAPE90)
 
-                If strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_TRASPARENTI Then
-                    scenari = Me.pScenariBF.FindAll(Function(ByVal scenario As Archivi.Certificazione.Scenario) scenario.ScenarioScelto192_IncludiAPE90 AndAlso scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.FiniteraPitch)
+                If strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
+                    scenari = Me.pScenariBF.FindAll(Function(ByVal scenario As Archivi.Certificazione.Scenario) scenario.ScenarioScelto192_IncludiAPE90 AndAlso scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2)
                 Else
-                    scenari = Me.pScenariBF.FindAll(Function(ByVal scenario As Archivi.Certificazione.Scenario) scenario.ScenarioScelto192_IncludiAPE90 AndAlso scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.FiniteraParete)
+                    scenari = Me.pScenariBF.FindAll(Function(ByVal scenario As Archivi.Certificazione.Scenario) scenario.ScenarioScelto192_IncludiAPE90 AndAlso scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1)
                 End If
 
                 If Not scenari Is Nothing AndAlso scenari.Count > 0 Then
@@ -543,7 +543,7 @@ Partial Public Class frmInserisciStruttura
                     Dim TipoStruttura As Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS = Intervento_GetTipo(Segno)
 
                     For Each sust As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
-                        If sust.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Modifica Then
+                        If sust.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                             If sust.TipoStruttura = TipoStruttura Then
                                 ' A substitution is reused only if it is a Modifica for the same
                                 ' structure type and this structure's ID. The first scenario that
@@ -563,7 +563,7 @@ Partial Public Class frmInserisciStruttura
 
                     scenario.Sostituzioni.Add(exit_)
                     exit_.Descrizione = ""
-                    exit_.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Modifica
+                    exit_.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                     exit_.TipoStruttura = Intervento_GetTipo(Segno)
                     exit_.IdPrima = strutturaAttuale.id
                     exit_.SostituzioneDaDefinire = False
@@ -586,7 +586,7 @@ Partial Public Class frmInserisciStruttura
         scenario.ScenarioScelto192_IncludiAPE90 = True
         scenario.Sostituzioni.Add(New Archivi.Certificazione.Sostituzione)
         scenario.Sostituzioni(0).Descrizione = ""
-        scenario.Sostituzioni(0).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Modifica
+        scenario.Sostituzioni(0).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         scenario.Sostituzioni(0).TipoStruttura = Intervento_GetTipo(Segno)
         scenario.Sostituzioni(0).IdPrima = strutturaAttuale.id
         scenario.Sostituzioni(0).SostituzioneDaDefinire = False

@@ -724,9 +724,9 @@ Partial Public Class frmInserisciStruttura
         resources.ApplyResources(Me.txtAreaTotale, "txtAreaTotale")
         Me.txtAreaTotale.Name = "txtAreaTotale"
         Me.txtAreaTotale.ReadOnly = True
-        Me.txtAreaTotale.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Deciindigit24
+        Me.txtAreaTotale.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtAreaTotale.TabStop = False
-        Me.txtAreaTotale.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Deciindigit21
+        Me.txtAreaTotale.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaNella2Decimale
         Me.txtAreaTotale.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAreaTotale.ValoreMaxValidazione = 0R
         Me.txtAreaTotale.ValoreMinValidazione = 0R
@@ -738,9 +738,9 @@ Partial Public Class frmInserisciStruttura
         resources.ApplyResources(Me.txtAreaTotaleNetta, "txtAreaTotaleNetta")
         Me.txtAreaTotaleNetta.Name = "txtAreaTotaleNetta"
         Me.txtAreaTotaleNetta.ReadOnly = True
-        Me.txtAreaTotaleNetta.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Deciindigit24
+        Me.txtAreaTotaleNetta.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtAreaTotaleNetta.TabStop = False
-        Me.txtAreaTotaleNetta.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Deciindigit21
+        Me.txtAreaTotaleNetta.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaNella2Decimale
         Me.txtAreaTotaleNetta.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAreaTotaleNetta.ValoreMaxValidazione = 0R
         Me.txtAreaTotaleNetta.ValoreMinValidazione = 0R
@@ -938,7 +938,7 @@ Partial Public Class frmInserisciStruttura
         Me.cmbDir.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.cmbDir, "cmbDir")
         Me.cmbDir.ForeColor = System.Drawing.Color.Black
-        Me.cmbDir.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.AbcGradi
+        Me.cmbDir.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Combo
         Me.cmbDir.Name = "cmbDir"
         Me.cmbDir.TipVisibile = False
         '

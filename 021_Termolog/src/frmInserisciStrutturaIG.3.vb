@@ -19,7 +19,7 @@ Partial Public Class frmInserisciStrutturaIG
         FromRigaToApporto.tipoApporto = GridApporti(rigaApporti, 4).CellValue
         ' A type matching no Case sets only the type and description.
         Select Case GridApporti(rigaApporti, 4).CellValue
-            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OstruzioneEsterna, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.PorzioneEsterna
+            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.PorzioneEsterna
                 FromRigaToApporto.OstruzioneEsterna_Angolo = GridApporti(rigaApporti, 5).CellValue
                 FromRigaToApporto.OstruzioneEsterna_d = GridApporti(rigaApporti, 6).CellValue
                 FromRigaToApporto.OstruzioneEsterna_h = GridApporti(rigaApporti, 7).CellValue
@@ -27,12 +27,12 @@ Partial Public Class frmInserisciStrutturaIG
                 FromRigaToApporto.indexConsideraOstacolo = GridApporti(rigaApporti, 4).Tag
                 FromRigaToApporto.consideraOstacolo = GridApporti(rigaApporti, 14).Tag
 
-            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 FromRigaToApporto.AggettoOrizzontale_a = GridApporti(rigaApporti, 5).CellValue
                 FromRigaToApporto.AggettoOrizzontale_b = GridApporti(rigaApporti, 6).CellValue
                 FromRigaToApporto.AggettoOrizzontale_H = GridApporti(rigaApporti, 7).CellValue
 
-            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale_DX, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale_SX
+            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                 FromRigaToApporto.AggettoVerticale_B = GridApporti(rigaApporti, 5).CellValue
                 FromRigaToApporto.AggettoVerticale_c = GridApporti(rigaApporti, 6).CellValue
                 FromRigaToApporto.AggettoVerticale_d = GridApporti(rigaApporti, 7).CellValue

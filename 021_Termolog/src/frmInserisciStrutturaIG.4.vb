@@ -251,7 +251,7 @@ Partial Public Class frmInserisciStrutturaIG
                     GridApporti(j, 12).CellValue = ogg.x_3.ToString("N2")
                     GridApporti(j, 14).CellValue = ogg.Prefisso & "=" & ogg.Angolo.ToString("N0") & "°"
 
-                Case Aggetto.e_TIPOAPPORTO.Sovrastante
+                Case Aggetto.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                     GridApporti(j, 5).CellValue = ogg.a_2
                     GridApporti(j, 6).CellValue = ogg.b_2
                     GridApporti(j, 7).CellValue = ogg.c_2
@@ -268,7 +268,7 @@ Partial Public Class frmInserisciStrutturaIG
                     GridApporti(j, 12).CellValue = ogg.c_2.ToString("N2")
                     GridApporti(j, 14).CellValue = ogg.Prefisso & "=" & ogg.Angolo.ToString("N0") & "°"
 
-                Case Aggetto.e_TIPOAPPORTO.Laterale_SX, Aggetto.e_TIPOAPPORTO.Laterale_DX
+                Case Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                     GridApporti(j, 5).CellValue = ogg.b_3
                     GridApporti(j, 6).CellValue = ogg.c_3
                     GridApporti(j, 7).CellValue = ogg.d_3

@@ -382,13 +382,13 @@ Partial Public Class frmInserisciStrutturaIG
             nodoFiglio.Name = db(i).Id.ToString
 
             Select Case db(i).tipoAggetto
-                Case e_TIPOAGGETTO.ORIZZONTALE
+                Case e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                     NodoPadre2.Nodes.Add(nodoFiglio)
                     i_tipo = 2
-                Case e_TIPOAGGETTO.VERTICALE_DX
+                Case e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
                     NodoPadre4.Nodes.Add(nodoFiglio)
                     i_tipo = 3
-                Case e_TIPOAGGETTO.VERTICALE_SX
+                Case e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                     NodoPadre3.Nodes.Add(nodoFiglio)
                     i_tipo = 3
                 Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
@@ -420,6 +420,60 @@ Partial Public Class frmInserisciStrutturaIG
         ' The demo version blocks editing and shows its message instead.
         If Strumenti.Programma.VersioneDEMO = False Then Me.ModificaAggetto() Else Strumenti.Programma.MessaggioDEMO("")
 
+    End Sub
+
+    ''' <summary>
+    ''' A new overhang of the kind of the branch selected in the tree (0 obstructions, 1 horizontal, 2 left
+    ''' vertical, 3 right vertical; an obstruction when nothing is selected), edited in frm_Aggetto and
+    ''' written to the relation database on OK, as the main window's Aggetto_Nuovo does. The tree is then
+    ''' reloaded with the new overhang selected.
+    ''' </summary>
+    Private Sub Aggetto_Nuovo()
+        On Error Resume Next
+        If Programma.VersioneDEMO Then
+            Programma.MessaggioDEMO("")
+            Exit Sub
+        End If
+        Dim ramo As Integer = 0
+        If trvAlbero.SelectedNode IsNot Nothing Then
+            ramo = If(trvAlbero.SelectedNode.Parent Is Nothing, trvAlbero.SelectedNode, trvAlbero.SelectedNode.Parent).Index
+        End If
+        Dim nuovo As New clAggetto
+        Select Case ramo
+            Case 1 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
+            Case 2 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
+            Case 3 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
+            Case Else : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
+        End Select
+        Using frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(folderTemp), nuovo)
+            If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
+                frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp))
+                ' MostraArchivioAggetti groups the kinds as 1 obstruction, 2 horizontal, 3 vertical.
+                MostraArchivioAggetti(frmX.Aggetto.descrizione, CShort(Math.Min(ramo + 1, 3)))
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Edits the overhang selected in the tree (its node Name holds the archive Id) in frm_Aggetto and
+    ''' writes it back on OK, as the main window's Aggetto_Modifica does; the tree is then reloaded.
+    ''' </summary>
+    Private Sub ModificaAggetto()
+        On Error Resume Next
+        ' Root category nodes have no parent: only a single overhang can be edited.
+        If trvAlbero.SelectedNode Is Nothing OrElse trvAlbero.SelectedNode.Parent Is Nothing Then
+            MsgBox(My.Resources.Seleziona_un_aggetto_prima_di_, MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Dim ramo As Integer = trvAlbero.SelectedNode.Parent.Index
+        Dim esistente As New clAggetto
+        esistente.readFromDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp), CInt(trvAlbero.SelectedNode.Name))
+        Using frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(folderTemp), esistente)
+            If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
+                frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp))
+                MostraArchivioAggetti(frmX.Aggetto.descrizione, CShort(Math.Min(ramo + 1, 3)))
+            End If
+        End Using
     End Sub
 
     Private Sub Aggetto_Elimina()
@@ -500,16 +554,16 @@ Partial Public Class frmInserisciStrutturaIG
             Me.GridApporti.Item(i_LastRow, 3).CellValue = x.Id
             Select Case x.tipoAggetto
                 Case Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
-                    Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE
+                    Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.ORIZZONTALE
+                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                     Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.VERTICALE_SX
-                    Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SX
+                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
+                    Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.VERTICALE_DX
-                    Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DX
+                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
+                    Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
 
             End Select
 
@@ -527,7 +581,7 @@ Partial Public Class frmInserisciStrutturaIG
                     Me.GridApporti.Item(i_LastRow, 4).Tag = x.indexConsideraOstacolo
                     Me.GridApporti.Item(i_LastRow, 14).Tag = x.consideraOstacolo
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.ORIZZONTALE
+                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                     Me.GridApporti.Item(i_LastRow, 5).CellValue = x.AggettoOrizzontale_a
                     Me.GridApporti.Item(i_LastRow, 6).CellValue = x.AggettoOrizzontale_b
                     Me.GridApporti.Item(i_LastRow, 7).CellValue = x.AggettoOrizzontale_H
@@ -535,7 +589,7 @@ Partial Public Class frmInserisciStrutturaIG
                     Me.GridApporti.Item(i_LastRow, 9).CellValue = x.AggettoOrizzontale_b.ToString("N2")
                     Me.GridApporti.Item(i_LastRow, 12).CellValue = x.AggettoOrizzontale_H.ToString("N2")
                     Me.GridApporti.Item(i_LastRow, 14).CellValue = x.Prefisso & "=" & x.Angolo.ToString("N0") & "°"
-                Case Edificio.clAggetto.e_TIPOAGGETTO.VERTICALE_DX, Edificio.clAggetto.e_TIPOAGGETTO.VERTICALE_SX
+                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO, Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                     Me.GridApporti.Item(i_LastRow, 5).CellValue = x.AggettoVerticale_B
                     Me.GridApporti.Item(i_LastRow, 6).CellValue = x.AggettoVerticale_c
                     Me.GridApporti.Item(i_LastRow, 7).CellValue = x.AggettoVerticale_d
