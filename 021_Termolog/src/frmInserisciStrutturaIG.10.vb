@@ -76,28 +76,28 @@ Partial Public Class frmInserisciStrutturaIG
         Select Case Struttura.TabellaDB
 
             Case "KF"
-                Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FALDA_F
+                Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
             Case "KT"
-                Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SERRAMENTI_W
+                Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
             Case "KP"
-                Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PONTI_TERMICI_L
+                Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
             Case "KS", "KA"
                 Select Case Struttura.Tipo
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE_VERTICALE, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE_INFISSA_QUOTA_SINGOLA
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETI_P
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA_DI_PIANO
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ORIZZONTALE_O
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA_PIANO
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOLAIO_DI_INTERPIANO
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ASOLAIO_A
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.INTERPIANO
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_A_TERRA, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_A_PILOTIS
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_SU_TERRA, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pilotis
 
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.INTERRATO_M
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
 
                     Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.APERTURA
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PORTE_D
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
 
 
                 End Select
@@ -107,21 +107,21 @@ Partial Public Class frmInserisciStrutturaIG
                 ' caller.
                 segno = -1
                 Select Case Struttura.Tipo
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE_VERTICALE, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE_INFISSA_QUOTA_SINGOLA
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETI_P
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_PERIMETRALE
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA_DI_PIANO
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ORIZZONTALE_O
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.COPERTURA_PIANO
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOLAIO_DI_INTERPIANO
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ASOLAIO_A
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.INTERPIANO
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
 
-                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_A_TERRA, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_A_PILOTIS
+                    Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_SU_TERRA, ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pilotis
 
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.INTERRATO_M
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
 
                     Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.APERTURA
-                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PORTE_D
+                        Return Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
 
 
                 End Select

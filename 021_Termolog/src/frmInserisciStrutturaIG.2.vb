@@ -29,7 +29,7 @@ Imports TERMOLOG.Archivi.clsComuni
 Imports TERMOLOG.IG
 Imports LibraryEvidenzia
 Imports System.Drawing.Imaging
-Imports TERMOLOG.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Designer
 
 Partial Public Class frmInserisciStrutturaIG
     Inherits RensaTra.LogicalForm
@@ -245,6 +245,9 @@ Partial Public Class frmInserisciStrutturaIG
 
     End Sub
 
+    ''' <summary>Whether the solar-gain rows are included (RadioIncludi).</summary>
+    Private RigaAggiunta As Boolean
+
     ''' <summary>
     ''' The grid's visibility and RigaAggiunta always follow RadioIncludi together. Any error is
     ''' ignored and the rest still runs.
@@ -271,7 +274,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         ' The panel is disabled for contact with an unheated space or for a SONDA, and enabled in
         ' every other case.
-        If GetVerso() = ClGlobal.E_VERSO.CONTATTO_AMBIENTE_NONRISCALDATO Then 'AMB_NON_RISC
+        If GetVerso() = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then 'AMB_NON_RISC
             Panele.Enabled = False
         Else
             If Struttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.SONDA Then

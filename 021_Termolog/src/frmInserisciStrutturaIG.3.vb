@@ -19,7 +19,7 @@ Partial Public Class frmInserisciStrutturaIG
         FromRigaToApporto.tipoApporto = GridApporti(rigaApporti, 4).CellValue
         ' A type matching no Case sets only the type and description.
         Select Case GridApporti(rigaApporti, 4).CellValue
-            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.PorzioneEsterna
+            Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OstruzioneEsternaPV
                 FromRigaToApporto.OstruzioneEsterna_Angolo = GridApporti(rigaApporti, 5).CellValue
                 FromRigaToApporto.OstruzioneEsterna_d = GridApporti(rigaApporti, 6).CellValue
                 FromRigaToApporto.OstruzioneEsterna_h = GridApporti(rigaApporti, 7).CellValue

@@ -32,7 +32,7 @@ Partial Public Class frmInserisciStrutturaIG
         If Struttura.TipoTetto = -1 Then
             Select Case Struttura.Tipo
                 Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra : Struttura.TipoTetto = 3
-                Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Lucernario, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Lucernario_solare : Struttura.TipoTetto = 0
+                Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Lucernario, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra_Lucernario : Struttura.TipoTetto = 0
                 Case Else : Struttura.TipoTetto = 0
             End Select
         End If
@@ -76,7 +76,7 @@ Partial Public Class frmInserisciStrutturaIG
                 ' gb_ZoneNon is read from 1 to gb_numZoneNon, so index 0 is never listed.
                 For i As Int16 = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZoneNon
                     With ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i)
-                        If .TipoZNR = Archivi.clProprietaProgetto.TIPO_ZONE.Non_riscaldata Or .TipoZNR = Archivi.clProprietaProgetto.TIPO_ZONE.Indefinita Then cmbDisperdeVerso.Items.Add(.Nome)
+                        If .TipoZNR = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA Or .TipoZNR = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NONDEFINITA Then cmbDisperdeVerso.Items.Add(.Nome)
                     End With
                 Next
                 If cmbDisperdeVerso.SelectedIndex = -1 Then cmbDisperdeVerso.BackColor = Color.Red
@@ -85,7 +85,7 @@ Partial Public Class frmInserisciStrutturaIG
                 testoDisperde = "Verso EDIFICIO CONFINANTE"
                 For i As Int16 = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZoneNon
                     With ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i)
-                        If .TipoZNR = Archivi.clProprietaProgetto.TIPO_ZONE.Edificio_confinante Then cmbDisperdeVerso.Items.Add(.Nome)
+                        If .TipoZNR = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then cmbDisperdeVerso.Items.Add(.Nome)
                     End With
                 Next
                 If cmbDisperdeVerso.SelectedIndex = -1 Then cmbDisperdeVerso.BackColor = Color.Red
@@ -151,9 +151,9 @@ Partial Public Class frmInserisciStrutturaIG
         txtFinPos.Text = Struttura.DistanzaFinestra.ToString("N2")
 
         Select Case Struttura.PuntoInserimento
-            Case Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Sinistra, Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Sinistra_interno
+            Case Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.INIZIO, Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.INIZIO
                 cmbFinestra_Allineamento.SelectedIndex = 0
-            Case Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Destra, Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Destra_interno
+            Case Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.FINE, Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.FINE
                 cmbFinestra_Allineamento.SelectedIndex = 2
             Case Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Centro
                 cmbFinestra_Allineamento.SelectedIndex = 1
@@ -187,11 +187,11 @@ Partial Public Class frmInserisciStrutturaIG
         If Not Struttura.MisuraManuale Then
             Dim valUtente As Double
             Select Case Struttura.Tipo
-                Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete_interna, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete
+                Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PareteInterna, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete
                     Dim distX As Double = (Struttura.Grafica.Punti(0).X - Struttura.Grafica.Punti(1).X) ^ 2
                     Dim distY As Double = (Struttura.Grafica.Punti(0).Y - Struttura.Grafica.Punti(1).Y) ^ 2
                     valUtente = Math.Sqrt(distX + distY)
-                Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Descrizione_libera, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra
+                Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Commento, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra
                     Dim myArea As Double = Struttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea()
                     ' The area sign depends on the point order, so the absolute value is used.
                     valUtente = Math.Abs(myArea)
@@ -209,11 +209,11 @@ Partial Public Class frmInserisciStrutturaIG
         cmbAllinea.Enabled = Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete
         txtRot.Text = Struttura.Grafica.AngoloRotazione.ToString("N1")
         Select Case Struttura.Allineamento
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.NON_DEFINITO
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_SINISTRA
                 cmbAllinea.SelectedIndex = 0
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.SUPERIORE
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_CENTRO
                 cmbAllinea.SelectedIndex = 1
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.INFERIORE
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_DESTRA
                 cmbAllinea.SelectedIndex = 2
         End Select
 
@@ -241,7 +241,7 @@ Partial Public Class frmInserisciStrutturaIG
             End If
 
             Select Case Struttura.Proprietà.GliAggetti(i).tipo_Apporto
-                Case Aggetto.e_TIPOAPPORTO.Diapositiva, Aggetto.e_TIPOAPPORTO.Fisso
+                Case Aggetto.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, Aggetto.e_TIPOAPPORTO.Fisso
                     GridApporti(j, 5).CellValue = ogg.x_1
                     GridApporti(j, 6).CellValue = ogg.x_2
                     GridApporti(j, 7).CellValue = ogg.x_3
@@ -420,7 +420,7 @@ Partial Public Class frmInserisciStrutturaIG
             chkHSottoPonte.Visible = False
             txtHPPonte.Visible = False
             LogicalTipBox2.Visible = False
-        ElseIf Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pilastro_perimetrale Then
+        ElseIf Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO Then
             txtH1Ponte.Text = Struttura.H1
             txtH2Ponte.Text = txtH1Ponte.Text
             chkAltezzaPonte.Checked = False
@@ -448,7 +448,7 @@ Partial Public Class frmInserisciStrutturaIG
         End If
 
         ' Only walls keep heights below. Other types show 0 even if values are stored.
-        If Not (Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete_interna Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete) Then
+        If Not (Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PareteInterna Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete) Then
             txtHSotto.Text = "0"
             txtHSotto2.Text = "0"
         End If
@@ -458,17 +458,17 @@ Partial Public Class frmInserisciStrutturaIG
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Ponte
                 chkMisuraManuale.Text = My.Resources.Imponi_lunghezza_m
                 Me.Text = My.Resources.Ponte_termico_L & Struttura.Grafica.Lunghezza.ToString("0.00") & " m"
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pilastro_perimetrale
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO
                 chkMisuraManuale.Text = My.Resources.Imponi_lunghezza_m
                 Me.Text = My.Resources.Ponte_termico_L & txtValUtente.Text & " m"
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete_interna, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PareteInterna, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete
                 chkMisuraManuale.Text = My.Resources.Imponi_lunghezza_m
                 Me.Text = My.Resources.Parete_L & Struttura.Grafica.Lunghezza.ToString("0.00") & " m"
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Descrizione_libera, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Lucernario, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Lucernario_solare
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Commento, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Lucernario, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra_Lucernario
                 chkMisuraManuale.Text = My.Resources.Imponi_area_m
                 ' The enum description holds fields separated by "|", and the second field is the
                 ' display name.
-                Me.Text = GetEnumDescription(Struttura.Tipo).Split("|")(1) & ": A=" & Math.Abs(Struttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea).ToString("0.00") & " m²"
+                Me.Text = Archivi.Globale.GetEnumDescription(Struttura.Tipo).Split("|")(1) & ": A=" & Math.Abs(Struttura.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea).ToString("0.00") & " m²"
             Case Else
         End Select
 
@@ -565,7 +565,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         End If
 
-        If Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete OrElse Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete_interna Then
+        If Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Parete OrElse Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PareteInterna Then
             chkLocaleUtente.Visible = True
             ' An empty GUID means the room is not chosen by the user. Otherwise the matching item
             ' is selected, and with no match the selection is left unchanged.

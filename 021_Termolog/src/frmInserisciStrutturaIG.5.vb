@@ -13,7 +13,7 @@ Partial Public Class frmInserisciStrutturaIG
         ' The panel shows only with chkComplicato checked, the summer calculation on, and type
         ' PILASTRO, TORRINO or FIN_OPACO. If Struttura is Nothing the statement fails and the
         ' visibility is left unchanged.
-        Me.PanelTetto_Estivo.Visible = Me.chkComplicato.Checked And TERMOLOG.Archivi.ClGlobal.prog.HO_CalcoloProgetto_Estivo And (Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO Or Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TORRINO Or Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.FIN_OPACO)
+        Me.PanelTetto_Estivo.Visible = Me.chkComplicato.Checked And TERMOLOG.Archivi.ClGlobal.prog.HO_CalcoloProgetto_Estivo And (Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO Or Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Cupolino Or Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.STRUTTURA_OPACA_SPECIFICA)
     End Sub
 
     Private Sub AbilitaH1H2Pareti()
@@ -78,10 +78,10 @@ Partial Public Class frmInserisciStrutturaIG
         ' AbilitaSole copies the direction-only result through valore2, before chkComplicato and
         ' okApporti narrow it. So RadioIncludi can be checked even while the sun controls are
         ' hidden; only the return value reflects visibility.
-        valore = (Me.GetVerso = ClGlobal.E_VERSO.ESTERNO_DA_ZONA_NON_RISCALDATA)
+        valore = (Me.GetVerso = ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO)
         valore = valore Or (Me.GetVerso = ClGlobal.E_VERSO.ESTERNO)
-        valore = valore Or (Me.GetVerso = ClGlobal.E_VERSO.SERRA)
-        valore = valore Or (Me.GetVerso = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA)
+        valore = valore Or (Me.GetVerso = ClGlobal.E_VERSO.SERRA_SOLARE)
+        valore = valore Or (Me.GetVerso = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE)
         ' A thermal bridge never takes solar gains, whatever its direction.
         If Me.isPonte Then valore = False
         valore2 = valore
@@ -138,14 +138,14 @@ Partial Public Class frmInserisciStrutturaIG
     Public Sub AbilitaE()
         On Error Resume Next
         ' Rotation applies only to vertical-opening windows.
-        Me.txtRot.Visible = (Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SERRAMENTO_APERTURA_VERTICALE)
-        Me.Label8.Visible = (Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SERRAMENTO_APERTURA_VERTICALE)
+        Me.txtRot.Visible = (Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra_parete)
+        Me.Label8.Visible = (Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Finestra_parete)
 
         ' The exposure factor shows only outside certification-only mode with the winter
         ' calculation on. It is also hidden for interior directions and floors.
         Dim visib As Boolean = (Not TERMOLOG.Archivi.ClGlobal.prog.SoloCERTIFICAZIONE And TERMOLOG.Archivi.ClGlobal.prog.HO_CalcoloProgetto_Invernale)
 
-        If Me.GetVerso = ClGlobal.E_VERSO.INTERNO Then visib = False
+        If Me.GetVerso = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then visib = False
         If Me.Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO Then visib = False
 
         Me.lble.Visible = visib
@@ -156,7 +156,7 @@ Partial Public Class frmInserisciStrutturaIG
 
     Public Function isPonte() As Boolean
         If Me.Struttura Is Nothing Then Return False
-        Return (Me.Struttura.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO OrElse Me.Struttura.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_HOLD_ON)
+        Return (Me.Struttura.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO OrElse Me.Struttura.Tipo = TERMOLOG.Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_SIMBOLICO)
     End Function
 
 
@@ -174,16 +174,16 @@ Partial Public Class frmInserisciStrutturaIG
                 Return TERMOLOG.Archivi.ClGlobal.E_VERSO.TERRENO
 
             Case "Verso ZONA NON RISCALDATA"
-                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA
+                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
 
             Case "Verso EDIFICIO CONFINANTE"
-                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE
+                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
 
             Case "Verso ESTERNO DA ZONA NON RISCALDATA"
-                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.ESTERNO_DA_ZONA_NON_RISCALDATA
+                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
 
             Case "Verso INTERNO"
-                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.INTERNO
+                Return TERMOLOG.Archivi.ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA
 
         End Select
 
@@ -196,9 +196,9 @@ Partial Public Class frmInserisciStrutturaIG
         Dim v As Boolean
         Select Case (Me.GetVerso)
             ' Gamma is hidden for interior, ground and neighbouring-building directions.
-            Case TERMOLOG.Archivi.ClGlobal.E_VERSO.INTERNO, _
+            Case TERMOLOG.Archivi.ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA, _
                 TERMOLOG.Archivi.ClGlobal.E_VERSO.TERRENO, _
-                TERMOLOG.Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE
+                TERMOLOG.Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                 v = False
 
             Case Else
@@ -226,7 +226,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         Select Case strutturaAttuale_Tipo
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO,
-            Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO_HOLD_ON
+            Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 Return True
 
             Case Else
@@ -246,16 +246,16 @@ Partial Public Class frmInserisciStrutturaIG
                     If vsZnr Then
                         vietati = True
                     Else
-                        If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA Then
+                        If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                             vietati = True
                         Else
-                            If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.SERRA Then
+                            If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.SERRA_SOLARE Then
                                 vietati = True
                             Else
-                                If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.EDIFICIO_CONFINANTE Then
+                                If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO Then
                                     vietati = True
                                 Else
-                                    If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.INTERNO Then
+                                    If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then
                                         vietati = True
                                     Else
                                         If ClGlobal.VERSO_DaStringaAEnum(Verso_Stringa) = ClGlobal.E_VERSO.TERRENO Then
@@ -430,8 +430,8 @@ Partial Public Class frmInserisciStrutturaIG
     ''' </summary>
     Private Sub Aggetto_Nuovo()
         On Error Resume Next
-        If Programma.VersioneDEMO Then
-            Programma.MessaggioDEMO("")
+        If TERMOLOG.Strumenti.Programma.VersioneDEMO Then
+            TERMOLOG.Strumenti.Programma.MessaggioDEMO("")
             Exit Sub
         End If
         Dim ramo As Integer = 0
@@ -445,9 +445,9 @@ Partial Public Class frmInserisciStrutturaIG
             Case 3 : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
             Case Else : nuovo.tipoAggetto = clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
         End Select
-        Using frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(folderTemp), nuovo)
+        Using frmX As New frm_Aggetto(ClGlobal.prog, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), nuovo)
             If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
-                frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp))
+                frmX.Aggetto.WriteOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
                 ' MostraArchivioAggetti groups the kinds as 1 obstruction, 2 horizontal, 3 vertical.
                 MostraArchivioAggetti(frmX.Aggetto.descrizione, CShort(Math.Min(ramo + 1, 3)))
             End If
@@ -467,10 +467,10 @@ Partial Public Class frmInserisciStrutturaIG
         End If
         Dim ramo As Integer = trvAlbero.SelectedNode.Parent.Index
         Dim esistente As New clAggetto
-        esistente.readFromDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp), CInt(trvAlbero.SelectedNode.Name))
-        Using frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(folderTemp), esistente)
+        esistente.readFromDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), CInt(trvAlbero.SelectedNode.Name))
+        Using frmX As New frm_Aggetto(ClGlobal.prog, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), esistente)
             If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
-                frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(folderTemp))
+                frmX.Aggetto.WriteOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
                 MostraArchivioAggetti(frmX.Aggetto.descrizione, CShort(Math.Min(ramo + 1, 3)))
             End If
         End Using
@@ -553,23 +553,23 @@ Partial Public Class frmInserisciStrutturaIG
             ' prefix=angle.
             Me.GridApporti.Item(i_LastRow, 3).CellValue = x.Id
             Select Case x.tipoAggetto
-                Case Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                     Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                     Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                     Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
                     Me.GridApporti.Item(i_LastRow, 4).CellValue = TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
 
             End Select
 
             Select Case x.tipoAggetto
                 ' ALL is filled in the same way as an external obstruction.
-                Case Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, Edificio.clAggetto.e_TIPOAGGETTO.ALL
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OstruzioneEsternaPV
                     Me.GridApporti.Item(i_LastRow, 5).CellValue = x.OstruzioneEsterna_Angolo
                     Me.GridApporti.Item(i_LastRow, 6).CellValue = x.OstruzioneEsterna_d
                     Me.GridApporti.Item(i_LastRow, 7).CellValue = x.OstruzioneEsterna_h
@@ -581,7 +581,7 @@ Partial Public Class frmInserisciStrutturaIG
                     Me.GridApporti.Item(i_LastRow, 4).Tag = x.indexConsideraOstacolo
                     Me.GridApporti.Item(i_LastRow, 14).Tag = x.consideraOstacolo
 
-                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
                     Me.GridApporti.Item(i_LastRow, 5).CellValue = x.AggettoOrizzontale_a
                     Me.GridApporti.Item(i_LastRow, 6).CellValue = x.AggettoOrizzontale_b
                     Me.GridApporti.Item(i_LastRow, 7).CellValue = x.AggettoOrizzontale_H
@@ -589,7 +589,7 @@ Partial Public Class frmInserisciStrutturaIG
                     Me.GridApporti.Item(i_LastRow, 9).CellValue = x.AggettoOrizzontale_b.ToString("N2")
                     Me.GridApporti.Item(i_LastRow, 12).CellValue = x.AggettoOrizzontale_H.ToString("N2")
                     Me.GridApporti.Item(i_LastRow, 14).CellValue = x.Prefisso & "=" & x.Angolo.ToString("N0") & "°"
-                Case Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO, Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
+                Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO, Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
                     Me.GridApporti.Item(i_LastRow, 5).CellValue = x.AggettoVerticale_B
                     Me.GridApporti.Item(i_LastRow, 6).CellValue = x.AggettoVerticale_c
                     Me.GridApporti.Item(i_LastRow, 7).CellValue = x.AggettoVerticale_d

@@ -64,9 +64,9 @@ Partial Public Class frmInserisciStrutturaIG
 
     Private Sub PreparaSchermoApportiSolari()
         On Error Resume Next
-        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Tetto_ Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Tetto_PresenteSoffitta _
-            Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.FinestraPresenteVespaio Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Finestra _
-            Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Parete_PresenteVespaio Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Parete Then
+        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Tetto Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.SOTTOTETTO _
+            Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.FINESTRA_PAVIMENTO Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Finestra _
+            Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Vespaio Or Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Parete Then
             ' The label also requires okApporti, but the combo does not.
             lblSchermo.Visible = okApporti() AndAlso RadioIncludi.Checked AndAlso chkComplicato.Checked
             cmbSchermo_11300.Visible = (RadioIncludi.Checked And chkComplicato.Checked)
@@ -122,13 +122,13 @@ Partial Public Class frmInserisciStrutturaIG
         Select Case cmbFinestra_Allineamento.SelectedIndex
             Case 0
                 'Punto inserimento sinistro
-                Struttura.PuntoInserimento = Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Sinistro
+                Struttura.PuntoInserimento = Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.INIZIO
             Case 1
                 'Punto inserimento centrale
-                Struttura.PuntoInserimento = Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Centrale
+                Struttura.PuntoInserimento = Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.CENTRO
             Case 2
                 'Punto inserimento destro
-                Struttura.PuntoInserimento = Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.Destro
+                Struttura.PuntoInserimento = Archivi.ElementiGrafici.Struttura.E_PUNTO_INSERIMENTO.FINE
         End Select
 
         Struttura.DistanzaFinestra = txtFinPos.Text
@@ -157,7 +157,7 @@ Partial Public Class frmInserisciStrutturaIG
                     Finestra.primoGeometria.Larghezza = (100.0 * Struttura.Lunghezza).ToString("N0")
                     Finestra.primoGeometria.Altezza = (100.0 * Struttura.H).ToString("N0")
                     Finestra.Nome = Archivi.Elementi.clCollezioneFinestre.GetNomeUnivoco(ClGlobal.File_DB, "[L]x[H]", Finestra.primoGeometria.Larghezza, Finestra.primoGeometria.Altezza)
-                    Finestra.GUID = Guid.NewGuid.ToString
+                    Finestra.GUID = System.Guid.NewGuid.ToString
                     Finestra.AutoGenerata = True
                     Finestra.Calcolo_Completo()
                     Finestra.SistemaGeometriaStruttureAssociate()
@@ -200,7 +200,7 @@ Partial Public Class frmInserisciStrutturaIG
         Struttura.Grafica.angolo = cmbAngolo.Text
 
 
-        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PonteTermico_Soffitto Then
+        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_ORIZZONTALE Then
             ' For a ceiling thermal bridge with manual heights, this overrides the angle set from
             ' cmbAngolo just above.
             If chkAltezzaPonte.Checked = False Then Struttura.Grafica.angolo = cmbAngoloPonte.Text
@@ -247,11 +247,11 @@ Partial Public Class frmInserisciStrutturaIG
 
         Select Case cmbAllinea.SelectedIndex
             Case 0
-                Struttura.Allineamento = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.Sinistra
+                Struttura.Allineamento = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_SINISTRA
             Case 1
                 Struttura.Allineamento = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.Centrale
             Case 2
-                Struttura.Allineamento = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.Destra
+                Struttura.Allineamento = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_DESTRA
         End Select
 
 
@@ -266,7 +266,7 @@ Partial Public Class frmInserisciStrutturaIG
         End If
         Struttura.NomeZNR = cmbDisperdeVerso.Text
 
-        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PonteTermico_Soffitto Then
+        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_ORIZZONTALE Then
             Struttura.H1 = txtH1Ponte.Text
             Struttura.H2 = txtH2Ponte.Text
             Struttura.DimensioniAuto = chkAltezzaPonte.Checked
@@ -274,7 +274,7 @@ Partial Public Class frmInserisciStrutturaIG
 
             Struttura.Grafica.Layer = IIf(Struttura.PonteSoffitto, "PontiTermici_OrizzontaliS", "PontiTermici_Orizzontali")
         Else
-            If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PonteTermico_Verticale_Esterno Then
+            If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Ponte_termico_verticale Then
                 Struttura.H1 = txtH1Ponte.Text
                 Struttura.H2 = txtH2Ponte.Text
                 Struttura.DimensioniAuto = chkAltezzaPonte.Checked
@@ -386,7 +386,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         ' A user room is stored only for windows and ventilated facades, when the box is unticked
         ' and an item is selected. Every other case clears it.
-        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Finestra OrElse Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Facciata_strutturale_ventilata Then
+        If Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.Finestra OrElse Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.MURO_VETRATO Then
             If Not chkLocaleUtente.Checked Then
                 If cmbLocaleUtente.SelectedIndex = -1 Then
                     Struttura.GUIDLocaleUtente = ""

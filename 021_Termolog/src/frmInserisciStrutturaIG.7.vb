@@ -10,9 +10,9 @@ Imports Syncfusion.Grouping
 Imports System.Data.OleDb
 Imports Syncfusion.XlsIO
 Imports DevComponents.TreeGX
-Imports TERMOLOG.XCAD2D.D2D
-Imports TERMOLOG.XCAD2D.D2D.Entities
-Imports TERMOLOG.XCAD2D.D2D.Entities.Common
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities.Common
 Imports TERMOLOG.XCAD2D
 Imports System.Drawing
 
@@ -35,10 +35,10 @@ Partial Public Class frmInserisciStrutturaIG
 
 
         Dim p_DesignPatternQ As New XCAD2D.D2D.Entities.DesignPattern(Pens.Black, Pens.Black, Pens.Black, Brushes.Black, Brushes.Black, Brushes.Black)
-        Dim p_ListD2DPolyLineF As List(Of TERMOLOG.XCAD2D.D2D.Entities.D2DPoint)
-        Dim p_ListD2DPolyLineF2 As List(Of TERMOLOG.XCAD2D.D2D.Entities.D2DPoint)
-        Dim p_ListD2DPolyLineF3 As List(Of TERMOLOG.XCAD2D.D2D.Entities.D2DPoint)
-        Dim p_ShapeX As New TERMOLOG.XCAD2D.D2D.Entities.Shape
+        Dim p_ListD2DPolyLineF As List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        Dim p_ListD2DPolyLineF2 As List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        Dim p_ListD2DPolyLineF3 As List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        Dim p_ShapeX As New Bralerex.XCAD2D.D2D.Entities.Shape
 
         Dim P_maxX As Single = Single.MinValue
         Dim P_minX As Single = Single.MaxValue
@@ -59,9 +59,9 @@ Partial Public Class frmInserisciStrutturaIG
         ' so shapes never pile up across zooms.
         Designer2D1.LayerCollection.LayerSelect("P2")
         Designer2D1.LayerCollection.SelectedLayer.Shapes.Clear()
-        p_ListD2DPolyLineF = New List(Of TERMOLOG.XCAD2D.D2D.Entities.D2DPoint)
-        p_ListD2DPolyLineF2 = New List(Of TERMOLOG.XCAD2D.D2D.Entities.D2DPoint)
-        p_ListD2DPolyLineF3 = New List(Of TERMOLOG.XCAD2D.D2D.Entities.D2DPoint)
+        p_ListD2DPolyLineF = New List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        p_ListD2DPolyLineF2 = New List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
+        p_ListD2DPolyLineF3 = New List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
 
         For p1 = 1 To gridPoligono.RowCount
             If IsNumeric(gridPoligono(p1, 1).Text) Then
@@ -78,9 +78,9 @@ Partial Public Class frmInserisciStrutturaIG
 
                 ' Screen Y grows downward, so model Y and Z are subtracted from the origin. Plan
                 ' uses columns 1 and 2, front uses 1 and 3, side uses minus column 3 and column 2.
-                p_ListD2DPolyLineF.Add(New TERMOLOG.XCAD2D.D2D.Entities.D2DPoint(pOx + pScala * gridPoligono(p1, 1).CellValue, pOy - pScala * gridPoligono(p1, 2).CellValue, p_DesignPatternX))
-                p_ListD2DPolyLineF2.Add(New TERMOLOG.XCAD2D.D2D.Entities.D2DPoint(pOx + pScala * gridPoligono(p1, 1).CellValue, pOy - pScala * gridPoligono(p1, 3).CellValue, p_DesignPatternX))
-                p_ListD2DPolyLineF3.Add(New TERMOLOG.XCAD2D.D2D.Entities.D2DPoint(pOx - pScala * gridPoligono(p1, 3).CellValue, pOy - pScala * gridPoligono(p1, 2).CellValue, p_DesignPatternX))
+                p_ListD2DPolyLineF.Add(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(pOx + pScala * gridPoligono(p1, 1).CellValue, pOy - pScala * gridPoligono(p1, 2).CellValue, p_DesignPatternX))
+                p_ListD2DPolyLineF2.Add(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(pOx + pScala * gridPoligono(p1, 1).CellValue, pOy - pScala * gridPoligono(p1, 3).CellValue, p_DesignPatternX))
+                p_ListD2DPolyLineF3.Add(New Bralerex.XCAD2D.D2D.Entities.D2DPoint(pOx - pScala * gridPoligono(p1, 3).CellValue, pOy - pScala * gridPoligono(p1, 2).CellValue, p_DesignPatternX))
 
                 P_maxX = Math.Max(P_maxX, p_ListD2DPolyLineF(p_ListD2DPolyLineF.Count - 1).X)
                 P_minX = Math.Min(P_minX, p_ListD2DPolyLineF(p_ListD2DPolyLineF.Count - 1).X)
@@ -119,7 +119,7 @@ Partial Public Class frmInserisciStrutturaIG
                 stringFormat.LineAlignment = StringAlignment.Far
             End If
 
-            p_ShapeX.BaseShapes.Add(new TERMOLOG.XCAD2D.D2D.Entities.D2DText((i+1).ToString(), me.Font, p_ListD2DPolyLineF.Item(i), stringFormat, p_DesignPatternQ))
+            p_ShapeX.BaseShapes.Add(new Bralerex.XCAD2D.D2D.Entities.D2DText((i+1).ToString(), me.Font, p_ListD2DPolyLineF.Item(i), stringFormat, p_DesignPatternQ))
         Next
 
 
@@ -166,7 +166,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         Dim p_LineX2 As New D2DPolyLine(p_ListD2DPolyLineF2, p_DesignPatternX)
         p_LineX2.Closed = True
-        p_ShapeX = New TERMOLOG.XCAD2D.D2D.Entities.Shape
+        p_ShapeX = New Bralerex.XCAD2D.D2D.Entities.Shape
         p_ShapeX.Passive = True
 
         p_ShapeX.BaseShapes.Add(p_LineX2)
@@ -175,7 +175,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         Dim p_LineX3 As New D2DPolyLine(p_ListD2DPolyLineF3, p_DesignPatternX)
         p_LineX3.Closed = True
-        p_ShapeX = New TERMOLOG.XCAD2D.D2D.Entities.Shape
+        p_ShapeX = New Bralerex.XCAD2D.D2D.Entities.Shape
         p_ShapeX.Passive = True
 
         p_ShapeX.BaseShapes.Add(p_LineX3)
@@ -191,16 +191,16 @@ Partial Public Class frmInserisciStrutturaIG
 
         Dim p_DesignPatternC As New XCAD2D.D2D.Entities.DesignPattern(p_PenCONTORNO, p_PenInfisso, Pens.Black, p_BrushMuro, p_BrushInfisso, p_BrushInfisso)
 
-        p_ShapeX = New TERMOLOG.XCAD2D.D2D.Entities.Shape
+        p_ShapeX = New Bralerex.XCAD2D.D2D.Entities.Shape
         p_ShapeX.Passive = True
-        Dim p_LineX4 As TERMOLOG.XCAD2D.D2D.Entities.D2DLine
+        Dim p_LineX4 As Bralerex.XCAD2D.D2D.Entities.D2DLine
 
         ' Each plan vertex gets two dashed links, one to its match in the side view and one to its
         ' match in the front view; the lists line up by index.
         For kk = 0 To p_ListD2DPolyLineF.Count - 1
-            p_LineX4 = New TERMOLOG.XCAD2D.D2D.Entities.D2DLine(p_ListD2DPolyLineF(kk), p_ListD2DPolyLineF3(kk), p_DesignPatternC)
+            p_LineX4 = New Bralerex.XCAD2D.D2D.Entities.D2DLine(p_ListD2DPolyLineF(kk), p_ListD2DPolyLineF3(kk), p_DesignPatternC)
             p_ShapeX.BaseShapes.Add(p_LineX4)
-            p_LineX4 = New TERMOLOG.XCAD2D.D2D.Entities.D2DLine(p_ListD2DPolyLineF(kk), p_ListD2DPolyLineF2(kk), p_DesignPatternC)
+            p_LineX4 = New Bralerex.XCAD2D.D2D.Entities.D2DLine(p_ListD2DPolyLineF(kk), p_ListD2DPolyLineF2(kk), p_DesignPatternC)
             p_ShapeX.BaseShapes.Add(p_LineX4)
         Next
 
@@ -271,7 +271,7 @@ Partial Public Class frmInserisciStrutturaIG
         p_Config.MarginY = 0
         p_Config.ShowRuleLine = False
         p_Config.ZoomRatio = 1.0F
-        p_Config.ScrollMode = nmScrollMode.ScrollPageOnly
+        p_Config.ScrollMode = nmScrollMode.PageToPage
         Designer2D1.SetConfiguration(p_Config)
 
         Designer2D1.ScrollBarStatus = ScrollBars.None
@@ -299,8 +299,8 @@ Partial Public Class frmInserisciStrutturaIG
         Designer2D1.LayerCollection.Clear()
 
         ' P1 is added before P2, which fixes their order in the collection.
-        Designer2D1.LayerCollection.Add(New TERMOLOG.XCAD2D.D2D.Entities.Layer("P1"))
-        Designer2D1.LayerCollection.Add(New TERMOLOG.XCAD2D.D2D.Entities.Layer("P2"))
+        Designer2D1.LayerCollection.Add(New Bralerex.XCAD2D.D2D.Entities.Layer("P1"))
+        Designer2D1.LayerCollection.Add(New Bralerex.XCAD2D.D2D.Entities.Layer("P2"))
 
         pDeltaX = 0
         pDeltaY = 0
@@ -327,9 +327,9 @@ Partial Public Class frmInserisciStrutturaIG
         Dim ic As Integer, scheda As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
         For ic = 1 To TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numStrutture
             scheda = TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_Strutture(ic)
-            If (scheda.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.HORIZONTALE Or
-                scheda.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERTICALE_CONFINANTE Or
-                (scheda.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.KAPPA And
+            If (scheda.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or
+                scheda.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Or
+                (scheda.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE And
                     (KS Or KZ))) And scheda.id = ID Then
 
                 'opache
@@ -351,8 +351,8 @@ Partial Public Class frmInserisciStrutturaIG
 
             ' Thermal bridges leave before the balcony check, so they never enable Btrg here.
             If Struttura IsNot Nothing AndAlso
-                (Struttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTETERMICO Or
-                Struttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_DA_ASSOCIARE) Then
+                (Struttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO Or
+                Struttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO_SIMBOLICO) Then
                 Exit Sub
             End If
 
@@ -527,7 +527,7 @@ Partial Public Class frmInserisciStrutturaIG
                     cmbbtrgAmbienteConfinante_11300.SelectedIndex = 1
                     AbilitaBtrg(Not TERMOLOG.Archivi.clglobal.prog.boolAnalitico_StruttureVersoTerreno)
                 End If
-            Case Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETEVERSOLOCALIRISCALDATI, Struttura.E_TIPO_OGGETTO_DISPERSIONI.BALCONE
+            Case Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_LOCALE, Struttura.E_TIPO_OGGETTO_DISPERSIONI.BALCONE
                 If cmbDisperdeVerso.Text.ToUpper = "Verso terreno".ToUpper Then
                     AbilitaBtrg(Not TERMOLOG.Archivi.ClGlobal.prog.boolAnalitico_StruttureVersoTerreno)
                 Else

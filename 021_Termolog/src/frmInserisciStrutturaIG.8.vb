@@ -15,7 +15,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         Dim valStringa As String
         Dim idStruttura As Integer
-        If Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_confinante_Terreno_orizzontale Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_confinante_terreno_contro_terraT0006 Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_su_Terreno Then
+        If Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_VERSO_TERRENO Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pavimento_contro_terra Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PavimentoSuTerreno Then
 
             ' The selected node's Name is a "|"-separated record. Fields 4 and 5 are divided by
             ' 100 and shown with two decimals. For example, "350" becomes "3.50" (with the
@@ -426,7 +426,7 @@ Partial Public Class frmInserisciStrutturaIG
 
         On Error Resume Next
         ' Ground factor controls are hidden for partitions and for the two ground-floor types.
-        If Tramezzo = True Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_confinante_Terreno_orizzontale Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_confinante_terreno_contro_terraT0006 Then
+        If Tramezzo = True Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_VERSO_TERRENO Or Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pavimento_contro_terra Then
             AbilitaBtrg(False)
         End If
         AbilitaDisabilita_e()
@@ -475,8 +475,8 @@ Partial Public Class frmInserisciStrutturaIG
         ' Interior colour is offered only outside certification-only mode and only for types other
         ' than the two ground floors, VetroCamera and Copertura.
         If Not (Not Archivi.ClGlobal.prog.SoloCERTIFICAZIONE AndAlso
-            Struttura.Tipo <> Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_confinante_Terreno_orizzontale AndAlso
-            Struttura.Tipo <> Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solaio_confinante_terreno_contro_terraT0006 AndAlso
+            Struttura.Tipo <> Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_VERSO_TERRENO AndAlso
+            Struttura.Tipo <> Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Pavimento_contro_terra AndAlso
             Struttura.Tipo <> Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.VetroCamera) OrElse
             Struttura.Tipo = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Copertura Then
             ret = False

@@ -26,7 +26,7 @@ Partial Public Class frmInserisciStrutturaIG
         PanelL.Visible = True
         Dim MostroAltroPannello As Boolean
         Select Case Struttura.Tipo
-            Case E_TIPO_OGGETTO_DISPERSIONI.ELEMENTO_APERTURA, E_TIPO_OGGETTO_DISPERSIONI.LUCERNARIO, E_TIPO_OGGETTO_DISPERSIONI.SOLARE_TERMICO
+            Case E_TIPO_OGGETTO_DISPERSIONI.APERTURA, E_TIPO_OGGETTO_DISPERSIONI.LUCERNARIO, E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_SOLARE_TERMICO
                 PanelFinestra.Visible = True
                 PanelL.Visible = False
                 txtL.Enabled = True
@@ -70,7 +70,7 @@ Partial Public Class frmInserisciStrutturaIG
                 TabControlImpianti.TabPages.Remove(TabPagePontiAssociati)
                 MostroAltroPannello = True
 
-            Case E_TIPO_OGGETTO_DISPERSIONI.COPERTURA, E_TIPO_OGGETTO_DISPERSIONI.SOLETTA_INTERRATO
+            Case E_TIPO_OGGETTO_DISPERSIONI.COPERTURA, E_TIPO_OGGETTO_DISPERSIONI.PIANO_INTERRATO
                 If cmbDisperdeVerso.Text.ToUpper = "VERSO TERRENO" Then
                     If Not prog.boolAnalitico_StruttureVersoTerreno Then
                         AbilitaBtrg(True)
@@ -88,18 +88,18 @@ Partial Public Class frmInserisciStrutturaIG
                 TabControlImpianti.TabPages.Remove(TabPagePontiAssociati)
                 MostroAltroPannello = True
 
-            Case E_TIPO_OGGETTO_DISPERSIONI.PONTE_PERIM_TRAVE
+            Case E_TIPO_OGGETTO_DISPERSIONI.TRAVE
                 PanelPonti.Visible = True
                 chkHSottoPonte.Visible = False
                 txtHPPonte.Visible = False
                 LogicalTipBox2.Visible = False
                 chkSonda.Visible = False
-            Case E_TIPO_OGGETTO_DISPERSIONI.PONTE_PERIM_SETTO
+            Case E_TIPO_OGGETTO_DISPERSIONI.RINFORZO_SETTO_MURARIO
                 PanelPonti.Visible = True
                 Label20.Enabled = False
                 txtH2Ponte.Enabled = False
                 chkSonda.Visible = False
-            Case E_TIPO_OGGETTO_DISPERSIONI.SOLETTA_CONTROTERRA, E_TIPO_OGGETTO_DISPERSIONI.MURO_CONTROTERRA
+            Case E_TIPO_OGGETTO_DISPERSIONI.CONTROTERRA, E_TIPO_OGGETTO_DISPERSIONI.MURO_CONTROTERRA
                 TabControlImpianti.TabPages.Remove(TabPagePontiAssociati)
 
                 MostroAltroPannello = True
@@ -504,14 +504,14 @@ Partial Public Class frmInserisciStrutturaIG
         Me.txtH1Ponte.Enabled = stp
         ' The second height applies only to beam perimeter bridges, even when manual heights are
         ' enabled.
-        Me.txtH2Ponte.Enabled = stp And Struttura IsNot Nothing AndAlso Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PONTE_PERIM_TRAVE
+        Me.txtH2Ponte.Enabled = stp And Struttura IsNot Nothing AndAlso Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.TRAVE
         Me.Label20.Enabled = stp
         Me.Label21.Enabled = stp
         Me.LinkLabelAngoloPonte.Enabled = stp
         Me.cmbAngoloPonte.Enabled = stp
 
         Me.txtH1Ponte.Visible = stp
-        Me.txtH2Ponte.Visible = stp And Struttura IsNot Nothing AndAlso Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.PONTE_PERIM_TRAVE
+        Me.txtH2Ponte.Visible = stp And Struttura IsNot Nothing AndAlso Struttura.Tipo = E_TIPO_OGGETTO_DISPERSIONI.TRAVE
         Me.Label20.Visible = stp
         Me.Label21.Visible = stp
         Me.LinkLabelAngoloPonte.Visible = stp

@@ -1848,7 +1848,7 @@ Partial Class frmInserisciStrutturaIG
         Me.Designer2D1.Linea2 = CType(resources.GetObject("Designer2D1.Linea2"), System.Drawing.PointF)
         Me.Designer2D1.LineaCostruzione_Stringa = Nothing
         Me.Designer2D1.LineaCostruzione2_Stringa = Nothing
-        Me.Designer2D1.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.No
+        Me.Designer2D1.LineaCostruzioneAllineamento = Bralerex.XCAD2D.D2D.Designer.Designer2D.E_ALLINEA.E_FILOLIBERO
         Me.Designer2D1.LineaCostruzioneSpessore = 0!
         Me.Designer2D1.ListaPunti = CType(resources.GetObject("Designer2D1.ListaPunti"), System.Collections.Generic.List(Of System.Drawing.PointF))
         Me.Designer2D1.ListaPuntiCollegati = CType(resources.GetObject("Designer2D1.ListaPuntiCollegati"), System.Collections.Generic.List(Of System.Drawing.PointF))
@@ -1902,7 +1902,7 @@ Partial Class frmInserisciStrutturaIG
         Me.Designer2D1.PosizioneMouse_LCroce = 0!
         Me.Designer2D1.PosizioneMouse_Mostra = False
         Me.Designer2D1.PosizioneMouse_Snappato_Mostra = False
-        Me.Designer2D1.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.VERTICE
+        Me.Designer2D1.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.PUNTO
         Me.Designer2D1.PosizioneMouse_Snappato_x = 0!
         Me.Designer2D1.PosizioneMouse_Snappato_y = 0!
         Me.Designer2D1.PosizioneMouse_Testo = Nothing
@@ -1913,11 +1913,11 @@ Partial Class frmInserisciStrutturaIG
         Me.Designer2D1.PuntiCollegatiPoligono = False
         Me.Designer2D1.RighelloHPStart = 0!
         Me.Designer2D1.ScaleFactor = 1!
-        Me.Designer2D1.ScaleUnit = TERMOLOG.XCAD2D.D2D.Entities.Common.nmScaleUnit.Meter
+        Me.Designer2D1.ScaleUnit = Bralerex.XCAD2D.D2D.Entities.Common.nmScaleUnit.mt
         Me.Designer2D1.ScrollBarStatus = System.Windows.Forms.ScrollBars.None
         Me.Designer2D1.ScrollFactor = 0.1!
-        Me.Designer2D1.ScrollMode = TERMOLOG.XCAD2D.D2D.Entities.Common.nmScrollMode.Diagonal
-        Me.Designer2D1.SetStatusPan = TERMOLOG.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.NORMAL
+        Me.Designer2D1.ScrollMode = Bralerex.XCAD2D.D2D.Entities.Common.nmScrollMode.Pan
+        Me.Designer2D1.SetStatusPan = Bralerex.XCAD2D.D2D.Entities.Common.nmDesigner2DStatus.NORMAL
         Me.Designer2D1.ShowCrossHair = False
         Me.Designer2D1.ShowFps = False
         Me.Designer2D1.ShowGrid = False

@@ -9,9 +9,9 @@ Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.ArchiviUI
 
 Imports TERMOLOG.XCAD2D
-Imports TERMOLOG.XCAD2D.D2D
-Imports TERMOLOG.XCAD2D.D2D.Designer
-Imports TERMOLOG.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D
+Imports Bralerex.XCAD2D.D2D.Designer
+Imports Bralerex.XCAD2D.D2D.Entities
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmInserisciStrutturaIG

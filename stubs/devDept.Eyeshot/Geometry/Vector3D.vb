@@ -134,5 +134,11 @@ Namespace devDept.Geometry
                 Return Math.Atan2(Y, X)
             End Get
         End Property
+        ' named by 021's structure window (IG): the angle between the vector and the XY plane, in radians
+        Public ReadOnly Property AngleFromXY As Double
+            Get
+                Return Math.Atan2(Z, Math.Sqrt(X * X + Y * Y))
+            End Get
+        End Property
     End Class
 End Namespace

@@ -117,5 +117,16 @@ Namespace TERMOLOG.IG
             If p.Length > 3 Then txtSpessore.Text = p(3)
             If mostra Then New_Load()
         End Sub
+        ''' <summary>
+        ''' Sets the pitch the structure window measured on the drawn roof: reference (0 eave, 1 ridge), whether it
+        ''' slopes, the slope in degrees and the height it starts from; x and y, the plan point of that height, are
+        ''' not kept (the pitch is described by slope and height alone). Shown at once.
+        ''' </summary>
+        Public Sub SetValori(ByVal riferimento As Integer, ByVal inclinata As Boolean, ByVal pendenza As Double, ByVal x As Double, ByVal y As Double, ByVal altezza As Single)
+            Me.Pendenza = If(inclinata, CSng(pendenza), 0)
+            altezzaMinima = altezza
+            gronda = riferimento <> 1
+            New_Load()
+        End Sub
     End Class
 End Namespace

@@ -32,5 +32,9 @@ Public Class ctrPontiAssociati
     Private Sub lista_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lista.SelectedIndexChanged
         If lista.SelectedItems.Count > 0 Then RaiseEvent SelezionaElemento(lista.SelectedItems(0).Tag, e)
     End Sub
+    ''' <summary>Clears the selected bridge (the structure window calls it before showing another wall).</summary>
+    Public Sub NoSelezione()
+        lista.SelectedItems.Clear()
+    End Sub
 End Class
 End Namespace
