@@ -14,7 +14,11 @@ Public Class ctrPreviewStruttura
 
     ''' <summary>Only used to make an image for printing: no legend arrow, grey fill.</summary>
     Public Property soloStampa As Boolean
-    Public Property Struttura As Elementi.Opaca
+    ''' <summary>The element shown: an opaque structure is drawn as its section; any other element (a window, a
+    ''' precalculated structure, as the intervention panels pass them) is shown by its name.</summary>
+    Public Property Struttura As Object
+    ''' <summary>Set by the intervention panels for a thermal bridge, which has no section: the preview says so.</summary>
+    Public Property ponteTermico As Boolean
 
     Private disegno As Draw.DrawOpaca
     Private daSegnalare As Boolean
@@ -25,7 +29,12 @@ Public Class ctrPreviewStruttura
     End Sub
 
     Public Sub New_Load(ByVal nomeDB As String)
-        disegno = New Draw.DrawOpaca(Struttura)
+        disegno = Nothing
+        Dim opaca = TryCast(Struttura, Elementi.Opaca)
+        daSegnalare = True
+        Invalidate()
+        If opaca Is Nothing Then Exit Sub
+        disegno = New Draw.DrawOpaca(opaca)
         disegno.Legenda = True
         disegno.LegendaConLettere = soloStampa
         disegno.DrawFreccia = Not soloStampa
@@ -37,7 +46,20 @@ Public Class ctrPreviewStruttura
 
     Private Sub Disegna(ByVal g As Graphics, ByVal r As Rectangle)
         g.Clear(Color.White)
-        If disegno Is Nothing Then Return
+        If disegno Is Nothing Then
+            ' An element without a section: its name (or "Ponte termico") in the middle.
+            Dim testo As String = If(ponteTermico, "Ponte termico", "")
+            If testo = "" AndAlso Struttura IsNot Nothing Then
+                Dim pNome = Struttura.GetType().GetProperty("Nome")
+                If pNome IsNot Nothing Then testo = CStr(pNome.GetValue(Struttura, Nothing))
+            End If
+            If testo <> "" Then
+                Using sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                    g.DrawString(testo, Font, Brushes.DimGray, r, sf)
+                End Using
+            End If
+            Return
+        End If
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         disegno.Disegna(g, r, 3 / 5, False, True)
     End Sub

@@ -114,36 +114,36 @@ Public Class ctrConfronta_Costi
             ' Cappotto types it appears only when Serramento is True.
             gridCosti.SetRowHidden(2, 2, True)
             Select Case pTipo
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto,
-                    Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CappottoAggettanteAggiornato
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA,
+                    Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                     cost1 = "Costo intervento al m²"
                     cost2 = "Costo per serramento"
-                    If pTipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico Then
+                    If pTipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
                         gridCosti(1, 3).Text = "€/m"
                     Else
                         gridCosti(1, 3).Text = "€/m²"
                     End If
                     gridCosti(2, 3).Text = "€/serr"
                     If Serramento Then gridCosti.SetRowHidden(2, 2, False)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                     gridCosti.SetRowHidden(2, 2, False)
                     cost1 = "Costo intervento al m²"
                     cost2 = "Costo per pellicola"
                     gridCosti(1, 3).Text = "€/m²"
                     gridCosti(2, 3).Text = "€/pell"
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                     gridCosti.SetRowHidden(2, 2, False)
                     cost1 = "Costo intervento al m²"
                     cost2 = "Costo per schermatura"
                     gridCosti(1, 3).Text = "€/m²"
                     gridCosti(2, 3).Text = "€/sch"
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                     gridCosti.SetRowHidden(2, 2, False)
                     cost1 = "Costo intervento al m²"
                     cost2 = "Costo per chiusura"
                     gridCosti(1, 3).Text = "€/m²"
                     gridCosti(2, 3).Text = "€/sch"
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermicoTermico
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     gridCosti.SetRowHidden(2, 2, False)
                     cost1 = "Costo intervento"
                     cost2 = "Costo batterie accumulo"
@@ -534,9 +534,9 @@ Public Class ctrConfronta_Costi
             ' can be edited.
             gridCosti(E_ROW.costo1, E_COL.prezzo).CellType = "TextBox"
             ' For these types the row 1 quantity is not typed in this panel and stays read-only.
-            If pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermicoTermico OrElse pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto OrElse
-                pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CappottoAggettanteAggiornato OrElse pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola OrElse
-                pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura OrElse pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti Then
+            If pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO OrElse pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse
+                pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR OrElse pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE OrElse
+                pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE OrElse pTipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE Then
                 gridCosti(E_ROW.costo1, E_COL.qta).CellType = "Static"
             Else
                 gridCosti(E_ROW.costo1, E_COL.qta).CellType = "TextBox"
@@ -746,11 +746,11 @@ Public Class ctrConfronta_Costi
         qtoS.Add(qto)
         qto = New clQTO(CostoIntervento.NrElementi, clQTO.E_QTO.Numero)
         qtoS.Add(qto)
-        If (Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto OrElse Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CappottoAggettanteAggiornato) AndAlso
-            (Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio OrElse Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareti OrElse
-             Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PareteControTerra OrElse Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PavimentoControTerra OrElse
-             Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioControTerra OrElse
-             Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CopertureTerrazzi) Then
+        If (Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR) AndAlso
+            (Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO OrElse Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE OrElse
+             Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO OrElse Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO OrElse
+             Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO OrElse
+             Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) Then
             'cappotto su muro, copertura, solaio
             Dim struttOpaca As New Archivi.Elementi.Opaca : struttOpaca.RetrieveFromId(ClGlobal.File_DB, Sostituzione.IdDopo, False, Nothing)
             ' Example: Spessore 120 and a quantity of 50 give 120 / 1000 × 50 = 6.
@@ -759,8 +759,8 @@ Public Class ctrConfronta_Costi
             qtoS.Add(qto)
         Else
             ' Unlike the test above, this one covers Cappotto alone.
-            If Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto AndAlso
-                Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra Then
+            If Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
+                Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                 Dim finestra As New Archivi.Elementi.Finestra : finestra.RetrieveFromId(ClGlobal.File_DB, Sostituzione.IdDopo, Nothing)
                 ' The geometry is computed before its first entry is read.
                 finestra.Calcola_Geometria(True)
@@ -902,11 +902,11 @@ Public Class ctrConfronta_Costi
         Dim listaUI As New List(Of String)
         Dim raggruppatore As String = String.Empty
         Select Case sost.Tipo
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                 Dim dispers As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
                 dispers.RetrieveFromDB_TutteLeDispersioni(Nothing)
                 Select Case sost.TipoStruttura
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         Dim finestra As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
@@ -916,11 +916,11 @@ Public Class ctrConfronta_Costi
                                     End If
                             End Select
                         Next
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                         Dim pt As New Archivi.Elementi.PonteTermico : pt.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
-                                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
+                                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                                     If disp.IDStruttura = pt.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                         listaZone.Add(disp.IDZona)
                                     End If
@@ -932,7 +932,7 @@ Public Class ctrConfronta_Costi
                             struttOpaca = New Archivi.Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
-                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteEsterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CopertureTerrazzi
+                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                         If disp.IDStruttura = struttOpaca.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                             listaZone.Add(disp.IDZona)
                                         End If
@@ -942,7 +942,7 @@ Public Class ctrConfronta_Costi
                             Dim struttCalcolata As New Archivi.Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
-                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteVerso_VanoScaleNC
+                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                                         If disp.IDStruttura = struttCalcolata.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                             listaZone.Add(disp.IDZona)
                                         End If
@@ -953,7 +953,7 @@ Public Class ctrConfronta_Costi
                 End Select
                 dispers.Clear()
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                 If sost.Estensione.Count > 0 Then
                     Dim dispersTMP As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
                     dispersTMP.RetrieveFromDB_TutteLeDispersioni(Nothing)
@@ -973,12 +973,12 @@ Public Class ctrConfronta_Costi
                 End If
 
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaia
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                 Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                 Dim centrale = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire)
 
-                If TipoREN = Certificazione.Scenario.E_TIPO_REN.Autoconsumo_e_Comunità_EnergeticheRinnovabili Then
+                If TipoREN = Certificazione.Scenario.E_TIPO_REN.REN6 Then
                     For Each SI As cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                         If SI.GUID = centrale.GUID_SI_H Then
                             For Each zona In colZoneRiscaldate
@@ -1013,9 +1013,9 @@ Public Class ctrConfronta_Costi
                     Next
                 End If
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaiaCondensazione
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                 Return "INTEROEDIFICIO\" & "INTERO EDIFICIO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Biomassa
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
                 Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                 For Each SI As cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
@@ -1039,7 +1039,7 @@ Public Class ctrConfronta_Costi
                     End If
                 Next
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                 Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                 Dim centrale = ClGlobal.edificio.UTA.Find(sost.GUIDCentraleDaSostuire)
@@ -1069,20 +1069,20 @@ Public Class ctrConfronta_Costi
                     Next
                 End If
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Bypass
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                 Return "INTEROEDIFICIO\" & "INTERO EDIFICIO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.DiagnosiEnergetica
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ElettroPompeEfficienti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                 Return "INTEROEDIFICIO\" & "INTERO EDIFICIO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                 Return "INTEROEDIFICIO\" & "INTERO EDIFICIO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonninaElettrica
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                 Return "INTEROEDIFICIO\" & "INTERO EDIFICIO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.barriereArchitettoniche
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                 Return "INTEROEDIFICIO\" & "INTERO EDIFICIO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermicoTermico
-                If sost.SottoTipo = Certificazione.Sostituzione.E_SOTTOTIPO.Termico Then
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
+                If sost.SottoTipo = Certificazione.Sostituzione.E_SOTTOTIPO.SolareTermo Then
                     Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                     colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                     For Each solareT In ClGlobal.edificio.SolariTermici
@@ -1150,11 +1150,11 @@ Public Class ctrConfronta_Costi
         Dim listaUI As New List(Of String)
         Dim raggruppatore As String = String.Empty
         Select Case sost.Tipo
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                 Dim dispers As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
                 dispers.RetrieveFromDB_TutteLeDispersioni(Nothing)
                 Select Case sost.TipoStruttura
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         Dim finestra As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestra.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
@@ -1164,11 +1164,11 @@ Public Class ctrConfronta_Costi
                                     End If
                             End Select
                         Next
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                         Dim pt As New Archivi.Elementi.PonteTermico : pt.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispers
                             Select Case disp.tipoStrutt
-                                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
+                                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                                     If disp.IDStruttura = pt.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                         listaZone.Add(disp.IDZona)
                                     End If
@@ -1182,7 +1182,7 @@ Public Class ctrConfronta_Costi
                             struttOpaca = New Archivi.Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
-                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteEsterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CopertureTerrazzi
+                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                         If disp.IDStruttura = struttOpaca.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                             listaZone.Add(disp.IDZona)
                                         End If
@@ -1192,7 +1192,7 @@ Public Class ctrConfronta_Costi
                             Dim struttCalcolata As New Archivi.Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispers
                                 Select Case disp.tipoStrutt
-                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteVerso_VanoScaleNC
+                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                                         If disp.IDStruttura = struttCalcolata.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                             listaZone.Add(disp.IDZona)
                                         End If
@@ -1205,11 +1205,11 @@ Public Class ctrConfronta_Costi
 
             ' This type reads the dispersions from RetrieveFromDB_TutteLeDispersioniNon, whose
             ' zones are matched by negated id further down.
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CappottoAggettanteAggiornato
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                 Dim dispersN As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
                 dispersN.RetrieveFromDB_TutteLeDispersioniNon(Nothing)
                 Select Case sost.TipoStruttura
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         Dim finestraNO As New Archivi.Elementi.Finestra(ClGlobal.File_DB, prog, ClGlobal.folderTemp) : finestraNO.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispersN
                             Select Case disp.tipoStrutt
@@ -1219,11 +1219,11 @@ Public Class ctrConfronta_Costi
                                     End If
                             End Select
                         Next
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                         Dim ptN As New Archivi.Elementi.PonteTermico : ptN.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                         For Each disp As Edificio.clDispersione_11300 In dispersN
                             Select Case disp.tipoStrutt
-                                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
+                                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                                     If disp.IDStruttura = ptN.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                         listaZone.Add(disp.IDZona)
                                     End If
@@ -1235,7 +1235,7 @@ Public Class ctrConfronta_Costi
                             struttOpaca = New Archivi.Elementi.Opaca(prog, ClGlobal.folderTemp) : struttOpaca.RetrieveFromId(ClGlobal.File_DB, sost.IdPrima, False, Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispersN
                                 Select Case disp.tipoStrutt
-                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteEsterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CopertureTerrazzi
+                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                         If disp.IDStruttura = struttOpaca.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                             listaZone.Add(disp.IDZona)
                                         End If
@@ -1245,7 +1245,7 @@ Public Class ctrConfronta_Costi
                             Dim struttCalcolata As New Archivi.Elementi.Precalcolata(prog, ClGlobal.folderTemp) : struttCalcolata.RetrieveFromId(ClGlobal.File_DB, System.Math.Abs(sost.IdPrima), Nothing)
                             For Each disp As Edificio.clDispersione_11300 In dispersN
                                 Select Case disp.tipoStrutt
-                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PareteVerso_VanoScaleNC
+                                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                                         If disp.IDStruttura = struttCalcolata.Id AndAlso Not listaZone.Contains(disp.IDZona) Then
                                             listaZone.Add(disp.IDZona)
                                         End If
@@ -1255,7 +1255,7 @@ Public Class ctrConfronta_Costi
                 End Select
                 dispersN.Clear()
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                 ' Without a list of windows the measure is taken to cover the whole building.
                 If sost.Estensione.Count > 0 Then
                     Dim dispersTMP As New Edificio.clCollezioneDispersioni_11300(prog, ClGlobal.folderTemp)
@@ -1276,14 +1276,14 @@ Public Class ctrConfronta_Costi
                 End If
 
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaia
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                 Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                 Dim centrale = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire)
 
                 ' For this scenario type the zones come from the H and W systems of the replaced
                 ' plant; for other types only from its C system.
-                If TipoREN = Certificazione.Scenario.E_TIPO_REN.Autoconsumo_e_Comunità_EnergeticheRinnovabili Then
+                If TipoREN = Certificazione.Scenario.E_TIPO_REN.REN6 Then
                     For Each SI As cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                         If SI.GUID = centrale.GUID_SI_H Then
                             For Each zona In colZoneRiscaldate
@@ -1318,9 +1318,9 @@ Public Class ctrConfronta_Costi
                     Next
                 End If
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaiaCondensazione
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                 Return "UI01\" & "Edificio completo"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Biomassa
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
                 Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                 For Each SI As cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
@@ -1344,7 +1344,7 @@ Public Class ctrConfronta_Costi
                     End If
                 Next
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                 Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                 Dim centrale = ClGlobal.edificio.UTA.Find(sost.GUIDCentraleDaSostuire)
@@ -1374,20 +1374,20 @@ Public Class ctrConfronta_Costi
                     Next
                 End If
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Bypass
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                 Return "UI01\" & "Edificio completo"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.DiagnosiEnergetica
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ElettroPompeEfficienti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                 Return "UI01\" & "Edificio completo"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                 Return "UI01\" & "Edificio completo"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonninaElettrica
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                 Return "UI01\" & "Edificio completo"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.barriereArchitettoniche
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                 Return "UI01\" & "Edificio completo"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermicoTermico
-                If sost.SottoTipo = Certificazione.Sostituzione.E_SOTTOTIPO.Termico Then
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
+                If sost.SottoTipo = Certificazione.Sostituzione.E_SOTTOTIPO.SolareTermo Then
                     Dim colZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                     colZoneRiscaldate.RetrieveFromDB(Nothing, 3, ClGlobal.edificio, "", False, False, False)
                     For Each solareT In ClGlobal.edificio.SolariTermici
@@ -1462,23 +1462,23 @@ Public Class ctrConfronta_Costi
     ''' </summary>
     Public Shared Function dammiRaggruppatoreCategoriaNew(sost As Certificazione.Sostituzione, TipoREN As Certificazione.Scenario.E_TIPO_REN)
         Select Case sost.Tipo
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CappottoAggettanteAggiornato
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                 Select Case sost.TipoStruttura
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         Return "IM12\" & "Sostituzione dei serramenti - TRAINATO"
                     Case Else
                         Return "IM05\" & "Isolamento delle strutture opache - TRAINANTE"
                 End Select
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                 Return "IM11\" & "Schermature solari e chiusure oscuranti - TRAINATO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                 Return "IM11\" & "Schermature solari e chiusure oscuranti - TRAINATO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaia
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                 ' TRAINANTE only for this scenario type with centralized heating and exactly one
                 ' unit; other scenario types get no category.
-                If TipoREN = Certificazione.Scenario.E_TIPO_REN.Autoconsumo_e_Comunità_EnergeticheRinnovabili Then
+                If TipoREN = Certificazione.Scenario.E_TIPO_REN.REN6 Then
 
                     If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento AndAlso ClGlobal.edificio.UnitàImmobiliari.Count = 1 Then
                         Return "IM13\" & "Sostituzione generatore - TRAINANTE"
@@ -1489,29 +1489,29 @@ Public Class ctrConfronta_Costi
                     Return ""
                 End If
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaiaCondensazione
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Biomassa
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Bypass
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.DiagnosiEnergetica
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ElettroPompeEfficienti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                 Return ""
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                 Return "IM02\" & "BACS (Building Automation and Control Systems)  - TRAINATO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonninaElettrica
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                 Return "IM03\" & "Colonnine di ricarica - TRAINATO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.barriereArchitettoniche
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                 Return "IM04\" & "Eliminazione barriere architettoniche - TRAINATO"
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermicoTermico
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                 ' Solar thermal is TRAINANTE only when heating is centralized, the building has
                 ' one unit, the solar file exists and SiRISC is set; every other path falls
                 ' through to TRAINATO.
-                If sost.SottoTipo = Certificazione.Sostituzione.E_SOTTOTIPO.Termico Then
+                If sost.SottoTipo = Certificazione.Sostituzione.E_SOTTOTIPO.SolareTermo Then
                     If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
                         If ClGlobal.edificio.UnitàImmobiliari.Count = 1 Then
                             Dim nomeFile As String = Archivi.Solare.NomiFile.nomeFileSlrX_2012(ClGlobal.folderTemp, sost.GUIDSolareTermico, sost.StatoImpianto)
@@ -1582,19 +1582,19 @@ Public Class ctrConfronta_Costi
     ''' </summary>
     Private Function dammiQuantitàMITE() As Double
         Select Case Sostituzione.Tipo
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto,
-     Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CappottoAggettanteAggiornato,
-     Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura,
-     Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA,
+     Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR,
+     Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE,
+     Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                 Return Sostituzione.Area
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCaldaia
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                 Dim centrale = ClGlobal.edificio.CentraliTermiche.Find(Sostituzione.GUIDCentraleNuova)
                 If centrale IsNot Nothing Then
                     ' A plant serving only W gets 1 through the function name; that value is
                     ' returned at the end unless the Serve_H branch returns first.
                     If centrale.Serve_SoloW Then dammiQuantitàMITE = 1
                     If centrale.Serve_H Then
-                        If centrale.generatori_XML Is Nothing Then centrale.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                        If centrale.generatori_XML Is Nothing Then centrale.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                         Dim SistIbrido = centrale.SistemaIbrido(False)
                         Dim quantita As Single
                         For Each gen In centrale.generatori_XML
@@ -1603,7 +1603,7 @@ Public Class ctrConfronta_Costi
                             ' and 8 give 32, but a hybrid system with a 10 cogenerator and another
                             ' 24 generator gives 10.
                             If SistIbrido Then
-                                If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore OrElse gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleRiscaldamento Then
+                                If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE OrElse gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleRiscaldamento Then
                                     quantita += gen.Pn(False, False)
                                 End If
                             Else
@@ -1614,7 +1614,7 @@ Public Class ctrConfronta_Costi
                     End If
                 End If
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                 Dim codOpzi As SqlServerCe.SqlCeConnection = ClGlobal.ApriConnessioneDB(False)
                 Dim zoneCond As New Edificio.clCollezione_ZoneRiscaldate(prog, ClGlobal.folderTemp, False)
                 ' Zones are read through the connection opened here, which is closed after the

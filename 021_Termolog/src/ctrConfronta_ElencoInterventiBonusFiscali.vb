@@ -101,7 +101,7 @@ Public Class ctrConfronta_ElencoInterventiBonusFiscali
 
                 With pScenarioPI.Sostituzioni(cont)
 
-                    If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUZIONE Then
+                    If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
 
                         Dim it As New ListViewItem(.TestoSostituzione)
                         ' The tag holds the position in the whole Sostituzioni list,
@@ -236,17 +236,17 @@ Public Class ctrConfronta_ElencoInterventiBonusFiscali
         ' flag lets Annulla take it out again.
         pScenarioPI.Sostituzioni.Add(item)
         item.Descrizione = ""
-        item.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUZIONE
+        item.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         item.TipoStruttura = TipoStruttura
         item.IdPrima = idDB
         item.SostituzioneDaDefinire = True
 
         CtrConfronta_Intervento1.pGUID_UI_o_EDIFICIO_o_EI = GUIDPI
         ' Building-level works use REN2018; all other structure types use REN2015.
-        If item.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.EDIFICIO Then
-            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.REN2018
+        If item.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Tutte Then
+            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.COLLETTIVO
         Else
-            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.REN2015
+            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.REN1
         End If
 
         CtrConfronta_Intervento1.Sostituzione = item
@@ -265,10 +265,10 @@ Public Class ctrConfronta_ElencoInterventiBonusFiscali
         Dim item As Sostituzione = pScenarioPI.Sostituzioni.Item(indice)
 
         CtrConfronta_Intervento1.pGUID_UI_o_EDIFICIO_o_EI = GUIDPI
-        If item.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.EDIFICIO Then
-            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.REN2018
+        If item.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Tutte Then
+            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.COLLETTIVO
         Else
-            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.REN2015
+            CtrConfronta_Intervento1.TipoREN = Scenario.E_TIPO_REN.REN1
         End If
 
         CtrConfronta_Intervento1.Sostituzione = item

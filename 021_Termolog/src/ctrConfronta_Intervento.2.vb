@@ -105,7 +105,7 @@ Partial Public Class ctrConfronta_Intervento
                 Continue For
             End If
 
-            Dim objElem As New Elementi.Finestra(ClGlobal.File_DB, ClGlobal.prog, ClGlobal.folderTemp)
+            Dim objElem As New Archivi.Elementi.Finestra(ClGlobal.File_DB, ClGlobal.prog, ClGlobal.folderTemp)
             ' This assumes ListaStruttureCombo stays in the same order and has the same count as
             ' cmbPrima.Nodes, since both are read with the same index jj.
             objElem.RetrieveFromId(ClGlobal.File_DB, CInt(ListaStruttureCombo(jj).ID), Nothing)
@@ -124,7 +124,7 @@ Partial Public Class ctrConfronta_Intervento
             objElem.DisperdeVerso = StrutturaPrima.DisperdeVerso
             ' Uw is set to the incentive-scheme limit for a window in the municipality's climate
             ' zone, and the zone letter is upper-cased before the lookup.
-            objElem.Uw = clVerificheIncentivi.ULimite_ContoTermico(Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento, Elementi.Comune.DaIndexAZona(Archivi.ClGlobal.prog.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+            objElem.Uw = clVerificheIncentivi.ULimite_ContoTermico(Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento, Archivi.Elementi.Comune.DaIndexAZona(Archivi.ClGlobal.prog.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             objElem.IndicatiDallUtenteValoriFinali = True
             ' With a DR above zero, U is recalculated through the correction chain. Otherwise U is
             ' simply taken as equal to Uw.

@@ -2,7 +2,7 @@ Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Controls
 Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Strumenti.RibbonControl
-Imports Termolog.XCAD2D.D2D.Entities
+Imports Bralerex.XCAD2D.D2D.Entities
 
 Partial Public Class ctrConfronta_Intervento
     Inherits System.Windows.Forms.UserControl
@@ -351,7 +351,7 @@ Partial Public Class ctrConfronta_Intervento
         cmbDopo.ButtonCustom.Tooltip = Archivi.My.Resources.Resources.Crea_un_nuovo_elemento
         cmbDopo.ButtonCustom.Visible = True
 
-        PanelEsposizione.BackgroundImage = Compass.CompassImage
+        PanelEsposizione.BackgroundImage = Sink.CompassImage
         PanelEsposizione.BackgroundImageLayout = ImageLayout.Center
 
         ' The positions below are computed from this fixed width.
@@ -479,7 +479,7 @@ Partial Public Class ctrConfronta_Intervento
         ' element type. The infissi scenario offers only windows and thermal bridges. The other
         ' REN scenarios omit windows. With skipREN all eight types are listed.
         If Not skipREN Then
-            If TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.Ren_Involucro_Infissi Then
+            If TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 Then
                 cmbTipo.Items.Add(My.Resources.Serramento)
                 cmbTipo.Items.Add(My.Resources.PonteTermico)
             Else

@@ -6,9 +6,9 @@ Partial Public Class ctrConfronta_Intervento
         Mostra_StruttureNeiCombo("")
         Me.chkColore.Checked = Sostituzione.CambiaColore
         ' The colour options are shown only for opaque openings.
-        Me.chkColore.Visible = Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.ApertureOpache
+        Me.chkColore.Visible = Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
         Me.cmbColore.SelectedIndex = Sostituzione.NuovoColore
-        Me.cmbColore.Visible = Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.ApertureOpache
+        Me.cmbColore.Visible = Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
         Me.chkColore.Checked = Sostituzione.CambiaColore
         Me.chkCalcolaArea.Checked = Sostituzione.CambiaArea
         Me.txtVarAreaDisperdente.Text = Sostituzione.NuovaArea
@@ -16,7 +16,7 @@ Partial Public Class ctrConfronta_Intervento
         Me.txtVarAreaLocali.Text = Sostituzione.VariazioneSupUtile
         ' Window mode is used for window structures and for every transparent-opening
         ' intervention; Registra saves NumeroFinestre only in this mode.
-        Me.CtrConfronta_Costi1.Serramento = Me.Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento OrElse Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.ApertureTrasparenti
+        Me.CtrConfronta_Costi1.Serramento = Me.Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento OrElse Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
         Me.CtrConfronta_Costi1.TipoStruttura = Sostituzione.TipoStruttura
         Me.CtrConfronta_Costi1.Tipo = Sostituzione.Tipo
         Me.CtrConfronta_Costi1.Sostituzione = Sostituzione
@@ -31,30 +31,30 @@ Partial Public Class ctrConfronta_Intervento
         If skipREN = False Then
             ' For transparent openings the type list has two entries: 0 window, 1 thermal bridge,
             ' as read back by SimulaCmbTipo.
-            If TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.ApertureTrasparenti Then
+            If TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 Then
                 Select Case Sostituzione.TipoStruttura
                     Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
                         Me.cmbTipo.SelectedIndex = 0
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                         Me.cmbTipo.SelectedIndex = 1
                 End Select
             Else
                 Select Case Sostituzione.TipoStruttura
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                         Me.cmbTipo.SelectedIndex = 4
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.NonDefinito
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_OPACA_nonusare
                         Me.cmbTipo.SelectedIndex = 4
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                         Me.cmbTipo.SelectedIndex = 0
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                         Me.cmbTipo.SelectedIndex = 1
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                         Me.cmbTipo.SelectedIndex = 2
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                         Me.cmbTipo.SelectedIndex = 3
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                         Me.cmbTipo.SelectedIndex = 6
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                         Me.cmbTipo.SelectedIndex = 5
                 End Select
             End If
@@ -64,21 +64,21 @@ Partial Public Class ctrConfronta_Intervento
             Select Case Sostituzione.TipoStruttura
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
                     Me.cmbTipo.SelectedIndex = 4
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                     Me.cmbTipo.SelectedIndex = 5
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.NonDefinito
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_OPACA_nonusare
                     Me.cmbTipo.SelectedIndex = 4
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                     Me.cmbTipo.SelectedIndex = 0
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                     Me.cmbTipo.SelectedIndex = 1
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                     Me.cmbTipo.SelectedIndex = 2
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                     Me.cmbTipo.SelectedIndex = 3
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                     Me.cmbTipo.SelectedIndex = 7
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                     Me.cmbTipo.SelectedIndex = 6
             End Select
         End If
@@ -125,7 +125,7 @@ Partial Public Class ctrConfronta_Intervento
 
             ' Estensione is a List(Of String), so Contains matches whole entries: "N" does not
             ' match a stored "NE".
-            If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.RIF_ORIENTAMENTO Then
+            If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Esposizione Then
                 Me.chkEsposizioneN.Checked = Sostituzione.Estensione.Contains("N")
                 Me.chkEsposizioneNE.Checked = Sostituzione.Estensione.Contains("NE")
                 Me.chkEsposizioneE.Checked = Sostituzione.Estensione.Contains("E")
@@ -149,7 +149,7 @@ Partial Public Class ctrConfronta_Intervento
         End If
 
         ' A thermal bridge always shows extent index 0, whatever extent was saved.
-        If Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico Then
+        If Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
             cmbEstensione.SelectedIndex = 0
         End If
         ' With a prior structure selected the type panel shrinks to a 30-pixel strip and the tiles
@@ -182,7 +182,7 @@ Partial Public Class ctrConfronta_Intervento
             Me.RadioEliminaStruttura.Checked = False
 
         End If
-        Sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Normale
+        Sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         If Me.ListaStruttureCombo.Count > 0 Then
             Sostituzione.IdPrima = IDPrima
 
@@ -215,23 +215,23 @@ Partial Public Class ctrConfronta_Intervento
         ' the option panels, not only the type.
         Select Case SimulaCmbTipo()
             Case E_CMBTIPO.Parete
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
             Case E_CMBTIPO.Copertura
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
             Case E_CMBTIPO.Porta
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
             Case E_CMBTIPO.Pavimento
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
             Case E_CMBTIPO.Soffitto
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
             Case E_CMBTIPO.Struttura_verso_terreno
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.NonDefinito
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_OPACA_nonusare
             Case E_CMBTIPO.Serramento
                 Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
             Case E_CMBTIPO.Ponte_termico
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
             Case E_CMBTIPO.Cassonetto
-                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
         End Select
 
         ' The cost control must save its own state before its CostoIntervento is read back on the
@@ -249,14 +249,14 @@ Partial Public Class ctrConfronta_Intervento
         Sostituzione.EstensioneIntervento = Me.cmbEstensione.SelectedIndex
 
         ' Whole dispersing envelope: no list is kept.
-        If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.TOTALE_DISPERDENTE Then
+        If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
             Sostituzione.Estensione = Nothing
         Else
 
             ' For TUTTI the existing Estensione is left as it is.
-            If Sostituzione.EstensioneIntervento <> Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.TUTTI Then
+            If Sostituzione.EstensioneIntervento <> Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                 Sostituzione.Estensione = New List(Of String)
-                If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.RIF_ORIENTAMENTO Then
+                If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Esposizione Then
                     If Me.chkEsposizioneN.Checked Then Sostituzione.Estensione.Add("N")
                     If Me.chkEsposizioneNE.Checked Then Sostituzione.Estensione.Add("NE")
                     If Me.chkEsposizioneE.Checked Then Sostituzione.Estensione.Add("E")
@@ -275,7 +275,7 @@ Partial Public Class ctrConfronta_Intervento
                 ' An empty selection is stored as the whole dispersing envelope. Example:
                 ' orientation mode with no box ticked saves TOTALE_DISPERDENTE and Nothing.
                 If Sostituzione.Estensione.Count = 0 Then
-                    Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.TOTALE_DISPERDENTE
+                    Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto
                     Sostituzione.Estensione = Nothing
                 End If
             End If
@@ -318,7 +318,7 @@ Partial Public Class ctrConfronta_Intervento
         Me.RadioSostituisciStruttura.Visible = False
         If Me.skipREN = False Then
 
-            If Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.ApertureTrasparenti Then
+            If Me.TipoREN = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 Then
                 Select Case Me.cmbTipo.SelectedIndex
                     Case 0 'Serramento
                         Return E_CMBTIPO.Serramento

@@ -289,7 +289,7 @@ Partial Public Class ctrConfronta_Intervento
         Dim azione As E_AZIONE_INTERVENTO = cmbEstensione.SelectedIndex
 
         Dim lista As List(Of String)
-        If azione = E_AZIONE_INTERVENTO.tutte Then
+        If azione = E_AZIONE_INTERVENTO.Tutto Then
             lista = Nothing
         Else
 
@@ -297,7 +297,7 @@ Partial Public Class ctrConfronta_Intervento
             ' If extension mode is chosen but nothing is ticked, the whole element is used, as
             ' with tutte.
             If lista.Count = 0 Then
-                azione = E_AZIONE_INTERVENTO.tutte
+                azione = E_AZIONE_INTERVENTO.Tutto
                 lista = Nothing
             End If
 
@@ -307,23 +307,23 @@ Partial Public Class ctrConfronta_Intervento
 
         Select Case SimulaCmbTipo()
             Case E_CMBTIPO.Parete
-                tipo = E_TIPO_STRUTTURAS.Parete
+                tipo = E_TIPO_STRUTTURAS.E_PARETE
             Case E_CMBTIPO.Copertura
-                tipo = E_TIPO_STRUTTURAS.Copertura
+                tipo = E_TIPO_STRUTTURAS.E_COPERTURA
             Case E_CMBTIPO.Porta
-                tipo = E_TIPO_STRUTTURAS.Porta
+                tipo = E_TIPO_STRUTTURAS.E_PORTA
             Case E_CMBTIPO.Pavimento
-                tipo = E_TIPO_STRUTTURAS.Pavimento
+                tipo = E_TIPO_STRUTTURAS.E_PAVIMENTO
             Case E_CMBTIPO.Soffitto
-                tipo = E_TIPO_STRUTTURAS.Soffitto
+                tipo = E_TIPO_STRUTTURAS.E_SOFFITTO
             Case E_CMBTIPO.Struttura_verso_terreno
-                tipo = E_TIPO_STRUTTURAS.Struttura_verso_terreno
+                tipo = E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
             Case E_CMBTIPO.Serramento
                 tipo = E_TIPO_STRUTTURAS.Serramento
             Case E_CMBTIPO.Ponte_termico
-                tipo = E_TIPO_STRUTTURAS.Ponte_termico
+                tipo = E_TIPO_STRUTTURAS.E_PONTE
             Case E_CMBTIPO.Cassonetto
-                tipo = E_TIPO_STRUTTURAS.Cassonetto
+                tipo = E_TIPO_STRUTTURAS.E_CASSONETTO
         End Select
 
         Dim DescrizionePrima As String
@@ -370,7 +370,7 @@ Partial Public Class ctrConfronta_Intervento
         ' and in this order.
         Me.CtrConfronta_Costi1.Serramento = (tipo = E_TIPO_STRUTTURAS.Serramento)
         Me.CtrConfronta_Costi1.TipoStruttura = tipo
-        Me.CtrConfronta_Costi1.Tipo = E_TIPO_SOSTITUZIONES.EE_MANTIENI
+        Me.CtrConfronta_Costi1.Tipo = E_TIPO_SOSTITUZIONES.NESSUNO
         Me.CtrConfronta_Costi1.Sostituzione = Me.Sostituzione
         Me.CtrConfronta_Costi1.New_Load()
         Me.CtrConfronta_Costi1.Calcola()
@@ -386,7 +386,7 @@ Partial Public Class ctrConfronta_Intervento
 
         ' The mode is read from Sostituzione.EstensioneIntervento, not from cmbEstensione. The two
         ' can differ until the caller aligns them.
-        If Me.Sostituzione.EstensioneIntervento = E_AZIONE_INTERVENTO.proprietà Then
+        If Me.Sostituzione.EstensioneIntervento = E_AZIONE_INTERVENTO.Esposizione Then
 
             ' Entries are only added here, never removed. An exposure already stored in Estensione
             ' stays in the result even if its box is now unticked. The Contains test prevents
@@ -453,15 +453,15 @@ Partial Public Class ctrConfronta_Intervento
         ' nessuna and any unlisted mode leave the list empty, so GetEstensione then adds nothing
         ' from it.
         Select Case quale
-            Case Sostituzione.E_AZIONE_INTERVENTO.proprietà
+            Case Sostituzione.E_AZIONE_INTERVENTO.Esposizione
                 ' The "-" entry sits beside the eight compass points as a selectable value.
                 Dim str() As String = New String() {"N", "S", "E", "W", "NE", "NW", "SE", "SW", "-"}
                 listaEstensione.Items.AddRange(str)
-            Case Sostituzione.E_AZIONE_INTERVENTO.altro_elemento
+            Case Sostituzione.E_AZIONE_INTERVENTO.Gruppo
                 listaEstensione.Items.AddRange(Me.GruppiPresenti.ToArray)
-            Case Sostituzione.E_AZIONE_INTERVENTO.nessuna
+            Case Sostituzione.E_AZIONE_INTERVENTO.Selezione
 
-            Case Sostituzione.E_AZIONE_INTERVENTO.proprietà_percentuale
+            Case Sostituzione.E_AZIONE_INTERVENTO.Colore
                 Dim str() As String = New String() {"Chiaro", "Medio", "Scuro"}
                 listaEstensione.Items.AddRange(str)
         End Select

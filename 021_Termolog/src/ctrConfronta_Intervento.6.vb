@@ -63,7 +63,7 @@ Partial Public Class ctrConfronta_Intervento
                         s = s1.Nome
                     End If
                 ElseIf id < 0 Then
-                    Dim s1 As New Elementi.Precalcolata
+                    Dim s1 As New Archivi.Elementi.Precalcolata
                     s1.RetrieveFromId(file_DB, id)
                     If s1.Id > 0 Then
                         s1.Id = 0
@@ -99,7 +99,7 @@ Partial Public Class ctrConfronta_Intervento
                     s = s1.Nome
                 End If
             Case E_CMBTIPO.Ponte_termico
-                Dim s1 As New Elementi.PonteTermico
+                Dim s1 As New Archivi.Elementi.PonteTermico
                 s1.RetrieveFromId(file_DB, id, False)
                 If s1.Id > 0 Then
                     s1.Id = 0
@@ -300,19 +300,19 @@ Partial Public Class ctrConfronta_Intervento
         If id > 0 Then
             Select Case SimulaCmbTipo()
                 Case E_CMBTIPO.Serramento
-                    Dim f As New Elementi.Finestra(File_DB, prog, folderTemp)
+                    Dim f As New Archivi.Elementi.Finestra(File_DB, prog, folderTemp)
                     f.RetrieveFromId(File_DB, id)
                     dove.Struttura = f
                 Case E_CMBTIPO.Ponte_termico
                     ' Thermal bridges only set the flag. No structure object is loaded for them.
                     dove.ponteTermico = True
                 Case Else
-                    Dim s As New Elementi.Opaca(prog, folderTemp)
+                    Dim s As New Archivi.Elementi.Opaca(prog, folderTemp)
                     s.RetrieveFromId(File_DB, id, False)
                     dove.Struttura = s
             End Select
         Else
-            Dim s As New Elementi.Precalcolata
+            Dim s As New Archivi.Elementi.Precalcolata
             ' A negative ID means a precalculated structure, so the record is read with the sign
             ' removed.
             s.RetrieveFromId(File_DB, Math.Abs(id))

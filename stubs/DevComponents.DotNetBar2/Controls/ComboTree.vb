@@ -92,5 +92,12 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkText As String = ""
         ' Whether the text is drawn smoothed (kept as set).
         Public Property AntiAlias As Boolean
+        ' How the selected node is highlighted in the drop-down, and where the watermark text sits (kept as set).
+        Public Property SelectionBoxStyle As DevComponents.AdvTree.eSelectionStyle
+        Public Property WatermarkAlignment As DevComponents.Editors.eTextAlignment
+        ''' <summary>Fits the drop-down to its nodes: the list is filled again from Nodes.</summary>
+        Public Sub UpdateTreeSize()
+            RefreshItems()
+        End Sub
     End Class
 End Namespace
