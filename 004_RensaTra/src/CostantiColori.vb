@@ -22,4 +22,6 @@ Public Class CostantiColori
     Public Shared ReadOnly Property VERDE_SCURO As Color = Color.FromArgb(219, 232, 219)
     Public Shared ReadOnly Property VERDE_BRILLANTE As Color = Color.FromArgb(146, 187, 142)
 
+    ' named by 021's window dialog (the drop shadow of its panels)
+    Public Shared ReadOnly Property GRIGIO_206 As Color = Color.FromArgb(206, 206, 206)
 End Class

@@ -107,7 +107,7 @@ Partial Public Class frm_FinestraNew
         ' Geometria_GetIngombro replaces the height and width fields. The fields are then read
         ' back, so the record and the form hold the same numbers. SCORREVOLE_TRIPLO is never
         ' resized here.
-        If temp_geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.RETTANGOLARE Then
+        If temp_geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE Then
 
             If temp_geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.SCORREVOLE_TRIPLO And forza = True Then
 
@@ -215,7 +215,7 @@ Partial Public Class frm_FinestraNew
 
         ' Complex layout is kept only for rectangular windows. Any other type stores complessa as
         ' False even if the box is ticked.
-        temp_geometria.complessa = (chkFinestraComplessa.Checked And temp_geometria.Tipo = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.RETTANGOLARE)
+        temp_geometria.complessa = (chkFinestraComplessa.Checked And temp_geometria.Tipo = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE)
 
         ' AZZERO LISTE
         temp_geometria.complessa_hRiquadri.Clear()

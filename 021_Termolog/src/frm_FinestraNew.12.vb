@@ -136,7 +136,7 @@ Partial Public Class frm_FinestraNew
         ButArcoTriangolare.Tooltip = My.Resources.serr_ArcoTriangolare
         ButValoriUtente.Tooltip = My.Resources.serr_ValoriUtente
 
-        ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_OPACA.OPACA, clProprietaProgetto.E_TIPO_PRECALCOLATA.PRECALCOLATA, False, False)
+        ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE, False, False)
         ClGlobal.RiempiComboAnno(cmbAnno)
         ClGlobal.RiempiComboConLimitiNormativeEUtente(cmbLimiti, LimitiENormative.TESTI_LimitiNormativeELimitiUtente)
         ' Items are added in enum order and the list is not cleared first.

@@ -236,7 +236,7 @@ Partial Public Class frm_FinestraNew
         Canvas.Clear(Color.White)
 
         ' For this direction the panel stays blank white.
-        If VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = E_VERSO.ECCEZIONI_INTERNI Then Exit Sub 'paretinest
+        If VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then Exit Sub 'paretinest
 
         If (Me.chkTrasmittanzaSerramento.Checked = True) Then
 
@@ -273,7 +273,7 @@ Partial Public Class frm_FinestraNew
 
             ' The superbonus row is drawn only when prog exists, has SuperBonus set and the
             ' direction is not INTERNI.
-            If Not prog Is Nothing AndAlso prog.SuperBonus AndAlso VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) <> E_VERSO.INTERNI Then
+            If Not prog Is Nothing AndAlso prog.SuperBonus AndAlso VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) <> E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then
                 'logica superbonus (IMPORTO SUPERBONUS)
 
                 ULimit = CalcolaULimiteRispettoAllaFormSB()
@@ -454,7 +454,7 @@ Partial Public Class frm_FinestraNew
             ' The project form uses the project's own DIA date and town.
             strutturaCorrente.E_UnaStruttura_Relazione(progettoCorrente, progettoCorrente.DataDIA, "")
         End If
-        ULimit = strutturaCorrente.CalcolaULimite_Finestra(E_COSA_CALCOLO.DaCalcolo)
+        ULimit = strutturaCorrente.CalcolaULimite_Finestra(E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         strutturaCorrente = Nothing
 
@@ -487,7 +487,7 @@ Partial Public Class frm_FinestraNew
         End If
         ' Unlike the legal row, the superbonus limit comes from CalcolaULimite_Struttura with
         ' category SuperBonus.
-        ULimit = strutturaCorrente.CalcolaULimite_Struttura(E_COSA_CALCOLO.DaCalcolo)
+        ULimit = strutturaCorrente.CalcolaULimite_Struttura(E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         strutturaCorrente = Nothing
 
@@ -516,7 +516,7 @@ Partial Public Class frm_FinestraNew
         Else
             strutturaCorrente.E_UnaStruttura_Relazione(progettoCorrente, progettoCorrente.DataDIA, "")
         End If
-        ULimit = strutturaCorrente.CalcolaULimite_Struttura(E_COSA_CALCOLO.DaCalcolo)
+        ULimit = strutturaCorrente.CalcolaULimite_Struttura(E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         strutturaCorrente = Nothing
 

@@ -179,7 +179,7 @@ ripeti:
 
     Private Sub Schedule_Nuovo(nome As String)
         On Error Resume Next
-        Dim s As New Archivi.DIAGNOSI.clScheduling(Archivi.DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Ufficio)
+        Dim s As New Archivi.DIAGNOSI.clScheduling(Archivi.DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Uffici)
         s.Name = nome
         s.Dal = New Date(2010, 1, 1)
         s.Al = New Date(2010, 12, 31)
@@ -188,7 +188,7 @@ ripeti:
         ' An id of 0 is stored as -1, which the list filters treat as matching every window.
         If s.IdSerramento = 0 Then s.IdSerramento = -1
 
-        Dim sc As New Archivi.DIAGNOSI.clSchedulingCalcolo(Archivi.DIAGNOSI.clSchedulingCalcolo.E_TIPO_CALCOLO.SCHEDULING, Archivi.DIAGNOSI.clSchedulingCalcolo.E_CADENZA.Orario, Archivi.DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Ufficio)
+        Dim sc As New Archivi.DIAGNOSI.clSchedulingCalcolo(Archivi.DIAGNOSI.clSchedulingCalcolo.E_TIPO_CALCOLO.SchermatureMobiliOscuranti, Archivi.DIAGNOSI.clSchedulingCalcolo.E_CADENZA.Giorno, Archivi.DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Uffici)
         sc.Name = "Scheduling"
         sc.TauOFF = 0.67
         sc.TauON = 0.201
@@ -301,9 +301,9 @@ ripeti:
         ' Cell texts are drawn in Wingdings, so the TESTO_ values appear as symbols.
         frmFinestraSchedule1.gridSchedule.Font = New Font("Wingdings", 8, FontStyle.Regular)
         frmFinestraSchedule1.gridSchedule.ListBoxSelectionMode = SelectionMode.None
-        frmFinestraSchedule1.gridSchedule(0, 0).Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.ThinGray, Color.Silver)
-        frmFinestraSchedule1.gridSchedule(1, 0).Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.ThinGray, Color.Silver)
-        frmFinestraSchedule1.gridSchedule(2, 0).Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.ThinGray, Color.Silver)
+        frmFinestraSchedule1.gridSchedule(0, 0).Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Thin, Color.Silver)
+        frmFinestraSchedule1.gridSchedule(1, 0).Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Thin, Color.Silver)
+        frmFinestraSchedule1.gridSchedule(2, 0).Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Thin, Color.Silver)
         Dim dataSTR As New Date(2010, 1, 1, 0, 0, 0)
         ' Column ic is labelled with hour ic-1, so column 1 reads "00" and column 8 reads "07".
         ' Presenza hour i is shown in column i.

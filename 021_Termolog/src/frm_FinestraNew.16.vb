@@ -136,12 +136,12 @@ Partial Public Class frm_FinestraNew
                 pGrigliaPanesLarghezze.RowStyles(1).HorizontalAlignment = GridHorizontalAlignment.Center
                 pGrigliaPanesLarghezze.RowStyles(1).VerticalAlignment = GridVerticalAlignment.Middle
                 pGrigliaPanesLarghezze.Font = TERMOLOG.Strumenti.Programma.fontNuovoPiccolo
-                pGrigliaPanesLarghezze.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextAndSelectRange
+                pGrigliaPanesLarghezze.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextCell
                 pGrigliaPanesLarghezze.Properties.ColHeaders = False
                 pGrigliaPanesLarghezze.Properties.RowHeaders = False
                 pGrigliaPanesLarghezze.Properties.GridLineColor = Color.FromArgb(220, 220, 220)
                 pGrigliaPanesLarghezze.Properties.BackgroundColor = Color.White
-                pGrigliaPanesLarghezze.DefaultGridBorderStyle = GridBorderStyle.NonBorders
+                pGrigliaPanesLarghezze.DefaultGridBorderStyle = GridBorderStyle.None
                 AddHandler pGrigliaPanesLarghezze.ColsInserted, AddressOf Panes_AggiuntaColonna
                 AddHandler pGrigliaPanesLarghezze.ColsRemoved, AddressOf Panes_RimossaColonna
                 AddHandler pGrigliaPanesLarghezze.CurrentCellEditingComplete, AddressOf Panes_EditingComplete
@@ -168,12 +168,12 @@ Partial Public Class frm_FinestraNew
                 pGrigliaPanesAltezze.RowStyles(1).HorizontalAlignment = GridHorizontalAlignment.Center
                 pGrigliaPanesAltezze.RowStyles(1).VerticalAlignment = GridVerticalAlignment.Middle
                 pGrigliaPanesAltezze.Font = TERMOLOG.Strumenti.Programma.fontNuovoPiccolo
-                pGrigliaPanesAltezze.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextAndSelectRange
+                pGrigliaPanesAltezze.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextCell
                 pGrigliaPanesAltezze.Properties.ColHeaders = False
                 pGrigliaPanesAltezze.Properties.RowHeaders = False
                 pGrigliaPanesAltezze.Properties.GridLineColor = Color.FromArgb(220, 220, 220)
                 pGrigliaPanesAltezze.Properties.BackgroundColor = Color.White
-                pGrigliaPanesAltezze.DefaultGridBorderStyle = GridBorderStyle.NonBorders
+                pGrigliaPanesAltezze.DefaultGridBorderStyle = GridBorderStyle.None
                 AddHandler pGrigliaPanesAltezze.ColsInserted, AddressOf Panes_AggiuntaColonna
                 AddHandler pGrigliaPanesAltezze.ColsRemoved, AddressOf Panes_RimossaColonna
                 AddHandler pGrigliaPanesAltezze.CurrentCellEditingComplete, AddressOf Panes_EditingComplete

@@ -74,7 +74,7 @@ Partial Class frm_FinestraNew
         Me.txtUf.TabIndex = 11
         Me.txtUf.TabStop = False
         Me.txtUf.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtUf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaRoundInf
+        Me.txtUf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PerDifetto
         Me.txtUf.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimale
         Me.txtUf.ValoreMaxValidazione = CType(0, Double)
         Me.txtUf.ValoreMinValidazione = CType(0, Double)
@@ -139,7 +139,7 @@ Partial Class frm_FinestraNew
         Me.txtPsi_g.TabIndex = 9
         Me.txtPsi_g.TabStop = False
         Me.txtPsi_g.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtPsi_g.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaRoundInf
+        Me.txtPsi_g.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PerDifetto
         Me.txtPsi_g.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimale
         Me.txtPsi_g.ValoreMaxValidazione = CType(0, Double)
         Me.txtPsi_g.ValoreMinValidazione = CType(0, Double)

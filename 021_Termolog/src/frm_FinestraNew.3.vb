@@ -212,16 +212,16 @@ Partial Public Class frm_FinestraNew
         ' Superbonus types lock the checkbox, NC and the listed renovation types unlock it, and
         ' any other type locks it.
         Select Case progettoCorrente.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.Superbonus_DemolizioneRicostruzioneAccorpamento,
-                 clProgetto.E_INTERVENTI_LEGGE90.Superbonus_Riqualificazione,
-                 clProgetto.E_INTERVENTI_LEGGE90.Superbonus_Ristrutturazione
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
                 chkIntervento.Enabled = False
-            Case clProgetto.E_INTERVENTI_LEGGE90.NC
+            Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno
                 chkIntervento.Enabled = True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Ridist_con_o_senza_amp,
-                 clProgetto.E_INTERVENTI_LEGGE90.Amp_o_Ristrutt,
-                 clProgetto.E_INTERVENTI_LEGGE90.Restauro_conservativo,
-                 clProgetto.E_INTERVENTI_LEGGE90.Restauro_modif_prospetto
+            Case clProgetto.E_INTERVENTI_LEGGE90.Ristruttuazoine_parziale_con_ampliamento,
+                 clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_volumetrico,
+                 clProgetto.E_INTERVENTI_LEGGE90.manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 chkIntervento.Enabled = True
             Case Else
                 chkIntervento.Enabled = False
@@ -230,9 +230,9 @@ Partial Public Class frm_FinestraNew
         ' Not (a <> X AndAlso a <> Y) reads as a = X OrElse a = Y. The field shows for
         ' Superbonus_DemolizioneRicostruzioneAccorpamento or NC, or whenever SuperBonusProgettista
         ' is set.
-        txtboxUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Superbonus_DemolizioneRicostruzioneAccorpamento AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NC) OrElse progettoCorrente.SuperBonusProgettista
-        LabelUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Superbonus_DemolizioneRicostruzioneAccorpamento AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NC) OrElse progettoCorrente.SuperBonusProgettista
-        LabelUprimaW.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Superbonus_DemolizioneRicostruzioneAccorpamento AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NC) OrElse progettoCorrente.SuperBonusProgettista
+        txtboxUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Nessuno) OrElse progettoCorrente.SuperBonusProgettista
+        LabelUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Nessuno) OrElse progettoCorrente.SuperBonusProgettista
+        LabelUprimaW.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Nessuno) OrElse progettoCorrente.SuperBonusProgettista
 
         ' '' Listener Campi Form
         dataListener = New DataChangeListener()
@@ -333,7 +333,7 @@ Partial Public Class frm_FinestraNew
         pnlLinkCoefficenti.BackColor = Color.White
 
         pnlRiempimento.BackColor = System.Drawing.Color.White
-        shadow = New DropShadow(Color.White, CostantiColori.GRIGIO_206, 5)
+        shadow = New DropShadow(Color.White, RensaTra.CostantiColori.GRIGIO_206, 5)
 
         ' This runs last, so every combo created by InitializeComponent, including nested ones,
         ' gets the wheel handler.
@@ -431,14 +431,14 @@ Partial Public Class frm_FinestraNew
         ' unchecked, Schedule_Automatico.
         DaFormAIstanza_e_CalcolaDR()
 
-        If cmbTipoTapparella.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.NA Then
+        If cmbTipoTapparella.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Nessuna Then
             chkSenzaChiusureOscuranti.Checked = True
         Else
             chkSenzaChiusureOscuranti.Checked = False
         End If
 
 
-        Dim Enabled As Boolean = Not (cmbTipoTapparella.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.NA)
+        Dim Enabled As Boolean = Not (cmbTipoTapparella.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Nessuna)
 
         cmbPermeabilita.Enabled = Enabled
         Label29.Enabled = Enabled
@@ -527,11 +527,11 @@ Partial Public Class frm_FinestraNew
 #End Region
 
     Private Sub butRimuoviSchermatura_Click(sender As Object, e As EventArgs) Handles butRimuoviSchermatura.Click
-        cmbTipoSchermaturaSolare.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_SCHERMATURAcl.ASSENTE
+        cmbTipoSchermaturaSolare.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_SCHERMATURA_SOLARE_TIPO.senzaSchermatura
     End Sub
 
     Private Sub butRimuoviChiusura_Click(sender As Object, e As EventArgs) Handles butRimuoviChiusura.Click
-        cmbTipoTapparella.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.NA
+        cmbTipoTapparella.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Nessuna
     End Sub
 
     Private Sub ButtonItem3_Click(sender As Object, e As EventArgs) Handles ButtonItem3.Click

@@ -708,7 +708,7 @@ Partial Class frm_FinestraNew
         Me.txtRiciclabile.Size = New System.Drawing.Size(50, 25)
         Me.txtRiciclabile.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtRiciclabile.TabIndex = 82
-        Me.txtRiciclabile.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ByExcess
+        Me.txtRiciclabile.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Eccesso
         Me.txtRiciclabile.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtRiciclabile.ValoreMaxValidazione = 0.0R
         Me.txtRiciclabile.ValoreMinValidazione = 0.0R
@@ -767,7 +767,7 @@ Partial Class frm_FinestraNew
         Me.txtRiciclo.Size = New System.Drawing.Size(50, 25)
         Me.txtRiciclo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtRiciclo.TabIndex = 79
-        Me.txtRiciclo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ByExcess
+        Me.txtRiciclo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Eccesso
         Me.txtRiciclo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtRiciclo.ValoreMaxValidazione = 0.0R
         Me.txtRiciclo.ValoreMinValidazione = 0.0R
@@ -1030,7 +1030,7 @@ Partial Class frm_FinestraNew
         Me.txtCostoSchermatura.Size = New System.Drawing.Size(80, 25)
         Me.txtCostoSchermatura.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtCostoSchermatura.TabIndex = 16
-        Me.txtCostoSchermatura.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ByExcess
+        Me.txtCostoSchermatura.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Eccesso
         Me.txtCostoSchermatura.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoSchermatura.ValoreMaxValidazione = 0.0R
         Me.txtCostoSchermatura.ValoreMinValidazione = 0.0R

@@ -107,7 +107,7 @@ Partial Public Class frm_FinestraNew
     Private Sub btnScheduleElimina_Click(sender As Object, e As EventArgs) Handles btnScheduleElimina.Click
         On Error Resume Next
         If lstSchedule.SelectedItems.Count = 0 Then
-            Dim msg As New Controlli.LogicalMsgBox(My.Resources.Seleziona_uno_scheduling, Controlli.LogicalMsgBox.ButtonsEnum.oneOK)
+            Dim msg As New Controlli.LogicalMsgBox(My.Resources.Seleziona_uno_scheduling, Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
             msg.SoloOk()
             msg.ShowDialog(Me)
         Else
@@ -127,7 +127,7 @@ Partial Public Class frm_FinestraNew
     Private Sub btnScheduleDuplica_Click(sender As Object, e As EventArgs) Handles btnScheduleDuplica.Click
         On Error Resume Next
         If lstSchedule.SelectedItems.Count = 0 Then
-            Dim msg As New Controlli.LogicalMsgBox(My.Resources.Seleziona_uno_scheduling, Controlli.LogicalMsgBox.ButtonsEnum.oneOK)
+            Dim msg As New Controlli.LogicalMsgBox(My.Resources.Seleziona_uno_scheduling, Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
             msg.SoloOk()
             msg.ShowDialog(Me)
         Else
@@ -172,17 +172,17 @@ Partial Public Class frm_FinestraNew
         Dim pTipoControllo As E_TIPO_CONTROLLO = frmFinestraSchedule1.cmbSchedule_ControlloSchermature.SelectedIndex
 
 
-        frmFinestraSchedule1.PanelSchedule_Soglia.Enabled = (pTipoControllo = E_TIPO_CONTROLLO.soglia)
+        frmFinestraSchedule1.PanelSchedule_Soglia.Enabled = (pTipoControllo = E_TIPO_CONTROLLO.Utente)
         ' Grid row 1 is shown only for ComfortPMV control.
-        frmFinestraSchedule1.gridSchedule.HideRows.SetRange(1, 1, (pTipoControllo <> E_TIPO_CONTROLLO.ComfortPMV))
+        frmFinestraSchedule1.gridSchedule.HideRows.SetRange(1, 1, (pTipoControllo <> E_TIPO_CONTROLLO.Combinata))
         Select Case pTipoControllo
             ' Default thresholds and time shift depend on the control type. Other types keep the
             ' values already entered.
-            Case E_TIPO_CONTROLLO.Direttamente_insolazione, E_TIPO_CONTROLLO.sequenzaStati
+            Case E_TIPO_CONTROLLO.Automatico_methodA1A2_400_300_1h, E_TIPO_CONTROLLO.Automatico_methodA1A2_400_300_1h
                 frmFinestraSchedule1.txtISoglia_min.Text = 200
                 frmFinestraSchedule1.txtISoglia_max.Text = 300
                 frmFinestraSchedule1.txtTimeShift.Text = 1
-            Case E_TIPO_CONTROLLO.OttimizzazioneTemperaturaInterna, E_TIPO_CONTROLLO.feedback
+            Case E_TIPO_CONTROLLO.Automatico_methodC_200_2h, E_TIPO_CONTROLLO.Automatico_methodC_200_2h
                 frmFinestraSchedule1.txtISoglia_min.Text = 200
                 frmFinestraSchedule1.txtISoglia_max.Text = 200
                 frmFinestraSchedule1.txtTimeShift.Text = 2

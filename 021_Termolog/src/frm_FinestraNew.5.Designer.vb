@@ -20,7 +20,7 @@ Partial Class frm_FinestraNew
         Me.txtCostoIVA.Size = New System.Drawing.Size(80, 25)
         Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.nessuno
         Me.txtCostoIVA.TabIndex = 10
-        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.arrotondamento2Decimali
+        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaNella2Decimale
         Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimale
         Me.txtCostoIVA.ValoreMaxValidazione = 0R
         Me.txtCostoIVA.ValoreMinValidazione = 0R
@@ -64,7 +64,7 @@ Partial Class frm_FinestraNew
         Me.txtCostoNonMite.Size = New System.Drawing.Size(80, 25)
         Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.nessuno
         Me.txtCostoNonMite.TabIndex = 7
-        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.arrotondamento2Decimali
+        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaNella2Decimale
         Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimale
         Me.txtCostoNonMite.ValoreMaxValidazione = 0R
         Me.txtCostoNonMite.ValoreMinValidazione = 0R
@@ -108,7 +108,7 @@ Partial Class frm_FinestraNew
         Me.txtCostoMite.Size = New System.Drawing.Size(80, 25)
         Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.nessuno
         Me.txtCostoMite.TabIndex = 4
-        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.arrotondamento2Decimali
+        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ArrotondaNella2Decimale
         Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimale
         Me.txtCostoMite.ValoreMaxValidazione = 0R
         Me.txtCostoMite.ValoreMinValidazione = 0R

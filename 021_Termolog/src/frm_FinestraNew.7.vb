@@ -47,7 +47,7 @@ Partial Public Class frm_FinestraNew
             ' the order of the items above must follow the enum values; inserting or moving one
             ' shifts every shape after it. Selecting here before EndUpdate makes rectangle the
             ' starting shape.
-            .SelectedIndex = CLASSE_GEOMETRIA.rettangolo
+            .SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE
             .EndUpdate()
         End With
         With cmbFormaSopraluce
@@ -350,9 +350,9 @@ Partial Public Class frm_FinestraNew
 
         ' The three area fields can be typed only for user values; in every other shape they are
         ' calculated. The total area is never editable here.
-        txtAreaTelaio.ReadOnly = Not cmbTipoGeometria.SelectedIndex = CLASSE_GEOMETRIA.utente
-        txtAreaVetro.ReadOnly = Not (cmbTipoGeometria.SelectedIndex = CLASSE_GEOMETRIA.utente)
-        Me.txtLunghSupVetrata.ReadOnly = Not (cmbTipoGeometria.SelectedIndex = CLASSE_GEOMETRIA.utente)
+        txtAreaTelaio.ReadOnly = Not cmbTipoGeometria.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_VALORI_UTENTE
+        txtAreaVetro.ReadOnly = Not (cmbTipoGeometria.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_VALORI_UTENTE)
+        Me.txtLunghSupVetrata.ReadOnly = Not (cmbTipoGeometria.SelectedIndex = TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_VALORI_UTENTE)
         txtAreaTotale.ReadOnly = True
 
         _Label1_5.Text = My.Resources.Altezza
@@ -405,10 +405,10 @@ Partial Public Class frm_FinestraNew
         Me.Label30.Text = My.Resources.Altezza_2
 
         Select Case Me.cmbTipoGeometria.SelectedIndex
-            Case CLASSE_GEOMETRIA.rettangolo
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE
                 abilitaDisabilitaSopraluce(True)
                 abilitaDisabilitaSottoluce(True)
-            Case CLASSE_GEOMETRIA.trapezioSimmetrico
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_TRAPEZIO_SIMMETRICO
                 Label88.Visible = True
                 Label89.Visible = True
                 txtLarghezza2.Visible = True
@@ -418,7 +418,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(True)
                 abilitaDisabilitaSottoluce(True)
 
-            Case CLASSE_GEOMETRIA.trapezio
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_TRAPEZIO
                 Label30.Visible = True
                 Label82.Visible = True
                 txtAltezza2.Visible = True
@@ -429,7 +429,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(True)
 
-            Case CLASSE_GEOMETRIA.triangolo
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_TRIANGOLO
                 ' The triangle has no second height, so it is zeroed even though the field stays
                 ' hidden.
                 txtAltezza2.Text = 0
@@ -437,7 +437,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(True)
 
-            Case CLASSE_GEOMETRIA.poligono
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_POLIGONALE
                 _Label1_5.Text = My.Resources.Num_lati
 
                 txtNumLati.Visible = True
@@ -462,7 +462,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSottoluce(False)
 
 
-            Case CLASSE_GEOMETRIA.cerchio
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_CIRCOLARE
                 Me._Label1_6.Text = My.Resources.Diametro
                 _Label1_5.Text = My.Resources.Lati
 
@@ -489,7 +489,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(False)
 
-            Case CLASSE_GEOMETRIA.ellisse
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_ELLITTICA
                 _Label1_3.Visible = True
                 txtSpessSup.Visible = True
 
@@ -509,7 +509,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(False)
 
-            Case CLASSE_GEOMETRIA.ovale
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_OVALE
                 _Label1_3.Visible = True
                 txtSpessSup.Visible = True
 
@@ -529,7 +529,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(False)
 
-            Case CLASSE_GEOMETRIA.arcoATuttoSesto
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_ARCO_TUTTO_SESTO
                 _Label1_3.Visible = True
                 txtSpessSup.Visible = True
 
@@ -549,7 +549,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(True)
 
-            Case CLASSE_GEOMETRIA.arcoAsestoAcuto
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_ARCO_SESTO_ACUTO
                 _Label1_3.Visible = True
                 txtSpessSup.Visible = True
 
@@ -570,7 +570,7 @@ Partial Public Class frm_FinestraNew
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(True)
 
-            Case CLASSE_GEOMETRIA.arcoRibassato
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_ARCO_RIBASSATO
                 Label30.Visible = True
                 Label82.Visible = True
                 txtAltezza2.Visible = True
@@ -595,7 +595,7 @@ Partial Public Class frm_FinestraNew
 
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(True)
-            Case CLASSE_GEOMETRIA.arcoTriangolare
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_ARCO_TRIANGOLARE
                 Label30.Visible = True
                 Label82.Visible = True
                 txtAltezza2.Visible = True
@@ -620,7 +620,7 @@ Partial Public Class frm_FinestraNew
 
                 abilitaDisabilitaSopraluce(False)
                 abilitaDisabilitaSottoluce(True)
-            Case CLASSE_GEOMETRIA.utente
+            Case TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_VALORI_UTENTE
                 _Label1_3.Visible = False
                 txtSpessSup.Visible = False
 
@@ -671,7 +671,7 @@ Partial Public Class frm_FinestraNew
             ' A missing Ug blocks the update unless the shading type is curtain (0) or none (6).
             ' In those two cases it is set to 0 and the update goes on.
             If (cmbTipoSchermaturaSolare.SelectedIndex <> 0 And cmbTipoSchermaturaSolare.SelectedIndex <> 6) Then
-                Dim msg = New LogicalMsgBox(My.Resources.E_necessario_inserire_il_valor41, LogicalMsgBox.MsgBoxButtons.OK)
+                Dim msg = New LogicalMsgBox(My.Resources.E_necessario_inserire_il_valor41, LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                 msg.SoloOk()
                 msg.ShowDialog(Me)
                 txtUg.Focus()
@@ -686,7 +686,7 @@ Partial Public Class frm_FinestraNew
             ' shading, where it becomes 0.
             If (cmbTipoSchermaturaSolare.SelectedIndex <> 0 And cmbTipoSchermaturaSolare.SelectedIndex <> 6) Then
 
-                Dim msg = New LogicalMsgBox(My.Resources.E_necessario_inserire_il_valor42, LogicalMsgBox.MsgBoxButtons.OK)
+                Dim msg = New LogicalMsgBox(My.Resources.E_necessario_inserire_il_valor42, LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                 msg.SoloOk()
                 msg.ShowDialog(Me)
                 txtg_gl_n.Focus()

@@ -214,7 +214,7 @@ Partial Public Class frm_FinestraNew
         End If
 
         'finestra complessa
-        chkFinestraComplessa.Checked = (istanzaFinestra.primoGeometria.Tipo) = E_TIPO_FINESTRA.Standard
+        chkFinestraComplessa.Checked = (istanzaFinestra.primoGeometria.Tipo) = E_TIPO_FINESTRA.E_RETTANGOLARE
 
         If (istanzaFinestra.Complessa) Then
             ' Widths are stored as "|"-terminated values. Empty entries, such as the one after the
@@ -270,7 +270,7 @@ Partial Public Class frm_FinestraNew
                 'esiste già questa finestra
                 Dim myLogicalMsgBox = New RensaTra.Controlli.LogicalMsgBox(
                     String.Format(My.Resources.Resources.Esiste_già_un_serramento_con_i,
-                    selNome), RensaTra.Controlli.LogicalMsgBox.E_ICONA.Informazione)
+                    selNome), RensaTra.Controlli.LogicalMsgBox.MsgBoxStyle.Information)
                 myLogicalMsgBox.SoloOk()
                 myLogicalMsgBox.ShowDialog(Me)
                 selezionaTab(0)
@@ -468,7 +468,7 @@ Partial Public Class frm_FinestraNew
         ' Documents are linked through IDStruttura, which was updated just above.
         If (CtrDocs1 IsNot Nothing) Then
             CtrDocs1.NomeDB = nomeDb
-            CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.Finestra
+            CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.E_FINESTRE
             CtrDocs1.IdElemento = IDStruttura
             CtrDocs1.Registra()
         End If

@@ -41,5 +41,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Sub ResetAll()
             Left = Nothing : Right = Nothing : Top = Nothing : Bottom = Nothing
         End Sub
+        Public Sub ResetTop()
+            Top = Nothing
+        End Sub
     End Class
 End Namespace

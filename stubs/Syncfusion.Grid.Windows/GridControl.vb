@@ -87,7 +87,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property VScrollPixel As Boolean
         Public Property NumberedColHeaders As Boolean
         Public Property NumberedRowHeaders As Boolean
-        Public ReadOnly Property Cols As New GridColsInfo(Model)
+        Public ReadOnly Property Cols As New GridColsInfo(Model) With {.Grid = Me}
         Public ReadOnly Property ColWidthEntries As New GridColWidthCollection(Model.ColWidths)
         Public ReadOnly Property RowHeightEntries As New GridRowHeightCollection(Model.RowHeights)
         Public ReadOnly Property CellModels As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
