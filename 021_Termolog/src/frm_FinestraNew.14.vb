@@ -475,7 +475,7 @@ Partial Public Class frm_FinestraNew
         Dim strutturaCorrente As New ULimiteStruttura(foldertemp)
 
         'di default imposto la categoria superbonus
-        strutturaCorrente.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SuperBonus
+        strutturaCorrente.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Finestra
 
         strutturaCorrente.Verso = VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text)
 

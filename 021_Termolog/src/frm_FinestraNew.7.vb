@@ -165,10 +165,10 @@ Partial Public Class frm_FinestraNew
 
         ' Filled from the enum values, so this list follows the enum order.
         cmbClassePerm.Items.Clear()
-        FillComboWithEnum(cmbClassePerm, New E_CLASSE_PERMEABILITA)
+        Archivi.Globale.FillComboWithEnum(cmbClassePerm, New E_CLASSE_PERMEABILITA)
 
         frmFinestraSchedule1.cmbSchedule_ControlloSchermature.Items.Clear()
-        FillComboWithEnum(frmFinestraSchedule1.cmbSchedule_ControlloSchermature, New DIAGNOSI.clSchedulingCalcolo.E_TIPO_CONTROLLO)
+        Archivi.Globale.FillComboWithEnum(frmFinestraSchedule1.cmbSchedule_ControlloSchermature, New DIAGNOSI.clSchedulingCalcolo.E_TIPO_CONTROLLO)
 
         With cmbTipoTenda
             .Items.Clear()

@@ -14,5 +14,7 @@ Namespace DevComponents.DotNetBar
         BackColor = 32
         ForeColor = 64
         Colors = 96
+        ' named by 021's window dialog
+        [Default] = 128
     End Enum
 End Namespace

@@ -237,6 +237,9 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       E_ARCO_TRIANGOLARE = 11
       E_VALORI_UTENTE = 12
       MaggiorRespingenza = 13
+      ' named by 021's window dialog: the double and triple sliding window
+      SCORREVOLE_DOPPIO = 14
+      SCORREVOLE_TRIPLO = 15
     End Enum
 
     Public Enum E_TIPO_MATERIALE_TELAIO
