@@ -139,7 +139,7 @@ Partial Public Class ctrGestioneGeneratori
         End If
 
         'Mostra la spesa se la categoria e` stata selezionata
-        Dim cat As BonusFiscali.clCategoriaMiTE = TERMOLOG.Archivi.ClGlobal.prog.CategorieDecretoMiTE.Find(Me.CategoriaMiTESelezionata)
+        Dim cat As Archivi.BonusFiscali.clCategoriaMiTE = TERMOLOG.Archivi.ClGlobal.prog.CategorieDecretoMiTE.Find(Me.CategoriaMiTESelezionata)
         If Not cat Is Nothing Then
             Me.txtMite.Text = cat.SpesaToString
             ToolTip1.SetToolTip(Me.cmbMite, cat.Nome)

@@ -374,7 +374,7 @@ Partial Public Class frm_Finestra
             Me.cmbMite.BeginUpdate()
             cmbMite.Items.Clear()
             ' Only categories for a window with no replacement are listed.
-            For Each cat As BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.Nessuna, Sostituzione.E_TIPO_STRUTTURAS.Finestra, Sostituzione.E_SOTTOTIPO.nessuno, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Nessuno, False)
+            For Each cat As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.Nessuna, Sostituzione.E_TIPO_STRUTTURAS.Finestra, Sostituzione.E_SOTTOTIPO.nessuno, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Nessuno, False)
                 cmbMite.Items.Add(New clElementoCombo(cat.Nome, cat.Categoria, String.Empty))
             Next
             Me.cmbMite.EndUpdate()

@@ -177,7 +177,7 @@ Partial Public Class frm_FinestraNew
                 ' Clearing first keeps the category list free of duplicates if this block runs
                 ' again.
                 .Items.Clear()
-                For Each Categoria As BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
+                For Each Categoria As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
                     .Items.Add(New Strumenti.clElementoCombo(Categoria.Nome, CInt(Categoria.Categoria), String.Empty))
                 Next
 

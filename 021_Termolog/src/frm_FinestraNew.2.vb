@@ -41,10 +41,10 @@ Partial Public Class frm_FinestraNew
         Get
             ' With no selection, -1 is returned cast to the enum, which need not be a defined
             ' member, so callers must test for it before treating it as a category.
-            If cmbMite.SelectedIndex < 0 Then Return CType(-1, BonusFiscali.MiTE.E_CATEGORIA_MITE)
+            If cmbMite.SelectedIndex < 0 Then Return CType(-1, Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE)
             ' Every item in cmbMite must be a clElementoCombo whose Id matches an E_CATEGORIA_MITE
             ' value; any other item type makes the cast throw.
-            Return CType(CType(cmbMite.SelectedItem, clElementoCombo).Id, BonusFiscali.MiTE.E_CATEGORIA_MITE)
+            Return CType(CType(cmbMite.SelectedItem, clElementoCombo).Id, Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE)
         End Get
     End Property
 #End Region
