@@ -195,7 +195,7 @@ Partial Public Class ctrFinestreAssociazioni
 
     Private Sub btnCerca_cassonetto_Click(sender As Object, e As EventArgs) Handles btnCerca_cassonetto.Click
         On Error Resume Next
-        Dim loDiFinestra As New frmView(nomeDB, edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_CASSONETTO, Nothing, folderTemp)
+        Dim loDiFinestra As New frmView(nomeDB, ClGlobal.edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_CASSONETTO, Nothing, folderTemp)
         loDiFinestra.ShowDialog()
         loDiFinestra = Nothing
         clDati.AggiornaStrutture(folderTemp, prog, Nothing)
@@ -293,7 +293,7 @@ esci:
 
     Private Sub btnCerca_sottofinestra_Click(sender As Object, e As EventArgs) Handles btnCerca_sottofinestra.Click
         On Error Resume Next
-        Dim loDiFinestra As New frmView(nomeDB, edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_PARETE, Nothing, folderTemp)
+        Dim loDiFinestra As New frmView(nomeDB, ClGlobal.edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_PARETE, Nothing, folderTemp)
         loDiFinestra.ShowDialog()
         loDiFinestra = Nothing
         clDati.AggiornaStrutture(folderTemp, prog, Nothing)

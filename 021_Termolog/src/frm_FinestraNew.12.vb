@@ -94,7 +94,7 @@ Partial Public Class frm_FinestraNew
         InitButton(btnDocumenti, My.Resources.Documenti, ARCHIVI.My.Resources.dati_24, "Mostra/nasconde i documenti associati alla struttura")
 
         'SuperTooltip
-        Tooltip.Tooltip_CreaSuper(SuperTooltip, txtPercorso, "Percorso del serramento (ad esempio 'Stato di fatto\Doppio vetro'", Nothing)
+        Tooltip.Tooltip_CreaSuper(SuperTooltip, txtPercorso, "Percorso del serramento (ad esempio 'Stato di fatto\Doppio vetro'", immagine:=Nothing)
 
         ' The CENED button exists only in the isLogical build, and sharing only applies to archive
         ' items.

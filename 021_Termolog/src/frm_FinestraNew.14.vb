@@ -557,7 +557,7 @@ Partial Public Class frm_FinestraNew
         On Error Resume Next
 
         Dim comuneApp = New Archivi.Elementi.Comune()
-        comuneApp.RetrieveQuickFromDb_Zona(cmbComune.Text, nomeDb, Nothing)
+        comuneApp.RetrieveFromDb(cmbComune.Text, nomeDb, Nothing)
         pIndiceZonaComune = comuneApp.ZonaClimatica_INDICE
         comuneApp = Nothing
 
