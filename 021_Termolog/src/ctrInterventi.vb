@@ -49,15 +49,15 @@ Public Class ctrInterventi
 
             Dim lItemX As New ListViewItem
             lItemX.Text = InterventoCorrente.Anno
-            lItemX.SubItems.Add(GetEnumDescription(InterventoCorrente.Tipo))
+            lItemX.SubItems.Add(Globale.GetEnumDescription(InterventoCorrente.Tipo))
 
             Select Case InterventoCorrente.Tipo
                 Case clIntervento.E_TIPO_Intervento.FER
-                    lItemX.SubItems.Add(GetEnumDescription(InterventoCorrente.InterventoFER))
+                    lItemX.SubItems.Add(Globale.GetEnumDescription(InterventoCorrente.InterventoFER))
                 Case clIntervento.E_TIPO_Intervento.Impianto
-                    lItemX.SubItems.Add(GetEnumDescription(InterventoCorrente.InterventoImpianto))
+                    lItemX.SubItems.Add(Globale.GetEnumDescription(InterventoCorrente.InterventoImpianto))
                 Case clIntervento.E_TIPO_Intervento.Involucro
-                    lItemX.SubItems.Add(GetEnumDescription(InterventoCorrente.InterventoInvolucro))
+                    lItemX.SubItems.Add(Globale.GetEnumDescription(InterventoCorrente.InterventoInvolucro))
             End Select
 
             lItemX.SubItems.Add(InterventoCorrente.Descrizione)

@@ -109,25 +109,25 @@ Public Class frmIntervento
             ' Item order here must follow the enum values, since Mostra and Registra convert
             ' between item index and value with an offset of one.
             Case 0 ' INVOLUCRO
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Coperture))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Parete))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Pavimenti))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Porte))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Serramenti))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Zoccolature))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.Muro_controterra))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.COIBENTAZIONE_DELLE_STRUTTURE_OPACHE_VERTICALI_ESTERNE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.COIBENTAZIONE_DELLE_STRUTTURE_OPACHE_VERTICALI_INTERNE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.COIBENTAZIONE_DELLA_COPERTURA_PIANA_INCLINATA))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.COIBENTAZIONE_DEL_SOLAIO_VERSO_AMBIENTE_NON_RISCALDATO))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.COIBENTAZIONE_DEL_SOLAIO_CONTROTERRA))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.SOSTITUZIONE_DEI_SERRAMENTI))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_INVOLUCRO.CREAZIONE_SERRA_SOLARE))
             Case 1 ' IMPIANTO
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Aria_Condizionata))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Climatizzazione))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Illuminazione))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Pompe_di_calore))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Preparazione_ACS))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Produzione_Energia))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Ventilazione))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.Solare_Termico))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.SOSTITUZIONE_SISTEMA_DI_GENERAZIONE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_DEL_SISTEMA_DI_DISTRIBUZIONE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_DEL_SISTEMA_DI_EMISSIONE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_DEL_SISTEMA_DI_REGOLAZIONE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_DEL_SISTEMA_DI_ACCUMULO))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.INSERIMENTO_SISTEMA_DI_VENTILAZIONE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.AGGIUNTA_SISTEMA_DI_GENERAZIONE))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_SISTEMA_DI_VENTILAZIONE))
             Case 2 'FER
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_FER.Fotovoltaico))
-                CmbIntervento.Items.Add(Archivi.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_FER.Solare_Termico))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_FER.SOLARE_TERMICO))
+                CmbIntervento.Items.Add(Archivi.Globale.GetEnumDescription(Archivi.clIntervento.E_TIPO_INTERVENTO_FER.SOLARE_FOVOLOTAICO))
         End Select
     End Sub
 

@@ -21,6 +21,9 @@ Partial Public Class LogicalHighlighted
         ComboBox = Combo
         ' named by 021's ctrSopralluoghi designer; no layout of its own (the Select Case below keeps the last one)
         Destro = 3
+        ' named by 021's ctrInterventi and ctrBeneficiari designers; no layout of their own either
+        Control = 4
+        modInizio = 5
     End Enum
 
     Public Event Changed As System.EventHandler
