@@ -177,7 +177,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBarriereIVA.Name = "txtBarriereIVA"
         Me.txtBarriereIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBarriereIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBarriereIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBarriereIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBarriereIVA.ValoreMaxValidazione = 0R
         Me.txtBarriereIVA.ValoreMinValidazione = 0R
         '
@@ -198,7 +198,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBACSIVA.Name = "txtBACSIVA"
         Me.txtBACSIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBACSIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBACSIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBACSIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBACSIVA.ValoreMaxValidazione = 0R
         Me.txtBACSIVA.ValoreMinValidazione = 0R
         '
@@ -229,7 +229,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBACSNonMite.Name = "txtBACSNonMite"
         Me.txtBACSNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBACSNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBACSNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBACSNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBACSNonMite.ValoreMaxValidazione = 0R
         Me.txtBACSNonMite.ValoreMinValidazione = 0R
         '
@@ -261,7 +261,7 @@ Partial Class ctrDettagliInterventi
         Me.txtAreaSerr.Name = "txtAreaSerr"
         Me.txtAreaSerr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtAreaSerr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtAreaSerr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtAreaSerr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtAreaSerr.ValoreMaxValidazione = 0R
         Me.txtAreaSerr.ValoreMinValidazione = 0R
         '
@@ -292,7 +292,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBACS.Name = "txtBACS"
         Me.txtBACS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBACS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBACS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBACS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBACS.ValoreMaxValidazione = 0R
         Me.txtBACS.ValoreMinValidazione = 0R
         '
@@ -302,7 +302,7 @@ Partial Class ctrDettagliInterventi
         Me.txtSchermature.Name = "txtSchermature"
         Me.txtSchermature.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtSchermature.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtSchermature.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtSchermature.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtSchermature.ValoreMaxValidazione = 0R
         Me.txtSchermature.ValoreMinValidazione = 0R
         '
@@ -377,7 +377,7 @@ Partial Class ctrDettagliInterventi
         Me.txtSerramenti.Name = "txtSerramenti"
         Me.txtSerramenti.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtSerramenti.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtSerramenti.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtSerramenti.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtSerramenti.ValoreMaxValidazione = 0R
         Me.txtSerramenti.ValoreMinValidazione = 0R
         '
@@ -409,7 +409,7 @@ Partial Class ctrDettagliInterventi
         Me.txtOpacheZNR.Name = "txtOpacheZNR"
         Me.txtOpacheZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtOpacheZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtOpacheZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtOpacheZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtOpacheZNR.ValoreMaxValidazione = 0R
         Me.txtOpacheZNR.ValoreMinValidazione = 0R
         '
@@ -419,7 +419,7 @@ Partial Class ctrDettagliInterventi
         Me.txtOpachePiu25Oriz.Name = "txtOpachePiu25Oriz"
         Me.txtOpachePiu25Oriz.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtOpachePiu25Oriz.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtOpachePiu25Oriz.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtOpachePiu25Oriz.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtOpachePiu25Oriz.ValoreMaxValidazione = 0R
         Me.txtOpachePiu25Oriz.ValoreMinValidazione = 0R
         '
@@ -429,7 +429,7 @@ Partial Class ctrDettagliInterventi
         Me.txtOpachePiu25Vert.Name = "txtOpachePiu25Vert"
         Me.txtOpachePiu25Vert.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtOpachePiu25Vert.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtOpachePiu25Vert.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtOpachePiu25Vert.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtOpachePiu25Vert.ValoreMaxValidazione = 0R
         Me.txtOpachePiu25Vert.ValoreMinValidazione = 0R
         '
@@ -449,7 +449,7 @@ Partial Class ctrDettagliInterventi
         Me.txtCoperturaZNR.Name = "txtCoperturaZNR"
         Me.txtCoperturaZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtCoperturaZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtCoperturaZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtCoperturaZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtCoperturaZNR.ValoreMaxValidazione = 0R
         Me.txtCoperturaZNR.ValoreMinValidazione = 0R
         '
@@ -459,7 +459,7 @@ Partial Class ctrDettagliInterventi
         Me.txtOpacheMeno25Oriz.Name = "txtOpacheMeno25Oriz"
         Me.txtOpacheMeno25Oriz.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtOpacheMeno25Oriz.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtOpacheMeno25Oriz.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtOpacheMeno25Oriz.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtOpacheMeno25Oriz.ValoreMaxValidazione = 0R
         Me.txtOpacheMeno25Oriz.ValoreMinValidazione = 0R
         '
@@ -469,7 +469,7 @@ Partial Class ctrDettagliInterventi
         Me.txtOpacheMeno25Vert.Name = "txtOpacheMeno25Vert"
         Me.txtOpacheMeno25Vert.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtOpacheMeno25Vert.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtOpacheMeno25Vert.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtOpacheMeno25Vert.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtOpacheMeno25Vert.ValoreMaxValidazione = 0R
         Me.txtOpacheMeno25Vert.ValoreMinValidazione = 0R
         '
@@ -486,7 +486,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBarriere.Name = "txtBarriere"
         Me.txtBarriere.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBarriere.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBarriere.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBarriere.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBarriere.ValoreMaxValidazione = 0R
         Me.txtBarriere.ValoreMinValidazione = 0R
         '
@@ -559,7 +559,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBatterieIVA.Name = "txtBatterieIVA"
         Me.txtBatterieIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBatterieIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBatterieIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBatterieIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBatterieIVA.ValoreMaxValidazione = 0R
         Me.txtBatterieIVA.ValoreMinValidazione = 0R
         '
@@ -569,7 +569,7 @@ Partial Class ctrDettagliInterventi
         Me.txtColonnineIVA.Name = "txtColonnineIVA"
         Me.txtColonnineIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtColonnineIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtColonnineIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtColonnineIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtColonnineIVA.ValoreMaxValidazione = 0R
         Me.txtColonnineIVA.ValoreMinValidazione = 0R
         '
@@ -579,7 +579,7 @@ Partial Class ctrDettagliInterventi
         Me.txtFotoIVA.Name = "txtFotoIVA"
         Me.txtFotoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtFotoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtFotoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtFotoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtFotoIVA.ValoreMaxValidazione = 0R
         Me.txtFotoIVA.ValoreMinValidazione = 0R
         '
@@ -608,7 +608,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBatterieCap.Name = "txtBatterieCap"
         Me.txtBatterieCap.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBatterieCap.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBatterieCap.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBatterieCap.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBatterieCap.ValoreMaxValidazione = 0R
         Me.txtBatterieCap.ValoreMinValidazione = 0R
         '
@@ -652,7 +652,7 @@ Partial Class ctrDettagliInterventi
         Me.txtColonnine.Name = "txtColonnine"
         Me.txtColonnine.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtColonnine.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtColonnine.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtColonnine.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtColonnine.ValoreMaxValidazione = 0R
         Me.txtColonnine.ValoreMinValidazione = 0R
         '
@@ -673,7 +673,7 @@ Partial Class ctrDettagliInterventi
         Me.txtFotoPot.Name = "txtFotoPot"
         Me.txtFotoPot.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtFotoPot.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtFotoPot.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtFotoPot.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtFotoPot.ValoreMaxValidazione = 0R
         Me.txtFotoPot.ValoreMinValidazione = 0R
         '
@@ -694,7 +694,7 @@ Partial Class ctrDettagliInterventi
         Me.txtSolare.Name = "txtSolare"
         Me.txtSolare.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtSolare.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtSolare.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtSolare.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtSolare.ValoreMaxValidazione = 0R
         Me.txtSolare.ValoreMinValidazione = 0R
         '
@@ -714,7 +714,7 @@ Partial Class ctrDettagliInterventi
         Me.txtBatterie.Name = "txtBatterie"
         Me.txtBatterie.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtBatterie.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtBatterie.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtBatterie.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtBatterie.ValoreMaxValidazione = 0R
         Me.txtBatterie.ValoreMinValidazione = 0R
         '
@@ -756,7 +756,7 @@ Partial Class ctrDettagliInterventi
         Me.txtCentralizzato.Name = "txtCentralizzato"
         Me.txtCentralizzato.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtCentralizzato.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtCentralizzato.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtCentralizzato.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtCentralizzato.ValoreMaxValidazione = 0R
         Me.txtCentralizzato.ValoreMinValidazione = 0R
         '
@@ -777,7 +777,7 @@ Partial Class ctrDettagliInterventi
         Me.txtImpiantoH.Name = "txtImpiantoH"
         Me.txtImpiantoH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtImpiantoH.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtImpiantoH.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtImpiantoH.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtImpiantoH.ValoreMaxValidazione = 0R
         Me.txtImpiantoH.ValoreMinValidazione = 0R
         '
@@ -797,7 +797,7 @@ Partial Class ctrDettagliInterventi
         Me.txtImpiantoW.Name = "txtImpiantoW"
         Me.txtImpiantoW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtImpiantoW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtImpiantoW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtImpiantoW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtImpiantoW.ValoreMaxValidazione = 0R
         Me.txtImpiantoW.ValoreMinValidazione = 0R
         '
@@ -828,7 +828,7 @@ Partial Class ctrDettagliInterventi
         Me.txtFoto.Name = "txtFoto"
         Me.txtFoto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtFoto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtFoto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtFoto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtFoto.ValoreMaxValidazione = 0R
         Me.txtFoto.ValoreMinValidazione = 0R
         '
@@ -880,7 +880,7 @@ Partial Class ctrDettagliInterventi
         Me.txtImpiantoC.Name = "txtImpiantoC"
         Me.txtImpiantoC.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtImpiantoC.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtImpiantoC.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtImpiantoC.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtImpiantoC.ValoreMaxValidazione = 0R
         Me.txtImpiantoC.ValoreMinValidazione = 0R
         '
@@ -890,7 +890,7 @@ Partial Class ctrDettagliInterventi
         Me.txtIlluminazione.Name = "txtIlluminazione"
         Me.txtIlluminazione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtIlluminazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtIlluminazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtIlluminazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtIlluminazione.ValoreMaxValidazione = 0R
         Me.txtIlluminazione.ValoreMinValidazione = 0R
         '
@@ -900,7 +900,7 @@ Partial Class ctrDettagliInterventi
         Me.txtIlluminazioneIVA.Name = "txtIlluminazioneIVA"
         Me.txtIlluminazioneIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Double
         Me.txtIlluminazioneIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtIlluminazioneIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libera
+        Me.txtIlluminazioneIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtIlluminazioneIVA.ValoreMaxValidazione = 0R
         Me.txtIlluminazioneIVA.ValoreMinValidazione = 0R
         '

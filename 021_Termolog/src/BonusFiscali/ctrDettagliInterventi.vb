@@ -211,8 +211,8 @@ Public Class ctrDettagliInterventi
             txtCoperturaZNR.Value = .IsolamentoCopertureZNR_Costo
             chkOpacheZNR.Checked = .IsolamentoOpacheZNR
             txtOpacheZNR.Value = .IsolamentoOpacheZNR_Costo
-            chkSerramenti.Checked = .SostituzioneSerramenti
-            txtSerramenti.Value = .SostituzioneSerramenti_Costo
+            chkSerramenti.Checked = .Serramenti
+            txtSerramenti.Value = .Serramenti_Costo
             txtAreaSerr.Value = .AreaSerramenti
             chkSchermature.Checked = .SchermatureMobili
             txtSchermature.Value = .SchermatureMobili_Costo
@@ -285,8 +285,8 @@ Public Class ctrDettagliInterventi
             .IsolamentoCopertureZNR_Costo = txtCoperturaZNR.Value
             .IsolamentoOpacheZNR = chkOpacheZNR.Checked
             .IsolamentoOpacheZNR_Costo = txtOpacheZNR.Value
-            .SostituzioneSerramenti = chkSerramenti.Checked
-            .SostituzioneSerramenti_Costo = txtSerramenti.Value
+            .Serramenti = chkSerramenti.Checked
+            .Serramenti_Costo = txtSerramenti.Value
             .AreaSerramenti = txtAreaSerr.Value
             .SchermatureMobili = chkSchermature.Checked
             .SchermatureMobili_Costo = txtSchermature.Value

@@ -11,17 +11,17 @@ Partial Class ctrInterventi
 
                 If ListaInterventi IsNot Nothing Then
 
-                    For Each b As CheckBoxItem In ListaInterventi.Values
+                    For Each b As DevComponents.DotNetBar.CheckBoxItem In ListaInterventi.Values
                         b = Nothing
                     Next
 
                     ListaInterventi.Clear()
                     ListaInterventi = Nothing
 
-                    For Each btn As BaseItem In PanelInterventi.Items
+                    For Each btn As DevComponents.DotNetBar.BaseItem In PanelInterventi.Items
                         If btn Is Nothing Then Continue For
 
-                        If TypeOf btn Is ButtonItem Then RemoveHandler DirectCast(btn, ButtonItem).Click, AddressOf Onbtn_Click
+                        If TypeOf btn Is DevComponents.DotNetBar.ButtonItem Then RemoveHandler DirectCast(btn, DevComponents.DotNetBar.ButtonItem).Click, AddressOf Onbtn_Click
 
                         btn = Nothing
 
