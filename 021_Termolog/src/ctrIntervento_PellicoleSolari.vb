@@ -96,8 +96,8 @@ Public Class ctrIntervento_PellicoleSolari
 
             .Columns.Clear()
             ' For example, 879 - 120 - 17 gives a first column 742 wide when the scroll bar is 17.
-            .Columns.Add("Serramento", .Width - 120 - SystemInformation.VerticalScrollBarWidth, HorizontalAlignment.Left)
-            .Columns.Add("U [W/mK]", 100, HorizontalAlignment.Right)
+            .Columns.Add("Serramento", .Width - 120 - SystemInformation.VerticalScrollBarWidth, Windows.Forms.HorizontalAlignment.Left)
+            .Columns.Add("U [W/mK]", 100, Windows.Forms.HorizontalAlignment.Right)
 
             .Items.Clear()
 
@@ -135,7 +135,7 @@ Public Class ctrIntervento_PellicoleSolari
 
 
         ' A missing Estensione list also means all windows, matching what Registra saves.
-        chkPellicoleTutte.Checked = Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutti OrElse Sostituzione.Estensione Is Nothing
+        chkPellicoleTutte.Checked = Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto OrElse Sostituzione.Estensione Is Nothing
         ListViewSerramentiPellicole.Visible = Not chkPellicoleTutte.Checked
 
         ' Checking an item fires ItemChecked. Setting chkPellicoleTutte first lets that handler
@@ -160,8 +160,8 @@ Public Class ctrIntervento_PellicoleSolari
         Sostituzione.Pellicola.Ggln = txtgglnPellicole.Value
 
         ' When no window is checked, the measure is saved as applying to all windows, not to none.
-        Sostituzione.EstensioneIntervento = IIf(chkPellicoleTutte.Checked OrElse ListViewSerramentiPellicole.CheckedItems.Count = 0, Sostituzione.E_AZIONE_INTERVENTO.Tutti, Sostituzione.E_AZIONE_INTERVENTO.Selezione)
-        If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutti Then
+        Sostituzione.EstensioneIntervento = IIf(chkPellicoleTutte.Checked OrElse ListViewSerramentiPellicole.CheckedItems.Count = 0, Sostituzione.E_AZIONE_INTERVENTO.Tutto, Sostituzione.E_AZIONE_INTERVENTO.Selezione)
+        If Sostituzione.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
             Sostituzione.Estensione = Nothing
         Else
             Sostituzione.Estensione = New List(Of String)

@@ -12,7 +12,7 @@ Public Class frm_SoloVerifiche
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
         Call CaricaUI()
         Labelc.Text = My.Resources.Se_hai_introdotto_tutti_i_dati
-        If TERMOLOG.Archivi.ClGlobal.prog.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.si_sostituzione_dei_generatori Then
+        If TERMOLOG.Archivi.ClGlobal.prog.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore Then
             Labelv.Text = My.Resources.L_intervento_scelto_è_sostituz
         Else
             Labelv.Text = My.Resources.L_intervento_scelto_riguarda_l

@@ -62,6 +62,9 @@ Namespace Controlli
         ' named by part 021's plant panels: the normal (mathematical) rounding
         Normale_round = Matematico
         MatematicoPerEccesso = Matematico
+        ' named by part 021 (the boxes of the solar-film and relamping works); no rounding of their own
+        ArrotondamentoNumeroDecimali = 29
+        AltoPrecisione = 30
     End Enum
 
 End Namespace
