@@ -250,7 +250,7 @@ Public Class frm_Verifica
 
             For a = 0 To pDisegno.Materiali.Count
                 ' Pressione vapore
-                If pDisegno.Materiali.Item(0).Tipo = TipoMateriale.Omogeneo Then
+                If pDisegno.Materiali.Item(0).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA Then
                     If a = 0 Then
                         foglioPressioni.Item(i, 2 + a).CellValue = Format(pGlaser.PressioneVaporeStrato(m - 1, a), "#,##0.00")
                         ' Pressione satutazione
@@ -274,7 +274,7 @@ Public Class frm_Verifica
                 ' Chr(64 + b), so b = 1 gives "A". A homogeneous material is shown as "Add" and
                 ' does not advance b.
                 If a = 0 Then
-                    If pDisegno.Materiali.Item(a).Tipo = TipoMateriale.Omogeneo Then
+                    If pDisegno.Materiali.Item(a).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA Then
                         foglioPressioni.Item(0, 2 + a).Text = My.Resources.Interno0 & "-Add"
                     Else
                         foglioPressioni.Item(0, 2 + a).Text = My.Resources.Interno0 & "-" & Chr(64 + b)
@@ -282,19 +282,19 @@ Public Class frm_Verifica
                     End If
                 Else
                     If a = pDisegno.Materiali.Count - 1 Then
-                        If (pDisegno.Materiali.Item(a).Tipo = TipoMateriale.Omogeneo) Then
+                        If (pDisegno.Materiali.Item(a).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA) Then
                             foglioPressioni.Item(0, 2 + a).Text = Chr(64 + b) & "-Add"
                         Else
                             foglioPressioni.Item(0, 2 + a).Text = Chr(64 + b) & "-" & My.Resources.Esterno
                         End If
                     ElseIf a = pDisegno.Materiali.Count Then
-                        If (pDisegno.Materiali.Item(a - 1).Tipo = TipoMateriale.Omogeneo) Then
+                        If (pDisegno.Materiali.Item(a - 1).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA) Then
                             foglioPressioni.Item(0, 2 + a).Text = "Add-" & My.Resources.Esterno
                         Else
                             foglioPressioni.Item(0, 2 + a).Text = Chr(64 + b) & "-" & My.Resources.Esterno
                         End If
                     Else
-                        If (pDisegno.Materiali.Item(a - 1).Tipo = TipoMateriale.Omogeneo) Then
+                        If (pDisegno.Materiali.Item(a - 1).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA) Then
                             foglioPressioni.Item(0, 2 + a).Text = "Add-" & Chr(64 + b)
                         Else
                             foglioPressioni.Item(0, 2 + a).Text = Chr(64 + b) & "-" & Chr(64 + (b + 1))
@@ -332,7 +332,7 @@ Public Class frm_Verifica
                 foglioTemperature.Item(i, 2 + a).CellValue = Format(pGlaser.TemperaturaStrato(i - 1, a), "#,##0.0")
 
                 If a = 0 Then
-                    If pDisegno.Materiali.Item(a).Tipo = TipoMateriale.Omogeneo Then
+                    If pDisegno.Materiali.Item(a).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA Then
                         foglioTemperature.Item(0, 2 + a).Text = My.Resources.Interno0 & "-Add"
                     Else
                         foglioTemperature.Item(0, 2 + a).Text = My.Resources.Interno0 & "-" & Chr(64 + b)
@@ -341,19 +341,19 @@ Public Class frm_Verifica
                 Else
 
                     If a = pDisegno.Materiali.Count - 1 Then
-                        If (pDisegno.Materiali.Item(a).Tipo = TipoMateriale.Omogeneo) Then
+                        If (pDisegno.Materiali.Item(a).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA) Then
                             foglioTemperature.Item(0, 2 + a).Text = Chr(64 + b) & "-Add"
                         Else
                             foglioTemperature.Item(0, 2 + a).Text = Chr(64 + b) & "-" & My.Resources.Esterno
                         End If
                     ElseIf a = pDisegno.Materiali.Count Then
-                        If (pDisegno.Materiali.Item(a - 1).Tipo = TipoMateriale.Omogeneo) Then
+                        If (pDisegno.Materiali.Item(a - 1).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA) Then
                             foglioTemperature.Item(0, 2 + a).Text = "Add-" & My.Resources.Esterno
                         Else
                             foglioTemperature.Item(0, 2 + a).Text = Chr(64 + b) & "-" & My.Resources.Esterno
                         End If
                     Else
-                        If (pDisegno.Materiali.Item(a - 1).Tipo = TipoMateriale.Omogeneo) Then
+                        If (pDisegno.Materiali.Item(a - 1).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.E_ADDUTTANZA) Then
                             foglioTemperature.Item(0, 2 + a).Text = "Add-" & Chr(64 + b)
                         Else
                             foglioTemperature.Item(0, 2 + a).Text = Chr(64 + b) & "-" & Chr(64 + (b + 1))
@@ -457,7 +457,7 @@ Public Class frm_Verifica
 
         If Not (contesto Is Nothing) Then
             contesto.Render(e.Graphics)
-            If pDisegno.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Orizzontale Then Exit Sub
+            If pDisegno.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE Then Exit Sub
             s = fromXToStrato(p_x)
             ' Record valorizzato solo se il puntatore o il cursore si trova su uno strato
             If s > -1 And pGlaser.TemperaturaStrato(mese, 0) >= pGlaser.TemperaturaStrato(mese, pDisegno.Materiali.Count) Then
@@ -578,7 +578,7 @@ Public Class frm_Verifica
             contesto12.Render(e.Graphics)
         End If
 
-        If pDisegno.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.Orizzontale Then Exit Sub
+        If pDisegno.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE Then Exit Sub
 
         Dim s As Integer = fromXToStrato(p_x)
         Dim testo As String
@@ -964,7 +964,7 @@ Public Class frm_Verifica
 
             ' Aggiungo, nei casi particolari, un primo strato
             If (pOpaca.Tipo.ToLower = "Parete".ToLower And pOpaca.Orientamento = 0) _
-               Or pOpaca.TipoOpaca = Opaca.E_TIPO.ControSoffitto _
+               Or pOpaca.TipoOpaca = Opaca.E_TIPO.SOFFITTO _
                Or pOpaca.TipoOpaca = Opaca.E_TIPO.ControTerra Then
                 Dim primoStrato As New DrawTemperatura.Strato(pGlaser.TemperaturaStrato(mese, pDisegno.Materiali.Count), 0)
                 primoStrato.SpessoreInmm = 0
@@ -1017,9 +1017,9 @@ Public Class frm_Verifica
             ' The gauge goes left of the box, at Left / 2, only for a non-horizontal structure
             ' that is neither ControTerra nor ControSoffitto. Otherwise it is laid horizontally
             ' above the box, at Top / 2.
-            If pDisegno.Orientamento <> Opaca.E_ORIENTAMENTO_OPACA.Orizzontale And
+            If pDisegno.Orientamento <> Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE And
                 Not pOpaca.TipoOpaca = Opaca.E_TIPO.ControTerra And
-                Not pOpaca.TipoOpaca = Opaca.E_TIPO.ControSoffitto Then
+                Not pOpaca.TipoOpaca = Opaca.E_TIPO.SOFFITTO Then
 
 
                 gauge.Disegna(contestoc, pDisegno.BoxDisegno.Left / 2, pDisegno.BoxDisegno.Top + xc, xcDiag, pDisegno.BoxDisegno.Height - 2 * xc, ScalaDisegno, True)
@@ -1063,7 +1063,7 @@ Public Class frm_Verifica
             p_DiagP.PSatMin = Pvmin
             ' Aggiungo, nei casi particolari, un primo strato
             If (pOpaca.Tipo.ToLower = "Parete".ToLower And pOpaca.Orientamento = 0) _
-               Or pOpaca.TipoOpaca = Opaca.E_TIPO.ControSoffitto _
+               Or pOpaca.TipoOpaca = Opaca.E_TIPO.SOFFITTO _
                Or pOpaca.TipoOpaca = Opaca.E_TIPO.ControTerra Then
                 Dim PrimoStrato As New DrawPressione.Strato
                 PrimoStrato.PressioneVapore = pGlaser.PressioneVaporeStrato(mese, pDisegno.Materiali.Count)
@@ -1114,9 +1114,9 @@ Public Class frm_Verifica
             gauge.FontTesti = New Font("Segoe ui", fontSize)
             gauge.FormatoTesto = "#,##0"
             gauge.Colore = Color.RoyalBlue
-            If pDisegno.Orientamento <> Opaca.E_ORIENTAMENTO_OPACA.Orizzontale And
+            If pDisegno.Orientamento <> Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE And
                 Not pOpaca.TipoOpaca = Opaca.E_TIPO.ControTerra And
-                Not pOpaca.TipoOpaca = Opaca.E_TIPO.ControSoffitto Then
+                Not pOpaca.TipoOpaca = Opaca.E_TIPO.SOFFITTO Then
                 gauge.Disegna(contestoc, pDisegno.BoxDisegno.Right + pDisegno.BoxDisegno.Left / 2, pDisegno.BoxDisegno.Top + xc, xcDiag, pDisegno.BoxDisegno.Height - 2 * xc, ScalaDisegno, False)
             Else
                 gauge.DisegnaOrizzontale(contestoc, pDisegno.BoxDisegno.Left + xc, pDisegno.BoxDisegno.Height + pDisegno.BoxDisegno.Top * 3 / 2, pDisegno.BoxDisegno.Width - 2 * xc, xcDiag, ScalaDisegno, True)
