@@ -449,4 +449,59 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub InterventiSuperbonus_CaricatiERegistratiSoloSottoLaVoceSpuntata()
+        NuovoProgetto()
+        ' a project read from its file always has its works (clProgetto.ReadXml)
+        ClGlobal.prog.InterventiProgetto = New Archivi.clInterventi
+        With ClGlobal.prog.InterventiProgetto
+            .IsolamentoOpachePiu25 = True
+            .IsolamentoOpachePiu25Orizzontali = True
+            .Serramenti = True
+            .Serramenti_Costo = 12000
+            .AreaSerramenti = 15.5
+        End With
+        Using c As New Termolog.BonusFiscali.ctrDettagliInterventi
+            c.New_Load()
+            Dim chk = Function(n As String) CType(c.Controls.Find(n, True).Single, DevComponents.DotNetBar.Controls.CheckBoxX)
+            Assert.True(chk("chkSerramenti").Checked)
+            Assert.True(c.Controls.Find("txtAreaSerr", True).Single.Enabled)
+            Assert.True(chk("chkOpachePiu25Oriz").Enabled)
+            Assert.False(c.Modificato)
+
+            ' the horizontal works count only while the >25% insulation is ticked
+            chk("chkOpachePiu25").Checked = False
+            Assert.False(chk("chkOpachePiu25Oriz").Enabled)
+            c.Registra()
+        End Using
+        With ClGlobal.prog.InterventiProgetto
+            Assert.False(.IsolamentoOpachePiu25)
+            Assert.False(.IsolamentoOpachePiu25Orizzontali)
+            Assert.True(.Serramenti)
+            Assert.Equal(12000.0F, .Serramenti_Costo)
+            Assert.Equal(15.5F, .AreaSerramenti)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub Intervento_LaVoceSceltaNelComboDiventaIlValoreDellElenco()
+        Dim i As New Archivi.clIntervento With {.Tipo = Archivi.clIntervento.E_TIPO_Intervento.IMPIANTO,
+            .InterventoImpianto = Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_DEL_SISTEMA_DI_EMISSIONE, .Anno = "2015"}
+        Using f As New Termolog.frmIntervento With {.Intervento = i}
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim combo = CType(f.Controls.Find("CmbIntervento", True).Single, ComboBox)
+            Assert.Equal(8, combo.Items.Count)
+            Assert.Equal("Adeguamento del sistema di emissione", combo.Text)
+
+            CType(f.Controls.Find("cmbTipo", True).Single, ComboBox).SelectedIndex = 2
+            combo.SelectedIndex = 1
+            CType(f.Controls.Find("OK_Button", True).Single, Button).PerformClick()
+        End Using
+        Assert.Equal(Archivi.clIntervento.E_TIPO_Intervento.FER, i.Tipo)
+        Assert.Equal(Archivi.clIntervento.E_TIPO_INTERVENTO_FER.SOLARE_FOVOLOTAICO, i.InterventoFER)
+        ' the other kinds go back to their first value
+        Assert.Equal(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.SOSTITUZIONE_SISTEMA_DI_GENERAZIONE, i.InterventoImpianto)
+    End Sub
+
 End Class
