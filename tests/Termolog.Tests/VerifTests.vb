@@ -504,4 +504,31 @@ Public Class VerifTests
         Assert.Equal(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.SOSTITUZIONE_SISTEMA_DI_GENERAZIONE, i.InterventoImpianto)
     End Sub
 
+    <Fact>
+    Public Sub CAM_StrutturaMaterialiDaVerificareLettiERegistratiDalFoglio()
+        NuovoProgetto()
+        Dim eps As New Archivi.Elementi.Materiale With {.Id = 9, .Nome = "Polistirene espanso (EPS)", .Tipo = 2, .IndiceRiciclo = 15, .siDisCAM = True}
+        Dim mattoni As New Archivi.Elementi.Materiale With {.Id = 5, .Nome = "Mattoni pieni", .Tipo = 2, .Strutturale = True}
+        Dim parete As New Archivi.Elementi.Opaca With {.siDisCAM = True, .Materiali = New List(Of Archivi.Elementi.Materiale) From {eps, mattoni}}
+        Using c As New ctrOpaca_CAM With {.Struttura = parete}
+            c.New_Load()
+            Dim g = CType(c.Controls.Find("foglioCAM", True).Single, Syncfusion.Windows.Forms.Grid.GridControl)
+            Dim chk = CType(c.Controls.Find("chkDisCAM", True).Single, DevComponents.DotNetBar.Controls.CheckBoxX)
+            Assert.Equal(2, g.RowCount)
+            Assert.Equal("Mattoni pieni", g(2, 2).Text)
+            Assert.Equal(1, CInt(g(1, 4).CellValue))
+            Assert.Equal(0, CInt(g(2, 4).CellValue))
+            Assert.Equal("15.0", g(1, 5).Text.Replace(",", "."))
+
+            ' the bricks too are to be checked; the structure no longer
+            g(2, 4).CellValue = 1
+            chk.Tag = "A"
+            chk.Checked = False
+            c.Registra()
+        End Using
+        Assert.True(mattoni.siDisCAM)
+        Assert.True(eps.siDisCAM)
+        Assert.False(parete.siDisCAM)
+    End Sub
+
 End Class
