@@ -531,4 +531,25 @@ Public Class VerifTests
         Assert.False(parete.siDisCAM)
     End Sub
 
+    <Fact>
+    Public Sub Glaser_LaStrutturaDellArchivioVerificataControLaCondensaSuperficiale()
+        Dim cartella = NuovoProgetto()
+        Dim db = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Termolog.frm_Verifica).Assembly.Location), "Archivi", "ArchivioGenerale.sdf")
+        Try
+            ' the archive's wall P1: films, plaster, 25 cm of bricks, 10 cm of EPS
+            Using f As New Termolog.frm_Verifica(1, db, ClGlobal.prog, cartella)
+                f.Show()
+                Windows.Forms.Application.DoEvents()
+                Dim esito = f.Controls.Find("lblfrsimax", True).Single.Text
+                Assert.StartsWith("Verificata", esito)
+                ' the wall's own inner-surface temperature factor, from its layers
+                Assert.Contains("frsi: 0.929", esito.Replace(",", "."))
+                Dim mesi = CType(f.Controls.Find("cmbToolMese", True).Single, ComboBox)
+                Assert.Equal(12, mesi.Items.Count)
+            End Using
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
 End Class
