@@ -552,4 +552,25 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Beneficiari_ElencoEProprietariConIlSoloNome()
+        Dim elenco As New Archivi.Edificio.clBeneficiari
+        elenco.Add(New Archivi.Edificio.clBeneficiario With {.nome = "Rossi Mario"})
+        elenco.Add(New Archivi.Edificio.clBeneficiario With {.nome = "Cooperativa Casa", .Tipo = Archivi.Edificio.clBeneficiario.E_TIPO_BENEFICIARIO.COOPERATIVA,
+                                                             .TitoloPossesso = Archivi.Edificio.clBeneficiario.E_TITOLO_POSSESSO.DETENTORE_CODETENTORE})
+        Using c As New Termolog.ctrBeneficiari With {.Beneficiari = elenco}
+            c.New_Load()
+            Dim lista = CType(c.Controls.Find("ListViewEx1", True).Single, ListView)
+            Assert.Equal(2, lista.Items.Count)
+            Assert.Equal("Detentore o co-dententore", lista.Items(1).SubItems(2).Text)
+            Assert.Equal(1, CInt(lista.Items(1).Tag))
+            Assert.Equal(3, lista.Columns.Count)
+        End Using
+        Using c As New Termolog.ctrBeneficiari With {.Beneficiari = elenco, .modoProprietari = True}
+            c.New_Load()
+            Dim lista = CType(c.Controls.Find("ListViewEx1", True).Single, ListView)
+            Assert.Equal(1, lista.Columns.Count)
+        End Using
+    End Sub
+
 End Class
