@@ -12,5 +12,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         SingleClick = 64
         ' the grid's usual way: a double click opens the editor with the caret where clicked
         [Default] = 12
+        ' a single click on the cell opens its editor
+        SingleClickOnCell = 128
     End Enum
 End Namespace
