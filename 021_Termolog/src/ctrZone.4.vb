@@ -145,7 +145,7 @@ Partial Public Class ctrZone
         Dim pComeCalcolo As E_COME_CALCOLO_INVOLUCRO
         OutputXML_INVOLUCRO_ParametriDefault(pMeseIniziale, pcosa, pComeCalcolo)
 
-        Dim involucro As New clSalvataggio_Involucro_2013(pMeseIniziale, pcosa, pComeCalcolo, edificio, prog, folderTemp, "", False, False, "", False)
+        Dim involucro As New clSalvataggio_Involucro_2013(pMeseIniziale, pcosa, pComeCalcolo, ClGlobal.edificio, prog, ClGlobal.folderTemp, "", False, False, "", False)
         ' The XML is loaded before returning, so callers receive filled data rather than bare
         ' defaults.
         involucro.CaricaDaXML()
@@ -367,7 +367,7 @@ Partial Public Class ctrZone
                 ' becomes " [H·W·C·V*]".
                 StringaInfo = String.Format(StringaInfo, "·")
 
-                nodZona.Cells.Add(New Cell(CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(ZONE.Classificazione) & StringaInfo))
+                nodZona.Cells.Add(New Cell(clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(ZONE.Classificazione) & StringaInfo))
 
                 If StringaInfo.Contains("*") Then
                     nodZona.Cells(1).ShowToolTips = True
@@ -445,7 +445,7 @@ Partial Public Class ctrZone
             gridTempiCentrale.Item(2, i).VerticalAlignment = GridVerticalAlignment.Middle
             ' Heating days can be edited only in months where the standard calculation gives more
             ' than zero heating days.
-            If Calcolo_Giorni_RISCALDAMENTO_2013(ProgettoCorrente.Decreto, ProgettoCorrente.istanzaComune.MeseINIZIALE_RISC, ProgettoCorrente.istanzaComune.GiornoINIZIALE_RISC, ProgettoCorrente.istanzaComune.MeseFINALE_RISC, ProgettoCorrente.istanzaComune.GiornoFINALE_RISC, i) > 0 Then
+            If clDati.Calcolo_Giorni_RISCALDAMENTO_2013(ProgettoCorrente.Decreto, ProgettoCorrente.istanzaComune.MeseINIZIALE_RISC, ProgettoCorrente.istanzaComune.GiornoINIZIALE_RISC, ProgettoCorrente.istanzaComune.MeseFINALE_RISC, ProgettoCorrente.istanzaComune.GiornoFINALE_RISC, i) > 0 Then
                 gridTempiCentrale.Item(1, i).CellType = GridCellTypeName.TextBox
             Else
                 gridTempiCentrale.Item(1, i).CellType = GridCellTypeName.Static

@@ -588,7 +588,7 @@ Partial Public Class ctrZone
     ''' Derives the 52016 setpoint, the setback, the number of hours at setback or switched off
     ''' (hour), and the number of days the profile repeats (rip).
     ''' </summary>
-    Private Sub CalcolaTZone_52016_Temp(ByRef TsetPoint As Double, ByRef TsetBack As Double, ByRef hour As Integer, ByRef rip As Integer, ByVal quando As DIAGNOSI.clZona.E_52016_QUANDO)
+    Private Sub CalcolaTZone_52016_Temp(ByRef TsetPoint As Double, ByRef TsetBack As Double, ByRef hour As Integer, ByRef rip As Integer, ByVal quando As Archivi.DIAGNOSI.clZona.E_52016_QUANDO)
 
         On Error Resume Next
 
@@ -602,16 +602,16 @@ Partial Public Class ctrZone
         Dim temp As Double
 
         ' The closed cases read the first profile, and all other cases read the second one.
-        Dim calcolaTSetPoint As Boolean = IIf(quando = DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_OCCUPATA OrElse quando = DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_NON_OCCUPATA, True, False)
+        Dim calcolaTSetPoint As Boolean = IIf(quando = Archivi.DIAGNOSI.clZona.E_52016_QUANDO.day OrElse quando = Archivi.DIAGNOSI.clZona.E_52016_QUANDO.night, True, False)
 
         Dim ini As Integer = 6
         Dim fine As Integer = 22
 
         Select Case quando
-            Case DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_OCCUPATA, DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_NON_OCCUPATA
+            Case Archivi.DIAGNOSI.clZona.E_52016_QUANDO.day, Archivi.DIAGNOSI.clZona.E_52016_QUANDO.night
                 rip = 7
                 If chkDoppioProfilo.Checked Then rip -= CInt(cmbDoppioProfilo.Text)
-            Case DIAGNOSI.clZona.E_52016_QUANDO.globale, DIAGNOSI.clZona.E_52016_QUANDO.differenziato_aperto
+            Case Archivi.DIAGNOSI.clZona.E_52016_QUANDO.we_day, Archivi.DIAGNOSI.clZona.E_52016_QUANDO.we_night
                 rip = CInt(cmbDoppioProfilo.Text)
         End Select
 
@@ -639,11 +639,11 @@ Partial Public Class ctrZone
 
 
             Select Case quando
-                Case DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_OCCUPATA
+                Case Archivi.DIAGNOSI.clZona.E_52016_QUANDO.day
                     ' The occupied case keeps hours 6 to 22. The non-occupied case keeps hours 0
                     ' to 5 and 23.
                     If i < ini OrElse i > fine Then Continue For
-                Case DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_NON_OCCUPATA
+                Case Archivi.DIAGNOSI.clZona.E_52016_QUANDO.night
                     If i >= ini AndAlso Not (i > fine) Then Continue For
             End Select
 
@@ -680,9 +680,9 @@ Partial Public Class ctrZone
         If TsetBack < TsetPoint Then
             For i As Integer = 0 To 23
                 Select Case quando
-                    Case DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_OCCUPATA
+                    Case Archivi.DIAGNOSI.clZona.E_52016_QUANDO.day
                         If i < ini OrElse i > fine Then Continue For
-                    Case DIAGNOSI.clZona.E_52016_QUANDO.differenziato_chiusra_NON_OCCUPATA
+                    Case Archivi.DIAGNOSI.clZona.E_52016_QUANDO.night
                         If i >= ini AndAlso Not (i > fine) Then Continue For
                 End Select
 

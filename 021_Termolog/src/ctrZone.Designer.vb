@@ -429,7 +429,7 @@ Partial Class ctrZone
         Me.txtWp.Name = "txtWp"
         Me.txtWp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
         Me.txtWp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Round
-        Me.txtWp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtWp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWp.ValoreMaxValidazione = 0
         Me.txtWp.ValoreMinValidazione = 0
         '
@@ -612,7 +612,7 @@ Partial Class ctrZone
         Me.txtVentAria.Name = "txtVentAria"
         Me.txtVentAria.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
         Me.txtVentAria.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Round
-        Me.txtVentAria.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtVentAria.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVentAria.ValoreMaxValidazione = 0
         Me.txtVentAria.ValoreMinValidazione = 0
         '
@@ -645,7 +645,7 @@ Partial Class ctrZone
         Me.txtQHW_ACS.Name = "txtQHW_ACS"
         Me.txtQHW_ACS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
         Me.txtQHW_ACS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Round
-        Me.txtQHW_ACS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtQHW_ACS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtQHW_ACS.ValoreMaxValidazione = 0
         Me.txtQHW_ACS.ValoreMinValidazione = 0
         '
@@ -668,7 +668,7 @@ Partial Class ctrZone
         Me.txtQintInterni.Name = "txtQintInterni"
         Me.txtQintInterni.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
         Me.txtQintInterni.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Round
-        Me.txtQintInterni.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtQintInterni.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtQintInterni.ValoreMaxValidazione = 0
         Me.txtQintInterni.ValoreMinValidazione = 0
         '

@@ -5,12 +5,17 @@ Namespace DevComponents.AdvTree
         Public Property GridColumnLineResizeEnabled As Boolean
         Public Property ScrollBarAppearance As DotNetBar.eScrollBarAppearance
 
-        ' Index of the selected node among its siblings; -1 with none selected.
-        Public ReadOnly Property SelectedIndex As Integer
+        ' Index of the selected node among its siblings; -1 with none selected. Setting it selects the node at that index
+        ' among the selected node's siblings (the top nodes with none selected); -1 or an index out of range clears it.
+        Public Property SelectedIndex As Integer
             Get
                 If SelectedNode Is Nothing Then Return -1
                 Return SelectedNode.Index
             End Get
+            Set(value As Integer)
+                Dim fratelli As NodeCollection = If(SelectedNode IsNot Nothing AndAlso SelectedNode.Parent IsNot Nothing, SelectedNode.Parent.Nodes, Nodes)
+                SelectedNode = If(value >= 0 AndAlso value < fratelli.Count, fratelli(value), Nothing)
+            End Set
         End Property
 
         Public Sub Save(fileName As String)
