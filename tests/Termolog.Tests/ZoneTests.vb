@@ -1,0 +1,48 @@
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Edificio
+Imports Xunit
+
+Public Class ZoneTests
+
+    ' A heated zone with January only as heating month (31 days): H_tr 100, H_ve 20 W/K, time constant 40 h, and a
+    ' heat need that gives a ratio of 0.5 at 20 °C over an outdoor mean of 0 °C (the project has no climate data).
+    Private Shared Function ZonaGennaio() As clZonaRiscaldata_11300
+        Dim zr As New clZonaRiscaldata_11300
+        zr.outINV.ggMeseRiscaldamento(0) = 31
+        zr.outINV.Htr_risc(0) = 100
+        zr.outINV.Hv_EFF_risc(0) = 20
+        zr.outINV.tau_Risc(0) = 40
+        zr.outINV.risultatiH.Qgn(0) = 3214.08F
+        Return zr
+    End Function
+
+    ' The diagnosis' thermostat profile: 20 °C from 6 to 22, the given set-back temperature otherwise.
+    Private Shared Function Profilo(notte As Double) As DIAGNOSI.clZona
+        Dim z As New DIAGNOSI.clZona
+        For h As Integer = 0 To 23
+            z.TempInt(h) = If(h < 6 OrElse h > 22, notte, 20)
+        Next
+        Return z
+    End Function
+
+    Private Shared Function TZona(z As DIAGNOSI.clZona) As Double
+        Dim progetto = ClGlobal.prog
+        ClGlobal.prog = Nothing
+        Try
+            Return Termolog.ctrZone.CalcolaTZona_52016(z, ZonaGennaio())
+        Finally
+            ClGlobal.prog = progetto
+        End Try
+    End Function
+
+    <Fact> Sub Senza_attenuazione_la_zona_resta_al_set_point()
+        Assert.Equal(20.0, TZona(Profilo(20)), 3)
+    End Sub
+
+    ' Night set-back to 16 °C over 7 hours a day: the reduced share 49/168 of the week cools with the decline
+    ' rate -ln(0.3/0.5) and the time constant, which takes the month's mean to about 19.76 °C.
+    <Fact> Sub L_attenuazione_notturna_abbassa_la_temperatura_media()
+        Assert.Equal(19.759, TZona(Profilo(16)), 2)
+    End Sub
+
+End Class
