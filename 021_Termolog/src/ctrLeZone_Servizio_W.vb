@@ -83,7 +83,7 @@ Partial Public Class ctrLeZone_Servizio_W
 
         ' Chiamata richiesta da Progettazione finestre.
         InitializeComponent()
-        advTree_SistemaColori(Me.AdvTree1, True, False, 3)
+        Archivi.helper.advTree_SistemaColori(Me.AdvTree1, True, False, 3)
 
         Me.AdvTree1.DoubleClickTogglesNode = False
         Me.ToolStrip1.Renderer = New MyRendererToolbarPiatta()
@@ -144,7 +144,7 @@ Partial Public Class ctrLeZone_Servizio_W
     ''' </summary>
     Public Sub Carica_Griglia_2014(Optional ByVal MantieniSelezione As Boolean = False)
         On Error Resume Next
-        If edificio Is Nothing Then
+        If ClGlobal.edificio Is Nothing Then
             Exit Sub
         End If
 
@@ -167,7 +167,7 @@ Partial Public Class ctrLeZone_Servizio_W
         If MantieniSelezione Then selezionatoPrecedente = AdvTree1.SelectedNode.Name
 
         Dim zr As clZonaRiscaldata_11300
-        Dim sis As cl_Collezione_SistemaImpiantistico_W = edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
+        Dim sis As cl_Collezione_SistemaImpiantistico_W = ClGlobal.edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
 
         AdvTree1.BeginUpdate()
 
@@ -181,8 +181,8 @@ Partial Public Class ctrLeZone_Servizio_W
             For z As Integer = 0 To AdvTree1.Nodes.Count - 1
                 Dim trovato As Boolean = False
                 ' verifico se la UI è cambiata
-                For I As Integer = 0 To edificio.UnitàImmobiliari.Count - 1
-                    If AdvTree1.Nodes(z).Name.Contains(edificio.UnitàImmobiliari.Item(I).GUID) Then
+                For I As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
+                    If AdvTree1.Nodes(z).Name.Contains(ClGlobal.edificio.UnitàImmobiliari.Item(I).GUID) Then
                         trovato = True
                         Exit For
                     End If
@@ -193,9 +193,9 @@ Partial Public Class ctrLeZone_Servizio_W
                 End If
             Next
             If Not isCambiatoNumUI Then
-                For ui As Integer = 0 To edificio.UnitàImmobiliari.Count - 1
+                For ui As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
                     Dim trovato As Boolean = False
-                    Dim itemui As UnitàImmobiliare = edificio.UnitàImmobiliari.Item(ui)
+                    Dim itemui As UnitàImmobiliare = ClGlobal.edificio.UnitàImmobiliari.Item(ui)
                     If Not IsNothing(AdvTree1.FindNodeByName("EI|" & itemui.GUID & "|" & itemui.Edificio & "|")) Then
                         trovato = True
                     End If
@@ -221,12 +221,12 @@ Partial Public Class ctrLeZone_Servizio_W
         ' Keyed by the unit's position in UnitàImmobiliari. Each value lists 1-based indices into
         ' gb_Zone, so each unit only iterates its own zones that have hot water.
         Dim DizioZoneDisponibili As New Dictionary(Of Integer, List(Of Integer))
-        For ui As Integer = 0 To edificio.UnitàImmobiliari.Count - 1
+        For ui As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
             Dim ListaZoneDisp As New List(Of Integer)
             For z As Integer = 1 To prog.IstanzaProprieta.gb_numZone
-                Dim ThisZona As TIPO_ZONE = prog.IstanzaProprieta.gb_Zone.Item(z)
+                Dim ThisZona As TIPO_ZONE = prog.IstanzaProprieta.gb_Zone(z)
                 If ThisZona.ACSassente Then Continue For
-                If ThisZona.GUIDUI_ZR <> edificio.UnitàImmobiliari(ui).GUID Then Continue For
+                If ThisZona.GUIDUI_ZR <> ClGlobal.edificio.UnitàImmobiliari(ui).GUID Then Continue For
                 ListaZoneDisp.Add(z)
                 ThisZona = Nothing
             Next
@@ -236,7 +236,7 @@ Partial Public Class ctrLeZone_Servizio_W
 
         ' Units with more than 50 entries are built without node images. This keeps the tree fast
         ' for large buildings. Only the on icon of served zones is still drawn.
-        Dim Thunderbird As Boolean = edificio.UnitàImmobiliari.Count > 50
+        Dim Thunderbird As Boolean = ClGlobal.edificio.UnitàImmobiliari.Count > 50
 
         Dim Dizio_SI_ZR As New Dictionary(Of String, List(Of String))
         ' In compressed mode this map is built from unit GUID to the system GUIDs that any zone of
@@ -250,7 +250,7 @@ Partial Public Class ctrLeZone_Servizio_W
                 zr.Recupera_Ramificazioni_2013()
                 Me.DizioZone.Add(zr.Id, zr)
                 Dim pSistema As cl_SistemaImpiantistico_W
-                For Each pSistema In edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
+                For Each pSistema In ClGlobal.edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
                     If zr.Get_Utilizza_Un_SI_W(pSistema.GUID, "STATODIFATTO") Then
                         If Not Dizio_SI_ZR.ContainsKey(prog.IstanzaProprieta.gb_Zone(i).GUIDUI_ZR) Then
                             Dizio_SI_ZR.Add(prog.IstanzaProprieta.gb_Zone(i).GUIDUI_ZR, New List(Of String))
@@ -261,9 +261,9 @@ Partial Public Class ctrLeZone_Servizio_W
             Next
         End If
 
-        For ui As Integer = 0 To edificio.UnitàImmobiliari.Count - 1
+        For ui As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
 
-            NodoTerziario = Carica_Griglia_2014_UI(edificio.UnitàImmobiliari.Item(ui), If(ui = 0, True, False))
+            NodoTerziario = Carica_Griglia_2014_UI(ClGlobal.edificio.UnitàImmobiliari.Item(ui), If(ui = 0, True, False))
             ListaNodirami.Add(NodoTerziario)
 
             ' creo i nodi sistemi'
@@ -272,8 +272,8 @@ Partial Public Class ctrLeZone_Servizio_W
                 Dim s As cl_SistemaImpiantistico_W = sis.Item(ee)
 
                 If prog.SistemiW_Compressi Then
-                    If Dizio_SI_ZR.ContainsKey(edificio.UnitàImmobiliari.Item(ui).GUID) Then
-                        If Dizio_SI_ZR(edificio.UnitàImmobiliari.Item(ui).GUID).Contains(s.GUID) = False Then
+                    If Dizio_SI_ZR.ContainsKey(ClGlobal.edificio.UnitàImmobiliari.Item(ui).GUID) Then
+                        If Dizio_SI_ZR(ClGlobal.edificio.UnitàImmobiliari.Item(ui).GUID).Contains(s.GUID) = False Then
                             Continue For
                         End If
                     End If
@@ -285,7 +285,7 @@ Partial Public Class ctrLeZone_Servizio_W
                 NodoSI.Text = s.Codice & " - " & s.Nome
                 NodoSI.Tooltip = My.Resources.Sistema_impiantistico_ACS & vbCrLf & NodoSI.Text
 
-                NodoSI.Name = "SI" & "|" & edificio.UnitàImmobiliari(ui).GUID & "|" & s.GUID & "|" & edificio.UnitàImmobiliari(ui).Edificio
+                NodoSI.Name = "SI" & "|" & ClGlobal.edificio.UnitàImmobiliari(ui).GUID & "|" & s.GUID & "|" & ClGlobal.edificio.UnitàImmobiliari(ui).Edificio
                 NodoSI.Style = pStileBoldGray
 
                 ListaNodiSA.Add(NodoSI)
@@ -300,7 +300,7 @@ Partial Public Class ctrLeZone_Servizio_W
                     ' its children.
                     Dim c As Integer = ListaZoneDisp(fa)
 
-                    Dim zona As TIPO_ZONE = prog.IstanzaProprieta.gb_Zone.Item(c)
+                    Dim zona As TIPO_ZONE = prog.IstanzaProprieta.gb_Zone(c)
 
                     If Me.DizioZone.ContainsKey(zona.id) Then
                         zr = Me.DizioZone(zona.id)
@@ -407,7 +407,7 @@ Partial Public Class ctrLeZone_Servizio_W
                     NodoSonProduzione = New Node
                     NodoSonProduzione.Text = My.Resources.Distribuzione0 & CType(s, cl_SistemaImpiantistico).Codice
                     NodoSonProduzione.Tag = ""
-                    NodoSonProduzione.Name = "DIS_SI_W" & "|" & s.GUID & "|" & edificio.UnitàImmobiliari(ui).GUID
+                    NodoSonProduzione.Name = "DIS_SI_W" & "|" & s.GUID & "|" & ClGlobal.edificio.UnitàImmobiliari(ui).GUID
                     If Not NodoSI.Image Is Nothing Then
                         NodoSonProduzione.Image = My.Resources.RelationshipsHS1
                     End If
@@ -548,15 +548,15 @@ Partial Public Class ctrLeZone_Servizio_W
             ' Tag is the 1-based gb_Zone index stored when the node was built. For example, Tag
             ' "3" gives the id of the third zone in the project.
             Dim ind As Integer = CInt(AdvTree1.SelectedNode.Tag)
-            IdZonaSelezionata = prog.IstanzaProprieta.gb_Zone.Item(Math.Abs(ind)).id
+            IdZonaSelezionata = prog.IstanzaProprieta.gb_Zone(Math.Abs(ind)).id
             GUID_UISelezionata = AdvTree1.SelectedNode.Name.Split("|"c)(2)
-            guid_edificioSelezionato = edificio.UnitàImmobiliari.Find(GUID_UISelezionata).Edificio
+            guid_edificioSelezionato = ClGlobal.edificio.UnitàImmobiliari.Find(GUID_UISelezionata).Edificio
             GUIDUI = AdvTree1.SelectedNode.Name.Split("|"c)(3)
 
         ElseIf IsNumeric(AdvTree1.SelectedNode.Name.Substring(0, 1)) Then
             cosa = E_COSA_HO_SELEZIONATO.singolaZR
             Dim indZ As Integer = CInt(AdvTree1.SelectedNode.Tag)
-            IdZonaSelezionata = prog.IstanzaProprieta.gb_Zone.Item(Math.Abs(indZ)).id
+            IdZonaSelezionata = prog.IstanzaProprieta.gb_Zone(Math.Abs(indZ)).id
             GUID_UISelezionata = AdvTree1.SelectedNode.Name.Split("|"c)(2)
             GUIDUI = AdvTree1.SelectedNode.Name.Split("|"c)(3)
 
@@ -867,17 +867,17 @@ Partial Public Class ctrLeZone_Servizio_W
 
         ' id zona
         For ix As Integer = 1 To prog.IstanzaProprieta.gb_numZone
-            Dim idZ As Integer = prog.IstanzaProprieta.gb_Zone.Item(ix).id
+            Dim idZ As Integer = prog.IstanzaProprieta.gb_Zone(ix).id
 
             ' The source zone and ids of zero or less are skipped. Every other zone is read,
             ' changed only for the delivery case, and written back.
-            If prog.IstanzaProprieta.gb_Zone.Item(ix).id <> LaZonaR.Id And idZ > 0 Then
+            If prog.IstanzaProprieta.gb_Zone(ix).id <> LaZonaR.Id And idZ > 0 Then
                 Dim lazona2 As New clZonaRiscaldata_11300(prog, foldertemp)
                 lazona2.readFromDB(Nothing, idZ, True, False)
 
                 Select Case cosa
 
-                    Case clDati.E_STATO_ZONA.ZonaRiscald_erogazioneACS
+                    Case clDati.E_STATO_ZONA.ACS_EROGAZIONE
                         CtrZONA_ErogazioneACS1.Registra(lazona2, False)
 
                 End Select
@@ -1360,11 +1360,11 @@ Partial Public Class ctrLeZone_Servizio_W
         End If
 
         Try
-            Dim s As cl_Distribuzione_SI_W = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione
+            Dim s As cl_Distribuzione_SI_W = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione
             Dim frm As New frmSI_CopiaSuUI()
-            frm.tipoSI = CType(edificio.SistemiImpiantistici_W.Find(GetGUIDSI()), cl_SistemaImpiantistico).Tipologia
-            frm.Analitico = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione_E_Analitica
-            frm.Servizio = clDati.E_SINGOLO_SERVIZIO.ACS
+            frm.tipoSI = CType(ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()), cl_SistemaImpiantistico).Tipologia
+            frm.Analitico = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione_E_Analitica
+            frm.Servizio = clDati.E_SINGOLO_SERVIZIO.W
 
             If frm.ShowDialog() = DialogResult.OK Then
 
@@ -1398,7 +1398,7 @@ Partial Public Class ctrLeZone_Servizio_W
 
 
                             Case ctrIMPIANTO_DistribuzioneACS.E_COME.E_ACS_DISTRIBUZIONE_PRIMARIO_o_SI_W
-                                cs = edificio.SistemiImpiantistici_W.Find(aid).Distribuzione
+                                cs = ClGlobal.edificio.SistemiImpiantistici_W.Find(aid).Distribuzione
                                 ' A tabular distribution copies only its type and efficiency. An
                                 ' analytic one clones the pipe list, re-tags each pipe with the
                                 ' target system GUID, and copies the recirculation temperature as
@@ -1412,7 +1412,7 @@ Partial Public Class ctrLeZone_Servizio_W
                                     cs.Tubazioni = s.Tubazioni.Clone()
                                     Call cs.Tubazioni.ForEach(Sub(p) p.GUID_appartenenza = aid)
 
-                                    edificio.SistemiImpiantistici_W.Find(aid).Teta_W_avg_W_Ricircolo = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Teta_W_avg_W_Ricircolo
+                                    ClGlobal.edificio.SistemiImpiantistici_W.Find(aid).Teta_W_avg_W_Ricircolo = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Teta_W_avg_W_Ricircolo
 
                                 End If
                             Case ctrIMPIANTO_DistribuzioneACS.E_COME.E_DISTRIBUZIONE_SECONDARIO_2013
@@ -1433,7 +1433,7 @@ Partial Public Class ctrLeZone_Servizio_W
                                 ' removed before the clones are added. Each clone is bound to the
                                 ' target zone and branch, and its emission terminal link is
                                 ' cleared.
-                                edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.ACS, c.Key, idStampante)
+                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.ACS, c.Key, idStampante)
 
 
                                 For Each ne As clTubazione In tubaz2
@@ -1441,7 +1441,7 @@ Partial Public Class ctrLeZone_Servizio_W
                                     t.GUID_appartenenza = c.Key
                                     t.GUID_Ramificazione_2013 = idStampante
                                     t.GUID_TerminaleEmissione_tr_2013 = ""
-                                    edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t)
+                                    ClGlobal.edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t)
                                 Next
                                 ZR2.Salva_Ramificazioni_2013()
                                 ZR2 = Nothing
@@ -1476,11 +1476,11 @@ Partial Public Class ctrLeZone_Servizio_W
             If Not RegistraModifiche() Then Exit Sub
         End If
 
-        Dim s As cl_Distribuzione_SI_W = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione
+        Dim s As cl_Distribuzione_SI_W = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione
         Dim frm As New frmSI_CopiaSuUI()
-        frm.tipoSI = CType(edificio.SistemiImpiantistici_W.Find(GetGUIDSI()), cl_SistemaImpiantistico).Tipologia
-        frm.Analitico = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione_E_Analitica
-        frm.Servizio = clDati.E_SINGOLO_SERVIZIO.ACS
+        frm.tipoSI = CType(ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()), cl_SistemaImpiantistico).Tipologia
+        frm.Analitico = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione_E_Analitica
+        frm.Servizio = clDati.E_SINGOLO_SERVIZIO.W
 
         If frm.ShowDialog() = DialogResult.OK Then
             Dim aid As String
@@ -1492,9 +1492,9 @@ Partial Public Class ctrLeZone_Servizio_W
                     Select Case ctr.Come
                         Case ctrIMPIANTO_DistribuzioneACS.E_COME.E_ACS_DISTRIBUZIONE_PRIMARIO_o_SI_W
 
-                            edificio.SistemiImpiantistici_W.Find(aid).cmbTempoAttivazione_Ricircolo = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).cmbTempoAttivazione_Ricircolo
+                            ClGlobal.edificio.SistemiImpiantistici_W.Find(aid).cmbTempoAttivazione_Ricircolo = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).cmbTempoAttivazione_Ricircolo
 
-                            edificio.SistemiImpiantistici_W.Find(aid).Waux_d_Ricircolo = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Waux_d_Ricircolo
+                            ClGlobal.edificio.SistemiImpiantistici_W.Find(aid).Waux_d_Ricircolo = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Waux_d_Ricircolo
 
                     End Select
                 Next
@@ -1518,11 +1518,11 @@ Partial Public Class ctrLeZone_Servizio_W
             If Not RegistraModifiche() Then Exit Sub
         End If
 
-        Dim s As cl_Distribuzione_SI_W = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione
+        Dim s As cl_Distribuzione_SI_W = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione
         Dim frm As New frmSI_CopiaSuUI()
-        frm.tipoSI = CType(edificio.SistemiImpiantistici_W.Find(GetGUIDSI()), cl_SistemaImpiantistico).Tipologia
-        frm.Analitico = edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione_E_Analitica
-        frm.Servizio = clDati.E_SINGOLO_SERVIZIO.ACS
+        frm.tipoSI = CType(ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()), cl_SistemaImpiantistico).Tipologia
+        frm.Analitico = ClGlobal.edificio.SistemiImpiantistici_W.Find(GetGUIDSI()).Distribuzione_E_Analitica
+        frm.Servizio = clDati.E_SINGOLO_SERVIZIO.W
 
         ' Only the pressure-set data are copied, and only for primary distribution.
         If frm.ShowDialog() = DialogResult.OK Then
@@ -1535,7 +1535,7 @@ Partial Public Class ctrLeZone_Servizio_W
 
                     Select Case ctr.Come
                         Case ctrIMPIANTO_DistribuzioneACS.E_COME.E_ACS_DISTRIBUZIONE_PRIMARIO_o_SI_W
-                            cs = edificio.SistemiImpiantistici_W.Find(aid).Distribuzione
+                            cs = ClGlobal.edificio.SistemiImpiantistici_W.Find(aid).Distribuzione
                             cs.Autoclave = s.Autoclave
 
                             cs.Autoclave_vW_pa_punto = s.Autoclave_vW_pa_punto

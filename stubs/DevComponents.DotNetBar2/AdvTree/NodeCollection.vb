@@ -23,10 +23,14 @@ Namespace DevComponents.AdvTree
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(index As Integer) As Node
+        ' Setting it puts the node in place of the one at index.
+        Default Public Property Item(index As Integer) As Node
             Get
                 Return DirectCast(_inner(index), Node)
             End Get
+            Set(value As Node)
+                _inner(index) = value
+            End Set
         End Property
 
         Public Function Add(n As Node) As Integer
