@@ -146,7 +146,7 @@ Partial Public Class ctrLeZone_Servizio_C
                         nodoSI.Cells(1).Images.Image = My.Resources.diretto_freddo_16
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IDRONICO
                         nodoSI.Cells(1).Images.Image = My.Resources.idronico_freddo_16
-                        If ClGlobal.edificio.Get_SistemaImpiantistico_HaAccumuli(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, si_C.GUID) Then
+                        If ClGlobal.edificio.Get_SistemaImpiantistico_HaAccumuli(clDati.E_SINGOLO_SERVIZIO.C, si_C.GUID) Then
 
                             nodoSI.Cells(0).Images.Image = My.Resources.accumulo_16
                             nodoSI.Cells(0).ImageAlignment = DevComponents.AdvTree.eCellPartAlignment.NearCenter

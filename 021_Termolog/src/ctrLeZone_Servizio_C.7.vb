@@ -29,7 +29,7 @@ Partial Public Class ctrLeZone_Servizio_C
                     ' The new branch is bound to the current plant system and gets the default
                     ' name for index 1. It is not saved here.
                     Me.pSecondaRamificazione = New Archivi.cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).GUID)
-                    pSecondaRamificazione.Nome = Archivi.cl_Ramificazione.CreaNome_Default(1, ClDati.E_SINGOLO_SERVIZIO.RAFF)
+                    pSecondaRamificazione.Nome = Archivi.cl_Ramificazione.CreaNome_Default(1, ClDati.E_SINGOLO_SERVIZIO.C)
                     ' The second control shows the new branch with the zone just read.
                     Me.CtrZONA_Emissione2.Mostra(zona, pSecondaRamificazione)
                 End If
@@ -46,7 +46,7 @@ Partial Public Class ctrLeZone_Servizio_C
                 ''se è la prima volta che premo il pulsante, devo creare una ramificazione
                 If GetRam_di_SI_C_corrente(GetGUIDSI, zona, False, False) Is Nothing Then
                     Me.pSecondaRamificazione = New Archivi.cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).GUID)
-                    pSecondaRamificazione.Nome = Archivi.cl_Ramificazione.CreaNome_Default(1, ClDati.E_SINGOLO_SERVIZIO.RAFF)
+                    pSecondaRamificazione.Nome = Archivi.cl_Ramificazione.CreaNome_Default(1, ClDati.E_SINGOLO_SERVIZIO.C)
                     Me.CtrZONA_Regolazione2.Mostra(pSecondaRamificazione)
                 End If
 
@@ -62,7 +62,7 @@ Partial Public Class ctrLeZone_Servizio_C
                 ''se è la prima volta che premo il pulsante, devo creare una ramificazione
                 If GetRam_di_SI_C_corrente(GetGUIDSI, zona, False, False) Is Nothing Then
                     Me.pSecondaRamificazione = New Archivi.cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).GUID)
-                    pSecondaRamificazione.Nome = Archivi.cl_Ramificazione.CreaNome_Default(1, ClDati.E_SINGOLO_SERVIZIO.RAFF)
+                    pSecondaRamificazione.Nome = Archivi.cl_Ramificazione.CreaNome_Default(1, ClDati.E_SINGOLO_SERVIZIO.C)
 
                     ' The second distribution control is loaded in secondary mode for this zone
                     ' and tied to the new branch GUID.
@@ -371,7 +371,7 @@ Partial Public Class ctrLeZone_Servizio_C
         Dim frm As New frmSI_CopiaSuUI
         frm.tipoSI = Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Tipologia
         frm.Analitico = Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Distribuzione_E_Analitica
-        frm.Servizio = ClDati.E_SINGOLO_SERVIZIO.RAFF
+        frm.Servizio = ClDati.E_SINGOLO_SERVIZIO.C
         If frm.ShowDialog() = DialogResult.OK Then
             'copio
             Dim zona As Edificio.clZonaRiscaldata_11300
@@ -409,7 +409,7 @@ Partial Public Class ctrLeZone_Servizio_C
         Dim frm As New frmSI_CopiaSuUI
         frm.tipoSI = Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Tipologia
         frm.Analitico = Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Distribuzione_E_Analitica
-        frm.Servizio = ClDati.E_SINGOLO_SERVIZIO.RAFF
+        frm.Servizio = ClDati.E_SINGOLO_SERVIZIO.C
         If frm.ShowDialog() = DialogResult.OK Then
             'copio
             Dim zona As Edificio.clZonaRiscaldata_11300
@@ -445,7 +445,7 @@ Partial Public Class ctrLeZone_Servizio_C
             Dim frm As New frmSI_CopiaSuUI
             frm.tipoSI = Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Tipologia
             frm.Analitico = Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Distribuzione_E_Analitica
-            frm.Servizio = ClDati.E_SINGOLO_SERVIZIO.RAFF
+            frm.Servizio = ClDati.E_SINGOLO_SERVIZIO.C
             If frm.ShowDialog() = DialogResult.OK Then
                 Dim zonasel As String
                 Dim Ram As String

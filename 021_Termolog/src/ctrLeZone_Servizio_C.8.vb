@@ -87,7 +87,7 @@ Partial Public Class ctrLeZone_Servizio_C
         Frm.Analitico = ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Distribuzione_E_Analitica
 
         ' All three copy handlers open the dialog for the heating service.
-        Frm.Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.E_RISCALDAMENTO '17-04-2019
+        Frm.Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H '17-04-2019
 
         If Frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' ModCont is True only when the event comes from CtrIMPIANTO_Distribuzione_C_Acqua1.
@@ -218,7 +218,7 @@ Partial Public Class ctrLeZone_Servizio_C
             Frm.tipoSI = CType(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI), Archivi.cl_SistemaImpiantistico).Tipologia 'enea 20 12 23
             Frm.Analitico = ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Distribuzione_E_Analitica 'enea 20 12 23
 
-            Frm.Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.E_RISCALDAMENTO
+            Frm.Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
             If Frm.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -331,7 +331,7 @@ Partial Public Class ctrLeZone_Servizio_C
             Frm.tipoSI = CType(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI), Archivi.cl_SistemaImpiantistico).Tipologia 'enea 20 12 23
             Frm.Analitico = ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).Distribuzione_E_Analitica 'enea 20 12 23
 
-            Frm.Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.E_RISCALDAMENTO
+            Frm.Servizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H
             If Frm.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 Dim kvp As KeyValuePair(Of Integer, List(Of String))

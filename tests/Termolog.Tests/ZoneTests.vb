@@ -45,4 +45,26 @@ Public Class ZoneTests
         Assert.Equal(19.759, TZona(Profilo(16)), 2)
     End Sub
 
+    ' The copy dialog of the zone panels with noSI: the zones listed under their units; checking a unit picks all its
+    ' zones, and OK gives their ids (with no plant system).
+    <Fact> Sub Copia_su_zone_prende_le_zone_dell_unita_spuntata()
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        ClGlobal.edificio.UnitàImmobiliari = New clCollezioneUnitàImmobiliari
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Piano terra") With {.GUID = "u1"})
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Primo piano") With {.GUID = "u2"})
+        ClGlobal.prog = New clProgetto With {.IstanzaProprieta = New clProprietaProgetto With {.gb_numZone = 3}}
+        ClGlobal.prog.IstanzaProprieta.gb_Zone = {Nothing,
+            New clProprietaProgetto.TIPO_ZONE With {.id = 1, .Nome = "Soggiorno", .GUIDUI_ZR = "u1"},
+            New clProprietaProgetto.TIPO_ZONE With {.id = 2, .Nome = "Uffici", .GUIDUI_ZR = "u2"},
+            New clProprietaProgetto.TIPO_ZONE With {.id = 3, .Nome = "Notte", .GUIDUI_ZR = "u1"}}
+        Using f As New Termolog.frmSI_CopiaSuUI With {.noSI = True}
+            f.Show()
+            Dim albero = CType(f.GetType().GetProperty("trvZone", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), TreeView)
+            Assert.Equal({"Piano terra", "Primo piano"}, albero.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            albero.Nodes(0).Checked = True
+            CType(f.GetType().GetProperty("OK_Button", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), Button).PerformClick()
+            Assert.Equal({1, 3}, f.listaZone.Keys.ToArray())
+        End Using
+    End Sub
+
 End Class
