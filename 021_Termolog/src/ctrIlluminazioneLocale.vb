@@ -108,9 +108,9 @@ Public Class ctrIlluminazioneLocale
         Me.Locale.faPersonale = CType(txtIll_fa.Value, Double)
         Locale.impostaWpPersonale = chkIll_Wp.Checked
         Locale.WpPersonale = CType(txtIll_Wp.Value, Double)
-        ' The lamp type is stored as an offset from CENED201110. Combo index 0 is CENED201110, so
+        ' The lamp type is stored as an offset from LAMPADE_AD_INCANDESCENZA. Combo index 0 is LAMPADE_AD_INCANDESCENZA, so
         ' the items added in InitForm must follow the enum order, with no gaps.
-        Me.Locale.TipoLampada = cmbIll_TipoLampada.SelectedIndex + Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED201110
+        Me.Locale.TipoLampada = cmbIll_TipoLampada.SelectedIndex + Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_AD_INCANDESCENZA
 
         ' Clears the change flag after saving, so Modificato stays False until the next edit.
         annullamodifiche()
@@ -137,10 +137,10 @@ Public Class ctrIlluminazioneLocale
             txtIll_fa.Value = Me.Locale.faPersonale
             Me.chkIll_Wp.Checked = Me.Locale.impostaWpPersonale
             Me.txtIll_Wp.Value = Me.Locale.WpPersonale
-            ' Stored values below CENED201110 leave the combo as it is (index 0 after InitForm, or
+            ' Stored values below LAMPADE_AD_INCANDESCENZA leave the combo as it is (index 0 after InitForm, or
             ' whatever the previous room selected).
-            If CType(Me.Locale.TipoLampada, Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA) >= Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED201110 Then
-                Me.cmbIll_TipoLampada.SelectedIndex = CType(Me.Locale.TipoLampada, Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA) - Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED201110
+            If CType(Me.Locale.TipoLampada, Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA) >= Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_AD_INCANDESCENZA Then
+                Me.cmbIll_TipoLampada.SelectedIndex = CType(Me.Locale.TipoLampada, Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA) - Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_AD_INCANDESCENZA
             End If
         End If
         ' The parasitic power row is hidden for Lombardia. This is applied even when Locale is
@@ -186,42 +186,42 @@ Public Class ctrIlluminazioneLocale
         tipIll_Wp.SetMsgTip(Programma.File_Tooltip, "000162_Zone_Illuminazione_EnergiaParassita", Programma.Folder_ImmaginiHelp)
 
         cmbIll_TipoIlluminamentoAmbiente.Items.Clear()
-        cmbIll_TipoIlluminamentoAmbiente.Items.Add(Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_ILLUMINAMENTO_AMBIENTE.Alto))
-        cmbIll_TipoIlluminamentoAmbiente.Items.Add(Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_ILLUMINAMENTO_AMBIENTE.Normale))
-        cmbIll_TipoIlluminamentoAmbiente.Items.Add(Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_ILLUMINAMENTO_AMBIENTE.Ridotto))
+        cmbIll_TipoIlluminamentoAmbiente.Items.Add(Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_ILLUMINAMENTO_AMBIENTE.SUPERIORE_500_LUX))
+        cmbIll_TipoIlluminamentoAmbiente.Items.Add(Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_ILLUMINAMENTO_AMBIENTE.DA_300_A_500_LUX))
+        cmbIll_TipoIlluminamentoAmbiente.Items.Add(Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_ILLUMINAMENTO_AMBIENTE.INFERIORE_300_LUX))
 
         cmbIll_TipoSistemaControlloLuceArtificiale.Items.Clear()
-        cmbIll_TipoSistemaControlloLuceArtificiale.Items.Add(Archivi.cl_INPUT_Illuminazione.SISTEMA_CONTROLLO_LUCE_ARTIFICIALE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_SISTEMA_CONTROLLO_LUCE_ARTIFICIALE.Accensione_Automatica))
-        cmbIll_TipoSistemaControlloLuceArtificiale.Items.Add(Archivi.cl_INPUT_Illuminazione.SISTEMA_CONTROLLO_LUCE_ARTIFICIALE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_SISTEMA_CONTROLLO_LUCE_ARTIFICIALE.Nessuno))
+        cmbIll_TipoSistemaControlloLuceArtificiale.Items.Add(Archivi.cl_INPUT_Illuminazione.SISTEMA_CONTROLLO_LUCE_ARTIFICIALE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_SISTEMA_CONTROLLO_LUCE_ARTIFICIALE.AUTOMATICO))
+        cmbIll_TipoSistemaControlloLuceArtificiale.Items.Add(Archivi.cl_INPUT_Illuminazione.SISTEMA_CONTROLLO_LUCE_ARTIFICIALE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_SISTEMA_CONTROLLO_LUCE_ARTIFICIALE.MANUALE))
 
         cmbIll_TipoSistemaControlloPresenza.Items.Clear()
-        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.ABBASSAMENTO_1LIVELLO_30MINUTI))
-        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.ON_OFF_30SECONDI))
-        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.ON_OFF_DIURNO))
-        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.ON_OFF_MANUALE_AUTOMATICO))
-        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.ON_OFF_MANUALE_SEMPLICE))
-        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.Nessun_Tipo_Controllo))
+        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.SENZA_SENSORE_MANUALE_ON_OFF))
+        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.SENZA_SENSORE_MANUALE_ON_OFF_piu_SISTEMA_AUTOMATICO))
+        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.CON_SENSORE_AUTO_ON_VARIATORE_LUCE))
+        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.CON_SENSORE_AUTO_ON_AUTO_OFF))
+        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.CON_SENSORE_MANUALE_ON_VARIATORE_LUCE))
+        cmbIll_TipoSistemaControlloPresenza.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_SISTEMA_CONTROLLO_PRESENZA.CON_SENSORE_MANUALE_ON_AUTO_OFF))
         cmbIll_TipoSistemaControlloPresenza.DropDownWidth = 600
 
         cmbIll_TipoVetroSerramenti.Items.Clear()
-        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.Basso_Emissivo_Doppia_Camera_Argon))
-        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.Basso_Emissivo_Triplo_Vetro_Argon))
-        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.Doppio_Vetro_Argon))
-        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.Doppio_Vetro_Chiaro_Aria))
-        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.Singolo_Vetro_Chiaro))
-        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.Singolo_Vetro_Opaco))
+        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.SINGOLO_CON_TRATTAMENTO_BASSO_EMISSIVO))
+        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.SINGOLO_SENZA_TRATTAMENTO_BASSO_EMISSIVO))
+        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.DOPPIO_CON_TRATTAMENTO_BASSO_EMISSIVO))
+        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.DOPPIO_SENZA_TRATTAMENTO_BASSO_EMISSIVO))
+        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.TRIPLO_CON_TRATTAMENTO_BASSO_EMISSIVO))
+        cmbIll_TipoVetroSerramenti.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_VETRO_SERRAMENTI.TRIPLO_SENZA_TRATTAMENTO_BASSO_EMISSIVO))
 
         cmbIll_FattoreIlluminamentoCostante.Items.Clear()
-        cmbIll_FattoreIlluminamentoCostante.Items.Add(Archivi.cl_INPUT_Illuminazione.FATTORE_ILLUMINAMENTO_COSTANTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_FATTORE_ILLUMINAMENTO_COSTANTE.Si))
-        cmbIll_FattoreIlluminamentoCostante.Items.Add(Archivi.cl_INPUT_Illuminazione.FATTORE_ILLUMINAMENTO_COSTANTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_FATTORE_ILLUMINAMENTO_COSTANTE.No))
+        cmbIll_FattoreIlluminamentoCostante.Items.Add(Archivi.cl_INPUT_Illuminazione.FATTORE_ILLUMINAMENTO_COSTANTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_FATTORE_ILLUMINAMENTO_COSTANTE.CON_CONTROLLO))
+        cmbIll_FattoreIlluminamentoCostante.Items.Add(Archivi.cl_INPUT_Illuminazione.FATTORE_ILLUMINAMENTO_COSTANTE_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_FATTORE_ILLUMINAMENTO_COSTANTE.SENZA_CONTROLLO))
 
 
         cmbIll_TipoLampada.Items.Clear()
-        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED201110))
-        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED201208))
-        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED2013))
-        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.CENED2016))
-        ' A fresh panel defaults to the first lamp type, which Registra stores as CENED201110.
+        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_AD_INCANDESCENZA))
+        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_FLUORESCENTI))
+        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_A_LED))
+        cmbIll_TipoLampada.Items.Add(Archivi.cl_INPUT_Illuminazione.TIPO_LAMPADA_Da_Enum_a_String(Archivi.cl_INPUT_Illuminazione.E_TIPO_LAMPADA.LAMPADE_A_SCARICA))
+        ' A fresh panel defaults to the first lamp type, which Registra stores as LAMPADE_AD_INCANDESCENZA.
         cmbIll_TipoLampada.SelectedIndex = 0
 
 
