@@ -56,7 +56,7 @@ Public Class ctrAscensore
         cmbDestinazioneUso.BeginUpdate()
         cmbDestinazioneUso.Items.Clear()
         For Each value As Archivi.Ascensore.E_DESTINAZIONE_USO_ASCENSORE In [Enum].GetValues((New Archivi.Ascensore.E_DESTINAZIONE_USO_ASCENSORE).GetType)
-            nam = Archivi.GetEnumDescription(value)
+            nam = Archivi.Globale.GetEnumDescription(value)
             destUso.Add(nam)
             ' The combo shows only the text before the first comma. The full description is kept
             ' in destUso at the same index for the tooltip and the message box.
@@ -69,28 +69,28 @@ Public Class ctrAscensore
         cmbTipoAscensore.BeginUpdate()
         cmbTipoAscensore.Items.Clear()
         For Each valore As Archivi.Ascensore.E_TIPOLOGIA In [Enum].GetValues((New Archivi.Ascensore.E_TIPOLOGIA).GetType)
-            cmbTipoAscensore.Items.Add(Archivi.GetEnumDescription(valore))
+            cmbTipoAscensore.Items.Add(Archivi.Globale.GetEnumDescription(valore))
         Next
         cmbTipoAscensore.EndUpdate()
 
         cmbNumFermate.BeginUpdate()
         cmbNumFermate.Items.Clear()
         For Each valore As Archivi.Ascensore.E_NUMERO_FERMATE In [Enum].GetValues((New Archivi.Ascensore.E_NUMERO_FERMATE).GetType)
-            cmbNumFermate.Items.Add(Archivi.GetEnumDescription(valore))
+            cmbNumFermate.Items.Add(Archivi.Globale.GetEnumDescription(valore))
         Next
         cmbNumFermate.EndUpdate()
 
         cmbTipologia.BeginUpdate()
         cmbTipologia.Items.Clear()
         For Each valore As Archivi.Ascensore.E_TIPOLOGIA_COMANDO In [Enum].GetValues((New Archivi.Ascensore.E_TIPOLOGIA_COMANDO).GetType)
-            cmbTipologia.Items.Add(Archivi.GetEnumDescription(valore))
+            cmbTipologia.Items.Add(Archivi.Globale.GetEnumDescription(valore))
         Next
         cmbTipologia.EndUpdate()
 
         cmbFunzionamento.BeginUpdate()
         cmbFunzionamento.Items.Clear()
         For Each valore As Archivi.Ascensore.E_TIPOLOGIA_ILLUMINAZIONE_ASCENSORE In [Enum].GetValues((New Archivi.Ascensore.E_TIPOLOGIA_ILLUMINAZIONE_ASCENSORE).GetType)
-            cmbFunzionamento.Items.Add(Archivi.GetEnumDescription(valore))
+            cmbFunzionamento.Items.Add(Archivi.Globale.GetEnumDescription(valore))
         Next
         cmbFunzionamento.EndUpdate()
 
@@ -167,12 +167,12 @@ Public Class ctrAscensore
         cmbTipoAscensore.SelectedIndex = Ascensore.Tipologia
         cmbNumFermate.SelectedIndex = Ascensore.N_stop
         txtNumAscensori.Value = CDec(Ascensore.Nasc)
-        chkArgano.Checked = IIf(Ascensore.PresenzaArgano = Archivi.Ascensore.E_ARGANO.trifase, True, False)
+        chkArgano.Checked = IIf(Ascensore.PresenzaArgano = Archivi.Ascensore.E_ARGANO.CON_ARGANO, True, False)
         chkInverter.Checked = Ascensore.PresenzaInverter
         txtInverter.Value = Ascensore.EnergiaInverter
         ' A stored energy of 0 is shown, and later saved, as 1.
         If txtInverter.Value = 0 Then txtInverter.Value = 1
-        chkMassaBilanciamento.Checked = IIf(Ascensore.PresenzaMassaBilanciamento = Archivi.Ascensore.E_MASSA_BILANCIAMENTO.trifase, True, False)
+        chkMassaBilanciamento.Checked = IIf(Ascensore.PresenzaMassaBilanciamento = Archivi.Ascensore.E_MASSA_BILANCIAMENTO.CON_MASSA, True, False)
         chkManovraCollettiva.Checked = Ascensore.ManovraCollettiva
         ' The trip count is always derived from the destination of use, not read from Cd_input, so
         ' saving writes back this derived value unless the user edits it.
@@ -211,12 +211,12 @@ Public Class ctrAscensore
         Ascensore.Tipologia = CType(cmbTipoAscensore.SelectedIndex, Archivi.Ascensore.E_TIPOLOGIA)
         Ascensore.N_stop = CType(cmbNumFermate.SelectedIndex, Archivi.Ascensore.E_NUMERO_FERMATE)
         Ascensore.Nasc = Convert.ToInt32(txtNumAscensori.Value)
-        ' Checked is stored as trifase and unchecked as monofase. The same mapping is used for the
+        ' Checked is stored as CON_ARGANO and unchecked as GEARLESS (CON_MASSA/SENZA_MASSA). The same mapping is used for the
         ' counterweight.
-        Ascensore.PresenzaArgano = CType(IIf(chkArgano.Checked, Archivi.Ascensore.E_ARGANO.trifase, Archivi.Ascensore.E_ARGANO.monofase), Archivi.Ascensore.E_ARGANO)
+        Ascensore.PresenzaArgano = CType(IIf(chkArgano.Checked, Archivi.Ascensore.E_ARGANO.CON_ARGANO, Archivi.Ascensore.E_ARGANO.GEARLESS), Archivi.Ascensore.E_ARGANO)
         Ascensore.PresenzaInverter = chkInverter.Checked
         Ascensore.EnergiaInverter = CDbl(txtInverter.Value)
-        Ascensore.PresenzaMassaBilanciamento = CType(IIf(chkMassaBilanciamento.Checked, Archivi.Ascensore.E_MASSA_BILANCIAMENTO.trifase, Archivi.Ascensore.E_MASSA_BILANCIAMENTO.monofase), Archivi.Ascensore.E_MASSA_BILANCIAMENTO)
+        Ascensore.PresenzaMassaBilanciamento = CType(IIf(chkMassaBilanciamento.Checked, Archivi.Ascensore.E_MASSA_BILANCIAMENTO.CON_MASSA, Archivi.Ascensore.E_MASSA_BILANCIAMENTO.SENZA_MASSA), Archivi.Ascensore.E_MASSA_BILANCIAMENTO)
         Ascensore.ManovraCollettiva = chkManovraCollettiva.Checked
         Ascensore.Cd_input = CInt(txtNumCorse.Value)
         Ascensore.h = CDbl(txtCorsaMax.Value)

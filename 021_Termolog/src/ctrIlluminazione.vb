@@ -44,7 +44,7 @@ Public Class ctrIlluminazione
     End Sub
 
     Private Sub KeyPress_NumericTextBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        e.Handled = txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Sep_Dec)))
+        e.Handled = Strumenti.Decimali.txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Sep_Dec)))
     End Sub
 
     Public Sub New_Load()

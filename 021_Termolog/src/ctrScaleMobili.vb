@@ -45,7 +45,7 @@ Partial Public Class ctrScaleMobili
         cmbDestinazioneUso.BeginUpdate()
         cmbDestinazioneUso.Items.Clear()
         For Each code In [Enum].GetValues(GetType(ScalaMobile.E_DESTINAZIONE_USO_ScalaMobile))
-            Descrizione = GetEnumDescription(CType(code, Archivi.ScalaMobile.E_DESTINAZIONE_USO_ScalaMobile))
+            Descrizione = Archivi.Globale.GetEnumDescription(CType(code, Archivi.ScalaMobile.E_DESTINAZIONE_USO_ScalaMobile))
             cmbDestinazioneUso.Items.Add(Descrizione)
             longestText = Math.Max(longestText, TextRenderer.MeasureText(Descrizione, cmbDestinazioneUso.Font).Width)
         Next code
@@ -58,7 +58,7 @@ Partial Public Class ctrScaleMobili
         cmbTipoScala.BeginUpdate()
         cmbTipoScala.Items.Clear()
         For Each code In [Enum].GetValues(GetType(ScalaMobile.E_TIPOLOGIA_SCALAMOBILE))
-            cmbTipoScala.Items.Add(GetEnumDescription(CType(code, Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE)))
+            cmbTipoScala.Items.Add(Archivi.Globale.GetEnumDescription(CType(code, Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE)))
         Next code
         cmbTipoScala.EndUpdate()
 
@@ -66,7 +66,7 @@ Partial Public Class ctrScaleMobili
         cmbFunzionamento.BeginUpdate()
         cmbFunzionamento.Items.Clear()
         For Each code In [Enum].GetValues(GetType(ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE))
-            cmbFunzionamento.Items.Add(GetEnumDescription(CType(code, Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE)))
+            cmbFunzionamento.Items.Add(Archivi.Globale.GetEnumDescription(CType(code, Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE)))
         Next code
         cmbFunzionamento.EndUpdate()
 

@@ -67,4 +67,26 @@ Public Class ZoneTests
         End Using
     End Sub
 
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Return o.GetType().GetProperty(nome, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(o)
+    End Function
+
+    ' The lift panel of the transport service: a new lift is put on the building's only unit, and the hoist and
+    ' counterweight boxes are stored as the lift's kinds (checked: with hoist / with counterweight).
+    <Fact> Sub Ascensore_nuovo_registrato_sull_unica_unita()
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        ClGlobal.edificio.UnitàImmobiliari = New clCollezioneUnitàImmobiliari
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Piano terra") With {.GUID = "u1"})
+        Using c As New Termolog.ctrAscensore
+            c.New_Load()
+            CType(Campo(c, "txtNome"), Control).Text = "Ascensore scala A"
+            CType(Campo(c, "chkArgano"), CheckBox).Checked = False
+            CType(Campo(c, "chkMassaBilanciamento"), CheckBox).Checked = True
+            Assert.True(c.Registra())
+            Assert.Equal("u1", c.Ascensore.GUID_UI)
+            Assert.Equal(Ascensore.E_ARGANO.GEARLESS, c.Ascensore.PresenzaArgano)
+            Assert.Equal(Ascensore.E_MASSA_BILANCIAMENTO.CON_MASSA, c.Ascensore.PresenzaMassaBilanciamento)
+        End Using
+    End Sub
+
 End Class
