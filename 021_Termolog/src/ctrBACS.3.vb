@@ -76,7 +76,7 @@ Partial Public Class ctrBACS
         ' reactivated at the end even if panel setup or combo filling throws.
         On Error Resume Next
 
-        Me.Font = TERMOLOG.Strumenti.clFont.FontStandard
+        Me.Font = TERMOLOG.Strumenti.clFont.FontStandard(10)
 
         ' The setup below sits between SospendiListener and AttivaListener, so filling the combos
         ' is not meant to count as a user change.
