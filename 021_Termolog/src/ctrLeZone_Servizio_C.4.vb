@@ -113,7 +113,7 @@ Partial Public Class ctrLeZone_Servizio_C
     End Function
     Private Function Carica_Griglia_2014_UI(UI As UnitàImmobiliare, espandi As Boolean) As Node
         On Error Resume Next
-        Carica_Griglia_2014_UI = CreaNodo_UI(UI, espandi)   ' ctrLeZone_Servizio_H
+        Carica_Griglia_2014_UI = ctrLeZone_Servizio_H.CreaNodo_UI(UI, espandi)   ' ctrLeZone_Servizio_H
         Carica_Griglia_2014_UI.Style = pStileBold
     End Function
 

@@ -1433,7 +1433,7 @@ Partial Public Class ctrLeZone_Servizio_W
                                 ' removed before the clones are added. Each clone is bound to the
                                 ' target zone and branch, and its emission terminal link is
                                 ' cleared.
-                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.ACS, c.Key, idStampante)
+                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.W, c.Key, idStampante)
 
 
                                 For Each ne As clTubazione In tubaz2
