@@ -122,6 +122,21 @@ Partial Public Class clProgetto
         OPERE_IDRAULICHE = 24
         RISTRUTTURAZIONE2 = 25
         SOPRAELEVAZIONE2 = 26
+        ' the humidity-load categories of 021's envelope calculation (vapour production per use, clInvolucro_2017)
+        Commessa = 27
+        CATA1 = 28
+        CATAE = 29
+        CATB = 30
+        CATC = 31
+        CATE = 32
+        CATF = 33
+        CATG = 34
+        CATU1 = 35
+        CATU2 = 36
+        CATU3 = 37
+        CATU4 = 38
+        CATU5 = 39
+        CATU6 = 40
     End Enum
     ''' <summary>
     ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
@@ -156,6 +171,15 @@ Partial Public Class clProgetto
         <Description("Sale da ballo e discoteche")>
         E_4_3_Sale_da_ballo_discoteche
         Nessuna
+        ' named by 021's envelope calculation (internal gains and vapour production per use)
+        ProcessoProduttivoTurno = 8
+        subCategoriaProgetto_Commesse_Commesse = 9
+        subCategoriaProgetto_Commesse_Alberghi = 10
+        subCategoriaProgetto_CAT_G_NONResidenziale = 11
+        subCategoriaProgetto_CAT_G_Scuole = 12
+        subCategoriaProgetto_CAT_AE_UnaOPiuUtenze = 13
+        subCategoriaProgetto_CAT_AE_CondominioMultiUtenze = 14
+        subCategoriaProgetto_CAT_AE_AltreUtenze = 15
     End Enum
 
     Public Enum E_RIPARTIZIONE_IMPIANTO

@@ -465,6 +465,8 @@ Public Class clProprietaProgetto
         L_Generico = 56
         ' named by 021's design-load report
         Pareti_Miste = 57
+        ' named by 021's envelope calculation: an adiabatic dispersion the program adds by itself
+        AdiabaticaAutomatizzata_11300 = 58
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

@@ -406,7 +406,7 @@ Partial Public Class clInvolucro_2017
         Else
             'PER QUALCHE CLASSIFICAZIONE NON RESIDENZIALE VALE
             'Ref: TAB.NT 3
-            If ZR.Classificazione = clProgetto.E_CLASSIFICAZIONE.ProcessoProduttivo AndAlso _
+            If ZR.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_8 AndAlso _
                ZR.SubClassificazione = clProgetto.E_SUBCLASSIFICAZIONE.ProcessoProduttivoTurno Then
 
                 ' Shift-based production is tested before the residential check, so it wins even
@@ -430,19 +430,19 @@ Partial Public Class clInvolucro_2017
                 Select Case ZR.Classificazione
 
                     ' Any classification not listed here leaves QInt_2013 at its previous value.
-                    Case clProgetto.E_CLASSIFICAZIONE.AttivitàSportive, clProgetto.E_CLASSIFICAZIONE.CulturaleRicreativa, clProgetto.E_CLASSIFICAZIONE.ServiziSpeciali
+                    Case clProgetto.E_CLASSIFICAZIONE.E_6_1, clProgetto.E_CLASSIFICAZIONE.E_6_2, clProgetto.E_CLASSIFICAZIONE.E_6_3, clProgetto.E_CLASSIFICAZIONE.E_4_1, clProgetto.E_CLASSIFICAZIONE.E_4_2, clProgetto.E_CLASSIFICAZIONE.E_4_3
                         ZR.outINV.QInt_2013 = ZR.SupUtile * 6
 
-                    Case clProgetto.E_CLASSIFICAZIONE.EdiliziaScolastica, clProgetto.E_CLASSIFICAZIONE.OspedalieriAmbulatoriSanitario, clProgetto.E_CLASSIFICAZIONE.ServiziAlberghieriRistorazione, clProgetto.E_CLASSIFICAZIONE.UffSimili
+                    Case clProgetto.E_CLASSIFICAZIONE.E_7, clProgetto.E_CLASSIFICAZIONE.E_3, clProgetto.E_CLASSIFICAZIONE.E_1_3, clProgetto.E_CLASSIFICAZIONE.E_2
                         ZR.outINV.QInt_2013 = ZR.SupUtile * 8
 
-                    Case clProgetto.E_CLASSIFICAZIONE.CommercioPubbEsercizi, clProgetto.E_CLASSIFICAZIONE.Residenziale
+                    Case clProgetto.E_CLASSIFICAZIONE.E_5, clProgetto.E_CLASSIFICAZIONE.E_1_1
                         ZR.outINV.QInt_2013 = ZR.SupUtile * 10
 
-                    Case clProgetto.E_CLASSIFICAZIONE.Industriale
+                    Case clProgetto.E_CLASSIFICAZIONE.E_8
                         ZR.outINV.QInt_2013 = ZR.SupUtile * 5
 
-                    Case clProgetto.E_CLASSIFICAZIONE.AutorimessaAutofficina, clProgetto.E_CLASSIFICAZIONE.Supermercato
+                    Case clProgetto.E_CLASSIFICAZIONE.E_8, clProgetto.E_CLASSIFICAZIONE.E_5
                         ZR.outINV.QInt_2013 = ZR.SupUtile * 4
 
                 End Select

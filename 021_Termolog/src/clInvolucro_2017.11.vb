@@ -248,7 +248,7 @@ Partial Public Class clInvolucro_2017
 
             ' A negative product is clamped to 0, so Qd, Qg, Qu and the ventilation terms never
             ' use a negative temperature difference.
-            DeltaTeta = ZR.get_DeltaTeta_Mensile(True, arrTempMens_Est_Local(mm)) * arrDurataRisc_Local(mm)
+            DeltaTeta = ZR.DeltaTeta_Mensile(True, arrTempMens_Est_Local(mm)) * arrDurataRisc_Local(mm)
             If DeltaTeta < 0 Then DeltaTeta = 0
 
             'Qd

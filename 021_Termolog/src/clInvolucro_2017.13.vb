@@ -50,7 +50,7 @@ Partial Public Class clInvolucro_2017
         ' The residential branch also takes a zone whose classification is NON_DEFINITA with
         ' subclassification 0. Any other non-residential classification, or NON_DEFINITA with a
         ' nonzero subclassification, goes to the activity-based branch.
-        If Not ((ZR.Classificazione <> TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.NON_DEFINITA) OrElse (ZR.SubClassificazione <> 0)) OrElse (ZR.Classificazione = TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.RESIDENZIALE) Then 'se è residenziale ci sono delle specifiche prestazioni da calcolare
+        If Not ((ZR.Classificazione <> TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1) OrElse (ZR.SubClassificazione <> 0)) OrElse (ZR.Classificazione = TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1) Then 'se è residenziale ci sono delle specifiche prestazioni da calcolare
             Dim ACS_Recupero As Boolean
             Dim EFFSCAMBIATORE As Double
             Dim NrDocceRecup As Integer
@@ -301,7 +301,7 @@ Partial Public Class clInvolucro_2017
 
             ' The flag selects the heating flow (True) or the cooling flow (False), as the second
             ' call below shows.
-            ZR.outINV_UMDEUM.Qve_bve_1_H = get_Qve_bve1(ZR.GUID, True)
+            ZR.outINV_UMDEUM.Qve_bve_1_H = Qve_bve1(ZR.GUID, True)
             msg.Append("qve [m3/s]: ") : msg.AppendLine(CStr(ZR.outINV_UMDEUM.Qve_bve_1_H))
             msg.AppendLine(String.Empty)
 
@@ -318,7 +318,7 @@ Partial Public Class clInvolucro_2017
             msgRAFFRESCAMENTO.Append("x_int_C [g/Kg]: ") : msgRAFFRESCAMENTO.AppendLine(CStr(ZR.outINV_UMDEUM.x_int_C))
             msgRAFFRESCAMENTO.AppendLine(String.Empty)
 
-            ZR.outINV_UMDEUM.Qve_bve_1_C = get_Qve_bve1(ZR.GUID, False)
+            ZR.outINV_UMDEUM.Qve_bve_1_C = Qve_bve1(ZR.GUID, False)
             msgRAFFRESCAMENTO.Append("qve [m3/s]: ") : msgRAFFRESCAMENTO.AppendLine(CStr(ZR.outINV_UMDEUM.Qve_bve_1_C))
             msgRAFFRESCAMENTO.AppendLine(String.Empty)
 

@@ -104,8 +104,8 @@ Partial Public Class clInvolucro_2017
 
             ' The season settings are 1-based months and are turned into 0-based indexes to match
             ' i in 0 To 11.
-            meseIniziale = progettoCorrente.istanzaComune._MeseINIZIALE_RISC - 1
-            meseFinale = progettoCorrente.istanzaComune._MeseFINALE_RISC - 1
+            meseIniziale = progettoCorrente.istanzaComune.MeseINIZIALE_RISC - 1
+            meseFinale = progettoCorrente.istanzaComune.MeseFINALE_RISC - 1
 
             For i As Integer = 0 To 11
                 If progettoCorrente.MeseRiscaldato(i) Then
@@ -277,7 +277,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.Il_coefficiente_di_scambio_ter & ZonaR.Descrizione & My.Resources._verso_esterno
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_134)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.COEFFICIENTE_SCAMBIO_TERMICO)
                     gestioneProblematiche.Add(o)
                 End If
                 If errHd_RAFF = True Then
@@ -286,7 +286,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.Il_coefficiente_di_scambio_ter0 & ZonaR.Descrizione & My.Resources._verso_esterno
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_134)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.COEFFICIENTE_SCAMBIO_TERMICO)
                     gestioneProblematiche.Add(o)
                 End If
                 If errHG = True Then
@@ -342,7 +342,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.La_quota_di_energia_dispersa_p & ZonaR.Descrizione & "]."
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_147)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.ENERGIA_DISPERSA_TRASMISSIONE)
                     gestioneProblematiche.Add(o)
                 End If
                 If errQhv = True Then
@@ -359,7 +359,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.La_quota_degli_apporti_solari_ & ZonaR.Descrizione & "]."
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_146)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.QUOTA_APPORTI_SOLARI)
                     gestioneProblematiche.Add(o)
                 End If
                 If errQs_i = True Then
@@ -368,7 +368,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.La_quota_degli_apporti_solari_0 & ZonaR.Descrizione & "]."
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_146)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.QUOTA_APPORTI_SOLARI)
                     gestioneProblematiche.Add(o)
                 End If
                 If errQi = True Then
@@ -427,7 +427,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.La_quota_di_energia_dispersa_p1 & ZonaR.Descrizione & "]."
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_147)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.ENERGIA_DISPERSA_TRASMISSIONE)
                     gestioneProblematiche.Add(o)
                 End If
 
@@ -445,7 +445,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.La_quota_degli_apporti_solari_1 & ZonaR.Descrizione & "]."
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_146)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.QUOTA_APPORTI_SOLARI)
                     gestioneProblematiche.Add(o)
                 End If
                 If errQsol_i_RAFF = True Then
@@ -454,7 +454,7 @@ Partial Public Class clInvolucro_2017
                     o.Descrizione = My.Resources.La_quota_degli_apporti_solari_2 & ZonaR.Descrizione & "]."
                     o.Grave = True
                     o.ErroreDiCalcolo = True
-                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.FAQ_146)
+                    o.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.QUOTA_APPORTI_SOLARI)
                     gestioneProblematiche.Add(o)
                 End If
 
@@ -559,12 +559,12 @@ Partial Public Class clInvolucro_2017
         ' Any other QuantoCalcolo value leaves the new collection empty. The whole-licence filter
         ' passes an empty GUID, and both single-zone cases pass GUID.
         Select Case QuantoCalcolo
-            Case ClGlobal.E_QUANTO_CALCOLO.ZonaRiscaldata_Corrente
-                ZoneRiscaldate_INV.RetrieveFromDB(cnnREL, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.Zone_LICENZA, Edificio, "", True, True, _VERIFICA_SUD)
-            Case ClGlobal.E_QUANTO_CALCOLO.ZonaRiscaldata_SingolaZonaCorrente
-                ZoneRiscaldate_INV.RetrieveFromDB(cnnREL, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZonaSingola_LICENZA, Edificio, GUID, True, True, _VERIFICA_SUD)
-            Case ClGlobal.E_QUANTO_CALCOLO.ZonaRiscaldata_SingolaZona
-                ZoneRiscaldate_INV.RetrieveFromDB(cnnREL, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZonaSingola, Edificio, GUID, True, True, _VERIFICA_SUD)
+            Case ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_QUANTO_CALCOLO.LEGGE_90
+                ZoneRiscaldate_INV.RetrieveFromDB(cnnREL, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", True, True, _VERIFICA_SUD)
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
+                ZoneRiscaldate_INV.RetrieveFromDB(cnnREL, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, Edificio, GUID, True, True, _VERIFICA_SUD)
+            Case ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
+                ZoneRiscaldate_INV.RetrieveFromDB(cnnREL, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, GUID, True, True, _VERIFICA_SUD)
         End Select
         ' Strippa runs after loading and before the ventilation data below is read into the rooms.
         ZoneRiscaldate_INV.Strippa()

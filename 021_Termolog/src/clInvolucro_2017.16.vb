@@ -193,14 +193,14 @@ Partial Public Class clInvolucro_2017
                                 dictionarySTRUTTURE_VERSO_TERRENO.Add(disp.IDStruttura, pav)
 
                                 '  CalcoloSfasamento
-                                For Each struttura In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = E_TIPO_STRUTTURA.Opaca AndAlso (x.TipoOpaca = E_TIPO_OPACA.ContattoSuoloNonRiscaldato OrElse x.TipoOpaca = E_TIPO_OPACA.ContattoSuoloCoperturaVetrata))
+                                For Each struttura In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = E_TIPO_STRUTTURA.Opaca AndAlso (x.TipoOpaca = E_TIPO_OPACA.Contro_Terra OrElse x.TipoOpaca = E_TIPO_OPACA.Contro_Terra))
                                     If struttura.Nome.ToLower = pav.PavimentoControterra.ToLower Then
                                         id_struttura = CInt(struttura.id)
                                         Exit For
                                     End If
                                 Next
                             End If
-                        Case E_TIPO_STRUTTURA.SpazioNONRiscaldato
+                        Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                             If Not dictionaryPRECALCOLATE.ContainsKey(disp.IDStruttura) Then
                                 Dim pre As New Precalcolata(progettoCorrente, FolderTemp)
                                 pre.RetrieveFromId(nomeDB_RELAZIONE, disp.IDStruttura, cnStrutture)
@@ -273,16 +273,16 @@ Partial Public Class clInvolucro_2017
                             End If
 
 
-                        Case E_TIPO_STRUTTURA.ArteDR
+                        Case E_TIPO_STRUTTURA.NC
 
-                        Case E_TIPO_STRUTTURA.OpacaPerComponenteTrasparente
+                        Case E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
 
-                        Case E_TIPO_STRUTTURA.Muratura
+                        Case E_TIPO_STRUTTURA.STRUTTURA_OPACA_ESTESA
 
                     End Select
 
                     '  NEW CalcoloSfasamento
-                    If disp.tipoStrutt <> E_TIPO_STRUTTURA.SpazioNONRiscaldato Then
+                    If disp.tipoStrutt <> E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                         ' The id > 0 test skips floors without a match; the cache check stops a
                         ' structure shared by several dispersions from being recalculated.
                         If id_struttura > 0 AndAlso (Not dictionaryCALCOLO_SFASAMENTO.ContainsKey(id_struttura)) Then
@@ -302,7 +302,7 @@ Partial Public Class clInvolucro_2017
 
 
         ' ZONE NON ric
-        For Each zona In ZoneNON_e_SerreSolari_INV.Where(Function(x) x.EUnaSerraSolare OrElse x.EUnaZNR_CheConsideraApportiSolari)
+        For Each zona As Archivi.Edificio.clZonaConfinante In ZoneNON_e_SerreSolari_INV.Where(Function(x) x.EUnaSerraSolare OrElse x.EUnaZNR_CheConsideraApportiSolari)
             For Each disp As clDispersione_11300 In zona.collDispersioni
                 Select Case disp.tipoStrutt
                     Case E_TIPO_STRUTTURA.Finestra
@@ -362,14 +362,14 @@ Partial Public Class clInvolucro_2017
         For Each zrInv As clZonaRiscaldata_11300 In ZoneRiscaldate_INV
 
             areaUI = 0
-            If (zrInv.Classificazione = clProgetto.E_CLASSIFICAZIONE.U1 OrElse
-                zrInv.Classificazione = clProgetto.E_CLASSIFICAZIONE.NC) Then
+            If (zrInv.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1 OrElse
+                zrInv.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_2) Then
 
                 Try
                     ' The sum covers every residential zone of the project, not only this one, so
                     ' all U1 and NC zones get the same total: residential zones of 80 and 65 m²
                     ' give 145 to each of them, and other zones get 0.
-                    For Each ZN In progettoCorrente.IstanzaProprieta.gb_Zone.Where(Function(x) x.get_E_Residenziale(progettoCorrente))
+                    For Each ZN In progettoCorrente.IstanzaProprieta.gb_Zone.Where(Function(x) x.E_Residenziale(progettoCorrente))
                         areaUI += ZN.SUtile
                     Next
                 Catch ex As Exception
@@ -455,6 +455,9 @@ Partial Public Class clInvolucro_2017
 
     End Sub
 
+    ' Left out of the compile: nothing calls it (CalcolaAreaUI_Thread fills the areas the calculation reads), and the
+    ' zone instances of the 3D model it reads (clProgetto.Zone, Lista_IstanzaZRN, SUtileAllaSingolaUI) are in no part.
+#If False Then
     ''' <summary>
     ''' Every instance of a zone gets that zone's apartment area, keyed by instance GUID; a repeated
     ''' instance GUID makes Add throw.
@@ -475,6 +478,7 @@ Partial Public Class clInvolucro_2017
         TotAreaUI = progettoCorrente.SUtileAllaSingolaUI
 
     End Sub
+#End If
 
 #Region "HELPERS"
 
@@ -497,6 +501,28 @@ Partial Public Class clInvolucro_2017
 
         Return q
 
+    End Function
+
+    ''' <summary>
+    ''' Me(disp): True when the window of the dispersion has no mobile screen, so its shading is
+    ''' negligible and FShGl stays 1. A dispersion whose window is not found counts as unshaded.
+    ''' </summary>
+    Protected Default ReadOnly Property OmbreggiamentoFinestraTrascurabile(ByVal disp As clDispersione_11300) As Boolean
+        Get
+            Dim f As Finestra = dict_FINESTRE(disp.IDStruttura)
+            Return f Is Nothing OrElse f.boolNessunaSchermaturaMobile
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' True when the window has a mobile screen given by one stored value (type "Nessuna
+    ''' schermatura" with its ratio ggl_sh_su_ggl) instead of the beam/diffuse pair: its g_gl is then
+    ''' the fixed 0.35 for every month.
+    ''' </summary>
+    Protected Function function_SchermatureMonovalore_Or_FineStagione_Presenti_Finestra(ByVal disp As clDispersione_11300) As Boolean
+        Dim f As Finestra = dict_FINESTRE(disp.IDStruttura)
+        If f Is Nothing OrElse f.boolNessunaSchermaturaMobile Then Return False
+        Return f.cmbTipoSchermaturaSolare = Finestra.E_SCHERMATURA_SOLARE_TIPO.senzaSchermatura
     End Function
 
 #End Region

@@ -5,7 +5,7 @@ Partial Public Class clInvolucro_2017
         On Error Resume Next
         ' Any CosaCalcolo not listed here reaches the end of the function and returns 0.
         Select Case CosaCalcolo
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.dispersione
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                 ' nMese is used only for dispersions with precalculated monthly U. The default of
                 ' 0 is passed straight as the index.
                 If disp.EunaPrecalcolataUmensile Then
@@ -14,7 +14,7 @@ Partial Public Class clInvolucro_2017
                     Return disp.U
                 End If
 
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.verifica_RaccomandazioneCTI, Archivi.ClGlobal.E_COSA_CALCOLO.verifica_2015_2, Archivi.ClGlobal.E_COSA_CALCOLO.verifica_edificioDaAttestato
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 ' Thermal bridges have no limit U. They return 0 before any verso, date or cache
                 ' work.
                 If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico Then
@@ -25,7 +25,7 @@ Partial Public Class clInvolucro_2017
                 'DATA IMPOSTA
                 Dim dataImposta As Date
                 Select Case CosaCalcolo
-                    Case Archivi.ClGlobal.E_COSA_CALCOLO.verifica_RaccomandazioneCTI, Archivi.ClGlobal.E_COSA_CALCOLO.verifica_edificioDaAttestato
+                    Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                         ' A nearly-zero energy building that is not certification-only always gets
                         ' the 2021 limits, whatever its DataDIA.
                         If Not progettoCorrente.SoloCERTIFICAZIONE And progettoCorrente.EdificioEnergiaQuasiZero Then
@@ -44,14 +44,14 @@ Partial Public Class clInvolucro_2017
                             End If
                         End If
 
-                    Case Archivi.ClGlobal.E_COSA_CALCOLO.verifica_2015_2
+                    Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO
                         ' This check always uses the 2021 limits, regardless of the project dates.
                         dataImposta = "01/06/2021" ' questo sarebbe il limite adeguato del 2021
 
                 End Select
 
                 'FINESTRE
-                If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra_Lucernario Then
+                If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                     ' Windows are cached by verso and year only, with no structure category.
                     Dim keyFinestre As String = function_KEY_ULimite_FINESTRE(versoDisp, dataImposta)
                     If Not (dictionary_ULimite_FINESTRE.ContainsKey(keyFinestre)) Then
@@ -83,62 +83,62 @@ Partial Public Class clInvolucro_2017
                         Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico
                             Return 0.0
 
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Suolo
-                            CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PareteSuolo
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
+                            CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.MuroControterra
 
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca_Verticale_Orizzontale_Inclinata
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Select Case strutt.TipoOpaca
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.normale
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                                     ' The test ignores case. Only "orizzontale" and "inclinata"
                                     ' count as roofs, and every other disposition falls to walls.
                                     If strutt.disposizione_Stringa.ToLower = "orizzontale" Or strutt.disposizione_Stringa.ToLower = "inclinata" Then
-                                        CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Coperture
+                                        CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                                     Else
-                                        CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pareti
+                                        CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                                     End If
                                 ' Roof portions already counted among windows and skylights are
                                 ' mapped to the PareteSuolo category.
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.coperturaCompresaTraFinestra_Lucernario_GIA_CATEGORIZZATA_IN_Finestre_Lucernari
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PareteSuolo
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.serrande
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.SERRANDE
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.pareteOPACA
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Coperture
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.tettoie
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.ZENITALI
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.bow_window
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.bow_window
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Contro_Terra
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.MuroControterra
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Porta
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
                             End Select
 
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaco_ovvero_copertura_puntiale
-                            CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.ZENITALI
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
+                            CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
 
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Ventilazione_meccanica_forzata
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                             ' Precalculated structures take their category from TipoPrecalcolata.
                             ' A type not listed leaves the category at its default.
                             Select Case strutt.TipoPrecalcolata
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PareteVerticale
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pareti
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.ZenitaleContinua
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PareteSuolo
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.serramenteIsolato
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.SERRANDE
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SerrandaContinua
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Coperture
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.TettoiaContinua
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.ZENITALI
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.ZenitaleIsolato
-                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.bow_window
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Contro_Terra
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.MuroControterra
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Porta
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
+                                    CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
                             End Select
 
                         ' Windows and skylights have already returned above, so this case is never
                         ' reached.
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra_Lucernario
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                             'GIA GESTITO SOPRA
 
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.vetrata_Continua
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA
 
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Vetrate_Composite
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ELEMENTO_FINESTRA_PERIMETRO_VETRO
                             'ancora non gestito per il calcolo del limite U
 
                     End Select
@@ -198,7 +198,7 @@ Partial Public Class clInvolucro_2017
         ' The unheated-space and sunspace check comes before the heated-neighbour check, so a
         ' dispersion flagged both ways is treated as unheated.
         If disp.Verso_ZNR OrElse disp.Verso_SerraSolare Then
-            Return Archivi.ClGlobal.E_VERSO.ambienteNONClimatizzato
+            Return Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
         Else
             If disp.Verso_Edificio_Confinante_Riscaldato(progettoCorrente) Then
                 Return Archivi.ClGlobal.E_VERSO.Edificio_Confinante_RISCALDATO

@@ -112,30 +112,30 @@ Partial Public Class clInvolucro_2017
                         ' still added to the total below.
                         Select Case dispersione.Verso.ToLower
 
-                            Case VERSO_DaEnumAStringa(E_VERSO.ambiente_non_riscaldato_esterno).ToLower
+                            Case VERSO_DaEnumAStringa(E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
                             Case VERSO_DaEnumAStringa(E_VERSO.terreno).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
-                            Case VERSO_DaEnumAStringa(E_VERSO.parete_contro_terra).ToLower
+                            Case VERSO_DaEnumAStringa(E_VERSO.TERRENO).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
-                            Case VERSO_DaEnumAStringa(E_VERSO.locale_non_climatizzato_interno).ToLower
+                            Case VERSO_DaEnumAStringa(E_VERSO.LOCALE_INTERNO_ALLA_ZONA).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
                             Case VERSO_DaEnumAStringa(E_VERSO.scala_condominiale).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
-                            Case VERSO_DaEnumAStringa(E_VERSO.stanza_verticale_condominiale).ToLower
+                            Case VERSO_DaEnumAStringa(E_VERSO.SCALA_CONDOMINIALE).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
-                            Case VERSO_DaEnumAStringa(E_VERSO.cantinato_non_riscaldato).ToLower
+                            Case VERSO_DaEnumAStringa(E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToLower
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_Btrg(progettoCorrente)
 
 
                             'INSERITA LA MAGGIORAZIONE PT -----------------------------------------------
-                            Case VERSO_DaEnumAStringa(E_VERSO.ponte_termico).ToLower
+                            Case VERSO_DaEnumAStringa(E_VERSO.altro).ToLower
                                 ' Thermal bridges use the bridge increase factor instead of
                                 ' the Btrg factor used by every other direction.
                                 dispersione.OutINV.Htue = dispersione.Hix(dispersione.U) * dispersione.cambiaU_per_MaggiorazionePT(progettoCorrente)
@@ -159,20 +159,20 @@ Partial Public Class clInvolucro_2017
                 For Each zr As clZonaRiscaldata_11300 In ZoneRiscaldate_INV
 
                     'SERVIZIO RISCALDAMENTO IN CUI LA ZONA NON RISCALDATA / SS HA PORTATE INDIRETTE
-                    If zr.get_Ventilazione2013_Servizio_HaPortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) OrElse
-                        zr.get_Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) Then
+                    If zr.Ventilazione2013_Servizio_HaPortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) OrElse
+                        zr.Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) Then
 
-                        If zr.get_Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B Then
+                        If zr.Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B Then
                             isPortateIndiretteRiscaldamento_BIS = True
                         End If
 
                     End If
 
                     'SERVIZIO RAFFRESCAMENTO IN CUI LA ZONA NON RISCALDATA / SS HA PORTATE INDIRETTE
-                    If zr.get_Ventilazione2013_Servizio_HaPortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) OrElse
-                        zr.get_Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) Then
+                    If zr.Ventilazione2013_Servizio_HaPortateIndirette_VersoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) OrElse
+                        zr.Ventilazione2013_Servizio_HaPortateDirette_AttraversoQuestaZNR_SerraSolare(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) Then
 
-                        If zr.get_Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B Then
+                        If zr.Ventilazione2013_Caso_A_B_C_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFRESCAMENTO, zn.Id) = clZonaRiscaldata_11300.E_CASO_VENTILAZIONE.B Then
                             isPortateIndiretteRAFFRESCAMENTO_BIS = True
                         End If
 
@@ -240,9 +240,9 @@ Partial Public Class clInvolucro_2017
             ' below use the value the field already holds.
             Select Case CosaCalcolo
 
-                Case E_COSA_CALCOLO.EnergiaUtileInvernale, _
-                     E_COSA_CALCOLO.EnergiaUtileInvernale_separata, _
-                     E_COSA_CALCOLO.spreadsheet
+                Case E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, _
+                     E_COSA_CALCOLO.DIAGNOSI, _
+                     E_COSA_CALCOLO.STANDARD
 
                     If analitico Then
 
@@ -258,7 +258,7 @@ Partial Public Class clInvolucro_2017
                         ' error.
                         If zn.outINV_ZNR_Serra.Hue_Risc_2013 = 0 Then
                             Dim problema_un As New clErrore
-                            problema_un.Categoria = clErrore.E_CATEGORIA.ANOMALIE_CALCOLO
+                            problema_un.Categoria = clErrore.E_CATEGORIA.ERRORE
                             problema_un.Descrizione = String.Format("[{0}]: mancano le strutture disperdenti verso l'esterno", zn.Descrizione)
                             problema_un.Grave = True
                             problema_un.ErroreDiCalcolo = True

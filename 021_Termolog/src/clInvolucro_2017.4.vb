@@ -36,9 +36,9 @@ Partial Public Class clInvolucro_2017
 
         sDati.AppendLine(String.Empty)
 
-        If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.ESEGUI_CALCOLO_DI_RIFERIMENTO Then
+        If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO Then
             sDati.AppendLine("N.B. L'utente ha selezionato 'ESEGUI CALCOLO DI RIFERIMENTO'")
-        ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.CALCOLO_RAPIDO Then
+        ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO Then
             sDati.AppendLine("N.B. L'utente NON ha selezionato 'ESEGUI CALCOLO DI RIFERIMENTO' => setto RIFERIMENTO = EFFETTIVO")
         End If
 
@@ -63,12 +63,12 @@ Partial Public Class clInvolucro_2017
 
             If progettoCorrente.MeseRiscaldato(nMese) Then
 
-                If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.ESEGUI_CALCOLO_DI_RIFERIMENTO Then
+                If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO Then
 
                     Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     Qve_RIF = INVOLUCRO_Qve(True, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
 
-                ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.CALCOLO_RAPIDO Then
+                ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO Then
 
                     Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     ' In the quick calculation, reference equals effective, as the log note above
@@ -103,12 +103,12 @@ Partial Public Class clInvolucro_2017
 
             If progettoCorrente.MeseRaffrescato(nMese) Then
 
-                If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.ESEGUI_CALCOLO_DI_RIFERIMENTO Then
+                If CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO Then
 
                     Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                     Qve_RIF = INVOLUCRO_Qve(True, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
 
-                ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.CALCOLO_RAPIDO Then
+                ElseIf CosaCalcoloInvolucro = ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO Then
 
                     Qve_EFF = INVOLUCRO_Qve(False, ZR, nMese, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                     Qve_RIF = Qve_EFF
@@ -203,7 +203,7 @@ Partial Public Class clInvolucro_2017
                 ' In these calculation modes every element gets btrx = 1 whatever it faces. Only
                 ' the other modes use the Verso-dependent factor.
                 Select Case CosaCalcolo
-                    Case ClGlobal.E_COSA_CALCOLO.ESTATE_E_INVERNO, ClGlobal.E_COSA_CALCOLO.SOLO_ESTATE, ClGlobal.E_COSA_CALCOLO.analisi_terMITE
+                    Case ClGlobal.E_COSA_CALCOLO.CLIMATIZZAZIONE_ESTIVA_CERTIFICAZIONE, ClGlobal.E_COSA_CALCOLO.CLIMATIZZAZIONE_ESTIVA, ClGlobal.E_COSA_CALCOLO.ANALISI
 
                         DISP.OutINV.btrx_Risc_2013 = 1
                         DISP.OutINV.btrx_Raff_2013 = 1
@@ -213,7 +213,7 @@ Partial Public Class clInvolucro_2017
                         ' Verso is matched case-insensitively against the enum's string form.
                         Select Case DISP.Verso.ToLower
 
-                            Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.AMBIENTE_ESTERNO).ToLower
+                            Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower
 
                                 DISP.OutINV.btrx_Risc_2013 = 1
                                 DISP.OutINV.btrx_Raff_2013 = 1

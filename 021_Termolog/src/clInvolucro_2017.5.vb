@@ -52,7 +52,7 @@ Partial Public Class clInvolucro_2017
                 Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     ' If the structure ID has no window, the whole window branch is skipped, so
                     ' that dispersion adds no gain and no extra flow.
-                    FIN = get_dict_FINESTRE(disp.IDStruttura)
+                    FIN = dict_FINESTRE(disp.IDStruttura)
 
                     If FIN Is Nothing = False Then
 
@@ -155,7 +155,7 @@ Partial Public Class clInvolucro_2017
 
                         '''''''''''''''''''''''''''''''''''''''''''''''''''''
                         'vedo se faccio il determina extraflusso
-                        If (disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ESTERNO).ToUpper Or disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.NON_VERSO_ESTERNO).ToUpper) Then
+                        If (disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ESTERNO).ToUpper Or disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToUpper) Then
 
                             ' Extra flow is computed only for verso ESTERNO or NON_VERSO_ESTERNO.
                             ' The match ignores case because both sides go through ToUpper.
@@ -253,7 +253,7 @@ Partial Public Class clInvolucro_2017
 
                 ' Walls, undefined opaque elements and ceilings share this path. Thermal bridges
                 ' and floors on ground add nothing to the ZNR.
-                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PARETE, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ELEMENTO_OPACO_NON_DEFINITO, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SOFFITTO
+                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PARETE, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SOFFITTO
 
                     stbTemp.AppendLine(INVOLUCRO_ApportiSolari_Coefficiente_Fer(disp))
 
@@ -295,7 +295,7 @@ Partial Public Class clInvolucro_2017
                     Next iMonth
 
                     'vedo se faccio il determina extraflusso
-                    If (disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ESTERNO).ToUpper Or disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.NON_VERSO_ESTERNO).ToUpper) Then
+                    If (disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ESTERNO).ToUpper Or disp.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToUpper) Then
 
                         stbTemp.AppendLine(String.Empty)
                         stbTemp.AppendLine("Dispersione verso ESTERNO o ZONA NON VERSO ESTERNO => EXTRAFLUSSO")
@@ -374,10 +374,10 @@ Partial Public Class clInvolucro_2017
 
                     Next
 
-                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO_2013
+                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     'nulla
 
-                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO_VERSO_TERRENO
+                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     'nulla
 
             End Select

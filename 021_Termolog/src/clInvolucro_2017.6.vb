@@ -87,7 +87,7 @@ Partial Public Class clInvolucro_2017
                     Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                         INVOLUCRO_Ombreggiamenti_Extraflusso_Finestra(ZR, locale, disp, disp_OK_Risc, disp_OK_Raff, sb)
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.SOLAIO, clProprietaProgetto.E_TIPO_STRUTTURA.SU_TERRENO, clProprietaProgetto.E_TIPO_STRUTTURA.MURO
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                         INVOLUCRO_Ombreggiamenti_Extraflusso_Opaca(ZR, locale, disp, disp_OK_Risc, disp_OK_Raff, sb)
 
                     ' Thermal bridges and doors get only the header and Fshob lines; no gains or
@@ -123,22 +123,22 @@ Partial Public Class clInvolucro_2017
 
         ' PARAMETRI VETRO E GEOMETRICI ( PRENDO IL VETRO PIU PICCOLO )
         '   ************************************************************
-        Dim f As Archivi.Elementi.Finestra = get_dict_FINESTRE(disp.IDStruttura)
+        Dim f As Archivi.Elementi.Finestra = dict_FINESTRE(disp.IDStruttura)
         ' A window missing from the dictionary gets no gains. Its area has already been added to
         ' Aw by the caller.
         If f Is Nothing Then Return
 
-        Ug = f.primoVetro.Ug()
+        Ug = f.primoVetro.Ug
 
         ' For a double window the smaller Af of the two geometries is used.
         If (f.Doppio) Then
-            If (f.primoGeometria.Af() < f.secondoGeometria.Af()) Then
-                Af = f.primoGeometria.Af()
+            If (f.primoGeometria.Af < f.secondoGeometria.Af) Then
+                Af = f.primoGeometria.Af
             Else
-                Af = f.secondoGeometria.Af()
+                Af = f.secondoGeometria.Af
             End If
         Else
-            Af = f.primoGeometria.Af()
+            Af = f.primoGeometria.Af
         End If
         '   ************************************************************
 
@@ -283,7 +283,7 @@ Partial Public Class clInvolucro_2017
         On Error Resume Next ' X DEBUG OFF
 
         sb.AppendLine(INVOLUCRO_ApportiSolari_Coefficiente_Fer(disp))
-        If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.SU_TERRENO Then
+        If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
             ' Elements on ground use a fixed Rse of 0.04 instead of the computed one.
             disp.OutINV.Rse = 0.04
         Else

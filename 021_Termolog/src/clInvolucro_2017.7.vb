@@ -87,7 +87,7 @@ Partial Public Class clInvolucro_2017
 
                 Select Case DisperSerra.tipoStrutt
 
-                    Case E_TIPO_STRUTTURA.Finestre
+                    Case E_TIPO_STRUTTURA.FINESTRA
 
                         Dim Uw As Single
 
@@ -219,7 +219,7 @@ Partial Public Class clInvolucro_2017
                             ' case. Windows with any other Verso add nothing to the sunspace's Qr
                             ' or coeff_Sse_i totals.
                             If DisperSerra.Verso.ToUpper = VERSO_DaEnumAStringa(E_VERSO.Esterno).ToUpper Or _
-                               DisperSerra.Verso.ToUpper = VERSO_DaEnumAStringa(E_VERSO.Non_VersoAmbientiCondizionati).ToUpper Then
+                               DisperSerra.Verso.ToUpper = VERSO_DaEnumAStringa(E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToUpper Then
 
                                 DETTAGLIO_ALERT.AppendLine(String.Empty)
                                 DETTAGLIO_ALERT.AppendLine("Dispersione verso ESTERNO o ZONA NON VERSO ESTERNO => EXTRAFLUSSO")
@@ -298,7 +298,7 @@ Partial Public Class clInvolucro_2017
 
                         End If
 
-                    Case E_TIPO_STRUTTURA.PareteVerticale, E_TIPO_STRUTTURA.PavimentoIsolato, E_TIPO_STRUTTURA.PontePaEVS
+                    Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRU_VS_TERRENO, E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                         DETTAGLIO_ALERT.AppendLine(INVOLUCRO_ApportiSolari_Coefficiente_Fer(DisperSerra))
 
@@ -311,7 +311,7 @@ Partial Public Class clInvolucro_2017
                         Next
 
                         'Calcola Rse solo se la dispersione è verso ESTERNO o NON VERSO AMBIENTI CONDIZIONATI
-                        If DisperSerra.tipoStrutt = E_TIPO_STRUTTURA.PavimentoIsolato Then
+                        If DisperSerra.tipoStrutt = E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
 
                             ' Floors take a fixed Rse instead of the computed one.
                             DisperSerra.OutINV.Rse = 0.04
@@ -326,7 +326,7 @@ Partial Public Class clInvolucro_2017
                         DETTAGLIO_ALERT.AppendLine(DisperSerra.OutINV.Rse)
 
                         If DisperSerra.Verso.ToUpper = VERSO_DaEnumAStringa(E_VERSO.Esterno).ToUpper Or _
-                           DisperSerra.Verso.ToUpper = VERSO_DaEnumAStringa(E_VERSO.Non_VersoAmbientiCondizionati).ToUpper Then
+                           DisperSerra.Verso.ToUpper = VERSO_DaEnumAStringa(E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToUpper Then
 
                             DETTAGLIO_ALERT.AppendLine(String.Empty)
                             DETTAGLIO_ALERT.AppendLine("Dispersione verso ESTERNO o ZONA NON VERSO ESTERNO => EXTRAFLUSSO")
@@ -403,7 +403,7 @@ Partial Public Class clInvolucro_2017
                         End If
 
                     ' Frame and roof bridges give no solar contribution and no extra flow.
-                    Case E_TIPO_STRUTTURA.ponteTelaio, E_TIPO_STRUTTURA.PontieTetti
+                    Case E_TIPO_STRUTTURA.PONTE, E_TIPO_STRUTTURA.PONTEINTERNO
 
                         'nq
 
@@ -459,7 +459,7 @@ Partial Public Class clInvolucro_2017
 
                                 Select Case disperNoMIA.tipoStrutt
 
-                                    Case E_TIPO_STRUTTURA.Finestre
+                                    Case E_TIPO_STRUTTURA.FINESTRA
 
                                         For Mese As Integer = 0 To 11
 
@@ -509,7 +509,7 @@ Partial Public Class clInvolucro_2017
                                             DETTAGLIO_ALERT.AppendLine(String.Empty)
                                         Next
 
-                                    Case E_TIPO_STRUTTURA.PareteVerticale, E_TIPO_STRUTTURA.PavimentoIsolato, E_TIPO_STRUTTURA.PontePaEVS
+                                    Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRU_VS_TERRENO, E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                                         For Mese As Int16 = 0 To 11
 
@@ -538,7 +538,7 @@ Partial Public Class clInvolucro_2017
 
                                         Next
 
-                                    Case E_TIPO_STRUTTURA.ponteTelaio, E_TIPO_STRUTTURA.PontieTetti
+                                    Case E_TIPO_STRUTTURA.PONTE, E_TIPO_STRUTTURA.PONTEINTERNO
                                         'nq
                                 End Select
 

@@ -51,7 +51,7 @@ Partial Public Class clInvolucro_2017
         st.Append("Fshob (mese di LUGLIO): ") : st.AppendLine(disp.OutINV.Fshob(mese))
 
         'azioneSolare viene calcolato per tutte le esposizioni
-        If Finestra.DisperdeVerso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Nord).ToLower OrElse Finestra.DisperdeVerso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Orizzontle_in_alto).ToLower Then
+        If Finestra.DisperdeVerso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Nord).ToLower OrElse Finestra.DisperdeVerso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ORIZZONTALE).ToLower Then
             st.Append("Asol_est (mese di LUGLIO): ") : st.AppendLine(disp.OutINV.Asol_est_LUGLIO)
         Else
             disp.OutINV.Asol_est_LUGLIO = 0
@@ -199,10 +199,10 @@ Partial Public Class clInvolucro_2017
                     ' A tilted external obstruction sets the angle outright, while natural
                     ' obstacles only raise it. The result therefore depends on item order: a later
                     ' tilted obstruction replaces a larger angle found earlier.
-                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Ostruzione_inclinato_esterna Then
+                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA Then
                         Alfa0_Max = disp.collApporti.Item(iApporto).Angolo
                     End If
-                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.natural_obstacles Then
+                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.ALBERO Then
                         Alfa0_Max = Math.Max(Alfa0_Max, disp.collApporti.Item(iApporto).Angolo)
                     End If
                 Next
@@ -217,7 +217,7 @@ Partial Public Class clInvolucro_2017
                 ' With several horizontal overhang items, the last one in the collection sets the
                 ' angle.
                 For iApporto As Integer = 0 To disp.collApporti.Count - 1
-                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.closing_fin_overhang_horizontal Then
+                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE Then
                         Alfa1_Max = disp.collApporti.Item(iApporto).Angolo
                     End If
                 Next
@@ -231,7 +231,7 @@ Partial Public Class clInvolucro_2017
                 Dim Alfa2_Max_SX As Double = 0 'Non c'è un massimo mi basta trovare quello giusto 
                 ' With several left fins, the last one in the collection sets the angle.
                 For iApporto As Integer = 0 To disp.collApporti.Count - 1
-                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.left_radius_betha_90 Then
+                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO Then
                         Alfa2_Max_SX = disp.collApporti.Item(iApporto).Angolo
                     End If
                 Next
@@ -244,7 +244,7 @@ Partial Public Class clInvolucro_2017
                 Dim Alfa3_Max_DX As Double = 0 'Non c'è un massimo mi basta trovare quello giusto 
                 ' With several right fins, the last one in the collection sets the angle.
                 For iApporto As Integer = 0 To disp.collApporti.Count - 1
-                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.right_radius_betha_90 Then
+                    If disp.collApporti.Item(iApporto).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO Then
                         Alfa3_Max_DX = disp.collApporti.Item(iApporto).Angolo
                     End If
                 Next
@@ -332,19 +332,19 @@ Partial Public Class clInvolucro_2017
         'entrante".
 
         On Error Resume Next
-        If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente Then
+        If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
             Dim Scelta As String = ""
             Dim Vetro_A_True_Vetro_B_False As Boolean = False
             Dim IDStruttura As Integer = 0
             Dim O As Opaca
 
-            Dim Fin As Finestra = get_dict_FINESTRE(disp.IDStruttura)
+            Dim Fin As Finestra = dict_FINESTRE(disp.IDStruttura)
             If (Fin Is Nothing = False) Then
                 If Fin.Doppio = True Then
                     Scelta = Fin.primoVetro.NomeOpaca_Vetro
                     If Scelta <> "" Then
                         IDStruttura = CInt(progettoCorrente.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, Scelta, Vetro_A_True_Vetro_B_False).id)
-                        O = get_dict_OPACHE(IDStruttura)
+                        O = dict_OPACHE(IDStruttura)
                     End If
                     ' For a double window, the second glass name replaces the first, so Rse comes
                     ' from the second glass's opaque structure.
@@ -359,13 +359,13 @@ Partial Public Class clInvolucro_2017
             If Scelta <> "" Then
                 IDStruttura = CInt(progettoCorrente.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, Scelta, Vetro_A_True_Vetro_B_False).id)
 
-                O = get_dict_OPACHE(IDStruttura)
+                O = dict_OPACHE(IDStruttura)
                 If O Is Nothing = False Then
                     If O.Materiali.Count > 0 Then
                         ' Rse is taken from the last material in the list, and only when it is
                         ' homogeneous, as 1 / Lambda. Example: Lambda 25 gives 0.04.
                         Dim Mat As Materiale = O.Materiali(O.Materiali.Count - 1)
-                        If Mat.Tipo = Materiale.E_Tipo_Materiale.Omogeneo Then
+                        If Mat.Tipo = Materiale.E_Tipo_Materiale.E_ADDUTTANZA Then
                             disp.OutINV.Rse = 1 / Mat.Lambda
                         End If
                     End If
@@ -375,11 +375,11 @@ Partial Public Class clInvolucro_2017
             End If
 
         Else
-            Dim O As Opaca = get_dict_OPACHE(disp.IDStruttura)
+            Dim O As Opaca = dict_OPACHE(disp.IDStruttura)
             If O Is Nothing = False Then
                 If O.Materiali.Count > 0 Then
                     Dim Mat As Materiale = O.Materiali(O.Materiali.Count - 1)
-                    If Mat.Tipo = Materiale.E_Tipo_Materiale.Omogeneo Then
+                    If Mat.Tipo = Materiale.E_Tipo_Materiale.E_ADDUTTANZA Then
                         disp.OutINV.Rse = 1 / Mat.Lambda
                     End If
                 End If

@@ -218,7 +218,7 @@ Partial Public Class clInvolucro_2017
                 End If
 
                 Select Case dispCorrente.tipoStrutt
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.serra_solare
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                         '------------------SERRA di ZR----------------------
                         For m As Int16 = 0 To 11
                             If (ggMeseRaffrescamento(m) > 0) And ApportoSolare_Possibile_e_Incluso Then
@@ -264,9 +264,9 @@ Partial Public Class clInvolucro_2017
                             End If
                         Next
 
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.parete_verso_ambiente_esterno, _
-                         TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.orizzontamento_verso_ambiente_esterno, _
-                         TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.copertura_tetto_verso_ambiente_esterno
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, _
+                         TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, _
+                         TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                         '------------------PARETI, PAVIMENTI, COPERTURE
                         For m As Int16 = 0 To 11
                             If (ggMeseRaffrescamento(m) > 0) And ApportoSolare_Possibile_e_Incluso Then
@@ -303,10 +303,10 @@ Partial Public Class clInvolucro_2017
 
 
                     ' These boundaries add no solar gain in cooling.
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.parete_verso_altro_ambiente_NON_CLIMATIZZATO
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ZONA_NON_RISCALDATA
                         'no solo inv riscald
 
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.parete_verso_terreno
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                         'niente
 
                 End Select

@@ -76,9 +76,9 @@ Partial Public Class clInvolucro_2017
     Protected ReadOnly Property CambiaCalcolo_Ggl_Edificio_di_Riferimento(ByVal disp As clDispersione_11300) As Boolean
         Get
             Select Case CosaCalcolo
-                Case E_COSA_CALCOLO.EDIFICIO_REALE
+                Case E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                     Return False
-                Case E_COSA_CALCOLO.EDIFICIO_RIFERIMENTO, E_COSA_CALCOLO.EDIFICIO_RIFERIMENTO_NZEB, E_COSA_CALCOLO.EDIFICIO_RIFERIMENTO_REQUISITI
+                Case E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                     Select Case disp.tipoStrutt
                         Case E_TIPO_STRUTTURA.FINESTRA
                             Select Case disp.gamma
@@ -124,7 +124,7 @@ Partial Public Class clInvolucro_2017
 
         MyBase.CaricaDaDB()
 
-        Elementi.clCollezionePavimenti.IniettaU(nomeDB_RELAZIONE)
+        Archivi.Elementi.clCollezionePavimenti.IniettaU(nomeDB_RELAZIONE)
 
         Dim cn_Relazione As System.Data.SqlServerCe.SqlCeConnection = Nothing
         clHelperDBSqlCE.ApriConnessione(cn_Relazione, nomeDB_RELAZIONE, False)

@@ -210,6 +210,9 @@ Namespace Edificio
             Ventilazione = 2
             ' named by 021's envelope calculation (indirect flows add nothing for it)
             ACS = 3
+            ' named by 021's envelope calculation (the flows of humidification and dehumidification)
+            Umidificazione = 4
+            Deumidificazione = 5
         End Enum
 
 

@@ -172,6 +172,14 @@ Namespace Edificio
             Return coll
         End Function
 
+        ''' <summary>
+        ''' Called by 021's envelope calculation once the zones are loaded, before the rooms get their
+        ''' ventilation data: the list is not added to afterwards, so its spare capacity is given back.
+        ''' </summary>
+        Public Sub Strippa()
+            Me.TrimExcess()
+        End Sub
+
     End Class
 
 End Namespace

@@ -254,6 +254,16 @@ Partial Public Class Comune
             Return mMax + 1
         End Get
     End Property
+    ''' <summary>Month (0..11) of lowest mean outdoor temperature, as 021's envelope calculation counts months.</summary>
+    Public ReadOnly Property MesePiuFreddo_2013 As Integer
+        Get
+            Dim mMin As Integer = 0
+            For m As Integer = 1 To 11
+                If Temperatura_MediaMensile_2013(m) < Temperatura_MediaMensile_2013(mMin) Then mMin = m
+            Next
+            Return mMin
+        End Get
+    End Property
     ''' <summary>Mean irradiance on the horizontal in the month of highest irradiation, W/m².</summary>
     Public ReadOnly Property Irradianza_H_MAX_2013 As Double
         Get
