@@ -163,4 +163,32 @@ Public Class InvolucroTests
         End Using
     End Sub
 
+    ' The envelope calculation, started from the data of another envelope as the comparisons start it, for one heated
+    ' zone with one wall toward outside (U 0.5, 20 m²) in a project heated in January only: the wall's U·A goes to
+    ' its room and zone for the heated month alone, and to the cooling season as one value.
+    <Fact>
+    Public Sub Involucro_UnaZonaUnaParete_DispersioneVersoEsterno()
+        Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim p As New clProgetto
+        p.ggMeseRiscaldamento(0) = 31
+        ClGlobal.prog = p
+        Dim zona As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Alloggio"}
+        Dim locale As New TERMOLOG.Archivi.Edificio.clLocale_11300(p, d) With {.Descrizione = "Soggiorno"}
+        locale.collDispersioni.Add(New TERMOLOG.Archivi.Edificio.clDispersione_11300 With {.Verso = "Esterno", .U = 0.5, .AreaNetta = 20, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA})
+        zona.collLocali.Add(locale)
+        Dim nuovo = Function() New Termolog.clInvolucro_2017(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
+        Dim dati = nuovo()
+        dati.ZoneRiscaldate_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate(p, d) From {zona}
+        dati.ZoneNON_e_SerreSolari_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
+        dati.EdificiConfinanti_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
+        Dim calcolo = nuovo()
+        calcolo.StoCalcolandoSoloBtrx = True
+        calcolo.CaricaDati_e_Calcola(dati)
+        Dim z = calcolo.ZoneRiscaldate_INV.Single()
+        Assert.Equal(10.0, z.outINV.Hd_Risc(0), 6)
+        Assert.Equal(0.0, z.outINV.Hd_Risc(6))
+        Assert.Equal(10.0, z.outINV.Hd_Raff, 6)
+        Assert.Equal(10.0, z.collLocali(0).outINV.Hd_Risc(0), 6)
+    End Sub
+
 End Class
