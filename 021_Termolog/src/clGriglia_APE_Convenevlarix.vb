@@ -233,12 +233,12 @@ Public Class clGriglia_APE_Convenevlarix
                               riscaldamento, acs, raffrescamento,
                               ventilazione, illuminazione, trasporto)
 
-        riscaldamento = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
-        acs = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.ACS)
-        raffrescamento = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        ventilazione = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE)
-        illuminazione = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
-        trasporto = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)
+        riscaldamento = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.H)
+        acs = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.W)
+        raffrescamento = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.C)
+        ventilazione = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.V)
+        illuminazione = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.L)
+        trasporto = GetTipoServizio(clDati.E_SINGOLO_SERVIZIO.T)
 
         CreazioneRiga_Servizi("Tipologia di servizio",
                               riscaldamento, acs, raffrescamento,
@@ -254,20 +254,20 @@ Public Class clGriglia_APE_Convenevlarix
         Dim centralizzato As Boolean = False
 
         Select Case s
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 dichiarato = Not progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013
                 centralizzato = Edificio.CENTRALIZZATO_Riscaldamento
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 dichiarato = Not progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013
                 centralizzato = Edificio.CENTRALIZZATO_ACS
-            Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 dichiarato = Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013
                 centralizzato = Edificio.CENTRALIZZATO_Raffrescamento
-            Case clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 dichiarato = Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013
-            Case clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 dichiarato = Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013
-            Case clDati.E_SINGOLO_SERVIZIO.TRASPORTO
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 dichiarato = Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013
         End Select
 

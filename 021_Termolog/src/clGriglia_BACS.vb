@@ -56,7 +56,7 @@ Public Class clGriglia_BACS
         _Grid.ColWidths(E_COLONNA.SCELTA) = _Grid.ColWidths(E_COLONNA.CONTROLLO)
     End Sub
 
-    Public Sub CreazioneTabelle(ByRef BACS As Archivi.BACS.BACS)
+    Public Overloads Sub CreazioneTabelle(ByRef BACS As Archivi.BACS.BACS)
         On Error Resume Next
         ' Passing Nothing here makes the tables use the current project's BACS again.
         _BACS = BACS

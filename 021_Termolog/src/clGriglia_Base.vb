@@ -138,16 +138,16 @@ Public MustInherit Class clGriglia_Base
         ClGlobal.OutputXML_INVOLUCRO_ParametriDefault(QD_1, CD_1, DF_1)
         ' Hourly calculation replaces the default "what to compute" for the envelope. The system
         ' output below gets the same override.
-        If CalcoloOrario Then CD_1 = ClGlobal.E_COSA_CALCOLO.DETTAGLI_IMPIANTO_SOLO_ORA
+        If CalcoloOrario Then CD_1 = ClGlobal.E_COSA_CALCOLO.ORARIO
 
-        Me.DettagliInvolucro = New clSalvataggio_Involucro_2013(QD_1, CD_1, DF_1, Edificio, progettoCorrente, folderTemp, , _StoCalcolandoScenarioMigliorato, Diagnosi, _GUID_SCENARIO_, Tailored)
+        Me.DettagliInvolucro = New clSalvataggio_Involucro_2013(QD_1, CD_1, DF_1, Edificio, progettoCorrente, folderTemp, String.Empty, _StoCalcolandoScenarioMigliorato, Diagnosi, _GUID_SCENARIO_, Tailored)
         Me.DettagliInvolucro.CaricaDaXML()
         If Not (progress Is Nothing) Then progress.Value += 1
 
         Dim QD_2 As ClGlobal.E_COSA_CALCOLO
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(QD_2)
 
-        If CalcoloOrario Then QD_2 = ClGlobal.E_COSA_CALCOLO.DETTAGLI_IMPIANTO_SOLO_ORA
+        If CalcoloOrario Then QD_2 = ClGlobal.E_COSA_CALCOLO.ORARIO
 
         Me.DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(QD_2, _StoCalcolandoScenarioMigliorato, Diagnosi, _GUID_SCENARIO_, Edificio, progettoCorrente, folderTemp, Tailored)
         Dim impianto_caricato As Boolean
@@ -174,9 +174,9 @@ Public MustInherit Class clGriglia_Base
         'illuminazione
         If Not (NoIlluminazione) Then
             If progettoCorrente.AmbientiIlluminazioneCoincidonoH_2013 Then
-                istanzaILL = New clIlluminazione_Locali(Edificio, progettoCorrente, folderTemp)
+                istanzaILL = New clIlluminazione_Locali(Edificio, progettoCorrente, folderTemp, String.Empty, ClGlobal.E_QUANTO_CALCOLO.Tutto, CD_1)
             Else
-                istanzaILL = New clIlluminazione_AmbientiDiIlluminazione(Edificio, progettoCorrente, folderTemp)
+                istanzaILL = New clIlluminazione_AmbientiDiIlluminazione(Edificio, progettoCorrente, folderTemp, String.Empty, ClGlobal.E_QUANTO_CALCOLO.Tutto, CD_1)
             End If
 
             istanzaILL.mostraStato = False
@@ -327,7 +327,7 @@ Public MustInherit Class clGriglia_Base
 
         Dim g As Syncfusion.Windows.Forms.Grid.GridStyleInfo = Me._Grid.Item(row, col)
         g.CellType = "PictureBox"
-        Dim picpro As New Syncfusion.GridHelperClasses.PictureBoxStyleProperties(g)
+        Dim picpro As New Strumenti.PictureBoxStyleProperties(g)
         picpro.Image = image
         picpro.SizeMode = PictureBoxSizeMode.CenterImage
     End Sub
@@ -350,7 +350,7 @@ Public MustInherit Class clGriglia_Base
 
         Dim g As Syncfusion.Windows.Forms.Grid.GridStyleInfo = Me._Grid.Item(row, col)
         g.CellType = "PictureBox"
-        Dim picpro As New Syncfusion.GridHelperClasses.PictureBoxStyleProperties(g)
+        Dim picpro As New Strumenti.PictureBoxStyleProperties(g)
         picpro.Image = image
         picpro.SizeMode = PictureBoxSizeMode.CenterImage
 
@@ -442,7 +442,7 @@ Public MustInherit Class clGriglia_Base
     Public Sub Tabella_Commento(commento As String)
         On Error Resume Next
 
-        Strumenti.Griglia.Commento_Libero(Me._Grid, commento, nRiga, 2, nColonne)
+        Strumenti.Griglia.Commento_Libero(Me._Grid, commento, nRiga, 2, nColonne, False)
         aggiungiRiga()
     End Sub
     Protected Sub TitoloVerde_Commento(TitoloTabella As String, commento As String, DAcolonna As Integer, Acolonna As Integer, Optional rigaVuota As Boolean = True)

@@ -369,8 +369,8 @@ Public Class clGriglia_CalibrazioneDiagnosi
         ' In both modes the plant flags decide which service rows exist. They come from the
         ' diagnosis when one is given, otherwise from the global project.
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
-            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento)
+            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.H) / consumo0
+            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 ' This per-service index uses the same formula as the total. The If needs only one
                 ' side to be positive. A zero bill with a positive model value gives +Infinity,
@@ -378,110 +378,110 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
                 aggiungiRigaCombustibile(My.Resources.Resources.Consumo0 + " H", UM_Consumo, VALORE_Medio_COMFort, VALORE_Medio_tailored, K)
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento), K))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento), VALORE_Medio_COMFort))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento), VALORE_Medio_tailored))
-                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento)
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H), K))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H), VALORE_Medio_COMFort))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H), VALORE_Medio_tailored))
+                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             Else
                 ' When neither side is positive, the service still gets an entry in all three
                 ' lists, with NegativeInfinity as a marker. A service excluded by the plant flags
                 ' adds no entry at all.
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento), Double.NegativeInfinity))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento), Double.NegativeInfinity))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento), Double.NegativeInfinity))
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H), Double.NegativeInfinity))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H), Double.NegativeInfinity))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.H), Double.NegativeInfinity))
             End If
 
         End If
 
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013) Then
 
-            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS)
+            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.W) / consumo0
+            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
                 aggiungiRigaCombustibile(My.Resources.Resources.Consumo0 + " W", UM_Consumo, VALORE_Medio_COMFort, VALORE_Medio_tailored, K)
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS), K))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS), VALORE_Medio_COMFort))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS), VALORE_Medio_tailored))
-                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS)
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W), K))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W), VALORE_Medio_COMFort))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W), VALORE_Medio_tailored))
+                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.W)
             Else
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS), Double.NegativeInfinity))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS), Double.NegativeInfinity))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS), Double.NegativeInfinity))
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W), Double.NegativeInfinity))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W), Double.NegativeInfinity))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.W), Double.NegativeInfinity))
             End If
         End If
 
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013) Then
-            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento)
+            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.C) / consumo0
+            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
 
                 aggiungiRigaCombustibile(My.Resources.Resources.Consumo0 + " C", UM_Consumo, VALORE_Medio_COMFort, VALORE_Medio_tailored, K)
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento), K))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento), VALORE_Medio_COMFort))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento), VALORE_Medio_tailored))
-                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento)
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C), K))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C), VALORE_Medio_COMFort))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C), VALORE_Medio_tailored))
+                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.C)
             Else
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento), Double.NegativeInfinity))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento), Double.NegativeInfinity))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento), Double.NegativeInfinity))
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C), Double.NegativeInfinity))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C), Double.NegativeInfinity))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.C), Double.NegativeInfinity))
             End If
         End If
         'V
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013) Then
-            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione)
+            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.V) / consumo0
+            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.V)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
                 aggiungiRigaCombustibile(My.Resources.Resources.Consumo0 + " V", UM_Consumo, VALORE_Medio_COMFort, VALORE_Medio_tailored, K)
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione), K))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione), VALORE_Medio_COMFort))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione), VALORE_Medio_tailored))
-                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione)
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V), K))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V), VALORE_Medio_COMFort))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V), VALORE_Medio_tailored))
+                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.V)
             Else
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione), Double.NegativeInfinity))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione), Double.NegativeInfinity))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione), Double.NegativeInfinity))
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V), Double.NegativeInfinity))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V), Double.NegativeInfinity))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.V), Double.NegativeInfinity))
             End If
         End If
         'L
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) Then
-            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione)
+            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.L) / consumo0
+            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.L)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
                 aggiungiRigaCombustibile(My.Resources.Resources.Consumo0 + " L", UM_Consumo, VALORE_Medio_COMFort, VALORE_Medio_tailored, K)
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione), K))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione), VALORE_Medio_COMFort))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione), VALORE_Medio_tailored))
-                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione)
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L), K))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L), VALORE_Medio_COMFort))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L), VALORE_Medio_tailored))
+                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.L)
             Else
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione), Double.NegativeInfinity))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione), Double.NegativeInfinity))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione), Double.NegativeInfinity))
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L), Double.NegativeInfinity))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L), Double.NegativeInfinity))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.L), Double.NegativeInfinity))
             End If
         End If
         'T
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
-            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto)
+            VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.T) / consumo0
+            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.T)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
                 aggiungiRigaCombustibile(My.Resources.Resources.Consumo0 + " T", UM_Consumo, VALORE_Medio_COMFort, VALORE_Medio_tailored, K)
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto), K))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto), VALORE_Medio_COMFort))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto), VALORE_Medio_tailored))
-                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.T), K))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.T), VALORE_Medio_COMFort))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.T), VALORE_Medio_tailored))
+                RiempiK_Combustibile(Archivi.clDati.E_SINGOLO_SERVIZIO.T)
             Else
-                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto), Double.NegativeInfinity))
-                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto), Double.NegativeInfinity))
-                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto), Double.NegativeInfinity))
+                CoeffK(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.T), Double.NegativeInfinity))
+                pConsumi(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.T), Double.NegativeInfinity))
+                pBollette(comb).Add(New KeyValuePair(Of Integer, Double)(CInt(Archivi.clDati.E_SINGOLO_SERVIZIO.T), Double.NegativeInfinity))
             End If
         End If
 
@@ -650,22 +650,22 @@ Public Class clGriglia_CalibrazioneDiagnosi
         Select Case qualeTabella
             Case E_TABELLA.impianto_H
                 testoTAbella = "H"
-                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H
             Case E_TABELLA.impianto_C
                 testoTAbella = "C"
-                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.C
             Case E_TABELLA.impianto_W
                 testoTAbella = "W"
-                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.W
             Case E_TABELLA.impianto_L
                 testoTAbella = "L"
-                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.L
             Case E_TABELLA.impianto_V
                 testoTAbella = "V"
-                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.V
             Case E_TABELLA.impianto_T
                 testoTAbella = "T"
-                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.T
             Case E_TABELLA.impianto_GL
                 testoTAbella = "gl"
                 globale = True
@@ -894,44 +894,44 @@ Public Class clGriglia_CalibrazioneDiagnosi
 
         If IsDiagnosi Then
             If Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             End If
             If Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.W)
             End If
             If Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.C)
             End If
 
             If Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.L)
             End If
             If Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.V)
             End If
             If Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.T)
             End If
 
         Else
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             End If
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.W)
             End If
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.C)
             End If
 
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.L)
             End If
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.V)
             End If
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto)
+                ris += GetQdel_Combustibile(cosa, Archivi.clDati.E_SINGOLO_SERVIZIO.T)
             End If
         End If
         Return ris
@@ -966,17 +966,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
             For Each UNITà As Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
                 For j As Short = 0 To 11
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             somma += UNITà.outCG_H_2013.Qel_ScopertoDaCG(j)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             somma += UNITà.outCG_W_2013.Qel_ScopertoDaCG(j)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             somma += UNITà.outCG_C_2013.Qel_ScopertoDaCG(j)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             somma += UNITà.outCG_L_2013.Qel_ScopertoDaCG(j)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             somma += UNITà.outCG_V_2013.Qel_ScopertoDaCG(j)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             somma += UNITà.outCG_T_2013.Qel_ScopertoDaCG(j)
                     End Select
                 Next
@@ -985,17 +985,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
             ' Lighting, ventilation and transport follow the heating centralization flag.
             Dim centralizzato As Boolean = False
             Select Case singoloServizio
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     centralizzato = Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     centralizzato = Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     centralizzato = Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                     centralizzato = Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                     centralizzato = Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                     centralizzato = Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             End Select
 
@@ -1003,34 +1003,34 @@ Public Class clGriglia_CalibrazioneDiagnosi
             ' summed. Otherwise each unit's figure for the fuel is added.
             If centralizzato Then
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                         somma = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                         somma = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                         somma = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
                 End Select
 
             Else
                 For Each UNITà As Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             somma += UNITà.out_UnitaCalcoloH_2013.Qdel_i_PerVettore(cosa)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             somma += UNITà.out_UnitaCalcoloW_2013.Qdel_i_PerVettore(cosa)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             somma += UNITà.out_UnitaCalcoloC_2013.Qdel_i_PerVettore(cosa)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             somma += UNITà.out_UnitaCalcoloL_2013.Qdel_i_PerVettore(cosa)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             somma += UNITà.out_UnitaCalcoloV_2013.Qdel_i_PerVettore(cosa)
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             somma += UNITà.out_UnitaCalcoloT_2013.Qdel_i_PerVettore(cosa)
                     End Select
                 Next
@@ -1057,33 +1057,33 @@ Public Class clGriglia_CalibrazioneDiagnosi
             Case Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_GAS_NATURALE_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_GAS_NATURALE_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_GAS_NATURALE_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_GASOLIO_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_GASOLIO_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_GASOLIO_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.GPL
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_GPL_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_GPL_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_GPL_C
                 End Select
 
@@ -1091,22 +1091,22 @@ Public Class clGriglia_CalibrazioneDiagnosi
             Case Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_C
                 End Select
 
@@ -1114,50 +1114,50 @@ Public Class clGriglia_CalibrazioneDiagnosi
             Case Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_C
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                         somma = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_L
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                         somma = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_V
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                         somma = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_T
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_TELERISCALDAMENTO_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_TELERISCALDAMENTO_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_TELERISCALDAMENTO_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.CARBONE
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_CARBONE_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_CARBONE_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_CARBONE_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_O_GASSOSA
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_C
                 End Select
 
@@ -1165,11 +1165,11 @@ Public Class clGriglia_CalibrazioneDiagnosi
             Case Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_C
                 End Select
 
@@ -1177,11 +1177,11 @@ Public Class clGriglia_CalibrazioneDiagnosi
             Case Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
 
                 Select Case singoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         somma = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_H
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                         somma = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_W
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         somma = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_C
                 End Select
         End Select
@@ -1207,17 +1207,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Qp_H_ren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Qp_W_ren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Qp_C_ren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.Qp_L_ren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.Qp_V_ren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.Qp_T_ren / 3.6
                     End Select
 
@@ -1229,17 +1229,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Qp_H_nren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Qp_W_nren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Qp_C_nren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.Qp_L_nren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.Qp_V_nren / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.Qp_T_nren / 3.6
                     End Select
 
@@ -1251,17 +1251,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Qp_H_tot / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Qp_W_tot / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Qp_C_tot / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.Qp_L_tot / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.Qp_V_tot / 3.6
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.Qp_T_tot / 3.6
                     End Select
 
@@ -1272,17 +1272,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Ep_H_ren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Ep_W_ren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Ep_C_ren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.Ep_L_ren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.Ep_V_ren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.Ep_T_ren
                     End Select
 
@@ -1294,17 +1294,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Ep_H_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Ep_W_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Ep_C_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.Ep_L_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.Ep_V_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.Ep_T_nren
                     End Select
 
@@ -1316,17 +1316,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Ep_H_tot
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Ep_W_tot
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Ep_C_tot
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.Ep_L_tot
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.Ep_V_tot
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.Ep_T_tot
                     End Select
 
@@ -1339,17 +1339,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.Eta_g_H_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.Eta_g_W_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.Eta_g_C_nren
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = 0
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = 0
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = 0
                     End Select
 
@@ -1361,17 +1361,17 @@ Public Class clGriglia_CalibrazioneDiagnosi
                 Else
 
                     Select Case singoloServizio
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H_Riscaldamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             ris = outCert.QrH
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W_ACS
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             ris = outCert.QrW
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C_Raffrescamento
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             ris = outCert.QrC
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L_Illuminazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             ris = outCert.QrL
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V_Ventilazione
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             ris = outCert.QrV
-                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                        Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             ris = outCert.QrT
                     End Select
 

@@ -205,25 +205,25 @@ Public Class clGriglia_CalibrazioneModello
         Dim titolo As String = String.Empty
 
         Select Case comb
-            Case clCombustibile.E_CATEGORIA.GasNaturale
+            Case clCombustibile.E_CATEGORIA.Gas_naturale
                 titolo = My.Resources.Gas_naturale
             Case clCombustibile.E_CATEGORIA.Gasolio
                 titolo = My.Resources.Gasolio
             Case clCombustibile.E_CATEGORIA.GPL
                 titolo = My.Resources.GPL
-            Case clCombustibile.E_CATEGORIA.OlioCombustibile
+            Case clCombustibile.E_CATEGORIA.Olio_combustibile
                 titolo = My.Resources.Olio_Combustibile0
-            Case clCombustibile.E_CATEGORIA.BiomassaSolida
+            Case clCombustibile.E_CATEGORIA.Biomassa_solida
                 titolo = My.Resources.Biomassa_solida
-            Case clCombustibile.E_CATEGORIA.EnergiaElettrica
+            Case clCombustibile.E_CATEGORIA.Energia_elettrica
                 titolo = My.Resources.Energia_elettrica_da_rete
             Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                 titolo = My.Resources.Teleriscaldamento
             Case clCombustibile.E_CATEGORIA.Carbone
                 titolo = My.Resources.Carbone
-            Case clCombustibile.E_CATEGORIA.BiomassaLiquidaGassosa
+            Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                 titolo = My.Resources.Biomassa_liquida_o_gassosa
-            Case clCombustibile.E_CATEGORIA.RifiutiSolidiUrbani
+            Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                 titolo = My.Resources.Rifiuti_solidi_urbani
             Case clCombustibile.E_CATEGORIA.Teleraffrescamento
                 titolo = My.Resources.Teleraffrescamento
@@ -248,7 +248,7 @@ Public Class clGriglia_CalibrazioneModello
         clCombustibile.informazioniCategoria(comb, qel, UMCosto, costoMedioUnitario, UMConsumoTeorico, potenzerNEL, False, 0)
 
         ' Electricity qdel is already in kWh, so the theoretical consumption equals qdel itself.
-        If comb = clCombustibile.E_CATEGORIA.EnergiaElettrica Then qel = 1
+        If comb = clCombustibile.E_CATEGORIA.Energia_elettrica Then qel = 1
 
         Dim i_Bolletta As DIAGNOSI.clBollette = Edificio.GetBolletta(comb, "")
 
@@ -518,7 +518,7 @@ Public Class clGriglia_CalibrazioneModello
 
         ' Electricity is the monthly electric share not covered by CG, summed over all twelve
         ' months of every unit; other fuels use Qdel_i_PerVettore.
-        If cosa = clCombustibile.E_CATEGORIA.EnergiaElettrica Then
+        If cosa = clCombustibile.E_CATEGORIA.Energia_elettrica Then
 
             For Each unImmobiliare As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
 

@@ -380,7 +380,7 @@ Public Class clGriglia_Condominio
             End If
 
             If (IsDiagnosi) Then
-                Qhsysout = CalcolaQSys(Edificio.UnitàImmobiliari(i).GUID, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+                Qhsysout = CalcolaQSys(Edificio.UnitàImmobiliari(i).GUID, clDati.E_SINGOLO_SERVIZIO.H)
                 ' The building sys,out total is the sum of the unit values, whereas the building
                 ' EP comes from the building's own certification.
                 QsysouttotH += Qhsysout
@@ -484,7 +484,7 @@ Public Class clGriglia_Condominio
             End If
 
             If IsDiagnosi Then
-                Qcsysout = CalcolaQSys(Edificio.UnitàImmobiliari(i).GUID, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+                Qcsysout = CalcolaQSys(Edificio.UnitàImmobiliari(i).GUID, clDati.E_SINGOLO_SERVIZIO.C)
                 QsysouttotC += Qcsysout
                 aggiungiRiga(
                 i + 1 & " - " & Edificio.UnitàImmobiliari(i).Nome,
@@ -563,7 +563,7 @@ Public Class clGriglia_Condominio
             cert = dictCertif(Edificio.UnitàImmobiliari(i).GUID)
             Qwui2 = cert.Ep_invol_W
             If IsDiagnosi Then
-                Qwsysout = CalcolaQSys(Edificio.UnitàImmobiliari(i).GUID, clDati.E_SINGOLO_SERVIZIO.ACS)
+                Qwsysout = CalcolaQSys(Edificio.UnitàImmobiliari(i).GUID, clDati.E_SINGOLO_SERVIZIO.W)
                 QsysouttotW += Qwsysout
                 aggiungiRiga(
                 i + 1 & " - " & Edificio.UnitàImmobiliari(i).Nome,
@@ -842,7 +842,7 @@ Public Class clGriglia_Condominio
                 ' each unit zone is counted at most once.
                 If ZC.Id = Zona.id Then
                     Select Case singoloServizio
-                        Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             For Each RH As cl_Ramificazione_H In ZC.Get_Ramificazioni_H_Attive("STATODIFATTO")
                                 ' With analytical distribution, the distribution input is summed.
                                 ' Otherwise the need recovered by the branch is used. Either value
@@ -853,7 +853,7 @@ Public Class clGriglia_Condominio
                                     QsysOutTot += RH.outFABB_EFF_H_2013.Qhr_Stagionale / 3.6
                                 End If
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
 
                             For Each RC As cl_Ramificazione_C In ZC.Get_Ramificazioni_C_Attive("STATODIFATTO")
                                 If Edificio.SistemiImpiantistici_C.Find(RC.GUID_SI).Distribuzione_E_Analitica Then
@@ -863,7 +863,7 @@ Public Class clGriglia_Condominio
                                 End If
                             Next
 
-                        Case clDati.E_SINGOLO_SERVIZIO.ACS
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             For Each RW As cl_Ramificazione_W In ZC.Get_Ramificazioni_W_Attive("STATODIFATTO")
                                 If Edificio.SistemiImpiantistici_W.Find(RW.GUID_SI).Distribuzione_E_Analitica Then
                                     ' Hot water is summed over the twelve monthly values, indices

@@ -45,9 +45,7 @@ Public Class clGriglia_EdificioRiferimento
         Public EdRif_PRO As Double
         Public format As String
         Public Sub New(Optional formatDecimali As String = "#,##0.00")
-            ' Assigning a fresh instance resets every field to its default before format is set,
-            ' so only format carries a value into the new row.
-            Me = New E_RIGA_ValoriCalcolati
+            ' A structure's fields start at their defaults, so only format carries a value into the new row.
             Me.format = formatDecimali
         End Sub
     End Structure
@@ -88,14 +86,14 @@ Public Class clGriglia_EdificioRiferimento
         ' All three outputs are loaded for the same certification GUID. cert_ca supplies the
         ' existing-building values and both the certification and design limits. The other two
         ' supply only the global EPgl values.
-        Dim cert_ca As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, Confronta, Diagnosi, ha, E_COSA_CALCOLO.EDIFICIO_REALE, False)
+        Dim cert_ca As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, Confronta, Diagnosi, ha, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         cert_ca.CaricaDaXML()
 
-        Dim cert_EDIF_PROGETTO As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, Confronta, Diagnosi, ha, E_COSA_CALCOLO.EDIFICIO_PROGETTO, False)
+        Dim cert_EDIF_PROGETTO As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, Confronta, Diagnosi, ha, E_COSA_CALCOLO.CALCOLO_DI_PROGETTO, False)
         cert_EDIF_PROGETTO.CaricaDaXML()
 
 
-        Dim cert_EDIF_RIFERIMENTO As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, Confronta, Diagnosi, ha, E_COSA_CALCOLO.EDIFICIO_RIFERIMENTO_EPgl95, False)
+        Dim cert_EDIF_RIFERIMENTO As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, Confronta, Diagnosi, ha, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, False)
         cert_EDIF_RIFERIMENTO.CaricaDaXML()
 
 

@@ -24,7 +24,7 @@ Partial Public Class clGriglia_EnergiaPrimaria
         StringaSingoloServizio = ""
 
         Select Case singoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
                 Select Case qualeTabella
                     Case E_TABELLA.Producibilita_InSitu_SommaServizi_Sol, E_TABELLA.Producibilita_InSitu_SommaServizi_Pompe
@@ -44,19 +44,19 @@ Partial Public Class clGriglia_EnergiaPrimaria
                         StringaSingoloServizio = "H"
                 End Select
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 StringaSingoloServizio = "W"
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 StringaSingoloServizio = "C"
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 StringaSingoloServizio = "L"
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 StringaSingoloServizio = "V"
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.T
                 StringaSingoloServizio = "T"
 
         End Select
@@ -99,20 +99,20 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' table is read, not only solar.
         Dim Solare_Riscaldamento(11), Solare_ACS(11), Solare_Raffrescamento(11), Solare_Illuminazione(11), Solare_Ventilazione(11), Solare_Trasporto(11) As Double
 
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Riscaldamento, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, Nothing)
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_ACS, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, Nothing)
-        If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Raffrescamento, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, Nothing)
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Riscaldamento, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.H, Nothing)
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_ACS, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.W, Nothing)
+        If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Raffrescamento, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.C, Nothing)
 
         If qualeTabella = E_TABELLA.Producibilita_InSitu_SommaServizi_Phv Then
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Illuminazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, Nothing)
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Ventilazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, Nothing)
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Trasporto, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, Nothing)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Illuminazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.L, Nothing)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Ventilazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.V, Nothing)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Trasporto, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.T, Nothing)
         End If
 
         If qualeTabella = E_TABELLA.Producibilita_InSitu_SommaServizi_CG Then
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Illuminazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, Nothing)
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Ventilazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, Nothing)
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Trasporto, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, Nothing)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Illuminazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.L, Nothing)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Ventilazione, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.V, Nothing)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Solare_Trasporto, tabellaDaLeggere, Archivi.clDati.E_SINGOLO_SERVIZIO.T, Nothing)
         End If
 
         Array.Clear(Valore, 0, 12)
@@ -138,7 +138,7 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         ' The total is written under the RISCALDAMENTO_ACS key so its label comes from the
         ' combined code, not plain "H".
-        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, "")
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H, "")
 
         Tabella_Chiusura()
         aggiungiRiga()
@@ -172,31 +172,31 @@ Partial Public Class clGriglia_EnergiaPrimaria
                     Testo_Combustibile = GenXML.Combustibile
 
                     Select Case centrale.Servizio
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                             If Not prima Then Testo_Riga = ""
-                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, False)
-                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, "")
+                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.H, False)
+                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H, "")
                             If prima Then prima = False
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             If Not prima Then Testo_Riga = ""
-                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, False)
-                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, "")
+                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.W, False)
+                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W, "")
                             If prima Then prima = False
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                             If Not prima Then Testo_Riga = ""
-                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, False)
-                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, "")
+                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.C, False)
+                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C, "")
                             If prima Then prima = False
                         ' A combined plant writes two rows, heating then hot water. The heating
                         ' row keeps the name and the hot-water row is blanked.
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.COMBINATO
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             If Not prima Then Testo_Riga = ""
-                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, False)
-                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, "")
+                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.H, False)
+                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H, "")
                             If prima Then prima = False
                             If Not prima Then Testo_Riga = ""
-                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, False)
-                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, "")
+                            SettaValoreOutput_PerGeneratorePerServizio(GenXML, GenCalcolo, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.W, False)
+                            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W, "")
                             If prima Then prima = False
                     End Select
 
@@ -232,17 +232,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         cOut.CaricaDaXML()
 
-        Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS)
+        Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
         ' Same caption rule: the unit name appears on the heating row only.
         Me.Testo_Riga = ""
-        Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS)
+        Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.W)
         ' Cooling appears only when the building has a cooling plant. Lighting, ventilation and
         ' transport also need Aggiungi_L_V_T to be true.
-        If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+        If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.C)
         If Aggiungi_L_V_T() Then
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE)
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.L)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.V)
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then Tabella_Riga_PerServizio_SingolaUI(cOut, Archivi.clDati.E_SINGOLO_SERVIZIO.T)
         End If
 
         cOut = Nothing
@@ -275,33 +275,33 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         ' Valore is refilled for each service and written out straight after. Every row reads the
         ' same array, so each fill must stay paired with its write.
-        SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, CalcoloOrario)
+        SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.H, CalcoloOrario)
 
-        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, "")
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H, "")
 
         ' Only the first row carries the table caption; later service rows are blank.
         Me.Testo_Riga = ""
 
-        SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, CalcoloOrario)
+        SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.W, CalcoloOrario)
 
-        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, "")
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W, "")
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-            SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, CalcoloOrario)
-            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, "")
+            SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.C, CalcoloOrario)
+            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C, "")
         End If
 
         If Aggiungi_L_V_T() Then
             If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then
-                SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, CalcoloOrario)
-                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, "")
+                SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.L, CalcoloOrario)
+                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.L, "")
             End If
             If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, CalcoloOrario)
-                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, "")
+                SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.V, CalcoloOrario)
+                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.V, "")
             End If
             If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, CalcoloOrario)
-                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, "")
+                SettaValoreOutput_PerServizio(DettagliInvolucro, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.T, CalcoloOrario)
+                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.T, "")
             End If
         End If
 
@@ -402,32 +402,32 @@ Partial Public Class clGriglia_EnergiaPrimaria
                 Me.Testo_Um = "%"
         End Select
 
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, DatiCombustibili)
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.H, DatiCombustibili)
 
-        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO_ACS, "")
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H, "")
 
         Me.Testo_Riga = ""
 
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, DatiCombustibili)
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.W, DatiCombustibili)
 
-        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, "")
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W, "")
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-            SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, DatiCombustibili)
-            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, "")
+            SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.C, DatiCombustibili)
+            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C, "")
         End If
 
         If Aggiungi_L_V_T() Then
             If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then
-                SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, DatiCombustibili)
-                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, "")
+                SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.L, DatiCombustibili)
+                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.L, "")
             End If
             If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, DatiCombustibili)
-                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, "")
+                SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.V, DatiCombustibili)
+                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.V, "")
             End If
             If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, DatiCombustibili)
-                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO, "")
+                SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.T, DatiCombustibili)
+                Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.T, "")
             End If
         End If
 

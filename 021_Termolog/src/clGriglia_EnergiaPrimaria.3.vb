@@ -45,20 +45,20 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' The auxiliaries table uses the gross figure without generation. The next table
               ' uses the full gross figure.
               valore(m) += Ui.outPhv_H_2013.Qel_AlLordo_Phv_EsclusaGenerazione(m) * coeff_Um
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outPhv_W_2013.Qel_AlLordo_Phv_EsclusaGenerazione(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outPhv_C_2013.Qel_AlLordo_Phv_EsclusaGenerazione(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outPhv_L_2013.Qel_AlLordo_Phv_EsclusaGenerazione(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outPhv_V_2013.Qel_AlLordo_Phv_EsclusaGenerazione(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outPhv_T_2013.Qel_AlLordo_Phv_EsclusaGenerazione(m) * coeff_Um
             End Select
           Next
@@ -74,20 +74,20 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' Gross electricity need including generation, summed over units, as opposed to the
               ' auxiliaries table above.
               valore(m) += Ui.outPhv_H_2013.Qel_AlLordo_Phv(m) * coeff_Um
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outPhv_W_2013.Qel_AlLordo_Phv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outPhv_C_2013.Qel_AlLordo_Phv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outPhv_L_2013.Qel_AlLordo_Phv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outPhv_V_2013.Qel_AlLordo_Phv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outPhv_T_2013.Qel_AlLordo_Phv(m) * coeff_Um
             End Select
           Next
@@ -101,19 +101,19 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' On-site PV production per service, summed over units, before any split between
               ' covered and exported energy.
               valore(m) += Ui.outPhv_H_2013.Qel_Phv_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outPhv_W_2013.Qel_Phv_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outPhv_C_2013.Qel_Phv_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outPhv_L_2013.Qel_Phv_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outPhv_V_2013.Qel_Phv_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outPhv_T_2013.Qel_Phv_out(m) * coeff_Um
             End Select
           Next
@@ -127,18 +127,18 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' On-site CG production per service, summed over units.
               valore(m) += Ui.outCG_H_2013.Qel_CG_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outCG_W_2013.Qel_CG_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outCG_C_2013.Qel_CG_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outCG_L_2013.Qel_CG_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outCG_V_2013.Qel_CG_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outCG_T_2013.Qel_CG_out(m) * coeff_Um
             End Select
           Next
@@ -152,19 +152,19 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' Immediately used energy is the sum of the share covered by PV and the share
               ' covered by CG, for the same unit and month.
               valore(m) += (Ui.outPhv_H_2013.Qel_CopertoDaPhv(m) + Ui.outCG_H_2013.Qel_CopertoDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += (Ui.outPhv_W_2013.Qel_CopertoDaPhv(m) + Ui.outCG_W_2013.Qel_CopertoDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += (Ui.outPhv_C_2013.Qel_CopertoDaPhv(m) + Ui.outCG_C_2013.Qel_CopertoDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += (Ui.outPhv_L_2013.Qel_CopertoDaPhv(m) + Ui.outCG_L_2013.Qel_CopertoDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += (Ui.outPhv_V_2013.Qel_CopertoDaPhv(m) + Ui.outCG_V_2013.Qel_CopertoDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += (Ui.outPhv_T_2013.Qel_CopertoDaPhv(m) + Ui.outCG_T_2013.Qel_CopertoDaCG(m)) * coeff_Um
             End Select
           Next
@@ -178,19 +178,19 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' Only the PV-covered share is counted. The CG-covered share has its own table
               ' below.
               valore(m) += Ui.outPhv_H_2013.Qel_CopertoDaPhv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outPhv_W_2013.Qel_CopertoDaPhv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outPhv_C_2013.Qel_CopertoDaPhv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outPhv_L_2013.Qel_CopertoDaPhv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outPhv_V_2013.Qel_CopertoDaPhv(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outPhv_T_2013.Qel_CopertoDaPhv(m) * coeff_Um
             End Select
           Next
@@ -204,19 +204,19 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' Only the CG-covered share is counted. Together with the PV table above it gives
               ' the immediately used total.
               valore(m) += Ui.outCG_H_2013.Qel_CopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outCG_W_2013.Qel_CopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outCG_C_2013.Qel_CopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outCG_L_2013.Qel_CopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outCG_V_2013.Qel_CopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outCG_T_2013.Qel_CopertoDaCG(m) * coeff_Um
             End Select
           Next
@@ -230,20 +230,20 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' This table is read per unit even when the service is centralised.
               ' Producibilita_InSitu_PerServizio_Pompe, by contrast, takes the central plant's
               ' value then.
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qos_POMPE(m) * coeff_Um
             End Select
           Next
@@ -259,19 +259,19 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' Exported and excess electricity use the same figure: the PV surplus plus the CG
               ' surplus.
               valore(m) += (Ui.outPhv_H_2013.Qel_EccedenzaDaPhv(m) + Ui.outCG_H_2013.Qel_EccedenzaDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += (Ui.outPhv_W_2013.Qel_EccedenzaDaPhv(m) + Ui.outCG_W_2013.Qel_EccedenzaDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += (Ui.outPhv_C_2013.Qel_EccedenzaDaPhv(m) + Ui.outCG_C_2013.Qel_EccedenzaDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += (Ui.outPhv_L_2013.Qel_EccedenzaDaPhv(m) + Ui.outCG_L_2013.Qel_EccedenzaDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += (Ui.outPhv_V_2013.Qel_EccedenzaDaPhv(m) + Ui.outCG_V_2013.Qel_EccedenzaDaCG(m)) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += (Ui.outPhv_T_2013.Qel_EccedenzaDaPhv(m) + Ui.outCG_T_2013.Qel_EccedenzaDaCG(m)) * coeff_Um
             End Select
           Next
@@ -289,18 +289,18 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Termolog.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               ' Only the part not covered by CG is counted here. Nothing comes from the PV output.
               valore(m) += Ui.outCG_H_2013.Qel_ScopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.outCG_W_2013.Qel_ScopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.outCG_C_2013.Qel_ScopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.outCG_L_2013.Qel_ScopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.outCG_V_2013.Qel_ScopertoDaCG(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.outCG_T_2013.Qel_ScopertoDaCG(m) * coeff_Um
             End Select
           Next
@@ -327,17 +327,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
       ' Heating, hot water and cooling each read their own flag. Lighting, transport and air
       ' treatment take the heating flag.
       Select Case singoloServizio
-      Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+      Case clDati.E_SINGOLO_SERVIZIO.H
         Centralizzato = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-      Case clDati.E_SINGOLO_SERVIZIO.ACS
+      Case clDati.E_SINGOLO_SERVIZIO.W
         Centralizzato = ClGlobal.edificio.CENTRALIZZATO_ACS
-      Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+      Case clDati.E_SINGOLO_SERVIZIO.C
         Centralizzato = ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
-      Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+      Case clDati.E_SINGOLO_SERVIZIO.L
         Centralizzato = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-      Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+      Case clDati.E_SINGOLO_SERVIZIO.V
         Centralizzato = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-      Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+      Case clDati.E_SINGOLO_SERVIZIO.T
         Centralizzato = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
       End Select
 
@@ -356,17 +356,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i) * coeff_Um
           End Select
         Next
@@ -377,17 +377,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' ------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_GASOLIO(i) * coeff_Um
           End Select
         Next
@@ -398,17 +398,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' ------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_GPL(i) * coeff_Um
           End Select
         Next
@@ -419,17 +419,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i) * coeff_Um
           End Select
         Next
@@ -440,17 +440,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i) * coeff_Um
           End Select
         Next
@@ -461,17 +461,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i) * coeff_Um
           End Select
         Next
@@ -482,17 +482,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_CARBONE(i) * coeff_Um
           End Select
         Next
@@ -503,17 +503,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i) * coeff_Um
           End Select
         Next
@@ -524,17 +524,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i) * coeff_Um
           End Select
         Next
@@ -545,17 +545,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i) * coeff_Um
           End Select
         Next
@@ -567,17 +567,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qos_POMPE(i) * coeff_Um
           End Select
         Next
@@ -590,17 +590,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Q_sol_out(i) * coeff_Um
           End Select
         Next
@@ -612,17 +612,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qp_ren(i) * coeff_Um
           End Select
         Next
@@ -633,17 +633,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qp_nren(i) * coeff_Um
           End Select
         Next
@@ -655,17 +655,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         ' -----------------------------------------------
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             valore(i) = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.QpTot(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             valore(i) = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.QpTot(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             valore(i) = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.QpTot(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             valore(i) = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.QpTot(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             valore(i) = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.QpTot(i) * coeff_Um
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             valore(i) = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.QpTot(i) * coeff_Um
           End Select
         Next
@@ -679,22 +679,22 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         For i As Int16 = 0 To 11
           Select Case singoloServizio
-          Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+          Case clDati.E_SINGOLO_SERVIZIO.H
             TOT(i) += DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
             REN(i) += DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
-          Case clDati.E_SINGOLO_SERVIZIO.ACS
+          Case clDati.E_SINGOLO_SERVIZIO.W
             TOT(i) += DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
             REN(i) += DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
-          Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+          Case clDati.E_SINGOLO_SERVIZIO.C
             TOT(i) += DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
             REN(i) += DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
-          Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+          Case clDati.E_SINGOLO_SERVIZIO.L
             TOT(i) += DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
             REN(i) += DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
-          Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+          Case clDati.E_SINGOLO_SERVIZIO.V
             TOT(i) += DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
             REN(i) += DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
-          Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+          Case clDati.E_SINGOLO_SERVIZIO.T
             TOT(i) += DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.QpTot(i)
             REN(i) += DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qp_ren(i)
           End Select
@@ -726,17 +726,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_GAS_NATURALE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_GAS_NATURALE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_GAS_NATURALE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_GAS_NATURALE(m) * coeff_Um
             End Select
           Next
@@ -749,17 +749,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_GASOLIO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_GASOLIO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_GASOLIO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_GASOLIO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_GASOLIO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_GASOLIO(m) * coeff_Um
             End Select
           Next
@@ -772,17 +772,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_GPL(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_GPL(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_GPL(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_GPL(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_GPL(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_GPL(m) * coeff_Um
             End Select
           Next
@@ -795,17 +795,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_OLIO_COMBUSTIBILE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_OLIO_COMBUSTIBILE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_OLIO_COMBUSTIBILE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_OLIO_COMBUSTIBILE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_OLIO_COMBUSTIBILE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_OLIO_COMBUSTIBILE(m) * coeff_Um
             End Select
           Next
@@ -818,17 +818,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_SOLIDA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_SOLIDA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_SOLIDA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_SOLIDA(m) * coeff_Um
             End Select
           Next
@@ -841,17 +841,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_TELERISCALDAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_TELERISCALDAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_TELERISCALDAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_TELERISCALDAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_TELERISCALDAMENTO(m) * coeff_Um
             End Select
           Next
@@ -864,17 +864,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_CARBONE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_CARBONE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_CARBONE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_CARBONE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_CARBONE(m) * coeff_Um
             End Select
           Next
@@ -887,17 +887,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(m) * coeff_Um
             End Select
           Next
@@ -910,17 +910,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(m) * coeff_Um
             End Select
           Next
@@ -933,17 +933,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qdel_i_TELERAFFRESCAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qdel_i_TELERAFFRESCAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qdel_i_TELERAFFRESCAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qdel_i_TELERAFFRESCAMENTO(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qdel_i_TELERAFFRESCAMENTO(m) * coeff_Um
             End Select
           Next
@@ -956,17 +956,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qos_POMPE(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qos_POMPE(m) * coeff_Um
             End Select
           Next
@@ -980,17 +980,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Q_sol_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Q_sol_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Q_sol_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Q_sol_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Q_sol_out(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Q_sol_out(m) * coeff_Um
             End Select
           Next
@@ -1003,17 +1003,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qp_ren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qp_ren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qp_ren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qp_ren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qp_ren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qp_ren(m) * coeff_Um
             End Select
           Next
@@ -1026,17 +1026,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.Qp_nren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.Qp_nren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.Qp_nren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.Qp_nren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.Qp_nren(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.Qp_nren(m) * coeff_Um
             End Select
           Next
@@ -1050,17 +1050,17 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               valore(m) += Ui.out_UnitaCalcoloH_2013.QpTot(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               valore(m) += Ui.out_UnitaCalcoloW_2013.QpTot(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               valore(m) += Ui.out_UnitaCalcoloC_2013.QpTot(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               valore(m) += Ui.out_UnitaCalcoloL_2013.QpTot(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               valore(m) += Ui.out_UnitaCalcoloV_2013.QpTot(m) * coeff_Um
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               valore(m) += Ui.out_UnitaCalcoloT_2013.QpTot(m) * coeff_Um
             End Select
           Next
@@ -1075,22 +1075,22 @@ Partial Public Class clGriglia_EnergiaPrimaria
         For Each Ui As Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
           For m As Int16 = 0 To 11
             Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
               TOT(m) += Ui.out_UnitaCalcoloH_2013.QpTot(m)
               REN(m) += Ui.out_UnitaCalcoloH_2013.Qp_ren(m)
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
               TOT(m) += Ui.out_UnitaCalcoloW_2013.QpTot(m)
               REN(m) += Ui.out_UnitaCalcoloW_2013.Qp_ren(m)
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
               TOT(m) += Ui.out_UnitaCalcoloC_2013.QpTot(m)
               REN(m) += Ui.out_UnitaCalcoloC_2013.Qp_ren(m)
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
               TOT(m) += Ui.out_UnitaCalcoloL_2013.QpTot(m)
               REN(m) += Ui.out_UnitaCalcoloL_2013.Qp_ren(m)
-            Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+            Case clDati.E_SINGOLO_SERVIZIO.V
               TOT(m) += Ui.out_UnitaCalcoloV_2013.QpTot(m)
               REN(m) += Ui.out_UnitaCalcoloV_2013.Qp_ren(m)
-            Case clDati.E_SINGOLO_SERVIZIO.Trattamento_Aria
+            Case clDati.E_SINGOLO_SERVIZIO.T
               TOT(m) += Ui.out_UnitaCalcoloT_2013.QpTot(m)
               REN(m) += Ui.out_UnitaCalcoloT_2013.Qp_ren(m)
             End Select
@@ -1159,30 +1159,30 @@ Partial Public Class clGriglia_EnergiaPrimaria
         Case E_TABELLA.Costo_GAS_NATURALE
           ' The category is picked from the cost table, so a consumption table already shifted by
           ' +1 lands on the same case.
-          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.GasNaturale, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
+          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Gas_naturale, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_GASOLIO
           clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Gasolio, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
 
         Case E_TABELLA.Costo_GPL
           clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.GPL, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_OLIO_COMBUSTIBILE
-          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.OlioCombustibile, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
+          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Olio_combustibile, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_BIOMASSA_SOLIDA
-          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.BiomassaSolida, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
+          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Biomassa_solida, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
 
         Case E_TABELLA.Costo_TELERISCALDAMENTO
           clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Teleriscaldamento, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_CARBONE
           clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Carbone, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_BIOMASSA_LIQUIDA_GASSOSA
-          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.BiomassaGassosaLiquida, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
+          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_Energia_elettrica_rete
-          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA_RETE, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
+          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Energia_elettrica, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
           ' This overrides whatever the call returned, so grid electricity is not rescaled and its
           ' cost is energy times PUE.
           NCI = 1
         Case E_TABELLA.Costo_RIFIUTI_SOLIDI_URBANI
-          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.RifiutiSolidiUrbani, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
+          clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
         Case E_TABELLA.Costo_TELERAFFRESCAMENTO
           clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Teleraffrescamento, NCI, String.Empty, PUE, unità_prezzo, 0, False, 0)
       End Select

@@ -119,34 +119,34 @@ Partial Public Class clGriglia_EnergiaPrimaria
         Dim mostra As Boolean = False
         ' Each call is followed by a read of ValoreStagionale, so every test applies to the
         ' service just set.
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Nothing)
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.H, Nothing)
         If ValoreStagionale > 0 Then
             mostra = True
         Else
-            SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.AcquaCalda, Nothing)
+            SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.W, Nothing)
             If ValoreStagionale > 0 Then
                 mostra = True
             Else
                 If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Nothing)
+                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.C, Nothing)
                     If ValoreStagionale > 0 Then
                         Return True
                     End If
                 End If
                 If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then
-                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.Illuminazione, Nothing)
+                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.L, Nothing)
                     If ValoreStagionale > 0 Then
                         Return True
                     End If
                 End If
                 If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.Ventilazione, Nothing)
+                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.V, Nothing)
                     If ValoreStagionale > 0 Then
                         Return True
                     End If
                 End If
                 If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.Trasporto, Nothing)
+                    SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.T, Nothing)
                     If ValoreStagionale > 0 Then mostra = True
                 End If
             End If

@@ -121,14 +121,14 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         ' The heat pump is loaded from XML only to read PompaElettrica. Electric heaters are
         ' always electric. Any other category reads Qgn_in in place of the electric input.
-        If gen_XML.categoria = E_CATEGORIA_GENERATORE.pompadicalore Or gen_XML.categoria = E_CATEGORIA_GENERATORE.chillerPompadicalore Then
-            Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.pompadicalore, gen_XML.Servizio)
+        If gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE Then
+            Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
             PDC.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
             elettrica = PDC.PompaElettrica
 
             PDC = Nothing
 
-        ElseIf gen_XML.categoria = E_CATEGORIA_GENERATORE.electricHeater Then
+        ElseIf gen_XML.categoria = E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
             elettrica = True
         End If
 
@@ -137,13 +137,13 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         ' For any other service, out stays Nothing.
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.SRISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 out = gen_CALCOLO.outH
 
-            Case E_SINGOLO_SERVIZIO.ACQUACALDA
+            Case E_SINGOLO_SERVIZIO.W
                 out = gen_CALCOLO.outW
 
-            Case E_SINGOLO_SERVIZIO.SRAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 out = gen_CALCOLO.outC
         End Select
         Select Case qualeTabella
@@ -201,10 +201,10 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
                     For j = 0 To 11
                         Select Case singoloServizio
-                            Case E_SINGOLO_SERVIZIO.SRISCALDAMENTO
+                            Case E_SINGOLO_SERVIZIO.H
                                 valore(j) += tmpInput.outINV.risultatiH.QH_nd(j) * coeff_Um
 
-                            Case E_SINGOLO_SERVIZIO.ACQUACALDA
+                            Case E_SINGOLO_SERVIZIO.W
 
                                 ' An hourly calculation with Qw specified per zone takes that
                                 ' zone's monthly values. Otherwise the annual value is spread by
@@ -219,13 +219,13 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
                                 End If
 
-                        Case E_SINGOLO_SERVIZIO.SRAFFRESCAMENTO
+                        Case E_SINGOLO_SERVIZIO.C
                             valore(j) += tmpInput.outINV.risultatiC.QC_nd(j) * coeff_Um
 
                             ' These services add nothing, so their months stay at zero.
-                            Case E_SINGOLO_SERVIZIO.Ventilazione
-                            Case E_SINGOLO_SERVIZIO.Umidificazione
-                            Case E_SINGOLO_SERVIZIO.Dumidificazione
+                            Case E_SINGOLO_SERVIZIO.V
+                            Case E_SINGOLO_SERVIZIO.ALTRO
+                            Case E_SINGOLO_SERVIZIO.ALTRO
 
                         End Select
                     Next
@@ -244,10 +244,10 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
                     For j = 0 To 11
                         Select Case singoloServizio
-                            Case E_SINGOLO_SERVIZIO.SRISCALDAMENTO
+                            Case E_SINGOLO_SERVIZIO.H
                                 valore(j) += tmpInput.outINV.risultatiH.QH_nd(j) * coeff_Um
 
-                            Case E_SINGOLO_SERVIZIO.ACQUACALDA
+                            Case E_SINGOLO_SERVIZIO.W
 
                                 If CalcoloOrario AndAlso tmpInput.QwSpecificato Then
                                     valore(j) += tmpInput.Qwnd_mensile(j) * coeff_Um * 3.6
@@ -256,12 +256,12 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
                                 End If
 
-                            Case E_SINGOLO_SERVIZIO.SRAFFRESCAMENTO
+                            Case E_SINGOLO_SERVIZIO.C
                                 valore(j) += tmpInput.outINV.risultatiC.QC_nd(j) * coeff_Um
 
-                            Case E_SINGOLO_SERVIZIO.Ventilazione
-                            Case E_SINGOLO_SERVIZIO.Umidificazione
-                            Case E_SINGOLO_SERVIZIO.Dumidificazione
+                            Case E_SINGOLO_SERVIZIO.V
+                            Case E_SINGOLO_SERVIZIO.ALTRO
+                            Case E_SINGOLO_SERVIZIO.ALTRO
 
                         End Select
                     Next

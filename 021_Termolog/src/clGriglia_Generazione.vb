@@ -173,7 +173,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 Dim legge90 = legge90_lombardia
                 Dim elettrica As Boolean
 
-                If gen_DB.Categoria = E_CATEGORIA_GENERATORE.Cogeneratore OrElse gen_DB.Categoria = E_CATEGORIA_GENERATORE.PompaDiCalore Then
+                If gen_DB.Categoria = E_CATEGORIA_GENERATORE.COGENERAZIONE OrElse gen_DB.Categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                     If (gen_XML.Serve_H = True OrElse gen_XML.Serve_W = True) Then
 
                         ' Heat pumps are keyed by name, so a second generator with the same name
@@ -182,7 +182,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                             pdcs.Add(gen_DB.NomeGeneratore, gen_XML)
                         End If
 
-                        Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.PompaDiCalore, gen_XML.Servizio)
+                        Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
                         PDC.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                         elettrica = PDC.PompaElettrica
                         If legge90_lombardia = False Then
@@ -228,7 +228,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 End If
                 ' The heating system lookup may find nothing. Tabella_RiduzioneBiomassa falls back
                 ' to the generator's own reduction in that case.
-                If gen_DB.Categoria = E_CATEGORIA_GENERATORE.Biomassa Then
+                If gen_DB.Categoria = E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                     Tabella_RiduzioneBiomassa(gen_XML, DettagliImpianto.SistemiImpiantistici_H.Find(centrale.GUID_SI_H))
                 End If
 
@@ -238,8 +238,8 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 '**************************************************************************************************************
                 If gen_XML.Serve_H = True Then
 
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.Riscaldamento)
-                    Tabella_Generazione_PerServizio(gen_XML, E_SINGOLO_SERVIZIO.Riscaldamento, gen_CALCOLO)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.H)
+                    Tabella_Generazione_PerServizio(gen_XML, E_SINGOLO_SERVIZIO.H, gen_CALCOLO)
                     Tabella_Chiusura()
                     aggiungiRiga()
 
@@ -250,8 +250,8 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 '**************************************************************************************************************
                 If gen_XML.Serve_W = True Then
 
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.ACS)
-                    Tabella_Generazione_PerServizio(gen_XML, E_SINGOLO_SERVIZIO.ACS, gen_CALCOLO)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.W)
+                    Tabella_Generazione_PerServizio(gen_XML, E_SINGOLO_SERVIZIO.W, gen_CALCOLO)
                     Tabella_Chiusura()
                     aggiungiRiga()
 
@@ -261,8 +261,8 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 '**************************************************************************************************************
                 If gen_XML.Serve_C = True Then
 
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.Raffrescamento)
-                    Tabella_Generazione_PerServizio(gen_XML, E_SINGOLO_SERVIZIO.Raffrescamento, gen_CALCOLO)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.C)
+                    Tabella_Generazione_PerServizio(gen_XML, E_SINGOLO_SERVIZIO.C, gen_CALCOLO)
                     Tabella_Chiusura()
                     aggiungiRiga()
 
@@ -300,13 +300,13 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 If UTA.Serve_H = True Then
 
                     TitoloTabella(My.Resources.RECUPERATORE_DI_CALORE, 2, 18)
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.Riscaldamento)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.H)
                     Tabella_UTA_H_RecuperatoreCalore(UTA)
                     Tabella_Chiusura()
                     aggiungiRiga()
 
                     TitoloTabella(My.Resources.FABBISOGNO_DELLA_BATTERIA, 2, 18)
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.Riscaldamento)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.H)
                     Tabella_UTA_H_FabbisognoBatteria(UTA)
                     Tabella_Chiusura()
                     aggiungiRiga()
@@ -318,7 +318,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 '**************************************************************************************************************
                 If UTA.Serve_C = True Then
 
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.Raffrescamento)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.C)
                     CreazioneTabelle_UTA_C(UTA)
                     Tabella_Chiusura()
                     aggiungiRiga()
@@ -337,21 +337,21 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                     If UTA.Serve_H = True Then
 
                         ' True selects the supply fan, False the return fan.
-                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.Riscaldamento, True)
+                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.H, True)
                         aggiungiRiga()
 
-                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.Riscaldamento)
-                        Tabella_UTA_Ventilatori_Mandata(UTA, E_SINGOLO_SERVIZIO.Riscaldamento)
+                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.H)
+                        Tabella_UTA_Ventilatori_Mandata(UTA, E_SINGOLO_SERVIZIO.H)
                         Tabella_Chiusura()
                         aggiungiRiga()
                     End If
 
                     If UTA.Serve_C = True Then
-                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.Raffrescamento, True)
+                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.C, True)
                         aggiungiRiga()
 
-                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.Raffrescamento)
-                        Tabella_UTA_Ventilatori_Mandata(UTA, E_SINGOLO_SERVIZIO.Raffrescamento)
+                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.C)
+                        Tabella_UTA_Ventilatori_Mandata(UTA, E_SINGOLO_SERVIZIO.C)
                         Tabella_Chiusura()
                         aggiungiRiga()
                     End If
@@ -366,21 +366,21 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
 
                     If UTA.Serve_H = True Then
 
-                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.Riscaldamento, False)
+                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.H, False)
                         aggiungiRiga()
 
-                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.Riscaldamento)
-                        Tabella_UTA_Ventilatori_Ripresa(UTA, E_SINGOLO_SERVIZIO.Riscaldamento)
+                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.H)
+                        Tabella_UTA_Ventilatori_Ripresa(UTA, E_SINGOLO_SERVIZIO.H)
                         Tabella_Chiusura()
                         aggiungiRiga()
                     End If
 
                     If UTA.Serve_C = True Then
-                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.Raffrescamento, False)
+                        Tabella_UTA_1Colonna(UTA, E_SINGOLO_SERVIZIO.C, False)
                         aggiungiRiga()
 
-                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.Raffrescamento)
-                        Tabella_UTA_Ventilatori_Ripresa(UTA, E_SINGOLO_SERVIZIO.Raffrescamento)
+                        Tabella_Intestazione(E_SINGOLO_SERVIZIO.C)
+                        Tabella_UTA_Ventilatori_Ripresa(UTA, E_SINGOLO_SERVIZIO.C)
                         Tabella_Chiusura()
                         aggiungiRiga()
                     End If
@@ -468,7 +468,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
 			End If
             ' With no bin data, neither a header nor any rows are written.
             If res Is Nothing Then Exit Sub
-            Tabella_Intestazione(E_SINGOLO_SERVIZIO.RiscaldamentoACS_nel_risultato)
+            Tabella_Intestazione(E_SINGOLO_SERVIZIO.Totale)
             For Each t In res.Keys
                 qualeTabella = E_TABELLA.Pdc_BIN_h_t
                 CreazioneRiga_PompaCalore(res.Item(t))
@@ -517,7 +517,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                     binH.Add(pdc.GUID_XML, res)
                 End If
                 If res IsNot Nothing Then
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.Riscaldamento)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.H)
                     For Each t In res.Keys
                         qualeTabella = E_TABELLA.Pdc_BIN_h_t
                         CreazioneRiga_PompaCalore(res.Item(t))
@@ -563,7 +563,7 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                     binW.Add(pdc.GUID_XML, res)
                 End If
                 If res IsNot Nothing Then
-                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.ACS)
+                    Tabella_Intestazione(E_SINGOLO_SERVIZIO.W)
                     For Each t In res.Keys
                         qualeTabella = E_TABELLA.Pdc_BIN_w_t
                         CreazioneRiga_PompaCalore(res.Item(t))
@@ -771,11 +771,11 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
 
         Dim OUT As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.Riscaldamento
+            Case E_SINGOLO_SERVIZIO.H
                 OUT = gen_CALCOLO.outH
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 OUT = gen_CALCOLO.outW
-            Case E_SINGOLO_SERVIZIO.Raffrescamento
+            Case E_SINGOLO_SERVIZIO.C
                 OUT = gen_CALCOLO.outC
         End Select
 
@@ -793,9 +793,9 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
         Select Case gen_XML.categoria
             Case E_CATEGORIA_GENERATORE.teleriscaldamento
                 bool = False
-            Case E_CATEGORIA_GENERATORE.Cogeneratore
+            Case E_CATEGORIA_GENERATORE.COGENERAZIONE
                 bool = False
-            Case E_CATEGORIA_GENERATORE.PompaDiCalore
+            Case E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 bool = False
         End Select
         If bool Then
@@ -826,11 +826,11 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 Testo_Riga = "Qv,el,mandata"
                 For i = 0 To 11
                     Select Case singoloServizio
-                        Case E_SINGOLO_SERVIZIO.Riscaldamento
+                        Case E_SINGOLO_SERVIZIO.H
                             ' Only energies are scaled by coeff_Um. Temperatures, masses and
                             ' enthalpies are shown as stored.
                             Valore(i) = UTA.OUT_H.Qve_el_Mandata(i) * coeff_Um
-                        Case E_SINGOLO_SERVIZIO.Raffrescamento
+                        Case E_SINGOLO_SERVIZIO.C
                             Valore(i) = UTA.OUT_C.Qve_el_Mandata(i) * coeff_Um
                     End Select
                 Next
@@ -838,9 +838,9 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 Testo_Riga = "Qv,el,ripresa"
                 For i = 0 To 11
                     Select Case singoloServizio
-                        Case E_SINGOLO_SERVIZIO.Riscaldamento
+                        Case E_SINGOLO_SERVIZIO.H
                             Valore(i) = UTA.OUT_H.Qve_el_Ripresa(i) * coeff_Um
-                        Case E_SINGOLO_SERVIZIO.Raffrescamento
+                        Case E_SINGOLO_SERVIZIO.C
                             Valore(i) = UTA.OUT_C.Qve_el_Ripresa(i) * coeff_Um
                     End Select
                 Next
@@ -962,14 +962,14 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
                 Dim elettrica = False
                 ' Heat pumps and cogenerators are loaded only to learn whether they are electric.
                 ' Electric generators always use the electric input column.
-                If gen_XML.categoria = E_CATEGORIA_GENERATORE.PompaDiCalore Or gen_XML.categoria = E_CATEGORIA_GENERATORE.Cogeneratore Then
+                If gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = E_CATEGORIA_GENERATORE.COGENERAZIONE Then
                     ' The object is built as a heat pump even for a cogenerator. Only
                     ' PompaElettrica is read from it.
-                    Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.PompaDiCalore, gen_XML.Servizio)
+                    Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
                     PDC.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                     elettrica = PDC.PompaElettrica
                     PDC = Nothing
-                ElseIf gen_XML.categoria = E_CATEGORIA_GENERATORE.Elettrico Then
+                ElseIf gen_XML.categoria = E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                     elettrica = True
                 End If
 
@@ -1055,13 +1055,13 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
         Tabella1Colonna_Intestazione(singoloServizio)
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.Riscaldamento
+            Case E_SINGOLO_SERVIZIO.H
                 If Mandata = True Then
                     Tabella1Colonna_Riga(My.Resources.Portata_effettiva, "-", UTA.OUT_H.VentilatoreMandata_PercPortataEffettiva)
                 Else
                     Tabella1Colonna_Riga(My.Resources.Portata_effettiva, "-", UTA.OUT_H.VentilatoreRipresa_PercPortataEffettiva)
                 End If
-            Case E_SINGOLO_SERVIZIO.Raffrescamento
+            Case E_SINGOLO_SERVIZIO.C
                 If Mandata = True Then
                     Tabella1Colonna_Riga(My.Resources.Portata_effettiva, "-", UTA.OUT_C.VentilatoreMandata_PercPortataEffettiva)
                 Else
@@ -1126,11 +1126,11 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
         _Grid.RowStyles(nRiga).HorizontalAlignment = GridHorizontalAlignment.Right
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.Riscaldamento
+            Case E_SINGOLO_SERVIZIO.H
                 Grid(nRiga, 2).Text = My.Resources.Riscaldamento
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 Grid(nRiga, 2).Text = My.Resources.ACS
-            Case E_SINGOLO_SERVIZIO.Raffrescamento
+            Case E_SINGOLO_SERVIZIO.C
                 Grid(nRiga, 2).Text = My.Resources.Raffrescamento
             Case Else
                 Grid(nRiga, 2).Text = ""
@@ -1300,11 +1300,11 @@ Public Class clGriglia_Generazione : Inherits clGriglia_Base
         _Grid.RowStyles(nRiga).HorizontalAlignment = GridHorizontalAlignment.Right
 
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.Riscaldamento
+            Case E_SINGOLO_SERVIZIO.H
                 Grid(nRiga, 2).Text = My.Resources.Riscaldamento
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 Grid(nRiga, 2).Text = My.Resources.ACS
-            Case E_SINGOLO_SERVIZIO.Raffrescamento
+            Case E_SINGOLO_SERVIZIO.C
                 Grid(nRiga, 2).Text = My.Resources.Raffrescamento
             Case Else
                 Grid(nRiga, 2).Text = ""

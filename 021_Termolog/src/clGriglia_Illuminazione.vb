@@ -1036,7 +1036,7 @@ Public Class clGriglia_Illuminazione
         Dim P_c As Object = IIf(elemento.Tipologia = 0, 0, elemento.P)  'potenza dell'ascensore
         ' Tipologia 0 counts as fully balanced (1). Other types get 0.3 with a counterweight and 0
         ' without.
-        Dim F_b As Object = IIf(elemento.Tipologia = 0, 1, IIf(elemento.PresenzaMassaBilanciamento = Ascensore.E_MASSA_BILANCIAMENTO.NO, 0, 0.3))  'frazione di massa in bilanciamento
+        Dim F_b As Object = IIf(elemento.Tipologia = 0, 1, IIf(elemento.PresenzaMassaBilanciamento = Ascensore.E_MASSA_BILANCIAMENTO.SENZA_MASSA, 0, 0.3))  'frazione di massa in bilanciamento
         Dim CmC_b As Object = Ascensore.GetClassificazionePerPortata(elemento.P)
         Dim Mv_c As Single = Ascensore.GetCaricoMedioSupporto(CmC_b) 'carico medio sul supporto
         Dim Cb_c As Single = Ascensore.GetCoeffBilanciamento(elemento.Tipologia) 'coefficiente di bilanciamento
@@ -1129,7 +1129,7 @@ Public Class clGriglia_Illuminazione
         Dim Fa_b As Object = MontaCarico.GetFrazioneCorsa(FcFoFH_b)
 
         Dim P_c As Object = IIf(elemento.Tipologia = 0, 0, elemento.P)  'potenza dell'ascensore
-        Dim F_b As Object = IIf(elemento.Tipologia = 0, 1, IIf(elemento.PresenzaMassaBilanciamento = MontaCarico.E_MASSA_BILANCIAMENTO_MONTACARICO.NO, 0, 0.3))  'frazione di massa in bilanciamento
+        Dim F_b As Object = IIf(elemento.Tipologia = 0, 1, IIf(elemento.PresenzaMassaBilanciamento = MontaCarico.E_MASSA_BILANCIAMENTO_MONTACARICO.SENZA_MASSA, 0, 0.3))  'frazione di massa in bilanciamento
         Dim CmC_b As Object = MontaCarico.GetClassificazionePerPortata(elemento.P)
         ' Fixed average load that takes the place of Mv_c in the lift formula. It is stored under
         ' key 2 and shown as Carico_medio.

@@ -122,7 +122,7 @@ Public Class clGriglia_Impianto
 	End Enum
 
 	Sub New(ByVal _SingoloServizio As clDati.E_SINGOLO_SERVIZIO,
-			ByVal _Edificio As Edificio.Edificio,
+			ByVal _Edificio As Archivi.Edificio.Edificio,
 			ByVal _progettoCorrente As Archivi.clProgetto,
 			ByVal _folderTemp As String,
 			ByVal _Grid As GridControl,
@@ -214,7 +214,7 @@ Public Class clGriglia_Impianto
 
 			Select Case SingoloServizio
 
-				Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+				Case clDati.E_SINGOLO_SERVIZIO.H
 
 					For Each ram In z.Ramificazioni_H
 						' The system name comes from Edificio by ram.GUID_SI, so each title reads
@@ -268,7 +268,7 @@ Public Class clGriglia_Impianto
 
 				' ACS gets four rows per ramification. η,er is shown without the seasonal-total
 				' check used for heating and cooling.
-				Case clDati.E_SINGOLO_SERVIZIO.ACS
+				Case clDati.E_SINGOLO_SERVIZIO.W
 
 					For Each ram In z.Ramificazioni_W
 						TitoloTabella(z.Descrizione & " - " & ram.Nome & " - " & Edificio.SistemiImpiantistici_W.Find(ram.GUID_SI).Nome, 2, 18)
@@ -293,7 +293,7 @@ Public Class clGriglia_Impianto
 					Next
 
 
-				Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+				Case clDati.E_SINGOLO_SERVIZIO.C
 					For Each ram In z.Ramificazioni_C
 						TitoloTabella(z.Descrizione & " - " & ram.Nome & " - " & Edificio.SistemiImpiantistici_C.Find(ram.GUID_SI).Nome, 2, 18)
 						Tabella_Intestazione()
@@ -346,8 +346,8 @@ Public Class clGriglia_Impianto
 
 		Next
 
-		If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento Or
-			SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento Then
+		If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Or
+			SingoloServizio = clDati.E_SINGOLO_SERVIZIO.C Then
 
 			' Tertiary distribution is shown only for heating and cooling, and only when an
 			' analytic hydronic system exists for the service.
@@ -358,7 +358,7 @@ Public Class clGriglia_Impianto
 
 
 				Select Case SingoloServizio
-					Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+					Case clDati.E_SINGOLO_SERVIZIO.H
 						For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 							If SI_H.IsIdronico Then
 								' Distribuzione_E_Analitica is read from the Edificio system with
@@ -404,7 +404,7 @@ Public Class clGriglia_Impianto
 						Next
 
 
-					Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+					Case clDati.E_SINGOLO_SERVIZIO.C
 						For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 							If SI_C.IsIdronico Then
 								If Edificio.SistemiImpiantistici_C.Find(SI_C.GUID).Distribuzione_E_Analitica Then
@@ -470,19 +470,19 @@ Public Class clGriglia_Impianto
 				aggiungiRiga()
 
 				Select Case SingoloServizio
-					Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento,
-						 clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+					Case clDati.E_SINGOLO_SERVIZIO.H,
+						 clDati.E_SINGOLO_SERVIZIO.C
 
 						Titolo_Commento(My.Resources.DISTRIBUZIONE_SECONDARIA, "", 2, 18)
 
-					Case clDati.E_SINGOLO_SERVIZIO.ACS
+					Case clDati.E_SINGOLO_SERVIZIO.W
 						Titolo_Commento(My.Resources.DISTRIBUZIONE_DETTAGLIATA_rici, "", 2, 18)
 
 				End Select
 
 
 				Select Case SingoloServizio
-					Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+					Case clDati.E_SINGOLO_SERVIZIO.H
 
 						For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 
@@ -532,7 +532,7 @@ Public Class clGriglia_Impianto
 								Next
 							End If
 						Next
-					Case clDati.E_SINGOLO_SERVIZIO.ACS
+					Case clDati.E_SINGOLO_SERVIZIO.W
 
 						For Each SI_W In DettagliImpianto.SistemiImpiantistici_W
 
@@ -574,7 +574,7 @@ Public Class clGriglia_Impianto
 
 						Next
 
-					Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+					Case clDati.E_SINGOLO_SERVIZIO.C
 						For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 
 							If (SI_C.IsIdronico AndAlso
@@ -638,7 +638,7 @@ Public Class clGriglia_Impianto
 			aggiungiRiga()
 			Titolo_Commento(My.Resources.DISTRIBUZIONE_TABELLARE, "", 2, 18)
 			Select Case SingoloServizio
-				Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+				Case clDati.E_SINGOLO_SERVIZIO.H
 
 					For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 						If SI_H.IsIdronico Then
@@ -690,7 +690,7 @@ Public Class clGriglia_Impianto
 
 				' The ACS tabular table has a Qlrh,d row but no Qaux,d row. Riga_SI_W has no
 				' TAB_Qaux_d case.
-				Case clDati.E_SINGOLO_SERVIZIO.ACS
+				Case clDati.E_SINGOLO_SERVIZIO.W
 					For Each SI_W In DettagliImpianto.SistemiImpiantistici_W
 
 						If Not Edificio.SistemiImpiantistici_W.Find(SI_W.GUID).Distribuzione_E_Analitica Then
@@ -717,7 +717,7 @@ Public Class clGriglia_Impianto
 
 					Next
 
-				Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+				Case clDati.E_SINGOLO_SERVIZIO.C
 					For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 						If SI_C.IsIdronico Then
 
@@ -750,8 +750,8 @@ Public Class clGriglia_Impianto
 
 		' Primary distribution gets one table per system, with values taken from the system's own
 		' outputs. It follows the same display condition as the secondary section.
-		If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento Or
-			SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Raffrescamento Then
+		If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Or
+			SingoloServizio = clDati.E_SINGOLO_SERVIZIO.C Then
 
 			If DettagliImpianto.PresentiSI_Analitici_perServizio _
 			(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, SingoloServizio) _
@@ -767,7 +767,7 @@ Public Class clGriglia_Impianto
 
 
 					Select Case SingoloServizio
-						Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+						Case clDati.E_SINGOLO_SERVIZIO.H
 							For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 								If (SI_H.IsIdronico AndAlso
 									Edificio.SistemiImpiantistici_H.Find(SI_H.GUID).Distribuzione_E_Analitica) OrElse
@@ -797,7 +797,7 @@ Public Class clGriglia_Impianto
 								End If
 							Next
 
-						Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+						Case clDati.E_SINGOLO_SERVIZIO.C
 							For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 								If (SI_C.IsIdronico AndAlso
 									Edificio.SistemiImpiantistici_C.Find(SI_C.GUID).Distribuzione_E_Analitica) OrElse
@@ -841,14 +841,14 @@ Public Class clGriglia_Impianto
 		(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, SingoloServizio) Then
 			' Under legge90_lombardia the water-pipe tables are dropped for heating and cooling
 			' but kept for ACS.
-			If legge90_lombardia AndAlso SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.ACS Then
+			If legge90_lombardia AndAlso SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.W Then
 
 			Else
 				TitoloVerde_Commento(My.Resources.TUBI_ACQUA_PERDITE_E_RECUPERI, "", 2, 18, True)
 
 				Select Case SingoloServizio
 
-					Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+					Case clDati.E_SINGOLO_SERVIZIO.H
 						For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 							If SI_H.IsIdronico Then
 								If Edificio.SistemiImpiantistici_H.Find(SI_H.GUID).Distribuzione_E_Analitica Then
@@ -904,7 +904,7 @@ Public Class clGriglia_Impianto
 							End If
 						Next
 
-					Case clDati.E_SINGOLO_SERVIZIO.ACS
+					Case clDati.E_SINGOLO_SERVIZIO.W
 						For Each SI_W In DettagliImpianto.SistemiImpiantistici_W
 							If Edificio.SistemiImpiantistici_W.Find(SI_W.GUID).Distribuzione_E_Analitica Then
 								'Primario
@@ -940,7 +940,7 @@ Public Class clGriglia_Impianto
 							End If
 						Next
 
-					Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+					Case clDati.E_SINGOLO_SERVIZIO.C
 						For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 							If SI_C.IsIdronico Then
 								If Edificio.SistemiImpiantistici_C.Find(SI_C.GUID).Distribuzione_E_Analitica Then
@@ -1004,13 +1004,13 @@ Public Class clGriglia_Impianto
 		' Air-duct tables are skipped under legge90_lombardia and for ACS. They need an analytic
 		' aeraulic system for this service.
 		If Not legge90_lombardia Then
-			If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.ACS Then
+			If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W Then
 				If DettagliImpianto.PresentiSI_Analitici_perServizio _
 			(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, SingoloServizio) Then
 					TitoloVerde_Commento(My.Resources.CANALI_D_ARIA_PERDITE_E_TEMPER, "", 2, 18, True)
 
 					Select Case SingoloServizio
-						Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+						Case clDati.E_SINGOLO_SERVIZIO.H
 							For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 
 								'Primario
@@ -1052,7 +1052,7 @@ Public Class clGriglia_Impianto
 								End If
 							Next
 
-						Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+						Case clDati.E_SINGOLO_SERVIZIO.C
 							For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 
 								'Primario
@@ -1116,7 +1116,7 @@ Public Class clGriglia_Impianto
 				TitoloVerde_Commento(My.Resources.ACCUMULO0, "", 2, 18, True)
 
 				Select Case SingoloServizio
-					Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+					Case clDati.E_SINGOLO_SERVIZIO.H
 						For Each SI_H In DettagliImpianto.SistemiImpiantistici_H
 							For Each acc As cl_Accumulo In DettagliImpianto.Accumuli
 								' Only storages whose Stato is "STATODIFATTO" are listed, in both
@@ -1150,7 +1150,7 @@ Public Class clGriglia_Impianto
 							Next
 						Next
 
-					Case clDati.E_SINGOLO_SERVIZIO.ACS
+					Case clDati.E_SINGOLO_SERVIZIO.W
 						For Each SI_W In DettagliImpianto.SistemiImpiantistici_W
 							For Each acc As cl_Accumulo In DettagliImpianto.Accumuli
 								If acc.Stato <> "STATODIFATTO" Then Continue For
@@ -1176,7 +1176,7 @@ Public Class clGriglia_Impianto
 							Next
 						Next
 
-					Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+					Case clDati.E_SINGOLO_SERVIZIO.C
 						For Each SI_C In DettagliImpianto.SistemiImpiantistici_C
 							For Each acc As cl_Accumulo In DettagliImpianto.Accumuli
 								If acc.Stato <> "STATODIFATTO" Then Continue For
@@ -1217,13 +1217,13 @@ Public Class clGriglia_Impianto
 					If acc.Stato <> "STATODIFATTO" Then Continue For
 					Dim serve As Boolean = False
 					Select Case SingoloServizio
-						Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+						Case clDati.E_SINGOLO_SERVIZIO.H
 							serve = acc.Serve_H
 
-						Case clDati.E_SINGOLO_SERVIZIO.ACS
+						Case clDati.E_SINGOLO_SERVIZIO.W
 							serve = acc.Serve_W
 
-						Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+						Case clDati.E_SINGOLO_SERVIZIO.C
 							serve = acc.Serve_C
 
 					End Select
@@ -1241,7 +1241,7 @@ Public Class clGriglia_Impianto
 
 						' ACS storages have no Qlrh,s row, and Riga_Accumulo has no ACS case for
 						' it either.
-						If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.ACS Then
+						If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W Then
 							qualeRigaTabella = E_RIGA_TABELLA.Accumulo_Qlrh_s
 							Riga_Accumulo(acc)
 						End If
@@ -1261,8 +1261,8 @@ Public Class clGriglia_Impianto
 
 		' Solar thermal is shown only for heating and ACS, and never under legge90_lombardia.
 		If Not legge90_lombardia Then
-			If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Riscaldamento Or
-				   SingoloServizio = clDati.E_SINGOLO_SERVIZIO.ACS Then
+			If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Or
+				   SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W Then
 				If DettagliImpianto.PresentiSolariTermici_perServizio(SingoloServizio) Then
 					TitoloVerde_Commento(My.Resources.SOLARE_TERMICO, "", 2, 18, True)
 
@@ -1270,9 +1270,9 @@ Public Class clGriglia_Impianto
 
 						Dim serve As Boolean = False
 						Select Case SingoloServizio
-							Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+							Case clDati.E_SINGOLO_SERVIZIO.H
 								If SOL.boolServoH Then serve = True
-							Case clDati.E_SINGOLO_SERVIZIO.ACS
+							Case clDati.E_SINGOLO_SERVIZIO.W
 								If SOL.boolServoW Then serve = True
 						End Select
 						If serve Then
@@ -1316,10 +1316,10 @@ Public Class clGriglia_Impianto
 		Dim Qsol As cl_SolareTermico_OUTPUT_PerServizio = Nothing
 		'Qsol output
 		Select Case SingoloServizio
-			Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+			Case clDati.E_SINGOLO_SERVIZIO.H
 				Qsol = SOL.outH
 
-			Case clDati.E_SINGOLO_SERVIZIO.ACS
+			Case clDati.E_SINGOLO_SERVIZIO.W
 				Qsol = SOL.outW
 
 		End Select
@@ -1386,7 +1386,7 @@ Public Class clGriglia_Impianto
 
 		Select Case SingoloServizio
 
-			Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+			Case clDati.E_SINGOLO_SERVIZIO.H
 				Select Case qualeRigaTabella
 					Case E_RIGA_TABELLA.Accumulo_Qd_in
 						Testo_Riga = "Qd,in"
@@ -1437,7 +1437,7 @@ Public Class clGriglia_Impianto
 
 				End Select
 
-			Case clDati.E_SINGOLO_SERVIZIO.ACS
+			Case clDati.E_SINGOLO_SERVIZIO.W
 				Select Case qualeRigaTabella
 					Case E_RIGA_TABELLA.Accumulo_Qd_in
 						Testo_Riga = IIf(legge90_lombardia, "Qw,d,in", "Qd,in")
@@ -1476,7 +1476,7 @@ Public Class clGriglia_Impianto
 
 				End Select
 
-			Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+			Case clDati.E_SINGOLO_SERVIZIO.C
 
 				Select Case qualeRigaTabella
 					Case E_RIGA_TABELLA.Accumulo_Qd_in
@@ -1733,7 +1733,7 @@ Public Class clGriglia_Impianto
 		End If
 
 		' U is left out only for ACS pipes that are not primary.
-		If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.ACS OrElse primario Then
+		If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.W OrElse primario Then
 			qualeRigaTabella = E_RIGA_TABELLA.Distribuzione_Tubo_ACQUA_U
 			Riga_Tubo_ACQUA(TuboACQUA)
 		End If

@@ -135,7 +135,7 @@ Public Class clGriglia_Involucro
             ProgressBar.Maximum = 1 + DettagliInvolucro.outINV_ZoneRiscaldate.Count
 
             If Not legge90_lombardia Then
-                If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.acs Then
+                If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W Then
                     ProgressBar.Maximum += DettagliInvolucro.outINV_ZNR_e_SerreSolari.Count
 
 
@@ -156,19 +156,19 @@ Public Class clGriglia_Involucro
 
 
         Select Case SingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.risc
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' The values 2 and 18 equal E_COLONNA.Cosa and E_COLONNA.Totale.
                 TitoloVerde_Commento(My.Resources.RISCALDAMENTO_Fabbisogni_di_in, "", 2, 18, True)
-            Case clDati.E_SINGOLO_SERVIZIO.raff
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 TitoloVerde_Commento(My.Resources.RAFFRESCAMENTO_Fabbisogni_di_i, "", 2, 18, True)
-            Case clDati.E_SINGOLO_SERVIZIO.acs
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 TitoloVerde_Commento(My.Resources.ACQUA_CALDA_SANITARIA_Risultat, "", 2, 18, True)
         End Select
 
         ' Zones appear sorted by description, not in archive order.
         For Each ZR In DettagliInvolucro.outINV_ZoneRiscaldate.OrderBy(Function(x) x.Descrizione)
             Select Case SingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.risc, clDati.E_SINGOLO_SERVIZIO.raff
+                Case clDati.E_SINGOLO_SERVIZIO.H, clDati.E_SINGOLO_SERVIZIO.C
                     TitoloTabella(ZR.Descrizione, 2, 18)
                     Tabella_Intestazione()
                     TabellaHC(ZR)
@@ -176,7 +176,7 @@ Public Class clGriglia_Involucro
 
                     aggiungiRiga()
 
-                Case clDati.E_SINGOLO_SERVIZIO.acs
+                Case clDati.E_SINGOLO_SERVIZIO.W
 
                     ' Zones without hot water get no table but still advance the progress bar
                     ' below.
@@ -205,7 +205,7 @@ Public Class clGriglia_Involucro
         ' Adjacent zones and sunspaces are listed only for heating and cooling, and not in
         ' legge90_lombardia mode. The same condition sizes the progress bar.
         If Not legge90_lombardia Then
-            If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.acs Then
+            If Not SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W Then
 
                 TitoloVerde_Commento(My.Resources.Ambienti_confinanti, "", 2, 18, True)
                 For Each ZNR_Serra In DettagliInvolucro.outINV_ZNR_e_SerreSolari
@@ -272,12 +272,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_Riga = "nn"
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.ggMeseRiscaldamento(i)
                         Next
                         Me.Testo_legenda = My.Resources.numero_giorni_di_riscaldamento
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.ggMeseRaffrescamento(i)
                         Next
@@ -290,11 +290,11 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.apporti_di_energia_termica_dov
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.Qi(i) * coeff_Um
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.Qi(i) * coeff_Um
                         Next
@@ -306,11 +306,11 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.apporti_di_energia_termica_dov0
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.Qsol_i(i) * coeff_Um
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.Qsol_i(i) * coeff_Um
                         Next
@@ -323,11 +323,11 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.apporti_di_energia_termica_dov1
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.Qsol_e(i) * coeff_Um
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.Qsol_e(i) * coeff_Um
                         Next
@@ -339,11 +339,11 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.apporti_totali_di_energia_term
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.Qgn(i) * coeff_Um
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.Qgn(i) * coeff_Um
                         Next
@@ -355,7 +355,7 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.scambi_di_energia_termica_tota
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             If legge90_lombardia Then
                                 ' In legge90_lombardia mode the row is derived, not summed:
@@ -366,7 +366,7 @@ Public Class clGriglia_Involucro
                                 Me.Valore(i) = (ZR.outINV.risultatiH.Qd(i) + ZR.outINV.risultatiH.Qg(i) + ZR.outINV.risultatiH.Qu(i) + ZR.outINV.risultatiH.Qa(i)) * coeff_Um
                             End If
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             If legge90_lombardia Then
                                 Me.Valore(i) = (ZR.outINV.risultatiC.QC_ht_EFF(i) - ZR.outINV.risultatiC.QCv_EFF(i) - ZR.outINV.risultatiC.Qr(i) + ZR.outINV.risultatiC.Qsol_e(i)) * coeff_Um
@@ -383,11 +383,11 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.extraflusso_termico_dovuto_all
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.Qr(i) * coeff_Um
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.Qr(i) * coeff_Um
                         Next
@@ -397,7 +397,7 @@ Public Class clGriglia_Involucro
             Case E_RIGA_TABELLA.Qhv_Qcv_EFF
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "QV,adj,H", "QH,ve"))
 
                         For i = 0 To 11
@@ -405,7 +405,7 @@ Public Class clGriglia_Involucro
                         Next
 
                         Me.Testo_legenda = My.Resources.scambio_di_energia_termica_per
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "QV,adj,C", "QC,ve"))
 
                         For i = 0 To 11
@@ -418,7 +418,7 @@ Public Class clGriglia_Involucro
 
             Case E_RIGA_TABELLA.QHht_QCht_EFF
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "QL,adj,net,H", "QH,ht"))
 
 
@@ -428,7 +428,7 @@ Public Class clGriglia_Involucro
 
                         Me.Testo_legenda = My.Resources.scambio_di_energia_termica_tot
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "QL,adj,net,C", "QC,ht"))
 
 
@@ -447,12 +447,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.rapporto_apporti_dispersioni
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "γH,adj", "gamma H"))
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.gammaH_EFF(i)
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "γC,adj", "gamma C"))
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.gammaC_EFF(i)
@@ -465,12 +465,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.fattore_di_utilizzazione_degli
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "ηG,H,adj", "etaH,gn"))
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.etaH_gn_EFF(i)
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "ηL,H,adj", "etaC,gn"))
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.etaC_ls_EFF(i)
@@ -481,13 +481,13 @@ Public Class clGriglia_Involucro
 
             Case E_RIGA_TABELLA.QHnd_QCnd
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "QNH,adj,fraz", "QH,nd"))
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiH.QH_nd(i) * coeff_Um
                         Next
                         Me.Testo_legenda = My.Resources.fabbisogno_ideale_di_energia_t
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         Me.Testo_Riga = CStr(IIf(legge90_lombardia, "QNC,adj,fraz", "QC,nd"))
                         For i = 0 To 11
                             Me.Valore(i) = ZR.outINV.risultatiC.QC_nd(i) * coeff_Um
@@ -834,7 +834,7 @@ Public Class clGriglia_Involucro
                     Dim nu = Val(ListaTipologie(i))
                     ' For this activity type the quantity is replaced by the zone's useful
                     ' surface.
-                    If Tipo = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Mensa_Ristorante_Scuola Then nu = ZR.SupUtile
+                    If Tipo = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Catering_self_service_bar Then nu = ZR.SupUtile
 
                     Dim aCoeff As Double = Termolog.Archivi.mdTipoAttivita_ACS_NonResidenziale.TipoAttivita_ACS_2013_DaEnum_aA(Tipo)
 
@@ -913,13 +913,13 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.fattore_di_correzione_dello_sc
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             ' btr,x is one value for the season, repeated in all twelve months.
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Btr_x_Risc_2013
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Btr_x_Raff_2013
                         Next
@@ -931,12 +931,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.temperatura_dell_ambiente_conf
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.TetaU_Risc(i)
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.TetaU_Raff(i)
                         Next
@@ -948,12 +948,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.extraflusso_termico_dovuto_all
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qr_Risc_2013(i) * coeff_Um
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qr_Raff_2013(i) * coeff_Um
                         Next
@@ -964,12 +964,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.apporti_di_energia_termica_dov0
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_i_risc(i) * coeff_Um
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_i_raff(i) * coeff_Um
                         Next
@@ -980,12 +980,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.apporti_di_energia_termica_dov1
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_e_risc(i) * coeff_Um
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_e_raff(i) * coeff_Um
                         Next
@@ -996,12 +996,12 @@ Public Class clGriglia_Involucro
                 Me.Testo_legenda = My.Resources.coefficiente_moltiplicativo_de
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.risc
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.coeff_Sse_i_Risc(i)
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.raff
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         For i = 0 To 11
                             Me.Valore(i) = ZNR_Serra.outINV_ZNR_Serra.coeff_Sse_i_Raff(i)
                         Next

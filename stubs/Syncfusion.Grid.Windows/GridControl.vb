@@ -3,7 +3,16 @@ Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridControl
         Inherits GridControlBaseImp
 
-        Public ReadOnly Property Model As New GridModel
+        Private ReadOnly _model As New GridModel
+        ' Setting a model (as one read by GridModel.LoadBinary) puts its cells, sizes and counts in this grid's own model.
+        Public Property Model As GridModel
+            Get
+                Return _model
+            End Get
+            Set(value As GridModel)
+                _model.CopiaDa(value)
+            End Set
+        End Property
 
         Public Event CurrentCellValidated As EventHandler
         Public Event CurrentCellDeleting As System.ComponentModel.CancelEventHandler

@@ -24,5 +24,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Tab = 17
         ' named by 021 (the diagnosis fuel grid)
         NotDefined = 18
+        ' named by 021's result grids (Enter goes to the next row)
+        NextRow = 19
     End Enum
 End Namespace
