@@ -72,4 +72,14 @@ Public MustInherit Class cl_Distribuzione_SI
 #End Region
 
 
+	''' <summary>
+	''' Hot-water distribution kinds of the tabular method, in the order of the distribution combo
+	''' (cmbTipologiaSistema 0, 1, 2) that 021's UNI/TS 11300 calculation reads.
+	''' </summary>
+	Public Enum E_TipologiaDistribuzione
+		Isolamento_di_contatto_tubazioni_nei_cavedi = 0
+		Isolamento_di_tubazioni_inserite_in_cavedio_isolato_e_aerato = 1
+		Sistemi_centralizzati_per_produzione_e_distribuzione_acs = 2
+	End Enum
+
 End Class 'cl_Distribuzione_SI

@@ -54,7 +54,7 @@ Public Class clSalvataggio_DettagliImpianto_Orario
     End Function
 #End Region
 #Region "XML"
-    Public Sub SalvaXML(ByVal GUID_ZR As String, ByVal timestep As Integer)
+    Public Overloads Sub SalvaXML(ByVal GUID_ZR As String, ByVal timestep As Integer)
         ' A failure while opening or writing is not reported; the caller gets no sign that the
         ' file is missing or incomplete.
         On Error Resume Next
@@ -102,7 +102,7 @@ Public Class clSalvataggio_DettagliImpianto_Orario
     ''' Stores the monthly results first, then copies this time step's month into the hourly output
     ''' of the engine.
     ''' </summary>
-    Sub MettiDaParteRisultati(ByVal istanza11300 As cl11300, ByRef motoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016, ByVal TimeStep As Integer)
+    Overloads Sub MettiDaParteRisultati(ByVal istanza11300 As cl11300, ByRef motoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016, ByVal TimeStep As Integer)
         On Error Resume Next
         MyBase.MettiDaParteRisultati(istanza11300)
 

@@ -31,9 +31,9 @@ Public Class frmStampa_Involucro
         ' disabled.
         For Each ZoneCONF As Archivi.Edificio.clZonaConfinante In involucroCalcolato.ZoneNON_e_SerreSolari_INV
             Select Case ZoneCONF.TipoZNRindex
-                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ENUM_non_riscaldata
+                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                     boolInvolucro_ZNR_Presenti = True
-                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ENUM_serre
+                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE
                     boolInvolucro_ZNR_SerreSolari_Presenti = True
             End Select
         Next

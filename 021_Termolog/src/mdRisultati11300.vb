@@ -17,6 +17,9 @@ Module mdRisultati11300
     ''' </summary>
     Private Const SCRIVI_TIMING As Boolean = False
 
+    ' The status form CalcolaInvolucro shows when one is open (the form's default instance in the original).
+    Private frmStatus As frmStatus
+
     ''' <summary>
     ''' Envelope-only run flagged as Btrx, for the as-is state with the effective envelope and
     ''' LEGGE_90 scope. It is keyed by the building's own GUID, not a caller-supplied one.
