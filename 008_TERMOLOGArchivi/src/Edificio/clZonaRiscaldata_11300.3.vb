@@ -270,8 +270,8 @@ Partial Public Class clZonaRiscaldata_11300
         End Set
     End Property
 
-    Public Property outFABB_IDEALE_H As clZR_OUTPUT_Fabbisogno_IdealeNetto
-    Public Property outFABB_IDEALE_C As clZR_OUTPUT_Fabbisogno_IdealeNetto
+    Public Property outFABB_IDEALE_H As New clZR_OUTPUT_Fabbisogno_IdealeNetto
+    Public Property outFABB_IDEALE_C As New clZR_OUTPUT_Fabbisogno_IdealeNetto
 
     Public Property outFC() As clZR_OUTPUT_FattoriCarico
         Get
