@@ -522,7 +522,7 @@ Partial Public Class cl11300_2017
                 Epix5_W_Distribuzione_Perdite_e_Recuperi()
                 Epix5_W_Distribuzione_ZR_Sommatorie()
 
-            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, ClGlobal.E_COSA_CALCOLO.validazione, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Epix5_W_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO()
         End Select
 
@@ -538,7 +538,7 @@ Partial Public Class cl11300_2017
                 If BoolueriEsci_SOLO_W_no_SOLARE Then
                     Return True
                 End If
-            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
+            Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Epix5_SolaW_SolareTermico_EDIFICIO_RIFERIMENTO_PROGETTO()
         End Select
 

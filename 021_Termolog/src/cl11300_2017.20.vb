@@ -29,7 +29,7 @@ Partial Public Class cl11300_2017
         ' Only the energy calculation runs the full distribution chain. The other modes only run
         ' the reference-building distribution.
         Select Case CosaCalcolo
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.energetico
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
                 Epix8_C_Suddivisione_FabbisognoIdealeNetto_PerRamificazione()
 
                 Epix8_C_Emissione_Elettrici()
@@ -85,9 +85,9 @@ Partial Public Class cl11300_2017
                 Epix5_C_Distribuzione_Riproporzionamento_Fabbisogno_Ingresso_Sistema()
 
                 Epix5_C_Accumulo_Perdite_e_Recuperi()
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.richiestaflusso,
-             Archivi.ClGlobal.E_COSA_CALCOLO.richiestaservizio,
-             Archivi.ClGlobal.E_COSA_CALCOLO.eseguiCalcolo_libero
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO,
+             Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE,
+             Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
 
                 ' A centralised building runs once with an empty unit name and GUID. Otherwise the
                 ' step runs once per building unit.
@@ -104,7 +104,7 @@ Partial Public Class cl11300_2017
         Epix5_C_Accumulo_Fabbisogno_Ingresso_Sistema()
 
         ' Later by-product loads apply only to the energy calculation.
-        If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.energetico Then Exit Sub
+        If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then Exit Sub
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''

@@ -464,7 +464,7 @@ Partial Public Class cl11300_2017
                     .outDIS.Qd_W_in(mese) = .outERO.Q_w_er_in(mese) + .outDIS.Ql_W_d(mese)
                     ' The proportioning multiplier applies only to assessments other than
                     ' Certificazione. With multiplier 2.5, 100 + 20 becomes 300.
-                    If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
+                    If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                         .outDIS.Qd_W_in(mese) *= sorgente_CoefficientiDiProporzionamento
                     End If
                     risultato.Append("Mese: ")
@@ -542,7 +542,7 @@ Partial Public Class cl11300_2017
 
         ' Recoveries from hot water are taken only in Certificazione, and before the ideal net
         ' need is computed.
-        If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
+        If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
             Epix5_H_Recuperi_da_W()
         End If
         Epix5_H_FabbisognoIdealeNetto()
@@ -557,7 +557,7 @@ Partial Public Class cl11300_2017
         ' The other listed kinds use one reference-building distribution step. Any other kind runs
         ' neither.
         Select Case CosaCalcolo
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
 
                 Epix8_H_Suddivisione_FabbisognoIdealeNetto_PerRamificazione()
                 Epix5_H_Emissione_Regolazione_CaricoTermico_Ramificazioni()
@@ -600,7 +600,7 @@ Partial Public Class cl11300_2017
                 Epix5_H_Accumulo_Perdite_e_Recuperi()
                 Epix5_HW_Accumulo_Perdite_e_Recuperi()
 
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione_AE, Archivi.ClGlobal.E_COSA_CALCOLO.Certificazione_Conforme, Archivi.ClGlobal.E_COSA_CALCOLO.ClasseProgetto
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Epix8_H_Distribuzione_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_PROGETTO()
         End Select
 
@@ -610,7 +610,7 @@ Partial Public Class cl11300_2017
 
         ' The extra load from air handling units on thermal plants is added only in
         ' Certificazione, and as the last step.
-        If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then Exit Sub
+        If CosaCalcolo <> Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then Exit Sub
         Epix5_H_CentraliTermiche_CaricoAggiuntivo_daUta()
     End Sub
 End Class
