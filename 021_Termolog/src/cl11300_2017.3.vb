@@ -114,7 +114,7 @@ Partial Public Class cl11300_2017
                 If oFinestra.boolNessunaSchermaturaMobile Then
                 Else
                     Select Case oFinestra.cmbTipoSchermaturaSolare
-                        Case Finestra.E_SCHERMATURA_SOLARE_TIPO.Generica
+                        Case Finestra.E_SCHERMATURA_SOLARE_TIPO.senzaSchermatura
                             ggl_solare_cam_vt = oFinestra.ggl_sh_su_ggl
 
                         Case Else

@@ -804,8 +804,6 @@ Partial Public Class Finestra
     ''' </summary>
     Public Enum E_SCHERMATURA_SOLARE_TIPO
         senzaSchermatura = 6
-        ' named by 021's UNI/TS 11300 calculation: index 0, the curtain, whose value is ggl_sh_su_ggl (as getTauOn)
-        Generica = 0
     End Enum
 
 End Class
