@@ -87,9 +87,9 @@ Partial Public Class cl11300_2017
                         CalcoloINVOLUCRO(ClGlobal.E_COME_CALCOLO_INVOLUCRO.Effettivo)
                         CalcoloINVOLUCRO(ClGlobal.E_COME_CALCOLO_INVOLUCRO.Riferimento)
                     End If
-                Case ClGlobal.E_COSA_CALCOLO.Certificazione_Statico,
-                     ClGlobal.E_COSA_CALCOLO.RelazioneTecnica,
-                     ClGlobal.E_COSA_CALCOLO.PianoManutenzione
+                Case ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO,
+                     ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE,
+                     ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                     If ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
                         CalcoloINVOLUCRO(ClGlobal.E_COME_CALCOLO_INVOLUCRO.Riferimento)
                         mdRisultati11300.CopiaInvolucro_EffettivoRiferimento(Me.CosaCalcolo, Me.QuantoCalcolo, String.Empty, Me.StoCalcolandoConComuneTORINO, Me.StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
@@ -199,9 +199,9 @@ Partial Public Class cl11300_2017
             Select Case CosaCalcolo
                 Case ClGlobal.E_COSA_CALCOLO.DIAGNOSI
                     Epix5_CONFIGURA_Legge90_EdificioSenzaImpianto(Me.progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013, Me.progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013, False)
-                Case ClGlobal.E_COSA_CALCOLO.Certificazione_Statico,
-                     ClGlobal.E_COSA_CALCOLO.RelazioneTecnica,
-                     ClGlobal.E_COSA_CALCOLO.PianoManutenzione
+                Case ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO,
+                     ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE,
+                     ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                     Epix5_CONFIGURA_Legge90_EdificioSenzaImpianto(Me.progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013, Me.progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013, True)
             End Select
         End If
