@@ -71,6 +71,9 @@ Public Class ClGlobal
         CALCOLO_DI_PROGETTO = 45
         CERTIFICAZIONE_ENERGETICA_CLIMA = 46
         DIAGNOSI_ENERGETICA = 47
+        ' named by 021's structure window (frm_Progetta): the limit of U for the report and for the tax deductions
+        CALCOLO_NORMALE = 48
+        DetrazioniSuperBonus = 49
     End Enum
 
     Public Enum E_QUANTO_CALCOLO
@@ -128,6 +131,11 @@ Public Class ClGlobal
         ' named by 021's UNI/TS 11300 calculation
         SCALA_CONDOMINIALE = 25
         GARAGE = 26
+        ' named by 021's structure window (frm_Progetta)
+        SCELTO_DALLUTENTE = 27
+        VERSO_ADIACENTE = 28
+        VERSO_PAV_ORDINARIO = 29
+        ZNR_Riscaldata = 30
     End Enum
 
     Public Enum E_SERVIZIO

@@ -266,6 +266,17 @@ Partial Public Class clProgetto
         nuovaPompaCaloreCoatricante = 42
         sostituzioneGeneratoreCalore = 43
         Ampliamento_UNA_SOLA_UNITA_IMMOBILIARE = 44
+        ' named by 021's structure window (frm_Progetta): the kinds of works of the older Legge 10 reports
+        Involucro = 45
+        Sostituzione_infissi = 46
+        Sostituzione_parziale_infissi = 47
+        RiqualificazioneSrenili = 48
+        Nuova_installazione = 49
+        ManutStraordinaria = 50
+        Contabilizzazione_individuale = 51
+        VariazFunzImpianto = 52
+        Demolizione_Fedele_Ricostruzione = 53
+        Ristrutturazione_Importante = 54
     End Enum
 
     ''' <summary>
@@ -287,6 +298,8 @@ Partial Public Class clProgetto
         Iso52016 = 30
         ' named by 021's print helper (StampaGenerica)
         NZEB = 31
+        ' named by 021's structure window (frm_Progetta): the 2009 decree, whose reports keep the year of the limits
+        Decr_09 = 32
     End Enum
 
     ''' <summary>

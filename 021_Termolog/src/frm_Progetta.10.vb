@@ -244,7 +244,7 @@ Partial Public Class frm_Progetta
         txtMite.Text = "0.00 €"
         ToolTip1.SetToolTip(cmbMite, My.Resources.Seleziona_la_categoria_MiTE)
         If cmbMite.SelectedIndex < 0 Then Exit Sub
-        Dim catmite As BonusFiscali.clCategoriaMiTE = ClGlobal.prog.CategorieDecretoMiTE.Find(Me.CategoriaMiTESelezionata)
+        Dim catmite As Archivi.BonusFiscali.clCategoriaMiTE = ClGlobal.prog.CategorieDecretoMiTE.Find(Me.CategoriaMiTESelezionata)
         If catmite Is Nothing Then Return
         txtMite.Text = catmite.SpesaToString
         ToolTip1.SetToolTip(cmbMite, catmite.Nome)

@@ -428,7 +428,7 @@ Partial Public Class frm_Progetta
 		' widths total 400.
 		TWElencoMateriali.AllowUserToReorderColumns = False
 
-		advTree_SistemaColori(TWElencoMateriali, True, False, 3)
+		Archivi.helper.advTree_SistemaColori(TWElencoMateriali, True, False, 3)
 
 		Dim cl As DevComponents.AdvTree.ColumnHeader = New DevComponents.AdvTree.ColumnHeader("Materiale")
 		cl.Width.Absolute = 200
@@ -464,7 +464,7 @@ Partial Public Class frm_Progetta
 			cmbMite.Items.Clear()
 
 			' Only the categories for Pareti, TelaioOpaco, Nessuno and Riscaldamento are listed.
-			For Each m As BonusFiscali.clCategoriaMiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.Pareti, Sostituzione.E_TIPO_STRUTTURAS.TelaioOpaco, Sostituzione.E_SOTTOTIPO.Nessuno, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, False)
+			For Each m As Archivi.BonusFiscali.clCategoriaMiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
 
 				cmbMite.Items.Add(New TERMOLOG.Strumenti.clElementoCombo(m.Nome, m.Categoria, String.Empty))
 

@@ -223,7 +223,7 @@ Partial Public Class frm_Progetta
         Using f As New Archivi.frm_Materiale(Me.progettoCorrente, nomeDatabase, idMateriale, Me.FolderTemp)
             ' The dialog must know whether the stored material is of type Adduttanza before
             ' PreparaPerModifica runs.
-            f.Adduttanza = mat1.Tipo = Archivi.Elementi.Materiale.E_ModoCalcolo.Adduttanza
+            f.Adduttanza = mat1.Tipo = Archivi.Elementi.Materiale.E_TIPO.Adduttanza
             f.PreparaPerModifica()
             f.ShowDialog()
 

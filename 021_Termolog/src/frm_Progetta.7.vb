@@ -338,12 +338,12 @@ Partial Public Class frm_Progetta
                 Acustica_creaInterfaccia()
                 ' Under On Error Resume Next the shared connection is still closed below even if
                 ' the read fails.
-                AccessoDataBase.ApriConnessioneShared(nomeDb, True)
+                AccessoDataBase.AccessoDB.ApriConnessioneShared(nomeDb, True)
 
                 opacaMostrare.DatiAcustici = New Archivi.Elementi.BaseAcustica
-                opacaMostrare.DatiAcustici.RetrieveFromDB(AccessoDataBase.ConnShared, IIf(IsSolaio(), 4, 1), IDStruttura)
+                opacaMostrare.DatiAcustici.RetrieveFromDB(AccessoDataBase.AccessoDB.ConnShared, IIf(IsSolaio(), 4, 1), IDStruttura)
 
-                AccessoDataBase.ChiudiDBShared()
+                AccessoDataBase.AccessoDB.ChiudiDBShared()
                 ctrAcustica1.CalcolaAcustica = True
                 ctrAcustica1.DatiAcustici = opacaMostrare.DatiAcustici
                 ctrAcustica1.New_Load(opacaMostrare, IsSolaio())

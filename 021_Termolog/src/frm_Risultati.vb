@@ -539,7 +539,7 @@ Public Class frm_Risultati
         ' Only the per-type rows differ. Shading keeps alternating from the last common row.
         Select Case pavimento.Tipo
 
-            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_CON_INTERCAPEDINE_VENTILATA
+            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_SU_SPAZIO_AREATO_INTERCAPEDINE
 
                 Me.valore = pavimento.dw
                 If Single.IsInfinity(CSng(Me.valore)) Or Single.IsNaN(CSng(Me.valore)) = True Then Me.valore = 0
@@ -573,7 +573,7 @@ Public Class frm_Risultati
                 Me.aggiungiRiga()
                 If Not Me.rigaGrigia Then Me.rigaGrigia = True Else Me.rigaGrigia = False
 
-            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_APERTURE_PERMANENTI
+            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_RISCALDATO
 
                 ' dw and Ubw are shown for every type that has extra rows.
                 Me.valore = pavimento.dw
@@ -589,9 +589,9 @@ Public Class frm_Risultati
                 Me.aggiungiRiga()
                 If Not Me.rigaGrigia Then Me.rigaGrigia = True Else Me.rigaGrigia = False
 
-            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_CONTROTERRA
+            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_APPOGGIATO_SU_TERRENO_CONTROTERRA
 
-            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.SPAZIO_NON_CLIMATIZZATO
+            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_NON_RISCALDATO
 
                 Me.valore = pavimento.dw
 
@@ -612,7 +612,7 @@ Public Class frm_Risultati
                 Me.aggiungiRiga()
                 If Not Me.rigaGrigia Then Me.rigaGrigia = True Else Me.rigaGrigia = False
 
-            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.STRUTTURA_SEPARATA_VENTILATA_NATURALMENTE
+            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_AMBIENTE_RISCALDATO_SOVRASTANTE_CON_SOLAIO
                 Me.valore = pavimento.dw
 
                 If Single.IsInfinity(CSng(Me.valore)) Or Single.IsNaN(CSng(Me.valore)) = True Then Me.valore = 0
@@ -635,7 +635,7 @@ Public Class frm_Risultati
 
             ' Only this type adds the Ub,r and Ub,nr rows, and it uses its own Hve description
             ' resource.
-            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.VESPAIO_ISOLATO
+            Case Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_COSTITUITO_AMBIENTI_AFFIANCATI_RISCALDATI_E_NON
 
                 Me.valore = pavimento.dw
 

@@ -10,5 +10,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             Me.Color = color
             Me.Weight = weight
         End Sub
+
+        ' The border as text: "Standard" for the grid's default border, else style, colour and weight (named by 021's results window).
+        Public ReadOnly Property Info As String
+            Get
+                If Style = GridBorderStyle.Standard Then Return "Standard"
+                Return String.Format("{0}, {1}, {2}", Style, Color.Name, Weight)
+            End Get
+        End Property
     End Class
 End Namespace

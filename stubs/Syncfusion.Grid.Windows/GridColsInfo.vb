@@ -16,5 +16,12 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Sub RemoveRange(first As Integer, last As Integer)
             model.MoveCols(last + 1, first - last - 1)
         End Sub
+
+        ' The columns up to FrozenCount stay in view while the rest scroll (named by 021's structure window).
+        Public Property FrozenCount As Integer
+
+        Public Sub FreezeRange(first As Integer, last As Integer)
+            FrozenCount = last
+        End Sub
     End Class
 End Namespace

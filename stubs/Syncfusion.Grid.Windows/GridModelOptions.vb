@@ -7,5 +7,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property NumberedColHeaders As Boolean = True
         ' named by 021's structure panels: the cells' border style and the controller settings (kept as set)
         Public Property DefaultGridBorderStyle As GridBorderStyle
+        ' named by 021's structure window: the mouse actions the grid handles (kept as set)
+        Public Property ControllerOptions As GridControllerOptions
     End Class
 End Namespace

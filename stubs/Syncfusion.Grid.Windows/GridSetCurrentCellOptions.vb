@@ -10,5 +10,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         MoveAcross = 16
         ' moving may go into a cell whose editor then opens
         AllowEnter = 32
+        ' the whole row of the new current cell is selected (named by 021's structure window)
+        SelectEntireRow = 64
     End Enum
 End Namespace

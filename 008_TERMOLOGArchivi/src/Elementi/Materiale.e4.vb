@@ -34,6 +34,12 @@ Namespace Elementi
 
         Public Enum E_TIPO
             camera_daria = 0
+            ' named by the structure window (021): surface films (Tipo 0, see isAdduttanza), the gas
+            ' gaps of a glazing (102, as E_TIPO_P.E_INTERVENTO_ARIA) and the air layers (103)
+            Nothing_ = 0
+            Adduttanza = 0
+            Gas = 102
+            Aria = 103
         End Enum
 
         ''' <summary>Which property a layer is entered by: films (Tipo 0) by their conductance.</summary>

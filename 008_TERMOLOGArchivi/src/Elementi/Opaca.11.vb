@@ -60,6 +60,9 @@ Namespace Elementi
             Muro_interno = 268435456
             Solaio_interno = 536870912
             Solaio_area_ristretta = 1073741824
+            ' named by the structure window (021): beams and pillars list their layers from the last one back
+            Pilastro = 536870912
+            Trave = 1073741824
         End Enum
 
         Public Enum E_GAS
