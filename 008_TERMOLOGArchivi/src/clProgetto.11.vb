@@ -277,6 +277,15 @@ Partial Public Class clProgetto
         VariazFunzImpianto = 52
         Demolizione_Fedele_Ricostruzione = 53
         Ristrutturazione_Importante = 54
+        ' named by 021's structure panel (ctrOpaca_Norma)
+        certificaz_maxmq_350_25 = 55
+        certificaz_minmq_350_25 = 56
+        certificaz_minmq_500_25 = 57
+        limite_rapporto_alt_50 = 58
+        Ampliamento_1piano = 59
+        nuova_costrz = 60
+        ProgModStrutture_ClimaMite = 61
+        ProgModStrutture_ClimaFredd = 62
     End Enum
 
     ''' <summary>

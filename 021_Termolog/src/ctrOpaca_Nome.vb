@@ -205,7 +205,7 @@ Public Class ctrOpaca_Nome
         txtPercorso.Text = Struttura.Percorso
 
         ' An empty direction is written back into Struttura at load time, not only shown.
-        If Struttura.DisperdeVerso = "" Then Struttura.DisperdeVerso = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Orizzontale_Superiore)
+        If Struttura.DisperdeVerso = "" Then Struttura.DisperdeVerso = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.SCELTO_DALLUTENTE)
 
 
         cmbDisperdeVerso.Text = Struttura.DisperdeVerso
@@ -286,11 +286,11 @@ Public Class ctrOpaca_Nome
         ' keeps its previous value.
         Select Case cmbDisposizione.Text
             Case "Orizzontale"
-                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale
+                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
             Case "Verticale"
-                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.verticale
+                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
             Case "Inclinata"
-                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.inclinata
+                Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA
         End Select
 
         Return True
@@ -527,7 +527,7 @@ Public Class ctrOpaca_Nome
         On Error Resume Next
         ' The btrg panel appears only for the Superiore direction; the ground panel also needs the
         ' Lombardia setting.
-        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.Superiore Then
+        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.TERRENO Then
             PanelPavimento_btrg.Show()
             PanelPavimento_btrg.Enabled = True
         Else
@@ -535,7 +535,7 @@ Public Class ctrOpaca_Nome
             PanelPavimento_btrg.Enabled = False
         End If
 
-        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.Superiore AndAlso ClGlobal.prog.IsLombardia Then
+        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.TERRENO AndAlso ClGlobal.prog.IsLombardia Then
             PanelTerreno.Show()
             PanelTerreno.Enabled = True
         Else

@@ -284,7 +284,7 @@ Public Class ctrOpaca_Stratigrafia
 		Dim RigaErrori As Short
 		Dim lastrow As Short
 		lastrow = Struttura_dammiLastRow() - 1
-		If Archivi.ClGlobal.VERSO_DaStringaAEnum(verso) = Archivi.ClGlobal.E_VERSO.Interno Then
+		If Archivi.ClGlobal.VERSO_DaStringaAEnum(verso) = Archivi.ClGlobal.E_VERSO.VERSO_PAV_ORDINARIO Then
 			lastrow = lastrow + 1
 		End If
 		For RigaErrori = 2 To lastrow Step 1

@@ -654,7 +654,7 @@ Partial Public Class frm_ProgettaNew
       End If
 
       ' For structures next to an adjacent space the stored transmittance flag is not applied.
-      If Archivi.ClGlobal.VERSO_DaStringaAEnum(pStruttura.DisperdeVerso) <> Archivi.ClGlobal.E_VERSO.Adiacente Then
+      If Archivi.ClGlobal.VERSO_DaStringaAEnum(pStruttura.DisperdeVerso) <> Archivi.ClGlobal.E_VERSO.VERSO_ADIACENTE Then
         chkTrasmittanzaChecked = pStruttura.siTrasm
       End If
 

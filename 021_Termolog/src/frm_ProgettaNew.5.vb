@@ -373,7 +373,7 @@ Partial Public Class frm_ProgettaNew
                     ctrOpaca_Nome1.cmbDisperdeVerso.Text = frmDuplica.Verso
                     ' A wall copied toward an unheated space gets adjacent environment index 1,
                     ' and btr is imposed accordingly.
-                    If ClGlobal.VERSO_DaStringaAEnum(ctrOpaca_Nome1.cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.NonRiscaldato Then
+                    If ClGlobal.VERSO_DaStringaAEnum(ctrOpaca_Nome1.cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                         If ctrOpaca_Nome1.cmbTipo.Text = "Parete" Then
                             ctrOpaca_Nome1.cmbAmbienteConfinante_11300.SelectedIndex = 1
                             ctrOpaca_Nome1.ImponiBtrg()

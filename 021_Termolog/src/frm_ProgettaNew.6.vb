@@ -936,7 +936,7 @@ Controlla:
         ctrOpaca_Verifica1.txtBtrg_11300 = pStruttura.Btrx
 
         ' The ground btr panel is enabled only when the structure disperses through a floor.
-        ctrOpaca_Verifica1.PanelPavimento_btrg_Enabled = (ClGlobal.VERSO_DaStringaAEnum(pStruttura.DisperdeVerso) = ClGlobal.E_VERSO.DC_Pavimento)
+        ctrOpaca_Verifica1.PanelPavimento_btrg_Enabled = (ClGlobal.VERSO_DaStringaAEnum(pStruttura.DisperdeVerso) = ClGlobal.E_VERSO.TERRENO)
 
         ctrOpaca_Verifica1.CmbIsolamento_SelectedIndex = pStruttura.Insufflaggio
 

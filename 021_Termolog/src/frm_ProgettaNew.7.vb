@@ -83,9 +83,9 @@ Partial Public Class frm_ProgettaNew
                 ' Only "verticale" maps to ORIZZONTALE. Every other value, including an empty one,
                 ' gives VERTICALE.
                 Case "verticale"
-                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.ORIZZONTALE
+                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
                 Case Else
-                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.VERTICALE
+                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
             End Select
             pDisegnoOpaca.Materiali = pStruttura.Materiali
             pDisegnoOpaca.DrawFreccia = False

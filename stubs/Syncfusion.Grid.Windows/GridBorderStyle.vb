@@ -26,5 +26,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         [Double] = 20
         ' named by part 026 (FEM results grid)
         Flat3D = 21
+        ' named by 021 (the structure panel's layer grid)
+        Etched = 22
     End Enum
 End Namespace

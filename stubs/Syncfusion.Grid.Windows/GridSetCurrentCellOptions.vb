@@ -12,5 +12,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         AllowEnter = 32
         ' the whole row of the new current cell is selected (named by 021's structure window)
         SelectEntireRow = 64
+        ' the move comes from a single click, or from the Tab key (named by 021's structure panel)
+        SingleClick = 128
+        TabSelect = 256
     End Enum
 End Namespace

@@ -55,6 +55,8 @@ Namespace Controlli
         Senza_separatore_decimale = 23
         ' named by part 021 (a box of the tax-bonus panels)
         Scientifico = 24
+        ' named by part 021 (the Cip box of the structure panel): a whole number, as Intero
+        IntegerCustom = Intero
     End Enum
 
 End Namespace

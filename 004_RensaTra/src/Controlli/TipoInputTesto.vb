@@ -66,6 +66,8 @@ Namespace Controlli
         Misura = NUMERICO_DECIMALI
         Numero_positivo_decimale = NUMERICO_DECIMALI
         FormattatoRealtime = NUMERICO_DECIMALI
+        ' named by part 021 (the Cip box of the structure panel): any text, as Qualsiasi
+        QualsiasiInputTesto = Qualsiasi
     End Enum
 
 End Namespace

@@ -36,5 +36,19 @@ Partial Public Class Comune
         Return 0
     End Function
 
+    ''' <summary>The summer maximum temperature (2013 data) of the municipality in nomeDB, 0 when it lacks it.</summary>
+    Public Shared Function getTmax(ByVal nomeComune As String, ByVal nomeDB As String) As Double
+        Dim c As New Comune
+        If c.RetrieveFromDbSqlCE(nomeComune, nomeDB) Then Return c.TMax_Estiva_2013
+        Return 0
+    End Function
+
+    ''' <summary>The climate-zone index of the municipality in nomeDB, as ZonaClimatica_INDICE (0 when it lacks it).</summary>
+    Public Shared Function getZonaClimatica(ByVal nomeComune As String, ByVal nomeDB As String) As Integer
+        Dim c As New Comune
+        If c.RetrieveFromDbSqlCE(nomeComune, nomeDB) Then Return c.ZonaClimatica_INDICE
+        Return 0
+    End Function
+
 End Class
 End Namespace

@@ -1089,7 +1089,7 @@ Namespace Elementi
         ''' <param name="Id">Id del materiale dalegger</param>
         ''' <param name="NonLeggereSpessore">Se true non legge lo spessore</param>
         ''' <remarks></remarks>
-        Public Sub RetrieveFromId(ByVal nomedb As String, ByVal Id As Integer, ByVal NonLeggereSpessore As Boolean)
+        Public Sub RetrieveFromId(ByVal nomedb As String, ByVal Id As Integer, Optional ByVal NonLeggereSpessore As Boolean = False)
             ' Opens and closes its own connection. Errors are ignored, and a material that is not
             ' found comes back with Id 0.
             On Error Resume Next
