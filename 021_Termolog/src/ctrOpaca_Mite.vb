@@ -38,8 +38,8 @@ Public Class ctrOpaca_Mite
 
             ' Each item shows the category name and keeps the category as its Id, which
             ' CategoriaMiTESelezionata reads back.
-            For Each categoriaMite In prog.CategorieDecretoMiTE.CategoriePerIntervento()
-                cmbMite.Items.Add(New Strumenti.clElementoCombo(categoriaMite.Nome, categoriaMite.Categoria))
+            For Each categoriaMite In prog.CategorieDecretoMiTE.CategoriePerIntervento(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
+                cmbMite.Items.Add(New Strumenti.clElementoCombo(categoriaMite.Nome, categoriaMite.Categoria, String.Empty))
             Next
             cmbMite.EndUpdate()
 
@@ -86,7 +86,7 @@ Public Class ctrOpaca_Mite
     Private Sub cmbMite_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbMite.SelectedIndexChanged
 
         On Error Resume Next
-        Dim categoriaMiTE As BonusFiscali.clCategoriaMiTE
+        Dim categoriaMiTE As Archivi.BonusFiscali.clCategoriaMiTE
 
         ' Reset first so that no stale maximum stays shown when the selection is cleared or the
         ' category is not found.
@@ -124,7 +124,7 @@ Public Class ctrOpaca_Mite
 
             Else
 
-                Return CType(CType(cmbMite.SelectedItem, TERMOLOG.Strumenti.clElementoCombo).Id, BonusFiscali.MiTE.E_CATEGORIA_MITE)
+                Return CType(CType(cmbMite.SelectedItem, TERMOLOG.Strumenti.clElementoCombo).Id, Archivi.BonusFiscali.MiTE.E_CATEGORIA_MITE)
 
             End If
 

@@ -556,11 +556,11 @@ Partial Public Class frm_ProgettaNew
         ' calculator's own default.
         Select Case pStruttura.SfasamentoColore
             Case 0
-                sfasamento.Colore = Sfasamento_Calcolo.E_COLORE.chiaro
+                sfasamento.Colore = Sfasamento_Calcolo.E_COLORE.E_CHIARO
             Case 1
-                sfasamento.Colore = Sfasamento_Calcolo.E_COLORE.medio
+                sfasamento.Colore = Sfasamento_Calcolo.E_COLORE.E_MEDIO
             Case 2
-                sfasamento.Colore = Sfasamento_Calcolo.E_COLORE.scuro
+                sfasamento.Colore = Sfasamento_Calcolo.E_COLORE.E_SCURO
         End Select
         ' Solar irradiation is applied only when an exposure is set; "-" means none.
         sfasamento.CalcolaIrraggiamento = pStruttura.Esposizione_Stringa <> "-"

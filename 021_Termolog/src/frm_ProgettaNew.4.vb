@@ -128,7 +128,7 @@ Partial Public Class frm_ProgettaNew
 
         Me.Interfaccia_CreaDocumentiAssociati()
 
-        Me.CtrDocs1.Mostra(Me.IDStruttura, Me.nomeDb, Documenti.E_ELEMENTO.Struttura)
+        Me.CtrDocs1.Mostra(Me.IDStruttura, Me.nomeDb, Documenti.E_ELEMENTO.E_OPACHE)
 
 
       Case Else ' devi fare qualcosa solo in un TabPage
@@ -638,7 +638,7 @@ Partial Public Class frm_ProgettaNew
         ' The shared connection is open only around the acoustic read.
         AccessoDataBase.AccessoDB.ApriConnessioneShared(Me.nomeDb, True)
         pStruttura.DatiAcustici = New Archivi.Elementi.BaseAcustica
-        pStruttura.DatiAcustici.RetrieveFromDB(AccessoDataBase.AccessoDB.ConnShared, IIf(Me.IsSolaio, BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.Parete), Me.IDStruttura)
+        pStruttura.DatiAcustici.RetrieveFromDB(AccessoDataBase.AccessoDB.ConnShared, IIf(Me.IsSolaio, BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.OPACA), Me.IDStruttura)
         AccessoDataBase.AccessoDB.ChiudiDBShared()
 
         Me.ctrOpaca_Acustica1.CalcolaAcustica = True

@@ -52,13 +52,13 @@ Partial Public Class frm_ProgettaNew
         ' before the limit check below.
         Call Calcolo_Calcola(False)
 
-        If Programma.VersioneDEMO = True Then
+        If Strumenti.Programma.VersioneDEMO = True Then
         Else
             ' If the label is not numeric, the check is skipped. Outside the demo, a U above 10
             ' blocks the save.
             If IsNumeric(lblU.Text) = True Then
                 If CDbl(lblU.Text) > 10 Then
-                    MsgBox(Resources.La_trasmittanza_dell_elemento_0 & vbCr & Resources._Verifica_la_correttezza_dei_v, MsgBoxStyle.Exclamation, Resources.Attenzione)
+                    MsgBox(My.Resources.La_trasmittanza_dell_elemento_0 & vbCr & My.Resources._Verifica_la_correttezza_dei_v, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                     Exit Function
                 End If
             End If
@@ -91,7 +91,7 @@ Partial Public Class frm_ProgettaNew
                 ' its own name is allowed. The shared connection is closed here because this exit
                 ' skips the rest of the method.
                 If memoFid = True OrElse (memoFid = False AndAlso IdEsiste <> IDStruttura) Then
-                    MsgBox(Resources.Esiste_già_una_struttura_con_q, MsgBoxStyle.Exclamation)
+                    MsgBox(My.Resources.Esiste_già_una_struttura_con_q, MsgBoxStyle.Exclamation)
                     AccessoDataBase.AccessoDB.ChiudiDBShared()
                     Me.Cursor = Cursors.Default
                     Exit Function
@@ -100,13 +100,13 @@ Partial Public Class frm_ProgettaNew
             If IDStruttura <> 0 Then
                 pStruttura.RetrieveFromId(nomeDb, IDStruttura, True, Nothing)
             Else
-                pStruttura.GUID = Guid.NewGuid().ToString()
+                pStruttura.GUID = System.Guid.NewGuid().ToString()
             End If
             ' A copy always gets a fresh GUID so it does not share identity with its source. The
             ' default Codice at the next line is then built from this new GUID, e.g. "opac_"
             ' followed by the GUID.
             If pCopia = True Then
-                pStruttura.GUID = Guid.NewGuid().ToString()
+                pStruttura.GUID = System.Guid.NewGuid().ToString()
             End If
             If pStruttura.Codice = "" Then pStruttura.Codice = "opac_" & pStruttura.GUID
             pStruttura.Autore = Abilitazione.CodiceCliente
@@ -205,17 +205,17 @@ Partial Public Class frm_ProgettaNew
                     ' Every new structure gets an acoustic row, even without the acoustic control.
                     ' In that case a default BaseAcustica is written, typed as Solaio or Parete.
                     Dim opa As New BaseAcustica
-                    opa.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, CType(IIf(IsSolaio(), BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.Parete), BaseAcustica.ETIPO), IDStruttura)
+                    opa.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, CType(IIf(IsSolaio(), BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.OPACA), BaseAcustica.ETIPO), IDStruttura)
                 Else
                     Acustica_Calcola()
                     ctrOpaca_Acustica1.Registra()
 
-                    ctrOpaca_Acustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, CType(IIf(IsSolaio(), BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.Parete), BaseAcustica.ETIPO), IDStruttura)
+                    ctrOpaca_Acustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, CType(IIf(IsSolaio(), BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.OPACA), BaseAcustica.ETIPO), IDStruttura)
 
                 End If
             Else
                 If ctrOpaca_Acustica1 IsNot Nothing AndAlso ctrOpaca_Acustica1.CalcolaAcustica = True Then
-                    ctrOpaca_Acustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, CType(IIf(IsSolaio(), BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.Parete), BaseAcustica.ETIPO), IDStruttura)
+                    ctrOpaca_Acustica1.DatiAcustici.writeOnDB(AccessoDataBase.AccessoDB.ConnShared, CType(IIf(IsSolaio(), BaseAcustica.ETIPO.Solaio, BaseAcustica.ETIPO.OPACA), BaseAcustica.ETIPO), IDStruttura)
                 Else
 
                 End If
@@ -272,7 +272,7 @@ Partial Public Class frm_ProgettaNew
             Me.HoRegistrato_Cancellato_Qualcosa = True
             If CtrDocs1 IsNot Nothing Then
                 CtrDocs1.NomeDB = nomeDb
-                CtrDocs1.Elemento = E_ELEMENTO.Strutture
+                CtrDocs1.Elemento = E_ELEMENTO.E_OPACHE
                 CtrDocs1.IdElemento = IDStruttura
                 CtrDocs1.Registra()
             End If
@@ -342,8 +342,8 @@ Partial Public Class frm_ProgettaNew
         End If
         Dim nome As String
         Dim modifica As Boolean
-        If Programma.VersioneDEMO = True Then
-            Programma.MessaggioDEMO("")
+        If Strumenti.Programma.VersioneDEMO = True Then
+            Strumenti.Programma.MessaggioDEMO("")
         Else
             nome = ""
             Dim verso As String
@@ -421,10 +421,10 @@ Partial Public Class frm_ProgettaNew
         On Error Resume Next
         Dim nomeNuovoFile As String = String.Empty
         If IDStruttura = 0 Then
-            MsgBox(Resources.Prima_di_stampare_è_necessario0, MsgBoxStyle.Information, Resources.Attenzione)
+            MsgBox(My.Resources.Prima_di_stampare_è_necessario0, MsgBoxStyle.Information, My.Resources.Attenzione)
         Else
-            If Programma.VersioneDEMO = True Then
-                MsgBox(Resources.Nella_versione_dimostrativa_qu, MsgBoxStyle.Information, Resources.VERSIONE_DEMO)
+            If Strumenti.Programma.VersioneDEMO = True Then
+                MsgBox(My.Resources.Nella_versione_dimostrativa_qu, MsgBoxStyle.Information, My.Resources.VERSIONE_DEMO)
             Else
                 ' The report reads the stored record by IDStruttura, so the structure is saved
                 ' first. A failed save stops the print.
@@ -491,8 +491,8 @@ Partial Public Class frm_ProgettaNew
         ctrOpaca_Risultati1.Location = New Point(CtrImmagine1.Left, CtrImmagine1.Top + CtrImmagine1.Height + 10)
         ctrOpaca_Risultati1.BringToFront()
 
-        ButtonItem3.Visible = Programma.isLogicalInterno(False)
-        ButtonItem4.Visible = Programma.isLogicalInterno(False)
+        ButtonItem3.Visible = Strumenti.Programma.isLogicalInterno(False)
+        ButtonItem4.Visible = Strumenti.Programma.isLogicalInterno(False)
 
         TabControlAdvMain.SizeMode = Syncfusion.Windows.Forms.Tools.TabSizeMode.FillToRight
         TabControlAdvMain.ShowSuperToolTips = True
@@ -537,15 +537,15 @@ Partial Public Class frm_ProgettaNew
 
         btnNuovo.AutoExpandOnClick = False
 
-        InitButton(btnNuovo, Resources.Nuova_struttura, My.Resources.Resources.nuovo_24, Resources.Inizia_una_nuova_struttura)
-        InitButton(btnCTI, "UNI TR 11552", My.Resources.Resources.nuovo_24, Resources.Crea_una_struttura_dall_Abaco_)
+        InitButton(btnNuovo, My.Resources.Nuova_struttura, My.Resources.Resources.nuovo_24, My.Resources.Inizia_una_nuova_struttura)
+        InitButton(btnCTI, "UNI TR 11552", My.Resources.Resources.nuovo_24, My.Resources.Crea_una_struttura_dall_Abaco_)
 
-        InitButton(btnSalva, Resources.Salva, My.Resources.Resources.salva, Resources.Salva_la_struttura)
-        InitButton(btnDuplica, Resources.Duplica, My.Resources.Resources.duplica_24, Resources.Duplica_la_struttura)
-        InitButton(btnCondividi, Resources.Condividi, My.Resources.Resources.salva_condividi24, Resources.Condividi_la_struttura_nella_c)
-        InitButton(btnVERIFICA, Resources.Verifica, My.Resources.Resources.glaser_24, Resources.Mostra_la_verifica_termoigrome)
-        InitButton(btnRELAZIONE, Resources.Relazione_di_calcolo, My.Resources.Resources.stampa_relazione, Resources.Produci_una_relazione_di_calco)
-        InitButton(btnDocumenti, Resources.Documenti, My.Resources.Resources.dati_24, "Mostra/nasconde i documenti associati alla struttura")
+        InitButton(btnSalva, My.Resources.Salva, Archivi.My.Resources.salva, My.Resources.Salva_la_struttura)
+        InitButton(btnDuplica, My.Resources.Duplica, My.Resources.Resources.duplica_24, My.Resources.Duplica_la_struttura)
+        InitButton(btnCondividi, My.Resources.Condividi, My.Resources.Resources.salva_condividi24, My.Resources.Condividi_la_struttura_nella_c)
+        InitButton(btnVERIFICA, My.Resources.Verifica, My.Resources.Resources.glaser_24, My.Resources.Mostra_la_verifica_termoigrome)
+        InitButton(btnRELAZIONE, My.Resources.Relazione_di_calcolo, My.Resources.Resources.stampa_relazione, My.Resources.Produci_una_relazione_di_calco)
+        InitButton(btnDocumenti, My.Resources.Documenti, My.Resources.Resources.dati_24, "Mostra/nasconde i documenti associati alla struttura")
 
         btnRelazione2D.Image = My.Resources.Resources.stampa_relazione
         btnRelazione3D.Image = My.Resources.Resources.stampa_relazione

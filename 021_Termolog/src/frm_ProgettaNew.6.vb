@@ -363,7 +363,7 @@ Partial Public Class frm_ProgettaNew
         ' A structure used in this project's dispersions is also removed from the dispersion
         ' table. This step never runs on the general archive.
         If Not LavoroSuArchivioGenerale And StrutturaUtilizzataNelleDispersioni Then
-            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.clStrutturaOpaca, IDStruttura)
+            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, IDStruttura)
         End If
 
         Return True
@@ -660,7 +660,7 @@ Controlla:
 
             Acustica_Calcola()
             ' Lets pending UI messages run so the acoustic panel repaints after recalculating.
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
 
         Else
 
@@ -693,7 +693,7 @@ Controlla:
 
         CtrDocs1 = New ctrDocs
         CtrDocs1.BackColor = System.Drawing.Color.White
-        CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.Opaca
+        CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.E_OPACHE
         CtrDocs1.IdElemento = 0
         CtrDocs1.Name = "CtrDocs1"
         CtrDocs1.NomeDB = Nothing

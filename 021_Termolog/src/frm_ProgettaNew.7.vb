@@ -98,7 +98,7 @@ Partial Public Class frm_ProgettaNew
             pDisegnoOpaca.ScalaAgg = 1
             pDisegnoOpaca.Distanziatore = Struttura_isVetro(False)
             pDisegnoOpaca.RettangoloSuStratoNumero = 0
-            Dim bmp0 As New Bitmap(CtrImmagine1.Width, CtrImmagine1.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
+            Dim bmp0 As New Bitmap(CtrImmagine1.Width, CtrImmagine1.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Dim g0 As Graphics = Graphics.FromImage(bmp0)
             g0.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 

@@ -25,7 +25,7 @@ Partial Public Class frm_ProgettaNew
   Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
   Friend WithEvents ButtonItem4 As DevComponents.DotNetBar.ButtonItem
   Friend WithEvents TabPageAdvCAM As Syncfusion.Windows.Forms.Tools.TabPageAdv
-  Friend WithEvents CtrImmagine1 As ctrImmagine
+  Friend WithEvents CtrImmagine1 As TERMOLOG.Archivi.ctrImmagine
   Friend WithEvents Line1 As DevComponents.DotNetBar.Controls.Line
   Friend WithEvents Line3 As DevComponents.DotNetBar.Controls.Line
   Friend WithEvents Line4 As DevComponents.DotNetBar.Controls.Line
