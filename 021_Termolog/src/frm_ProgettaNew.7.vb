@@ -83,9 +83,9 @@ Partial Public Class frm_ProgettaNew
                 ' Only "verticale" maps to ORIZZONTALE. Every other value, including an empty one,
                 ' gives VERTICALE.
                 Case "verticale"
-                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.ORIZZONTALE
+                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
                 Case Else
-                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.VERTICALE
+                    pDisegnoOpaca.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
             End Select
             pDisegnoOpaca.Materiali = pStruttura.Materiali
             pDisegnoOpaca.DrawFreccia = False
@@ -98,7 +98,7 @@ Partial Public Class frm_ProgettaNew
             pDisegnoOpaca.ScalaAgg = 1
             pDisegnoOpaca.Distanziatore = Struttura_isVetro(False)
             pDisegnoOpaca.RettangoloSuStratoNumero = 0
-            Dim bmp0 As New Bitmap(CtrImmagine1.Width, CtrImmagine1.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
+            Dim bmp0 As New Bitmap(CtrImmagine1.Width, CtrImmagine1.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Dim g0 As Graphics = Graphics.FromImage(bmp0)
             g0.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 

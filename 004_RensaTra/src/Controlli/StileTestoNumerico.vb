@@ -57,6 +57,8 @@ Namespace Controlli
         Scientifico = 24
         ' named by part 021 (the cost boxes of the tax-bonus works)
         [Double] = 25
+        ' named by part 021 (the Cip box of the structure panel): a whole number, as Intero
+        IntegerCustom = Intero
     End Enum
 
 End Namespace

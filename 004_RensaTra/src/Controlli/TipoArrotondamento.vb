@@ -65,6 +65,8 @@ Namespace Controlli
         ' named by part 021 (the boxes of the solar-film and relamping works); no rounding of their own
         ArrotondamentoNumeroDecimali = 29
         AltoPrecisione = 30
+        ' named by part 021 (the Cip box of the structure panel)
+        SemplicePari = 31
     End Enum
 
 End Namespace
