@@ -171,7 +171,7 @@ Partial Public Class frmView
 
     Private Sub btnImporta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImporta_TERMOLOG.Click
         On Error Resume Next
-        Call Archivi.ImportaDaArchiviMDB()
+        Call Archivi.Globale.ImportaDaArchiviMDB()
         ' The list is reloaded after import so new entries appear.
         MostraElementiArchivio(-1)
     End Sub
@@ -378,21 +378,21 @@ Partial Public Class frmView
         btnCloud_ViewCreatiDaMe.Checked = True
         btnCloud_ViewCreatiPerMe.Checked = False
         btnCloud_ViewTutti.Checked = False
-        CtrCloud1.View(ctrCloud.E_VIEWMODE.CLOUD_CREATI_DA_ME)
+        CtrCloud1.View(ctrCloud.E_VIEWMODE.E_CREATI_DA_ME)
     End Sub
 
     Private Sub btnCloud_ViewCreatiPerMe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloud_ViewCreatiPerMe.Click
         btnCloud_ViewCreatiDaMe.Checked = False
         btnCloud_ViewCreatiPerMe.Checked = True
         btnCloud_ViewTutti.Checked = False
-        CtrCloud1.View(ctrCloud.E_VIEWMODE.CLOUD_CREATI_PER_ME)
+        CtrCloud1.View(ctrCloud.E_VIEWMODE.E_CREATI_PER_ME)
     End Sub
 
     Private Sub btnCloud_ViewTutti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloud_ViewTutti.Click
         btnCloud_ViewCreatiDaMe.Checked = False
         btnCloud_ViewCreatiPerMe.Checked = False
         btnCloud_ViewTutti.Checked = True
-        CtrCloud1.View(ctrCloud.E_VIEWMODE.CLOUD_TUTTI)
+        CtrCloud1.View(ctrCloud.E_VIEWMODE.E_TUTTI)
     End Sub
 
     Private Sub RibbonControl1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RibbonControl1.DragDrop

@@ -421,7 +421,7 @@ Partial Public Class frmView
                     ' two, SetIDComposta(id, idO2) and then SetIDComposta(id, idO2, False),
                     ' because daAggiornareID only becomes True after the first opaca.
                     If idNuovo > 0 Then
-                        Precalcolata.SetIDComposta(nomeDB, id, idNuovo)
+                        Precalcolata.SetIDComposta(nomeDB, id, idNuovo, True)
                     End If
                     If idNuovo > 0 And daAggiornareID Then
                         Precalcolata.SetIDComposta(nomeDB, id, idNuovo, False)

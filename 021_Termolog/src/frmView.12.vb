@@ -79,9 +79,9 @@ Partial Public Class frmView
         Dim K1 As String = ""
         Dim ret As String = ""
         Dim Modificato As Boolean
-        Dim Opaca As Elementi.Opaca
+        Dim Opaca As Archivi.Elementi.Opaca
 
-        Opaca = New Elementi.Opaca(progettoCorrente, FolderTemp)
+        Opaca = New Archivi.Elementi.Opaca(progettoCorrente, FolderTemp)
         Dim reader As XmlTextReader = New XmlTextReader(New StringReader(Elemento.Elemento))
         ' Moves the reader onto the first node before ReadXml consumes the element.
         reader.Read()
@@ -141,8 +141,8 @@ Partial Public Class frmView
         Elementi.ReadXml(reader)
         For I = 0 To Elementi.Count - 1
             Select Case Elementi(I).Elemento
-                Case Cloud.ElementoCloud.E_ELEMENTO.EllementoPT
-                    Dim PT As New Elementi.PonteTermico
+                Case Cloud.ElementoCloud.E_ELEMENTO.PonteTermico
+                    Dim PT As New Archivi.Elementi.PonteTermico
                     reader = New XmlTextReader(New StringReader(Elementi(I).XML))
                     reader.Read()
                     PT.ReadXml(reader)
@@ -181,8 +181,8 @@ Partial Public Class frmView
                 ' idPonte holds the id from the last bridge entry handled before this one. A
                 ' bridge must therefore come before its structures in the list, and without one
                 ' idPonte is still 0.
-                Case Cloud.ElementoCloud.E_ELEMENTO.StrutturaOpacaAll
-                    Dim Struttura As New Elementi.Opaca(progettoCorrente, "")
+                Case Cloud.ElementoCloud.E_ELEMENTO.Opaca
+                    Dim Struttura As New Archivi.Elementi.Opaca(progettoCorrente, "")
                     reader = New XmlTextReader(New StringReader(Elementi(I).XML))
                     reader.Read()
                     Struttura.ReadXml(reader)
@@ -224,9 +224,9 @@ Partial Public Class frmView
         Dim K1 As String = ""
         Dim ret As String = ""
         Dim Modificato As Boolean
-        Dim Gen As Elementi.Generatore
+        Dim Gen As Archivi.Elementi.Generatore
 
-        Gen = New Elementi.Generatore
+        Gen = New Archivi.Elementi.Generatore
         Dim reader As XmlTextReader = New XmlTextReader(New StringReader(Elemento.Elemento))
         reader.Read()
         Gen.ReadXml(reader)

@@ -38,14 +38,14 @@ Partial Public Class frmView
         Dim Ordine As clCollezioneOpache.E_ORDINAOPACHE
         ' An index outside 0 to 7 leaves Ordine at its default value.
         Select Case cmbOrdina_SelectedIndex()
-            Case 0 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.NOME
-            Case 1 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.AREA
-            Case 2 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.TRASMITTANZA
-            Case 3 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.MASSAVOLVIMETRICA
-            Case 4 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.SPESSORE
-            Case 5 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.DATAMODIFICA
-            Case 6 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.FATTORESOLARE
-            Case 7 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.CAPACITATERMICA
+            Case 0 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_asc
+            Case 1 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_asc
+            Case 2 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.id_asc
+            Case 3 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.data_asc
+            Case 4 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_desc
+            Case 5 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_desc
+            Case 6 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.id_desc
+            Case 7 : Ordine = clCollezioneOpache.E_ORDINAOPACHE.data_desc
         End Select
         Dim lvi As ListViewItem
 
@@ -129,20 +129,20 @@ Partial Public Class frmView
         ImageList1.ImageSize = New Size(66, 66)
         ' Each image index is its position in this add order. The Select below uses these indices,
         ' so reordering here changes the icon each category shows.
-        ImageList1.Images.Add(My.Resources.teleriscaldamento)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.teleriscaldamento)
         ImageList1.Images.Add(My.Resources.biomasse)
         ImageList1.Images.Add(My.Resources.butano)
         ImageList1.Images.Add(My.Resources.energia_elettica)
         ImageList1.Images.Add(My.Resources.etano)
-        ImageList1.Images.Add(My.Resources.gas_naturale)
-        ImageList1.Images.Add(My.Resources.gasolio)
-        ImageList1.Images.Add(My.Resources.gpl)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.gas_naturale)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.gasolio)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.gpl)
         ImageList1.Images.Add(My.Resources.propano)
-        ImageList1.Images.Add(My.Resources.olio_combustibile)
-        ImageList1.Images.Add(My.Resources.teleraffrescamento)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.olio_combustibile)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.teleraffrescamento)
         ImageList1.Images.Add(My.Resources.rifiutisolidiurbani)
         ImageList1.Images.Add(My.Resources.biomasseliquidegassose)
-        ImageList1.Images.Add(My.Resources.carbone)
+        ImageList1.Images.Add(Archivi.My.Resources.Resources.carbone)
 
         'creo i gruppi di elementi
         ListView1.Groups.Clear()
@@ -161,7 +161,7 @@ Partial Public Class frmView
 
         ListView1.Items.Clear()
         Dim collComb As New clCollezioneCombustibili
-        collComb.CaricaCombustibiliDaDB(Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.MANUTENZIONE, txtCercaGenerale.Text)
+        collComb.CaricaCombustibiliDaDB(Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.TUTTI, txtCercaGenerale.Text)
         Dim lvi As ListViewItem
         Dim Scorri As Integer
         For Scorri = 0 To collComb.Count - 1
@@ -197,17 +197,17 @@ Partial Public Class frmView
             If UsatoDa <> "" Then UsatoDa = UsatoDa.Substring(0, UsatoDa.Length - 1) Else UsatoDa = "-"
             ' Categories not listed here keep the default ImageIndex of -1 and show no icon.
             Select Case collComb(Scorri).Categoria
-                Case clCombustibile.E_CATEGORIA.BIOMASSE : lvi.ImageIndex = 1
+                Case clCombustibile.E_CATEGORIA.Biomassa_solida : lvi.ImageIndex = 1
                 Case clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA : lvi.ImageIndex = 3
-                Case clCombustibile.E_CATEGORIA.GAS_BUTANO : lvi.ImageIndex = 5
-                Case clCombustibile.E_CATEGORIA.GAS_ETANO : lvi.ImageIndex = 6
-                Case clCombustibile.E_CATEGORIA.GAS_NATURALE : lvi.ImageIndex = 7
-                Case clCombustibile.E_CATEGORIA.GAS_PROPANO : lvi.ImageIndex = 9
-                Case clCombustibile.E_CATEGORIA.GASOLIO : lvi.ImageIndex = 0
-                Case clCombustibile.E_CATEGORIA.GPL : lvi.ImageIndex = 13
-                Case clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE : lvi.ImageIndex = 12
-                Case clCombustibile.E_CATEGORIA.TELERISC_ELETTR : lvi.ImageIndex = 11
-                Case clCombustibile.E_CATEGORIA.TELERISCALDAMENTO : lvi.ImageIndex = 10
+                Case clCombustibile.E_CATEGORIA.Gas_naturale : lvi.ImageIndex = 5
+                Case clCombustibile.E_CATEGORIA.Gasolio : lvi.ImageIndex = 6
+                Case clCombustibile.E_CATEGORIA.GPL : lvi.ImageIndex = 7
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile : lvi.ImageIndex = 9
+                Case clCombustibile.E_CATEGORIA.Teleriscaldamento : lvi.ImageIndex = 0
+                Case clCombustibile.E_CATEGORIA.Carbone : lvi.ImageIndex = 13
+                Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa : lvi.ImageIndex = 12
+                Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani : lvi.ImageIndex = 11
+                Case clCombustibile.E_CATEGORIA.Teleraffrescamento : lvi.ImageIndex = 10
             End Select
             lvi.Name = My.Resources.combustibile0 & collComb(Scorri).Id.ToString
             lvi.SubItems.Add(UsatoDa)

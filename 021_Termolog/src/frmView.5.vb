@@ -99,25 +99,25 @@ Partial Public Class frmView
         ' zero value of its enum.
         Select Case pCosa
             Case ETIPOSTRUTTURA.OPACA_COPERTURA
-                cosa = clCollezioneOpache.ETIPOSTRUTTURA.Solaio
+                cosa = clCollezioneOpache.ETIPOSTRUTTURA.COPERTURA
 
             Case ETIPOSTRUTTURA.OPACA_PARETE
                 cosa = clCollezioneOpache.ETIPOSTRUTTURA.Parete
 
             Case ETIPOSTRUTTURA.OPACA_PAVIMENTO
-                cosa = clCollezioneOpache.ETIPOSTRUTTURA.TerrenoPavimento
+                cosa = clCollezioneOpache.ETIPOSTRUTTURA.PAVIMENTO
 
             Case ETIPOSTRUTTURA.OPACA_SOFFITTO
-                cosa = clCollezioneOpache.ETIPOSTRUTTURA.Controsoffitto
+                cosa = clCollezioneOpache.ETIPOSTRUTTURA.SOFFITTO
 
             Case ETIPOSTRUTTURA.OPACA_PORTA
                 cosa = clCollezioneOpache.ETIPOSTRUTTURA.Porta
 
             Case ETIPOSTRUTTURA.OPACA_CASSONETTO
-                cosa = clCollezioneOpache.ETIPOSTRUTTURA.Cassonetto
+                cosa = clCollezioneOpache.ETIPOSTRUTTURA.OGGETTO
 
             Case ETIPOSTRUTTURA.VETRI
-                cosa = clCollezioneOpache.ETIPOSTRUTTURA.Vetri
+                cosa = clCollezioneOpache.ETIPOSTRUTTURA.VETRO
 
             Case ETIPOSTRUTTURA.FINESTRA
 
@@ -131,28 +131,28 @@ Partial Public Class frmView
         ' any other index leaves cosaOrdine at its zero default.
         Select Case cmbOrdina_SelectedIndex()
             Case 0
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Nome
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_asc
 
             Case 1
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Note
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_asc
 
             Case 2
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Spessore
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.id_asc
 
             Case 3
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.data_asc
 
             Case 4
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Tipo
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_desc
 
             Case 5
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Data
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_desc
 
             Case 6
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Progetto
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.id_desc
 
             Case 7
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Id
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.data_desc
 
         End Select
 
@@ -376,28 +376,28 @@ Partial Public Class frmView
 
         Select Case cmbOrdina_SelectedIndex()
             Case 0
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Nome
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_asc
 
             Case 1
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Note
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_asc
 
             Case 2
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Spessore
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.id_asc
 
             Case 3
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.data_asc
 
             Case 4
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Tipo
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_desc
 
             Case 5
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Data
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_desc
 
             Case 6
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Progetto
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.id_desc
 
             Case 7
-                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.Id
+                cosaOrdine = clCollezioneOpache.E_ORDINAOPACHE.data_desc
 
         End Select
 

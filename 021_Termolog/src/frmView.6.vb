@@ -11,6 +11,11 @@ Partial Public Class frmView
 
 #Region "Gestione"
 
+    ''' <summary>The column titles in the interface language; the program speaks only Italian, so the text comes back as it is.</summary>
+    Private Shared Function T(testo As String) As String
+        Return testo
+    End Function
+
 #Region "Ponti"
 
     ''' <summary>
@@ -40,18 +45,18 @@ Partial Public Class frmView
         ListView1.Columns(5).Width = 0
         ListView1.Columns(6).Width = 0
 
-        ' cmbOrdina.Tag holds the sort key that RetrieveFromDB gets. An index outside 0 to 7
+        ' btnFiltro.Tag holds the sort key that RetrieveFromDB gets. An index outside 0 to 7
         ' leaves the previous Tag in place.
         Select Case cmbOrdina_SelectedIndex()
 
-            Case 0 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.NUMERO
-            Case 1 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.TEXTUREFILE
-            Case 2 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.CODICE
-            Case 3 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.POSO
-            Case 4 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.TEXTUREFILE
-            Case 5 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.NUMERO
-            Case 6 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.DATACREAZIONE
-            Case 7 : cmbOrdina.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.DATAMODIFICA
+            Case 0 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.Descrizione_asc
+            Case 1 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.Trasmittanza_asc
+            Case 2 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.id_asc
+            Case 3 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.data_asc
+            Case 4 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.Descrizione_desc
+            Case 5 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.Trasmittanza_desc
+            Case 6 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.id_desc
+            Case 7 : btnFiltro.Tag = clCollezionePontiTermici.E_ORDINA_PONTI.data_desc
 
 
         End Select
@@ -61,7 +66,7 @@ Partial Public Class frmView
 
         Dim oPonti As New clCollezionePontiTermici
 
-        Call oPonti.RetrieveFromDB(nomeDB, cmbOrdina.Tag, CStr(txtCercaGenerale.Text))
+        Call oPonti.RetrieveFromDB(nomeDB, btnFiltro.Tag, CStr(txtCercaGenerale.Text))
 
 
         Dim itmX As ListViewItem
@@ -225,21 +230,21 @@ Partial Public Class frmView
 
 
         Select Case cmbOrdina_SelectedIndex()
-            Case 0 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.codice
-            Case 1 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.Ua
-            Case 2 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.Lambda
-            Case 3 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.Ro
-            Case 4 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.Nome
-            Case 5 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.Descrizione
-            Case 6 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.numero
-            Case 7 : cmbOrdina.Tag = clCollezioneOpache.E_ORDINAOPACHE.datacreazione
+            Case 0 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_asc
+            Case 1 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_asc
+            Case 2 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.id_asc
+            Case 3 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.data_asc
+            Case 4 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.Descrizione_desc
+            Case 5 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.Trasmittanza_desc
+            Case 6 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.id_desc
+            Case 7 : btnFiltro.Tag = clCollezioneOpache.E_ORDINAOPACHE.data_desc
         End Select
 
 
         Dim nd As Node
 
         Dim collezioneNorme As New clCollezioneMateriali()
-        Call collezioneNorme.RetrieveFromDBFast(nomeDB, norma, bDaAggiungere, btnPreferito.Checked, cmbOrdina.Tag, ControlloStringaDaRegistrare(Trim(txtCercaGenerale.Text)))
+        Call collezioneNorme.RetrieveFromDBFast(nomeDB, ControlloStringaDaRegistrare(Trim(txtCercaGenerale.Text)), btnPreferito.Checked, False, btnFiltro.Tag, norma)
 
         Dim itmXX As ListViewItem = Nothing
         For k As Integer = 0 To collezioneNorme.Count - 1

@@ -108,7 +108,7 @@ Partial Public Class frmView
             Case Me.TabPONTI.Name
                 If FEM = True Then
                     ' Stops before launching anything if the FEM bridge module is not enabled.
-                    If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.E_PONTI_TERMICI_FEM, True) = False Then Exit Sub
+                    If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PontiFEM, True) = False Then Exit Sub
                     Dim PS As New ProcessStartInfo
                     PS.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciFEM.exe")
                     ' With the main archive database the tool gets only the "*.pntx" pattern.
@@ -136,11 +136,11 @@ Partial Public Class frmView
                     If PermettiSceltaPonti = True Then
                         ' Only this path checks the thermal-bridge module and sets the calculation
                         ' mode. The plain path below does neither.
-                        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.E_PONTI_TERMICI, True) = False Then Exit Sub
+                        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Ponti, True) = False Then Exit Sub
                         Dim FrmP As New frm_Ponte2(progettoCorrente, 0, nomeDB.ToLower = Programma.Nome_db.ToLower, False, folderTemp, False)
                         ' Suisse selects the EN_ISO_10211SUI variant. Both IIf branches are
                         ' constants, so evaluating both has no side effect.
-                        FrmP.Modulo = IIf(Suisse = True, PonteTermico.TIPO_CALCOLO.EN_ISO_10211SUI, PonteTermico.TIPO_CALCOLO.EN_ISO_10211)
+                        FrmP.Modulo = IIf(Suisse = True, PonteTermico.TIPO_CALCOLO.ABACO_SUISSE_ENERGIE, PonteTermico.TIPO_CALCOLO.ABACO_CESTEC)
                         FrmP.ShowDialog(Me)
                         If FrmP.HoRegistrato_Cancellato_Qualcosa = True Then
                             MostraElementiArchivio(-1)
@@ -239,7 +239,7 @@ Partial Public Class frmView
                         ' In project mode this asks whether the dispersion table uses the
                         ' structure. Walls, roofs, floors, ceilings, doors and shutter boxes all
                         ' query as E_STRUTTURA. In archive mode the value stays False.
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDelemento)
                     End If
                     frmPRO = New frm_Progetta(folderTemp, IDelemento, "", nomeDB, progettoCorrente, Me, Presente_in_Tabella, Dispersioni)
 
@@ -249,7 +249,7 @@ Partial Public Class frmView
                     End If
                 Case Me.TabCOPERTURE.Name
                     If LavoroSuArchivio = False Then
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDelemento)
                     End If
                     frmPRO = New frm_Progetta(folderTemp, IDelemento, "", nomeDB, progettoCorrente, Me, Presente_in_Tabella, Dispersioni)
 
@@ -259,7 +259,7 @@ Partial Public Class frmView
                     End If
                 Case Me.TabPAVIMENTI.Name
                     If LavoroSuArchivio = False Then
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDelemento)
                     End If
                     frmPRO = New frm_Progetta(folderTemp, IDelemento, "", nomeDB, progettoCorrente, Me, Presente_in_Tabella, Dispersioni)
 
@@ -269,7 +269,7 @@ Partial Public Class frmView
                     End If
                 Case Me.TabSoffitti.Name
                     If LavoroSuArchivio = False Then
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDelemento)
                     End If
                     frmPRO = New frm_Progetta(folderTemp, IDelemento, "", nomeDB, progettoCorrente, Me, Presente_in_Tabella, Dispersioni)
 
@@ -279,7 +279,7 @@ Partial Public Class frmView
                     End If
                 Case Me.TabPORTE.Name
                     If LavoroSuArchivio = False Then
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDelemento)
                     End If
                     frmPRO = New frm_Progetta(folderTemp, IDelemento, "", nomeDB, progettoCorrente, Me, Presente_in_Tabella, Dispersioni)
 
@@ -289,7 +289,7 @@ Partial Public Class frmView
                     End If
                 Case Me.TabCASSONETTI.Name
                     If LavoroSuArchivio = False Then
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRUTTURA, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDelemento)
                     End If
                     frmPRO = New frm_Progetta(folderTemp, IDelemento, "", nomeDB, progettoCorrente, Me, Presente_in_Tabella, Dispersioni)
 
@@ -299,8 +299,8 @@ Partial Public Class frmView
                     End If
                 Case Me.TabFINESTRE.Name
                     If LavoroSuArchivio = False Then
-                        ' Windows are looked up as E_VETRATA, unlike the opaque structures above.
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_VETRATA, IDelemento)
+                        ' Windows are looked up as FINESTRA, unlike the opaque structures above.
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, IDelemento)
                     End If
                     ' This receives LavoroSuArchivio, while the new-window path in Nuova passes
                     ' the database-name comparison instead.
@@ -311,25 +311,25 @@ Partial Public Class frmView
                     End If
                 Case Me.TabPONTI.Name
                     If LavoroSuArchivio = False Then
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTE, IDelemento)
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, IDelemento)
                     End If
                     ' The string field is converted for a numeric comparison. Types 0, 1 and 2 all
                     ' open frm_Ponte2 the same way, 3 launches the FEM tool, and any other value
                     ' does nothing.
                     If valori(1) = 0 Then
-                        frmP2 = New frm_Ponte2(progettoCorrente, IDelemento, LavoroSuArchivio, Presente_in_Tabella, folderTemp)
+                        frmP2 = New frm_Ponte2(progettoCorrente, IDelemento, LavoroSuArchivio, Presente_in_Tabella, folderTemp, False)
                         frmP2.ShowDialog(Me)
                         If frmP2.HoRegistrato_Cancellato_Qualcosa = True Then
                             MostraElementiArchivio(IDelemento)
                         End If
                     ElseIf valori(1) = 1 Then
-                        frmP2 = New frm_Ponte2(progettoCorrente, IDelemento, LavoroSuArchivio, Presente_in_Tabella, folderTemp)
+                        frmP2 = New frm_Ponte2(progettoCorrente, IDelemento, LavoroSuArchivio, Presente_in_Tabella, folderTemp, False)
                         frmP2.ShowDialog(Me)
                         If frmP2.HoRegistrato_Cancellato_Qualcosa = True Then
                             MostraElementiArchivio(IDelemento)
                         End If
                     ElseIf valori(1) = 2 Then
-                        frmP2 = New frm_Ponte2(progettoCorrente, IDelemento, LavoroSuArchivio, Presente_in_Tabella, folderTemp)
+                        frmP2 = New frm_Ponte2(progettoCorrente, IDelemento, LavoroSuArchivio, Presente_in_Tabella, folderTemp, False)
                         frmP2.ShowDialog(Me)
                         If frmP2.HoRegistrato_Cancellato_Qualcosa = True Then
                             MostraElementiArchivio(IDelemento)
@@ -357,8 +357,8 @@ Partial Public Class frmView
 
                 Case Me.TabPRECALCOLATE.Name
                     If LavoroSuArchivio = False Then
-                        ' Precalculated layers are looked up as E_STRATIGRAFIA.
-                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_STRATIGRAFIA, IDelemento)
+                        ' Precalculated layers are looked up as STRUTTURA_PRECALCOLATA.
+                        Presente_in_Tabella = DirectCast(Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(Dispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, IDelemento)
                     End If
 
                     Using frmP = New frm_Precalcolate(IDelemento, LavoroSuArchivio, Me, Presente_in_Tabella, Dispersioni)

@@ -190,24 +190,24 @@ Partial Public Class frmView
         Select Case TabControlCOSA.SelectedTab.Name
             Case TabPARETI.Name, TabCOPERTURE.Name, TabPAVIMENTI.Name, TabPORTE.Name,
                  TabCASSONETTI.Name, TabVETRI.Name, TabSoffitti.Name
-                ' Glazing, caissons and all opaque types are checked as E_PARETE. lstStruttureOK
+                ' Glazing, caissons and all opaque types are checked as STRUTTURA_OPACA. lstStruttureOK
                 ' stays False when working on the archive.
-                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.E_PARETE, IDStruttura, False)
+                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDStruttura, False)
                 Dim x As New frm_Progetta(folderTemp, IDStruttura, "", nomeDB, progettoCorrente, Me, lstStruttureOK, ctr, TabControlCOSA.SelectedTab Is TabVETRI, Nothing, "", "")
                 ' The list row is removed only when the element form reports a successful delete.
                 If x.Elimina(Edificio, True) Then ListView1.SelectedItems(0).Remove()
             Case TabFINESTRE.Name
-                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.E_PARETE, IDStruttura, False)
+                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDStruttura, False)
 
                 Dim x As New frm_FinestraNew(LavoroSuArchivio, IDStruttura, Edificio, progettoCorrente, Me,
                                              lstStruttureOK, folderTemp, ctr)
                 If x.Elimina(True) Then ListView1.SelectedItems(0).Remove()
             Case TabPONTI.Name
-                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTE, IDStruttura, False)
+                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, IDStruttura, False)
                 Dim x As New frm_Ponte2(progettoCorrente, IDStruttura, LavoroSuArchivio, lstStruttureOK, folderTemp, False)
                 If x.Elimina(True) Then ListView1.SelectedItems(0).Remove()
             Case TabPRECALCOLATE.Name
-                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.E_PRECALCOLATA, IDStruttura, False)
+                If Not LavoroSuArchivio Then lstStruttureOK = CType(Me.Owner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(ctr, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, IDStruttura, False)
                 Using x As New frm_Precalcolate(IDStruttura, LavoroSuArchivio, Me, lstStruttureOK, ctr, frmTermolog.E_QUALE_STRUTTURA.E_PARETE, -1, "")
                     If x.Elimina(True) Then ListView1.SelectedItems(0).Remove()
                 End Using

@@ -99,7 +99,7 @@ Partial Public Class frmView
                     TabCASSONETTI.Name,
                     TabSoffitti.Name
 
-                    Dim opaca As New Elementi.Opaca(progettoCorrente, folderTemp)
+                    Dim opaca As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                     opaca.RetrieveFromId(nomeDB, progetto, True, Nothing)
 
                     ' Closing the writer flushes the XML to fileTemp before File.ReadAllText reads
@@ -168,7 +168,7 @@ Partial Public Class frmView
 
                 Case TabFINESTRE.Name
 
-                    Dim elemento As New Elementi.Finestra(nomeDB, progettoCorrente, folderTemp)
+                    Dim elemento As New Archivi.Elementi.Finestra(nomeDB, progettoCorrente, folderTemp)
                     elemento.RetrieveFromId(nomeDB, progetto, Nothing)
 
                     time = elemento.DataModifica
@@ -180,14 +180,14 @@ Partial Public Class frmView
                     composizione.Add(elemCloud)
 
                     If elemento.primoVetro.NomeOpaca_Vetro <> "" Then
-                        Dim vetro As New Elementi.Opaca(progettoCorrente, folderTemp)
+                        Dim vetro As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                         vetro.RetrieveFromDescrizione(nomeDB, elemento.primoVetro.NomeOpaca_Vetro, False, Nothing)
                         elemCloud = New Archivi.Cloud.ElementoCloud(ElementoCloud.E_ELEMENTO.Opaca, vetro.Nome, vetro.ToXML())
                         composizione.Add(elemCloud)
                     End If
 
                     If elemento.secondoVetro.NomeOpaca_Vetro <> "" Then
-                        Dim vetro As New Elementi.Opaca(progettoCorrente, folderTemp)
+                        Dim vetro As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                         vetro.RetrieveFromDescrizione(nomeDB, elemento.secondoVetro.NomeOpaca_Vetro, False, Nothing)
                         elemCloud = New Archivi.Cloud.ElementoCloud(ElementoCloud.E_ELEMENTO.Opaca, vetro.Nome, vetro.ToXML())
                         composizione.Add(elemCloud)
@@ -210,7 +210,7 @@ Partial Public Class frmView
 
                 Case TabPONTI.Name
 
-                    Dim ponte As New Elementi.PonteTermico()
+                    Dim ponte As New Archivi.Elementi.PonteTermico()
                     ponte.RetrieveFromId(nomeDB, progetto, True, Nothing)
 
                     note = ponte.Note
@@ -226,7 +226,7 @@ Partial Public Class frmView
                     ' the bridge has such a structure and is protected, the share stops here and
                     ' nothing is uploaded.
                     If ponte.Abaco_IDStruttura > 0 Then
-                        Dim opaca As New Elementi.Opaca(progettoCorrente, folderTemp)
+                        Dim opaca As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                         opaca.RetrieveFromId(nomeDB, ponte.Abaco_IDStruttura, True, Nothing)
 
                         If ponte.Protetto Then
@@ -260,7 +260,7 @@ Partial Public Class frmView
 
                 Case TabPRECALCOLATE.Name
 
-                    Dim precalcolata As New Elementi.Precalcolata(progettoCorrente, folderTemp)
+                    Dim precalcolata As New Archivi.Elementi.Precalcolata(progettoCorrente, folderTemp)
                     precalcolata.RetrieveFromId(nomeDB, progetto, Nothing)
 
                     note = precalcolata.Note
@@ -274,14 +274,14 @@ Partial Public Class frmView
                     ' Each of the two component structures is added only when its id is above
                     ' zero. The precalculated element itself always comes first.
                     If precalcolata.Comp_Id1 > 0 Then
-                        Dim opaca As New Elementi.Opaca(progettoCorrente, folderTemp)
+                        Dim opaca As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                         opaca.RetrieveFromId(nomeDB, precalcolata.Comp_Id1, True, Nothing)
                         elemCloud = New Archivi.Cloud.ElementoCloud(ElementoCloud.E_ELEMENTO.Opaca, opaca.Nome, opaca.ToXML())
                         composizione.Add(elemCloud)
                     End If
 
                     If precalcolata.Comp_Id2 > 0 Then
-                        Dim opaca As New Elementi.Opaca(progettoCorrente, folderTemp)
+                        Dim opaca As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                         opaca.RetrieveFromId(nomeDB, precalcolata.Comp_Id2, True, Nothing)
                         elemCloud = New Archivi.Cloud.ElementoCloud(ElementoCloud.E_ELEMENTO.Opaca, opaca.Nome, opaca.ToXML())
                         composizione.Add(elemCloud)
@@ -297,16 +297,16 @@ Partial Public Class frmView
                     ' as the empty string it was declared with.
                     Select Case precalcolata.Tipo
 
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                             categoria = "Coperture/" & precalcolata.DisperdeVerso
 
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                             categoria = "Pareti/" & precalcolata.DisperdeVerso
 
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                             categoria = "Pavimenti/" & precalcolata.DisperdeVerso
 
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                             categoria = "Porte/" & precalcolata.DisperdeVerso
 
                     End Select
@@ -315,7 +315,7 @@ Partial Public Class frmView
                 ' fixed category.
                 Case TabVETRI.Name
 
-                    Dim vetro As New Elementi.Opaca(progettoCorrente, folderTemp)
+                    Dim vetro As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                     vetro.RetrieveFromId(nomeDB, progetto, True, Nothing)
 
                     note = vetro.Note
@@ -369,7 +369,7 @@ Partial Public Class frmView
 
                         Case 0
 
-                            My.Resources.teleriscaldamento.Save(path_)
+                            Archivi.My.Resources.Resources.teleriscaldamento.Save(path_)
 
                         Case 1
 
@@ -389,15 +389,15 @@ Partial Public Class frmView
 
                         Case 5
 
-                            My.Resources.gas_naturale.Save(path_)
+                            Archivi.My.Resources.Resources.gas_naturale.Save(path_)
 
                         Case 6
 
-                            My.Resources.gasolio.Save(path_)
+                            Archivi.My.Resources.Resources.gasolio.Save(path_)
 
                         Case 7
 
-                            My.Resources.gpl.Save(path_)
+                            Archivi.My.Resources.Resources.gpl.Save(path_)
 
                         Case 8
 
@@ -405,7 +405,7 @@ Partial Public Class frmView
 
                         Case 9
 
-                            My.Resources.olio_combustibile.Save(path_)
+                            Archivi.My.Resources.Resources.olio_combustibile.Save(path_)
 
                     End Select
 
@@ -415,7 +415,7 @@ Partial Public Class frmView
 
                 Case TabMATERIALI.Name, TabADDUTTANZE.Name
 
-                    Dim materiale As New Elementi.Materiale()
+                    Dim materiale As New Archivi.Elementi.Materiale()
 
                     materiale.RetrieveFromId(nomeDB, progetto, False)
 

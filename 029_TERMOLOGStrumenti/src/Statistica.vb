@@ -99,6 +99,8 @@ Public Class Statistica
         ContabilizzazioneAvvio = TERMOLOG_CONTABILIZZAZIONE
         ' a tile of the home window's large menu (006 ctrPiastrellaMain)
         MENU_GRANDE = 64
+        ' the archive window's OCR import (021 frmView)
+        OCR_Avvio = 65
   End Enum
 
 
