@@ -63,10 +63,10 @@ Partial Public Class frm_Tubo
         Inizializza_ListView(ListViewZoneClimatizzate)
         PanelChk.Visible = True
         PanelPSI.Visible = True
-        ' The check and PSI panels are hidden only when the pipe serves food and drinks and
-        ' belongs to the thermal group. Every other combination shows them.
-        PanelChk.Visible = Not (tubo.Servizio_2013 = E_SERVIZIO.CibiBevande And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.GruppoTermico)
-        PanelPSI.Visible = Not (tubo.Servizio_2013 = E_SERVIZIO.CibiBevande And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.GruppoTermico)
+        ' The check and PSI panels are hidden only for a hot-water pipe of the user's secondary
+        ' circuit. Every other combination shows them.
+        PanelChk.Visible = Not (tubo.Servizio_2013 = E_SERVIZIO.W And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+        PanelPSI.Visible = Not (tubo.Servizio_2013 = E_SERVIZIO.W And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
         CaricaTubo()
         StoCaricando = False
         CalcolaU()

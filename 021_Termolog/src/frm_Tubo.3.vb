@@ -190,7 +190,7 @@ Partial Public Class frm_Tubo
 
         ' For heating pipes the help text is changed to refer to the internal diameter instead of
         ' the external one.
-        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Risc Then
+        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Then
             testo = testo.Replace(My.Resources.esterno1, My.Resources.interno1)
         End If
 
@@ -252,7 +252,7 @@ Partial Public Class frm_Tubo
 
         Select Case clTubazione.E_Disposizione_2013_ComeCalcoloTa(tubo.Disposizione_2013)
 
-            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.zonaMuro_ConOPacaTra_zonetermiche
+            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_Riscaldate_Edifici_Confinanti_Riscaldati
                 If tubo.IDZR > 0 Then
                     'a centrale
                     For Each re As clElementoComboInfoAggiuntiva In cmbZonaCompetenza.Items
@@ -273,7 +273,7 @@ Partial Public Class frm_Tubo
                         Next
                     End If
                 End If
-            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Via_trasmittanza_zonaConfinante
+            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
                 For Each re As clElementoComboInfoAggiuntiva In cmbZonaCompetenza.Items
                     If re.InfoAggiuntiva = tubo.ID_ZonaConfinante_2013 Then
                         cmbZonaCompetenza.SelectedItem = re
@@ -289,15 +289,15 @@ Partial Public Class frm_Tubo
             End If
         Next
 
-        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Acs Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Acqua_sanitaria_FS Then
+        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W Then
             Select Case tubo.Appartenenza_2013
-                Case clTubazione.E_APPARTENENZA_2013.stacco_scaldante_ACS
+                Case clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario
                     If tubo.boolAMonteValvola_sc_2013 = False Then
                         cmbSecondarioTerziario_2013.SelectedIndex = 0
                     Else
                         cmbSecondarioTerziario_2013.SelectedIndex = 1
                     End If
-                Case clTubazione.E_APPARTENENZA_2013.terminale_ACS
+                Case clTubazione.E_APPARTENENZA_2013.Di_Terziario
                     For Each utilizzatore As Archivi.cl_Ramificazione_TerminaleEmissione In cmbSecondarioTerziario_2013.Items
                         If utilizzatore.GUID = tubo.GUID_TerminaleEmissione_tr_2013 Then
                             cmbSecondarioTerziario_2013.SelectedItem = utilizzatore
@@ -361,14 +361,14 @@ Partial Public Class frm_Tubo
 
         On Error Resume Next
 
-        If Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Risc And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Emissione) Then
+        If Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_SI) Then
             Exit Sub
         End If
 
         ListViewZoneClimatizzate.Items.Clear()
 
         Dim zr As New clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
-        zr.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Riscaldati, Me.Edificio, "", False, False, False)
+        zr.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.AttivatoH_2013, Me.Edificio, "", False, False, False)
 
         For Each zona As clZonaRiscaldata_11300 In zr
 
@@ -424,11 +424,11 @@ Partial Public Class frm_Tubo
 
         Dim res As Boolean = False
 
-        If tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Emissione And tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Risc Then
+        If tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_SI And tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Then
 
             Select Case clTubazione.E_Disposizione_2013_ComeCalcoloTa(clTubazione.E_Disposizione_2013_DaString_aEnum(cmbDisposizione.Text))
 
-                Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Via_trasmittanza_zonaConfinante
+                Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
 
                     res = True
 
@@ -495,13 +495,13 @@ Partial Public Class frm_Tubo
             ' The combo encodes two kinds of ID by sign. A positive value is an IDZR. A negative
             ' value is a negated ID_ZonaConfinante_2013, e.g. -7 is saved as 7. This must mirror
             ' CaricaTubo.
-            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.zonaMuro_ConOPacaTra_zonetermiche
+            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_Riscaldate_Edifici_Confinanti_Riscaldati
                 If CDbl(CType(cmbZonaCompetenza.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva) > 0 Then
                     tubo.IDZR = CInt(CType(cmbZonaCompetenza.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva)
                 Else
                     tubo.ID_ZonaConfinante_2013 = Math.Abs(CInt(CType(cmbZonaCompetenza.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva))
                 End If
-            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Via_trasmittanza_zonaConfinante
+            Case clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
                 tubo.ID_ZonaConfinante_2013 = CInt(CType(cmbZonaCompetenza.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva)
         End Select
 
@@ -511,16 +511,16 @@ Partial Public Class frm_Tubo
             tubo.ID_Opaca_2013 = 0
         End If
 
-        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Acs Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Acqua_sanitaria_FS Then
+        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W Then
             Select Case tubo.Appartenenza_2013
-                Case clTubazione.E_APPARTENENZA_2013.stacco_scaldante_ACS
+                Case clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario
                     ' Index 0 means not upstream of the valve. This must mirror CaricaTubo.
                     If cmbSecondarioTerziario_2013.SelectedIndex = 0 Then
                         tubo.boolAMonteValvola_sc_2013 = False
                     Else
                         tubo.boolAMonteValvola_sc_2013 = True
                     End If
-                Case clTubazione.E_APPARTENENZA_2013.terminale_ACS
+                Case clTubazione.E_APPARTENENZA_2013.Di_Terziario
                     ' Throws if nothing is selected, leaving the previous GUID in place.
                     tubo.GUID_TerminaleEmissione_tr_2013 = CType(cmbSecondarioTerziario_2013.SelectedItem, Archivi.cl_Ramificazione_TerminaleEmissione).GUID
             End Select

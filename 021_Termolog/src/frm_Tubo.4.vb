@@ -17,33 +17,32 @@ Partial Public Class frm_Tubo
 
         Dim appoggio(0) As String
         progettoCorrente.IstanzaProprieta.Recupera_Nomi_ZoneNon(appoggio)
-        ' The precalculated type lists all seven placements, the three exterior ones first, so
-        ' index 0 is the insulated one in soil.
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Esterno_nel_terreno_leggeUNI_isolante))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Esterno_nel_terreno_UNI_semplificata_isolante))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Esterno_nel_terreno_UNI_completamente_nudo))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_riscaldata_nudo_UNI))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_riscaldata_isolante_UNI))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_competenza_nudo_semplificata))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_competenza_isolante_semplificata))
+        ' The precalculated type lists seven placements; index 0 is the exterior one.
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_esterno))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_isolata_interno))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_isolata_esterno))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_in_ambienti_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_ambiente_non_climatizzato_adiacente_ambienti_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.In_centrale_termica))
         cmbDisposizione.SelectedIndex = 0
     End Sub
 
     Private Sub cmbDisposizione_Esterno()
         On Error Resume Next
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Esterno_nel_terreno_leggeUNI_isolante))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_esterno))
         cmbDisposizione.SelectedIndex = 0
     End Sub
 
     Private Sub cmbDisposizione_Incassate()
         On Error Resume Next
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Esterno_nel_terreno_UNI_semplificata_isolante))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Esterno_nel_terreno_UNI_completamente_nudo))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Ambiente_non_climatizzato_nessun_motivo))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Ambiente_non_climatizzato_porte_partire_anni_1980))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Ambiente_non_climatizzato_porte_dopo_anni_1980))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.ZonaNonClimatizzataVicinoExtNonProtetta))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.ZonaNonClimatizzataVicinoExtProtetta))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_isolata_interno))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_isolata_esterno))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_non_isolata))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_interna))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interrata))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_isolata_esterno_ambienti_non_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Incassata_non_isolata_esterno_ambienti_non_climatizzati))
         cmbDisposizione.SelectedIndex = 0
     End Sub
 
@@ -51,10 +50,10 @@ Partial Public Class frm_Tubo
         On Error Resume Next
         Dim appoggio(0) As String
         progettoCorrente.IstanzaProprieta.Recupera_Nomi_ZoneNon(appoggio)
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_riscaldata_nudo_UNI))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_riscaldata_isolante_UNI))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_competenza_nudo_semplificata))
-        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Interno_zona_competenza_isolante_semplificata))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_in_ambienti_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_ambiente_non_climatizzato_adiacente_ambienti_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.Corrente_altri_ambienti_non_climatizzati))
+        cmbDisposizione.Items.Add(Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Archivi.clTubazione.E_Disposizione_2013.In_centrale_termica))
         cmbDisposizione.SelectedIndex = 0
     End Sub
 
@@ -104,12 +103,12 @@ Partial Public Class frm_Tubo
             Case 2
                 PictureBox1.Load(Programma.Folder_Eseguibile + "\immagini\tubo2.png")
                 cmbDisposizione_Interno()
-                ' This case's panels stay disabled for a pipe that serves the whole plant and
-                ' belongs to the generator. The same test repeats in every case below.
-                PanelAlfa.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                ' This case's panels stay disabled for a hot-water pipe of the user's secondary
+                ' circuit. The same test repeats in every case below.
+                PanelAlfa.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
                 If nascondiCampiInattivi Then
-                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
                 End If
 
                 ' Only cases 2 and 3 write lblAlfa, so other types keep the last text while
@@ -118,11 +117,11 @@ Partial Public Class frm_Tubo
             Case 3
                 PictureBox1.Load(Programma.Folder_Eseguibile + "\immagini\tubo2.png")
                 cmbDisposizione_Esterno()
-                PanelAlfa.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                PanelAlfa.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
 
                 If nascondiCampiInattivi Then
-                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
                 End If
 
                 lblAlfa.Text = "10"
@@ -130,12 +129,12 @@ Partial Public Class frm_Tubo
                 PictureBox1.Load(Programma.Folder_Eseguibile + "\immagini\tubo3.png")
                 cmbDisposizione_Incassate()
 
-                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                PanelLambdaG.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                PanelLambdaG.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
 
                 If nascondiCampiInattivi Then
-                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                    PanelLambdaG.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                    PanelLambdaG.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
                 End If
 
                 ' Panelz follows only the type, not the whole-plant generator rule applied to the
@@ -146,24 +145,24 @@ Partial Public Class frm_Tubo
                 PictureBox1.Load(Programma.Folder_Eseguibile + "\immagini\tubo4.png")
                 cmbDisposizione_Incassate()
 
-                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                PanelLambdaG.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                PanelE.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                PanelStrati.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                PanelLambdaG.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                PanelE.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
 
                 If nascondiCampiInattivi Then
-                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                    PanelLambdaG.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
-                    PanelE.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                    PanelStrati.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                    PanelLambdaG.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
+                    PanelE.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
                 End If
 
                 Panelz.Enabled = True
             Case 6
                 PictureBox1.Load(Programma.Folder_Eseguibile + "\immagini\tubo1.png")
                 cmbDisposizione_Precalcolate()
-                PanelPrecalcolate.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                PanelPrecalcolate.Enabled = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
 
                 If nascondiCampiInattivi Then
-                    PanelPrecalcolate.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.totale_Impianto And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.generatore)
+                    PanelPrecalcolate.Visible = Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario)
                 End If
 
         End Select
@@ -181,7 +180,7 @@ Partial Public Class frm_Tubo
         ' from a conditioned or unconditioned room. Any other result falls through to the disable
         ' below.
         Select Case Archivi.clTubazione.E_Disposizione_2013_ComeCalcoloTa(Archivi.clTubazione.E_Disposizione_2013_DaString_aEnum(cmbDisposizione.Text))
-            Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Teta_ambiente_climatizzato, Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Teta_ambiente_non_climatizzato
+            Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_Riscaldate_Edifici_Confinanti_Riscaldati, Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
                 PanelZonaCompetenza.Enabled = True
                 GoTo ESCI
         End Select
@@ -218,8 +217,8 @@ ESCI:
         ' carrying its id in InfoAggiuntiva.
         For k As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             With progettoCorrente.IstanzaProprieta.gb_Strutture(k)
-                If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PARETE And
-                    .TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.opaca Then
+                If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And
+                    .TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE Then
 
                     EL_INFO_AGGIUNTIVA = New clElementoComboInfoAggiuntiva
                     EL_INFO_AGGIUNTIVA.Text = Strumenti.ControlliStringhe.controlloStringaDaVisualizzare(.Nome)
@@ -250,42 +249,42 @@ ESCI:
         ' heating branch has boolPresenteValvola_sc set, or for an emission terminal pipe serving
         ' heating or cooling.
         Select Case tubo.Appartenenza_2013
-            Case Archivi.clTubazione.E_APPARTENENZA_2013.generatore
+            Case Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario
                 Dim ZR As New Archivi.Edificio.clZonaRiscaldata_11300(progettoCorrente, folderTemp)
                 ZR.readFromDB(Nothing, tubo.IDZR, False, False)
                 Select Case tubo.Servizio_2013
-                    Case ClGlobal.E_SERVIZIO.Riscaldamento
+                    Case ClGlobal.E_SERVIZIO.H
                         lblSecondarioTerziario_2013.Visible = ZR.Get_Ramificazioni_H_Attive("STATODIFATTO").Find_ByGUID(tubo.GUID_Ramificazione_2013).boolPresenteValvola_sc
                         cmbSecondarioTerziario_2013.Visible = ZR.Get_Ramificazioni_H_Attive("STATODIFATTO").Find_ByGUID(tubo.GUID_Ramificazione_2013).boolPresenteValvola_sc
-                    Case ClGlobal.E_SERVIZIO.Raffrescamento
+                    Case ClGlobal.E_SERVIZIO.C
                         lblSecondarioTerziario_2013.Visible = False
                         cmbSecondarioTerziario_2013.Visible = False
-                    Case ClGlobal.E_SERVIZIO.totale_Impianto
+                    Case ClGlobal.E_SERVIZIO.W
                         lblSecondarioTerziario_2013.Visible = False
                         cmbSecondarioTerziario_2013.Visible = False
                 End Select
                 ZR = Nothing
-            Case Archivi.clTubazione.E_APPARTENENZA_2013.terminale_di_emissione
-                lblSecondarioTerziario_2013.Visible = (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Riscaldamento Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Raffrescamento)
-                cmbSecondarioTerziario_2013.Visible = (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Riscaldamento Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Raffrescamento)
+            Case Archivi.clTubazione.E_APPARTENENZA_2013.Di_Terziario
+                lblSecondarioTerziario_2013.Visible = (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.C)
+                cmbSecondarioTerziario_2013.Visible = (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.C)
         End Select
-        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Riscaldamento Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Raffrescamento Then
+        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Or tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.C Then
 
             Select Case tubo.Appartenenza_2013
-                Case Archivi.clTubazione.E_APPARTENENZA_2013.generatore
+                Case Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario
                     lblSecondarioTerziario_2013.Text = My.Resources.Posizione_del_tubo
                     ' Two fixed choices, downstream then upstream of the mixing valve. No default
                     ' index is set here.
                     cmbSecondarioTerziario_2013.Items.Add(My.Resources.A_valle_della_valvola_miscelat)
                     cmbSecondarioTerziario_2013.Items.Add(My.Resources.A_monte_della_valvola_miscelat)
 
-                Case Archivi.clTubazione.E_APPARTENENZA_2013.terminale_di_emissione
+                Case Archivi.clTubazione.E_APPARTENENZA_2013.Di_Terziario
                     lblSecondarioTerziario_2013.Text = My.Resources.Terminale_di_emissione_associa
                     Dim ZR As New Archivi.Edificio.clZonaRiscaldata_11300(progettoCorrente, folderTemp)
                     ' For an emission terminal pipe the zone id comes from GUID_appartenenza
                     ' through CInt, while the generator case above reads IDZR.
                     ZR.readFromDB(Nothing, CInt(tubo.GUID_appartenenza), False, False)
-                    If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Riscaldamento Then
+                    If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Then
                         Dim ram_H As Archivi.cl_Ramificazione_H = ZR.Get_Ramificazioni_H_Attive("STATODIFATTO").Find_ByGUID(tubo.GUID_Ramificazione_2013)
                         For Each TE As Archivi.cl_Ramificazione_TerminaleEmissione In ram_H.coll_TerminaliEmissione
                             cmbSecondarioTerziario_2013.Items.Add(TE)
@@ -295,7 +294,7 @@ ESCI:
                         ' skipped, leaving nothing selected.
                         cmbSecondarioTerziario_2013.SelectedIndex = 0
                         ram_H = Nothing
-                    ElseIf tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.Raffrescamento Then
+                    ElseIf tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.C Then
                         Dim ram_C As Archivi.cl_Ramificazione_C = ZR.Get_Ramificazioni_C_Attive("STATODIFATTO").Find_ByGUID(tubo.GUID_Ramificazione_2013)
                         For Each TE As Archivi.cl_Ramificazione_TerminaleEmissione In ram_C.coll_TerminaliEmissione
                             cmbSecondarioTerziario_2013.Items.Add(TE)
@@ -324,7 +323,7 @@ ESCI:
         If PanelZonaCompetenza.Enabled Then
             Dim EL_INFO_AGGIUNTIVA As clElementoComboInfoAggiuntiva
             Select Case Archivi.clTubazione.E_Disposizione_2013_ComeCalcoloTa(Archivi.clTubazione.E_Disposizione_2013_DaString_aEnum(cmbDisposizione.Text))
-                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Teta_ambiente_climatizzato
+                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_Riscaldate_Edifici_Confinanti_Riscaldati
                     lblZonaCompetenza.Text = My.Resources.Zona_climatizzata_di_competenz
                     Dim ZONE As Archivi.clProprietaProgetto.TIPO_ZONE
                     For i16 As Short = 1 To progettoCorrente.IstanzaProprieta.gb_numZone
@@ -359,7 +358,7 @@ ESCI:
                     ' On an empty list this assignment throws and On Error Resume Next skips it,
                     ' leaving nothing selected.
                     cmbZonaCompetenza.SelectedIndex = 0
-                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Teta_ambiente_non_climatizzato
+                Case Archivi.clTubazione.E_CALCOLO_TETA_ATTRAVERSO.Zone_non_Riscaldate_Serre
                     lblZonaCompetenza.Text = My.Resources.Zona_non_climatizzata
                     For CONTA As Short = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
                         With progettoCorrente.IstanzaProprieta.gb_ZoneNon(CONTA)

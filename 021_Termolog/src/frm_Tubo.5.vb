@@ -25,9 +25,9 @@ Partial Public Class frm_Tubo
             Select Case tubo.Servizio_2013
                 ' Type 0 shows only a label chosen by service. Any other service leaves txtU
                 ' unchanged.
-                Case E_SERVIZIO.mandata, E_SERVIZIO.ritorno
+                Case E_SERVIZIO.H, E_SERVIZIO.C
                     txtU.Text = My.Resources.variabile
-                Case E_SERVIZIO.calcolata
+                Case E_SERVIZIO.W
                     txtU.Text = My.Resources.calcolata
             End Select
             Exit Sub

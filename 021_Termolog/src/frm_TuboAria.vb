@@ -109,7 +109,7 @@ Public Class frm_TuboAria
     txtU.Text = Format(tuboARIA.U, "#,##0.000")
 
     'se tubo primario
-    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO Then
+    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI Then
       If tuboARIA.bool_Canale_Di_SI_Principale Then
         cmbTipologiaCanalePrimario.SelectedIndex = 0
       Else
@@ -150,7 +150,7 @@ Public Class frm_TuboAria
     tuboARIA.U = CDbl(txtU.Text)
 
     'se tubo primario
-    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO Then
+    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI Then
       tuboARIA.bool_Canale_Di_SI_Principale = cmbTipologiaCanalePrimario.SelectedIndex = 0
       Registra_ZoneClimatizzate()
       Registra_CondotteDistribuzione()
@@ -161,15 +161,15 @@ Public Class frm_TuboAria
     On Error Resume Next
     ' The duct type combo exists only for heating. For cooling, length is labelled D and a second
     ' label appears.
-    lblTipologia.Visible = tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H
-    cmbTipologiaCondotta.Visible = tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H
+    lblTipologia.Visible = tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.H
+    cmbTipologiaCondotta.Visible = tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.H
 
     Select Case tuboARIA.Servizio
-      Case Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H
+      Case Archivi.ClGlobal.E_SERVIZIO.H
         lblU.Text = "U"
         lblLunghezza1.Text = "L"
         lblLunghezza2.Visible = False
-      Case Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C
+      Case Archivi.ClGlobal.E_SERVIZIO.C
         lblU.Text = "U'"
         lblLunghezza1.Text = "D"
         lblLunghezza2.Visible = True
@@ -177,15 +177,15 @@ Public Class frm_TuboAria
 
     PanelAnalitico1.Visible = Not boolDistribuzioneSemplificata
     PanelAnalitico2.Visible = Not boolDistribuzioneSemplificata
-    Dim boolPanelU_visibile As Boolean = tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C And boolDistribuzioneSemplificata
+    Dim boolPanelU_visibile As Boolean = tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.C And boolDistribuzioneSemplificata
     ' U is hidden only for cooling in the simplified mode.
     PanelU.Visible = Not boolPanelU_visibile
 
-    lblTipologiaCanalePrimario.Visible = tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO
-    Me.cmbTipologiaCanalePrimario.Visible = tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO
+    lblTipologiaCanalePrimario.Visible = tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI
+    Me.cmbTipologiaCanalePrimario.Visible = tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI
     ' Distributive ducts lose both list tabs for good, because VisualizzaTabPrimario acts only on
     ' primary ducts.
-    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.DISTRIBUTIVO Then
+    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_Utenza_Secondario Then
       'tolgo le tab
       TabControl1.TabPages.Remove(Me.TabPageZoneClimatizzate)
       TabControl1.TabPages.Remove(Me.TabPageCondotteDistribuzione)
@@ -201,7 +201,7 @@ Public Class frm_TuboAria
   ''' </summary>
   Private Sub VisualizzaTabPrimario()
     On Error Resume Next
-    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO Then
+    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI Then
       If cmbTipologiaCanalePrimario.SelectedIndex = 0 Then
         If Not TabControl1.TabPages.Contains(Me.TabPageCondotteDistribuzione) Then TabControl1.TabPages.Add(Me.TabPageCondotteDistribuzione)
         If TabControl1.TabPages.Contains(Me.TabPageZoneClimatizzate) Then TabControl1.TabPages.Remove(Me.TabPageZoneClimatizzate)
@@ -271,16 +271,16 @@ Public Class frm_TuboAria
     On Error Resume Next
     Me.ListViewZoneClimatizzate.Items.Clear()
     Dim collZoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
-    ' Zones come from the project's temporary folder through the E_FILTRO.NON_BLOCCATI filter.
+    ' Zones come from the project's temporary folder through the E_FILTRO.NESSUN_FILTRO filter.
     ' Only zones for which Get_Utilizza_Un_SI_H or _C returns True for GUID_appartenenza are
     ' listed.
-    collZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NON_BLOCCATI, Edificio, "", False, False, False)
+    collZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, "", False, False, False)
     For Each objZoneRis As Archivi.Edificio.clZonaRiscaldata_11300 In collZoneRiscaldate
       Dim boolDaMostrare As Boolean = False
       Select Case tuboARIA.Servizio
-        Case Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H
+        Case Archivi.ClGlobal.E_SERVIZIO.H
           boolDaMostrare = objZoneRis.Get_Utilizza_Un_SI_H(tuboARIA.GUID_appartenenza, "STATODIFATTO")
-        Case Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C
+        Case Archivi.ClGlobal.E_SERVIZIO.C
           boolDaMostrare = objZoneRis.Get_Utilizza_Un_SI_C(tuboARIA.GUID_appartenenza, "STATODIFATTO")
       End Select
 
@@ -321,21 +321,21 @@ Public Class frm_TuboAria
     Me.cmbTipologiaCanalePrimario.Items.Add(My.Resources.Canale_di_distribuzione_alla_z)
 
     Me.cmbTipologiaCondotta.Items.Clear()
-    Me.cmbTipologiaCondotta.Items.Add(Archivi.clTubazione_Aria.E_Tipologia_DaEnum_aString(Archivi.clTubazione_Aria.E_Tipologia.SECONDARIA))
-    Me.cmbTipologiaCondotta.Items.Add(Archivi.clTubazione_Aria.E_Tipologia_DaEnum_aString(Archivi.clTubazione_Aria.E_Tipologia.PRINCIPALE))
+    Me.cmbTipologiaCondotta.Items.Add(Archivi.clTubazione_Aria.E_Tipologia_DaEnum_aString(Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione))
+    Me.cmbTipologiaCondotta.Items.Add(Archivi.clTubazione_Aria.E_Tipologia_DaEnum_aString(Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_immissione))
 
     Me.cmbDisposizione.Items.Clear()
     Select Case tuboARIA.Servizio
-      Case Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H
-        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.IN_RISCALDATO))
-        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.VANO_TECNICO))
-        Me.cmbDisposizione.Text = Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.IN_RISCALDATO)
-      Case Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C
-        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.SOTTOTERRA))
-        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.ALL_ESTERNO))
-        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.IN_ZNR_NON_SERRA))
-        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.IN_SERRA_SOLARE))
-        Me.cmbDisposizione.Text = Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.SOTTOTERRA)
+      Case Archivi.ClGlobal.E_SERVIZIO.H
+        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_H))
+        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_H))
+        Me.cmbDisposizione.Text = Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_H)
+      Case Archivi.ClGlobal.E_SERVIZIO.C
+        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_rivestimento_canali_protetti_dal_sole_C))
+        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_canali_esposti_al_sole_C))
+        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_3m_C))
+        Me.cmbDisposizione.Items.Add(Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_6m_C))
+        Me.cmbDisposizione.Text = Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_rivestimento_canali_protetti_dal_sole_C)
     End Select
     Me.cmbZNR_Serre.Items.Clear()
     Dim infoAnagZoneNon As Strumenti.clElementoComboInfoAggiuntiva
@@ -343,8 +343,8 @@ Public Class frm_TuboAria
     ' are offered.
     For Iz As Short = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
       Dim zona_non_riscaldata As Archivi.clProprietaProgetto.TIPO_ZONE = progettoCorrente.IstanzaProprieta.gb_ZoneNon(Iz)
-      If zona_non_riscaldata.TipoZNR = Archivi.ClGlobal.TIPO_DI_ZONA_NON_RISCALDATA.NON_RISCALDATA_NON_SERRA_SOLARE Or _
-         zona_non_riscaldata.TipoZNR = Archivi.ClGlobal.TIPO_DI_ZONA_NON_RISCALDATA.NON_RISCALDATA_SERRA_SOLARE Then
+      If zona_non_riscaldata.TipoZNR = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA Or _
+         zona_non_riscaldata.TipoZNR = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE Then
         infoAnagZoneNon = New Strumenti.clElementoComboInfoAggiuntiva
         infoAnagZoneNon.Text = Strumenti.ControlliStringhe.controlloStringaDaVisualizzare(zona_non_riscaldata.Nome)
         infoAnagZoneNon.InfoAggiuntiva = zona_non_riscaldata.id
@@ -359,17 +359,17 @@ Public Class frm_TuboAria
     cmbZNR_Serre.SelectedIndex = 0
 
     Me.cmbApplicazioni.Items.Clear()
-    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.BACINELLA))
-    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.UFFICIO_SERVILAVORO_SNERVANTE))
-    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.CONFERENZA_MUSICA))
-    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.BANCA_ALBERGO_RISTORANTE))
-    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.OSPEDALE_NEGOZIO))
-    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.THEATRO_LARGE_AREA))
+    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.Teatri_e_auditorium))
+    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.Appartamenti_alberghi_e_ospedali))
+    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.Uffici_privati_uffici_direzionali_e_biblioteche))
+    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.Uffici_aperti_ristoranti_e_banche))
+    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.Bar_e_magazzini))
+    Me.cmbApplicazioni.Items.Add(Archivi.clTubazione_Aria.E_Applicazioni_DaEnum_aString(Archivi.clTubazione_Aria.E_Applicazioni.Industrie))
 
     Me.cmbColorazioneCanale.Items.Clear()
-    Me.cmbColorazioneCanale.Items.Add(Archivi.clTubazione_Aria.E_Colorazione_Canale_DaEnum_aString(Archivi.clTubazione_Aria.E_Colorazione_Canale.BASSA))
-    Me.cmbColorazioneCanale.Items.Add(Archivi.clTubazione_Aria.E_Colorazione_Canale_DaEnum_aString(Archivi.clTubazione_Aria.E_Colorazione_Canale.MEDIA))
-    Me.cmbColorazioneCanale.Items.Add(Archivi.clTubazione_Aria.E_Colorazione_Canale_DaEnum_aString(Archivi.clTubazione_Aria.E_Colorazione_Canale.ELEVATA))
+    Me.cmbColorazioneCanale.Items.Add(Archivi.clTubazione_Aria.E_Colorazione_Canale_DaEnum_aString(Archivi.clTubazione_Aria.E_Colorazione_Canale.Chiaro))
+    Me.cmbColorazioneCanale.Items.Add(Archivi.clTubazione_Aria.E_Colorazione_Canale_DaEnum_aString(Archivi.clTubazione_Aria.E_Colorazione_Canale.Medio))
+    Me.cmbColorazioneCanale.Items.Add(Archivi.clTubazione_Aria.E_Colorazione_Canale_DaEnum_aString(Archivi.clTubazione_Aria.E_Colorazione_Canale.Scuro))
   End Sub
   ''' <summary>
   ''' Fields are assigned before loading, because CaricaCombo reads Servizio and the project.
@@ -427,10 +427,10 @@ Public Class frm_TuboAria
       End If
     End If
     Me.TabControl1.SelectedIndex = SalvaIndice
-    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO Then
+    If tuboARIA.Appartenenza = Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI Then
       If cmbTipologiaCanalePrimario.SelectedIndex = 0 Then
-        If tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H Then
-          If Archivi.clTubazione_Aria.E_Tipologia_DaString_aEnum(cmbTipologiaCondotta.Text) = Archivi.clTubazione_Aria.E_Tipologia.PRINCIPALE Then
+        If tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.H Then
+          If Archivi.clTubazione_Aria.E_Tipologia_DaString_aEnum(cmbTipologiaCondotta.Text) = Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_immissione Then
             ' A different duct returned here blocks saving. The duct being edited may itself be
             ' the one returned. This check applies only to heating main ducts.
             Dim condPrimPrinc As Archivi.clTubazione_Aria = collTubiAria.Get_Tubo_Primario_Principale(True)
@@ -441,7 +441,7 @@ Public Class frm_TuboAria
               End If
             End If
 
-          ElseIf Archivi.clTubazione_Aria.E_Tipologia_DaString_aEnum(cmbTipologiaCondotta.Text) = Archivi.clTubazione_Aria.E_Tipologia.SECONDARIA Then
+          ElseIf Archivi.clTubazione_Aria.E_Tipologia_DaString_aEnum(cmbTipologiaCondotta.Text) = Archivi.clTubazione_Aria.E_Tipologia.Condotta_di_estrazione Then
             Dim condPrimSecond As Archivi.clTubazione_Aria = collTubiAria.Get_Tubo_Primario_Principale(False)
             If Not (condPrimSecond Is Nothing) Then
               If tuboARIA.GUID <> condPrimSecond.GUID Then
@@ -519,14 +519,14 @@ Public Class frm_TuboAria
     cmbZNR_Serre.Visible = False
     cmbColorazioneCanale.Visible = False
     Select Case Archivi.clTubazione_Aria.E_Disposizione_DaString_aEnum(cmbDisposizione.Text)
-      Case Archivi.clTubazione_Aria.E_Disposizione.SOTTOTERRA
-      Case Archivi.clTubazione_Aria.E_Disposizione.IN_RISCALDATO
-      Case Archivi.clTubazione_Aria.E_Disposizione.ALL_ESTERNO
+      Case Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_rivestimento_canali_protetti_dal_sole_C
+      Case Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_H
+      Case Archivi.clTubazione_Aria.E_Disposizione.Ambiente_esterno_canali_esposti_al_sole_C
         cmbColorazioneCanale.Visible = True
         cmbColorazioneCanale.BringToFront()
         lblZNR_Serre_ColorazioneCanale.Visible = True
         lblZNR_Serre_ColorazioneCanale.Text = My.Resources.Colorazione_canale
-      Case Archivi.clTubazione_Aria.E_Disposizione.VANO_TECNICO, Archivi.clTubazione_Aria.E_Disposizione.IN_ZNR_NON_SERRA, Archivi.clTubazione_Aria.E_Disposizione.IN_SERRA_SOLARE
+      Case Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_H, Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_3m_C, Archivi.clTubazione_Aria.E_Disposizione.Locale_interno_non_climatizzato_6m_C
         cmbZNR_Serre.Visible = True
         cmbZNR_Serre.BringToFront()
         lblZNR_Serre_ColorazioneCanale.Visible = True
@@ -578,36 +578,36 @@ Public Class frm_TuboAria
     On Error Resume Next
     pModificato = True
     Select Case tuboARIA.Appartenenza
-      Case Archivi.clTubazione_Aria.E_APPARTENENZA.PRIMARIO
+      Case Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI
         ' A default v per application; setting txtv reruns Ricava_Dint. Primary ducts get higher
         ' values than distributive ones.
         Select Case Archivi.clTubazione_Aria.E_Applicazioni_DaString_aEnum(cmbApplicazioni.Text)
-          Case Archivi.clTubazione_Aria.E_Applicazioni.BACINELLA
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Teatri_e_auditorium
             txtv.Text = Format(3.5, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.UFFICIO_SERVILAVORO_SNERVANTE
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Appartamenti_alberghi_e_ospedali
             txtv.Text = Format(4, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.CONFERENZA_MUSICA
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Uffici_privati_uffici_direzionali_e_biblioteche
             txtv.Text = Format(5, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.BANCA_ALBERGO_RISTORANTE
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Uffici_aperti_ristoranti_e_banche
             txtv.Text = Format(6, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.OSPEDALE_NEGOZIO
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Bar_e_magazzini
             txtv.Text = Format(6, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.THEATRO_LARGE_AREA
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Industrie
             txtv.Text = Format(6.5, "#,##0.00")
         End Select
-      Case Archivi.clTubazione_Aria.E_APPARTENENZA.DISTRIBUTIVO
+      Case Archivi.clTubazione_Aria.E_APPARTENENZA.Di_Utenza_Secondario
         Select Case Archivi.clTubazione_Aria.E_Applicazioni_DaString_aEnum(cmbApplicazioni.Text)
-          Case Archivi.clTubazione_Aria.E_Applicazioni.BACINELLA
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Teatri_e_auditorium
             txtv.Text = Format(2.5, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.UFFICIO_SERVILAVORO_SNERVANTE
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Appartamenti_alberghi_e_ospedali
             txtv.Text = Format(3, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.CONFERENZA_MUSICA
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Uffici_privati_uffici_direzionali_e_biblioteche
             txtv.Text = Format(4, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.BANCA_ALBERGO_RISTORANTE
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Uffici_aperti_ristoranti_e_banche
             txtv.Text = Format(5, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.OSPEDALE_NEGOZIO
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Bar_e_magazzini
             txtv.Text = Format(5, "#,##0.00")
-          Case Archivi.clTubazione_Aria.E_Applicazioni.THEATRO_LARGE_AREA
+          Case Archivi.clTubazione_Aria.E_Applicazioni.Industrie
             txtv.Text = Format(5, "#,##0.00")
         End Select
 
@@ -639,7 +639,7 @@ Public Class frm_TuboAria
     If PanelU.Visible = False Then Exit Sub
     Dim Uc As Double
     If boolDistribuzioneSemplificata Then
-      If tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H Then
+      If tuboARIA.Servizio = Archivi.ClGlobal.E_SERVIZIO.H Then
         Uc = ProspettoA6_TrasmittanzeTermicheLineariDelleCondotte()
       End If
     Else
