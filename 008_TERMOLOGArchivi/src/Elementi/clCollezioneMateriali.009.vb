@@ -1,5 +1,5 @@
 Namespace Elementi
-    ''' <summary>The material list as the structure tree loads it: fast rows, filtered by text, favourites, sync and standard, in the chosen order.</summary>
+    ''' <summary>The material list as the structure trees load it (whole rows: they show standard, category, maker and properties), filtered by text, favourites, sync and standard, in the chosen order.</summary>
     Partial Public Class clCollezioneMateriali
         Public Enum E_ORDINA_MATE
             Nome
@@ -27,7 +27,7 @@ Namespace Elementi
                 Case E_ORDINA_MATE.DataModifica : sql &= " ORDER BY datamodifica DESC"
                 Case Else : sql &= " ORDER BY descrizione"
             End Select
-            Carica(nomeDB, sql, True, parametri)
+            Carica(nomeDB, sql, False, parametri)
         End Sub
     End Class
 End Namespace
