@@ -195,7 +195,7 @@ Partial Public Class ctrFinestreAssociazioni
 
     Private Sub btnCerca_cassonetto_Click(sender As Object, e As EventArgs) Handles btnCerca_cassonetto.Click
         On Error Resume Next
-        Dim loDiFinestra As New frmView(nomeDB, edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_CASSONETTO, Nothing, folderTemp)
+        Dim loDiFinestra As New frmView(nomeDB, ClGlobal.edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_CASSONETTO, Nothing, folderTemp)
         loDiFinestra.ShowDialog()
         loDiFinestra = Nothing
         clDati.AggiornaStrutture(folderTemp, prog, Nothing)
@@ -293,7 +293,7 @@ esci:
 
     Private Sub btnCerca_sottofinestra_Click(sender As Object, e As EventArgs) Handles btnCerca_sottofinestra.Click
         On Error Resume Next
-        Dim loDiFinestra As New frmView(nomeDB, edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_PARETE, Nothing, folderTemp)
+        Dim loDiFinestra As New frmView(nomeDB, ClGlobal.edificio, prog, frmView.ETIPOSTRUTTURA.OPACA_PARETE, Nothing, folderTemp)
         loDiFinestra.ShowDialog()
         loDiFinestra = Nothing
         clDati.AggiornaStrutture(folderTemp, prog, Nothing)
@@ -790,10 +790,10 @@ esci:
         ' copying.
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             With prog.IstanzaProprieta.gb_Strutture(i)
-                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_FINESTRA Then
+                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                     If .haCassonettoAssociato OrElse .haPonteAssociato Then
 
-                        Dim elemento As New Strumenti.clElementoCombo(.Nome, CType(.id, Integer), CType(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_FINESTRA, String))
+                        Dim elemento As New Strumenti.clElementoCombo(.Nome, CType(.id, Integer), CType(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, String))
                         cmbSerramenti.Items.Add(elemento)
                     End If
                 End If
@@ -925,10 +925,10 @@ esci:
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             With prog.IstanzaProprieta.gb_Strutture(i)
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PONTE_TERMICO
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         If analitico Then
-                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_ALTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_PAVIMENTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_CIELO Or
-                               VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_VETRATA_OMBREGGIATA Then
+                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                               VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
                                 ' The "Name [U = x]" format is parsed back in
                                 ' CurrentCellCloseDropDown, so both places must change together.
                                 opache.Add(String.Format("{0} [U = {1}]", .Nome, .U.ToString(Strumenti.Formattazione.FormatU)))
@@ -1147,7 +1147,7 @@ esci:
                     ' reload afterwards.
                     Dim c As Archivi.Elementi.Precalcolata = CreaCassonetto(id_struttura = -1, nomeDB, 50)
                     associa.Descrizione = c.Nome
-                    associa.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_E_PRECALCOLATA
+                    associa.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     associa.U = c.U
                     associa.IDStruttura = c.Id
                     fatto = True
@@ -1218,10 +1218,10 @@ esci:
 
                 ' Select Case
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PONTE_TERMICO
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         If ponte_analitico Then
-                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_ALTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_PAVIMENTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_CIELO Or
-                               VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_VETRATA_OMBREGGIATA Then
+                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                               VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
 
                                 Dim J As New TreeNode
                                 J.Text = .Nome & " [U = " & Format(.U, "#,##0.000") & "] - [" & VERSO_DaStringaAStringaAbbreviata(.verso) & "]"
@@ -1259,24 +1259,24 @@ esci:
                 Dim elemento As Strumenti.clElementoCombo
                 ' Select Case
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_E_PRECALCOLATA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                         ' Select Case
                         Select Case .TipoPrecalcolata
-                            Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_ALTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_PAVIMENTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_CIELO Or
-                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_VETRATA_OMBREGGIATA Then
+                            Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
                                     elemento = New Strumenti.clElementoCombo(.Nome & " [U = " & Format(.U, "#,##0.000") & "]", .id, "5")
                                     elemento.Campo2 = "0"
-                                    ' Precalculated E_CASSONETTO structures go only to the
-                                    ' under-window list, and E_CASSETTA_AVVOLGIBILE only to the
-                                    ' box list.
+                                    ' Precalculated walls go only to the under-window list,
+                                    ' and precalculated boxes only to the box list (Campo2
+                                    ' carries their kind, 0 and 4).
                                     If Not cassonetto Then choice.Add(elemento)
 
                                 End If
-                            Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSETTA_AVVOLGIBILE
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_ALTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_PAVIMENTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_CIELO Or
-                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_VETRATA_OMBREGGIATA Then
+                            Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
 
                                     elemento = New Strumenti.clElementoCombo(.Nome & " [U = " & Format(.U, "#,##0.000") & "]", .id, "5")
                                     elemento.Campo2 = "4"
@@ -1289,8 +1289,8 @@ esci:
                         ' Select Case
                         Select Case .TipoOpaca
                             Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_ALTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_PAVIMENTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_CIELO Or
-                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_VETRATA_OMBREGGIATA Then
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
 
                                     ' Walls go only to the under-window list, ceilings only to the
                                     ' box list.
@@ -1303,8 +1303,8 @@ esci:
                             Case clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
 
 
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_ALTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_PAVIMENTO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_CIELO Or
-                                    VERSO_DaStringaAEnum(.verso) = E_VERSO.VERSO_VETRATA_OMBREGGIATA Then
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                    VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
                                     elemento = New Strumenti.clElementoCombo(.Nome & " [U = " & Format(.U, "#,##0.000") & "]", .id, "1")
                                     elemento.Campo2 = "5"
 
@@ -1336,7 +1336,7 @@ esci:
         On Error Resume Next
         Dim L As Double = istanzaFinestra.primoGeometria.PerimetroEsterno
 
-        Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PONTE_TERMICO, nomePonte, False)
+        Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, nomePonte, False)
         dove(r, 2).Text = struttura.Nome
         Dim larg As Double
         ' An existing non-zero length is kept. Otherwise the outer perimeter is used, in metres,
@@ -1442,7 +1442,7 @@ esci:
         to_return.Autore = Strumenti.Abilitazione.CodiceClienteStrong
         to_return.DisperdeVerso = "Esterno"
         to_return.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-        to_return.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.E_CASSETTA_AVVOLGIBILE
+        to_return.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
 
         to_return.ValoreRicavatoDa = "UNITR 11552:2014"
         to_return.Note = ""
