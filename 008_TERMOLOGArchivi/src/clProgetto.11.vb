@@ -266,6 +266,9 @@ Partial Public Class clProgetto
         nuovaPompaCaloreCoatricante = 42
         sostituzioneGeneratoreCalore = 43
         Ampliamento_UNA_SOLA_UNITA_IMMOBILIARE = 44
+        ' named by 021's thermal-bridge window (the 2020 relaunch decree's works)
+        INTERVENTO_SU_BASSO_DECRETO_RILANCIO = 45
+        MIGLIORAMENTO_ENERGETICO_RILANCIO = 46
     End Enum
 
     ''' <summary>

@@ -39,250 +39,250 @@ Partial Public Class ctrAbacoPonti_Lombardia
             ' leaves the values from the previous call, so the walls are filtered by the last type
             ' that did match.
             Case E_TIPO_PONTE.Pilastro_Tipo, E_TIPO_PONTE.ManualeVecchio0
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.ManualeOption1
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.ManualeOptionRoll2
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.ManualeOptionPunctual3
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_IntonacoTipo4, E_TIPO_PONTE.Pilastro_IntonacoTipo5
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.EsclusoCalcoloAccessorio6
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Angolare_IntoInterno7
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Angolare_IntoEsterno8
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Angolare_rollInterno9
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Angolare_rollEsterno10
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Angolare_PuntualeInterno11
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Angolare_PuntualeEsterno12
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_IntoInterno13
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_IntoEsterno14
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_RollInterno15
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_rollEsterno16
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_PuntualeInterno17
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_PuntualeEsterno18
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Pilastro_PuntualeEsterno19
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cassonetto_intoInterno20
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cassonetto_intoEsterno21
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cassonetto_rollInterno22
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cassonetto_rollEsterno23
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cassonetto_puntualeInterno24
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cassonetto_puntualeEsterno25
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cornicione_intoInterno26
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cornicione_intoEsterno27
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cornicione_rollInterno28
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cornicione_rollEsterno29
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cornicione_puntualeInterno30
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Cornicione_puntualeEsterno31
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Architrave32
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Struttura_al_rustico33
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_intoInterno34, E_TIPO_PONTE.Balconi_intoInterno35
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollInterno36
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollInterno37
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno38
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno39
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno40
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno41 'lombardia non ha questo ponte
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno42 'lombardia non ha questo ponte 'non ha il piastrino int
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno43
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno44
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno45 'lombardia non ha questo ponte
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno46
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_rollEsterno47
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_intoInterno55
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_rollInterno56
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_PuntualeInterno57
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_rollInterno58
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_puntualeEsterno59
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_rollEsterno60
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.h_trave_puntualeEsterno61
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Finestra_corrisp_al_centro_parete_InToInterno62
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Finestra_corrisp_al_centro_parete_InToEsterno63
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Finestra_corrisp_al_centro_parete_rollInterno64
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Finestra_corrisp_al_centro_parete_rollEsterno65
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             ' These cases accept two structure types, Pilastro_Travetto and TravettoLatPilastro.
             ' Both are stored and the flag switches the filter below to the two-type test.
             Case E_TIPO_PONTE.intradosso_coperto_pilastropilastro1
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro_Travetto
-                pTipoStruttura2 = Opaca.E_TIPO.TravettoLatPilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
+                pTipoStruttura2 = Opaca.E_TIPO.SOFFITTO
                 mStratificazione2 = True
             Case E_TIPO_PONTE.intradosso_coperto_pilastropilastro2
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro_Travetto
-                pTipoStruttura2 = Opaca.E_TIPO.TravettoLatPilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
+                pTipoStruttura2 = Opaca.E_TIPO.SOFFITTO
                 mStratificazione2 = True
             Case E_TIPO_PONTE.intradosso_coperto_pilastropilastro3
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro_Travetto
-                pTipoStruttura2 = Opaca.E_TIPO.TravettoLatPilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
+                pTipoStruttura2 = Opaca.E_TIPO.SOFFITTO
                 mStratificazione2 = True
             Case E_TIPO_PONTE.intradosso_coperto_pilastropilastro4
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro_Travetto
-                pTipoStruttura2 = Opaca.E_TIPO.TravettoLatPilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
+                pTipoStruttura2 = Opaca.E_TIPO.SOFFITTO
                 mStratificazione2 = True
             Case E_TIPO_PONTE.intradosso_coperto_pilastropilastro5
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro_Travetto
-                pTipoStruttura2 = Opaca.E_TIPO.TravettoLatPilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
+                pTipoStruttura2 = Opaca.E_TIPO.SOFFITTO
                 mStratificazione2 = True
             Case E_TIPO_PONTE.intradosso_coperto_pilastropilastro6
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro_Travetto
-                pTipoStruttura2 = Opaca.E_TIPO.TravettoLatPilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
+                pTipoStruttura2 = Opaca.E_TIPO.SOFFITTO
                 mStratificazione2 = True
             Case E_TIPO_PONTE.Manuale48
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Manuale49
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Manuale50
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Manuale51
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.Cappotto
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Manuale52
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Manuale53
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Manuale54
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Balconi_Solettavetrocemento68, E_TIPO_PONTE.Solettavetrocemento_intoInterno66, E_TIPO_PONTE.totaleSolettavetrocemento72
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno 'da 66 in poi le calcola con la parete esterna intonacata
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO 'da 66 in poi le calcola con la parete esterna intonacata
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Solettavetrocemento_rollInterno67, E_TIPO_PONTE.Solettavetrocemento_rollInterno73, E_TIPO_PONTE.totaleSolettavetrocemento78
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoMezzerie
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.CENTRALE
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Solettavetrocemento_rollEsterno69, E_TIPO_PONTE.Solettavetrocemento_puntualeInterno70, E_TIPO_PONTE.Solettavetrocemento_rollEsterno75, E_TIPO_PONTE.Solettavetrocemento_puntualeInterno76, E_TIPO_PONTE.Solettavetrocemento_rollEsterno81, E_TIPO_PONTE.Solettavetrocemento_puntualeInterno82
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Solettavetrocemento_puntualeEsterno71, E_TIPO_PONTE.Solettavetrocemento_puntualeInterno77, E_TIPO_PONTE.Solettavetrocemento_puntualeEsterno83
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Solettavetrocemento_intoInterno74
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoEsterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.ESTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Solettavetrocemento_intoInterno80
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO
+                pTipoStruttura = Opaca.E_TIPO.PARETE
             Case E_TIPO_PONTE.Solettavetrocemento_puntualeEsterno79
-                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IntoInterno 'da 66 in poi le calcola con la parete esterna intonacata
-                pTipoStruttura = Opaca.E_TIPO.Pilastro
+                pPosIsol = Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INTERNO 'da 66 in poi le calcola con la parete esterna intonacata
+                pTipoStruttura = Opaca.E_TIPO.PARETE
         End Select
 
         ' A zero or negative cut-off is replaced by 0.07 and written back to the field, so later

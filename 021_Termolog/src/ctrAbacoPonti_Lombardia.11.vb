@@ -112,9 +112,9 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Dim ffrm As frmView
         Dim tipo As frmView.ETIPOSTRUTTURA
         Select Case Me.pTipoStruttura
-            Case Opaca.E_TIPO.eParete : tipo = frmView.ETIPOSTRUTTURA.OPACA_PARETE
-            Case Opaca.E_TIPO.eTetto : tipo = frmView.ETIPOSTRUTTURA.OPACA_COPERTURA
-            Case Opaca.E_TIPO.ePavimento : tipo = frmView.ETIPOSTRUTTURA.OPACA_PAVIMENTO
+            Case Opaca.E_TIPO.PARETE : tipo = frmView.ETIPOSTRUTTURA.OPACA_PARETE
+            Case Opaca.E_TIPO.COPERTURA : tipo = frmView.ETIPOSTRUTTURA.OPACA_COPERTURA
+            Case Opaca.E_TIPO.PAVIMENTO : tipo = frmView.ETIPOSTRUTTURA.OPACA_PAVIMENTO
         End Select
         Dim frmGenitore As Form = Nothing
         If TypeOf Me.Parent Is Form Then
@@ -146,9 +146,9 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Dim ffrm As frmView
         Dim tipo As frmView.ETIPOSTRUTTURA
         Select Case Me.pTipoStruttura
-            Case Opaca.E_TIPO.eParete : tipo = frmView.ETIPOSTRUTTURA.OPACA_PARETE
-            Case Opaca.E_TIPO.eTetto : tipo = frmView.ETIPOSTRUTTURA.OPACA_COPERTURA
-            Case Opaca.E_TIPO.ePavimento : tipo = frmView.ETIPOSTRUTTURA.OPACA_PAVIMENTO
+            Case Opaca.E_TIPO.PARETE : tipo = frmView.ETIPOSTRUTTURA.OPACA_PARETE
+            Case Opaca.E_TIPO.COPERTURA : tipo = frmView.ETIPOSTRUTTURA.OPACA_COPERTURA
+            Case Opaca.E_TIPO.PAVIMENTO : tipo = frmView.ETIPOSTRUTTURA.OPACA_PAVIMENTO
         End Select
 
         Dim idDaSelezionare As Integer
@@ -303,20 +303,20 @@ Partial Public Class ctrAbacoPonti_Lombardia
                 txt_balcone_lambda_iso_balcone.Value = IlPonte.Abaco_LambdaIsolanteStrutturaSecondaria
                 txt_balcone_liso_balcone.Value = IlPonte.Abaco_SpessoreIsolanteStrutturaSecondaria
                 txt_balcone_lambda_trave.Value = IlPonte.Abaco_LambdaTrave
-            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Pilastro Or pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.cornicione Or pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.cornicione_applicato Then
+            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Parete_con_pilastro Or pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Angolo_sporgente Or pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Angolo_rientrante Then
                 txt_PIL_lambda_iso_pil.Value = IlPonte.Abaco_LambdaIsolanteStrutturaSecondaria
                 txt_PIL_Liso_pil.Value = IlPonte.Abaco_SpessoreIsolanteStrutturaSecondaria
                 txt_PIL_LambdaPil.Value = IlPonte.Abaco_LambdaPilastro
                 txt_PIL_Spil.Value = IlPonte.Abaco_SPilastro
-            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Canale Then
+            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Compluvi_e_displuvi Then
                 txt_alfa.Value = IlPonte.Abaco_Alfa
-            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Copertura Or pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Trave Then
+            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Parete_con_copertura_piana Or pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Parete_solaio Then
                 txt_TRAVE_Lambda_iso_trave.Value = IlPonte.Abaco_LambdaIsolanteStrutturaSecondaria
                 txt_TRAVE_Liso_Tr.Value = IlPonte.Abaco_SpessoreIsolanteStrutturaSecondaria
                 txt_TRAVE_lambda_trave.Value = IlPonte.Abaco_LambdaTrave
-            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.ParetiInterne Then
+            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Parete_esterna_con_parete_interna Then
                 txt_PareteInterna_Lpin.Value = IlPonte.Abaco_LPareteInterna
-            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.serramento Then
+            ElseIf pCategoriaScelta = PonteTermicoLombardo.E_CATEGORIA.Parete_con_serramento Then
                 txtSER_LTel.Value = IlPonte.Abaco_LTelaio
                 txtSER_LambdaTel.Value = IlPonte.Abaco_LambdaTelaio
             End If
@@ -382,7 +382,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
 
         With pPonte
             .Abaco_IDStruttura = IDStruttura
-            .MetodoCalcolo = PonteTermico.TIPO_CALCOLO.Abaco_Lombardia
+            .MetodoCalcolo = PonteTermico.TIPO_CALCOLO.ABACO_CESTEC
 
 
             .Abaco_LambdaCutOff = plambdaCutOff

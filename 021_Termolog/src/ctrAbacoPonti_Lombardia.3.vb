@@ -313,17 +313,17 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Select Case pCasoScelto
             Case PonteTermicoLombardo.E_TIPO_PONTE.CAR8, PonteTermicoLombardo.E_TIPO_PONTE.CAR12
                 PonteTermicoLombardoDraw.DisegnaPonteTermico_PIL(Me.pCasoScelto, LPil, spil,
-                                                        liso, lisopil, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.ISOLAMENTO_ALL_INTERNO, fname)
+                                                        liso, lisopil, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, fname)
             Case PonteTermicoLombardo.E_TIPO_PONTE.CAR9, PonteTermicoLombardo.E_TIPO_PONTE.CAR95
                 PonteTermicoLombardoDraw.DisegnaPonteTermico_PIL(Me.pCasoScelto, LPil, spil,
-                                                        liso, lisopil, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.ISOLAMENTO_ALL_ESTERNO, fname)
+                                                        liso, lisopil, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, fname)
             Case PonteTermicoLombardo.E_TIPO_PONTE.CAR10, PonteTermicoLombardo.E_TIPO_PONTE.CAR11, PonteTermicoLombardo.E_TIPO_PONTE.CAR121
                 PonteTermicoLombardoDraw.DisegnaPonteTermico_PIL(Me.pCasoScelto, LPil, spil,
-                                                        liso, lisopil, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.ISOLAMENTO_SPORGENTE_METÀ_PARETE, fname)
+                                                        liso, lisopil, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, fname)
             ' Any other type is drawn with outside insulation and both insulation thicknesses
             ' forced to 0, so liso and lisopil are ignored.
             Case Else
-                PonteTermicoLombardoDraw.DisegnaPonteTermico_PIL(Me.pCasoScelto, LPil, spil, 0, 0, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.ISOLAMENTO_ALL_ESTERNO, fname)
+                PonteTermicoLombardoDraw.DisegnaPonteTermico_PIL(Me.pCasoScelto, LPil, spil, 0, 0, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, fname)
         End Select
         Me.pBMP = pngName
         Me.pDXF = fname

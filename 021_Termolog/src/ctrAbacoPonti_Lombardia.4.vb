@@ -102,44 +102,44 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Select Case pCasoScelto
             Case E_TIPO_PONTE.SE_COP_PoT_3
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, False)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_COP_PoT_5
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_SxDx, PathFiltroDxf, False)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_COP_PoT_7
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Dx, PathFiltroDxf, False)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, PathFiltroDxf, False)
 
             Case E_TIPO_PONTE.SE_COP_PoT_2
 
                 ' This case is drawn with both insulation thicknesses at zero.
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, 0, 0, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, False)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, 0, 0, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, False)
 
             Case E_TIPO_PONTE.SE_COP_IsT_3
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, True)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, True)
             Case E_TIPO_PONTE.SE_COP_IsT_4
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_SxDx, PathFiltroDxf, True)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, PathFiltroDxf, True)
             Case E_TIPO_PONTE.SE_COP_I1T_4
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Dx, PathFiltroDxf, True)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, PathFiltroDxf, True)
 
             Case E_TIPO_PONTE.SE_COP_I2T_4
 
                 ' Only the transverse insulation thickness is passed here.
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, 0, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, True)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, 0, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, True)
 
             Case E_TIPO_PONTE.SE_COP_IsT_5
 
-                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, True)
+                DisegnaPonteTermico_COP(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, True)
 
 
             Case E_TIPO_PONTE.SE_COP_IsT_7, E_TIPO_PONTE.SE_COP_IsT_3A, E_TIPO_PONTE.SE_COP_IsT_5A, E_TIPO_PONTE.SE_COP_IsT_7A, E_TIPO_PONTE.SE_COP_I1TA_4, E_TIPO_PONTE.SE_COP_I1TA_5, E_TIPO_PONTE.SE_COP_I1TA_7, E_TIPO_PONTE.SE_COP_I2TA_4, E_TIPO_PONTE.SE_COP_I2TA_5
 
 
                 ' Every case in this group uses IL_Sx and the second drawing routine.
-                DisegnaPonteTermico_COP_2(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, True)
+                DisegnaPonteTermico_COP_2(pCasoScelto, Lpar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, True)
 
         End Select
 
@@ -173,27 +173,27 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Select Case pCasoScelto
             Case E_TIPO_PONTE.SE_SOL_PoT_3
 
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, False)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_SOL_PoT_5
 
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_SxDx, PathFiltroDxf, False)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_SOL_PoT_7
 
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Dx, PathFiltroDxf, False)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_SOL_PoT_2
 
                 ' Unlike the matching roof case, this one passes both thicknesses unchanged.
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, False)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, False)
 
             Case E_TIPO_PONTE.SE_SOL_IsT_3
 
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, True)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, True)
             Case E_TIPO_PONTE.SE_SOL_IsT_5
 
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_SxDx, PathFiltroDxf, True)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, PathFiltroDxf, True)
             Case E_TIPO_PONTE.SE_SOL_IsT_7
 
-                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Dx, PathFiltroDxf, True)
+                DisegnaPonteTermico_SOL(pCasoScelto, LPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, PathFiltroDxf, True)
 
         End Select
 
@@ -227,27 +227,27 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Select Case pCasoScelto
             Case E_TIPO_PONTE.SE_BAL_PoT_3
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, False)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_BAL_PoT_5
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_SxDx, PathFiltroDxf, False)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_BAL_PoT_7
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Dx, PathFiltroDxf, False)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, PathFiltroDxf, False)
             Case E_TIPO_PONTE.SE_BAL_PoT_2
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, False)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, False)
 
 
             Case E_TIPO_PONTE.SE_BAL_IsT_3
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Sx, PathFiltroDxf, True)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOPRA, PathFiltroDxf, True)
             Case E_TIPO_PONTE.SE_BAL_IsT_5
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_SxDx, PathFiltroDxf, True)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.CENTRALE, PathFiltroDxf, True)
             Case E_TIPO_PONTE.SE_BAL_IsT_7
 
-                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.IL_Dx, PathFiltroDxf, True)
+                DisegnaPonteTermico_BAL(pCasoScelto, lPar, liso, lisotr, PonteTermicoLombardoDraw.E_POSIZIONE_ISOLANTE.SOTTO, PathFiltroDxf, True)
 
         End Select
 
@@ -270,7 +270,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
 
 
         'Se non c'è isolante esci
-        If pPosIsol <> Opaca.E_POSIZIONE_ISOLANTE.Nessuna Then
+        If pPosIsol <> Opaca.E_POSIZIONE_ISOLANTE.NONISOLATA Then
             ' With an insulation position other than Nessuna, nothing is computed until an
             ' insulating layer is chosen. With Nessuna the calculation always goes on.
             If cmbStratoIsolante.SelectedIndex = -1 Then Exit Sub

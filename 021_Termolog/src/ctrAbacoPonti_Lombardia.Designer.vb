@@ -166,9 +166,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_balcone_liso_balcone, "txt_balcone_liso_balcone")
         Me.txt_balcone_liso_balcone.Name = "txt_balcone_liso_balcone"
-        Me.txt_balcone_liso_balcone.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_balcone_liso_balcone.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_balcone_liso_balcone.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_balcone_liso_balcone.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_balcone_liso_balcone.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_balcone_liso_balcone.ValoreMaxValidazione = 0R
         Me.txt_balcone_liso_balcone.ValoreMinValidazione = 0R
         '
@@ -181,9 +181,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_balcone_lambda_iso_balcone, "txt_balcone_lambda_iso_balcone")
         Me.txt_balcone_lambda_iso_balcone.Name = "txt_balcone_lambda_iso_balcone"
-        Me.txt_balcone_lambda_iso_balcone.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_balcone_lambda_iso_balcone.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_balcone_lambda_iso_balcone.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_balcone_lambda_iso_balcone.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_balcone_lambda_iso_balcone.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_balcone_lambda_iso_balcone.ValoreMaxValidazione = 0R
         Me.txt_balcone_lambda_iso_balcone.ValoreMinValidazione = 0R
         '
@@ -218,9 +218,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_balcone_lambda_trave, "txt_balcone_lambda_trave")
         Me.txt_balcone_lambda_trave.Name = "txt_balcone_lambda_trave"
-        Me.txt_balcone_lambda_trave.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_balcone_lambda_trave.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_balcone_lambda_trave.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_balcone_lambda_trave.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_balcone_lambda_trave.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_balcone_lambda_trave.ValoreMaxValidazione = 0R
         Me.txt_balcone_lambda_trave.ValoreMinValidazione = 0R
         '
@@ -246,9 +246,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_PareteInterna_Lpin, "txt_PareteInterna_Lpin")
         Me.txt_PareteInterna_Lpin.Name = "txt_PareteInterna_Lpin"
-        Me.txt_PareteInterna_Lpin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_PareteInterna_Lpin.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_PareteInterna_Lpin.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_PareteInterna_Lpin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_PareteInterna_Lpin.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_PareteInterna_Lpin.ValoreMaxValidazione = 0R
         Me.txt_PareteInterna_Lpin.ValoreMinValidazione = 0R
         '
@@ -274,9 +274,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_alfa, "txt_alfa")
         Me.txt_alfa.Name = "txt_alfa"
-        Me.txt_alfa.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_alfa.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_alfa.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_alfa.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_alfa.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_alfa.ValoreMaxValidazione = 0R
         Me.txt_alfa.ValoreMinValidazione = 0R
         '
@@ -332,9 +332,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_TRAVE_Liso_Tr, "txt_TRAVE_Liso_Tr")
         Me.txt_TRAVE_Liso_Tr.Name = "txt_TRAVE_Liso_Tr"
-        Me.txt_TRAVE_Liso_Tr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_TRAVE_Liso_Tr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_TRAVE_Liso_Tr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_TRAVE_Liso_Tr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_TRAVE_Liso_Tr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_TRAVE_Liso_Tr.ValoreMaxValidazione = 0R
         Me.txt_TRAVE_Liso_Tr.ValoreMinValidazione = 0R
         '
@@ -347,9 +347,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_TRAVE_Lambda_iso_trave, "txt_TRAVE_Lambda_iso_trave")
         Me.txt_TRAVE_Lambda_iso_trave.Name = "txt_TRAVE_Lambda_iso_trave"
-        Me.txt_TRAVE_Lambda_iso_trave.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_TRAVE_Lambda_iso_trave.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_TRAVE_Lambda_iso_trave.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_TRAVE_Lambda_iso_trave.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_TRAVE_Lambda_iso_trave.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_TRAVE_Lambda_iso_trave.ValoreMaxValidazione = 0R
         Me.txt_TRAVE_Lambda_iso_trave.ValoreMinValidazione = 0R
         '
@@ -377,9 +377,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_TRAVE_Ltr, "txt_TRAVE_Ltr")
         Me.txt_TRAVE_Ltr.Name = "txt_TRAVE_Ltr"
-        Me.txt_TRAVE_Ltr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_TRAVE_Ltr.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_TRAVE_Ltr.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_TRAVE_Ltr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_TRAVE_Ltr.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_TRAVE_Ltr.ValoreMaxValidazione = 0R
         Me.txt_TRAVE_Ltr.ValoreMinValidazione = 0R
         '
@@ -392,9 +392,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_TRAVE_lambda_trave, "txt_TRAVE_lambda_trave")
         Me.txt_TRAVE_lambda_trave.Name = "txt_TRAVE_lambda_trave"
-        Me.txt_TRAVE_lambda_trave.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_TRAVE_lambda_trave.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_TRAVE_lambda_trave.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_TRAVE_lambda_trave.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_TRAVE_lambda_trave.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_TRAVE_lambda_trave.ValoreMaxValidazione = 0R
         Me.txt_TRAVE_lambda_trave.ValoreMinValidazione = 0R
         '
@@ -456,9 +456,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_PIL_Liso_pil, "txt_PIL_Liso_pil")
         Me.txt_PIL_Liso_pil.Name = "txt_PIL_Liso_pil"
-        Me.txt_PIL_Liso_pil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_PIL_Liso_pil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_PIL_Liso_pil.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_PIL_Liso_pil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_PIL_Liso_pil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_PIL_Liso_pil.ValoreMaxValidazione = 0R
         Me.txt_PIL_Liso_pil.ValoreMinValidazione = 0R
         '
@@ -471,9 +471,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_PIL_lambda_iso_pil, "txt_PIL_lambda_iso_pil")
         Me.txt_PIL_lambda_iso_pil.Name = "txt_PIL_lambda_iso_pil"
-        Me.txt_PIL_lambda_iso_pil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_PIL_lambda_iso_pil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_PIL_lambda_iso_pil.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_PIL_lambda_iso_pil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_PIL_lambda_iso_pil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_PIL_lambda_iso_pil.ValoreMaxValidazione = 0R
         Me.txt_PIL_lambda_iso_pil.ValoreMinValidazione = 0R
         '
@@ -506,9 +506,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_PIL_Spil, "txt_PIL_Spil")
         Me.txt_PIL_Spil.Name = "txt_PIL_Spil"
-        Me.txt_PIL_Spil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_PIL_Spil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_PIL_Spil.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_PIL_Spil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_PIL_Spil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_PIL_Spil.ValoreMaxValidazione = 0R
         Me.txt_PIL_Spil.ValoreMinValidazione = 0R
         '
@@ -516,9 +516,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txt_PIL_LambdaPil, "txt_PIL_LambdaPil")
         Me.txt_PIL_LambdaPil.Name = "txt_PIL_LambdaPil"
-        Me.txt_PIL_LambdaPil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txt_PIL_LambdaPil.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txt_PIL_LambdaPil.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txt_PIL_LambdaPil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txt_PIL_LambdaPil.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_PIL_LambdaPil.ValoreMaxValidazione = 0R
         Me.txt_PIL_LambdaPil.ValoreMinValidazione = 0R
         '
@@ -715,9 +715,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txtSER_LTel, "txtSER_LTel")
         Me.txtSER_LTel.Name = "txtSER_LTel"
-        Me.txtSER_LTel.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txtSER_LTel.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtSER_LTel.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtSER_LTel.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txtSER_LTel.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtSER_LTel.ValoreMaxValidazione = 0R
         Me.txtSER_LTel.ValoreMinValidazione = 0R
         '
@@ -730,9 +730,9 @@ Partial Class ctrAbacoPonti_Lombardia
         '
         resources.ApplyResources(Me.txtSER_LambdaTel, "txtSER_LambdaTel")
         Me.txtSER_LambdaTel.Name = "txtSER_LambdaTel"
-        Me.txtSER_LambdaTel.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleSenzaDigitazione
+        Me.txtSER_LambdaTel.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtSER_LambdaTel.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtSER_LambdaTel.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.StringaTestuale
+        Me.txtSER_LambdaTel.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtSER_LambdaTel.ValoreMaxValidazione = 0R
         Me.txtSER_LambdaTel.ValoreMinValidazione = 0R
         '

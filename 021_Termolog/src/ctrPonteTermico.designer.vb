@@ -468,7 +468,7 @@ Partial Class ctrPonteTermico
         Me.txtFrsi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Smart
         Me.txtFrsi.TabIndex = 720
         Me.txtFrsi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Smart
-        Me.txtFrsi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtFrsi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtFrsi.ValoreMaxValidazione = 0R
         Me.txtFrsi.ValoreMinValidazione = 0R
         '
@@ -480,7 +480,7 @@ Partial Class ctrPonteTermico
         Me.txtFrsimax.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Smart
         Me.txtFrsimax.TabIndex = 719
         Me.txtFrsimax.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Smart
-        Me.txtFrsimax.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtFrsimax.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtFrsimax.ValoreMaxValidazione = 0R
         Me.txtFrsimax.ValoreMinValidazione = 0R
         '
@@ -859,7 +859,7 @@ Partial Class ctrPonteTermico
         Me.txtPSiI.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Smart
         Me.txtPSiI.TabIndex = 721
         Me.txtPSiI.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Smart
-        Me.txtPSiI.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtPSiI.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPSiI.ValoreMaxValidazione = 0R
         Me.txtPSiI.ValoreMinValidazione = 0R
         '
@@ -871,7 +871,7 @@ Partial Class ctrPonteTermico
         Me.txtPsiE.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Smart
         Me.txtPsiE.TabIndex = 720
         Me.txtPsiE.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Smart
-        Me.txtPsiE.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numero
+        Me.txtPsiE.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPsiE.ValoreMaxValidazione = 0R
         Me.txtPsiE.ValoreMinValidazione = 0R
         '

@@ -197,19 +197,19 @@ Public Class ctrPonteTermico
 
 
         Select Case iPonte.MetodoCalcolo
-            Case Elementi.PonteTermico.TIPO_CALCOLO.VALORE_NOTO
+            Case Archivi.Elementi.PonteTermico.TIPO_CALCOLO.INPUT_DIRETTO
                 Me.cmbMetodoCalcolo.SelectedIndex = 0
-            Case Elementi.PonteTermico.TIPO_CALCOLO.ABACO_LOMBARDIA
+            Case Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC
                 Me.cmbMetodoCalcolo.SelectedIndex = 1
-            Case Elementi.PonteTermico.TIPO_CALCOLO.ABACO_SUISSE_ENERGIE
+            Case Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_SUISSE_ENERGIE
                 Me.cmbMetodoCalcolo.SelectedIndex = 2
-            Case Elementi.PonteTermico.TIPO_CALCOLO.ABACO_FEM
+            Case Archivi.Elementi.PonteTermico.TIPO_CALCOLO.FEM
                 Me.cmbMetodoCalcolo.SelectedIndex = 0
                 Me.cmbCategoria.Enabled = True
 
                 ' FEM bridges reopen under known value, with the category mapped to the 14683 list
                 ' and left editable.
-                iPonte.Categoria = Elementi.PonteTermico.GetCategoriaDaFEM(iPonte.Categoria, iPonte.Tipo)
+                iPonte.Categoria = Archivi.Elementi.PonteTermico.GetCategoriaDaFEM(iPonte.Categoria, iPonte.Tipo)
 
         End Select
 
@@ -283,7 +283,7 @@ Public Class ctrPonteTermico
         CalcolaMuffa()
         Me.txtNote.Text = iPonte.Note
 
-        Me.CtrDocs1.Mostra(IDPonte, pNomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.PONTE_TERMICO)
+        Me.CtrDocs1.Mostra(IDPonte, pNomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.E_PONTI_TERMICI)
 
         iPonte = Nothing
     End Sub

@@ -575,7 +575,7 @@ vai:
         On Error Resume Next
 
         Me.ZoneRiscaldate = New clCollezione_ZoneRiscaldate(Me.pProgettoCorrente, Me.pFolderTemp, False)
-        Me.ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.flt_Tutti, pEdificio, "", False, False, False)
+        Me.ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, pEdificio, "", False, False, False)
         Me.ZoneRiscaldate = Nothing
 
         ' The combos must be filled before Load, which selects the stored bridges by Id among

@@ -177,7 +177,7 @@ Partial Public Class frmWizard_PontiTermiciGrafici
         Dim ponti As New clCollezionePontiTermici()
         ' The catalogue is read again on every call, ordered by ID, so the list order follows the
         ' catalogue IDs.
-        ponti.RetrieveFromDB(pNomeDB, clCollezionePontiTermici.E_ORDINA_PONTI.ID, "", False, False, False)
+        ponti.RetrieveFromDB(pNomeDB, clCollezionePontiTermici.E_ORDINA_PONTI.id_asc, "", False, False, False)
 
         For i As Integer = 0 To ponti.Count - 1
             Select Case categoria

@@ -53,6 +53,8 @@ Public Class Abilitazione
         Impianti_IlluminaCalcolo = Impianti
         ' the INAIL program's generic document print
         stampa_generica_documento = 101
+        ' the thermal-bridge window's abaco methods (GOLD module)
+        TERMOLOG_GOLD = 102
     End Enum
 
     Public Shared Function E_MODULO_ToString(ByVal modulo As Abilitazione.E_MODULI_DALNOTIX) As String

@@ -80,5 +80,8 @@ Namespace DevComponents.DotNetBar
                 If top Is item OrElse top.SubItems.Contains(item) Then ScrollControlIntoView(Controls(k)) : Exit For
             Next
         End Sub
+
+        ' Kept as set: how the items line up across the panel.
+        Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
     End Class
 End Namespace

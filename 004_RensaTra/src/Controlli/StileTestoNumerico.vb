@@ -55,6 +55,8 @@ Namespace Controlli
         Senza_separatore_decimale = 23
         ' named by part 021 (a box of the tax-bonus panels)
         Scientifico = 24
+        ' named by part 021 (the thermal-bridge window's boxes)
+        Smart = 25
     End Enum
 
 End Namespace

@@ -62,6 +62,8 @@ Namespace Controlli
         ' named by part 021's plant panels: the normal (mathematical) rounding
         Normale_round = Matematico
         MatematicoPerEccesso = Matematico
+        ' named by part 021 (the thermal-bridge window's boxes)
+        Smart = 29
     End Enum
 
 End Namespace

@@ -41,6 +41,8 @@ Namespace Elementi
       E_PAVIMENTOSUTERRENO = 11
       E_GENERATORE = 12
       E_OPACHE = 13
+      ' named by 021's thermal-bridge window (the documents box before a bridge is shown)
+      NESSUNO = 14
     End Enum
 
     Public Sub New()

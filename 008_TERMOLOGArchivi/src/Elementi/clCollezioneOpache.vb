@@ -358,5 +358,10 @@ Namespace Elementi
                 op.writeOnDB(nomeDB, True)
             Next
         End Sub
+        ''' <summary>
+        ''' Set by 021's thermal-bridge abaco before RetrieveFromDB (always False there: all structures, whatever their side).
+        ''' </summary>
+        Public Property SoloVersoEsterno As Boolean
+
     End Class
 End Namespace
