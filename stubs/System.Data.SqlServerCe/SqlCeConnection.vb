@@ -87,8 +87,15 @@ Namespace System.Data.SqlServerCe
             End Get
         End Property
 
+        ''' <summary>The database file as the connection string names it (the program compares it with the names it
+        ''' builds, e.g. the archive's), made full only when relative.</summary>
         Public Overrides ReadOnly Property DataSource As String
             Get
+                Dim b As New Common.DbConnectionStringBuilder()
+                b.ConnectionString = _connectionString
+                Dim file As Object = Nothing
+                If Not b.TryGetValue("Data Source", file) OrElse CStr(file) = "" Then Return ""
+                If IO.Path.IsPathRooted(FileOf(_connectionString)) Then Return CStr(file)
                 Return Database
             End Get
         End Property

@@ -141,4 +141,34 @@ Public Class PonteTests
             Assert.Equal(282.0, c.Massa, 3)
         End Using
     End Sub
+    ' frm_Ponte2 waits on frmView and frmTermolog.18 (see Termolog.vbproj), so the window is reached by name
+    <Fact(Skip:="frm_Ponte2 is still out of the build")> Sub Ponte_a_valore_noto_creato_dal_wizard_e_registrato_in_archivio()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim id As Long
+        Dim finestra = GetType(Termolog.frmViewr).Assembly.GetType("Termolog.frm_Ponte2")
+        Using f As System.Windows.Forms.Form = CType(Activator.CreateInstance(finestra, New Object() {Nothing, 0L, True, False, IO.Path.GetTempPath(), False}), System.Windows.Forms.Form)
+            CObj(f).Modulo = Global.TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.INPUT_DIRETTO
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            ' one wizard tile per UNI EN ISO 14683 category; the first (roofs) opens the editor, where psi are typed in
+            Dim tiles = Controllo(Of System.Windows.Forms.FlowLayoutPanel)(f, "FlowLayoutWizard").Controls
+            Assert.Equal(Global.TERMOLOG.Archivi.Elementi.PonteTermico.GetCategorie().Count, tiles.Count)
+            DirectCast(tiles(0), ArchiviUI.ctrWizard_Archetipo).RaiseClick()
+            Dim ctr = Controllo(Of Object)(f, "ctrPonte")
+            ctr.Nome = "Prova copertura"
+            Controllo(Of RensaTra.Controlli.LogicalTextBox)(ctr, "txtPsiE").Text = 0.35.ToString()
+            Controllo(Of RensaTra.Controlli.LogicalTextBox)(ctr, "txtPSiI").Text = 0.12.ToString()
+            Controllo(Of DevComponents.DotNetBar.ButtonItem)(f, "cmdRegistra").RaiseClick()
+            Assert.True(CObj(f).HoRegistrato_Cancellato_Qualcosa)
+            id = ctr.IDPonte
+        End Using
+        Dim p As New Global.TERMOLOG.Archivi.Elementi.PonteTermico
+        p.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db(), CInt(id))
+        Assert.Equal("Prova copertura", p.Nome)
+        Assert.Equal("Coperture", p.Categoria)
+        Assert.Equal(0.35, p.PsiE, 3)
+        Assert.Equal(0.12, p.PsII, 3)
+    End Sub
 End Class
