@@ -58,7 +58,7 @@ Public Class frmAssociazioniPonti
         Dim strConn As SqlServerCe.SqlCeConnection = clGlobal.ApriConnessioneDB(False)
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New clCollezione_ZoneRiscaldate(clGlobal.prog, clGlobal.folderTemp, False)
-            Call ZoneRiscaldate.RetrieveFromDB(strConn, clCollezione_ZoneRiscaldate.E_FILTRO.PER_GUID, clGlobal.edificio, String.Empty, True, True, False) ' vedo nuove 10300
+            Call ZoneRiscaldate.RetrieveFromDB(strConn, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, clGlobal.edificio, String.Empty, True, True, False) ' vedo nuove 10300
         End If
         Dim Ponti = clCollezionePontiTermici.ElencoElementi(String.Empty, strConn, False)
         ' The connection is only needed to load zones and bridges. Everything after this runs in
@@ -69,7 +69,7 @@ Public Class frmAssociazioniPonti
         Dim allDisp As clCollezioneDispersioni_11300
         ' For the whole building, an empty GUID asks for every dispersion; otherwise only those of
         ' the given unit.
-        If _CosaCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.PER_EDIFICIO Then
+        If _CosaCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO Then
             allDisp = ZoneRiscaldate.GetDispersioni(String.Empty)
         Else
             allDisp = ZoneRiscaldate.GetDispersioni(_GUID)
@@ -145,14 +145,14 @@ Public Class frmAssociazioniPonti
         If str Is Nothing Then Return False
 
         Select Case str.Tipo
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.MURATURE, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRE, clProprietaProgetto.E_TIPO_STRUTTURA.PAV_VERTICALI, clProprietaProgetto.E_TIPO_STRUTTURA.CIELO_TETTO, clProprietaProgetto.E_TIPO_STRUTTURA.SOTTO_TERRA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 Select Case ClGlobal.VERSO_DaStringaAEnum(disp.Verso)
-                    Case ClGlobal.E_VERSO.E, ClGlobal.E_VERSO.O, ClGlobal.E_VERSO.S
+                    Case ClGlobal.E_VERSO.EST, ClGlobal.E_VERSO.OVEST, ClGlobal.E_VERSO.SUD
                         Return True
                 End Select
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PAV_ORIZZONTALI
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_ESTESA
             Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.INTERNE
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTEINTERNO
         End Select
         Return False
     End Function
@@ -214,16 +214,16 @@ Public Class frmAssociazioniPonti
         ' redo the association.
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New clCollezione_ZoneRiscaldate(clGlobal.prog, clGlobal.folderTemp, False)
-            Call ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.PER_GUID, clGlobal.edificio, String.Empty, True, True, False) ' vedo nuove 10300
+            Call ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, clGlobal.edificio, String.Empty, True, True, False) ' vedo nuove 10300
         End If
 
         Dim Ass As CalcoloAssPonti
 
         ' The building GUID means whole building; any other GUID is taken as one housing unit.
         If guid = clGlobal.edificio.GUID Then
-            Ass = CalcolaAssociazioniPonti(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.PER_EDIFICIO, clGlobal.edificio.GUID, ZoneRiscaldate)
+            Ass = CalcolaAssociazioniPonti(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, clGlobal.edificio.GUID, ZoneRiscaldate)
         Else
-            Ass = CalcolaAssociazioniPonti(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.PER_UNITA_IMMOBILIARE, guid, ZoneRiscaldate)
+            Ass = CalcolaAssociazioniPonti(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, guid, ZoneRiscaldate)
         End If
         Me.StepProgress.CurrentStep = 2
         Call Grid_Init(Me.GridControlRisultati)
@@ -363,7 +363,7 @@ Public Class frmAssociazioniPonti
             MaxWidth = Math.Max(MaxWidth, HelperTextBox.GetStringWidth(Po.Nome.ToUpper, Me.RibbonBarMain.Font, g) + 30)
 
             Grid_TitoloVerde("Ponte " & Po.Nome.ToUpper)
-            For Each loc In Po.Locali
+            For Each loc As CalcoloAssPonti.AssPontiLocale In Po.Locali
                 If loc.Dispersioni.Count = 0 Then Continue For
                 Grid_TitoloTabella(String.Format("{0} {1} - {2} {3} - {4} {5}", My.Resources.UNITÀ_IMMOBILIARE1, loc.UI, My.Resources.Zona, loc.ZR, My.Resources.Locale, loc.Nome))
                 Grid_Intestazione_Dettagli()
@@ -465,7 +465,7 @@ Public Class frmAssociazioniPonti
 
         Using PopPrev As New PrintPreviewDialogSelectPrinter
             PopPrev.Document = doc
-            PopPrev.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Orizontale
+            PopPrev.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Orizzontale
             PopPrev.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Normale
             PopPrev.ShowDialog()
         End Using

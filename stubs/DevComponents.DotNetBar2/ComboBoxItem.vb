@@ -67,5 +67,33 @@ Namespace DevComponents.DotNetBar
                 ComboBoxEx.SelectedItem = value
             End Set
         End Property
+
+        ' The hosted combo's list width and its watermark settings.
+        Public Property DropDownWidth As Integer
+            Get
+                Return ComboBoxEx.DropDownWidth
+            End Get
+            Set(value As Integer)
+                ComboBoxEx.DropDownWidth = value
+            End Set
+        End Property
+
+        Public Property WatermarkBehavior As eWatermarkBehavior
+            Get
+                Return ComboBoxEx.WatermarkBehavior
+            End Get
+            Set(value As eWatermarkBehavior)
+                ComboBoxEx.WatermarkBehavior = value
+            End Set
+        End Property
+
+        Public Property WatermarkFont As System.Drawing.Font
+            Get
+                Return ComboBoxEx.WatermarkFont
+            End Get
+            Set(value As System.Drawing.Font)
+                ComboBoxEx.WatermarkFont = value
+            End Set
+        End Property
     End Class
 End Namespace
