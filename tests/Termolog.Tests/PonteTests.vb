@@ -170,5 +170,13 @@ Public Class PonteTests
         Assert.Equal("Coperture", p.Categoria)
         Assert.Equal(0.35, p.PsiE, 3)
         Assert.Equal(0.12, p.PsII, 3)
+        ' reopened by its id, the window shows it in the editor with its method
+        Using f As System.Windows.Forms.Form = CType(Activator.CreateInstance(finestra, New Object() {Nothing, id, True, False, IO.Path.GetTempPath(), False}), System.Windows.Forms.Form)
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal("Prova copertura", CObj(f).NomePonte)
+            Assert.Equal(Global.TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.INPUT_DIRETTO, CObj(f).Modulo)
+            Assert.Equal(0.35, CDbl(Controllo(Of RensaTra.Controlli.LogicalTextBox)(Controllo(Of Object)(f, "ctrPonte"), "txtPsiE").Value), 3)
+        End Using
     End Sub
 End Class
