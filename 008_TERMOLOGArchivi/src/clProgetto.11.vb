@@ -310,6 +310,9 @@ Partial Public Class clProgetto
         nuova_costrz = 60
         ProgModStrutture_ClimaMite = 61
         ProgModStrutture_ClimaFredd = 62
+        ' named by 021's thermal-bridge window (the 2020 relaunch decree's works)
+        INTERVENTO_SU_BASSO_DECRETO_RILANCIO = 63
+        MIGLIORAMENTO_ENERGETICO_RILANCIO = 64
     End Enum
 
     ''' <summary>

@@ -67,6 +67,8 @@ Namespace Controlli
         AltoPrecisione = 30
         ' named by part 021 (the Cip box of the structure panel)
         SemplicePari = 31
+        ' named by part 021 (the thermal-bridge window's boxes)
+        Smart = 32
     End Enum
 
 End Namespace
