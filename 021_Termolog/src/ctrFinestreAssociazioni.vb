@@ -927,8 +927,8 @@ esci:
                 Select Case .Tipo
                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         If analitico Then
-                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.TERRENO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or
-                               VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
+                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                               VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
                                 ' The "Name [U = x]" format is parsed back in
                                 ' CurrentCellCloseDropDown, so both places must change together.
                                 opache.Add(String.Format("{0} [U = {1}]", .Nome, .U.ToString(Strumenti.Formattazione.FormatU)))
@@ -1147,7 +1147,7 @@ esci:
                     ' reload afterwards.
                     Dim c As Archivi.Elementi.Precalcolata = CreaCassonetto(id_struttura = -1, nomeDB, 50)
                     associa.Descrizione = c.Nome
-                    associa.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
+                    associa.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     associa.U = c.U
                     associa.IDStruttura = c.Id
                     fatto = True
@@ -1220,8 +1220,8 @@ esci:
                 Select Case .Tipo
                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         If ponte_analitico Then
-                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.TERRENO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or
-                               VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
+                            If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                               VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
 
                                 Dim J As New TreeNode
                                 J.Text = .Nome & " [U = " & Format(.U, "#,##0.000") & "] - [" & VERSO_DaStringaAStringaAbbreviata(.verso) & "]"
@@ -1259,24 +1259,24 @@ esci:
                 Dim elemento As Strumenti.clElementoCombo
                 ' Select Case
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                         ' Select Case
                         Select Case .TipoPrecalcolata
-                            Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.TERRENO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or
-                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
+                            Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
                                     elemento = New Strumenti.clElementoCombo(.Nome & " [U = " & Format(.U, "#,##0.000") & "]", .id, "5")
                                     elemento.Campo2 = "0"
-                                    ' Precalculated E_CASSONETTO structures go only to the
-                                    ' under-window list, and E_CASSETTA_AVVOLGIBILE only to the
-                                    ' box list.
+                                    ' Precalculated walls go only to the under-window list,
+                                    ' and precalculated boxes only to the box list (Campo2
+                                    ' carries their kind, 0 and 4).
                                     If Not cassonetto Then choice.Add(elemento)
 
                                 End If
                             Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.TERRENO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or
-                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
 
                                     elemento = New Strumenti.clElementoCombo(.Nome & " [U = " & Format(.U, "#,##0.000") & "]", .id, "5")
                                     elemento.Campo2 = "4"
@@ -1289,8 +1289,8 @@ esci:
                         ' Select Case
                         Select Case .TipoOpaca
                             Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.TERRENO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or
-                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                   VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
 
                                     ' Walls go only to the under-window list, ceilings only to the
                                     ' box list.
@@ -1303,8 +1303,8 @@ esci:
                             Case clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
 
 
-                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.TERRENO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or
-                                    VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
+                                If VERSO_DaStringaAEnum(.verso) = E_VERSO.ESTERNO Or VERSO_DaStringaAEnum(.verso) = E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Or VERSO_DaStringaAEnum(.verso) = E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Or
+                                    VERSO_DaStringaAEnum(.verso) = E_VERSO.SERRA_SOLARE Then
                                     elemento = New Strumenti.clElementoCombo(.Nome & " [U = " & Format(.U, "#,##0.000") & "]", .id, "1")
                                     elemento.Campo2 = "5"
 

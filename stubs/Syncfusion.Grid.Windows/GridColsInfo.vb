@@ -18,6 +18,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             model.MoveCols(last + 1, first - last - 1)
             If Grid IsNot Nothing Then Grid.RaiseColsRemoved(first, last)
         End Sub
+
+        Public Property FrozenCount As Integer
+
+        ' Columns up to last stay in view while the rest scroll.
+        Public Sub FreezeRange(first As Integer, last As Integer)
+            FrozenCount = last
+        End Sub
         Friend Property Grid As GridControl
     End Class
 End Namespace
