@@ -274,7 +274,8 @@ Public Class ctrWizard_OCRCreaStruttura
                 End If
 
                 'se riconosce il materiale usa quello, se no lo crea
-                If Archivi.Elementi.clCollezioneMateriali.ConfrontaMateriale(mat, nomeDB) Then
+                ' (ConfrontaMateriale is True when the archive has no such material)
+                If Not Archivi.Elementi.clCollezioneMateriali.ConfrontaMateriale(mat, nomeDB) Then
                     ' A matching material already in the archive is reloaded by name instead of
                     ' writing a duplicate.
                     mat.RetrieveFromName(nomeDB, mat.Nome, "", Nothing)

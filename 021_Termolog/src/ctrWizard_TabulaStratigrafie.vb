@@ -746,9 +746,9 @@ Public Class ctrWizard_TabulaStratigrafie
                 ' Rows whose conductivity is still zero after any derivation from R are not added
                 ' as layers.
                 If m.Lambda = 0 Then Continue For
-                ' If ConfrontaMateriale reports a match, the stored material is loaded by name
+                ' ConfrontaMateriale is True when no such material is stored; on a match the stored one is loaded by name
                 ' instead of a new record being written.
-                If clCollezioneMateriali.ConfrontaMateriale(m, nomeDB) Then
+                If Not clCollezioneMateriali.ConfrontaMateriale(m, nomeDB) Then
                     m.RetrieveFromName(nomeDB, m.Nome, "", Nothing)
                 Else
                     m.writeOnDB(nomeDB, False, False, Nothing)
