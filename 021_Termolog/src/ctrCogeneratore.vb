@@ -66,22 +66,22 @@ Public Class ctrCogeneratore
     ' With TUTTE no storage is looked up, the collection stays empty and only "Assente" is
     ' offered.
     Select Case istanzaSingoloCogeneratore.Servizio
-      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.TUTTE
-      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RISCALDAMENTO
-        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RISCALDAMENTO, GUIDCentrale_SH)) Then
-          AccumuliAssociatiCogeneratore = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RISCALDAMENTO, GUIDCentrale_SH, "STATODIFATTO")
+      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
+      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.H, GUIDCentrale_SH)) Then
+          AccumuliAssociatiCogeneratore = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.H, GUIDCentrale_SH, "STATODIFATTO")
         End If
-      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RAFFRESCAMENTO
-        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RAFFRESCAMENTO, GUIDCentrale_SW)) Then
-          AccumuliAssociatiCogeneratore = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RAFFRESCAMENTO, GUIDCentrale_SW, "STATODIFATTO")
+      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.W, GUIDCentrale_SW)) Then
+          AccumuliAssociatiCogeneratore = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.W, GUIDCentrale_SW, "STATODIFATTO")
         End If
-      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SERVIZI_COMBINATI
+      Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
         Dim AccumuliAssociatiCogeneratore_SW As Archivi.cl_CollezioneAccumulo = Nothing
-        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RISCALDAMENTO, GUIDCentrale_SH)) Then
-          AccumuliAssociatiCogeneratore = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RISCALDAMENTO, GUIDCentrale_SH, "STATODIFATTO")
+        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.H, GUIDCentrale_SH)) Then
+          AccumuliAssociatiCogeneratore = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.H, GUIDCentrale_SH, "STATODIFATTO")
         End If
-        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RAFFRESCAMENTO, GUIDCentrale_SW)) Then
-          AccumuliAssociatiCogeneratore_SW = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.SOLO_RAFFRESCAMENTO, GUIDCentrale_SW, "STATODIFATTO")
+        If (Edificio.Get_SistemaImpiantistico_HaAccumuli(Archivi.clDati.E_SINGOLO_SERVIZIO.W, GUIDCentrale_SW)) Then
+          AccumuliAssociatiCogeneratore_SW = Edificio.Get_Accumuli_di_SistemaImpiantistico(Archivi.clDati.E_SINGOLO_SERVIZIO.W, GUIDCentrale_SW, "STATODIFATTO")
         End If
         ' Merges the cooling storages into the heating ones, skipping any already present, so a
         ' storage shared by both systems appears once.
@@ -134,7 +134,7 @@ Public Class ctrCogeneratore
     ' The grid must have its 4×10 cells before Mostra writes the curves into them. The fuel list
     ' must be loaded before Mostra sets the fuel by text.
     Me.initGrid(GridControl1)
-    clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.Tutti_ad_esclusione_della_micro_e_mini_eolica)
+    clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COGENERAZIONE)
     btnCircuitoGeneratoreUTA.Visible = True
     ' The air-handling circuit button is enabled only when the owning plant has boolUTA set.
     btnCircuitoGeneratoreUTA.Enabled = Edificio.CentraliTermiche.Find(istanzaSingoloCogeneratore.GUID_appartenenza).boolUTA
@@ -160,18 +160,18 @@ Public Class ctrCogeneratore
     End Select
 
     Select Case istanzaSingoloCogeneratore.TipoMotore
-      Case archivi.clSingoloCogeneratore.E_TipoMotore.COMBUSTIONE_INTERNA
+      Case archivi.clSingoloCogeneratore.E_TipoMotore.CombustioneInterna
         cmbTipoMotore.SelectedIndex = 0
-      Case archivi.clSingoloCogeneratore.E_TipoMotore.TURBINA
+      Case archivi.clSingoloCogeneratore.E_TipoMotore.TurbinaGas
         cmbTipoMotore.SelectedIndex = 1
       Case archivi.clSingoloCogeneratore.E_TipoMotore.STIRLING
         cmbTipoMotore.SelectedIndex = 2
-      Case archivi.clSingoloCogeneratore.E_TipoMotore.PEM_A_BASSA_TEMPERATURA
+      Case archivi.clSingoloCogeneratore.E_TipoMotore.Altro
         cmbTipoMotore.SelectedIndex = 3
     End Select
 
     Select Case istanzaSingoloCogeneratore.ModoFunzionamento
-      Case archivi.clSingoloCogeneratore.E_ModoFunzionamento.ON_OFF
+      Case archivi.clSingoloCogeneratore.E_ModoFunzionamento.OnOff
         cmbFunzionamento.SelectedIndex = 0
       Case archivi.clSingoloCogeneratore.E_ModoFunzionamento.MODULANTE
         cmbFunzionamento.SelectedIndex = 1
@@ -181,8 +181,8 @@ Public Class ctrCogeneratore
         ' The enum value is used directly as the item index, so the items of cmbCurvePrestazionali
         ' must stay in enum order.
         cmbCurvePrestazionali.SelectedIndex = CInt(archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.NORMALIZZATE)
-      Case archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.A_CARICO_VARIABILE
-        cmbCurvePrestazionali.SelectedIndex = CInt(archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.A_CARICO_VARIABILE)
+      Case archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.Carico_Variabile
+        cmbCurvePrestazionali.SelectedIndex = CInt(archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.Carico_Variabile)
     End Select
     With istanzaSingoloCogeneratore
       txtEtaEl.Text = .eta_el.ToString("0.000")
@@ -317,20 +317,20 @@ Public Class ctrCogeneratore
     End Select
 
     Select Case cmbTipoMotore.SelectedIndex
-      Case 0 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.COMBUSTIONE_INTERNA
-      Case 1 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.TURBINA
+      Case 0 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.CombustioneInterna
+      Case 1 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.TurbinaGas
       Case 2 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.STIRLING
-      Case 3 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.PEM_A_BASSA_TEMPERATURA
+      Case 3 : istanzaSingoloCogeneratore.TipoMotore = archivi.clSingoloCogeneratore.E_TipoMotore.Altro
     End Select
 
     Select Case cmbFunzionamento.SelectedIndex
-      Case 0 : istanzaSingoloCogeneratore.ModoFunzionamento = archivi.clSingoloCogeneratore.E_ModoFunzionamento.ON_OFF
+      Case 0 : istanzaSingoloCogeneratore.ModoFunzionamento = archivi.clSingoloCogeneratore.E_ModoFunzionamento.OnOff
       Case 1 : istanzaSingoloCogeneratore.ModoFunzionamento = archivi.clSingoloCogeneratore.E_ModoFunzionamento.MODULANTE
     End Select
 
     Select Case cmbCurvePrestazionali.SelectedIndex
       Case 0 : istanzaSingoloCogeneratore.TipoCurvePrestazionali = archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.NORMALIZZATE
-      Case 1 : istanzaSingoloCogeneratore.TipoCurvePrestazionali = archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.A_CARICO_VARIABILE
+      Case 1 : istanzaSingoloCogeneratore.TipoCurvePrestazionali = archivi.clSingoloCogeneratore.E_TipoCurvePrestazionali.Carico_Variabile
     End Select
 
     ' ControlliCampi covers only name, auxiliary power, electric power and, when their panels are
@@ -386,7 +386,7 @@ Public Class ctrCogeneratore
     Griglia.PulisciGriglia(dove)
     Griglia.initGriglia(dove, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.WhiteSmoke))
     dove.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Right
-    dove.ActivateCurrentCellBehavior = Syncfusion.Windows.Forms.Grid.GridCellActivateAction.SelectContent
+    dove.ActivateCurrentCellBehavior = Syncfusion.Windows.Forms.Grid.GridCellActivateAction.SelectAll
     dove.NumberedColHeaders = False
     dove.NumberedRowHeaders = False
     dove.ColCount = 10
@@ -450,14 +450,14 @@ Public Class ctrCogeneratore
       ' Setting SelectedIndex raises cmbFunzionamento_SelectedIndexChanged, which calls this
       ' method again. The second pass sets the same indexes, raises no further event and ends.
       PanelCurvePrestazionali.Enabled = False
-      cmbCurvePrestazionali.SelectedIndex = CInt(clSingoloCogeneratore.E_TipoCurvePrestazionali.A_CARICO_VARIABILE)
+      cmbCurvePrestazionali.SelectedIndex = CInt(clSingoloCogeneratore.E_TipoCurvePrestazionali.Carico_Variabile)
       PanelFunzionamento.Enabled = False
       cmbFunzionamento.SelectedIndex = CInt(clSingoloCogeneratore.E_ModoFunzionamento.MODULANTE)
     Else
       PanelFunzionamento.Enabled = True
       ' On/Off allows only normalized curves, so the curve choice is locked. Modulating operation
       ' leaves it free.
-      If cmbFunzionamento.SelectedIndex = CInt(clSingoloCogeneratore.E_ModoFunzionamento.ON_OFF) Then
+      If cmbFunzionamento.SelectedIndex = CInt(clSingoloCogeneratore.E_ModoFunzionamento.OnOff) Then
         Call CalcolaPotenzaTermica()
         PanelCurvePrestazionali.Enabled = False
         cmbCurvePrestazionali.SelectedIndex = CInt(clSingoloCogeneratore.E_TipoCurvePrestazionali.NORMALIZZATE)
@@ -588,7 +588,7 @@ Public Class ctrCogeneratore
     Dim Abiliazione As New frm_Combustibili(cmbTipoCombustibile.Text, progettoCorrente)
     Call Abiliazione.ShowDialog()
     ' Reloaded so fuels added or changed in the dialog appear in the list.
-    clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.Tutti_ad_esclusione_della_micro_e_mini_eolica)
+    clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COGENERAZIONE)
     Abiliazione = Nothing
   End Sub
   Private Sub Panel5_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel5.Paint

@@ -77,7 +77,7 @@ Partial Public Class ctrGEN_Biomassa
 
         ' The archive is filtered by fluid: water for hot-water plants, air for anything else. The
         ' Using block disposes of the form once the import is finished.
-        Using frm As New ArchiviUI.frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.generatore, IIf(tipoCentrale = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.acqua_calda, Generatore.E_FLUIDO.acqua, Generatore.E_FLUIDO.aria), True, False, centralescelta, False)
+        Using frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE, IIf(tipoCentrale = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.acqua_calda, Generatore.E_FLUIDO.acqua, Generatore.E_FLUIDO.aria), True, False, centralescelta, False)
 
             frm.StoSelezionandoGeneratore = True
             frm.ShowDialog()

@@ -60,7 +60,7 @@ Partial Public Class ctrGEN_Combustione
         ' only for air-fluid generators, so this flag reflects the type chosen before the new
         ' selection.
         Dim GenCentrale As Boolean = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = 0 AndAlso cmbTipoGeneratore.SelectedIndex >= 4)
-        Dim frm As New ArchiviUI.frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.Combustione, Archivi.Elementi.Generatore.E_FLUIDO.Tutti, True, False, centrale, GenCentrale)
+        Dim frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.Combustione, Archivi.Elementi.Generatore.E_FLUIDO.Tutti, True, False, centrale, GenCentrale)
         frm.StoSelezionandoGeneratore = True
         ' Modal: the fill below runs only after the archive dialog closes.
         frm.ShowDialog()

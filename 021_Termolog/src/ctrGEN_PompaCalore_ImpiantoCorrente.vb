@@ -569,7 +569,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         'Si l'on se trouve dans un échangeur de pompes à chaleur, l'archive est un échangeur de P-calo
         Dim blnInizializzaEchangeur As Boolean = CtrPompaDiCalore1.pdcTerreno
 
-        Using FrmArchivio As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_CALORE, intFluidoPrimario, True, blnInizializzaEchangeur, tmpCentrale, False)
+        Using FrmArchivio As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, intFluidoPrimario, True, blnInizializzaEchangeur, tmpCentrale, False)
             FrmArchivio.StoSelezionandoGeneratore = True
             FrmArchivio.ShowDialog()
             ' Any nonzero id enters here; the transfer rejects ids below 1.
@@ -611,7 +611,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
             End If
         End If
 
-        Using FrmArchivio As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_CALORE, intFluidoPrimario, True, False, tmpCentrale, False)
+        Using FrmArchivio As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, intFluidoPrimario, True, False, tmpCentrale, False)
             FrmArchivio.StoSelezionandoGeneratore = True
             FrmArchivio.SoloRaffrescamento = True
             FrmArchivio.ShowDialog()

@@ -281,7 +281,7 @@ Public Class ctrGEN_PompaRaffrescamento
             tipoFluido = 0
         End If
 
-        Using msg As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_CALORE, tipoFluido, True, False, centrale, False)
+        Using msg As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, tipoFluido, True, False, centrale, False)
             msg.StoSelezionandoGeneratore = True
             msg.SoloRaffrescamento = True
             msg.ShowDialog()

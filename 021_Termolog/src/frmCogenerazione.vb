@@ -80,7 +80,7 @@ Public Class frmCogenerazione
         cmb.Items.Clear()
         Dim nomeDB As String = Programma.Nome_db
         Dim coll As New Archivi.Elementi.clCollezioneGeneratori()
-        Call coll.retrieveFromDBFast(nomeDB, "", clCollezioneGeneratori.E_SORT.Sigla, False)
+        Call coll.retrieveFromDBFast(nomeDB, "", clCollezioneGeneratori.E_SORT.MODELLO, False)
 
         For Each gen As Generatore In coll
             If gen.SistemaGenerazione = 4 Then 'cogeneratore
@@ -141,7 +141,7 @@ Public Class frmCogenerazione
         ' in that plant's context.
         Dim objCT As Archivi.cl_CentraleTermica = objEd.Get_CentraliTermiche_Attive(objProg, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO").Find(CtrCogeneratore1.istanzaSingoloCogeneratore.GUID_appartenenza)
 
-        Dim frm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.Cogenerazione, , True, , objCT)
+        Dim frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COGENERATORI, , True, , objCT)
         frm.StoSelezionandoGeneratore = True
         frm.ShowDialog()
         If frm.idSelezione = 0 Then
