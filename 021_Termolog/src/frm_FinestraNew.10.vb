@@ -257,7 +257,7 @@ Partial Public Class frm_FinestraNew
             For i As Integer = 0 To istanzaFinestra.Finestre_Associazioni.Count - 1
                 ' Gabbiotto entries and entries not marked Automatico keep their own length. The
                 ' others follow the window width.
-                If istanzaFinestra.Finestre_Associazioni(i).Tipo <> Archivi.Elementi.Finestra.ASSOCIAZIONI.Gabbiotto Then
+                If istanzaFinestra.Finestre_Associazioni(i).Tipo <> Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico Then
                     Dim temp As Archivi.Elementi.Finestra.E_ASSOCIAZIONE = istanzaFinestra.Finestre_Associazioni(i)
                     If temp.Automatico Then
                         temp.Lunghezza = CDbl(txtLarghezza.Text) / 100

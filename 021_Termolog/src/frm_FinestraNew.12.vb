@@ -142,21 +142,21 @@ Partial Public Class frm_FinestraNew
         ' Items are added in enum order and the list is not cleared first.
         With cmbRivestimentoVertro
             .BeginUpdate()
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.Nessuno))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.Legno))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.DoghePVC))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.PannelliSandwichMetallici))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.PiccoliElementiMetallici))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.Vetro))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.PVCGrecato))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.PVCPannelli))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.PVCCamereMultiple))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.PVCCamereMultiple_con_Anime))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.ABSORBING_ELECTROCHROMIC))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.DOUBLE_SILVER))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.ABSORBING_GRAY_OR_GREEN))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.SINGLE_SILVER))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.SNO2))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.ANTIREFLECTION))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.CLEAR_GLASS))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.A_SI_SIO2))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.TITANIUM_OXIDE))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.TITANIUM_NITRIDE))
 
             'strutture mite 2017
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.A__Legno_o_legno_alluminio))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.B__PVC))
-            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.C__Metallo_o_acciaio))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.STAINLESS_STEEL))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.TIN_SS))
+            .Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.A_SI))
 
             .EndUpdate()
         End With

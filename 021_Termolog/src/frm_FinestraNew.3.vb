@@ -34,7 +34,7 @@ Partial Public Class frm_FinestraNew
 
     Dim pIndiceZonaComune As Integer = -1
     Dim ControllareComuneELimiti As Boolean = False
-    Dim HoRegistrato_Cancellato_Qualcosa As Boolean = False
+    Public HoRegistrato_Cancellato_Qualcosa As Boolean = False
     Dim StrutturaUtilizzataNelleDispersioni As Boolean = False
     Dim oggettoDispersioni As ctrDispersioni = Nothing
 
