@@ -31,9 +31,9 @@ Public Class clInvolucro_Orario
         ByRef motore As TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016,
         Optional GUID_ZR As String = "")
         MyBase.New(_Edificio, _progettoCorrente, _folderTemp, GUID_ZR,
-            ClGlobal.E_QUANTO_CALCOLO.edificioCompleto,
-            ClGlobal.E_COSA_CALCOLO.QH_nd,
-            ClGlobal.E_COME_CALCOLO_INVOLUCRO.orario)
+            ClGlobal.E_QUANTO_CALCOLO.Tutto,
+            ClGlobal.E_COSA_CALCOLO.ORARIO,
+            ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
         MotoreOrario = motore
     End Sub
 #Region "Analizza, Aggiorna e Salva"
@@ -433,7 +433,7 @@ Public Class clInvolucro_Orario
 
         ' Residential path: zones with no classification and no subclassification, or zones
         ' classified E1.
-        If (ZR.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.none AndAlso ZR.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.none) OrElse ZR.Classificazione = clProgetto.E_CLASSIFICAZIONE.E1 Then
+        If (ZR.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1 AndAlso ZR.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.Nessuna) OrElse ZR.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1 Then
 
             Dim Qhw2013_bool_ZR_UI_ZRconACS_tutteLeZRResidenziali As Boolean = False
             Dim Qhw2013_Ndt_ZR_UI_ZRconACS_tutteLeZRResidenziali As Integer = 0
@@ -529,7 +529,7 @@ Public Class clInvolucro_Orario
                 Dim nu As Double = Val(AttivitaDiUso(x))
                 ' For this activity type the stored Nu is ignored and the zone's useful area is
                 ' used.
-                If num = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.AltreAttivita Then 'per attività residenziali
+                If num = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Altro Then 'per attività residenziali
                     nu = ZR.SupUtile
                 End If
                 Dim a As Double = mdTipoAttivita_ACS_NonResidenziale.TipoAttivita_ACS_2013_DaEnum_aA(num)
@@ -611,15 +611,15 @@ EndOf:
         ' zone is loaded.
         If String.IsNullOrEmpty(GUID) Then
             Select Case MotoreOrario.CosaCalcolo
-                Case EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.edificio
-                    ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.nessuno, Edificio, String.Empty, True, True, False)
-                Case EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UnitaImmobiliare
-                    ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.perUnitaImmobiliare, Edificio, MotoreOrario.GUID_UI, True, True, False)
-                Case EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZonaRiscaldata
-                    ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.perZonaRiscaldata, Edificio, MotoreOrario.GUIDZona, True, True, False)
+                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio
+                    ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, String.Empty, True, True, False)
+                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI
+                    ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Edificio, MotoreOrario.GUID_UI, True, True, False)
+                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR
+                    ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, Edificio, MotoreOrario.GUIDZona, True, True, False)
             End Select
         Else
-            ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.perZonaRiscaldata, Edificio, GUID, True, True, False)
+            ZoneRiscaldate_INV.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, Edificio, GUID, True, True, False)
         End If
 
         ' Set only after the collection has been filled, so a True flag means ZoneRiscaldate_INV

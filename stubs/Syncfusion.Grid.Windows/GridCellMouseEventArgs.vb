@@ -10,5 +10,8 @@ Namespace Syncfusion.Windows.Forms.Grid
             Me.RowIndex = rowIndex
             Me.ColIndex = colIndex
         End Sub
+
+        ' Set by a handler to stop the grid's own handling of the click.
+        Public Property Cancel As Boolean
     End Class
 End Namespace

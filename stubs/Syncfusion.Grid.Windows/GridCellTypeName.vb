@@ -11,5 +11,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Const NumericUpDown As String = "NumericUpDown"
         Public Const PushButton As String = "PushButton"
         Public Const FormulaCell As String = "FormulaCell"
+        Public Const Control As String = "Control"
     End Class
 End Namespace

@@ -31,6 +31,19 @@ Namespace Syncfusion.Windows.Forms.Grid
             model.MoveRow(from, dest)
         End Sub
 
+        ' Moves the count rows from 'from' on so that they start at 'dest'; the rows between close up.
+        Public Sub MoveRange(from As Integer, count As Integer, dest As Integer)
+            If dest <= from Then
+                For i As Integer = 0 To count - 1
+                    model.MoveRow(from + i, dest + i)
+                Next
+            Else
+                For i As Integer = 0 To count - 1
+                    model.MoveRow(from, dest + count - 1)
+                Next
+            End If
+        End Sub
+
         ' The grid whose rows these are: it tells of rows inserted and removed.
         Friend Property Grid As GridControl
     End Class
