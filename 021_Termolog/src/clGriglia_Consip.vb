@@ -40,8 +40,8 @@ Public Class clGriglia_Consip
         MyBase.New(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, _Grid, progress, False, String.Empty, True, False, True, False, String.Empty, False)
         nColonne = 19
         ' When neither flag is set, the report follows the SIE Mies appendix.
-        Consip2 = (progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Incentivi_CONSIP_Mies_II)
-        Consip3 = (progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Incentivi_CONSIP_SIE3)
+        Consip2 = (progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP_2)
+        Consip3 = (progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP_3)
     End Sub
 
     Public Overrides Sub LarghezzaColonne()
@@ -95,7 +95,7 @@ Public Class clGriglia_Consip
         ' The archived zones supply Descrizione, SupUtile and the CONSIP fields that
         ' CreaTabella_ZR reads. They must be loaded before the tables are built.
         ZoneArchivio = New clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
-        ZoneArchivio.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ID_UnitaEdificio, Edificio, String.Empty, False, False, False)
+        ZoneArchivio.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, String.Empty, False, False, False)
     End Sub
 
 #Region "Tabelle generiche"
@@ -428,14 +428,14 @@ Public Class clGriglia_Consip
         Dim readValue() As Single                        'Elenco dei valori che verranno riportati nelle colonne mesi
 
         'calcolo mensili (kWh)
-        readValue = UnitaCalcolo.QHmens.Select(Function(x) x / 3.6).ToArray
+        readValue = UnitaCalcolo.QHmens.Select(Function(x) CSng(x / 3.6)).ToArray
         CreazioneRiga_Mensile("Qhmens", "Fabbisogno Termico dell’involucro edilizio", "kWh", ValoriMensili_ToString(readValue, 2), ValoreStagionale(readValue, 2), True)
 
         If mostraRendimento Then
             CreazioneRiga_Mensile("η", "Rendimento di impianto", "-", ValoriMensili_ToString(UnitaCalcolo.Eta_tot, 3), Math.Round(UnitaCalcolo.Eta_tot, 3).ToString("N3"), True)
         End If
 
-        readValue = UnitaCalcolo.Jmens.Select(Function(x) x / 3.6).ToArray
+        readValue = UnitaCalcolo.Jmens.Select(Function(x) CSng(x / 3.6)).ToArray
         CreazioneRiga_Mensile("J", "Fabbisogno di energia primaria stagionale", "kWh", ValoriMensili_ToString(readValue, 2), ValoreStagionale(readValue, 2), True)
 
     End Sub
@@ -480,7 +480,7 @@ Public Class clGriglia_Consip
         CreazioneRiga_Mensile("t", "Costante di tempo", "-", ValoriMensili_ToString(readValue, 2), "-")
 
         'aggiunto partire dal 15.06.2020
-        readValue = ZR.outINV.risultatiH.QH_nd.Select(Function(x) x / 3.6).ToArray
+        readValue = ZR.outINV.risultatiH.QH_nd.Select(Function(x) CSng(x / 3.6)).ToArray
         CreazioneRiga_Mensile("QHnd", "Fabbisogno termico in condizioni continue", "kWh", ValoriMensili_ToString(readValue, 2), ValoreStagionale(readValue, 2))
 
         ' The fh row appears only when neither the Mies II nor the SIE3 flag is set. The fraction
@@ -495,7 +495,7 @@ Public Class clGriglia_Consip
 
 
         'calcolo mensili (kWh)
-        readValue = ZR.outINV_CONSIP.QHmens.Select(Function(x) x / 3.6).ToArray
+        readValue = ZR.outINV_CONSIP.QHmens.Select(Function(x) CSng(x / 3.6)).ToArray
         CreazioneRiga_Mensile("QHmens", "Fabbisogno termico con funzionamento intermittente", "kWh", ValoriMensili_ToString(readValue, 2), ValoreStagionale(readValue, 2))
 
 

@@ -871,7 +871,7 @@ Public Class clGriglia_Impianto
 											If ram.GUID_SI = SI_H.GUID Then
 
 												Dim tubi_di_Utenza_Secondario = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram _
-													(clGlobal.E_SERVIZIO.Riscaldamento, z.Id, ram.GUID)
+													(clGlobal.E_SERVIZIO.H, z.Id, ram.GUID)
 												If tubi_di_Utenza_Secondario.Count > 0 Then
 													For Each ut In tubi_di_Utenza_Secondario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ACQUA_Utenza_Secondario_H.FindByGUID(ut.GUID)
@@ -883,7 +883,7 @@ Public Class clGriglia_Impianto
 												End If
 
 												Dim tubi_di_Terziario = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram _
-													(clGlobal.E_SERVIZIO.Riscaldamento, z.Id, ram.GUID)
+													(clGlobal.E_SERVIZIO.H, z.Id, ram.GUID)
 												If tubi_di_Terziario.Count > 0 Then
 													For Each tz In tubi_di_Terziario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ACQUA_Terziario_H.FindByGUID(tz.GUID)
@@ -921,7 +921,7 @@ Public Class clGriglia_Impianto
 										If ram.GUID_SI = SI_W.GUID Then
 
 											Dim tubi_di_Utenza_Secondario = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram _
-													(clGlobal.E_SERVIZIO.ACS, z.Id, ram.GUID)
+													(clGlobal.E_SERVIZIO.W, z.Id, ram.GUID)
 											If tubi_di_Utenza_Secondario.Count > 0 Then
 												For Each ut In tubi_di_Utenza_Secondario
 													Dim TuboTrovato = DettagliImpianto.Tubazioni_ACQUA_Utenza_Secondario_W.FindByGUID(ut.GUID)
@@ -958,7 +958,7 @@ Public Class clGriglia_Impianto
 											If ram.GUID_SI = SI_C.GUID Then
 
 												Dim tubi_di_Utenza_Secondario = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram _
-													(clGlobal.E_SERVIZIO.Raffrescamento, z.Id, ram.GUID)
+													(clGlobal.E_SERVIZIO.C, z.Id, ram.GUID)
 												If tubi_di_Utenza_Secondario.Count > 0 Then
 													For Each ut In tubi_di_Utenza_Secondario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ACQUA_Utenza_Secondario_C.FindByGUID(ut.GUID)
@@ -972,7 +972,7 @@ Public Class clGriglia_Impianto
 												End If
 
 												Dim tubi_di_Terziario = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram _
-													(clGlobal.E_SERVIZIO.Raffrescamento, z.Id, ram.GUID)
+													(clGlobal.E_SERVIZIO.C, z.Id, ram.GUID)
 												If tubi_di_Terziario.Count > 0 Then
 													For Each tz In tubi_di_Terziario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ACQUA_Terziario_C.FindByGUID(tz.GUID)
@@ -1032,7 +1032,7 @@ Public Class clGriglia_Impianto
 
 
 												Dim tubi_di_Utenza_Secondario = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram _
-																(clGlobal.E_SERVIZIO.Riscaldamento, z.Id, ram.GUID, False)
+																(clGlobal.E_SERVIZIO.H, z.Id, ram.GUID, False)
 												If tubi_di_Utenza_Secondario.Count > 0 Then
 													For Each ut In tubi_di_Utenza_Secondario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ARIA_Utenza_Secondario_H.FindByGUID(ut.GUID)
@@ -1074,7 +1074,7 @@ Public Class clGriglia_Impianto
 
 
 												Dim tubi_di_Utenza_Secondario = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram _
-																(clGlobal.E_SERVIZIO.Raffrescamento, z.Id, ram.GUID, False)
+																(clGlobal.E_SERVIZIO.C, z.Id, ram.GUID, False)
 												If tubi_di_Utenza_Secondario.Count > 0 Then
 													For Each ut In tubi_di_Utenza_Secondario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ARIA_Utenza_Secondario_C.FindByGUID(ut.GUID)

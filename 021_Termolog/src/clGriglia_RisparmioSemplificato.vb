@@ -58,7 +58,7 @@ Public Class clGriglia_RisparmioSemplificato
 
         ' Setting the scenario here lets CaricaDati skip looking it up again.
         Me.Scenario = scenario
-        Me.ProgettoEsterno = (scenario.TipoDiIntervento = Scenario.E_TIPO_REN.Progetto_esterno)
+        Me.ProgettoEsterno = (scenario.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO)
     End Sub
 
     Public ReadOnly Property GUID_Scenario As String
@@ -242,7 +242,7 @@ Public Class clGriglia_RisparmioSemplificato
             DeltaChiusure.Clear()
         End If
 
-        _OutCertEdificioSDF = New clCertificazione_OUTPUT(My.Resources.Intero_edificio, folderTemp, ClGlobal.edificio.GUID, False)
+        _OutCertEdificioSDF = New clCertificazione_OUTPUT(My.Resources.Intero_edificio, folderTemp, ClGlobal.edificio.GUID, False, False, False, False, String.Empty, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         _Calcolato = OutCertEdificioSDF.CaricaDaXML()
 
         If QH_elSDF Is Nothing Then
@@ -274,7 +274,7 @@ Public Class clGriglia_RisparmioSemplificato
                 ' otherwise the cached one is reused. Name and GUID are set again in both cases so
                 ' labels and keys match the unit.
                 If _ui.out_Certificazione_2013.Certificazione_Legge90 Is Nothing Then
-                    _ui.out_Certificazione_2013 = New clCertificazione_OUTPUT(_ui.Nome, folderTemp, _ui.GUID, False)
+                    _ui.out_Certificazione_2013 = New clCertificazione_OUTPUT(_ui.Nome, folderTemp, _ui.GUID, False, False, False, False, String.Empty, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                     _ui.out_Certificazione_2013.CaricaDaXML()
 
                     _ui.out_Certificazione_2013.Certificazione_Legge90 = New clCertificazione_Immagini_Legge90_NormativaNaevlarix(_ui.out_Certificazione_2013)
@@ -302,7 +302,7 @@ Public Class clGriglia_RisparmioSemplificato
         ' is loaded.
         If Me.Scenario Is Nothing Then
             Dim certScenario = New Scenari(ClGlobal.edificio.GUID, folderTemp)
-            certScenario.Carica()
+            certScenario.Carica(False)
             Me.Scenario = certScenario.Find(Me.GUID_Scenario)
         End If
 
@@ -350,8 +350,8 @@ Public Class clGriglia_RisparmioSemplificato
             End If
 
             For Each _sost In Me.Scenario.Sostituzioni
-                If _sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione Then Continue For
-                If _sost.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.Finestra Then Continue For
+                If _sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then Continue For
+                If _sost.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then Continue For
 
                 Dim finestra As New Finestra
                 finestra.RetrieveFromId(NomeDB, CType(_sost.IdDopo, Integer), SqlConn)
@@ -371,7 +371,7 @@ Public Class clGriglia_RisparmioSemplificato
             ChiudiDB(SqlConn)
         End If
 
-        _OutCertEdificio = New clCertificazione_OUTPUT(My.Resources.Intero_edificio, folderTemp, ClGlobal.edificio.GUID, False, , True, , GUID_Scenario)
+        _OutCertEdificio = New clCertificazione_OUTPUT(My.Resources.Intero_edificio, folderTemp, ClGlobal.edificio.GUID, False, False, True, False, GUID_Scenario, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         ' This overwrites the flag from the ante load, so Calcolato ends up reflecting only
         ' whether the scenario output loaded.
         _Calcolato = OutCertEdificio.CaricaDaXML()
@@ -409,7 +409,7 @@ Public Class clGriglia_RisparmioSemplificato
                 Next
             Else
                 For Each _ui In Edificio.UnitàImmobiliariSuperbonus
-                    Dim r As clCertificazione_OUTPUT = New clCertificazione_OUTPUT(_ui.Nome, folderTemp, _ui.GUID, False, , True, , GUID_Scenario)
+                    Dim r As clCertificazione_OUTPUT = New clCertificazione_OUTPUT(_ui.Nome, folderTemp, _ui.GUID, False, False, True, False, GUID_Scenario, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                     r.CaricaDaXML()
                     r.Certificazione_Legge90 = New clCertificazione_Immagini_Legge90_NormativaNaevlarix(r)
                     CType(r.Certificazione_Legge90, clCertificazione_Immagini_Legge90_NormativaNaevlarix).Certificazione(False, False)
@@ -1202,8 +1202,8 @@ Public Class clGriglia_RisparmioSemplificato
         Else
             Dim nElem As New List(Of Integer)
             For Each sost In Scenario.Sostituzioni
-                If sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione Then Continue For
-                If sost.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.Finestra Then Continue For
+                If sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then Continue For
+                If sost.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then Continue For
 
                 ' Both the old and the new id are recorded, so the loop over the remaining windows
                 ' does not count a replaced window a second time.

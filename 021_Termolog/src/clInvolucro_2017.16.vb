@@ -504,10 +504,10 @@ Partial Public Class clInvolucro_2017
     End Function
 
     ''' <summary>
-    ''' Me(disp): True when the window of the dispersion has no mobile screen, so its shading is
+    ''' Me(disp), or Shading_Control(disp): True when the window of the dispersion has no mobile screen, so its shading is
     ''' negligible and FShGl stays 1. A dispersion whose window is not found counts as unshaded.
     ''' </summary>
-    Protected Default ReadOnly Property OmbreggiamentoFinestraTrascurabile(ByVal disp As clDispersione_11300) As Boolean
+    Protected Default ReadOnly Property Shading_Control(ByVal disp As clDispersione_11300) As Boolean
         Get
             Dim f As Finestra = dict_FINESTRE(disp.IDStruttura)
             Return f Is Nothing OrElse f.boolNessunaSchermaturaMobile

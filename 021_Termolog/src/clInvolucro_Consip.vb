@@ -13,14 +13,14 @@ Public Class clInvolucro_Consip
                    _progettoCorrente,
                    _folderTemp,
                    _GUID,
-                   Archivi.ClGlobal.E_QUANTO_CALCOLO.calcola_TUTTO,
-                   Archivi.ClGlobal.E_COSA_CALCOLO.calcola_NUOVO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.Consip2017_Prestaz_E_2015_PDF)
+                   Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto,
+                   Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
 
         ' The two flags cannot both be True. Either one selects the newer structure factor and the
         ' tabulated a_star_H. They are set only after MyBase.New returns, so any override reached
         ' from the base constructor would see both as False.
-        Consip2 = (_progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.Consip2_2019)
-        Consip3 = (_progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.Consip3_2021)
+        Consip2 = (_progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP_2)
+        Consip3 = (_progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP_3)
 
 
     End Sub
@@ -340,7 +340,7 @@ Public Class clInvolucro_Consip
 
         ' This floor type gets a fixed Rse of 0.04 instead of the computed one. Rse is set before
         ' the month loop because Sfi reads it.
-        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.pavimento_Controterra_NORD_EST_SUD_OVEST_isolato Then
+        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
             disp.OutINV.Rse = 0.04
         Else
             INVOLUCRO_ApportiSolari_Calcola_RSE(disp)
@@ -531,13 +531,13 @@ Public Class clInvolucro_Consip
 
         On Error Resume Next
         ' a_zero classification gets factor 1, which leaves the heating need unreduced.
-        If E_CLASSIFICAZIONE = Archivi.clProgetto.E_CLASSIFICAZIONE.a_zero Then Return 1
+        If E_CLASSIFICAZIONE = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1 Then Return 1
 
         ' Each structure type has five bands of ORErg: below 6, 9, 12, 15, and 15 or more.
         ' Example: ORErg 10 falls in the third band.
         Select Case TipoStrutturaConsip2
-            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.opaco_Leggero_Cappotto,
-                 Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.opaco_Leggero_Senza_Cappotto
+            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.MoltoLeggera,
+                 Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Leggera
                 Select Case ORErg
                     Case Is < 6
                         Return 0.19999
@@ -550,7 +550,7 @@ Public Class clInvolucro_Consip
                     Case Else
                         Return 0.85335
                 End Select
-            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.opaco_Pesante_Cappotto
+            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Leggera_Media
                 Select Case ORErg
                     Case Is < 6
                         Return 0.29535
@@ -563,7 +563,7 @@ Public Class clInvolucro_Consip
                     Case Else
                         Return 0.86723
                 End Select
-            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.opaco_Pesante_Senza_Cappotto
+            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Media
                 Select Case ORErg
                     Case Is < 6
                         Return 0.39071
@@ -576,7 +576,7 @@ Public Class clInvolucro_Consip
                     Case Else
                         Return 0.88111
                 End Select
-            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.trasparente_Serramenti
+            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Media_Pesante
                 Select Case ORErg
                     Case Is < 6
                         Return 0.537235
@@ -589,8 +589,8 @@ Public Class clInvolucro_Consip
                     Case Else
                         Return 0.92127
                 End Select
-            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.trasparente_Vetrocamera,
-                 Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.trasparente_Vetrocamera_Doppio
+            Case Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Pesante,
+                 Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.MoltoPesante
                 Select Case ORErg
                     Case Is < 6
                         Return 0.68376
