@@ -14,7 +14,11 @@ Public Class ctrPreviewStruttura
 
     ''' <summary>Only used to make an image for printing: no legend arrow, grey fill.</summary>
     Public Property soloStampa As Boolean
-    Public Property Struttura As Elementi.Opaca
+    ''' <summary>The element shown: an opaque structure is drawn as its section; any other element (a window, a
+    ''' precalculated structure, as the intervention panels pass them) is shown by its name.</summary>
+    Public Property Struttura As Object
+    ''' <summary>Set by the intervention panels for a thermal bridge, which has no section: the preview says so.</summary>
+    Public Property ponteTermico As Boolean
 
     Private disegno As Draw.DrawOpaca
     Private daSegnalare As Boolean
@@ -25,7 +29,12 @@ Public Class ctrPreviewStruttura
     End Sub
 
     Public Sub New_Load(ByVal nomeDB As String)
-        disegno = New Draw.DrawOpaca(Struttura)
+        disegno = Nothing
+        Dim opaca = TryCast(Struttura, Elementi.Opaca)
+        daSegnalare = True
+        Invalidate()
+        If opaca Is Nothing Then Exit Sub
+        disegno = New Draw.DrawOpaca(opaca)
         disegno.Legenda = True
         disegno.LegendaConLettere = soloStampa
         disegno.DrawFreccia = Not soloStampa
@@ -37,7 +46,20 @@ Public Class ctrPreviewStruttura
 
     Private Sub Disegna(ByVal g As Graphics, ByVal r As Rectangle)
         g.Clear(Color.White)
-        If disegno Is Nothing Then Return
+        If disegno Is Nothing Then
+            ' An element without a section: its name (or "Ponte termico") in the middle.
+            Dim testo As String = If(ponteTermico, "Ponte termico", "")
+            If testo = "" AndAlso Struttura IsNot Nothing Then
+                Dim pNome = Struttura.GetType().GetProperty("Nome")
+                If pNome IsNot Nothing Then testo = CStr(pNome.GetValue(Struttura, Nothing))
+            End If
+            If testo <> "" Then
+                Using sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                    g.DrawString(testo, Font, Brushes.DimGray, r, sf)
+                End Using
+            End If
+            Return
+        End If
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         disegno.Disegna(g, r, 3 / 5, False, True)
     End Sub
@@ -60,5 +82,34 @@ Public Class ctrPreviewStruttura
             End Using
             bmp.Save(nomeFile, ImageFormat.Bmp)
         End Using
+    End Sub
+    ''' <summary>Raised by the improve button the intervention panels show on the "after" preview (MostraPulsanteMigliora).</summary>
+    Public Event Migliora As EventHandler
+    Private WithEvents btnMigliora As Button
+
+    ''' <summary>Shows the improve button in the preview's corner; a click raises Migliora.</summary>
+    Public Property MostraPulsanteMigliora As Boolean
+        Get
+            Return btnMigliora IsNot Nothing AndAlso btnMigliora.Visible
+        End Get
+        Set(value As Boolean)
+            If btnMigliora Is Nothing Then
+                If Not value Then Exit Property
+                btnMigliora = New Button With {.Text = "Migliora", .AutoSize = True, .Anchor = AnchorStyles.Top Or AnchorStyles.Right}
+                btnMigliora.Location = New Point(Math.Max(0, Width - btnMigliora.PreferredSize.Width - 4), 4)
+                Controls.Add(btnMigliora)
+            End If
+            btnMigliora.Visible = value
+        End Set
+    End Property
+
+    Private Sub btnMigliora_Click(sender As Object, e As EventArgs) Handles btnMigliora.Click
+        RaiseEvent Migliora(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Lets go of the drawing of the structure (the control stays usable: the next New_Load draws again).</summary>
+    Public Sub RecuperaMemoria()
+        disegno = Nothing
+        Invalidate()
     End Sub
 End Class

@@ -136,7 +136,7 @@ Partial Public Class frm_FinestraNew
         ButArcoTriangolare.Tooltip = My.Resources.serr_ArcoTriangolare
         ButValoriUtente.Tooltip = My.Resources.serr_ValoriUtente
 
-        ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_OPACA.OPACA, clProprietaProgetto.E_TIPO_PRECALCOLATA.PRECALCOLATA, False, False)
+        ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE, False, False)
         ClGlobal.RiempiComboAnno(cmbAnno)
         ClGlobal.RiempiComboConLimitiNormativeEUtente(cmbLimiti, LimitiENormative.TESTI_LimitiNormativeELimitiUtente)
         ' Items are added in enum order and the list is not cleared first.
@@ -177,7 +177,7 @@ Partial Public Class frm_FinestraNew
                 ' Clearing first keeps the category list free of duplicates if this block runs
                 ' again.
                 .Items.Clear()
-                For Each Categoria As BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TRASPARENTE, Certificazione.Sostituzione.E_SOTTOTIPO.STRUTTURA, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE, False)
+                For Each Categoria As BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TRASPARENTE, Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE, False)
                     .Items.Add(New Strumenti.clElementoCombo(Categoria.Nome, CInt(Categoria.Categoria), String.Empty))
                 Next
 

@@ -449,4 +449,128 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub InterventiSuperbonus_CaricatiERegistratiSoloSottoLaVoceSpuntata()
+        NuovoProgetto()
+        ' a project read from its file always has its works (clProgetto.ReadXml)
+        ClGlobal.prog.InterventiProgetto = New Archivi.clInterventi
+        With ClGlobal.prog.InterventiProgetto
+            .IsolamentoOpachePiu25 = True
+            .IsolamentoOpachePiu25Orizzontali = True
+            .Serramenti = True
+            .Serramenti_Costo = 12000
+            .AreaSerramenti = 15.5
+        End With
+        Using c As New Termolog.BonusFiscali.ctrDettagliInterventi
+            c.New_Load()
+            Dim chk = Function(n As String) CType(c.Controls.Find(n, True).Single, DevComponents.DotNetBar.Controls.CheckBoxX)
+            Assert.True(chk("chkSerramenti").Checked)
+            Assert.True(c.Controls.Find("txtAreaSerr", True).Single.Enabled)
+            Assert.True(chk("chkOpachePiu25Oriz").Enabled)
+            Assert.False(c.Modificato)
+
+            ' the horizontal works count only while the >25% insulation is ticked
+            chk("chkOpachePiu25").Checked = False
+            Assert.False(chk("chkOpachePiu25Oriz").Enabled)
+            c.Registra()
+        End Using
+        With ClGlobal.prog.InterventiProgetto
+            Assert.False(.IsolamentoOpachePiu25)
+            Assert.False(.IsolamentoOpachePiu25Orizzontali)
+            Assert.True(.Serramenti)
+            Assert.Equal(12000.0F, .Serramenti_Costo)
+            Assert.Equal(15.5F, .AreaSerramenti)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub Intervento_LaVoceSceltaNelComboDiventaIlValoreDellElenco()
+        Dim i As New Archivi.clIntervento With {.Tipo = Archivi.clIntervento.E_TIPO_Intervento.IMPIANTO,
+            .InterventoImpianto = Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.ADEGUAMENTO_DEL_SISTEMA_DI_EMISSIONE, .Anno = "2015"}
+        Using f As New Termolog.frmIntervento With {.Intervento = i}
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim combo = CType(f.Controls.Find("CmbIntervento", True).Single, ComboBox)
+            Assert.Equal(8, combo.Items.Count)
+            Assert.Equal("Adeguamento del sistema di emissione", combo.Text)
+
+            CType(f.Controls.Find("cmbTipo", True).Single, ComboBox).SelectedIndex = 2
+            combo.SelectedIndex = 1
+            CType(f.Controls.Find("OK_Button", True).Single, Button).PerformClick()
+        End Using
+        Assert.Equal(Archivi.clIntervento.E_TIPO_Intervento.FER, i.Tipo)
+        Assert.Equal(Archivi.clIntervento.E_TIPO_INTERVENTO_FER.SOLARE_FOVOLOTAICO, i.InterventoFER)
+        ' the other kinds go back to their first value
+        Assert.Equal(Archivi.clIntervento.E_TIPO_INTERVENTO_IMPIANTO.SOSTITUZIONE_SISTEMA_DI_GENERAZIONE, i.InterventoImpianto)
+    End Sub
+
+    <Fact>
+    Public Sub CAM_StrutturaMaterialiDaVerificareLettiERegistratiDalFoglio()
+        NuovoProgetto()
+        Dim eps As New Archivi.Elementi.Materiale With {.Id = 9, .Nome = "Polistirene espanso (EPS)", .Tipo = 2, .IndiceRiciclo = 15, .siDisCAM = True}
+        Dim mattoni As New Archivi.Elementi.Materiale With {.Id = 5, .Nome = "Mattoni pieni", .Tipo = 2, .Strutturale = True}
+        Dim parete As New Archivi.Elementi.Opaca With {.siDisCAM = True, .Materiali = New List(Of Archivi.Elementi.Materiale) From {eps, mattoni}}
+        Using c As New ctrOpaca_CAM With {.Struttura = parete}
+            c.New_Load()
+            Dim g = CType(c.Controls.Find("foglioCAM", True).Single, Syncfusion.Windows.Forms.Grid.GridControl)
+            Dim chk = CType(c.Controls.Find("chkDisCAM", True).Single, DevComponents.DotNetBar.Controls.CheckBoxX)
+            Assert.Equal(2, g.RowCount)
+            Assert.Equal("Mattoni pieni", g(2, 2).Text)
+            Assert.Equal(1, CInt(g(1, 4).CellValue))
+            Assert.Equal(0, CInt(g(2, 4).CellValue))
+            Assert.Equal("15.0", g(1, 5).Text.Replace(",", "."))
+
+            ' the bricks too are to be checked; the structure no longer
+            g(2, 4).CellValue = 1
+            chk.Tag = "A"
+            chk.Checked = False
+            c.Registra()
+        End Using
+        Assert.True(mattoni.siDisCAM)
+        Assert.True(eps.siDisCAM)
+        Assert.False(parete.siDisCAM)
+    End Sub
+
+    <Fact>
+    Public Sub Glaser_LaStrutturaDellArchivioVerificataControLaCondensaSuperficiale()
+        Dim cartella = NuovoProgetto()
+        Dim db = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Termolog.frm_Verifica).Assembly.Location), "Archivi", "ArchivioGenerale.sdf")
+        Try
+            ' the archive's wall P1: films, plaster, 25 cm of bricks, 10 cm of EPS
+            Using f As New Termolog.frm_Verifica(1, db, ClGlobal.prog, cartella)
+                f.Show()
+                Windows.Forms.Application.DoEvents()
+                Dim esito = f.Controls.Find("lblfrsimax", True).Single.Text
+                Assert.StartsWith("Verificata", esito)
+                ' the wall's own inner-surface temperature factor, from its layers
+                Assert.Contains("frsi: 0.929", esito.Replace(",", "."))
+                Dim mesi = CType(f.Controls.Find("cmbToolMese", True).Single, ComboBox)
+                Assert.Equal(12, mesi.Items.Count)
+            End Using
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Beneficiari_ElencoEProprietariConIlSoloNome()
+        Dim elenco As New Archivi.Edificio.clBeneficiari
+        elenco.Add(New Archivi.Edificio.clBeneficiario With {.nome = "Rossi Mario"})
+        elenco.Add(New Archivi.Edificio.clBeneficiario With {.nome = "Cooperativa Casa", .Tipo = Archivi.Edificio.clBeneficiario.E_TIPO_BENEFICIARIO.COOPERATIVA,
+                                                             .TitoloPossesso = Archivi.Edificio.clBeneficiario.E_TITOLO_POSSESSO.DETENTORE_CODETENTORE})
+        Using c As New Termolog.ctrBeneficiari With {.Beneficiari = elenco}
+            c.New_Load()
+            Dim lista = CType(c.Controls.Find("ListViewEx1", True).Single, ListView)
+            Assert.Equal(2, lista.Items.Count)
+            Assert.Equal("Detentore o co-dententore", lista.Items(1).SubItems(2).Text)
+            Assert.Equal(1, CInt(lista.Items(1).Tag))
+            Assert.Equal(3, lista.Columns.Count)
+        End Using
+        Using c As New Termolog.ctrBeneficiari With {.Beneficiari = elenco, .modoProprietari = True}
+            c.New_Load()
+            Dim lista = CType(c.Controls.Find("ListViewEx1", True).Single, ListView)
+            Assert.Equal(1, lista.Columns.Count)
+        End Using
+    End Sub
+
 End Class
