@@ -91,19 +91,19 @@ Public Class clGriglia_CalibrazioneDiagnosi
         ' grid then shows whatever that object holds.
         If IsDiagnosi Then
             Dim NOMEXML As String = TERMOLOG.ctrDiagnosi.NomeXML_Diagnosi(_folderTemp, TERMOLOG.frmDiagnosi.E_FASE.STATO_DI_FATTO, guid)
-            outCertificazione = New Archivi.clCertificazione_OUTPUT("", _folderTemp, guid)
+            outCertificazione = New Archivi.clCertificazione_OUTPUT("", _folderTemp, guid, False, False, False, False, String.Empty, Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI)
             If IO.File.Exists(NOMEXML) Then
                 outCertificazione.CaricaDaXML(NOMEXML)
             End If
             NOMEXML = TERMOLOG.ctrDiagnosi.NomeXML_Diagnosi(_folderTemp, TERMOLOG.frmDiagnosi.E_FASE.STATO_DI_FATTO_TAILORED, guid)
-            outTAILORED = New Archivi.clCertificazione_OUTPUT("", _folderTemp, guid, , , , True)
+            outTAILORED = New Archivi.clCertificazione_OUTPUT("", _folderTemp, guid, False, False, False, True, String.Empty, Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI)
             If IO.File.Exists(NOMEXML) Then
                 outTAILORED.CaricaDaXML(NOMEXML)
             End If
         Else
             ' Project mode loads only the building's own output and leaves outTAILORED as Nothing.
             ' Only the fuel tables can be built in this mode.
-            outCertificazione = New Archivi.clCertificazione_OUTPUT("", _folderTemp, _Edificio.GUID)
+            outCertificazione = New Archivi.clCertificazione_OUTPUT("", _folderTemp, _Edificio.GUID, False, False, False, False, String.Empty, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
             outCertificazione.CaricaDaXML()
 
         End If
@@ -370,7 +370,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
         ' diagnosis when one is given, otherwise from the global project.
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.H) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H)
+            VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 ' This per-service index uses the same formula as the total. The If needs only one
                 ' side to be positive. A zero bill with a positive model value gives +Infinity,
@@ -396,7 +396,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013) Then
 
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.W) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W)
+            VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
@@ -414,7 +414,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
 
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013) Then
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.C) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C)
+            VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
@@ -433,7 +433,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
         'V
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013) Then
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.V) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.V)
+            VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.V)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
@@ -451,7 +451,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
         'L
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) Then
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.L) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.L)
+            VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.L)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
@@ -469,7 +469,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
         'T
         If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.T) / consumo0
-            VALORE_Medio_tailored = pBolletta.get_ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.T)
+            VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.T)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
                 K = (VALORE_Medio_COMFort - VALORE_Medio_tailored) / VALORE_Medio_tailored * 100
 
@@ -494,9 +494,9 @@ Public Class clGriglia_CalibrazioneDiagnosi
         '*************************************
         If IsDiagnosi Then
             ' The annual bill total is read from the same source as the plant flags.
-            VALORE_Medio_tailored = pBolletta.get_consumoMedioAnnuo(IstanzaDiagnosi)
+            VALORE_Medio_tailored = pBolletta.consumoMedioAnnuo(IstanzaDiagnosi)
         Else
-            VALORE_Medio_tailored = pBolletta.get_consumoMedioAnnuo(Archivi.ClGlobal.prog)
+            VALORE_Medio_tailored = pBolletta.consumoMedioAnnuo(Archivi.ClGlobal.prog)
         End If
 
         ' This is the total calibration index: the percentage deviation of the model from the
@@ -535,10 +535,10 @@ Public Class clGriglia_CalibrazioneDiagnosi
             ' The cost row passes PositiveInfinity as k, so its k cell shows "-". No calibration
             ' index is computed for cost.
             aggiungiRigaCombustibile(My.Resources.Resources.Costo0, "€", mediaService,
-                                     pBolletta.get_CostoMedioAnnuo(IstanzaDiagnosi), Double.PositiveInfinity)
+                                     pBolletta.CostoMedioAnnuo(IstanzaDiagnosi), Double.PositiveInfinity)
         Else
             aggiungiRigaCombustibile(My.Resources.Resources.Costo0, "€", mediaService,
-                                     pBolletta.get_CostoMedioAnnuo(Archivi.ClGlobal.prog), Double.PositiveInfinity)
+                                     pBolletta.CostoMedioAnnuo(Archivi.ClGlobal.prog), Double.PositiveInfinity)
         End If
 
         Tabella_Chiusura()
@@ -862,7 +862,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
     ''' <summary>
     ''' Legend rows merge columns 6 and 7 and left-align the legend text. Borders follow nColonne.
     ''' </summary>
-    Public Sub aggiungiRiga(ByVal testo As String, ByVal um As String,
+    Public Overloads Sub aggiungiRiga(ByVal testo As String, ByVal um As String,
                                ByVal sdf As Double, ByVal tailored As Double, ByVal legenda As String)
         aggiungiRiga()
         CoveredRanges(nRiga, 6, nRiga, 7)
