@@ -165,7 +165,7 @@ Public Class InvolucroTests
 
     ' The envelope calculation, started from the data of another envelope as the comparisons start it, for one heated
     ' zone with one wall toward outside (U 0.5, 20 m²) in a project heated in January only: the wall's U·A goes to
-    ' its room and zone for the heated month alone, and to the cooling season as one value.
+    ' its room and zone for the heated month alone, and to the cooling season as one value; the results are saved.
     <Fact>
     Public Sub Involucro_UnaZonaUnaParete_DispersioneVersoEsterno()
         Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
@@ -182,13 +182,14 @@ Public Class InvolucroTests
         dati.ZoneNON_e_SerreSolari_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
         dati.EdificiConfinanti_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
         Dim calcolo = nuovo()
-        calcolo.StoCalcolandoSoloBtrx = True
         calcolo.CaricaDati_e_Calcola(dati)
         Dim z = calcolo.ZoneRiscaldate_INV.Single()
         Assert.Equal(10.0, z.outINV.Hd_Risc(0), 6)
         Assert.Equal(0.0, z.outINV.Hd_Risc(6))
         Assert.Equal(10.0, z.outINV.Hd_Raff, 6)
         Assert.Equal(10.0, z.collLocali(0).outINV.Hd_Risc(0), 6)
+        ' the whole run ends with the envelope results saved in the project's temp folder
+        Assert.Single(IO.Directory.GetFiles(d, "Risultati_INVOLUCRO_*.xml"))
     End Sub
 
 End Class
