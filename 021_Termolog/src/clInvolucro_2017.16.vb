@@ -179,7 +179,7 @@ Partial Public Class clInvolucro_2017
 
 
                     Select Case disp.tipoStrutt
-                        Case E_TIPO_STRUTTURA.Pavimento
+                        Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                             ' For floors the phase-shift id starts at 0 and is set only when a
                             ' ground-contact opaque structure with the same name as the floor's
                             ' PavimentoControterra is found, so the floor's own id never gets a
@@ -193,7 +193,7 @@ Partial Public Class clInvolucro_2017
                                 dictionarySTRUTTURE_VERSO_TERRENO.Add(disp.IDStruttura, pav)
 
                                 '  CalcoloSfasamento
-                                For Each struttura In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = E_TIPO_STRUTTURA.Opaca AndAlso (x.TipoOpaca = E_TIPO_OPACA.Contro_Terra OrElse x.TipoOpaca = E_TIPO_OPACA.Contro_Terra))
+                                For Each struttura In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA AndAlso (x.TipoOpaca = E_TIPO_OPACA.Contro_Terra OrElse x.TipoOpaca = E_TIPO_OPACA.Contro_Terra))
                                     If struttura.Nome.ToLower = pav.PavimentoControterra.ToLower Then
                                         id_struttura = CInt(struttura.id)
                                         Exit For
@@ -251,7 +251,7 @@ Partial Public Class clInvolucro_2017
 
                                 End If
                             End If
-                        Case E_TIPO_STRUTTURA.Parete, E_TIPO_STRUTTURA.Copertura
+                        Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                             ' In this branch id_struttura still equals disp.IDStruttura, since
                             ' only the floor case changes it.
                             If Not dictionaryOPACHE.ContainsKey(id_struttura) Then

@@ -17,7 +17,7 @@ Partial Public Class clInvolucro_2017
             Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 ' Thermal bridges have no limit U. They return 0 before any verso, date or cache
                 ' work.
-                If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico Then
+                If disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                     Return 0.0
                 End If
                 Dim versoDisp As Termolog.Archivi.ClGlobal.E_VERSO = Verso(disp)
@@ -80,7 +80,7 @@ Partial Public Class clInvolucro_2017
                 If trovataStruttura Then
                     Dim CategoriaStruttura As Archivi.ULimiteStruttura.Enum_CategoriaStruttura
                     Select Case disp.tipoStrutt
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                             Return 0.0
 
                         Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO

@@ -63,7 +63,7 @@ Partial Public Class clInvolucro_2017
                     ' In the improved scenario the window's own U is overwritten from
                     ' dict_FINESTRE, keyed by IDStruttura, before any H below uses it. The object
                     ' keeps the new U afterwards.
-                    If ogg.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO Then
+                    If ogg.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                         'WINDOWS
                         If StoCalcolandoScenario_Migliorato Then ogg.U = dict_FINESTRE(ogg.IDStruttura).U
                     End If
@@ -104,7 +104,7 @@ Partial Public Class clInvolucro_2017
                                 objLI.outINV.Hd_Risc(mese) += ogg.OutINV.Hd_Risc(mese)
                                 objZRiscaldata.outINV.Hd_Risc(mese) += ogg.OutINV.Hd_Risc(mese)
                                 outINV_H.HD_sc(mese) += ogg.OutINV.Hd_Risc(mese)
-                                If ogg.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO Then
+                                If ogg.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                                     objLI.outINV.Hd_Risc_Serramenti(mese) += ogg.OutINV.Hd_Risc(mese)
                                     objZRiscaldata.outINV.Hd_Risc_Serramenti(mese) += ogg.OutINV.Hd_Risc(mese)
                                     str.Append("Hd dispersione Risc (serramento): ")

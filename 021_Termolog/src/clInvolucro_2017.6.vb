@@ -92,7 +92,7 @@ Partial Public Class clInvolucro_2017
 
                     ' Thermal bridges and doors get only the header and Fshob lines; no gains or
                     ' Qr are computed for them.
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
 
                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PORTA
 

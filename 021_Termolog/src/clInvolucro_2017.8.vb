@@ -343,7 +343,7 @@ Partial Public Class clInvolucro_2017
                 If Fin.Doppio = True Then
                     Scelta = Fin.primoVetro.NomeOpaca_Vetro
                     If Scelta <> "" Then
-                        IDStruttura = CInt(progettoCorrente.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, Scelta, Vetro_A_True_Vetro_B_False).id)
+                        IDStruttura = CInt(progettoCorrente.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Scelta, Vetro_A_True_Vetro_B_False).id)
                         O = dict_OPACHE(IDStruttura)
                     End If
                     ' For a double window, the second glass name replaces the first, so Rse comes
@@ -357,7 +357,7 @@ Partial Public Class clInvolucro_2017
             ' Without a glass name, Rse defaults to 0.04. In the opaque branch below there is no
             ' default, so Rse keeps its previous value unless the last layer is homogeneous.
             If Scelta <> "" Then
-                IDStruttura = CInt(progettoCorrente.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, Scelta, Vetro_A_True_Vetro_B_False).id)
+                IDStruttura = CInt(progettoCorrente.IstanzaProprieta.RecuperaStrutturaPerNome(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Scelta, Vetro_A_True_Vetro_B_False).id)
 
                 O = dict_OPACHE(IDStruttura)
                 If O Is Nothing = False Then
