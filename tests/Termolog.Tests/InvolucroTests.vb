@@ -164,10 +164,10 @@ Public Class InvolucroTests
     End Sub
 
     ' The envelope calculation, started from the data of another envelope as the comparisons start it, for one heated
-    ' zone with one wall toward outside (U 0.5, 20 m²) in a project heated in January only: the wall's U·A goes to
+    ' zone with a wall (U 0.5, 20 m²) and a window (U 2, 2 m²) toward outside, in a project heated in January only: U·A goes to
     ' its room and zone for the heated month alone, and to the cooling season as one value; the results are saved.
     <Fact>
-    Public Sub Involucro_UnaZonaUnaParete_DispersioneVersoEsterno()
+    Public Sub Involucro_UnaZona_DispersioniVersoEsterno()
         Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
         Dim p As New clProgetto
         p.ggMeseRiscaldamento(0) = 31
@@ -175,6 +175,7 @@ Public Class InvolucroTests
         Dim zona As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Alloggio"}
         Dim locale As New TERMOLOG.Archivi.Edificio.clLocale_11300(p, d) With {.Descrizione = "Soggiorno"}
         locale.collDispersioni.Add(New TERMOLOG.Archivi.Edificio.clDispersione_11300 With {.Verso = "Esterno", .U = 0.5, .AreaNetta = 20, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA})
+        locale.collDispersioni.Add(New TERMOLOG.Archivi.Edificio.clDispersione_11300 With {.Verso = "Esterno", .U = 2, .AreaNetta = 2, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA})
         zona.collLocali.Add(locale)
         Dim nuovo = Function() New Termolog.clInvolucro_2017(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
         Dim dati = nuovo()
@@ -184,10 +185,12 @@ Public Class InvolucroTests
         Dim calcolo = nuovo()
         calcolo.CaricaDati_e_Calcola(dati)
         Dim z = calcolo.ZoneRiscaldate_INV.Single()
-        Assert.Equal(10.0, z.outINV.Hd_Risc(0), 6)
+        Assert.Equal(14.0, z.outINV.Hd_Risc(0), 6)
         Assert.Equal(0.0, z.outINV.Hd_Risc(6))
-        Assert.Equal(10.0, z.outINV.Hd_Raff, 6)
-        Assert.Equal(10.0, z.collLocali(0).outINV.Hd_Risc(0), 6)
+        Assert.Equal(14.0, z.outINV.Hd_Raff, 6)
+        Assert.Equal(14.0, z.collLocali(0).outINV.Hd_Risc(0), 6)
+        ' the window's share is kept apart as well
+        Assert.Equal(4.0, z.outINV.Hd_Risc_Serramenti(0), 6)
         ' the whole run ends with the envelope results saved in the project's temp folder
         Assert.Single(IO.Directory.GetFiles(d, "Risultati_INVOLUCRO_*.xml"))
     End Sub
