@@ -165,7 +165,7 @@ Public Class InvolucroTests
 
     ' The envelope calculation, started from the data of another envelope as the comparisons start it, for one heated
     ' zone with a wall (U 0.5, 20 m²) and a window (U 2, 2 m²) toward outside, in a project heated in January only: U·A goes to
-    ' its room and zone for the heated month alone, and to the cooling season as one value; the results are saved.
+    ' its room and zone for the heated month alone, and to the cooling season as one value; the results are saved and the results grid shows them.
     <Fact>
     Public Sub Involucro_UnaZona_DispersioniVersoEsterno()
         Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
@@ -193,6 +193,14 @@ Public Class InvolucroTests
         Assert.Equal(4.0, z.outINV.Hd_Risc_Serramenti(0), 6)
         ' the whole run ends with the envelope results saved in the project's temp folder
         Assert.Single(IO.Directory.GetFiles(d, "Risultati_INVOLUCRO_*.xml"))
+        ' and the heating results grid reads them back: one table for the zone, its monthly rows under the heading
+        Using g As New Syncfusion.Windows.Forms.Grid.GridControl
+            Dim griglia As New Termolog.clGriglia_Involucro(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, New TERMOLOG.Archivi.Edificio.Edificio, p, d, g)
+            griglia.CreazioneTabelle()
+            Dim titolo = Enumerable.Range(1, g.RowCount).Single(Function(r) g(r, 2).Text = "Alloggio")
+            Assert.Equal("GEN", g(titolo + 1, 5).Text)
+            Assert.Equal("QH,nd", g(titolo + 13, 2).Text)
+        End Using
     End Sub
 
 End Class
