@@ -164,8 +164,9 @@ Public Class InvolucroTests
     End Sub
 
     ' The envelope calculation, started from the data of another envelope as the comparisons start it, for one heated
-    ' zone with a wall (U 0.5, 20 m²) and a window (U 2, 2 m²) toward outside, in a project heated in January only: U·A goes to
-    ' its room and zone for the heated month alone, and to the cooling season as one value; the results are saved and the results grid shows them.
+    ' zone with a wall (U 0.5, 20 m²) and a window (U 2, 2 m²) toward outside, in a project heated in January only:
+    ' U·A goes to its room and zone for the heated month alone, and to the cooling season as one value; the results
+    ' are saved and the results grid shows them.
     <Fact>
     Public Sub Involucro_UnaZona_DispersioniVersoEsterno()
         Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
