@@ -204,4 +204,26 @@ Public Class InvolucroTests
         End Using
     End Sub
 
+    ' The CONSIP envelope takes each zone's heat capacity from its area and the tabulated factor of its structure
+    ' class; the 2019 CONSIP scheme gives the intermediate classes their own (midpoint) factor.
+    <Fact>
+    Public Sub InvolucroConsip_CapacitaTermicaDaFattoreStruttura()
+        Dim capacita = Function(intervento As clProgetto.E_INTERVENTI_LEGGE90) As Double
+                           Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
+                           Dim p As New clProgetto With {.TipoIntervento_Legge90 = intervento}
+                           ClGlobal.prog = p
+                           Dim zona As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Scuola", .SupUtile = 100,
+                               .TipoStrutturaConsip = TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Leggera_Media}
+                           Dim dati As New Termolog.clInvolucro_2017(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
+                           dati.ZoneRiscaldate_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate(p, d) From {zona}
+                           dati.ZoneNON_e_SerreSolari_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
+                           dati.EdificiConfinanti_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
+                           Dim consip As New Termolog.clInvolucro_Consip(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "") With {.StoCalcolandoSoloBtrx = True}
+                           consip.CaricaDati_e_Calcola(dati)
+                           Return consip.ZoneRiscaldate_INV.Single().outINV.Cm_J_K
+                       End Function
+        Assert.Equal(100 * 137500.0, capacita(clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP_2), 3)
+        Assert.Equal(100 * 110000.0, capacita(clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP), 3)
+    End Sub
+
 End Class
