@@ -236,7 +236,7 @@ Partial Public Class frmView
     Public Shared Function Cloud_Download_Materiale(
     nomeDB As String,
     Elemento As ElementoCommunity,
-     ByRef idNuovo As Integer) As Boolean
+     Optional ByRef idNuovo As Integer = 0) As Boolean
 
         On Error Resume Next
 
@@ -308,10 +308,10 @@ Partial Public Class frmView
     ''' </summary>
     Public Shared Function Cloud_Download_Precalcolata(
     nomeDB As String,
-    progettoCorrente As clProgetto,
-    FolderTemp As String,
-    Elemento As ElementoCommunity,
-     ByRef idNuovo As Integer) As Boolean
+    Optional progettoCorrente As clProgetto = Nothing,
+    Optional FolderTemp As String = "",
+    Optional Elemento As ElementoCommunity = Nothing,
+     Optional ByRef idNuovo As Integer = 0) As Boolean
 
         On Error Resume Next
 
@@ -456,10 +456,10 @@ Partial Public Class frmView
     ''' </summary>
     Public Shared Function Cloud_Download_Finestra(
     nomeDB As String,
-    progettoCorrente As clProgetto,
-     FolderTemp As String,
-    Elemento As ElementoCommunity,
-    ByRef idNuovo As Integer) As Boolean
+    Optional progettoCorrente As clProgetto = Nothing,
+     Optional FolderTemp As String = "",
+    Optional Elemento As ElementoCommunity = Nothing,
+    Optional ByRef idNuovo As Integer = 0) As Boolean
 
         On Error Resume Next
 
@@ -572,10 +572,10 @@ Partial Public Class frmView
     ''' </summary>
     Public Shared Function Cloud_Download_Pavimento(
     nomeDB As String,
-    progettoCorrente As clProgetto,
-     FolderTemp As String,
-    Elemento As ElementoCommunity,
-    ByRef idNuovo As Integer) As Boolean
+    Optional progettoCorrente As clProgetto = Nothing,
+     Optional FolderTemp As String = "",
+    Optional Elemento As ElementoCommunity = Nothing,
+    Optional ByRef idNuovo As Integer = 0) As Boolean
 
         Return False
 
@@ -588,7 +588,7 @@ Partial Public Class frmView
     Public Shared Function Cloud_Download_Combustibile(
     nomeDB As String,
     Elemento As ElementoCommunity,
-     ByRef idNuovo As Integer) As Boolean
+     Optional ByRef idNuovo As Integer = 0) As Boolean
 
         On Error Resume Next
 

@@ -69,8 +69,8 @@ Partial Public Class frmView
     ''' written, and False when the user cancels the choice dialog. idNuovo receives the id set by
     ''' IniettaElemento.
     ''' </summary>
-    Public Shared Function Cloud_Download_Opaca(ByVal nomeDB As String, ByVal progettoCorrente As clProgetto, ByVal FolderTemp As String, _
-                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+    Public Shared Function Cloud_Download_Opaca(ByVal nomeDB As String, Optional ByVal progettoCorrente As clProgetto = Nothing, Optional ByVal FolderTemp As String = "", _
+                                             Optional ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity = Nothing, Optional ByRef idNuovo As Integer = 0) As Boolean
 
         ' With On Error Resume Next, a failing read or insert does not stop the method, and the
         ' next statement still runs.
@@ -124,8 +124,8 @@ Partial Public Class frmView
     ''' Imports a thermal bridge together with its linked structures from one package of entries.
     ''' Messages are collected and shown once at the end.
     ''' </summary>
-    Public Shared Function Cloud_Download_PonteTermico(ByVal nomeDB As String, ByVal progettoCorrente As clProgetto, _
-                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+    Public Shared Function Cloud_Download_PonteTermico(ByVal nomeDB As String, Optional ByVal progettoCorrente As clProgetto = Nothing, _
+                                             Optional ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity = Nothing, Optional ByRef idNuovo As Integer = 0) As Boolean
 
         On Error Resume Next
 
@@ -217,7 +217,7 @@ Partial Public Class frmView
     ''' archive was written.
     ''' </summary>
     Public Shared Function Cloud_Download_Generatore(ByVal nomeDB As String, _
-                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+                                             ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, Optional ByRef idNuovo As Integer = 0) As Boolean
 
         On Error Resume Next
 

@@ -328,7 +328,7 @@ Public Class frmView
 
     End Sub
 
-    Public Shared Function Cloud_Download_Pannello(ByVal FolderTemp As String, ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, ByRef idNuovo As Integer) As Boolean
+    Public Shared Function Cloud_Download_Pannello(ByVal FolderTemp As String, ByVal Elemento As TERMOLOG.Strumenti.it.logical.www4.ElementoCommunity, Optional ByRef idNuovo As Integer = 0) As Boolean
 
         ' Errors are skipped, so a failed read or insert still reaches the end and returns the
         ' current daISerivere value.
