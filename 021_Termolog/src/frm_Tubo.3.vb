@@ -188,9 +188,9 @@ Partial Public Class frm_Tubo
 
         testo = My.Resources.Diametro_esterno_della_sola_tu
 
-        ' For heating pipes the help text is changed to refer to the internal diameter instead of
+        ' For hot-water pipes the help text is changed to refer to the internal diameter instead of
         ' the external one.
-        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Then
+        If tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W Then
             testo = testo.Replace(My.Resources.esterno1, My.Resources.interno1)
         End If
 
@@ -355,20 +355,20 @@ Partial Public Class frm_Tubo
 
     End Sub
     ''' <summary>
-    ''' Fills the list only for heating emission pipes. For other pipes the list is left as it is.
+    ''' Fills the list only for the hot-water system's own pipes (the zones that system serves). For other pipes the list is left as it is.
     ''' </summary>
     Private Sub Mostra_ZoneClimatizzate()
 
         On Error Resume Next
 
-        If Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_SI) Then
+        If Not (tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W And tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_SI) Then
             Exit Sub
         End If
 
         ListViewZoneClimatizzate.Items.Clear()
 
         Dim zr As New clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
-        zr.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.AttivatoH_2013, Me.Edificio, "", False, False, False)
+        zr.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Me.Edificio, "", False, False, False)
 
         For Each zona As clZonaRiscaldata_11300 In zr
 
@@ -415,7 +415,7 @@ Partial Public Class frm_Tubo
 
     End Sub
     ''' <summary>
-    ''' The zones tab is needed only for heating emission pipes whose disposition computes the
+    ''' The zones tab is needed only for the hot-water system's own pipes whose disposition computes the
     ''' temperature through the adjoining zone's transmittance.
     ''' </summary>
     Private Function Richiede_Tab_ZoneClimatizzate() As Boolean
@@ -424,7 +424,7 @@ Partial Public Class frm_Tubo
 
         Dim res As Boolean = False
 
-        If tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_SI And tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.H Then
+        If tubo.Appartenenza_2013 = clTubazione.E_APPARTENENZA_2013.Di_SI And tubo.Servizio_2013 = ClGlobal.E_SERVIZIO.W Then
 
             Select Case clTubazione.E_Disposizione_2013_ComeCalcoloTa(clTubazione.E_Disposizione_2013_DaString_aEnum(cmbDisposizione.Text))
 
