@@ -353,7 +353,7 @@ Partial Class ctrIMPIANTO_Distribuzione_H_Acqua
         GridBaseStyle4.StyleInfo.HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Center
         Me.GridTubazioni.BaseStylesMap.AddRange(New Syncfusion.Windows.Forms.Grid.GridBaseStyle() {GridBaseStyle1, GridBaseStyle2, GridBaseStyle3, GridBaseStyle4})
         Me.GridTubazioni.ColWidthEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridColWidth() {New Syncfusion.Windows.Forms.Grid.GridColWidth(0, 35)})
-        Me.GridTubazioni.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.FlatTrans
+        Me.GridTubazioni.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.FlatTrack
         Me.GridTubazioni.DefaultRowHeight = 20
         resources.ApplyResources(Me.GridTubazioni, "GridTubazioni")
         Me.GridTubazioni.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Right

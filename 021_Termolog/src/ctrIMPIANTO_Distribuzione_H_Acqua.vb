@@ -118,7 +118,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
 
         ' The plant list depends on whether heating is centralised. A stored cmbImpianto index
         ' therefore means a different plant type if that setting changes.
-        If edificio.CENTRALIZZATO_Riscaldamento Then
+        If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
             cmbImpianto.Items.Add("Impianto unifamiliari a zone in edificio condominiale")
             cmbImpianto.Items.Add("Distribuzione orizzontale nel cantinato")
         Else
@@ -166,10 +166,10 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
     Private Sub Carica()
         On Error Resume Next
 
-        pDistribuzioneIdronicaH = edificio.SistemiImpiantistici_H.Find(pguidSI).DistribuzioneIdronica
+        pDistribuzioneIdronicaH = ClGlobal.edificio.SistemiImpiantistici_H.Find(pguidSI).DistribuzioneIdronica
 
-        Me.ExpandablePanelTabellare.Text = My.Resources.Sistema_di_distribuzione_tabel + edificio.SistemiImpiantistici_H.Find(pguidSI).Nome
-        Me.ExpandablePanelAnalitico.Text = My.Resources.Sistema_di_distribuzione_anali + edificio.SistemiImpiantistici_H.Find(pguidSI).Nome
+        Me.ExpandablePanelTabellare.Text = My.Resources.Sistema_di_distribuzione_tabel + ClGlobal.edificio.SistemiImpiantistici_H.Find(pguidSI).Nome
+        Me.ExpandablePanelAnalitico.Text = My.Resources.Sistema_di_distribuzione_anali + ClGlobal.edificio.SistemiImpiantistici_H.Find(pguidSI).Nome
 
     End Sub
     Private Sub PreparaForm()
@@ -181,19 +181,19 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
 
         ' A result outside the three cases leaves the panel flags as the previous load set them,
         ' which is True on the first load.
-        Select Case pDistribuzioneIdronicaH.QualeDistribuzione(E_SERVIZIO.Riscaldamento, ClGlobal.prog)
+        Select Case pDistribuzioneIdronicaH.QualeDistribuzione(E_SERVIZIO.H, ClGlobal.prog)
 
-            Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.E_DISTRIBUZIONE_PRIMARIO_o_SI_H
+            Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                 ' The tabular panel is shown only when this control edits the primary/system
                 ' level, even when the system also has secondary distribution.
                 pSI_ExpandablePanelTabellare = (Come = E_COME.E_DISTRIBUZIONE_PRIMARIO_o_SI_H)
                 pSI_ExpandablePanelAnalitico = False
 
-            Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.E_DISTRIBUZIONE_SECONDARIO_2013
+            Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                 pSI_ExpandablePanelTabellare = False
                 pSI_ExpandablePanelAnalitico = True
 
-            Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.E_DISTRIBUZIONE_PRIMARIO_o_SI_H_e_SECONDARIO_2013
+            Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare_piu_Dettagliata
                 pSI_ExpandablePanelTabellare = (Come = E_COME.E_DISTRIBUZIONE_PRIMARIO_o_SI_H)
                 pSI_ExpandablePanelAnalitico = True
 
@@ -329,7 +329,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
         cmbAltezzaEdificio.Items.Clear()
 
 
-        If edificio.CENTRALIZZATO_Riscaldamento Then
+        If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
             Select Case cmbImpianto.SelectedIndex
 
                 Case 0
@@ -406,7 +406,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
         ' The indexes mean different things in the centralised and autonomous branches. They must
         ' match the item order filled in CaricaCombo and cmbImpianto_SelectedIndexChanged.
         ' Reordering or inserting items changes both the results and the meaning of saved indexes.
-        If edificio.CENTRALIZZATO_Riscaldamento Then
+        If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
             ' Storey count only matters for plant 1 here. For plant 0 the height list is disabled
             ' and ignored.
             Select Case cmbImpianto.SelectedIndex
@@ -791,7 +791,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
                 GridTubazioni(Riga, 4).Text = clTubazione.E_Disposizione_2013_DaEnum_aString(Tubo.Disposizione_2013)
                 ' For variable-type pipes the U column shows text instead of a number, which is
                 ' why the column is typed String.
-                If Tubo.Tipo = clTubazione.E_TIPO_TUBAZ.MK_VARIABILE Then
+                If Tubo.Tipo = clTubazione.E_TIPO_TUBAZ.Tubazione_non_isolata_corrente_in_aria_all_interno_dell_edificio Then
                     GridTubazioni(Riga, 5).Text = My.Resources.variabile
                 Else
                     GridTubazioni(Riga, 5).CellValue = Format(Tubo.Uutente, "0.0000")
@@ -852,7 +852,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
 
                 ' Secondary pipes come from the active "STATODIFATTO" branches, while the
                 ' auxiliary data below looks the branch up in Ramificazioni_H.
-                pTubazioni = edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, pIDZR, pGUID_Ram_H_2013)
+                pTubazioni = ClGlobal.edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.H, pIDZR, pGUID_Ram_H_2013)
                 Dim _ZonaRiscaldata_11300 As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
                 _ZonaRiscaldata_11300.readFromDB(Nothing, pIDZR, False, False)
                 Dim _ram As cl_Ramificazione_H = _ZonaRiscaldata_11300.Get_Ramificazioni_H_Attive("STATODIFATTO").Find_ByGUID(pGUID_Ram_H_2013)
@@ -862,7 +862,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
 
             Case E_COME.E_DISTRIBUZIONE_TERZIARIO_2013
 
-                pTubazioni = edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, pIDZR, pGUID_Ram_H_2013)
+                pTubazioni = ClGlobal.edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.H, pIDZR, pGUID_Ram_H_2013)
 
 
         End Select
@@ -938,17 +938,17 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
             Case E_COME.E_DISTRIBUZIONE_PRIMARIO_o_SI_H
                 ' The primary level ties the pipe to the system GUID. Secondary and tertiary pipes
                 ' are tied to the heated zone ID and branch GUID.
-                itubo = New TERMOLOG.Archivi.clTubazione(pguidSI, E_SERVIZIO.Riscaldamento, TERMOLOG.Archivi.clTubazione.E_APPARTENENZA_2013.PRIMARIO_o_SI_H, pGUID_Ram_H_2013)
+                itubo = New TERMOLOG.Archivi.clTubazione(pguidSI, E_SERVIZIO.H, TERMOLOG.Archivi.clTubazione.E_APPARTENENZA_2013.Di_SI, pGUID_Ram_H_2013)
 
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO_2013
-                itubo = New TERMOLOG.Archivi.clTubazione(pIDZR, E_SERVIZIO.Riscaldamento, TERMOLOG.Archivi.clTubazione.E_APPARTENENZA_2013.SECONDARIO_DI_RAM, pGUID_Ram_H_2013)
+                itubo = New TERMOLOG.Archivi.clTubazione(pIDZR, E_SERVIZIO.H, TERMOLOG.Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario, pGUID_Ram_H_2013)
 
             Case E_COME.E_DISTRIBUZIONE_TERZIARIO_2013
-                itubo = New TERMOLOG.Archivi.clTubazione(pIDZR, E_SERVIZIO.Riscaldamento, TERMOLOG.Archivi.clTubazione.E_APPARTENENZA_2013.TERZIARIO_DI_RAM, pGUID_Ram_H_2013)
+                itubo = New TERMOLOG.Archivi.clTubazione(pIDZR, E_SERVIZIO.H, TERMOLOG.Archivi.clTubazione.E_APPARTENENZA_2013.Di_Terziario, pGUID_Ram_H_2013)
 
         End Select
 
-        Dim ftubo As New frm_Tubo(edificio, itubo, ClGlobal.prog, ClGlobal.folderTemp, False)
+        Dim ftubo As New frm_Tubo(ClGlobal.edificio, itubo, ClGlobal.prog, ClGlobal.folderTemp, False)
         ftubo.PermettiRipetizione = False
         If ftubo.ShowDialog = Windows.Forms.DialogResult.OK Then
             itubo = ftubo.IlTubo
@@ -976,7 +976,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
         ' as it was.
         Dim itubo As TERMOLOG.Archivi.clTubazione = _itubo.Clone
 
-        Dim ftubo As New frm_Tubo(edificio, itubo, ClGlobal.prog, ClGlobal.folderTemp, False)
+        Dim ftubo As New frm_Tubo(ClGlobal.edificio, itubo, ClGlobal.prog, ClGlobal.folderTemp, False)
         ftubo.PermettiRipetizione = False
         If ftubo.ShowDialog = Windows.Forms.DialogResult.OK Then
             itubo = ftubo.IlTubo
@@ -998,7 +998,7 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
             Exit Sub
         End If
         itubo = pTubazioni.Item(GridTubazioni(i, 6).CellValue)
-        Dim ftubo As New frm_Tubo(edificio, itubo, ClGlobal.prog, ClGlobal.folderTemp, False)
+        Dim ftubo As New frm_Tubo(ClGlobal.edificio, itubo, ClGlobal.prog, ClGlobal.folderTemp, False)
         ftubo.PermettiRipetizione = False
         ftubo.Mostra(nome, lunghezza, diametro)
 
@@ -1040,13 +1040,13 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
 
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO_2013
 
-                Call edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, pIDZR, pGUID_Ram_H_2013)
+                Call ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.H, pIDZR, pGUID_Ram_H_2013)
 
                 ' Every pipe of this zone and branch is removed from the building list first and
                 ' the current list is added back, so saving replaces the set rather than merging
                 ' into it.
                 For Each tubo As TERMOLOG.Archivi.clTubazione In pTubazioni
-                    edificio.Tubazioni_ACQUA_Utenza_Secondario_H.Add(tubo)
+                    ClGlobal.edificio.Tubazioni_ACQUA_Utenza_Secondario_H.Add(tubo)
                 Next
 
                 Dim _ZonaRiscaldata_11300 As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
@@ -1063,10 +1063,10 @@ Public Class ctrIMPIANTO_Distribuzione_H_Acqua
 
                 ' Same replace-all rule as the secondary case, but nothing is written to the
                 ' database here.
-                Call edificio.Remove_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, pIDZR, pGUID_Ram_H_2013)
+                Call ClGlobal.edificio.Remove_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.H, pIDZR, pGUID_Ram_H_2013)
 
                 For Each tubo As TERMOLOG.Archivi.clTubazione In pTubazioni
-                    edificio.Tubazioni_ACQUA_Terziario_H.Add(tubo)
+                    ClGlobal.edificio.Tubazioni_ACQUA_Terziario_H.Add(tubo)
                 Next
 
         End Select
