@@ -10,5 +10,12 @@ Namespace Syncfusion.Windows.Forms.Grid
         MoveAcross = 16
         ' moving may go into a cell whose editor then opens
         AllowEnter = 32
+        ' named by 021's structure window (IG)
+        Activate = 64
+        ' the whole row of the new current cell is selected (named by 021's structure window)
+        SelectEntireRow = 128
+        ' the move comes from a single click, or from the Tab key (named by 021's structure panel)
+        SingleClick = 256
+        TabSelect = 512
     End Enum
 End Namespace
