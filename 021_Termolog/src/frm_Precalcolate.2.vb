@@ -356,7 +356,7 @@ Partial Public Class frm_Precalcolate
         HoRegistrato_Cancellato_Qualcosa = True
 
         If (Not LavoroSuArchivio) And (StrutturaUtilizzataNelleDispersioni) Then
-            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_PRECALCOLATA, IDStruttura)
+            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, IDStruttura)
         End If
 
         Close()

@@ -18,7 +18,7 @@ Partial Public Class frm_Precalcolate
         Call InitButton(btnNuovo, My.Resources.Nuova_struttura, My.Resources.nuovo_24, My.Resources.Inizia_una_nuova_struttura)
 
 
-        Call InitButton(cmdRegistra, My.Resources.Salva, My.Resources.salva, My.Resources.Salva_la_struttura)
+        Call InitButton(cmdRegistra, My.Resources.Salva, Archivi.My.Resources.Resources.salva, My.Resources.Salva_la_struttura)
 
 
         Call InitButton(butElimina, My.Resources.Elimina0, My.Resources.elimina_24, My.Resources.Elimina_la_struttura_seleziona)
@@ -123,7 +123,7 @@ Partial Public Class frm_Precalcolate
             cmbMite.Items.Clear()
 
             For Each MiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELEMENTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRUTTURA)
-                cmbMite.Items.Add(New clElementoCombo(MiTE.Nome, MiTE.Categoria))
+                cmbMite.Items.Add(New clElementoCombo(MiTE.Nome, MiTE.Categoria, String.Empty))
             Next
 
             cmbMite.EndUpdate()
@@ -146,7 +146,7 @@ Partial Public Class frm_Precalcolate
         On Error Resume Next
 
         clStrumenti.InitButton(bottone, String.Empty, icona, DevComponents.DotNetBar.eImagePosition.Top)
-        Tooltip.Tooltip_CreaSuper(SuperTooltip, bottone, text, tooltip)
+        Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip, bottone, text, tooltip)
 
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class frm_Precalcolate
         pSetFocus = True
 
         Me.pctImmagine.SizeMode = PictureBoxSizeMode.CenterImage
-        Me.pctImmagine.Image = My.Resources.copertina
+        Me.pctImmagine.Image = Archivi.My.Resources.Resources.copertina
 
 
         ' On the archive the location, limits and year get editable defaults. Otherwise they are

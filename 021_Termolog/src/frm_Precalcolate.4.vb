@@ -291,7 +291,7 @@ Partial Public Class frm_Precalcolate
         Dim uLimite As Archivi.ULimiteStruttura = New Archivi.ULimiteStruttura(Archivi.ClGlobal.folderTemp)
         With uLimite
             Select Case cmbTipo.Text.ToLower
-                Case "parete" : cost = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Parete
+                Case "parete" : cost = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                 Case "pavimento" : cost = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                 Case "copertura" : cost = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                 Case "porta" : cost = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Porta
@@ -343,7 +343,7 @@ Partial Public Class frm_Precalcolate
         lblVerifica.Visible = False
         pctVerifica.Visible = False
 
-        If Archivi.ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = Archivi.ClGlobal.E_VERSO.aNonDisperdente Then
+        If Archivi.ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = Archivi.ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then
             Exit Sub
         End If
 
@@ -658,31 +658,31 @@ Partial Public Class frm_Precalcolate
     ''' </summary>
     Private Sub btnCalcolaRC_Interna_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_Interna.Click
         Dim pre As Archivi.Elementi.Precalcolata = LeggiInterfaccia(False)
-        pre.Classe = Archivi.Elementi.Base.E_CLASS2.Interna
+        pre.Classe = Archivi.Elementi.Base.E_CLASS2.CLASSI_I
         MotoreOrario_SimulaStruttura(pre)
     End Sub
 
     Private Sub btnCalcolaRC_esterna_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_esterna.Click
         Dim pre As Archivi.Elementi.Precalcolata = LeggiInterfaccia(False)
-        pre.Classe = Archivi.Elementi.Base.E_CLASS2.Esterna
+        pre.Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_E
         MotoreOrario_SimulaStruttura(pre)
     End Sub
 
     Private Sub btnCalcolaRC_distribuita_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_distribuita.Click
         Dim pre As Archivi.Elementi.Precalcolata = LeggiInterfaccia(False)
-        pre.Classe = Archivi.Elementi.Base.E_CLASS2.AssorbimentoDistribuito
+        pre.Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_D
         MotoreOrario_SimulaStruttura(pre)
     End Sub
 
     Private Sub btnCalcolaRC_centrale_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_centrale.Click
         Dim pre As Archivi.Elementi.Precalcolata = LeggiInterfaccia(False)
-        pre.Classe = Archivi.Elementi.Base.E_CLASS2.AssorbimentoCentrale
+        pre.Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_M
         MotoreOrario_SimulaStruttura(pre)
     End Sub
 
     Private Sub btnCalcolaRC_ie_Click(sender As Object, e As EventArgs) Handles btnCalcolaRC_ie.Click
         Dim pre As Archivi.Elementi.Precalcolata = LeggiInterfaccia(False)
-        pre.Classe = Archivi.Elementi.Base.E_CLASS2.ParetiDivisorie
+        pre.Classe = Archivi.Elementi.Base.E_CLASS2.CLASS_IE
         MotoreOrario_SimulaStruttura(pre)
     End Sub
 #End Region

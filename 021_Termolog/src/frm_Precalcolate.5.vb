@@ -100,24 +100,24 @@ Partial Class frm_Precalcolate
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0
                 ' The direction list is rebuilt for each element type.
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.TUTTI, clProprietaProgetto.E_TIPO_OPACA.TUTTI, clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE, False, False)
             Case "porta"
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.TUTTI, clProprietaProgetto.E_TIPO_OPACA.TUTTI, clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA, False, False)
             Case "cassonetto"
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0
                 PanelArea.Visible = True
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.TUTTI, clProprietaProgetto.E_TIPO_OPACA.TUTTI, clProprietaProgetto.E_TIPO_PRECALCOLATA.CASSONETTO, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.CASSONETTO, False, False)
             Case "pavimento"
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.TUTTI, clProprietaProgetto.E_TIPO_OPACA.TUTTI, clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO, False, False)
             Case "soffitto"
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.TUTTI, clProprietaProgetto.E_TIPO_OPACA.TUTTI, clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO, False, False)
             Case "copertura"
 
                 ' Only "copertura" uses the disposition combo. It is refilled with its two choices
@@ -133,7 +133,7 @@ Partial Class frm_Precalcolate
                 End With
 
                 cmbDisposizione.SelectedIndex = 0
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.TUTTI, clProprietaProgetto.E_TIPO_OPACA.TUTTI, clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA, False, False)
         End Select
         Disegna()
         mostraNascondiPannelloComputo()
@@ -345,7 +345,7 @@ Partial Class frm_Precalcolate
         On Error Resume Next
         ' Choosing an unheated space disables and clears the transmittance check. Through its
         ' EnabledChanged handler this also greys out the U-prima fields.
-        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.VERSO_SU_VANO_NON_RISCALDATO Then
+        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
 
             chkTrasmittanza.Enabled = False : chkTrasmittanza.Checked = False
         Else
@@ -353,7 +353,7 @@ Partial Class frm_Precalcolate
         End If
 
         ' The btrg group is shown and enabled only for heat loss toward the ground.
-        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.VERSO_SU_TERRENO Then
+        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.TERRENO Then
             GroupBoxPavimento_btrg.Show()
             GroupBoxPavimento_btrg.Enabled = True
         Else
@@ -414,7 +414,7 @@ Partial Class frm_Precalcolate
         ' Documents are attached to IDStruttura, so this must run once the element has its id.
         If CtrDocs1 Is Nothing Then Exit Sub
         CtrDocs1.NomeDB = nomeDb
-        CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.OPACHE_PRECALCOLATE
+        CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.E_PRECALCOLATE
         CtrDocs1.IdElemento = IDStruttura
         CtrDocs1.Registra()
     End Sub

@@ -60,21 +60,21 @@ Partial Public Class frm_Precalcolate
         ' in slot order.
         Dim colElements As Archivi.Cloud.ElementiCloud = New Archivi.Cloud.ElementiCloud
         Dim element As Archivi.Cloud.ElementoCloud
-        element = New Archivi.Cloud.ElementoCloud(Archivi.Cloud.ElementoCloud.E_ELEMENTO.StrutturaPrecalColata, Precal.Nome, Precal.ToXML)
+        element = New Archivi.Cloud.ElementoCloud(Archivi.Cloud.ElementoCloud.E_ELEMENTO.Precalcolata, Precal.Nome, Precal.ToXML)
         colElements.Add(element)
 
         ' An id of zero or less means the slot has no component, so nothing is added for it.
         If Precal.Comp_Id1 > 0 Then
             Dim comp As New Archivi.Elementi.Opaca(Archivi.ClGlobal.prog, Archivi.ClGlobal.folderTemp)
             comp.RetrieveFromId(nomeDb, Precal.Comp_Id1, True)
-            element = New Archivi.Cloud.ElementoCloud(Archivi.Cloud.ElementoCloud.E_ELEMENTO.ComponenteOpaco, comp.Nome, comp.ToXML)
+            element = New Archivi.Cloud.ElementoCloud(Archivi.Cloud.ElementoCloud.E_ELEMENTO.Opaca, comp.Nome, comp.ToXML)
             colElements.Add(element)
         End If
 
         If Precal.Comp_Id2 > 0 Then
             Dim comp As New Archivi.Elementi.Opaca(Archivi.ClGlobal.prog, Archivi.ClGlobal.folderTemp)
             comp.RetrieveFromId(nomeDb, Precal.Comp_Id2, True)
-            element = New Archivi.Cloud.ElementoCloud(Archivi.Cloud.ElementoCloud.E_ELEMENTO.ComponenteOpaco, comp.Nome, comp.ToXML)
+            element = New Archivi.Cloud.ElementoCloud(Archivi.Cloud.ElementoCloud.E_ELEMENTO.Opaca, comp.Nome, comp.ToXML)
             colElements.Add(element)
         End If
 
@@ -90,13 +90,13 @@ Partial Public Class frm_Precalcolate
         ' The cloud folder is the type name plus DisperdeVerso, for example "Pareti/" followed by
         ' that value. A type outside these four leaves folderCloud empty.
         Select Case Precal.Tipo
-            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Coperture
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                 folderCloud = "Coperture/" & Precal.DisperdeVerso
-            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pareti
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                 folderCloud = "Pareti/" & Precal.DisperdeVerso
-            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimenti
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                 folderCloud = "Pavimenti/" & Precal.DisperdeVerso
-            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porte
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                 folderCloud = "Porte/" & Precal.DisperdeVerso
         End Select
 
@@ -373,7 +373,7 @@ Partial Public Class frm_Precalcolate
 
         CtrDocs1 = New Archivi.ctrDocs()
         CtrDocs1.BackColor = System.Drawing.Color.White
-        CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.Precalcolata
+        CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.E_PRECALCOLATE
         ' These are placeholders; Documenti_Mostra passes the real structure id and database.
         CtrDocs1.IdElemento = 0
         CtrDocs1.Name = "CtrDocs1"
@@ -390,7 +390,7 @@ Partial Public Class frm_Precalcolate
 
         ' Makes sure the control exists before Mostra is called on it.
         Interfaccia_CreaDocumentiAssociati()
-        CtrDocs1.Mostra(IDStruttura, nomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.Precalcolata)
+        CtrDocs1.Mostra(IDStruttura, nomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.E_PRECALCOLATE)
 
     End Sub
 

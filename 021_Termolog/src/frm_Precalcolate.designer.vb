@@ -534,9 +534,9 @@ Partial Class frm_Precalcolate
         Me.txtCostoIVA.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoIVA, "txtCostoIVA")
         Me.txtCostoIVA.Name = "txtCostoIVA"
-        Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoIVA.ValoreMaxValidazione = CType(0R, Double)
         Me.txtCostoIVA.ValoreMinValidazione = CType(0R, Double)
         '
@@ -561,9 +561,9 @@ Partial Class frm_Precalcolate
         Me.txtCostoNonMite.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoNonMite, "txtCostoNonMite")
         Me.txtCostoNonMite.Name = "txtCostoNonMite"
-        Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoNonMite.ValoreMaxValidazione = CType(0R, Double)
         Me.txtCostoNonMite.ValoreMinValidazione = CType(0R, Double)
         '
@@ -588,9 +588,9 @@ Partial Class frm_Precalcolate
         Me.txtCostoMite.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoMite, "txtCostoMite")
         Me.txtCostoMite.Name = "txtCostoMite"
-        Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoMite.ValoreMaxValidazione = CType(0R, Double)
         Me.txtCostoMite.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1385,9 +1385,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU0, "txtU0")
         Me.txtU0.BackColor = System.Drawing.Color.White
         Me.txtU0.Name = "txtU0"
-        Me.txtU0.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU0.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU0.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU0.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU0.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU0.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU0.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU0.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1396,9 +1396,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU1, "txtU1")
         Me.txtU1.BackColor = System.Drawing.Color.White
         Me.txtU1.Name = "txtU1"
-        Me.txtU1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU1.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU1.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU1.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU1.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1412,9 +1412,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU2, "txtU2")
         Me.txtU2.BackColor = System.Drawing.Color.White
         Me.txtU2.Name = "txtU2"
-        Me.txtU2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU2.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU2.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1428,9 +1428,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU3, "txtU3")
         Me.txtU3.BackColor = System.Drawing.Color.White
         Me.txtU3.Name = "txtU3"
-        Me.txtU3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU3.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU3.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU3.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU3.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1444,9 +1444,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU4, "txtU4")
         Me.txtU4.BackColor = System.Drawing.Color.White
         Me.txtU4.Name = "txtU4"
-        Me.txtU4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU4.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU4.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU4.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU4.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1465,9 +1465,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU6, "txtU6")
         Me.txtU6.BackColor = System.Drawing.Color.White
         Me.txtU6.Name = "txtU6"
-        Me.txtU6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU6.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU6.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU6.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU6.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1481,9 +1481,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU7, "txtU7")
         Me.txtU7.BackColor = System.Drawing.Color.White
         Me.txtU7.Name = "txtU7"
-        Me.txtU7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU7.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU7.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU7.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU7.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1497,9 +1497,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU8, "txtU8")
         Me.txtU8.BackColor = System.Drawing.Color.White
         Me.txtU8.Name = "txtU8"
-        Me.txtU8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU8.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU8.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU8.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU8.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1513,9 +1513,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU9, "txtU9")
         Me.txtU9.BackColor = System.Drawing.Color.White
         Me.txtU9.Name = "txtU9"
-        Me.txtU9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU9.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU9.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU9.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU9.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1529,9 +1529,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU10, "txtU10")
         Me.txtU10.BackColor = System.Drawing.Color.White
         Me.txtU10.Name = "txtU10"
-        Me.txtU10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU10.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU10.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU10.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU10.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1545,9 +1545,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU5, "txtU5")
         Me.txtU5.BackColor = System.Drawing.Color.White
         Me.txtU5.Name = "txtU5"
-        Me.txtU5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU5.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU5.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU5.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU5.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1556,9 +1556,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtU11, "txtU11")
         Me.txtU11.BackColor = System.Drawing.Color.White
         Me.txtU11.Name = "txtU11"
-        Me.txtU11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtU11.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtU11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtU11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtU11.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtU11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtU11.ValoreMaxValidazione = CType(0R, Double)
         Me.txtU11.ValoreMinValidazione = CType(0R, Double)
         '
@@ -1677,9 +1677,9 @@ Partial Class frm_Precalcolate
         resources.ApplyResources(Me.txtYie, "txtYie")
         Me.txtYie.BackColor = System.Drawing.Color.White
         Me.txtYie.Name = "txtYie"
-        Me.txtYie.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Pulisci
-        Me.txtYie.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Arrot0
-        Me.txtYie.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numeric
+        Me.txtYie.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtYie.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ZeroDecimali
+        Me.txtYie.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtYie.ValoreMaxValidazione = CType(0R, Double)
         Me.txtYie.ValoreMinValidazione = CType(0R, Double)
         '
