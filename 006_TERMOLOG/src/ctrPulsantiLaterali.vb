@@ -781,7 +781,7 @@ Public Class ctrPulsantiLaterali
 
         On Error Resume Next
 
-        Dim vw As New frmView(Strumenti.Programma.Nome_db(), Nothing, Nothing, frmView.ETIPOSTRUTTURA.DATI_GRAFICO_COMBUSTIBILE, Me.ParentForm, "")
+        Dim vw As New frmView(Strumenti.Programma.Nome_db(), Nothing, Nothing, frmView.ETIPOSTRUTTURA.COMBUSTIBILI, Me.ParentForm, "")
 
         vw.Owner = Me.ParentForm()
         vw.nomeDB = Strumenti.Programma.Nome_db()
