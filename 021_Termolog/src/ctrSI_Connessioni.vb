@@ -103,7 +103,7 @@ Public Class ctrSI_Connessioni
         Dim num_ram As Integer
 
 
-        Me.Servizio = clDati.E_SINGOLO_SERVIZIO.riscaldamento
+        Me.Servizio = clDati.E_SINGOLO_SERVIZIO.H
 
 
         ProgressBarX1.Value = 0
@@ -158,9 +158,9 @@ Public Class ctrSI_Connessioni
             ProgressBarX1.Step = step_progress
             For idi As Integer = 1 To prog.IstanzaProprieta.gb_numZone
                 'Controlla se deve essere considerata
-                If Me.idZona <> 0 AndAlso prog.IstanzaProprieta.gb_Zone.Item(idi).id <> Me.idZona Then Continue For
-                With prog.IstanzaProprieta.gb_Zone.Item(idi)
-                    If GUID_UI = prog.IstanzaProprieta.gb_Zone.Item(idi).GUIDUI_ZR Then
+                If Me.idZona <> 0 AndAlso prog.IstanzaProprieta.gb_Zone(idi).id <> Me.idZona Then Continue For
+                With prog.IstanzaProprieta.gb_Zone(idi)
+                    If GUID_UI = prog.IstanzaProprieta.gb_Zone(idi).GUIDUI_ZR Then
                         ' Row i is about to become this zone's header, so zones of unit GUID_UI
                         ' get their header row selected.
                         gridZoneSI.Selections.Add(GridRangeInfo.Row(i))
@@ -193,7 +193,7 @@ Public Class ctrSI_Connessioni
                     ' popola lista ramificazioni della zona ordinate per priorita se presenti
                     Dim orderedList As New SortedList(Of Integer, cl_SistemaImpiantistico_H)
                     For i_count As Integer = 0 To ListaSI.Count - 1
-                        ramificazione = GetRam_di_SI_H_corrente(ListaSI(i_count).GUID, LaZona, True, False)
+                        ramificazione = GetRam_di_SI_H_corrente(ListaSI.Item(i_count).GUID, LaZona, True, False)
                         ' IIf evaluates both of its branches, so
                         ' ramificazione.NPriorita_SI_utilizzato is read even when priority is off.
                         ' If the zone has no branch for this system, the read throws and, under On
@@ -201,7 +201,7 @@ Public Class ctrSI_Connessioni
                         ' is the stored priority minus one, so priorities 2 and 1 put the second
                         ' system at key 0. SortedList rejects a repeated key, so a second system
                         ' with the same priority is skipped the same way.
-                        orderedList.Add(IIf(LaZona.boolSI_H_ConPriorita, ramificazione.NPriorita_SI_utilizzato - 1, i_count), ListaSI(i_count))
+                        orderedList.Add(IIf(LaZona.boolSI_H_ConPriorita, ramificazione.NPriorita_SI_utilizzato - 1, i_count), ListaSI.Item(i_count))
                     Next
 
 
@@ -326,7 +326,7 @@ Public Class ctrSI_Connessioni
                 i += 1
                 gridZoneSI.RowCount += 1
 
-                gridZoneSI(i, E_COL.zona).Tag = prog.IstanzaProprieta.gb_Zone.Item(idi).id
+                gridZoneSI(i, E_COL.zona).Tag = prog.IstanzaProprieta.gb_Zone(idi).id
                 gridZoneSI(i, E_COL.edificio).Tag = ed.GUID
                 gridZoneSI(i, E_COL.ui).Tag = Ui.GUID
                 gridZoneSI(i, E_COL.si).Tag = ""
@@ -395,7 +395,7 @@ Public Class ctrSI_Connessioni
         ' carico solo 10 righe alla volta e avanzo la barra di progres
 
 
-        Me.Servizio = clDati.E_SINGOLO_SERVIZIO.acqua
+        Me.Servizio = clDati.E_SINGOLO_SERVIZIO.W
 
         ' Hot-water headers reuse columns 5 and 6 for the connected marker and the central.
         gridZoneSI.ColCount = 6
@@ -458,9 +458,9 @@ Public Class ctrSI_Connessioni
 
             For idi As Integer = 1 To prog.IstanzaProprieta.gb_numZone
                 'Controlla se deve essere considerata
-                If Me.idZona <> 0 AndAlso prog.IstanzaProprieta.gb_Zone.Item(idi).id <> Me.idZona Then Continue For
-                With prog.IstanzaProprieta.gb_Zone.Item(idi)
-                    If GUID_UI = prog.IstanzaProprieta.gb_Zone.Item(idi).GUIDUI_ZR Then
+                If Me.idZona <> 0 AndAlso prog.IstanzaProprieta.gb_Zone(idi).id <> Me.idZona Then Continue For
+                With prog.IstanzaProprieta.gb_Zone(idi)
+                    If GUID_UI = prog.IstanzaProprieta.gb_Zone(idi).GUIDUI_ZR Then
                         gridZoneSI.Selections.Add(GridRangeInfo.Row(i))
                     End If
 
@@ -539,7 +539,7 @@ Public Class ctrSI_Connessioni
                 i += 1
                 gridZoneSI.RowCount += 1
 
-                gridZoneSI(i, E_COL.zona).Tag = prog.IstanzaProprieta.gb_Zone.Item(idi).id
+                gridZoneSI(i, E_COL.zona).Tag = prog.IstanzaProprieta.gb_Zone(idi).id
                 gridZoneSI(i, E_COL.edificio).Tag = ed.GUID
                 gridZoneSI(i, E_COL.ui).Tag = Ui.GUID
                 gridZoneSI(i, E_COL.si).Tag = ""
@@ -601,7 +601,7 @@ Public Class ctrSI_Connessioni
         Dim idx As Integer
         Dim num_ram As Integer
 
-        Me.Servizio = clDati.E_SINGOLO_SERVIZIO.raffrescamento
+        Me.Servizio = clDati.E_SINGOLO_SERVIZIO.C
 
         ProgressBarX1.Value = 0
         ProgressBarX1.Maximum = prog.IstanzaProprieta.gb_numZone
@@ -646,9 +646,9 @@ Public Class ctrSI_Connessioni
             ProgressBarX1.Step = step_progress
             For idi As Integer = 1 To prog.IstanzaProprieta.gb_numZone
                 'Controlla se deve essere considerata
-                If Me.idZona <> 0 AndAlso prog.IstanzaProprieta.gb_Zone.Item(idi).id <> Me.idZona Then Continue For
-                With prog.IstanzaProprieta.gb_Zone.Item(idi)
-                    If GUID_UI = prog.IstanzaProprieta.gb_Zone.Item(idi).GUIDUI_ZR Then
+                If Me.idZona <> 0 AndAlso prog.IstanzaProprieta.gb_Zone(idi).id <> Me.idZona Then Continue For
+                With prog.IstanzaProprieta.gb_Zone(idi)
+                    If GUID_UI = prog.IstanzaProprieta.gb_Zone(idi).GUIDUI_ZR Then
                         gridZoneSI.Selections.Add(GridRangeInfo.Row(i))
                     End If
 
@@ -675,10 +675,10 @@ Public Class ctrSI_Connessioni
                     ' popola lista ramificazioni della zona ordinate per priorita se presenti
                     Dim orderedList As New SortedList(Of Integer, cl_SistemaImpiantistico_C)
                     For i_count As Integer = 0 To ListaSI.Count - 1
-                        ramificazione = GetRam_di_SI_C_corrente(ListaSI(i_count).GUID, LaZona, True, False)
+                        ramificazione = GetRam_di_SI_C_corrente(ListaSI.Item(i_count).GUID, LaZona, True, False)
                         ' The IIf reads the branch priority even in parallel mode, as in the
                         ' heating view.
-                        orderedList.Add(IIf(LaZona.boolSI_C_ConPriorita, ramificazione.NPriorita_SI_utilizzato - 1, i_count), ListaSI(i_count))
+                        orderedList.Add(IIf(LaZona.boolSI_C_ConPriorita, ramificazione.NPriorita_SI_utilizzato - 1, i_count), ListaSI.Item(i_count))
                     Next
 
 
@@ -776,7 +776,7 @@ Public Class ctrSI_Connessioni
                 i += 1
                 gridZoneSI.RowCount += 1
 
-                gridZoneSI(i, E_COL.zona).Tag = prog.IstanzaProprieta.gb_Zone.Item(idi).id
+                gridZoneSI(i, E_COL.zona).Tag = prog.IstanzaProprieta.gb_Zone(idi).id
                 gridZoneSI(i, E_COL.edificio).Tag = ed.GUID
                 gridZoneSI(i, E_COL.ui).Tag = Ui.GUID
                 gridZoneSI(i, E_COL.si).Tag = ""
@@ -979,7 +979,7 @@ Public Class ctrSI_Connessioni
         Else
             If creaSeNonEsiste Then
                 s = New cl_Ramificazione_H(ClGlobal.edificio.SistemiImpiantistici_H.Find(guidSIF).GUID)
-                s.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.riscaldamento)
+                s.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.H)
                 Zona.Ramificazioni_H.Add(s)
             End If
             Return s
@@ -1024,7 +1024,7 @@ Public Class ctrSI_Connessioni
         Else
             If creaSeNonEsiste Then
                 s = New cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(guidSIF).GUID)
-                s.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.raffrescamento)
+                s.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.C)
                 Zona.Ramificazioni_C.Add(s)
             End If
             Return s
@@ -1104,7 +1104,7 @@ Public Class ctrSI_Connessioni
         Select Case Me.Servizio
             ' Heating and cooling share this mapping. Both terminal/power pairs raise TE with the
             ' SI GUID.
-            Case clDati.E_SINGOLO_SERVIZIO.riscaldamento, clDati.E_SINGOLO_SERVIZIO.raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.H, clDati.E_SINGOLO_SERVIZIO.C
 
                 Select Case e.ColIndex
 
@@ -1121,7 +1121,7 @@ Public Class ctrSI_Connessioni
                         RaiseEvent GoToElement("CE|" & str, Nothing)
 
                 End Select
-            Case clDati.E_SINGOLO_SERVIZIO.acqua
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 Select Case e.ColIndex
 
