@@ -229,7 +229,7 @@ Partial Public Class ctrLeZone
 
                         If prog.EdificioNonDotatoDiImpianto_VENT_2013 = False Then
                             nodoLoc.Cells(2).ShowToolTips = True
-                            Dim ventServ As Archivi.Edificio.clLocale_Ventilazione_Servizio = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento))
+                            Dim ventServ As Archivi.Edificio.clLocale_Ventilazione_Servizio = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento))
                             If ventServ IsNot Nothing Then
                                 If ventServ.boolVentilazioneMeccanica = True Then
                                     ' A negative type means no type was chosen, so the default
@@ -267,7 +267,7 @@ Partial Public Class ctrLeZone
                                 End If
 
                             End If
-                            ventServ = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento))
+                            ventServ = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento))
                             If ventServ IsNot Nothing Then
                                 If ventServ.boolVentilazioneMeccanica = True Then
                                     If ventServ.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione >= 0 Then
@@ -296,7 +296,7 @@ Partial Public Class ctrLeZone
                                     End Select
                                 End If
                             End If
-                            ventServ = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione))
+                            ventServ = (zrCorrente.collLocali(index - 1).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione))
                             If ventServ IsNot Nothing Then
                                 If ventServ.boolVentilazioneMeccanica = True Then
                                     If ventServ.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione >= 0 Then
@@ -385,17 +385,17 @@ Partial Public Class ctrLeZone
             ' TipoZNR chooses the group. A zone whose type matches none of these cases is not
             ' added to the tree.
             Select Case zn.TipoZNR
-                Case clProgetto_ZoneNR.E_TipoZNR.trasmittanza_nulla
+                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                     nodoZC.Cells.Add(New Cell(String.Format("ltr,x={0}", zn.btrxZNR.ToString("N1"))))
                     nodoZC.Cells(1).Tag = zn.btrxZNR
 
                     nodoZNR.Nodes.Add(nodoZC)
-                Case clProgetto_ZoneNR.E_TipoZNR.serra_solare
+                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE
                     nodoZC.Cells.Add(New Cell(String.Format("Vn={0} m³", zn.VNetto.ToString("N1"))))
                     nodoZC.Cells(1).Tag = zn.VNetto
 
                     nodoSS.Nodes.Add(nodoZC)
-                Case clProgetto_ZoneNR.E_TipoZNR.ambiente_confinante
+                Case Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE
                     nodoZC.Cells.Add(New Cell(clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(CType(zn.Classificazione, clProgetto.E_CLASSIFICAZIONE))))
                     nodoZAC.Nodes.Add(nodoZC)
             End Select
@@ -443,7 +443,7 @@ Partial Public Class ctrLeZone
         SplitContainerPrincipale.Panel1.Controls.SetChildIndex(PanelFiltro, 1)
         SplitContainerPrincipale.Panel1.Controls.SetChildIndex(ToolStrip1, 2)
 
-        Refresh_cosa_ho_selezionato()
+        Refresh_cosa_ho_selezionato(Nothing)
 
     End Sub
 

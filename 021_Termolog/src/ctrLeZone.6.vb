@@ -27,8 +27,6 @@ Partial Public Class ctrLeZone
     Inherits System.Windows.Forms.UserControl
 
 
-    Private Property CtrZONA1 As ctrZONA_2013
-
     ''' <summary>
     ''' Selects the tree node of the room with the largest idLocale in the zone shown in CtrZONA1.
     ''' With On Error Resume Next, any failing statement is skipped and the method carries on.

@@ -174,10 +174,10 @@ Partial Public Class ctrLeZone
             'EDIFICIO
             Dim nuovoElemento As New Archivi.Contabilizzazione.Edificio
             ' Only the first copied building is pasted. Copia never stores more than one.
-            Dim elemento As Archivi.Contabilizzazione.Edificio = edificio.Edifici.Find(ListaEDCopiate(0))
+            Dim elemento As Archivi.Contabilizzazione.Edificio = ClGlobal.edificio.Edifici.Find(ListaEDCopiate(0))
             ' The new building gets a fresh name and copies only the address fields from the
             ' source.
-            nuovoElemento.Nome = edificio.Edifici.GetNomeNuovo("")
+            nuovoElemento.Nome = ClGlobal.edificio.Edifici.GetNomeNuovo("")
 
             nuovoElemento.Città.Indirizzo = elemento.Città.Indirizzo
             nuovoElemento.Città.Nome = elemento.Città.Nome
@@ -185,7 +185,7 @@ Partial Public Class ctrLeZone
             nuovoElemento.Città.CAP = elemento.Città.CAP
             nuovoElemento.Città.Provincia = elemento.Città.Provincia
 
-            edificio.Edifici.Add(nuovoElemento)
+            ClGlobal.edificio.Edifici.Add(nuovoElemento)
 
             GUID_EdificioSelezionato = nuovoElemento.GUID
         End If
@@ -198,13 +198,13 @@ Partial Public Class ctrLeZone
         ' The first item with a name keeps it. Later duplicates are renamed with " (k)", counting
         ' from 1. For example, "A", "A", "A" become "A", "A (1)", "A (2)". The rename is written
         ' back to the item itself.
-        For i = 0 To edificio.Edifici.Count - 1
-            If sortedCollection_gruppi.ContainsKey(edificio.Edifici(i).Nome) Then
-                Dim chiaveOrg = edificio.Edifici(i).Nome
+        For i = 0 To ClGlobal.edificio.Edifici.Count - 1
+            If sortedCollection_gruppi.ContainsKey(ClGlobal.edificio.Edifici(i).Nome) Then
+                Dim chiaveOrg = ClGlobal.edificio.Edifici(i).Nome
                 Dim k As Integer = 1
                 Do
-                    edificio.Edifici(i).Nome = String.Format(chiaveOrg + " ({0})", k.ToString())
-                    If Not sortedCollection_gruppi.ContainsKey(edificio.Edifici(i).Nome) Then Exit Do
+                    ClGlobal.edificio.Edifici(i).Nome = String.Format(chiaveOrg + " ({0})", k.ToString())
+                    If Not sortedCollection_gruppi.ContainsKey(ClGlobal.edificio.Edifici(i).Nome) Then Exit Do
                     k += 1
                     ' The search for a free number stops after 1000 attempts.
                     If k > 1000 Then
@@ -213,27 +213,27 @@ Partial Public Class ctrLeZone
                 Loop
 
             End If
-            sortedCollection_gruppi.Add(edificio.Edifici(i).Nome, edificio.Edifici(i))
+            sortedCollection_gruppi.Add(ClGlobal.edificio.Edifici(i).Nome, ClGlobal.edificio.Edifici(i))
         Next
         ' The list is rebuilt in the SortedDictionary's key order, so buildings end up sorted by
         ' their possibly renamed names.
-        edificio.Edifici.Clear()
+        ClGlobal.edificio.Edifici.Clear()
         Dim beneficiario_gruppi As KeyValuePair(Of String, Contabilizzazione.Edificio)
         For Each beneficiario_gruppi In sortedCollection_gruppi
-            edificio.Edifici.Add(beneficiario_gruppi.Value)
+            ClGlobal.edificio.Edifici.Add(beneficiario_gruppi.Value)
         Next
         sortedCollection_gruppi.Clear()
 
         '2 sorting ui
         Dim sortedCollection_ui As New SortedDictionary(Of String, Archivi.Edificio.UnitàImmobiliare)
         ' Units follow the same renaming and rebuilding rules as buildings.
-        For i = 0 To edificio.UnitàImmobiliari.Count - 1
-            If sortedCollection_ui.ContainsKey(edificio.UnitàImmobiliari(i).Nome) Then
-                Dim chiaveOrg = edificio.UnitàImmobiliari(i).Nome
+        For i = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
+            If sortedCollection_ui.ContainsKey(ClGlobal.edificio.UnitàImmobiliari(i).Nome) Then
+                Dim chiaveOrg = ClGlobal.edificio.UnitàImmobiliari(i).Nome
                 Dim k As Integer = 1
                 Do
-                    edificio.UnitàImmobiliari(i).Nome = String.Format(chiaveOrg + " ({0})", k.ToString())
-                    If Not sortedCollection_ui.ContainsKey(edificio.UnitàImmobiliari(i).Nome) Then Exit Do
+                    ClGlobal.edificio.UnitàImmobiliari(i).Nome = String.Format(chiaveOrg + " ({0})", k.ToString())
+                    If Not sortedCollection_ui.ContainsKey(ClGlobal.edificio.UnitàImmobiliari(i).Nome) Then Exit Do
                     k += 1
                     If k > 1000 Then
                         Exit Do
@@ -241,12 +241,12 @@ Partial Public Class ctrLeZone
                 Loop
 
             End If
-            sortedCollection_ui.Add(edificio.UnitàImmobiliari(i).Nome, edificio.UnitàImmobiliari(i))
+            sortedCollection_ui.Add(ClGlobal.edificio.UnitàImmobiliari(i).Nome, ClGlobal.edificio.UnitàImmobiliari(i))
         Next
-        edificio.UnitàImmobiliari.Clear()
+        ClGlobal.edificio.UnitàImmobiliari.Clear()
         Dim beneficiario_ui As KeyValuePair(Of String, Archivi.Edificio.UnitàImmobiliare)
         For Each beneficiario_ui In sortedCollection_ui
-            edificio.UnitàImmobiliari.Add(beneficiario_ui.Value)
+            ClGlobal.edificio.UnitàImmobiliari.Add(beneficiario_ui.Value)
         Next
         sortedCollection_ui.Clear()
     End Sub
@@ -272,12 +272,12 @@ Partial Public Class ctrLeZone
 
         AdvTree1.BeginUpdate()
 
-        For i = 0 To edificio.UnitàImmobiliari.Count - 1
+        For i = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
             Dim nodo_UI As DevComponents.AdvTree.Node
             ' UI nodes are keyed "UI|guid|guid|building|", with the unit's GUID in both the first
             ' and second fields. The search is recursive because UI nodes sit under building
             ' nodes.
-            nodo_UI = AdvTree1.Nodes.Find(String.Format("UI|{0}|{1}|{2}|", edificio.UnitàImmobiliari(i).GUID, edificio.UnitàImmobiliari(i).GUID, edificio.UnitàImmobiliari(i).Edificio), True)(0)
+            nodo_UI = AdvTree1.Nodes.Find(String.Format("UI|{0}|{1}|{2}|", ClGlobal.edificio.UnitàImmobiliari(i).GUID, ClGlobal.edificio.UnitàImmobiliari(i).GUID, ClGlobal.edificio.UnitàImmobiliari(i).Edificio), True)(0)
             If nodo_UI Is Nothing = False Then
                 'sorto per zone
                 nodo_UI.Nodes.Sort(Me(metodo))

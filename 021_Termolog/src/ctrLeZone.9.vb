@@ -250,7 +250,7 @@ Partial Public Class ctrLeZone
             For l = 0 To collLocali.Count - 1
                 ListaZoneCopiate(k).collLocali.Remove(collLocali(l))
             Next
-            ListaZoneCopiate(k).writeOnDB(, ClGlobal.File_DB)
+            ListaZoneCopiate(k).writeOnDB(Nothing, ClGlobal.File_DB)
             ' Dictionary.Add raises on a key already present; under On Error Resume Next that
             ' error is passed over and the name is still added to lista.
             Me.dizionarionomiZR.Add(ListaZoneCopiate(k).Descrizione, ListaZoneCopiate(k).Descrizione)
@@ -269,7 +269,7 @@ Partial Public Class ctrLeZone
             ListaZoneNonCopiate(k).Id = 0
             ListaZoneNonCopiate(k).Descrizione = ClGlobal.prog.IstanzaProprieta.GetNomeNuovaZonaNon(prefisso, lista)
 
-            ListaZoneNonCopiate(k).WriteOnDB(, ClGlobal.File_DB)
+            ListaZoneNonCopiate(k).WriteOnDB(Nothing, ClGlobal.File_DB)
             ' As with heated zones, a duplicate key raises here and On Error Resume Next carries
             ' on to the next line.
             Me.dizionarionomiZNR.Add(ListaZoneNonCopiate(k).Descrizione, ListaZoneNonCopiate(k).Descrizione)
