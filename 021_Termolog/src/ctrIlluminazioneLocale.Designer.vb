@@ -143,8 +143,8 @@ Partial Class ctrIlluminazioneLocale
         resources.ApplyResources(Me.txtIll_Wp, "txtIll_Wp")
         Me.txtIll_Wp.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtIll_Wp.Name = "txtIll_Wp"
-        Me.txtIll_Wp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Libero
-        Me.txtIll_Wp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PeggioreADifetto
+        Me.txtIll_Wp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtIll_Wp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Difetto
         Me.txtIll_Wp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtIll_Wp.ValoreMaxValidazione = 0.0R
         Me.txtIll_Wp.ValoreMinValidazione = 0.0R
@@ -289,8 +289,8 @@ Partial Class ctrIlluminazioneLocale
         resources.ApplyResources(Me.txtIll_fa, "txtIll_fa")
         Me.txtIll_fa.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtIll_fa.Name = "txtIll_fa"
-        Me.txtIll_fa.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Libero
-        Me.txtIll_fa.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PeggioreADifetto
+        Me.txtIll_fa.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtIll_fa.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Difetto
         Me.txtIll_fa.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtIll_fa.ValoreMaxValidazione = 0.0R
         Me.txtIll_fa.ValoreMinValidazione = 0.0R

@@ -224,7 +224,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txtVprimo_ex.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtVprimo_ex, "txtVprimo_ex")
         Me.txtVprimo_ex.Name = "txtVprimo_ex"
-        Me.txtVprimo_ex.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txtVprimo_ex.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtVprimo_ex.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtVprimo_ex.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVprimo_ex.ValoreMaxValidazione = 0.0R
@@ -262,7 +262,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txtTetaSu.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtTetaSu, "txtTetaSu")
         Me.txtTetaSu.Name = "txtTetaSu"
-        Me.txtTetaSu.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txtTetaSu.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtTetaSu.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtTetaSu.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTetaSu.ValoreMaxValidazione = 0.0R
@@ -300,7 +300,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txtVprimo_su.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtVprimo_su, "txtVprimo_su")
         Me.txtVprimo_su.Name = "txtVprimo_su"
-        Me.txtVprimo_su.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txtVprimo_su.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtVprimo_su.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtVprimo_su.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVprimo_su.ValoreMaxValidazione = 0.0R
@@ -388,7 +388,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txtEpsilon.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtEpsilon, "txtEpsilon")
         Me.txtEpsilon.Name = "txtEpsilon"
-        Me.txtEpsilon.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txtEpsilon.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtEpsilon.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtEpsilon.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEpsilon.ValoreMaxValidazione = 0.0R
@@ -483,7 +483,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txte.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txte, "txte")
         Me.txte.Name = "txte"
-        Me.txte.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txte.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txte.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txte.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txte.ValoreMaxValidazione = 0.0R
@@ -497,7 +497,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txtn50.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtn50, "txtn50")
         Me.txtn50.Name = "txtn50"
-        Me.txtn50.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txtn50.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtn50.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtn50.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtn50.ValoreMaxValidazione = 0.0R
@@ -669,7 +669,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         Me.txtTProgetto_H.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtTProgetto_H, "txtTProgetto_H")
         Me.txtTProgetto_H.Name = "txtTProgetto_H"
-        Me.txtTProgetto_H.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Text
+        Me.txtTProgetto_H.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtTProgetto_H.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtTProgetto_H.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgetto_H.ValoreMaxValidazione = 0.0R

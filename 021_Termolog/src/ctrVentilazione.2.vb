@@ -98,8 +98,8 @@ Partial Public Class ctrVentilazione
     End Sub
     Private Sub initForm()
         On Error Resume Next
-        txtVentAux.TextBox.StileNumerico = RensaTra.Controlli.StileTestoNumerico.StileInputRangeReal
-        txtVentAux.TextBox.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.InputStringaDisplayNumerico
+        txtVentAux.TextBox.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        txtVentAux.TextBox.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         txtVentAux.TextBox.TextAlign = HorizontalAlignment.Right
         txtVentAux.SetMsgTip(Strumenti.Programma.File_Tooltip(), "000038_Zone_PotenzaVentilatori", Strumenti.Programma.Folder_ImmaginiHelp())
 

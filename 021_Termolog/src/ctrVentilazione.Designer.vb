@@ -280,7 +280,7 @@ Partial Class ctrVentilazione
         Me.txtqve_sup.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtqve_sup.Name = "txtqve_sup"
         Me.txtqve_sup.NumeroDecimali = 5
-        Me.txtqve_sup.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtqve_sup.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtqve_sup.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtqve_sup.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtqve_sup.ValoreMaxValidazione = 0R
@@ -423,7 +423,7 @@ Partial Class ctrVentilazione
         Me.txtqve_ext.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtqve_ext.Name = "txtqve_ext"
         Me.txtqve_ext.NumeroDecimali = 5
-        Me.txtqve_ext.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtqve_ext.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtqve_ext.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtqve_ext.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtqve_ext.ValoreMaxValidazione = 0R
@@ -481,7 +481,7 @@ Partial Class ctrVentilazione
         Me.txtT_ImmissioneFlussoAriac.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtT_ImmissioneFlussoAriac.Name = "txtT_ImmissioneFlussoAriac"
         Me.txtT_ImmissioneFlussoAriac.NumeroDecimali = 1
-        Me.txtT_ImmissioneFlussoAriac.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtT_ImmissioneFlussoAriac.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtT_ImmissioneFlussoAriac.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtT_ImmissioneFlussoAriac.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtT_ImmissioneFlussoAriac.ValoreMaxValidazione = 0R
@@ -504,7 +504,7 @@ Partial Class ctrVentilazione
         Me.txtT_ImmissioneFlussoAriah.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtT_ImmissioneFlussoAriah.Name = "txtT_ImmissioneFlussoAriah"
         Me.txtT_ImmissioneFlussoAriah.NumeroDecimali = 1
-        Me.txtT_ImmissioneFlussoAriah.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtT_ImmissioneFlussoAriah.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtT_ImmissioneFlussoAriah.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtT_ImmissioneFlussoAriah.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtT_ImmissioneFlussoAriah.ValoreMaxValidazione = 0R
@@ -613,7 +613,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtEtahru_eff_V, "txtEtahru_eff_V")
         Me.txtEtahru_eff_V.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtEtahru_eff_V.Name = "txtEtahru_eff_V"
-        Me.txtEtahru_eff_V.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtEtahru_eff_V.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtEtahru_eff_V.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtEtahru_eff_V.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtEtahru_eff_V.ValoreMaxValidazione = 0R
@@ -627,7 +627,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtEtahru_eff_C, "txtEtahru_eff_C")
         Me.txtEtahru_eff_C.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtEtahru_eff_C.Name = "txtEtahru_eff_C"
-        Me.txtEtahru_eff_C.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtEtahru_eff_C.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtEtahru_eff_C.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtEtahru_eff_C.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtEtahru_eff_C.ValoreMaxValidazione = 0R
@@ -641,7 +641,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtEtahru_eff, "txtEtahru_eff")
         Me.txtEtahru_eff.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtEtahru_eff.Name = "txtEtahru_eff"
-        Me.txtEtahru_eff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtEtahru_eff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtEtahru_eff.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtEtahru_eff.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtEtahru_eff.ValoreMaxValidazione = 0R
@@ -707,7 +707,7 @@ Partial Class ctrVentilazione
         Me.txtqve_night.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtqve_night.Name = "txtqve_night"
         Me.txtqve_night.NumeroDecimali = 5
-        Me.txtqve_night.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtqve_night.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtqve_night.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtqve_night.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtqve_night.ValoreMaxValidazione = 0R
@@ -857,7 +857,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtNome, "txtNome")
         Me.txtNome.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtNome.Name = "txtNome"
-        Me.txtNome.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale_Illimitati
+        Me.txtNome.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testo
         Me.txtNome.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtNome.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Tutto
         Me.txtNome.ValoreMaxValidazione = 0R
@@ -997,7 +997,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtfve_t_k, "txtfve_t_k")
         Me.txtfve_t_k.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtfve_t_k.Name = "txtfve_t_k"
-        Me.txtfve_t_k.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtfve_t_k.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtfve_t_k.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtfve_t_k.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtfve_t_k.ValoreMaxValidazione = 0R
@@ -1091,7 +1091,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtIndiceAffollamento, "txtIndiceAffollamento")
         Me.txtIndiceAffollamento.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtIndiceAffollamento.Name = "txtIndiceAffollamento"
-        Me.txtIndiceAffollamento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtIndiceAffollamento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtIndiceAffollamento.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtIndiceAffollamento.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtIndiceAffollamento.ValoreMaxValidazione = 0R
@@ -1105,7 +1105,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtNBase, "txtNBase")
         Me.txtNBase.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtNBase.Name = "txtNBase"
-        Me.txtNBase.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtNBase.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtNBase.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtNBase.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtNBase.ValoreMaxValidazione = 0R
@@ -1119,7 +1119,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtQos, "txtQos")
         Me.txtQos.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtQos.Name = "txtQos"
-        Me.txtQos.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtQos.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQos.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtQos.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtQos.ValoreMaxValidazione = 0R
@@ -1133,7 +1133,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtQop, "txtQop")
         Me.txtQop.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtQop.Name = "txtQop"
-        Me.txtQop.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtQop.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtQop.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtQop.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtQop.ValoreMaxValidazione = 0R
@@ -1197,7 +1197,7 @@ Partial Class ctrVentilazione
         resources.ApplyResources(Me.txtA, "txtA")
         Me.txtA.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtA.Name = "txtA"
-        Me.txtA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico_Illimitati
+        Me.txtA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Decimali
         Me.txtA.ValoreMaxValidazione = 0R

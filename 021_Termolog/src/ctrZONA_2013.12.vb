@@ -216,7 +216,7 @@ Partial Public Class ctrZONA_2013
     ''' </summary>
     Private Sub Visibile_ExpandablePanel_ZONA_CONSIP()
         On Error Resume Next
-        lblhsettConsip.Text = IIf(ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.E_EDILIZIO_Ristrutturazione, "Ore di funzionamento", "Ore di confort")
+        lblhsettConsip.Text = IIf(ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, "Ore di funzionamento", "Ore di confort")
         Dim Consip_SN As Boolean = (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E2_UFFICI_E_ASSIMILABILI)
 
         txthsettConsip.Enabled = Not Consip_SN
@@ -224,7 +224,7 @@ Partial Public Class ctrZONA_2013
             txthsettConsip.Value = 168
         End If
 
-        Dim ConsipNew As Boolean = ((ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.E_RIPARAZIONE_STRAORDINARIA OrElse ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.E_EDILIZIO_NuovaCostruzione))
+        Dim ConsipNew As Boolean = ((ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro OrElse ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione))
         lblngiorniConsip.Visible = ConsipNew AndAlso Not Consip_SN
         txtngiorniConsip.Visible = ConsipNew AndAlso Not Consip_SN
         lbl2ngiorniConsip.Visible = ConsipNew AndAlso Not Consip_SN

@@ -234,9 +234,9 @@ Partial Public Class ctrZONA_2013
                     ' it was.
                     ctrScheduleLocale.UMVent = CType(IlLocale.inEN_ISO_DIS_52016.UMVent, Integer)
                     Select Case IlLocale.inEN_ISO_DIS_52016.UMVent
-                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.m3f
+                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.MetriCubi
                             ctrScheduleLocale.FreeFloatingVent = IlLocale.inEN_ISO_DIS_52016.FreeFloatingVent_m3
-                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.vol
+                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.Volumi
                             ctrScheduleLocale.FreeFloatingVent = IlLocale.inEN_ISO_DIS_52016.FreeFloatingVent_vol
                     End Select
 
@@ -244,7 +244,7 @@ Partial Public Class ctrZONA_2013
                     ' value.
                     ctrScheduleLocale.UMIGains = CType(IlLocale.inEN_ISO_DIS_52016.UMIGains, Integer)
                     Select Case IlLocale.inEN_ISO_DIS_52016.UMIGains
-                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.w
+                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt
                             ctrScheduleLocale.FreeFloatingIGains = IlLocale.inEN_ISO_DIS_52016.FreeFloatingIGains_w
                         Case Else
                             ctrScheduleLocale.FreeFloatingIGains = IlLocale.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2
@@ -306,15 +306,15 @@ Partial Public Class ctrZONA_2013
                     ctrSchedule1.f_C_c = LaZonaR.inEN_ISO_DIS_52016.f_C_c
                     ctrSchedule1.UMVent = CType(LaZonaR.inEN_ISO_DIS_52016.UMVent, Integer)
                     Select Case LaZonaR.inEN_ISO_DIS_52016.UMVent
-                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.m3f
+                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.MetriCubi
                             ctrSchedule1.FreeFloatingVent = LaZonaR.inEN_ISO_DIS_52016.FreeFloatingVent_m3
-                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.vol
+                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.Volumi
                             ctrSchedule1.FreeFloatingVent = LaZonaR.inEN_ISO_DIS_52016.FreeFloatingVent_vol
                     End Select
 
                     ctrSchedule1.UMIGains = CType(LaZonaR.inEN_ISO_DIS_52016.UMIGains, Integer)
                     Select Case LaZonaR.inEN_ISO_DIS_52016.UMIGains
-                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.w
+                        Case clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt
                             ctrSchedule1.FreeFloatingIGains = LaZonaR.inEN_ISO_DIS_52016.FreeFloatingIGains_w
                         Case Else
                             ctrSchedule1.FreeFloatingIGains = LaZonaR.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2

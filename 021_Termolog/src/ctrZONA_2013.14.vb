@@ -52,7 +52,7 @@ Partial Public Class ctrZONA_2013
         ExpandablePanelZonaIlluminazione.TitleStyle.GradientAngle = 90
         ExpandablePanelZonaIlluminazione.TitleText = lblPresenteIlluminazione.Text
         Strumenti.RibbonControl.initExpandable(ExpandablePanelZonaIlluminazione, False, False, True)
-        ExpandablePanelZonaIlluminazione.Font = Programma.fontNuovo
+        ExpandablePanelZonaIlluminazione.Font = Strumenti.Programma.fontNuovo
         Panel_ZONA.Controls.Add(ExpandablePanelZonaIlluminazione)
         ' Index 0 is the front of the z-order. Top-docked siblings are laid out from the back, so
         ' this panel lands below the others already docked in Panel_ZONA.
@@ -75,11 +75,11 @@ Partial Public Class ctrZONA_2013
         CtrIlluminazioneZona1.Font = Me.Font
         CtrIlluminazioneZona1.Location = New System.Drawing.Point(0, 27)
         CtrIlluminazioneZona1.Size = New System.Drawing.Size(810, 290)
-        Dim res As New ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
+        Dim res As New System.ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
         ' ApplyResources overwrites any property that has a stored value under this key, including
         ' those set above. That is why the font is set again after it.
         res.ApplyResources(CtrIlluminazioneZona1, "CtrIlluminazioneZona1")
-        CtrIlluminazioneZona1.Font = Programma.fontNuovo
+        CtrIlluminazioneZona1.Font = Strumenti.Programma.fontNuovo
 
         ExpandablePanelZonaIlluminazione.Controls.Add(PanelZonaCopiaIlluminazione)
         ExpandablePanelZonaIlluminazione.Controls.Add(CtrIlluminazioneZona1)
@@ -166,7 +166,7 @@ Partial Public Class ctrZONA_2013
         ' Dock Top stretches the width to the parent, so only the 260 height counts here.
         CtrVentilazioneZona1.Size = New System.Drawing.Size(8810, 260)
         CtrVentilazioneZona1.Semplificato = True    'SEMPLIFICAZIONE Dic 2022
-        Dim res As New ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
+        Dim res As New System.ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
         res.ApplyResources(CtrVentilazioneZona1, "CtrVentilazioneLocale1")
         ExpandablePanelZona_Ventilazione.Controls.Add(PanelZonaCopiaVentilazioneDiZona)
         ExpandablePanelZona_Ventilazione.Controls.Add(CtrVentilazioneZona1)
@@ -199,7 +199,7 @@ Partial Public Class ctrZONA_2013
         ' down.
         tipWarningVent.Location = New Point(chkZona_VentilazionePercentuale.Left + chkZona_VentilazionePercentuale.Width + 15, chkZona_VentilazionePercentuale.Top)
         tipWarningVent.Text = "Attribuisci la portata ai locali in funzione di una percentuale imposta"
-        tipWarningVent.SetMsgTip(Programma.File_Tooltip, "000117_Zona_VmcPercentuale", Programma.Folder_ImmaginiHelp)
+        tipWarningVent.SetMsgTip(Strumenti.Programma.File_Tooltip, "000117_Zona_VmcPercentuale", Strumenti.Programma.Folder_ImmaginiHelp)
         ventilazioneZona_PannelloQuota.Controls.Add(tipWarningVent)
 
         ' Added last, so it is docked first and sits at the top of the ventilation panel, above
@@ -217,7 +217,7 @@ Partial Public Class ctrZONA_2013
         On Error Resume Next
         If CtrLOCALE_CARICOESTIVO1 Is Nothing = False Then Exit Sub
 
-        Dim res As New ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
+        Dim res As New System.ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
         CtrLOCALE_CARICOESTIVO1 = New ctrLOCALE_CARICOESTIVO
         res.ApplyResources(CtrLOCALE_CARICOESTIVO1, "CtrLOCALE_CARICOESTIVO1")
         CtrLOCALE_CARICOESTIVO1.BackColor = Color.White
@@ -236,7 +236,7 @@ Partial Public Class ctrZONA_2013
         On Error Resume Next
         If CtrLOCALE_CARICOINVERNALE1 Is Nothing = False Then Exit Sub
 
-        Dim res As New ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
+        Dim res As New System.ComponentModel.ComponentResourceManager(GetType(ctrZONA_2013))
         CtrLOCALE_CARICOINVERNALE1 = New ctrLOCALE_CARICOINVERNALE
         res.ApplyResources(CtrLOCALE_CARICOINVERNALE1, "CtrLOCALE_CARICOINVERNALE1")
         CtrLOCALE_CARICOINVERNALE1.BackColor = Color.White

@@ -60,7 +60,7 @@ Partial Public Class ctrZONA_2013
     On Error Resume Next
     ' Saves this zone first, so the copies carry the values on screen; if saving fails, nothing is
     ' copied.
-    If Me.Registra_Zona = False Then Exit Sub
+    If Me.Registra_Zona(False) = False Then Exit Sub
     Dim frmCopSuZon As New frmSI_CopiaSuUI
     frmCopSuZon.noSI = True
     If frmCopSuZon.ShowDialog = DialogResult.OK Then
@@ -75,7 +75,7 @@ Partial Public Class ctrZONA_2013
             Dim z As New clZonaRiscaldata_11300(prog, folderTemp)
             z.readFromDB(con, .Key, False, False)
             AggiornaIstanzaZonaR_ACS(z)
-            z.writeOnDB(con)
+            z.writeOnDB(con, ClGlobal.File_DB)
           End With
         Loop
         .Dispose()
@@ -87,7 +87,7 @@ Partial Public Class ctrZONA_2013
   End Sub
   Private Sub btnCopia_ZonaVentilazione_Click(sender As Object, e As EventArgs) Handles btnCopia_ZonaVentilazione.Click
     On Error Resume Next
-    If Me.Registra_Zona = False Then Exit Sub
+    If Me.Registra_Zona(False) = False Then Exit Sub
     Dim frmCopSuZon As New frmSI_CopiaSuUI
     frmCopSuZon.noSI = True
     If frmCopSuZon.ShowDialog = DialogResult.OK Then
@@ -102,7 +102,7 @@ Partial Public Class ctrZONA_2013
             ' Only the ventilation settings are changed; the rest of each zone is written back as
             ' it was read.
             AggiornaIstanzaZonaR_Ventilazione_2013(z)
-            z.writeOnDB(con)
+            z.writeOnDB(con, ClGlobal.File_DB)
           End With
         Loop
         .Dispose()

@@ -35,7 +35,7 @@ Partial Public Class ctrZONA_2013
         residenziale = Archivi.clDati.CLASSIFICAZIONE_E_Residenziale(E_CLASSIFICAZIONE, False, True, ClGlobal.prog.IsTrento)
 
         cmbSubClassificazione.Items.Clear()
-        If Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(E_CLASSIFICAZIONE) Then
+        If Archivi.Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(E_CLASSIFICAZIONE) Then
             lblSubClassificazione.Visible = True
             cmbSubClassificazione.Visible = True
             lista = RiempiCombo_SubClassificazione(E_CLASSIFICAZIONE)
@@ -510,7 +510,7 @@ Partial Public Class ctrZONA_2013
         GridUmDeum(N_Rosso + 1, 1).Text = Archivi.Edificio.clZR_Apparecchiatura_UmDeum.DaENUM_aTesto_Apparecchiatura(tipoApp)
         GridUmDeum(N_Rosso + 1, 2).CellValue = 0
         GridUmDeum(N_Rosso + 1, 3).CellValue = 0
-        GridUmDeum(N_Rosso + 1, 4).CellValue = Edificio.clZR_Apparecchiatura_UmDeum.function_Gwv_p(tipoApp)
+        GridUmDeum(N_Rosso + 1, 4).CellValue = Archivi.Edificio.clZR_Apparecchiatura_UmDeum.function_Gwv_p(tipoApp)
 
         GridUmDeum.CurrentCell.SetPositionNoActivate(N_Rosso + 1, 1)
         AbilitaDisabilita_EliminaApparecchiature()

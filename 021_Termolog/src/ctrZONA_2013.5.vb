@@ -54,8 +54,8 @@ Partial Public Class ctrZONA_2013
 
         ' The warning box is shown only for sport without a covered pool and for hospitals and
         ' care homes.
-        If TipoAttivita_Default = Archivi.mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.intrattenimento_e_ricreazione__sport_senza_piscina_coperta OrElse
-            TipoAttivita_Default = Archivi.mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.sanita__ospedali_e_case_di_cura Then
+        If TipoAttivita_Default = Archivi.mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Attivita_sportive_palestre OrElse
+            TipoAttivita_Default = Archivi.mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Attivita_ospedaliera_con_penottamento Then
             WarningBoxACS.Show()
         Else
             WarningBoxACS.Hide()
@@ -398,7 +398,7 @@ Partial Public Class ctrZONA_2013
             ' schedules apart from those of the source room.
             If stoDuplicando Then
                 LocaleDaRegistrare.Id = 0
-                LocaleDaRegistrare.GUID = Guid.NewGuid.ToString
+                LocaleDaRegistrare.GUID = System.Guid.NewGuid.ToString
             End If
 
 
@@ -525,7 +525,7 @@ Partial Public Class ctrZONA_2013
             If stoDuplicando Then
                 ZonaDaRegistrare.Id = 0
                 Dim vecchioGUID As String = ZonaDaRegistrare.GUID
-                ZonaDaRegistrare.GUID = Guid.NewGuid.ToString
+                ZonaDaRegistrare.GUID = System.Guid.NewGuid.ToString
 
                 For Each loc As clLocale_11300 In ZonaDaRegistrare.collLocali
                     loc.Id = 0

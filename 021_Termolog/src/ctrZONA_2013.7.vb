@@ -103,7 +103,7 @@ Partial Public Class ctrZONA_2013
                     ' The name must be unique across the project's zones. The entered text is
                     ' trimmed and cleaned the same way before the comparison, and the zone being
                     ' saved is skipped by id. The check runs only when more than one zone exists.
-                    If prog.IstanzaProprieta.gb_Zone(i).Nome = controlloStringaDaRegistrare(Trim(txtDescrizione_Zona.Text), False) And Not prog.IstanzaProprieta.gb_Zone(i).id = idZona Then
+                    If prog.IstanzaProprieta.gb_Zone(i).Nome = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtDescrizione_Zona.Text), False) And Not prog.IstanzaProprieta.gb_Zone(i).id = idZona Then
                         uni = True
                         Exit For
                     End If
@@ -265,19 +265,19 @@ Partial Public Class ctrZONA_2013
             LocaleDaRegistrare.inEN_ISO_DIS_52016.f_C_c = ctrScheduleLocale.f_C_c
             LocaleDaRegistrare.inEN_ISO_DIS_52016.UMVent = ctrScheduleLocale.UMVent
             Select Case LocaleDaRegistrare.inEN_ISO_DIS_52016.UMVent
-                Case UM_VENT.VNett_m3m2h
+                Case UM_VENT.MetriCubi
                     LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_m3 = ctrScheduleLocale.FreeFloatingVent
                     ' For example, 300 m³/h over a net volume of 150 m³ gives 2 air changes per
                     ' hour. The m³ and per-volume values are always kept in pair, whichever unit
                     ' was entered.
                     LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_vol = LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_m3 / LocaleDaRegistrare.VolumeNetto
-                Case UM_VENT.Vol_hm3
+                Case UM_VENT.Volumi
                     LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_vol = ctrScheduleLocale.FreeFloatingVent
                     LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_m3 = LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_vol * LocaleDaRegistrare.VolumeNetto
             End Select
 
             LocaleDaRegistrare.inEN_ISO_DIS_52016.UMIGains = ctrScheduleLocale.UMIGains
-            If LocaleDaRegistrare.inEN_ISO_DIS_52016.UMIGains = UM_GAINS.Romane Then
+            If LocaleDaRegistrare.inEN_ISO_DIS_52016.UMIGains = UM_GAINS.Watt Then
                 LocaleDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingIGains_w = ctrScheduleLocale.FreeFloatingIGains
                 ' For example, 1200 W over 80 m² gives 15 W/m². The unit not entered is always
                 ' derived from the one entered.
@@ -342,16 +342,16 @@ Partial Public Class ctrZONA_2013
             ZonaDaRegistrare.inEN_ISO_DIS_52016.f_C_c = ctrSchedule1.f_C_c
             ZonaDaRegistrare.inEN_ISO_DIS_52016.UMVent = ctrSchedule1.UMVent
             Select Case ZonaDaRegistrare.inEN_ISO_DIS_52016.UMVent
-                Case UM_VENT.VNett_m3m2h
+                Case UM_VENT.MetriCubi
                     ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_m3 = ctrSchedule1.FreeFloatingVent
                     ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_vol = ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_m3 / ZonaDaRegistrare.VolumeNetto
-                Case UM_VENT.Vol_hm3
+                Case UM_VENT.Volumi
                     ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_vol = ctrSchedule1.FreeFloatingVent
                     ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_m3 = ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingVent_vol * ZonaDaRegistrare.VolumeNetto
             End Select
 
             ZonaDaRegistrare.inEN_ISO_DIS_52016.UMIGains = ctrSchedule1.UMIGains
-            If ZonaDaRegistrare.inEN_ISO_DIS_52016.UMIGains = UM_GAINS.Romane Then
+            If ZonaDaRegistrare.inEN_ISO_DIS_52016.UMIGains = UM_GAINS.Watt Then
                 ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingIGains_w = ctrSchedule1.FreeFloatingIGains
                 ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 = ZonaDaRegistrare.inEN_ISO_DIS_52016.FreeFloatingIGains_w / ZonaDaRegistrare.SupUtile
             Else

@@ -119,15 +119,15 @@ Partial Public Class ctrZONA_2013
             ' FreeFloatingVent is left as it was.
             ctrScheduleLocale.UMVent = IlLocale.inEN_ISO_DIS_52016.UMVent
             Select Case IlLocale.inEN_ISO_DIS_52016.UMVent
-                Case Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.m3_m3
+                Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.MetriCubi
                     ctrScheduleLocale.FreeFloatingVent = IlLocale.inEN_ISO_DIS_52016.FreeFloatingVent_m3
-                Case Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.m3
+                Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.Volumi
                     ctrScheduleLocale.FreeFloatingVent = IlLocale.inEN_ISO_DIS_52016.FreeFloatingVent_vol
             End Select
 
             ctrScheduleLocale.UMIGains = IlLocale.inEN_ISO_DIS_52016.UMIGains
             ' W uses the _w value. Every other unit uses the _wm2 value.
-            If IlLocale.inEN_ISO_DIS_52016.UMIGains = Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W Then
+            If IlLocale.inEN_ISO_DIS_52016.UMIGains = Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt Then
                 ctrScheduleLocale.FreeFloatingIGains = IlLocale.inEN_ISO_DIS_52016.FreeFloatingIGains_w
             Else
                 ctrScheduleLocale.FreeFloatingIGains = IlLocale.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2
@@ -210,7 +210,7 @@ Partial Public Class ctrZONA_2013
         ' H works in simplified mode whenever advanced is unchecked, and always carries the single
         ' (Unico) service.
         ventilazioneLocale_H.Semplificato = Not chkLocale_VentilazioneAvanzata.Checked
-        ventilazioneLocale_H.NewLoad(LaZonaR, Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Unico, IlLocale)
+        ventilazioneLocale_H.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Unico, IlLocale)
         ' The quota panel needs a building ventilation system, zone-level ventilation and
         ' VentilazionePercentuale all true.
         ventilazioneLocale_PannelloQuota.Visible = (Not prog.EdificioNonDotatoDiImpianto_VENT_2013 AndAlso LaZonaR.boolVentilazione_DiZona AndAlso LaZonaR.VentilazionePercentuale)
@@ -282,7 +282,7 @@ Partial Public Class ctrZONA_2013
                 ventilazioneLocale_V.Dock = DockStyle.Top
             End If
             ventilazioneLocale_V.VisibileAiuto = False
-            ventilazioneLocale_V.NewLoad(LaZonaR, Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estate, IlLocale)
+            ventilazioneLocale_V.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estate, IlLocale)
 
             If ventilazioneLocale_C Is Nothing Then
                 ventilazioneLocale_C = New ctrVentilazione
@@ -291,7 +291,7 @@ Partial Public Class ctrZONA_2013
                 ExpandablePanel_LOCALE_Ventilazione.AutoSize = True
                 ventilazioneLocale_C.Dock = DockStyle.Top
             End If
-            ventilazioneLocale_C.NewLoad(LaZonaR, Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento, IlLocale)
+            ventilazioneLocale_C.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento, IlLocale)
 
         End If
         ' Visibility is updated even when nothing was loaded, so going back to simplified hides
@@ -350,7 +350,7 @@ Partial Public Class ctrZONA_2013
         'carica dati della zona selezionata
         On Error Resume Next
 
-        Dim zonaDaCaricare As New Edificio.clZonaRiscaldata_11300(prog, folderTemp)
+        Dim zonaDaCaricare As New Archivi.Edificio.clZonaRiscaldata_11300(prog, folderTemp)
 
         ' A new zone starts from the zone with the highest id. max stays Int32.MinValue when there
         ' are no zones, and then only the lighting flag is taken from LaZonaR.
@@ -385,7 +385,7 @@ Partial Public Class ctrZONA_2013
         txtDescrizione_Zona.Text = ControlliStringhe.controlloStringaDaVisualizzare(zonaDaCaricare.Descrizione)
         cmbClassificazione.Text = CLASSIFICAZIONE_Da_Enum_a_String(zonaDaCaricare.Classificazione)
         ' The subclassification is set only for classifications that have one.
-        If Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(zonaDaCaricare.Classificazione) Then
+        If Archivi.Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(zonaDaCaricare.Classificazione) Then
             cmbSubClassificazione.SelectedIndex = zonaDaCaricare.SubClassificazioneIndex
         End If
 
@@ -393,7 +393,7 @@ Partial Public Class ctrZONA_2013
         If idZona = 0 Then
             'DEV.metto la classificazione del progetto
             cmbClassificazione.Text = CLASSIFICAZIONE_Da_Enum_a_String(prog.Classificazione)
-            If Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(prog.Classificazione) Then
+            If Archivi.Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(prog.Classificazione) Then
                 cmbSubClassificazione.SelectedIndex = 0
             End If
         End If
@@ -453,7 +453,7 @@ Partial Public Class ctrZONA_2013
             CalcoloCapacitaTermica()
         End If
 
-        cmbStrutturaConsip.SelectedIndex = Edificio.clZonaRiscaldata_11300.DaStrutturaConsipAIndex(zonaDaCaricare.TipoStrutturaConsip)
+        cmbStrutturaConsip.SelectedIndex = Archivi.Edificio.clZonaRiscaldata_11300.DaStrutturaConsipAIndex(zonaDaCaricare.TipoStrutturaConsip)
         txthsettConsip.Value = zonaDaCaricare.hSettConsip
         txtngiorniConsip.Value = zonaDaCaricare.nGiorniConsip
 
@@ -489,14 +489,14 @@ Partial Public Class ctrZONA_2013
 
             ctrSchedule1.UMVent = zonaDaCaricare.inEN_ISO_DIS_52016.UMVent
             Select Case zonaDaCaricare.inEN_ISO_DIS_52016.UMVent
-                Case Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.m3_m3
+                Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.MetriCubi
                     ctrSchedule1.FreeFloatingVent = zonaDaCaricare.inEN_ISO_DIS_52016.FreeFloatingVent_m3
-                Case Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.m3
+                Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.Volumi
                     ctrSchedule1.FreeFloatingVent = zonaDaCaricare.inEN_ISO_DIS_52016.FreeFloatingVent_vol
             End Select
 
             ctrSchedule1.UMIGains = zonaDaCaricare.inEN_ISO_DIS_52016.UMIGains
-            If zonaDaCaricare.inEN_ISO_DIS_52016.UMIGains = Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.W Then
+            If zonaDaCaricare.inEN_ISO_DIS_52016.UMIGains = Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt Then
                 ctrSchedule1.FreeFloatingIGains = zonaDaCaricare.inEN_ISO_DIS_52016.FreeFloatingIGains_w
             Else
                 ctrSchedule1.FreeFloatingIGains = zonaDaCaricare.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2
@@ -575,7 +575,7 @@ Partial Public Class ctrZONA_2013
         FlipModificato(idZona = 0)
     End Sub
 
-    Private Sub CaricaDati_Zona_Ventilazione(ByVal zonaDaCaricare As Edificio.clZonaRiscaldata_11300)
+    Private Sub CaricaDati_Zona_Ventilazione(ByVal zonaDaCaricare As Archivi.Edificio.clZonaRiscaldata_11300)
         On Error Resume Next
 
         cmbPermeabilitaInvolucro.SelectedIndex = zonaDaCaricare.cmbPermeabilitaInvolucro_2013

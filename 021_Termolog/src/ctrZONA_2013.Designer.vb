@@ -1167,7 +1167,7 @@ Partial Class ctrZONA_2013
         Me.txtCapacitaTermica_11300.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.txtCapacitaTermica_11300.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtCapacitaTermica_11300.Name = "txtCapacitaTermica_11300"
-        Me.txtCapacitaTermica_11300.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtCapacitaTermica_11300.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtCapacitaTermica_11300.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtCapacitaTermica_11300.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtCapacitaTermica_11300.ValoreMaxValidazione = 0.0R
@@ -1390,7 +1390,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtPortataMassica, "txtPortataMassica")
         Me.txtPortataMassica.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtPortataMassica.Name = "txtPortataMassica"
-        Me.txtPortataMassica.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtPortataMassica.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtPortataMassica.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtPortataMassica.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtPortataMassica.ValoreMaxValidazione = 0.0R
@@ -1409,7 +1409,7 @@ Partial Class ctrZONA_2013
         Me.txtUmDeum.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtUmDeum, "txtUmDeum")
         Me.txtUmDeum.Highlighted = False
-        Me.txtUmDeum.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Etichetta
+        Me.txtUmDeum.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Label
         Me.txtUmDeum.Name = "txtUmDeum"
         Me.txtUmDeum.TipVisibile = False
         '
@@ -1606,7 +1606,7 @@ Partial Class ctrZONA_2013
         Me.txtVasche.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtVasche, "txtVasche")
         Me.txtVasche.Name = "txtVasche"
-        Me.txtVasche.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtVasche.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtVasche.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtVasche.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtVasche.ValoreMaxValidazione = 0.0R
@@ -1625,7 +1625,7 @@ Partial Class ctrZONA_2013
         Me.txtDocceNoRecupero.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtDocceNoRecupero, "txtDocceNoRecupero")
         Me.txtDocceNoRecupero.Name = "txtDocceNoRecupero"
-        Me.txtDocceNoRecupero.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtDocceNoRecupero.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtDocceNoRecupero.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtDocceNoRecupero.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtDocceNoRecupero.ValoreMaxValidazione = 0.0R
@@ -1652,7 +1652,7 @@ Partial Class ctrZONA_2013
         Me.txtDocceRecupero.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtDocceRecupero, "txtDocceRecupero")
         Me.txtDocceRecupero.Name = "txtDocceRecupero"
-        Me.txtDocceRecupero.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtDocceRecupero.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtDocceRecupero.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtDocceRecupero.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtDocceRecupero.ValoreMaxValidazione = 0.0R
@@ -1674,7 +1674,7 @@ Partial Class ctrZONA_2013
         Me.txtEffScambiatore.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtEffScambiatore, "txtEffScambiatore")
         Me.txtEffScambiatore.Name = "txtEffScambiatore"
-        Me.txtEffScambiatore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtEffScambiatore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtEffScambiatore.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtEffScambiatore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtEffScambiatore.ValoreMaxValidazione = 0.0R
@@ -1747,7 +1747,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw0, "txtQw0")
         Me.txtQw0.BackColor = System.Drawing.Color.White
         Me.txtQw0.Name = "txtQw0"
-        Me.txtQw0.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw0.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw0.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw0.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw0.ValoreMaxValidazione = 0.0R
@@ -1758,7 +1758,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw1, "txtQw1")
         Me.txtQw1.BackColor = System.Drawing.Color.White
         Me.txtQw1.Name = "txtQw1"
-        Me.txtQw1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw1.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw1.ValoreMaxValidazione = 0.0R
@@ -1774,7 +1774,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw2, "txtQw2")
         Me.txtQw2.BackColor = System.Drawing.Color.White
         Me.txtQw2.Name = "txtQw2"
-        Me.txtQw2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw2.ValoreMaxValidazione = 0.0R
@@ -1790,7 +1790,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw3, "txtQw3")
         Me.txtQw3.BackColor = System.Drawing.Color.White
         Me.txtQw3.Name = "txtQw3"
-        Me.txtQw3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw3.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw3.ValoreMaxValidazione = 0.0R
@@ -1806,7 +1806,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw4, "txtQw4")
         Me.txtQw4.BackColor = System.Drawing.Color.White
         Me.txtQw4.Name = "txtQw4"
-        Me.txtQw4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw4.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw4.ValoreMaxValidazione = 0.0R
@@ -1822,7 +1822,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw5, "txtQw5")
         Me.txtQw5.BackColor = System.Drawing.Color.White
         Me.txtQw5.Name = "txtQw5"
-        Me.txtQw5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw5.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw5.ValoreMaxValidazione = 0.0R
@@ -1838,7 +1838,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw6, "txtQw6")
         Me.txtQw6.BackColor = System.Drawing.Color.White
         Me.txtQw6.Name = "txtQw6"
-        Me.txtQw6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw6.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw6.ValoreMaxValidazione = 0.0R
@@ -1854,7 +1854,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw7, "txtQw7")
         Me.txtQw7.BackColor = System.Drawing.Color.White
         Me.txtQw7.Name = "txtQw7"
-        Me.txtQw7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw7.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw7.ValoreMaxValidazione = 0.0R
@@ -1870,7 +1870,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw8, "txtQw8")
         Me.txtQw8.BackColor = System.Drawing.Color.White
         Me.txtQw8.Name = "txtQw8"
-        Me.txtQw8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw8.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw8.ValoreMaxValidazione = 0.0R
@@ -1886,7 +1886,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw9, "txtQw9")
         Me.txtQw9.BackColor = System.Drawing.Color.White
         Me.txtQw9.Name = "txtQw9"
-        Me.txtQw9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw9.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw9.ValoreMaxValidazione = 0.0R
@@ -1902,7 +1902,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw10, "txtQw10")
         Me.txtQw10.BackColor = System.Drawing.Color.White
         Me.txtQw10.Name = "txtQw10"
-        Me.txtQw10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw10.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw10.ValoreMaxValidazione = 0.0R
@@ -1918,7 +1918,7 @@ Partial Class ctrZONA_2013
         resources.ApplyResources(Me.txtQw11, "txtQw11")
         Me.txtQw11.BackColor = System.Drawing.Color.White
         Me.txtQw11.Name = "txtQw11"
-        Me.txtQw11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtQw11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtQw11.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtQw11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtQw11.ValoreMaxValidazione = 0.0R
@@ -2014,7 +2014,7 @@ Partial Class ctrZONA_2013
         Me.txtN50.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.txtN50.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtN50.Name = "txtN50"
-        Me.txtN50.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtN50.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtN50.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtN50.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtN50.ValoreMaxValidazione = 0.0R
@@ -2191,7 +2191,7 @@ Partial Class ctrZONA_2013
         Me.txtfRH.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.txtfRH.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtfRH.Name = "txtfRH"
-        Me.txtfRH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtfRH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtfRH.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtfRH.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtfRH.ValoreMaxValidazione = 0.0R
@@ -2699,7 +2699,7 @@ Partial Class ctrZONA_2013
         Me.txtngiorniConsip.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.txtngiorniConsip.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtngiorniConsip.Name = "txtngiorniConsip"
-        Me.txtngiorniConsip.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txtngiorniConsip.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtngiorniConsip.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txtngiorniConsip.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtngiorniConsip.ValoreMaxValidazione = 0.0R
@@ -2749,7 +2749,7 @@ Partial Class ctrZONA_2013
         Me.txthsettConsip.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.txthsettConsip.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txthsettConsip.Name = "txthsettConsip"
-        Me.txthsettConsip.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Predefinito
+        Me.txthsettConsip.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txthsettConsip.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
         Me.txthsettConsip.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txthsettConsip.ValoreMaxValidazione = 0.0R

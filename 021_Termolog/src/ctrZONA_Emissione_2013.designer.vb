@@ -665,7 +665,7 @@ Partial Class ctrZONA_Emissione_2013
         resources.ApplyResources(Me.txtWind, "txtWind")
         Me.txtWind.Name = "txtWind"
         Me.txtWind.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
-        Me.txtWind.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.txtWind.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtWind.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWind.ValoreMaxValidazione = 0
         Me.txtWind.ValoreMinValidazione = 0
@@ -711,7 +711,7 @@ Partial Class ctrZONA_Emissione_2013
         resources.ApplyResources(Me.txtWdir, "txtWdir")
         Me.txtWdir.Name = "txtWdir"
         Me.txtWdir.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
-        Me.txtWdir.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.txtWdir.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtWdir.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtWdir.ValoreMaxValidazione = 0
         Me.txtWdir.ValoreMinValidazione = 0
@@ -765,7 +765,7 @@ Partial Class ctrZONA_Emissione_2013
         resources.ApplyResources(Me.txtGH2O, "txtGH2O")
         Me.txtGH2O.Name = "txtGH2O"
         Me.txtGH2O.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
-        Me.txtGH2O.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.txtGH2O.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtGH2O.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtGH2O.ValoreMaxValidazione = 0
         Me.txtGH2O.ValoreMinValidazione = 0
@@ -809,7 +809,7 @@ Partial Class ctrZONA_Emissione_2013
         resources.ApplyResources(Me.txtPotenzaAusiliari_11300, "txtPotenzaAusiliari_11300")
         Me.txtPotenzaAusiliari_11300.Name = "txtPotenzaAusiliari_11300"
         Me.txtPotenzaAusiliari_11300.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
-        Me.txtPotenzaAusiliari_11300.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.txtPotenzaAusiliari_11300.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPotenzaAusiliari_11300.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPotenzaAusiliari_11300.ValoreMaxValidazione = 0
         Me.txtPotenzaAusiliari_11300.ValoreMinValidazione = 0
@@ -1032,7 +1032,7 @@ Partial Class ctrZONA_Emissione_2013
         Me.lblDeltaTeta_des.ReadOnly = True
         Me.lblDeltaTeta_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
         Me.lblDeltaTeta_des.TabStop = False
-        Me.lblDeltaTeta_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.lblDeltaTeta_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.lblDeltaTeta_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.lblDeltaTeta_des.ValoreMaxValidazione = 0
         Me.lblDeltaTeta_des.ValoreMinValidazione = 0
@@ -1046,7 +1046,7 @@ Partial Class ctrZONA_Emissione_2013
         resources.ApplyResources(Me.txtTeta_f_des, "txtTeta_f_des")
         Me.txtTeta_f_des.Name = "txtTeta_f_des"
         Me.txtTeta_f_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
-        Me.txtTeta_f_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.txtTeta_f_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtTeta_f_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTeta_f_des.ValoreMaxValidazione = 0
         Me.txtTeta_f_des.ValoreMinValidazione = 0
@@ -1060,7 +1060,7 @@ Partial Class ctrZONA_Emissione_2013
         resources.ApplyResources(Me.txtTeta_r_des, "txtTeta_r_des")
         Me.txtTeta_r_des.Name = "txtTeta_r_des"
         Me.txtTeta_r_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generale
-        Me.txtTeta_r_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.VSDefault
+        Me.txtTeta_r_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtTeta_r_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTeta_r_des.ValoreMaxValidazione = 0
         Me.txtTeta_r_des.ValoreMinValidazione = 0

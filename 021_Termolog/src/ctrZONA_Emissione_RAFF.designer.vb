@@ -123,8 +123,8 @@ Partial Class ctrZONA_Emissione_RAFF
         resources.ApplyResources(Me.txtEtaE, "txtEtaE")
         Me.txtEtaE.Name = "txtEtaE"
         Me.txtEtaE.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtEtaE.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.senzaArrotondamento
-        Me.txtEtaE.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.numero
+        Me.txtEtaE.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
+        Me.txtEtaE.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEtaE.ValoreMaxValidazione = 0R
         Me.txtEtaE.ValoreMinValidazione = 0R
         '
@@ -211,8 +211,8 @@ Partial Class ctrZONA_Emissione_RAFF
         resources.ApplyResources(Me.txtPotenzaElettrica_EMI, "txtPotenzaElettrica_EMI")
         Me.txtPotenzaElettrica_EMI.Name = "txtPotenzaElettrica_EMI"
         Me.txtPotenzaElettrica_EMI.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtPotenzaElettrica_EMI.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.senzaArrotondamento
-        Me.txtPotenzaElettrica_EMI.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.numero
+        Me.txtPotenzaElettrica_EMI.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
+        Me.txtPotenzaElettrica_EMI.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPotenzaElettrica_EMI.ValoreMaxValidazione = 0R
         Me.txtPotenzaElettrica_EMI.ValoreMinValidazione = 0R
         '
@@ -639,8 +639,8 @@ Partial Class ctrZONA_Emissione_RAFF
         Me.txtTeta_f_des.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtTeta_f_des.Name = "txtTeta_f_des"
         Me.txtTeta_f_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtTeta_f_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.senzaArrotondamento
-        Me.txtTeta_f_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.numero
+        Me.txtTeta_f_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
+        Me.txtTeta_f_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTeta_f_des.ValoreMaxValidazione = 0R
         Me.txtTeta_f_des.ValoreMinValidazione = 0R
         '
@@ -653,8 +653,8 @@ Partial Class ctrZONA_Emissione_RAFF
         Me.txtTeta_r_des.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtTeta_r_des.Name = "txtTeta_r_des"
         Me.txtTeta_r_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtTeta_r_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.senzaArrotondamento
-        Me.txtTeta_r_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.numero
+        Me.txtTeta_r_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
+        Me.txtTeta_r_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTeta_r_des.ValoreMaxValidazione = 0R
         Me.txtTeta_r_des.ValoreMinValidazione = 0R
         '

@@ -229,7 +229,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtDeltaTetaRef.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtDeltaTetaRef, "txtDeltaTetaRef")
         Me.txtDeltaTetaRef.Name = "txtDeltaTetaRef"
-        Me.txtDeltaTetaRef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtDeltaTetaRef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtDeltaTetaRef.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtDeltaTetaRef.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtDeltaTetaRef.ValoreMaxValidazione = 0.0R
@@ -251,7 +251,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtPt.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtPt, "txtPt")
         Me.txtPt.Name = "txtPt"
-        Me.txtPt.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtPt.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPt.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtPt.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtPt.ValoreMaxValidazione = 0.0R
@@ -326,7 +326,7 @@ Partial Class frmTerminaliEmissione_2013
         resources.ApplyResources(Me.txtFi_des, "txtFi_des")
         Me.txtFi_des.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtFi_des.Name = "txtFi_des"
-        Me.txtFi_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtFi_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtFi_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtFi_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtFi_des.ValoreMaxValidazione = 0.0R
@@ -364,7 +364,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtCoefficienteMoltiplicatore.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtCoefficienteMoltiplicatore, "txtCoefficienteMoltiplicatore")
         Me.txtCoefficienteMoltiplicatore.Name = "txtCoefficienteMoltiplicatore"
-        Me.txtCoefficienteMoltiplicatore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtCoefficienteMoltiplicatore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtCoefficienteMoltiplicatore.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtCoefficienteMoltiplicatore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtCoefficienteMoltiplicatore.ValoreMaxValidazione = 0.0R
@@ -394,7 +394,7 @@ Partial Class frmTerminaliEmissione_2013
         resources.ApplyResources(Me.txtB, "txtB")
         Me.txtB.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtB.Name = "txtB"
-        Me.txtB.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtB.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtB.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtB.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtB.ValoreMaxValidazione = 0.0R
@@ -424,7 +424,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtEsponentiCurva.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtEsponentiCurva, "txtEsponentiCurva")
         Me.txtEsponentiCurva.Name = "txtEsponentiCurva"
-        Me.txtEsponentiCurva.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtEsponentiCurva.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtEsponentiCurva.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtEsponentiCurva.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtEsponentiCurva.ValoreMaxValidazione = 0.0R
@@ -438,7 +438,7 @@ Partial Class frmTerminaliEmissione_2013
         resources.ApplyResources(Me.txtFi_primo_des, "txtFi_primo_des")
         Me.txtFi_primo_des.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtFi_primo_des.Name = "txtFi_primo_des"
-        Me.txtFi_primo_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtFi_primo_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtFi_primo_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtFi_primo_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtFi_primo_des.ValoreMaxValidazione = 0.0R
@@ -476,7 +476,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txt_T_mandata.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txt_T_mandata, "txt_T_mandata")
         Me.txt_T_mandata.Name = "txt_T_mandata"
-        Me.txt_T_mandata.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txt_T_mandata.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txt_T_mandata.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txt_T_mandata.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txt_T_mandata.ValoreMaxValidazione = 0.0R
@@ -506,7 +506,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtPortataMassicaRiferimento.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtPortataMassicaRiferimento, "txtPortataMassicaRiferimento")
         Me.txtPortataMassicaRiferimento.Name = "txtPortataMassicaRiferimento"
-        Me.txtPortataMassicaRiferimento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtPortataMassicaRiferimento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPortataMassicaRiferimento.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtPortataMassicaRiferimento.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtPortataMassicaRiferimento.ValoreMaxValidazione = 0.0R
@@ -619,7 +619,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txt_T_ritorno.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txt_T_ritorno, "txt_T_ritorno")
         Me.txt_T_ritorno.Name = "txt_T_ritorno"
-        Me.txt_T_ritorno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txt_T_ritorno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txt_T_ritorno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txt_T_ritorno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txt_T_ritorno.ValoreMaxValidazione = 0.0R
@@ -664,7 +664,7 @@ Partial Class frmTerminaliEmissione_2013
         resources.ApplyResources(Me.txtPortataMassicaProgetto, "txtPortataMassicaProgetto")
         Me.txtPortataMassicaProgetto.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtPortataMassicaProgetto.Name = "txtPortataMassicaProgetto"
-        Me.txtPortataMassicaProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumerico_NonIntero
+        Me.txtPortataMassicaProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPortataMassicaProgetto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtPortataMassicaProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
         Me.txtPortataMassicaProgetto.ValoreMaxValidazione = 0.0R

@@ -3459,6 +3459,8 @@ Public Class Programma
     Public Enum E_OPZIONI_TERMOLOG
         ZONE_FAST = 1
         ZONE_IG = 2
+        ' named by 021's zone panel (a new zone's sizes taken from the drawing); a bit of the options file like the others
+        Ricava_Dimensioni_Grafica_Nuova_Zona_01 = 4
     End Enum
 
     Public Shared Function GetOpzioniZone(cosa As Programma.E_OPZIONI_TERMOLOG) As Boolean

@@ -29,5 +29,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         UnformattedText = 22
         ' named by 021 (the buildings' summary grid)
         [Default] = 23
+        ' named by 021 (the zone panel's grids)
+        SerializeRowCount = 24
     End Enum
 End Namespace

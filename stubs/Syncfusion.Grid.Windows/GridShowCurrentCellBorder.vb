@@ -14,5 +14,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Office2007GradientColor = 8
         ' named by 021 (the diagnosis fuel grid)
         Office2003 = 9
+        ' named by 021 (the zone panel's grids)
+        HideWhenLostFocus = 10
     End Enum
 End Namespace

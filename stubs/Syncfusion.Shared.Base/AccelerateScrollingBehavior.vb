@@ -18,5 +18,7 @@ Namespace Syncfusion.Windows.Forms
         Immediate = 10
         ' named by 021 (the diagnosis fuel grid)
         UseFixedLines = 11
+        ' named by 021 (the zone panel's grids)
+        Down = 12
     End Enum
 End Namespace
