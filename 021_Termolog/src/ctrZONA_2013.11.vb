@@ -282,15 +282,15 @@ Partial Public Class ctrZONA_2013
 
         Select Case classificazione
 
-            Case E_CLASSIFICAZIONE.E_1BIS
+            Case E_CLASSIFICAZIONE.E_1_1
                 RiempiCombo_SubClassificazione.Add("Edifici residenziali")
                 RiempiCombo_SubClassificazione.Add("Collegi, caserme, case di pena e conventi")
 
-            Case E_CLASSIFICAZIONE.E_6
+            Case E_CLASSIFICAZIONE.E_4_2
                 RiempiCombo_SubClassificazione.Add("Luoghi di culto, mostre e musei")
                 RiempiCombo_SubClassificazione.Add("Biblioteche")
 
-            Case E_CLASSIFICAZIONE.E_7
+            Case E_CLASSIFICAZIONE.E_4_3
                 RiempiCombo_SubClassificazione.Add("Ristoranti")
                 RiempiCombo_SubClassificazione.Add("Bar")
                 RiempiCombo_SubClassificazione.Add("Sale da ballo o discoteche")
@@ -316,7 +316,7 @@ Partial Public Class ctrZONA_2013
         ' handled, return an empty list. Entries are added in combo index order.
         Select Case classificazione
 
-            Case E_CLASSIFICAZIONE.E_1BIS, E_CLASSIFICAZIONE.E_1, E_CLASSIFICAZIONE.E_2, E_CLASSIFICAZIONE.E_3, E_CLASSIFICAZIONE.E_4, E_CLASSIFICAZIONE.E_12
+            Case E_CLASSIFICAZIONE.E_1_1, E_CLASSIFICAZIONE.E_1_2, E_CLASSIFICAZIONE.E_1_3, E_CLASSIFICAZIONE.E_2, E_CLASSIFICAZIONE.E_3, E_CLASSIFICAZIONE.E_7
 
                 RiempiCombo_TipoAttivita.Add("Seduto in attività leggera")
                 RiempiCombo_TipoAttivita.Add("Seduto in attività media")
@@ -324,38 +324,38 @@ Partial Public Class ctrZONA_2013
                 RiempiCombo_TipoAttivita.Add("In cammino")
 
 
-            Case E_CLASSIFICAZIONE.E_5, E_CLASSIFICAZIONE.E_6
+            Case E_CLASSIFICAZIONE.E_4_1, E_CLASSIFICAZIONE.E_4_2
 
                 RiempiCombo_TipoAttivita.Add("Seduto a riposo")
                 RiempiCombo_TipoAttivita.Add("In cammino")
 
-            Case E_CLASSIFICAZIONE.E_7
+            Case E_CLASSIFICAZIONE.E_4_3
 
                 Select Case subclassificazione
 
-                    Case E_SUBCLASSIFICAZIONE.E7_Ristoranti, E_SUBCLASSIFICAZIONE.E7_Bar
+                    Case E_SUBCLASSIFICAZIONE.E_4_3_Ristoranti, E_SUBCLASSIFICAZIONE.E_4_3_Bar
                         RiempiCombo_TipoAttivita.Add("Seduto a riposo")
                         RiempiCombo_TipoAttivita.Add("In cammino")
 
-                    Case E_SUBCLASSIFICAZIONE.E7_SaleDaBallo
+                    Case E_SUBCLASSIFICAZIONE.E_4_3_Sale_da_ballo_discoteche
                         RiempiCombo_TipoAttivita.Add("In cammino")
                         RiempiCombo_TipoAttivita.Add("Danza moderata")
                         RiempiCombo_TipoAttivita.Add("Attività atletica")
 
                 End Select
 
-            Case E_CLASSIFICAZIONE.E_8
+            Case E_CLASSIFICAZIONE.E_5
 
                 RiempiCombo_TipoAttivita.Add("In piedi lavoro leggero")
                 RiempiCombo_TipoAttivita.Add("In cammino")
                 RiempiCombo_TipoAttivita.Add("In movimento")
 
-            Case E_CLASSIFICAZIONE.E_9, E_CLASSIFICAZIONE.E_10, E_CLASSIFICAZIONE.E_11
+            Case E_CLASSIFICAZIONE.E_6_1, E_CLASSIFICAZIONE.E_6_2, E_CLASSIFICAZIONE.E_6_3
 
                 RiempiCombo_TipoAttivita.Add("In cammino")
                 RiempiCombo_TipoAttivita.Add("Attività atletica")
 
-            Case E_CLASSIFICAZIONE.E_13
+            Case E_CLASSIFICAZIONE.E_8
 
                 RiempiCombo_TipoAttivita.Add("In cammino")
                 RiempiCombo_TipoAttivita.Add("In piedi lavoro medio")

@@ -73,14 +73,14 @@ Partial Public Class ctrZONA_2013
     ''' </summary>
     Private Sub Visibile_PanelSemplificato_Dettagliato_UmDeum()
         On Error Resume Next
-        lblPortataMassica.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E5_COMMERCIALI_E_ASSIMILABILI _
-            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E7_SCOLASTICHE)
-        txtPortataMassica.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E5_COMMERCIALI_E_ASSIMILABILI _
-            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E7_SCOLASTICHE)
-        lblUMPortataMassica.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E5_COMMERCIALI_E_ASSIMILABILI _
-            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E7_SCOLASTICHE)
-        Label18.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E5_COMMERCIALI_E_ASSIMILABILI _
-            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E7_SCOLASTICHE)
+        lblPortataMassica.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_5 _
+            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_7)
+        txtPortataMassica.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_5 _
+            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_7)
+        lblUMPortataMassica.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_5 _
+            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_7)
+        Label18.Visible = RadioUmDeum_Semplificato.Checked AndAlso (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_5 _
+            OrElse E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_7)
 
         Label62.Visible = RadioUmDeum_Dettagliato.Checked
         cmbUmDeum_TipoAttivita.Visible = RadioUmDeum_Dettagliato.Checked
@@ -217,7 +217,7 @@ Partial Public Class ctrZONA_2013
     Private Sub Visibile_ExpandablePanel_ZONA_CONSIP()
         On Error Resume Next
         lblhsettConsip.Text = IIf(ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, "Ore di funzionamento", "Ore di confort")
-        Dim Consip_SN As Boolean = (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_E2_UFFICI_E_ASSIMILABILI)
+        Dim Consip_SN As Boolean = (E_CLASSIFICAZIONE = clProgetto.E_CLASSIFICAZIONE.E_2)
 
         txthsettConsip.Enabled = Not Consip_SN
         If Consip_SN Then

@@ -29,20 +29,20 @@ Partial Public Class ctrZONA_2013
         Dim items = New List(Of String)
         If bool2013 Then
             Select Case classificazione
-                Case clProgetto.E_CLASSIFICAZIONE.CIVILE_ABITAZIONE
+                Case clProgetto.E_CLASSIFICAZIONE.E_1_1
                     ' In the 2013 list only the dispersed subcategory has entries. Aggregated
                     ' housing gets an empty list.
-                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.CIVILE_ABITAZIONE_DISPERSO Then
+                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Collegi_caserme_case_di_pena_conventi Then
                         'disperso
                         items.Add("sale riunioni")
                         items.Add("dormitori, camere")
                         items.Add("servizi igienici con estrazione in funzionamento continuo")
                         items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.CIVILE_ABITAZIONE_AGGREGATO Then
+                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Edifici_residenziali Then
                         'aggregato
                     End If
-                Case clProgetto.E_CLASSIFICAZIONE.CASE_DI_CURA
-                Case clProgetto.E_CLASSIFICAZIONE.RESIDENZIALE
+                Case clProgetto.E_CLASSIFICAZIONE.E_1_2
+                Case clProgetto.E_CLASSIFICAZIONE.E_1_3
                     items.Add("ingresso, soggiorni")
                     items.Add("sale conferenze/auditori (piccoli)")
                     items.Add("sale da pranzo")
@@ -51,7 +51,7 @@ Partial Public Class ctrZONA_2013
                     items.Add("cucine con estrazione in funzionamento discontinuo")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.UFFICI
+                Case clProgetto.E_CLASSIFICAZIONE.E_2
                     items.Add("uffici singoli")
                     items.Add("uffici collettivi/multipli tipo open space")
                     items.Add("call center /centri inserimento dati")
@@ -59,7 +59,7 @@ Partial Public Class ctrZONA_2013
                     items.Add("locali stampanti/fotocopiatrici")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.SANITARIO_OSPEDALIERA
+                Case clProgetto.E_CLASSIFICAZIONE.E_3
                     items.Add("degenze (2-3 letti)")
                     items.Add("corsie")
                     items.Add("camere per infettivi")
@@ -71,51 +71,51 @@ Partial Public Class ctrZONA_2013
                     items.Add("sale operatorie/sale parto")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.SPETTACOLO_CONGRESSI
+                Case clProgetto.E_CLASSIFICAZIONE.E_4_1
                     items.Add("atri, sale d'attesa, bar")
                     items.Add("platee, loggioni, aree per il pubblico, sale cinematrografiche, sale teatrali, sale per riunioni")
                     items.Add("sale giochi/scommesse")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.BIBLIOTECHE_MUSEI_EDILIZIA_SCOLASTICA
+                Case clProgetto.E_CLASSIFICAZIONE.E_4_2
                     ' In the 2013 list this category is split by subcategory, and any other
                     ' subcategory gives an empty list. The older list below ignores the
                     ' subcategory.
-                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.BIBLIOTECHE_MUSEI_EDILIZIA_SCOLASTICA_BIBLIOTECHE_MUSEI Then
+                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_4_2_Biblioteche Then
                         'biblioteche museli gallerie comuni
                         items.Add("sale lettura biblioteche")
                         items.Add("depositi libri")
                         items.Add("servizi igienici con estrazione in funzionamento continuo")
                         items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.BIBLIOTECHE_MUSEI_EDILIZIA_SCOLASTICA_MOSTRE_MUSEI Then
+                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_4_2_Luoghi_di_culto_mostre_musei Then
                         items.Add("sale, mostre, pinacoteche, musei")
                         items.Add("luoghi di culto")
                         items.Add("servizi igienici con estrazione in funzionamento continuo")
                         items.Add("servizi igienici con estrazione in funzionamento discontinuo")
                     End If
-                Case clProgetto.E_CLASSIFICAZIONE.COMMERCIALI_RISTORAZIONI
+                Case clProgetto.E_CLASSIFICAZIONE.E_4_3
                     ' Split by subcategory only in the 2013 list. The older list further down
                     ' ignores the subcategory. "sale da ballo" appears under two of these
                     ' subcategories.
-                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.COMMERCIALI_RISTORAZIONI_BAR_PASTICCERIE Then
+                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_4_3_Bar Then
                         items.Add("bar")
                         items.Add("pasticcerie")
                         items.Add("self-service")
                         items.Add("servizi igienici con estrazione in funzionamento continuo")
                         items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.COMMERCIALI_RISTORAZIONI_RISTORANTI_SALE_DA_BALLO Then
+                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_4_3_Ristoranti Then
                         items.Add("sale pranzo ristoranti")
                         items.Add("sale da ballo")
                         items.Add("cucine con estrazione in funzionamento continuo")
                         items.Add("cucine con estrazione in funzionamento discontinuo")
                         items.Add("servizi igienici con estrazione in funzionamento continuo")
                         items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.COMMERCIALI_RISTORAZIONI_DISCOTECHE_NIGHT_CLUBS Then
+                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_4_3_Sale_da_ballo_discoteche Then
                         items.Add("sale da ballo")
                         items.Add("servizi igienici con estrazione in funzionamento continuo")
                         items.Add("servizi igienici con estrazione in funzionamento discontinuo")
                     End If
-                Case clProgetto.E_CLASSIFICAZIONE.COMMERCIALI_VENDITA
+                Case clProgetto.E_CLASSIFICAZIONE.E_5
                     'grande magazzino
                     items.Add("grandi magazzini, piano interrato")
                     items.Add("negozi generici o reparti di grandi magazzini")
@@ -126,24 +126,24 @@ Partial Public Class ctrZONA_2013
                     items.Add("zone pubblico banche, quartieri fieristici")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.PISCINE_SAUNE
+                Case clProgetto.E_CLASSIFICAZIONE.E_6_1
                     'piscina
                     items.Add("sala vasca")
                     items.Add("spogliatoi")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.PALESTRE_SPORT
+                Case clProgetto.E_CLASSIFICAZIONE.E_6_2
                     'palestre e sporet
                     items.Add("palazzetti sportivi, campi da gioco")
                     items.Add("zone spettatori in piedi")
                     items.Add("zone spettatori seduti")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.AEROPORTI
+                Case clProgetto.E_CLASSIFICAZIONE.E_6_3
                     items.Add("spogliatoio atleti")
                     items.Add("servizi igienici con estrazione in funzionamento continuo")
                     items.Add("servizi igienici con estrazione in funzionamento discontinuo")
-                Case clProgetto.E_CLASSIFICAZIONE.EDILIZIA_SCOLASTICA
+                Case clProgetto.E_CLASSIFICAZIONE.E_7
 
                     items.Add("asili nido e scuole materne (scuole per l'infanzia)")
                     items.Add("aule scuole elementari (scuole di primo grado)")
@@ -157,36 +157,36 @@ Partial Public Class ctrZONA_2013
                     items.Add("altri locali (laboratori chimici e biologici)")
                     items.Add("altri locali (laboratori generici)")
                     items.Add("altri locali (sale insegnanti)")
-                Case clProgetto.E_CLASSIFICAZIONE.ALTRI_EDIFICI_O_LOCALI
+                Case clProgetto.E_CLASSIFICAZIONE.E_8
                 Case Else
             End Select
         Else
             Select Case classificazione
-                Case clProgetto.E_CLASSIFICAZIONE.CIVILE_ABITAZIONE
+                Case clProgetto.E_CLASSIFICAZIONE.E_1_1
                     ' As in the 2013 list, only the dispersed subcategory has entries here.
-                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.CIVILE_ABITAZIONE_DISPERSO Then
+                    If subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Collegi_caserme_case_di_pena_conventi Then
                         items.Add("sale riunioni")
                         items.Add("dormitori")
                         items.Add("camere")
                         items.Add("cucina")
                         items.Add("bagni/servizi")
-                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.CIVILE_ABITAZIONE_AGGREGATO Then
+                    ElseIf subclassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Edifici_residenziali Then
                     End If
-                Case clProgetto.E_CLASSIFICAZIONE.CASE_DI_CURA
-                Case clProgetto.E_CLASSIFICAZIONE.RESIDENZIALE
+                Case clProgetto.E_CLASSIFICAZIONE.E_1_2
+                Case clProgetto.E_CLASSIFICAZIONE.E_1_3
                     items.Add("ingresso, soggiorni")
                     items.Add("sale conferenze (piccole)")
                     items.Add("auditori (grandi)")
                     items.Add("sale da pranzo")
                     items.Add("camere da letto")
                     items.Add("bagni, servizi")
-                Case clProgetto.E_CLASSIFICAZIONE.UFFICI
+                Case clProgetto.E_CLASSIFICAZIONE.E_2
                     items.Add("uffici singoli")
                     items.Add("uffici open space")
                     items.Add("locali riunione")
                     items.Add("centri elaborazione dati")
                     items.Add("servizi")
-                Case clProgetto.E_CLASSIFICAZIONE.SANITARIO_OSPEDALIERA
+                Case clProgetto.E_CLASSIFICAZIONE.E_3
                     items.Add("degenze (2-3 letti)")
                     items.Add("corsie")
                     items.Add("camere sterili")
@@ -196,7 +196,7 @@ Partial Public Class ctrZONA_2013
                     items.Add("terapie fisiche")
                     items.Add("sale operatorie/parto")
                     items.Add("servizi")
-                Case clProgetto.E_CLASSIFICAZIONE.SPETTACOLO_CONGRESSI
+                Case clProgetto.E_CLASSIFICAZIONE.E_4_1
                     items.Add("atri, sale d'attesa, bar")
                     items.Add("platee, loggioni, aree per il pubblico, sale cinematrografiche, sale teatrali, sale per riunioni senza fumatori")
                     items.Add("palcoscenici, studi TV")
@@ -204,20 +204,20 @@ Partial Public Class ctrZONA_2013
                     items.Add("servizi")
                     items.Add("borse titoli")
                     items.Add("sale attesa stazioni e metropolitane, ecc")
-                Case clProgetto.E_CLASSIFICAZIONE.BIBLIOTECHE_MUSEI_EDILIZIA_SCOLASTICA
+                Case clProgetto.E_CLASSIFICAZIONE.E_4_2
                     items.Add("sale, mostre, pinacoteche, musei")
                     items.Add("sale lettura biblioteche")
                     items.Add("depositi libri")
                     items.Add("luoghi di culto")
                     items.Add("servizi")
-                Case clProgetto.E_CLASSIFICAZIONE.COMMERCIALI_RISTORAZIONI
+                Case clProgetto.E_CLASSIFICAZIONE.E_4_3
                     items.Add("bar")
                     items.Add("pasticcerie")
                     items.Add("sale pranzo ristoranti e self service")
                     items.Add("sale da ballo")
                     items.Add("cucine")
                     items.Add("servizi")
-                Case clProgetto.E_CLASSIFICAZIONE.COMMERCIALI_VENDITA
+                Case clProgetto.E_CLASSIFICAZIONE.E_5
                     'grande magazzino
                     items.Add("grandi magazzini, piano interrato")
                     items.Add("grandi magazzini, piani superiori")
@@ -226,13 +226,13 @@ Partial Public Class ctrZONA_2013
                     items.Add("negozi o reparti di grandi magazzini (alimentari)")
                     items.Add("negozi o reparti di grandi magazzini (lavasecco, farmacie)")
                     items.Add("zone pubblico banche, quartieri fieristici")
-                Case clProgetto.E_CLASSIFICAZIONE.PISCINE_SAUNE
+                Case clProgetto.E_CLASSIFICAZIONE.E_6_1
                     'piscine
                     items.Add("piscine (sala vasca)")
                     items.Add("piscine (spogliatoi/servizi)")
                     items.Add("saune")
                 ' In the older list, AEROPORTI gets exactly the same entries as PALESTRE_SPORT.
-                Case clProgetto.E_CLASSIFICAZIONE.PALESTRE_SPORT, clProgetto.E_CLASSIFICAZIONE.AEROPORTI
+                Case clProgetto.E_CLASSIFICAZIONE.E_6_2, clProgetto.E_CLASSIFICAZIONE.E_6_3
                     'palestre e sporet
                     items.Add("palazzetti sportivi")
                     items.Add("bowling")
@@ -240,7 +240,7 @@ Partial Public Class ctrZONA_2013
                     items.Add("palestre (zone spettatori)")
                     items.Add("altri locali (spogliatoi/servizi atleti)")
                     items.Add("altri locali (servizi pubblico)")
-                Case clProgetto.E_CLASSIFICAZIONE.EDILIZIA_SCOLASTICA
+                Case clProgetto.E_CLASSIFICAZIONE.E_7
                     items.Add("asili nido e scuole materne")
                     items.Add("aule scuole elementari")
                     items.Add("aule scuole medie inferiori")
@@ -251,7 +251,7 @@ Partial Public Class ctrZONA_2013
                     items.Add("altri locali (aule musica e lingue)")
                     items.Add("altri locali (laboratori)")
                     items.Add("altri locali (sale insegnanti)")
-                Case clProgetto.E_CLASSIFICAZIONE.ALTRI_EDIFICI_O_LOCALI
+                Case clProgetto.E_CLASSIFICAZIONE.E_8
                 Case Else
             End Select
         End If
