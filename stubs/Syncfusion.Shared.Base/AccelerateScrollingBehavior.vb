@@ -18,7 +18,10 @@ Namespace Syncfusion.Windows.Forms
         Immediate = 10
         ' named by 021 (the diagnosis fuel grid)
         UseFixedLines = 11
+        ' named by 021's window dialog (shading and scheduling grids)
+        Fast = 12
+        Medium = 13
         ' named by 021 (the zone panel's grids)
-        Down = 12
+        Down = 14
     End Enum
 End Namespace
