@@ -14,7 +14,7 @@ Public Class ctrBACS_Calcolo
     End Sub
     Private Sub Init_Form()
         On Error Resume Next
-        Me.Font = clFont.FontStandard()
+        Me.Font = clFont.FontStandard(10)
 
         'BarraStrumenti
         ToolStripCalcolo.Renderer = New MyRendererToolbarPiatta
@@ -22,15 +22,15 @@ Public Class ctrBACS_Calcolo
         butCalcola.Image = Archivi.My.Resources.calcola_24
         butClasse.Image = Archivi.My.Resources.calcola_24
         butClasseA.Text = "A - Controllo avanzato e automazione"
-        butClasseA.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.Classe_A
+        butClasseA.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.A
         butClasseB.Text = "B - Controllo avanzato"
-        butClasseB.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.Classe_B
+        butClasseB.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.B
         butClasseC.Text = "C - Controllo standard"
-        butClasseC.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.Classe_C
+        butClasseC.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.C
         butClasseD.Text = "D - Nessun controllo"
-        butClasseD.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.Classe_D
+        butClasseD.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.D
         ' The regulatory minimum maps to the same class as the B item, as the tooltip states.
-        butClasseNormativa.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.Classe_B
+        butClasseNormativa.Tag = Archivi.BACS.BACS.E_CLASSE_BACS.B
         butEsporta.Image = Archivi.My.Resources.salva_16
         butEsporta.Enabled = False
         butStampa.Image = Archivi.My.Resources.stampa_
