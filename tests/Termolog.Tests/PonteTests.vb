@@ -179,4 +179,34 @@ Public Class PonteTests
             Assert.Equal(0.35, CDbl(Controllo(Of RensaTra.Controlli.LogicalTextBox)(Controllo(Of Object)(f, "ctrPonte"), "txtPsiE").Value), 3)
         End Using
     End Sub
+    <Fact> Sub Associazioni_ponte_con_le_strutture_che_unisce_per_locale()
+        Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "ponte_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(d)
+        ClGlobal.folderTemp = d
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), IO.Path.Combine(d, "relazione.rel"))
+        Dim ponte As New Global.TERMOLOG.Archivi.Elementi.PonteTermico With {.Nome = "Spigolo"}
+        ponte.writeOnDB(ClGlobal.File_DB)
+        ClGlobal.edificio = New Global.TERMOLOG.Archivi.Edificio.Edificio(True)
+        Dim zone As New clCollezione_ZoneRiscaldate(Nothing, d, False)
+        Dim zona As New clZonaRiscaldata_11300(Nothing, d) With {.Id = 1, .Descrizione = "Alloggio", .GUID_UI = ClGlobal.edificio.UnitàImmobiliari(0).GUID}
+        zona.collLocali = New clCollezioneLocali_11300(Nothing, d)
+        Dim locale As New clLocale_11300(Nothing, d) With {.Id = 2, .Descrizione = "Cucina"}
+        ' the bridge row points at wall 5 (third part of its key); the wall lists bridges 5 and 9; a second wall lists none
+        locale.collDispersioni.Add(New clDispersione_11300 With {.IDZona = 1, .IDLocale = 2, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, .Codice = "M2", .nome = "Parete est", .GUIDStrutturaAssociata = "a_b_7"})
+        locale.collDispersioni.Add(New clDispersione_11300 With {.IDZona = 1, .IDLocale = 2, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, .Codice = "M1", .nome = "Parete nord", .GUIDStrutturaAssociata = "a_b_5|9"})
+        locale.collDispersioni.Add(New clDispersione_11300 With {.IDZona = 1, .IDLocale = 2, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, .IDStruttura = ponte.Id, .Codice = "PT1", .AreaLorda = 4.5F, .GUIDStrutturaAssociata = "a_b_5"})
+        zona.collLocali.Add(locale)
+        zone.Add(zona)
+
+        Dim ass = Termolog.frmAssociazioniPonti.CalcolaAssociazioniPonti(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, "", zone)
+        Dim po = ass.Ponti.Single()
+        Assert.Equal("Spigolo", po.Nome)
+        Dim loc = po.Locali.Single()
+        Assert.Equal("Cucina", loc.Nome)
+        Assert.Equal("Alloggio", loc.ZR)
+        Dim dsp = loc.Dispersioni.Single()
+        Assert.Equal("M1", dsp.Codice)
+        Assert.Equal("PT1", dsp.Ponte)
+        Assert.Equal(4.5, dsp.L, 3)
+    End Sub
 End Class
