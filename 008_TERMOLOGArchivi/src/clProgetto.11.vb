@@ -122,6 +122,21 @@ Partial Public Class clProgetto
         OPERE_IDRAULICHE = 24
         RISTRUTTURAZIONE2 = 25
         SOPRAELEVAZIONE2 = 26
+        ' the humidity-load categories of 021's envelope calculation (vapour production per use, clInvolucro_2017)
+        Commessa = 27
+        CATA1 = 28
+        CATAE = 29
+        CATB = 30
+        CATC = 31
+        CATE = 32
+        CATF = 33
+        CATG = 34
+        CATU1 = 35
+        CATU2 = 36
+        CATU3 = 37
+        CATU4 = 38
+        CATU5 = 39
+        CATU6 = 40
     End Enum
     ''' <summary>
     ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
@@ -156,6 +171,15 @@ Partial Public Class clProgetto
         <Description("Sale da ballo e discoteche")>
         E_4_3_Sale_da_ballo_discoteche
         Nessuna
+        ' named by 021's envelope calculation (internal gains and vapour production per use)
+        ProcessoProduttivoTurno = 8
+        subCategoriaProgetto_Commesse_Commesse = 9
+        subCategoriaProgetto_Commesse_Alberghi = 10
+        subCategoriaProgetto_CAT_G_NONResidenziale = 11
+        subCategoriaProgetto_CAT_G_Scuole = 12
+        subCategoriaProgetto_CAT_AE_UnaOPiuUtenze = 13
+        subCategoriaProgetto_CAT_AE_CondominioMultiUtenze = 14
+        subCategoriaProgetto_CAT_AE_AltreUtenze = 15
     End Enum
 
     Public Enum E_RIPARTIZIONE_IMPIANTO
@@ -266,9 +290,29 @@ Partial Public Class clProgetto
         nuovaPompaCaloreCoatricante = 42
         sostituzioneGeneratoreCalore = 43
         Ampliamento_UNA_SOLA_UNITA_IMMOBILIARE = 44
+        ' named by 021's structure window (frm_Progetta): the kinds of works of the older Legge 10 reports
+        Involucro = 45
+        Sostituzione_infissi = 46
+        Sostituzione_parziale_infissi = 47
+        RiqualificazioneSrenili = 48
+        Nuova_installazione = 49
+        ManutStraordinaria = 50
+        Contabilizzazione_individuale = 51
+        VariazFunzImpianto = 52
+        Demolizione_Fedele_Ricostruzione = 53
+        Ristrutturazione_Importante = 54
+        ' named by 021's structure panel (ctrOpaca_Norma)
+        certificaz_maxmq_350_25 = 55
+        certificaz_minmq_350_25 = 56
+        certificaz_minmq_500_25 = 57
+        limite_rapporto_alt_50 = 58
+        Ampliamento_1piano = 59
+        nuova_costrz = 60
+        ProgModStrutture_ClimaMite = 61
+        ProgModStrutture_ClimaFredd = 62
         ' named by 021's thermal-bridge window (the 2020 relaunch decree's works)
-        INTERVENTO_SU_BASSO_DECRETO_RILANCIO = 45
-        MIGLIORAMENTO_ENERGETICO_RILANCIO = 46
+        INTERVENTO_SU_BASSO_DECRETO_RILANCIO = 63
+        MIGLIORAMENTO_ENERGETICO_RILANCIO = 64
     End Enum
 
     ''' <summary>
@@ -290,6 +334,8 @@ Partial Public Class clProgetto
         Iso52016 = 30
         ' named by 021's print helper (StampaGenerica)
         NZEB = 31
+        ' named by 021's structure window (frm_Progetta): the 2009 decree, whose reports keep the year of the limits
+        Decr_09 = 32
     End Enum
 
     ''' <summary>

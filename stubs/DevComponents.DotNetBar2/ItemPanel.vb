@@ -81,7 +81,7 @@ Namespace DevComponents.DotNetBar
             Next
         End Sub
 
-        ' Kept as set: how the items line up across the panel.
+        ' Kept as set: how the items of a row line up (named by 021's structure window).
         Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
     End Class
 End Namespace

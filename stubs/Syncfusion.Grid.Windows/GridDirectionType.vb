@@ -24,5 +24,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         Tab = 17
         ' named by 021 (the diagnosis fuel grid)
         NotDefined = 18
+        ' named by 021's window dialog (shading grid)
+        [Loop] = 19
+        ' named by 021's result grids (Enter goes to the next row)
+        NextRow = 20
     End Enum
 End Namespace

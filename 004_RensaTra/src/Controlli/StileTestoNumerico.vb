@@ -55,8 +55,12 @@ Namespace Controlli
         Senza_separatore_decimale = 23
         ' named by part 021 (a box of the tax-bonus panels)
         Scientifico = 24
+        ' named by part 021 (the cost boxes of the tax-bonus works)
+        [Double] = 25
+        ' named by part 021 (the Cip box of the structure panel): a whole number, as Intero
+        IntegerCustom = Intero
         ' named by part 021 (the thermal-bridge window's boxes)
-        Smart = 25
+        Smart = 26
     End Enum
 
 End Namespace
