@@ -463,7 +463,7 @@ Partial Public Class frm_Progetta
 			cmbMite.BeginUpdate()
 			cmbMite.Items.Clear()
 
-			' Only the categories for Pareti, TelaioOpaco, Nessuno and Riscaldamento are listed.
+			' Only the categories for an opaque wall (heating, no solar subtype) are listed.
 			For Each m As Archivi.BonusFiscali.clCategoriaMiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
 
 				cmbMite.Items.Add(New TERMOLOG.Strumenti.clElementoCombo(m.Nome, m.Categoria, String.Empty))
