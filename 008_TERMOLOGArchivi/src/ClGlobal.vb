@@ -128,6 +128,9 @@ Public Class ClGlobal
         ' named by 021's UNI/TS 11300 calculation
         SCALA_CONDOMINIALE = 25
         GARAGE = 26
+        ' named by 021's renovation-share check (clCongruitàIntervento)
+        VERTICALE_N = 27
+        VERTICALE_S = 28
     End Enum
 
     Public Enum E_SERVIZIO

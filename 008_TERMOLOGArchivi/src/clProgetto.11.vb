@@ -266,6 +266,11 @@ Partial Public Class clProgetto
         nuovaPompaCaloreCoatricante = 42
         sostituzioneGeneratoreCalore = 43
         Ampliamento_UNA_SOLA_UNITA_IMMOBILIARE = 44
+        ' named by 021's tax-bonus checks (clBonusFiscali)
+        InterventoDiRiqualificazioneEnergeticaGlobale = 45
+        InterventoDiRiqualificazioneEnergeticaParziale = 46
+        NuovaInstallazioneImpianto = 47
+        TipoIntervento_Undefined = 48
     End Enum
 
     ''' <summary>

@@ -369,6 +369,9 @@ Public Class clProprietaProgetto
         Porta = 13
         SOFFITTO = E_SOFFITTO
         Solaio_Copertura = 14
+        ' named by 021's renovation-share check (clCongruitàIntervento)
+        VERTICALE_CONF_NON_RISCALDATO = 15
+        ORIZZONTALE_T_CONF_NON_RISCALDATO = 16
     End Enum
     Public Enum E_TIPO_PRECALCOLATA
         E_PARETE
@@ -396,6 +399,8 @@ Public Class clProprietaProgetto
         M_SOLAIO_CONTROTERRA = 15
         M_SOLAIO_ROVESCIO = 16
         M_SOLAIO_SOPRA_PORTICO = 17
+        ' named by 021's renovation-share check (clCongruitàIntervento)
+        VERTICALE_T_CONF_NON_RISCALDATO = 18
     End Enum
     ''' <summary>
     ''' XmlSerializer writes enum members by name, so renaming a member breaks saved projects. The
@@ -465,6 +470,10 @@ Public Class clProprietaProgetto
         L_Generico = 56
         ' named by 021's design-load report
         Pareti_Miste = 57
+        ' named by 021's renovation-share check (clCongruitàIntervento)
+        MURATURA_VERTICALI = 58
+        FINESTRA_VERTICALI = 59
+        OPACA_PRECALCOLATA = 60
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

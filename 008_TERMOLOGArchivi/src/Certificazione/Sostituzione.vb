@@ -80,6 +80,9 @@ Public Class Sostituzione
         RINNOVO_POMPE_CALORE = 28
         INTERVENTI_CIVILI = 29
         SICUREZZA = 30
+        ' named by 021's check of the share of the envelope a renovation replaces (clCongruitàIntervento)
+        SOSTITUZIONE = 31
+        SOSTITUZIONE_VETRO_PACCHETTO_INTERNO = 32
     End Enum
 
     ''' <summary>
@@ -108,6 +111,12 @@ Public Class Sostituzione
         Serramento = 11
         ' named by part 021 (the tax-bonus table of the law paragraphs: no structure chosen)
         Tutte = 12
+        ' named by 021's check of the share of the envelope a renovation replaces (clCongruitàIntervento)
+        MURATURE_VERTICALI = 13
+        FINESTRE_VERTICALI = 14
+        VETRATE_VERTICALI = 15
+        FINESTRE_ORIZZONTALI = 16
+        VETRATE_ORIZZONTALI3 = 17
     End Enum
 
     ''' <summary>

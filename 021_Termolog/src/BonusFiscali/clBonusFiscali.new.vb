@@ -149,7 +149,7 @@ Public Module clBonusFiscali
 
             Case VERIFICHE_DETRAZIONE.ggl_sh
                 If progetto.SuperBonusProgettista Then
-                    Return progetto.InterventiProgetto.Finestre AndAlso Edificio.clCollezioneDispersioni_11300.UsoSerramenti(ClGlobal.File_DB)
+                    Return progetto.InterventiProgetto.Serramenti AndAlso Edificio.clCollezioneDispersioni_11300.UsoSerramenti(ClGlobal.File_DB)
                 Else
                     Return ScenarioCollettivo IsNot Nothing AndAlso (ScenarioCollettivo.HaSostituzioneDiSerramenti OrElse
                                                                         ScenarioCollettivo.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE) OrElse
@@ -182,7 +182,7 @@ Public Module clBonusFiscali
                 If progetto.SuperBonusProgettista Then
                     ' For the designer, a missing scenario does not block the check; only a given
                     ' scenario must also qualify for the Superbonus.
-                    Return (progetto.InterventiProgetto.Finestre AndAlso
+                    Return (progetto.InterventiProgetto.Serramenti AndAlso
                             progetto.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.TipoIntervento_Undefined AndAlso
                             (ScenarioCollettivo Is Nothing OrElse ScenarioCollettivo.AccedeSuperbonus))
                 Else
@@ -229,7 +229,7 @@ Public Module clBonusFiscali
     Private ReadOnly Property TipoIntervento_SoloImpianto(progetto As clProgetto) As Boolean
         Get
             Return progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuovaInstallazioneImpianto OrElse
-                   progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImpianto
+                   progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
         End Get
     End Property
 
@@ -238,10 +238,10 @@ Public Module clBonusFiscali
             ' TipoIntervento_Undefined is outside the parentheses, so an undefined type always
             ' counts as a plant intervention, whatever the other flags are.
             Return (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuovaInstallazioneImpianto OrElse
-                    progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImpianto OrElse
+                    progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto OrElse
                     (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.InterventoDiRiqualificazioneEnergeticaParziale AndAlso progetto.boolSostituzione_Generatore) OrElse
                     (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.InterventoDiRiqualificazioneEnergeticaGlobale AndAlso (progetto.boolIntervento_Coinvolge_Impianto OrElse progetto.boolSostituzione_Generatore)) OrElse
-                    progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportantePrimoLivello) OrElse
+                    progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello) OrElse
                    progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.TipoIntervento_Undefined
         End Get
     End Property
