@@ -470,10 +470,12 @@ Public Class clProprietaProgetto
         L_Generico = 56
         ' named by 021's design-load report
         Pareti_Miste = 57
+        ' named by 021's envelope calculation: an adiabatic dispersion the program adds by itself
+        AdiabaticaAutomatizzata_11300 = 58
         ' named by 021's renovation-share check (clCongruitàIntervento)
-        MURATURA_VERTICALI = 58
-        FINESTRA_VERTICALI = 59
-        OPACA_PRECALCOLATA = 60
+        MURATURA_VERTICALI = 59
+        FINESTRA_VERTICALI = 60
+        OPACA_PRECALCOLATA = 61
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

@@ -57,6 +57,10 @@ Namespace Controlli
         Scientifico = 24
         ' named by part 021 (the cost boxes of the tax-bonus works)
         [Double] = 25
+        ' named by part 021 (the Cip box of the structure panel): a whole number, as Intero
+        IntegerCustom = Intero
+        ' named by part 021 (the thermal-bridge window's boxes)
+        Smart = 26
     End Enum
 
 End Namespace

@@ -65,6 +65,10 @@ Namespace Controlli
         ' named by part 021 (the boxes of the solar-film and relamping works); no rounding of their own
         ArrotondamentoNumeroDecimali = 29
         AltoPrecisione = 30
+        ' named by part 021 (the Cip box of the structure panel)
+        SemplicePari = 31
+        ' named by part 021 (the thermal-bridge window's boxes)
+        Smart = 32
     End Enum
 
 End Namespace

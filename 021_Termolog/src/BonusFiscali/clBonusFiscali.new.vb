@@ -228,7 +228,7 @@ Public Module clBonusFiscali
     ''' </summary>
     Private ReadOnly Property TipoIntervento_SoloImpianto(progetto As clProgetto) As Boolean
         Get
-            Return progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuovaInstallazioneImpianto OrElse
+            Return progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Nuova_installazione OrElse
                    progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
         End Get
     End Property
@@ -237,7 +237,7 @@ Public Module clBonusFiscali
         Get
             ' TipoIntervento_Undefined is outside the parentheses, so an undefined type always
             ' counts as a plant intervention, whatever the other flags are.
-            Return (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuovaInstallazioneImpianto OrElse
+            Return (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Nuova_installazione OrElse
                     progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto OrElse
                     (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.InterventoDiRiqualificazioneEnergeticaParziale AndAlso progetto.boolSostituzione_Generatore) OrElse
                     (progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.InterventoDiRiqualificazioneEnergeticaGlobale AndAlso (progetto.boolIntervento_Coinvolge_Impianto OrElse progetto.boolSostituzione_Generatore)) OrElse
