@@ -573,4 +573,34 @@ Public Class VerifTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BonusFiscali_UnaVerificaRichiestaNonSuperataBloccaLoScenarioEDopoIlSalvataggio()
+        Dim cartella = NuovoProgetto()
+        Try
+            ClGlobal.prog.InterventiProgetto = New Archivi.clInterventi
+            Dim istanza As New Termolog.BonusFiscali.clIstanzaDetrazioni(True)
+            Dim stato = Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE.Congruità
+            ' outside the Superbonus the kind of work is always checked; a check not run never blocks
+            Assert.True(Termolog.BonusFiscali.clBonusFiscali.Verifica_Richiesta(stato))
+            Assert.True(istanza.Verificato(Nothing))
+            istanza.StatoVerifiche(stato) = Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.NonVerificato
+            Assert.False(istanza.Verificato(Nothing))
+            ' a check that is not required (the designer's project check) does not block
+            istanza.StatoVerifiche(stato) = Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.Verificato
+            istanza.StatoVerifiche(Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE.Progetto) = Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.NonVerificato
+            Assert.True(istanza.Verificato(Nothing))
+
+            istanza.StatoVerifiche.RemoveRange(14, 2)
+            istanza.Serialize("S1")
+            Dim letta = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("S1")
+            ' a file of an older version with fewer checks is brought to one state per check
+            Assert.Equal(16, letta.StatoVerifiche.Count)
+            Assert.Equal(Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.NonVerificato, letta.StatoVerifiche(Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE.Progetto))
+            Assert.Equal(Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.ND, letta.StatoVerifiche(15))
+            Assert.Null(Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("S2"))
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
 End Class
