@@ -313,6 +313,10 @@ Partial Public Class clProgetto
         ' named by 021's thermal-bridge window (the 2020 relaunch decree's works)
         INTERVENTO_SU_BASSO_DECRETO_RILANCIO = 63
         MIGLIORAMENTO_ENERGETICO_RILANCIO = 64
+        ' named by 021's tax-bonus checks (clBonusFiscali)
+        InterventoDiRiqualificazioneEnergeticaGlobale = 65
+        InterventoDiRiqualificazioneEnergeticaParziale = 66
+        TipoIntervento_Undefined = 67
     End Enum
 
     ''' <summary>
