@@ -46,7 +46,7 @@ Partial Public Class frm_FinestraNew
 
 
     Dim LAST_testoSchermatureMobili As String = ""
-    Dim ModalitàVeloce As Boolean = False
+    Public ModalitàVeloce As Boolean = False
 
     Public Sub New(_LavoroSuArchivio As Boolean, _IDFinestra As Integer, _Edificio As TERMOLOG.Archivi.Edificio.Edificio, _progettoCorrente As clProgetto, _Owner As Form, _StrutturaUtilizzataNelleDispersioni As Boolean, Folder As String, _oggettoDispersioni As ctrDispersioni)
         ' Any statement that throws in this constructor is skipped and construction goes on. A
