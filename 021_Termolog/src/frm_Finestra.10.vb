@@ -407,7 +407,7 @@ Partial Public Class frm_Finestra
 
                 ' Associations of type P, and those not marked Automatico, keep their own
                 ' Lunghezza.
-                If istanzaFinestra.Finestre_Associazioni(I).Tipo <> E_ALIZIA.P Then
+                If istanzaFinestra.Finestre_Associazioni(I).Tipo <> Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico Then
 
 
                     Dim ass As Finestra.E_ASSOCIAZIONE = istanzaFinestra.Finestre_Associazioni(I)

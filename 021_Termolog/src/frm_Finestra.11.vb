@@ -239,9 +239,9 @@ Partial Public Class frm_Finestra
 
         geometria.numLati = txtNumLati.Value
 
-        If geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.Normale Then
-            If geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.Telaio_grezzo And forza Then
-                If geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.A_botte Then
+        If geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE Then
+            If geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.SCORREVOLE_TRIPLO And forza Then
+                If geometria.Tipo <> TERMOLOG.Archivi.Elementi.Finestra.E_TIPO_FINESTRA.SCORREVOLE_DOPPIO Then
                     Dim ingombro As RectangleF
                     ' For shaped types other than Telaio_grezzo, and only when forza is set, the
                     ' bounding box overwrites the height and width text boxes. Geometria is then
@@ -295,7 +295,7 @@ Partial Public Class frm_Finestra
         geometria.SpessoreSottoluce = If(IsNumeric(txtSpessoreSottoluce.Text), CDbl(txtSpessoreSottoluce.Text) / 100, 0)
 
         ' The complex layout only applies to Normale windows, even if the checkbox is ticked.
-        geometria.complessa = chkFinestraComplessa.Checked And geometria.Tipo = Archivi.Elementi.Finestra.E_TIPO_FINESTRA.Normale
+        geometria.complessa = chkFinestraComplessa.Checked And geometria.Tipo = Archivi.Elementi.Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE
 
         ' The lists are emptied so they hold only the grid columns read below.
         geometria.complessa_hRiquadri.Clear()
@@ -433,7 +433,7 @@ Partial Public Class frm_Finestra
         telaio.indexTipo = cmbTipo_Telaio.SelectedIndex
         If cmbSpessore_Telaio.Text <> "" Then
             If telaio.UNI_10077 = False Then
-                If telaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.Acciaio Then
+                If telaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO Then
                     ' For steel outside UNI_10077 the entry is a range, and only the part before
                     ' the first dash is kept. For example, "10-20" gives 10.
                     telaio.Spessore = cmbSpessore_Telaio.Text.Split("-"c)(0)

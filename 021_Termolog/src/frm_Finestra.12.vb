@@ -26,7 +26,7 @@ Partial Public Class frm_Finestra
     Private Sub mostraDati_GEOMETRIA(primo As Boolean)
         On Error Resume Next
         mantieniValori = True
-        Dim gè As Finestra.GEOMETRIA
+        Dim gè As Archivi.Elementi.Finestra.GEOMETRIA
         If primo Then
             gè = istanzaFinestra.primoGeometria
         Else
@@ -84,7 +84,7 @@ Partial Public Class frm_Finestra
     Private Sub mostraDati_VETRO_TELAIO(primo As Boolean)
         On Error Resume Next
         mantieniValori = True
-        Dim gè As Finestra.VETRO
+        Dim gè As Archivi.Elementi.Finestra.VETRO
         If primo Then
             gè = istanzaFinestra.primoVetro
         Else
@@ -116,7 +116,7 @@ Partial Public Class frm_Finestra
             txtUg.Value = Nothing
         End If
 
-        Dim datiTelaio As Finestra.TELAIO
+        Dim datiTelaio As Archivi.Elementi.Finestra.TELAIO
         If primo Then datiTelaio = istanzaFinestra.primoTelaio Else datiTelaio = istanzaFinestra.secondoTelaio
         cmbTelaio_UNI.SelectedIndex = IIf(datiTelaio.UNI_10077, 0, 1)
         cmbMaterialeTelaio_Telaio.SelectedIndex = datiTelaio.indexMateriale
@@ -145,7 +145,7 @@ Partial Public Class frm_Finestra
             End If
         Else
 
-            If DaFormAIstanza_TELAIO.UNI_10077 = False AndAlso DaFormAIstanza_TELAIO.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.Alluminio Then
+            If DaFormAIstanza_TELAIO.UNI_10077 = False AndAlso DaFormAIstanza_TELAIO.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO Then
                 Select Case datiTelaio.Spessore
                     Case 14.0#
                         Me.cmbSpessore_Telaio.SelectedIndex = 0
@@ -304,7 +304,7 @@ Partial Public Class frm_Finestra
         InitButton(btnDocumenti, My.Resources.Documenti, Archivi.My.Resources.dati_24, "Mostra/nasconde i documenti associati alla struttura")
 
 
-        Tooltip_CreaSuper(SuperTooltip, txtPercorso, "Percorso del serramento (ad esempio 'Stato di fatto\Doppio vetro'", Nothing)
+        Tooltip_CreaSuper(SuperTooltip, txtPercorso, "Percorso del serramento (ad esempio 'Stato di fatto\Doppio vetro'", immagine:=Nothing)
 
         btnCENED2.Visible = Programma.isLogical
         btnCondividi.Visible = LavoroSuArchivio
@@ -341,7 +341,7 @@ Partial Public Class frm_Finestra
         ButValoriUtente.Tooltip = My.Resources.serr_ValoriUtente
 
 
-        RiempiComboConVerso(cmbDisperdeVerso, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra, Archivi.clProprietaProgetto.E_TIPO_OPACA.Opaca_Indefinito, clProprietaProgetto.E_TIPO_PRECALCOLATA.Precalcolata_Indefinito, False, False)
+        RiempiComboConVerso(cmbDisperdeVerso, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra, Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE, False, False)
 
         RiempiComboAnno(cmbAnno)
         RiempiComboConLimitiNormativeEUtente(cmbLimiti, LimitiENormative.TESTI_LimitiNormativeELimitiUtente)
@@ -349,19 +349,19 @@ Partial Public Class frm_Finestra
         ' Positions follow the order of these calls. Reordering them changes what a stored index
         ' selects.
         Me.cmbRivestimentoVertro.BeginUpdate()
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.ABSORBING_ELECTROCHROMIC))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.DOUBLE_SILVER))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.ABSORBING_GRAY_OR_GREEN))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.SINGLE_SILVER))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.SNO2))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.ANTIREFLECTION))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.CLEAR_GLASS))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.A_SI_SIO2))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.TITANIUM_OXIDE))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.TITANIUM_NITRIDE))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.STAINLESS_STEEL))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.TIN_SS))
-        cmbRivestimentoVertro.Items.Add(Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Finestra.E_TIPO_RIVESTIMENTO_VETRO.A_SI))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.ABSORBING_ELECTROCHROMIC))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.DOUBLE_SILVER))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.ABSORBING_GRAY_OR_GREEN))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.SINGLE_SILVER))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.SNO2))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.ANTIREFLECTION))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.CLEAR_GLASS))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.A_SI_SIO2))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.TITANIUM_OXIDE))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.TITANIUM_NITRIDE))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.STAINLESS_STEEL))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.TIN_SS))
+        cmbRivestimentoVertro.Items.Add(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO_TOString(Archivi.Elementi.Finestra.E_TIPO_RIVESTIMENTO_VETRO.A_SI))
         Me.cmbRivestimentoVertro.EndUpdate()
 
         ' Without a loaded program the MiTE list stays empty.
@@ -374,7 +374,7 @@ Partial Public Class frm_Finestra
             Me.cmbMite.BeginUpdate()
             cmbMite.Items.Clear()
             ' Only categories for a window with no replacement are listed.
-            For Each cat As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.Nessuna, Sostituzione.E_TIPO_STRUTTURAS.Finestra, Sostituzione.E_SOTTOTIPO.nessuno, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Nessuno, False)
+            For Each cat As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNO, Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Sostituzione.E_SOTTOTIPO.NonAssegnato, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NC, False)
                 cmbMite.Items.Add(New clElementoCombo(cat.Nome, cat.Categoria, String.Empty))
             Next
             Me.cmbMite.EndUpdate()

@@ -59,7 +59,7 @@ Partial Public Class frm_Finestra
 
 #Region "funzioni e subroutine PRIVATE"
 
-    Private Sub InitButton(ByRef bottone As DevComponents.DotNetBar.ButtonItem, text As String, icona As Image, tooltip As String)
+    Private Sub InitButton(ByRef bottone As DevComponents.DotNetBar.ButtonItem, text As String, icona As System.Drawing.Image, tooltip As String)
         On Error Resume Next
         ' The button shows no caption; the text parameter is used only as the tooltip title.
         TERMOLOG.Strumenti.clStrumenti.InitButton(bottone, String.Empty, icona, eImagePosition.Top)
@@ -83,7 +83,7 @@ Partial Public Class frm_Finestra
             .GridLines = True
             .View = View.Details
             .FullRowSelect = True
-            .BorderStyle = BorderStyle.FixedSingle
+            .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
             .GridLines = True
             ' The list starts hidden.
             .Visible = False
@@ -376,7 +376,7 @@ Partial Public Class frm_Finestra
         ' Dispersion table rows are removed only when working inside a project and the window is
         ' used in the dispersions.
         If Not LavoroSuArchivio And StrutturaUtilizzataNelleDispersioni Then
-            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(OggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRE, IDStruttura)
+            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(OggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, IDStruttura)
         End If
 
         Me.Close()

@@ -299,7 +299,7 @@ Partial Public Class frm_Finestra
         On Error Resume Next
         Canvas.Clear(Color.White)
         ' Interior elements that lose no heat get no check; the panel stays white.
-        If ClGlobal.VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.Interno_Non_Disperde Then Exit Sub
+        If ClGlobal.VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then Exit Sub
         If Me.chkTrasmittanzaSerramento.Checked Then
             Me.AggiornaToolTipVerificaU()
             Dim x_Testo_UL, x_Ver_UL, y_UL As Single
@@ -326,7 +326,7 @@ Partial Public Class frm_Finestra
             ' The superbonus row is drawn only for SuperBonus projects and only when the element
             ' does not lose heat to the stairwell. It takes the upper half and pushes the legal
             ' row down.
-            If TERMOLOG.Archivi.ClGlobal.prog IsNot Nothing AndAlso TERMOLOG.Archivi.ClGlobal.prog.SuperBonus AndAlso ClGlobal.VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text) <> ClGlobal.E_VERSO.Interno_Disperde_Al_Vano_Scala Then
+            If TERMOLOG.Archivi.ClGlobal.prog IsNot Nothing AndAlso TERMOLOG.Archivi.ClGlobal.prog.SuperBonus AndAlso ClGlobal.VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text) <> ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
 
                 u_limite = Me.CalcolaULimiteRispettoAllaFormSB()
 
@@ -490,7 +490,7 @@ Partial Public Class frm_Finestra
         Dim strutturaLimite As New TERMOLOG.Archivi.ULimiteStruttura(Me.foldertemp)
         ' Same flow as CalcolaULimiteRispettoAllaForm, but against the superbonus tax-incentive
         ' category.
-        strutturaLimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Detrazioni_SuperBonus
+        strutturaLimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Finestra
         strutturaLimite.Verso = ClGlobal.VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text)
         If Me.nomeDb = Termolog.Strumenti.Programma.Nome_db Then
             Dim dat As Date = "15/06/" & Me.cmbAnno.Text

@@ -81,7 +81,7 @@ Partial Public Class frm_Finestra
 
         Dim comune_db As New Archivi.Elementi.Comune()
         ' The zone is looked up by the municipality text, not by the selected item.
-        comune_db.RetrieveQuickFromDb_Zona(cmbComune.Text, nomeDb, Nothing)
+        comune_db.RetrieveFromDb(cmbComune.Text, nomeDb, Nothing)
         pIndiceZonaComune = comune_db.ZonaClimatica_INDICE
         comune_db = Nothing
     End Sub
@@ -142,14 +142,14 @@ Partial Public Class frm_Finestra
             If (m_primoVetro.primoVetro.NomeOpaca_Vetro <> "") Then
                 Dim puntoTecnico As New Archivi.Elementi.Opaca(progettoCorrente, foldertemp)
                 puntoTecnico.RetrieveFromDescrizione(nomeDb, m_primoVetro.primoVetro.NomeOpaca_Vetro, False, Nothing)
-                itemElemento = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Vetro, puntoTecnico.Nome, puntoTecnico.ToXML)
+                itemElemento = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Opaca, puntoTecnico.Nome, puntoTecnico.ToXML)
                 listaComponenti.Add(itemElemento)
             End If
 
             If (m_primoVetro.secondoVetro.NomeOpaca_Vetro <> "") Then
                 Dim puntoTecnico As New Archivi.Elementi.Opaca(progettoCorrente, foldertemp)
                 puntoTecnico.RetrieveFromDescrizione(nomeDb, m_primoVetro.secondoVetro.NomeOpaca_Vetro, False, Nothing)
-                itemElemento = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Vetro, puntoTecnico.Nome, puntoTecnico.ToXML)
+                itemElemento = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Opaca, puntoTecnico.Nome, puntoTecnico.ToXML)
                 listaComponenti.Add(itemElemento)
             End If
 
@@ -299,7 +299,7 @@ Partial Public Class frm_Finestra
         On Error Resume Next
         ' The year 2010 is only a placeholder. The period runs from 1 January to 31 December, and
         ' the list shows only day and month.
-        Dim schedul3 As New DIAGNOSI.clScheduling(DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Altro)
+        Dim schedul3 As New DIAGNOSI.clScheduling(DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Residenziale)
         schedul3.Name = nome
         schedul3.Dal = New Date(2010, 1, 1)
         schedul3.Al = New Date(2010, 12, 31)
@@ -308,7 +308,7 @@ Partial Public Class frm_Finestra
         ' A window not yet saved has Id 0, so it stores -1. The filters in this form treat -1 as
         ' matching every window.
         If schedul3.IdSerramento = 0 Then schedul3.IdSerramento = -1
-        Dim calcolo As New DIAGNOSI.clSchedulingCalcolo(DIAGNOSI.clSchedulingCalcolo.E_TIPO_CALCOLO.stagionale, DIAGNOSI.clSchedulingCalcolo.E_CADENZA.Mensile_costante, DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Altro)
+        Dim calcolo As New DIAGNOSI.clSchedulingCalcolo(DIAGNOSI.clSchedulingCalcolo.E_TIPO_CALCOLO.SchermatureMobiliOscuranti, DIAGNOSI.clSchedulingCalcolo.E_CADENZA.Settimana, DIAGNOSI.clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Residenziale)
         calcolo.Name = "Scheduling"
         calcolo.TauOFF = 0.67 : calcolo.TauON = 0.201
         Dim indice As Integer

@@ -105,7 +105,7 @@ Partial Public Class frm_Finestra
 
         CtrDocs1 = New ctrDocs()
         CtrDocs1.BackColor = System.Drawing.Color.White
-        CtrDocs1.Elemento = Termolog.Archivi.Elementi.Documenti.E_ELEMENTO.Dispersione
+        CtrDocs1.Elemento = Termolog.Archivi.Elementi.Documenti.E_ELEMENTO.E_FINESTRE
         CtrDocs1.IdElemento = 0
         CtrDocs1.Name = "CtrDocs1"
         CtrDocs1.NomeDB = Nothing

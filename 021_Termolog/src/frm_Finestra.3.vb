@@ -179,17 +179,17 @@ Partial Public Class frm_Finestra
         Select Case progettoCorrente.TipoIntervento_Legge90
             ' For these types the box is disabled, but the bonus branch below can still enable
             ' it.
-            Case clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_1art8_1D162013,
-                 clProgetto.E_INTERVENTI_LEGGE90.Intervento_ContributoC_D_Sema,
-                 clProgetto.E_INTERVENTI_LEGGE90.Intervento_DetrazioneFiscaleBonus_F
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello,
+                 clProgetto.E_INTERVENTI_LEGGE90.Sostituzione_infissi_1000_100,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 chkIntervento.Enabled = False
-            Case clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2art8_1D162013
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 ' La stratigrafia può cambiare
                 chkIntervento.Enabled = True
-            Case clProgetto.E_INTERVENTI_LEGGE90.InterventoRiqualificazioneImportante,
-                 clProgetto.E_INTERVENTI_LEGGE90.IntOrig_RiqualificazioneImpiantoTermico,
-                 clProgetto.E_INTERVENTI_LEGGE90.IntOrig_SOLO_A939_A940_e_Art14Comma16,
-                 clProgetto.E_INTERVENTI_LEGGE90.IntOrig_RistrutturazioneEdilizia
+            Case clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto,
+                 clProgetto.E_INTERVENTI_LEGGE90.manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro,
+                 clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale
                 ' La stratigrafia può cambiare
                 chkIntervento.Enabled = True
             Case Else
@@ -202,9 +202,9 @@ Partial Public Class frm_Finestra
         ' show only for the two RistrutturazioneImportante types, or for any type when
         ' SuperBonusProgettista is set. The next two lines repeat the same test and must stay
         ' in step with this one.
-        txtboxUprima.Visible = (Not ((progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_1art8_1D162013) AndAlso (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2art8_1D162013)) OrElse progettoCorrente.SuperBonusProgettista)
-        LabelUprima.Visible = (Not ((progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_1art8_1D162013) AndAlso (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2art8_1D162013)) OrElse progettoCorrente.SuperBonusProgettista)
-        LabelUprimaW.Visible = (Not ((progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_1art8_1D162013) AndAlso (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2art8_1D162013)) OrElse progettoCorrente.SuperBonusProgettista)
+        txtboxUprima.Visible = (Not ((progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello) AndAlso (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello)) OrElse progettoCorrente.SuperBonusProgettista)
+        LabelUprima.Visible = (Not ((progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello) AndAlso (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello)) OrElse progettoCorrente.SuperBonusProgettista)
+        LabelUprimaW.Visible = (Not ((progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello) AndAlso (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello)) OrElse progettoCorrente.SuperBonusProgettista)
 
         ' The listener is created only here, after all the setup above. Handlers that return
         ' while dataListener is Nothing, like the solar glass one, therefore run no

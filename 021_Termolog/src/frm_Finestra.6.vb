@@ -221,7 +221,7 @@ Partial Public Class frm_Finestra
                 ' been opened.
                 If CtrDocs1 Is Nothing = False Then
                     CtrDocs1.NomeDB = nomeDb
-                    CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.Finestra
+                    CtrDocs1.Elemento = Archivi.Elementi.Documenti.E_ELEMENTO.E_FINESTRE
                     CtrDocs1.IdElemento = IDStruttura
                     CtrDocs1.Registra()
                 End If
@@ -324,7 +324,7 @@ Partial Public Class frm_Finestra
 
         If TabControl1.SelectedTab Is TabPageDocumenti Then
             Interfaccia_CreaDocumentiAssociati()
-            CtrDocs1.Mostra(IDStruttura, nomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.Finestra)
+            CtrDocs1.Mostra(IDStruttura, nomeDb, Archivi.Elementi.Documenti.E_ELEMENTO.E_FINESTRE)
         End If
 
         If TabControl1.SelectedTab Is TabPageEstivo Then

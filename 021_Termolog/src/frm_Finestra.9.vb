@@ -42,7 +42,7 @@ Partial Class frm_Finestra
         chkIndicatiDallUtente_VetroTelaio.Checked = istanzaFinestra.IndicatiDallUtenteVetroTelaio
         AbilitaDisabilitaVetroTelaio()
 
-        If istanzaFinestra.Nome <> "" Then txtNome.Text = controlloStringaDaVisualizzare(istanzaFinestra.Nome)
+        If istanzaFinestra.Nome <> "" Then txtNome.Text = Strumenti.ControlliStringhe.controlloStringaDaVisualizzare(istanzaFinestra.Nome)
         txtCodice.Text = istanzaFinestra.Codice
 
         ' Tag is "A" only while the index is set from data. Code reading the Tag during this
@@ -51,7 +51,7 @@ Partial Class frm_Finestra
         If istanzaFinestra.Doppio Then cmbTipo.SelectedIndex = 1 Else cmbTipo.SelectedIndex = 0
         cmbTipo.Tag = ""
 
-        If istanzaFinestra.Note <> "" Then txtNote.Text = controlloStringaDaVisualizzare(istanzaFinestra.Note)
+        If istanzaFinestra.Note <> "" Then txtNote.Text = Strumenti.ControlliStringhe.controlloStringaDaVisualizzare(istanzaFinestra.Note)
 
         ' Unless the user typed these values, Psi_g and Uf are recalculated for the first unit
         ' and, for double windows, the second. This happens before the sections below display
@@ -280,7 +280,7 @@ Partial Class frm_Finestra
 
 
         If controlliCampi() Then
-            Dim vnomeVaso As String = controlloStringaDaRegistrare(Trim(txtNome.Text), False)
+            Dim vnomeVaso As String = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtNome.Text), False)
             ' Names are checked after the same conversion used for storing, so duplicates are
             ' found on the stored form.
             If TERMOLOG.Archivi.Elementi.clCollezioneFinestre.EsisteElemento(nomeDb, vnomeVaso, 0, Nothing) Then
@@ -320,9 +320,9 @@ Partial Class frm_Finestra
         istanzaFinestra.Visibile = True
         istanzaFinestra.Bloccato = False
         istanzaFinestra.Programma = "EpiX8"
-        istanzaFinestra.Autore = CodiceCliente()
+        istanzaFinestra.Autore = Strumenti.Abilitazione.CodiceCliente()
 
-        istanzaFinestra.Nome = controlloStringaDaRegistrare(txtNome.Text, False)
+        istanzaFinestra.Nome = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtNome.Text, False)
         istanzaFinestra.Codice = txtCodice.Text
 
         istanzaFinestra.siTrasmVetro = chkVerificaGgl.Checked
@@ -335,7 +335,7 @@ Partial Class frm_Finestra
         istanzaFinestra.Riciclabile = txtRiciclabile.Value
         istanzaFinestra.siDisCAM = chkDisCAM.Checked
 
-        istanzaFinestra.Note = controlloStringaDaRegistrare(txtNote.Text, False)
+        istanzaFinestra.Note = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtNote.Text, False)
 
         istanzaFinestra.ColoreFill = btnColore.BackColor.ToArgb
 
@@ -400,7 +400,7 @@ Partial Class frm_Finestra
 
 
         If LavoroSuArchivio Then
-            istanzaFinestra.Comune_Archivio = controlloStringaDaRegistrare(cmbComune.Text, False)
+            istanzaFinestra.Comune_Archivio = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(cmbComune.Text, False)
 
             ' The zone index is refreshed from the selected town before it is stored.
             AggiornaIndiceZonaComune()
@@ -509,7 +509,7 @@ Partial Class frm_Finestra
         ' documenti
         If Not (CtrDocs1 Is Nothing) Then
             CtrDocs1.NomeDB = nomeDb
-            CtrDocs1.Elemento = Documenti.E_ELEMENTO.Finestra
+            CtrDocs1.Elemento = Documenti.E_ELEMENTO.E_FINESTRE
             ' IDStruttura was just set from the saved Id, so new elements also get their documents
             ' linked.
             CtrDocs1.IdElemento = IDStruttura

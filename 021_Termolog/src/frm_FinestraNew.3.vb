@@ -212,16 +212,16 @@ Partial Public Class frm_FinestraNew
         ' Superbonus types lock the checkbox, NC and the listed renovation types unlock it, and
         ' any other type locks it.
         Select Case progettoCorrente.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
-                 clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro,
-                 clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello,
+                 clProgetto.E_INTERVENTI_LEGGE90.Sostituzione_infissi_1000_100,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 chkIntervento.Enabled = False
-            Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 chkIntervento.Enabled = True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Ristruttuazoine_parziale_con_ampliamento,
-                 clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_volumetrico,
+            Case clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto,
                  clProgetto.E_INTERVENTI_LEGGE90.manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro,
-                 clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
+                 clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale
                 chkIntervento.Enabled = True
             Case Else
                 chkIntervento.Enabled = False
@@ -230,9 +230,9 @@ Partial Public Class frm_FinestraNew
         ' Not (a <> X AndAlso a <> Y) reads as a = X OrElse a = Y. The field shows for
         ' Superbonus_DemolizioneRicostruzioneAccorpamento or NC, or whenever SuperBonusProgettista
         ' is set.
-        txtboxUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Nessuno) OrElse progettoCorrente.SuperBonusProgettista
-        LabelUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Nessuno) OrElse progettoCorrente.SuperBonusProgettista
-        LabelUprimaW.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Nessuno) OrElse progettoCorrente.SuperBonusProgettista
+        txtboxUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello) OrElse progettoCorrente.SuperBonusProgettista
+        LabelUprima.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello) OrElse progettoCorrente.SuperBonusProgettista
+        LabelUprimaW.Visible = Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello AndAlso progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello) OrElse progettoCorrente.SuperBonusProgettista
 
         ' '' Listener Campi Form
         dataListener = New DataChangeListener()

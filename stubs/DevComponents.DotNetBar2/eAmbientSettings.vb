@@ -16,5 +16,6 @@ Namespace DevComponents.DotNetBar
         Colors = 96
         ' named by 021's window dialog
         [Default] = 128
+        Both = 256
     End Enum
 End Namespace

@@ -28,5 +28,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Flat3D = 21
         ' named by 021 (the structure panel's layer grid)
         Etched = 22
+        ' named by 021's window dialog
+        Blocks3D = 22
     End Enum
 End Namespace

@@ -23,5 +23,6 @@ Namespace Syncfusion.Windows.Forms
         Medium = 13
         ' named by 021 (the zone panel's grids)
         Down = 14
+        DragOrScroll = 14
     End Enum
 End Namespace
