@@ -289,7 +289,7 @@ Partial Public Class frm_Finestra
                                         ' stops at the first automatic one. So finche ends True
                                         ' only if an automatic ASINISTRA link exists.
                                         For i As Integer = 0 To istanzaFinestra.Finestre_Associazioni.Count - 1
-                                            If istanzaFinestra.Finestre_Associazioni(i).Tipo = ENUM_ASSOCIAZIONE_FINESTRE.ASINISTRA Then
+                                            If istanzaFinestra.Finestre_Associazioni(i).Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura Then
                                                 lunghezzaTot += istanzaFinestra.Finestre_Associazioni(i).Lunghezza
 
                                                 finche = istanzaFinestra.Finestre_Associazioni(i).Automatico

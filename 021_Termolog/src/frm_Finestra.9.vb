@@ -307,7 +307,7 @@ Partial Class frm_Finestra
         ' On Error Resume Next
 
         '- nuova struttura
-        If istanzaFinestra.GUID = "" Or istanzaFinestra.Id = 0 Then istanzaFinestra.GUID = Guid.NewGuid.ToString()
+        If istanzaFinestra.GUID = "" Or istanzaFinestra.Id = 0 Then istanzaFinestra.GUID = System.Guid.NewGuid.ToString()
         If istanzaFinestra.Codice = "" Then istanzaFinestra.Codice = "SER_" & istanzaFinestra.GUID
 
         istanzaFinestra.DataModifica = Now()
@@ -429,13 +429,13 @@ Partial Class frm_Finestra
                     ' recalculated directly from the new perimeter.
                     Dim numAssAutomatiche As Double
                     For K = 0 To istanzaFinestra.Finestre_Associazioni.Count - 1
-                        If istanzaFinestra.Finestre_Associazioni(K).Tipo = ClGlobal.E_TIPO_ELEMENTI_STRUTTURA.Faccia AndAlso istanzaFinestra.Finestre_Associazioni(K).Automatico Then
+                        If istanzaFinestra.Finestre_Associazioni(K).Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura AndAlso istanzaFinestra.Finestre_Associazioni(K).Automatico Then
                             numAssAutomatiche += 1
                         End If
                     Next K
 
                     For K = 0 To istanzaFinestra.Finestre_Associazioni.Count - 1
-                        If istanzaFinestra.Finestre_Associazioni(K).Tipo = ClGlobal.E_TIPO_ELEMENTI_STRUTTURA.Faccia AndAlso istanzaFinestra.Finestre_Associazioni(K).Automatico Then
+                        If istanzaFinestra.Finestre_Associazioni(K).Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura AndAlso istanzaFinestra.Finestre_Associazioni(K).Automatico Then
                             Dim a = istanzaFinestra.Finestre_Associazioni(K)
                             ' Automatic face links share the perimeter equally: a perimeter of 5
                             ' with two automatic links gives 2.5 each. The element is read,

@@ -609,7 +609,7 @@ Public Class frm_Finestra_Wizard
         Dim listaFinestre As New Archivi.Elementi.clCollezioneFinestre(ClGlobal.folderTemp)
 
         'carico la lista delle finestre
-        listaFinestre.RetrieveFromDB(pNomeDB, ClGlobal.prog, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Nessuno, "", False, False)
+        listaFinestre.RetrieveFromDB(pNomeDB, ClGlobal.prog, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.id_asc, "", False, False)
 
         listboxFinestre.BeginUpdate()
         listboxFinestre.Items.Clear()
@@ -808,7 +808,7 @@ Public Class frm_Finestra_Wizard
                         ' tolerance, to one of the template figures and recomputed with the new
                         ' size. From 120 x 150 to 100 x 200, 5.4 becomes 6.0, 4.2 becomes 5.0 and
                         ' 3.0 becomes 4.0.
-                        If Finestra.Finestre_Associazioni(i).Tipo = Archivi.Elementi.Finestra.eTipoAss.soloSagoma Then
+                        If Finestra.Finestre_Associazioni(i).Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico Then
 
                             totScorrevoli += 1
                             If Math.Abs(Finestra.Finestre_Associazioni(i).Lunghezza - (LarghezzaVetro_Dx)) < 0.0001 Then
@@ -853,7 +853,7 @@ Public Class frm_Finestra_Wizard
                     'calcolo totale serramenti scorrevoli
                     If totScorrevoli > 1 Then
                         For i As Integer = 0 To Finestra.Finestre_Associazioni.Count - 1
-                            If Finestra.Finestre_Associazioni(i).Tipo = Archivi.Elementi.Finestra.eTipoAss.soloSagoma Then
+                            If Finestra.Finestre_Associazioni(i).Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico Then
                                 Dim assoc As Archivi.Elementi.Finestra.E_ASSOCIAZIONE = Finestra.Finestre_Associazioni(i)
                                 assoc.Lunghezza /= totScorrevoli
                                 Finestra.Finestre_Associazioni(i) = assoc
