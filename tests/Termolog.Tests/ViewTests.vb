@@ -47,4 +47,28 @@ Public Class ViewTests
         Next
     End Sub
 
+    ' frmView waits on the windows it opens (see Termolog.vbproj), so the window is reached by name
+    <Fact(Skip:="frmView is still out of the build")> Sub Archivio_elenca_le_pareti_e_i_materiali_di_una_norma()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim finestra = GetType(Termolog.frmViewr).Assembly.GetType("Termolog.frmView")
+        Dim pareti = [Enum].ToObject(finestra.GetNestedType("ETIPOSTRUTTURA"), 0)
+        Using f = CType(Activator.CreateInstance(finestra, New Object() {TERMOLOG.Strumenti.Programma.Nome_db(), Nothing, Nothing, pareti, Nothing, Cartella()}), System.Windows.Forms.Form)
+            f.Show()
+            Dim elenco = Controllo(Of System.Windows.Forms.ListView)(f, "ListView1")
+            Assert.Equal(1, elenco.Items.Count)
+            Assert.StartsWith("Parete in mattoni pieni isolata", elenco.Items(0).Text)
+            ' the materials tab shows the standards; opening one lists its materials by category, by name
+            Controllo(Of Syncfusion.Windows.Forms.Tools.TabControlAdv)(f, "TabControlCOSA").SelectedTab = Controllo(Of Syncfusion.Windows.Forms.Tools.TabPageAdv)(f, "TabMATERIALI")
+            Dim albero = Controllo(Of DevComponents.AdvTree.AdvTree)(f, "AdvTree1")
+            Assert.Equal("UNI TR 11552", albero.Nodes(0).Text)
+            albero.Nodes(0).Expand()
+            Dim categoria = albero.Nodes(0).Nodes.Cast(Of DevComponents.AdvTree.Node).Single()
+            Assert.Equal("Generici", categoria.Text)
+            Assert.Equal({"Blocchi in laterizio (25 cm)", "Blocchi in laterizio (30 cm)", "Intonaco esterno", "Intonaco interno", "Mattoni pieni"},
+                         categoria.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
+        End Using
+    End Sub
+
 End Class
