@@ -21,5 +21,7 @@ Namespace Syncfusion.Windows.Forms
         ' named by 021's window dialog (shading and scheduling grids)
         Fast = 12
         Medium = 13
+        ' named by 021 (the zone panel's grids)
+        Down = 14
     End Enum
 End Namespace
