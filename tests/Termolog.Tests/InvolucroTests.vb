@@ -164,10 +164,11 @@ Public Class InvolucroTests
     End Sub
 
     ' The envelope calculation, started from the data of another envelope as the comparisons start it, for one heated
-    ' zone with one wall toward outside (U 0.5, 20 m²) in a project heated in January only: the wall's U·A goes to
-    ' its room and zone for the heated month alone, and to the cooling season as one value.
+    ' zone with a wall (U 0.5, 20 m²) and a window (U 2, 2 m²) toward outside, in a project heated in January only:
+    ' U·A goes to its room and zone for the heated month alone, and to the cooling season as one value; the results
+    ' are saved and the results grid shows them.
     <Fact>
-    Public Sub Involucro_UnaZonaUnaParete_DispersioneVersoEsterno()
+    Public Sub Involucro_UnaZona_DispersioniVersoEsterno()
         Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
         Dim p As New clProgetto
         p.ggMeseRiscaldamento(0) = 31
@@ -175,6 +176,7 @@ Public Class InvolucroTests
         Dim zona As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Alloggio"}
         Dim locale As New TERMOLOG.Archivi.Edificio.clLocale_11300(p, d) With {.Descrizione = "Soggiorno"}
         locale.collDispersioni.Add(New TERMOLOG.Archivi.Edificio.clDispersione_11300 With {.Verso = "Esterno", .U = 0.5, .AreaNetta = 20, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA})
+        locale.collDispersioni.Add(New TERMOLOG.Archivi.Edificio.clDispersione_11300 With {.Verso = "Esterno", .U = 2, .AreaNetta = 2, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA})
         zona.collLocali.Add(locale)
         Dim nuovo = Function() New Termolog.clInvolucro_2017(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
         Dim dati = nuovo()
@@ -182,13 +184,46 @@ Public Class InvolucroTests
         dati.ZoneNON_e_SerreSolari_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
         dati.EdificiConfinanti_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
         Dim calcolo = nuovo()
-        calcolo.StoCalcolandoSoloBtrx = True
         calcolo.CaricaDati_e_Calcola(dati)
         Dim z = calcolo.ZoneRiscaldate_INV.Single()
-        Assert.Equal(10.0, z.outINV.Hd_Risc(0), 6)
+        Assert.Equal(14.0, z.outINV.Hd_Risc(0), 6)
         Assert.Equal(0.0, z.outINV.Hd_Risc(6))
-        Assert.Equal(10.0, z.outINV.Hd_Raff, 6)
-        Assert.Equal(10.0, z.collLocali(0).outINV.Hd_Risc(0), 6)
+        Assert.Equal(14.0, z.outINV.Hd_Raff, 6)
+        Assert.Equal(14.0, z.collLocali(0).outINV.Hd_Risc(0), 6)
+        ' the window's share is kept apart as well
+        Assert.Equal(4.0, z.outINV.Hd_Risc_Serramenti(0), 6)
+        ' the whole run ends with the envelope results saved in the project's temp folder
+        Assert.Single(IO.Directory.GetFiles(d, "Risultati_INVOLUCRO_*.xml"))
+        ' and the heating results grid reads them back: one table for the zone, its monthly rows under the heading
+        Using g As New Syncfusion.Windows.Forms.Grid.GridControl
+            Dim griglia As New Termolog.clGriglia_Involucro(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, New TERMOLOG.Archivi.Edificio.Edificio, p, d, g)
+            griglia.CreazioneTabelle()
+            Dim titolo = Enumerable.Range(1, g.RowCount).Single(Function(r) g(r, 2).Text = "Alloggio")
+            Assert.Equal("GEN", g(titolo + 1, 5).Text)
+            Assert.Equal("QH,nd", g(titolo + 13, 2).Text)
+        End Using
+    End Sub
+
+    ' The CONSIP envelope takes each zone's heat capacity from its area and the tabulated factor of its structure
+    ' class; the 2019 CONSIP scheme gives the intermediate classes their own (midpoint) factor.
+    <Fact>
+    Public Sub InvolucroConsip_CapacitaTermicaDaFattoreStruttura()
+        Dim capacita = Function(intervento As clProgetto.E_INTERVENTI_LEGGE90) As Double
+                           Dim d = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "inv_" & Guid.NewGuid().ToString("N"))).FullName
+                           Dim p As New clProgetto With {.TipoIntervento_Legge90 = intervento}
+                           ClGlobal.prog = p
+                           Dim zona As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Scuola", .SupUtile = 100,
+                               .TipoStrutturaConsip = TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300.E_STRUTTURA_CONSIP.Leggera_Media}
+                           Dim dati As New Termolog.clInvolucro_2017(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
+                           dati.ZoneRiscaldate_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate(p, d) From {zona}
+                           dati.ZoneNON_e_SerreSolari_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
+                           dati.EdificiConfinanti_INV = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneConfinanti(p, d)
+                           Dim consip As New Termolog.clInvolucro_Consip(New TERMOLOG.Archivi.Edificio.Edificio, p, d, "") With {.StoCalcolandoSoloBtrx = True}
+                           consip.CaricaDati_e_Calcola(dati)
+                           Return consip.ZoneRiscaldate_INV.Single().outINV.Cm_J_K
+                       End Function
+        Assert.Equal(100 * 137500.0, capacita(clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP_2), 3)
+        Assert.Equal(100 * 110000.0, capacita(clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi_CONSIP), 3)
     End Sub
 
 End Class
