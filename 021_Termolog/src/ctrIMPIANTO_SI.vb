@@ -53,7 +53,7 @@ Public Class ctrIMPIANTO_SI
         ' for air or direct type, for the heating service, and when the project enables
         ' multivalent optimisation.
         Panel_Polivalente.Visible = cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico) OrElse cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
-        If pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+        If pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
             Panel_Polivalente.Visible = False
         End If
         If Not pProgetto.OttimizzaCalcoloPolivalenti Then
@@ -67,19 +67,19 @@ Public Class ctrIMPIANTO_SI
         ' Options that do not apply to the service are hidden and also cleared. A hidden checked
         ' option would otherwise be saved by Registra.
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 RadioIdronicoH_Tabellare_piu_Dettagliato.Visible = True
                 tipAnalitico.Visible = True
                 chkIdronico_ConRicircolo.Visible = False
                 chkIdronico_ConRicircolo.Checked = False
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 ' For ACS the hydronic panel is forced visible regardless of the combo text.
                 Panel_Idronico.Visible = True
                 chkIdronico_ConRicircolo.Visible = True
                 RadioIdronicoH_Tabellare_piu_Dettagliato.Visible = False
                 RadioIdronicoH_Tabellare_piu_Dettagliato.Checked = False
                 tipAnalitico.Visible = False
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 chkIdronico_ConRicircolo.Visible = False
                 chkIdronico_ConRicircolo.Checked = False
                 RadioIdronicoH_Tabellare_piu_Dettagliato.Visible = False
@@ -95,7 +95,7 @@ Public Class ctrIMPIANTO_SI
         On Error Resume Next
         ' For ACS, recirculation exists only with the detailed method. Unchecking the method also
         ' clears recirculation so it is not saved.
-        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.ACS Then
+        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.W Then
             If RadioIdronico_Dettagliato.Checked Then
                 chkIdronico_ConRicircolo.Enabled = True
             Else
@@ -154,18 +154,18 @@ Public Class ctrIMPIANTO_SI
 
         Dim boolServizio As Boolean = False
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 boolServizio = pEdificio.CENTRALIZZATO_Riscaldamento
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico))
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto))
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 boolServizio = pEdificio.CENTRALIZZATO_Raffrescamento
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico))
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto))
             ' Hot water offers only the hydronic type, so the combo has a single item.
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 boolServizio = pEdificio.CENTRALIZZATO_ACS
                 cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
         End Select
@@ -175,7 +175,7 @@ Public Class ctrIMPIANTO_SI
         chkRipartizione.Visible = boolServizio AndAlso Archivi.ClGlobal.prog.IsLombardia
         tipRipartizione.Visible = boolServizio AndAlso Archivi.ClGlobal.prog.IsLombardia
 
-        lblDistribuzioneTab.Visible = pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.ACS AndAlso Archivi.ClGlobal.prog.IsLombardia
+        lblDistribuzioneTab.Visible = pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.W AndAlso Archivi.ClGlobal.prog.IsLombardia
 
 
         dataListener.AttivaListener()
@@ -213,19 +213,19 @@ Public Class ctrIMPIANTO_SI
         ' Autocomplete suggests the names and codes already used in the building for the same
         ' service, which helps avoid the duplicates rejected by Registra.
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 For i As Integer = 0 To CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_H, List(Of Archivi.cl_SistemaImpiantistico_H)).Count - 1
                     N.Add(CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_H, List(Of Archivi.cl_SistemaImpiantistico_H)).Item(i).Nome)
                     C.Add(CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_H, List(Of Archivi.cl_SistemaImpiantistico_H)).Item(i).Codice)
                 Next
                 txtNome.Text = My.Resources.Resources.Sistema_impiantistico_Riscalda
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 For i As Integer = 0 To CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_W, List(Of Archivi.cl_SistemaImpiantistico_W)).Count - 1
                     N.Add(CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_W, List(Of Archivi.cl_SistemaImpiantistico_W)).Item(i).Nome)
                     C.Add(CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_W, List(Of Archivi.cl_SistemaImpiantistico_W)).Item(i).Codice)
                 Next
                 txtNome.Text = My.Resources.Resources.Sistema_impiantistico_ACS
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 For i As Integer = 0 To CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_C, List(Of Archivi.cl_SistemaImpiantistico_C)).Count - 1
                     N.Add(CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_C, List(Of Archivi.cl_SistemaImpiantistico_C)).Item(i).Nome)
                     C.Add(CType(Archivi.ClGlobal.edificio.SistemiImpiantistici_C, List(Of Archivi.cl_SistemaImpiantistico_C)).Item(i).Codice)
@@ -300,7 +300,7 @@ Public Class ctrIMPIANTO_SI
         Dim boolEdificio_ConSI_CodiceGiaInserito As Boolean = False
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 For Each SI As Archivi.cl_SistemaImpiantistico_H In pEdificio.SistemiImpiantistici_H
                     If NuovoInserimento Then
                         ' The name match is tested first and exits on the first hit. When one
@@ -316,7 +316,7 @@ Public Class ctrIMPIANTO_SI
                         If SI.Codice = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtCodice.Text), False) And SI.GUID <> pSI.GUID Then boolEdificio_ConSI_CodiceGiaInserito = True : Exit For
                     End If
                 Next
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 For Each SI As Archivi.cl_SistemaImpiantistico_W In pEdificio.SistemiImpiantistici_W
                     If NuovoInserimento Then
                         If SI.Nome = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtNome.Text), False) Then boolEdificio_ConSI_NomeGiaInserito = True : Exit For
@@ -326,7 +326,7 @@ Public Class ctrIMPIANTO_SI
                         If SI.Codice = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtCodice.Text), False) And SI.GUID <> pSI.GUID Then boolEdificio_ConSI_CodiceGiaInserito = True : Exit For
                     End If
                 Next
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 For Each SI As Archivi.cl_SistemaImpiantistico_C In pEdificio.SistemiImpiantistici_C
                     If NuovoInserimento Then
                         If SI.Nome = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtNome.Text), False) Then boolEdificio_ConSI_NomeGiaInserito = True : Exit For
@@ -368,7 +368,7 @@ Public Class ctrIMPIANTO_SI
             ' skipped, the Single would stay 0 and fail the heating minimum.
             If IsNumeric(txtAeraulico_TemperaturaImmissioneAria.Value) Then fTemperaturaImmissione = CSng(txtAeraulico_TemperaturaImmissioneAria.Value)
             Select Case pSingoloServizio
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     ' Heating limits for the air supply temperature, with the spinner range of 10
                     ' to 30. Without mixed air-water, anything below 20 blocks the save. With
                     ' mixed air-water, 20 or less passes silently, above 20 up to 28 shows a
@@ -387,7 +387,7 @@ Public Class ctrIMPIANTO_SI
                             MsgBox(My.Resources.Resources.La_temperatura_di_immissione_d5, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
                         End If
                     End If
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     ' Cooling limits are the mirror of heating. Without mixed air-water, anything
                     ' above 26 blocks. With mixed air-water, below 26 blocks, 26 up to but not
                     ' including 28 warns and still saves, and 28 or more passes silently.
@@ -414,13 +414,13 @@ Public Class ctrIMPIANTO_SI
         pSI.Tipologia = Archivi.cl_SistemaImpiantistico.Tipologia_DaString_aEnum(cmbTipoSI.Text)
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 ' The object is added before its remaining fields are assigned. Because the same
                 ' reference is in the list, the assignments below still reach the stored item.
                 If NuovoInserimento Then pEdificio.SistemiImpiantistici_H.Add(CType(pSI, Archivi.cl_SistemaImpiantistico_H))
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If NuovoInserimento Then pEdificio.SistemiImpiantistici_W.Add(CType(pSI, Archivi.cl_SistemaImpiantistico_W))
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If NuovoInserimento Then pEdificio.SistemiImpiantistici_C.Add(CType(pSI, Archivi.cl_SistemaImpiantistico_C))
         End Select
 
@@ -434,15 +434,15 @@ Public Class ctrIMPIANTO_SI
         pSI.Aeraulico_bool_ImpiantoSoddisfaServizioVentilazione = chkAeraulico_SoddisfaServizioVentilazione.Checked
         pSI.Aeraulico_TemperaturaImmissioneAria = CDbl(txtAeraulico_TemperaturaImmissioneAria.Value)
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 ' Only heating and cooling carry an aeraulic distribution, so ACS stores no
                 ' simplified/analytic choice.
                 CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneAeraulica.boolSemplificatoAeraulico = RadioAeraulico_Semplificato.Checked
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 CType(pSI, Archivi.cl_SistemaImpiantistico_C).DistribuzioneAeraulica.boolSemplificatoAeraulico = RadioAeraulico_Semplificato.Checked
         End Select
 
-        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
             CType(pSI, Archivi.cl_SistemaImpiantistico_H).Polivalente = chkPolivalente.Checked
             ' The list position is stored as the enum value, so the two items added in initForm
             ' must stay in E_TIPO_POLIVALENTE order. Mostra reads it back the same way.
@@ -450,7 +450,7 @@ Public Class ctrIMPIANTO_SI
         End If
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 If RadioIdronico_Tabellare.Checked Then
                     CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneIdronica.boolTabellareIdronico = True
                     CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneIdronica.boolTabellare_piu_Dettagliata_2013 = False
@@ -463,7 +463,7 @@ Public Class ctrIMPIANTO_SI
                     ' fields are left untouched.
                     CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneIdronica.boolTabellare_piu_Dettagliata_2013 = True
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If RadioIdronico_Tabellare.Checked Then
                     CType(pSI, Archivi.cl_SistemaImpiantistico_W).Distribuzione.boolTabellareIdronico = True
                     CType(pSI, Archivi.cl_SistemaImpiantistico_W).boolConRicircolo = False
@@ -471,7 +471,7 @@ Public Class ctrIMPIANTO_SI
                     CType(pSI, Archivi.cl_SistemaImpiantistico_W).Distribuzione.boolTabellareIdronico = False
                     CType(pSI, Archivi.cl_SistemaImpiantistico_W).boolConRicircolo = chkIdronico_ConRicircolo.Checked
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If RadioIdronico_Tabellare.Checked Then
                     CType(pSI, Archivi.cl_SistemaImpiantistico_C).DistribuzioneIdronica.boolTabellareIdronico = True
                 ElseIf RadioIdronico_Dettagliato.Checked Then
@@ -516,15 +516,15 @@ Public Class ctrIMPIANTO_SI
             txtAeraulico_TemperaturaImmissioneAria.Value = CDec(pSI.Aeraulico_TemperaturaImmissioneAria)
         End If
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 RadioAeraulico_Semplificato.Checked = CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneAeraulica.boolSemplificatoAeraulico
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 RadioAeraulico_Semplificato.Checked = CType(pSI, Archivi.cl_SistemaImpiantistico_C).DistribuzioneAeraulica.boolSemplificatoAeraulico
         End Select
         ' The analytic button is always set as the complement of the simplified one.
         RadioAeraulico_Analitico.Checked = Not RadioAeraulico_Semplificato.Checked
 
-        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
             chkPolivalente.Checked = CType(pSI, Archivi.cl_SistemaImpiantistico_H).Polivalente
             ' The stored enum value is used directly as the list position. The list has two items,
             ' so only 0 and 1 select an entry.
@@ -532,16 +532,16 @@ Public Class ctrIMPIANTO_SI
         End If
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
-                Select Case CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneIdronica.get_QualeDistribuzione(Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, Archivi.ClGlobal.prog)
-                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
+                Select Case CType(pSI, Archivi.cl_SistemaImpiantistico_H).DistribuzioneIdronica.QualeDistribuzione(Archivi.ClGlobal.E_SERVIZIO.H, Archivi.ClGlobal.prog)
+                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                         RadioIdronico_Tabellare.Checked = True
-                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Dettagliato
+                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                         RadioIdronico_Dettagliato.Checked = True
-                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare_piu_Dettagliata_2013
+                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare_piu_Dettagliata
                         RadioIdronicoH_Tabellare_piu_Dettagliato.Checked = True
                 End Select
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If CType(pSI, Archivi.cl_SistemaImpiantistico_W).Distribuzione.boolTabellareIdronico Then
                     RadioIdronico_Tabellare.Checked = True
                     ' A tabular ACS distribution never shows recirculation, matching what Registra
@@ -551,11 +551,11 @@ Public Class ctrIMPIANTO_SI
                     RadioIdronico_Dettagliato.Checked = True
                     chkIdronico_ConRicircolo.Checked = CType(pSI, Archivi.cl_SistemaImpiantistico_W).boolConRicircolo
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
-                Select Case CType(pSI, Archivi.cl_SistemaImpiantistico_C).DistribuzioneIdronica.get_QualeDistribuzione(Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, Archivi.ClGlobal.prog)
-                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
+                Select Case CType(pSI, Archivi.cl_SistemaImpiantistico_C).DistribuzioneIdronica.QualeDistribuzione(Archivi.ClGlobal.E_SERVIZIO.C, Archivi.ClGlobal.prog)
+                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                         RadioIdronico_Tabellare.Checked = True
-                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Dettagliato
+                    Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                         RadioIdronico_Dettagliato.Checked = True
                 End Select
         End Select
@@ -568,11 +568,11 @@ Public Class ctrIMPIANTO_SI
             NuovoInserimento = True
             chkAttivaSI.Visible = True
             Select Case pSingoloServizio
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     pSI = New Archivi.cl_SistemaImpiantistico_H
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     pSI = New Archivi.cl_SistemaImpiantistico_W
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     pSI = New Archivi.cl_SistemaImpiantistico_C
             End Select
             ' The default name is built for the hydronic type, matching the first and default
@@ -597,7 +597,7 @@ Public Class ctrIMPIANTO_SI
 
                 For Each L As Archivi.Edificio.clLocale_11300 In zona.collLocali
                     Dim Sis_Ven As Archivi.Edificio.clLocale_Ventilazione_Servizio
-                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
                         Sis_Ven = L.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                         If Sis_Ven.boolVentilazioneMeccanica Then
                             If Sis_Ven.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.AspirazioneMeccanica_ARIAComburente_Locale Then
@@ -608,7 +608,7 @@ Public Class ctrIMPIANTO_SI
                             End If
                         End If
                     End If
-                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento Then
+                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.C Then
                         Sis_Ven = L.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                         If Sis_Ven.boolVentilazioneMeccanica Then
                             If Sis_Ven.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.AspirazioneMeccanica_ARIAComburente_Locale Then
