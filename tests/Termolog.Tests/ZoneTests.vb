@@ -89,4 +89,22 @@ Public Class ZoneTests
         End Using
     End Sub
 
+    ' The heating service's tree: each unit is a root named as the service trees look it up ("EI|unit|building|"),
+    ' the first one open; with no heating system in use nothing hangs under them and no system is selected.
+    <Fact> Sub Albero_riscaldamento_elenca_le_unita()
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
+        ClGlobal.edificio.UnitàImmobiliari = New clCollezioneUnitàImmobiliari
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Piano terra") With {.GUID = "u1", .Edificio = "e1"})
+        ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Primo piano") With {.GUID = "u2", .Edificio = "e1"})
+        ClGlobal.prog = New clProgetto With {.IstanzaProprieta = New clProprietaProgetto With {.gb_numZone = 0}}
+        Using c As New Termolog.ctrLeZone_Servizio_H
+            c.Carica_Griglia(False)
+            c.Seleziona_Primo(Termolog.ctrLeZone_Servizio_H.E_COSA_STO_FACENDO.E_IMPIANTO)
+            Dim albero = CType(Campo(c, "AdvTree1"), DevComponents.AdvTree.AdvTree)
+            Assert.Equal({"EI|u1|e1|", "EI|u2|e1|"}, albero.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Name).ToArray())
+            Assert.Equal("", c.GetGUIDSI())
+            Assert.True(c.RegistraModifiche())
+        End Using
+    End Sub
+
 End Class
