@@ -43,7 +43,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                 Dim Qr As Double = 0
                 Dim Qv As Double = 0
                 Dim Qr_rh As Double = 0
-                For Each loc In zr.collLocali
+                For Each loc As clLocale_11300 In zr.collLocali
                     ' Only locali with at least one dispersion add to a zone's bar.
                     If loc.collDispersioni.Count > 0 Then
                         Qr += loc.outPRO_H.Fi
@@ -61,7 +61,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                     ' The zone is matched by description, ignoring case. With duplicate
                     ' descriptions, only the first match is charted because of Exit For.
                     If zr.Descrizione.ToLower = CType(cmbGRAFICO_Zona.SelectedItem, System.Windows.Forms.ListViewItem).Text.ToLower Then
-                        For Each loc In zr.collLocali
+                        For Each loc As clLocale_11300 In zr.collLocali
                             ' Each label is added together with its values, so every series keeps
                             ' exactly one value per label.
                             If loc.collDispersioni.Count > 0 Then
@@ -125,7 +125,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                 Dim Qr_int As Double = 0 : Dim Qv As Double = 0
                                 Dim Qr_lav_senzaAccumulo As Double = 0 : Dim Qr_irr_senzaAccumulo As Double = 0
                                 Dim Qr_int_senzaAccumulo As Double = 0 : Dim Qv_senzaAccumulo As Double = 0
-                                For Each loc In zr.collLocali
+                                For Each loc As clLocale_11300 In zr.collLocali
 
                                     ' Each locale is read at its own nGiorno_MAX and nOra_MAX, so
                                     ' a zone bar is the sum of the locali peaks, which may fall at
@@ -177,7 +177,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
             Case CosaGrafico_Zona
                 For Each zr In ZoneRiscaldate
                     If zr.Descrizione.ToLower = CType(cmbGRAFICO_Zona.SelectedItem, System.Windows.Forms.ListViewItem).Text.ToLower Then
-                        For Each loc In zr.collLocali
+                        For Each loc As clLocale_11300 In zr.collLocali
                             If loc.collDispersioni.Count > 0 Then
                                 lstLabels.Add(loc.Descrizione)
 
@@ -278,7 +278,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                     ' Every lighting value is divided by 3.6 before charting, so a stored 36 plots
                     ' as 10.
                     lstQMensili("Esterna")(i) = zr.outILL.Qill_est_m(i) / 3.6
-                    For Each loc In zr.collLocali
+                    For Each loc As clLocale_11300 In zr.collLocali
                         lstQMensili("Interna")(i) += loc.outILL.Qill_int_m(i) / 3.6
                         lstQMensili("Parassita")(i) += loc.outILL.Qill_int_p(i) / 3.6
 
@@ -297,7 +297,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             lstQMensili("Esterna")(i) = zr.outILL.Qill_est_m(i) / 3.6
                         Next
 
-                        For Each loc In zr.collLocali
+                        For Each loc As clLocale_11300 In zr.collLocali
                             lstLabels.Add(loc.Descrizione)
                             ' The bar for each locale uses the seasonal totals, while the monthly
                             ' series below accumulates the twelve monthly values of all locali in
