@@ -200,10 +200,10 @@ Partial Public Class ctrLeZone_Servizio_C
                             nodoSd.Image = My.Resources.RelationshipsHS1
                             nodoSd.Style = nodoSI.Style
 
-                            Select Case si_C.DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.Raffrescamento, ClGlobal.prog)
-                                Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.ANALITICA
+                            Select Case si_C.DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.C, ClGlobal.prog)
+                                Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                                     nodoSd.Cells.Add(New DevComponents.AdvTree.Cell(My.Resources.Tabellare0))
-                                Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.SEMPLIFICATA_GEN_PDC_FREDDO
+                                Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                                     nodoSd.Cells.Add(New DevComponents.AdvTree.Cell(My.Resources.Analitica))
                             End Select
                             nodoSd.Tooltip = My.Resources.Sistema_di_distribuzione & " " & si_C.Codice & vbCrLf & nodoSd.Cells(1).Text

@@ -54,7 +54,7 @@ Partial Public Class ctrLeZone_Servizio_C
             Dim indexzona As Integer = prog.IstanzaProprieta.gb_Zone(Math.Abs(IdnodoZR2)).id
             IdZonaSelezionata = indexzona
             GUID_UISelezionata = AdvTree1.SelectedNode.Name.Split("|")(2)
-            guid_edificioSelezionato = edificio.UnitàImmobiliari.Find(GUID_UISelezionata).Edificio
+            guid_edificioSelezionato = ClGlobal.edificio.UnitàImmobiliari.Find(GUID_UISelezionata).Edificio
             ' For zones the returned value is field 3, while the UI GUID comes from field 2.
             Refresh_cosa_ho_selezionato = AdvTree1.SelectedNode.Name.Split("|")(3)
         ElseIf AdvTree1.SelectedNode.Name.StartsWith("ZN") Then
@@ -156,8 +156,8 @@ Partial Public Class ctrLeZone_Servizio_C
 
             ' cos'è succ dopo? 
             If creaSeNonEsiste AndAlso ramperiff Is Nothing Then
-                ramperiff = New cl_Ramificazione_C(edificio.SistemiImpiantistici_C.Find(guidSIF).GUID)
-                ramperiff.Nome = cl_Ramificazione.CreaNome_Default(1, E_SINGOLO_SERVIZIO.SecondarioClima)
+                ramperiff = New cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(guidSIF).GUID)
+                ramperiff.Nome = cl_Ramificazione.CreaNome_Default(1, E_SINGOLO_SERVIZIO.C)
                 Zona.Ramificazioni_C.Add(ramperiff)
             End If
 
@@ -256,8 +256,8 @@ Partial Public Class ctrLeZone_Servizio_C
     Private Sub SI_Visualizza(guid_sele As String)
         On Error Resume Next
         ' New_Load runs before SistemaImpiantistico is assigned and Mostra is called.
-        CtrIMPIANTO_SI1.New_Load(edificio, prog, E_SINGOLO_SERVIZIO.SecondarioClima)
-        CtrIMPIANTO_SI1.SistemaImpiantistico = edificio.SistemiImpiantistici_C.Find(guid_sele)
+        CtrIMPIANTO_SI1.New_Load(ClGlobal.edificio, prog, E_SINGOLO_SERVIZIO.C)
+        CtrIMPIANTO_SI1.SistemaImpiantistico = ClGlobal.edificio.SistemiImpiantistici_C.Find(guid_sele)
         CtrIMPIANTO_SI1.Mostra()
     End Sub
 

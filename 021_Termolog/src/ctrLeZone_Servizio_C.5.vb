@@ -91,7 +91,7 @@ Partial Public Class ctrLeZone_Servizio_C
             Case E_COSA_HO_SELEZIONATO.DIS_SI_C_IDRO
                 VerificaEsistenza("CtrIMPIANTO_Distribuzione_C_Acqua1")
 
-                CtrIMPIANTO_Distribuzione_C_Acqua1.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_PRIMARIO_SI_C, IdZonaSelezionata, "")
+                CtrIMPIANTO_Distribuzione_C_Acqua1.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_PRIMARIO_SI_C, IdZonaSelezionata, "")
 
                 CtrIMPIANTO_Distribuzione_C_Acqua1.Visible = True
                 CtrIMPIANTO_Distribuzione_C_Acqua1.BringToFront()
@@ -103,7 +103,7 @@ Partial Public Class ctrLeZone_Servizio_C
             Case E_COSA_HO_SELEZIONATO.DIS_SI_C_ARIA
                 VerificaEsistenza("CtrIMPIANTO_Distribuzione_Aria1")
 
-                CtrIMPIANTO_Distribuzione_Aria1.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_Aria.E_COME.E_DISTRIBUZIONE_SI, IdZonaSelezionata, "", E_SERVIZIO.C)
+                CtrIMPIANTO_Distribuzione_Aria1.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_Aria.E_COME.E_DISTRIBUZIONE_SI, IdZonaSelezionata, "", E_SERVIZIO.C)
 
                 CtrIMPIANTO_Distribuzione_Aria1.Visible = True
                 CtrIMPIANTO_Distribuzione_Aria1.BringToFront()
@@ -190,7 +190,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
                             ' A second branch is offered only when the service's system is
                             ' hydronic.
-                            If CType(edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
+                            If CType(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
 
 
                                 'aggiorno i contorlli della seconda ramifcazione
@@ -247,7 +247,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
                             CtrZONA_Regolazione1.BringToFront()
 
-                            If CType(edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
+                            If CType(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
 
 
                                 'aggiorno i contorlli della seconda ramifcazione
@@ -288,14 +288,14 @@ Partial Public Class ctrLeZone_Servizio_C
 
                             VerificaEsistenza("CtrIMPIANTO_Distribuzione_C_Acqua1")
 
-                            CtrIMPIANTO_Distribuzione_C_Acqua1.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_SECONDARIO, IdZonaSelezionata, GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False).GUID)
+                            CtrIMPIANTO_Distribuzione_C_Acqua1.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_SECONDARIO, IdZonaSelezionata, GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False).GUID)
 
                             CtrIMPIANTO_Distribuzione_C_Acqua1.Visible = True
 
                             CtrIMPIANTO_Distribuzione_C_Acqua1.BringToFront()
 
                             'da qui ho solo la ramificazione 2 da aggiornare
-                            If CType(edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
+                            If CType(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
 
                                 TabPageAdv2.TabVisible = True
 
@@ -307,7 +307,7 @@ Partial Public Class ctrLeZone_Servizio_C
                                 Dim GuidKey_alternativo As String = ""
                                 If Not pSecondaRamificazione Is Nothing Then GuidKey_alternativo = pSecondaRamificazione.GUID
 
-                                CtrIMPIANTO_Distribuzione_C_Acqua2.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_SECONDARIO, IdZonaSelezionata, GuidKey_alternativo)
+                                CtrIMPIANTO_Distribuzione_C_Acqua2.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_SECONDARIO, IdZonaSelezionata, GuidKey_alternativo)
 
                                 CtrIMPIANTO_Distribuzione_C_Acqua2.Visible = True
                                 CtrIMPIANTO_Distribuzione_C_Acqua2.BringToFront()
@@ -339,14 +339,14 @@ Partial Public Class ctrLeZone_Servizio_C
 
                             VerificaEsistenza("CtrIMPIANTO_Distribuzione_C_Acqua1")
 
-                            CtrIMPIANTO_Distribuzione_C_Acqua1.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_TERZIARIO, IdZonaSelezionata, GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False).GUID)
+                            CtrIMPIANTO_Distribuzione_C_Acqua1.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_TERZIARIO, IdZonaSelezionata, GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False).GUID)
 
                             CtrIMPIANTO_Distribuzione_C_Acqua1.Visible = True
 
                             CtrIMPIANTO_Distribuzione_C_Acqua1.BringToFront()
 
                             'da qui ho solo la ramificazione 2 da aggiornare
-                            If CType(edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
+                            If CType(ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI()), cl_SistemaImpiantistico).IsIdronico = True Then
 
                                 TabPageAdv2.TabVisible = True
 
@@ -358,7 +358,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
                                 If Not pSecondaRamificazione Is Nothing Then GuidKey_alternativo = pSecondaRamificazione.GUID
 
-                                CtrIMPIANTO_Distribuzione_C_Acqua2.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_TERZIARIO, IdZonaSelezionata, GuidKey_alternativo)
+                                CtrIMPIANTO_Distribuzione_C_Acqua2.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_C_Acqua.E_COME.E_DISTRIBUZIONE_TERZIARIO, IdZonaSelezionata, GuidKey_alternativo)
 
                                 CtrIMPIANTO_Distribuzione_C_Acqua2.Visible = True
                                 CtrIMPIANTO_Distribuzione_C_Acqua2.BringToFront()
@@ -390,7 +390,7 @@ Partial Public Class ctrLeZone_Servizio_C
                             VerificaEsistenza("CtrIMPIANTO_Distribuzione_Aria1")
 
                             ' Air distribution has only one branch, so no second tab is prepared.
-                            CtrIMPIANTO_Distribuzione_Aria1.New_Load(GetGUIDSI(), edificio, folderTemp, ctrIMPIANTO_Distribuzione_Aria.E_COME.E_DISTRIBUZIONE_SECONDARIO, IdZonaSelezionata, GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False).GUID, E_SERVIZIO.C)
+                            CtrIMPIANTO_Distribuzione_Aria1.New_Load(GetGUIDSI(), ClGlobal.edificio, folderTemp, ctrIMPIANTO_Distribuzione_Aria.E_COME.E_DISTRIBUZIONE_SECONDARIO, IdZonaSelezionata, GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False).GUID, E_SERVIZIO.C)
 
                             CtrIMPIANTO_Distribuzione_Aria1.Visible = True
                             CtrIMPIANTO_Distribuzione_Aria1.BringToFront()
@@ -581,7 +581,7 @@ Partial Public Class ctrLeZone_Servizio_C
             ' The first branch takes its active flag from the service check box.
             CType(GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False), cl_Ramificazione).boolAttiva_2013 = chkSIAttivo.Checked
             If CtrZONA_Emissione1.chkEmissione_Tutte.Checked Then
-                ApplicaATutteLeZone(E_STATO_ZONA.E_EMISIONE_SECONDARIO, folderTemp, vr)
+                ApplicaATutteLeZone(E_STATO_ZONA.RAFF_EMISSIONE, folderTemp, vr)
             End If
 
         Else
@@ -611,7 +611,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
                 If CtrZONA_Emissione2.Registra(vr, pSecondaRamificazione, ctrZONA_Emissione_RAFF.ESEZIONE.Tutto) Then
                     If CtrZONA_Emissione2.chkEmissione_Tutte.Checked Then
-                        ApplicaATutteLeZone(E_STATO_ZONA.E_EMISIONE_SECONDARIO, folderTemp, vr)
+                        ApplicaATutteLeZone(E_STATO_ZONA.RAFF_EMISSIONE, folderTemp, vr)
                     End If
                 Else
                     Exit Function
@@ -650,7 +650,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
             CType(GetRam_di_SI_C_corrente(GetGUIDSI(), vr, True, False), cl_Ramificazione).boolAttiva_2013 = chkSIAttivo.Checked
             If CtrZONA_Regolazione1.chkRegolazione_Tutte.Checked Then
-                ApplicaATutteLeZone(E_STATO_ZONA.E_REGOLAZIONE_ZONA, folderTemp, vr)
+                ApplicaATutteLeZone(E_STATO_ZONA.RAFF_REGOLAZIONE, folderTemp, vr)
             End If
         Else
             Exit Function
@@ -677,7 +677,7 @@ Partial Public Class ctrLeZone_Servizio_C
             If CtrZONA_Regolazione2.Modificato Then
                 If CtrZONA_Regolazione2.Registra(pSecondaRamificazione) Then
                     If CtrZONA_Regolazione2.chkRegolazione_Tutte.Checked Then
-                        ApplicaATutteLeZone(E_STATO_ZONA.E_REGOLAZIONE_ZONA, folderTemp, vr)
+                        ApplicaATutteLeZone(E_STATO_ZONA.RAFF_REGOLAZIONE, folderTemp, vr)
                     End If
                 Else
                     Exit Function

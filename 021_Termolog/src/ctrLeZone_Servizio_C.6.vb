@@ -144,7 +144,7 @@ Partial Public Class ctrLeZone_Servizio_C
             ZonaR.readFromDB(Nothing, id, True, False)
 
             Select Case cosa
-                Case Archivi.clDati.E_STATO_ZONA.E_EMISSIONE_AL_SI_C
+                Case Archivi.clDati.E_STATO_ZONA.RAFF_EMISSIONE
                     ' The values copied to every zone come from the control on the tab that is
                     ' currently selected.
                     If TabControlAdv1.SelectedIndex = 0 Then
@@ -153,7 +153,7 @@ Partial Public Class ctrLeZone_Servizio_C
                         CtrZONA_Emissione2.Registra(ZonaR, GetRam_di_SI_C_corrente(GetGUIDSI(), ZonaR, True, False), ctrZONA_Emissione_RAFF.ESEZIONE.Tutto)
                     End If
 
-                Case Archivi.clDati.E_STATO_ZONA.E_REGOLAZIONE_AL_SI_C
+                Case Archivi.clDati.E_STATO_ZONA.RAFF_REGOLAZIONE
                     If TabControlAdv1.SelectedIndex = 0 Then
                         CtrZONA_Regolazione1.Registra(GetRam_di_SI_C_corrente(GetGUIDSI(), ZonaR, True, False))
                     Else

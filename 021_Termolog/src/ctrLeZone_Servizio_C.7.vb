@@ -537,7 +537,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
                                 ' Pipes already stored for this zone and branch are removed first,
                                 ' so copying twice replaces the network rather than doubling it.
-                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.RAFF, kvp.Key, Ram)
+                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, kvp.Key, Ram)
                                 For Each oTub In tubs
                                     ' Each pipe is cloned so the building list never shares
                                     ' objects with the source control. Ownership then moves to the
@@ -572,7 +572,7 @@ Partial Public Class ctrLeZone_Servizio_C
 
                                 ' Same steps as the secondary case, applied to the tertiary pipe
                                 ' list.
-                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.RAFF, kvp.Key, Ram)
+                                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, kvp.Key, Ram)
                                 For Each oTub In tubs
                                     Dim nooTub = CType(oTub.Clone, Archivi.clTubazione)
                                     nooTub.GUID_appartenenza = kvp.Key

@@ -276,7 +276,7 @@ Partial Public Class ctrLeZone_Servizio_C
                                 ' The destination's existing secondary air pipes for this zone and
                                 ' branch are removed before the clones are added, so repeating the
                                 ' copy replaces the pipes instead of piling up duplicates.
-                                ClGlobal.edificio.Remove_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.E_RISCALDAMENTO, kvp.Key, guidRamSI)
+                                ClGlobal.edificio.Remove_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.H, kvp.Key, guidRamSI)
                                 'aggiorno id zona e ram alle tubazioni, e sposto
                                 For Each nTubo In Tuby
                                     ' Each pipe is cloned before re-tagging so the collection
