@@ -147,7 +147,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
         Select Case Servizio
 
-            Case Archivi.ClGlobal.E_SERVIZIO.E_RISCALDAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.H
 
                 Dim SI = Edificio.SistemiImpiantistici_H.Find(GUID)
                 DistribuzioneAeraulica = SI.DistribuzioneAeraulica
@@ -158,7 +158,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
                     ExpandablePanel.Text = My.Resources.Sistema_di_distribuzione_anali & SI.Nome
                 End If
 
-            Case Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.C
 
                 Dim SI = Edificio.SistemiImpiantistici_C.Find(GUID)
                 DistribuzioneAeraulica = SI.DistribuzioneAeraulica
@@ -204,11 +204,11 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                         Select Case Servizio
 
-                            Case Archivi.ClGlobal.E_SERVIZIO.E_RISCALDAMENTO
+                            Case Archivi.ClGlobal.E_SERVIZIO.H
 
                                 Edificio.Tubazioni_ARIA_Utenza_Secondario_H.Add(tubo)
 
-                            Case Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO
+                            Case Archivi.ClGlobal.E_SERVIZIO.C
 
                                 Edificio.Tubazioni_ARIA_Utenza_Secondario_C.Add(tubo)
 
@@ -255,13 +255,13 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                 Select Case Servizio
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.E_RISCALDAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.H
 
-                        collTemp = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.E_RISCALDAMENTO, IDZR, GUID_Ram, False)
+                        collTemp = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.H, IDZR, GUID_Ram, False)
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.C
 
-                        collTemp = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO, IDZR, GUID_Ram, False)
+                        collTemp = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.C, IDZR, GUID_Ram, False)
 
                 End Select
 
@@ -310,7 +310,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                 Select Case Servizio
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.E_RISCALDAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.H
 
                         Dim Rc = ZR_Temp.Ramificazioni_H.Find_ByGUID(GUID_Ram)
 
@@ -320,7 +320,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                         Rc = Nothing
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.C
 
                         Dim Rc = ZR_Temp.Ramificazioni_C.Find_ByGUID(GUID_Ram)
 
@@ -365,7 +365,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                 Select Case Servizio
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.E_RISCALDAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.H
 
                         Dim Rc = ZR_Temp.Ramificazioni_H.Find_ByGUID(GUID_Ram)
 
@@ -373,7 +373,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                         Rc = Nothing
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.C
 
                         Dim Rc = ZR_Temp.Ramificazioni_C.Find_ByGUID(GUID_Ram)
 
@@ -499,11 +499,11 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
                 ' Main-system pipes are keyed by the system GUID. Secondary pipes are keyed by the
                 ' heated-zone number, passed as a string, and are created as user-only.
-                Temp = New TERMOLOG.Archivi.clTubazione_Aria(GUID, Servizio, Archivi.clTubazione_Aria.E_APPARTENENZA.COLLEGA_GENERATORE_E_USER, GUID_Ram)
+                Temp = New TERMOLOG.Archivi.clTubazione_Aria(GUID, Servizio, Archivi.clTubazione_Aria.E_APPARTENENZA.Di_SI, GUID_Ram)
 
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO
 
-                Temp = New TERMOLOG.Archivi.clTubazione_Aria(CStr(IDZR), Servizio, Archivi.clTubazione_Aria.E_APPARTENENZA.COLLEGA_SOLO_USER, GUID_Ram)
+                Temp = New TERMOLOG.Archivi.clTubazione_Aria(CStr(IDZR), Servizio, Archivi.clTubazione_Aria.E_APPARTENENZA.Di_Utenza_Secondario, GUID_Ram)
 
         End Select
 
@@ -754,7 +754,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
         ' Column 4 is U. For simplified cooling it is hidden, so it gets no width and does not
         ' count in TOT. The same condition hides it in InizializzaTabellaTubazioniARIA.
-        If Not (DistribuzioneAeraulica.boolSemplificatoAeraulico = True And Servizio = TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO) Then
+        If Not (DistribuzioneAeraulica.boolSemplificatoAeraulico = True And Servizio = TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C) Then
 
             GridTubazioniAria.Model.ColWidths.SetSize(4, 90)
             TOT = TOT + 90
@@ -836,7 +836,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
         GridTubazioniAria.ColStyles(E_COL_TUBO.U).CellValueType = GetType(Single)
         GridTubazioniAria.ColStyles(E_COL_TUBO.U).Format = "#,##0.000"
 
-        If (DistribuzioneAeraulica.boolSemplificatoAeraulico = True And Servizio = TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.E_RAFFRESCAMENTO) Then
+        If (DistribuzioneAeraulica.boolSemplificatoAeraulico = True And Servizio = TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C) Then
 
             GridTubazioniAria.HideCols.SetRange(4, 4, True)
 

@@ -129,7 +129,7 @@ Partial Class ctrIMPIANTO_Distribuzione_C_Acqua
         Me.txtEtaD.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtEtaD, "txtEtaD")
         Me.txtEtaD.Name = "txtEtaD"
-        Me.txtEtaD.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SenzaDelimitatori
+        Me.txtEtaD.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtEtaD.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtEtaD.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtEtaD.ValoreMaxValidazione = 0

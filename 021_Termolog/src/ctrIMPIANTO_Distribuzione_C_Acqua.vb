@@ -153,13 +153,13 @@ Public Class ctrIMPIANTO_Distribuzione_C_Acqua
 
         ' If QualeDistribuzione returns neither case, the flags keep their field defaults (True)
         ' or their values from an earlier load.
-        Select Case Me.DistribuzioneIdronica_C.QualeDistribuzione(E_SERVIZIO.Riscaldamento, prog)
-            Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.TABELLARE
+        Select Case Me.DistribuzioneIdronica_C.QualeDistribuzione(E_SERVIZIO.H, prog)
+            Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                 ' The tabular panel is shown only for the primary distribution, even when the
                 ' tabular method applies.
                 Me.Si_ExpandablePanelTabellare = (Come = E_COME.E_DISTRIBUZIONE_PRIMARIO_SI_C)
                 Me.Si_ExpandablePanelAnalitico = False
-            Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.ANALITICO
+            Case Archivi.cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                 Me.Si_ExpandablePanelTabellare = False
                 Me.Si_ExpandablePanelAnalitico = True
         End Select
@@ -375,12 +375,12 @@ Public Class ctrIMPIANTO_Distribuzione_C_Acqua
 
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO
                 Dim tubazioni As clCollezioneTubazioni
-                tubazioni = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, Me.IDZR, Me.GUID_Ram_C_2013)
+                tubazioni = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.H, Me.IDZR, Me.GUID_Ram_C_2013)
                 Me.pTubazioni = tubazioni
 
             Case E_COME.E_DISTRIBUZIONE_TERZIARIO
                 Dim tubazioni As clCollezioneTubazioni
-                tubazioni = Me.Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, Me.IDZR, Me.GUID_Ram_C_2013)
+                tubazioni = Me.Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.H, Me.IDZR, Me.GUID_Ram_C_2013)
                 Me.pTubazioni = tubazioni
         End Select
         Mostra_Tubazioni()
@@ -441,11 +441,11 @@ Public Class ctrIMPIANTO_Distribuzione_C_Acqua
             Case E_COME.E_DISTRIBUZIONE_PRIMARIO_SI_C
                 ' The primary pipe is keyed by the system GUID. Secondary and tertiary pipes are
                 ' keyed by the zone ID as text, with the affiliation value telling them apart.
-                tubo = New clTubazione(Me.GUID, E_SERVIZIO.Riscaldamento, clTubazione.E_APPARTENENZA_2013.SISTEMA_DI_DISTRIBUZIONE_IDRONICO, Me.GUID_Ram_C_2013)
+                tubo = New clTubazione(Me.GUID, E_SERVIZIO.H, clTubazione.E_APPARTENENZA_2013.Di_SI, Me.GUID_Ram_C_2013)
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO
-                tubo = New clTubazione(CStr(Me.IDZR), E_SERVIZIO.Riscaldamento, clTubazione.E_APPARTENENZA_2013.UTENZE_secondario, Me.GUID_Ram_C_2013)
+                tubo = New clTubazione(CStr(Me.IDZR), E_SERVIZIO.H, clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario, Me.GUID_Ram_C_2013)
             Case E_COME.E_DISTRIBUZIONE_TERZIARIO
-                tubo = New clTubazione(CStr(Me.IDZR), E_SERVIZIO.Riscaldamento, clTubazione.E_APPARTENENZA_2013.UTENZE_terziario, Me.GUID_Ram_C_2013)
+                tubo = New clTubazione(CStr(Me.IDZR), E_SERVIZIO.H, clTubazione.E_APPARTENENZA_2013.Di_Terziario, Me.GUID_Ram_C_2013)
         End Select
 
         Using myfrm As New frm_Tubo(Edificio, tubo, prog, Me.FolderTemp, False)
@@ -534,12 +534,12 @@ Public Class ctrIMPIANTO_Distribuzione_C_Acqua
             Case E_COME.E_DISTRIBUZIONE_PRIMARIO_SI_C
                 Me.DistribuzioneIdronica_C.Tubazioni = Me.pTubazioni
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO
-                Me.Edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, Me.IDZR, Me.GUID_Ram_C_2013)
+                Me.Edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.H, Me.IDZR, Me.GUID_Ram_C_2013)
                 For Each tubo As clTubazione In Me.pTubazioni
                     Me.Edificio.Tubazioni_ACQUA_Utenza_Secondario_C.Add(tubo)
                 Next
             Case E_COME.E_DISTRIBUZIONE_TERZIARIO
-                Me.Edificio.Remove_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.Riscaldamento, Me.IDZR, Me.GUID_Ram_C_2013)
+                Me.Edificio.Remove_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.H, Me.IDZR, Me.GUID_Ram_C_2013)
                 For Each tubo As clTubazione In Me.pTubazioni
                     Me.Edificio.Tubazioni_ACQUA_Terziario_C.Add(tubo)
                 Next
