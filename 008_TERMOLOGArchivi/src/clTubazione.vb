@@ -30,6 +30,8 @@ Public Class clTubazione
 		' the pipe kinds 021's SaCe certificate export names (corrugated multilayer and smooth pipes)
 		MULTISTRATO_CORRUGATO = 16
 		LISCIO = 17
+		' named by 021's hydronic distribution panel (ctrIMPIANTO_Distribuzione_C_Acqua): a pipe whose U varies, shown as "variabile"
+		VARIABILE = 18
 	End Enum
 
 	Public Enum E_Disposizione_2013
