@@ -32,6 +32,8 @@ Public Class clTubazione
 		LISCIO = 17
 		' named by 021's hydronic distribution panel (ctrIMPIANTO_Distribuzione_C_Acqua): a pipe whose U varies, shown as "variabile"
 		VARIABILE = 18
+		' named by 021's hot-water distribution panel (ctrIMPIANTO_DistribuzioneACS): a pipe whose U the program calculates, shown as "calcolata"
+		CALCOLATA = 19
 	End Enum
 
 	Public Enum E_Disposizione_2013

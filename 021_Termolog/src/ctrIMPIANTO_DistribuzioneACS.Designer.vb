@@ -208,7 +208,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.cmbTipologiaSistemaACS.FormattingEnabled = True
         resources.ApplyResources(Me.cmbTipologiaSistemaACS, "cmbTipologiaSistemaACS")
         Me.cmbTipologiaSistemaACS.Name = "cmbTipologiaSistemaACS"
-        Me.cmbTipologiaSistemaACS.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.cmbTipologiaSistemaACS.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         '
         'Label68
         '
@@ -290,7 +290,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         '
         Me.chkUtenza_RegolazioneClimatica.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Me.chkUtenza_RegolazioneClimatica.Name = "chkUtenza_RegolazioneClimatica"
-        Me.chkUtenza_RegolazioneClimatica.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.chkUtenza_RegolazioneClimatica.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         '
         'Label19
         '
@@ -431,7 +431,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         '
         '
         Me.ExpandablePanelTabellare.CanvasColor = System.Drawing.SystemColors.Control
-        Me.ExpandablePanelTabellare.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.ExpandablePanelTabellare.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ExpandablePanelTabellare.Controls.Add(Me.Panel6)
         Me.ExpandablePanelTabellare.Controls.Add(Me.PanelDistribuzioneTabellareACS)
         Me.ExpandablePanelTabellare.DisabledBackColor = System.Drawing.Color.Empty
@@ -464,7 +464,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.btnCopia_Distribuzione.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         resources.ApplyResources(Me.btnCopia_Distribuzione, "btnCopia_Distribuzione")
         Me.btnCopia_Distribuzione.Name = "btnCopia_Distribuzione"
-        Me.btnCopia_Distribuzione.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.btnCopia_Distribuzione.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.btnCopia_Distribuzione.Symbol = ChrW(&HF00C)
         Me.btnCopia_Distribuzione.SymbolColor = System.Drawing.Color.Gray
         '
@@ -475,7 +475,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         '
         '
         Me.ExpandablePanelAnalitico.CanvasColor = System.Drawing.SystemColors.Control
-        Me.ExpandablePanelAnalitico.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.ExpandablePanelAnalitico.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ExpandablePanelAnalitico.Controls.Add(Me.Panel7)
         Me.ExpandablePanelAnalitico.Controls.Add(Me.PanelDistribuzioneDettagliatoACS)
         Me.ExpandablePanelAnalitico.DisabledBackColor = System.Drawing.Color.Empty
@@ -508,7 +508,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.btnCopia_distribuzioneAnalitico.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         resources.ApplyResources(Me.btnCopia_distribuzioneAnalitico, "btnCopia_distribuzioneAnalitico")
         Me.btnCopia_distribuzioneAnalitico.Name = "btnCopia_distribuzioneAnalitico"
-        Me.btnCopia_distribuzioneAnalitico.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.btnCopia_distribuzioneAnalitico.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.btnCopia_distribuzioneAnalitico.Symbol = ChrW(&HF00C)
         Me.btnCopia_distribuzioneAnalitico.SymbolColor = System.Drawing.Color.Gray
         '
@@ -519,7 +519,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         '
         '
         Me.ExpandablePanelFabbisogniAusiliariElettrici_2014.CanvasColor = System.Drawing.SystemColors.Control
-        Me.ExpandablePanelFabbisogniAusiliariElettrici_2014.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.ExpandablePanelFabbisogniAusiliariElettrici_2014.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ExpandablePanelFabbisogniAusiliariElettrici_2014.Controls.Add(Me.Panel8)
         Me.ExpandablePanelFabbisogniAusiliariElettrici_2014.Controls.Add(Me.Panel2)
         Me.ExpandablePanelFabbisogniAusiliariElettrici_2014.DisabledBackColor = System.Drawing.Color.Empty
@@ -562,7 +562,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.cmbTempoAttivazione_Ricircolo.ForeColor = System.Drawing.Color.Black
         Me.cmbTempoAttivazione_Ricircolo.FormattingEnabled = True
         Me.cmbTempoAttivazione_Ricircolo.Name = "cmbTempoAttivazione_Ricircolo"
-        Me.cmbTempoAttivazione_Ricircolo.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.cmbTempoAttivazione_Ricircolo.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         '
         'Label1
         '
@@ -620,7 +620,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.btnCopia_Aux.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         resources.ApplyResources(Me.btnCopia_Aux, "btnCopia_Aux")
         Me.btnCopia_Aux.Name = "btnCopia_Aux"
-        Me.btnCopia_Aux.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.btnCopia_Aux.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.btnCopia_Aux.Symbol = ChrW(&HF00C)
         Me.btnCopia_Aux.SymbolColor = System.Drawing.Color.Gray
         '
@@ -631,7 +631,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         '
         '
         Me.ExpandablePanelAutoClave.CanvasColor = System.Drawing.Color.Transparent
-        Me.ExpandablePanelAutoClave.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.ExpandablePanelAutoClave.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ExpandablePanelAutoClave.Controls.Add(Me.Panel10)
         Me.ExpandablePanelAutoClave.Controls.Add(Me.Panel9)
         Me.ExpandablePanelAutoClave.DisabledBackColor = System.Drawing.Color.Empty
@@ -665,7 +665,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.btnCopia_Autoclave.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         resources.ApplyResources(Me.btnCopia_Autoclave, "btnCopia_Autoclave")
         Me.btnCopia_Autoclave.Name = "btnCopia_Autoclave"
-        Me.btnCopia_Autoclave.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.btnCopia_Autoclave.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.btnCopia_Autoclave.Symbol = ChrW(&HF00C)
         Me.btnCopia_Autoclave.SymbolColor = System.Drawing.Color.Gray
         '
@@ -686,7 +686,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         '
         Me.chkAutoclave.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Me.chkAutoclave.Name = "chkAutoclave"
-        Me.chkAutoclave.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.chkAutoclave.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         '
         'PanelAutoclave
         '
@@ -753,7 +753,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.btnNext.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         resources.ApplyResources(Me.btnNext, "btnNext")
         Me.btnNext.Name = "btnNext"
-        Me.btnNext.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.btnNext.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.btnNext.Symbol = ChrW(&HF061)
         Me.btnNext.SymbolColor = System.Drawing.Color.Gray
         '
@@ -763,7 +763,7 @@ Partial Class ctrIMPIANTO_DistribuzioneACS
         Me.btnPrevious.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
         resources.ApplyResources(Me.btnPrevious, "btnPrevious")
         Me.btnPrevious.Name = "btnPrevious"
-        Me.btnPrevious.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManaged
+        Me.btnPrevious.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.btnPrevious.Symbol = ChrW(&HF060)
         Me.btnPrevious.SymbolColor = System.Drawing.Color.Gray
         '

@@ -88,10 +88,10 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         Me.PasteToolStripButton.Image = Archivi.My.Resources.Resources.elimina_16
         Me.OpenToolStripButton.Image = Archivi.My.Resources.Resources.modifica_16
         Me.CopyToolStripButton.Image = Archivi.My.Resources.Resources.duplica_16
-        RibbonControl.initExpandable(Me.ExpandablePanelAutoClave, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelTabellare, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelAnalitico, True, False, True)
-        RibbonControl.initExpandable(Me.ExpandablePanelFabbisogniAusiliariElettrici_2014, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelAutoClave, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelTabellare, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelAnalitico, True, False, True)
+        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelFabbisogniAusiliariElettrici_2014, True, False, True)
 
         RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.txtEtaDACS, 1, 3, 0)
         RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.txtTeta_W_avg_W, 100, 1, 0)
@@ -229,7 +229,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         Dim ListViewElement As ListViewItem
 
         Zone_Tutte = New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        Zone_Tutte.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.TUTTE, ClGlobal.edificio, "", False, False, False)
+        Zone_Tutte.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
 
         For Each zona In Zone_Tutte
             ' Only zones that use this system in "STATODIFATTO" are listed. Each item's Tag holds
@@ -462,9 +462,9 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         Dim tubo As Archivi.clTubazione = Nothing
         Select Case Me.Come
             Case E_COME.E_ACS_DISTRIBUZIONE_PRIMARIO_o_SI_W
-                tubo = New Archivi.clTubazione(Me.GUID, Archivi.ClGlobal.E_SERVIZIO.ACQUA, Archivi.clTubazione.E_APPARTENENZA_2013.PRIMARIO, Me.GUID_Ram_W_2013)
+                tubo = New Archivi.clTubazione(Me.GUID, Archivi.ClGlobal.E_SERVIZIO.W, Archivi.clTubazione.E_APPARTENENZA_2013.Di_SI, Me.GUID_Ram_W_2013)
             Case E_COME.E_DISTRIBUZIONE_SECONDARIO_2013
-                tubo = New Archivi.clTubazione(CStr(Me.IDZR), Archivi.ClGlobal.E_SERVIZIO.ACQUA, Archivi.clTubazione.E_APPARTENENZA_2013.SECONDARIO, Me.GUID_Ram_W_2013)
+                tubo = New Archivi.clTubazione(CStr(Me.IDZR), Archivi.ClGlobal.E_SERVIZIO.W, Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario, Me.GUID_Ram_W_2013)
         End Select
 
         Using f As New frm_Tubo(ClGlobal.edificio, tubo, ClGlobal.prog, ClGlobal.folderTemp, True)
@@ -654,7 +654,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
                 Me.ExpandablePanelAnalitico.Visible = True
 
                 Dim appoColl As Archivi.clCollezioneTubazioni
-                appoColl = ClGlobal.edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.ACQUA, Me.IDZR, Me.GUID_Ram_W_2013)
+                appoColl = ClGlobal.edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.W, Me.IDZR, Me.GUID_Ram_W_2013)
                 Me.pTubazioni = appoColl
 
                 Dim zr As Archivi.Edificio.clZonaRiscaldata_11300
@@ -711,7 +711,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
                 ' The pipes stored for this zone and branch are removed before the current list is
                 ' added. This makes saving a replacement; without the removal every save would
                 ' append duplicates.
-                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.ACQUA, Me.IDZR, Me.GUID_Ram_W_2013)
+                ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.W, Me.IDZR, Me.GUID_Ram_W_2013)
                 For Each tubo In Me.pTubazioni
                     ClGlobal.edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(tubo)
                 Next
@@ -899,7 +899,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         ' Zones are read with a 1-based index up to gb_numZone. Only zones whose active water
         ' branch in "STATODIFATTO" belongs to a system with analytic distribution get pipes.
         For i As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZone
-            Dim idZona As Integer = CType(ClGlobal.prog.IstanzaProprieta.gb_Zone.Item(i).id, Integer)
+            Dim idZona As Integer = CType(ClGlobal.prog.IstanzaProprieta.gb_Zone(i).id, Integer)
             Dim guidSI_W As String
             Dim zr As Archivi.Edificio.clZonaRiscaldata_11300
             zr = New Archivi.Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
@@ -911,7 +911,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
                 guidRam = CType(zr.Get_Ramificazione_W_Attiva("STATODIFATTO"), Archivi.cl_Ramificazione).GUID
                 ' Existing pipes of the zone's branch are removed only if the user answered Yes
                 ' above.
-                If rimuoviTubi Then ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.ACQUA, idZona, guidRam)
+                If rimuoviTubi Then ClGlobal.edificio.Remove_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(Archivi.ClGlobal.E_SERVIZIO.W, idZona, guidRam)
                 ' If a pipe is passed, only that pipe is copied; if Nothing is passed, every pipe
                 ' currently in pTubazioni is copied.
                 If tuboDaCopiare IsNot Nothing Then
