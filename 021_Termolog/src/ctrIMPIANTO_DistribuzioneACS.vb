@@ -88,10 +88,10 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         Me.PasteToolStripButton.Image = Archivi.My.Resources.Resources.elimina_16
         Me.OpenToolStripButton.Image = Archivi.My.Resources.Resources.modifica_16
         Me.CopyToolStripButton.Image = Archivi.My.Resources.Resources.duplica_16
-        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelAutoClave, True, False, True)
-        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelTabellare, True, False, True)
-        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelAnalitico, True, False, True)
-        TERMOLOG.Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelFabbisogniAusiliariElettrici_2014, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelAutoClave, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelTabellare, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelAnalitico, True, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelFabbisogniAusiliariElettrici_2014, True, False, True)
 
         RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.txtEtaDACS, 1, 3, 0)
         RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(Me.txtTeta_W_avg_W, 100, 1, 0)
@@ -430,7 +430,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
                 If Tubo.chkFlangiaBocchettone Then lunghezzaTotale += 0.1
                 Me.GridTubazioniACS.Item(rigaGriglia, E_COL_TUBO.Lunghezza).CellValue = lunghezzaTotale
                 Me.GridTubazioniACS.Item(rigaGriglia, E_COL_TUBO.Disposizione).Text = Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(Tubo.Disposizione_2013)
-                If Tubo.Tipo = Archivi.clTubazione.E_TIPO_TUBAZ.CALCOLATA Then
+                If Tubo.Tipo = Archivi.clTubazione.E_TIPO_TUBAZ.Tubazione_non_isolata_corrente_in_aria_all_interno_dell_edificio Then
                     Me.GridTubazioniACS.Item(rigaGriglia, E_COL_TUBO.U).Text = My.Resources.calcolata
                 Else
                     Me.GridTubazioniACS.Item(rigaGriglia, E_COL_TUBO.U).CellValue = Format(Tubo.Uutente, "0.0000")
