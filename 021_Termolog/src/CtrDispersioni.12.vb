@@ -31,7 +31,7 @@ Partial Public Class ctrDispersioni
         Dim frm As frmTermolog
 
         ' Leaves before the grid is hidden or cleared, so the grid stays as it was.
-        If folderTemp = "" Then Exit Sub
+        If ClGlobal.folderTemp = "" Then Exit Sub
 
         Dim percorso_logfile As String = System.IO.Path.Combine(Programma.Folder_My(True), "log.txt")
         Dim log_file_exists As Boolean
@@ -495,7 +495,7 @@ Partial Public Class ctrDispersioni
 
                             ' Thermal-bridge rows are kept for the naming pass after both loops.
                             ' Other structures register their ids and names there.
-                            If Dove(i, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.e_ponte_termico Then
+                            If Dove(i, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
 
 
                                 rowindex.Add(i)
@@ -534,7 +534,7 @@ Partial Public Class ctrDispersioni
                         If _monitora_TS_nuovo Then
                             ' A thermal bridge with an empty note has no associated structure. It
                             ' is marked in blue with tooltips.
-                            If Dove(i, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.e_ponte_termico AndAlso Dove(i, fld_nota).Text = "" Then
+                            If Dove(i, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE AndAlso Dove(i, fld_nota).Text = "" Then
                                 Dove(i, 2).TextColor = Color.RoyalBlue
                                 Dove(i, 2).CellTipText = My.Resources.Questo_ponte_termico_non_è_ass
                                 Dove(i, 12).CellTipText = My.Resources.Non_associato_a_nessuna_strutt

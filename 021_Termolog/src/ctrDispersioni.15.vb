@@ -28,7 +28,7 @@ Partial Public Class ctrDispersioni
         Dim r1 As Integer = 0
         Dim strNotaMia As String = ""
         GridDispersioni.BeginUpdate()
-        If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTETERMICO Then
+        If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
 
             'INSERIAMO IL PONTE TERMICO TRA TUTTE QUELLE AFFACCIANTI VERSO LO STESSO ESTERNO
             If frm.ListaStrutAssociate.Count > 0 Then
@@ -131,7 +131,7 @@ Partial Public Class ctrDispersioni
 
             End If
         Else
-            If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_CHIUSURATRASPARENTE Or frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_SERRASOLARE Then
+            If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Trasparente Or frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_SERRASOLARE Then
 
                 If numeroRigaModificata > 0 Then
                     ' Windows and solar greenhouses carry bridge codes in their note. Reading it
@@ -218,7 +218,7 @@ Partial Public Class ctrDispersioni
                     ' parent.
                     For riga As Short = GridDispersioni.CurrentCell.RowIndex - 1 To 1 Step -1
                         If Not GridDispersioni(riga, 15).CellValue Then
-                            If GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_CHIUSURATRASPARENTE Or GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_SERRASOLARE Then
+                            If GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Trasparente Or GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_SERRASOLARE Then
 
 
                                 r22 = riga
@@ -255,7 +255,7 @@ Partial Public Class ctrDispersioni
             GridDispersioni(r, 2).Text = spazio & frm.strutturaAttuale.Nome
         End If
 
-        If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTETERMICO Then
+        If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             GridDispersioni(r, 2).Text = GridDispersioni(r, 2).Text & TabellaDispersioni_TrovaCodiceOpacaACuiIlPonteEAssociato(strNotaMia, GridDispersioni)
             GridDispersioni(r, 2).CellTipText = GridDispersioni(r, 2).Text
         End If
@@ -431,7 +431,7 @@ Partial Public Class ctrDispersioni
         GridDispersioni.Refresh()
 
         ' Window associations are made after the redraw, using the final r and the parent row r2.
-        If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_FINESTRA Then
+        If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
             If InserisciRigaVuota Then
                 TabellaDispersioni_AggiungiAssociazioniFinestra(r, CInt(frm.strutturaAttuale.id), frm, r2)
             End If

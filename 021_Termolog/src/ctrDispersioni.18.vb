@@ -53,7 +53,7 @@ Partial Public Class ctrDispersioni
                                 combo.Items.Add(Strutture_DammiNodo(i, tbOPACA, chiaveCOPERTURA))
                         End Select
                     End If
-                Case E_TIPO_STRUTTURA.STRU_V_TERRENO
+                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     combo.Items.Add(Strutture_DammiNodo(i, tbSTRUVSTERRENO, chiaveCOPERTURA))
             End Select
 piccolaParco:
@@ -77,7 +77,7 @@ piccolaParco:
             Dim stru As STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.gb_Strutture(i)
             Select Case stru.Tipo
                 Case E_TIPO_STRUTTURA.PONTE
-                    If stru.versoEnum = ClGlobal.E_VERSO.verso_Terreno Then
+                    If stru.versoEnum = ClGlobal.E_VERSO.TERRENO Then
                         If Not verso_giaFatto Then Continue For
                     End If
                     combo.Items.Add(Strutture_DammiNodo(i, tbPONTE, chiavePONTE))

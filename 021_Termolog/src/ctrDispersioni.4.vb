@@ -47,17 +47,17 @@ Partial Public Class ctrDispersioni
         ' A prefix not listed here leaves tipoStruttura at the enum's default value.
         Select Case DropNode.Name.Substring(0, 2)
             Case tbOPACA
-                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_OPACA
+                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
             Case tbOPACA_APERTURA
-                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_OPACA_APERTURA
+                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
             Case tbFINESTRA
-                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_FINESTRA
+                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
             Case tbPONTE
                 tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
             Case tbSTRUVSTERRENO
                 tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_CONTATTO
             Case tbPRECALCOLATA
-                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_PRECALCOLATA
+                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 'Verifico che Capacità sia diverso da 0, altrimenti do un avviso! Perchè di default viene messa la trasmittanza con capacità a 0
                 Dim rgPrecalcolata As New Precalcolata
                 ' The notice is informational only; the drop goes on with a zero capacity.
@@ -100,7 +100,7 @@ Partial Public Class ctrDispersioni
         End If
 
         'CASO IN CUI STO DROPPANDO IN BASE A UNA STRUTTURA IN DETRAZIONE PRECEDENTEMENTE UTILIZZATA
-        If Not infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STR_FINESTRA Then
+        If Not infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
             ' For a non-window dropped on a row that is not a main structure, r moves down past
             ' the following rows whose column 15 is true. Rows with an empty column 16 are passed
             ' over. The first filled row with column 15 false stops the scan.
@@ -219,7 +219,7 @@ Partial Public Class ctrDispersioni
             Case Archivi.ClGlobal.E_VERSO.V_COPERTA
                 ' Under the analytic adjacent-zones method, only opaque and precalculated
                 ' structures are blocked here; other types pass.
-                If infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STR_OPACA Or infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STR_PRECALCOLATA Then
+                If infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                     If progettoCorrente.boolAnalitico_ZoneConfinanti Then
                         MsgBox(My.Resources.Hai_selezionato_il_metodo_anal & vbCr & My.Resources.E_necessario_tornare_al_menù_S, MsgBoxStyle.Information, "TERMOLOG")
                         Exit Sub
@@ -253,7 +253,7 @@ Partial Public Class ctrDispersioni
                 m1.EunPonteTermico(Lista)
                 ' RICERCA LA STRUTTURA OPACA CHE HO INSERITO PRIMA , CONFRONTANDO L'INDICE DI RIGA
                 ' CON LA RIGA A CUI FA RIFERIMENTO LA SPECIFICA STRUTTURA OPACA E NE EFFETTUA LA SELEZIONE DALLA COMBO
-                If IsNumeric(GridDispersioni.Item(r, 16).Text) AndAlso System.Convert.ToInt32(GridDispersioni.Item(r, 16).CellValue) = clProprietaProgetto.E_TIPO_STRUTTURA.STR_OPACA Then
+                If IsNumeric(GridDispersioni.Item(r, 16).Text) AndAlso System.Convert.ToInt32(GridDispersioni.Item(r, 16).CellValue) = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                     ' Runs only when column 16 of the drop row holds the numeric STR_OPACA type.
                     ' It preselects the opaque entry whose riga equals the drop row, and
                     ' chkAssociaPonte follows boolSonda.
@@ -272,14 +272,14 @@ Partial Public Class ctrDispersioni
             End If
 
             Select Case infos_struttura.Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.STR_OPACA
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     ' Structures stored with an excluded ground type open the dialog with
                     ' RadioEscludi already checked.
                     If infos_struttura.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.CONTROTERRA_ESCLUSO Or _
                        infos_struttura.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.TERRENO_ESCLUSO Then
                         m1.RadioEscludi.Checked = True
                     End If
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.STR_PRECALCOLATA
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     If infos_struttura.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.EVENTUALE_CONTR_TERR_ESCLUSO Or _
                        infos_struttura.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.TERRENO_ESCLUSO Then
                         m1.RadioEscludi.Checked = True

@@ -81,7 +81,7 @@ Partial Public Class ctrDispersioni
                 ' Swapping the order would look up the new code instead of the source's.
                 Dim strutturaCopia As clProprietaProgetto.STRUTTURA_STRUTTURE
                 strutturaCopia = progettoCorrente.IstanzaProprieta.RecuperaStruttura(GridDispersioni(baseindex, (fld_idStruttura + 6)).CellValue, GridDispersioni(baseindex, fld_NElementi).CellValue)
-                GridDispersioni(baseindex, 1).Text = TabellaDispersioni_CreaNuovoCodice(GridDispersioni:=GridDispersioni, buffer:=strutturaCopia)
+                GridDispersioni(baseindex, 1).Text = TabellaDispersioni_CreaNuovoCodice(dove:=GridDispersioni, strutturaAttuale:=strutturaCopia)
                 strutturaCopia = Nothing
                 Dim ig As New clDispersione_11300
                 Dim conn As SqlCeConnection = Nothing
@@ -134,7 +134,7 @@ Partial Public Class ctrDispersioni
 
             Dim strutturaCopia As clProprietaProgetto.STRUTTURA_STRUTTURE
             strutturaCopia = progettoCorrente.IstanzaProprieta.RecuperaStruttura(GridDispersioni(baseindex - 1, (fld_idStruttura + 6)).CellValue, GridDispersioni(baseindex - 1, fld_NElementi).CellValue)
-            GridDispersioni(baseindex - 1, 1).Text = TabellaDispersioni_CreaNuovoCodice(GridDispersioni:=GridDispersioni, buffer:=strutturaCopia)
+            GridDispersioni(baseindex - 1, 1).Text = TabellaDispersioni_CreaNuovoCodice(dove:=GridDispersioni, strutturaAttuale:=strutturaCopia)
             strutturaCopia = Nothing
 
             Dim ig As New clDispersione_11300
@@ -191,7 +191,7 @@ Partial Public Class ctrDispersioni
                 ' A "-" marks a row without orientation, and such a row is neither rotated nor
                 ' mirrored.
                 If GridDispersioni(i, 5).Text.Trim <> "-" Then
-                    GridDispersioni(i, 5).Text = Tools_Orientamento(Orientamento1:=ff.cmbDirezionePartenza.Text, Orientamento2:=ff.cmbDirezioneFinale.Text, Valore:=GridDispersioni(i, 5).Text)
+                    GridDispersioni(i, 5).Text = Tools_Orientamento(Da:=ff.cmbDirezionePartenza.Text, A:=ff.cmbDirezioneFinale.Text, Direzione:=GridDispersioni(i, 5).Text)
                 End If
 
             Else
@@ -370,13 +370,13 @@ Partial Public Class ctrDispersioni
                     Archivi.Certificazione.Sostituzione.SostituisciUnaStruttura(False, ClGlobal.edificio, guidUI, ClGlobal.prog, nomeTabella, ss.scenarioSelezionato.Sostituzioni(i), True, Nothing)
                     ' Spessore is divided by 1000, and length and height by 100. For example,
                     ' spessore 300 gives 0.3 and lg 120 gives 1.2.
-                    frm.CtrDispersioni1.Ig1.Interventi_SostituisciStrutture(idStrutturaEliminata:=sostituzione.IdPrima,
-                                                               idNuovaStruttura:=sostituzione.IdDopo,
-                                                                   TipoStruttura:=sostituzione.TipoStruttura,
+                    frm.CtrDispersioni1.Ig1.Interventi_SostituisciStrutture(idPrima:=sostituzione.IdPrima,
+                                                               idDopo:=sostituzione.IdDopo,
+                                                                   Tipo:=sostituzione.TipoStruttura,
                       Spessore:=struttura.spessore / 1000,
-                     LStruttura:=struttura.lg / 100,
-                     HStruttura:=struttura.altezza / 100, cambiaColore:=sostituzione.CambiaColore, coloreNuovo:=sostituzione.NuovoColore,
-                     cappottaInterno:=sostituzione.CappottoInterno, cambiaColoreOrizzontali:=False, cambiaColoreVerticali:=False, chiediAiuto:=False, guidScenario:=guidScenario, sostituzione:=ss.scenarioSelezionato.Sostituzioni(i))
+                     L:=struttura.lg / 100,
+                     H:=struttura.altezza / 100, cambiaColore:=sostituzione.CambiaColore, NuovoColore:=sostituzione.NuovoColore,
+                     cappottoInterno:=sostituzione.CappottoInterno, FaiUndo:=False, RiconosciLocali:=False, ChiediRiconoscimentoLocali:=False, guidUI:=guidScenario, intervento:=ss.scenarioSelezionato.Sostituzioni(i))
                     ' This is overwritten on every opaque substitution, so only the last one
                     ' decides the room recognition below.
                     cappottoInterno = sostituzione.CappottoInterno
@@ -400,8 +400,8 @@ Partial Public Class ctrDispersioni
                                  ss.scenarioSelezionato.HaSostituzioneDiSerramenti = True Then
                 frm.CtrDispersioni1.Ig1.Dispersioni_SalvaSuTabella(StringaConnessione:=nomeTabella,
                                                                            Trif:=ClGlobal.prog.istanzaComune.TRif,
-                                                                   progetto:=ClGlobal.prog, progress:=New ToolStripProgressBar,
-                                                                   nascondi:=False)
+                                                                   progetto:=ClGlobal.prog, progressabar:=New ToolStripProgressBar,
+                                                                   analizzaTutto:=False)
                 frm.CtrDispersioni1.TabellaDispersioni_Mostra()
 
                 frm.CtrDispersioni1.TabellaDispersioni_Salva()
@@ -418,13 +418,13 @@ Partial Public Class ctrDispersioni
             End If
             Archivi.Certificazione.Sostituzione.SostituisciUnaStruttura(False, ClGlobal.edificio, nomeCertificazione, progettoCorrente, Programma.Nome_dbRelazioneCorrente(foldertemp),
                                       sostituzione, True, Nothing)
-            Dim numOKSost As Integer = Ig1.Interventi_SostituisciStrutture(idStrutturaEliminata:=sostituzione.IdPrima,
-                                idNuovaStruttura:=sostituzione.IdDopo,
-                                    TipoStruttura:=sostituzione.TipoStruttura,
+            Dim numOKSost As Integer = Ig1.Interventi_SostituisciStrutture(idPrima:=sostituzione.IdPrima,
+                                idDopo:=sostituzione.IdDopo,
+                                    Tipo:=sostituzione.TipoStruttura,
            Spessore:=ss.CtrConfrontaIntervento1.SpessoreDopo,
-      LStruttura:=ss.CtrConfrontaIntervento1.LDopo / 100S,
-      HStruttura:=ss.CtrConfrontaIntervento1.HDopo / 100S, cambiaColore:=sostituzione.CambiaColore, coloreNuovo:=sostituzione.NuovoColore,
-      cappottaInterno:=sostituzione.CappottoInterno, cambiaColoreOrizzontali:=True, cambiaColoreVerticali:=True, chiediAiuto:=True, sostituzione:=sostituzione)
+      L:=ss.CtrConfrontaIntervento1.LDopo / 100S,
+      H:=ss.CtrConfrontaIntervento1.HDopo / 100S, cambiaColore:=sostituzione.CambiaColore, NuovoColore:=sostituzione.NuovoColore,
+      cappottoInterno:=sostituzione.CappottoInterno, FaiUndo:=True, RiconosciLocali:=True, ChiediRiconoscimentoLocali:=True, guidUI:=Nothing, intervento:=sostituzione)
 
             ' The table is saved only when at least one structure was replaced, but it is shown
             ' again in every case.
@@ -433,14 +433,14 @@ Partial Public Class ctrDispersioni
                 ' detached one.
                 If Me.ParentForm Is frmTermolog Then
                     Ig1.Dispersioni_SalvaSuTabella(Programma.Nome_dbRelazioneCorrente(foldertemp),
-                                          Trif:=progettoCorrente.istanzaComune.TRif,
-                                  progetto:=progettoCorrente, progress:=CType(ParentForm, frmTermolog).ProgressBar,
-                                  nascondi:=False)
+                                          TempProgetto:=progettoCorrente.istanzaComune.TRif,
+                                  progetto:=progettoCorrente, progressabar:=CType(ParentForm, frmTermolog).ProgressBar,
+                                  analizzaTutto:=False)
                 Else
                     Ig1.Dispersioni_SalvaSuTabella(Programma.Nome_dbRelazioneCorrente(foldertemp),
-                                          Trif:=progettoCorrente.istanzaComune.TRif,
-                                  progetto:=progettoCorrente, progress:=New ToolStripProgressBar,
-                                  nascondi:=False)
+                                          TempProgetto:=progettoCorrente.istanzaComune.TRif,
+                                  progetto:=progettoCorrente, progressabar:=New ToolStripProgressBar,
+                                  analizzaTutto:=False)
                 End If
             End If
             TabellaDispersioni_Mostra()

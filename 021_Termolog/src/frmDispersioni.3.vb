@@ -496,9 +496,9 @@ Partial Public Class frmDispersioni
         For r As Integer = 1 To gridDispersioni.RowCount
             ' Rows without both a zone id and a room id are skipped. The first matching row is
             ' scrolled to the top. If nothing matches, the view does not change.
-            If gridDispersioni(r, ctrDispersioni.E_COLONNA.ID_ZONA).Text <> "" AndAlso gridDispersioni(r, ctrDispersioni.E_COLONNA.ID_LOCALE).Text <> "" Then
-                iz = CInt(gridDispersioni(r, ctrDispersioni.E_COLONNA.ID_ZONA).CellValue)
-                il = CInt(gridDispersioni(r, ctrDispersioni.E_COLONNA.ID_LOCALE).CellValue)
+            If gridDispersioni(r, ctrDispersioni.E_COLONNA.IDZONA).Text <> "" AndAlso gridDispersioni(r, ctrDispersioni.E_COLONNA.IDLOCALE).Text <> "" Then
+                iz = CInt(gridDispersioni(r, ctrDispersioni.E_COLONNA.IDZONA).CellValue)
+                il = CInt(gridDispersioni(r, ctrDispersioni.E_COLONNA.IDLOCALE).CellValue)
 
                 If iz = _idz AndAlso il = _idl Then
                     gridDispersioni.SetTopRow(r)
