@@ -26,5 +26,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         MoveCurrentCell = 65536
         MouseDownSelect = 131072
         NativeDrag = 262144
+        ' named by 021's heat-loss table
+        DragSelectCells = 524288
     End Enum
 End Namespace

@@ -31,5 +31,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         [Default] = 23
         ' named by 021 (the zone panel's grids)
         SerializeRowCount = 24
+        ' named by 021's heat-loss table
+        SerializeAllCells = 25
     End Enum
 End Namespace

@@ -16,5 +16,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Office2003 = 9
         ' named by 021 (the zone panel's grids)
         HideWhenLostFocus = 10
+        ' named by 021's heat-loss table
+        ImmediateLost = 11
     End Enum
 End Namespace
