@@ -299,7 +299,7 @@ piccolaParco:
                 ' On cancel the drawn element is removed and the drawing mode is reset, so no
                 ' further clicks extend it.
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
 
@@ -346,7 +346,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
         End If
@@ -371,7 +371,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
         End If
@@ -390,7 +390,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
         End If
@@ -411,7 +411,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
         End If
@@ -436,7 +436,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
         End If
@@ -460,7 +460,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
             Ig1.Aggiorna(False)
 
@@ -487,7 +487,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
         End If
     End Sub
@@ -507,7 +507,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
         End If
     End Sub
@@ -530,7 +530,7 @@ piccolaParco:
                 Ig1.Dispersioni_Calcola()
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(E_MODO.NESSUNO)
+                Ig1.Modo_Cambia(E_MODO.E_SELEZIONA)
             End If
         End If
 

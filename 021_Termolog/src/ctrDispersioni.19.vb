@@ -550,7 +550,7 @@ Partial Public Class ctrDispersioni
             ' Cancelling removes the zone that was just drawn and returns to CODICE mode, instead
             ' of undoing the last step as the edit handlers do.
             ig1.IG_Kill_Struttura(GUID)
-            ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.CODICE)
+            ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
         End If
     End Sub
 

@@ -15,7 +15,7 @@ Partial Public Class ctrDispersioni
         On Error Resume Next
         Dim line As STRUTTURA_STRUTTURE
         For index = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
-            line = progettoCorrente.IstanzaProprieta.gb_Strutture.Item(index)
+            line = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
             Select Case line.Tipo
                 Case E_TIPO_STRUTTURA.PRECALCOLATA
 
@@ -44,7 +44,7 @@ Partial Public Class ctrDispersioni
         Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_FINESTRA)
         Dim line As STRUTTURA_STRUTTURE
         For index = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
-            line = progettoCorrente.IstanzaProprieta.gb_Strutture.Item(index)
+            line = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
             Select Case line.Tipo
                 Case E_TIPO_STRUTTURA.FINESTRA
                     If line.GUIDStruttura = guid Then
@@ -60,7 +60,7 @@ Partial Public Class ctrDispersioni
         Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_PONTE)
         Dim line As STRUTTURA_STRUTTURE
         For index = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
-            line = progettoCorrente.IstanzaProprieta.gb_Strutture.Item(index)
+            line = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
             Select Case line.Tipo
                 Case E_TIPO_STRUTTURA.PONTE
                     If line.GUIDStruttura = guid Then
@@ -158,7 +158,7 @@ Partial Public Class ctrDispersioni
             Case 0, 1, 5 ' colore da struttura ' colore da zona  ' colore da precalcolata
 
                 For index = 1 To Me.progettoCorrente.IstanzaProprieta.gb_numStrutture
-                    Dim stru = progettoCorrente.IstanzaProprieta.gb_Strutture.Item(index)
+                    Dim stru = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
                     elemGrafG = New ElementiGrafici.Primitiva(stru.Colore)
 
                     Select Case stru.Tipo
@@ -199,7 +199,7 @@ Partial Public Class ctrDispersioni
 
                 Dim line2 As Archivi.clProprietaProgetto.TIPO_ZONE
                 For index = 1 To Me.progettoCorrente.IstanzaProprieta.gb_numZoneNon
-                    line2 = Me.progettoCorrente.IstanzaProprieta.gb_ZoneNon.Item(index)
+                    line2 = Me.progettoCorrente.IstanzaProprieta.gb_ZoneNon(index)
                     Select Case line2.TipoZNR
                         Case 0 'esterno
                             elemGrafG = New ElementiGrafici.Primitiva(Color.FromArgb(255, Color.FromArgb(255, 168, 125)))
@@ -282,7 +282,7 @@ Partial Public Class ctrDispersioni
         Ig1.DizionarioStrutture = New Dictionary(Of String, String)
 
         For index = 1 To Me.progettoCorrente.IstanzaProprieta.gb_numStrutture
-            Dim itm = progettoCorrente.IstanzaProprieta.gb_Strutture.Item(index)
+            Dim itm = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
             tmp = itm.Nome & vbNewLine & "U=" & Format(itm.U, Strumenti.Formattazione.FormatU)
             Select Case itm.Tipo
                 Case E_TIPO_STRUTTURA.OPACO
@@ -317,8 +317,8 @@ Partial Public Class ctrDispersioni
                     ' area with two decimals.
                     tmp2 = Math.Abs(line.Grafica.GetPoligono(0, 0).GetArea()).ToString("0.00") & " m²"
                     For idzona = 1 To Me.progettoCorrente.IstanzaProprieta.gb_numZone
-                        If Me.progettoCorrente.IstanzaProprieta.gb_Zone.Item(idzona).id = line.idZona Then
-                            tmp2 = tmp2 & vbNewLine & "ZONA: " & Me.progettoCorrente.IstanzaProprieta.gb_Zone.Item(idzona).Nome
+                        If Me.progettoCorrente.IstanzaProprieta.gb_Zone(idzona).id = line.idZona Then
+                            tmp2 = tmp2 & vbNewLine & "ZONA: " & Me.progettoCorrente.IstanzaProprieta.gb_Zone(idzona).Nome
                             Exit For
                         End If
                     Next
@@ -336,8 +336,8 @@ Partial Public Class ctrDispersioni
                         If Ig1.pEdificio.Livelli(idLivello).Strutture(index).Grafica.GetPoligono(0, 0) Is Nothing OrElse Ig1.pEdificio.Livelli(idLivello).Strutture(index).Grafica.GetPoligono(0, 0).Count < 3 Then Continue For
                         tmp2 = ""
                         For idzona = 1 To Me.progettoCorrente.IstanzaProprieta.gb_numZoneNon
-                            If Me.progettoCorrente.IstanzaProprieta.gb_ZoneNon.Item(idzona).id = Ig1.pEdificio.Livelli(idLivello).Strutture(index).idZona Then
-                                tmp2 = Me.progettoCorrente.IstanzaProprieta.gb_ZoneNon.Item(idzona).Nome & vbNewLine
+                            If Me.progettoCorrente.IstanzaProprieta.gb_ZoneNon(idzona).id = Ig1.pEdificio.Livelli(idLivello).Strutture(index).idZona Then
+                                tmp2 = Me.progettoCorrente.IstanzaProprieta.gb_ZoneNon(idzona).Nome & vbNewLine
                                 Exit For
                             End If
                         Next

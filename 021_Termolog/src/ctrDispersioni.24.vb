@@ -45,7 +45,7 @@ Partial Public Class ctrDispersioni
         Else
             ' On cancel the drawn structure is removed and the tool goes back to selection mode.
             Ig1.IG_Kill_Struttura(GUID)
-            Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.SELEZIONA)
+            Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
         End If
     End Sub
 
@@ -81,7 +81,7 @@ Partial Public Class ctrDispersioni
                 Ig1.StrutturaCorrente.Grafica.AngoloRotazione = frmPannello.Inclinazione
             Else
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.SELEZIONA)
+                Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
             End If
         End If
     End Sub
@@ -102,7 +102,7 @@ Partial Public Class ctrDispersioni
             Else
                 ' On cancel the structure just drawn is removed.
                 Ig1.IG_Kill_Struttura(GUID)
-                Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.SELEZIONA)
+                Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
             End If
         End If
     End Sub

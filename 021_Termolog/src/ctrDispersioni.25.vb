@@ -21,9 +21,9 @@ Partial Public Class ctrDispersioni
         Dim indiceInterventoInCertificazione As Integer = riga.Split(";")(1).Split("|")(2)
         Dim GuidUI As String
         If Uniimmobiliari = -1 Then
-            GuidUI = edificio.GUID
+            GuidUI = ClGlobal.edificio.GUID
         Else
-            GuidUI = edificio.UnitàImmobiliari(Uniimmobiliari).GUID
+            GuidUI = ClGlobal.edificio.UnitàImmobiliari(Uniimmobiliari).GUID
         End If
         Dim scenari As New Certificazione.Scenari(GuidUI, ClGlobal.folderTemp)
         scenari.Carica(True, "")
@@ -73,9 +73,9 @@ Partial Public Class ctrDispersioni
         Dim indiceInterventoInCertificazione As Integer = riga.Split(";")(1).Split("|")(2)
         Dim GuidUI As String
         If Uniimmobiliari = -1 Then
-            GuidUI = edificio.GUID
+            GuidUI = ClGlobal.edificio.GUID
         Else
-            GuidUI = edificio.UnitàImmobiliari(Uniimmobiliari).GUID
+            GuidUI = ClGlobal.edificio.UnitàImmobiliari(Uniimmobiliari).GUID
         End If
         Dim scenari As New Certificazione.Scenari(GuidUI, ClGlobal.folderTemp)
         scenari.Carica(True, "")
@@ -141,9 +141,9 @@ Partial Public Class ctrDispersioni
         Dim indiceInterventoInCertificazione As Integer = riga.Split(";")(1).Split("|")(2)
         Dim GuidUI As String
         If Uniimmobiliari = -1 Then
-            GuidUI = edificio.GUID
+            GuidUI = ClGlobal.edificio.GUID
         Else
-            GuidUI = edificio.UnitàImmobiliari(Uniimmobiliari).GUID
+            GuidUI = ClGlobal.edificio.UnitàImmobiliari(Uniimmobiliari).GUID
         End If
         Dim ID As Integer
         Dim nuovaSostituzione As New frmConfronta_InterventoBonusFiscali
@@ -178,7 +178,7 @@ Partial Public Class ctrDispersioni
         If Uniimmobiliari = -1 Then
             nuovaSostituzione.Text = String.Format(nuovaSostituzione.Text, " intero edificio")
         Else
-            nuovaSostituzione.Text = String.Format(nuovaSostituzione.Text, edificio.UnitàImmobiliari(Uniimmobiliari).Nome)
+            nuovaSostituzione.Text = String.Format(nuovaSostituzione.Text, ClGlobal.edificio.UnitàImmobiliari(Uniimmobiliari).Nome)
         End If
 
         ' With nothing selected, EstensioneIntervento and Estensione are left as the new
@@ -286,12 +286,12 @@ Partial Public Class ctrDispersioni
                 zone.Add(CInt(progettoCorrente.IstanzaProprieta.gb_Zone(i).id))
             End If
         Next
-        For Each lv In edificio.Livelli
+        For Each lv In ClGlobal.edificio.Livelli
             For Each struttura In lv.Strutture
                 If struttura.IsLocale AndAlso zone.Contains(struttura.idZona) Then
                     ' Only the first level with a match is kept. Rooms on later levels are still
                     ' selected but not brought into view.
-                    If livello = -1 Then livello = edificio.Livelli.IndexOf(lv)
+                    If livello = -1 Then livello = ClGlobal.edificio.Livelli.IndexOf(lv)
                     struttura.Grafica.Selezionata = True
                 Else
                     struttura.Grafica.Selezionata = False
@@ -313,10 +313,10 @@ Partial Public Class ctrDispersioni
         On Error Resume Next
         Dim struttura As Archivi.ElementiGrafici.Struttura
         Dim livello As Integer = -1
-        For Each lv In edificio.Livelli
+        For Each lv In ClGlobal.edificio.Livelli
             For Each struttura In lv.Strutture
                 If struttura.IsLocale AndAlso struttura.idZona = id Then
-                    If livello = -1 Then livello = edificio.Livelli.IndexOf(lv)
+                    If livello = -1 Then livello = ClGlobal.edificio.Livelli.IndexOf(lv)
                     struttura.Grafica.Selezionata = True
                 Else
                     struttura.Grafica.Selezionata = False
@@ -337,10 +337,10 @@ Partial Public Class ctrDispersioni
         On Error Resume Next
         Dim struttura As Archivi.ElementiGrafici.Struttura
         Dim livello As Integer = -1
-        For Each lv In edificio.Livelli
+        For Each lv In ClGlobal.edificio.Livelli
             For Each struttura In lv.Strutture
                 If struttura.IsLocale AndAlso struttura.idLocale = id Then
-                    If livello = -1 Then livello = edificio.Livelli.IndexOf(lv)
+                    If livello = -1 Then livello = ClGlobal.edificio.Livelli.IndexOf(lv)
                     struttura.Grafica.Selezionata = True
                 Else
                     struttura.Grafica.Selezionata = False

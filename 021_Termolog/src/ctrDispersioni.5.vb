@@ -319,7 +319,7 @@ Partial Public Class ctrDispersioni
 
                     ' If no matching gif exists, the picture box is left unchanged.
                     If IO.File.Exists(Folder_Eseguibile() & "\immagini\" & nomeponte & ".gif") Then
-                        pctAnteprima.BackgroundImage = CaricaImmagine(Folder_Eseguibile() & "\immagini\" & nomeponte & ".gif")
+                        pctAnteprima.BackgroundImage = Bralerex.XCAD2D.D2D.Designer.Designer2D.CaricaImmagine(Folder_Eseguibile() & "\immagini\" & nomeponte & ".gif")
                         pctAnteprima.BackgroundImageLayout = ImageLayout.Center
                         pctAnteprima.Visible = True
                     End If
