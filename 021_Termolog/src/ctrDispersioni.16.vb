@@ -323,7 +323,7 @@ Partial Public Class ctrDispersioni
             ' columns carry formatted copies and the angle label.
             frmStruttura.GridApporti(lastrow, 4).CellValue = clApporto.tipoApporto
             Select Case clApporto.tipoApporto
-                Case clApportoSolare.e_TIPOAPPORTO.RincasoInclinato, clApportoSolare.e_TIPOAPPORTO.RincasoVerticale
+                Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, clApportoSolare.e_TIPOAPPORTO.ALBERO
                     frmStruttura.GridApporti(lastrow, 5).CellValue = clApporto.OstruzioneEsterna_Angolo
                     frmStruttura.GridApporti(lastrow, 6).CellValue = clApporto.OstruzioneEsterna_d
                     frmStruttura.GridApporti(lastrow, 7).CellValue = clApporto.OstruzioneEsterna_h
@@ -336,7 +336,7 @@ Partial Public Class ctrDispersioni
                     frmStruttura.GridApporti(lastrow, 4).Tag = clApporto.indexConsideraOstacolo
                     frmStruttura.GridApporti(lastrow, fld_GUIDGrafica).Tag = clApporto.consideraOstacolo
 
-                Case clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                     frmStruttura.GridApporti(lastrow, 5).CellValue = clApporto.AggettoOrizzontale_a
                     frmStruttura.GridApporti(lastrow, 6).CellValue = clApporto.AggettoOrizzontale_b
                     frmStruttura.GridApporti(lastrow, 7).CellValue = clApporto.AggettoOrizzontale_H
@@ -345,7 +345,7 @@ Partial Public Class ctrDispersioni
                     frmStruttura.GridApporti(lastrow, 9).CellValue = clApporto.AggettoOrizzontale_b.ToString("N2")
                     frmStruttura.GridApporti(lastrow, 12).CellValue = clApporto.AggettoOrizzontale_H.ToString("N2")
                     frmStruttura.GridApporti(lastrow, fld_GUIDGrafica).CellValue = clApporto.Prefisso & "=" & clApporto.Angolo.ToString("N0") & "°"
-                Case clApportoSolare.e_TIPOAPPORTO.Aletta, clApportoSolare.e_TIPOAPPORTO.Piro
+                Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                     frmStruttura.GridApporti(lastrow, 5).CellValue = clApporto.AggettoVerticale_B
                     frmStruttura.GridApporti(lastrow, 6).CellValue = clApporto.AggettoVerticale_c
                     frmStruttura.GridApporti(lastrow, 7).CellValue = clApporto.AggettoVerticale_d
@@ -403,7 +403,7 @@ Partial Public Class ctrDispersioni
             clApporto.descrizione = frmStruttura.GridApporti(i, 1).Text
             clApporto.tipoApporto = frmStruttura.GridApporti(i, 4).CellValue
             Select Case clApporto.tipoApporto
-                Case clApportoSolare.e_TIPOAPPORTO.RincasoInclinato, clApportoSolare.e_TIPOAPPORTO.RincasoVerticale
+                Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, clApportoSolare.e_TIPOAPPORTO.ALBERO
                     clApporto.OstruzioneEsterna_Angolo = frmStruttura.GridApporti(i, 5).CellValue
                     clApporto.OstruzioneEsterna_d = frmStruttura.GridApporti(i, 6).CellValue
                     clApporto.OstruzioneEsterna_h = frmStruttura.GridApporti(i, 7).CellValue
@@ -426,7 +426,7 @@ Partial Public Class ctrDispersioni
                         End If
                     End If
 
-                Case clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                     clApporto.AggettoOrizzontale_a = frmStruttura.GridApporti(i, 5).CellValue
                     clApporto.AggettoOrizzontale_b = frmStruttura.GridApporti(i, 6).CellValue
                     clApporto.AggettoOrizzontale_H = frmStruttura.GridApporti(i, 7).CellValue
@@ -441,7 +441,7 @@ Partial Public Class ctrDispersioni
                     End If
 
 
-                Case clApportoSolare.e_TIPOAPPORTO.Aletta, clApportoSolare.e_TIPOAPPORTO.Piro
+                Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                     clApporto.AggettoVerticale_B = frmStruttura.GridApporti(i, 5).CellValue
                     clApporto.AggettoVerticale_c = frmStruttura.GridApporti(i, 6).CellValue
                     clApporto.AggettoVerticale_d = frmStruttura.GridApporti(i, 7).CellValue

@@ -427,7 +427,7 @@ Partial Public Class ctrDispersioni
         If offset = 0 Then
             'ostruzioni esterne
 
-            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.Elementi.Aggetto.TIPO.OstruzioneEsterna & " ORDER BY Descrizione"
+            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA & " ORDER BY Descrizione"
             reader = comm.ExecuteReader
             nodoFiglio1 = New TreeNode
             ' Sub-folders are named "&P1" to "&P4" and their items "O1" to "O4" + id. The same id
@@ -455,7 +455,7 @@ Partial Public Class ctrDispersioni
 
 
             'aggetti orizzontali
-            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.Elementi.Aggetto.TIPO.aggettoOrizzontale & " ORDER BY Descrizione"
+            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE & " ORDER BY Descrizione"
             reader = comm.ExecuteReader
             nodoFiglio1 = New TreeNode
             nodoFiglio1.Name = "&P2"
@@ -478,7 +478,7 @@ Partial Public Class ctrDispersioni
             reader.Close()
 
             'aggetti verticali sinistri
-            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.Elementi.Aggetto.TIPO.aggettoVerticaleSx & " ORDER BY Descrizione"
+            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO & " ORDER BY Descrizione"
             reader = comm.ExecuteReader
             nodoFiglio1 = New TreeNode
             nodoFiglio1.Name = "&P3"
@@ -501,7 +501,7 @@ Partial Public Class ctrDispersioni
             reader.Close()
 
             'aggetti verticali destri
-            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.Elementi.Aggetto.TIPO.aggettoVerticaleDx & " ORDER BY Descrizione"
+            comm.CommandText = "SELECT * FROM Aggetti WHERE Tipo=" & Archivi.ElementiGrafici.Aggetto.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO & " ORDER BY Descrizione"
             reader = comm.ExecuteReader
             nodoFiglio1 = New TreeNode
             nodoFiglio1.Name = "&P4"

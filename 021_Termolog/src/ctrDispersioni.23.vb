@@ -380,19 +380,19 @@ Partial Class ctrDispersioni
             ' Tipo is compared with E_TIPO_PRECALCOLATA values. A type not listed here gets no
             ' parent node.
             Select Case SQLReader("tipo")
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Pareti
+                Case Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                     MostraStrutture_Add(SQLReader, nodi.Nodes(chiavePARETE), nodoStruttura)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Pavimenti
+                Case Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                     MostraStrutture_Add(SQLReader, nodi.Nodes(chiavePAVIMENTO), nodoStruttura)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Soffitti
+                Case Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                     MostraStrutture_Add(SQLReader, nodi.Nodes(chiaveSOFFITTO), nodoStruttura)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Coperture
+                Case Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
 
                     MostraStrutture_Add(SQLReader, nodi.Nodes(chiaveCOPERTURA), nodoStruttura)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Portoni
+                Case Precalcolata.E_TIPO_PRECALCOLATA.PORTA
 
                     MostraStrutture_Add(SQLReader, nodi.Nodes(chiavePORTA), nodoStruttura)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Cassonetti
+                Case Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                     MostraStrutture_Add(SQLReader, nodi.Nodes(chiaveCASSONETTO), nodoStruttura)
             End Select
 

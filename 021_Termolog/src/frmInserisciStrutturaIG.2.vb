@@ -46,7 +46,7 @@ Partial Public Class frmInserisciStrutturaIG
 
     Private pEsci As Boolean = True
     Private pANNULLA As Boolean
-    Private listStruttureOpache As New List(Of Struttura)
+    Public listStruttureOpache As New List(Of Struttura)
     Private pScala As Single = 1
     Private pGUIDBF As String = ""
     Private pagingSelezionaStruttura As Integer
