@@ -28,9 +28,9 @@ Partial Public Class cl11300_2017
         PARETE_VERTICALE = 1
     End Enum
 
-    ' Hot-water losses each heated zone recovers, month by month (zone GUID). Filled by
+    ' Hot-water losses each heated zone recovers, month by month (zone Id). Filled by
     ' Epix5_H_Recuperi_da_W, taken off the ideal need by Epix5_H_FabbisognoIdealeNetto.
-    Private Recuperi_W_H As New Dictionary(Of String, Double())
+    Private Recuperi_W_H As New Dictionary(Of Integer, Double())
 
 #Region "Fabbisogno ideale netto: riscaldamento"
 
@@ -60,7 +60,7 @@ Partial Public Class cl11300_2017
                     outText.AppendLine(recupero(M))
                 End If
             Next M
-            Recuperi_W_H(z.GUID) = recupero
+            Recuperi_W_H(z.Id) = recupero
             outText.AppendLine(String.Empty)
         Next
 
@@ -83,7 +83,7 @@ Partial Public Class cl11300_2017
             outZona_H.Append("Zona riscaldata: ")
             outZona_H.AppendLine(z.Descrizione)
             Dim recupero() As Double = Nothing
-            Recuperi_W_H.TryGetValue(z.GUID, recupero)
+            Recuperi_W_H.TryGetValue(z.Id, recupero)
             For M As Short = 0 To 11
                 If z.outINV.ggMeseRiscaldamento(M) > 0.0 Then
                     With z.outFABB_IDEALE_H
