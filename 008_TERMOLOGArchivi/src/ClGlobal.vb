@@ -136,6 +136,9 @@ Public Class ClGlobal
         VERSO_ADIACENTE = 28
         VERSO_PAV_ORDINARIO = 29
         ZNR_Riscaldata = 30
+        ' named by 021's renovation-share check (clCongruitàIntervento)
+        VERTICALE_N = 31
+        VERTICALE_S = 32
     End Enum
 
     Public Enum E_SERVIZIO
