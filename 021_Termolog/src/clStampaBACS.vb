@@ -150,9 +150,9 @@ Public Class clStampaBACS
         ' For the whole building every zone is read. For a single unit, only the zones filtered by
         ' that unit's GUID are read.
         If InteroEdificio Then
-            Me.ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.tutte, Me.Edificio, String.Empty, True, False, False)
+            Me.ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Me.Edificio, String.Empty, True, False, False)
         Else
-            Me.ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.perUI, Me.Edificio, Me.GUID_UI, True, False, False)
+            Me.ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, Me.Edificio, Me.GUID_UI, True, False, False)
         End If
 
         ' Each section merges its own groups into the same open document. Saving happens only
@@ -599,13 +599,13 @@ Public Class clStampaBACS
             End If
 
             Select Case istanzaBACS.TipologiaIntervento
-                Case Archivi.BACS.BACS.E_INTERVENTO_BACS.Nuovo
+                Case Archivi.BACS.BACS.E_INTERVENTO_BACS.NuovoEdificio
                     dtsStrutture.Tables("capModello").Columns.Add("nuovo", GetType(String))
 
                 Case Archivi.BACS.BACS.E_INTERVENTO_BACS.Ristrutturazione
                     dtsStrutture.Tables("capModello").Columns.Add("ristrutturazione", GetType(String))
 
-                Case Archivi.BACS.BACS.E_INTERVENTO_BACS.Modifica
+                Case Archivi.BACS.BACS.E_INTERVENTO_BACS.ModificaEsistente
                     dtsStrutture.Tables("capModello").Columns.Add("modifica", GetType(String))
 
                 Case Archivi.BACS.BACS.E_INTERVENTO_BACS.Altro
@@ -631,13 +631,13 @@ Public Class clStampaBACS
 
             Select Case Me.prog.APE2015_OggettoAttestato
 
-                Case Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.ATTESTAZIONE_UNITA
+                Case Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO
                     dtsStrutture.Tables("capModello").Columns.Add("intero", GetType(String))
 
-                Case Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.CER_EDIFICIO_A
+                Case Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE
                     dtsStrutture.Tables("capModello").Columns.Add("unita", GetType(String))
 
-                Case Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.CER_UNITA_B_E_Asup2000
+                Case Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA
                     dtsStrutture.Tables("capModello").Columns.Add("gruppo", GetType(String))
             End Select
             ' One check mark is added here for the column chosen by the attestation-object Select

@@ -22,6 +22,8 @@ Namespace Edificio
             <Description("Ventilazione meccanica controllata da un impianto di climatizzazione")> Ventilazione_meccanica_controllata_impianto_climatizzazione = 2
         ' named by part 024 (PDC)
         BES = 3
+        ' named by 021's BACS report (clStampaBACS): a heat-pump (thermodynamic) ventilation unit
+        TERMODINAMICA = 4
         End Enum
 
         ''' <summary>
