@@ -45,7 +45,7 @@ Public Class frmTop
     ''' Returns the first entry with a matching tag. Returns Nothing when there is no list or no
     ''' match, and Grid_Mostra then skips the parts that need it.
     ''' </summary>
-    Default Private ReadOnly Property TemperaturaOperanteLocale(ByVal tag As String) As clVerificaOraria
+    Private ReadOnly Property TemperaturaOperanteLocale(ByVal tag As String) As clVerificaOraria
         Get
             If TemperaturaOperanteLocali Is Nothing Then Return Nothing
             Return TemperaturaOperanteLocali.Where(Function(x) x.Tag = tag).FirstOrDefault()
@@ -621,7 +621,7 @@ Public Class frmTop
 
             printDialog.Document = printDoc
             printDialog.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Orizzontale
-            printDialog.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Stretti
+            printDialog.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Stretto
 
             printDialog.ShowDialog()
 
