@@ -603,4 +603,25 @@ Public Class VerifTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CAM_TemperaturaOperante_LocaliRaggruppatiPerZonaERisultatiDelPrimo()
+        NuovoProgetto()
+        Dim top2022 As New clVerifica With {.VerificaRichiesta = True}
+        top2022.ElementiVerificati.Add(New clElementoVerificato With {.Tag = "ZR1|LOC1| 20| 25.4", .Descrizione = "UI - Zona 1 - Soggiorno", .Valore = 25.1, .Limite = 26, .Verificato = True, .VerificaOK = True})
+        top2022.ElementiVerificati.Add(New clElementoVerificato With {.Tag = "ZR1|LOC2| 20| 25.4", .Descrizione = "UI - Zona 1 - Camera", .Valore = 26.3, .Limite = 26, .VerificaOK = True})
+        top2022.ElementiVerificati.Add(New clElementoVerificato With {.Tag = "ZR2|LOC3| 20| 25.4", .Descrizione = "UI - Zona 2 - Ufficio", .Valore = 24, .Limite = 26, .Verificato = True, .VerificaOK = True})
+        Using f As New Termolog.CAM.frmTop(New List(Of clVerificaOraria), top2022)
+            f.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim locali = CType(f.Controls.Find("cmbUI", True).Single, ComboBox)
+            ' a separator opens each zone
+            Assert.Equal({"--------------------", "UI - Zona 1 - Soggiorno", "UI - Zona 1 - Camera", "--------------------", "UI - Zona 2 - Ufficio"},
+                         locali.Items.Cast(Of Object).Select(Function(i) locali.GetItemText(i)).ToArray)
+            Assert.Equal(1, locali.SelectedIndex)
+            Dim g = CType(f.Controls.Find("GridControlRisultati", True).Single, Syncfusion.Windows.Forms.Grid.GridControl)
+            Dim testo = String.Join(" ", Enumerable.Range(1, g.RowCount).SelectMany(Function(r) Enumerable.Range(1, g.ColCount).Select(Function(c) g(r, c).Text)))
+            Assert.Contains("UI - Zona 1 - Soggiorno", testo)
+        End Using
+    End Sub
+
 End Class
