@@ -94,7 +94,7 @@ Partial Public Class frm_FinestraNew
         InitButton(btnDocumenti, My.Resources.Documenti, ARCHIVI.My.Resources.dati_24, "Mostra/nasconde i documenti associati alla struttura")
 
         'SuperTooltip
-        Tooltip.Tooltip_CreaSuper(SuperTooltip, txtPercorso, "Percorso del serramento (ad esempio 'Stato di fatto\Doppio vetro'", Nothing)
+        Tooltip.Tooltip_CreaSuper(SuperTooltip, txtPercorso, "Percorso del serramento (ad esempio 'Stato di fatto\Doppio vetro'", immagine:=Nothing)
 
         ' The CENED button exists only in the isLogical build, and sharing only applies to archive
         ' items.
@@ -177,7 +177,7 @@ Partial Public Class frm_FinestraNew
                 ' Clearing first keeps the category list free of duplicates if this block runs
                 ' again.
                 .Items.Clear()
-                For Each Categoria As BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TRASPARENTE, Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE, False)
+                For Each Categoria As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
                     .Items.Add(New Strumenti.clElementoCombo(Categoria.Nome, CInt(Categoria.Categoria), String.Empty))
                 Next
 
