@@ -340,6 +340,8 @@ Partial Public Class clProgetto
         NZEB = 31
         ' named by 021's structure window (frm_Progetta): the 2009 decree, whose reports keep the year of the limits
         Decr_09 = 32
+        ' named by 021's law-check results panel (ctrRisultatiVerifiche): no decree yet, the value a new panel starts from
+        Nessuno = 0
     End Enum
 
     ''' <summary>

@@ -9,5 +9,6 @@ Namespace Syncfusion.XlsIO
         ReadOnly Property Rows As IRange()
         ReadOnly Property Columns As IRange()
         Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer
+        Sub SetRowHeight(row As Integer, height As Double)
     End Interface
 End Namespace

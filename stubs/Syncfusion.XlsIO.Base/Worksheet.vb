@@ -93,5 +93,10 @@ Namespace Syncfusion.XlsIO
                 Return c
             End Get
         End Property
+        ' The height of row (1-based), in points.
+        Public Sub SetRowHeight(row As Integer, height As Double) Implements IWorksheet.SetRowHeight
+            Dim r = If(Sheet.GetRow(row - 1), Sheet.CreateRow(row - 1))
+            r.HeightInPoints = CSng(height)
+        End Sub
     End Class
 End Namespace

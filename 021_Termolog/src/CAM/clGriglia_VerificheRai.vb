@@ -32,15 +32,15 @@ Public Class clGriglia_VerificheRai
 
         ' Num_vol_min through Num_volm are merged into one cell. It holds the air-change count,
         ' which must match the rows written by Tabella_Riga_Locale.
-        CoveredRanges(nRiga, E_COLONNA.Num_vol_min, nRiga, E_COLONNA.Num_volm)
+        CoveredRanges(nRiga, E_COLONNA.ValorePrima, nRiga, E_COLONNA.Spazio_2)
         Grid(nRiga, E_COLONNA.Descrizione).Text = commento
         Grid(nRiga, E_COLONNA.Descrizione).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
 
-        Grid(nRiga, E_COLONNA.Num_vol_min).Text = "N. ricambi" & vbCrLf & "aria [vol/h]"
+        Grid(nRiga, E_COLONNA.ValorePrima).Text = "N. ricambi" & vbCrLf & "aria [vol/h]"
 
-        Grid(nRiga, E_COLONNA.Port_imm).Text = "Portata" & vbCrLf & "immissione"
+        Grid(nRiga, E_COLONNA.Valore).Text = "Portata" & vbCrLf & "immissione"
 
-        Grid(nRiga, E_COLONNA.Port_estr).Text = "Portata" & vbCrLf & "estrazione"
+        Grid(nRiga, E_COLONNA.Limite).Text = "Portata" & vbCrLf & "estrazione"
 
         Grid(nRiga, E_COLONNA.Um).Text = My.Resources.Um
 
@@ -74,13 +74,13 @@ Public Class clGriglia_VerificheRai
         aggiungiRiga()
 
         'Riga stile
-        CoveredRanges(nRiga, E_COLONNA.Num_vol_min, nRiga, E_COLONNA.Num_volm)
+        CoveredRanges(nRiga, E_COLONNA.ValorePrima, nRiga, E_COLONNA.Spazio_2)
         Grid(nRiga, E_COLONNA.Descrizione).Text = rigaVerifica.Descrizione
         Grid(nRiga, E_COLONNA.Descrizione).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
 
-        Grid(nRiga, E_COLONNA.Num_vol_min).Text = rigaVerifica.ValorePrima.Value.ToString("N2")
-        Grid(nRiga, E_COLONNA.Port_imm).Text = rigaVerifica.Valore.ToString("N1")
-        Grid(nRiga, E_COLONNA.Port_estr).Text = rigaVerifica.Limite.ToString("N1")
+        Grid(nRiga, E_COLONNA.ValorePrima).Text = rigaVerifica.ValorePrima.Value.ToString("N2")
+        Grid(nRiga, E_COLONNA.Valore).Text = rigaVerifica.Valore.ToString("N1")
+        Grid(nRiga, E_COLONNA.Limite).Text = rigaVerifica.Limite.ToString("N1")
 
         Grid(nRiga, E_COLONNA.Um).Text = rigaVerifica.Um
 

@@ -196,7 +196,7 @@ Partial Public Class ctrRisultatiVerifiche
 
         ' ToList takes a snapshot of the keys first, so mo may add to or change
         ' ListaVerificaRichiesta without breaking the enumeration.
-        ListaVerificaRichiesta.Keys.ToList.ForEach(AddressOf mo)
+        ListaVerificaRichiesta.Keys.ToList.ForEach(AddressOf DisattivaRichiesta)
     End Sub
     Public Sub New_Load(progetto As clProgetto)
         On Error Resume Next
@@ -207,7 +207,7 @@ Partial Public Class ctrRisultatiVerifiche
 
         If ListaVerifiche Is Nothing Then Exit Sub
         Dim ha_ripristinato_calcolo_errato As Boolean = False
-        For Each verifica In ListaVerifiche.Keys
+        For Each verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE In ListaVerifiche.Keys
             ' A check with no entry in ListaVerificaRichiesta reads as False, so its tile gets
             ' disabled.
             Dim msg As Boolean = VerificaRichiesta(verifica)

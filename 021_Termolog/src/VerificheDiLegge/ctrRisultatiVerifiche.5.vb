@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Excel = Syncfusion.XlsIO
 
 
-Imports Termolog.clCompilaVerificheDiLegge
+Imports Termolog.VerificheDiLegge.clCompilaVerificheDiLegge
 
 Namespace VerificheDiLegge
 Partial Public Class ctrRisultatiVerifiche
@@ -26,7 +26,7 @@ Partial Public Class ctrRisultatiVerifiche
 
 #Region "Metodi"
 
-    Private Sub EsportazioneCompleta(fileName As String, Optional status As frmStatus = Nothing)
+    Private Overloads Sub EsportazioneCompleta(fileName As String, Optional status As frmStatus = Nothing)
         ' Any failing step is skipped and the export goes on, so a bad grid leaves its sheet
         ' incomplete without stopping the save.
         On Error Resume Next
