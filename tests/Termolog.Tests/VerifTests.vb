@@ -624,4 +624,19 @@ Public Class VerifTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RisultatiVerifiche_EsitoSullaPiastrellaESvuotaAzzeraEsitiERichieste()
+        NuovoProgetto()
+        Dim ep = clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Ep
+        Using c As New ctrRisultatiVerifiche
+            c.VerificaRichiesta(ep) = True
+            c.Verifica(ep, Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.NonVerificato, "EPgl,tot oltre il limite")
+            Assert.Equal(Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.NonVerificato, c.StatoVerifica(ep))
+            c.Svuota()
+            Assert.Equal(Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.ND, c.StatoVerifica(ep))
+            ' the reset withdraws every request too
+            Assert.False(c.VerificaRichiesta(ep))
+        End Using
+    End Sub
+
 End Class
