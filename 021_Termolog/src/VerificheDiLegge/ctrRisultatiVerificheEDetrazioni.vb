@@ -30,7 +30,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
     ''' Starts as the minimum-requirements decree, so the first New_Load for a project on any other
     ''' decree always rebuilds the tiles.
     ''' </summary>
-    Private DecretoCorrente As clProgetto.eDECRETO = clProgetto.eDECRETO.DECRETO_REQUISITI_MINIMI
+    Private DecretoCorrente As clProgetto.eDECRETO = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
     Private ListaDetrazioni As Dictionary(Of clBonusFiscali.VERIFICHE_DETRAZIONE, ctrVerificaDetrazione)
     Private TaskDetrazioni As Task(Of Dictionary(Of clBonusFiscali.VERIFICHE_DETRAZIONE, ctrVerificaDetrazione))
     Private ListaGriglieDetrazioni As Dictionary(Of clBonusFiscali.VERIFICHE_DETRAZIONE, clGriglia_Verifiche)
@@ -667,9 +667,9 @@ Public Class ctrRisultatiVerificheEDetrazioni
             ' The minimum-requirements and Lombardia 3668 decrees have fixed titles. Other decrees
             ' take their title from the project and keep only the text before the first colon:
             ' "Name: detail" becomes "Name".
-            If DecretoCorrente = clProgetto.eDECRETO.DECRETO_REQUISITI_MINIMI Then
+            If DecretoCorrente = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX Then
                 nomeDecreto = "Decreto Requisiti Minimi"
-            ElseIf DecretoCorrente = clProgetto.eDECRETO.Lombardia3668 Then
+            ElseIf DecretoCorrente = clProgetto.eDECRETO.Legge90_LOMBARDIA Then
                 nomeDecreto = "Regione Lombardia D.G.R. 3668"
             Else
                 nomeDecreto = clDati.DECRETO_Da_Enum_a_String(ClGlobal.prog.Decreto, ClGlobal.prog.IsVerificatoMotoreCENED2)
