@@ -23,5 +23,7 @@ Namespace Syncfusion.Windows.Forms
         Medium = 13
         ' named by 021 (the zone panel's grids)
         Down = 14
+        ' named by 021's tax-bonus results panel (its grids)
+        ScrollListAccelerateWheelScroll = 15
     End Enum
 End Namespace

@@ -639,4 +639,21 @@ Public Class VerifTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RisultatiDetrazioni_PiastrelleDelleSoleVerificheRichiesteEContoDeiNonVerificati()
+        NuovoProgetto()
+        ClGlobal.prog.InterventiProgetto = New Archivi.clInterventi
+        Dim richieste = [Enum].GetValues(GetType(Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE)).Cast(Of Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE).
+            Count(Function(v) Termolog.BonusFiscali.clBonusFiscali.Verifica_Richiesta(v, Nothing, ClGlobal.prog))
+        Assert.InRange(richieste, 1, 15)
+        Using c As New Termolog.BonusFiscali.ctrRisultatiDetrazioni
+            c.New_Load(Nothing, ClGlobal.prog)
+            ' the panel holds the group headings and one tile per required check
+            Dim pannello = CType(c.Controls.Find("PanelVerifiche", True).Single, DevComponents.DotNetBar.ItemPanel)
+            Assert.Equal(richieste, pannello.Items.OfType(Of DevComponents.DotNetBar.ControlContainerItem).Count)
+            c.Verifica(Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE.Congruità, Termolog.BonusFiscali.clBonusFiscali.STATO_VERIFICA.NonVerificato)
+            Assert.Equal(1, c.ContaNonVerificati)
+        End Using
+    End Sub
+
 End Class

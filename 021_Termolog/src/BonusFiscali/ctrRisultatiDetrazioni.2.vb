@@ -71,7 +71,7 @@ Partial Public Class ctrRisultatiDetrazioni
     Public Sub New()
         ' The decree is set before InitializeComponent and InitForm, so anything those two calls
         ' run already reads this decree and not the field's default value.
-        DecretoCorrente = TERMOLOG.Archivi.clProgetto.eDECRETO.DM_06_08_2020
+        DecretoCorrente = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
         ' Chiamata richiesta dalla finestra di progettazione.
         InitializeComponent()
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo InitializeComponent().

@@ -149,7 +149,7 @@ Partial Public Class ctrRisultatiDetrazioni
     <System.ComponentModel.Browsable(False)>
     <System.ComponentModel.Description("Ritorna se una verifica è stato calcolata.")>
     <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
-    Default Private ReadOnly Property VerificaCalcolata(ByVal verifica As clBonusFiscali.VERIFICHE_DETRAZIONE) As Boolean
+    Private ReadOnly Property VerificaCalcolata(ByVal verifica As clBonusFiscali.VERIFICHE_DETRAZIONE) As Boolean
         Get
             If ListaVerifiche Is Nothing Then Return False
             For Each v As ctrVerificaDetrazione In ListaVerifiche.Values

@@ -253,9 +253,9 @@ Namespace BonusFiscali
                  ListaVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp).Enabled Then
 
                 Dim DecretoAnalisi As String = String.Empty
-                If DecretoCorrente = clProgetto.eDECRETO.DECRETO_n_26_del_06_03_2020 Then
+                If DecretoCorrente = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX Then
                     DecretoAnalisi = "Decreto Requisiti Minimi"
-                ElseIf DecretoCorrente = clProgetto.eDECRETO.REGIONE_LOMBARDIA_DGR_3868_Ultima_Versione Then
+                ElseIf DecretoCorrente = clProgetto.eDECRETO.Legge90_LOMBARDIA Then
                     DecretoAnalisi = "Regione Lombardia D.G.R. 3668"
                 Else
                     DecretoAnalisi = clDati.DECRETO_Da_Enum_a_String(ClGlobal.prog.DecretoUltimoCalcolo, True)
@@ -405,7 +405,7 @@ Namespace BonusFiscali
 
             ' When Me.Item(verifica) is False, the calculate panel is shown instead of a result
             ' grid.
-            If Not Me.Item(verifica) Then
+            If Not Me.VerificaCalcolata(verifica) Then
 
                 PanelCalcola.Visible = True
 

@@ -65,7 +65,7 @@ Partial Public Class ctrRisultatiDetrazioni
         For Each verifica As VERIFICHE_DETRAZIONE In ListaVerifiche.Keys
             ' This must use the same test as the export loop below, because the workbook gets
             ' exactly this many sheets and the loop indexes them.
-            If (Me.Item(verifica) AndAlso ListaVerifiche(verifica).Enabled) Then numVerificheAbilitate += 1
+            If (Me.VerificaCalcolata(verifica) AndAlso ListaVerifiche(verifica).Enabled) Then numVerificheAbilitate += 1
         Next
         If status IsNot Nothing Then
             status.Maximum = numVerificheAbilitate
@@ -88,7 +88,7 @@ Partial Public Class ctrRisultatiDetrazioni
         For tipo As Integer = 0 To NumVerifiche() - 1
             If TypeOf PanelVerifiche.Items(tipo) Is ControlContainerItem Then
                 Dim verifica As VERIFICHE_DETRAZIONE = CType(CType(PanelVerifiche.Items(tipo), ControlContainerItem).Control, ctrVerificaDetrazione).VerificaDetrazione
-                If (Me.Item(verifica) AndAlso ListaVerifiche(verifica).Enabled) Then
+                If (Me.VerificaCalcolata(verifica) AndAlso ListaVerifiche(verifica).Enabled) Then
                     If status IsNot Nothing Then
                         status.Stato = Verifica_Titolo(verifica)
                     End If
