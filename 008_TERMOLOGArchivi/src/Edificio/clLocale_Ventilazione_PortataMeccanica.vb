@@ -24,6 +24,8 @@ Namespace Edificio
         BES = 3
         ' named by 021's plant-system panel (ctrIMPIANTO_SI): mechanical extraction of a room's combustion air
         AspirazioneMeccanica_ARIAComburente_Locale = 4
+        ' named by 021's BACS report (clStampaBACS): a heat-pump (thermodynamic) ventilation unit
+        TERMODINAMICA = 5
         End Enum
 
         ''' <summary>
