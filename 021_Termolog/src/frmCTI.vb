@@ -1364,31 +1364,31 @@ Public Class frmCTI
         Prefisso = ""
         Dim Tipo As Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA = CType(CType(Me.cmbR15_2_2.SelectedItem, System.Windows.Forms.ListViewItem).Tag, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA)
         Select Case Tipo
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_PORTANTE, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_PORTANTE_in_LATERIZIO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_Portante_in_LATERIZIO_Tamponamento_in_Laterizio_forato
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MLP01, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MLP02, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MLP03
                 ' Each prefix is a three-letter group code plus the 1-based position of Tipo in
                 ' its group, counted from the first member named in this Case. The members of each
                 ' group must therefore stay consecutive in E_CODICE_STRUTTURA. Example: a Tipo two
                 ' past Opaca_PORTANTE gives "MLP03".
-                Prefisso = "MLP" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_PORTANTE + 1).ToString("00")
+                Prefisso = "MLP" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MLP01 + 1).ToString("00")
             ' This Case covers the whole range between the two bounds, so any member added between
             ' them in the enum is also coded MPI.
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_PORTANTE_in_c_a__1 To Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_PORTANTE_in_c_a__2__Tamponamento_in_LATERIZIO_FORATO
-                Prefisso = "MPI" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Opaca_PORTANTE_in_c_a__1 + 1).ToString("00")
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.OpacaVERSO_AMB_INTERNO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.OpacaVERSO_AMB_INTERNOinOPACA_PORTANTE, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.OpacaVERSO_AMB_INTERNO_in_c_a__1__Tamponamento_in_LATERIZIO_FORATO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.OpacaVERSO_AMB_INTERNO_in_c_a__2__Tamponamento_in_LATERIZIO_FORATO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.OpacaVERSO_AMB_INTERNOinOPACA_PORTANTE_in_LATERIZIO
-                Prefisso = "MCO" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.OpacaVERSO_AMB_INTERNO + 1).ToString("00")
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_in_Laterocemento, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_prefabbricata_in_cls_tipo_Predalles, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_su_Cantina, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_su_Vespaio_o_Pilotis, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_su_Terreno, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_su_Vespaio_o_Pilotis_COPERTO
-                Prefisso = "MCV" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.VUOTOSoletta_in_Laterocemento + 1).ToString("00")
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.NonOpaca_Portante_in_legno_struttura_portante1, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.NonOpaca_Portante_in_legno_struttura_portante_2, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.NonOpaca_Portante_in_legno_struttura_portante_3, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.NonOpaca_Portante_in_legno_struttura_portante_4
-                Prefisso = "MPF" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.NonOpaca_Portante_in_legno_struttura_portante1 + 1).ToString("00")
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COPERTURE_TETTO_IN_LATERIZIO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COPERTURE_TETTO_IN_LEGNO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COPERTURE_PIANE__XXX, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COPERTURE__YYYY__COIBENTATO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COPERTURE__YYYY__NON_COIBENTATO
-                Prefisso = "COP" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COPERTURE_TETTO_IN_LATERIZIO + 1).ToString("00")
-            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CANTINA_LATERCEMENTO_1__IDEM, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CANTINA_LATERCEMENTO_2__IDEM, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CANTINA_LATERCEMENTO__SOLETTA__COIBENTATO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CANTINA_LATERCEMENTO__SOLETTA_non__COIBENTATO, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.PILOTIS_LATERCEMENTO__SOLAI__COIBENTATO_sottano
-                Prefisso = "CIN" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CANTINA_LATERCEMENTO_1__IDEM + 1).ToString("00")
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPI01 To Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPI05
+                Prefisso = "MPI" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPI01 + 1).ToString("00")
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCO01, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCO02, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCO03, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCO04, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCO05
+                Prefisso = "MCO" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCO01 + 1).ToString("00")
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV01, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV02, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV03, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV04, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV05, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV06
+                Prefisso = "MCV" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MCV01 + 1).ToString("00")
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPF01, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPF02, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPF03, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPF04
+                Prefisso = "MPF" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.MPF01 + 1).ToString("00")
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COP01, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COP02, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COP03, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COP04, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COP05
+                Prefisso = "COP" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.COP01 + 1).ToString("00")
+            Case Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CIN01, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CIN02, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CIN03, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CIN04, Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CIN05
+                Prefisso = "CIN" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.CIN01 + 1).ToString("00")
             ' Every member not caught above lands here and is numbered from
             ' Solai_in_laterocemento_con_travetti_in_c_a__1. Such members must sit at or after it
             ' in the enum for the number to be 1 or more.
             Case Else
-                Prefisso = "SOL" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.Solai_in_laterocemento_con_travetti_in_c_a__1 + 1).ToString("00")
+                Prefisso = "SOL" & CInt(Tipo - Archivi.Elementi.clCTI_r15.E_CODICE_STRUTTURA.SOL01 + 1).ToString("00")
         End Select
         ' Undoes the ";" to "-" swap made when ListBox1 was filled, giving back the code text
         ' passed to GetValoriStruttura. A "-" that was already in the stored text would also

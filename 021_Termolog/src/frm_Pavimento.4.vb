@@ -221,10 +221,10 @@ Partial Friend Class frm_Pavimento
             cmbMite.BeginUpdate()
             cmbMite.Items.Clear()
             ' Only MiTE categories for floor insulation as a technical structure are listed.
-            For Each cat As clCategoriaMiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Struttura_tecnica,
-                                                                                                Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_Verso_vani_non_riscaldati,
-                                                                                                Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.Isolamento_pavimento,
-                                                                                                Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Non_definito, False)
+            For Each cat As clCategoriaMiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA,
+                                                                                                Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO,
+                                                                                                Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato,
+                                                                                                Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
                 cmbMite.Items.Add(New clElementoCombo(cat.Nome, cat.Categoria, String.Empty))
             Next
             cmbMite.EndUpdate()
@@ -333,7 +333,7 @@ Partial Friend Class frm_Pavimento
             With pProgettoCorrente.IstanzaProprieta.gb_Strutture(i)
                 ' Floors above the ground feed both the floor-on-ground list and the
                 ' suspended-slab list.
-                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Pavimento_Verso_vani_non_riscaldati And .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.Pavimento_Verso_esterno_sopra_il_terreno Then
+                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO Then
                     Dim co As New clElementoComboPavimento_U_ID()
                     co.Text = ControlliStringhe.controlloStringaDaVisualizzare(.Nome)
                     co.Trasmittanza = .U
@@ -343,7 +343,7 @@ Partial Friend Class frm_Pavimento
                     cmbPavimentoControterra.Items.Add(co)
                     cmbSolettaSospesa.Items.Add(co)
                 End If
-                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Pavimento_Verso_vani_non_riscaldati And .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.Pareti_Perimetrali_opache Then
+                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PARETE Then
                     Dim co As New clElementoComboPavimento_U_ID()
                     co.Text = ControlliStringhe.controlloStringaDaVisualizzare(.Nome)
                     co.Trasmittanza = .U

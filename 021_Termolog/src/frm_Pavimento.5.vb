@@ -92,7 +92,7 @@ Partial Class frm_Pavimento
         If pIstanzaStruVSTerr.SolettaSospesa = "" = False Then cmbSolettaSospesa.Text = controlloStringaDaVisualizzare(pIstanzaStruVSTerr.SolettaSospesa)
         AggiornaU_cmbSolettaSospesa()
 
-        If pIstanzaStruVSTerr.CategoriaMiTE = E_CATEGORIA_MITE.NessunaCategoria Then
+        If pIstanzaStruVSTerr.CategoriaMiTE = E_CATEGORIA_MITE.NC Then
             cmbMite.SelectedIndex = -1
         Else
             For i = 0 To cmbMite.Items.Count - 1
@@ -292,7 +292,7 @@ Partial Class frm_Pavimento
                 Dim codicePT As Integer = CType(cmbParetePerimetraleControterra.SelectedItem, clElementoComboPavimento_U_ID).ID
 
                 With pProgettoCorrente.IstanzaProprieta
-                    Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE = .RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.paretePerimetrale_controTerra, codicePT, False)
+                    Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE = .RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, codicePT, False)
                     If pIstanzaStruVSTerr Is Nothing = False Then
                         pIstanzaStruVSTerr.w = struttura.spessore
                         struttura = Nothing
@@ -344,7 +344,7 @@ Partial Class frm_Pavimento
         ' Tells the caller that stored data changed.
         HoRegistrato_Cancellato_Qualcosa = True
         If pStrutturaUtilizzataNelleDispersioni Then
-            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(pOggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.pavimento_controTerra, (IDPavimento))
+            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(pOggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, (IDPavimento))
         End If
 
         Close()

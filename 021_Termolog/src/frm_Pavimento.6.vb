@@ -28,7 +28,7 @@ Partial Friend Class frm_Pavimento
         ' Every case unchecks chkPorzioneInterrataAssente, but it stays enabled only for
         ' solaio_intercapedine; the other types always include the underground portion.
         Select Case cmbTipo.SelectedIndex
-            Case E_TIPO_PAVI.solaio_controterra
+            Case E_TIPO_PAVI.PAVIMENTO_APPOGGIATO_SU_TERRENO_CONTROTERRA
                 ' The external-elements tab is removed only when present and inserted only when
                 ' absent, so repeated switches never duplicate or fail on it.
                 If Ce_TabElementiVersoEsterno() Then
@@ -44,7 +44,7 @@ Partial Friend Class frm_Pavimento
                 chkPorzioneInterrataAssente.Enabled = False
                 chkPorzioneInterrataAssente.Checked = False
                 PanelPorzioneInterrata.Visible = True
-            Case E_TIPO_PAVI.solaio_intercapedine
+            Case E_TIPO_PAVI.PAVIMENTO_SU_SPAZIO_AREATO_INTERCAPEDINE
                 Panel_1.BringToFront()
                 If Not Ce_TabElementiVersoEsterno() Then
                     ' Index 1 places the tab right after the first page.
@@ -57,7 +57,7 @@ Partial Friend Class frm_Pavimento
                 Panel_1_3_4_5.Visible = True
                 chkPorzioneInterrataAssente.Enabled = True
                 chkPorzioneInterrataAssente.Checked = False
-            Case E_TIPO_PAVI.solaio_controterra_interrato
+            Case E_TIPO_PAVI.PIANO_INTERRATO_RISCALDATO
                 If Ce_TabElementiVersoEsterno() Then
                     TabControl1.TabPages.Remove(TabElementiVersoEsterno)
                 End If
@@ -69,7 +69,7 @@ Partial Friend Class frm_Pavimento
                 chkPorzioneInterrataAssente.Enabled = False
                 chkPorzioneInterrataAssente.Checked = False
                 PanelPorzioneInterrata.Visible = True
-            Case E_TIPO_PAVI.solaio_intercapedine_interrato
+            Case E_TIPO_PAVI.PIANO_INTERRATO_NON_RISCALDATO
                 If Not Ce_TabElementiVersoEsterno() Then
                     TabControl1.TabPages.Insert(1, TabElementiVersoEsterno)
                 End If
@@ -81,7 +81,7 @@ Partial Friend Class frm_Pavimento
                 chkPorzioneInterrataAssente.Enabled = False
                 chkPorzioneInterrataAssente.Checked = False
                 PanelPorzioneInterrata.Visible = True
-            Case E_TIPO_PAVI.solaio_aerato
+            Case E_TIPO_PAVI.PIANO_INTERRATO_AMBIENTE_RISCALDATO_SOVRASTANTE_CON_SOLAIO
                 If Not Ce_TabElementiVersoEsterno() Then
                     TabControl1.TabPages.Insert(1, TabElementiVersoEsterno)
                 End If
@@ -94,7 +94,7 @@ Partial Friend Class frm_Pavimento
                 chkPorzioneInterrataAssente.Checked = False
                 PanelPorzioneInterrata.Visible = True
             ' volume_aerato leaves the external-elements tab as the previous type left it.
-            Case E_TIPO_PAVI.volume_aerato
+            Case E_TIPO_PAVI.PIANO_INTERRATO_COSTITUITO_AMBIENTI_AFFIANCATI_RISCALDATI_E_NON
                 Panel_1.Visible = False
                 Panel_1_3_4_5.Visible = True
                 Panel_3_4_5.Visible = True
@@ -143,9 +143,9 @@ Partial Friend Class frm_Pavimento
         PictureOV.Image = Nothing
         Select Case cmbTipoIsol.SelectedIndex
 
-            Case E_TIPO_ISOLAMENTO.orizzontale
+            Case E_TIPO_ISOLAMENTO.PAVIMENTO_CON_ISOLAMENTO_PERIMETRALE_ORIZZONTALE
                 PictureOV.Image = My.Resources.pORIZZONTALE1
-            Case E_TIPO_ISOLAMENTO.verticale
+            Case E_TIPO_ISOLAMENTO.PAVIMENTO_CON_ISOLAMENTO_PERIMETRALE_VERTICALE
                 PictureOV.Image = My.Resources.pVERTICALE
 
         End Select
@@ -332,8 +332,8 @@ Partial Friend Class frm_Pavimento
         ' version.
         If controlliCampi() = False Then Exit Sub
 
-        If Programma.VersioneDEMO Then
-            Programma.MessaggioDEMO("")
+        If Strumenti.Programma.VersioneDEMO Then
+            Strumenti.Programma.MessaggioDEMO("")
             Exit Sub
         End If
 
@@ -352,7 +352,7 @@ Partial Friend Class frm_Pavimento
             If ModificaPavimento() = False Then Return False
             ' Heat-loss tables that already use this floor are refreshed so they pick up the
             ' changed values.
-            If pStrutturaUtilizzataNelleDispersioni Then frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(pOggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.Pavimenti, IDPavimento, False)
+            If pStrutturaUtilizzataNelleDispersioni Then frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(pOggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, IDPavimento, False)
         End If
         HoRegistrato_Cancellato_Qualcosa = True
         ' Resetting the listener clears IsDataChanged, so a later print does not save again.
@@ -364,7 +364,7 @@ Partial Friend Class frm_Pavimento
     Private Sub butStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butStampa.Click
         On Error Resume Next
 
-        If Programma.VersioneDEMO Then
+        If Strumenti.Programma.VersioneDEMO Then
             MsgBox(My.Resources.Nella_versione_dimostrativa_qu, MsgBoxStyle.Information, My.Resources.VERSIONE_DEMO)
             Exit Sub
         End If
@@ -583,7 +583,7 @@ Partial Friend Class frm_Pavimento
         On Error Resume Next
         ' The highlight colour follows the check box even while loading; only the model write is
         ' guarded.
-        ChkPreferito.BackColor = IIf(ChkPreferito.Checked, CostantiColori.VERDE_CHIARO, Color.Transparent)
+        ChkPreferito.BackColor = IIf(ChkPreferito.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Color.Transparent)
         If dataListener.IsSospeso = False Then pIstanzaStruVSTerr.Preferito = ChkPreferito.Checked
     End Sub
 
@@ -653,7 +653,7 @@ Partial Friend Class frm_Pavimento
     End Sub
 
     Private Sub Documenti_Mostra()
-        CtrDocs1.Mostra(IDPavimento, Programma.Nome_dbRelazioneCorrente(pFolderTemp), TERMOLOG.Archivi.Elementi.Documenti.E_ELEMENTO.Pavimento)
+        CtrDocs1.Mostra(IDPavimento, Strumenti.Programma.Nome_dbRelazioneCorrente(pFolderTemp), TERMOLOG.Archivi.Elementi.Documenti.E_ELEMENTO.E_PAVIMENTOSUTERRENO)
     End Sub
 
     Private Sub AggiornaVerifiche()

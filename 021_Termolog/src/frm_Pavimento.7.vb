@@ -107,7 +107,7 @@ Partial Friend Class frm_Pavimento
             txtP.KeyPress, txtn.KeyPress, txtAe.KeyPress, txtVolume.KeyPress, txtD.KeyPress, txtVelMediaVento.KeyPress
         ' Setting Handled to True discards the key; the separator is the first character of the
         ' trimmed program setting.
-        e.Handled = txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Programma.Sep_Dec())))
+        e.Handled = Strumenti.Decimali.txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Programma.Sep_Dec())))
     End Sub
 #End Region
 

@@ -684,8 +684,8 @@ Partial Class frm_Pavimento
         Me.txtCostoIVA.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoIVA, "txtCostoIVA")
         Me.txtCostoIVA.Name = "txtCostoIVA"
-        Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Classico
-        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.AllaDecina
+        Me.txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PrimaDecimale
         Me.txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoIVA.ValoreMaxValidazione = 0R
         Me.txtCostoIVA.ValoreMinValidazione = 0R
@@ -711,8 +711,8 @@ Partial Class frm_Pavimento
         Me.txtCostoNonMite.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoNonMite, "txtCostoNonMite")
         Me.txtCostoNonMite.Name = "txtCostoNonMite"
-        Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Classico
-        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.AllaDecina
+        Me.txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PrimaDecimale
         Me.txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoNonMite.ValoreMaxValidazione = 0R
         Me.txtCostoNonMite.ValoreMinValidazione = 0R
@@ -738,8 +738,8 @@ Partial Class frm_Pavimento
         Me.txtCostoMite.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoMite, "txtCostoMite")
         Me.txtCostoMite.Name = "txtCostoMite"
-        Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Classico
-        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.AllaDecina
+        Me.txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.PrimaDecimale
         Me.txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoMite.ValoreMaxValidazione = 0R
         Me.txtCostoMite.ValoreMinValidazione = 0R
@@ -2168,7 +2168,7 @@ Partial Class frm_Pavimento
         '
         Me.CtrDocs1.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.CtrDocs1, "CtrDocs1")
-        Me.CtrDocs1.Elemento = TERMOLOG.Archivi.Elementi.Documenti.E_ELEMENTO.Web
+        Me.CtrDocs1.Elemento = TERMOLOG.Archivi.Elementi.Documenti.E_ELEMENTO.E_PAVIMENTOSUTERRENO
         Me.CtrDocs1.IdElemento = 0
         Me.CtrDocs1.Name = "CtrDocs1"
         Me.CtrDocs1.NomeDB = Nothing

@@ -193,16 +193,16 @@ Partial Public Class frm_Precalcolate
             Select Case clGlobal.prog.TipoIntervento_Legge90
                 ' Major renovations allow the insulation choice and the transmittance check but
                 ' not the intervention flag.
-                Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_1, _
-                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2, _
-                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_100
+                Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, _
+                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello, _
+                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
 
                     CmbIsolamento.Enabled = True
                     lblisolamento.Enabled = True
                     chkIntervento.Enabled = False
                     chkTrasmittanza.Enabled = True
 
-                Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Riqualificazione
+                Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
 
                     CmbIsolamento.Enabled = True
                     lblisolamento.Enabled = True
@@ -211,10 +211,10 @@ Partial Public Class frm_Precalcolate
 
                 ' Extensions, and unspecified or other intervention types, allow only the
                 ' intervention flag.
-                Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_1, _
-                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento_2, _
-                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Non_specificato, _
-                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Altro
+                Case TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente, _
+                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico, _
+                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nessuno, _
+                       TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro
 
                     CmbIsolamento.Enabled = False
                     lblisolamento.Enabled = False

@@ -122,7 +122,7 @@ Partial Public Class frm_Precalcolate
 
             cmbMite.Items.Clear()
 
-            For Each MiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELEMENTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRUTTURA)
+            For Each MiTE In prog.CategorieDecretoMiTE.CategoriePerIntervento(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Certificazione.Sostituzione.E_SOTTOTIPO.NonAssegnato, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, False)
                 cmbMite.Items.Add(New clElementoCombo(MiTE.Nome, MiTE.Categoria, String.Empty))
             Next
 

@@ -188,7 +188,7 @@ Partial Public Class frm_Precalcolate
         cmbComposta_StruPrincipale.Items.Clear()
         cmbComposta_StruInclusa.Items.Clear()
 
-        Dim optq As New Archivi.Elementi.clCollezioneOpache(nomeDb, True, Nothing, "")
+        Dim optq As New Archivi.Elementi.clCollezioneOpache() : optq.RetrieveFromDBEasy(nomeDb)
         For Each optx As Archivi.Elementi.Opaca In optq
             cmbComposta_StruPrincipale.Items.Add(optx)
             cmbComposta_StruInclusa.Items.Add(optx)

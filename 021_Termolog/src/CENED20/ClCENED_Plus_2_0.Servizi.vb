@@ -1,0 +1,96 @@
+Imports System.IO
+Imports TERMOLOG.Archivi
+
+Namespace CENED20
+''' <summary>
+''' The single-element services of the CENED+2.0 engine that the structure windows call (a
+''' precalculated structure sent on its own, its results read back), written from those callers.
+''' The engine itself (the region's program) is not on this machine: isMotorePronto stays False
+''' and AvviaMotore starts nothing, so the windows run on without it and show the results only
+''' when the service file holds them.
+''' </summary>
+Partial Public Class ClCENED_Plus_2_0
+
+    ''' <summary>
+    ''' The lines of a service's results (argument, value and unit as the engine writes them),
+    ''' followed by the warnings of the run.
+    ''' </summary>
+    Public Class ListaRisultatiServizio
+        Inherits List(Of String)
+
+        Public Sub SalvaTXT(nomeFile As String)
+            Dim cartella As String = Path.GetDirectoryName(nomeFile)
+            If cartella <> "" AndAlso Not Directory.Exists(cartella) Then Directory.CreateDirectory(cartella)
+            File.WriteAllLines(nomeFile, Me.ToArray)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' True when the engine was started and answers. No engine runs on this machine.
+    ''' </summary>
+    Public Shared Function isMotorePronto() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Starts the engine for owner. No engine is installed on this machine, so nothing starts.
+    ''' </summary>
+    Public Shared Sub AvviaMotore(owner As Object, finale As Boolean, silente As Boolean)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the service file of the precalculated structure precal
+    ''' (outputprecalcolata_[id]_input.xml in the engine folder), the file the engine reads and
+    ''' MostraRisultati_Servizio reads back.
+    ''' </summary>
+    Public Shared Sub Precalcolata(progettoCorrente As clProgetto, servizio As CENED_2_0.precalcolataServiceType, precal As Archivi.Elementi.Precalcolata, Warnings As List(Of String))
+        On Error Resume Next
+        Dim nomeFile As String = Path.Combine(Strumenti.Programma.Folder_CENED_2_0(), "outputprecalcolata_" & precal.Id.ToString & "_input.xml")
+        precal.ToXML_Cened20(nomeFile)
+        If Not File.Exists(nomeFile) Then Warnings.Add("File di input non creato: " & nomeFile)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the terrain service file of the floor pav (terreno_[id]_input.xml in the engine
+    ''' folder). listaOpache gives the project's opaque structures by name, as the floor's export
+    ''' reads them; without it the floor's own ground conductivity is sent.
+    ''' </summary>
+    Public Shared Sub Pavimento(progettoCorrente As clProgetto, servizio As CENED_2_0.terrenoServiceType, listaOpache As Dictionary(Of String, String), indice As Integer, folderTemp As String, pav As Archivi.Elementi.Pavimento, Warnings As List(Of String), input As Boolean)
+        On Error Resume Next
+        Dim nomeFile As String = Path.Combine(Strumenti.Programma.Folder_CENED_2_0(), "terreno_" & pav.Id.ToString & "_input.xml")
+        If listaOpache Is Nothing Then listaOpache = New Dictionary(Of String, String)
+        pav.ToXML_Cened20(nomeFile, listaOpache)
+        If Not File.Exists(nomeFile) Then Warnings.Add("File di input non creato: " & nomeFile)
+    End Sub
+
+    ''' <summary>
+    ''' The results of the terrain service in nomeFile, read as MostraRisultati_Servizio reads a
+    ''' service file.
+    ''' </summary>
+    Public Shared Function MostraRisultati_Pavimento(nomeFile As String, Warnings As List(Of String)) As ListaRisultatiServizio
+        Return MostraRisultati_Servizio(nomeFile, Warnings)
+    End Function
+
+    ''' <summary>
+    ''' Reads the output arguments of a service file into "name = value" lines, followed by
+    ''' Warnings. Nothing when the file is missing or holds no output.
+    ''' </summary>
+    Public Shared Function MostraRisultati_Servizio(nomeFile As String, Warnings As List(Of String)) As ListaRisultatiServizio
+        On Error Resume Next
+        If Not File.Exists(nomeFile) Then Return Nothing
+
+        Dim doc As XDocument = XDocument.Load(nomeFile)
+        Dim s As XNamespace = "http://www.cened.it/cenedplus2/servizi"
+        Dim lista As New ListaRisultatiServizio
+        For Each output As XElement In doc.Root.Elements(s + "output")
+            For Each arg As XElement In output.Elements(s + "argomento")
+                lista.Add(CStr(arg.Attribute("nome")) & " = " & CStr(arg.Attribute("valore")))
+            Next
+        Next
+        If lista.Count = 0 Then Return Nothing
+        If Warnings IsNot Nothing Then lista.AddRange(Warnings)
+        Return lista
+    End Function
+
+End Class
+End Namespace
