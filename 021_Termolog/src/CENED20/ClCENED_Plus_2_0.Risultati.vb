@@ -36,8 +36,10 @@ Partial Public Class ClCENED_Plus_2_0
     Public Shared Function GetValoreCENED2(fileXML As String, chiave As String) As String
         Dim output As XElement = OutputServizio(fileXML)
         If output Is Nothing Then Return ""
-        Dim valore As XElement = output.Elements().FirstOrDefault(Function(e) e.Name.LocalName = chiave)
-        Return If(valore Is Nothing, "", valore.Value)
+        ' the value as an element of its own, an attribute of the output, or an argument (nome, valore) of the engine's servizio
+        Dim valore As XElement = output.Elements().FirstOrDefault(Function(e) e.Name.LocalName = chiave OrElse CStr(e.Attribute("nome")) = chiave)
+        If valore IsNot Nothing Then Return If(CStr(valore.Attribute("valore")), valore.Value)
+        Return If(CStr(output.Attribute(chiave)), "")
     End Function
 
     ''' <summary>One row of the comparison: key, the program's value and the engine's, separated by ";".</summary>
@@ -55,9 +57,12 @@ Partial Public Class ClCENED_Plus_2_0
         If output Is Nothing Then Return lista
         If testo IsNot Nothing Then lista.AddRange(testo)
         For Each e As XElement In output.Descendants().Where(Function(x) Not x.HasElements)
-            Dim nome As String = e.Name.LocalName
-            If e.Parent IsNot output Then nome = e.Parent.Name.LocalName & "." & nome
-            lista.Add(nome & " = " & e.Value)
+            Dim nome As String = If(CStr(e.Attribute("nome")), e.Name.LocalName)
+            If e.Parent IsNot output Then nome = If(CStr(e.Parent.Attribute("nome")), e.Parent.Name.LocalName) & "." & nome
+            lista.Add(nome & " = " & If(CStr(e.Attribute("valore")), e.Value))
+        Next
+        For Each a As XAttribute In output.Attributes()
+            lista.Add(a.Name.LocalName & " = " & a.Value)
         Next
         Return lista
     End Function
