@@ -149,4 +149,24 @@ Public Class CertTests
         Dim sace As New SACECertificato2016(ed, "u1", Path.GetTempPath(), New TERMOLOG.Archivi.clProgetto)
         Assert.Contains("manca il proprietario", sace.EsportaCertificatoXML_Controllo())
     End Sub
+    ' CENED+2.0 engine not on this machine: it is not started and reports not ready; the opaque structure
+    ' service still writes its request (thickness and layers in m) and notes that the engine did not answer.
+    <Fact>
+    Public Sub CENED2_OpacaSenzaMotore()
+        Assert.False(CENED20.ClCENED_Plus_2_0.TestAvvio())
+        CENED20.ClCENED_Plus_2_0.AvviaMotore(Nothing, False, True)
+        Assert.False(CENED20.ClCENED_Plus_2_0.isMotorePronto())
+        Dim str As New TERMOLOG.Archivi.Elementi.Opaca With {.Nome = "Muro", .Id = 90123, .U = 0.3F}
+        str.Materiali = New List(Of TERMOLOG.Archivi.Elementi.Materiale) From {
+            New TERMOLOG.Archivi.Elementi.Materiale With {.Tipo = 1, .Lambda = 0.5F, .Spessore = 200, .Ro = 1800, .Capacita = 0.84F}}
+        Dim servizio As New CENED_2_0.opacheServiceType
+        Dim testo As New List(Of String)
+        CENED20.ClCENED_Plus_2_0.Opaca(Nothing, servizio, Nothing, str, testo, "")
+        Assert.Equal(0.2, servizio.input.datiStrato(0).d_i, 6)
+        Assert.Single(testo)
+        Dim xmlIn = CENED20.ClCENED_Plus_2_0.FileXML_IN("outputopaca_90123")
+        Dim d = XDocument.Load(xmlIn).Descendants().First(Function(e) CStr(e.Attribute("nome")) = "d")
+        Assert.Equal("0.2", CStr(d.Attribute("valore")))
+        Assert.Equal("", CENED20.ClCENED_Plus_2_0.GetValoreCENED2(xmlIn, "u"))
+    End Sub
 End Class
