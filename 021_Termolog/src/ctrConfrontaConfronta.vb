@@ -90,15 +90,15 @@ Public Class ctrConfrontaConfronta
         WebBrowser1.IsWebBrowserContextMenuEnabled = True
 
         'inizializza le unità di misura dei vettori energetici
-        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSASOLIDA, 0, "", 0, pUM_Biomassa_solida, 0, False, 0)
-        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ENERGIAELETTRICA, 0, "", 0, pUM_EnergiaElettrica, 0, False, 0)
-        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS, 0, "", 0, pUM_Gas, 0, False, 0)
+        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, 0, "", 0, pUM_Biomassa_solida, 0, False, 0)
+        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, 0, "", 0, pUM_EnergiaElettrica, 0, False, 0)
+        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, 0, "", 0, pUM_Gas, 0, False, 0)
         TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO, 0, "", 0, pUM_Gasolio, 0, False, 0)
         TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL, 0, "", 0, pUM_GPL, 0, False, 0)
-        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIOCOMBUSTIBILE, 0, "", 0, pUM_OlioComb, 0, False, 0)
+        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile, 0, "", 0, pUM_OlioComb, 0, False, 0)
         TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, 0, "", 0, pUM_Teleriscaldamento, 0, False, 0)
         TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE, 0, "", 0, pUM_Carbone, 0, False, 0)
-        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSALIQUIDAGASSOSA, 0, "", 0, pUM_Biomassa_liquida_o_gassosa, 0, False, 0)
+        TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, 0, "", 0, pUM_Biomassa_liquida_o_gassosa, 0, False, 0)
         TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI, 0, "", 0, pUM_Rifiuti_solidi_urbani, 0, False, 0)
         TERMOLOG.Archivi.clCombustibile.informazioniCategoria(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, 0, "", 0, pUM_Teleraffrescamento, 0, False, 0)
 
@@ -441,7 +441,7 @@ Public Class ctrConfrontaConfronta
                 ' with the sign flipped. For example, a discounted value of -1500 is shown as an
                 ' incentive of 1500.
                 For k As Integer = 0 To .ValutazioneEconomica.Costi.Count - 1
-                    If .ValutazioneEconomica.Costi(k).Tipo = clCosto_Calcolo.E_TIPO_COSTO.INCENTIVO Then
+                    If .ValutazioneEconomica.Costi(k).Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivi Then
                         If .ValutazioneEconomica.Costi(k).Costo < 0 Then incentivoGData -= .ValutazioneEconomica.DatiOutput.ValoriAttualizzati(.ValutazioneEconomica.DatiInput.Periodo, k)
                     End If
                 Next

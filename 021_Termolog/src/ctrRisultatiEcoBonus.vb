@@ -211,8 +211,8 @@ Public Class ctrRisultatiEcoBonus
         fWriter.WriteLine($"<p style='font-size:10px;'><i>calcolo effettuato il {Now.ToString}</i></p>")
 
         HTML_Titolo(fWriter, ui & ": " & pScenarioSelezionatoDallUtente.Descrizione, pScenarioSelezionatoDallUtente.Note, "930px")
-        HTML_RigaDiTestoLibero(fWriter, "Il limite massimo di spesa ammissibile per interventi di tipo a) e b) indicati nella legge di bilancio 2019 è di 40.000 € moltiplicato per il numero",
-                               "delle unità immobiliari che compongono l’edificio.")
+        HTML_RigaDiTestoLibero(fWriter, {"Il limite massimo di spesa ammissibile per interventi di tipo a) e b) indicati nella legge di bilancio 2019 è di 40.000 € moltiplicato per il numero",
+                               "delle unità immobiliari che compongono l’edificio."})
         HTML_RigaVuota(fWriter, 1)
 
 
@@ -303,9 +303,9 @@ Public Class ctrRisultatiEcoBonus
         HTML_RigaVuota(fWriter, 1)
 
         HTML_Titolo(fWriter, "Prestazione energetica dell'involucro edilizio", "", "930px")
-        HTML_RigaDiTestoLibero(fWriter, "Per interventi di tipo b) indicati nella legge di bilancio 2019 con riferimento alle tabelle 3 e 4 del 'decreto 26/06/2015', l’involucro edilizio dell’intero",
+        HTML_RigaDiTestoLibero(fWriter, {"Per interventi di tipo b) indicati nella legge di bilancio 2019 con riferimento alle tabelle 3 e 4 del 'decreto 26/06/2015', l’involucro edilizio dell’intero",
                                "edificio deve avere, prima dell’intervento, qualità bassa e, dopo l’intervento, almeno qualità media, in entrambi i casi sia per la prestazione",
-                               "energetica invernale che per la prestazione energetica estiva.")
+                               "energetica invernale che per la prestazione energetica estiva."})
         HTML_RigaVuota(fWriter, 1)
 
         HTML_ApriTabella(fWriter, "")
