@@ -5,24 +5,10 @@ Namespace CENED20
 ''' <summary>
 ''' The single-element services of the CENED+2.0 engine that the precalculated-structure and floor
 ''' windows call (the element's service file written, its results read back), written from those callers.
-''' The engine itself (the region's program) is not on this machine: isMotorePronto stays False
-''' and AvviaMotore starts nothing, so the windows run on without it and show the results only
+''' The engine is started and asked through ClCENED_Plus_2_0.Motore; the windows show the results only
 ''' when the service file holds them.
 ''' </summary>
 Partial Public Class ClCENED_Plus_2_0
-
-    ''' <summary>
-    ''' True when the engine was started and answers. No engine runs on this machine.
-    ''' </summary>
-    Public Shared Function isMotorePronto() As Boolean
-        Return False
-    End Function
-
-    ''' <summary>
-    ''' Starts the engine for owner. No engine is installed on this machine, so nothing starts.
-    ''' </summary>
-    Public Shared Sub AvviaMotore(owner As Object, finale As Boolean, silente As Boolean)
-    End Sub
 
     ''' <summary>
     ''' Writes the service file of the precalculated structure precal
