@@ -393,7 +393,7 @@ Partial Public Class ctrDispersioni
                         Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.struV
                             tabella = tbSTRUVSTERRENO
                             tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.muro_v_terreno
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ponte
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                             tabella = tbPONTE
                             tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ponte_termico
                         Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.vetro

@@ -158,17 +158,17 @@ Partial Public Class ctrDispersioni
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_VERTICALE_OPACA, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_VERTICALE_TRASPARENTE_VETRO
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE_VERTICALE_OPACA
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOFFITTO
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.CHIUSURATRASPARENTE
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CHIUSURA_TRASPARENTE
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_ISOLATO
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SCALA
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SCALA
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_INSERITO
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_INSERITO
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_SUP, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_INF
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TETTO
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
         End Select
         nuovaSostituzione.Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.tipoNuovo
         nuovaSostituzione.Sostituzione.IdPrima = ID

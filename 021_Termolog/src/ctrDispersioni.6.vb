@@ -343,7 +343,7 @@ Partial Public Class ctrDispersioni
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_BASAMENTO,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA,
-                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SERRAMENTO
+                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
                             ' The sign of IdDopo picks the archive. A positive id searches
                             ' underground vertical layering first and then plain vertical
                             ' layering. A negative id searches structures bordering an unheated
@@ -355,7 +355,7 @@ Partial Public Class ctrDispersioni
                             If sostituzione.IdDopo < 0 Then
                                 struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_CONFINANTE_CON_ZONA_DISABITATA, -sostituzione.IdDopo, True)
                             End If
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CONTROTERRA
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                             struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_PONTE_TERMICO_ORIZZONTALE_STRUTTURA, sostituzione.IdDopo, True)
                         Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO_SOLAIO_VERSO_AMBIENTI_DISABITATI
                             struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_PONTE_TERMICO_ORIZZONTALE_VERTICALE, sostituzione.IdDopo, True)
