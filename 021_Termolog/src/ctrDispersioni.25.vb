@@ -260,6 +260,37 @@ Partial Public Class ctrDispersioni
         foldertemp = cartella
     End Sub
 
+    ''' <summary>
+    ''' Takes the open project and its temp folder (for the table and the graphic input), then
+    ''' empties, formats and sizes the table. frmTermolog calls it before the graphic input is read.
+    ''' </summary>
+    Public Sub InitTabella(progetto As Archivi.clProgetto, cartella As String)
+        progettoCorrente = progetto
+        foldertemp = cartella
+        Ig1.progettoCorrente = progetto
+        TabellaDispersioni_PulisciEFormatta()
+        TabellaDispersioni_ResizeColonne(GridDispersioni)
+    End Sub
+
+    ''' <summary>The zone and room the new gains are written under (0: none).</summary>
+    Public Property idZonaCorrente As Integer
+        Get
+            Return pIdZona
+        End Get
+        Set(value As Integer)
+            pIdZona = value
+        End Set
+    End Property
+
+    Public Property idLocaleCorrente As Integer
+        Get
+            Return pIdLocale
+        End Get
+        Set(value As Integer)
+            pIdLocale = value
+        End Set
+    End Property
+
     Private Sub frmPerPonte_MostraStruttura(sender As Object, e As EventArgs) Handles frmPerPonte.MostraStruttura
         On Error Resume Next
 
