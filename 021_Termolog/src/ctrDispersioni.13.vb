@@ -366,7 +366,7 @@ Partial Public Class ctrDispersioni
         ' main-with-deductions. iInit starts at 0 here, so a range that began mid-block would skip
         ' its deducted rows.
         Select Case rigaTab(rigaIniziale).tipo
-            Case E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_CON_STRUTTURE_IN_DETRAZIONE, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_SCOMPOSTA_IN_A_B, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_SENZA_STRUTTURE_IN_DETRAZIONE
+            Case E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_CON_STRUTTURE_IN_DETRAZIONE, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_SCOMPOSTA_IN_A_B, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE
                 For j = rigaIniziale - 1 To 1 Step -1
                     Select Case rigaTab(j).tipo
                         Case E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_CON_STRUTTURE_IN_DETRAZIONE
@@ -378,7 +378,7 @@ Partial Public Class ctrDispersioni
         ' Stops the range just before the next main-with-deductions row, which starts another
         ' block.
         Select Case rigaTab(rigaFinale).tipo
-            Case E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_CON_STRUTTURE_IN_DETRAZIONE, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_SCOMPOSTA_IN_A_B, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_SENZA_STRUTTURE_IN_DETRAZIONE
+            Case E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_CON_STRUTTURE_IN_DETRAZIONE, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_SCOMPOSTA_IN_A_B, E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE
                 For j = rigaFinale + 1 To dove.RowCount
                     Select Case rigaTab(j).tipo
                         Case E_TIPO_RIGA.E_STRUTTURA_PRINCIPALE_CON_STRUTTURE_IN_DETRAZIONE

@@ -467,6 +467,8 @@ Partial Public Class ctrDispersioni
         E_STRUTTURA_TOTALEZONA = 6
         E_STRUTTURA_LEGENDA = 7
         E_INDEFINITO = 8
+        ' named by the table's range selection (ctrDispersioni.13)
+        E_STRUTTURA_PRINCIPALE_SCOMPOSTA_IN_A_B = 9
     End Enum
 
     Public Delegate Sub Edificio_VerificaZoneNonEventHandler(sender As Object, e As EventArgs)

@@ -299,7 +299,7 @@ Partial Public Class frmDispersioni
 
         ' IMPOSTO I LIMITI MINIMI
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.CODICE), 70)
-        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.STRUTTURA), 200)
+        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.ELEMENTO_DISPERDENTE), 200)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.TIPOLOGIA), 90)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.A_LORDA), 130)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.F_GEN), 30)
@@ -315,12 +315,12 @@ Partial Public Class frmDispersioni
         ' a column here widens STRUTTURA. With 1000 px free and 700 px of other visible columns,
         ' STRUTTURA gets 300 px.
         For i = 1 To dove.ColCount
-            If (Not dove.HideCols(i)) And Not i = CInt(ctrDispersioni.E_COLONNA.STRUTTURA) Then l -= dove.ColWidths(i)
+            If (Not dove.HideCols(i)) And Not i = CInt(ctrDispersioni.E_COLONNA.ELEMENTO_DISPERDENTE) Then l -= dove.ColWidths(i)
         Next
 
         ' When 100 px or less remains, STRUTTURA keeps its 200 px minimum and the grid becomes
         ' wider than the view instead.
-        If l > 100 Then dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.STRUTTURA), l)
+        If l > 100 Then dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.ELEMENTO_DISPERDENTE), l)
 
         dove.EndUpdate()
         dove.Model.Refresh()
