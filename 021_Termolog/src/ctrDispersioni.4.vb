@@ -380,7 +380,7 @@ Partial Public Class ctrDispersioni
             If nodoSelezionato <> "" Then
                 If Not (trvStruR.Nodes.Find(nodoSelezionato, True).Length() > 0) Then
                 Else
-                    trvStruR.SelectedNode = trvStruR.Nodes.Find(nodoSelezionato, True).Item(0)
+                    trvStruR.SelectedNode = trvStruR.Nodes.Find(nodoSelezionato, True)(0)
                 End If
             End If
 

@@ -2,5 +2,6 @@
 Namespace Syncfusion.Windows.Forms.Grid
     Public Interface GridControlBase
         ReadOnly Property CurrentCell As GridCurrentCell
+        Function PointToRowCol(pt As System.Drawing.Point, ByRef rowIndex As Integer, ByRef colIndex As Integer, allowOutOfGrid As Integer) As Boolean
     End Interface
 End Namespace
