@@ -86,7 +86,9 @@ Partial Public Class ctrDispersioni
                 Dim ig As New clDispersione_11300
                 Dim conn As SqlCeConnection = Nothing
                 clHelperDBSqlCE.ApriConnessione(conn, Programma.Nome_dbRelazioneCorrente(foldertemp), True)
-                ig.readFromDB(conn, igcopia)
+                ' Rows of unheated zones carry a negative zone id; their records are in DispersioniNON.
+                Dim zonaNon As Boolean = rigaTab(baseindex).gruppo.idZona < 0
+                ig.readFromDB(conn, igcopia, zonaNon)
                 If ig.IDDispersione > 0 Then
                     Dim igNuovo As clDispersione_11300
                     igNuovo = Serializzatore.Clone(ig, GetType(clDispersione_11300))
@@ -104,7 +106,7 @@ Partial Public Class ctrDispersioni
                     igNuovo.GUIDApporti = guidApporti
                     igNuovo.IDDispersione = 0
                     igNuovo.Codice = GridDispersioni(i - 1, 1).Text
-                    igNuovo.WriteOnDB(conn)
+                    igNuovo.WriteOnDB(conn, zonaNon)
                     GridDispersioni(baseindex, fld_Base).Text = guidApporti
                 End If
                 TabellaDispersioni_AggiornaIcone(GridDispersioni, baseindex)
@@ -140,7 +142,8 @@ Partial Public Class ctrDispersioni
             Dim ig As New clDispersione_11300
             Dim conn As SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(conn, Programma.Nome_dbRelazioneCorrente(foldertemp), True)
-            ig.readFromDB(conn, igcopia)
+            Dim zonaNon As Boolean = rigaTab(baseindex).gruppo.idZona < 0
+            ig.readFromDB(conn, igcopia, zonaNon)
             If ig.IDDispersione > 0 Then
                 Dim igNuovo As clDispersione_11300
                 igNuovo = Serializzatore.Clone(ig, GetType(clDispersione_11300))
@@ -153,7 +156,7 @@ Partial Public Class ctrDispersioni
                 igNuovo.GUIDApporti = guidApporti
                 igNuovo.IDDispersione = 0
                 igNuovo.Codice = GridDispersioni(baseindex - 1, 1).Text
-                igNuovo.WriteOnDB(conn)
+                igNuovo.WriteOnDB(conn, zonaNon)
                 GridDispersioni(baseindex - 1, fld_Base).Text = guidApporti
             End If
 
