@@ -156,7 +156,7 @@ Public Class ctrImportaEpiX_2
         Dim elencoErrori As New System.Text.StringBuilder
 
         Dim unimmob As Archivi.Contabilizzazione.Appartamento
-        Dim anag As Elementi.clAnagrafica
+        Dim anag As Archivi.Elementi.clAnagrafica
         Dim fabbricato As Archivi.Edificio.Edificio
         Dim progetto As Archivi.clImpianto2
 
@@ -236,7 +236,7 @@ Public Class ctrImportaEpiX_2
         'inserisco le unità immobiliari
         Progress_Testo("Importo le unità immobiliari...")
 
-        anag = New Elementi.clAnagrafica
+        anag = New Archivi.Elementi.clAnagrafica
         With Globale.ilCondo
 
             'leggo prima le unità immobiliari
@@ -501,7 +501,7 @@ Public Class ctrImportaEpiX_2
         Dim progress As Termolog.clSalvataggio_Progetto_H = New Termolog.clSalvataggio_Progetto_H(Archivi.ClGlobal.E_QUANTO_CALCOLO.SINGOLO_RADIATORE, fabbricato, prog, cartellaTemp, "")
         progress.CaricaDaXML()
 
-        Dim anagTmp As New Elementi.clAnagrafica
+        Dim anagTmp As New Archivi.Elementi.clAnagrafica
 
         ' A service counts as centralised only when the building says so and the project does not
         ' mark the building as lacking that system. These three flags gate the carriers,
@@ -528,7 +528,7 @@ Public Class ctrImportaEpiX_2
                     .Città.Indirizzo = .Città.Indirizzo.Trim
                     .Città.NCivico = prog.NCivico
                     .Città.Civico = prog.NCivico
-                    Elementi.Comune.GetCAPeProvincia_SqlCE(prog.Comune, .Città.CAP, .Città.Provincia)
+                    Archivi.Elementi.Comune.GetCAPeProvincia_SqlCE(prog.Comune, .Città.CAP, .Città.Provincia)
                     If IO.File.Exists(IO.Path.Combine(cartellaTemp, prog.Immagine)) Then
                         CtrImage1.NomeImmagine = IO.Path.Combine(cartellaTemp, prog.Immagine)
                         CtrImage1.Registra()
@@ -541,7 +541,7 @@ Public Class ctrImportaEpiX_2
                     End If
                 End If
 
-                Dim anagraficaCondominio As New Elementi.clAnagrafica
+                Dim anagraficaCondominio As New Archivi.Elementi.clAnagrafica
                 ' The project's id wins; the first unit's id is used only when the project has
                 ' none. The same holds for the responsible person below.
                 If prog.IDAmministratore > 0 Then
@@ -553,11 +553,11 @@ Public Class ctrImportaEpiX_2
                 End If
 
                 If prog.IDTerzoResponsabile > 0 Then
-                    anagraficaCondominio = New Elementi.clAnagrafica
+                    anagraficaCondominio = New Archivi.Elementi.clAnagrafica
                     anagraficaCondominio.RetrieveFromDbSqlce(prog.IDTerzoResponsabile, False)
                     .ResponsabileImpianti = anagraficaCondominio
                 ElseIf fabbricato.UnitàImmobiliari(0).Dati_Aggiuntivi.IdResponsabile > 0 Then
-                    anagraficaCondominio = New Elementi.clAnagrafica
+                    anagraficaCondominio = New Archivi.Elementi.clAnagrafica
                     anagraficaCondominio.RetrieveFromDbSqlce(fabbricato.UnitàImmobiliari(0).Dati_Aggiuntivi.IdResponsabile, False)
                     .ResponsabileImpianti = anagraficaCondominio
                 End If
@@ -1766,10 +1766,10 @@ Public Class ctrImportaEpiX_2
     ''' </summary>
     Private Sub leggiAnagraficheRelazione(ByVal progettoCorrente As Archivi.clProgetto, ByVal pedificio As Archivi.Edificio.Edificio, ByVal cartellaTemp As String)
         On Error Resume Next
-        Dim anela As New Elementi.clAnagrafica
+        Dim anela As New Archivi.Elementi.clAnagrafica
         Dim tipo As String = ""
         Dim nomeui As String = ""
-        Dim dizTmp As New Dictionary(Of String, Elementi.ComuneSlim)
+        Dim dizTmp As New Dictionary(Of String, Archivi.Elementi.ComuneSlim)
 
         If IO.File.Exists(IO.Path.Combine(cartellaTemp, "Anagrafiche.xml")) Then
             Dim streamAnag As New System.IO.StreamReader(IO.Path.Combine(cartellaTemp, "Anagrafiche.xml"))
@@ -1777,7 +1777,7 @@ Public Class ctrImportaEpiX_2
             xmlAnag.XmlResolver = Nothing
             xmlAnag.MoveToContent()
 
-            Dim anagGen As New Elementi.clCollezione_Anagrafica
+            Dim anagGen As New Archivi.Elementi.clCollezione_Anagrafica
             anagGen.RetrieveFromDbSqlce(True)
 
             anela.dizionarioComunitmp = dizTmp
@@ -1801,7 +1801,7 @@ Public Class ctrImportaEpiX_2
                     anela.ReadXml(xmlAnag)
                     Dim trovatoInAnagImportato As Boolean = False
 
-                    For Each ana As Elementi.clAnagrafica In anagGen
+                    For Each ana As Archivi.Elementi.clAnagrafica In anagGen
                         If ana.GUID = anela.GUID Then
                             trovatoInAnagImportato = True
                             Exit For
@@ -1875,9 +1875,9 @@ Public Class ctrImportaEpiX_2
     ''' Finds a record by GUID. id is set only on success, so a failed lookup leaves the caller's
     ''' value unchanged.
     ''' </summary>
-    Private Function RecuperaAnagrafica(ByRef lista As Elementi.clCollezione_Anagrafica, ByVal guid As String, ByRef id As Integer) As Boolean
+    Private Function RecuperaAnagrafica(ByRef lista As Archivi.Elementi.clCollezione_Anagrafica, ByVal guid As String, ByRef id As Integer) As Boolean
         'cerco l'anagrafica 
-        For Each a As Elementi.clAnagrafica In lista
+        For Each a As Archivi.Elementi.clAnagrafica In lista
             If a.GUID = guid Then
                 id = a.ID
                 Return True
@@ -1890,10 +1890,10 @@ Public Class ctrImportaEpiX_2
     ''' Replaces each positive person id on the units and the project with the local id of the
     ''' record with the same GUID. Ids without a GUID or without a match stay as they are.
     ''' </summary>
-    Private Sub ArmonizzaAnagrafiche(ByVal anagGenColl As Elementi.clCollezione_Anagrafica, ByVal progettoCorrente As Archivi.clProgetto, ByVal pEdificio As Archivi.Edificio.Edificio)
+    Private Sub ArmonizzaAnagrafiche(ByVal anagGenColl As Archivi.Elementi.clCollezione_Anagrafica, ByVal progettoCorrente As Archivi.clProgetto, ByVal pEdificio As Archivi.Edificio.Edificio)
 
         Dim idProg As Integer = 0
-        Dim anaEstratto As New Elementi.clAnagrafica
+        Dim anaEstratto As New Archivi.Elementi.clAnagrafica
 
         'Aggiorno le unità immobiliari
         For Each us As Archivi.Edificio.UnitàImmobiliare In pEdificio.UnitàImmobiliari

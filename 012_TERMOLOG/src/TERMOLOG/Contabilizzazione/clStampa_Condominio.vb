@@ -128,14 +128,14 @@ Namespace TERMOLOG.Contabilizzazione
                     ' A_NUOVA. With A_NUOVA, or if reading Qn fails, the dash stays.
                     Case "Q_N"
                         field.Text = "-"
-                        If (radiatore.MetodoCalcolo <> RiscaldamentoGlobale.Entità.E_NORMA_CALCOLO.A_NUOVA) Then
+                        If (radiatore.MetodoCalcolo <> TERMOLOG.Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE) Then
                             field.Text = radiatore.Qn.ToString("N2")
                         End If
 
                     Case "N_EL"
                         ' Same rule as Q_N: with A_NUOVA the element count is shown as "-".
                         field.Text = "-"
-                        If (radiatore.MetodoCalcolo <> RiscaldamentoGlobale.Entità.E_NORMA_CALCOLO.A_NUOVA) Then
+                        If (radiatore.MetodoCalcolo <> TERMOLOG.Archivi.Contabilizzazione.Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE) Then
                             field.Text = radiatore.NumeroElementi.ToString("N0")
                         End If
 
