@@ -61,3 +61,56 @@ Public Class ContabilizzazioneTests
         End Using
     End Sub
 End Class
+
+Public Class ImportaFoglioTests
+
+    ' The import of a sheet in the format the program exports: units, common-use units, rooms and radiators come back
+    ' as they were written, a radiator with a type gets the dimensional method and its power, and the legend below the
+    ' data is not read as a building.
+    <Fact>
+    Public Sub Crea_RicostruisceIlCondominioDalFoglioEsportato()
+        Dim orig As New Condominio
+        Dim edi As New Edificio With {.Nome = "Scala A"}
+        Dim ui As New Appartamento With {.Nome = "Interno 1", .Millesimi = 600}
+        Dim cucina As New Ambiente With {.Nome = "Cucina"}
+        Dim rad As New Radiatore With {.Codice = "RAD-1", .MetodoCalcolo = Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE,
+                                      .Larghezza = 800, .Altezza = 600, .Profondità = 100, .NumeroElementi = 8}
+        rad.Ripartitore.Codice = "R0000001"
+        cucina.Radiatori.Add(rad)
+        ui.Ambienti.Add(cucina)
+        ui.Ambienti.Add(New Ambiente With {.Nome = "Bagno"})
+        Dim palestra As New Appartamento With {.Nome = "Palestra", .Tipo = Appartamento.E_TIPO.PUBBLICO, .Millesimi = 400}
+        palestra.Ambienti.Add(New Ambiente With {.Nome = "Sala"})
+        edi.Appartamenti.Add(ui)
+        edi.Appartamenti.Add(palestra)
+        orig.Edifici.Add(edi)
+
+        Globale.ilCondo = New Condominio With {.Normativa = Condominio.E_NORMATIVA.UNI_10200_2015}
+        Globale.ilCondo.Edifici.Add(New Edificio With {.Nome = "Vecchio"})
+        Using g As New GridControl, pagina As New ctrImportaExcel_2
+            orig.Esporta(g)
+            pagina.gridCondominio = g
+            pagina.chkEliminaUI = New DevComponents.DotNetBar.Controls.CheckBoxX With {.Checked = True}
+            pagina.New_Load()
+            pagina.Crea()
+        End Using
+
+        Dim condo = Globale.ilCondo
+        Assert.Equal(1, condo.Edifici.Count)
+        Dim e As Edificio = condo.Edifici(0)
+        Assert.Equal("Scala A", e.Nome)
+        Assert.Equal({"Interno 1", "Palestra"}, e.Appartamenti.Cast(Of Appartamento).Select(Function(a) a.Nome).ToArray())
+        Dim u As Appartamento = e.Appartamenti(0)
+        Assert.False(u.UsoCollettivo)
+        Assert.True(CType(e.Appartamenti(1), Appartamento).UsoCollettivo)
+        Assert.Equal(600, u.Millesimi)
+        Assert.Equal({"Cucina", "Bagno"}, u.Ambienti.Cast(Of Ambiente).Select(Function(a) a.Nome).ToArray())
+        Dim r As Radiatore = CType(u.Ambienti(0), Ambiente).Radiatori(0)
+        Assert.Equal("RAD-1", r.Codice)
+        Assert.Equal("R0000001", r.Ripartitore.Codice)
+        Assert.Equal(8, r.NumeroElementi)
+        Assert.Equal(Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE, r.MetodoCalcolo)
+        Assert.True(r.Q_UNI_60 > 0)
+        Assert.Equal(0, CType(u.Ambienti(1), Ambiente).Radiatori.Count)
+    End Sub
+End Class
