@@ -19,6 +19,8 @@ Public Class ClGlobal
     Public Enum E_COME_CALCOLO_INVOLUCRO
         RIFERIMENTO = 0
         EFFETTIVO = 1
+        ' named by part 012 (heat accounting: the import of a project)
+        UNIFICATO = 2
     End Enum
     Public Enum E_COSA_CALCOLO
         Legge90_STATO_DI_FATTO = 0
@@ -92,6 +94,8 @@ Public Class ClGlobal
         AMBIENTE_MULTIPLO = 10
         LEGGE_90 = 11
         PER_UI_NO_LOCALE_RESIDENZIALE = 12
+        ' named by part 012 (heat accounting: the import of a project)
+        SINGOLO_RADIATORE = 13
     End Enum
 
 

@@ -28,6 +28,8 @@ Public Class Moduli
       Antincendio
       Green
       GreenRistruttura
+      ' named by part 012 (the wizard's open-last-file choice)
+      Preventivi = 22
    End Enum
 
    ''' <summary>

@@ -11,5 +11,7 @@ Namespace DevComponents.DotNetBar
         Left
         ' named by part 028 (solar)
         MiddleRight = 8
+        ' named by part 012 (the import wizard)
+        TiledIfSmaller = 9
     End Enum
 End Namespace

@@ -9,5 +9,7 @@ Namespace DevComponents.DotNetBar
         Etch
         [Single] = 6
         Dotted = 7
+        ' named by part 012 (the import wizard)
+        RaisedInner = 8
     End Enum
 End Namespace

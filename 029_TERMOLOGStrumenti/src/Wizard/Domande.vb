@@ -48,5 +48,7 @@ Public Enum Domande
     Ponti_04
     Green_01
     Green_02
+    ' named by part 012 (heat accounting: the answer of its start wizard)
+    frmWizard_Contabilizzazione = 45
 End Enum
 End Namespace

@@ -955,7 +955,7 @@ Public Class ctrImportaEpiX_2
                 ' Only plants in the "STATODIFATTO" state are read. Carica_INPUT_Generatori fills
                 ' generatori_XML for the loop below.
                 If Not fabbricato.CentraliTermiche(nCT).Stato = "STATODIFATTO" Then Continue For
-                fabbricato.CentraliTermiche(nCT).Carica_INPUT_Generatori(fabbricato, prog, cartellaTemp, Nothing)
+                fabbricato.CentraliTermiche(nCT).Carica_INPUT_Generatori(fabbricato, prog, cartellaTemp)
 
                 For nG As Int32 = 0 To fabbricato.CentraliTermiche(nCT).generatori_XML.Count - 1
                     With Globale.ilCondo
@@ -1352,7 +1352,7 @@ Public Class ctrImportaEpiX_2
                                     ' whether distribution is analytic. With analytic distribution
                                     ' the distribution input Qd_in_sc is summed; otherwise Qhr is
                                     ' summed.
-                                    If fabbricato.SistemiImpiantistici_H(0).Distribuzione_E_Analitica Then
+                                    If fabbricato.SistemiImpiantistici_H.Item(0).Distribuzione_E_Analitica Then
                                         Globale.ilCondo.Contabilizzazione.DatiGenerali.Qh_cli += ramH.outDISIdro_DETT_2013.Qd_in_sc_Stagionale / 3.6
                                         conta_zr_miglioramento_H += ramH.outDISIdro_DETT_2013.Qd_in_sc_Stagionale / 3.6
                                     Else
@@ -1374,7 +1374,7 @@ Public Class ctrImportaEpiX_2
 
                             For Each ramH As Archivi.cl_Ramificazione_H In mioradProG_ZR.Ramificazioni_H
                                 If CENTRALIZZATO_Riscaldamento Then
-                                    If fabbricato.SistemiImpiantistici_H(0).Distribuzione_E_Analitica Then
+                                    If fabbricato.SistemiImpiantistici_H.Item(0).Distribuzione_E_Analitica Then
                                         Globale.ilCondo.Contabilizzazione.DatiGenerali.Qh_cli += ramH.outDISIdro_DETT_2013.Qd_in_sc_Stagionale / 3.6
                                         conta2_zr_miglioramento_H += ramH.outDISIdro_DETT_2013.Qd_in_sc_Stagionale / 3.6
                                     Else

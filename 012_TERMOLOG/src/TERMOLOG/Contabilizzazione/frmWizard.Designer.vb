@@ -595,7 +595,7 @@ Partial Class frmWizard
         Me.lookupDetentore.CampoID = "IdValvola"
         Me.lookupDetentore.CampoRicerca = "Descrizione"
         Me.lookupDetentore.ID = -1
-        Me.lookupDetentore.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDownList
+        Me.lookupDetentore.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDown
         Me.lookupDetentore.Name = "lookupDetentore"
         Me.lookupDetentore.TextRicerca = Nothing
         '
@@ -609,7 +609,7 @@ Partial Class frmWizard
         Me.lookupValvola.CampoID = "IdValvola"
         Me.lookupValvola.CampoRicerca = "Descrizione"
         Me.lookupValvola.ID = -1
-        Me.lookupValvola.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDownList
+        Me.lookupValvola.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDown
         Me.lookupValvola.Name = "lookupValvola"
         Me.lookupValvola.TextRicerca = Nothing
         '
@@ -623,7 +623,7 @@ Partial Class frmWizard
         Me.lookupRadiatore.CampoID = "IdRadiatore"
         Me.lookupRadiatore.CampoRicerca = "Descrizione"
         Me.lookupRadiatore.ID = -1
-        Me.lookupRadiatore.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDownList
+        Me.lookupRadiatore.ModalitaDropDown = RensaTra.Controlli.LogicalLookup.Modalità.DropDown
         Me.lookupRadiatore.Name = "lookupRadiatore"
         Me.lookupRadiatore.TextRicerca = Nothing
         '

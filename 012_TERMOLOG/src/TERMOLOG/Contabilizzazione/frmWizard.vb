@@ -477,7 +477,7 @@ Partial Public Class frmWizard
         Dim ambi As List(Of Ambiente)
         Dim radiat As Radiatore
         Dim nrad As Integer
-        Dim el As clRadiatore
+        Dim el As Archivi.clRadiatore
 
         If txtCondominio.Text.Trim = "" Then
             MsgBox("Il nome del condominio è obbligatorio", vbInformation, "Attenzione")
