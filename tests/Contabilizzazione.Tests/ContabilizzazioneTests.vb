@@ -114,3 +114,39 @@ Public Class ImportaFoglioTests
         Assert.Equal(0, CType(u.Ambienti(1), Ambiente).Radiatori.Count)
     End Sub
 End Class
+
+Public Class StampaCondominioTests
+    Private Class Stampa
+        Inherits clStampa_Condominio
+        Public Sub New(tx As TXTextControl.TextControl)
+            MyBase.New(tx, New Condominio, New List(Of Boolean), Nothing, Nothing)
+        End Sub
+        Public Sub Radiatore(tx As TXTextControl.TextControl, r As Radiatore)
+            Compila_Radiatore(tx, r)
+        End Sub
+    End Class
+
+    ' The radiator sheet of the condominium's print: the rated output and the element count are printed for a radiator
+    ' rated by UNI EN 442 and left as a dash for one rated by the dimensional method, where they play no part.
+    <Fact>
+    Public Sub CompilaRadiatore_QnENumeroElementiSoloFuoriDalMetodoDimensionale()
+        For Each caso In {(Radiatore.E_TIPO_CALCOLO.METODOUNIEN442, "125.50", "8"), (Radiatore.E_TIPO_CALCOLO.METODODIMENSIONALE, "-", "-")}
+            Using tx As New TXTextControl.TextControl
+                Dim qn As New TXTextControl.ApplicationField("MERGEFIELD", "q_n", {"q_n"})
+                Dim nel As New TXTextControl.ApplicationField("MERGEFIELD", "n_el", {"n_el"})
+                tx.ApplicationFields.Add(qn)
+                tx.ApplicationFields.Add(nel)
+                Dim r As New Radiatore With {.MetodoCalcolo = caso.Item1, .Qn = 125.5, .NumeroElementi = 8}
+                Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+                Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+                Try
+                    Call New Stampa(tx).Radiatore(tx, r)
+                Finally
+                    Threading.Thread.CurrentThread.CurrentCulture = cultura
+                End Try
+                Assert.Equal(caso.Item2, qn.Text)
+                Assert.Equal(caso.Item3, nel.Text)
+            End Using
+        Next
+    End Sub
+End Class
