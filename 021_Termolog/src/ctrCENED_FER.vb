@@ -114,8 +114,8 @@ Public Class ctrCENED_FER
 
         ' Photovoltaic plants need a panel area above zero. Every other type needs a power above
         ' zero.
-        If tipo = TipoImpiantoFER.Solare_FV OrElse
-        tipo = TipoImpiantoFER.Solare_FV_senza_integrazione Then
+        If tipo = TipoImpiantoFER.Solare OrElse
+        tipo = TipoImpiantoFER.Fotovoltaico Then
             'controllo sulla superficie dei pannelli
             If CDbl(grid.Item(nRiga, E_COLONNE.Sup).CellValue) <= 0 Then
                 MsgBox(My.Resources.Inserire_la_superficie_alla_ri & CStr(nRiga),
@@ -256,7 +256,7 @@ Public Class ctrCENED_FER
         grid(count, E_COLONNE.Tipo).CellValue = 0
         grid(count, E_COLONNE.Potenza).CellValue = 0
         grid(count, E_COLONNE.Sup).CellValue = 0
-        SettaTipo(count, TipoImpiantoFER.Solare_FV)
+        SettaTipo(count, TipoImpiantoFER.Solare)
         ' The grid gets focus first so the cursor set on the new row is shown.
         grid.Focus()
         grid.CurrentCell.MoveTo(count, E_COLONNE.Nome, GridSetCurrentCellOptions.None)
@@ -320,8 +320,8 @@ Public Class ctrCENED_FER
 
         If gridCostiIniziali.RowCount < nRiga Then Return
 
-        If tipo = TipoImpiantoFER.Solare_FV OrElse
-            tipo = TipoImpiantoFER.Solare_FV_senza_integrazione Then
+        If tipo = TipoImpiantoFER.Solare OrElse
+            tipo = TipoImpiantoFER.Fotovoltaico Then
             gridCostiIniziali.Item(nRiga, 3).Enabled = False
             gridCostiIniziali.Item(nRiga, 3).BackColor = CostantiColori.GRIGIO_CHIARO
             gridCostiIniziali.Item(nRiga, 4).Enabled = True

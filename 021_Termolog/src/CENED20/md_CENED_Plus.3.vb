@@ -20,7 +20,7 @@ Partial Module md_CENED_Plus
                                                ByVal Area As Double,
                                                ByVal idZona As Integer,
                                                ByVal idLocale As Integer,
-                                               ByVal finestra) As Archivi.Edificio.clDispersione_11300
+                                               ByVal finestra As Object) As Archivi.Edificio.clDispersione_11300
         ' Any runtime error skips to the next statement. A failed field read or failed writeOnDB
         ' leaves that value at its default, and the entry is still returned.
         On Error Resume Next
