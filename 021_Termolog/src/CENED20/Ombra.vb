@@ -143,7 +143,7 @@ Namespace CENED20
 		''' </summary>
 		Public ReadOnly Property IDFinestra As Integer
 			Get
-				If tipoStrutt = E_TIPO_STRUTTURA.e_TS_SERRAM Then
+				If tipoStrutt = E_TIPO_STRUTTURA.FINESTRA Then
 					Return IDStruttura
 				Else
 					Return 0
@@ -210,13 +210,13 @@ Namespace CENED20
 					' goes below 0. Fins and frontalini/tende both feed Beta_f.
 					For Each app As clApportoSolare In .collApporti
 						Select Case app.tipoApporto
-							Case clApportoSolare.e_TIPOAPPORTO.SERRAMENTO
+							Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
 								Alpha_h = Math.Max(Alpha_h, app.Angolo)
-							Case clApportoSolare.e_TIPOAPPORTO.TERRAZZA
+							Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
 								Alpha_o = Math.Max(Alpha_o, app.Angolo)
-							Case clApportoSolare.e_TIPOAPPORTO.FRONTALINI_TENDE
+							Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
 								Beta_f = Math.Max(Beta_f, app.Angolo)
-							Case clApportoSolare.e_TIPOAPPORTO.ALETTE
+							Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
 								Beta_f = Math.Max(Beta_f, app.Angolo)
 						End Select
 

@@ -183,11 +183,11 @@ Partial Module md_CENED_Plus
 
         On Error Resume Next
         Dim zonaNede As New Archivi.Edificio.clZonaConfinante(progettoCorrente, folderTemp)
-        zonaNede.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ArieNonRiscaldate
+        zonaNede.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
         zonaNede.Btr_x_input = btrx
         zonaNede.Descrizione = nome
         zonaNede.GUID = Guid.NewGuid.ToString
-        zonaNede.WriteOnDB(, Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
+        zonaNede.WriteOnDB(Nothing, Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
         Return zonaNede.Id
 
     End Function
