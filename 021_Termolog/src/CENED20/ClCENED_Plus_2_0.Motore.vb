@@ -258,6 +258,75 @@ Partial Public Class ClCENED_Plus_2_0
             testoSpiegazioni.Add("Motore CENED+2.0 non disponibile: struttura " & struttura.Nome & " non calcolata")
         End If
     End Sub
+
+    ''' <summary>
+    ''' The window service: fills servizio's input from the window (name, code, single or double, the
+    ''' first frame's U, glass and frame areas and glass perimeter), writes the request
+    ''' outputfinestre_input_ID.xml and has the running engine calculate it (the answer is read back from
+    ''' that file with GetValoreCENED2). messaggi tells when the engine did not answer.
+    ''' </summary>
+    Public Shared Sub Finestra(progettoCorrente As clProgetto, servizio As CENED_2_0.serramentiServiceType,
+                               fin As TERMOLOG.Archivi.Elementi.Finestra, testoSpiegazioni As List(Of String), ByRef messaggi As String)
+        If servizio Is Nothing OrElse fin Is Nothing Then Exit Sub
+        Dim input As New CENED_2_0.serramentiInputType
+        input.nome = fin.Nome
+        input.codice = "SE." & fin.Id.ToString
+        input.doppio = fin.Doppio
+        input.u_w_1 = fin.U : input.u_w_1Specified = True
+        If fin.primoGeometria IsNot Nothing Then
+            input.a_g_1 = fin.primoGeometria.Ag : input.a_g_1Specified = True
+            input.a_t_1 = fin.primoGeometria.Af : input.a_t_1Specified = True
+            input.l_g_1 = fin.primoGeometria.lg : input.l_g_1Specified = True
+        End If
+        servizio.input = input
+
+        Dim sb As New Text.StringBuilder
+        ToXML_Apri(sb, "Serramenti")
+        ToXML_Argomento(sb, "nome", input.nome)
+        ToXML_Argomento(sb, "codice", input.codice)
+        ToXML_Argomento(sb, "doppio", If(input.doppio, "true", "false"))
+        ToXML_Argomento(sb, "u_w_1", Numero(input.u_w_1))
+        If input.a_g_1Specified Then
+            ToXML_Argomento(sb, "a_g_1", Numero(input.a_g_1))
+            ToXML_Argomento(sb, "a_t_1", Numero(input.a_t_1))
+            ToXML_Argomento(sb, "l_g_1", Numero(input.l_g_1))
+        End If
+        ToXML_Chiudi(sb)
+
+        Dim xmlIn As String = Path.Combine(Programma.Folder_CENED_2_0, "outputfinestre_input_" & fin.Id.ToString & ".xml")
+        File.WriteAllText(xmlIn, sb.ToString)
+        If Not EseguiServizio(xmlIn) Then
+            messaggi = "Motore CENED+2.0 non disponibile: serramento " & fin.Nome & " non calcolato"
+            If testoSpiegazioni IsNot Nothing Then testoSpiegazioni.Add(messaggi)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The precalculated structure service: fills servizio's input (the structure's name and its
+    ''' CENED+2.0 code), writes the request outputprecalcolata_ID_input.xml and has the running engine
+    ''' calculate it (the answer is read back from that file). A line goes to warnings when the engine
+    ''' did not answer.
+    ''' </summary>
+    Public Shared Sub Precalcolata(progettoCorrente As clProgetto, servizio As CENED_2_0.precalcolataServiceType,
+                                   precal As TERMOLOG.Archivi.Elementi.Precalcolata, warnings As List(Of String))
+        If servizio Is Nothing OrElse precal Is Nothing Then Exit Sub
+        Dim input As New CENED_2_0.precalcolataInputType
+        input.nome = precal.Nome
+        input.codiceStruttura = precal.CodiceCENED2
+        servizio.input = input
+
+        Dim sb As New Text.StringBuilder
+        ToXML_Apri(sb, "Precalcolate")
+        ToXML_Argomento(sb, "nome", input.nome)
+        ToXML_Argomento(sb, "codiceStruttura", input.codiceStruttura)
+        ToXML_Chiudi(sb)
+
+        Dim xmlIn As String = FileXML_IN("outputprecalcolata_" & precal.Id.ToString)
+        File.WriteAllText(xmlIn, sb.ToString)
+        If Not EseguiServizio(xmlIn) AndAlso warnings IsNot Nothing Then
+            warnings.Add("Motore CENED+2.0 non disponibile: struttura " & precal.Nome & " non calcolata")
+        End If
+    End Sub
 #End Region
 End Class
 End Namespace

@@ -89,6 +89,7 @@ End Class
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
 Public Class precalcolataServiceType
+    Public Property input As precalcolataInputType
 End Class
 
 <System.SerializableAttribute(), _
