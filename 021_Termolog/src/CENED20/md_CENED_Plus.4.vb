@@ -12,7 +12,7 @@ Partial Module md_CENED_Plus
         Dim nuovaFinestra As New Finestra(Programma.Nome_dbRelazioneCorrente(folderTemp), progettoCorrente, folderTemp)
         nuovaFinestra.DisperdeVerso = "Esterno"
         nuovaFinestra.Nome = traspa.descrizione_parete
-        nuovaFinestra.primoGeometria.Tipo = Finestra.E_TIPO_FINESTRA.Rettangolo
+        nuovaFinestra.primoGeometria.Tipo = Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE
         ' Until sheet data replaces them, glass and frame areas are an 80/20 split of the window
         ' area. Example: 2.0 becomes Ag 1.6 and Af 0.4. Val returns 0 for empty or non-numeric
         ' text and reads only a period as the decimal point.
@@ -26,31 +26,31 @@ Partial Module md_CENED_Plus
         ' back to class 0.
         Select Case traspa.telaio.tipo.ToLower
             Case "Legno tenero spessore 70 mm".ToLower
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 0
             Case "Legno duro spessore 70 mm".ToLower
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 0
             Case "PVC - profilo vuoto con due camere cave".ToLower
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 0
             Case "PVC - profilo vuoto con tre camere cave".ToLower
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 0
             Case "Metallo".ToLower
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 2
             Case "Metallo con taglio termico distanza minima di 20 mm tra sezioni opposte di metallo".ToLower
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 1
             Case Else
-                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.MATERIALE_TELAIO_1A
+                nuovaFinestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                 nuovaFinestra.primoTelaio.indexTipo = 0
                 Tipo = 0
         End Select
@@ -60,43 +60,43 @@ Partial Module md_CENED_Plus
         Select Case traspa.vetro.tipo.ToLower
             Case "Vetro singolo".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 0
             Case "Vetro singolo selettivo".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 0
             Case "Doppio vetro normale".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 1
             Case "Doppio vetro con rivestimento selettivo".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 2
             Case "Triplo vetro normale".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 1
             Case "Triplo vetro con rivestimento selettivo".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 2
             Case "Doppia finestra".ToLower
                 nuovaFinestra.primoVetro.indexProprieta = 0
-                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.Metallico
+                nuovaFinestra.primoVetro.indexDistanziatore = Finestra.E_DISTANZIATORE.METALLO
                 nuovaFinestra.primoVetro.indexMaterialeTelaio = 0
                 nuovaFinestra.primoVetro.psiG = 0
                 materiale = 0
@@ -169,7 +169,7 @@ Partial Module md_CENED_Plus
             If t.trasmittanza = "" Then
                 nuovaFinestra.IndicatiDallUtenteVetroTelaio = True
 
-                nuovaFinestra.primoGeometria.Tipo = Finestra.E_TIPO_FINESTRA.Rettangolo
+                nuovaFinestra.primoGeometria.Tipo = Finestra.E_TIPO_FINESTRA.E_RETTANGOLARE
                 nuovaFinestra.primoGeometria.Ag = Val(t.superficie_vetro)
                 nuovaFinestra.primoGeometria.Af = Val(t.superficie_telaio)
                 If t.perimetro_vetro_struttura <> "" Then
