@@ -93,8 +93,8 @@ Partial Module md_CENED_Plus
                 apporto.IDLocale = idLocale
                 apporto.IDStruttura = idStruttura
                 apporto.Crono = crono
-                apporto.TipoStruttura = Archivi.clApportoSolare.e_STRUTTURA_APPORTO.Serramento
-                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.Ostruzione
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                 apporto.descrizione = "Ostruzione"
                 apporto.GUIDApporti = .GUIDApporti
                 ' The record is written to the database named from folderTemp. Nothing is passed
@@ -128,8 +128,8 @@ Partial Module md_CENED_Plus
                 apporto.IDLocale = idLocale
                 apporto.IDStruttura = idStruttura
                 apporto.Crono = crono
-                apporto.TipoStruttura = Archivi.clApportoSolare.e_STRUTTURA_APPORTO.Serramento
-                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.Aggetto
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 apporto.descrizione = "Aggetto orizzontale"
                 apporto.GUIDApporti = .GUIDApporti
                 apporto.writeOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
@@ -161,8 +161,8 @@ Partial Module md_CENED_Plus
                 apporto.IDLocale = idLocale
                 apporto.IDStruttura = idStruttura
                 apporto.Crono = crono
-                apporto.TipoStruttura = Archivi.clApportoSolare.e_STRUTTURA_APPORTO.Serramento
-                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                 apporto.descrizione = "Aggetto verticale"
                 apporto.GUIDApporti = .GUIDApporti
                 apporto.writeOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
@@ -249,8 +249,8 @@ Partial Module md_CENED_Plus
                 apporto.IDLocale = idLocale
                 apporto.IDStruttura = idStruttura
                 apporto.Crono = crono
-                apporto.TipoStruttura = Archivi.clApportoSolare.e_STRUTTURA_APPORTO.Serramento
-                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.Ostruzione
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                 apporto.descrizione = "Ostruzione"
                 apporto.GUIDApporti = .GUIDApporti
                 apporto.writeOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
@@ -281,8 +281,8 @@ Partial Module md_CENED_Plus
                 apporto.IDLocale = idLocale
                 apporto.IDStruttura = idStruttura
                 apporto.Crono = crono
-                apporto.TipoStruttura = Archivi.clApportoSolare.e_STRUTTURA_APPORTO.Serramento
-                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.Aggetto
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 apporto.descrizione = "Aggetto orizzontale"
                 apporto.GUIDApporti = .GUIDApporti
                 apporto.writeOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))
@@ -313,8 +313,8 @@ Partial Module md_CENED_Plus
                 apporto.IDLocale = idLocale
                 apporto.IDStruttura = idStruttura
                 apporto.Crono = crono
-                apporto.TipoStruttura = Archivi.clApportoSolare.e_STRUTTURA_APPORTO.Serramento
-                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
+                apporto.tipoApporto = Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                 apporto.descrizione = "Aggetto verticale"
                 apporto.GUIDApporti = .GUIDApporti
                 apporto.writeOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp))

@@ -8,18 +8,27 @@ Namespace CENED_1_2
  System.ComponentModel.DesignerCategory("code"), _
  System.Xml.Serialization.XmlType(AnonymousType:=True)> _
 Public Class ostruzioni
+    Public Property x As String
+    Public Property d As String
+    Public Property h As String
 End Class
 
 <System.Serializable(), _
  System.ComponentModel.DesignerCategory("code"), _
  System.Xml.Serialization.XmlType(AnonymousType:=True)> _
 Public Class aggetti_verticali
+    Public Property b As String
+    Public Property d As String
+    Public Property h As String
 End Class
 
 <System.Serializable(), _
  System.ComponentModel.DesignerCategory("code"), _
  System.Xml.Serialization.XmlType(AnonymousType:=True)> _
 Public Class aggetti_orizzontali
+    Public Property a As String
+    Public Property d As String
+    Public Property h As String
 End Class
 
 <System.Serializable(), _
