@@ -496,28 +496,28 @@ Public Class ctrRisultatiConfronta
             Dim tipoDiRen As Certificazione.Scenario.E_TIPO_REN
             ' For these two scenario types each replacement is classified on its own; any other
             ' type applies the scenario's own type to every row.
-            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_0 Or pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.sce_moduli Then
+            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO Or pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.COLLETTIVO Then
                 Select Case sostituzione.Tipo
-                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.opaco, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.trasparente
-                        If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.opachi_verticale Then
-                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_2_INV_VERT
+                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
+                        If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE Then
+                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.REN2
                         Else
-                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_1_INV_ORIZ
+                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.REN1
                         End If
                     ' The new plant is looked up by its GUID. If it also serves cooling (Serve_C),
                     ' the row is ren_sce_2013_4_CH; otherwise it is ren_sce_2013_3_H_AC.
-                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.caldaia
+                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Dim cent = pEdificio.CentraliTermiche.Find(sostituzione.GUIDCentraleNuova)
                         If cent.Serve_C Then
-                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_4_CH
+                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.REN4
                         Else
-                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_3_H_AC
+                            tipoDiRen = Certificazione.Scenario.E_TIPO_REN.REN3
                         End If
 
-                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.FER
-                        tipoDiRen = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_6_FER
+                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
+                        tipoDiRen = Certificazione.Scenario.E_TIPO_REN.REN6
                     Case Else
-                        tipoDiRen = Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_5_Moduli
+                        tipoDiRen = Certificazione.Scenario.E_TIPO_REN.REN5
                 End Select
 
             Else
@@ -528,25 +528,25 @@ Public Class ctrRisultatiConfronta
             Dim valoreIntervento As String = ""
             Dim umIntervento As String = ""
             Select Case tipoDiRen
-                Case Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_1_INV_ORIZ
+                Case Certificazione.Scenario.E_TIPO_REN.REN1
                     valoreIntervento = sostituzione.Area.ToString("#,##0.0")
                     ' Thermal bridges are measured as a length, so their quantity is labelled m
                     ' instead of m².
-                    If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.opachi_ponti_termici Then
+                    If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
                         umIntervento = "m di intervento"
                     Else
                         umIntervento = "m² di intervento"
                     End If
 
-                Case Certificazione.Scenario.E_TIPO_REN.ren_sce_2013_2_INV_VERT
+                Case Certificazione.Scenario.E_TIPO_REN.REN2
                     valoreIntervento = sostituzione.Area.ToString("#,##0.0")
                     umIntervento = "m² di intervento"
 
-                Case Certificazione.Scenario.E_TIPO_REN.sce_moduli
+                Case Certificazione.Scenario.E_TIPO_REN.COLLETTIVO
                     Select Case sostituzione.Tipo
-                        Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.opaco, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.trasparente
+                        Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                             valoreIntervento = sostituzione.Area.ToString("#,##0.0")
-                            If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.opachi_ponti_termici Then
+                            If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
                                 umIntervento = "m di intervento"
                             Else
                                 umIntervento = "m² di intervento"
