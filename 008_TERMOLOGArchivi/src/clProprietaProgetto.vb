@@ -476,6 +476,9 @@ Public Class clProprietaProgetto
         MURATURA_VERTICALI = 59
         FINESTRA_VERTICALI = 60
         OPACA_PRECALCOLATA = 61
+        ' named by 021's unheated-zone panel (ctrConfrontaZNR)
+        TRANSSOLARE = 62
+        SERRAMENTO_DEFAULT = 63
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

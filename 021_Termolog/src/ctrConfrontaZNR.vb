@@ -121,13 +121,13 @@ Public Class ctrConfrontaZNR
         On Error Resume Next
 
         Select Case TipoStrutturaConfronta
-            Case E_TIPO_STRUTTURAS.PARETI
+            Case E_TIPO_STRUTTURAS.E_PARETE
                 TipoStruttura = E_TIPO_STRUTTURA.PARETE
-            Case E_TIPO_STRUTTURAS.SERRAMENTI
+            Case E_TIPO_STRUTTURAS.E_FINESTRA
                 TipoStruttura = E_TIPO_STRUTTURA.SERRAMENTO
-            Case E_TIPO_STRUTTURAS.COPERTURE
+            Case E_TIPO_STRUTTURAS.E_COPERTURA
                 TipoStruttura = E_TIPO_STRUTTURA.COPERTURA
-            Case E_TIPO_STRUTTURAS.PAVIMENTI
+            Case E_TIPO_STRUTTURAS.E_PAVIMENTO
                 TipoStruttura = E_TIPO_STRUTTURA.INTERPIANO
             Case E_TIPO_STRUTTURAS.TRANSSOLARI
                 TipoStruttura = E_TIPO_STRUTTURA.TRANSSOLARE

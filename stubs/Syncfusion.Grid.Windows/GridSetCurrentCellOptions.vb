@@ -17,5 +17,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' the move comes from a single click, or from the Tab key (named by 021's structure panel)
         SingleClick = 256
         TabSelect = 512
+        ' the move comes from keys typed into the grid (named by 021's unheated-zone panel)
+        SendKeys = 1024
     End Enum
 End Namespace

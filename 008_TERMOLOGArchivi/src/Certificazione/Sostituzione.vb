@@ -117,6 +117,14 @@ Public Class Sostituzione
         VETRATE_VERTICALI = 15
         FINESTRE_ORIZZONTALI = 16
         VETRATE_ORIZZONTALI3 = 17
+        ' named by 021's unheated-zone panel (ctrConfrontaZNR): kinds with no member above
+        TRANSSOLARI = 18
+        PARETI_RIENTRANTI = 19
+        SERRAMENTICONT = 20
+        SERRAMENTI_DEFAULT = 21
+        SERRAMENTICM = 22
+        SERRAMENTI_PERIMETRO = 23
+        PARETI_PILASTRI = 24
     End Enum
 
     ''' <summary>
