@@ -54,7 +54,7 @@ Public Class ctrTabConfrontaNew
     Private Sub InitForm()
         On Error Resume Next
 
-        advTree_SistemaColori(AdvTree1, True, False, 3)
+        Archivi.helper.advTree_SistemaColori(AdvTree1, True, False, 3)
 
         Me.AdvTree1.GridRowLines = False
 
@@ -69,14 +69,14 @@ Public Class ctrTabConfrontaNew
             intero.Text = My.Resources.Intero_edificio ' TRAD
             ' Tag -1 marks the whole building; units carry their index in UnitàImmobiliari.
             intero.Tag = -1
-            intero.Name = edificio.GUID
+            intero.Name = ClGlobal.edificio.GUID
             AddHandler intero.Click, AddressOf TreeMenuItem1_Click
             Me.TreeNavigator1.Items.Add(intero)
 
-            For Each ui As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In edificio.UnitàImmobiliari
+            For Each ui As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
                 intero = New Syncfusion.Windows.Forms.Tools.TreeMenuItem
                 intero.Text = ui.Nome
-                intero.Tag = CType(edificio.UnitàImmobiliari, List(Of Edificio.UnitàImmobiliare)).IndexOf(ui)
+                intero.Tag = CType(ClGlobal.edificio.UnitàImmobiliari, List(Of Edificio.UnitàImmobiliare)).IndexOf(ui)
                 intero.Name = ui.GUID
                 AddHandler intero.Click, AddressOf TreeMenuItem1_Click
                 Me.TreeNavigator1.Items.Add(intero)
@@ -236,11 +236,11 @@ Public Class ctrTabConfrontaNew
             For y As Integer = 0 To FF(i).Sostituzioni.Count - 1
 
                 With FF(i).Sostituzioni(y)
-                    If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratoreTerminale Then
+                    If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                         ' The current thermal plant names overwrite the descriptions each time the
                         ' list is shown. This changes the cached Sostituzione objects.
-                        .DescPrima = edificio.CentraliTermiche.Find(.GUIDCentraleDaSostuire).Nome
-                        .DescDopo = edificio.CentraliTermiche.Find(.GUIDCentraleNuova).Nome
+                        .DescPrima = ClGlobal.edificio.CentraliTermiche.Find(.GUIDCentraleDaSostuire).Nome
+                        .DescDopo = ClGlobal.edificio.CentraliTermiche.Find(.GUIDCentraleNuova).Nome
                     End If
 
                     If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.GEN_AggiuntaGeneratoreElettricoADaTuttaLEnergiaElettrica Then
@@ -275,7 +275,7 @@ Public Class ctrTabConfrontaNew
                         NodoSotituzione.Text = " NON VALIDA - " & NodoSotituzione.Text
                     End If
 
-                    If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SOLARE_Tèrmico Then
+                    If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
 
                         If String.IsNullOrEmpty(.FileProgetto) Then
                             NodoSotituzione.Image = My.Resources.warning_n

@@ -181,6 +181,9 @@ Namespace Certificazione
             ''' </summary>
             <ComponentModel.Description("PROGETTO: studio avanzato")>
             PROGETTO = 10
+            ' named by 021's scenario list (ctrTabConfrontaNew): listed only for the Superbonus certifier
+            <ComponentModel.Description("Nuovi interventi Superbonus")>
+            REN_NuoviInterventiSuperbonus = 11
 
         End Enum
 

@@ -83,6 +83,8 @@ Public Class Sostituzione
         ' named by 021's check of the share of the envelope a renovation replaces (clCongruitàIntervento)
         SOSTITUZIONE = 31
         SOSTITUZIONE_VETRO_PACCHETTO_INTERNO = 32
+        ' named by 021's scenario list (ctrTabConfrontaNew): an electric generator added to supply all the electricity
+        GEN_AggiuntaGeneratoreElettricoADaTuttaLEnergiaElettrica = 33
     End Enum
 
     ''' <summary>
