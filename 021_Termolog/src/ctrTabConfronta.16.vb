@@ -142,58 +142,58 @@ Partial Public Class ctrTabConfronta
 			For Each c As clCombustibile In lista
 				frmDiagnosi.sostituisciParametriCombustibile(c)
 				Select Case c.Categoria
-					Case Archivi.clCombustibile.E_CATEGORIA.LEGNA
+					Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kg, U_C_Biomassa, Costo_Biomassa, U_B_Solida, TC_Biomassa)
-					Case Archivi.clCombustibile.E_CATEGORIA.ENE_EL
+					Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kwh, U_C_ENE, Costo_ENE, U_EnergiaElettrica, TC_ENE)
-					Case Archivi.clCombustibile.E_CATEGORIA.GAS
+					Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Mc, U_C_Gas, Costo_Gas, U_Gas, TC_Gas)
 					Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO
 						Archivi.clCombustibile.informazioniCategoriaNew(c, L_Gasolio, U_C_Gasolio, Costo_Gasolio, U_Gasolio, TC_Gasolio)
 					Case Archivi.clCombustibile.E_CATEGORIA.GPL
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kg_GPL, U_C_GPL, Costo_GPL, U_GPL, TC_GPL)
-					Case Archivi.clCombustibile.E_CATEGORIA.OLIO_C
+					Case Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile
 						Archivi.clCombustibile.informazioniCategoriaNew(c, L_OlioComb, U_C_OlioComb, Costo_OlioComb, U_OlioComb, TC_OlioComb)
-					Case Archivi.clCombustibile.E_CATEGORIA.TELE_R
+					Case Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kwh_Telerisc, U_C_Telerisc, Costo_Telerisc, U_Teleriscaldamento, TC_Telerisc)
-					Case Archivi.clCombustibile.E_CATEGORIA.CARBONI
+					Case Archivi.clCombustibile.E_CATEGORIA.Carbone
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kg_Carbone, U_C_Carbone, Costo_Carbone, U_Carbone, TC_Carbone)
-					Case Archivi.clCombustibile.E_CATEGORIA.WOOD_CHIPS
+					Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kg_BiomassaLiq, U_C_BiomassaLiq, Costo_BiomassaLiq, U_Biomassa_liquida_o_gassosa, TC_BiomassaLiq)
-					Case Archivi.clCombustibile.E_CATEGORIA.RIFIUTI
+					Case Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kg_Rifiuti, U_C_Rifiuti, Costo_Rifiuti, U_Rifiuti_solidi_urbani, TC_Rifiuti)
-					Case Archivi.clCombustibile.E_CATEGORIA.TELE_RF
+					Case Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento
 						Archivi.clCombustibile.informazioniCategoriaNew(c, Kwh_Telerefr, U_C_Telerefr, Costo_Telerefr, U_Teleraffrescamento, TC_Telerefr)
 				End Select
 			Next
 		Else
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.LEGNA, Kg, U_C_Biomassa, Costo_Biomassa, U_B_Solida, TC_Biomassa, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.ENE_EL, Kwh, U_C_ENE, Costo_ENE, U_EnergiaElettrica, TC_ENE, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.GAS, Mc, U_C_Gas, Costo_Gas, U_Gas, TC_Gas, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, Kg, U_C_Biomassa, Costo_Biomassa, U_B_Solida, TC_Biomassa, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, Kwh, U_C_ENE, Costo_ENE, U_EnergiaElettrica, TC_ENE, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, Mc, U_C_Gas, Costo_Gas, U_Gas, TC_Gas, False, 0)
 			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.GASOLIO, L_Gasolio, U_C_Gasolio, Costo_Gasolio, U_Gasolio, TC_Gasolio, False, 0)
 			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.GPL, Kg_GPL, U_C_GPL, Costo_GPL, U_GPL, TC_GPL, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.OLIO_C, L_OlioComb, U_C_OlioComb, Costo_OlioComb, U_OlioComb, TC_OlioComb, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.TELE_R, Kwh_Telerisc, U_C_Telerisc, Costo_Telerisc, U_Teleriscaldamento, TC_Telerisc, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.CARBONI, Kg_Carbone, U_C_Carbone, Costo_Carbone, U_Carbone, TC_Carbone, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.WOOD_CHIPS, Kg_BiomassaLiq, U_C_BiomassaLiq, Costo_BiomassaLiq, U_Biomassa_liquida_o_gassosa, TC_BiomassaLiq, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.RIFIUTI, Kg_Rifiuti, U_C_Rifiuti, Costo_Rifiuti, U_Rifiuti_solidi_urbani, TC_Rifiuti, False, 0)
-			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.TELE_RF, Kwh_Telerefr, U_C_Telerefr, Costo_Telerefr, U_Teleraffrescamento, TC_Telerefr, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile, L_OlioComb, U_C_OlioComb, Costo_OlioComb, U_OlioComb, TC_OlioComb, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Kwh_Telerisc, U_C_Telerisc, Costo_Telerisc, U_Teleriscaldamento, TC_Telerisc, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Carbone, Kg_Carbone, U_C_Carbone, Costo_Carbone, U_Carbone, TC_Carbone, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, Kg_BiomassaLiq, U_C_BiomassaLiq, Costo_BiomassaLiq, U_Biomassa_liquida_o_gassosa, TC_BiomassaLiq, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, Kg_Rifiuti, U_C_Rifiuti, Costo_Rifiuti, U_Rifiuti_solidi_urbani, TC_Rifiuti, False, 0)
+			Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento, Kwh_Telerefr, U_C_Telerefr, Costo_Telerefr, U_Teleraffrescamento, TC_Telerefr, False, 0)
 
 			Ridotto_del_50 = U_GPL <> Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.GPL)
 			' From here each consumption unit is replaced by the category default, which
 			' discards the unit that informazioniCategoria wrote a few lines above. This
 			' happens only outside diagnosi mode.
-			U_B_Solida = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.LEGNA)
-			U_EnergiaElettrica = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.ENE_EL)
-			U_Gas = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.GAS)
+			U_B_Solida = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida)
+			U_EnergiaElettrica = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica)
+			U_Gas = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale)
 			U_Gasolio = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.GASOLIO)
 			U_GPL = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.GPL)
-			U_OlioComb = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.OLIO_C)
-			U_Teleriscaldamento = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.TELE_R)
-			U_Carbone = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.CARBONI)
-			U_Biomassa_liquida_o_gassosa = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.WOOD_CHIPS)
-			U_Rifiuti_solidi_urbani = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.RIFIUTI)
-			U_Teleraffrescamento = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.TELE_RF)
+			U_OlioComb = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile)
+			U_Teleriscaldamento = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento)
+			U_Carbone = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Carbone)
+			U_Biomassa_liquida_o_gassosa = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
+			U_Rifiuti_solidi_urbani = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani)
+			U_Teleraffrescamento = Archivi.clCombustibile.UM_Consumo_PerCategoria(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento)
 
 		End If
 
