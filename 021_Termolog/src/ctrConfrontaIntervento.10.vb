@@ -314,7 +314,7 @@ Partial Public Class ctrConfrontaIntervento
         End If
         Modificato = True
 
-        RaiseEvent CambiatoTipoRENE()
+        RaiseEvent CambiatoTipoREN()
 
     End Sub
     ''' <summary>
