@@ -257,6 +257,8 @@ Partial Public Class clDati
         SingoloLOCALE
         SingolaZR
         SingolaUI
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        Aggiornamento_Sdisp = 3
     End Enum
 
     ''' <summary>

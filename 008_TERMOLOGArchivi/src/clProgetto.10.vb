@@ -10,6 +10,8 @@ Partial Public Class clProgetto
         TecnicoAbilitato = 2
         EnergyManager = 3
         Organismo_Societa = 4
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        Certificatore_ESCO = 5
     End Enum
 
     Public Shared Function DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(ByVal E As E_TIPOLOGIA_CERTIFICAZIONE) As String
@@ -65,6 +67,11 @@ Partial Public Class clProgetto
         Situazione_ante_operam = 8
         Altro = 9
         Ristrutturazione_importante = 10
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        EFFICIENZA_ENERGETICA_AI_SENSI_DEL_D_LGS_S_M_EE_NELLE_COMPRAVENDITE_E_LOCAZIONI_DI_EDIFICI_O_UNITA_IMMOBILIARI_L_90_ = 11
+        ACCESSO_INCENTIVI_STATALI__CONTO_TERMICO__DECRETO_INTERMINISTERIALE_16_02_2016_E_S_M_EE_ = 12
+        SUPERBONUS_110_Articolo119_DecretoRilancio_mod = 13
+        D_LGS_311_2006 = 14
     End Enum
 
     Public Shared Function MotivazioneRilascio_DaStringAEnum(ByVal MotivoRilascio As String) As E_MOTIVAZIONE_RILASCIO
@@ -400,6 +407,10 @@ Partial Public Class clProgetto
         <System.ComponentModel.Description("E 1.1 A falda spiovente singola")> A_falda_spiovente_singola = 2
         <System.ComponentModel.Description("E 1.2 A doppia falda spiovente singola")> A_doppia_falda_spiovente_singola = 3
         <System.ComponentModel.Description("Altro")> Altro = 100
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        MAGAZZINO__LOCALI_NON_CLIMATIZZATI = 4
+        PIANO_TERRA_SOLETTA_SOTTOSTANTE = 5
+        LATERIZIO_CLS = 6
     End Enum
 
     Public Shared Function Copertura_APE_Legge90_DaEnumAString(ByVal copertura As E_Copertura_APE_Legge90) As String
@@ -436,6 +447,16 @@ Partial Public Class clProgetto
         <System.ComponentModel.Description("E 2.7 Acciaio e pannelli prefabbricati")> Acciaio_e_pannelli_prefabbricati = 5
         <System.ComponentModel.Description("E 2.9 Facciata continua")> Facciata_continua = 8
         <System.ComponentModel.Description("Altro")> Altro = 100
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        FALDA_INCLINATA = 9
+        DIRETTAMENTE_SOTTO_LA_COPERTURA = 10
+        INTERNO_IN_ZONA_CLIMATIZZATA = 11
+        ULTIMO_PIANO_SERRA = 12
+        INTERNO_IN_ZONA_NON_CLIMATIE = 13
+        SU_TERRENO = 14
+        SOPRA_ZONA_NON_VENTILATA__GARAGE_ = 15
+        SU_PILOTIS = 16
+        CONFINANTE_CON_VANO_NON_CONDIZIONATO = 17
     End Enum
 
     Public Shared Function Struttura_APE_Legge90_DaEnumAString(ByVal struttura As E_Struttura_APE_Legge90) As String
@@ -486,6 +507,19 @@ Partial Public Class clProgetto
         <Description("Struttura mista (muratura e legno)")> Mista_Muratura_legno = 12
         <Description("Struttura mista (altro)")> Mista_Altro = 13
         <Description("Altro")> Altro = 100
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        MONOSTRATO = 15
+        DOPPIO_STRATO_PORTANTE_SENZA_ISOLANTE = 16
+        A_CAMERA_D_ARIA = 17
+        MONOSTRATO_INTONACATO = 18
+        DOPPIO_STRATO_PORTANTE = 19
+        DOPPIO_STRATO_PORTANTE_ISOLATO__CAPPOTTO_ = 20
+        DOPPIO_STRATO_PORTANTE_ISOLATO_IN_SOFFITTO = 21
+        DOPPIO_STRATO_PORTANTE_ISOLATO_IN_CAVITA = 22
+        FERRO = 23
+        CLS_TURCHI_ACCIAI = 24
+        SPECCHIATURE_VETRO_ALUM = 25
+        DOPPIO_STRATO_PORTANTE_ISOLATO_ALL_ESTERNO = 26
     End Enum
 
     Public Shared Function TipoCostruttiva_APE_Legge90_DaEnumAString(ByVal costruttiva As E_TipoCostruttiva_APE_Legge90) As String

@@ -317,6 +317,55 @@ Partial Public Class clProgetto
         InterventoDiRiqualificazioneEnergeticaGlobale = 65
         InterventoDiRiqualificazioneEnergeticaParziale = 66
         TipoIntervento_Undefined = 67
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali): the kinds of works of the regional, diagnosis and inspection reports
+        ATTESTATO_DI_PRESTAZIONE_ENERGETICA = 68
+        A_ZERO = 69
+        AltriInterventi = 70
+        B_QUATTRO = 71
+        BagniLegge90 = 72
+        BonusFiscali = 73
+        CALCOLO_DELLA_PRESTAZIONE_ENERGETICA_STAGIONALE = 74
+        CAPPOTTO = 75
+        CONSIP_CERTIFICAZIONE_ENERGETICA = 76
+        CORPO_QUADRANGOLARE = 77
+        C_RISTRUTTURAZ_RILEVANTE = 78
+        DIAGNOSI_CONSIP_DOMESTICO = 79
+        DIAGNOSI_CONSIP_NONDOMESTICO = 80
+        DIAGNOSI_ENERGETICA_DELL_E_DIFICIO_AVANZATA = 81
+        DIAGNOSI_ENERGETICA_DELL_E_DIFICIO_BASE = 82
+        DIAGNOSI_ENERGETICA_DELL_E_DIFICIO_POTENZIATA = 83
+        DIAGNOSI_energetica_per_CERF_O_BONUS_FISCALI = 84
+        D_SOSTITUZIONE_SOLO_GENERATORE = 85
+        Diagnosi_PDR = 86
+        Diagnosi_PTC = 87
+        Diagnosi_Strumentale = 88
+        Diagnosi_UTA = 89
+        E_SOSTITUZIONE_ALTRO_NON_GENERATORE = 90
+        F_NUOVA_COSTRUZIONE = 91
+        INVOLUCRO_OPACO = 92
+        INVOLUCRO_TRASPARENTE = 93
+        ISPEZIONE_IMPIANTO = 94
+        ISPEZIONE_SOLARI = 95
+        LocaliNuovaCostruzioneInAmpliamento = 96
+        Millesimi = 97
+        PRESTAZIONI_ENERGETICHE_TEMPO_DINAMICO = 98
+        ProgettoEnergiaQuasiZero = 99
+        REDATTO_ATTESTATO_PRESTAZIONE_ENERGETICA_PER_MILLESIMI = 100
+        Ristrutt_ImpiantoCalcare_PdcG = 101
+        Ristrutt_Impianto_gasolio_metano = 102
+        Ristrutt_Impianto_metano_pdc = 103
+        Ristrutt_NonRilevante_Intera_U_M = 104
+        Ristrutt_NonRilevante_Parziale_U_M = 105
+        Ristrutt_NonRilevante_Riqualificazione = 106
+        Ristrutt_NonRilevante_UmediadiCosa = 107
+        Ristrutt_Rilevante = 108
+        RistrutturazioneImportante_2LIVELLO = 109
+        SERRAMENTI = 110
+        SOSTITUZIONE_GENERATORE = 111
+        SoloDiagnosi = 112
+        UST = 113
+        ZERO_DEMO_RICOSTRUZIONE = 114
+        ZERO_DEMO_RICOSTR_ANCHE_IN_MANUT__STRAORD = 115
     End Enum
 
     ''' <summary>
@@ -340,6 +389,21 @@ Partial Public Class clProgetto
         NZEB = 31
         ' named by 021's structure window (frm_Progetta): the 2009 decree, whose reports keep the year of the limits
         Decr_09 = 32
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali)
+        INCENTIVI_EE_ENEL = 33
+        D_RECUPERO_PATRIMONIO_EDILIZIO_ESISTENTE = 34
+        DECRETO_EPE_h2_Bonus = 35
+        DECRETO_EPE_h1_ter_serramenti = 36
+        D_CAPACITA_REG_DM_26_06_2015 = 37
+    End Enum
+
+    ''' <summary>
+    ''' The fixed line of the building's drawing as kept in FiloFisso (an Integer): 0 and 2 take
+    ''' the exterior value, 1 the interior one; 2 ("Esterno con aree nette") is offered only in
+    ''' Lombardy, where a new report starts on it. Named by 021's general-data panel.
+    ''' </summary>
+    Public Enum E_FILO_FISSO
+        Neutro = 2
     End Enum
 
     ''' <summary>

@@ -476,6 +476,9 @@ Public Class clProprietaProgetto
         MURATURA_VERTICALI = 59
         FINESTRA_VERTICALI = 60
         OPACA_PRECALCOLATA = 61
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali): the structures facing the ground whose climate it resets
+        Plafone = 62
+        supestere_verso_terreno = 63
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

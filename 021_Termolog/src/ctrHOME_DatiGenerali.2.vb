@@ -113,9 +113,9 @@ Partial Public Class ctrHOME_DatiGenerali
     Public ReadOnly Property isDecretoLombardo(Optional SoloCENED2 As Boolean = False) As Boolean
         Get
             If SoloCENED2 Then
-                Return cmbDecreto.Text = TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(eDECRETO.LOMBARDIA_VALIDISSIMO, True)
+                Return cmbDecreto.Text = TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(eDECRETO.Legge90_LOMBARDIA, True)
             Else
-                Return cmbDecreto.Text = TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(eDECRETO.LOMBARDIA_VALIDISSIMO, True)
+                Return cmbDecreto.Text = TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(eDECRETO.Legge90_LOMBARDIA, True)
             End If
         End Get
     End Property

@@ -24,9 +24,9 @@ Partial Public Class ctrHOME_DatiGenerali
         On Error Resume Next
         Dim listaclass As New List(Of String)
         listaclass.Clear()
-        listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E1_1))
-        listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E1_2))
-        listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E1_3))
+        listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_1_1))
+        listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_1_2))
+        listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_1_3))
         Dim abil_pr10652 As Boolean = True
         ' ParentForm is Nothing before the control is placed on a form, and then the full class
         ' list is shown. If the parent is not frmTermolog, the cast fails and the flag stays True.
@@ -35,17 +35,17 @@ Partial Public Class ctrHOME_DatiGenerali
         End If
         ' In ApeSmart mode only classes E1_1 to E1_3 are offered.
         If (abil_pr10652) Then
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E3))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E4))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E5))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E6))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E7))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E8))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E9))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E10))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E11))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E12))
-            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E13))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_2))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_3))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_4_1))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_4_2))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_4_3))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_5))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_6_1))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_6_2))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_6_3))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_7))
+            listaclass.Add(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_8))
         End If
 
         ' BeginUpdate/EndUpdate repaint the list once instead of after each added item.
@@ -327,8 +327,8 @@ Partial Public Class ctrHOME_DatiGenerali
 
         ' The school-building code follows the selected class (only E12). It is set before the
         ' equality check so it is also right when the class is unchanged.
-        txtCodiceEdScolastico.Visible = NuovaClassificazione = clProgetto.E_CLASSIFICAZIONE.E12
-        lblCodiceEdScolastico.Visible = NuovaClassificazione = clProgetto.E_CLASSIFICAZIONE.E12
+        txtCodiceEdScolastico.Visible = NuovaClassificazione = clProgetto.E_CLASSIFICAZIONE.E_7
+        lblCodiceEdScolastico.Visible = NuovaClassificazione = clProgetto.E_CLASSIFICAZIONE.E_7
 
         ' Reselecting the project's current class neither marks the project modified nor touches
         ' the zones.

@@ -76,6 +76,8 @@ Public Class clAnagrafica
         Committente = Proprietario
         DirettoreLavoriImpianto = DirettoreLavori
         Architetto = Progettista
+        ' named by 021's general-data panel (the certifier lookup suggests no kind of subject)
+        NON_DEFINITO = 9
     End Enum
 
     Private pIDAccess As Integer

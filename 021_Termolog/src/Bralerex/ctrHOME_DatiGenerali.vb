@@ -200,14 +200,14 @@ Partial Public Class ctrHOME_DatiGenerali
 
         'carica la sezione INTERVENTO
 
-        If ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.RistrutturazioneImportante _
+        If ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Ristrutturazione_Importante _
         Or ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2LIVELLO Then
 
             ChkristrRilevante.Checked = ClGlobal.prog.boolRistrutturazione_Rilevante
             ChkCoinvolgeImpianto.Checked = ClGlobal.prog.boolIntervento_Coinvolge_Impianto
             ChkSoloGeneratore.Checked = ClGlobal.prog.boolSostituzione_Generatore
 
-        ElseIf ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.NuovaCostruzione _
+        ElseIf ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Nuova_Costruzione _
             Or ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.LocaliNuovaCostruzioneInAmpliamento _
             Or ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero _
             Or ClGlobal.prog.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.BagniLegge90 Then
@@ -383,8 +383,8 @@ Partial Public Class ctrHOME_DatiGenerali
     Private Sub Mostra_Layout_EdificioScolastico()
         On Error Resume Next
         ' The school building code is shown only for the school building classification.
-        txtCodiceEdScolastico.Visible = clDati.CLASSIFICAZIONE_Da_String_a_Enum(cmbClassificazione.Text) = E_CLASSIFICAZIONE.EdificioScolastico_DM_22FEBBRAIO2007
-        lblCodiceEdScolastico.Visible = clDati.CLASSIFICAZIONE_Da_String_a_Enum(cmbClassificazione.Text) = E_CLASSIFICAZIONE.EdificioScolastico_DM_22FEBBRAIO2007
+        txtCodiceEdScolastico.Visible = clDati.CLASSIFICAZIONE_Da_String_a_Enum(cmbClassificazione.Text) = E_CLASSIFICAZIONE.E_7
+        lblCodiceEdScolastico.Visible = clDati.CLASSIFICAZIONE_Da_String_a_Enum(cmbClassificazione.Text) = E_CLASSIFICAZIONE.E_7
     End Sub
     Private Sub Mostra_layout_Intervento()
         On Error Resume Next
