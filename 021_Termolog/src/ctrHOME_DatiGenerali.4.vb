@@ -438,7 +438,7 @@ Partial Public Class ctrHOME_DatiGenerali
             Else
                 ' The municipality is unchanged, so climatic data are copied only if the report
                 ' database lacks its 2013 data.
-                Dim bitcom As Boolean = Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_Relazione(ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), ClGlobal.File_DB)
+                Dim bitcom As Boolean = Archivi.Elementi.Comune.Comune_HaDatiCimatici_2013_SqlCE(ControlliStringhe.controlloStringaDaRegistrare(txtComune.Text, False), ClGlobal.File_DB)
                 If Not bitcom Then
                     Controllo_Comune_HaDatiClimatici_E_RicalcoloArchivio_Copia_DaArchivioaRel(txtComune.Text)
                 Else

@@ -136,7 +136,7 @@ Partial Public Class ctrHOME_DatiGenerali
         Dim pListaAlbedo As New List(Of String)
         ' Entries 0..15 are the predefined albedo values, which puts "Personalizzato" at index 16.
         For I = 0 To 15
-            pListaAlbedo.Add(clProgetto.get_Albedo_FromENUM_ToStringa(I))
+            pListaAlbedo.Add(clProgetto.Albedo_FromENUM_ToStringa(I))
         Next
         pListaAlbedo.Add("Personalizzato")
         cmbAlbedo.Items.AddRange(pListaAlbedo.ToArray)

@@ -95,5 +95,11 @@ Namespace DevComponents.DotNetBar
                 ComboBoxEx.WatermarkFont = value
             End Set
         End Property
+
+        ' An entry made by its name alone (021's general-data panel sets its Text after).
+        Public Sub New(name As String)
+            Me.New()
+            Me.Name = name
+        End Sub
     End Class
 End Namespace

@@ -24,5 +24,15 @@ Namespace Elementi
             c.Altezza = altitudine
             c.WriteOnDB(nomeDB, Nothing, False)
         End Sub
+
+        ''' <summary>
+        ''' The cadastral code of the municipality of that name in the general archive; "" for a name it lacks.
+        ''' Named by 021's general-data panel.
+        ''' </summary>
+        Public Shared Function GetCategoriaCatastale_SqlCE(ByVal nomeComune As String) As String
+            Dim c As New Comune
+            If Not c.RetrieveFromDbSqlCE(nomeComune, Programma.Nome_db) Then Return ""
+            Return c.CategoriaCatastale
+        End Function
     End Class
 End Namespace
