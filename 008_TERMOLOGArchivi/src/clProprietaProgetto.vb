@@ -479,6 +479,9 @@ Public Class clProprietaProgetto
         ' named by 021's unheated-zone panel (ctrConfrontaZNR)
         TRANSSOLARE = 62
         SERRAMENTO_DEFAULT = 63
+        ' named by 021's general-data panel (ctrHOME_DatiGenerali): the structures facing the ground whose climate it resets
+        Plafone = 64
+        supestere_verso_terreno = 65
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge
