@@ -189,42 +189,15 @@ Partial Public Class ClCENED_Plus_2_0
 
 #Region "Servizi"
     ''' <summary>
-    ''' The opaque structure service: fills servizio's input from the structure (name, code, U, thickness
-    ''' in m and its layers), adds it to the dictionary of a whole calculation when one is given, else
-    ''' writes the request outputopaca_ID_input.xml and has the running engine calculate it (the answer
-    ''' is read back from that file with GetValoreCENED2). A line goes to testoSpiegazioni when the
-    ''' engine did not answer.
+    ''' The opaque structure service: in a whole calculation (dizionario given) the service joins the
+    ''' dictionary's opaque services; else the structure writes its request outputopaca_ID_input.xml
+    ''' (its own ToXML_Cened20) and the running engine calculates it (the answer is read back from that
+    ''' file with GetValoreCENED2). A line goes to testoSpiegazioni when the engine did not answer.
     ''' </summary>
     Public Shared Sub Opaca(progettoCorrente As clProgetto, servizio As CENED_2_0.opacheServiceType, dizionario As CENED_2_0.dizionarioType,
                             struttura As TERMOLOG.Archivi.Elementi.Opaca, testoSpiegazioni As List(Of String), codice As String)
         If servizio Is Nothing OrElse struttura Is Nothing Then Exit Sub
         servizio.id = struttura.Id
-        Dim input As New CENED_2_0.opacheInputType
-        input.nome = struttura.Nome
-        input.codice = If(String.IsNullOrEmpty(codice), "OP." & struttura.Id.ToString, codice)
-        input.u = struttura.U : input.uSpecified = True
-        input.d = struttura.Spessore / 1000 : input.dSpecified = True
-
-        Dim strati As New List(Of CENED_2_0.opacheStratoInputType)
-        If struttura.Materiali IsNot Nothing Then
-            For Each m As TERMOLOG.Archivi.Elementi.Materiale In struttura.Materiali
-                Dim s As New CENED_2_0.opacheStratoInputType
-                s.posStrato = strati.Count + 1
-                If m.Tipo = 0 Then
-                    ' a layer given by its resistance (surface resistances, air gaps, blocks)
-                    s.r_i = m.R : s.r_iSpecified = True
-                Else
-                    s.lambda_i = m.Lambda : s.lambda_iSpecified = True
-                    s.d_i = m.Spessore / 1000 : s.d_iSpecified = True
-                End If
-                s.rho_i = m.Ro : s.rho_iSpecified = True
-                s.c_i = m.Capacita * 1000 : s.c_iSpecified = True
-                strati.Add(s)
-            Next
-        End If
-        input.datiStrato = strati.ToArray
-        servizio.input = input
-
         If dizionario IsNot Nothing Then
             Dim lista As New List(Of CENED_2_0.opacheServiceType)
             If dizionario.servizioOpache IsNot Nothing Then lista.AddRange(dizionario.servizioOpache)
@@ -233,29 +206,26 @@ Partial Public Class ClCENED_Plus_2_0
             Exit Sub
         End If
 
-        Dim sb As New Text.StringBuilder
-        ToXML_Apri(sb, "Opache")
-        ToXML_Argomento(sb, "nome", input.nome)
-        ToXML_Argomento(sb, "codice", input.codice)
-        ToXML_Argomento(sb, "u", Numero(input.u))
-        ToXML_Argomento(sb, "d", Numero(input.d))
-        For i As Integer = 0 To strati.Count - 1
-            Dim s As CENED_2_0.opacheStratoInputType = strati(i)
-            ToXML_ArgomentoApri(sb, "datiStrato[" & i.ToString & "]")
-            ToXML_Argomento(sb, "posStrato", s.posStrato.ToString)
-            If s.r_iSpecified Then ToXML_Argomento(sb, "r_i", Numero(s.r_i))
-            If s.lambda_iSpecified Then ToXML_Argomento(sb, "lambda_i", Numero(s.lambda_i))
-            If s.d_iSpecified Then ToXML_Argomento(sb, "d_i", Numero(s.d_i))
-            ToXML_Argomento(sb, "rho_i", Numero(s.rho_i))
-            ToXML_Argomento(sb, "c_i", Numero(s.c_i))
-            ToXML_ArgomentoChiudi(sb)
-        Next
-        ToXML_Chiudi(sb)
-
         Dim xmlIn As String = FileXML_IN("outputopaca_" & struttura.Id.ToString)
-        File.WriteAllText(xmlIn, sb.ToString)
+        struttura.ToXML_Cened20(xmlIn)
         If Not EseguiServizio(xmlIn) AndAlso testoSpiegazioni IsNot Nothing Then
             testoSpiegazioni.Add("Motore CENED+2.0 non disponibile: struttura " & struttura.Nome & " non calcolata")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The window service: the window writes its request outputfinestre_input_ID.xml (its own
+    ''' ToXML_Cened20) and the running engine calculates it (the answer is read back from that file with
+    ''' GetValoreCENED2). messaggi tells when the engine did not answer.
+    ''' </summary>
+    Public Shared Sub Finestra(progettoCorrente As clProgetto, servizio As CENED_2_0.serramentiServiceType,
+                               fin As TERMOLOG.Archivi.Elementi.Finestra, testoSpiegazioni As List(Of String), ByRef messaggi As String)
+        If servizio Is Nothing OrElse fin Is Nothing Then Exit Sub
+        Dim xmlIn As String = Path.Combine(Programma.Folder_CENED_2_0, "outputfinestre_input_" & fin.Id.ToString & ".xml")
+        fin.ToXML_Cened20(xmlIn)
+        If Not EseguiServizio(xmlIn) Then
+            messaggi = "Motore CENED+2.0 non disponibile: serramento " & fin.Nome & " non calcolato"
+            If testoSpiegazioni IsNot Nothing Then testoSpiegazioni.Add(messaggi)
         End If
     End Sub
 #End Region
