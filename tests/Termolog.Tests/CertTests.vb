@@ -149,4 +149,25 @@ Public Class CertTests
         Dim sace As New SACECertificato2016(ed, "u1", Path.GetTempPath(), New TERMOLOG.Archivi.clProgetto)
         Assert.Contains("manca il proprietario", sace.EsportaCertificatoXML_Controllo())
     End Sub
+    ' CENED+2.0 engine not on this machine: it is not started and reports not ready; the opaque structure
+    ' service still has the structure write its request (the Opache servizio with its layers) and notes
+    ' that the engine did not answer, so no results are read back.
+    <Fact>
+    Public Sub CENED2_OpacaSenzaMotore()
+        Assert.False(CENED20.ClCENED_Plus_2_0.TestAvvio())
+        CENED20.ClCENED_Plus_2_0.AvviaMotore(Nothing, False, True)
+        Assert.False(CENED20.ClCENED_Plus_2_0.isMotorePronto())
+        Dim str As New TERMOLOG.Archivi.Elementi.Opaca With {.Nome = "Muro", .Id = 90123, .U = 0.3F}
+        str.Materiali = New List(Of TERMOLOG.Archivi.Elementi.Materiale) From {
+            New TERMOLOG.Archivi.Elementi.Materiale With {.Tipo = 1, .Lambda = 0.5F, .Spessore = 200, .Ro = 1800, .Capacita = 0.84F}}
+        Dim testo As New List(Of String)
+        CENED20.ClCENED_Plus_2_0.Opaca(Nothing, New CENED_2_0.opacheServiceType, Nothing, str, testo, "")
+        Assert.Single(testo)
+        Dim xmlIn = CENED20.ClCENED_Plus_2_0.FileXML_IN("outputopaca_90123")
+        Dim doc = XDocument.Load(xmlIn)
+        Assert.Equal("Opache", CStr(doc.Root.Attribute("nome")))
+        Dim d = doc.Descendants().First(Function(e) CStr(e.Attribute("nome")) = "d_i")
+        Assert.Equal("200", CStr(d.Attribute("valore")))
+        Assert.Equal("", CENED20.ClCENED_Plus_2_0.GetValoreCENED2(xmlIn, "u"))
+    End Sub
 End Class
