@@ -42,6 +42,20 @@ Namespace Edificio
             End Using
         End Sub
 
+        ''' <summary>
+        ''' Switches the lighting service of zone idZona on or off in the report database nomeDB, or of every zone
+        ''' when idZona is 0 (as the general-data panel does when the building's use class changes).
+        ''' </summary>
+        Public Shared Sub AttivaServizioIlluminazione(ByVal nomeDB As String, ByVal attiva As Boolean, ByVal idZona As Integer)
+            Dim connection As SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
+            Using comando As SqlCeCommand = connection.CreateCommand
+                comando.CommandText = "UPDATE ZoneRiscaldate2 SET boolIlluminazionePresente=@attiva" & IIf(idZona > 0, " WHERE IdZona=@id", "")
+                comando.Parameters.AddWithValue("@attiva", attiva)
+                comando.Parameters.AddWithValue("@id", idZona)
+                comando.ExecuteNonQuery()
+            End Using
+        End Sub
+
     End Class
 
 End Namespace
