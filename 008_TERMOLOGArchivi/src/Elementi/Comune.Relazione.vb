@@ -34,5 +34,14 @@ Namespace Elementi
             If Not c.RetrieveFromDbSqlCE(nomeComune, Programma.Nome_db) Then Return ""
             Return c.CategoriaCatastale
         End Function
+
+        ''' <summary>
+        ''' Loads the municipality's hourly climate into the report's hourly engine (ClGlobal.motoreh) and saves the
+        ''' engine in the report folder, as the engine's results panel does. Named by 021's general-data panel,
+        ''' which runs it off the UI thread.
+        ''' </summary>
+        Public Shared Sub CaricaDatiClimaMotoreOrarioRelazione(ByVal comune As Comune)
+            ClGlobal.getMotoreH().ImportaDatiClimatici(comune, True)
+        End Sub
     End Class
 End Namespace
