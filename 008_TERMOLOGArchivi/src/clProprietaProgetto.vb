@@ -372,6 +372,9 @@ Public Class clProprietaProgetto
         ' named by 021's renovation-share check (clCongruitàIntervento)
         VERTICALE_CONF_NON_RISCALDATO = 15
         ORIZZONTALE_T_CONF_NON_RISCALDATO = 16
+        ' named by 021's heating emission control: the wall kinds a radiant panel may be embedded in
+        MISTOCATASTO = 17
+        MISTOLEGNO = 18
     End Enum
     Public Enum E_TIPO_PRECALCOLATA
         E_PARETE

@@ -62,6 +62,18 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
         sottofinestraDiImpianto = 13
         Pannello_radiante_su_SOFFITTO_Presenza_mobilio_VENTILATO = 14
         Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato = 15
+        ' named by 021's heating emission control (ctrZONA_Emissione_2013), kinds with no member above
+        Radiatori_acquaAltaTemperatura = 16
+        Unita_riscaldanti_ventilate = 17
+        Unita_riscaldanti_aerotermi_canalizzati = 18
+        Anta_Riscaldanti_acqua = 19
+        Aerot_riscalda_gassoso = 20
+        ' named by 021's emission exponent table (ctrZONA_Emissione_2013.function_esponentiCurva)
+        pellet = 21
+        gas = 22
+        radiatori_ventilconvettori_rb18 = 23
+        radianti_soffitto_ventilconvettori_rb18 = 24
+        radianti_soffitto_ventilconvettori = 25
     End Enum
     ''' <summary>
     ''' Terminal types for rooms under 4 m; saved by number, like the enum above.
@@ -93,6 +105,17 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
         finestraDiImpianto = 12
         sottofinestraDiImpianto = 13
         Trave_attiva = 14
+        ' named by 021's heating emission control (ctrZONA_Emissione_2013), kinds with no member above
+        Sistemi_Radianti_aria_a_pannello_parete = 15
+        Sistemi_Radianti_elettrico_a_pannello_parete = 16
+        Stufa_camino = 17
+        ' named by 021's emission exponent table (ctrZONA_Emissione_2013.function_esponentiCurva)
+        cassettoni = 18
+        pavimento_intonacato = 19
+        pavimento_risc_cald = 20
+        piastrelle_risc_cald = 21
+        pannelli_risc_cald_X = 22
+        travetti_risc_cald = 23
     End Enum
 
 #End Region

@@ -134,6 +134,8 @@ Public MustInherit Class cl_SistemaImpiantistico
 		raff_immersioni = 9
 		Misto = 10
 		Dissipativo = 11
+		' named by 021's heating emission control (a system that shows only the radiant structures)
+		Solare = 12
 	End Enum
 
 	Public Shared Function CreaNome_Default(Edificio As Edificio.Edificio, singoloServizio As clDati.E_SINGOLO_SERVIZIO, Tipologia As E_TIPOLOGIA_Sistema_Impiantistico) As String

@@ -44,17 +44,17 @@ Partial Public Class ctrZONA_Emissione_2013
         If cmbHLocale_11300.SelectedIndex = 0 Then
             Select Case pSelezione_Hminore4
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_aria_a_pannello_parete,
-                     cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_acqua_a_pannello_parete,
+                     cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete,
                      cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_elettrico_a_pannello_parete
                     PanelPannelli_Visible = True
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Conv_locale_H_min_4m
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
                     IsABool = True
             End Select
         Else
             Select Case pSelezione_Hmaggiore4
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Anta_Riscaldanti_acqua
                     PanelPannelli_Visible = True
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_acqua_pareteEsterna_Isolata
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                     IsABool = True
             End Select
         End If
@@ -103,13 +103,13 @@ Partial Public Class ctrZONA_Emissione_2013
     Private Sub PannelliTerminale()
         On Error Resume Next
         'quando cambia tipologia si. nasconde o visualizza i pannelli con i dati del terminale
-        Panel_TerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua)
-        ChkRicavaDaTerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua)
-        PanelTemperature_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua)
+        Panel_TerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        ChkRicavaDaTerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        PanelTemperature_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
         ' caso totalmente espanso
         If ExpandablePanel_TerminaliEmissione.Expanded = True Then
-            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua Then
+            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
                 ' Adds 10 pixels below PanelTerminali. Non-hydronic plants size to PanelFiEDes
                 ' alone.
                 ExpandablePanel_TerminaliEmissione.Height = Panel_TerminaliEmissione_Idronico.Top + PanelTerminali.Bottom + ExpandablePanel_TerminaliEmissione.TitleHeight + 10
@@ -156,12 +156,12 @@ Partial Public Class ctrZONA_Emissione_2013
                 ' CalcolaPotenzeAusiliari_11300, which turns SelectedIndex into watts by position,
                 ' not by text.
                 Select Case pSelezione_Hmaggiore4
-                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_canalizzati, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_non_canalizzati
+                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_canalizzati, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                         cmbPortataAria_11300.Items.Add(My.Resources.Fino_a_200_m_h)
                         cmbPortataAria_11300.Items.Add(My.Resources.Da_200_a_400_m_h)
                         cmbPortataAria_11300.Items.Add(My.Resources.Da_400_a_600_m_h)
                         cmbPortataAria_11300.SelectedIndex = 0
-                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_canalizzati, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerot_riscalda_gassoso
+                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerot_riscalda_gassoso
                         cmbPortataAria_11300.Items.Add("1500")
                         cmbPortataAria_11300.Items.Add("2500")
                         cmbPortataAria_11300.Items.Add("3000")
@@ -185,12 +185,12 @@ Partial Public Class ctrZONA_Emissione_2013
             Dim IsAeraulico As Boolean = True
             Dim IsAcqua As Boolean = True
             'le umidificazione non son prevista nell'impianto misto acqua-aria. le scegliendo dall'archivio impianti S,C,V recupera sempre false
-            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaAria AndAlso DirectCast(ClGlobal.edificio.SistemiImpiantistici_H.Find(pRamificazioneH.GUID_SI), cl_SistemaImpiantistico).Aeraulico_bool_ImpiantoMistoAriaAcqua Then
+            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto AndAlso DirectCast(ClGlobal.edificio.SistemiImpiantistici_H.Find(pRamificazioneH.GUID_SI), cl_SistemaImpiantistico).Aeraulico_bool_ImpiantoMistoAriaAcqua Then
                 IsAeraulico = False
             End If
             ' IsAcqua is True only when the zone is set, has humidification and the plant type is
             ' AcquaAria. It drives the humidification panel.
-            If pZonaConLocali IsNot Nothing AndAlso pZonaConLocali.boolUmidificazione_Presente AndAlso pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaAria Then
+            If pZonaConLocali IsNot Nothing AndAlso pZonaConLocali.boolUmidificazione_Presente AndAlso pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto Then
                 IsAcqua = True
             Else
                 IsAcqua = False
@@ -246,7 +246,7 @@ Partial Public Class ctrZONA_Emissione_2013
             ExpandablePanel_AusiliariElettrici.Visible = cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_Permette_AusiliariElettriciEmissione_2013(pTipologiaSI, cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaStringAEnum(cmbDescrizione_Maggiore4.Text))
             If ExpandablePanel_AusiliariElettrici.Visible Then
                 Select Case pSelezione_Hmaggiore4
-                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_canalizzati, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_non_canalizzati
+                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_canalizzati, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                         Select Case cmbPortataAria_11300.SelectedIndex
                             Case 0 '               fino a 200 
                                 pota4 = 40
@@ -255,7 +255,7 @@ Partial Public Class ctrZONA_Emissione_2013
                             Case 2 ' 400-600
                                 pota4 = 60
                         End Select
-                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_canalizzati, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerot_riscalda_gassoso
+                    Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerot_riscalda_gassoso
                         ' Example: with "4000" selected, SelectedIndex is 3 and the auxiliary
                         ' power is 350.
                         Select Case cmbPortataAria_11300.SelectedIndex
@@ -288,13 +288,13 @@ Partial Public Class ctrZONA_Emissione_2013
         On Error Resume Next
         Dim aggiorna As Boolean
         'clocal
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua AndAlso cmbDescrizione_Minore4.Items.Count <> 7 Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico AndAlso cmbDescrizione_Minore4.Items.Count <> 7 Then
             aggiorna = True
         End If
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaAria AndAlso cmbDescrizione_Minore4.Items.Count <> 1 Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto AndAlso cmbDescrizione_Minore4.Items.Count <> 1 Then
             aggiorna = True
         End If
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria AndAlso cmbDescrizione_Minore4.Items.Count <> 8 Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico AndAlso cmbDescrizione_Minore4.Items.Count <> 8 Then
             aggiorna = True
         End If
         If aggiorna Then
@@ -302,27 +302,27 @@ Partial Public Class ctrZONA_Emissione_2013
             ' Clearing drops the current selection, so a reload leaves no emitter selected.
             cmbDescrizione_Minore4.Items.Clear()
             Select Case pTipologiaSI
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
 
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Conv_locale_H_min_4m))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Generatori_ad_aria_calda))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto))
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_ad_induzione))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico))
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_elettrico_a_pannello_parete))
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_aria_a_pannello_parete))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_acqua_a_pannello_parete))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete))
 
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaAria
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori))
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Conv_locale_H_min_4m))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Generatori_ad_aria_calda))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_ad_induzione))
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico))
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Stufa_camino))
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_elettrico_a_pannello_parete))
                     cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_aria_a_pannello_parete))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_acqua_a_pannello_parete))
-                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_acqua_pareteEsterna_Isolata))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete))
+                    cmbDescrizione_Minore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata))
             End Select
             cmbDescrizione_Minore4.EndUpdate()
         End If
@@ -331,13 +331,13 @@ Partial Public Class ctrZONA_Emissione_2013
         aggiorna = False
         ' Same check for taller rooms: 7 for Acqua, 3 for AcquaAria, 9 for Aria. Any other plant
         ' type leaves the list as it is.
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua AndAlso cmbDescrizione_Maggiore4.Items.Count <> 7 Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico AndAlso cmbDescrizione_Maggiore4.Items.Count <> 7 Then
             aggiorna = True
         End If
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaAria AndAlso cmbDescrizione_Maggiore4.Items.Count <> 3 Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto AndAlso cmbDescrizione_Maggiore4.Items.Count <> 3 Then
             aggiorna = True
         End If
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria AndAlso cmbDescrizione_Maggiore4.Items.Count <> 9 Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico AndAlso cmbDescrizione_Maggiore4.Items.Count <> 9 Then
             aggiorna = True
         End If
         If aggiorna Then
@@ -345,28 +345,28 @@ Partial Public Class ctrZONA_Emissione_2013
             cmbDescrizione_Maggiore4.BeginUpdate()
             cmbDescrizione_Maggiore4.Items.Clear()
             Select Case pTipologiaSI
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_acqua_pareteEsterna_Isolata))
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilate))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_non_canalizzati))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_aerotermi_canalizzati))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilconvettori))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Anta_Riscaldanti_acqua))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_aria_calda))
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaAria
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile))
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto
 
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_acquaAltaTemperatura))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_canalizzati))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerot_riscalda_gassoso))
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_acqua_pareteEsterna_Isolata))
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilate))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_canalizzati))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerot_riscalda_gassoso))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilconvettori))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Strisce_radianti))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Striscie_radianti_ad_acqua_a_vapore_a_fuoco_diretto))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Anta_Riscaldanti_acqua))
-                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_aria_calda))
+                    cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile))
                     cmbDescrizione_Maggiore4.Items.Add(cl_Ramificazione_H.SistemaDiEmissione_Hmaggiore4_DaEnumAString(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_acquaAltaTemperatura))
             End Select
             cmbDescrizione_Maggiore4.EndUpdate()

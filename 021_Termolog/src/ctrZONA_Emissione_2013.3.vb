@@ -26,12 +26,12 @@ Partial Public Class ctrZONA_Emissione_2013
 
         pTipologiaSI = ClGlobal.edificio.SistemiImpiantistici_H.Find(pRamificazioneH.GUID_SI).Tipologia
         PannelliTerminale()
-        ExpandablePanel_TerminaliEmissione.Visible = (pTipologiaSI <> cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria)
-        ExpandablePanel_PortateAria.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria)
+        ExpandablePanel_TerminaliEmissione.Visible = (pTipologiaSI <> cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        ExpandablePanel_PortateAria.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
 
         CaricaCombo()
         Select Case pTipologiaSI
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
             Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                 InizializzaTabella_TerminaliEmissione()
                 InizializzaTabella_Strutture()
@@ -81,7 +81,7 @@ Partial Public Class ctrZONA_Emissione_2013
         ListViewPortate.Items.Clear()
 
         Select Case pTipologiaSI
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                 Mostra_PortateAria()
             Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                 MostraTabella_TerminaliEmissione()
@@ -113,7 +113,7 @@ Partial Public Class ctrZONA_Emissione_2013
         Dim ListaItems As New List(Of System.Windows.Forms.ListViewItem)
 
         For Each Locale In pZonaConLocali.collLocali
-            Dim Ventilazione_Servizio = Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estate)
+            Dim Ventilazione_Servizio = Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             If Ventilazione_Servizio.boolVentilazioneMeccanica Then
                 If Ventilazione_Servizio.boolHoPortataDiretta Then
                     If Ventilazione_Servizio.PortataDiretta.PortataMeccanica.boolImpiantoMistoAriaAcqua = ClGlobal.edificio.SistemiImpiantistici_H.Find(pRamificazioneH.GUID_SI).Aeraulico_bool_ImpiantoMistoAriaAcqua Then

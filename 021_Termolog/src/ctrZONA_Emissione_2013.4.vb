@@ -114,7 +114,7 @@ Partial Public Class ctrZONA_Emissione_2013
         Call Pannelli()
 
         ' Flow and return temperatures are suggested only for hydronic systems.
-        If pTipologiaSI = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Tipo_Idronici Then
+        If pTipologiaSI = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
 
 
             Idronico_Suggerisci_TMandata_TRitorno_Maggiore4()
@@ -166,7 +166,7 @@ Partial Public Class ctrZONA_Emissione_2013
         cmbSerieParallelo.SelectedIndex = IIf(pRamificazioneH.boolTerminaliEmissione_InParallelo, 1, 0)
 
 
-        If pTipologiaSI = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Tipo_Idronici Then
+        If pTipologiaSI = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
 
             '22/04/2020
             'su richiesta del 22/04/2020
@@ -209,7 +209,7 @@ Partial Public Class ctrZONA_Emissione_2013
         ' Without a reference room the delta is not recomputed, and the label keeps its previous
         ' value.
         If Not pZonaConLocali Is Nothing Then
-            Dim p_LocaleRif As cl_Locale = pZonaConLocali
+            Dim p_LocaleRif As Archivi.Edificio.clZonaRiscaldata_11300 = pZonaConLocali
             Dim TiLocale As Double = p_LocaleRif.TempIntRiscaldamento
 
             Dim delta_Teta_f_des As Double = Archivi.cl_Ramificazione_H.Calcola_DetaTetaDes(Tmandata, TRitorno, TiLocale)
@@ -237,13 +237,13 @@ Partial Public Class ctrZONA_Emissione_2013
 
             Select Case Ramificazione_H.enum_Descrizione_Minore4
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatori
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
                     result = 1.3
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.ventilconvettori
                     result = 1.3
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.pannelli ' radianti a soffitto
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto ' radianti a soffitto
                     result = 1.0
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.pavimento
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
                     result = 1.4
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.cassettoni, cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.pavimento_intonacato 'radianti a pavimento
                     result = 1.0
@@ -263,19 +263,19 @@ Partial Public Class ctrZONA_Emissione_2013
         Else
 
             Select Case Ramificazione_H.enum_Descrizione_Maggiore4
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.travi_a_soffitto
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Trave_attiva
                     result = 1.3
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.generatori_ad_aria_calda
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                     result = 1.3
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.tubi_raggianti_ad_alta_intensita
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Riscaldatori_ad_infrarossi
                     result = 1.0
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.ventilazione_ad_aria_calda
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013
                     result = 1.0
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.pellet
                     result = 1.0
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.gas
                     result = 1.0
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.travi_attive
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Trave_attiva
                     result = 1.0
                 Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.radiatori_ventilconvettori_rb18
                     result = 1.0
@@ -314,7 +314,7 @@ Partial Public Class ctrZONA_Emissione_2013
 
             Select Case Ramificazione_H.enum_Descrizione_Minore4
 
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatori
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
                     ' A default mean fluid-ambient difference of 50 is set only for radiators, fan
                     ' coils, ceiling beams and warm-air generators. For other types, boolRicavaB
                     ' and the emitter's existing difference are left untouched.
@@ -327,9 +327,9 @@ Partial Public Class ctrZONA_Emissione_2013
         Else
 
             Select Case Ramificazione_H.enum_Descrizione_Maggiore4
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.travi_a_soffitto
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Trave_attiva
                     B = 50.0
-                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.generatori_ad_aria_calda
+                Case cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                     B = 50.0
                 Case Else
             End Select
@@ -456,7 +456,7 @@ Partial Public Class ctrZONA_Emissione_2013
                 With strutturaCorr
 
 
-                    If .id = item.IDStruttura And .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.TIPO_MURO Then
+                    If .id = item.IDStruttura And .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
 
 
                         GridStrutture(GridStrutture.RowCount, 1).CellValue = .Nome
@@ -589,11 +589,11 @@ Partial Public Class ctrZONA_Emissione_2013
                 ' Unnamed structures are not offered in the combo.
                 If .Nome = "" Then GoTo salta_str
 
-                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.TIPO_MURO Then
+                If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
 
                     ' Only walls of type mixed cadastral, mixed wood or ground-contact can be
                     ' chosen as embedded structures.
-                    If .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.MISTOCATASTO Or .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.MISTOLEGNO Or .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.CONTROTERRA Then
+                    If .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.MISTOCATASTO Or .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.MISTOLEGNO Or .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.Contro_Terra Then
                         pItemsOPACA.Add(.Nome)
                     End If
                 End If

@@ -29,11 +29,11 @@ Partial Public Class ctrZONA_Emissione_2013
         Dim FIdes As Double = 0
         If (progettoCorrente.HO_CalcoloProgetto_Invernale) Then
 
-            cl11300.Calcola_ProgettoInvernale(ID_ZR.ToString(), QUANTO_CALCOLO_ZONA, Edificio, progettoCorrente, folderTemp)
-            FIdes = cl11300_2017.Epix5_Recupera_FIhl_ProgettoInvernale_2013(ID_ZR.ToString(), QUANTO_CALCOLO_ZONA, ID_ZR.ToString(), QUANTO_CALCOLO_ZONA, Edificio, progettoCorrente, folderTemp)
+            cl11300.Calcola_ProgettoInvernale(ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, Edificio, progettoCorrente, folderTemp)
+            FIdes = cl11300_2017.Epix5_Recupera_FIhl_ProgettoInvernale_2013(ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, Edificio, progettoCorrente, folderTemp)
 
         Else
-            Dim cINVOLUCRO As clInvolucro = mdRisultati11300.CalcolaInvolucro(ID_ZR.ToString(), QUANTO_CALCOLO_ZONA, Edificio, progettoCorrente, folderTemp)
+            Dim cINVOLUCRO As clInvolucro = mdRisultati11300.CalcolaInvolucro(ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, Edificio, progettoCorrente, folderTemp)
             FIdes = clInvolucro.Calcola_PotenzaDiPicco_Certificatori_DaCalcolo_INVOLUCRO(progettoCorrente, cINVOLUCRO.ZoneRiscaldate_INV, Nothing)
             cINVOLUCRO = Nothing
         End If
@@ -120,7 +120,7 @@ Partial Public Class ctrZONA_Emissione_2013
         GridStrutture(nRiga, 2).CellValue = pContoTermico
         GridStrutture(nRiga, 5).CellValue = pIDelem_Termolog
         GridStrutture(nRiga, 4).CellValue = 100
-        Dim opaca As New Elementi.Opaca
+        Dim opaca As New Archivi.Elementi.Opaca
         opaca.RetrieveFromId(ClGlobal.File_DB, pIDelem_Termolog, False, Nothing)
         GridStrutture(nRiga, 3).CellValue = 50
     End Sub
@@ -197,7 +197,7 @@ Partial Public Class ctrZONA_Emissione_2013
         On Error Resume Next
         ' Aeraulic terminals always take a manually entered power and skip the checkbox logic. The
         ' temperature boxes are left untouched in this branch.
-        If Me.pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.TerminaleEmissione_Aeraulico Then
+        If Me.pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
             Me.txtFi_des_Zona.Enabled = True
             Me.txtFi_des_Zona.BackColor = Color.White
             Me.txtFi_des_Zona.Highlighted = True
@@ -266,7 +266,7 @@ Partial Public Class ctrZONA_Emissione_2013
             GridTerminali.RowCount += 1
             ' Each terminal is recalculated with the zone heating temperature before display, so
             ' the grid shows current values.
-            terminale.Calcola(E_SERVIZIO.Riscaldamento, pZonaConLocali.TempIntRiscaldamento)
+            terminale.Calcola(E_SERVIZIO.H, pZonaConLocali.TempIntRiscaldamento)
 
             GridTerminali(GridTerminali.RowCount, 1).Text = ControlliStringhe.controlloStringaDaVisualizzare(Trim(terminale.Nome))
             ' The Grafico flag stored in the tag is what the delete handler uses to refuse or skip
@@ -297,7 +297,7 @@ Partial Public Class ctrZONA_Emissione_2013
             ' name wins.
             For j = 1 To .gb_numStrutture
                 With .gb_Strutture(j)
-                    If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Opaco And .Nome = nomeStruttura Then
+                    If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And .Nome = nomeStruttura Then
                         ' Results come back only through U and IDStruttura. When nothing matches,
                         ' both keep the values the caller passed in.
                         U = .U

@@ -81,7 +81,7 @@ Partial Public Class ctrZONA_Emissione_2013
         ' objects.
         Registra(pZonaConLocali, pRamificazioneH, ESEZIONE.Tutto)
 
-        Using frmt As New frmTerminaliEmissione_2013(ClGlobal.E_SERVIZIO.Riscaldamento, pZonaConLocali, pRamificazioneH, Terminale)
+        Using frmt As New frmTerminaliEmissione_2013(ClGlobal.E_SERVIZIO.H, pZonaConLocali, pRamificazioneH, Terminale)
             If frmt.ShowDialog() = DialogResult.OK Then
                 ' A new terminal joins the collection only when the dialog returns OK. Cancel
                 ' leaves the collection unchanged.

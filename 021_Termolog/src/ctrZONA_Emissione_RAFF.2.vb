@@ -32,7 +32,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
         'Se ci sono terminali inseriti
         If Me.cmbTerminaleErogazione_EMI.Items.Count > 0 Then
             'Se è un sistema ad aria
-            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_ARIA Then
+            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
                 'Se nella combo non c'è solo un elemento
                 If Me.cmbTerminaleErogazione_EMI.Items.Count <> 1 Then
                     ' For an air system, the combo is kept only if it holds exactly one item and
@@ -47,7 +47,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
             End If
 
             'Se il SI è ALTRI
-            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_Altri Then
+            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
                 'Se nella combo non c'è solo un elemento
                 If Me.cmbTerminaleErogazione_EMI.Items.Count <> 1 Then
                     Ricarica = True
@@ -60,7 +60,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
             End If
 
             'Se il SI è IDRONICO allora la combo deve avere 4 elementi
-            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO Then
+            If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
                 'Se nella combo c'è solo un elemento
                 If Me.cmbTerminaleErogazione_EMI.Items.Count = 1 Then
                     ' For water systems, only a single-item list is rebuilt. Any list with more
@@ -81,16 +81,16 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
             'Aggiorno gli elementi in base al tipo di SI
             Select Case pTipologiaSI
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_ARIA
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                     'Se è un SI ad aria
                     cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette))
                     ' Only the air case picks an item here. The other cases rely on Mostra setting
                     ' the Text right after CaricaCombo.
                     cmbTerminaleErogazione_EMI.SelectedIndex = 0
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_Altri
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     'Se è altro
                     cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Altro))
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                     'Se è un SI ad acqua 
                     cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.RADIATORE))
                     cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.AeroTermo_caldo_o_freddo))
@@ -130,23 +130,23 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
         'Rendo visibile il pannello dei terminali di emissione Idronici 
         'Solo se il SI non fa riferimento all'aria
-        Panel_TerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO)
-        ChkRicavaDaTerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO)
-        PanelTemperature_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO)
+        Panel_TerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        ChkRicavaDaTerminaliEmissione_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        PanelTemperature_Idronico.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
 
         'Controllo la visibilità del pannello terminali di erogazione e ausiliari,
         'Se il S.I. dipende da portate d'aria, escludo il pannello terminali di erogazione  e ausiliari ecco perchè la funzione compare solo nel riscaldamento idronico 
-        ExpandablePanel_TerminaliEmissione.Visible = (pTipologiaSI <> cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_ARIA)
-        ExpandablePanel_PortateAria.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_ARIA)
-        ExpandablePanel_Ausiliari.Visible = (pTipologiaSI <> cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_ARIA)
+        ExpandablePanel_TerminaliEmissione.Visible = (pTipologiaSI <> cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        ExpandablePanel_PortateAria.Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        ExpandablePanel_Ausiliari.Visible = (pTipologiaSI <> cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
 
         'Carico i terminali di erogazione nella combo in base al tipo di SI
         CaricaCombo()
 
         '++  14/04/2016 
         With Me.LinkLabel1
-            .Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO)
+            .Visible = (pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         End With
 
         'Assegno i dati della lista
@@ -179,14 +179,14 @@ Partial Public Class ctrZONA_Emissione_RAFF
             'Scelgo come caricare lo ListViewPortate se le mie portate sono aeree o idroniche
             Select Case pTipologiaSI
 
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_ARIA
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                     'Se ho scelto Aria carico le Portate collegate 
                     Mostra_PortateAria()
 
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_Altri
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     'Non fare nulla se è un altro tipo di SI (la lista l'ho già pulita)
 
-                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO
+                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                     'Se è un SI ad acqua
 
                     'Inizializzo la tabella che conterrà terminali eroganti e le relative potenze
@@ -205,7 +205,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
             .EndUpdate()
         End With
 
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_IDRONICO Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
 
             If ClGlobal.prog.IsLombardia Then
                 'Se è Lombardia, non fare scegliere se calcolare o meno le temperature a seconda
@@ -445,7 +445,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
     Private Sub Mostra_TerminaliEmissione()
         On Error Resume Next
         ' Other systems never derive values from the terminals.
-        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaImpiantistico_Altri Then
+        If pTipologiaSI = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
             ChkRicavaDaTerminaliEmissione_Idronico.Checked = False
         Else
             ' Checked when the design power Fi_des is not known, so it has to be derived from the

@@ -36,7 +36,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
             ' The terminal is recalculated at the zone's cooling indoor temperature before its
             ' Fi_des is shown, so the grid shows the current value.
-            Item.Calcola(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, pZonaConLocali.TempIntRaffrescamento)
+            Item.Calcola(ClGlobal.E_SERVIZIO.C, pZonaConLocali.TempIntRaffrescamento)
             ' Rows are 1-based: the row just added is RowCount. Column 3 holds the GUID so a grid
             ' row can be matched back to its terminal.
             GridTerminali.Item(GridTerminali.RowCount, 1).Text = ControlliStringhe.controlloStringaDaVisualizzare(Trim(Item.Nome))
@@ -379,7 +379,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
         Registra(pZonaConLocali, pRamificazioneC, ESEZIONE.Tutto)
 
-        Dim frmTemp As New frmTerminaliEmissione_2013(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, pZonaConLocali, pRamificazioneC, Terminale)
+        Dim frmTemp As New frmTerminaliEmissione_2013(ClGlobal.E_SERVIZIO.C, pZonaConLocali, pRamificazioneC, Terminale)
 
 
         If frmTemp.ShowDialog() = DialogResult.OK Then

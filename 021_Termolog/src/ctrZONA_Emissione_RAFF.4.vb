@@ -28,7 +28,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
         ' For ventilation-air zones the typed zone power is always editable, whatever the checkbox
         ' says.
-        If pTipologiaSI = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA_ZONA_Ventilazione Then
+        If pTipologiaSI = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
             txtFi_des_Zona.Enabled = True
             txtFi_des_Zona.BackColor = Color.White
             txtFi_des_Zona.Highlighted = True

@@ -184,12 +184,12 @@ Public Class frmTerminaliEmissione_2013
         On Error Resume Next
 
         Select Case Servizio
-            Case Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.H
                 ' DirectCast needs Ramificazione to be cl_Ramificazione_H for heating and
                 ' cl_Ramificazione_C for cooling. The defaults go into Terminale, then are shown
                 ' and recomputed below.
                 ctrZONA_Emissione_2013.DatiDefault_TerminaliEmissione(DirectCast(Ramificazione, Archivi.cl_Ramificazione_H), Terminale)
-            Case Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.C
                 ctrZONA_Emissione_RAFF.DatiDefault_TerminaliEmissione(DirectCast(Ramificazione, Archivi.cl_Ramificazione_C), Terminale)
         End Select
 
@@ -395,10 +395,10 @@ Public Class frmTerminaliEmissione_2013
         cmbGrandezzaRiferimento.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.POT_FLUSSO_PRIMARIO))
 
         Select Case Servizio
-            Case Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.H
                 boolVentilconvettori = False
 
-            Case Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.C
                 boolVentilconvettori = False
 
         End Select
@@ -432,12 +432,12 @@ Public Class frmTerminaliEmissione_2013
 
         If (DirectCast(Ramificazione, Archivi.cl_Ramificazione_H).LocaliHMinore4m) Then
             Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_H).enum_Descrizione_Minore4
-                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RADIATORI, Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.TERMOCONVETTORI
+                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata, Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.TERMOCONVETTORI
                     lblPotenzaRiferimento.Text = My.Resources.Potenza_di_riferimento_del_sin
                     ' The unit label keeps the "W" set by the caller for these terminals.
                     lblCoeffMoltiplicatore.Text = My.Resources.Numero_di_elementi
 
-                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RADIANT_PANEL, _
+                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete, _
                     Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_BASSA_TEMPERATURA, _
                     Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_ALTA_TEMPERATURA_A_ALTA_DENSITA
 
@@ -473,9 +473,9 @@ Public Class frmTerminaliEmissione_2013
         lblCoeffMoltiplicatore.Text = My.Resources.Coefficiente_moltiplicatore
         lblUMCoeffMoltiplicatore.Text = ""
         Select Case Servizio
-            Case Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.H
                 InitForm_RispettoRamificazione_H()
-            Case Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.C
                 InitForm_RispettoRamificazione_C()
         End Select
     End Sub
@@ -547,10 +547,10 @@ Public Class frmTerminaliEmissione_2013
             Dim str2 As String = ""
 
             Select Case Servizio
-                Case Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO
+                Case Archivi.ClGlobal.E_SERVIZIO.H
                     If (DirectCast(Ramificazione, Archivi.cl_Ramificazione_H).LocaliHMinore4m) Then
                         Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_H).enum_Descrizione_Minore4
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RADIATORI
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
                                 str1 = "radiatore_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.TERMOCONVETTORI
                                 str1 = "radiatore_"
@@ -558,7 +558,7 @@ Public Class frmTerminaliEmissione_2013
                                 str1 = "emett_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_ALTA_TEMPERATURA_A_BASSA_DENSITA
                                 str1 = "termo_"
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RADIANT_PANEL
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete
                                 str1 = "pannello_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_BASSA_TEMPERATURA
                                 str1 = "pannello_"
@@ -586,7 +586,7 @@ Public Class frmTerminaliEmissione_2013
                         End Select
                     End If
 
-                Case Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+                Case Archivi.ClGlobal.E_SERVIZIO.C
                     Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_C).cmbTerminaleErogazione
                         Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.VENTILCONVETTORE
                             str1 = "emett_"
@@ -683,12 +683,12 @@ Public Class frmTerminaliEmissione_2013
 
         'Seleziona:in base al servizio prevede dei requisiti dei dati di ingresso
         Select Case Servizio
-            Case Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.H
                 ' Heating uses the signed difference. If the mean fluid temperature is below the
                 ' room temperature, the base is negative and a non-integer exponent makes the
                 ' power below NaN.
                 t_medio_des = (CDbl(txt_T_mandata.Value) + CDbl(txt_T_ritorno.Value)) / 2 - ZR.TempIntRiscaldamento
-            Case Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+            Case Archivi.ClGlobal.E_SERVIZIO.C
                 ' Abs keeps the base positive when the fluid is colder than the room. Without it,
                 ' a non-integer exponent would give NaN.
                 t_medio_des = Math.Abs((CDbl(txt_T_mandata.Value) + CDbl(txt_T_ritorno.Value)) / 2 - ZR.TempIntRaffrescamento)
@@ -741,7 +741,7 @@ Public Class frmTerminaliEmissione_2013
 
         ' Refreshes the terminal's derived fields before they are copied into the form. IIf
         ' evaluates both arguments, so ZR must be set for either service.
-        Terminale.Calcola(Servizio, IIf(Servizio = Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, ZR.TempIntRiscaldamento, ZR.TempIntRaffrescamento))
+        Terminale.Calcola(Servizio, IIf(Servizio = Archivi.ClGlobal.E_SERVIZIO.H, ZR.TempIntRiscaldamento, ZR.TempIntRaffrescamento))
 
         txtNome.Text = ControlliStringhe.controlloStringaDaVisualizzare(Trim(Terminale.Nome))
 
@@ -844,14 +844,14 @@ Public Class frmTerminaliEmissione_2013
         Select Case cmbGrandezzaRiferimento.Text
             Case Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.PORTATA_MASSICA)
                 Select Case Servizio
-                    Case Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.H
                         ' Solves m·4186.6·(T_mandata − T_ritorno) = B·((T_mandata + T_ritorno)/2 −
                         ' T_int) for T_ritorno. B is already multiplied by the coefficient, and
                         ' the curve exponent is taken as 1. Example: m = 0.05, B = 6.18 × 10 =
                         ' 61.8, supply 70 and room 20 give (418.66·70 − 61.8·30) / (61.8 + 418.66)
                         ' ≈ 57.1.
                         mezzaQn = (2 * CDbl(txtPortataMassicaRiferimento.Value) * 4186.6 * CDbl(txt_T_mandata.Value) - B * (CDbl(txt_T_mandata.Value) - (2 * ZR.TempIntRiscaldamento))) / (B + 2 * CDbl(txtPortataMassicaRiferimento.Value) * 4186.6)
-                    Case Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+                    Case Archivi.ClGlobal.E_SERVIZIO.C
                         ' Same balance as the heating line; only the room temperature differs.
                         mezzaQn = (2 * CDbl(txtPortataMassicaRiferimento.Value) * 4186.6 * CDbl(txt_T_mandata.Value) - B * (CDbl(txt_T_mandata.Value) - (2 * ZR.TempIntRaffrescamento))) / (B + 2 * CDbl(txtPortataMassicaRiferimento.Value) * 4186.6)
                 End Select

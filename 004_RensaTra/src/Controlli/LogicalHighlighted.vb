@@ -24,6 +24,9 @@ Partial Public Class LogicalHighlighted
         ' named by 021's ctrInterventi and ctrBeneficiari designers; no layout of their own either
         Control = 4
         modInizio = 5
+        ' named by 021's emission-terminal designers (ctrZONA_Emissione_2013, ctrZONA_Emissione_RAFF); no layout of their own
+        Classico_Verticale = 6
+        Denominazione = 7
     End Enum
 
     Public Event Changed As System.EventHandler
