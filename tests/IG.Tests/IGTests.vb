@@ -102,7 +102,7 @@ Public Class IGTests
         Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & db)
             cn.Open()
             For Each t In {"ZoneRiscaldate(idZona)", "ZoneRiscaldate2(IDZona)", "Locali(IdZona)", "ZoneNonRiscaldate(IDZonaN,Guid)", "Finestre_Associazioni(idstruttura)",
-                           "Finestre(Descriziones,DoveDisperdo,Uw)", "Pavimenti(Descrizione,DoveDisperdo,htot)", "Precalcolate(Descrizione,DoveDisperdo,valore)"}
+                           "Finestre(Descriziones,DoveDisperdo,Uw)", "Pavimenti(Descrizione,DoveDisperdo,htot)"}
                 Using c = cn.CreateCommand()
                     c.CommandText = "CREATE TABLE " & t
                     c.ExecuteNonQuery()
