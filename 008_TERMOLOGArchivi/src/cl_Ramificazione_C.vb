@@ -529,6 +529,8 @@ Imports TERMOLOG.Strumenti
         Terminali_per_immissione_di_aria = 1
         Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore = 2
         Unità_canalizzabili = 3
+        ' named by 021's cooling emission control (ctrZONA_Emissione_RAFF)
+        AspirazioneMeccanica = 4
     End Enum
     ''' <summary>
     ''' Saved as numbers like the enum above. CalcolaEtaE and the string conversions list every
@@ -549,6 +551,15 @@ Imports TERMOLOG.Strumenti
         Pannelli_isolati_annegati_a_soffitto = 5
         ' named by part 024 (PDC)
         NON_DEFINITO = 6
+        ' named by 021's emission-terminal dialog and cooling emission control
+        RADIATORE = 7
+        GENERATORE_CALDO_MT_CONVET = 8
+        GENERATORE_CALDO_MT_RADIANT = 9
+        GENERATORE_CALDO_MP_CONVET = 10
+        GENERATORE_CALDO_MP_RADIANT = 11
+        CONDENSAZ_CENTRALIZZ_CONVET = 12
+        CONDENSAZ_CENTRALIZZ_RADIANT = 13
+        BATTISCOPA_ELETTROCONVETTORE_BROAN = 14
     End Enum
 
     ''' <summary>

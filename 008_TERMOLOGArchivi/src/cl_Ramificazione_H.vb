@@ -74,6 +74,11 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
         radiatori_ventilconvettori_rb18 = 23
         radianti_soffitto_ventilconvettori_rb18 = 24
         radianti_soffitto_ventilconvettori = 25
+        ' named by 021's emission-terminal dialog (frmTerminaliEmissione_2013)
+        PANNELLI_RADIANTI_CON_REGOLAZIONE = 26
+        RADIATORI_MODULATI_CON_AUTRITARATURA = 27
+        TERMOCONVETTORI_MODULATE_ON_OFF_ON_OFF_1 = 28
+        TERMOCONVETTORI_MODULATE_ON_OFF_ON_OFF_2 = 29
     End Enum
     ''' <summary>
     ''' Terminal types for rooms under 4 m; saved by number, like the enum above.
@@ -116,6 +121,8 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
         piastrelle_risc_cald = 21
         pannelli_risc_cald_X = 22
         travetti_risc_cald = 23
+        ' named by 021's emission-terminal dialog (frmTerminaliEmissione_2013)
+        PANNELLI_ALTA_TEMPERATURA_A_BASSA_DENSITA = 24
     End Enum
 
 #End Region

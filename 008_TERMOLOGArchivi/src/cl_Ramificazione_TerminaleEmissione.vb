@@ -170,6 +170,9 @@ Public Class cl_Ramificazione_TerminaleEmissione
       LINEARE = 7
       EQUI_PERCENTUALE = 8
       PROPOREVLARIX = 9
+      ' named by 021's emission-terminal dialog (frmTerminaliEmissione_2013)
+      COSTANTE = 10
+      QUADRATICA = 11
   End Enum
   Public Shared Function MODULANTE_CARATTERISTICA_VALVOLA_DaStringAEnum(ByVal E As String) As E_MODULANTE_CARATTERISTICA_VALVOLA
         On Error Resume Next
@@ -257,6 +260,9 @@ Public Class cl_Ramificazione_TerminaleEmissione
       ' named by 021's UNI/TS 11300 calculation
       PRESCRITTA = 4
       TERMOSTATO_PWM = 5
+      ' named by 021's emission-terminal dialog (frmTerminaliEmissione_2013)
+      ON_OFF_TEMPERATURA_INTERNA = 6
+      PROPOREVLARIX = 7
   End Enum
   Public Shared Function REGOLAZIONE_DaStringAEnum(ByVal E As String) As E_REGOLAZIONE
         On Error Resume Next

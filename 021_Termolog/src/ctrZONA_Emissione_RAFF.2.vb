@@ -89,13 +89,13 @@ Partial Public Class ctrZONA_Emissione_RAFF
                     cmbTerminaleErogazione_EMI.SelectedIndex = 0
                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     'Se è altro
-                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Altro))
+                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.NON_DEFINITO))
                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                     'Se è un SI ad acqua 
                     cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.RADIATORE))
-                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.AeroTermo_caldo_o_freddo))
-                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannello_Radiante_Parete_Soffitto))
-                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannello_RadianteP))
+                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Armadi_autonomi))
+                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_soffitto))
+                    cmbTerminaleErogazione_EMI.Items.Add(cl_Ramificazione_C.TerminaleDiErogazione_DaEnumAString(cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_pavimento))
 
             End Select
 
@@ -253,7 +253,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
         For Each LocaleRiscaldato As Archivi.Edificio.clLocale_11300 In pZonaConLocali.collLocali
 
             ' Only the flows of the heating-plant ventilation service are considered.
-            Dim ventilServizio As Archivi.Edificio.clLocale_Ventilazione_Servizio = LocaleRiscaldato.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ImpiantoTermico)
+            Dim ventilServizio As Archivi.Edificio.clLocale_Ventilazione_Servizio = LocaleRiscaldato.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
 
             ' Flows are listed only when the service has mechanical ventilation.
             If ventilServizio.boolVentilazioneMeccanica Then

@@ -518,30 +518,30 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
             Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.GENERATORE_CALDO_MT_CONVET
 
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Ventilconvettore))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore))
 
             Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.GENERATORE_CALDO_MT_RADIANT
 
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Ventilconvettore))
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Radiant_Convet)) 'Non ha il ventilatore
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore)) 'Non ha il ventilatore
 
 
             Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.GENERATORE_CALDO_MP_CONVET
 
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Ventilconvettore))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore))
 
             Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.GENERATORE_CALDO_MP_RADIANT
 
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Radiant_Convet))
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.VENTILANTE))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore))
 
             Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.CONDENSAZ_CENTRALIZZ_CONVET
 
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.SOTTOPAVIMENTO))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria))
 
             Case cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.CONDENSAZ_CENTRALIZZ_RADIANT
 
-                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.SOTTOPAVIMENTO))
+                cmbCategorieTerminali_EMI.Items.Add(cl_Ramificazione_C.CategorieTerminali_DaEnumAString(cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria))
 
         End Select
 
@@ -562,13 +562,13 @@ Partial Public Class ctrZONA_Emissione_RAFF
 
         Select Case cl_Ramificazione_C.CategorieTerminali_DaStringAEnum(cmbCategorieTerminali_EMI.Text)
 
-            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Radiant_Convet, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.SOTTOPAVIMENTO
+            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria
 
                 cmbPortataAria_EMI.SelectedIndex = -1
                 cmbPortataAria_EMI.Enabled = False
 
 
-            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Ventilconvettore
+            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
 
                 ' The item order is the index that Registra saves and that the power handler maps
                 ' to a wattage.
@@ -577,7 +577,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
                 cmbPortataAria_EMI.Items.Add("400 - 600")
                 cmbPortataAria_EMI.SelectedIndex = 0
 
-            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.VENTILANTE
+            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
 
 
                 cmbPortataAria_EMI.Items.Add("1500")
@@ -607,13 +607,13 @@ Partial Public Class ctrZONA_Emissione_RAFF
         txtPotenzaElettrica_EMI.ReadOnly = False
 
         Select Case cl_Ramificazione_C.CategorieTerminali_DaStringAEnum(cmbCategorieTerminali_EMI.Text)
-            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Radiant_Convet, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.SOTTOPAVIMENTO
+            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore, cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_per_immissione_di_aria
 
                 ' Categories with no fan get zero power, and the field is locked.
                 txtPotenzaElettrica_EMI.Value = 0
                 txtPotenzaElettrica_EMI.ReadOnly = True
 
-            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Ventilconvettore
+            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
 
                 Select Case cmbPortataAria_EMI.SelectedIndex
                     Case 0
@@ -624,7 +624,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
                         txtPotenzaElettrica_EMI.Value = 60
                 End Select
 
-            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.VENTILANTE
+            Case cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
 
                 Select Case cmbPortataAria_EMI.SelectedIndex
                     Case 0

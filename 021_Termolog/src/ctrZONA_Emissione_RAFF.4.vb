@@ -94,7 +94,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
             ' This relies on the enum order: every terminal type from this member onward gets
             ' per-area values. B and Fi_primo_des were already computed above, so they still use
             ' 65 and 1.1.
-            If cl_Ramificazione_C.TerminaleDiErogazione_DaStringAEnum(cmbTerminaleErogazione_EMI.Text) >= cl_Ramificazione_C.E_TERMINALE_DI_EROGAZIONE.BATTISCOPA_ELETTROCONVETTORE_BROAN Then
+            If cl_Ramificazione_C.TerminaleDiErogazione_DaStringAEnum(cmbTerminaleErogazione_EMI.Text) >= cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.BATTISCOPA_ELETTROCONVETTORE_BROAN Then
                 Terminale.CoeffMolt = pZonaConLocali.SupUtile
                 Terminale.Esponente_curva = 1
                 Terminale.Potenza_termica_nominale = 80
@@ -267,7 +267,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
             Terminale.T_mandata = txtTeta_f_des.Value
             Terminale.T_ritorno = txtTeta_r_des.Value
             Terminale.CoeffMolt = 1
-            Terminale.cmbGrandezzaNota = Termolog.Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.FI
+            Terminale.cmbGrandezzaNota = Termolog.Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.POTENZA
             Terminale.Fi_des = Fi
             Terminale.Fi_primo_des = Fi
             Terminale.Esponente_curva = 1

@@ -231,7 +231,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtDeltaTetaRef.Name = "txtDeltaTetaRef"
         Me.txtDeltaTetaRef.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtDeltaTetaRef.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtDeltaTetaRef.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtDeltaTetaRef.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtDeltaTetaRef.ValoreMaxValidazione = 0.0R
         Me.txtDeltaTetaRef.ValoreMinValidazione = 0.0R
         '
@@ -253,7 +253,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtPt.Name = "txtPt"
         Me.txtPt.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPt.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtPt.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtPt.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtPt.ValoreMaxValidazione = 0.0R
         Me.txtPt.ValoreMinValidazione = 0.0R
         '
@@ -328,7 +328,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtFi_des.Name = "txtFi_des"
         Me.txtFi_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtFi_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtFi_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtFi_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtFi_des.ValoreMaxValidazione = 0.0R
         Me.txtFi_des.ValoreMinValidazione = 0.0R
         '
@@ -366,7 +366,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtCoefficienteMoltiplicatore.Name = "txtCoefficienteMoltiplicatore"
         Me.txtCoefficienteMoltiplicatore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtCoefficienteMoltiplicatore.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtCoefficienteMoltiplicatore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtCoefficienteMoltiplicatore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtCoefficienteMoltiplicatore.ValoreMaxValidazione = 0.0R
         Me.txtCoefficienteMoltiplicatore.ValoreMinValidazione = 0.0R
         '
@@ -396,7 +396,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtB.Name = "txtB"
         Me.txtB.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtB.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtB.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtB.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtB.ValoreMaxValidazione = 0.0R
         Me.txtB.ValoreMinValidazione = 0.0R
         '
@@ -426,7 +426,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtEsponentiCurva.Name = "txtEsponentiCurva"
         Me.txtEsponentiCurva.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtEsponentiCurva.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtEsponentiCurva.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtEsponentiCurva.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtEsponentiCurva.ValoreMaxValidazione = 0.0R
         Me.txtEsponentiCurva.ValoreMinValidazione = 0.0R
         '
@@ -440,7 +440,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtFi_primo_des.Name = "txtFi_primo_des"
         Me.txtFi_primo_des.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtFi_primo_des.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtFi_primo_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtFi_primo_des.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtFi_primo_des.ValoreMaxValidazione = 0.0R
         Me.txtFi_primo_des.ValoreMinValidazione = 0.0R
         '
@@ -478,7 +478,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txt_T_mandata.Name = "txt_T_mandata"
         Me.txt_T_mandata.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txt_T_mandata.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txt_T_mandata.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txt_T_mandata.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_T_mandata.ValoreMaxValidazione = 0.0R
         Me.txt_T_mandata.ValoreMinValidazione = 0.0R
         '
@@ -508,7 +508,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtPortataMassicaRiferimento.Name = "txtPortataMassicaRiferimento"
         Me.txtPortataMassicaRiferimento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPortataMassicaRiferimento.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtPortataMassicaRiferimento.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtPortataMassicaRiferimento.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtPortataMassicaRiferimento.ValoreMaxValidazione = 0.0R
         Me.txtPortataMassicaRiferimento.ValoreMinValidazione = 0.0R
         '
@@ -621,7 +621,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txt_T_ritorno.Name = "txt_T_ritorno"
         Me.txt_T_ritorno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txt_T_ritorno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txt_T_ritorno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txt_T_ritorno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txt_T_ritorno.ValoreMaxValidazione = 0.0R
         Me.txt_T_ritorno.ValoreMinValidazione = 0.0R
         '
@@ -666,7 +666,7 @@ Partial Class frmTerminaliEmissione_2013
         Me.txtPortataMassicaProgetto.Name = "txtPortataMassicaProgetto"
         Me.txtPortataMassicaProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtPortataMassicaProgetto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtPortataMassicaProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.OnlyTextWithSeparatorsInputFromUsers_CheckOnValidating
+        Me.txtPortataMassicaProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.txtPortataMassicaProgetto.ValoreMaxValidazione = 0.0R
         Me.txtPortataMassicaProgetto.ValoreMinValidazione = 0.0R
         '

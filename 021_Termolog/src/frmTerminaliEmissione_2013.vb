@@ -243,17 +243,17 @@ Public Class frmTerminaliEmissione_2013
         ' offers three-way or two-way.
         cmbModulante_CaratteristicaValvola.Items.Clear()
         Select Case cmbModulante_PotenzaPer.Text
-            Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.SALTO_TERMICO)
+            Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_temperatura_di_mandata_per_miscela)
                 chkConValvolaTermostatica.Visible = True
                 cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.COSTANTE))
                 cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.LINEARE))
-                cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.EQUIPERCENTUALE))
+                cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.EQUI_PERCENTUALE))
                 cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.QUADRATICA))
 
-            Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.PORTATA)
+            Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_di_portata)
                 chkConValvolaTermostatica.Visible = False
-                cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.TRE_VIE))
-                cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.DUE_VIE))
+                cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.Valvola_miscelatrice_sulla_mandata))
+                cmbModulante_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.Valvola_modulante))
         End Select
 
         If cmbModulante_CaratteristicaValvola.Items.Count > 0 Then
@@ -270,11 +270,11 @@ Public Class frmTerminaliEmissione_2013
         ' bypass.
         cmbOnOff_CircuitoByPass.Items.Clear()
         Select Case cmbOnOff_CaratteristicaValvola.Text
-            Case Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.VIA_SINGOLA)
-                cmbOnOff_CircuitoByPass.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.NO_BYPASS))
-                cmbOnOff_CircuitoByPass.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.CON_BYPASS))
-            Case Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.VALVOLA_MULTIPLA)
-                cmbOnOff_CircuitoByPass.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.CON_BYPASS_SEMPRE_APERTO))
+            Case Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_di_intecettazione)
+                cmbOnOff_CircuitoByPass.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Senza_circuito_di_bypass))
+                cmbOnOff_CircuitoByPass.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Circuito_di_bypass_sulla_mandata))
+            Case Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_a_tre_vie)
+                cmbOnOff_CircuitoByPass.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Valvola_deviatrice_on_off_sulla_mandata))
         End Select
 
         If cmbOnOff_CircuitoByPass.Items.Count > 0 Then
@@ -323,7 +323,7 @@ Public Class frmTerminaliEmissione_2013
                 ' Mass-flow mode shows the flow panel and lets Calcola_T_Ritorno derive the return
                 ' temperature. Primary-power mode hides the panel and keeps the typed value.
                 PanelPortataMassica.Visible = True
-            Case Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.POT_FLUSSO_PRIMARIO)
+            Case Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.POTENZA)
                 PanelPortataMassica.Visible = False
         End Select
 
@@ -356,7 +356,7 @@ Public Class frmTerminaliEmissione_2013
             End Select
         Else
             Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_H).enum_Descrizione_Maggiore4
-                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.VENTILCONVETTORI_MODULATE_ON_OFF_ON_OFF
+                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                     Return True
             End Select
         End If
@@ -371,7 +371,7 @@ Public Class frmTerminaliEmissione_2013
         Dim blnRet As Boolean = False
         Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_C).cmbTerminaleErogazione
 
-            Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.VENTILCONVETTORE
+            Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici
                 Return True
 
         End Select
@@ -392,7 +392,7 @@ Public Class frmTerminaliEmissione_2013
         'Carica Combo cmbGrandezzarRiferimento
         cmbGrandezzaRiferimento.Items.Clear()
         cmbGrandezzaRiferimento.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.PORTATA_MASSICA))
-        cmbGrandezzaRiferimento.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.POT_FLUSSO_PRIMARIO))
+        cmbGrandezzaRiferimento.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.GRANDEZZA_NOTA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_GRANDEZZA_NOTA.POTENZA))
 
         Select Case Servizio
             Case Archivi.ClGlobal.E_SERVIZIO.H
@@ -415,14 +415,14 @@ Public Class frmTerminaliEmissione_2013
 
         'Carica Combo cmbModulante_PotenzaPer
         cmbModulante_PotenzaPer.Items.Clear()
-        cmbModulante_PotenzaPer.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.SALTO_TERMICO))
-        cmbModulante_PotenzaPer.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.PORTATA))
+        cmbModulante_PotenzaPer.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_temperatura_di_mandata_per_miscela))
+        cmbModulante_PotenzaPer.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_di_portata))
 
 
         'Carica cmbOnOff_CaratteristicaValvola
         cmbOnOff_CaratteristicaValvola.Items.Clear()
-        cmbOnOff_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.VIA_SINGOLA))
-        cmbOnOff_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.VALVOLA_MULTIPLA))
+        cmbOnOff_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_di_intecettazione))
+        cmbOnOff_CaratteristicaValvola.Items.Add(Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaEnumAString(Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_a_tre_vie))
 
 
     End Sub
@@ -438,8 +438,8 @@ Public Class frmTerminaliEmissione_2013
                     lblCoeffMoltiplicatore.Text = My.Resources.Numero_di_elementi
 
                 Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete, _
-                    Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_BASSA_TEMPERATURA, _
-                    Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_ALTA_TEMPERATURA_A_ALTA_DENSITA
+                    Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013, _
+                    Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto
 
                     lblPotenzaRiferimento.Text = My.Resources.Potenza_termica_di_riferimento
                     lbl_UMPotenzaRiferimento.Text = "W/m" & ChrW(&HB2)
@@ -449,7 +449,7 @@ Public Class frmTerminaliEmissione_2013
             End Select
         Else
             Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_H).enum_Descrizione_Maggiore4
-                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.PANNELLI_RADIANTI, Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.PANNELLI_RADIANTI_CON_REGOLAZIONE
+                Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati, Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.PANNELLI_RADIANTI_CON_REGOLAZIONE
                     lblPotenzaRiferimento.Text = My.Resources.Potenza_termica_di_riferimento
                     lbl_UMPotenzaRiferimento.Text = "W/m" & ChrW(&HB2)
                     lblCoeffMoltiplicatore.Text = My.Resources.Superficie_coperta_dal_pannell
@@ -560,9 +560,9 @@ Public Class frmTerminaliEmissione_2013
                                 str1 = "termo_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete
                                 str1 = "pannello_"
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_BASSA_TEMPERATURA
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
                                 str1 = "pannello_"
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.PANNELLI_ALTA_TEMPERATURA_A_ALTA_DENSITA
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto
                                 str1 = "pannello_"
                         End Select
 
@@ -572,13 +572,13 @@ Public Class frmTerminaliEmissione_2013
                                 str1 = "radiatore_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.TERMOCONVETTORI_MODULATE_ON_OFF_ON_OFF_2
                                 str1 = "radiatore_"
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.VENTILCONVETTORI_MODULATE_ON_OFF_ON_OFF
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                                 str1 = "emett_"
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.RADIATORI_MODULATI
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                                 str1 = "emett_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.RADIATORI_MODULATI_CON_AUTRITARATURA
                                 str1 = "emett_"
-                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.PANNELLI_RADIANTI
+                            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                                 str1 = "pannello_"
                             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.PANNELLI_RADIANTI_CON_REGOLAZIONE
                                 str1 = "pannello_"
@@ -588,13 +588,13 @@ Public Class frmTerminaliEmissione_2013
 
                 Case Archivi.ClGlobal.E_SERVIZIO.C
                     Select Case DirectCast(Ramificazione, Archivi.cl_Ramificazione_C).cmbTerminaleErogazione
-                        Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.VENTILCONVETTORE
+                        Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici
                             str1 = "emett_"
                         Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.RADIATORE
                             str1 = "emett_"
-                        Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.PANNELLO_RADIANTI
+                        Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_pavimento
                             str1 = "pannello_"
-                        Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.PANNELLO_CLIMATIZZANTE
+                        Case Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_soffitto
                             str1 = "pannello_"
                     End Select
             End Select
@@ -603,38 +603,38 @@ Public Class frmTerminaliEmissione_2013
                 Select Case Archivi.cl_Ramificazione_TerminaleEmissione.REGOLAZIONE_DaStringAEnum(cmbRegolazione.Text)
                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.MODULANTE
                         Select Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_POTENZA_PER_DaStringAEnum(cmbModulante_PotenzaPer.Text)
-                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.SALTO_TERMICO
+                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_temperatura_di_mandata_per_miscela
                                 Select Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaStringAEnum(cmbModulante_CaratteristicaValvola.Text)
                                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.COSTANTE
                                         str2 = "R1.png"
                                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.LINEARE
                                         str2 = "R2.png"
-                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.EQUIPERCENTUALE
+                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.EQUI_PERCENTUALE
                                         str2 = "R3.png"
                                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.QUADRATICA
                                         str2 = "R4.png"
                                 End Select
 
-                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.PORTATA
+                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_di_portata
                                 Select Case Archivi.cl_Ramificazione_TerminaleEmissione.MODULANTE_CARATTERISTICA_VALVOLA_DaStringAEnum(cmbModulante_CaratteristicaValvola.Text)
-                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.TRE_VIE
+                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.Valvola_miscelatrice_sulla_mandata
                                         str2 = "R5.png"
-                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.DUE_VIE
+                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.Valvola_modulante
                                         str2 = "R6.png"
                                 End Select
                         End Select
 
                     Case Archivi.cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.ON_OFF
                         Select Case Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CARATTERISTICA_VALVOLA_DaStringAEnum(cmbOnOff_CaratteristicaValvola.Text)
-                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.VIA_SINGOLA
+                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_di_intecettazione
                                 Select Case Archivi.cl_Ramificazione_TerminaleEmissione.ON_OFF_CIRCUITO_BYPASS_DaStringAEnum(cmbOnOff_CircuitoByPass.Text)
-                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.NO_BYPASS
+                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Senza_circuito_di_bypass
                                         str2 = "R7.png"
-                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.CON_BYPASS
+                                    Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Circuito_di_bypass_sulla_mandata
                                         str2 = "R8.png"
                                 End Select
 
-                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.VALVOLA_MULTIPLA
+                            Case Archivi.cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_a_tre_vie
                                 str2 = "R9.png"
                         End Select
                 End Select
