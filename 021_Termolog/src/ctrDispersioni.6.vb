@@ -86,7 +86,9 @@ Partial Public Class ctrDispersioni
                 Dim ig As New clDispersione_11300
                 Dim conn As SqlCeConnection = Nothing
                 clHelperDBSqlCE.ApriConnessione(conn, Programma.Nome_dbRelazioneCorrente(foldertemp), True)
-                ig.readFromDB(conn, igcopia)
+                ' Rows of unheated zones carry a negative zone id; their records are in DispersioniNON.
+                Dim zonaNon As Boolean = rigaTab(baseindex).gruppo.idZona < 0
+                ig.readFromDB(conn, igcopia, zonaNon)
                 If ig.IDDispersione > 0 Then
                     Dim igNuovo As clDispersione_11300
                     igNuovo = Serializzatore.Clone(ig, GetType(clDispersione_11300))
@@ -104,7 +106,7 @@ Partial Public Class ctrDispersioni
                     igNuovo.GUIDApporti = guidApporti
                     igNuovo.IDDispersione = 0
                     igNuovo.Codice = GridDispersioni(i - 1, 1).Text
-                    igNuovo.WriteOnDB(conn)
+                    igNuovo.WriteOnDB(conn, zonaNon)
                     GridDispersioni(baseindex, fld_Base).Text = guidApporti
                 End If
                 TabellaDispersioni_AggiornaIcone(GridDispersioni, baseindex)
@@ -140,7 +142,8 @@ Partial Public Class ctrDispersioni
             Dim ig As New clDispersione_11300
             Dim conn As SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(conn, Programma.Nome_dbRelazioneCorrente(foldertemp), True)
-            ig.readFromDB(conn, igcopia)
+            Dim zonaNon As Boolean = rigaTab(baseindex).gruppo.idZona < 0
+            ig.readFromDB(conn, igcopia, zonaNon)
             If ig.IDDispersione > 0 Then
                 Dim igNuovo As clDispersione_11300
                 igNuovo = Serializzatore.Clone(ig, GetType(clDispersione_11300))
@@ -153,7 +156,7 @@ Partial Public Class ctrDispersioni
                 igNuovo.GUIDApporti = guidApporti
                 igNuovo.IDDispersione = 0
                 igNuovo.Codice = GridDispersioni(baseindex - 1, 1).Text
-                igNuovo.WriteOnDB(conn)
+                igNuovo.WriteOnDB(conn, zonaNon)
                 GridDispersioni(baseindex - 1, fld_Base).Text = guidApporti
             End If
 
@@ -343,7 +346,7 @@ Partial Public Class ctrDispersioni
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_BASAMENTO,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA,
-                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SERRAMENTO
+                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
                             ' The sign of IdDopo picks the archive. A positive id searches
                             ' underground vertical layering first and then plain vertical
                             ' layering. A negative id searches structures bordering an unheated
@@ -355,7 +358,7 @@ Partial Public Class ctrDispersioni
                             If sostituzione.IdDopo < 0 Then
                                 struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_CONFINANTE_CON_ZONA_DISABITATA, -sostituzione.IdDopo, True)
                             End If
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CONTROTERRA
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                             struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_PONTE_TERMICO_ORIZZONTALE_STRUTTURA, sostituzione.IdDopo, True)
                         Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO_SOLAIO_VERSO_AMBIENTI_DISABITATI
                             struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_PONTE_TERMICO_ORIZZONTALE_VERTICALE, sostituzione.IdDopo, True)

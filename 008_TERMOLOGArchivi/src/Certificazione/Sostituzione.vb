@@ -83,6 +83,8 @@ Public Class Sostituzione
         ' named by 021's check of the share of the envelope a renovation replaces (clCongruitàIntervento)
         SOSTITUZIONE = 31
         SOSTITUZIONE_VETRO_PACCHETTO_INTERNO = 32
+        ' named by 021's scenario list (ctrTabConfrontaNew): an electric generator added to supply all the electricity
+        GEN_AggiuntaGeneratoreElettricoADaTuttaLEnergiaElettrica = 33
     End Enum
 
     ''' <summary>
@@ -117,6 +119,14 @@ Public Class Sostituzione
         VETRATE_VERTICALI = 15
         FINESTRE_ORIZZONTALI = 16
         VETRATE_ORIZZONTALI3 = 17
+        ' named by 021's unheated-zone panel (ctrConfrontaZNR): kinds with no member above
+        TRANSSOLARI = 18
+        PARETI_RIENTRANTI = 19
+        SERRAMENTICONT = 20
+        SERRAMENTI_DEFAULT = 21
+        SERRAMENTICM = 22
+        SERRAMENTI_PERIMETRO = 23
+        PARETI_PILASTRI = 24
     End Enum
 
     ''' <summary>

@@ -24,5 +24,24 @@ Namespace Elementi
             c.Altezza = altitudine
             c.WriteOnDB(nomeDB, Nothing, False)
         End Sub
+
+        ''' <summary>
+        ''' The cadastral code of the municipality of that name in the general archive; "" for a name it lacks.
+        ''' Named by 021's general-data panel.
+        ''' </summary>
+        Public Shared Function GetCategoriaCatastale_SqlCE(ByVal nomeComune As String) As String
+            Dim c As New Comune
+            If Not c.RetrieveFromDbSqlCE(nomeComune, Programma.Nome_db) Then Return ""
+            Return c.CategoriaCatastale
+        End Function
+
+        ''' <summary>
+        ''' Loads the municipality's hourly climate into the report's hourly engine (ClGlobal.motoreh) and saves the
+        ''' engine in the report folder, as the engine's results panel does. Named by 021's general-data panel,
+        ''' which runs it off the UI thread.
+        ''' </summary>
+        Public Shared Sub CaricaDatiClimaMotoreOrarioRelazione(ByVal comune As Comune)
+            ClGlobal.getMotoreH().ImportaDatiClimatici(comune, True)
+        End Sub
     End Class
 End Namespace
