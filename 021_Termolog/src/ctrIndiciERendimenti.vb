@@ -468,7 +468,7 @@ Public Class ctrIndiciERendimenti
                 Dim HaSoloWarning As Boolean
                 Dim ContaWarningCENED As Integer
 
-                For Each e As clErrore In errori
+                For Each e As Strumenti.clErrore In errori
                     ' CENED warnings are counted but get no rows.
                     If e.WarningCENED Then
                         ContaWarningCENED += 1

@@ -20,7 +20,7 @@ Public Class ctrRisultati_Consip
 		InitializeComponent()
 
 
-		Strumenti.Griglia.initGriglia(GridConsip)
+		Strumenti.Griglia.initGriglia(GridConsip, Me.BackColor, Nothing)
 		' The grid stays empty and headerless until CreazioneTabelle fills it.
 		GridConsip.RowCount = 0
 		GridConsip.ShowColumnHeaders = False

@@ -282,8 +282,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
         If sell = E_SELEZIONE.struttura AndAlso sello = E_SELEZIONE.struttura Then 'controlliamo comunque che siano entrambi struttura ,evitiamo problemi
 
             Dim comp As New PonteTermicoFEM
-            Dim str0 As Elementi.Opaca
-            str0 = New Elementi.Opaca
+            Dim str0 As Archivi.Elementi.Opaca
+            str0 = New Archivi.Elementi.Opaca
             str0.RetrieveFromId(ClGlobal.File_DB, cella1, False)
             ' Equal ids happen with a single selection, and also when two selected nodes resolve
             ' to the same element. Both cases build the inside/outside corner from one element.
@@ -291,8 +291,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 comp = PonteTermicoFEMHelper.Crea_AngoloInternoEsterno(interno, str0, 20.0, ClGlobal.prog.istanzaComune.Temperatura_MediaStagionale_RISC_2013)
             Else
 
-                Dim str02 As Elementi.Opaca
-                str02 = New Elementi.Opaca
+                Dim str02 As Archivi.Elementi.Opaca
+                str02 = New Archivi.Elementi.Opaca
                 str02.RetrieveFromId(ClGlobal.File_DB, cella2, False)
                 comp = PonteTermicoFEMHelper.Crea_AngoloPareteConPareteDiversa(1.0, 1.0, str0, str02, 20.0, ClGlobal.prog.istanzaComune.Temperatura_MediaStagionale_RISC_2013, interno)
             End If

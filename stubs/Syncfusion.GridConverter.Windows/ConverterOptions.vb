@@ -8,5 +8,8 @@ Namespace Syncfusion.GridExcelConverter
         Visible = 4
         ' named by part 026 (FEM results export)
         OptionsFormatWithoutIndent = 8
+        ' named by 021's Consip results export
+        RowHeight = 16
+        Colors = 32
     End Enum
 End Namespace

@@ -26,5 +26,7 @@ Namespace Syncfusion.Windows.Forms
         DragOrScroll = 14
         ' named by 021's tax-bonus results panel (its grids)
         ScrollListAccelerateWheelScroll = 15
+        ' named by 021's Consip results panel (its grid)
+        OnMouseOver = 16
     End Enum
 End Namespace
