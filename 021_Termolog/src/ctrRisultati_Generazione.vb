@@ -299,18 +299,18 @@ Public Class ctrRisultati_Generazione
         Me.GridRisultatiGenerazione.BeginUpdate()
 
         Griglia.Titolo_Verde(Me.GridRisultatiGenerazione, My.Resources.PRODUCIBILITA_DEGLI_IMPIANTI_I, nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale)
-        Griglia.Titolo_SenzaRettangolo(Me.GridRisultatiGenerazione, My.Resources.PRODUCIBILITA_DEGLI_IMPIANTI_I, Me.nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale)
+        Griglia.Titolo_SenzaRettangolo(Me.GridRisultatiGenerazione, My.Resources.PRODUCIBILITA_DEGLI_IMPIANTI_I, Me.nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale, True)
 
         RisultatiGenerazione_Solare(Centrale)
 
         Me.aggiungiRiga_RisultatiGenerazione()
 
         Griglia.Titolo_Verde(Me.GridRisultatiGenerazione, My.Resources.FABBISOGNO_DI_ENERGIA, nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale)
-        Griglia.Titolo_SenzaRettangolo(Me.GridRisultatiGenerazione, My.Resources.FABBISOGNO_DI_ENERGIA_IN_USCIT, Me.nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale)
+        Griglia.Titolo_SenzaRettangolo(Me.GridRisultatiGenerazione, My.Resources.FABBISOGNO_DI_ENERGIA_IN_USCIT, Me.nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale, True)
 
         If Centrale.generatori_DB Is Nothing OrElse Centrale.generatori_DB.Count = 0 Then
 
-            Griglia.Commento_Libero(Me.GridRisultatiGenerazione, "Nessun generatore presente.", Me.nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale)
+            Griglia.Commento_Libero(Me.GridRisultatiGenerazione, "Nessun generatore presente.", Me.nRigaRisultatiGenerazione, 2, E_COLONNA_RISULTATI_GENERAZIONE.Totale, True)
 
         Else
 
@@ -350,14 +350,14 @@ Public Class ctrRisultati_Generazione
         ' from here down to the last one, so the label spans them.
         Dim nRigaA As Integer = Me.nRigaRisultatiGenerazione
 
-        Me.RisultatiGenerazione_SolarePerServizio(Centrale, clDati.E_SINGOLO_SERVIZIO.RISC, False)
+        Me.RisultatiGenerazione_SolarePerServizio(Centrale, clDati.E_SINGOLO_SERVIZIO.H, False)
 
         aggiungiRiga_RisultatiGenerazione()
-        Me.RisultatiGenerazione_SolarePerServizio(Centrale, clDati.E_SINGOLO_SERVIZIO.ACS, True)
+        Me.RisultatiGenerazione_SolarePerServizio(Centrale, clDati.E_SINGOLO_SERVIZIO.W, True)
 
         If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then 'per scatenare il calcolo di RAFF_2013 devono essere scelte delle SORGENTI FREDDE
             aggiungiRiga_RisultatiGenerazione()
-            Me.RisultatiGenerazione_SolarePerServizio(Centrale, clDati.E_SINGOLO_SERVIZIO.CLIM, False)
+            Me.RisultatiGenerazione_SolarePerServizio(Centrale, clDati.E_SINGOLO_SERVIZIO.C, False)
         End If
 
         ' Merges the Cosa column over the H and W rows, and the C row when it is present.
@@ -378,13 +378,13 @@ Public Class ctrRisultati_Generazione
         Dim Lout As cl_CentraleTermica_OUTPUT_PerServizio = Nothing
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISC
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Lout = Centrale.outH
                 Me.GridRisultatiGenerazione(nRigaRisultatiGenerazione, E_COLONNA_RISULTATI_GENERAZIONE.Servizio).Text = "H"
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Lout = Centrale.outW
                 Me.GridRisultatiGenerazione(nRigaRisultatiGenerazione, E_COLONNA_RISULTATI_GENERAZIONE.Servizio).Text = "W"
-            Case clDati.E_SINGOLO_SERVIZIO.CLIM
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Lout = Centrale.outC
                 Me.GridRisultatiGenerazione(nRigaRisultatiGenerazione, E_COLONNA_RISULTATI_GENERAZIONE.Servizio).Text = "C"
         End Select
@@ -452,25 +452,25 @@ Public Class ctrRisultati_Generazione
         ' service value not listed here leaves the name row without figures.
         Select Case Centrale.Servizio
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
 
-                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.RISC, False)
+                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.H, False)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CLIM
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
-                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.CLIM, False)
+                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.C, False)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
-                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.ACS, False)
+                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.W, False)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCACCS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                 '------------------------------------------------------------------------------------
                 'PRIMA RIGA
                 '------------------------------------------------------------------------------------
 
-                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.RISC, False)
+                Me.RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.H, False)
 
                 '------------------------------------------------------------------------------------
                 'SECONDA RIGA
@@ -478,7 +478,7 @@ Public Class ctrRisultati_Generazione
 
                 Me.aggiungiRiga_RisultatiGenerazione()
 
-                RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.ACS, True)
+                RisultatiGenerazione_GeneratorePerServizio(gen_CALCOLO, clDati.E_SINGOLO_SERVIZIO.W, True)
 
                 ' Cosa is merged over the H and W rows. The single-service cases have one row and
                 ' need no merge.
@@ -498,13 +498,13 @@ Public Class ctrRisultati_Generazione
         Dim Lout As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISC
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Lout = gen_CALCOLO.outH
                 Me.GridRisultatiGenerazione(nRigaRisultatiGenerazione, E_COLONNA_RISULTATI_GENERAZIONE.Servizio).Text = "H"
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Lout = gen_CALCOLO.outW
                 Me.GridRisultatiGenerazione(nRigaRisultatiGenerazione, E_COLONNA_RISULTATI_GENERAZIONE.Servizio).Text = "W"
-            Case clDati.E_SINGOLO_SERVIZIO.CLIM
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Lout = gen_CALCOLO.outC
                 Me.GridRisultatiGenerazione(nRigaRisultatiGenerazione, E_COLONNA_RISULTATI_GENERAZIONE.Servizio).Text = "C"
         End Select

@@ -313,7 +313,7 @@ Public Class ctrRisultati_Involucro
             cmbInvolucro_QualeZona.Tag = "A"
         End If
 
-        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_riscaldamento_scam, nRigaRisultatiInvolucro, 2, 11)
+        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_riscaldamento_scam, nRigaRisultatiInvolucro, 2, 11, True)
         RigaIntestazioniColonne_RisultatiInvolucro(E_TIPO_TABELLE_RISULTATI_INVOLUCRO.RISCALDAMENTO_SCAMBI_TERMICI)
         aggiungiRiga_RisultatiInvolucro()
 
@@ -344,7 +344,7 @@ Public Class ctrRisultati_Involucro
             aggiungiRiga_RisultatiInvolucro()
         End If
 
-        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_riscaldamento_appo, nRigaRisultatiInvolucro, 2, 11)
+        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_riscaldamento_appo, nRigaRisultatiInvolucro, 2, 11, True)
         RigaIntestazioniColonne_RisultatiInvolucro(E_TIPO_TABELLE_RISULTATI_INVOLUCRO.RISCALDAMENTO_APPORTI_GRATUITI_FABB_IDEALE_ENERGIA_TERMICA)
         aggiungiRiga_RisultatiInvolucro()
         If ClGlobal.prog.IstanzaProprieta.gb_numZone > 0 Then
@@ -362,7 +362,7 @@ Public Class ctrRisultati_Involucro
             aggiungiRiga_RisultatiInvolucro()
         End If
 
-        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_raffrescamento_sca, nRigaRisultatiInvolucro, 2, 11)
+        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_raffrescamento_sca, nRigaRisultatiInvolucro, 2, 11, True)
         RigaIntestazioniColonne_RisultatiInvolucro(E_TIPO_TABELLE_RISULTATI_INVOLUCRO.RAFFRESCAMENTO_SCAMBI_TERMICI)
         aggiungiRiga_RisultatiInvolucro()
         If ClGlobal.prog.IstanzaProprieta.gb_numZone > 0 Then
@@ -380,7 +380,7 @@ Public Class ctrRisultati_Involucro
             aggiungiRiga_RisultatiInvolucro()
         End If
 
-        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_raffrescamento_app, nRigaRisultatiInvolucro, 2, 11)
+        Titolo_SenzaRettangolo(GridRisultatiInvolucro, My.Resources.Stagione_di_raffrescamento_app, nRigaRisultatiInvolucro, 2, 11, True)
         RigaIntestazioniColonne_RisultatiInvolucro(E_TIPO_TABELLE_RISULTATI_INVOLUCRO.RAFFRESCAMENTO_APPORTI_GRATUITI_FABB_IDEALE_ENERGIA_TERMICA)
         aggiungiRiga_RisultatiInvolucro()
         If ClGlobal.prog.IstanzaProprieta.gb_numZone > 0 Then

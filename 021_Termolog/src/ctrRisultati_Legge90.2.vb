@@ -459,7 +459,7 @@ Partial Public Class ctrRisultati_Legge90
             guidui = edificio.GUID
         End If
 
-        dettagliInvolucro = New clSalvataggio_Involucro_2013(quanto, 0, E_COME_CALCOLO_INVOLUCRO.BASE, ClGlobal.edificio, Prog, folderTemp, guidui, False, False, "", False)
+        dettagliInvolucro = New clSalvataggio_Involucro_2013(quanto, 0, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, ClGlobal.edificio, Prog, folderTemp, guidui, False, False, "", False)
 
         dettagliInvolucro.CaricaDaXML()
         Return dettagliInvolucro

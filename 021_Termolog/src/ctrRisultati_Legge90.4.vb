@@ -76,13 +76,13 @@ Partial Public Class ctrRisultati_Legge90
 
         If Not ok Then
             If AbilitazioneCache.Cache.AbilitatoDiagnosi(True) AndAlso AbilitazioneCache.Cache.AbilitatoContabilizzazione(True) Then
-                ok = (ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Diagnosi OrElse ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneImmobile_Italiano) AndAlso Not ClGlobal.prog.SoloCERTIFICAZIONE
+                ok = (ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi OrElse ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneImmobile_Italiano) AndAlso Not ClGlobal.prog.SoloCERTIFICAZIONE
             End If
         End If
 
         If Not ok Then
             If AbilitazioneCache.Cache.AbilitatoDiagnosi(True) Then
-                ok = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Diagnosi AndAlso Not ClGlobal.prog.SoloCERTIFICAZIONE
+                ok = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi AndAlso Not ClGlobal.prog.SoloCERTIFICAZIONE
             End If
         End If
 

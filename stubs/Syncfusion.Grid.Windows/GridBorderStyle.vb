@@ -30,5 +30,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Etched = 22
         ' named by 021's window dialog
         Blocks3D = 22
+        ' named by 021's generation results grid
+        FlatTrackFocus = 23
     End Enum
 End Namespace

@@ -28,5 +28,10 @@ Namespace Syncfusion.Windows.Forms.Grid
         NativeDrag = 262144
         ' named by 021's heat-loss table
         DragSelectCells = 524288
+        ' named by 021's generation results grid
+        Selection = 1048576
+        [Default] = 2097152
+        AccelerateScrolling = 4194304
+        CellTips = 8388608
     End Enum
 End Namespace

@@ -33,5 +33,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeRowCount = 24
         ' named by 021's heat-loss table
         SerializeAllCells = 25
+        ' named by 021's generation results grid
+        ShadowTable = 26
     End Enum
 End Namespace

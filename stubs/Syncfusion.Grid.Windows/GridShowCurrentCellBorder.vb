@@ -18,5 +18,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         HideWhenLostFocus = 10
         ' named by 021's heat-loss table
         ImmediateLost = 11
+        ' named by 021's results panels (generation, envelope and law-check grids)
+        ClassicUseInactiveColor = 12
+        HideSelection = 13
+        HideKeyboard = 14
     End Enum
 End Namespace

@@ -28,5 +28,7 @@ Namespace Syncfusion.Windows.Forms
         ScrollListAccelerateWheelScroll = 15
         ' named by 021's Consip results panel (its grid)
         OnMouseOver = 16
+        ' named by 021's generation results grid
+        ScrollInOneDirectionWhenControlIsPressed = 17
     End Enum
 End Namespace

@@ -74,5 +74,32 @@ Partial Public Class ctrChartJS
         ChartHelper.GeneraChart_Column(NomeFile, Width, Height, "", "", "kWh/m²", categorie, serie)
     End Sub
 
+    ''' <summary>
+    ''' Writes the page of a plant room's monthly output of 021's ctrRisultati_Generazione: one series per source (the solar
+    ''' contribution, then each generator by name), January to December [kWh]. Call CaricaGrafico afterwards.
+    ''' </summary>
+    Public Sub SetGrafico_RisultatiGenerazione(titolo As String, sottotitolo As String, valori As Dictionary(Of String, List(Of Double)))
+        NomeFileTemporaneo()
+        Dim serie As String = String.Join(", ", valori.Select(Function(kv) SerieJS(kv.Key.Replace("'", "\'"), kv.Value)))
+        ChartHelper.GeneraChart_RisultatiGenerazione(NomeFile, Width, Height, titolo, sottotitolo, serie)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the page of the envelope's heat balance of 021's ctrRisultati_Involucro: for heating (index 0) and cooling
+    ''' (index 1) the transmission, ventilation, outside and inside solar and internal gains [kWh], and the gains' phase
+    ''' shift of each season (value and percent of the gains) as a line of text under the title. Lombardia keeps the
+    ''' region's own labels for the gains (Qsol,e / Qsol,i / Qint). Call CaricaGrafico afterwards.
+    ''' </summary>
+    Public Sub SetGrafico_RisultatiInvolucro(titolo As String, sottotitolo As String, QHtr As List(Of Double), QHve As List(Of Double), QsolEsterni As List(Of Double), QsolInterni As List(Of Double), Qint As List(Of Double),
+                                             sfasamentoH As Double, sfasamentoPercH As Double, sfasamentoC As Double, sfasamentoPercC As Double, lombardia As Boolean)
+        NomeFileTemporaneo()
+        Dim serie As String = SerieJS("Trasmissione", QHtr) & ", " & SerieJS("Ventilazione", QHve) & ", " &
+                              SerieJS(If(lombardia, "Qsol,e", "Apporti solari esterni"), QsolEsterni) & ", " &
+                              SerieJS(If(lombardia, "Qsol,i", "Apporti solari interni"), QsolInterni) & ", " &
+                              SerieJS(If(lombardia, "Qint", "Apporti interni"), Qint)
+        Dim riga As String = "Sfasamento riscaldamento " & Str(sfasamentoH).Trim() & " (" & Str(sfasamentoPercH).Trim() & "%) - raffrescamento " & Str(sfasamentoC).Trim() & " (" & Str(sfasamentoPercC).Trim() & "%)"
+        ChartHelper.GeneraChart_RisultatiInvolucro(NomeFile, Width, Height, titolo, If(String.IsNullOrEmpty(sottotitolo), riga, sottotitolo & " - " & riga), serie)
+    End Sub
+
 End Class
 End Namespace
