@@ -49,6 +49,36 @@ Namespace Syncfusion.Windows.Forms.PdfViewer
             Return bmp
         End Function
 
+        ' Prints the loaded pages, one picture a sheet, fitted to the margins; with showPrintDialog the user picks the printer first.
+        Public Sub Print(showPrintDialog As Boolean)
+            If doc Is Nothing Then Return
+            Using pd As New System.Drawing.Printing.PrintDocument()
+                If showPrintDialog Then
+                    Using dlg As New System.Windows.Forms.PrintDialog With {.Document = pd}
+                        If dlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return
+                    End Using
+                End If
+                Dim pagina As Integer = 0
+                AddHandler pd.PrintPage, Sub(sender, e)
+                                             Using img = ExportAsImage(pagina)
+                                                 Dim m = e.MarginBounds
+                                                 Dim k = Math.Min(m.Width / img.Width, m.Height / img.Height)
+                                                 e.Graphics.DrawImage(img, m.Left, m.Top, CSng(img.Width * k), CSng(img.Height * k))
+                                             End Using
+                                             pagina += 1
+                                             e.HasMorePages = pagina < doc.NumberOfPages
+                                         End Sub
+                pd.Print()
+            End Using
+        End Sub
+
+        ' Lets go of the loaded file and its pages.
+        Public Sub Unload()
+            Controls.Clear()
+            doc?.Dispose()
+            doc = Nothing
+        End Sub
+
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then doc?.Dispose()
             MyBase.Dispose(disposing)
