@@ -186,7 +186,7 @@ Partial Class ctrSELEZIONE_Strutture
             End If
         End If
 
-        If pFiltro <> E_SHOW.TUTTE Then
+        If pFiltro <> E_SHOW.TUTTO Then
             SymbolBox1_Click(SymbolBox1, Nothing)
         End If
 

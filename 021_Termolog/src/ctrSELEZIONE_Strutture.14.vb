@@ -398,7 +398,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
             End If
         End If
         ' The window is redrawn from its id at the full client size of the target box.
-        Dim myFinestra As Elementi.FinestraPerDisegno = New Elementi.FinestraPerDisegno(CInt(id), fromdatabase, ClGlobal.prog, ClGlobal.folderTemp)
+        Dim myFinestra As Archivi.Elementi.FinestraPerDisegno = New Archivi.Elementi.FinestraPerDisegno(CInt(id), fromdatabase, ClGlobal.prog, ClGlobal.folderTemp)
         myFinestra.disegna(canvas, dove.ClientRectangle.Width, dove.ClientRectangle.Height, False, False, True)
         myFinestra = Nothing
         If daArchivio = True Then

@@ -143,7 +143,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
                 ' Opaque elements are serialized through a temporary file and read back as text.
                 ' Cases 8, 9 and 10 reuse the same file.
-                Dim op As New Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+                Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                 op.RetrieveFromId(Programma.Nome_db, id, True, Nothing)
                 Using str As New StreamWriter(path_temp_file_xml)
                     Dim w As New XmlTextWriter(str)
@@ -176,13 +176,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Dim gr As New Cloud.ElementiCloud
                 gr.Add(el)
                 If f.primoVetro.NomeOpaca_Vetro <> "" Then
-                    Dim vetro As New Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+                    Dim vetro As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     vetro.RetrieveFromDescrizione(Programma.Nome_db, f.primoVetro.NomeOpaca_Vetro, False, Nothing)
                     el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, vetro.Nome, vetro.ToXML)
                     gr.Add(el)
                 End If
                 If f.secondoVetro.NomeOpaca_Vetro <> "" Then
-                    Dim vetro As New Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+                    Dim vetro As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     vetro.RetrieveFromDescrizione(Programma.Nome_db, f.secondoVetro.NomeOpaca_Vetro, False, Nothing)
                     el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, vetro.Nome, vetro.ToXML)
                     gr.Add(el)
@@ -206,7 +206,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 ' The structure linked to the thermal bridge is added only when its id is
                 ' positive.
                 If pt.Abaco_IDStruttura > 0 Then
-                    Dim op As New Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+                    Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     op.RetrieveFromId(Programma.Nome_db, pt.Abaco_IDStruttura, True, Nothing)
                     el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, op.Nome, op.ToXML)
                     gr.Add(el)
@@ -231,13 +231,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 ' Each of the two components is added only when its id is positive. Zero means no
                 ' component.
                 If pr.Comp_Id1 > 0 Then
-                    Dim op As New Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+                    Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     op.RetrieveFromId(Programma.Nome_db, pr.Comp_Id1, True, Nothing)
                     el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, op.Nome, op.ToXML)
                     gr.Add(el)
                 End If
                 If pr.Comp_Id2 > 0 Then
-                    Dim op As New Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+                    Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     op.RetrieveFromId(Programma.Nome_db, pr.Comp_Id2, True, Nothing)
                     el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, op.Nome, op.ToXML)
                     gr.Add(el)
