@@ -38,7 +38,7 @@ Partial Public Class clXLS_Involucro
         risultato = sheet.FindFirst("[LogEnergiaDispersa_primo]", ExcelFindType.Text)
         nCol_LOG = risultato.Column
         nRiga_LOG = risultato.Row
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
         ' Chr(64 + n) turns a column number into a single letter (1 gives A, 16 gives P), so it
@@ -64,7 +64,7 @@ Partial Public Class clXLS_Involucro
             nCol = nCol_LOG
             nRiga = nRiga_LOG
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = NewTIT
 
             ' Monthly rows start right under the 3-row header block. For example, a title in row
@@ -87,13 +87,13 @@ Partial Public Class clXLS_Involucro
                 ' column the placeholder is in.
                 sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 ' mm is zero-based and MonthName is one-based, so MeseOK(0) and the other arrays'
                 ' index 0 are January.
                 sheet.Range(Cella).Text = MonthName(mm + 1)
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 ' boolRISC picks the heating arrays (H) or the cooling arrays (C). Both fill the
                 ' same 16 columns in the same order, so the template headers serve both seasons.
                 If boolRISC Then
@@ -103,7 +103,7 @@ Partial Public Class clXLS_Involucro
                 End If
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     ' The temperature difference uses the outside monthly mean temperature of the
                     ' season being printed.
@@ -114,14 +114,14 @@ Partial Public Class clXLS_Involucro
                 nCol += 1
 
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qd(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qd(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qg(mm)
@@ -129,7 +129,7 @@ Partial Public Class clXLS_Involucro
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qg(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qu(mm)
@@ -137,7 +137,7 @@ Partial Public Class clXLS_Involucro
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qu(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qa(mm)
@@ -145,7 +145,7 @@ Partial Public Class clXLS_Involucro
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qa(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qr(mm)
@@ -153,7 +153,7 @@ Partial Public Class clXLS_Involucro
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qr(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QH_tr(mm)
@@ -161,49 +161,49 @@ Partial Public Class clXLS_Involucro
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.QC_tr(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QHv_RIF(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.QCv_RIF(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QH_ht_RIF(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.QC_ht_RIF(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qsol_e(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qsol_e(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qsol_i(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qsol_i(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qi(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qi(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qgn(mm)
                 Else
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qgn(mm)
                 End If
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QH_nd(mm)
                 Else
@@ -220,29 +220,29 @@ Partial Public Class clXLS_Involucro
 
             '' __ TOTALE ANNUO___
             nCol = 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = "TOTALE"
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.ggTotaliRiscaldamento
             Else
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.ggTotaliRaffrescamento
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             ' The temperature difference has no seasonal total, so the column gets a dash.
             sheet.Range(Cella).Text = "-"
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qd_Stagionale
             Else
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qd_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qg_Stagionale
@@ -250,7 +250,7 @@ Partial Public Class clXLS_Involucro
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qg_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qu_Stagionale
@@ -258,7 +258,7 @@ Partial Public Class clXLS_Involucro
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qu_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qa_Stagionale
@@ -266,7 +266,7 @@ Partial Public Class clXLS_Involucro
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qa_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qr_Stagionale
@@ -274,21 +274,21 @@ Partial Public Class clXLS_Involucro
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qr_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QH_tr_Stagionale
             Else
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.QC_tr_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QHv_RIF_Stagionale
             Else
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.QCv_RIF_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QH_ht_RIF_Stagionale
             Else
@@ -296,7 +296,7 @@ Partial Public Class clXLS_Involucro
             End If
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qsol_e_Stagionale
             Else
@@ -304,7 +304,7 @@ Partial Public Class clXLS_Involucro
             End If
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qsol_i_Stagionale
             Else
@@ -312,14 +312,14 @@ Partial Public Class clXLS_Involucro
             End If
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qi_Stagionale
             Else
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qi_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.Qgn_Stagionale
@@ -327,7 +327,7 @@ Partial Public Class clXLS_Involucro
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiCprimo.Qgn_Stagionale
             End If
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = ZonaRiscaldata.outINV.risultatiHprimo.QH_nd_Stagionale
             Else
@@ -386,7 +386,7 @@ Partial Public Class clXLS_Involucro
 
         nCol_LOG = ris.Column
         nRiga_LOG = ris.Row
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
         ' Count the months that are active for the season. The placeholder row already holds the
@@ -424,12 +424,12 @@ Partial Public Class clXLS_Involucro
                 nCol = nCol_LOG
                 sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = MonthName(r + 1)
                 ' The column right after the month is left untouched.
                 nCol += 2
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = OUT_H_DC.QH_ht_sc(r)
                 Else
@@ -437,7 +437,7 @@ Partial Public Class clXLS_Involucro
                 End If
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = OUT_H_DC.Qgn_H_sc(r)
                 Else
@@ -445,7 +445,7 @@ Partial Public Class clXLS_Involucro
                 End If
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = OUT_H_DC.QH_nd_sc(r)
                 Else
@@ -462,13 +462,13 @@ Partial Public Class clXLS_Involucro
 
             ' TOTALE ANNUO'
             nCol = 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = "TOTALE"
             ' Skip one column, as in the monthly rows, so each total sits under its monthly
             ' values.
             nCol += 2
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = OUT_H_DC.QH_ht_sc_Stagionale
             Else
@@ -476,7 +476,7 @@ Partial Public Class clXLS_Involucro
             End If
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = OUT_H_DC.Qgn_H_sc_Stagionale
             Else
@@ -484,7 +484,7 @@ Partial Public Class clXLS_Involucro
             End If
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             If boolRISC Then
                 sheet.Range(Cella).Number = OUT_H_DC.QH_nd_sc_Stagionale
             Else
@@ -519,7 +519,7 @@ Partial Public Class clXLS_Involucro
         ris = sheet.FindFirst("[LogTemperature]", ExcelFindType.Text)
         nCol_LOG = ris.Column
         nRiga_LOG = ris.Row
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
         primaCella_Range_SOURCE = Chr(64 + nCol_LOG) & nRiga_LOG.ToString
@@ -553,7 +553,7 @@ Partial Public Class clXLS_Involucro
                 nRiga = nRiga_LOG
 
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = NewTIT
 
                 nRiga += nRigheRange
@@ -573,12 +573,12 @@ Partial Public Class clXLS_Involucro
                         sheet.InsertRow(nRiga, 1, ExcelInsertOptions.FormatAsBefore)
                         sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Text = ZonaRiscaldata.Descrizione
                         nCol += 2
 
                         For mm As Short = 0 To 11
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             ' Inactive months get "-" instead of being skipped, so each of the
                             ' twelve columns always belongs to the same month.
                             If MeseOK(mm) Then

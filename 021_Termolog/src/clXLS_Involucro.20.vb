@@ -28,7 +28,7 @@ Partial Public Class clXLS_Involucro
 
         nRiga_LOG = rangeTemp.Row
 
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         ' The marker is cleared before any block is copied, so the copies do not carry the marker
         ' text.
         sheet.Range(Cella).Text = ""
@@ -59,7 +59,7 @@ Partial Public Class clXLS_Involucro
                 nRiga = nRiga_LOG
 
                 'scrivo titolo 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = nomeUI
 
                 ' Data rows start below the header block. With the marker on row 10, the first
@@ -80,14 +80,14 @@ Partial Public Class clXLS_Involucro
                         sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
                         'scrivo la zona
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Text = ZR.Descrizione
 
                         ' The zone name is in column 1 and month values start at column 3. Twelve
                         ' months fill columns 3–14, which matches nColonneRange = 14.
                         nCol += 2
                         For mm As Short = 0 To 11
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             ' Months outside MeseOK still take a "-" cell, so each value stays
                             ' under its own month column. The other tables skip those months' rows
                             ' instead.
@@ -141,7 +141,7 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = rangeTemp.Column
 
         nRiga_LOG = rangeTemp.Row
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
         primaCella_Range_SOURCE = Chr(64 + nCol_LOG) & nRiga_LOG.ToString
@@ -190,7 +190,7 @@ Partial Public Class clXLS_Involucro
             nRiga = nRiga_LOG
 
             'scrivo titolo 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = titolo
 
             nRiga += nRigheRange
@@ -204,12 +204,12 @@ Partial Public Class clXLS_Involucro
                 sheet.InsertRow(nRiga, 1, ExcelInsertOptions.FormatAsBefore)
                 sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = (j + 1).ToString
                 nCol += 1
 
                 'gamma effettivo 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZR.outINV.gammaH_day(mm, j)
                 Else
@@ -219,7 +219,7 @@ Partial Public Class clXLS_Involucro
 
 
                 'gamma limite
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Number = ZR.outINV.gammaH_limite(mm)
                 Else
@@ -228,7 +228,7 @@ Partial Public Class clXLS_Involucro
                 End If
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If boolRISC Then
                     sheet.Range(Cella).Text = IIf(ZR.outINV.gammaH_Verificato_day(mm, j), "√", "-")
                 Else
@@ -273,7 +273,7 @@ Partial Public Class clXLS_Involucro
         nRiga_LOG = rangeTemp.Row
 
         'scrivo quella cella
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
         primaCella_Range_SOURCE = Chr(64 + nCol_LOG) & nRiga_LOG.ToString
@@ -291,7 +291,7 @@ Partial Public Class clXLS_Involucro
             nCol = nCol_LOG
             nRiga = nRiga_LOG
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             sheet.Range(Cella).Text = titolo
 
@@ -308,13 +308,13 @@ Partial Public Class clXLS_Involucro
                     sheet.InsertRow(nRiga, 1, ExcelInsertOptions.FormatAsBefore)
                     sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     ' mm is zero-based; MonthName expects 1–12 and returns the name in the current
                     ' culture.
                     sheet.Range(Cella).Text = MonthName(mm + 1)
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         ' Days per month come from the project here, while the unit table uses
                         ' each zone's own values.
@@ -324,7 +324,7 @@ Partial Public Class clXLS_Involucro
                     End If
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.risultatiH.Qgn(mm)
                     Else
@@ -332,7 +332,7 @@ Partial Public Class clXLS_Involucro
                     End If
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.risultatiH.QH_ht_RIF(mm)
                     Else
@@ -340,7 +340,7 @@ Partial Public Class clXLS_Involucro
                     End If
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.risultatiH.gammaH_RIF(mm)
                     Else
@@ -348,7 +348,7 @@ Partial Public Class clXLS_Involucro
                     End If
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.aH(mm)
                     Else
@@ -357,7 +357,7 @@ Partial Public Class clXLS_Involucro
                     nCol += 1
 
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.gammaH_limite(mm)
@@ -498,7 +498,7 @@ Partial Public Class clXLS_Involucro
         nRiga_LOG = rangeTemp.Row
 
         'scrivo quella cella
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
         primaCella_Range_SOURCE = Chr(64 + nCol_LOG) & nRiga_LOG.ToString
@@ -514,7 +514,7 @@ Partial Public Class clXLS_Involucro
             nCol = nCol_LOG
             nRiga = nRiga_LOG
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = titolo
 
             nRiga += nRigheRange
@@ -529,13 +529,13 @@ Partial Public Class clXLS_Involucro
                     sheet.InsertRow(nRiga, 1, ExcelInsertOptions.FormatAsBefore)
                     sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = MonthName(mm + 1)
                     ' The second column of each row is left empty, matching the header layout.
                     nCol += 2
 
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.Htr_risc(mm)
                     Else
@@ -543,7 +543,7 @@ Partial Public Class clXLS_Involucro
                     End If
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.Hv_RIF_risc(mm)
                     Else
@@ -551,13 +551,13 @@ Partial Public Class clXLS_Involucro
                     End If
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     ' J/K divided by 1000 gives kJ/K, so 5,000,000 shows as 5000. The same value
                     ' repeats every month.
                     sheet.Range(Cella).Number = ZR.outINV.Cm_J_K / 1000
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC Then
                         sheet.Range(Cella).Number = ZR.outINV.tau_Risc(mm)
                     Else
@@ -567,19 +567,19 @@ Partial Public Class clXLS_Involucro
 
                     Dim condizione2 = boolRISC
                     If condizione2 Then
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Number = ZR.outINV.aH(mm)
                         nCol += 1
                     Else
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Number = ZR.outINV.Aw
                         nCol += 1
 
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Number = ZR.SupUtile
                         nCol += 1
 
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Number = ZR.outINV.aC(mm)
                         nCol += 1
                     End If

@@ -46,7 +46,7 @@ Partial Public Class clXLS_Involucro
 
 
         'SVUOTO 
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         ' Clearing the tag keeps its text out of the finished report even if a later step fails.
         sheet.Range(Cella).Text = ""
 
@@ -104,7 +104,7 @@ Partial Public Class clXLS_Involucro
                     'SCRIVO la descrizione del Locale
                     nCol = nCol_LOG
                     nRiga = nRiga_LOG
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = descr_Locale
 
 
@@ -142,7 +142,7 @@ Partial Public Class clXLS_Involucro
 
 
         'SVUOTO x eventuali errori!
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
 
@@ -202,12 +202,12 @@ Partial Public Class clXLS_Involucro
             'POTENZA MINIMA PROGETTO AR
 
             'Descrizione Locale
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = ciclo_Locale.Descrizione
             nCol += 1
 
             'Tipologia Locale [passo la STRINGA della TIPOLOGIA del prospetto]               
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             'SE la tipologia del LOCALE non esiste (ma vecchie versioni del Calcolo XLS Empire) NON SO COSA CONVERTIRE!!!!
             If TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300.TipologiaAmbiente_Esiste(True, ZR.Classificazione, ZR.SubClassificazione) Then
@@ -221,52 +221,52 @@ Partial Public Class clXLS_Involucro
             nCol += 3
 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'SUP. UTILE
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'SUP. UTILE
             sheet.Range(Cella).Number = ciclo_Locale.SUtile
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'VOLUME NETTO
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'VOLUME NETTO
             sheet.Range(Cella).Number = ciclo_Locale.VolumeNetto
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'AREA FINESTRATURA [A_Finestre]
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'AREA FINESTRATURA [A_Finestre]
             sheet.Range(Cella).Number = ciclo_Locale.A_Finestre
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'AFFOLLAMENTO
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'AFFOLLAMENTO
             sheet.Range(Cella).Number = ciclo_Locale.outINV_VENT_2013.indiceAffollamento
             nCol += 1
 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'PORTATA PRESCRITTA [x la Tipologia che stiamo scrivendo!!!!]
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'PORTATA PRESCRITTA [x la Tipologia che stiamo scrivendo!!!!]
             sheet.Range(Cella).Number = ciclo_Locale.outINV_VENT_2013.qop
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'Smaltimento Fumo
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'Smaltimento Fumo
             sheet.Range(Cella).Number = ciclo_Locale.outINV_VENT_2013.qos
             nCol += 1
 
             'INTEGER!!!!
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'NUMERICO
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'NUMERICO
             sheet.Range(Cella).Number = ciclo_Locale.outINV_VENT_2013.nBase
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'Efficienza Recupero
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'Efficienza Recupero
             sheet.Range(Cella).Number = ciclo_VentilazioneServizio.outVENT.Epsilon_ve
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'Fatt Corr Prestaevlarix 
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'Fatt Corr Prestaevlarix 
             sheet.Range(Cella).Number = ciclo_VentilazioneServizio.outVENT.c1
             nCol += 1
 
 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'c2
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'c2
             ' c2 is a project-wide value, so every room row shows the same number.
             sheet.Range(Cella).Number = progettoCorrente.Ventilazione_2013_c2
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'POTENZA MINIMA PROGETTO AR   qve0
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'POTENZA MINIMA PROGETTO AR   qve0
             sheet.Range(Cella).Number = ciclo_VentilazioneServizio.outVENT.qve0
             ' Only qve0 gets an explicit format. With five decimals, 0.000123 shows as 0.00012.
             ' The other numbers keep the template's format.
@@ -294,7 +294,7 @@ Partial Public Class clXLS_Involucro
 
 
         'SVUOTO x eventuali errori!
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
 
@@ -380,12 +380,12 @@ Partial Public Class clXLS_Involucro
 
 
                         'Nome del Locale
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Text = ciclo_Locale.Descrizione
                         nCol += 1
 
                         'LOCALE IN DEPRESSIONE
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         Dim zonaPartenza As String = ""
                         ' Matches the flow's ID against zone Id and takes the first match. If
                         ' nothing matches, the cell is left empty.
@@ -400,7 +400,7 @@ Partial Public Class clXLS_Involucro
 
 
                         'TIPO VENTILAZIONE [Meccanica], [Naturale]
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         ' Reflects the room's service, not the individual indirect flow, so every
                         ' row of one room shows the same type.
                         If ciclo_VentilazioneServizio.boolVentilazioneMeccanica Then
@@ -411,7 +411,7 @@ Partial Public Class clXLS_Involucro
                         nCol += 3
 
                         'PORTATA [m3/h]     [Aw]
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Number = ciclo_PortataIndiretta.Aw
 
                         nRiga += 1
@@ -437,7 +437,7 @@ Partial Public Class clXLS_Involucro
 
 
         'SVUOTO x eventuali errori!
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
 
@@ -512,13 +512,13 @@ Partial Public Class clXLS_Involucro
 
 
                 'Descrizione Locale
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = ciclo_Locale.Descrizione
                 nCol += 1
 
 
                 'TIPO di VENTILAZIONE
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If ciclo_VentilazioneServizio.boolVentilazioneMeccanica Then
                     ' These descriptive fields exist only for mechanical ventilation. Natural
                     ' ventilation gets "-".
@@ -530,7 +530,7 @@ Partial Public Class clXLS_Involucro
 
 
                 'TIPO DIFFUSORE
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If ciclo_VentilazioneServizio.boolVentilazioneMeccanica Then
                     sheet.Range(Cella).Text = ciclo_VentilazioneServizio.PortataDiretta.PortataMeccanica.Stringa_TipologiaDiffusore
                 Else
@@ -540,7 +540,7 @@ Partial Public Class clXLS_Involucro
 
 
                 'FUNZIONAMENTO VENTILATORI
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If ciclo_VentilazioneServizio.boolVentilazioneMeccanica Then
                     sheet.Range(Cella).Text = clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(ciclo_VentilazioneServizio.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori)
                 Else
@@ -566,7 +566,7 @@ Partial Public Class clXLS_Involucro
 
 
         'SVUOTO x eventuali errori!
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = ""
 
 
@@ -605,7 +605,7 @@ Partial Public Class clXLS_Involucro
 
 
             'Descrizione Locale
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = ciclo_Locale.Descrizione
             nCol += 1
 
@@ -619,19 +619,19 @@ Partial Public Class clXLS_Involucro
             End If
 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'VENTILAZIONE DIRETTA [Presente; Assente]
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'VENTILAZIONE DIRETTA [Presente; Assente]
             sheet.Range(Cella).Text = IIf(ciclo_VentilazioneServizio.boolHoPortataDiretta, "Presenti", "Assenti")
             nCol += 3
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'VENTILAZIONE MECCANICA [Meccanica; Naturale]
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'VENTILAZIONE MECCANICA [Meccanica; Naturale]
             sheet.Range(Cella).Text = IIf(ciclo_VentilazioneServizio.boolVentilazioneMeccanica, "Meccanica", "Naturale")
             nCol += 3
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'VENTILAZIONE INDIRETTA [Presente; Assente]
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'VENTILAZIONE INDIRETTA [Presente; Assente]
             sheet.Range(Cella).Text = IIf(ciclo_VentilazioneServizio.boolHoPortateIndirette, "Presenti", "Assenti")
             nCol += 3
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)              'FLUSSO SPECIFICO
+            Cella = XLS_AggiornaCella(nCol, nRiga)              'FLUSSO SPECIFICO
             ' And does not short-circuit, so PortataDiretta is read even when there is no direct
             ' flow. "Presente" needs both conditions to be true.
             If ciclo_VentilazioneServizio.boolHoPortataDiretta = True And ciclo_VentilazioneServizio.PortataDiretta.boolFlussoEspulsoAmbienteNon Then
@@ -663,7 +663,7 @@ Partial Public Class clXLS_Involucro
         ' leaving nCol and nRiga from the previous lookup; this Nothing check is what keeps the
         ' value from landing at those old coordinates. The same holds for each tag below.
         If Not rangeLOG Is Nothing Then
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             ' The header reads as the building unit's name, then " - ", then the zone description.
             sheet.Range(Cella).Text = Edificio.GetUnitàImmobiliare(ZR.GUID_UI).Nome & " - " & ZR.Descrizione
         End If
@@ -674,7 +674,7 @@ Partial Public Class clXLS_Involucro
         nCol = rangeLOG.Column
         nRiga = rangeLOG.Row
         If Not rangeLOG Is Nothing Then
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = clZonaRiscaldata_11300.CLASSIFICAZIONE_Da_Enum_a_String(ZR.Classificazione)
         End If
 
@@ -685,7 +685,7 @@ Partial Public Class clXLS_Involucro
         nRiga = rangeLOG.Row
 
         If Not rangeLOG Is Nothing Then
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             ' The subclassification text is written only when the zone's classification has
             ' subclasses. Otherwise the not-filled marker is written.
@@ -703,7 +703,7 @@ Partial Public Class clXLS_Involucro
         nCol = rangeLOG.Column
         nRiga = rangeLOG.Row
         If Not rangeLOG Is Nothing Then
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = ZR.outINV_VENT_2013.n50
         End If
 
@@ -713,7 +713,7 @@ Partial Public Class clXLS_Involucro
         nCol = rangeLOG.Column
         nRiga = rangeLOG.Row
         If Not rangeLOG Is Nothing Then
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = ZR.outINV_VENT_2013.e
         End If
 
@@ -723,7 +723,7 @@ Partial Public Class clXLS_Involucro
         nCol = rangeLOG.Column
         nRiga = rangeLOG.Row
         If Not rangeLOG Is Nothing Then
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = ZR.outINV_VENT_2013.f
         End If
 

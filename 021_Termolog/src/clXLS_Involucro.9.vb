@@ -27,7 +27,7 @@ Partial Public Class clXLS_Involucro
             nCol_LOG = cellTROVATA.Column
             nRiga_LOG = cellTROVATA.Row
 
-            Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+            Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
 
             ' Clearing the placeholder text keeps the marker out of the finished report.
             .Range(Cella).Text = ""
@@ -81,7 +81,7 @@ Partial Public Class clXLS_Involucro
                     nCol = nCol_LOG
                     nRiga = nRiga_LOG
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     .Range(Cella).Text = str_UI
 
@@ -111,7 +111,7 @@ Partial Public Class clXLS_Involucro
 
                                 .Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 ' NumeroZone counts rooms within the current zone, so the zone
                                 ' name appears only on its first room row.
                                 If NumeroZone = 0 Then
@@ -128,14 +128,14 @@ Partial Public Class clXLS_Involucro
                                 nCol += 2
 
                                 '"Locale"
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                                 .Range(Cella).Text = loc.Descrizione
                                 nCol += 1
 
                                 'Potenza Locale
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
 
 
                                 If boolRISC = True Then
@@ -159,7 +159,7 @@ Partial Public Class clXLS_Involucro
                                 'Coeff.Trasm.
 
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Number = loc.outINV.Htiu
 
                                 HtiuUI += loc.outINV.Htiu
@@ -169,7 +169,7 @@ Partial Public Class clXLS_Involucro
                                 'Coeff.Disp.Att.disp.
 
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Number = loc.outINV.Htia
 
                                 HtiaUI += loc.outINV.Htia
@@ -178,7 +178,7 @@ Partial Public Class clXLS_Involucro
                                 'Coeff.Globale
 
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Number = loc.outINV.Hg
 
                                 HgUI += loc.outINV.Hg
@@ -205,24 +205,24 @@ Partial Public Class clXLS_Involucro
 
                     nCol = 2
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     .Range(Cella).Text = "TOTALE"
                     nCol += 2
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = HdRiscUI
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = HtiuUI
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = HtiaUI
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = HgUI
                     nCol += 1
                     nRiga += 1
@@ -299,17 +299,17 @@ Partial Public Class clXLS_Involucro
 
 
                     'Codice"
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Text = disp.Codice
                     nCol += 1
 
                     'Elemento Delimitante
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Text = disp.Elemento_Disperdente
                     nCol += 1
                     'Tipo Struttura
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
 
                     Dim strt As clProprietaProgetto.STRUTTURA_STRUTTURE = involucroCalcolato.progettoCorrente.IstanzaProprieta.RecuperaStruttura(disp.tipoStrutt, disp.IDStruttura)
@@ -321,7 +321,7 @@ Partial Public Class clXLS_Involucro
 
                     'Area Netta
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     .Range(Cella).Number = disp.AreaNetta
 
@@ -329,20 +329,20 @@ Partial Public Class clXLS_Involucro
                     nCol += 2
 
                     'U"
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     .Range(Cella).Number = disp.U
                     nCol += 1
 
 
                     'Verso"
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     .Range(Cella).Text = disp.Verso
                     nCol += 3
 
                     'PotenzaDisperdinfa"
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If boolRISC = True Then
                         .Range(Cella).Number = disp.OutINV.Hd_Risc(0)
                     Else
@@ -351,17 +351,17 @@ Partial Public Class clXLS_Involucro
                     nCol += 1
 
                     'Htiu
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = disp.OutINV.Htiu
                     nCol += 1
 
                     'Htia
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = disp.OutINV.Htia
                     nCol += 1
 
                     'Hg
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     .Range(Cella).Number = disp.OutINV.Hg
                     nCol += 1
 
@@ -380,14 +380,14 @@ Partial Public Class clXLS_Involucro
 
             nCol = 2
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             .Range(Cella).Text = "TOTALE"
 
             ' Column 2 + 8 = 10 (J), the power column of the rows above.
             nCol += 8
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             ' The total is read from the room's own results, not summed from the printed rows.
             If boolRISC = True Then
 
@@ -397,15 +397,15 @@ Partial Public Class clXLS_Involucro
             End If
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             .Range(Cella).Number = locale.outINV.Htiu
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             .Range(Cella).Number = locale.outINV.Htia
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             .Range(Cella).Number = locale.outINV.Hg
             nCol += 1
 
@@ -437,7 +437,7 @@ Partial Public Class clXLS_Involucro
             nCol_LOG = cellTROVATA.Column
             nRiga_LOG = cellTROVATA.Row
 
-            Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+            Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
 
             .Range(Cella).Text = ""
 
@@ -499,7 +499,7 @@ Partial Public Class clXLS_Involucro
                         nCol = nCol_LOG
                         nRiga = nRiga_LOG
 
-                        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = XLS_AggiornaCella(nCol, nRiga)
                         .Range(Cella).Text = str_chiave
 
 
@@ -565,17 +565,17 @@ Partial Public Class clXLS_Involucro
 
 
                                 'Codice"
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Text = disp.Codice
                                 nCol += 1
 
                                 'Elemento Delimitante
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Text = disp.Elemento_Disperdente
                                 nCol += 1
                                 'Tipo Struttura
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
 
 
                                 Dim strt As clProprietaProgetto.STRUTTURA_STRUTTURE = involucroCalcolato.progettoCorrente.IstanzaProprieta.RecuperaStruttura(disp.tipoStrutt, disp.IDStruttura)
@@ -587,25 +587,25 @@ Partial Public Class clXLS_Involucro
                                 nCol += 2
 
                                 'Descrizione zona riscaldata
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Text = ZR.Descrizione
                                 ' Columns F and G are left empty, and net area goes in H.
                                 nCol += 3
 
                                 'Area Netta
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                                 .Range(Cella).Number = disp.AreaNetta
                                 nCol += 1
 
                                 'U"
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Number = disp.U
                                 ' Column J is left empty, and Htiu goes in K.
                                 nCol += 2
 
                                 'Htiu
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 .Range(Cella).Number = disp.OutINV.Htiu
                                 nCol += 1
 
@@ -625,14 +625,14 @@ Partial Public Class clXLS_Involucro
 
             nCol = 2
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
 
             .Range(Cella).Text = "TOTALE"
 
             ' Column 2 + 9 = 11 (K), the Htiu column of the rows above.
             nCol += 9
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             ' The total comes from the space's own result, not from the rows printed above.
             .Range(Cella).Number = ZNR_SERRA.outINV_ZNR_Serra.Htiu
 

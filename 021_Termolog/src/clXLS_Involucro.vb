@@ -497,7 +497,7 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = objRighe.Column
         nRiga_LOG = objRighe.Row
 
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         ' The marker text is cleared so it does not show in the report; this cell then receives
         ' the first month.
         sheet.Range(Cella).Text = "" ' cancello il LogTabellaDatiClimatici
@@ -580,33 +580,33 @@ Partial Public Class clXLS_Involucro
                 sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
                 ' SCRIVO - MESE
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 ' Mese runs from 0 to 11, while MonthName expects 1 to 12.
                 sheet.Range(Cella).Text = MonthName(Mese + 1)
                 nCol += 1 '2
 
                 ' SCRIVO - NUMERO 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = numeroGG_Mese.ToString
                 nCol += 1 '3
 
                 ' SCRIVO - teta e
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(Mese)
                 nCol += 1 '4
 
                 ' SCRIVO - i diretta
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = progettoCorrente.Comune_Irradiazione_Diretta_H_CALCOLO(Mese)
                 nCol += 1 '5
 
                 ' SCRIVO - i diffusa
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = progettoCorrente.Comune_Irradiazione_Diffusa_H_CALCOLO(Mese)
                 nCol += 1 '6
 
                 ' SCRIVO - DELTA_theta
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = progettoCorrente.Comune_DeltaTheta_CALCOLO(Mese)
                 nCol += 1 '7
 
@@ -636,12 +636,12 @@ Partial Public Class clXLS_Involucro
         ' carico angolo orientamento (primo numero)
         nCol = nCol_LOG + 1
         nRiga = nRiga_LOG + 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = CInt(parti(0))
         ' carico angolo inclinazione (secondo numero)
         nCol = nCol_LOG + 1
         nRiga = nRiga_LOG + 2
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = CInt(parti(1))
 
         nCol = nCol_LOG
@@ -672,94 +672,94 @@ Partial Public Class clXLS_Involucro
             sheet.Range("A" & nRiga & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
             ' SCRIVO - MESE
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = MonthName(Mese + 1)
             nCol += 1
 
             ' SCRIVO - T
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.T(Mese)
             nCol += 1
 
             ' SCRIVO - U
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.U(Mese)
             nCol += 1
 
             ' SCRIVO - V
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.V(Mese)
             nCol += 1
 
             ' SCRIVO - Th
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.Th(Mese)
             nCol += 1
 
             ' SCRIVO - Uh
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.Uh(Mese)
             nCol += 1
 
             ' SCRIVO - Vh
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.Vh(Mese)
             nCol += 1
 
             ' SCRIVO - Omega_s
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.Omega_s(Mese) 'rappresenta l’angolo orario del sole, espresso in gradi, al tramonto/alba, ossia all’istante in cui l’altezza del sole è nulla.
             nCol += 1
 
             ' gestione angoli primo e secondo
             If Sole.calcoloDiverso_sottocasoF23_Rb(Mese) Then
                 ' SCRIVO primo - Omega_1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Sole.Omega_primo_1(Mese)
                 nCol += 1
                 ' SCRIVO secondo - Omega_2
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Sole.Omega_secondo_1(Mese)
                 nCol += 1
                 ' SCRIVO primo - Omega_1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Sole.Omega_primo_2(Mese)
                 nCol += 1
                 ' SCRIVO secondo - Omega_2
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Sole.Omega_secondo_2(Mese)
                 nCol += 1
             Else
                 ' SCRIVO primo - Omega_1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Sole.Omega_primo(Mese)
                 nCol += 1
                 ' SCRIVO secondo - Omega_2
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Sole.Omega_secondo(Mese)
                 nCol += 1
                 ' SCRIVO primo - Omega_1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = "-"
                 nCol += 1
                 ' SCRIVO secondo - Omega_2
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = "-"
                 nCol += 1
             End If
 
             ' SCRIVO - Rb senza ostruzioni
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.Rb_SenzaOstruzioni(Mese)
             nCol += 1
 
             ' SCRIVO - R senza ostruzioni
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.R_SenzaOstruzioni(Mese)
             nCol += 1
 
             ' SCRIVO - H_GG senza ostruzioni
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = Sole.H_GG_SenzaOstruzioni(Mese)
             nCol += 1
 
@@ -792,7 +792,7 @@ Partial Public Class clXLS_Involucro
 
         nCol_LOG = objRighe.Column
         nRiga_LOG = objRighe.Row
-        Cella = get_XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         sheet.Range(Cella).Text = "" ' cancello il LogBetaGamma
 
         primaCella_Range_SOURCE = Chr(64 + nCol_LOG) & nRiga_LOG.ToString
@@ -819,7 +819,7 @@ Partial Public Class clXLS_Involucro
             nCol = nCol_LOG
             nRiga = nRiga_LOG
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = ""
 
             'scrivo le irradiazioni

@@ -4,5 +4,11 @@ Namespace Syncfusion.XlsIO
         Property Text As String
         Property Number As Double
         Property Value As String
+        ReadOnly Property Row As Integer
+        ReadOnly Property Column As Integer
+        Property CellStyle As IStyle
+        Property NumberFormat As String
+        Sub CopyTo(destination As IRange)
+        Sub CopyTo(destination As IRange, options As ExcelCopyRangeOptions)
     End Interface
 End Namespace

@@ -6,5 +6,6 @@ Namespace Syncfusion.XlsIO
         Sub Save()
         Sub SaveAs(fileName As String)
         Sub Close()
+        ReadOnly Property Styles As IStyles
     End Interface
 End Namespace

@@ -10,5 +10,11 @@ Namespace Syncfusion.XlsIO
         ReadOnly Property Columns As IRange()
         Function ImportDataTable(table As DataTable, isFieldNameShown As Boolean, firstRow As Integer, firstColumn As Integer, preserveTypes As Boolean) As Integer
         Sub SetRowHeight(row As Integer, height As Double)
+        Sub InsertRow(row As Integer, count As Integer, options As ExcelInsertOptions)
+        Sub DeleteRow(row As Integer, count As Integer)
+        Function FindFirst(text As String, findType As ExcelFindType) As IRange
+        Sub Remove()
+        Sub InsertRow(row As Integer)
+        Sub InsertRow(row As Integer, count As Integer)
     End Interface
 End Namespace

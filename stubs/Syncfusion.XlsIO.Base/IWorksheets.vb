@@ -4,5 +4,6 @@ Namespace Syncfusion.XlsIO
         Inherits IEnumerable(Of IWorksheet)
         Default ReadOnly Property Item(index As Integer) As IWorksheet
         ReadOnly Property Count As Integer
+        Function AddCopyAfter(source As IWorksheet, after As IWorksheet) As IWorksheet
     End Interface
 End Namespace

@@ -55,5 +55,15 @@ Namespace Syncfusion.XlsIO
 
         Public Sub Close() Implements IWorkbook.Close
         End Sub
+
+        Private styleList As StyleList
+
+        ' The workbook's named styles.
+        Public ReadOnly Property Styles As IStyles Implements IWorkbook.Styles
+            Get
+                If styleList Is Nothing Then styleList = New StyleList(Book)
+                Return styleList
+            End Get
+        End Property
     End Class
 End Namespace

@@ -48,6 +48,10 @@ Namespace Syncfusion.XlsIO
         ''' <summary>Address like "C5": letters give the column, digits the row (both 1-based).</summary>
         Public ReadOnly Property Range(address As String) As IRange Implements IWorksheet.Range
             Get
+                If address.Contains(":") Then
+                    Dim area = NPOI.SS.Util.CellRangeAddress.ValueOf(address.Trim().ToUpperInvariant())
+                    Return New CellRange(Sheet, area.FirstRow, area.FirstColumn, area.LastRow, area.LastColumn)
+                End If
                 Dim ref As New NPOI.SS.Util.CellReference(address.Trim().ToUpperInvariant())
                 Return New CellRange(Sheet, ref.Row, ref.Col)
             End Get
@@ -97,6 +101,69 @@ Namespace Syncfusion.XlsIO
         Public Sub SetRowHeight(row As Integer, height As Double) Implements IWorksheet.SetRowHeight
             Dim r = If(Sheet.GetRow(row - 1), Sheet.CreateRow(row - 1))
             r.HeightInPoints = CSng(height)
+        End Sub
+
+        ' Inserts count empty rows at row (1-based), moving the rows below down; FormatAsBefore gives them the format of the row above.
+        Public Sub InsertRow(row As Integer, count As Integer, options As ExcelInsertOptions) Implements IWorksheet.InsertRow
+            Dim first As Integer = row - 1
+            If count < 1 Then Return
+            If Sheet.PhysicalNumberOfRows > 0 AndAlso first <= Sheet.LastRowNum Then Sheet.ShiftRows(first, Sheet.LastRowNum, count, True, False)
+            Dim above = If(first > 0, Sheet.GetRow(first - 1), Nothing)
+            For i As Integer = first To first + count - 1
+                Dim nr = If(Sheet.GetRow(i), Sheet.CreateRow(i))
+                If options = ExcelInsertOptions.FormatAsBefore AndAlso above IsNot Nothing Then
+                    nr.Height = above.Height
+                    For Each ac In above.Cells
+                        Dim nc = If(nr.GetCell(ac.ColumnIndex), nr.CreateCell(ac.ColumnIndex))
+                        nc.CellStyle = ac.CellStyle
+                    Next
+                End If
+            Next
+        End Sub
+
+        ' Deletes count rows from row (1-based), moving the rows below up.
+        Public Sub DeleteRow(row As Integer, count As Integer) Implements IWorksheet.DeleteRow
+            Dim first As Integer = row - 1
+            If count < 1 OrElse Sheet.PhysicalNumberOfRows = 0 OrElse first > Sheet.LastRowNum Then Return
+            For i As Integer = first To Math.Min(first + count - 1, Sheet.LastRowNum)
+                Dim rr = Sheet.GetRow(i)
+                If rr IsNot Nothing Then Sheet.RemoveRow(rr)
+            Next
+            If first + count <= Sheet.LastRowNum Then Sheet.ShiftRows(first + count, Sheet.LastRowNum, -count, True, False)
+        End Sub
+
+        ' The first cell (by rows, then columns) whose whole shown text is the text asked; Nothing when none is.
+        Public Function FindFirst(text As String, findType As ExcelFindType) As IRange Implements IWorksheet.FindFirst
+            If Sheet.PhysicalNumberOfRows = 0 Then Return Nothing
+            Dim fmt As New NPOI.SS.UserModel.DataFormatter()
+            For i As Integer = Sheet.FirstRowNum To Sheet.LastRowNum
+                Dim rr = Sheet.GetRow(i)
+                If rr Is Nothing Then Continue For
+                For Each cell In rr.Cells
+                    Dim shown As String
+                    If findType = ExcelFindType.Text Then
+                        If cell.CellType <> NPOI.SS.UserModel.CellType.String Then Continue For
+                        shown = cell.StringCellValue
+                    Else
+                        shown = fmt.FormatCellValue(cell)
+                    End If
+                    If shown = text Then Return New CellRange(Sheet, i, cell.ColumnIndex)
+                Next
+            Next
+            Return Nothing
+        End Function
+
+        ' Takes the sheet out of its workbook.
+        Public Sub Remove() Implements IWorksheet.Remove
+            Book.Book.RemoveSheetAt(Book.Book.GetSheetIndex(Sheet))
+        End Sub
+
+        Public Sub InsertRow(row As Integer) Implements IWorksheet.InsertRow
+            InsertRow(row, 1, ExcelInsertOptions.FormatDefault)
+        End Sub
+
+        Public Sub InsertRow(row As Integer, count As Integer) Implements IWorksheet.InsertRow
+            InsertRow(row, count, ExcelInsertOptions.FormatDefault)
         End Sub
     End Class
 End Namespace

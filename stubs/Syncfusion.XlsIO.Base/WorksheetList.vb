@@ -28,5 +28,13 @@ Namespace Syncfusion.XlsIO
                 Return owner.Book.NumberOfSheets
             End Get
         End Property
+
+        ' A copy of source placed right after the sheet after; returns the copy.
+        Public Function AddCopyAfter(source As IWorksheet, after As IWorksheet) As IWorksheet Implements IWorksheets.AddCopyAfter
+            Dim copy = owner.Book.CloneSheet(owner.Book.GetSheetIndex(DirectCast(source, Worksheet).Sheet))
+            Dim pos As Integer = owner.Book.GetSheetIndex(DirectCast(after, Worksheet).Sheet) + 1
+            owner.Book.SetSheetOrder(copy.SheetName, pos)
+            Return New Worksheet(owner, copy)
+        End Function
     End Class
 End Namespace
