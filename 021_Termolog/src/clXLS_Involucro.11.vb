@@ -345,7 +345,7 @@ Partial Public Class clXLS_Involucro
                         Case VERSO_DaEnumAStringa(E_VERSO.Esterno).ToLower
                             bFind = True
                             Exit For
-                        Case VERSO_DaEnumAStringa(E_VERSO.NonRiscaldato).ToLower
+                        Case VERSO_DaEnumAStringa(E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToLower
                             bFind = True
                             Exit For
 

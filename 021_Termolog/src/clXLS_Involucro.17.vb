@@ -205,10 +205,10 @@ Partial Public Class clXLS_Involucro
             ' Any QuantoCalcolo value other than EDIFICIO or UNITAIMMOBILIARE leaves
             ' stampa_Questa_UI False, and nothing is printed for that unit.
             Select Case Me.involucroCalcolato.QuantoCalcolo
-                Case clGlobal.E_QUANTO_CALCOLO.EDIFICIO
+                Case clGlobal.E_QUANTO_CALCOLO.Tutto
                     stampa_Questa_UI = True
 
-                Case clGlobal.E_QUANTO_CALCOLO.UNITAIMMOBILIARE
+                Case clGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
 
                     ' In single-unit mode, only the unit whose GUID equals involucroCalcolato.GUID
                     ' is printed.

@@ -535,9 +535,9 @@ Partial Public Class clXLS_Involucro
             ' calculation only the unit whose GUID matches is printed. Any other QuantoCalcolo
             ' value prints no unit.
             Select Case involucroCalcolato.QuantoCalcolo
-                Case E_QUANTO_CALCOLO.Edificio
+                Case E_QUANTO_CALCOLO.Tutto
                     OK = True
-                Case E_QUANTO_CALCOLO.UnitàImmobiliare
+                Case E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                     OK = (UI.GUID = involucroCalcolato.GUID)
             End Select
 

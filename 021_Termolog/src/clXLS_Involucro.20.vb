@@ -44,9 +44,9 @@ Partial Public Class clXLS_Involucro
             ' TUTTI prints every unit. SINGOLO prints only the unit whose GUID matches. Any other
             ' value leaves condizione False, so the unit is skipped.
             Select Case Me.involucroCalcolato.QuantoCalcolo
-                Case E_QUANTO_CALCOLO.TUTTI
+                Case E_QUANTO_CALCOLO.Tutto
                     condizione = True
-                Case E_QUANTO_CALCOLO.SINGOLO
+                Case E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                     condizione = (UI.GUID = involucroCalcolato.GUID)
             End Select
             If condizione = True Then

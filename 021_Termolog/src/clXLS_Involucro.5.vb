@@ -190,25 +190,25 @@ Partial Public Class clXLS_Involucro
                 ' the first row written, and nRiga moves down by one for each row written.
                 If ((disp.collApporti.CiSono_OstruzioniEsterne() OrElse disp.collApporti.CiSono_Alberi()) AndAlso Not disp.collApporti Is Nothing AndAlso disp.collApporti.Count > 0) Then
                     'Ostruzioni
-                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.Ostruzioni_Esterne, primaDispersione)
+                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, primaDispersione)
                     primaDispersione = False
                     nRiga += 1
                 End If
                 If (disp.collApporti.CiSono_AggettiOrizzontali AndAlso Not disp.collApporti Is Nothing AndAlso disp.collApporti.Count > 0) Then
                     'Aggetti Orizzontali
-                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.Aggetti_Orizzontali, primaDispersione)
+                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE, primaDispersione)
                     primaDispersione = False
                     nRiga += 1
                 End If
                 If (disp.collApporti.CiSono_AggettiVerticali_Sinistri() AndAlso (Not disp.collApporti Is Nothing AndAlso disp.collApporti.Count > 0)) Then
                     'Aggetti Verticali Sinistri
-                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Sinistri, primaDispersione)
+                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, primaDispersione)
                     primaDispersione = False
                     nRiga += 1
                 End If
                 If (disp.collApporti.CiSono_AggettiVerticali_Destri AndAlso (Not disp.collApporti Is Nothing AndAlso disp.collApporti.Count > 0)) Then
                     'Aggetti Verticali Destri
-                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Destri, primaDispersione)
+                    Me.XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, disp, clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO, primaDispersione)
                     primaDispersione = False
                     nRiga += 1
                 End If
@@ -282,37 +282,37 @@ Partial Public Class clXLS_Involucro
             ' Trees and external obstructions share one row. The caller passes
             ' Ostruzioni_Esterne when either is present, and the angle shown is the largest
             ' across both kinds.
-            Case clApportoSolare.e_TIPOAPPORTO.Ostruzioni_Esterne, clApportoSolare.e_TIPOAPPORTO.Alberi
+            Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, clApportoSolare.e_TIPOAPPORTO.ALBERO
                 For i = 0 To disp.collApporti.Count - 1
                     ' The comparison is strict and starts from 0. With equal angles the first
                     ' one keeps its description, and if no angle is above 0 the cell shows 0
                     ' and the description stays empty. Example: angles 12.32 and 13.11 give
                     ' 13.11 with the description of that item.
-                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Ostruzioni_Esterne OrElse disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Alberi) Then
+                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA OrElse disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.ALBERO) Then
                         ValoreAngolo = disp.collApporti(i).Angolo
                         strDescrizione = disp.collApporti(i).descrizione
                     End If
                 Next
                 Me.sheet.Range(Cella).Number = ValoreAngolo
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Orizzontali
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 For i = 0 To disp.collApporti.Count - 1
-                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Aggetti_Orizzontali) Then
+                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE) Then
                         ValoreAngolo = disp.collApporti(i).Angolo
                         strDescrizione = disp.collApporti(i).descrizione
                     End If
                 Next
                 Me.sheet.Range(Cella).Number = ValoreAngolo
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Sinistri
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                 For i = 0 To disp.collApporti.Count - 1
-                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Sinistri) Then
+                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO) Then
                         ValoreAngolo = disp.collApporti(i).Angolo
                         strDescrizione = disp.collApporti(i).descrizione
                     End If
                 Next
                 Me.sheet.Range(Cella).Number = ValoreAngolo
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Destri
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                 For i = 0 To disp.collApporti.Count - 1
-                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Destri) Then
+                    If (disp.collApporti(i).Angolo > ValoreAngolo) AndAlso (disp.collApporti(i).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO) Then
                         ValoreAngolo = disp.collApporti(i).Angolo
                         strDescrizione = disp.collApporti(i).descrizione
                     End If
@@ -323,13 +323,13 @@ Partial Public Class clXLS_Involucro
 
         Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         Select Case TipoApporto
-            Case clApportoSolare.e_TIPOAPPORTO.Ostruzioni_Esterne
+            Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                 Me.sheet.Range(Cella).Text = "Ostruzione esterna"
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Orizzontali
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 Me.sheet.Range(Cella).Text = "Aggetto orizzontale"
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Sinistri
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                 Me.sheet.Range(Cella).Text = "Aggetto vetricale sinistro"
-            Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Destri
+            Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                 Me.sheet.Range(Cella).Text = "Aggetto vetricale destro"
         End Select
         nCol += 1
@@ -348,14 +348,14 @@ Partial Public Class clXLS_Involucro
             If MeseOK(Mese) Then
 
                 Select Case TipoApporto
-                    Case clApportoSolare.e_TIPOAPPORTO.Ostruzioni_Esterne
+                    Case clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                         Me.sheet.Range(Cella).Number = disp.OutINV.Fhor(Mese)
-                    Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Orizzontali
+                    Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                         Me.sheet.Range(Cella).Number = disp.OutINV.Fov(Mese)
                     ' Left and right fins both read Ffin, so their two rows show the same
                     ' monthly factors. Fhor feeds the obstruction row and Fov the horizontal
                     ' overhang row.
-                    Case clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Sinistri, clApportoSolare.e_TIPOAPPORTO.Aggetti_Laterali_Destri
+                    Case clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                         Me.sheet.Range(Cella).Number = disp.OutINV.Ffin(Mese)
                 End Select
 
@@ -503,9 +503,9 @@ Partial Public Class clXLS_Involucro
                         nomeLocale = locale.Descrizione & " - Portata indiretta"
                         ' Indirect flows of other types get no suffix.
                         Select Case portata.Tipologia
-                            Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.Da_Locale_A_Zona_NON_Riscaldata_o_Serra
+                            Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
                                 nomeLocale &= " (Zona non riscaldata o Serra solare)"
-                            Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.Da_Locale_Riscaldato_a_Muro_Trombe
+                            Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.MURO_TROMBE
                                 nomeLocale &= " - (Muro Trombe)"
                         End Select
 

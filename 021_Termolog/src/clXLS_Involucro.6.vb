@@ -79,7 +79,7 @@ Partial Public Class clXLS_Involucro
                 ' ZoneNON_e_SerreSolari_INV has a matching ID. The first match wins.
                 Dim descrizione_locale_confinante As String = ""
                 Select Case PortataIndiretta.Tipologia
-                    Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.LOCALE_NC
+                    Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
                         For Each ZonaNONSerre In involucroCalcolato.ZoneNON_e_SerreSolari_INV
                             If ZonaNONSerre.Id = PortataIndiretta.ID Then
                                 descrizione_locale_confinante = ZonaNONSerre.Descrizione
@@ -293,7 +293,7 @@ Partial Public Class clXLS_Involucro
 
             Cella = XLS_AggiornaCella(nCol, nRiga)
             Select Case Ventilazione_Servizio.PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori
-                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.solo_aspiratore
+                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                     sheet.Range(Cella).Text = "-"
                 Case Else
                     sheet.Range(Cella).Number = Ventilazione_Servizio.PortataDiretta.PortataMeccanica.qve_ext
@@ -348,7 +348,7 @@ Partial Public Class clXLS_Involucro
                 Cella = XLS_AggiornaCella(nCol, nRiga)
                 Dim descrizione_locale_confinante As String = ""
                 Select Case PortataIndiretta.Tipologia
-                    Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.LOCALE_NC
+                    Case clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
                         For Each ZonaNONSerre In involucroCalcolato.ZoneNON_e_SerreSolari_INV
                             If ZonaNONSerre.Id = PortataIndiretta.ID Then
                                 descrizione_locale_confinante = ZonaNONSerre.Descrizione
@@ -386,7 +386,7 @@ Partial Public Class clXLS_Involucro
 
                 Cella = XLS_AggiornaCella(nCol, nRiga)
                 Select Case PortataIndiretta.PortataMeccanica.enumFunzionamentoVentilatori
-                    Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.solo_aspiratore
+                    Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                         sheet.Range(Cella).Text = "-"
                     Case Else
                         sheet.Range(Cella).Number = PortataIndiretta.PortataMeccanica.qve_ext

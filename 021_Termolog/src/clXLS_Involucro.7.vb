@@ -66,7 +66,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
             If ciclo_VentilazioneServizio.boolVentilazioneMeccanica Then
                 boolLocale_PortataMeccanica = True
@@ -86,7 +86,7 @@ Partial Public Class clXLS_Involucro
                     'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                     ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
                 Else
-                    ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                    ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                 End If
 
                 If ciclo_VentilazioneServizio.boolVentilazioneMeccanica Then
@@ -184,7 +184,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
 
 
@@ -315,7 +315,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
             ' And evaluates both sides, so collPortateIndirette is read even when the flag is
             ' False. This check counts indirect flows of any type, while the loop below writes
@@ -352,7 +352,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
 
             If ciclo_VentilazioneServizio.boolHoPortateIndirette Then
@@ -458,7 +458,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
             If ciclo_VentilazioneServizio.boolHoPortataDiretta Then
                 boolLocaleConPortateDirette = True
@@ -491,7 +491,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
 
             If ciclo_VentilazioneServizio.boolHoPortataDiretta Then
@@ -615,7 +615,7 @@ Partial Public Class clXLS_Involucro
                 'agli AERATORI lascio la VENTILAZIONE RISCALDAMENTO
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISCALDAMENTO)
             Else
-                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CONDIZIONAMENTO)
+                ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
 
 

@@ -546,7 +546,7 @@ Partial Public Class clXLS_Involucro
                 ' horizontal overhangs, then left and right vertical fins.
                 If dis.collApporti.CiSono_OstruzioniEsterne OrElse dis.collApporti.CiSono_Alberi Then
                     If Not dis.collApporti Is Nothing AndAlso dis.collApporti.Count > 0 Then
-                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.ApportoSolare, boolSoloOmbreggiamenti)
+                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA, boolSoloOmbreggiamenti)
                         boolSoloOmbreggiamenti = False
                         ' nRiga is advanced here after each row, so each written row must take
                         ' exactly one sheet row.
@@ -556,7 +556,7 @@ Partial Public Class clXLS_Involucro
 
                 If dis.collApporti.CiSono_AggettiOrizzontali Then
                     If Not dis.collApporti Is Nothing AndAlso dis.collApporti.Count > 0 Then
-                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale_ModAltSoleBasso, boolSoloOmbreggiamenti)
+                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE, boolSoloOmbreggiamenti)
                         boolSoloOmbreggiamenti = False
                         nRiga += 1
                     End If
@@ -564,7 +564,7 @@ Partial Public Class clXLS_Involucro
 
                 If dis.collApporti.CiSono_AggettiVerticali_Sinistri Then
                     If Not dis.collApporti Is Nothing AndAlso dis.collApporti.Count > 0 Then
-                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.ApportoVerticaleSX, boolSoloOmbreggiamenti)
+                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO, boolSoloOmbreggiamenti)
                         boolSoloOmbreggiamenti = False
                         nRiga += 1
                     End If
@@ -572,7 +572,7 @@ Partial Public Class clXLS_Involucro
 
                 If dis.collApporti.CiSono_AggettiVerticali_Destri Then
                     If Not dis.collApporti Is Nothing AndAlso dis.collApporti.Count > 0 Then
-                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.ApportoVerticaleDX, boolSoloOmbreggiamenti)
+                        XLS_Ombreggiamenti_Dettaglio_RigaTabella(nColonneTabella, dis, Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO, boolSoloOmbreggiamenti)
                         boolSoloOmbreggiamenti = False
                         nRiga += 1
                     End If

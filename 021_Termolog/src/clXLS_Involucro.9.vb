@@ -50,7 +50,7 @@ Partial Public Class clXLS_Involucro
                 Select Case involucroCalcolato.QuantoCalcolo
                     Case ClGlobal.E_QUANTO_CALCOLO.Tutto
                         boolOKStampa = True
-                    Case ClGlobal.E_QUANTO_CALCOLO.UI
+                    Case ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
                         boolOKStampa = (UI.GUID = involucroCalcolato.GUID)
 
 
