@@ -143,6 +143,10 @@ Public Class ClGlobal
         ' named by 021's renovation-share check (clCongruitàIntervento)
         VERTICALE_N = 31
         VERTICALE_S = 32
+        ' named by 021's envelope report (clXLS_Involucro)
+        INCLINATO_0 = 33
+        FRONTALE = 34
+        VERSO_FALDA = 35
     End Enum
 
     Public Enum E_SERVIZIO

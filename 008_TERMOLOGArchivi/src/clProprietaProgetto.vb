@@ -485,6 +485,24 @@ Public Class clProprietaProgetto
         ' named by 021's general-data panel (ctrHOME_DatiGenerali): the structures facing the ground whose climate it resets
         Plafone = 64
         supestere_verso_terreno = 65
+        ' named by 021's envelope report (clXLS_Involucro) when it sorts the dispersions of a room
+        PARETE_DISPERDENTE = 66
+        VUOTO_PER_PIENO = 67
+        CASSONETTO_AVVOLGIBILE = 68
+        BOX_SU_CANTINA = 69
+        Opaca_Verticale = 70
+        Opaca_Orizzontale = 71
+        Basamento = 72
+        MURO = 73
+        LUCERNARIO = 74
+        PORTA_VETRATA = 75
+        PARETE_PERIMETRALE_verticale = 76
+        TETTO_orizzontaleOinclinato = 77
+        TETTO_versoNonRiscaldato = 78
+        Infisso = 79
+        paretePerimetrale_Opaca = 80
+        Vetro_Singolo = 81
+        SerraSolare = 82
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

@@ -271,7 +271,7 @@ Public Class clXLS_Base
             nRiga = rng.Row
             Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
-            sheet.Range(Cella).Text = progettoCorrente.istanzaComune.ComuneRiferimento1
+            sheet.Range(Cella).Text = Archivi.ArchivioGenerale.DAComune.GetComuneRiferimento(Strumenti.Programma.Nome_db(), progettoCorrente.istanzaComune.IDProvRiferimento1)
         End If
 
         rng = sheet.FindFirst("[LogIILocalita]", Syncfusion.XlsIO.ExcelFindType.Text)
@@ -280,7 +280,7 @@ Public Class clXLS_Base
             nRiga = rng.Row
             Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
-            sheet.Range(Cella).Text = progettoCorrente.istanzaComune.ComuneRiferimento2
+            sheet.Range(Cella).Text = Archivi.ArchivioGenerale.DAComune.GetComuneRiferimento(Strumenti.Programma.Nome_db(), progettoCorrente.istanzaComune.IDProvRiferimento2)
         End If
 
         rng = sheet.FindFirst("[LogAltezzaILocalita]", Syncfusion.XlsIO.ExcelFindType.Text)
@@ -290,9 +290,9 @@ Public Class clXLS_Base
             Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
             ' An empty reference locality, or one not found in the database, shows "-".
-            If progettoCorrente.istanzaComune.ComuneRiferimento1 <> "" Then
+            If Archivi.ArchivioGenerale.DAComune.GetComuneRiferimento(Strumenti.Programma.Nome_db(), progettoCorrente.istanzaComune.IDProvRiferimento1) <> "" Then
                 Dim comRif1 As New Archivi.Elementi.Comune
-                If comRif1.RetrieveFromDb(progettoCorrente.istanzaComune.ComuneRiferimento1, Strumenti.Programma.Nome_db(), Nothing) Then
+                If comRif1.RetrieveFromDb(Archivi.ArchivioGenerale.DAComune.GetComuneRiferimento(Strumenti.Programma.Nome_db(), progettoCorrente.istanzaComune.IDProvRiferimento1), Strumenti.Programma.Nome_db(), Nothing) Then
                     sheet.Range(Cella).Text = comRif1.Altezza.ToString & " m"
                 Else
                     sheet.Range(Cella).Text = "-"

@@ -50,7 +50,7 @@ Partial Public Class clXLS_Involucro
 				For Each disp In locale.collDispersioni
 					'SECONDO TIPO 
 					Select Case disp.tipoStrutt
-						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTI
+						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
 							' A window facing a sunspace is listed even if it fails the inclusion
 							' test. This check must match the one in the row writer, or a room
 							' heading gets printed with no rows under it.
@@ -114,7 +114,7 @@ Partial Public Class clXLS_Involucro
 
 			'SECONDO TIPO 
 			Select Case disp.tipoStrutt
-				Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTI
+				Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
 
 					If disp.Verso_SerraSolare Then
 						boolStampa = True
@@ -222,7 +222,7 @@ Partial Public Class clXLS_Involucro
 				For Each disp In locale.collDispersioni
 					'SECONDO TIPO 
 					Select Case disp.tipoStrutt
-						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTI
+						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
 							If clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(progettoCorrente, disp, boolRISC) Then
 								boolStampa = True
 								Exit For
@@ -272,7 +272,7 @@ Partial Public Class clXLS_Involucro
 
 			'SECONDO TIPO 
 			Select Case disp.tipoStrutt
-				Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTI
+				Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
 
 					If clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(progettoCorrente, disp, boolRISC) Then
 						boolStampa = True
@@ -385,7 +385,7 @@ Partial Public Class clXLS_Involucro
 		Dim zr As clZonaRiscaldata_11300
 		Dim locale As clLocale_11300
 		Dim disp As clDispersione_11300
-		Dim finestra As Elementi.Finestra
+		Dim finestra As Archivi.Elementi.Finestra
 
 		For Each zr In involucroCalcolato.ZoneRiscaldate_INV
 			For Each locale In zr.collLocali
@@ -394,7 +394,7 @@ Partial Public Class clXLS_Involucro
 
 					'SECONDO TIPO 
 					Select Case disp.tipoStrutt
-						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTI
+						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
 							If clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(progettoCorrente, disp, boolRISC) Then
 								boolStampa = True
 							End If
@@ -407,7 +407,7 @@ Partial Public Class clXLS_Involucro
 						If involucroCalcolato.dictionaryFINESTRE.ContainsKey(disp.IDStruttura) Then
 							finestra = involucroCalcolato.dictionaryFINESTRE.Item(disp.IDStruttura)
 						Else
-							finestra = New Elementi.Finestra(Strumenti.Programma.Nome_dbRelazioneCorrente(Me.folderTemp), Me.progettoCorrente, Me.folderTemp)
+							finestra = New Archivi.Elementi.Finestra(Strumenti.Programma.Nome_dbRelazioneCorrente(Me.folderTemp), Me.progettoCorrente, Me.folderTemp)
 							finestra.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(Me.folderTemp), disp.IDStruttura, Nothing)
 						End If
 

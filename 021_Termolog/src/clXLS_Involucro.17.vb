@@ -400,7 +400,7 @@ Partial Public Class clXLS_Involucro
 
                     ' DeltaT depends on the season flag and on the monthly mean outdoor
                     ' temperature of the same month m.
-                    sheet.Range(Cella).Number = ZR.get_DeltaTeta_Mensile(boolRISC, Me.involucroCalcolato.progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(m))
+                    sheet.Range(Cella).Number = ZR.DeltaTeta_Mensile(boolRISC, Me.involucroCalcolato.progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(m))
 
                     'Qsole adiatermano con inerzia chiuso
                     '------------------------------------------------------------------------------------------------------------

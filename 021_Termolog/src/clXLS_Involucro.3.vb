@@ -313,7 +313,7 @@ Partial Public Class clXLS_Involucro
                             ' test must stay identical to the one in
                             ' XLS_Extraflusso_ZNR_SERRE_fir_RigheTabella.
                             If (dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Esterno).ToUpper _
-                                Or dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Interno).ToUpper) Then
+                                Or dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA).ToUpper) Then
                                 booleanaDisperdenteElaborabile = True
                             End If
 
@@ -383,7 +383,7 @@ Partial Public Class clXLS_Involucro
 
                         ' External or internal elements both qualify, matching the pre-scan in the
                         ' callers.
-                        If (dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Esterno).ToUpper Or dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Interno).ToUpper) Then
+                        If (dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Esterno).ToUpper Or dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA).ToUpper) Then
                             booleanaDisperdenteElaborabile = True
                         End If
 
@@ -575,7 +575,7 @@ Partial Public Class clXLS_Involucro
                         Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca_Verticale, clProprietaProgetto.E_TIPO_STRUTTURA.Opaca_Orizzontale, clProprietaProgetto.E_TIPO_STRUTTURA.Basamento, clProprietaProgetto.E_TIPO_STRUTTURA.Cassonetto
 
                             If (dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Esterno).ToUpper _
-                                Or dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Interno).ToUpper) Then
+                                Or dispersione.Verso.ToUpper = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA).ToUpper) Then
                                 booleanaDisperdenteElaborabile = True
                             End If
 

@@ -174,7 +174,7 @@ Partial Public Class clXLS_Involucro
             sheet.InsertRow(nRiga)
             ' letteraFINE counts from column A and not from the tag column. With 15 columns the
             ' style covers from the start cell up to column O; with 13 columns it stops at M.
-            sheet.Range(Cella_INIZIO(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
+            sheet.Range(XLS_AggiornaCella(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
 
             'Descrizione del LOCALE / SERVIZIO
@@ -369,7 +369,7 @@ Partial Public Class clXLS_Involucro
 
                         'COPIO solo 1 riga Layout nella posizione corrente
                         sheet.InsertRow(nRiga)
-                        sheet.Range(Cella_INIZIO(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
+                        sheet.Range(XLS_AggiornaCella(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
 
                         '/DESCRIZIONE
@@ -502,7 +502,7 @@ Partial Public Class clXLS_Involucro
 
 
                 sheet.InsertRow(nRiga)
-                sheet.Range(Cella_INIZIO(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
+                sheet.Range(XLS_AggiornaCella(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
 
                 '/DESCRIZIONE             
@@ -594,7 +594,7 @@ Partial Public Class clXLS_Involucro
 
             'COPIO solo 1 riga Layout nella posizione corrente
             sheet.InsertRow(nRiga)
-            sheet.Range(Cella_INIZIO(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
+            sheet.Range(XLS_AggiornaCella(nCol, nRiga) & ":" & letteraFINE & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
 
             '/DESCRIZIONE
@@ -675,7 +675,7 @@ Partial Public Class clXLS_Involucro
         nRiga = rangeLOG.Row
         If Not rangeLOG Is Nothing Then
             Cella = XLS_AggiornaCella(nCol, nRiga)
-            sheet.Range(Cella).Text = clZonaRiscaldata_11300.CLASSIFICAZIONE_Da_Enum_a_String(ZR.Classificazione)
+            sheet.Range(Cella).Text = clDati.CLASSIFICAZIONE_Da_Enum_a_String(ZR.Classificazione)
         End If
 
         'SUB CLASSIFICAZIONE ZONA

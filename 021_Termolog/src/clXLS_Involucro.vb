@@ -197,7 +197,7 @@ Partial Public Class clXLS_Involucro
         'STAMPO
         If boolStampa_DATI_CLIMATICI Then XLS_DatiClimatici()
 
-        If boolStampa_IRRADIAZIONE Then XLS_Irradiazione()
+        If boolStampa_IRRADIAZIONE Then XLS_Irradiazione_BetaGamma()
 
         If boolStampa_TRASMISSIONE_ZR Then XLS_Trasmissione_ZR()
         If boolStampa_PORTATE_VENTILAZIONE_ZR Then XLS_Ventilazione_ZR()

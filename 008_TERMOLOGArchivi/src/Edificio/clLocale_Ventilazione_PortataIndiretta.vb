@@ -79,6 +79,9 @@ Namespace Edificio
             MURO_TROMBE = 1
             ' named by 021's UNI/TS 11300 calculation
             L_RicambioAria = 2
+            ' named by 021's envelope report (clXLS_Involucro)
+            ZONA_esterna = 3
+            NUMERICA = 4
         End Enum
 
         <Xml.Serialization.XmlAttributeAttribute("pi1")> _

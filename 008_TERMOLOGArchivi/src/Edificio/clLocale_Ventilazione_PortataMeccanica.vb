@@ -39,6 +39,8 @@ Namespace Edificio
             Solo_ventilatore_estrazione
         ' named by part 024 (PDC)
         CM_CVENT1_Funz_con_occup_servizi = 4
+        ' named by 021's envelope report (clXLS_Involucro)
+        NON_FUNZIONANTE = 5
         End Enum
 
         <XmlAttribute("c1")> Public Property cmbTipologiaVentilazione As E_TipologiaVentilazione
