@@ -34,6 +34,22 @@ Partial Public Class clXLS_Involucro
     ''' </summary>
     Private nSheets_RunTime As Integer
 
+    ''' <summary>
+    ''' The report of one calculated envelope, for the heating season (_boolRISC True) or the cooling
+    ''' one: the months printed are those of that season in the envelope's project.
+    ''' </summary>
+    Public Sub New(_Edificio As Archivi.Edificio.Edificio, _involucroCalcolato As clInvolucro, _folderTemp As String, _boolRISC As Boolean)
+        Edificio = _Edificio
+        involucroCalcolato = _involucroCalcolato
+        folderTemp = _folderTemp
+        progettoCorrente = _involucroCalcolato.progettoCorrente
+        boolRISC = _boolRISC
+        ReDim MeseOK(11)
+        For m As Integer = 0 To 11
+            MeseOK(m) = If(boolRISC, progettoCorrente.MeseRiscaldato(m), progettoCorrente.MeseRaffrescato(m))
+        Next
+    End Sub
+
     Public boolStampa_DATI_CLIMATICI As Boolean
     Public boolStampa_IRRADIAZIONE As Boolean
     Public boolStampa_TRASMISSIONE_ZR As Boolean
