@@ -172,7 +172,7 @@ Public Class clXLS_Illuminazione
         ' column and row.
         If rangeTrovato IsNot Nothing Then
 
-            Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Me.Cella).Number = istanzaIlluminazione.SupUtileTotale
 
         End If
@@ -182,7 +182,7 @@ Public Class clXLS_Illuminazione
         nRiga = rangeTrovato.Row
         If rangeTrovato IsNot Nothing Then
 
-            Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             ' When outdoor lighting is not evaluated, "-" is written instead of a power value.
             If progettoCorrente.Ill_boolValutaIlluminazioneEsterna = True Then
                 sheet.Range(Me.Cella).Number = progettoCorrente.Ill_PotenzaApparecchi_IlluminazioneEsterna 'max 1000 (non ha senso 0)
@@ -197,7 +197,7 @@ Public Class clXLS_Illuminazione
         nRiga = rangeTrovato.Row
         If rangeTrovato IsNot Nothing Then
 
-            Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             ' The reduction flag is shown only when outdoor lighting is evaluated. Otherwise "-"
             ' is written, as for the power cell above.
             If progettoCorrente.Ill_boolValutaIlluminazioneEsterna = True Then
@@ -281,7 +281,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = zonaRiscaldata_11300.Descrizione & " - " & locale_11300.Descrizione
 
                 End If
@@ -291,7 +291,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = zonaRiscaldata_11300.Descrizione & " - " & locale_11300.Descrizione
 
                 End If
@@ -301,7 +301,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = zonaRiscaldata_11300.Descrizione & " - " & locale_11300.Descrizione
 
                 End If
@@ -311,7 +311,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.SUtile
 
                 End If
@@ -321,7 +321,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = TERMOLOG.Archivi.cl_INPUT_Illuminazione.ILLUMINAMENTO_AMBIENTE_Da_Enum_a_String(locale_11300.inpILL.TipoIlluminamentoAmbiente)
 
                 End If
@@ -331,7 +331,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = TERMOLOG.Archivi.cl_INPUT_Illuminazione.SISTEMA_CONTROLLO_LUCE_ARTIFICIALE_Da_Enum_a_String(locale_11300.inpILL.TipoSistemaControlloLuceArtificiale)
 
                 End If
@@ -342,7 +342,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     ' The installed power depends on the zone's Classificazione, so the same room
                     ' data can give different values in different zones.
                     sheet.Range(Me.Cella).Number = locale_11300.PotenzaTotaleIlluminazioneArtificiale(zonaRiscaldata_11300.Classificazione)
@@ -354,7 +354,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = TERMOLOG.Archivi.cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(locale_11300.inpILL.TipoSistemaControlloPresenza)
 
                 End If
@@ -364,7 +364,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     ' Only these two values are written. For any other value the cell keeps its
                     ' placeholder text.
                     Select Case progettoCorrente.Ill_SistemaAccensione
@@ -381,7 +381,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.outILL.Foc
 
                 End If
@@ -391,7 +391,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.outILL.Fo
 
                 End If
@@ -401,7 +401,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.outILL.Fa
 
                 End If
@@ -411,7 +411,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.outILL.I_T
 
                 End If
@@ -421,7 +421,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     ' This is a project-wide setting, so every room sheet shows the same value.
                     If progettoCorrente.Ill_boolEdificioFacciataVetrataADoppiaPelle Then
                         sheet.Range(Me.Cella).Text = "Sì"
@@ -436,7 +436,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Text = TERMOLOG.Archivi.cl_INPUT_Illuminazione.TIPO_VETRO_SERRAMENTI_Da_Enum_a_String(locale_11300.inpILL.TipoVetroSerramenti)
 
                 End If
@@ -446,7 +446,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.outILL.TauD65
 
                 End If
@@ -456,7 +456,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Me.Cella).Number = locale_11300.outILL.AreaTotaleSerramenti
 
                 End If
@@ -485,7 +485,7 @@ Public Class clXLS_Illuminazione
                     ' matches Orizzonte (case-insensitive) are listed. VB's And evaluates both
                     ' operands.
                     If dispersione_11300.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento And dispersione_11300.Includi_Apportosolare Then
-                        If dispersione_11300.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.Orizzonte).ToUpper Then
+                        If dispersione_11300.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ORIZZONTALE).ToUpper Then
                             vetro = True
                         End If
                     End If
@@ -506,15 +506,15 @@ Public Class clXLS_Illuminazione
                         ' table column.
                         sheet.Range("A" & nRiga & ":" & iUltimaColonna & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Text = dispersione_11300.Codice
                         nCol += 1
 
-                        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                         sheet.Range(Cella).Text = dispersione_11300.Elemento_Disperdente
                         nCol += 1
 
-                        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                         ' The net area is shown with one decimal place and thousands separators.
                         sheet.Range(Cella).NumberFormat = "#,##0.0"
                         sheet.Range(Cella).Number = dispersione_11300.AreaNetta
@@ -523,7 +523,7 @@ Public Class clXLS_Illuminazione
                         'Fshob
                         For k As Integer = 0 To 11
 
-                            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Number = dispersione_11300.OutINV.Fshob(k)
 
 
@@ -545,7 +545,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'Io
                     For k As Integer = 0 To 11
@@ -553,7 +553,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.I_O(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -564,7 +564,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'Dc
                     For k As Integer = 0 To 11
@@ -572,7 +572,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.Dc(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -584,7 +584,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'D
                     For k As Integer = 0 To 11
@@ -592,7 +592,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.D_percentuale(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -604,7 +604,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'FDS
                     For k As Integer = 0 To 11
@@ -612,7 +612,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.FD_s(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -623,7 +623,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'FDC
                     For k As Integer = 0 To 11
@@ -631,7 +631,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.FD_c(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -642,7 +642,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'CDS
                     For k As Integer = 0 To 11
@@ -650,7 +650,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.CD_s(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -662,7 +662,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'FD
                     For k As Integer = 0 To 11
@@ -670,7 +670,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.FD(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -682,7 +682,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'Qill_int_p
                     For k As Integer = 0 To 11
@@ -690,7 +690,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.Qill_int_p(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -701,7 +701,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'Qill_int_m
                     For k As Integer = 0 To 11
@@ -709,7 +709,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.Qill_int_m(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -720,7 +720,7 @@ Public Class clXLS_Illuminazione
                 nRiga = rangeTrovato.Row
                 If rangeTrovato IsNot Nothing Then
 
-                    Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     'Qill_int
                     For k As Integer = 0 To 11
@@ -730,7 +730,7 @@ Public Class clXLS_Illuminazione
                         sheet.Range(Me.Cella).Number = locale_11300.outILL.Qill_int_m(k) + locale_11300.outILL.Qill_int_p(k)
 
                         nCol += 1
-                        Me.Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                        Me.Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
 
                     Next
 
@@ -793,7 +793,7 @@ Public Class clXLS_Illuminazione
             nRiga = iRigaTabella
 
             'Nome
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = Nome
 
             ' The unit's rows start below its 3-row header block. The row routine then leaves
@@ -847,19 +847,19 @@ Public Class clXLS_Illuminazione
                 sheet.InsertRow(nRiga, 1)
                 sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = ambiente.Nome
                 nCol += 1
 
                 nCol += 1
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = ambiente.SUtile
                 nCol += 1
 
                 'Riga che lascio libera
                 For k As Integer = 0 To 11
 
-                    Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = ambiente.outILL_Esterna.Qill_est_m(k)
                     TotaleQillExtM(k) += ambiente.outILL_Esterna.Qill_est_m(k)
                     nCol += 1
@@ -878,7 +878,7 @@ Public Class clXLS_Illuminazione
         sheet.InsertRow(nRiga, 1)
         sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
 
-        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         ' Skipping three columns lines the monthly totals up with the monthly values in columns 4
         ' to 15.
@@ -886,7 +886,7 @@ Public Class clXLS_Illuminazione
 
         For k As Integer = 0 To 11
 
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = TotaleQillExtM(k)
             nCol += 1
 
@@ -923,19 +923,19 @@ Public Class clXLS_Illuminazione
                 sheet.InsertRow(nRiga, 1)
                 sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = zonaRiscaldata_11300.Descrizione
                 nCol += 1
 
                 nCol += 1
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = zonaRiscaldata_11300.SupUtile
                 nCol += 1
 
                 'Riga che lascio libera
                 For k As Integer = 0 To 11
 
-                    Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = zonaRiscaldata_11300.outILL.Qill_est_m(k)
                     TotaleQillExtM(k) += zonaRiscaldata_11300.outILL.Qill_est_m(k)
                     nCol += 1
@@ -954,13 +954,13 @@ Public Class clXLS_Illuminazione
         sheet.InsertRow(nRiga, 1)
         sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
 
-        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         nCol += 3
 
         For k As Integer = 0 To 11
 
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = TotaleQillExtM(k)
             nCol += 1
 
@@ -1018,7 +1018,7 @@ Public Class clXLS_Illuminazione
             nRiga = iRigaTabella
 
             'Nome
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = Nome
 
             nRiga += numeroRighe
@@ -1058,19 +1058,19 @@ Public Class clXLS_Illuminazione
                 sheet.InsertRow(nRiga, 1)
                 sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = ambiente.Nome
                 nCol += 1
 
                 nCol += 1
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = ambiente.SUtile
                 nCol += 1
 
                 'Riga che lascio libera
                 For k As Integer = 0 To 11
 
-                    Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = ambiente.outILL_Interna.Qill_int(k)
                     TotaleQillM(k) += ambiente.outILL_Interna.Qill_int(k)
                     nCol += 1
@@ -1089,13 +1089,13 @@ Public Class clXLS_Illuminazione
         sheet.InsertRow(nRiga, 1)
         sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
 
-        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         nCol += 3
 
         For k As Integer = 0 To 11
 
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = TotaleQillM(k)
             nCol += 1
 
@@ -1127,19 +1127,19 @@ Public Class clXLS_Illuminazione
                 sheet.InsertRow(nRiga, 1)
                 sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = zonaRiscaldata_11300.Descrizione
                 nCol += 1
 
                 nCol += 1
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = zonaRiscaldata_11300.SupUtile
                 nCol += 1
 
                 'Riga che lascio libera
                 For k As Integer = 0 To 11
 
-                    Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     ' The monthly value is the sum of Qill_int over the zone's rooms and restarts
                     ' at zero for each month. A zone with no rooms shows 0.
                     Dim _Qill_int As Double = 0.0
@@ -1166,13 +1166,13 @@ Public Class clXLS_Illuminazione
         sheet.InsertRow(nRiga, 1)
         sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
 
-        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         nCol += 3
 
         For k As Integer = 0 To 11
 
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = TotaleQillM(k)
             nCol += 1
 
@@ -1231,7 +1231,7 @@ Public Class clXLS_Illuminazione
             nRiga = iRigaTabella
 
             'Nome
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = Nome
 
             nRiga += numeroRighe
@@ -1270,19 +1270,19 @@ Public Class clXLS_Illuminazione
                 sheet.InsertRow(nRiga, 1)
                 sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = zonaRiscaldata_11300.Descrizione
                 nCol += 1
 
                 nCol += 1
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = zonaRiscaldata_11300.SupUtile
                 nCol += 1
 
                 'Riga che lascio libera
                 For k As Integer = 0 To 11
 
-                    Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     Dim Q As Double = 0.0
 
                     ' The total per month is the rooms' internal Qill_int plus the zone's external
@@ -1313,13 +1313,13 @@ Public Class clXLS_Illuminazione
         sheet.InsertRow(nRiga, 1)
         sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
 
-        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         nCol += 3
 
         For k As Integer = 0 To 11
 
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = TotaleQillM(k)
             nCol += 1
 
@@ -1350,19 +1350,19 @@ Public Class clXLS_Illuminazione
                 sheet.InsertRow(nRiga, 1)
                 sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = ambiente.Nome
                 nCol += 1
 
                 nCol += 1
-                Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = ambiente.SUtile
                 nCol += 1
 
                 'Riga che lascio libera
                 For k As Integer = 0 To 11
 
-                    Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
                     Dim Q As Double = 0.0
 
                     ' The total per month is the ambiente's internal Qill_int plus its external
@@ -1390,13 +1390,13 @@ Public Class clXLS_Illuminazione
         sheet.InsertRow(nRiga, 1)
         sheet.Range("A" & nRiga & ":" & lettera & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
 
-        Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         nCol += 3
 
         For k As Integer = 0 To 11
 
-            Cella = StampaGenerica.get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = StampaGenerica.XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = TotaleQillM(k)
             nCol += 1
 

@@ -5,5 +5,6 @@ Namespace Syncfusion.XlsIO
         Default ReadOnly Property Item(index As Integer) As IWorksheet
         ReadOnly Property Count As Integer
         Function AddCopyAfter(source As IWorksheet, after As IWorksheet) As IWorksheet
+        Function AddCopy(index As Integer) As IWorksheet
     End Interface
 End Namespace

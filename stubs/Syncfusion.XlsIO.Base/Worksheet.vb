@@ -1,7 +1,7 @@
 ' Stand-in for the XlsIO sheet behind Syncfusion.XlsIO.IWorksheet, on an NPOI sheet.
 Namespace Syncfusion.XlsIO
     Public Class Worksheet
-        Implements IWorksheet
+        Implements IWorksheet, ITabSheet
 
         Friend ReadOnly Book As Workbook
         Friend ReadOnly Sheet As NPOI.SS.UserModel.ISheet
@@ -16,7 +16,7 @@ Namespace Syncfusion.XlsIO
             Sheet.AutoSizeColumn(column - 1)
         End Sub
 
-        Public Property Name As String Implements IWorksheet.Name
+        Public Property Name As String Implements IWorksheet.Name, ITabSheet.Name
             Get
                 Return Sheet.SheetName
             End Get

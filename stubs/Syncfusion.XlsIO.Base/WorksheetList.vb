@@ -36,5 +36,10 @@ Namespace Syncfusion.XlsIO
             owner.Book.SetSheetOrder(copy.SheetName, pos)
             Return New Worksheet(owner, copy)
         End Function
+
+        ' A copy of the sheet at index (0-based), added as the last sheet; returns the copy.
+        Public Function AddCopy(index As Integer) As IWorksheet Implements IWorksheets.AddCopy
+            Return New Worksheet(owner, owner.Book.CloneSheet(index))
+        End Function
     End Class
 End Namespace
