@@ -73,10 +73,10 @@ Partial Public Class frmImportaDispersioniExcel
                 End Select
 
             Case TipoStrutturaDaEnumAStringa(E_TIPO_STRUTTURA.FINESTRA)
-                valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.VETRO_SINGOLO))
+                valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.SINGOLO_VETRO))
                 valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.DOPPIO_VETRO))
-                valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.DOPPIO_VETRO_BASSO_EMISSIVO))
-                valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.TRIPLO_VETRO))
+                valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.DOPPIO_VETRO_TRATTAMENTO))
+                valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.TRIPO_VETRO))
                 valoriCombo.Add(VetroSerramentoDaEnumAStringa(E_VETRO_SERRAMENTO.TRIPLO_VETRO_BASSO_EMISSIVO))
         End Select
     End Sub

@@ -193,28 +193,28 @@ Partial Public Class frmImportaDispersioniExcel
     Private Function VetroSerramentoDaStringAEnum(ByVal valore As String) As E_VETRO_SERRAMENTO
         Select Case valore
             Case "Vetro singolo"
-                Return E_VETRO_SERRAMENTO.VETRO_SINGOLO
+                Return E_VETRO_SERRAMENTO.SINGOLO_VETRO
             Case "Doppio vetro"
                 Return E_VETRO_SERRAMENTO.DOPPIO_VETRO
             Case "Doppio vetro basso emissivo"
-                Return E_VETRO_SERRAMENTO.DOPPIO_VETRO_BASSO_EMISSIVO
+                Return E_VETRO_SERRAMENTO.DOPPIO_VETRO_TRATTAMENTO
             Case "Triplo vetro"
-                Return E_VETRO_SERRAMENTO.TRIPLO_VETRO
+                Return E_VETRO_SERRAMENTO.TRIPO_VETRO
             Case "Triplo vetro basso emissivo"
                 Return E_VETRO_SERRAMENTO.TRIPLO_VETRO_BASSO_EMISSIVO
         End Select
-        Return E_VETRO_SERRAMENTO.VETRO_SINGOLO
+        Return E_VETRO_SERRAMENTO.SINGOLO_VETRO
     End Function
 
     Private Function VetroSerramentoDaEnumAStringa(ByVal valore As E_VETRO_SERRAMENTO) As String
         Select Case valore
-            Case E_VETRO_SERRAMENTO.VETRO_SINGOLO
+            Case E_VETRO_SERRAMENTO.SINGOLO_VETRO
                 Return "Vetro singolo"
             Case E_VETRO_SERRAMENTO.DOPPIO_VETRO
                 Return "Doppio vetro"
-            Case E_VETRO_SERRAMENTO.DOPPIO_VETRO_BASSO_EMISSIVO
+            Case E_VETRO_SERRAMENTO.DOPPIO_VETRO_TRATTAMENTO
                 Return "Doppio vetro basso emissivo"
-            Case E_VETRO_SERRAMENTO.TRIPLO_VETRO
+            Case E_VETRO_SERRAMENTO.TRIPO_VETRO
                 Return "Triplo vetro"
             Case E_VETRO_SERRAMENTO.TRIPLO_VETRO_BASSO_EMISSIVO
                 Return "Triplo vetro basso emissivo"

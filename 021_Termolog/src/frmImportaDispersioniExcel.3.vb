@@ -151,18 +151,18 @@ Partial Public Class frmImportaDispersioniExcel
                         ' Text matching no case keeps the default TipoZNRindex.
                         Select Case True
                             Case strConfinante.ToLower.Equals("serra solare")
-                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SerraSolare
+                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE
                             Case strConfinante.ToLower.Contains("edificio") Or strConfinante.ToLower.Contains("confinante")
-                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EdificioConfinante
+                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE
                                 zonaConfinante.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E1
                             Case strConfinante.ToLower.Contains("cantina")
-                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NonRiscaldata
+                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                             Case strConfinante.ToLower.Contains("garage")
-                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NonRiscaldata
+                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                             Case strConfinante.ToLower.Contains("vano") Or strConfinante.ToLower.Contains("scala")
-                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NonRiscaldata
+                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                             Case strConfinante.ToLower.Contains("sottotetto")
-                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.NonRiscaldata
+                                zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                         End Select
                         zonaConfinante.WriteOnDB(cn, nomeDb)
                         ' The new zone is written before it is cached, so later rows with the same

@@ -152,7 +152,7 @@ Partial Public Class frmImportaDispersioniExcel
                     ' plain metal, 1 for metal with a thermal break.
                     finestra.primoVetro.indexMaterialeTelaio = 0
                 Case E_TELAIO_SERRAMENTO.PVC
-                    finestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.PVC
+                    finestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                     finestra.primoVetro.indexMaterialeTelaio = 0
                 Case E_TELAIO_SERRAMENTO.LEGNO_DURO
                     finestra.primoTelaio.indexMateriale = Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO
@@ -180,28 +180,28 @@ Partial Public Class frmImportaDispersioniExcel
 
         If dizFinestreVetro.ContainsKey(finestra.Nome) Then
             Select Case dizFinestreVetro(finestra.Nome)
-                Case E_VETRO_SERRAMENTO.VETRO_SINGOLO
+                Case E_VETRO_SERRAMENTO.SINGOLO_VETRO
                     ' indexProprieta is 2 for single glazing, 0 for plain double or triple, and 1
                     ' for low-emissivity. The name and solar-transmission type are set with it.
                     finestra.primoVetro.indexProprieta = 2
                     finestra.primoVetro.NomeOpaca_Vetro = "vetro singolo"
-                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.SINGOLO
+                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                 Case E_VETRO_SERRAMENTO.DOPPIO_VETRO
                     finestra.primoVetro.indexProprieta = 0
                     finestra.primoVetro.NomeOpaca_Vetro = "vetro doppio (4-12-4) argon"
-                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.DOPPIO
-                Case E_VETRO_SERRAMENTO.DOPPIO_VETRO_BASSO_EMISSIVO
+                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
+                Case E_VETRO_SERRAMENTO.DOPPIO_VETRO_TRATTAMENTO
                     finestra.primoVetro.indexProprieta = 1
                     finestra.primoVetro.NomeOpaca_Vetro = "vetro doppio (4-12-4) argon BE"
-                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.DOPPIO_BE
-                Case E_VETRO_SERRAMENTO.TRIPLO_VETRO
+                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.DOPPIO_VETRO_CON_RIVESTIMENTO_BASSO_EMISSIVO
+                Case E_VETRO_SERRAMENTO.TRIPO_VETRO
                     finestra.primoVetro.indexProprieta = 0
                     finestra.primoVetro.NomeOpaca_Vetro = "vetro triplo (4-12-4-12-4) argon"
-                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.TRIPLO
+                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                 Case E_VETRO_SERRAMENTO.TRIPLO_VETRO_BASSO_EMISSIVO
                     finestra.primoVetro.indexProprieta = 1
                     finestra.primoVetro.NomeOpaca_Vetro = "vetro triplo (4-12-4-12-4) argon BE"
-                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.TRIPLO_BE
+                    finestra.primoCoeffTrasmSolare.indexTipoVetro = Finestra.E_TIPO_VETRO.TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO
             End Select
         End If
 

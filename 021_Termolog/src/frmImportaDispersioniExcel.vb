@@ -47,6 +47,7 @@ Partial Public Class frmImportaDispersioniExcel
         DOPPIO_VETRO = 2
         DOPPIO_VETRO_TRATTAMENTO = 3
         TRIPO_VETRO = 4
+        TRIPLO_VETRO_BASSO_EMISSIVO = 5
     End Enum
     ''' <summary>
     ''' TUTTI is 0 here too, so a default or missing value of this type reads as TUTTI. Renumbering
