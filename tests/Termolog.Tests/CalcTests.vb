@@ -116,4 +116,67 @@ Public Class CalcTests
         Assert.Equal(0.7, Termolog.clFunzioni_11300.ApportiSolari_fcDaSchermo_Finestra(0, 0.6, p, f), 4)
     End Sub
 
+    ' The UNI/TS 11300 plant calculation, started as the program starts it (mdRisultati11300.CalcolaImpianto_Legge90, a
+    ' Friend module: called by its name) on the envelope of one heated zone (20 °C) with one wall toward outside (U 0.5,
+    ' 20 m²), heated in February only (5 °C outside); sistemi adds the zone's radiator systems. Returns the zone.
+    Private Shared Function ImpiantoUnaZonaUnaParete(sistemi As Action(Of Edificio.clZonaRiscaldata_11300)) As Edificio.clZonaRiscaldata_11300
+        Dim d = Cartella()
+        Dim p As New clProgetto
+        p.ggMeseRiscaldamento(1) = 28
+        For m = 0 To 11
+            p.Comune_Temperatura_MediaMensile_CALCOLO(m) = 5
+        Next
+        ClGlobal.prog = p
+        ClGlobal.folderTemp = d
+        ClGlobal.edificio = New Edificio.Edificio(True)
+        Dim zona As New Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Alloggio", .TempIntRiscaldamento = 20, .GUID_UI = ClGlobal.edificio.UnitàImmobiliari(0).GUID}
+        sistemi(zona)
+        Dim locale As New Edificio.clLocale_11300(p, d) With {.Descrizione = "Soggiorno"}
+        locale.collDispersioni.Add(New Edificio.clDispersione_11300 With {.Verso = "Esterno", .U = 0.5, .AreaNetta = 20, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA})
+        zona.collLocali.Add(locale)
+        Dim nuovo = Function() New Termolog.clInvolucro_2017(ClGlobal.edificio, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
+        Dim dati = nuovo()
+        dati.ZoneRiscaldate_INV = New Edificio.clCollezione_ZoneRiscaldate(p, d) From {zona}
+        dati.ZoneNON_e_SerreSolari_INV = New Edificio.clCollezione_ZoneConfinanti(p, d)
+        dati.EdificiConfinanti_INV = New Edificio.clCollezione_ZoneConfinanti(p, d)
+        Dim involucro = nuovo()
+        involucro.DIAGNOSI_AccensioneImpianto = True
+        involucro.DIAGNOSI_ggImpianto(1) = 28
+        involucro.CaricaDati_e_Calcola(dati)
+        Dim modulo = GetType(Termolog.cl11300).Assembly.GetType("Termolog.mdRisultati11300")
+        Dim impianto = CType(modulo.GetMethod("CalcolaImpianto_Legge90").Invoke(Nothing, {ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, involucro, Nothing, Nothing}), Termolog.cl11300)
+        Return impianto.ZoneRiscaldate.Single()
+    End Function
+
+    Private Shared Sub Radiatori(zona As Edificio.clZonaRiscaldata_11300, guid As String, potenza As Double, priorita As Integer)
+        ClGlobal.edificio.SistemiImpiantistici_H.Add(New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico) With {.GUID = guid, .Nome = guid})
+        zona.InizializzaRamificazioni_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, guid, priorita > 1)
+        zona.Ramificazioni_H(priorita - 1).Fi_des = potenza
+        zona.Ramificazioni_H(priorita - 1).NPriorita_SI_utilizzato = priorita
+    End Sub
+
+    ''' <summary>The zone's net ideal heating need Q'H is the envelope's need of the heated month, all of it to its one radiator system and branch, whose losses the system's input then adds.</summary>
+    <Fact> Sub Impianto_una_zona_una_parete_fabbisogno_ideale_netto()
+        Dim z = ImpiantoUnaZonaUnaParete(Sub(zona) Radiatori(zona, "SI1", 0, 1))
+        ' U·A 10 W/K × (20 - 5) K × 28 days (2.4192 Ms) = 362.88 MJ
+        Assert.Equal(362.88, z.outINV.risultatiH.QH_nd(1), 2)
+        Assert.Equal(362.88, z.outFABB_IDEALE_H.Qprimo(1), 2)
+        Assert.Equal(0.0F, z.outFABB_IDEALE_H.Qprimo(0))
+        Assert.Equal(362.88, z.coll_OUT_PerOgni_SI_H_2013.Single().Qprimo(1), 2)
+        Assert.Equal(362.88, z.Get_Ramificazioni_H_Attive().Single().outDISCarichi_2013.Qprimo(1), 2)
+        Assert.True(ClGlobal.edificio.SistemiImpiantistici_H.Find("SI1").out_Qd_in(1) > 362.88)
+    End Sub
+
+    ''' <summary>Two radiator systems by priority: the first takes the zone's mean load up to its power, the second what is left.</summary>
+    <Fact> Sub Impianto_due_sistemi_per_priorita()
+        Dim z = ImpiantoUnaZonaUnaParete(Sub(zona)
+                                             zona.boolSI_H_ConPriorita = True
+                                             Radiatori(zona, "SI1", 100, 1)
+                                             Radiatori(zona, "SI2", 1000, 2)
+                                         End Sub)
+        ' mean load 362.88 MJ / 2.4192 Ms = 150 W: 100 W (2/3) to the first, the rest to the second
+        Assert.Equal(241.92, z.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C("SI1").Qprimo(1), 2)
+        Assert.Equal(120.96, z.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C("SI2").Qprimo(1), 2)
+    End Sub
+
 End Class
