@@ -142,7 +142,7 @@ Partial Public Class ctrRisultati_Diagramma
         On Error Resume Next
 
         'Inizio lista
-        Dim RG As Syncfusion.Windows.Forms.ScrollControl
+        Dim RG As Syncfusion.Windows.Forms.Grid.GridControl
         RG = gridcontrol1
         RG.BeginUpdate()
 

@@ -31,7 +31,7 @@ Partial Public Class ctrRisultati_Diagramma
         ' settings the loader receives.
         ClGlobal.OutputXML_INVOLUCRO_ParametriDefault(E_QC, E_TC, E_MC)
 
-        salva = New clSalvataggio_Involucro_2013(E_QC, E_TC, E_MC, Edificio, Progetto, FolderTemp, , Confronta, Diagnosi, GUID_Scenario, , False)
+        salva = New clSalvataggio_Involucro_2013(E_QC, E_TC, E_MC, Edificio, Progetto, FolderTemp, "", Confronta, Diagnosi, GUID_Scenario, False)
 
         salva.CaricaDaXML()
 
@@ -176,7 +176,7 @@ Partial Public Class ctrRisultati_Diagramma
 
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(E_TC)
 
-        salva = New clSalvataggio_DettagliImpianto_2013(E_TC, Confronta, Diagnosi, GUID_Scenario, Edificio, Progetto, FolderTemp, Nothing, False)
+        salva = New clSalvataggio_DettagliImpianto_2013(E_TC, Confronta, Diagnosi, GUID_Scenario, Edificio, Progetto, FolderTemp, False)
 
         salva.CaricaDaXML()
 
@@ -303,7 +303,7 @@ Partial Public Class ctrRisultati_Diagramma
 
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(E_TC)
 
-        salva = New clSalvataggio_DettagliImpianto_2013(E_TC, Confronta, Diagnosi, GUID_Scenario, Edificio, Progetto, FolderTemp, Nothing, False)
+        salva = New clSalvataggio_DettagliImpianto_2013(E_TC, Confronta, Diagnosi, GUID_Scenario, Edificio, Progetto, FolderTemp, False)
 
         salva.CaricaDaXML()
 
@@ -407,7 +407,7 @@ Partial Public Class ctrRisultati_Diagramma
 
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(E_TC)
 
-        salva = New clSalvataggio_DettagliImpianto_2013(E_TC, Confronta, Diagnosi, GUID_Scenario, Edificio, Progetto, FolderTemp, , False)
+        salva = New clSalvataggio_DettagliImpianto_2013(E_TC, Confronta, Diagnosi, GUID_Scenario, Edificio, Progetto, FolderTemp, False)
 
         salva.CaricaDaXML()
 

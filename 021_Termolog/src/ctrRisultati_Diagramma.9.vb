@@ -39,7 +39,7 @@ Partial Public Class ctrRisultati_Diagramma
         Call S.CaricaDaXML()
 
         Dim numero_riga As Integer = 1
-        Call initGrid_DistribuzioneAnalitica(griglia)
+        Call initGrid_DistribuzioneAnalitica(griglia, False)
 
 
         ' This plant is taken from Me.Edificio, while the layout test below reads the S just
@@ -91,8 +91,8 @@ Partial Public Class ctrRisultati_Diagramma
         ' The layout is chosen from the loaded S, not from this plant. The analytic layout is used
         ' when S has heating expansion systems computed analytically, or heating ventilation
         ' systems; otherwise the tabular layout is used.
-        If S.get_PresentiSI_Analitici_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Espansione, clDati.E_SINGOLO_SERVIZIO.Riscalda) _
-        OrElse S.get_PresentiSI_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Ventilazione, clDati.E_SINGOLO_SERVIZIO.Riscalda) Then 'se ci sono si deve cambiare la dicitura
+        If S.PresentiSI_Analitici_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Espansione, clDati.E_SINGOLO_SERVIZIO.Riscalda) _
+        OrElse S.PresentiSI_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Ventilazione, clDati.E_SINGOLO_SERVIZIO.Riscalda) Then 'se ci sono si deve cambiare la dicitura
 
             ' At this point numero_riga is 6 (title 1, spacer 2, plant name 3, spacer 4, month
             ' header 5), so numero_riga - 5 is the title row. The DISTRIBUZIONE1 text written
@@ -293,12 +293,12 @@ Partial Public Class ctrRisultati_Diagramma
 
                 Case Else
 
-                    griglia(numero_riga, numero_colonna).Text = (Me.pC * si.get_out_Qd_in(numero_colonna - 3)).ToString(cForma)
+                    griglia(numero_riga, numero_colonna).Text = (Me.pC * si.out_Qd_in(numero_colonna - 3)).ToString(cForma)
                     ' The tank's losses are read from its outH set; Risultati_Accumulo_C reads
                     ' outC from the same cl_Accumulo type.
                     griglia(numero_riga + 1, numero_colonna).Text = (Me.pC * accumulo.outH.Ql_s(numero_colonna - 3)).ToString(cForma)
                     griglia(numero_riga + 2, numero_colonna).Text = (Me.pC * accumulo.outH.Qlrh_s(numero_colonna - 3)).ToString(cForma)
-                    griglia(numero_riga + 3, numero_colonna).Text = (Me.pC * si.get_out_Qs_in(numero_colonna - 3)).ToString(cForma)
+                    griglia(numero_riga + 3, numero_colonna).Text = (Me.pC * si.out_Qs_in(numero_colonna - 3)).ToString(cForma)
                     griglia.ColStyles(numero_colonna).CellType = "Static"
             End Select
         Next
@@ -383,11 +383,11 @@ Partial Public Class ctrRisultati_Diagramma
 
                 Case Else
 
-                    griglia(numero_riga, numero_colonna).Text = (Me.pC * si.get_out_Qd_in(numero_colonna - 3)).ToString(cForma)
+                    griglia(numero_riga, numero_colonna).Text = (Me.pC * si.out_Qd_in(numero_colonna - 3)).ToString(cForma)
                     ' Cooling-side figures of the tank, from outC.
                     griglia(numero_riga + 1, numero_colonna).Text = (Me.pC * accumulo.outC.Ql_s(numero_colonna - 3)).ToString(cForma)
                     griglia(numero_riga + 2, numero_colonna).Text = (Me.pC * accumulo.outC.Qlrh_s(numero_colonna - 3)).ToString(cForma)
-                    griglia(numero_riga + 3, numero_colonna).Text = (Me.pC * si.get_out_Qs_in(numero_colonna - 3)).ToString(cForma)
+                    griglia(numero_riga + 3, numero_colonna).Text = (Me.pC * si.out_Qs_in(numero_colonna - 3)).ToString(cForma)
                     griglia.ColStyles(numero_colonna).CellType = "Static"
             End Select
         Next

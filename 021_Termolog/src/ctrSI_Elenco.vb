@@ -26,11 +26,11 @@ Partial Public Class ctrSI_Elenco
 		Dim iiiss As ListViewItem
 		Select Case Servizio
 				Case E_SINGOLO_SERVIZIO.Riscaldamento
-					For i As Integer = 0 To edificio.SistemiImpiantistici_H.Count - 1
+					For i As Integer = 0 To ClGlobal.edificio.SistemiImpiantistici_H.Count - 1
 					' Only STATODIFATTO systems are listed, so Registra never changes the branch
 					' flags of other systems.
-					If edificio.SistemiImpiantistici_H(i).Stato = "STATODIFATTO" Then
-						With edificio.SistemiImpiantistici_H(i)
+					If ClGlobal.edificio.SistemiImpiantistici_H(i).Stato = "STATODIFATTO" Then
+						With ClGlobal.edificio.SistemiImpiantistici_H(i)
 							iiiss = New ListViewItem
 							iiiss.Text = .Codice
 							iiiss.SubItems.Add(.Nome)
@@ -46,9 +46,9 @@ Partial Public Class ctrSI_Elenco
 					End If
 					Next
 				Case E_SINGOLO_SERVIZIO.ACS
-					For i As Integer = 0 To edificio.SistemiImpiantistici_W.Count - 1
-					If edificio.SistemiImpiantistici_W(i).Stato = "STATODIFATTO" Then
-						With edificio.SistemiImpiantistici_W(i)
+					For i As Integer = 0 To ClGlobal.edificio.SistemiImpiantistici_W.Count - 1
+					If ClGlobal.edificio.SistemiImpiantistici_W(i).Stato = "STATODIFATTO" Then
+						With ClGlobal.edificio.SistemiImpiantistici_W(i)
 							iiiss = New ListViewItem
 							iiiss.Text = .Codice
 							iiiss.SubItems.Add(.Nome)
@@ -61,9 +61,9 @@ Partial Public Class ctrSI_Elenco
 					End If
 					Next
 				Case E_SINGOLO_SERVIZIO.Raffrescamento
-					For i As Integer = 0 To edificio.SistemiImpiantistici_C.Count - 1
-					If edificio.SistemiImpiantistici_C(i).Stato = "STATODIFATTO" Then
-						With edificio.SistemiImpiantistici_C(i)
+					For i As Integer = 0 To ClGlobal.edificio.SistemiImpiantistici_C.Count - 1
+					If ClGlobal.edificio.SistemiImpiantistici_C(i).Stato = "STATODIFATTO" Then
+						With ClGlobal.edificio.SistemiImpiantistici_C(i)
 							iiiss = New ListViewItem
 							iiiss.Text = .Codice
 							iiiss.SubItems.Add(.Nome)

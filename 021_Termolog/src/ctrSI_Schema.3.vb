@@ -81,7 +81,7 @@ Partial Public Class ctrSI_Schema
         idCorrente = 0
         idMin = 0
         ' An empty building gives idMax -1.
-        idMax = edificio.UnitàImmobiliari.Count - 1
+        idMax = ClGlobal.edificio.UnitàImmobiliari.Count - 1
         idCorrente = 0
 
         ' With no cooling system, the selection is forced to the first service and the combo is
@@ -117,9 +117,9 @@ Partial Public Class ctrSI_Schema
         ' The range i1..i2 is inclusive, the same as the units shown on the page.
         For i As Integer = i1 To i2
             Select Case cmbServizio.SelectedIndex
-                Case 0 : centraliUI = getCentraliH(edificio.UnitàImmobiliari.Item(i).GUID)
-                Case 1 : centraliUI = getCentraliW(edificio.UnitàImmobiliari.Item(i).GUID)
-                Case 2 : centraliUI = getCentraliC(edificio.UnitàImmobiliari.Item(i).GUID)
+                Case 0 : centraliUI = getCentraliH(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)
+                Case 1 : centraliUI = getCentraliW(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)
+                Case 2 : centraliUI = getCentraliC(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)
             End Select
             ' centraliUI is reused across iterations. Units with no plant for the service are
             ' skipped.
@@ -139,31 +139,31 @@ Partial Public Class ctrSI_Schema
 
         ' Keeps the building's plant order, and lists each plant at most once even when several
         ' units reference it. Only "STATODIFATTO" plants that serve the selected service are kept.
-        For i As Integer = 0 To edificio.CentraliTermiche.Count - 1
-            If edificio.CentraliTermiche.Item(i).Stato <> "STATODIFATTO" Then
+        For i As Integer = 0 To ClGlobal.edificio.CentraliTermiche.Count - 1
+            If ClGlobal.edificio.CentraliTermiche.Item(i).Stato <> "STATODIFATTO" Then
                 Continue For
             End If
 
-            If Not ListaGuidCentrali.Contains(edificio.CentraliTermiche.Item(i).GUID) Then
+            If Not ListaGuidCentrali.Contains(ClGlobal.edificio.CentraliTermiche.Item(i).GUID) Then
                 Continue For
             End If
 
             Select Case cmbServizio.SelectedIndex
                 Case 0
-                    If Not edificio.CentraliTermiche.Item(i).Serve_H Then
+                    If Not ClGlobal.edificio.CentraliTermiche.Item(i).Serve_H Then
                         Continue For
                     End If
                 Case 1
-                    If Not edificio.CentraliTermiche.Item(i).Serve_W Then
+                    If Not ClGlobal.edificio.CentraliTermiche.Item(i).Serve_W Then
                         Continue For
                     End If
                 Case 2
-                    If Not edificio.CentraliTermiche.Item(i).Serve_C Then
+                    If Not ClGlobal.edificio.CentraliTermiche.Item(i).Serve_C Then
                         Continue For
                     End If
             End Select
 
-            listaCentrali.Add(edificio.CentraliTermiche.Item(i))
+            listaCentrali.Add(ClGlobal.edificio.CentraliTermiche.Item(i))
         Next
 
         Return listaCentrali
@@ -178,7 +178,7 @@ Partial Public Class ctrSI_Schema
         Dim unitàDaFiltrare As List(Of String) = New List(Of String)
 
         For i As Integer = i1 To i2
-            unitàDaFiltrare.Add(edificio.UnitàImmobiliari.Item(i).GUID)
+            unitàDaFiltrare.Add(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)
         Next
 
 
@@ -187,7 +187,7 @@ Partial Public Class ctrSI_Schema
 
 
         ' The Stato check below repeats the filter passed to Get_SolariFotovoltaici_Attivi.
-        Dim listaPannelli As cl_CollezioneSolareFotovoltaico = edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
+        Dim listaPannelli As cl_CollezioneSolareFotovoltaico = ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
         For i As Integer = 0 To listaPannelli.Count - 1
             If listaPannelli.Item(i).Stato <> "STATODIFATTO" Then
                 Continue For
@@ -318,7 +318,7 @@ Partial Public Class ctrSI_Schema
 
             ' Stores the central port of the unit's outlet shape, keyed by unit GUID. A GUID
             ' repeated on the page would be rejected by Add.
-            dizionarioUI.Add(edificio.UnitàImmobiliari.Item(i).GUID, New PointF(newSbocco.CentralPort.GetPosition.X, newSbocco.CentralPort.GetPosition.Y))
+            dizionarioUI.Add(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID, New PointF(newSbocco.CentralPort.GetPosition.X, newSbocco.CentralPort.GetPosition.Y))
 
             y0 += hcc + dyUI
         Next
@@ -346,14 +346,14 @@ Partial Public Class ctrSI_Schema
 
             ' Found by name, so the "U1|" prefix must match the name given when the unit was
             ' drawn.
-            Dim lineaSorgente As Line = Diagram1.Model.GetChildByName("U1|" + edificio.UnitàImmobiliari.Item(i).GUID)
+            Dim lineaSorgente As Line = Diagram1.Model.GetChildByName("U1|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)
 
             For Each pannello As cl_SolareFotovoltaico In listaCentrali
-                If pannello.ServeUI(edificio.UnitàImmobiliari.Item(i).GUID) Then
+                If pannello.ServeUI(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID) Then
 
                     ' The end points given here are provisional. The Connect calls below attach
                     ' the tail to the panel's lead-in line and the head to the unit's line.
-                    Dim link As LineConnector = New LineConnector(Point.Empty, dizionarioUI.Item(edificio.UnitàImmobiliari.Item(i).GUID))
+                    Dim link As LineConnector = New LineConnector(Point.Empty, dizionarioUI.Item(ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID))
 
                     link.EditStyle.AllowDelete = False
                     link.EditStyle.AllowChangeHeight = False
@@ -367,13 +367,13 @@ Partial Public Class ctrSI_Schema
 
                     link.Layers.Add(Diagram1.Model.Layers(5))
 
-                    link.Name = "Y|" + edificio.UnitàImmobiliari.Item(i).GUID + "|" + pannello.GUID
+                    link.Name = "Y|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID + "|" + pannello.GUID
                     link.EditStyle.Enabled = False
 
 
                     Diagram1.Model.AppendChild(link)
 
-                    Dim GUIDUI As String = "U|" + edificio.UnitàImmobiliari.Item(i).GUID
+                    Dim GUIDUI As String = "U|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID
                     ' ChildCount - 1 is the link appended just above, so this must run before any
                     ' other AppendChild. Item does not create the "U|" entry, so it must already
                     ' exist.
@@ -384,14 +384,14 @@ Partial Public Class ctrSI_Schema
                     Dim GUIDPhv As String = "C|" + pannello.GUID
                     pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.ChildCount - 1)
                     pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName(GUIDUI)))
-                    pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("U1|" + edificio.UnitàImmobiliari.Item(i).GUID)))
+                    pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("U1|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)))
 
                     ' Add rejects a duplicate name, so each unit-panel pair must produce one link
                     ' only.
                     pDizionarioLink.Add(link.Name, New List(Of Integer))
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.ChildCount - 1)
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName(GUIDUI)))
-                    pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("U1|" + edificio.UnitàImmobiliari.Item(i).GUID)))
+                    pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("U1|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)))
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("C|" + pannello.GUID)))
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("A" + pannello.GUID)))
 

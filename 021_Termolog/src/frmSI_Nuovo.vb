@@ -290,8 +290,8 @@ Public Class frmSI_Nuovo
         Select Case pSingoloServizio
             Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
                 For ii As Integer = 0 To pEdificio.SistemiImpiantistici_H.Count - 1
-                    ACList.Add(pEdificio.SistemiImpiantistici_H(ii).Nome)
-                    ACList2.Add(pEdificio.SistemiImpiantistici_H(ii).Codice)
+                    ACList.Add(pEdificio.SistemiImpiantistici_H.Item(ii).Nome)
+                    ACList2.Add(pEdificio.SistemiImpiantistici_H.Item(ii).Codice)
                 Next
                 txtNome.Text = My.Resources.Sistema_impiantistico_Riscalda
             Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
@@ -779,13 +779,13 @@ Public Class frmSI_Nuovo
                 cmbTipoSI.SelectedIndex = 2
         End Select
 
-        RadioIdronico.BackColor = IIf(RadioIdronico.Checked, CostantiColori.VERDE_CHIARO, CostantiColori.GRIGIO_MEDIO)
+        RadioIdronico.BackColor = IIf(RadioIdronico.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Strumenti.CostantiColori.GRIGIO_MEDIO)
         RadioIdronico.TextColor = Color.Black
 
-        RadioAria.BackColor = IIf(RadioAria.Checked, CostantiColori.VERDE_CHIARO, CostantiColori.GRIGIO_MEDIO)
+        RadioAria.BackColor = IIf(RadioAria.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Strumenti.CostantiColori.GRIGIO_MEDIO)
         RadioAria.TextColor = Color.Black
 
-        RadioDiretto.BackColor = IIf(RadioDiretto.Checked, CostantiColori.VERDE_CHIARO, CostantiColori.GRIGIO_MEDIO)
+        RadioDiretto.BackColor = IIf(RadioDiretto.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Strumenti.CostantiColori.GRIGIO_MEDIO)
         RadioDiretto.TextColor = Color.Black
 
         ' For new entries only, picking a type replaces the name with the default for that type,
@@ -832,14 +832,14 @@ Public Class frmSI_Nuovo
 
         Select Case True
             Case sender Is RadioIdronico
-                RadioIdronico.BackColor = CostantiColori.VERDE_CHIARO
-                RadioIdronico.BackgroundStyle.BorderColor = CostantiColori.VERDE_SCURO
+                RadioIdronico.BackColor = Strumenti.CostantiColori.VERDE_CHIARO
+                RadioIdronico.BackgroundStyle.BorderColor = Strumenti.CostantiColori.VERDE_SCURO
             Case sender Is RadioAria
-                RadioAria.BackColor = CostantiColori.VERDE_CHIARO
-                RadioAria.BackgroundStyle.BorderColor = CostantiColori.VERDE_SCURO
+                RadioAria.BackColor = Strumenti.CostantiColori.VERDE_CHIARO
+                RadioAria.BackgroundStyle.BorderColor = Strumenti.CostantiColori.VERDE_SCURO
             Case sender Is RadioDiretto
-                RadioDiretto.BackColor = CostantiColori.VERDE_CHIARO
-                RadioDiretto.BackgroundStyle.BorderColor = CostantiColori.VERDE_SCURO
+                RadioDiretto.BackColor = Strumenti.CostantiColori.VERDE_CHIARO
+                RadioDiretto.BackgroundStyle.BorderColor = Strumenti.CostantiColori.VERDE_SCURO
         End Select
     End Sub
     Private Sub RadioButton1_MouseLeave(sender As Object, e As EventArgs) Handles RadioAria.MouseLeave, RadioDiretto.MouseLeave, RadioIdronico.MouseLeave
@@ -848,13 +848,13 @@ Public Class frmSI_Nuovo
 
         Select Case True
             Case sender Is RadioIdronico
-                RadioIdronico.BackColor = IIf(RadioIdronico.Checked, CostantiColori.VERDE_CHIARO, CostantiColori.GRIGIO_MEDIO)
+                RadioIdronico.BackColor = IIf(RadioIdronico.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Strumenti.CostantiColori.GRIGIO_MEDIO)
                 RadioIdronico.BackgroundStyle.BorderColor = Color.Empty
             Case sender Is RadioAria
-                RadioAria.BackColor = IIf(RadioAria.Checked, CostantiColori.VERDE_CHIARO, CostantiColori.GRIGIO_MEDIO)
+                RadioAria.BackColor = IIf(RadioAria.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Strumenti.CostantiColori.GRIGIO_MEDIO)
                 RadioAria.BackgroundStyle.BorderColor = Color.Empty
             Case sender Is RadioDiretto
-                RadioDiretto.BackColor = IIf(RadioDiretto.Checked, CostantiColori.VERDE_CHIARO, CostantiColori.GRIGIO_MEDIO)
+                RadioDiretto.BackColor = IIf(RadioDiretto.Checked, Strumenti.CostantiColori.VERDE_CHIARO, Strumenti.CostantiColori.GRIGIO_MEDIO)
                 RadioDiretto.BackgroundStyle.BorderColor = Color.Empty
         End Select
     End Sub

@@ -116,7 +116,7 @@ Partial Public Class frm_FinestraNew
             ' Both grids and their labels are built only on the first check. Later checks just
             ' show them again.
             If PanelPanesGriglia.Controls.Count = 0 Then
-                pLabelPanesLarghezze = New Label
+                pLabelPanesLarghezze = New System.Windows.Forms.Label
                 pLabelPanesLarghezze.CreateControl()
                 pLabelPanesLarghezze.Text = "Larghezza specchiature (a partire da sinistra) [cm]"
                 pLabelPanesLarghezze.Font = TERMOLOG.Strumenti.Programma.fontNuovo
@@ -150,7 +150,7 @@ Partial Public Class frm_FinestraNew
                 pGrigliaPanesLarghezze(1, 1).Borders.Left = TERMOLOG.Strumenti.Griglia.bordoGrigioChiaro
 
 
-                pLabelPanesAltezze = New Label
+                pLabelPanesAltezze = New System.Windows.Forms.Label
                 pLabelPanesAltezze.CreateControl()
                 pLabelPanesAltezze.Text = "Altezza specchiature (a partire dall'alto) [cm]"
                 pLabelPanesAltezze.Font = TERMOLOG.Strumenti.Programma.fontNuovo

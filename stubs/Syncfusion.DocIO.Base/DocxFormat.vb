@@ -294,7 +294,7 @@ Namespace Syncfusion.DocIO.DLS
                     sp.Append(c.CloneNode(True))
                 Next
             Else
-                sp.Append(New W.PageSize With {.Width = 11906UI, .Height = 16838UI})
+                sp.Append(If(sec.PageSetup.Orientation = PageOrientation.Landscape, New W.PageSize With {.Width = 16838UI, .Height = 11906UI, .Orient = W.PageOrientationValues.Landscape}, New W.PageSize With {.Width = 11906UI, .Height = 16838UI}))
                 sp.Append(New W.PageMargin With {.Top = 1134, .Bottom = 1134, .Left = 1134UI, .Right = 1134UI, .Header = 708UI, .Footer = 708UI, .Gutter = 0UI})
             End If
             Dim fmt = {"decimal", "upperRoman", "lowerRoman", "upperLetter", "lowerLetter"}(CInt(sec.PageSetup.PageNumberStyle))

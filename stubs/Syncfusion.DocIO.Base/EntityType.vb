@@ -14,5 +14,6 @@ Namespace Syncfusion.DocIO.DLS
         Field
         MergeField
         Break
+        Picture
     End Enum
 End Namespace

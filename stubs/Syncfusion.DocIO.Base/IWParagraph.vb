@@ -9,5 +9,7 @@ Namespace Syncfusion.DocIO.DLS
         Function AppendField(fieldName As String, fieldType As Syncfusion.DocIO.FieldType) As WField
         Function AppendBreak(breakType As BreakType) As Break
         Function GetStyle() As IWParagraphStyle
+        Sub ApplyStyle(styleName As String)
+        Function AppendPicture(image As System.Drawing.Image) As WPicture
     End Interface
 End Namespace

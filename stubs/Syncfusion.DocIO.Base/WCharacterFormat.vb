@@ -11,5 +11,19 @@ Namespace Syncfusion.DocIO.DLS
         Public Function Clone() As WCharacterFormat
             Return CType(MemberwiseClone(), WCharacterFormat)
         End Function
+
+        ''' <summary>The font the name, size, bold and italic make; setting it sets them.</summary>
+        Public Property Font As System.Drawing.Font
+            Get
+                Dim st = If(Bold, System.Drawing.FontStyle.Bold, System.Drawing.FontStyle.Regular) Or If(Italic, System.Drawing.FontStyle.Italic, System.Drawing.FontStyle.Regular)
+                Return New System.Drawing.Font(If(FontName, "Calibri"), If(FontSize > 0, FontSize, 11.0F), st)
+            End Get
+            Set(value As System.Drawing.Font)
+                FontName = value.Name
+                FontSize = value.SizeInPoints
+                Bold = value.Bold
+                Italic = value.Italic
+            End Set
+        End Property
     End Class
 End Namespace

@@ -5,6 +5,7 @@ Namespace Syncfusion.DocIO.DLS
         Public Property Margins As New Paddings()
         Public Property RestartPageNumbering As Boolean
         Public Property PageNumberStyle As PageNumberStyle
+        Public Property Orientation As PageOrientation
         ''' <summary>The rest of the section's page properties as read from a .docx (size, margins), written back unchanged.</summary>
         Friend Property RawSectionProperties As String
     End Class

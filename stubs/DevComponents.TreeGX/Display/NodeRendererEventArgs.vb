@@ -1,0 +1,18 @@
+' Stand-in for DevComponents.Tree.Display.NodeRendererEventArgs: what a renderer needs to draw a node's box.
+Namespace DevComponents.Tree.Display
+    Public Class NodeRendererEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal g As System.Drawing.Graphics, ByVal node As Node, ByVal bounds As System.Drawing.Rectangle, ByVal style As ElementStyle)
+            Me.Graphics = g
+            Me.Node = node
+            Me.NodeBounds = bounds
+            Me.Style = style
+        End Sub
+
+        Public ReadOnly Property Graphics As System.Drawing.Graphics
+        Public ReadOnly Property Node As Node
+        Public ReadOnly Property NodeBounds As System.Drawing.Rectangle
+        Public ReadOnly Property Style As ElementStyle
+    End Class
+End Namespace
