@@ -101,7 +101,7 @@ Namespace DevComponents.Tree
         End Function
 
         Private Sub RecalcLayout()
-            Using g As System.Drawing.Graphics = CreateGraphics()
+            Using bmp As New System.Drawing.Bitmap(1, 1), g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
                 Dim y As Integer = 0
                 Dim w As Integer = 0
                 For Each n As Node In _nodes
@@ -117,8 +117,8 @@ Namespace DevComponents.Tree
         ' Places n at x with its subtree starting at top; returns the subtree height and widens right to the rightmost edge.
         Private Function LayoutNode(ByVal g As System.Drawing.Graphics, ByVal n As Node, ByVal x As Integer, ByVal top As Integer, ByRef right As Integer) As Integer
             Dim st As ElementStyle = StyleOf(n)
-            Dim font As System.Drawing.Font = If(st Is Nothing OrElse st.Font Is Nothing, Font, st.Font)
-            Dim sz As System.Drawing.SizeF = g.MeasureString(If(n.Text, ""), font)
+            Dim f As System.Drawing.Font = If(st Is Nothing OrElse st.Font Is Nothing, Me.Font, st.Font)
+            Dim sz As System.Drawing.SizeF = g.MeasureString(If(n.Text, ""), f)
             Dim nw As Integer = CInt(Math.Ceiling(sz.Width)) + If(st Is Nothing, 4, st.PaddingLeft + st.PaddingRight)
             Dim nh As Integer = CInt(Math.Ceiling(sz.Height)) + If(st Is Nothing, 4, st.PaddingTop + st.PaddingBottom)
             right = Math.Max(right, x + nw)
@@ -156,7 +156,9 @@ Namespace DevComponents.Tree
             End If
             Dim st As ElementStyle = StyleOf(n)
             r.DrawNodeBackground(New Display.NodeRendererEventArgs(g, n, n.Bounds, st))
-            r.DrawCellText(New Display.NodeCellRendererEventArgs(g, n, n.Bounds, st))
+            Dim cell As System.Drawing.Rectangle = n.Bounds
+            If st IsNot Nothing Then cell = New System.Drawing.Rectangle(cell.Left + st.PaddingLeft, cell.Top + st.PaddingTop, cell.Width - st.PaddingLeft - st.PaddingRight, cell.Height - st.PaddingTop - st.PaddingBottom)
+            r.DrawCellText(New Display.NodeCellRendererEventArgs(g, n, cell, st))
             If n Is SelectedNode Then
                 Using p As New System.Drawing.Pen(SelectionBoxBorderColor, SelectionBoxSize)
                     g.DrawRectangle(p, n.Bounds)
