@@ -82,7 +82,7 @@ Partial Public Class EstesoV5
             For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
                 If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> GUID AndAlso Not interoEdificio Then Continue For
                 ' The zona parameter is ByVal, so reassigning it here does not affect the caller.
-                zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+                zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
 
                 For Each ramificazione In zona.Ramificazioni_H
                     If ramificazione.GUID_SI = cen.GUID_SI_H Then
@@ -235,7 +235,7 @@ Partial Public Class EstesoV5
             Dim ramificazionePresente As Boolean = False
             For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
                 If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> GUID AndAlso Not interoEdificio Then Continue For
-                zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+                zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
 
                 For Each ramificazione In zona.Ramificazioni_W
                     If ramificazione.GUID_SI = cen.GUID_SI_W Then
@@ -340,7 +340,7 @@ Partial Public Class EstesoV5
             Dim C = New APEV5.documentoDatiCalcoloImpiantoServizioRaffrescamento
             For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
                 If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> GUID AndAlso Not interoEdificio Then Continue For
-                zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+                zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
 
                 For Each ramificazione In zona.Ramificazioni_C
                     If ramificazione.GUID_SI = cen.GUID_SI_C Then
@@ -478,7 +478,7 @@ Partial Public Class EstesoV5
         Dim j3 As Integer = 0
         For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
             If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> ui.GUID AndAlso ui.GUID <> Archivi.ClGlobal.edificio.GUID AndAlso GUID <> "" Then Continue For
-            zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+            zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
             daticalcolo.impianti(i).servizio.ventilazione.listaZone(j3) = GetCampoID("V_" & zona.Descrizione)
 
             For k2 = 0 To zona.collLocali.Count - 1

@@ -45,7 +45,7 @@ Partial Public Class EstesoV5
 
         Select Case disp.tipoStrutt
             Case clProprietaProgetto.E_TIPO_STRUTTURA.Finestra
-                Dim f As New Elementi.Finestra
+                Dim f As New Archivi.Elementi.Finestra
                 f.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura)
                 ' Grows the array to ivetrata + 1 elements, keeping earlier entries. Slot ivetrata
                 ' is then filled and the counter advanced.
@@ -74,17 +74,17 @@ Partial Public Class EstesoV5
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
                 confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
 
-                Dim opaca As New Elementi.Opaca
+                Dim opaca As New Archivi.Elementi.Opaca
                 opaca.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False)
                 ' Opaque types not listed here leave tipo at its default value.
                 Select Case opaca.TipoOpaca
-                    Case Elementi.Opaca.E_TIPO.Balcone, Elementi.Opaca.E_TIPO.Esterna
+                    Case Archivi.Elementi.Opaca.E_TIPO.Balcone, Archivi.Elementi.Opaca.E_TIPO.Esterna
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 0
-                    Case Elementi.Opaca.E_TIPO.Interna
+                    Case Archivi.Elementi.Opaca.E_TIPO.Interna
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 1
-                    Case Elementi.Opaca.E_TIPO.Copertura, Elementi.Opaca.E_TIPO.Spnt_Cpt
+                    Case Archivi.Elementi.Opaca.E_TIPO.Copertura, Archivi.Elementi.Opaca.E_TIPO.Spnt_Cpt
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 2
-                    Case Elementi.Opaca.E_TIPO.Pavimento
+                    Case Archivi.Elementi.Opaca.E_TIPO.Pavimento
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 3
                 End Select
                 confineambienteclimatizzato.superficieOpaca(iopaca).descrizione = opaca.Nome
@@ -104,17 +104,17 @@ Partial Public Class EstesoV5
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
                 confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
 
-                Dim prec As New Elementi.Precalcolata
+                Dim prec As New Archivi.Elementi.Precalcolata
                 prec.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura)
 
                 Select Case prec.Tipo
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Balcone, Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Esterna
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Balcone, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Esterna
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 0
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Interna
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Interna
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 1
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura, Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Spnt_Cpt
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Spnt_Cpt
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 2
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 3
                 End Select
                 confineambienteclimatizzato.superficieOpaca(iopaca).descrizione = prec.Nome
@@ -128,7 +128,7 @@ Partial Public Class EstesoV5
 
                 iopaca += 1
             Case clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
-                Dim ptermico As New Elementi.PonteTermico
+                Dim ptermico As New Archivi.Elementi.PonteTermico
                 ptermico.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False)
                 ReDim Preserve confineambienteclimatizzato.PonteTermico(iponte)
                 confineambienteclimatizzato.PonteTermico(iponte) = New documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoPonteTermico

@@ -104,13 +104,13 @@ Partial Public Class EstesoV5
                     opaca.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(Me.foldertemp), disp.IDStruttura, False, Nothing)
                     ' Opaque types not listed here leave tipo at its default value.
                     Select Case opaca.TipoOpaca
-                        Case Elementi.Opaca.E_TIPO.Orizzontale, Elementi.Opaca.E_TIPO.PARETE_NON_ORIZZONTALE
+                        Case Archivi.Elementi.Opaca.E_TIPO.Orizzontale, Archivi.Elementi.Opaca.E_TIPO.PARETE_NON_ORIZZONTALE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
-                        Case Elementi.Opaca.E_TIPO.C_PARETI_INTERNE
+                        Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_INTERNE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
-                        Case Elementi.Opaca.E_TIPO.C_PARETI_CON_INTERCAPEDINE, Elementi.Opaca.E_TIPO.COPERTURA_INCLINATA
+                        Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_CON_INTERCAPEDINE, Archivi.Elementi.Opaca.E_TIPO.COPERTURA_INCLINATA
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2
-                        Case Elementi.Opaca.E_TIPO.C_VETRATE
+                        Case Archivi.Elementi.Opaca.E_TIPO.C_VETRATE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 3
                     End Select
                     confineAmbienteNonClimatizzato.superficieOpaca(iopaca).descrizione = opaca.Nome
@@ -153,13 +153,13 @@ Partial Public Class EstesoV5
                     pre.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(Me.foldertemp), disp.IDStruttura, Nothing)
                     ' Precalculated types not listed here leave tipo at its default value.
                     Select Case pre.Tipo
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Generica, Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Terreno
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Generica, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Terreno
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Divisorio_verticale
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Divisorio_verticale
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Divisorio_orizzontale, Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Divisorio_orizzontale, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2
-                        Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Finestra
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Finestra
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 3
                     End Select
                     confineAmbienteNonClimatizzato.superficieOpaca(iopaca).descrizione = pre.Nome

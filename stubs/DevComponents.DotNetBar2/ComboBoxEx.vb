@@ -58,5 +58,26 @@ Namespace DevComponents.DotNetBar.Controls
             MyBase.OnDropDownClosed(e)
             RaiseEvent DropDownChange(Me, False)
         End Sub
+
+        ''' <summary>Raised before the selection moves to another item, while SelectedItem is still the outgoing one; cancelling keeps it.</summary>
+        Public Event SelectionChanging(sender As Object, e As AdvTree.AdvTreeNodeCancelEventArgs)
+        Private _indicePrecedente As Integer = -1
+        Private _inCambio As Boolean
+
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            If _inCambio Then Return
+            If _indicePrecedente >= 0 AndAlso _indicePrecedente < Items.Count AndAlso _indicePrecedente <> SelectedIndex Then
+                Dim nuovo As Integer = SelectedIndex
+                Dim c As New AdvTree.AdvTreeNodeCancelEventArgs(Nothing)
+                _inCambio = True
+                SelectedIndex = _indicePrecedente
+                RaiseEvent SelectionChanging(Me, c)
+                If Not c.Cancel Then SelectedIndex = nuovo
+                _inCambio = False
+                If c.Cancel Then Return
+            End If
+            _indicePrecedente = SelectedIndex
+            MyBase.OnSelectedIndexChanged(e)
+        End Sub
     End Class
 End Namespace

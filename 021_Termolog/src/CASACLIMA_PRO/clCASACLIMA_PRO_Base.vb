@@ -55,13 +55,13 @@ Namespace CASACLIMA_PRO
                 ' calls made inside CaricaDati reuse the open connection.
                 Dim chiudi = (cnn Is Nothing OrElse cnn.State <> ConnectionState.Open)
                 If chiudi Then Me.ApriConnessione()
-                Dim results = DispersioniZona(idZona, Me.cnn)
+                Dim results = DispersioniZonaCondivise(idZona, Me.cnn)
                 If chiudi Then Me.ChiudiConnessione()
 
                 Return results
             End Get
         End Property
-        Private Shared ReadOnly Property DispersioniZona(ByVal idZona As Integer, cnn As SqlCeConnection) As Archivi.Edificio.clCollezioneDispersioni_11300
+        Private Shared ReadOnly Property DispersioniZonaCondivise(ByVal idZona As Integer, cnn As SqlCeConnection) As Archivi.Edificio.clCollezioneDispersioni_11300
             Get
                 If Dispersioni Is Nothing Then Dispersioni = New Dictionary(Of Integer, clCollezioneDispersioni_11300)
 
@@ -91,10 +91,10 @@ Namespace CASACLIMA_PRO
         End Property
         Private Shared ReadOnly Property Precalcolata(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Precalcolata
             Get
-                If Precalcolate Is Nothing Then Precalcolate = New Dictionary(Of Integer, Elementi.Precalcolata)
+                If Precalcolate Is Nothing Then Precalcolate = New Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
 
                 If Not Precalcolate.ContainsKey(IDStruttura) Then
-                    Dim elemento As New Elementi.Precalcolata
+                    Dim elemento As New Archivi.Elementi.Precalcolata
                     elemento.RetrieveFromId(ClGlobal.File_DB, IDStruttura, cnn)
 
                     Precalcolate.Add(IDStruttura, elemento)
@@ -117,10 +117,10 @@ Namespace CASACLIMA_PRO
         End Property
         Private Shared ReadOnly Property Opaca(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Opaca
             Get
-                If Opache Is Nothing Then Opache = New Dictionary(Of Integer, Elementi.Opaca)
+                If Opache Is Nothing Then Opache = New Dictionary(Of Integer, Archivi.Elementi.Opaca)
 
                 If Not Opache.ContainsKey(IDStruttura) Then
-                    Dim elemento As New Elementi.Opaca
+                    Dim elemento As New Archivi.Elementi.Opaca
                     elemento.RetrieveFromId(ClGlobal.File_DB, IDStruttura, False, cnn)
 
                     Opache.Add(IDStruttura, elemento)
@@ -143,10 +143,10 @@ Namespace CASACLIMA_PRO
         End Property
         Private Shared ReadOnly Property Finestra(ByVal IDStruttura As Integer, cnn As SqlCeConnection) As Archivi.Elementi.Finestra
             Get
-                If Finestre Is Nothing Then Finestre = New Dictionary(Of Integer, Elementi.Finestra)
+                If Finestre Is Nothing Then Finestre = New Dictionary(Of Integer, Archivi.Elementi.Finestra)
 
                 If Not Finestre.ContainsKey(IDStruttura) Then
-                    Dim elemento As New Elementi.Finestra
+                    Dim elemento As New Archivi.Elementi.Finestra
                     elemento.RetrieveFromId(ClGlobal.File_DB, IDStruttura, cnn)
 
                     Finestre.Add(IDStruttura, elemento)

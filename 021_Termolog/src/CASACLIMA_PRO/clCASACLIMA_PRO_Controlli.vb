@@ -38,7 +38,7 @@ Namespace CASACLIMA_PRO
             Dim dwList As New clCollezioneDispersioni_11300(ClGlobal.prog, ClGlobal.folderTemp)
             dwList.RetrieveFromDB_TutteLeDispersioniGrafiche(Me.cnn)
             If dwList.Count > 0 Then
-                Dim _opaca As Elementi.Opaca
+                Dim _opaca As Archivi.Elementi.Opaca
                 Dim codici As New List(Of String)
                 For Each _wd As Edificio.clDispersione_11300 In dwList
                     ' Adjacencies, thermal bridges, opaque walls facing other rooms, and opaque
@@ -50,8 +50,8 @@ Namespace CASACLIMA_PRO
                         If ClGlobal.VERSO_DaStringaAEnum(_wd.Verso) = ClGlobal.E_VERSO.AltriAmbienti Then Continue For
 
                         _opaca = Me.Opaca(_wd.IDStruttura)
-                        If _opaca.TipoOpaca = Elementi.Opaca.E_TIPO._Trasparente OrElse
-                            _opaca.TipoOpaca = Elementi.Opaca.E_TIPO._CasaClimaPRO_Ignora Then Continue For
+                        If _opaca.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO._Trasparente OrElse
+                            _opaca.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO._CasaClimaPRO_Ignora Then Continue For
                     End If
 
                     ' Stops at the first repeated code, comparing case-sensitively, and closes the

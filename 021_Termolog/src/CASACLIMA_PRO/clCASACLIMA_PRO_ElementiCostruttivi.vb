@@ -108,7 +108,7 @@ Namespace CASACLIMA_PRO
 
             Dim listaID As New System.Collections.Generic.List(Of Integer)
 
-            ListaOpache = New System.Collections.Generic.List(Of Elementi.Opaca)
+            ListaOpache = New System.Collections.Generic.List(Of Archivi.Elementi.Opaca)
 
             ' A structure can appear in several zones; listaID keeps only its first occurrence.
             For Each zona As clProprietaProgetto.TIPO_ZONE In Me.Zone
@@ -120,16 +120,16 @@ Namespace CASACLIMA_PRO
 
                             If Not listaID.Contains(dispersione.IDStruttura) Then
 
-                                Dim OP As Elementi.Opaca = Me.Opaca(dispersione.IDStruttura)
+                                Dim OP As Archivi.Elementi.Opaca = Me.Opaca(dispersione.IDStruttura)
 
                                 Select Case OP.TipoOpaca
                                     ' Solar and cooling-tower items hit this empty branch and are
                                     ' left out.
-                                    Case Elementi.Opaca.E_TIPO.Cassonetto_solare,
-                                         Elementi.Opaca.E_TIPO.Collettore_solare,
-                                         Elementi.Opaca.E_TIPO.TorreRaffredd,
-                                         Elementi.Opaca.E_TIPO.Accumulo_solare
-                                    Case Elementi.Opaca.E_TIPO.ParOrizOrVerso
+                                    Case Archivi.Elementi.Opaca.E_TIPO.Cassonetto_solare,
+                                         Archivi.Elementi.Opaca.E_TIPO.Collettore_solare,
+                                         Archivi.Elementi.Opaca.E_TIPO.TorreRaffredd,
+                                         Archivi.Elementi.Opaca.E_TIPO.Accumulo_solare
+                                    Case Archivi.Elementi.Opaca.E_TIPO.ParOrizOrVerso
                                         ' A ParOrizOrVerso facing Interno is an internal wall and
                                         ' is left out; every other type not matched above is kept.
                                         If ClGlobal.VERSO_DaStringaAEnum(OP.DisperdeVerso) <> ClGlobal.E_VERSO.Interno Then
@@ -167,7 +167,7 @@ Namespace CASACLIMA_PRO
                 ' Only the first 30 structures are written.
                 If i < 30 Then
 
-                    Dim struttura As Elementi.Opaca = ListaOpache(i)
+                    Dim struttura As Archivi.Elementi.Opaca = ListaOpache(i)
 
                     ' The block's first row holds the type code in column 3 and the structure name
                     ' in column 5.
@@ -177,7 +177,7 @@ Namespace CASACLIMA_PRO
 
                     Dim numerostrati As Short = 0
 
-                    For Each mat As Elementi.Materiale In struttura.Materiali
+                    For Each mat As Archivi.Elementi.Materiale In struttura.Materiali
 
                         ' At most 13 layers fit, in rows 2 to 14 of the block.
                         If numerostrati >= 13 Then Exit For
@@ -231,9 +231,9 @@ Namespace CASACLIMA_PRO
             On Error Resume Next
 
             Select Case struttura.TipoOpaca
-                Case Elementi.Opaca.E_TIPO.TettoFaldaNoVent
+                Case Archivi.Elementi.Opaca.E_TIPO.TettoFaldaNoVent
                     Return E_TIPO_STRUTTURA.TettoAFaldaNonVentilato
-                Case Elementi.Opaca.E_TIPO.ParOrizOrVerso
+                Case Archivi.Elementi.Opaca.E_TIPO.ParOrizOrVerso
 
                     Select Case ClGlobal.VERSO_DaStringaAEnum(struttura.DisperdeVerso)
                         Case E_VERSO.Esterno, E_VERSO.Sottotetto
@@ -250,7 +250,7 @@ Namespace CASACLIMA_PRO
                             Return E_TIPO_STRUTTURA.PareteVsTerrenoSemp
                     End Select
 
-                Case Elementi.Opaca.E_TIPO.PavimentoEst
+                Case Archivi.Elementi.Opaca.E_TIPO.PavimentoEst
                     Select Case ClGlobal.VERSO_DaStringaAEnum(struttura.DisperdeVerso)
                         Case E_VERSO.Esterno, E_VERSO.Sottotetto
                             Return E_TIPO_STRUTTURA.PavimentoEsternoNonVentilato
@@ -261,14 +261,14 @@ Namespace CASACLIMA_PRO
                         Case E_VERSO.Serra, E_VERSO.Autorimessa
                             Return E_TIPO_STRUTTURA.PavimentoVsVano
                         Case E_VERSO.SottoTerra
-                            If struttura.indexACvsTerreno = Elementi.Opaca.E_TIPOLOGIA_VSTERRENO.Vespaio Then
+                            If struttura.indexACvsTerreno = Archivi.Elementi.Opaca.E_TIPOLOGIA_VSTERRENO.Vespaio Then
                                 Return E_TIPO_STRUTTURA.PavimentoVsVespaioSemp
                             Else
                                 Return E_TIPO_STRUTTURA.PavimentoVsTerrenoSemp
                             End If
                     End Select
 
-                Case Elementi.Opaca.E_TIPO.SoffittoInt
+                Case Archivi.Elementi.Opaca.E_TIPO.SoffittoInt
 
                     Select Case ClGlobal.VERSO_DaStringaAEnum(struttura.DisperdeVerso)
                         Case E_VERSO.Esterno, E_VERSO.Sottotetto, E_VERSO.SottoTerra

@@ -117,16 +117,16 @@ Namespace CASACLIMA_PRO
             On Error Resume Next
             'personalizzazione definita qui
             Dim NomiMatrici As New List(Of Integer)
-            ListaOpacheFinestre = New List(Of Elementi.Finestra)
+            ListaOpacheFinestre = New List(Of Archivi.Elementi.Finestra)
             ListaFinestre = New List(Of clDispersione_11300)
-            Dim OpacaFinestra As Elementi.Finestra
+            Dim OpacaFinestra As Archivi.Elementi.Finestra
 
             Dim NomiVetri As New List(Of String)
-            ListaVetri = New List(Of Elementi.Finestra.VETRO)
+            ListaVetri = New List(Of Archivi.Elementi.Finestra.VETRO)
             Dim NomiTelai As New List(Of String)
-            ListaTelai = New List(Of Elementi.Finestra.TELAIO)
+            ListaTelai = New List(Of Archivi.Elementi.Finestra.TELAIO)
             Dim NomiDistanziatori As New List(Of String)
-            ListaDistanziatori = New List(Of Elementi.Finestra.DISTANZIATORE)
+            ListaDistanziatori = New List(Of Archivi.Elementi.Finestra.DISTANZIATORE)
 
             For Each Zona In Zone
 
@@ -210,7 +210,7 @@ Namespace CASACLIMA_PRO
             '----------------------
             'creo array predisposti per collegamenti reciproci
             Dim matriciVetri As New Dictionary(Of String, String)
-            For Each Elemento As Elementi.Finestra.VETRO In ListaVetri
+            For Each Elemento As Archivi.Elementi.Finestra.VETRO In ListaVetri
                 If k >= 12 Then Exit For
                 SettaCella(E_COL_VETRI.Nome, E_RIGA_FINESTRE.Vetri + k, Elemento.NomeOpaca_Vetro)
                 SettaCella(E_COL_VETRI.gtot, E_RIGA_FINESTRE.Vetri + k, Elemento.g_gl_n)
@@ -228,7 +228,7 @@ Namespace CASACLIMA_PRO
 
             k = 0
             Dim matriciTelai As New Dictionary(Of String, String)
-            For Each Elemento As Elementi.Finestra.TELAIO In ListaTelai
+            For Each Elemento As Archivi.Elementi.Finestra.TELAIO In ListaTelai
                 If k >= 12 Then Exit For
                 SettaCella(E_COL_TELAI.Nome, E_RIGA_FINESTRE.Telai + k, Elemento.DescrizioneEstesa)
                 SettaCella(E_COL_TELAI.L, E_RIGA_FINESTRE.Telai + k, Elemento.LarghezzaVisibile)
@@ -245,7 +245,7 @@ Namespace CASACLIMA_PRO
 
             k = 0
             Dim matriciDistanziatori As New Dictionary(Of String, String)
-            For Each Elemento As Elementi.Finestra.DISTANZIATORE In ListaDistanziatori
+            For Each Elemento As Archivi.Elementi.Finestra.DISTANZIATORE In ListaDistanziatori
                 If k >= 6 Then Exit For
                 SettaCella(E_COL_DISTANZIATORI.Nome, E_RIGA_FINESTRE.Distanziatori + k, Elemento.DescrizioneEstesa)
                 SettaCella(E_COL_DISTANZIATORI.psi, E_RIGA_FINESTRE.Distanziatori + k, Elemento.psiG)
@@ -261,7 +261,7 @@ Namespace CASACLIMA_PRO
                 'INIZIO LOOP
                 If k >= 150 Then Exit For
                 'ricerco opaca va bene
-                Dim OpacaFinestra As Elementi.Finestra = GetOpacaFinestra(ListaOpacheFinestre, finestra)
+                Dim OpacaFinestra As Archivi.Elementi.Finestra = GetOpacaFinestra(ListaOpacheFinestre, finestra)
                 ' A skipped window does not advance k, so the written rows stay contiguous.
                 If OpacaFinestra Is Nothing Then Continue For
 

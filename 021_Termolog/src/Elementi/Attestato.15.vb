@@ -12,7 +12,7 @@ Partial Public Class Attestato
     ''' the fields taken from the table row, and saves it back under the same GUID_GEN. Categories
     ''' without a Case branch are left untouched.
     ''' </summary>
-    Private Sub aggiornaDatiGeneratore(ByVal genTabella As IG.TabellaImpiantiRiscJSON, ByVal ignoraCodiceCatasto As Boolean)
+    Private Sub aggiornaDatiGeneratore(ByVal genTabella As TabellaImpiantiRiscJSON, ByVal ignoraCodiceCatasto As Boolean)
         Try
             Select Case genTabella.categoria
 
@@ -158,7 +158,7 @@ Partial Public Class Attestato
     ''' updates only the first match. If no GUID matches, nothing changes. The years are copied as
     ''' they are, with no blank check, so an empty year in the row clears the stored one.
     ''' </summary>
-    Private Sub aggiornaDatiTrasporto(ByVal genTabella As IG.TabellaImpiantiRiscJSON)
+    Private Sub aggiornaDatiTrasporto(ByVal genTabella As TabellaImpiantiRiscJSON)
         For i As Integer = 0 To Archivi.ClGlobal.edificio.Trasporto_Ascensori.Count - 1
             If Archivi.ClGlobal.edificio.Trasporto_Ascensori(i).GUID = genTabella.GUID_GEN Then
                 Archivi.ClGlobal.edificio.Trasporto_Ascensori(i).AnnoInstallazione = genTabella.annoInstallazione

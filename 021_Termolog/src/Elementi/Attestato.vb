@@ -22,7 +22,7 @@ Namespace Elementi
         Private stato As Label = Nothing
         Private frmStatus As frmStatus
         Private DettagliImpianto As clSalvataggio_DettagliImpianto_2013
-        Private risultati_2013 As clCertificazionePerStampa
+        Private risultati_2013 As clCertificazione_OUTPUT
         Private folderTemp As String = ""
         Private GUID As String = ""
         Private interoEdificio As Boolean
@@ -89,7 +89,7 @@ Namespace Elementi
 
             ' This must be created before SettaUM_2013 and the plant checks below, which both read
             ' it.
-            risultati_2013 = New clCertificazionePerStampa("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  Termolog.Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault)
+            risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  Termolog.Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault)
             SettaUM_2013(risultati_2013)
 
             UsoPompe_HW = False
