@@ -375,6 +375,8 @@ Public Class clProprietaProgetto
         ' named by 021's heating emission control: the wall kinds a radiant panel may be embedded in
         MISTOCATASTO = 17
         MISTOLEGNO = 18
+        ' named by 021's drop of a structure on the dispersion table (ctrDispersioni): an opaque structure facing the ground that is excluded from the calculation
+        TERRENO_ESCLUSO = 19
     End Enum
     Public Enum E_TIPO_PRECALCOLATA
         E_PARETE
@@ -404,6 +406,8 @@ Public Class clProprietaProgetto
         M_SOLAIO_SOPRA_PORTICO = 17
         ' named by 021's renovation-share check (clCongruitàIntervento)
         VERTICALE_T_CONF_NON_RISCALDATO = 18
+        ' named by 021's drop of a structure on the dispersion table (ctrDispersioni): a structure facing the ground that is excluded from the calculation
+        TERRENO_ESCLUSO = 19
     End Enum
     ''' <summary>
     ''' XmlSerializer writes enum members by name, so renaming a member breaks saved projects. The

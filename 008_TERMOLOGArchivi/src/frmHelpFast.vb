@@ -55,6 +55,8 @@ Partial Public Class frmHelpFast
         ' named by part 017 (the plant window's pipes and emitters)
         ADDUZIONE_ESTENDI = 44
         EMISSIONI_CONNETTI = 45
+        ' named by 021's ventilation panel: the tutorial on setting up mechanical ventilation (the name is the help's title and its PDF)
+        Impostazione_ventilazione_meccanica_CLICCA_QUI = 46
     End Enum
 
     Private Shared istanza As frmHelpFast

@@ -320,6 +320,9 @@ Partial Public Class IG 'USERCONTROL
         Impianto_TogliPunto = E_TUBO_ERASE_PUNTO
         IG_TRANSLATE = E_TRASLA
         Potenze_ImpostaTuba = 131
+        ' named by 021's envelope ribbon (frmTermolog): the renderer's photo view and thermographic view
+        DISEGNA_VISTA_SALVA = 132
+        DISEGNA_VISTA_TERMOGRAFICA = 133
     End Enum
 
     ''' <summary>
