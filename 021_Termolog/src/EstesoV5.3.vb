@@ -521,7 +521,7 @@ Partial Public Class EstesoV5
 
                     ' Each matching solar plant is loaded from its file in the temporary folder
                     ' and appended by SolareTermico.
-                    Dim slr As New Solare.clSolare(impiantoSolare.nomeFileSlrX(foldertemp), File_DB, foldertemp, True, False, False, True)
+                    Dim slr As New Archivi.Solare.clSolare(impiantoSolare.nomeFileSlrX(foldertemp), File_DB, foldertemp, True, False, False, True)
                     slr.Carica(True)
                     SolareTermico(slr, i, daticalcolo.impianti)
                 End If

@@ -117,9 +117,9 @@ Partial Public Class importaXMLv5
                         anagraficaInserire.citta_abitazione = "Milano"
                         anagraficaInserire.citta_studio = "Milano"
                         anagraficaInserire.Comune_Abitazione = New Archivi.Elementi.ComuneSlim
-                        anagraficaInserire.Comune_Abitazione.RetrieveFromDb(anagraficaInserire.citta_abitazione, TERMOLOG.Strumenti.Programma.Nome_db, Nothing)
+                        anagraficaInserire.Comune_Abitazione.RetrieveFromDbSqlCE(anagraficaInserire.citta_abitazione, TERMOLOG.Strumenti.Programma.Nome_db)
                         anagraficaInserire.Comune_Studio = New Archivi.Elementi.ComuneSlim
-                        anagraficaInserire.Comune_Studio.RetrieveFromDb(anagraficaInserire.citta_studio, TERMOLOG.Strumenti.Programma.Nome_db, Nothing)
+                        anagraficaInserire.Comune_Studio.RetrieveFromDbSqlCE(anagraficaInserire.citta_studio, TERMOLOG.Strumenti.Programma.Nome_db)
                         anagraficaInserire.GUID = System.Guid.NewGuid.ToString
                         anagraficaInserire.Codice = "Anag_" + anagraficaInserire.GUID
                         anagraficaInserire.Percorso = "Persona"
@@ -1294,9 +1294,9 @@ Partial Public Class importaXMLv5
 
                     clSolareSoletermico.SupAss = centrale.solareTermico.superficieCollettori
                     clSolareSoletermico.numPannelli = 1
-                    clSolareSoletermico.Pannelli = New List(Of Solare.clSolare.SingoloPannello)
+                    clSolareSoletermico.Pannelli = New List(Of Archivi.Solare.clSolare.SingoloPannello)
 
-                    clSolareSoletermico.Pannelli.Add(New Solare.clSolare.SingoloPannello())
+                    clSolareSoletermico.Pannelli.Add(New Archivi.Solare.clSolare.SingoloPannello())
 
                     clSolareSoletermico.Pannelli(0).Area = clSolareSoletermico.SupAss
 
@@ -1377,12 +1377,12 @@ Partial Public Class importaXMLv5
                     ' The solar service comes from the centrale: heating only, DHW only, or both
                     ' otherwise. It does not use the solar flags that set the storage service.
                     If centraleTermica.Serve_SoloH Then
-                        clSolareSoletermico.cmbACS_Riscaldamento = Solare.clSolare.E_SERVIZIO.Riscaldamento
+                        clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.Riscaldamento
                     Else
                         If centraleTermica.Serve_SoloW Then
-                            clSolareSoletermico.cmbACS_Riscaldamento = Solare.clSolare.E_SERVIZIO.ACS
+                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.ACS
                         Else
-                            clSolareSoletermico.cmbACS_Riscaldamento = Solare.clSolare.E_SERVIZIO.entrambi
+                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.entrambi
                         End If
 
                     End If
@@ -1454,7 +1454,7 @@ Partial Public Class importaXMLv5
 
                     Dim nomefileFOTOVOLT As String = TERMOLOG.Archivi.Solare.NomiFile.nomeFileSlrY_2012(folderTemp, solareFOTOVOLTAICOtemp.GUID, "STATODIFATTO")
 
-                    Dim clFotovoltaicoTemp As New Solare.clSolarePhv(nomefileFOTOVOLT, nomefiledb, folderTemp, True, False)
+                    Dim clFotovoltaicoTemp As New Archivi.Solare.clSolarePhv(nomefileFOTOVOLT, nomefiledb, folderTemp, True, False)
                     clFotovoltaicoTemp.boolCalcolaAreaMinimaNecessaria = False
 
                     clFotovoltaicoTemp.Comune = prog.comune

@@ -93,3 +93,26 @@ Namespace APEV5
         Public Property tipoFlusso As Byte
     End Class
 End Namespace
+
+Namespace APEV5
+    ''' <summary>Category code of a thermal bridge: the codes the extended-certificate import reads back (0 roofs ... 8 other).</summary>
+    Public Enum PONTE_TERMICO_CATEGORIA
+        COPERTURE = 0
+        BALCONI = 1
+        ANGOLI = 2
+        BASAMENTO = 3
+        DIVISORI = 4
+        INTERRATI = 5
+        PILASTRI = 6
+        SERRAMENTI = 7
+        ALTRI = 8
+    End Enum
+
+    ''' <summary>Kind code of an opaque surface (0 wall, 1 floor, 2 roof, 3 slab, as the writer notes).</summary>
+    Public Enum SUPERFICIE_OPACA_TIPO
+        PARETE = 0
+        PAVIMENTO = 1
+        COPERTURA = 2
+        SOLAIO = 3
+    End Enum
+End Namespace

@@ -333,7 +333,7 @@ Public Class clCASACLIMA_PRO_Dispersioni
 						If Not DaCalcolare.Contains(d.IDStruttura) Then   '' si potrebbe usare la modalit+ per vetri=riferimento  per le altre no
 							Dim strutt As Opaca = Me.Opaca(d.IDStruttura)
 							Select Case strutt.TipoOpaca
-								Case Opaca.E_TIPO.Solaio_controterra, Opaca.E_TIPO.Pavimento_controterra, Opaca.E_TIPO.Solaio_interpiano, Opaca.E_TIPO.Solaio_legno
+								Case Archivi.Elementi.Opaca.E_TIPO.Solaio_controterra, Archivi.Elementi.Opaca.E_TIPO.Pavimento_controterra, Archivi.Elementi.Opaca.E_TIPO.Solaio_interpiano, Archivi.Elementi.Opaca.E_TIPO.Solaio_legno
 									'Passa oltre   I solai non vengono trattati
 								Case Else
 									DaCalcolare.Add(d.IDStruttura)
@@ -359,7 +359,7 @@ Public Class clCASACLIMA_PRO_Dispersioni
 								' all.
 								Case clGlobal.E_VERSO.Ovest, clGlobal.E_VERSO.Est
 									Dim opaca_lr As Opaca = Me.Opaca(d.IDStruttura)
-									If opaca_lr.TipoOpaca = Opaca.E_TIPO.partizzaninternanonriscaldata OrElse opaca_lr.TipoOpaca = Opaca.E_TIPO.solaiointernonriscaldato Then
+									If opaca_lr.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.partizzaninternanonriscaldata OrElse opaca_lr.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.solaiointernonriscaldato Then
 										ListaInterno.Add(d)
 									End If
 								Case clGlobal.E_VERSO.Terreno

@@ -30,7 +30,7 @@ Namespace CASACLIMA_PRO
 
                 ' With the whole building selected, zones of every unit are collected, otherwise
                 ' only those of the unit whose GUID matches.
-                For Each unità As Edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
+                For Each unità As Archivi.Edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
                     If Me.InteroEdificio OrElse unità.GUID = Me.GUIDUI Then
                         results.AddRange(ClGlobal.prog.IstanzaProprieta.gb_Zone_UI(unità.GUID))
                     End If
@@ -205,9 +205,9 @@ Namespace CASACLIMA_PRO
             On Error Resume Next
             If DispersioneAccorpate Is Nothing Then DispersioneAccorpate = New Dictionary(Of String, String)
 
-            Dim results As New Dictionary(Of String, Edificio.clDispersione_11300)
+            Dim results As New Dictionary(Of String, Archivi.Edificio.clDispersione_11300)
             Dim id As String = String.Empty
-            For Each dw As Edificio.clDispersione_11300 In lista
+            For Each dw As Archivi.Edificio.clDispersione_11300 In lista
                 id = String.Format("{0}|{1}|{2}", dw.IDStruttura, dw.gamma.ToString("N0"), dw.beta.ToString("N0"))
 
                 If results.ContainsKey(id) Then
@@ -233,9 +233,9 @@ Namespace CASACLIMA_PRO
             On Error Resume Next
             If DispersioneAccorpate Is Nothing Then DispersioneAccorpate = New Dictionary(Of String, String)
 
-            Dim results As New Dictionary(Of String, Edificio.clDispersione_11300)
+            Dim results As New Dictionary(Of String, Archivi.Edificio.clDispersione_11300)
             Dim id As String = String.Empty
-            For Each dw As Edificio.clDispersione_11300 In lista
+            For Each dw As Archivi.Edificio.clDispersione_11300 In lista
                 id = String.Format("{0}|{1}", dw.IDStruttura, dw.Verso)
 
                 If results.ContainsKey(id) Then

@@ -40,11 +40,11 @@ Namespace CASACLIMA_PRO
             If dwList.Count > 0 Then
                 Dim _opaca As Archivi.Elementi.Opaca
                 Dim codici As New List(Of String)
-                For Each _wd As Edificio.clDispersione_11300 In dwList
+                For Each _wd As Archivi.Edificio.clDispersione_11300 In dwList
                     ' Adjacencies, thermal bridges, opaque walls facing other rooms, and opaque
                     ' structures marked transparent or ignored are left out of the uniqueness
                     ' check.
-                    If _wd.tipo = Edificio.clDispersione_11300.E_TIPO_DISPERSIONE.Adiacenza Then Continue For
+                    If _wd.tipo = Archivi.Edificio.clDispersione_11300.E_TIPO_DISPERSIONE.Adiacenza Then Continue For
                     If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico Then Continue For
                     If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Parete_Opaca Then
                         If ClGlobal.VERSO_DaStringaAEnum(_wd.Verso) = ClGlobal.E_VERSO.AltriAmbienti Then Continue For

@@ -112,7 +112,7 @@ Namespace CASACLIMA_PRO
 
             ' A structure can appear in several zones; listaID keeps only its first occurrence.
             For Each zona As clProprietaProgetto.TIPO_ZONE In Me.Zone
-                For Each dispersione As Archivi.Edificio.clDispersione_11300 In Me.Item(zona.id)
+                For Each dispersione As Archivi.Edificio.clDispersione_11300 In Me.DispersioniZona(zona.id)
 
                     Select Case dispersione.tipoStrutt
                         ' Only dispersions of type Struttura are considered.

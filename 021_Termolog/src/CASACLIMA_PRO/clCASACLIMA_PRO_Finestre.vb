@@ -128,7 +128,7 @@ Namespace CASACLIMA_PRO
             Dim NomiDistanziatori As New List(Of String)
             ListaDistanziatori = New List(Of Archivi.Elementi.Finestra.DISTANZIATORE)
 
-            For Each Zona In Zone
+            For Each Zona As clProprietaProgetto.TIPO_ZONE In Zone
 
                 For Each dispersione As clDispersione_11300 In Me(Zona.id)
                     If dispersione.tipo <> 3 Then Continue For 'non è una finestra
@@ -257,7 +257,7 @@ Namespace CASACLIMA_PRO
             SettaCella(E_COL_OMBREGGIATURA.posizione, E_RIGA_FINESTRE.OmbreggiaturaTipo, 1)
 
             k = 0 'Contatore finestre
-            For Each finestra In ListaFinestre
+            For Each finestra As clDispersione_11300 In ListaFinestre
                 'INIZIO LOOP
                 If k >= 150 Then Exit For
                 'ricerco opaca va bene
@@ -450,7 +450,7 @@ Namespace CASACLIMA_PRO
 
             ListaPonti = New Dictionary(Of String, clDispersione_11300)
 
-            For Each Zona In Zone
+            For Each Zona As clProprietaProgetto.TIPO_ZONE In Zone
                 For Each dispersione As clDispersione_11300 In Me(Zona.id)
                     Select Case dispersione.tipoStrutt
                         Case E_TIPO_STRUTTURA.Ponte

@@ -237,11 +237,11 @@ Partial Public Class Attestato
                                 'comuni
                                 If temp.citta_abitazione <> "" Then
                                     temp.Comune_Abitazione = New ComuneSlim
-                                    temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                                    temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                                 End If
                                 If temp.citta_studio <> "" Then
                                     temp.Comune_Studio = New ComuneSlim
-                                    temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                                    temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                                 End If
                                 temp.WriteOnDBSqlce()
                                 id = temp.ID
@@ -257,11 +257,11 @@ Partial Public Class Attestato
                             'comuni
                             If anagrafica.citta_abitazione <> "" Then
                                 anagrafica.Comune_Abitazione = New ComuneSlim
-                                anagrafica.Comune_Abitazione.RetrieveFromDb(anagrafica.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                                anagrafica.Comune_Abitazione.RetrieveFromDbSqlCE(anagrafica.citta_abitazione, Strumenti.Programma.Nome_db)
                             End If
                             If anagrafica.citta_studio <> "" Then
                                 anagrafica.Comune_Studio = New ComuneSlim
-                                anagrafica.Comune_Studio.RetrieveFromDb(anagrafica.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                                anagrafica.Comune_Studio.RetrieveFromDbSqlCE(anagrafica.citta_studio, Strumenti.Programma.Nome_db)
                             End If
                             anagrafica.WriteOnDBSqlce()
                             id = anagrafica.ID
@@ -279,11 +279,11 @@ Partial Public Class Attestato
                         'comuni
                         If temp.citta_abitazione <> "" Then
                             temp.Comune_Abitazione = New ComuneSlim
-                            temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                            temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                         End If
                         If temp.citta_studio <> "" Then
                             temp.Comune_Studio = New ComuneSlim
-                            temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                            temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                         End If
                         temp.WriteOnDBSqlce()
                         id = temp.ID
@@ -301,11 +301,11 @@ Partial Public Class Attestato
                     'comuni
                     If temp.citta_abitazione <> "" Then
                         temp.Comune_Abitazione = New ComuneSlim
-                        temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                        temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                     End If
                     If temp.citta_studio <> "" Then
                         temp.Comune_Studio = New ComuneSlim
-                        temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                        temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                     End If
                     temp.WriteOnDBSqlce()
                     id = temp.ID

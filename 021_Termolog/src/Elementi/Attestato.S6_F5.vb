@@ -4,7 +4,7 @@ Namespace Elementi
         ''' The building the certificate prints: the open project's building (ClGlobal.edificio), which the print
         ''' pieces name bare.
         ''' </summary>
-        Private ReadOnly Property edificio As TERMOLOG.Archivi.Edificio.Edificio
+        Private Shared ReadOnly Property edificio As TERMOLOG.Archivi.Edificio.Edificio
             Get
                 Return ClGlobal.edificio
             End Get

@@ -80,7 +80,9 @@ Namespace Elementi
                 stato.Refresh()
             End If
 
-            DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(Termolog.Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault, _scenarioMigliorato, False, guidscenario, _
+            Dim cosaCalcoloDefault As ClGlobal.E_COSA_CALCOLO
+            ClGlobal.OutputXML_IMPIANTO_ParametriDefault(cosaCalcoloDefault)
+            DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(cosaCalcoloDefault, _scenarioMigliorato, False, guidscenario, _
                                                                        ClGlobal.edificio,
                                                                        ClGlobal.prog,
                                                                        Me.folderTemp, False)
@@ -89,7 +91,7 @@ Namespace Elementi
 
             ' This must be created before SettaUM_2013 and the plant checks below, which both read
             ' it.
-            risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  Termolog.Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault)
+            risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  cosaCalcoloDefault)
             SettaUM_2013(risultati_2013)
 
             UsoPompe_HW = False
