@@ -9,7 +9,7 @@ Public Class cl_Collezione_SistemaImpiantistico_H
     ''' Where is deferred, so the filter runs again on every enumeration and reflects items
     ''' added or removed later.
     ''' </summary>
-    Default Public ReadOnly Property PerTipologia(tipo As cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico) As IEnumerable(Of cl_SistemaImpiantistico_H)
+    Public ReadOnly Property PerTipologia(tipo As cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico) As IEnumerable(Of cl_SistemaImpiantistico_H)
         Get
             Return Me.Where(Function(x) x.Tipologia = tipo)
         End Get
@@ -59,7 +59,7 @@ Public Class cl_Collezione_SistemaImpiantistico_H
 
     End Sub
 
-    Public Shadows Property Item(ByVal index As Integer) As cl_SistemaImpiantistico_H
+    Default Public Shadows Property Item(ByVal index As Integer) As cl_SistemaImpiantistico_H
         Get
             Return MyBase.Item(index)
         End Get

@@ -294,7 +294,7 @@ Public Class ctrCentraliBollette
     Public Sub Bollette_Bulk()
         On Error Resume Next
 
-        Using form As New frmDiagnosi_Bollette
+        Using form As New TERMOLOG.Solare.frmDiagnosi_Bollette
             ' Continues from the last date in the grid. The overload taking a ctrBollette starts
             ' from the first of the current month instead.
             form.DataPartenza = CtrBollette1.dammiUltimaData()
@@ -304,15 +304,15 @@ Public Class ctrCentraliBollette
                 Dim tipo As DateInterval
                 Dim valore As Integer = 1
                 Select Case form.Cadenza
-                    Case frmDiagnosi_Bollette.E_CADENZA.Mensile
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Mensile
                         tipo = DateInterval.Month
-                    Case frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
                         tipo = DateInterval.Month
                         valore = 2
-                    Case frmDiagnosi_Bollette.E_CADENZA.Trimestrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Trimestrale
                         tipo = DateInterval.Month
                         valore = 3
-                    Case frmDiagnosi_Bollette.E_CADENZA.Annuale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Annuale
                         tipo = DateInterval.Year
                 End Select
 
@@ -408,7 +408,7 @@ Public Class ctrCentraliBollette
     Private Sub Bollette_Bulk(oggetto As ctrBollette)
         On Error Resume Next
 
-        Using form As New frmDiagnosi_Bollette
+        Using form As New TERMOLOG.Solare.frmDiagnosi_Bollette
             form.DataPartenza = New Date(Now.Year, Now.Month, 1)
             If form.ShowDialog() = vbOK Then
                 Dim dataPartenza As Date = form.DataPartenza
@@ -416,15 +416,15 @@ Public Class ctrCentraliBollette
                 Dim tipo As DateInterval
                 Dim valore As Integer = 1
                 Select Case form.Cadenza
-                    Case frmDiagnosi_Bollette.E_CADENZA.Mensile
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Mensile
                         tipo = DateInterval.Month
-                    Case frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
                         tipo = DateInterval.Month
                         valore = 2
-                    Case frmDiagnosi_Bollette.E_CADENZA.Trimestrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Trimestrale
                         tipo = DateInterval.Month
                         valore = 3
-                    Case frmDiagnosi_Bollette.E_CADENZA.Annuale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Annuale
                         tipo = DateInterval.Year
                 End Select
 

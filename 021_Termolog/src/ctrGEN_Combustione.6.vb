@@ -131,7 +131,7 @@ Partial Public Class ctrGEN_Combustione
         istanzaGeneratore.cmbF4 = cmbF4.SelectedIndex
         ' F5 is not read from a combo of its own but derived from the flame operation combo: index
         ' 0 gives Si, any other index gives No.
-        istanzaGeneratore.cmbF5 = IIf(cmbCENED2_FunzionamentoFiamma.SelectedIndex = 0, E_CENED_F5_BERUCIATORE_DIF_RIC.Si, E_CENED_F5_BERUCIATORE_DIF_RIC.No)
+        istanzaGeneratore.cmbF5 = IIf(cmbCENED2_FunzionamentoFiamma.SelectedIndex = 0, clGeneratore_Gas_CombustibileFossile.E_CENED_F5_BERUCIATORE_DIF_RIC.Si, clGeneratore_Gas_CombustibileFossile.E_CENED_F5_BERUCIATORE_DIF_RIC.No)
         istanzaGeneratore.cmbF7 = cmbF7.SelectedIndex
         istanzaGeneratore.cmbSaltoTermicoF7 = cmbSaltoTermicoF7.SelectedIndex
         istanzaGeneratore.chkF2 = chkF2.Checked

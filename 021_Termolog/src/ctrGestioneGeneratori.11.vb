@@ -60,8 +60,8 @@ Partial Public Class ctrGestioneGeneratori
             End If
 
             'verifico se i due sistemi parallelo hanno generatori di calore presenti in piu sistemi appartenenti a una multisistema
-            If IsNothing(CentraleHHH.generatori_DB) Then CentraleHHH.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
-            If IsNothing(CentraleCCC.generatori_DB) Then CentraleCCC.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+            If IsNothing(CentraleHHH.generatori_DB) Then CentraleHHH.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
+            If IsNothing(CentraleCCC.generatori_DB) Then CentraleCCC.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
             Dim boolBloccaInserimento As Boolean = False
             ' Insertion is refused if either side already has generators and its heating or
             ' cooling system is of type MULTI.
@@ -352,8 +352,8 @@ Partial Public Class ctrGestioneGeneratori
             End If
             ' Both lists are reloaded so each plant's generators_DB includes the records just
             ' written.
-            CentraleHHH.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
-            CentraleCCC.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+            CentraleHHH.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
+            CentraleCCC.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
         Else
             If ControlloCategorieVietate(E_CONTROLLO_CATEGORIE_VIETATE.SUL_NUOVO, False) = False Then
                 Exit Function 'Categoria vietata

@@ -116,14 +116,14 @@ Partial Public Class ctrGestioneGeneratori
             Exit Sub
         End If
 
-        If centraleOriginale.generatori_DB Is Nothing Then centraleOriginale.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+        If centraleOriginale.generatori_DB Is Nothing Then centraleOriginale.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
 
         ' A plant whose system is of the Diretto type may hold only one generator. If the plant
         ' serves both heating and cooling, the cooling check runs last and its result decides.
         If centraleOriginale.generatori_DB.Count > 0 Then
             Dim esiste As Boolean = False
-            If centraleOriginale.Serve_H Then esiste = centraleOriginale.get_Tipologia_SI_H(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
-            If centraleOriginale.Serve_C Then esiste = centraleOriginale.get_Tipologia_SI_C(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
+            If centraleOriginale.Serve_H Then esiste = centraleOriginale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
+            If centraleOriginale.Serve_C Then esiste = centraleOriginale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             If esiste Then
                 MostraMessaggioDirettoMultiGeneratore(centraleOriginale.Nome)
                 Exit Sub
@@ -159,12 +159,12 @@ Partial Public Class ctrGestioneGeneratori
                 If centrale.Ibrida AndAlso centrale.GUID = GuidIbrida Then
 
                     GuidNuovoIbrida = centrale.GUID
-                    If centrale.generatori_DB Is Nothing Then centrale.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+                    If centrale.generatori_DB Is Nothing Then centrale.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
 
                     If centrale.generatori_DB.Count > 0 Then
                         Dim esiste As Boolean = False
-                        If centrale.Serve_H Then esiste = centrale.get_Tipologia_SI_H(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
-                        If centrale.Serve_C Then esiste = centrale.get_Tipologia_SI_C(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
+                        If centrale.Serve_H Then esiste = centrale.Tipologia_SI_H(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
+                        If centrale.Serve_C Then esiste = centrale.Tipologia_SI_C(Archivi.ClGlobal.edificio) = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                         If esiste Then
                             MostraMessaggioDirettoMultiGeneratore(centraleOriginale.Nome)
                             Exit Sub
@@ -347,12 +347,12 @@ Partial Public Class ctrGestioneGeneratori
             ' Builds the system type for the message, for example "H-type/C-type" when both
             ' heating and cooling are served. For a plant that serves only ACS it is replaced by
             ' the ACS type.
-            If centrale.Serve_H Then tipo &= Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(centrale.get_Tipologia_SI_H(pEdificio))
+            If centrale.Serve_H Then tipo &= Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(centrale.Tipologia_SI_H(pEdificio))
             If centrale.Serve_C Then
                 If Not String.IsNullOrEmpty(tipo) Then tipo &= "/"
-                tipo &= Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(centrale.get_Tipologia_SI_C(pEdificio))
+                tipo &= Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(centrale.Tipologia_SI_C(pEdificio))
             End If
-            If centrale.Serve_SoloW Then tipo = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(centrale.get_Tipologia_SI_W(pEdificio))
+            If centrale.Serve_SoloW Then tipo = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(centrale.Tipologia_SI_W(pEdificio))
             Dim msg As String = "Non ci sono sistemi di generazione simili a '{0}' in cui poter copiare il generatore selezionato." & vbCrLf & vbCrLf & "Crea prima una centrale di '{1}' con sistema impiantistico '{2}' e poi riprova."
             MsgBox(String.Format(msg, centrale.Nome, Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(centrale.Servizio), tipo), MsgBoxStyle.Exclamation, "TERMOLOG")
             Exit Sub

@@ -81,7 +81,7 @@ Partial Public Class ctrGestioneGeneratori
 
                 pGUIDCentraleTermica = ""
                 pCentrale.Nome = "Copia di " & pCentrale.Nome
-                pCentrale.GUID = Guid.NewGuid.ToString
+                pCentrale.GUID = System.Guid.NewGuid.ToString
 
                 ' For a hybrid plant, the copy's service is derived from the pair. It is
                 ' RISCALDAMENTO_ACS_RAFF when the heating member also serves hot water, and
@@ -126,7 +126,7 @@ Partial Public Class ctrGestioneGeneratori
                         ' pairing key of the plant it replaces.
                         If pCentrale.Stato = "STATODIFATTO" Then
                             If pCentrale.Ibrida Then
-                                pCentrale.GuidIbrida = Guid.NewGuid.ToString
+                                pCentrale.GuidIbrida = System.Guid.NewGuid.ToString
                             End If
                         End If
 

@@ -151,7 +151,7 @@ Partial Public Class ctrGestioneGeneratori
 
         Dim z As clZonaRiscaldata_11300
 
-        Dim listaSIH As cl_Collezione_SistemaImpiantistico_H = edificio.Get_SistemiImpiantistici_H_Attivi("STATODIFATTO")
+        Dim listaSIH As cl_Collezione_SistemaImpiantistico_H = ClGlobal.edificio.Get_SistemiImpiantistici_H_Attivi("STATODIFATTO")
 
         Dim rH As cl_Ramificazione_H
 
@@ -159,7 +159,7 @@ Partial Public Class ctrGestioneGeneratori
         For iz = 1 To prog.IstanzaProprieta.gb_numZone
             Dim Zona As clProprietaProgetto.TIPO_ZONE = prog.IstanzaProprieta.gb_Zone(iz)
             If Zona.GUIDUI_ZR <> ui Then Continue For
-            z = New clZonaRiscaldata_11300(prog, folderTemp)
+            z = New clZonaRiscaldata_11300(prog, ClGlobal.folderTemp)
             z.Id = Zona.id
             z.Recupera_Ramificazioni_2013()
 
@@ -198,14 +198,14 @@ Partial Public Class ctrGestioneGeneratori
 
         Dim z As clZonaRiscaldata_11300
 
-        Dim listaSIH As cl_Collezione_SistemaImpiantistico_W = edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
+        Dim listaSIH As cl_Collezione_SistemaImpiantistico_W = ClGlobal.edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
 
         For iz = 1 To prog.IstanzaProprieta.gb_numZone
             Dim Zona As clProprietaProgetto.TIPO_ZONE = prog.IstanzaProprieta.gb_Zone(iz)
             If Zona.GUIDUI_ZR <> ui Then Continue For
             If Zona.ACSassente Then Continue For
 
-            z = New clZonaRiscaldata_11300(prog, folderTemp)
+            z = New clZonaRiscaldata_11300(prog, ClGlobal.folderTemp)
             z.Id = Zona.id
             z.Recupera_Ramificazioni_2013()
 
@@ -234,7 +234,7 @@ Partial Public Class ctrGestioneGeneratori
 
         Dim z As clZonaRiscaldata_11300
 
-        Dim listaSIC As cl_Collezione_SistemaImpiantistico_C = edificio.Get_SistemiImpiantistici_C_Attivi("STATODIFATTO")
+        Dim listaSIC As cl_Collezione_SistemaImpiantistico_C = ClGlobal.edificio.Get_SistemiImpiantistici_C_Attivi("STATODIFATTO")
 
         Dim rC As cl_Ramificazione_C
 
@@ -242,7 +242,7 @@ Partial Public Class ctrGestioneGeneratori
             Dim Zona As clProprietaProgetto.TIPO_ZONE = prog.IstanzaProprieta.gb_Zone(iz)
             If Zona.GUIDUI_ZR <> ui Then Continue For
             If Zona.RAFFassente Then Continue For
-            z = New clZonaRiscaldata_11300(prog, folderTemp)
+            z = New clZonaRiscaldata_11300(prog, ClGlobal.folderTemp)
             z.Id = Zona.id
             z.Recupera_Ramificazioni_2013()
 
@@ -310,7 +310,7 @@ Partial Public Class ctrGestioneGeneratori
             ' Here a new branch with default name index 1 is appended to the zone and returned in
             ' place of r2.
             If creaSeNonEsiste Then
-                r2 = New cl_Ramificazione_H(edificio.SistemiImpiantistici_H.Find(guidSIF).GUID)
+                r2 = New cl_Ramificazione_H(ClGlobal.edificio.SistemiImpiantistici_H.Find(guidSIF).GUID)
                 r2.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
                 Zona.Ramificazioni_H.Add(r2)
             End If
@@ -349,7 +349,7 @@ Partial Public Class ctrGestioneGeneratori
             Return ritorna
         Else
             If creaSeNonEsiste Then
-                r2 = New cl_Ramificazione_C(edificio.SistemiImpiantistici_C.Find(guidSIF).GUID)
+                r2 = New cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(guidSIF).GUID)
                 r2.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
                 Zona.Ramificazioni_C.Add(r2)
             End If
@@ -376,25 +376,25 @@ Partial Public Class ctrGestioneGeneratori
         On Error Resume Next
         Dim bOk As Boolean
 
-        For i = 0 To edificio.UnitàImmobiliari.Count - 1
+        For i = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
 
 
             bOk = False
             ' Tests run cooling, then heating, then hot water, and each later test runs only while
             ' no match has been found.
-            If Centrale.Serve_C Then bOk = Me.testaCentraliC(edificio.UnitàImmobiliari(i).GUID)
+            If Centrale.Serve_C Then bOk = Me.testaCentraliC(ClGlobal.edificio.UnitàImmobiliari(i).GUID)
 
             If bOk = False Then
                 If Centrale.Serve_H Then
 
-                    bOk = Me.testaCentraliH(edificio.UnitàImmobiliari(i).GUID)
+                    bOk = Me.testaCentraliH(ClGlobal.edificio.UnitàImmobiliari(i).GUID)
 
                 End If
             End If
 
             If bOk = False Then
                 If Centrale.Serve_W Then
-                    bOk = testaCentraliW(edificio.UnitàImmobiliari(i).GUID)
+                    bOk = testaCentraliW(ClGlobal.edificio.UnitàImmobiliari(i).GUID)
 
                 End If
             End If
@@ -402,7 +402,7 @@ Partial Public Class ctrGestioneGeneratori
 
             If bOk Then
 
-                Dim li As New ListViewItem(edificio.UnitàImmobiliari(i).Nome & "     ") ' con 5 spazi qui mi proteggo anche con frame passato a true di dircoltrosx
+                Dim li As New ListViewItem(ClGlobal.edificio.UnitàImmobiliari(i).Nome & "     ") ' con 5 spazi qui mi proteggo anche con frame passato a true di dircoltrosx
                 lstUI.Items.Add(li)
 
                 If Centrale.Serve_H AndAlso String.IsNullOrEmpty(Centrale.GUID_SI_H) = False Then

@@ -77,7 +77,7 @@ Partial Public Class ctrGestioneGeneratori
         Dim cT As cl_CentraleTermica = pEdificio.CentraliTermiche.Find(infoGeneratore.GUIDCentraleTermica)
         ' The generator lists are loaded on demand if not yet read, so the search below has items
         ' to match.
-        If cT.generatori_DB Is Nothing Then cT.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+        If cT.generatori_DB Is Nothing Then cT.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
 
         Dim j As Integer
 
@@ -128,7 +128,7 @@ Partial Public Class ctrGestioneGeneratori
 
             Dim piastraInfoGeneratore As clGeneratore_DB = InfoListaGeneratori_DB.FindById(PurificatImpID)
             Dim piastraTermica As cl_CentraleTermica = pEdificio.CentraliTermiche.Find(piastraInfoGeneratore.GUIDCentraleTermica)
-            If piastraTermica.generatori_DB Is Nothing Then piastraTermica.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+            If piastraTermica.generatori_DB Is Nothing Then piastraTermica.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
 
             Dim z As Integer
             For z = 0 To piastraTermica.generatori_DB.Count - 1

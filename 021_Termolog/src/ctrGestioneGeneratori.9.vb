@@ -472,7 +472,7 @@ Partial Public Class ctrGestioneGeneratori
                         clCollezioneGeneratore_DB.CancellaTuttiIGeneratori_RecordDB_FileXML(pCentrale.GUID, True, pFolderTemp, False, "STATODIFATTO")
                         ' e duplicare i generatori di ibrida
                         pCentrale.GUID = ibrida.GUID
-                        pCentrale.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp, Nothing)
+                        pCentrale.Carica_INPUT_Generatori(pEdificio, pProgettoCorrente, pFolderTemp)
                     Else
                         ' se la centrale aveva anche acs. possiamo cancellare i generatori
                         clCollezioneGeneratore_DB.CancellaTuttiIGeneratori_RecordDB_FileXML(ibrida.GUID, True, pFolderTemp, False, "STATODIFATTO")

@@ -324,7 +324,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 ' Zone collections are read from index 1 up to and including their count.
                 For i = 1 To progettoCorrente.IstanzaProprieta.gb_numZone
 
-                    INITipo = progettoCorrente.IstanzaProprieta.gb_Zone.Item(i)
+                    INITipo = progettoCorrente.IstanzaProprieta.gb_Zone(i)
 
                     ItemCombo = New clElementoComboInfoAggiuntiva
                     ItemCombo.Text = ControlliStringhe.controlloStringaDaVisualizzare(INITipo.Nome)
@@ -337,7 +337,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 Dim j As Short
                 For j = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
 
-                    INITipo = progettoCorrente.IstanzaProprieta.gb_ZoneNon.Item(j)
+                    INITipo = progettoCorrente.IstanzaProprieta.gb_ZoneNon(j)
 
                     ' Only neighbouring zones with TipoZNR 2 are offered for a conditioned
                     ' location. Types 0 and 1 are offered for an unconditioned one.
@@ -359,7 +359,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 Dim k As Short
                 For k = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
 
-                    INITipo = progettoCorrente.IstanzaProprieta.gb_ZoneNon.Item(k)
+                    INITipo = progettoCorrente.IstanzaProprieta.gb_ZoneNon(k)
 
 
                     If INITipo.TipoZNR = 0 Or INITipo.TipoZNR = 1 Then

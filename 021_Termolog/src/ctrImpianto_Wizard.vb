@@ -72,7 +72,7 @@ Public Class ctrImpianto_Wizard
 
         ' One generator collection is shared by all four controls. chkPreferiti_CheckedChanged
         ' replaces it for all of them together.
-        Dim generatori As New Elementi.clCollezioneGeneratori
+        Dim generatori As New Archivi.Elementi.clCollezioneGeneratori
         generatori.retrieveFromDBFastWizard(Programma.Nome_db, True, Programma.Get_WizardSoloGeneratoriPreferiti())
         Me.CtrImpianto_Wizard_H1.Generatori = generatori
         Me.CtrImpianto_Wizard_H2.Generatori = generatori
@@ -517,7 +517,7 @@ Public Class ctrImpianto_Wizard
         Application.DoEvents()
 
         Strumenti.Programma.Set_WizardSoloGeneratoriPreferiti(Me.chkPreferiti.Checked)
-        Dim generatori As New Elementi.clCollezioneGeneratori
+        Dim generatori As New Archivi.Elementi.clCollezioneGeneratori
         generatori.retrieveFromDBFastWizard(Programma.Nome_db, True, Programma.Get_WizardSoloGeneratoriPreferiti())
         Me.CtrImpianto_Wizard_H1.Generatori = generatori
         Me.CtrImpianto_Wizard_H2.Generatori = generatori

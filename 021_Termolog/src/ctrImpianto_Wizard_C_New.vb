@@ -182,7 +182,7 @@ Public Class ctrImpianto_Wizard_C_New
         If MyFrm.idSelezione <> 0 Then
             If Not lista_ID_genC_diretto.Contains(MyFrm.idSelezione) Then
                 Generatori = New clCollezioneGeneratori()
-                Generatori.retrieveFromDBFastWizard(Programma.Nome_db(), True, Programma.Get_WizardSoloGeneratoriPreferiti())
+                Generatori.retrieveFromDBFastWizard(Strumenti.Programma.Nome_db(), True, Strumenti.Programma.Get_WizardSoloGeneratoriPreferiti())
                 AggiornaGeneratori_Aria_Dir()
             End If
 
@@ -209,7 +209,7 @@ Public Class ctrImpianto_Wizard_C_New
         If MyFrm.idSelezione <> 0 Then
             If Not lista_ID_genC_aria.Contains(MyFrm.idSelezione) Then
                 Generatori = New clCollezioneGeneratori()
-                Generatori.retrieveFromDBFastWizard(Programma.Nome_db(), True, Programma.Get_WizardSoloGeneratoriPreferiti())
+                Generatori.retrieveFromDBFastWizard(Strumenti.Programma.Nome_db(), True, Strumenti.Programma.Get_WizardSoloGeneratoriPreferiti())
                 AggiornaGerenatori_Aria_Aer()
             End If
             For j As Integer = 0 To lista_ID_genC_aria.Count - 1
@@ -240,7 +240,7 @@ Public Class ctrImpianto_Wizard_C_New
         If MyFrm.idSelezione <> 0 Then
             If Not lista_ID_genC_idronico.Contains(MyFrm.idSelezione) Then
                 Generatori = New clCollezioneGeneratori()
-                Generatori.retrieveFromDBFastWizard(Programma.Nome_db(), True, Programma.Get_WizardSoloGeneratoriPreferiti())
+                Generatori.retrieveFromDBFastWizard(Strumenti.Programma.Nome_db(), True, Strumenti.Programma.Get_WizardSoloGeneratoriPreferiti())
                 AggiornaGeneratori_Idro()
             End If
 
@@ -403,7 +403,7 @@ Public Class ctrImpianto_Wizard_C_New
         'cerca le zone attive
         For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
             If chkC_Indipendenti.Checked Then
-                If Zona.GUID_UI = edificio.UnitàImmobiliari(nUI).GUID Then
+                If Zona.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(nUI).GUID Then
                     Attivo = ZoneAttive_idronico.Contains(Zona.Id)
                 Else
                     Attivo = False
@@ -422,8 +422,8 @@ Public Class ctrImpianto_Wizard_C_New
         SiP = ""
 
         SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
-        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         SI_Riscaldamento_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         ' Index 0 is Tabellare, 1 is Analitico and 2 is Misto. For Misto only the detailed flag is
         ' set, and boolTabellareIdronico keeps the value the constructor gave it.
@@ -439,7 +439,7 @@ Public Class ctrImpianto_Wizard_C_New
 
         SiP = SI_Riscaldamento_C.GUID
 
-        edificio.SistemiImpiantistici_C.Add(SI_Riscaldamento_C)
+        ClGlobal.edificio.SistemiImpiantistici_C.Add(SI_Riscaldamento_C)
         SI_Riscaldamento_C = Nothing
 
         Dim Tipo1, Tipo2 As TIPO_IDRONICO
@@ -467,7 +467,7 @@ Public Class ctrImpianto_Wizard_C_New
         ' get boolAttiva_2013 set to True.
         For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
             If chkC_Indipendenti.Checked Then
-                If Zona.GUID_UI = edificio.UnitàImmobiliari(nUI).GUID Then Attivo = ZoneAttive_idronico.Contains(Zona.Id) Else Attivo = False
+                If Zona.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(nUI).GUID Then Attivo = ZoneAttive_idronico.Contains(Zona.Id) Else Attivo = False
             Else
                 If ZoneAttive_idronico.Contains(Zona.Id) Then Attivo = True Else Attivo = False
             End If
@@ -494,7 +494,7 @@ Public Class ctrImpianto_Wizard_C_New
         'trova gli id delle zone attive
         For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
             If chkC_Indipendenti.Checked Then
-                If Zona.GUID_UI = edificio.UnitàImmobiliari(nUI).GUID Then
+                If Zona.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(nUI).GUID Then
                     Attivo = ZoneAttive_aria.Contains(Zona.Id)
                 Else
                     Attivo = False
@@ -513,8 +513,8 @@ Public Class ctrImpianto_Wizard_C_New
         SiP = ""
 
         SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
-        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         SI_Riscaldamento_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         SiP = SI_Riscaldamento_C.GUID
 
@@ -524,12 +524,12 @@ Public Class ctrImpianto_Wizard_C_New
             SI_Riscaldamento_C.Aeraulico_TemperaturaImmissioneAria = 26
         End If
 
-        edificio.SistemiImpiantistici_C.Add(SI_Riscaldamento_C)
+        ClGlobal.edificio.SistemiImpiantistici_C.Add(SI_Riscaldamento_C)
         SI_Riscaldamento_C = Nothing
 
         For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
             If chkC_Indipendenti.Checked Then
-                If Zona.GUID_UI = edificio.UnitàImmobiliari(nUI).GUID Then Attivo = ZoneAttive_aria.Contains(Zona.Id) Else Attivo = False
+                If Zona.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(nUI).GUID Then Attivo = ZoneAttive_aria.Contains(Zona.Id) Else Attivo = False
             Else
                 If ZoneAttive_aria.Contains(Zona.Id) Then Attivo = True Else Attivo = False
             End If
@@ -561,7 +561,7 @@ Public Class ctrImpianto_Wizard_C_New
         'trova gli id delle zone attive
         For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
             If chkC_Indipendenti.Checked Then
-                If Zona.GUID_UI = edificio.UnitàImmobiliari(nUI).GUID Then
+                If Zona.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(nUI).GUID Then
                     Attivo = ZoneAttive_diretto.Contains(Zona.Id)
                 Else
                     Attivo = False
@@ -580,17 +580,17 @@ Public Class ctrImpianto_Wizard_C_New
         SiP = ""
 
         SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
-        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
+        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
         SI_Riscaldamento_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         SiP = SI_Riscaldamento_C.GUID
 
-        edificio.SistemiImpiantistici_C.Add(SI_Riscaldamento_C)
+        ClGlobal.edificio.SistemiImpiantistici_C.Add(SI_Riscaldamento_C)
         SI_Riscaldamento_C = Nothing
 
         For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
             If chkC_Indipendenti.Checked Then
-                If Zona.GUID_UI = edificio.UnitàImmobiliari(nUI).GUID Then Attivo = ZoneAttive_diretto.Contains(Zona.Id) Else Attivo = False
+                If Zona.GUID_UI = ClGlobal.edificio.UnitàImmobiliari(nUI).GUID Then Attivo = ZoneAttive_diretto.Contains(Zona.Id) Else Attivo = False
             Else
                 If ZoneAttive_diretto.Contains(Zona.Id) Then Attivo = True Else Attivo = False
             End If
@@ -626,22 +626,22 @@ Public Class ctrImpianto_Wizard_C_New
         Dim CT As cl_CentraleTermica
         ' A non-empty guidCentrale reuses an existing plant room instead of adding a new one.
         If guidCentrale <> "" Then
-            CT = edificio.CentraliTermiche.Find(guidCentrale)
+            CT = ClGlobal.edificio.CentraliTermiche.Find(guidCentrale)
             SettaRipartizione(CT)
             ' The plant room links to the last system added to SistemiImpiantistici_C. This call
             ' must therefore come right after the Registra_SI_* call that created that system.
-            CT.GUID_SI_C = CType(edificio.SistemiImpiantistici_C(edificio.SistemiImpiantistici_C.Count - 1), cl_SistemaImpiantistico).GUID
+            CT.GUID_SI_C = CType(ClGlobal.edificio.SistemiImpiantistici_C(ClGlobal.edificio.SistemiImpiantistici_C.Count - 1), cl_SistemaImpiantistico).GUID
         Else
             CT = New cl_CentraleTermica
             SettaRipartizione(CT)
             CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
 
-            CT.Nome = cl_CentraleTermica.CreaNome_Default(edificio.CentraliTermiche.Count)
+            CT.Nome = cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
             ' Same rule as for a reused plant room: the last added system is taken as the one this
             ' generator serves.
-            CT.GUID_SI_C = CType(edificio.SistemiImpiantistici_C(edificio.SistemiImpiantistici_C.Count - 1), cl_SistemaImpiantistico).GUID
+            CT.GUID_SI_C = CType(ClGlobal.edificio.SistemiImpiantistici_C(ClGlobal.edificio.SistemiImpiantistici_C.Count - 1), cl_SistemaImpiantistico).GUID
             CT.bool31 = False
-            edificio.CentraliTermiche.Add(CT)
+            ClGlobal.edificio.CentraliTermiche.Add(CT)
         End If
         guidCT = CT.GUID
         Dim Servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica = CT.Servizio
@@ -710,12 +710,12 @@ Public Class ctrImpianto_Wizard_C_New
         ' When no zone collection was supplied, only zones active for cooling are loaded.
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New clCollezione_ZoneRiscaldate(prog, folderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.solo_AttiveRaffrescamento, edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.solo_AttiveRaffrescamento, ClGlobal.edificio, "", False, False, False)
         End If
         Dim nGeneratore As Integer = 0
 
         ' Each unit index is also the key into the guid dictionaries.
-        For i As Integer = 0 To edificio.UnitàImmobiliari.Count - 1
+        For i As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
             ' The water system is skipped only when a hybrid is kept and the reversible heat-pump
             ' mode is on.
             If Not mantieniCIbrido OrElse Not modalitàPDCRevIdro Then
@@ -904,7 +904,7 @@ Public Class ctrImpianto_Wizard_C_New
         On Error Resume Next
         If forza OrElse Generatori Is Nothing Then
             Generatori = New clCollezioneGeneratori()
-            Generatori.retrieveFromDBFastWizard(Programma.Nome_db(), False, Programma.Get_WizardSoloGeneratoriPreferiti())
+            Generatori.retrieveFromDBFastWizard(Strumenti.Programma.Nome_db(), False, Strumenti.Programma.Get_WizardSoloGeneratoriPreferiti())
         End If
 
         'Aggiorna Generatori - Idro
@@ -973,14 +973,14 @@ Public Class ctrImpianto_Wizard_C_New
         AggiornaGeneratori(False)
 
         cmbDistribuzioneIdro.SelectedIndex = 0
-        PanelRipartizione.Visible = edificio.CENTRALIZZATO_Raffrescamento
+        PanelRipartizione.Visible = ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
         PanelCIdronico.Enabled = Not prog.EdificioNonDotatoDiImpianto_RAFF_2013
 
         ' The year is still read at registration even where the box is hidden.
         txtAnnoC.Text = Now.Year
         txtAnnoC.Visible = prog.IsLombardia
 
-        chkRipartisci.Enabled = edificio.CENTRALIZZATO_Raffrescamento
+        chkRipartisci.Enabled = ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
         chkRipartisci.Checked = False
         txtMillesimi.Text = 1000
 
@@ -1042,13 +1042,13 @@ Public Class ctrImpianto_Wizard_C_New
 
         ' The zone picker is shown only when there is more than one zone or unit and mostraUI is
         ' set.
-        CtrSI_ScegliUI2.Visible = (prog.IstanzaProprieta.gb_numZone > 1 Or edificio.UnitàImmobiliari.Count > 1) And mostraUI
+        CtrSI_ScegliUI2.Visible = (prog.IstanzaProprieta.gb_numZone > 1 Or ClGlobal.edificio.UnitàImmobiliari.Count > 1) And mostraUI
         lblPDCRev1.Visible = modalitàPDCRevDir
         lblPDCRev2.Visible = modalitàPDCRevIdro
 
-        chkC_Indipendenti.Visible = (prog.IstanzaProprieta.gb_numZone > 1 Or edificio.UnitàImmobiliari.Count > 1) And mostraUI
+        chkC_Indipendenti.Visible = (prog.IstanzaProprieta.gb_numZone > 1 Or ClGlobal.edificio.UnitàImmobiliari.Count > 1) And mostraUI
 
-        Label4.Visible = (prog.IstanzaProprieta.gb_numZone > 1 Or edificio.UnitàImmobiliari.Count > 1) And mostraUI
+        Label4.Visible = (prog.IstanzaProprieta.gb_numZone > 1 Or ClGlobal.edificio.UnitàImmobiliari.Count > 1) And mostraUI
 
         ' Loaded last, so saved choices replace the defaults set above, including txtAnnoC.
         CaricaImpostazioni()

@@ -1397,7 +1397,7 @@ Public Class ctrImpianto_Wizard_H
 
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFolderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO._05_Per_TipoEdificio, pEdificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO._05_Per_TipoEdificio, pEdificio, "", False, False, False)
         End If
 
         Dim nGen As Integer = 0
@@ -1674,19 +1674,19 @@ Public Class ctrImpianto_Wizard_H
                 Zona.readFromDB(Nothing, CType(pProgettoCorrente.IstanzaProprieta.gb_Zone(n).id, Integer), True, False)
 
                 For Each Locale As Archivi.Edificio.clLocale_11300 In Zona.collLocali
-                    Dim vs As Archivi.Edificio.clLocale_Ventilazione_Servizio = Locale.collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.NON_SPECIFICATO)
+                    Dim vs As Archivi.Edificio.clLocale_Ventilazione_Servizio = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.NON_SPECIFICATO)
                     If vs.boolVentilazioneMeccanica Then
-                        If vs.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CanalizzataCentralizzata Then
+                        If vs.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CanalizzataCentralizzata Then
                             PanelAriaCanalizzata.Enabled = True
                             boolCanalizzate = True
                         End If
                     End If
 
 
-                    vs = Locale.collVentilazione_Servizi.FindBy_Servizio(Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.TermoventClimatizzazione)
+                    vs = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.TermoventClimatizzazione)
                     If vs.boolVentilazioneMeccanica Then
 
-                        If vs.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CanalizzataCentralizzata Then
+                        If vs.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CanalizzataCentralizzata Then
 
                         End If
                     End If

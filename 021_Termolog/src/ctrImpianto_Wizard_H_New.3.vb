@@ -72,7 +72,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         ' nearest whole number, with halves going to even. Since Fi_primo_des is
                         ' always 65 here, a value of 1000 gives CoeffMolt 15 and Fi_des 65 × 15 =
                         ' 975. A value below 32.5 gives 0.
-                        .CoeffMolt = CInt(Me(ZR.Id) / 65)
+                        .CoeffMolt = CInt(Me.CalcolaFieDes(ZR.Id) / 65)
                         .Fi_des = .Fi_primo_des * .CoeffMolt
                         .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20)
                         Ram_H.Fi_des = .Fi_des
@@ -95,7 +95,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         .Differenza_T_media_fluido_ambiente = (.T_mandata + .T_ritorno) / 2 - 20 'T_MEDIA_AMBIENTE_INTERNO_INVERNO
                         .B = .Potenza_termica_nominale / (.Differenza_T_media_fluido_ambiente ^ .Esponente_curva)
                         .Fi_primo_des = .B * (.Differenza_T_media_fluido_ambiente ^ .Esponente_curva)
-                        .CoeffMolt = CInt(Me(ZR.Id) / 65)
+                        .CoeffMolt = CInt(Me.CalcolaFieDes(ZR.Id) / 65)
                         .Fi_des = .Fi_primo_des * .CoeffMolt
                         .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20)
                         Ram_H.Fi_des = .Fi_des

@@ -57,7 +57,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         ' Defaults are loaded before the catalogue import so that imported values
                         ' take precedence.
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
-                        If ID_GenH_selezionato_aeraulico > 0 Then ImportaDaArchivio_Caldaia(myGeneratore, ID_GenH_selezionato_aeraulico, ClGlobal.prog.MetodoDiCalcolo_2013)
+                        If ID_GenH_selezionato_aeraulico > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(myGeneratore, ID_GenH_selezionato_aeraulico, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
                         ' Falls back to the plain value when the W variant is 0. For example, 0
                         ' and 24 become 24 and 24.
                         If myGeneratore.Fi_gn_Pn_SempW = 0 Then
@@ -81,7 +81,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
                         If ID_GenH_selezionato_aeraulico > 0 Then
-                            ImportaDaArchivio_PompaCalore_Riscaldamento(myGeneratore, ID_GenH_selezionato_aeraulico)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(myGeneratore, ID_GenH_selezionato_aeraulico)
                             ' The catalogue may carry another service; it is reset to the plant's
                             ' service only when the plant is a plain heating plant.
                             If myServizio <> myGeneratore.Servizio Then
@@ -112,7 +112,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.AnnoManutenzione = txtAnnoManutenzioneAria.Text
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
                         If ID_GenH_selezionato_aeraulico > 0 Then
-                            ImportaDaArchivio_Biomassa(myGeneratore, ID_GenH_selezionato_aeraulico, ClGlobal.prog.MetodoDiCalcolo_2013)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Biomassa(myGeneratore, ID_GenH_selezionato_aeraulico, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
                         End If
                         myGeneratore.boolUtilizzaPerAPE = True
                         myGeneratore.Locked = False
@@ -126,7 +126,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 ' alternated.
                 myGeneratore_DB.Priorita = 1
                 myGeneratore_DB.boolAlternato = False
-                myGeneratore_DB.writeOnDB()
+                myGeneratore_DB.writeOnDB(Nothing)
             End If
         End If
     End Sub
@@ -189,7 +189,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
                         myGeneratore.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Combinata
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
-                        If ID_GenH_selezionato_diretto > 0 Then ImportaDaArchivio_Caldaia(myGeneratore, ID_GenH_selezionato_diretto, ClGlobal.prog.MetodoDiCalcolo_2013)
+                        If ID_GenH_selezionato_diretto > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(myGeneratore, ID_GenH_selezionato_diretto, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
                         If myGeneratore.Fi_gn_Pn_SempW = 0 Then
                             myGeneratore.Fi_gn_Pn_SempW = myGeneratore.Fi_gn_Pn_Semp
                         End If
@@ -210,7 +210,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
                         If ID_GenH_selezionato_diretto > 0 Then
-                            ImportaDaArchivio_PompaCalore_Riscaldamento(myGeneratore, ID_GenH_selezionato_diretto)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(myGeneratore, ID_GenH_selezionato_diretto)
                             If myServizio <> myGeneratore.Servizio Then
                                 If myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica Then
                                     myGeneratore.Servizio = myServizio
@@ -246,10 +246,10 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.AnnoManutenzione = txtAnnoManutenzioneDiretto.Text
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
                         If ID_GenH_selezionato_diretto > 0 Then
-                            ImportaDaArchivio_Biomassa(myGeneratore, ID_GenH_selezionato_diretto, ClGlobal.prog.MetodoDiCalcolo_2013)
+                            Archivi.Elementi.Generatore.ImportaDaArchivio_Biomassa(myGeneratore, ID_GenH_selezionato_diretto, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
                         End If
                         myGeneratore.boolUtilizzaPerAPE = True
-                        myGeneratore.Calcola()
+                        myGeneratore.Calcola(False)
                         myGeneratore.Locked = False
 
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
@@ -272,7 +272,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 myGeneratore_DB.GUIDCentraleTermica = nGeneratore_CentraleTermica
                 myGeneratore_DB.Priorita = 1
                 myGeneratore_DB.boolAlternato = False
-                myGeneratore_DB.writeOnDB()
+                myGeneratore_DB.writeOnDB(Nothing)
             End If
         End If
     End Sub

@@ -152,7 +152,7 @@ Public Class ctrImpianto_Wizard_W
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next
 
-        Dim _frm As New TERMOLOG.ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TG_RISCALDAMENTO, -1, False, False, Nothing, False)
+        Dim _frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TG_RISCALDAMENTO, -1, False, False, Nothing, False)
         _frm.StoSelezionandoGeneratore = True
         _frm.SoloACS = True
         _frm.ShowDialog()

@@ -234,7 +234,7 @@ Public Class ctrImpianto_Wizard_W_New
             End If
         End If
         sis.Codice = Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS)
-        sis.Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS)
+        sis.Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         sis.RipartizioneAutomaticaCENED = chkRipartisci.Checked
 
         If cmbTipoDist.SelectedIndex = 0 Then
@@ -515,7 +515,7 @@ Public Class ctrImpianto_Wizard_W_New
         ' earlier are still present.
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, , ClGlobal.edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
         End If
 
         Dim nGeneratore As Integer = 0

@@ -548,7 +548,7 @@ Public Class ctrLOCALE_CARICOINVERNALE
         Me.gridAltrePortateAria.RowCount = 0
         For i As Short = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZoneNon
             Dim ZNR As clProprietaProgetto.TIPO_ZONE = ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i)
-            If (ZNR.TipoZNR = clZonaNonRiscaldata_11300.enumZonaTerraAria Or ZNR.TipoZNR = clZonaNonRiscaldata_11300.enumZonaTerraTerra) Then 'tutte le zone
+            If (ZNR.TipoZNR = clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA Or ZNR.TipoZNR = clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE) Then 'tutte le zone
                 Me.gridAltrePortateAria.RowCount += 1
                 itemsZone.Add(ZNR.Nome)
             End If

@@ -280,10 +280,10 @@ Partial Public Class ctrLeZone
             nodo_UI = AdvTree1.Nodes.Find(String.Format("UI|{0}|{1}|{2}|", ClGlobal.edificio.UnitàImmobiliari(i).GUID, ClGlobal.edificio.UnitàImmobiliari(i).GUID, ClGlobal.edificio.UnitàImmobiliari(i).Edificio), True)(0)
             If nodo_UI Is Nothing = False Then
                 'sorto per zone
-                nodo_UI.Nodes.Sort(Me(metodo))
+                nodo_UI.Nodes.Sort(Me.AdvTreeSort(metodo))
                 ' Each unit's zone nodes are sorted, and then the children of every zone.
                 For Each nodo_zona As DevComponents.AdvTree.Node In nodo_UI.Nodes
-                    nodo_zona.Nodes.Sort(Me(metodo))
+                    nodo_zona.Nodes.Sort(Me.AdvTreeSort(metodo))
                 Next
             End If
         Next
@@ -293,17 +293,17 @@ Partial Public Class ctrLeZone
         ' Z1, Z2 and Z3 are top-level nodes with empty key fields, so the search is not recursive.
         nodo_Z = AdvTree1.Nodes.Find(String.Format("Z1|{0}|{1}|{2}|", "", "", ""), False)(0)
         If nodo_Z Is Nothing = False Then
-            nodo_Z.Nodes.Sort(Me(metodo))
+            nodo_Z.Nodes.Sort(Me.AdvTreeSort(metodo))
         End If
 
         nodo_Z = AdvTree1.Nodes.Find(String.Format("Z2|{0}|{1}|{2}|", "", "", ""), False)(0)
         If nodo_Z Is Nothing = False Then
-            nodo_Z.Nodes.Sort(Me(metodo))
+            nodo_Z.Nodes.Sort(Me.AdvTreeSort(metodo))
         End If
 
         nodo_Z = AdvTree1.Nodes.Find(String.Format("Z3|{0}|{1}|{2}|", "", "", ""), False)(0)
         If nodo_Z Is Nothing = False Then
-            nodo_Z.Nodes.Sort(Me(metodo))
+            nodo_Z.Nodes.Sort(Me.AdvTreeSort(metodo))
         End If
 
         AdvTree1.EndUpdate()

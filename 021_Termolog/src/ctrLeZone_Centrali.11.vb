@@ -98,7 +98,7 @@ Partial Public Class ctrLeZone_Centrali
             With pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)(targetNode.Tag)
                 ' The plant's generators must be loaded before generatori_XML is read. The checks
                 ' below depend on which services the plant's existing generators already supply.
-                .Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                .Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
                 Dim CorrispondenzaGenerPDC As Boolean = False
                 Dim MessaggioErrore As Boolean = False
                 Dim BackupGas As Boolean = False

@@ -308,7 +308,7 @@ Partial Public Class ctrLeZone_Centrali
         ' For bill nodes ("W"), Tag holds the category passed to GetBolletta.
         Dim cat As Integer = myNodo.Tag
 
-        Dim bollette As Archivi.DIAGNOSI.clBollette = edificio.GetBolletta(cat)
+        Dim bollette As Archivi.DIAGNOSI.clBollette = ClGlobal.edificio.GetBolletta(cat)
 
         AdvTree1.BeginUpdate()
         ' The cost cell is removed and a new one appended, so the cost stays at index 1 only while
@@ -319,7 +319,7 @@ Partial Public Class ctrLeZone_Centrali
         If bollette.Count = 0 Then
             myNodo.Cells.Add(New Cell(""))
         Else
-            myNodo.Cells.Add(New Cell(bollette.Costo().ToString("N2") & " €"))
+            myNodo.Cells.Add(New Cell(bollette.Costo(0).ToString("N2") & " €"))
         End If
         AdvTree1.EndUpdate()
 
@@ -457,7 +457,7 @@ Partial Public Class ctrLeZone_Centrali
             End If
         Next
 
-        edificio.SolariFotovoltaici.AddRange(ListaImpiantiDaCompletare)
+        ClGlobal.edificio.SolariFotovoltaici.AddRange(ListaImpiantiDaCompletare)
 
         Carica_Griglia(True)
     End Sub

@@ -277,7 +277,7 @@ Partial Public Class ctrLeZone_Centrali
         Application.DoEvents()
     End Sub
 
-    Public Sub PannelloNuovo(solare As Boolean, foto As Boolean, eolico As Boolean)
+    Public Sub PannelloNuovo(solare As Boolean, Optional foto As Boolean = False, Optional eolico As Boolean = False)
 
         On Error Resume Next
 

@@ -59,7 +59,7 @@ Partial Public Class ctrLeZone_Centrali
 
                     Dim listaNuoveCentrali As List(Of String)
                     Using oForm = New frmSelezioneCentrali(True, centrale.GUID, False)
-                        If oForm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        If oForm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                             listaNuoveCentrali = oForm.CentraliSelezionate
                         Else
                             Exit Sub
@@ -71,7 +71,7 @@ Partial Public Class ctrLeZone_Centrali
 
                     Dim nome As String = pss.Nome
                     Dim Nome2 As String = String.Empty
-                    For Each NuovaCentrale In listaNuoveCentrali
+                    For Each NuovaCentrale As String In listaNuoveCentrali
                         centrale = pEdificio.CentraliTermiche.Find(NuovaCentrale)
                         ' Each pass clones the previous copy, so the tank GUID read below belongs
                         ' to the last copy. The name still comes from the original, because it is
@@ -331,7 +331,7 @@ Partial Public Class ctrLeZone_Centrali
             ' deleted tank is unlinked and its XML saved again. This keeps stored generator data
             ' from keeping a dangling tank GUID.
             For Each CT In pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
-                CT.Carica_INPUT_Generatori(pEdificio, ProgettoCorrente, folderTemp, Nothing)
+                CT.Carica_INPUT_Generatori(pEdificio, ProgettoCorrente, folderTemp)
                 For Each G In CT.generatori_XML
                     If G.boolHoAccumulo_2013 And G.GUID_ACCUMULO_2013 = guidAccumulo Then
                         G.boolHoAccumulo_2013 = False
@@ -522,7 +522,7 @@ Partial Public Class ctrLeZone_Centrali
 
         ' Generator input is loaded from ClGlobal.prog and ClGlobal.folderTemp, not from
         ' ProgettoCorrente and the panel's own folder.
-        cen.Carica_INPUT_Generatori(pEdificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+        cen.Carica_INPUT_Generatori(pEdificio, ClGlobal.prog, ClGlobal.folderTemp)
 
         Dim listaCercar As New List(Of cl_Accumulo)()
         For Each gen In cen.generatori_XML

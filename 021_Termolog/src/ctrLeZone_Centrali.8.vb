@@ -113,7 +113,7 @@ Partial Public Class ctrLeZone_Centrali
 
     End Sub
 
-    Public Sub Nuovo_Generatore(ByVal Riscaldamento As Boolean, ByVal raffrescamento As Boolean, _
+    Public Sub Nuovo_Generatore(Optional ByVal Riscaldamento As Boolean = False, Optional ByVal raffrescamento As Boolean = False, _
                                 Optional ByVal idGen As Integer = 0, Optional ByVal LaCat As E_CATEGORIA_GENERATORE = 0, Optional ByVal soloBackup As Boolean = False)
 
         On Error Resume Next

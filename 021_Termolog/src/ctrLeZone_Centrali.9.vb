@@ -406,7 +406,7 @@ Partial Public Class ctrLeZone_Centrali
     Private Sub Bollette_Bulk(oggetto As ctrBollette)
         On Error Resume Next
 
-        Using frm As New frmDiagnosi_Bollette
+        Using frm As New TERMOLOG.Solare.frmDiagnosi_Bollette
             ' The proposed start is the 1st of the current month.
             frm.DataPartenza = New Date(Now.Year, Now.Month, 1)
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -416,15 +416,15 @@ Partial Public Class ctrLeZone_Centrali
                 Dim nstep As Integer = 1
                 ' nstep stays 1 for monthly and yearly cadences.
                 Select Case frm.Cadenza
-                    Case frmDiagnosi_Bollette.E_CADENZA.Mensile
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Mensile
                         Casa = DateInterval.Month
-                    Case frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
                         Casa = DateInterval.Month
                         nstep = 2
-                    Case frmDiagnosi_Bollette.E_CADENZA.Trimestrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Trimestrale
                         Casa = DateInterval.Month
                         nstep = 3
-                    Case frmDiagnosi_Bollette.E_CADENZA.Annuale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Annuale
                         Casa = DateInterval.Year
                 End Select
 

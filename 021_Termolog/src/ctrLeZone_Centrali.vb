@@ -15,7 +15,7 @@ Partial Public Class ctrLeZone_Centrali
     Friend WithEvents btnFiltro_HCW As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents SplitContainer1 As SplitContainer
 
-    Private Property Fast As Boolean
+    Public Property Fast As Boolean
 
     ''' <summary>
     ''' Each node kind gets its own one-character code. Keep any new code different from the seven

@@ -41,7 +41,7 @@ Public Class frmPompaDiCalore
 
         Me.Text = _istanzaGeneratore.Appartenenza_Categoria_Produzione(Edificio, ProgettoCorrente)
 
-        tipTFissa.SetMsgTip(Programma.File_Tooltip, "000103_Generatori_PDCRaff_TemperaturaEsterna", Programma.Folder_ImmaginiHelp)
+        tipTFissa.SetMsgTip(Strumenti.Programma.File_Tooltip, "000103_Generatori_PDCRaff_TemperaturaEsterna", Strumenti.Programma.Folder_ImmaginiHelp)
 
         InitNumericTextbox(txtTint, 100, 1, 0)
         InitNumericTextbox(txtTest, 100, 1, 0)
@@ -638,7 +638,7 @@ Public Class frmPompaDiCalore
         cmb.BeginUpdate()
         cmb.Items.Clear()
         generatori = New clCollezioneGeneratori
-        generatori.retrieveFromDBFast(Programma.Nome_db, "")
+        generatori.retrieveFromDBFast(Strumenti.Programma.Nome_db, "", clCollezioneGeneratori.E_SORT.NessunOrdinamento, False)
 
         item_To_Add = New System.Collections.Generic.List(Of System.Windows.Forms.ListViewItem)
 
@@ -672,7 +672,7 @@ Public Class frmPompaDiCalore
         If idRecordScelto > 0 Then
 
             Dim strDB As String
-            strDB = Programma.Nome_db
+            strDB = Strumenti.Programma.Nome_db
 
             Dim generatore As New Generatore
             generatore.RetrieveFromId(strDB, idRecordScelto)

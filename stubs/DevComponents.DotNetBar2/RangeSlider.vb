@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.Controls.RangeSlider: two numeric boxes holding a range (low, high) between Minimum and Maximum.
 Namespace DevComponents.DotNetBar.Controls
-    Public Class RangeSlider
+    Partial Public Class RangeSlider
         Inherits System.Windows.Forms.Control
 
         Public Event ValueChanged As EventHandler
