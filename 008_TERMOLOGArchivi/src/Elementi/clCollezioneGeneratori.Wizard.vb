@@ -1,7 +1,7 @@
 Namespace Elementi
     ''' <summary>
     ''' Written session 6 from the callers (021's frm_Categoria_Funzionamento_Generatore): the generators of the loaded
-    ''' archive that a plant can take, one kind at a time, for the new-generator combos. Every query keeps only visible
+    ''' archive that a plant can take, one kind at a time, for the new-generator combos (and frmIbrido's reversible heat pumps). Every query keeps only visible
     ''' ones when asked (soloVisibili), only favourites when asked (soloPreferiti), and drops a generator whose nonzero
     ''' rated power falls outside ValoreMin..ValoreMax (kW; a rated power of 0 always passes).
     ''' </summary>
@@ -25,6 +25,13 @@ Namespace Elementi
             Return Seleziona(soloVisibili, soloPreferiti, ValoreMin, ValoreMax,
                              Function(g) EPompaDiCalore(g) AndAlso g.PompaCalore_Tipo = tipo AndAlso
                                  If(SoloRaffrescamento, ServeServizi(g, False, True, False), ServeServizi(g, c.Serve_H, c.Serve_C, c.Serve_W)))
+        End Function
+
+        ''' <summary>Reversible heat pumps (heating and cooling, and hot water when richiediACS), compression or absorption.</summary>
+        Public Function GetGeneratori_PDC_Reversibili(soloVisibili As Boolean, Assorbimento As Boolean, richiediACS As Boolean, soloPreferiti As Boolean, ValoreMin As Single, ValoreMax As Single) As clCollezioneGeneratori
+            Dim tipo As Generatore.E_TIPO_POMPA_CALORE = If(Assorbimento, Generatore.E_TIPO_POMPA_CALORE.ASSORBIMENTO, Generatore.E_TIPO_POMPA_CALORE.COMPRESSIONE)
+            Return Seleziona(soloVisibili, soloPreferiti, ValoreMin, ValoreMax,
+                             Function(g) EPompaDiCalore(g) AndAlso g.PompaCalore_Tipo = tipo AndAlso ServeServizi(g, True, True, richiediACS))
         End Function
 
         Public Function GetGeneratori_Teleriscaldamento(soloVisibili As Boolean, Servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica, soloPreferiti As Boolean, ValoreMin As Single, ValoreMax As Single) As clCollezioneGeneratori
