@@ -110,7 +110,7 @@ Partial Public Class ctrHOME_DatiGenerali
 
     Public Property ImmagineCopertinaCorrente() As String
 
-    Public ReadOnly Property isDecretoLombardo(Optional SoloCENED2 As Boolean = False) As Boolean
+    Default Public ReadOnly Property isDecretoLombardo(SoloCENED2 As Boolean) As Boolean
         Get
             If SoloCENED2 Then
                 Return cmbDecreto.Text = TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(eDECRETO.Legge90_LOMBARDIA, True)
