@@ -188,7 +188,7 @@ Partial Public Class ctrLeZone_Centrali
 
     End Function
 
-    Public Function Impianto_CanNew(ByVal risc As Boolean) As Boolean
+    Public Function Impianto_CanNew(Optional ByVal risc As Boolean = True) As Boolean
         On Error Resume Next
         Dim ss As E_COSA_HO_SELEZIONATO = Nothing
         Me.GetSelezione(ss)
