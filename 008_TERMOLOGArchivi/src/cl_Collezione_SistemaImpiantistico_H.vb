@@ -59,7 +59,7 @@ Public Class cl_Collezione_SistemaImpiantistico_H
 
     End Sub
 
-    Public Shadows Property Item(ByVal index As Integer) As cl_SistemaImpiantistico_H
+    Default Public Shadows Property Item(ByVal index As Integer) As cl_SistemaImpiantistico_H
         Get
             Return MyBase.Item(index)
         End Get
