@@ -196,7 +196,7 @@ Partial Public Class SACECertificato2016
         ' results.
         If IsNothing(cen_H) Then Return 0
         ' Runs before any read of the plant's generator lists below.
-        cen_H.Carica_INPUT_Generatori(ed, prg, foldertemp, Nothing)
+        cen_H.Carica_INPUT_Generatori(ed, prg, foldertemp)
 
         If ed.CENTRALIZZATO_Riscaldamento Then
             ' With centralised heating the per-unit share fattoreH applies unless totale is True.
@@ -276,7 +276,7 @@ Partial Public Class SACECertificato2016
         End If
 
         If IsNothing(cen_W) Then Return 0
-        cen_W.Carica_INPUT_Generatori(ed, prg, foldertemp, Nothing)
+        cen_W.Carica_INPUT_Generatori(ed, prg, foldertemp)
 
         If ed.CENTRALIZZATO_ACS Then
             If risultati.fattoreW <> 0 Then
@@ -321,7 +321,7 @@ Partial Public Class SACECertificato2016
         End If
 
         If IsNothing(cen_C) Then Return 0
-        cen_C.Carica_INPUT_Generatori(ed, prg, foldertemp, Nothing)
+        cen_C.Carica_INPUT_Generatori(ed, prg, foldertemp)
 
         If ed.CENTRALIZZATO_Raffrescamento Then
             If risultati.fattoreC <> 0 Then
@@ -375,7 +375,7 @@ Partial Public Class SACECertificato2016
             Return 0
         End If
 
-        cen_H.Carica_INPUT_Generatori(ed, prg, foldertemp, Nothing)
+        cen_H.Carica_INPUT_Generatori(ed, prg, foldertemp)
 
         Risultato = 0
 
@@ -445,7 +445,7 @@ Partial Public Class SACECertificato2016
             Return 0
         End If
 
-        cen_W.Carica_INPUT_Generatori(ed, prg, foldertemp, Nothing)
+        cen_W.Carica_INPUT_Generatori(ed, prg, foldertemp)
 
         Risultato = 0
 

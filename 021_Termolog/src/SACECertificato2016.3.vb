@@ -347,12 +347,12 @@ Partial Public Class SACECertificato2016
                         ' types set Item. Only-hot-water service exports an electric boiler with
                         ' no power data.
                         If generatoreElettrico.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
-                            If generatoreElettrico.cmbTipoGeneratore = clGeneratore_EnergiaElettrica.E_TipoGeneratoreElettrico.Resistenza_Elettrica Then
+                            If generatoreElettrico.cmbTipoGeneratore = clGeneratore_EnergiaElettrica.E_TIPO_GENERATORE.RISCALDAMENTO Then
 
                                 Dim generatoreSACE = New SACE2016.typeResistenzaElettrica()
                                 generatoreSACE.potenzaElettrica = generatoreElettrico.PUtileNominale
                                 impianti(i).generazione(i_genM)(0).Item = generatoreSACE
-                            ElseIf generatoreElettrico.cmbTipoGeneratore = clGeneratore_EnergiaElettrica.E_TipoGeneratoreElettrico.Bollitore_Elettrico Then
+                            ElseIf generatoreElettrico.cmbTipoGeneratore = clGeneratore_EnergiaElettrica.E_TIPO_GENERATORE.BOLLITORE Then
                                 Dim generatoreSACE = New SACE2016.typeBollitoreElettrico()
                                 generatoreSACE.potenzaElettrica = generatoreElettrico.PUtileNominale
                                 impianti(i).generazione(i_genM)(0).Item = generatoreSACE

@@ -290,7 +290,7 @@ Public Class clUCR_Edil_Docs
         For Each Tipo In [Enum].GetValues(GetType(clUCR_Edil_Doc.E_TIPO_DOC))
             Doc = New clUCR_Edil_Doc
             Doc.Tipo = Tipo
-            Doc.NomeDocumento = clGlobal.GetEnumDescription(Tipo)
+            Doc.NomeDocumento = Archivi.Globale.GetEnumDescription(Tipo)
             ' Every document starts as required, and only Ponti and Rinnovabili are changed below.
             Doc.Necessario = True
 

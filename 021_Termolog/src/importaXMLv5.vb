@@ -1725,7 +1725,7 @@ Partial Public Class importaXMLv5
                         If centrale_local.Serve_H = True Then
                             ' The last argument is False only for the zone's first H branch. The
                             ' counter tracks H branches across both centrali and UTA.
-                            zonaTermica.InizializzaRamificazioni_H(centrale_local.get_Tipologia_SI_H(Edificio), centrale_local.GUID_SI_H, Not lunghezzaRAMIFICAZIONI_H = 0)
+                            zonaTermica.InizializzaRamificazioni_H(centrale_local.Tipologia_SI_H(Edificio), centrale_local.GUID_SI_H, Not lunghezzaRAMIFICAZIONI_H = 0)
                             lunghezzaRAMIFICAZIONI_H += 1
 
                             ' boolAttiva is True only when this centrale's zone list holds the
@@ -1809,7 +1809,7 @@ Partial Public Class importaXMLv5
                         End If
 
                         If centrale_local.Serve_W = True Then
-                            zonaTermica.InizializzaRamificazioni_W(centrale_local.get_Tipologia_SI_W(Edificio), centrale_local.GUID_SI_W, Not lunghezzaRAMIFICAZIONI_W = 0)
+                            zonaTermica.InizializzaRamificazioni_W(centrale_local.Tipologia_SI_W(Edificio), centrale_local.GUID_SI_W, Not lunghezzaRAMIFICAZIONI_W = 0)
                             lunghezzaRAMIFICAZIONI_W += 1
 
                             If isTL90_Export_XML = True Then
@@ -1829,7 +1829,7 @@ Partial Public Class importaXMLv5
 
                         If centrale_local.Serve_C = True Then
 
-                            zonaTermica.InizializzaRamificazioni_C(centrale_local.get_Tipologia_SI_C(Edificio), centrale_local.GUID_SI_C, Not lunghezzaRAMIFICAZIONI_C = 0)
+                            zonaTermica.InizializzaRamificazioni_C(centrale_local.Tipologia_SI_C(Edificio), centrale_local.GUID_SI_C, Not lunghezzaRAMIFICAZIONI_C = 0)
                             lunghezzaRAMIFICAZIONI_C += 1
 
                             If isTL90_Export_XML = True Then

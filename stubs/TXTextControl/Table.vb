@@ -80,5 +80,13 @@ Namespace TXTextControl
         Public Function MergeCells() As Boolean
             Return False
         End Function
+
+        ''' <summary>Selects the cells from (startRow, startColumn) to (endRow, endColumn), all 1-based, in the owner's text; False when a corner is no cell.</summary>
+        Public Function [Select](startRow As Integer, startColumn As Integer, endRow As Integer, endColumn As Integer) As Boolean
+            Dim s1, l1, s2, l2 As Integer
+            If Not CellRange(startRow, startColumn, s1, l1) OrElse Not CellRange(endRow, endColumn, s2, l2) Then Return False
+            Owner.Select(s1, System.Math.Max(0, s2 + l2 - s1))
+            Return True
+        End Function
     End Class
 End Namespace

@@ -269,12 +269,12 @@ Namespace CENED20
             On Error Resume Next
 
             Dim st As New StringBuilder
-            ToXML_Apri(st, "DatiClimatici")
+            ClCENED_Plus_2_0.ToXML_Apri(st, "DatiClimatici")
 
-            ToXML_Argomento(st, "codiceIstat", Me.CodiceISTAT)
-            ToXML_Argomento(st, "calcolaBin", "true")
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "codiceIstat", Me.CodiceISTAT)
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "calcolaBin", "true")
 
-            ToXML_Chiudi(st)
+            ClCENED_Plus_2_0.ToXML_Chiudi(st)
 
             ' The file is overwritten if it exists.
             IO.File.WriteAllText(nomefilexmlIN, st.ToString)
@@ -416,26 +416,26 @@ Namespace CENED20
             On Error Resume Next
 
             Dim st As New StringBuilder
-            ToXML_Apri(st, "Irraggiamento")
+            ClCENED_Plus_2_0.ToXML_Apri(st, "Irraggiamento")
 
             ' Str writes a period decimal separator and a leading space for values that are not
             ' negative, so Str(30.5) is " 30.5". Trim removes that space.
-            ToXML_Argomento(st, "phi_gradi", Str(Me.LatitudineGradi).Trim)
-            ToXML_Argomento(st, "phi_primi", Str(Me.LatitudinePrimi).Trim)
-            ToXML_Argomento(st, "z", Str(Me.Z).Trim)
-            ToXML_Argomento(st, "beta", Str(Me.Beta).Trim)
-            ToXML_Argomento(st, "gamma", Str(Me.Gamma).Trim)
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "phi_gradi", Str(Me.LatitudineGradi).Trim)
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "phi_primi", Str(Me.LatitudinePrimi).Trim)
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "z", Str(Me.Z).Trim)
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "beta", Str(Me.Beta).Trim)
+            ClCENED_Plus_2_0.ToXML_Argomento(st, "gamma", Str(Me.Gamma).Trim)
 
             For i As Int16 = 0 To 11
                 ' Months are written as indexed entries datiMensili[0] to datiMensili[11].
-                ToXML_ArgomentoApri(st, "datiMensili[" & i.ToString & "]")
-                ToXML_Argomento(st, "tipoAlbedo", Me.AlbedoCENED(i).ToString)
-                ToXML_Argomento(st, "h_bh", Str(Me.h_bh(i)).Trim)
-                ToXML_Argomento(st, "h_dh", Str(Me.h_dh(i)).Trim)
-                ToXML_ArgomentoChiudi(st)
+                ClCENED_Plus_2_0.ToXML_ArgomentoApri(st, "datiMensili[" & i.ToString & "]")
+                ClCENED_Plus_2_0.ToXML_Argomento(st, "tipoAlbedo", Me.AlbedoCENED(i).ToString)
+                ClCENED_Plus_2_0.ToXML_Argomento(st, "h_bh", Str(Me.h_bh(i)).Trim)
+                ClCENED_Plus_2_0.ToXML_Argomento(st, "h_dh", Str(Me.h_dh(i)).Trim)
+                ClCENED_Plus_2_0.ToXML_ArgomentoChiudi(st)
             Next i
 
-            ToXML_Chiudi(st)
+            ClCENED_Plus_2_0.ToXML_Chiudi(st)
 
             IO.File.WriteAllText(nomefilexmlIN, st.ToString)
 

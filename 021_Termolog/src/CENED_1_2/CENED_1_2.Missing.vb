@@ -53,6 +53,9 @@ End Class
  System.ComponentModel.DesignerCategory("code"), _
  System.Xml.Serialization.XmlType(AnonymousType:=True)> _
 Public Class responsabile
+    Public Property ragione_sociale As String
+    Public Property nome As String
+    Public Property cognome As String
 End Class
 
 <System.Serializable(), _

@@ -373,7 +373,7 @@ Partial Public Class Attestato
             Bool = Archivi.ClGlobal.prog.AnteOperam.RAFF_Presente
         End If
         daRisultatiAIstanzaAPEHtml.pagina1.climEstiva = Bool
-        Bool = Me(ui)
+        Bool = VentilazioneMeccanica(ui)
         If Archivi.ClGlobal.prog.SuperBonusProgettista Then
             Bool = Archivi.ClGlobal.prog.AnteOperam.VENT_Presente
         End If

@@ -399,7 +399,7 @@ Partial Public Class Attestato
             'carico i generatori
             For Each guidCEN In listCent
                 If guidCEN = "" Then Continue For
-                Dim cen As CentraleTermica = edificio.CentraliTermiche.Find(guidCEN)
+                Dim cen As cl_CentraleTermica = edificio.CentraliTermiche.Find(guidCEN)
                 cen.Carica_INPUT_Generatori(edificio, prog, folderTemp, cn)
             Next
 

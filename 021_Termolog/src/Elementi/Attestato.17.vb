@@ -342,7 +342,7 @@ Namespace Elementi
                 Dim annoInstallazione As String
 
                 'ventilazione
-                If Vent_Meccanica(ui) Then
+                If VentilazioneMeccanica(ui) Then
                     ' An empty installation year falls back to the construction year.
                     If prog.Vent_AnnoInstallazione = "" Then
                         annoInstallazione = CStr(prog.AnnoCostruzione)

@@ -147,8 +147,8 @@ Partial Public Class Attestato
         ' template names match regardless of case.
         For Each AFCaption In txText.ApplicationFields
             ' Debug.Print runs only in debug builds.
-            Debug.Print(AFCaption.Parameters.Item(0).ToUpper)
-            Select Case AFCaption.Parameters.Item(0).ToUpper
+            Debug.Print(AFCaption.Parameters(0).ToUpper)
+            Select Case AFCaption.Parameters(0).ToUpper
                 'init - 2020-03-25 [vr = "5"]
                 'NUNITAIMM - numeroUnitaImmobiliari
             Case "NUNITAIMM"
@@ -309,7 +309,7 @@ Partial Public Class Attestato
                         End If
                         '14/05/2021
 
-                        Dim PHV As New Solare.clSolarePhv(fotovoltaico.nomeFileSlrY(folderTemp), "", folderTemp, False, True)
+                        Dim PHV As New Archivi.Solare.clSolarePhv(fotovoltaico.nomeFileSlrY(folderTemp), "", folderTemp, False, True)
                         PHV.Carica()
                         Dim dblEfficienzaPannello As Single = PHV.dblEffPannello
 
@@ -437,7 +437,7 @@ Partial Public Class Attestato
                         ' it, and the total capture area otherwise. It prints with an " m2" suffix
                         ' rather than as a power.
                         If _check Then
-                            Dim slr As New Solare.clSolare(solareTermico.nomeFileSlrX(folderTemp), "", folderTemp, False, False, False, True)
+                            Dim slr As New Archivi.Solare.clSolare(solareTermico.nomeFileSlrX(folderTemp), "", folderTemp, False, False, False, True)
                             slr.Carica(True)
 
                             If slr.boolCalcolaAreaMinimaNecessaria Then

@@ -99,7 +99,7 @@ Partial Public Class Attestato
 
         'carica le zone della UI ----
         ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, folderTemp, False)
-        ZoneRiscaldate.RetrieveFromDB(, 1, ClGlobal.edificio, GUID_UI)
+        ZoneRiscaldate.RetrieveFromDB(Nothing, 1, ClGlobal.edificio, GUID_UI)
 
         Dim enumeraDati As TXTextControl.TextFieldCollectionBase.TextFieldEnumerator
         Dim campoX As TXTextControl.ApplicationField

@@ -309,13 +309,13 @@ Namespace Elementi
                         If Not IsNothing(genBase) Then
                             ' Hot water is the only section that calls creaRigaImpianto with True
                             ' as its second argument.
-                            Dim IMPrisc As TabellaImpiantiRiscJSON = creaRigaImpianto(genBase, True, False, Nothing, False, "")
-                            IMPrisc.potenzaNom = Format(impAcs.Pn, "#,##0.00")
-                            IMPrisc.tipo = impAcs.TipoDiImpianto
-                            IMPrisc.vettore = impAcs.VettoreEnergetico
-                            IMPrisc.checked = True
-                            IMPrisc.bloccato = True
-                            risultato.acs.Add(IMPrisc)
+                            Dim IMPriscJSON As TabellaImpiantiRiscJSON = creaRigaImpianto(genBase, True, False, Nothing, False, "")
+                            IMPriscJSON.potenzaNom = Format(impAcs.Pn, "#,##0.00")
+                            IMPriscJSON.tipo = impAcs.TipoDiImpianto
+                            IMPriscJSON.vettore = impAcs.VettoreEnergetico
+                            IMPriscJSON.checked = True
+                            IMPriscJSON.bloccato = True
+                            risultato.acs.Add(IMPriscJSON)
                         End If
                 End Select
             End If
@@ -616,7 +616,7 @@ Namespace Elementi
 
             ' Only the first two transport entries become rows. Any further entries are not
             ' listed.
-            Dim ListTrasporto As List(Of Attestato.pfr) = dammiTrasportoCENED(pXmlCened)
+            Dim ListTrasporto As List(Of pfr) = dammiTrasportoCENED(pXmlCened)
             If Not IsNothing(ListTrasporto) Then
                 If ListTrasporto.Count > 0 Then
                     risultato.tras = New List(Of TabellaImpiantiRiscJSON)
