@@ -147,6 +147,11 @@ Public Class ClGlobal
         INCLINATO_0 = 33
         FRONTALE = 34
         VERSO_FALDA = 35
+        ' intercardinal exposures named by 021's dispersion tree (ctrDispersioni)
+        NORD_EST = 36
+        NORD_OVEST = 37
+        SUD_EST = 38
+        SUD_OVEST = 39
     End Enum
 
     Public Enum E_SERVIZIO
@@ -175,6 +180,8 @@ Public Class ClGlobal
         RelazioneENREAL = 10
         RelazioneENAlt = 11
         InvioMail = 12
+        ' named by 021's automatic print: the sworn statements (asseverazione) of the tax-bonus works
+        ASSEVERAZIONE = 13
     End Enum
 
 
