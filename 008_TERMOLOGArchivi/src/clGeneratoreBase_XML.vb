@@ -99,6 +99,8 @@ Public Class clGeneratoreBase_XML
         SCAMBIATORE_DI_CALORE = 22
         RecuperoTermodinamico = 23
         SCAMBIO_TERMICO_PER_USI_PRODUTTIVI = 24
+        ' named by 021 (solar thermal panels, checked beside the generators)
+        SOLARE_TERMICO = 25
     End Enum
 
     ''' <summary> Indices of cmbUbicazioneGeneratore: heated room, unheated closed room, open to the outside. </summary>

@@ -317,6 +317,9 @@ Partial Public Class clPompaDiCalore
         Acqua_Acqua = 3
         Terreno_Aria = 4
         Terreno_Acqua = 5
+        ' named by 021 (heat pump wizard): solar thermal water as the cold source
+        ACQUA_Solare_Termica = 6
+        ACQUA_Solare_Termica_NoEsternaInstallazioneAltroEdificio = 7
     End Enum
 
     Public Enum E_TipoPompa

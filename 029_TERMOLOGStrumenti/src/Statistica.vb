@@ -101,6 +101,17 @@ Public Class Statistica
         MENU_GRANDE = 64
         ' the archive window's OCR import (021 frmView)
         OCR_Avvio = 65
+        ' named by 021: damaged files found at opening (certificate, report, bonus), the XML export/imports, the course and quick-mode help modules
+        cerx_corrotti = 66
+        relx_corrotti = 67
+        bonx_corrotti = 68
+        EsportaXML_APE = 69
+        XML_IMPORT_LOCAL = 70
+        XML_IMPORT_LOCAL_SOLOCERTIF = 71
+        TERMOLOG_CORSI = 72
+        TERMOLOG_CORSI_SUPERBONUS = 73
+        TERMOLOG_RAPIDO_ecobonus = 74
+        TERMOLOG_PLUS = 75
   End Enum
 
 

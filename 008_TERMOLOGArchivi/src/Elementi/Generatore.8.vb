@@ -167,6 +167,9 @@ Namespace Elementi
             TIPOA = 0
             TIPOB
             TIPOC
+            ' named by 021's biomass generator import: the upper bound of its type combo, and stoves/fireplaces
+            generatoredearia = 3
+            stufa_camino = 4
         End Enum
         Public Enum E_TIPOVENTILATORE
             NESSUN_VENTILATORE

@@ -41,6 +41,9 @@ Public Class clCombustibile
         Benzina = 11
         GasDiCitta = 12
         Pellets = 13
+        ' named by 021 (SACE codes, diagnosis tree): a fuel of no category above; the ambient air of heat pumps
+        Altro = 14
+        Aria_ambiente = 15
     End Enum
 
     ''' <summary>
