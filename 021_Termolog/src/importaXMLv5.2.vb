@@ -195,7 +195,7 @@ Public Class clUCR_Edil_Doc
     ''' </summary>
     Shared Function GetFileName(tipo As E_TIPO_DOC)
         Select Case tipo
-            Case E_TIPO_DOC.Legge10 : Return clStampaGenerica.NomeDOC_RelazioneTecnica_OUTPUT(False)
+            Case E_TIPO_DOC.Legge10 : Return StampaGenerica.NomeDOC_RelazioneTecnica_OUTPUT(False)
             Case E_TIPO_DOC.Dettagli : Return "Dettaglio di calcolo.xls"
             Case E_TIPO_DOC.APE : Return "APE_facsimile.pdf"
             Case E_TIPO_DOC.XML : Return "APE.xml"
